@@ -1,0 +1,156 @@
+Imports Ui
+Imports Imposition
+Imports App.Geometry
+Namespace App.ColorPatterns
+Partial Module BindingColorizer
+
+
+    ''' <summary>
+    ''' Adds a front row and a back row for one cover to DataGridView_Skladka_M and one row each to
+    ''' DataGridView_Obroty_M, after setting the LayoutCalculator positions for the chosen binding
+    ''' mode.
+    ''' </summary>
+    Public Sub FillPremiumRows(d As Integer, e As Integer, i As String, k As String, o As String)
+
+        Dim j As Integer = 0
+
+        ' With d = 1 LastRowIndex is 0 and the positions below are not shifted.
+        LayoutCalculator.LastRowIndex = d - 1
+        If (AppServices.Forms.Form_Glowna.BI_KlejonaANA.Checked) Or (AppServices.Forms.Form_Glowna.BI_ZeszytowaANA.Checked) Then
+            ' CInt rounds the whole sum once, half to even. With PageCount 16, ByeCount 0 and d =
+            ' 1 this gives 9, the next lines give StripCount 8 and PageHeight 10 up to TopMargin
+            ' 13, and ColumnOffset 7 down to BottomMargin 4.
+            LayoutCalculator.PageWidth = CInt(((LayoutCalculator.PageCount / 2) - (LayoutCalculator.ByeCount / 2) + 1) + LayoutCalculator.LastRowIndex)
+            LayoutCalculator.StripCount = LayoutCalculator.PageWidth + LayoutCalculator.ByeCount - 1 + LayoutCalculator.LastRowIndex
+            LayoutCalculator.PageHeight = LayoutCalculator.PageWidth + 1 + LayoutCalculator.LastRowIndex
+            LayoutCalculator.LeftMargin = LayoutCalculator.PageHeight + 1 + LayoutCalculator.LastRowIndex
+            LayoutCalculator.RightMargin = LayoutCalculator.LeftMargin + 1 + LayoutCalculator.LastRowIndex
+            LayoutCalculator.TopMargin = LayoutCalculator.RightMargin + 1 + LayoutCalculator.LastRowIndex
+
+            LayoutCalculator.ColumnOffset = LayoutCalculator.StripCount - 1 + LayoutCalculator.LastRowIndex
+            LayoutCalculator.RowOffset = LayoutCalculator.ColumnOffset - 1 + LayoutCalculator.LastRowIndex
+            LayoutCalculator.SheetCount = LayoutCalculator.RowOffset - 1 + LayoutCalculator.LastRowIndex
+            LayoutCalculator.BottomMargin = LayoutCalculator.SheetCount - 1 + LayoutCalculator.LastRowIndex
+        End If
+        ' This block runs after the ANA block, so if an ANA option is also checked, these fixed
+        ' values 1 to 10 (plus LastRowIndex) replace the computed ones.
+        If AppServices.Forms.Form_Glowna.BI_KlejonaAOA.Checked Then
+            LayoutCalculator.PageWidth = 1 + LayoutCalculator.LastRowIndex
+            LayoutCalculator.PageHeight = 2 + LayoutCalculator.LastRowIndex
+            LayoutCalculator.LeftMargin = 3 + LayoutCalculator.LastRowIndex
+            LayoutCalculator.RightMargin = 4 + LayoutCalculator.LastRowIndex
+            LayoutCalculator.TopMargin = 5 + LayoutCalculator.LastRowIndex
+            LayoutCalculator.BottomMargin = 6 + LayoutCalculator.LastRowIndex
+            LayoutCalculator.SheetCount = 7 + LayoutCalculator.LastRowIndex
+            LayoutCalculator.RowOffset = 8 + LayoutCalculator.LastRowIndex
+            LayoutCalculator.ColumnOffset = 9 + LayoutCalculator.LastRowIndex
+            LayoutCalculator.StripCount = 10 + LayoutCalculator.LastRowIndex
+        End If
+
+        ' Both grids grow together so their row counts stay equal. Every write below targets
+        ' RowCount - 1, the row just added.
+        AppServices.Forms.Form_Glowna.DataGridView_Skladka_M.RowCount = AppServices.Forms.Form_Glowna.DataGridView_Skladka_M.RowCount + 1
+        AppServices.Forms.Form_Glowna.DataGridView_Obroty_M.RowCount = AppServices.Forms.Form_Glowna.DataGridView_Obroty_M.RowCount + 1
+
+        ' The row number is 1-based, since it is the new RowCount.
+        AppServices.Forms.Form_Glowna.DataGridView_Skladka_M("ColumnNoSkladka", AppServices.Forms.Form_Glowna.DataGridView_Skladka_M.RowCount - 1).Value = AppServices.Forms.Form_Glowna.DataGridView_Skladka_M.RowCount
+        AppServices.Forms.Form_Glowna.DataGridView_Skladka_M("ColumnNoSkladkaWybrane", AppServices.Forms.Form_Glowna.DataGridView_Skladka_M.RowCount - 1).Value = My.Resources.ResourceStrings.txtTak
+        AppServices.Forms.Form_Glowna.DataGridView_Skladka_M("ColumnNazwaSkladka", AppServices.Forms.Form_Glowna.DataGridView_Skladka_M.RowCount - 1).Value = i
+        AppServices.Forms.Form_Glowna.DataGridView_Skladka_M("ColumnSkladkaX", AppServices.Forms.Form_Glowna.DataGridView_Skladka_M.RowCount - 1).Value = k
+        ' The front row is marked "False" and the back row "True", both stored as text.
+        AppServices.Forms.Form_Glowna.DataGridView_Skladka_M("ColumnSkladkaY", AppServices.Forms.Form_Glowna.DataGridView_Skladka_M.RowCount - 1).Value = "False"
+        ' ColumnMB is written only for brand B or C. For any other brand the new row's cell is
+        ' left unset.
+        If AppServices.Forms.Form_Glowna.rm_Marki.Symbol = AppServices.Forms.Form_Glowna.BrandB.Symbol Then
+            AppServices.Forms.Form_Glowna.DataGridView_Skladka_M("ColumnMB", AppServices.Forms.Form_Glowna.DataGridView_Skladka_M.RowCount - 1).Value = "0" + My.Resources.ResourceStrings.skrotMB
+        End If
+        If AppServices.Forms.Form_Glowna.rm_Marki.Symbol = AppServices.Forms.Form_Glowna.BrandC.Symbol Then
+            AppServices.Forms.Form_Glowna.DataGridView_Skladka_M("ColumnMB", AppServices.Forms.Form_Glowna.DataGridView_Skladka_M.RowCount - 1).Value = "0" + My.Resources.ResourceStrings.skrotMC
+        End If
+
+        If (AppServices.Forms.Form_Glowna.BI_KlejonaANA.Checked) Or (AppServices.Forms.Form_Glowna.BI_ZeszytowaANA.Checked) Then
+            If AppServices.Forms.Form_Glowna.DataGridView_Skladka_M.RowCount = 1 Then
+                AppServices.Forms.Form_Glowna.DataGridView_Skladka_M("ColumnNazwaSkladka", AppServices.Forms.Form_Glowna.DataGridView_Skladka_M.RowCount - 1).Value = CStr(1) + " str. okł."
+            Else
+                ' Val reads only the leading number of the previous row's label, so after "3 str.
+                ' okł." this row becomes "4 str. okł.". A label with no leading number counts as
+                ' 0, giving "1 str. okł.".
+                AppServices.Forms.Form_Glowna.DataGridView_Skladka_M("ColumnNazwaSkladka", AppServices.Forms.Form_Glowna.DataGridView_Skladka_M.RowCount - 1).Value = CStr(CInt(Val(AppServices.Forms.Form_Glowna.DataGridView_Skladka_M("ColumnNazwaSkladka", AppServices.Forms.Form_Glowna.DataGridView_Skladka_M.RowCount - 2).Value)) + 1) + " str. okł."
+            End If
+        End If
+
+
+        AppServices.Forms.Form_Glowna.DataGridView_Skladka_M(0, AppServices.Forms.Form_Glowna.DataGridView_Skladka_M.RowCount - 1).Style.BackColor = Color.Violet
+        ' The shared ImpositionState.PlatePageCount is the loop counter, so it is left at 5 when
+        ' the loop ends.
+        For ImpositionState.PlatePageCount = 1 To 4
+            AppServices.Forms.Form_Glowna.DataGridView_Skladka_M(ImpositionState.PlatePageCount, AppServices.Forms.Form_Glowna.DataGridView_Skladka_M.RowCount - 1).Style.BackColor = Color.LightGray
+        Next
+        ApplyStandardColors(d)
+        ' CInt rounds half to even, so a GroupSize of 5 covers columns "1" and "2", and a
+        ' GroupSize of 7 covers "1" to "4".
+        Dim x As Integer = CInt(LayoutCalculator.GroupSize / 2)
+        j = 1
+        Do While j <= x
+            ' Copying BackColor into SelectionBackColor keeps the applied colours visible on a
+            ' selected row, so this must run after ApplyStandardColors. Columns named "1" up to x
+            ' must exist.
+            AppServices.Forms.Form_Glowna.DataGridView_Skladka_M(CStr(j).ToString, AppServices.Forms.Form_Glowna.DataGridView_Skladka_M.RowCount - 1).Style.SelectionBackColor = AppServices.Forms.Form_Glowna.DataGridView_Skladka_M(CStr(j).ToString, AppServices.Forms.Form_Glowna.DataGridView_Skladka_M.RowCount - 1).Style.BackColor
+            AppServices.Forms.Form_Glowna.DataGridView_Skladka_M(CStr(j).ToString, AppServices.Forms.Form_Glowna.DataGridView_Skladka_M.RowCount - 1).Style.SelectionForeColor = Color.Black
+            j += 1
+        Loop
+        ' Column 0 is not reached by the named-column loop, so its selection colour is set here to
+        ' match its violet background.
+        AppServices.Forms.Form_Glowna.DataGridView_Skladka_M(0, AppServices.Forms.Form_Glowna.DataGridView_Skladka_M.RowCount - 1).Style.SelectionBackColor = Color.Violet
+        AppServices.Forms.Form_Glowna.DataGridView_Skladka_M(0, AppServices.Forms.Form_Glowna.DataGridView_Skladka_M.RowCount - 1).Style.SelectionForeColor = Color.Black
+
+
+        AppServices.Forms.Form_Glowna.DataGridView_Skladka_M.RowCount = AppServices.Forms.Form_Glowna.DataGridView_Skladka_M.RowCount + 1
+        AppServices.Forms.Form_Glowna.DataGridView_Obroty_M.RowCount = AppServices.Forms.Form_Glowna.DataGridView_Obroty_M.RowCount + 1
+
+        AppServices.Forms.Form_Glowna.DataGridView_Skladka_M("ColumnNoSkladka", AppServices.Forms.Form_Glowna.DataGridView_Skladka_M.RowCount - 1).Value = AppServices.Forms.Form_Glowna.DataGridView_Skladka_M.RowCount
+        AppServices.Forms.Form_Glowna.DataGridView_Skladka_M("ColumnNoSkladkaWybrane", AppServices.Forms.Form_Glowna.DataGridView_Skladka_M.RowCount - 1).Value = My.Resources.ResourceStrings.txtTak
+        AppServices.Forms.Form_Glowna.DataGridView_Skladka_M("ColumnNazwaSkladka", AppServices.Forms.Form_Glowna.DataGridView_Skladka_M.RowCount - 1).Value = i
+        AppServices.Forms.Form_Glowna.DataGridView_Skladka_M("ColumnSkladkaX", AppServices.Forms.Form_Glowna.DataGridView_Skladka_M.RowCount - 1).Value = k
+        AppServices.Forms.Form_Glowna.DataGridView_Skladka_M("ColumnSkladkaY", AppServices.Forms.Form_Glowna.DataGridView_Skladka_M.RowCount - 1).Value = "True"
+        If AppServices.Forms.Form_Glowna.rm_Marki.Symbol = AppServices.Forms.Form_Glowna.BrandB.Symbol Then
+            AppServices.Forms.Form_Glowna.DataGridView_Skladka_M("ColumnMB", AppServices.Forms.Form_Glowna.DataGridView_Skladka_M.RowCount - 1).Value = "0" + My.Resources.ResourceStrings.skrotMB
+        End If
+        If AppServices.Forms.Form_Glowna.rm_Marki.Symbol = AppServices.Forms.Form_Glowna.BrandC.Symbol Then
+            AppServices.Forms.Form_Glowna.DataGridView_Skladka_M("ColumnMB", AppServices.Forms.Form_Glowna.DataGridView_Skladka_M.RowCount - 1).Value = "0" + My.Resources.ResourceStrings.skrotMC
+        End If
+
+
+        If (AppServices.Forms.Form_Glowna.BI_KlejonaANA.Checked) Or (AppServices.Forms.Form_Glowna.BI_ZeszytowaANA.Checked) Then
+            If AppServices.Forms.Form_Glowna.DataGridView_Skladka_M.RowCount = 1 Then
+                AppServices.Forms.Form_Glowna.DataGridView_Skladka_M("ColumnNazwaSkladka", AppServices.Forms.Form_Glowna.DataGridView_Skladka_M.RowCount - 1).Value = CStr(1) + " str. okł."
+            Else
+                ' There is no +1 here, so the back row repeats the front row's count and a pair
+                ' added after "3 str. okł." reads 4 and 4.
+                AppServices.Forms.Form_Glowna.DataGridView_Skladka_M("ColumnNazwaSkladka", AppServices.Forms.Form_Glowna.DataGridView_Skladka_M.RowCount - 1).Value = CStr(CInt(Val(AppServices.Forms.Form_Glowna.DataGridView_Skladka_M("ColumnNazwaSkladka", AppServices.Forms.Form_Glowna.DataGridView_Skladka_M.RowCount - 2).Value))) + " str. okł."
+            End If
+        End If
+
+        AppServices.Forms.Form_Glowna.DataGridView_Skladka_M(0, AppServices.Forms.Form_Glowna.DataGridView_Skladka_M.RowCount - 1).Style.BackColor = Color.Violet
+        For ImpositionState.PlatePageCount = 1 To 4
+            AppServices.Forms.Form_Glowna.DataGridView_Skladka_M(ImpositionState.PlatePageCount, AppServices.Forms.Form_Glowna.DataGridView_Skladka_M.RowCount - 1).Style.BackColor = Color.LightGray
+        Next
+        ' The back row takes brand colours where the front row took standard ones. The selection
+        ' copy below picks up whichever was applied.
+        ApplyBrandColors(d)
+        Dim b As Integer = CInt(LayoutCalculator.GroupSize / 2)
+        j = 1
+        Do While j <= b
+            AppServices.Forms.Form_Glowna.DataGridView_Skladka_M(CStr(j).ToString, AppServices.Forms.Form_Glowna.DataGridView_Skladka_M.RowCount - 1).Style.SelectionBackColor = AppServices.Forms.Form_Glowna.DataGridView_Skladka_M(CStr(j).ToString, AppServices.Forms.Form_Glowna.DataGridView_Skladka_M.RowCount - 1).Style.BackColor
+            AppServices.Forms.Form_Glowna.DataGridView_Skladka_M(CStr(j).ToString, AppServices.Forms.Form_Glowna.DataGridView_Skladka_M.RowCount - 1).Style.SelectionForeColor = Color.Black
+            j += 1
+        Loop
+        AppServices.Forms.Form_Glowna.DataGridView_Skladka_M(0, AppServices.Forms.Form_Glowna.DataGridView_Skladka_M.RowCount - 1).Style.SelectionBackColor = Color.Violet
+        AppServices.Forms.Form_Glowna.DataGridView_Skladka_M(0, AppServices.Forms.Form_Glowna.DataGridView_Skladka_M.RowCount - 1).Style.SelectionForeColor = Color.Black
+
+
+    End Sub
+
+
+End Module
+End Namespace

@@ -1,0 +1,181 @@
+Imports Imposition
+Imports Ui
+
+Namespace BindingLayout
+Partial Module BindingRowFormatter
+
+    ''' <summary>
+    ''' Adds one sheet row for the binding chosen on the main form. It picks four page numbers,
+    ''' writes the row's cells and colours, and adds one turnover row. The page pairs come from d
+    ''' and e, or from LayoutCalculator's counts when an ANA binding is checked.
+    ''' </summary>
+    Public Sub AddSubscriptionRow(ByVal d As Integer, ByVal e As Integer, ByVal i As String, ByVal k As String, ByVal o As String)
+        Dim ii As Integer = 0
+
+        If AppServices.Forms.Form_Glowna.BI_KlejonaANA.Checked Or AppServices.Forms.Form_Glowna.BI_ZeszytowaANA.Checked Then
+            ' Each value builds on the one before, so PageHeight must follow PageWidth and
+            ' LeftMargin must follow RightMargin. With PageCount 16, ByeCount 4 and LastRowIndex 0
+            ' this gives PageWidth 7, RightMargin 10, PageHeight 8 and LeftMargin 9.
+            LayoutCalculator.PageWidth = ((LayoutCalculator.PageCount / 2) - (LayoutCalculator.ByeCount / 2)) + 1 + LayoutCalculator.LastRowIndex
+            LayoutCalculator.RightMargin = LayoutCalculator.PageWidth + LayoutCalculator.ByeCount - 1 + LayoutCalculator.LastRowIndex
+            LayoutCalculator.PageHeight = LayoutCalculator.PageWidth + 1 + LayoutCalculator.LastRowIndex
+            LayoutCalculator.LeftMargin = LayoutCalculator.RightMargin - 1 + LayoutCalculator.LastRowIndex
+        End If
+
+        ' The binding checks are separate Ifs, so when more than one is checked, the later block
+        ' overwrites the earlier values.
+        If AppServices.Forms.Form_Glowna.BI_KlejonaAOA.Checked Then
+            ' Four consecutive pages starting at d. With d = 5 this gives 5, 6, 7, 8.
+            LayoutCalculator.PageWidth = 1 + d - 1
+            LayoutCalculator.PageHeight = 2 + d - 1
+            LayoutCalculator.LeftMargin = 3 + d - 1
+            LayoutCalculator.RightMargin = 4 + d - 1
+        End If
+
+        If AppServices.Forms.Form_Glowna.BI_ZeszytowaAWA.Checked Or AppServices.Forms.Form_Glowna.BI_SzytoKlejona.Checked Then   'Zeszytowana, szywo-klejona
+            ' This is a pair from the front (d, d+1) and a pair from the back (e-1, e). With d = 1
+            ' and e = 16 this gives 1, 2, 15, 16.
+            LayoutCalculator.PageWidth = d
+            LayoutCalculator.PageHeight = d + 1
+            LayoutCalculator.LeftMargin = e - 1
+            LayoutCalculator.RightMargin = e
+        End If
+
+        ' Both grids grow together. Every write below addresses RowCount - 1, so this must come
+        ' first.
+        AppServices.Forms.Form_Glowna.DataGridView_Skladka_M.RowCount = AppServices.Forms.Form_Glowna.DataGridView_Skladka_M.RowCount + 1
+        AppServices.Forms.Form_Glowna.DataGridView_Obroty_M.RowCount = AppServices.Forms.Form_Glowna.DataGridView_Obroty_M.RowCount + 1
+
+        ' The row number is 1-based: it is the count after the new row was added.
+        AppServices.Forms.Form_Glowna.DataGridView_Skladka_M(StringTable.StringTable.LookupString(103346), AppServices.Forms.Form_Glowna.DataGridView_Skladka_M.RowCount - 1).Value = AppServices.Forms.Form_Glowna.DataGridView_Skladka_M.RowCount
+        AppServices.Forms.Form_Glowna.DataGridView_Skladka_M(StringTable.StringTable.LookupString(101676), AppServices.Forms.Form_Glowna.DataGridView_Skladka_M.RowCount - 1).Value = My.Resources.ResourceStrings.txtTak '"tak"
+        AppServices.Forms.Form_Glowna.DataGridView_Skladka_M(StringTable.StringTable.LookupString(39390), AppServices.Forms.Form_Glowna.DataGridView_Skladka_M.RowCount - 1).Value = i
+        AppServices.Forms.Form_Glowna.DataGridView_Skladka_M(StringTable.StringTable.LookupString(81086), AppServices.Forms.Form_Glowna.DataGridView_Skladka_M.RowCount - 1).Value = k
+        AppServices.Forms.Form_Glowna.DataGridView_Skladka_M(StringTable.StringTable.LookupString(77348), AppServices.Forms.Form_Glowna.DataGridView_Skladka_M.RowCount - 1).Value = StringTable.StringTable.LookupString(77364)
+        AppServices.Forms.Form_Glowna.DataGridView_Skladka_M(StringTable.StringTable.LookupString(76618), AppServices.Forms.Form_Glowna.DataGridView_Skladka_M.RowCount - 1).Value = StringTable.StringTable.LookupString(77262) + My.Resources.ResourceStrings.skrotMB
+        ' For ANA bindings, the value of i written above is replaced by a running counter.
+        If AppServices.Forms.Form_Glowna.BI_KlejonaANA.Checked Or AppServices.Forms.Form_Glowna.BI_ZeszytowaANA.Checked Then
+            If AppServices.Forms.Form_Glowna.DataGridView_Skladka_M.RowCount = 1 Then
+                AppServices.Forms.Form_Glowna.DataGridView_Skladka_M(StringTable.StringTable.LookupString(39390), AppServices.Forms.Form_Glowna.DataGridView_Skladka_M.RowCount - 1).Value = CStr(1) + StringTable.StringTable.LookupString(110096)
+            Else
+                ' Val reads only the leading number, so the suffix on the previous row is ignored:
+                ' "3" plus the suffix yields 4. A cell with no leading digits counts as 0, so the
+                ' row restarts at 1.
+                AppServices.Forms.Form_Glowna.DataGridView_Skladka_M(StringTable.StringTable.LookupString(39390), AppServices.Forms.Form_Glowna.DataGridView_Skladka_M.RowCount - 1).Value = CStr(CInt(Val(AppServices.Forms.Form_Glowna.DataGridView_Skladka_M(StringTable.StringTable.LookupString(39390), AppServices.Forms.Form_Glowna.DataGridView_Skladka_M.RowCount - 2).Value)) + 1) + StringTable.StringTable.LookupString(110096)
+            End If
+        End If
+
+        ' These are the base colours. The mode blocks below add the page colours on top.
+        AppServices.Forms.Form_Glowna.DataGridView_Skladka_M(0, AppServices.Forms.Form_Glowna.DataGridView_Skladka_M.RowCount - 1).Style.BackColor = Color.SkyBlue
+        For ii = 1 To 4
+            AppServices.Forms.Form_Glowna.DataGridView_Skladka_M(ii, AppServices.Forms.Form_Glowna.DataGridView_Skladka_M.RowCount - 1).Style.BackColor = Color.LightGray
+        Next
+
+        '---------------------------Skladka-----------
+        If App.Geometry.ImpositionState.BlankCellText = StringTable.StringTable.LookupString(6392) Then
+            '''''''''''''''Skregi 1''''''''''''''''''
+            If LayoutCalculator.Mode = StringTable.StringTable.LookupString(76728) Or LayoutCalculator.Mode = StringTable.StringTable.LookupString(76780) Then
+                ' The colour list runs in step with the page list. PageWidth and PageHeight are
+                ' always Gold, and LeftMargin and RightMargin are always Goldenrod. When a mode's
+                ' page order changes, reorder its colours the same way. The last four pages swap
+                ' each neighbouring pair of the first four, for example 9, 8, 7, 10 becomes 8, 9,
+                ' 10, 7.
+                ApplyRowColors(Color.Goldenrod, Color.Gold, Color.Gold, Color.Goldenrod, Color.Gold, Color.Goldenrod, Color.Goldenrod, Color.Gold)
+                AppendPremiumRow(LayoutCalculator.LeftMargin, LayoutCalculator.PageHeight, LayoutCalculator.PageWidth, LayoutCalculator.RightMargin, LayoutCalculator.PageHeight, LayoutCalculator.LeftMargin, LayoutCalculator.RightMargin, LayoutCalculator.PageWidth)
+                AppendTurnoverRow(18, 18, 18, 18, 0, 0, 0, 0)
+            End If
+            If LayoutCalculator.Mode = StringTable.StringTable.LookupString(76754) Or LayoutCalculator.Mode = StringTable.StringTable.LookupString(76806) Or LayoutCalculator.Mode = StringTable.StringTable.LookupString(76998) Then
+                ApplyRowColors(Color.Gold, Color.Goldenrod, Color.Goldenrod, Color.Gold, Color.Goldenrod, Color.Gold, Color.Gold, Color.Goldenrod)
+                AppendPremiumRow(LayoutCalculator.PageWidth, LayoutCalculator.RightMargin, LayoutCalculator.LeftMargin, LayoutCalculator.PageHeight, LayoutCalculator.RightMargin, LayoutCalculator.PageWidth, LayoutCalculator.PageHeight, LayoutCalculator.LeftMargin)
+                AppendTurnoverRow(18, 18, 18, 18, 0, 0, 0, 0)
+            End If
+            If LayoutCalculator.Mode = StringTable.StringTable.LookupString(76832) Or LayoutCalculator.Mode = StringTable.StringTable.LookupString(76884) Or LayoutCalculator.Mode = StringTable.StringTable.LookupString(77024) Then
+                ApplyRowColors(Color.Gold, Color.Goldenrod, Color.Goldenrod, Color.Gold, Color.Goldenrod, Color.Gold, Color.Gold, Color.Goldenrod)
+                AppendPremiumRow(LayoutCalculator.PageHeight, LayoutCalculator.LeftMargin, LayoutCalculator.RightMargin, LayoutCalculator.PageWidth, LayoutCalculator.LeftMargin, LayoutCalculator.PageHeight, LayoutCalculator.PageWidth, LayoutCalculator.RightMargin)
+                AppendTurnoverRow(0, 0, 0, 0, 18, 18, 18, 18)
+            End If
+            If LayoutCalculator.Mode = StringTable.StringTable.LookupString(76858) Or LayoutCalculator.Mode = StringTable.StringTable.LookupString(76910) Then
+                ApplyRowColors(Color.Goldenrod, Color.Gold, Color.Gold, Color.Goldenrod, Color.Gold, Color.Goldenrod, Color.Goldenrod, Color.Gold)
+                AppendPremiumRow(LayoutCalculator.RightMargin, LayoutCalculator.PageWidth, LayoutCalculator.PageHeight, LayoutCalculator.LeftMargin, LayoutCalculator.PageWidth, LayoutCalculator.RightMargin, LayoutCalculator.LeftMargin, LayoutCalculator.PageHeight)
+                AppendTurnoverRow(0, 0, 0, 0, 18, 18, 18, 18)
+            End If
+            '''''''''''''''Skregi 2'''''''''''''''''
+            If LayoutCalculator.Mode = StringTable.StringTable.LookupString(76936) Then
+                ' Here the last four pages reverse the first four instead of swapping pairs.
+                ApplyRowColors(Color.Goldenrod, Color.Gold, Color.Gold, Color.Goldenrod, Color.Goldenrod, Color.Gold, Color.Gold, Color.Goldenrod)
+                AppendPremiumRow(LayoutCalculator.LeftMargin, LayoutCalculator.PageHeight, LayoutCalculator.PageWidth, LayoutCalculator.RightMargin, LayoutCalculator.RightMargin, LayoutCalculator.PageWidth, LayoutCalculator.PageHeight, LayoutCalculator.LeftMargin)
+                AppendTurnoverRow(18, 18, 18, 18, 0, 0, 0, 0)
+                ' This overwrites the label set for every row with one that carries the extra
+                ' skrotMC suffix.
+                AppServices.Forms.Form_Glowna.DataGridView_Skladka_M(StringTable.StringTable.LookupString(76618), AppServices.Forms.Form_Glowna.DataGridView_Skladka_M.RowCount - 1).Value = StringTable.StringTable.LookupString(77262) + My.Resources.ResourceStrings.skrotMB + My.Resources.ResourceStrings.skrotMC
+            End If
+
+            'Drukowanie skrzydel klejowych z zeszytowanych
+            If LayoutCalculator.Mode = StringTable.StringTable.LookupString(104692) Then
+                ' Both halves list the same pages in the same order, and no turnover values are
+                ' set.
+                ApplyRowColors(Color.Gold, Color.Goldenrod, Color.Goldenrod, Color.Gold, Color.Gold, Color.Goldenrod, Color.Goldenrod, Color.Gold)
+                AppendPremiumRow(LayoutCalculator.PageHeight, LayoutCalculator.LeftMargin, LayoutCalculator.RightMargin, LayoutCalculator.PageWidth, LayoutCalculator.PageHeight, LayoutCalculator.LeftMargin, LayoutCalculator.RightMargin, LayoutCalculator.PageWidth)
+                AppendTurnoverRow(0, 0, 0, 0, 0, 0, 0, 0)
+                AppServices.Forms.Form_Glowna.DataGridView_Skladka_M(StringTable.StringTable.LookupString(76618), AppServices.Forms.Form_Glowna.DataGridView_Skladka_M.RowCount - 1).Value = StringTable.StringTable.LookupString(77262) + My.Resources.ResourceStrings.skrotMB
+            End If
+        End If
+
+        '--------------------------------Obroty------------------------
+        If App.Geometry.ImpositionState.BlankCellText = StringTable.StringTable.LookupString(6296) Then
+            '''''''''''''''Skregi 1''''''''''''''''''
+
+            If LayoutCalculator.Mode = StringTable.StringTable.LookupString(77050) Then
+                ' These modes share the page orders of the matching folding modes and differ only
+                ' in the turnover values.
+                ApplyRowColors(Color.Goldenrod, Color.Gold, Color.Gold, Color.Goldenrod, Color.Gold, Color.Goldenrod, Color.Goldenrod, Color.Gold)
+                AppendPremiumRow(LayoutCalculator.RightMargin, LayoutCalculator.PageWidth, LayoutCalculator.PageHeight, LayoutCalculator.LeftMargin, LayoutCalculator.PageWidth, LayoutCalculator.RightMargin, LayoutCalculator.LeftMargin, LayoutCalculator.PageHeight)
+                AppendTurnoverRow(91, 27, 91, 27, 91, 27, 91, 27)
+            End If
+            If LayoutCalculator.Mode = StringTable.StringTable.LookupString(77076) Then
+                ApplyRowColors(Color.Gold, Color.Goldenrod, Color.Goldenrod, Color.Gold, Color.Goldenrod, Color.Gold, Color.Gold, Color.Goldenrod)
+                AppendPremiumRow(LayoutCalculator.PageHeight, LayoutCalculator.LeftMargin, LayoutCalculator.RightMargin, LayoutCalculator.PageWidth, LayoutCalculator.LeftMargin, LayoutCalculator.PageHeight, LayoutCalculator.PageWidth, LayoutCalculator.RightMargin)
+                AppendTurnoverRow(91, 27, 91, 27, 91, 27, 91, 27)
+            End If
+            If LayoutCalculator.Mode = StringTable.StringTable.LookupString(77102) Then
+                ApplyRowColors(Color.Gold, Color.Goldenrod, Color.Goldenrod, Color.Gold, Color.Goldenrod, Color.Gold, Color.Gold, Color.Goldenrod)
+                AppendPremiumRow(LayoutCalculator.PageHeight, LayoutCalculator.LeftMargin, LayoutCalculator.RightMargin, LayoutCalculator.PageWidth, LayoutCalculator.LeftMargin, LayoutCalculator.PageHeight, LayoutCalculator.PageWidth, LayoutCalculator.RightMargin)
+                AppendTurnoverRow(91, 27, 91, 27, 91, 27, 91, 27)
+            End If
+            If LayoutCalculator.Mode = StringTable.StringTable.LookupString(77128) Then
+                ApplyRowColors(Color.Goldenrod, Color.Gold, Color.Gold, Color.Goldenrod, Color.Gold, Color.Goldenrod, Color.Goldenrod, Color.Gold)
+                AppendPremiumRow(LayoutCalculator.RightMargin, LayoutCalculator.PageWidth, LayoutCalculator.PageHeight, LayoutCalculator.LeftMargin, LayoutCalculator.PageWidth, LayoutCalculator.RightMargin, LayoutCalculator.LeftMargin, LayoutCalculator.PageHeight)
+                AppendTurnoverRow(91, 27, 91, 27, 91, 27, 91, 27)
+            End If
+            If LayoutCalculator.Mode = StringTable.StringTable.LookupString(77154) Then
+                ApplyRowColors(Color.Gold, Color.Goldenrod, Color.Goldenrod, Color.Gold, Color.Goldenrod, Color.Gold, Color.Gold, Color.Goldenrod)
+                AppendPremiumRow(LayoutCalculator.PageHeight, LayoutCalculator.LeftMargin, LayoutCalculator.RightMargin, LayoutCalculator.PageWidth, LayoutCalculator.LeftMargin, LayoutCalculator.PageHeight, LayoutCalculator.PageWidth, LayoutCalculator.RightMargin)
+                AppendTurnoverRow(91, 27, 91, 27, 91, 27, 91, 27)
+            End If
+            If LayoutCalculator.Mode = StringTable.StringTable.LookupString(77188) Then
+                ApplyRowColors(Color.Goldenrod, Color.Gold, Color.Gold, Color.Goldenrod, Color.Gold, Color.Goldenrod, Color.Goldenrod, Color.Gold)
+                AppendPremiumRow(LayoutCalculator.RightMargin, LayoutCalculator.PageWidth, LayoutCalculator.PageHeight, LayoutCalculator.LeftMargin, LayoutCalculator.PageWidth, LayoutCalculator.RightMargin, LayoutCalculator.LeftMargin, LayoutCalculator.PageHeight)
+                AppendTurnoverRow(91, 27, 91, 27, 91, 27, 91, 27)
+            End If
+        End If
+
+
+        ' Dividing with / gives a Double, which is rounded to even when stored. GroupSize 8 gives
+        ' 4, 5 gives 2, and 7 gives 4. If Mode matched none of the blocks above, nothing here
+        ' wrote page numbers, and this loop only copies the base colours.
+        Dim sss As Integer = LayoutCalculator.GroupSize / 2
+        For ii = 1 To sss
+            ' The columns are looked up by the names "1" to sss, and a missing name throws.
+            ' Setting the selection colour to the back colour keeps the Gold and Goldenrod marking
+            ' visible when a cell is selected. This must run after the colours above have been
+            ' applied.
+            AppServices.Forms.Form_Glowna.DataGridView_Skladka_M(CStr(ii).ToString, AppServices.Forms.Form_Glowna.DataGridView_Skladka_M.RowCount - 1).Style.SelectionBackColor = AppServices.Forms.Form_Glowna.DataGridView_Skladka_M(CStr(ii).ToString, AppServices.Forms.Form_Glowna.DataGridView_Skladka_M.RowCount - 1).Style.BackColor
+            AppServices.Forms.Form_Glowna.DataGridView_Skladka_M(CStr(ii).ToString, AppServices.Forms.Form_Glowna.DataGridView_Skladka_M.RowCount - 1).Style.SelectionForeColor = Color.Black
+        Next
+        ' Column 0 gets the same treatment so its SkyBlue stays visible when selected.
+        AppServices.Forms.Form_Glowna.DataGridView_Skladka_M(0, AppServices.Forms.Form_Glowna.DataGridView_Skladka_M.RowCount - 1).Style.SelectionBackColor = Color.SkyBlue
+        AppServices.Forms.Form_Glowna.DataGridView_Skladka_M(0, AppServices.Forms.Form_Glowna.DataGridView_Skladka_M.RowCount - 1).Style.SelectionForeColor = Color.Black
+    End Sub
+
+End Module
+End Namespace

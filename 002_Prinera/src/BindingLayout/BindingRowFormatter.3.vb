@@ -1,0 +1,220 @@
+Imports App.Geometry
+Imports Imposition
+
+Namespace BindingLayout
+Partial Module BindingRowFormatter
+    ''' <summary>
+    ''' Adds one signature row to the sheet plan for the checked binding type. d and e feed the page
+    ''' numbers only for the AOA, AWA and SzytoKlejona bindings. i and k are written into the new
+    ''' row as given.
+    ''' </summary>
+    Public Sub AddSignatureRow(d As Integer, e As Integer, i As String, k As String, o As String)
+
+        ' The binding blocks are separate Ifs, so if more than one box is checked, the later block
+        ' overwrites the values. If none is checked, LayoutCalculator keeps whatever values it
+        ' already held.
+        If Form_Glowna.BI_KlejonaANA.Checked = True Or Form_Glowna.BI_ZeszytowaANA.Checked = True Then
+            ' For these bindings the row's eight page numbers come from the book's middle, not
+            ' from d and e. LastRowIndex is added again at every chained step, so it accumulates.
+            ' Example: PageCount 32, ByeCount 0, LastRowIndex 0 gives PageWidth 17, PageHeight 18,
+            ' LeftMargin 19, RightMargin 20, counting upward, and RowOffset 16, SheetCount 15,
+            ' BottomMargin 14, TopMargin 13, counting downward.
+            LayoutCalculator.PageWidth = (LayoutCalculator.PageCount / 2) - (LayoutCalculator.ByeCount / 2) + 1 + LayoutCalculator.LastRowIndex
+            LayoutCalculator.RowOffset = LayoutCalculator.PageWidth + LayoutCalculator.ByeCount - 1 + LayoutCalculator.LastRowIndex
+
+            LayoutCalculator.PageHeight = LayoutCalculator.PageWidth + 1 + LayoutCalculator.LastRowIndex
+            LayoutCalculator.LeftMargin = LayoutCalculator.PageHeight + 1 + LayoutCalculator.LastRowIndex
+            LayoutCalculator.RightMargin = LayoutCalculator.LeftMargin + 1 + LayoutCalculator.LastRowIndex
+
+            LayoutCalculator.SheetCount = LayoutCalculator.RowOffset - 1 + LayoutCalculator.LastRowIndex
+            LayoutCalculator.BottomMargin = LayoutCalculator.SheetCount - 1 + LayoutCalculator.LastRowIndex
+            LayoutCalculator.TopMargin = LayoutCalculator.BottomMargin - 1 + LayoutCalculator.LastRowIndex
+        End If
+
+        ' Eight consecutive pages starting at d, so d 9 gives 9 through 16. e is not used for this
+        ' binding.
+        If Form_Glowna.BI_KlejonaAOA.Checked = True Then
+            LayoutCalculator.PageWidth = 1 + d - 1
+            LayoutCalculator.PageHeight = 2 + d - 1
+            LayoutCalculator.LeftMargin = 3 + d - 1
+            LayoutCalculator.RightMargin = 4 + d - 1
+            LayoutCalculator.TopMargin = 5 + d - 1
+            LayoutCalculator.BottomMargin = 6 + d - 1
+            LayoutCalculator.SheetCount = 7 + d - 1
+            LayoutCalculator.RowOffset = 8 + d - 1
+        End If
+        ' The first four pages count up from d and the last four count down to e. Example: d 1, e
+        ' 16 gives 1, 2, 3, 4 and 13, 14, 15, 16.
+        If Form_Glowna.BI_ZeszytowaAWA.Checked = True Or Form_Glowna.BI_SzytoKlejona.Checked = True Then
+            LayoutCalculator.PageWidth = d
+            LayoutCalculator.PageHeight = d + 1
+            LayoutCalculator.LeftMargin = d + 2
+            LayoutCalculator.RightMargin = d + 3
+            LayoutCalculator.TopMargin = e - 3
+            LayoutCalculator.BottomMargin = e - 2
+            LayoutCalculator.SheetCount = e - 1
+            LayoutCalculator.RowOffset = e
+        End If
+
+        Dim lI As Integer = 0
+
+        ' Both grids grow by one, so from here on the new row is always RowCount - 1. The rows of
+        ' the two grids line up only if both grids had the same count before this call.
+        Form_Glowna.DataGridView_Skladka_M.RowCount = Form_Glowna.DataGridView_Skladka_M.RowCount + 1
+        Form_Glowna.DataGridView_Obroty_M.RowCount = Form_Glowna.DataGridView_Obroty_M.RowCount + 1
+
+        ' RowCount is already incremented, so the row number is 1-based.
+        Form_Glowna.DataGridView_Skladka_M.Item("?", Form_Glowna.DataGridView_Skladka_M.RowCount - 1).Value = Form_Glowna.DataGridView_Skladka_M.RowCount
+        Form_Glowna.DataGridView_Skladka_M.Item("?", Form_Glowna.DataGridView_Skladka_M.RowCount - 1).Value = My.Resources.ResourceStrings.txtTak
+        Form_Glowna.DataGridView_Skladka_M.Item("?", Form_Glowna.DataGridView_Skladka_M.RowCount - 1).Value = i
+        Form_Glowna.DataGridView_Skladka_M.Item("?", Form_Glowna.DataGridView_Skladka_M.RowCount - 1).Value = k
+
+        Form_Glowna.DataGridView_Skladka_M.Item("?", Form_Glowna.DataGridView_Skladka_M.RowCount - 1).Value = "?"
+        Form_Glowna.DataGridView_Skladka_M.Item("?", Form_Glowna.DataGridView_Skladka_M.RowCount - 1).Value = "?" & My.Resources.ResourceStrings.skrotMB
+
+        If Form_Glowna.BI_KlejonaANA.Checked = True Or Form_Glowna.BI_ZeszytowaANA.Checked = True Then
+            If Form_Glowna.DataGridView_Skladka_M.RowCount = 1 Then
+                Form_Glowna.DataGridView_Skladka_M.Item("?", Form_Glowna.DataGridView_Skladka_M.RowCount - 1).Value = 1 & "?"
+            Else
+                ' The label continues from the previous row. Val reads only the leading digits, so
+                ' a previous label of "3" followed by any suffix yields 4. A previous label
+                ' without leading digits yields 0, which makes this label 1.
+                Form_Glowna.DataGridView_Skladka_M.Item("?", Form_Glowna.DataGridView_Skladka_M.RowCount - 1).Value = CInt(Val(Form_Glowna.DataGridView_Skladka_M.Item("?", Form_Glowna.DataGridView_Skladka_M.RowCount - 2).Value)) + 1 & "?"
+            End If
+        End If
+
+        ' Column 0 is the row marker. Columns 1 to GroupSize/2 - 1 start grey before the mode
+        ' colours are applied, so GroupSize 16 greys columns 1 through 7.
+        Form_Glowna.DataGridView_Skladka_M.Item(0, Form_Glowna.DataGridView_Skladka_M.RowCount - 1).Style.BackColor = Color.YellowGreen
+        For lI = 1 To (LayoutCalculator.GroupSize / 2) - 1
+            Form_Glowna.DataGridView_Skladka_M.Item(lI, Form_Glowna.DataGridView_Skladka_M.RowCount - 1).Style.BackColor = Color.LightGray
+        Next
+
+        ' Each Mode block passes the same eight page numbers to AppendPremiumRow in a different
+        ' order. ApplyRowColors runs first with the colours for those eight positions, and
+        ' AppendTurnoverRow gets that mode's turning values.
+        If ImpositionState.BlankCellText = "?" Then
+
+            If LayoutCalculator.Mode = "?" Or LayoutCalculator.Mode = "?" Then
+                ApplyRowColors(Color.SteelBlue, Color.SkyBlue, Color.SkyBlue, Color.SteelBlue, Color.Gold, Color.Goldenrod, Color.Goldenrod, Color.Gold)
+                AppendPremiumRow(LayoutCalculator.LeftMargin, LayoutCalculator.BottomMargin, LayoutCalculator.TopMargin, LayoutCalculator.RightMargin, LayoutCalculator.PageHeight, LayoutCalculator.SheetCount, LayoutCalculator.RowOffset, LayoutCalculator.PageWidth)
+                AppendTurnoverRow(18, 18, 18, 18, 0, 0, 0, 0)
+
+            End If
+            If LayoutCalculator.Mode = "?" Or LayoutCalculator.Mode = "?" Then
+
+                ApplyRowColors(Color.Gold, Color.Goldenrod, Color.Goldenrod, Color.Gold, Color.SteelBlue, Color.SkyBlue, Color.SkyBlue, Color.SteelBlue)
+                AppendPremiumRow(LayoutCalculator.PageWidth, LayoutCalculator.RowOffset, LayoutCalculator.SheetCount, LayoutCalculator.PageHeight, LayoutCalculator.RightMargin, LayoutCalculator.TopMargin, LayoutCalculator.BottomMargin, LayoutCalculator.LeftMargin)
+                AppendTurnoverRow(18, 18, 18, 18, 0, 0, 0, 0)
+
+            End If
+            If LayoutCalculator.Mode = "?" Or LayoutCalculator.Mode = "?" Or LayoutCalculator.Mode = "?" Then
+                ApplyRowColors(Color.Gold, Color.Goldenrod, Color.Goldenrod, Color.Gold, Color.SteelBlue, Color.SkyBlue, Color.SkyBlue, Color.SteelBlue)
+                AppendPremiumRow(LayoutCalculator.PageHeight, LayoutCalculator.SheetCount, LayoutCalculator.RowOffset, LayoutCalculator.PageWidth, LayoutCalculator.LeftMargin, LayoutCalculator.BottomMargin, LayoutCalculator.TopMargin, LayoutCalculator.RightMargin)
+                AppendTurnoverRow(0, 0, 0, 0, 18, 18, 18, 18)
+
+            End If
+            If LayoutCalculator.Mode = "?" Or LayoutCalculator.Mode = "?" Then
+
+                ApplyRowColors(Color.SkyBlue, Color.SteelBlue, Color.SteelBlue, Color.SkyBlue, Color.Gold, Color.Goldenrod, Color.Goldenrod, Color.Gold)
+                AppendPremiumRow(LayoutCalculator.RightMargin, LayoutCalculator.TopMargin, LayoutCalculator.BottomMargin, LayoutCalculator.LeftMargin, LayoutCalculator.PageWidth, LayoutCalculator.RowOffset, LayoutCalculator.SheetCount, LayoutCalculator.PageHeight)
+                AppendTurnoverRow(0, 0, 0, 0, 18, 18, 18, 18)
+            End If
+
+
+            If LayoutCalculator.Mode = "?" Then
+
+                ApplyRowColors(Color.SteelBlue, Color.SkyBlue, Color.Gold, Color.Goldenrod, Color.SteelBlue, Color.SkyBlue, Color.Gold, Color.Goldenrod)
+                AppendPremiumRow(LayoutCalculator.TopMargin, LayoutCalculator.RightMargin, LayoutCalculator.PageWidth, LayoutCalculator.RowOffset, LayoutCalculator.BottomMargin, LayoutCalculator.LeftMargin, LayoutCalculator.PageHeight, LayoutCalculator.SheetCount)
+                AppendTurnoverRow(18, 18, 18, 18, 0, 0, 0, 0)
+
+                ' This overwrites the label written above with the skrotMC suffix, so it must stay
+                ' after that earlier write.
+                Form_Glowna.DataGridView_Skladka_M.Item("?", Form_Glowna.DataGridView_Skladka_M.RowCount - 1).Value = "?" & My.Resources.ResourceStrings.skrotMC
+            End If
+
+
+            If LayoutCalculator.Mode = "?" Then
+
+                ApplyRowColors(Color.Gold, Color.Goldenrod, Color.Goldenrod, Color.Gold, Color.SteelBlue, Color.SkyBlue, Color.SkyBlue, Color.SteelBlue)
+                AppendPremiumRow(LayoutCalculator.PageWidth, LayoutCalculator.RowOffset, LayoutCalculator.SheetCount, LayoutCalculator.PageHeight, LayoutCalculator.RightMargin, LayoutCalculator.TopMargin, LayoutCalculator.BottomMargin, LayoutCalculator.LeftMargin)
+                AppendTurnoverRow(18, 18, 18, 18, 0, 0, 0, 0)
+
+            End If
+            If LayoutCalculator.Mode = "?" Then
+
+                ApplyRowColors(Color.SkyBlue, Color.SteelBlue, Color.SteelBlue, Color.SkyBlue, Color.Gold, Color.Goldenrod, Color.Goldenrod, Color.Gold)
+                AppendPremiumRow(LayoutCalculator.RightMargin, LayoutCalculator.TopMargin, LayoutCalculator.BottomMargin, LayoutCalculator.LeftMargin, LayoutCalculator.PageHeight, LayoutCalculator.SheetCount, LayoutCalculator.RowOffset, LayoutCalculator.PageWidth)
+                AppendTurnoverRow(0, 0, 0, 0, 0, 0, 0, 0)
+            End If
+
+        End If
+        If ImpositionState.BlankCellText = "?" Then
+            If LayoutCalculator.Mode = "?" Then
+
+                ApplyRowColors(Color.SkyBlue, Color.Gold, Color.Gold, Color.SkyBlue, Color.SteelBlue, Color.Goldenrod, Color.Goldenrod, Color.SteelBlue)
+                AppendPremiumRow(LayoutCalculator.RightMargin, LayoutCalculator.PageWidth, LayoutCalculator.PageHeight, LayoutCalculator.LeftMargin, LayoutCalculator.TopMargin, LayoutCalculator.RowOffset, LayoutCalculator.SheetCount, LayoutCalculator.BottomMargin)
+                AppendTurnoverRow(91, 27, 91, 27, 91, 27, 91, 27)
+
+            End If
+
+            If LayoutCalculator.Mode = "?" Then
+
+                ApplyRowColors(Color.SteelBlue, Color.Goldenrod, Color.Goldenrod, Color.SteelBlue, Color.SkyBlue, Color.Gold, Color.Gold, Color.SkyBlue)
+                AppendPremiumRow(LayoutCalculator.BottomMargin, LayoutCalculator.SheetCount, LayoutCalculator.RowOffset, LayoutCalculator.TopMargin, LayoutCalculator.LeftMargin, LayoutCalculator.PageHeight, LayoutCalculator.PageWidth, LayoutCalculator.RightMargin)
+                AppendTurnoverRow(91, 27, 91, 27, 91, 27, 91, 27)
+
+            End If
+
+            If LayoutCalculator.Mode = "?" Then
+
+                ApplyRowColors(Color.Gold, Color.SkyBlue, Color.SkyBlue, Color.Gold, Color.Goldenrod, Color.SteelBlue, Color.SteelBlue, Color.Goldenrod)
+                AppendPremiumRow(LayoutCalculator.PageHeight, LayoutCalculator.LeftMargin, LayoutCalculator.RightMargin, LayoutCalculator.PageWidth, LayoutCalculator.SheetCount, LayoutCalculator.BottomMargin, LayoutCalculator.TopMargin, LayoutCalculator.RowOffset)
+                AppendTurnoverRow(91, 27, 91, 27, 91, 27, 91, 27)
+
+            End If
+
+            If LayoutCalculator.Mode = "?" Then
+
+                ApplyRowColors(Color.Goldenrod, Color.SteelBlue, Color.SteelBlue, Color.Goldenrod, Color.Gold, Color.SkyBlue, Color.SkyBlue, Color.Gold)
+                AppendPremiumRow(LayoutCalculator.RowOffset, LayoutCalculator.TopMargin, LayoutCalculator.BottomMargin, LayoutCalculator.SheetCount, LayoutCalculator.PageWidth, LayoutCalculator.RightMargin, LayoutCalculator.LeftMargin, LayoutCalculator.PageHeight)
+                AppendTurnoverRow(91, 27, 91, 27, 91, 27, 91, 27)
+
+            End If
+
+            If LayoutCalculator.Mode = "?" Then
+
+                ApplyRowColors(Color.Gold, Color.SkyBlue, Color.SkyBlue, Color.Gold, Color.Goldenrod, Color.SteelBlue, Color.SteelBlue, Color.Goldenrod)
+                AppendPremiumRow(LayoutCalculator.PageHeight, LayoutCalculator.LeftMargin, LayoutCalculator.RightMargin, LayoutCalculator.PageWidth, LayoutCalculator.SheetCount, LayoutCalculator.BottomMargin, LayoutCalculator.TopMargin, LayoutCalculator.RowOffset)
+                AppendTurnoverRow(91, 27, 91, 27, 91, 27, 91, 27)
+
+            End If
+
+            If LayoutCalculator.Mode = "?" Then
+
+                ApplyRowColors(Color.Goldenrod, Color.SteelBlue, Color.SteelBlue, Color.Goldenrod, Color.Gold, Color.SkyBlue, Color.SkyBlue, Color.Gold)
+                AppendPremiumRow(LayoutCalculator.RowOffset, LayoutCalculator.TopMargin, LayoutCalculator.BottomMargin, LayoutCalculator.SheetCount, LayoutCalculator.PageWidth, LayoutCalculator.RightMargin, LayoutCalculator.LeftMargin, LayoutCalculator.PageHeight)
+                AppendTurnoverRow(91, 27, 91, 27, 91, 27, 91, 27)
+
+            End If
+
+        End If
+
+        RearrangeMatrixRows(LayoutCalculator.Mode)
+
+        ' Runs after RearrangeMatrixRows so each cell's selection colour copies its final back
+        ' colour, and selecting a cell does not hide the side colouring. Columns here are
+        ' addressed by name ("1", "2", ...), while the grey loop above uses column index.
+        For lI = 1 To (LayoutCalculator.GroupSize / 2)
+            Form_Glowna.DataGridView_Skladka_M.Item(lI.ToString, Form_Glowna.DataGridView_Skladka_M.RowCount - 1).Style.SelectionBackColor = Form_Glowna.DataGridView_Skladka_M.Item(lI.ToString, Form_Glowna.DataGridView_Skladka_M.RowCount - 1).Style.BackColor
+            Form_Glowna.DataGridView_Skladka_M.Item(lI.ToString, Form_Glowna.DataGridView_Skladka_M.RowCount - 1).Style.SelectionForeColor = Color.Black
+        Next
+
+        ' The marker column keeps YellowGreen when selected, matching its back colour set above.
+        Form_Glowna.DataGridView_Skladka_M.Item(0, Form_Glowna.DataGridView_Skladka_M.RowCount - 1).Style.SelectionBackColor = Color.YellowGreen
+        Form_Glowna.DataGridView_Skladka_M.Item(0, Form_Glowna.DataGridView_Skladka_M.RowCount - 1).Style.SelectionForeColor = Color.Black
+
+    End Sub
+
+End Module
+End Namespace

@@ -1,0 +1,181 @@
+Imports App.Geometry
+Imports Ui
+
+Namespace Imposition
+Partial Module LayoutCalculator
+    Public Sub BuildPremiumRows(ByVal firstPage As Integer, ByVal lastPage As Integer, ByVal issueName As String, ByVal foldMode As String)
+        'UruchomPrzegiecia
+        If ImpositionState.IsWatermarkEnabled Then
+            Dim rowCount As Integer
+            Dim side As Integer
+            Dim groupNo As Integer
+            Dim slot As Integer
+            Dim groupCount As Integer
+            Dim pageCount As Integer
+            '
+            slot = 0
+            '
+            ImpositionState.IsDoubleSidedOutput = False
+            ReDim ImpositionState.ColumnWidthsPx(GroupSize)
+            ReDim ResultValues(GroupSize)
+            '
+            pageCount = lastPage - firstPage + 1 'Obsluga przegiecia+
+            LastRowIndex = 0
+            ' Rows are built only when FullSheets is at least 1. Otherwise the grids are left
+            ' unchanged.
+            If FullSheets >= 1 Then
+                ' ReDim clears the tables from any previous call. CInt rounds to nearest with ties
+                ' to even, so 10 pages give CInt(2.5) = 2 columns in HalfSpreadTable.
+                ReDim BaseValues(pageCount)
+                ReDim HalfSpreadTable(2, CInt(pageCount / 2.0#))
+                ReDim Layout4(3, CInt(pageCount / 3))
+                ReDim Layout5(4, CInt(pageCount / 4))
+                ReDim Layout7(6, CInt(pageCount / 6))
+                ReDim EighthSpreadTable(8, CInt(pageCount / 8))
+                ReDim Layout13(12, CInt(pageCount / 12))
+                ReDim Layout17(16, CInt(pageCount / 16))
+                ReDim Layout25(24, CInt(pageCount / 24))
+                '
+                rowCount = 0
+                groupNo = 0
+                slot = 1
+                '
+                If foldMode = StringTable.StringTable.LookupString(109924) Then
+                    FillAllColumns(pageCount)
+                End If
+                If foldMode = StringTable.StringTable.LookupString(109936) Then
+                    FillAllColumns(pageCount)
+                End If
+                '
+                Dim slotOrder() As Integer
+                ReDim slotOrder(GroupSize)
+                '
+                For ImpositionState.PlatePageCount = 1 To GroupSize
+                    For slot = 1 To GroupSize
+                        If GroupIndexes(slot) = ImpositionState.PlatePageCount Then
+                            slotOrder(ImpositionState.PlatePageCount) = slot
+                        End If
+                    Next
+                Next
+                '
+                If foldMode = StringTable.StringTable.LookupString(109924) Then SheetIndex = (pageCount \ GroupSize) * 2
+                If foldMode = StringTable.StringTable.LookupString(109936) Then SheetIndex = (pageCount \ GroupSize) * 2
+                '
+                groupCount = 0
+                ' Integer division drops leftover pages. With 20 pages and GroupSize 8 there are 2
+                ' groups, and pages 17 to 20 get no row. Any other fold mode leaves 0 groups, so
+                ' no rows are added.
+                If foldMode = StringTable.StringTable.LookupString(109924) Then groupCount = pageCount \ GroupSize
+                If foldMode = StringTable.StringTable.LookupString(109936) Then groupCount = pageCount \ GroupSize
+                ' Tables are read as (slot, groupNo), so each table must hold at least groupCount
+                ' columns for the current GroupSize.
+                For groupNo = 1 To groupCount
+                    Select Case GroupSize
+                        Case Is = 16
+                            For slot = 1 To 16
+                                ImpositionState.ColumnWidthsPx(slot) = Layout17(slot, groupNo)
+                            Next
+                        Case Is = 12
+                            For slot = 1 To 12
+                                ImpositionState.ColumnWidthsPx(slot) = Layout13(slot, groupNo)
+                            Next
+                        Case Is = 8
+                            For slot = 1 To 8
+                                ImpositionState.ColumnWidthsPx(slot) = EighthSpreadTable(slot, groupNo)
+                            Next
+                        Case Is = 6
+                            For slot = 1 To 6
+                                ImpositionState.ColumnWidthsPx(slot) = Layout7(slot, groupNo)
+                            Next
+                        Case Is = 4
+                            For slot = 1 To 4
+                                ImpositionState.ColumnWidthsPx(slot) = Layout5(slot, groupNo)
+                            Next
+                        Case Is = 3
+                            For slot = 1 To 3
+                                ImpositionState.ColumnWidthsPx(slot) = Layout4(slot, groupNo)
+                            Next
+                        Case Is = 2
+                            For slot = 1 To 2
+                                ImpositionState.ColumnWidthsPx(slot) = HalfSpreadTable(slot, groupNo)
+                            Next
+                        Case Is = 1
+                            ImpositionState.ColumnWidthsPx(1) = BaseValues(groupNo)
+                    End Select
+                    '
+                    Array.Sort(ImpositionState.ColumnWidthsPx)
+                    '
+                    If ImpositionState.LayoutLabel = StringTable.StringTable.LookupString(6392) Then
+                        For side = 1 To 2
+                            If side = 1 Then
+                                Dim target As Integer
+                                Dim source As Integer
+                                ' Puts the sorted page at position source into slot target,
+                                ' following slotOrder.
+                                For target = 1 To GroupSize
+                                    For source = 1 To GroupSize
+                                        If slotOrder(source) = target Then
+                                            ResultValues(target) = ImpositionState.ColumnWidthsPx(source)
+                                        End If
+                                    Next
+                                Next
+                                '
+                                AppServices.Forms.Form_Glowna.DataGridView_Skladka_M.Rows.Add(1)
+                                AppServices.Forms.Form_Glowna.DataGridView_Obroty_M.Rows.Add(1)
+                                rowCount = AppServices.Forms.Form_Glowna.DataGridView_Skladka_M.Rows.Count
+                                ' Visible row number, 1-based.
+                                AppServices.Forms.Form_Glowna.DataGridView_Skladka_M.Item(0, rowCount - 1).Value = rowCount ' nr
+                                AppServices.Forms.Form_Glowna.DataGridView_Skladka_M.Item(1, rowCount - 1).Value = My.Resources.ResourceStrings.txtTak ' orientacja
+                                AppServices.Forms.Form_Glowna.DataGridView_Skladka_M.Item(StringTable.StringTable.LookupString(39390), rowCount - 1).Value = groupNo ' przegiecie
+                                AppServices.Forms.Form_Glowna.DataGridView_Skladka_M.Item(StringTable.StringTable.LookupString(77348), rowCount - 1).Value = side ' Interval
+                                AppServices.Forms.Form_Glowna.DataGridView_Skladka_M.Item(StringTable.StringTable.LookupString(81086), rowCount - 1).Value = issueName ' Gazeta
+                                AppServices.Forms.Form_Glowna.DataGridView_Skladka_M.Item(StringTable.StringTable.LookupString(76618), rowCount - 1).Value = ImpositionState.LastMessageText ' Rotacja
+                                '
+                                For ImpositionState.PlatePageCount = 1 To CInt(GroupSize / 2.0#)
+                                    ' Values are 1-based offsets within the range. Adding
+                                    ' firstPage - 1 gives the real page: firstPage 17 and offset 3
+                                    ' give page 19.
+                                    AppServices.Forms.Form_Glowna.DataGridView_Skladka_M.Item(CStr(ImpositionState.PlatePageCount).ToString, rowCount - 1).Value = ResultValues(ImpositionState.PlatePageCount) + firstPage - 1
+                                    ' GroupIndexes picks the palette entry, so every range index
+                                    ' used must be a valid ColorPalette index.
+                                    AppServices.Forms.Form_Glowna.DataGridView_Skladka_M.Item(CStr(ImpositionState.PlatePageCount).ToString, rowCount - 1).Style.BackColor = ColorPalette(GroupIndexes(ImpositionState.PlatePageCount))
+                                    AppServices.Forms.Form_Glowna.DataGridView_Skladka_M.Item(CStr(ImpositionState.PlatePageCount).ToString, rowCount - 1).Style.SelectionBackColor = ColorPalette(GroupIndexes(ImpositionState.PlatePageCount))
+                                    AppServices.Forms.Form_Glowna.DataGridView_Skladka_M.Item(CStr(ImpositionState.PlatePageCount).ToString, rowCount - 1).Style.SelectionForeColor = Color.Black
+                                    AppServices.Forms.Form_Glowna.DataGridView_Obroty_M.Item(CStr(ImpositionState.PlatePageCount).ToString, rowCount - 1).Value = TurnoverValues(ImpositionState.PlatePageCount)
+                                Next
+                                '
+                            End If
+                            '
+                            If side = 2 Then
+                                '
+                                AppServices.Forms.Form_Glowna.DataGridView_Skladka_M.Rows.Add(1)
+                                AppServices.Forms.Form_Glowna.DataGridView_Obroty_M.Rows.Add(1)
+                                rowCount = AppServices.Forms.Form_Glowna.DataGridView_Skladka_M.Rows.Count
+                                AppServices.Forms.Form_Glowna.DataGridView_Skladka_M.Item(0, rowCount - 1).Value = rowCount ' nr
+                                AppServices.Forms.Form_Glowna.DataGridView_Skladka_M.Item(1, rowCount - 1).Value = My.Resources.ResourceStrings.txtTak ' orientacja
+                                AppServices.Forms.Form_Glowna.DataGridView_Skladka_M.Item(StringTable.StringTable.LookupString(39390), rowCount - 1).Value = groupNo ' przegiecie
+                                AppServices.Forms.Form_Glowna.DataGridView_Skladka_M.Item(StringTable.StringTable.LookupString(77348), rowCount - 1).Value = side ' Interval
+                                AppServices.Forms.Form_Glowna.DataGridView_Skladka_M.Item(StringTable.StringTable.LookupString(81086), rowCount - 1).Value = issueName ' Gazeta
+                                AppServices.Forms.Form_Glowna.DataGridView_Skladka_M.Item(StringTable.StringTable.LookupString(76618), rowCount - 1).Value = ImpositionState.LastMessageText ' Rotacja
+                                '
+                                For ImpositionState.PlatePageCount = 1 To CInt(GroupSize / 2.0#)
+                                    ' Side 2 reads the second half of ResultValues. With GroupSize
+                                    ' 8, column 1 shows ResultValues(5) and column 4 shows
+                                    ' ResultValues(8).
+                                    AppServices.Forms.Form_Glowna.DataGridView_Skladka_M.Item(CStr(ImpositionState.PlatePageCount).ToString, rowCount - 1).Value = ResultValues(CInt(ImpositionState.PlatePageCount + GroupSize / 2.0#)) + firstPage - 1
+                                    ' The colour comes from the same shifted slot as the page
+                                    ' number, so the colour matches the page in that cell.
+                                    AppServices.Forms.Form_Glowna.DataGridView_Skladka_M.Item(CStr(ImpositionState.PlatePageCount).ToString, rowCount - 1).Style.BackColor = ColorPalette(GroupIndexes(CInt(ImpositionState.PlatePageCount + GroupSize / 2.0#)))
+                                    AppServices.Forms.Form_Glowna.DataGridView_Skladka_M.Item(CStr(ImpositionState.PlatePageCount).ToString, rowCount - 1).Style.SelectionBackColor = ColorPalette(GroupIndexes(CInt(ImpositionState.PlatePageCount + GroupSize / 2.0#)))
+                                    AppServices.Forms.Form_Glowna.DataGridView_Skladka_M.Item(CStr(ImpositionState.PlatePageCount).ToString, rowCount - 1).Style.SelectionForeColor = Color.Black
+                                    AppServices.Forms.Form_Glowna.DataGridView_Obroty_M.Item(CStr(ImpositionState.PlatePageCount).ToString, rowCount - 1).Value = TurnoverValues(CInt(ImpositionState.PlatePageCount + GroupSize / 2.0#))
+                                Next
+                            End If
+                        Next
+                    End If
+                Next groupNo
+            End If
+        End If
+    End Sub
+End Module
+End Namespace

@@ -1,0 +1,441 @@
+Imports App.Geometry
+Imports SettingsExport
+
+Namespace Prinera
+Partial Class Dodatkowe_Oczkowator2
+    Inherits DevComponents.DotNetBar.Office2007Form
+
+    Private Sub OnEyeColorButtonClick(ByVal d As Object, ByVal e As EventArgs) Handles btn_KolorOczko.Click
+        ' Form_Kolor exchanges its colour through ImpositionState. The eye colour is copied in
+        ' before the dialog opens and read back after it closes.
+        ImpositionState.GapHeight = _eyeRed
+        ImpositionState.RowGap = _eyeGreen
+        ImpositionState.PrintCopies = _eyeBlue
+        ImpositionState.ColumnGap = _eyeAlpha
+        ImpositionState.IsFlipped = _eyeShade
+        ImpositionState.ProfileName = _eyeColorName
+        ImpositionState.ColorTint = _alignmentIndex
+
+        ' The dialog result is not checked, so whatever values ImpositionState holds afterwards
+        ' become the eye colour.
+        Form_Kolor.ShowDialog()
+
+        _eyeRed = ImpositionState.GapHeight
+        _eyeGreen = ImpositionState.RowGap
+        _eyeBlue = ImpositionState.PrintCopies
+        _eyeAlpha = ImpositionState.ColumnGap
+        _eyeShade = ImpositionState.IsFlipped
+        _eyeColorName = ImpositionState.ProfileName
+        _alignmentIndex = ImpositionState.ColorTint
+
+        ' Without a named shade the caption shows the four CMYK components. With a named shade it
+        ' shows the name and tint percentage instead.
+        If Not _eyeShade Then btn_KolorOczko.Text = My.Resources.ResourceStrings.txtOczko & ": C" & _eyeRed & " M" & _eyeGreen & " Y" & _eyeBlue & " K" & _eyeAlpha
+        If _eyeShade Then btn_KolorOczko.Text = My.Resources.ResourceStrings.txtOczko & ": " & _eyeColorName & " " & My.Resources.ResourceStrings.txtOdcien & ": " & _alignmentIndex & "%"
+        Narysuj_podglad()
+    End Sub
+
+    Private Sub OnContourColorButtonClick(ByVal d As Object, ByVal e As EventArgs) Handles btn_KolorKontur.Click
+        ' Same exchange as the eye colour, using the outline fields.
+        ImpositionState.GapHeight = _contourRed
+        ImpositionState.RowGap = _contourGreen
+        ImpositionState.PrintCopies = _contourBlue
+        ImpositionState.ColumnGap = _contourAlpha
+        ImpositionState.IsFlipped = _contourShade
+        ImpositionState.ProfileName = _contourColorName
+        ImpositionState.ColorTint = _contourTint
+
+        Form_Kolor.ShowDialog()
+
+        _contourRed = ImpositionState.GapHeight
+        _contourGreen = ImpositionState.RowGap
+        _contourBlue = ImpositionState.PrintCopies
+        _contourAlpha = ImpositionState.ColumnGap
+        _contourShade = ImpositionState.IsFlipped
+        _contourColorName = ImpositionState.ProfileName
+        _contourTint = ImpositionState.ColorTint
+
+        If Not _contourShade Then btn_KolorKontur.Text = My.Resources.ResourceStrings.txtKontur & ": C" & _contourRed & " M" & _contourGreen & " Y" & _contourBlue & " K" & _contourAlpha
+        If _contourShade Then btn_KolorKontur.Text = My.Resources.ResourceStrings.txtKontur & ": " & _contourColorName & " " & My.Resources.ResourceStrings.txtOdcien & ": " & _contourTint & "%"
+        Narysuj_podglad()
+    End Sub
+
+    Private Sub OnOptionChanged(ByVal d As Object, ByVal e As EventArgs) Handles sb_RamkaNetto.ValueChanged
+        Narysuj_podglad()
+    End Sub
+
+    Private Sub OnSettingChanged(ByVal d As Object, ByVal e As EventArgs) Handles sb_RamkaBrutto.ValueChanged
+        Narysuj_podglad()
+    End Sub
+
+    Private Sub OnFrontRingChecked(ByVal d As Object, ByVal e As EventArgs) Handles rb_OczkaNaRamceFront.CheckedChanged
+        ' CheckedChanged also fires on the button being unchecked. Redrawing only on the checked
+        ' one avoids a second redraw per switch.
+        If rb_OczkaNaRamceFront.Checked Then
+            Narysuj_podglad()
+        End If
+    End Sub
+
+    Private Sub OnBackRingChecked(ByVal d As Object, ByVal e As EventArgs) Handles rb_OczkaNaRamceBack.CheckedChanged
+        If rb_OczkaNaRamceBack.Checked Then
+            Narysuj_podglad()
+        End If
+    End Sub
+
+    Private Sub OnUserRingChecked(ByVal d As Object, ByVal e As EventArgs) Handles rb_OczkaUser.CheckedChanged
+        ' The offset spinners are enabled only while user placement is chosen.
+        tlp_OdsuniecieOczka.Enabled = CBool(rb_OczkaUser.Checked)
+        If rb_OczkaUser.Checked Then
+            Narysuj_podglad()
+        End If
+    End Sub
+
+    Private Sub OnRingOptionChanged(ByVal d As Object, ByVal e As EventArgs) Handles nud_GruboscMarkera.ValueChanged
+        Narysuj_podglad()
+    End Sub
+
+    Private Sub OnMarkerDiameterChanged(ByVal d As Object, ByVal e As EventArgs) Handles nud_SrednicaMarkera.ValueChanged
+        Narysuj_podglad()
+    End Sub
+
+    Private Sub OnEyeColorEnabledChanged(ByVal d As Object, ByVal e As EventArgs) Handles sb_KolorOczka.ValueChanged
+        ' The colour button is usable only while the eye colour switch is on.
+        btn_KolorOczko.Enabled = CBool(sb_KolorOczka.Value)
+        Narysuj_podglad()
+    End Sub
+
+    Private Sub OnEyeStyleChanged(ByVal d As Object, ByVal e As EventArgs) Handles nud_Odsuniecie.ValueChanged
+        Narysuj_podglad()
+    End Sub
+
+    Private Sub OnEyeSizeChanged(ByVal d As Object, ByVal e As EventArgs) Handles nud_Filepage.ValueChanged
+        Narysuj_podglad()
+    End Sub
+
+    Private Sub OnSection1ExpandedChanged(ByVal d As Object, ByVal e As DevComponents.DotNetBar.ExpandedChangeEventArgs) Handles ExpandablePanel1.ExpandedChanged
+        ' Only one section stays open at a time. Collapsing the others raises their own
+        ' ExpandedChanged, which restores their title font and background.
+        If CBool(ExpandablePanel1.Expanded) Then
+            ExpandablePanel2.Expanded = False
+            ExpandablePanel3.Expanded = False
+            ExpandablePanel4.Expanded = False
+            ExpandablePanel5.Expanded = False
+        End If
+        ' An open section gets a bold title and takes its background from
+        ' Form_Glowna.SB_PytajONazwe2.OnBackColor. A closed one takes its title colours.
+        If CBool(ExpandablePanel1.Expanded) Then ExpandablePanel1.TitleStyle.Font = New System.Drawing.Font("Verdana", 9, FontStyle.Bold) Else ExpandablePanel1.TitleStyle.Font = New System.Drawing.Font("Verdana", 9, FontStyle.Regular)
+        If CBool(ExpandablePanel1.Expanded) Then
+            ExpandablePanel1.Style.BackColor1.Color = Form_Glowna.SB_PytajONazwe2.OnBackColor
+            ExpandablePanel1.Style.BackColor2.Color = Form_Glowna.SB_PytajONazwe2.OnBackColor
+        Else
+            ExpandablePanel1.Style.BackColor1.Color = ExpandablePanel1.TitleStyle.BackColor1.Color
+            ExpandablePanel1.Style.BackColor2.Color = ExpandablePanel1.TitleStyle.BackColor2.Color
+        End If
+    End Sub
+
+    Private Sub OnSection2ExpandedChanged(ByVal d As Object, ByVal e As DevComponents.DotNetBar.ExpandedChangeEventArgs) Handles ExpandablePanel2.ExpandedChanged
+        If CBool(ExpandablePanel2.Expanded) Then
+            ExpandablePanel1.Expanded = False
+            ExpandablePanel3.Expanded = False
+            ExpandablePanel4.Expanded = False
+            ExpandablePanel5.Expanded = False
+        End If
+        If CBool(ExpandablePanel2.Expanded) Then ExpandablePanel2.TitleStyle.Font = New System.Drawing.Font("Verdana", 9, FontStyle.Bold) Else ExpandablePanel2.TitleStyle.Font = New System.Drawing.Font("Verdana", 9, FontStyle.Regular)
+        If CBool(ExpandablePanel2.Expanded) Then
+            ExpandablePanel2.Style.BackColor1.Color = Form_Glowna.SB_PytajONazwe2.OnBackColor
+            ExpandablePanel2.Style.BackColor2.Color = Form_Glowna.SB_PytajONazwe2.OnBackColor
+        Else
+            ExpandablePanel2.Style.BackColor1.Color = ExpandablePanel2.TitleStyle.BackColor1.Color
+            ExpandablePanel2.Style.BackColor2.Color = ExpandablePanel2.TitleStyle.BackColor2.Color
+        End If
+    End Sub
+
+    Private Sub OnSection3ExpandedChanged(ByVal d As Object, ByVal e As DevComponents.DotNetBar.ExpandedChangeEventArgs) Handles ExpandablePanel3.ExpandedChanged
+        If CBool(ExpandablePanel3.Expanded) Then
+            ExpandablePanel1.Expanded = False
+            ExpandablePanel2.Expanded = False
+            ExpandablePanel4.Expanded = False
+            ExpandablePanel5.Expanded = False
+        End If
+        If CBool(ExpandablePanel3.Expanded) Then ExpandablePanel3.TitleStyle.Font = New System.Drawing.Font("Verdana", 9, FontStyle.Bold) Else ExpandablePanel3.TitleStyle.Font = New System.Drawing.Font("Verdana", 9, FontStyle.Regular)
+        If CBool(ExpandablePanel3.Expanded) Then
+            ExpandablePanel3.Style.BackColor1.Color = Form_Glowna.SB_PytajONazwe2.OnBackColor
+            ExpandablePanel3.Style.BackColor2.Color = Form_Glowna.SB_PytajONazwe2.OnBackColor
+        Else
+            ExpandablePanel3.Style.BackColor1.Color = ExpandablePanel3.TitleStyle.BackColor1.Color
+            ExpandablePanel3.Style.BackColor2.Color = ExpandablePanel3.TitleStyle.BackColor2.Color
+        End If
+    End Sub
+
+    Private Sub OnSection4ExpandedChanged(ByVal d As Object, ByVal e As DevComponents.DotNetBar.ExpandedChangeEventArgs) Handles ExpandablePanel4.ExpandedChanged
+        If CBool(ExpandablePanel4.Expanded) Then
+            ExpandablePanel1.Expanded = False
+            ExpandablePanel2.Expanded = False
+            ExpandablePanel3.Expanded = False
+            ExpandablePanel5.Expanded = False
+        End If
+        If CBool(ExpandablePanel4.Expanded) Then ExpandablePanel4.TitleStyle.Font = New System.Drawing.Font("Verdana", 9, FontStyle.Bold) Else ExpandablePanel4.TitleStyle.Font = New System.Drawing.Font("Verdana", 9, FontStyle.Regular)
+        If CBool(ExpandablePanel4.Expanded) Then
+            ExpandablePanel4.Style.BackColor1.Color = Form_Glowna.SB_PytajONazwe2.OnBackColor
+            ExpandablePanel4.Style.BackColor2.Color = Form_Glowna.SB_PytajONazwe2.OnBackColor
+        Else
+            ExpandablePanel4.Style.BackColor1.Color = ExpandablePanel4.TitleStyle.BackColor1.Color
+            ExpandablePanel4.Style.BackColor2.Color = ExpandablePanel4.TitleStyle.BackColor2.Color
+        End If
+    End Sub
+
+    Private Sub OnSection5ExpandedChanged(ByVal d As Object, ByVal e As DevComponents.DotNetBar.ExpandedChangeEventArgs) Handles ExpandablePanel5.ExpandedChanged
+        If CBool(ExpandablePanel5.Expanded) Then
+            ExpandablePanel1.Expanded = False
+            ExpandablePanel2.Expanded = False
+            ExpandablePanel3.Expanded = False
+            ExpandablePanel4.Expanded = False
+        End If
+        If CBool(ExpandablePanel5.Expanded) Then ExpandablePanel5.TitleStyle.Font = New System.Drawing.Font("Verdana", 9, FontStyle.Bold) Else ExpandablePanel5.TitleStyle.Font = New System.Drawing.Font("Verdana", 9, FontStyle.Regular)
+        If CBool(ExpandablePanel5.Expanded) Then
+            ExpandablePanel5.Style.BackColor1.Color = Form_Glowna.SB_PytajONazwe2.OnBackColor
+            ExpandablePanel5.Style.BackColor2.Color = Form_Glowna.SB_PytajONazwe2.OnBackColor
+        Else
+            ExpandablePanel5.Style.BackColor1.Color = ExpandablePanel5.TitleStyle.BackColor1.Color
+            ExpandablePanel5.Style.BackColor2.Color = ExpandablePanel5.TitleStyle.BackColor2.Color
+        End If
+    End Sub
+
+    Private Sub OnOwnDescriptionToggled(ByVal d As Object, ByVal e As EventArgs) Handles sb_OpisWlasny.ValueChanged
+        tb_Opis.Enabled = CBool(sb_OpisWlasny.Value)
+        Narysuj_podglad()
+    End Sub
+
+    Private Sub OnDescriptionChanged(ByVal d As Object, ByVal e As EventArgs) Handles nud_StopienPisma.ValueChanged
+        Narysuj_podglad()
+    End Sub
+
+    ''' <summary>
+    ''' The caption text is picked up when the box loses focus, not on every keystroke. It redraws
+    ''' only while the own-caption switch is on.
+    ''' </summary>
+    Private Sub OnOwnDescriptionChecked(ByVal d As Object, ByVal e As EventArgs) Handles tb_Opis.LostFocus
+        If CBool(sb_OpisWlasny.Value) Then
+            Narysuj_podglad()
+        End If
+    End Sub
+
+    Private Sub OnLabelTextChanged(ByVal d As Object, ByVal e As EventArgs) Handles sb_Bold.ValueChanged
+        Narysuj_podglad()
+    End Sub
+
+    Private Sub OnLabelPositionChanged(ByVal d As Object, ByVal e As EventArgs) Handles sb_SrodekOczka.ValueChanged
+        Narysuj_podglad()
+    End Sub
+
+    ''' <summary>
+    ''' Circle at (x, y) of radius r, outlined in kolor_kontur at width kontur and filled with
+    ''' kolor_oczko.
+    ''' </summary>
+    Public Sub DrawEye(ByVal x As Single, ByVal y As Single, ByVal r As Single, ByVal kolor_kontur As ceTe.DynamicPDF.Color, ByVal kolor_oczko As ceTe.DynamicPDF.Color, ByVal kontur As Single, ByVal Page As ceTe.DynamicPDF.Page)
+        Page.Elements.Add(New ceTe.DynamicPDF.PageElements.Circle(x, y, r, kolor_kontur, kolor_oczko, kontur))
+        ' With centre marks on, two lines of length 2r cross at the centre, drawn in the outline
+        ' colour and width.
+        If CBool(sb_SrodekOczka.Value) Then Page.Elements.Add(New ceTe.DynamicPDF.PageElements.Line(x - r, y, x + r, y, kontur, kolor_kontur))
+        If CBool(sb_SrodekOczka.Value) Then Page.Elements.Add(New ceTe.DynamicPDF.PageElements.Line(x, y - r, x, y + r, kontur, kolor_kontur))
+    End Sub
+
+    Private Sub OnCenterMarkChanged(ByVal d As Object, ByVal e As EventArgs) Handles nud_OdstepSrodkow.ValueChanged
+        Narysuj_podglad()
+    End Sub
+
+    Private Sub OnDoubleRingToggled(ByVal d As Object, ByVal e As EventArgs) Handles sb_Podwojne.ValueChanged
+        ' The spacing between centres applies only to double rings.
+        If CBool(sb_Podwojne.Value) Then
+            tlp_OdstepSrodkow.Enabled = True
+        Else
+            tlp_OdstepSrodkow.Enabled = False
+        End If
+        Narysuj_podglad()
+    End Sub
+
+    Private Sub OnSegmentFillToggled(ByVal d As Object, ByVal e As EventArgs) Handles sb_WypelnienieWycinkiem.ValueChanged
+        ' Segment fill and frame colour are exclusive: turning one on disables the other's
+        ' control.
+        If CBool(sb_WypelnienieWycinkiem.Value) Then
+            tlp_Wycinek.Enabled = True
+            btn_KolorRamki.Enabled = False
+        Else
+            tlp_Wycinek.Enabled = False
+            btn_KolorRamki.Enabled = True
+        End If
+        Narysuj_podglad()
+    End Sub
+
+    Private Sub OnSegmentChanged(ByVal d As Object, ByVal e As EventArgs) Handles NUD_SWL.ValueChanged
+        Narysuj_podglad()
+    End Sub
+
+    Private Sub OnSpinnerChanged(ByVal d As Object, ByVal e As EventArgs) Handles NUD_OWL.ValueChanged
+        Narysuj_podglad()
+    End Sub
+
+    Private Sub OnPiCountChanged(ByVal d As Object, ByVal e As EventArgs) Handles nud_CiecPI.ValueChanged
+        ' With zero divisions the correction panel is disabled and the selector maximum stays 1.
+        ' That keeps a valid Maximum, since 0 divisions would give none.
+        If nud_CiecPI.Value > 0 Then
+            tlp_KorektaPI.Enabled = True
+        Else
+            tlp_KorektaPI.Enabled = False
+        End If
+        If nud_CiecPI.Value > 0 Then
+            nud_NrKorektyPI.Maximum = nud_CiecPI.Value
+        Else
+            nud_NrKorektyPI.Maximum = 1
+        End If
+
+        Dim mem As Boolean
+
+        ' Slot 0 is never filled: divisions are numbered 1 to N, which matches the selector whose
+        ' Maximum is set to N above.
+        ReDim _intArrayOne(Convert.ToInt32(nud_CiecPI.Value))
+        ' Even spacing of N divisions over _cornerRadius, rounded to Integer on assignment. For
+        ' example, 1000 with 3 divisions gives 250, so positions 250, 500 and 750.
+        _countFourteen = (_cornerRadius / Convert.ToSingle(nud_CiecPI.Value + 1))
+        Dim a As Integer
+        For a = 1 To Convert.ToInt32(nud_CiecPI.Value)
+            _intArrayOne(a) = _countFourteen * a
+        Next
+
+        ' ReDim without Preserve drops every label already in the grid. Both count handlers
+        ' rebuild it from the current values of both spinners, so its size always follows the
+        ' latest pair.
+        ReDim _labelGrid(Convert.ToInt32(nud_CiecPI.Value), Convert.ToInt32(nud_CiecPZ.Value))
+
+        mem = _flagOne
+        ' _flagOne is held False while the spinner is rewritten and restored afterwards, even if
+        ' it was already False.
+        _flagOne = False
+
+        If nud_CiecPI.Value > 0 Then
+            ' The range is first widened to the full length so the new Value is inside it.
+            ' NumericUpDown rejects a Value outside Minimum..Maximum.
+            nud_KLewa.Minimum = 0
+            nud_KLewa.Maximum = CInt(_cornerRadius) * SettingsExporter.ScaleFactor
+            ' Assigning Value raises ValueChanged if the number changes.
+            ' OnPiCorrectionValueChanged then writes it back through UnitScale and redraws.
+            nud_KLewa.Value = CInt(_intArrayOne(nud_NrKorektyPI.Value) * SettingsExporter.ScaleFactor)
+            ' The range is then narrowed to 100 either side of the current position. Minimum is
+            ' lowered before Maximum is set, so the Value always stays inside.
+            nud_KLewa.Minimum = (CInt(_intArrayOne(nud_NrKorektyPI.Value) * SettingsExporter.ScaleFactor) - 100)
+            nud_KLewa.Maximum = (CInt(_intArrayOne(nud_NrKorektyPI.Value) * SettingsExporter.ScaleFactor) + 100)
+        End If
+        _flagOne = mem
+
+        Narysuj_podglad()
+    End Sub
+
+    Private Sub OnPzCountChanged(ByVal d As Object, ByVal e As EventArgs) Handles nud_CiecPZ.ValueChanged
+        If nud_CiecPZ.Value > 0 Then
+            tlp_KorektaPZ.Enabled = True
+        Else
+            tlp_KorektaPZ.Enabled = False
+        End If
+        If nud_CiecPZ.Value > 0 Then
+            nud_NrKorektyPZ.Maximum = nud_CiecPZ.Value
+        Else
+            nud_NrKorektyPZ.Maximum = 1
+        End If
+
+        Dim mem As Boolean
+
+        ' Slot 0 is unused here too: divisions 1 to N, with spacing _lineWidth / (N + 1) rounded
+        ' to Integer.
+        ReDim _columnCounts(Convert.ToInt32(nud_CiecPZ.Value))
+        _copiesCount = (_lineWidth / Convert.ToSingle(nud_CiecPZ.Value + 1))
+        Dim a As Integer
+        For a = 1 To Convert.ToInt32(nud_CiecPZ.Value)
+            _columnCounts(a) = _copiesCount * a
+        Next
+
+        ReDim _labelGrid(Convert.ToInt32(nud_CiecPI.Value), Convert.ToInt32(nud_CiecPZ.Value))
+
+        mem = _flagOne
+        _flagOne = False
+
+        ' Same order as the other edge: widen to the full length, set Value, then narrow to plus
+        ' or minus 100 around it.
+        If nud_CiecPZ.Value > 0 Then
+            nud_KGora.Minimum = 0
+            nud_KGora.Maximum = CInt(_lineWidth) * SettingsExporter.ScaleFactor
+            nud_KGora.Value = CInt(_columnCounts(nud_NrKorektyPZ.Value) * SettingsExporter.ScaleFactor)
+            nud_KGora.Minimum = (CInt(_columnCounts(nud_NrKorektyPZ.Value) * SettingsExporter.ScaleFactor) - 100)
+            nud_KGora.Maximum = (CInt(_columnCounts(nud_NrKorektyPZ.Value) * SettingsExporter.ScaleFactor) + 100)
+        End If
+        _flagOne = mem
+
+        Narysuj_podglad()
+    End Sub
+
+    Private Sub OnGapChanged(ByVal d As Object, ByVal e As EventArgs) Handles sb_ZzPrawej.ValueChanged
+        Narysuj_podglad()
+    End Sub
+
+    Private Sub OnAngleChanged(ByVal d As Object, ByVal e As EventArgs) Handles sb_ZDolu.ValueChanged
+        Narysuj_podglad()
+    End Sub
+
+    Private Sub OnStartAngleChanged(ByVal d As Object, ByVal e As EventArgs) Handles nud_ZakladkaLP.ValueChanged
+        Narysuj_podglad()
+    End Sub
+
+    Private Sub OnSpacingChanged(ByVal d As Object, ByVal e As EventArgs) Handles nud_ZakladkaGD.ValueChanged
+        Narysuj_podglad()
+    End Sub
+
+    Private Sub ResetPiCorrectionRange(ByVal d As Object, ByVal e As EventArgs) Handles nud_NrKorektyPI.ValueChanged
+        ' Any exception while rewriting the spinner is discarded. The spinner then keeps whatever
+        ' range and value it had reached.
+        Try
+            Dim mem As Boolean
+            mem = _flagOne
+            _flagOne = False
+
+            nud_KLewa.Minimum = 0
+            nud_KLewa.Maximum = CInt(_cornerRadius) * SettingsExporter.ScaleFactor
+            nud_KLewa.Value = CInt(_intArrayOne(nud_NrKorektyPI.Value) * SettingsExporter.ScaleFactor)
+            nud_KLewa.Minimum = (CInt(_intArrayOne(nud_NrKorektyPI.Value) * SettingsExporter.ScaleFactor) - 100)
+            nud_KLewa.Maximum = (CInt(_intArrayOne(nud_NrKorektyPI.Value) * SettingsExporter.ScaleFactor) + 100)
+            _flagOne = mem
+        Catch ex As Exception
+        End Try
+    End Sub
+
+    Private Sub OnPiCorrectionValueChanged(ByVal d As Object, ByVal e As EventArgs) Handles nud_KLewa.ValueChanged
+        ' The spinner holds the position scaled by ScaleFactor. It is stored back through
+        ' UnitScale into the slot picked by nud_NrKorektyPI.
+        _intArrayOne(nud_NrKorektyPI.Value) = (nud_KLewa.Value * SettingsExporter.UnitScale)
+
+        Narysuj_podglad()
+    End Sub
+
+    Private Sub ResetPzCorrectionRange(ByVal d As Object, ByVal e As EventArgs) Handles nud_NrKorektyPZ.ValueChanged
+        Try
+            Dim mem As Boolean
+            mem = _flagOne
+            _flagOne = False
+
+            nud_KGora.Minimum = 0
+            nud_KGora.Maximum = CInt(_lineWidth) * SettingsExporter.ScaleFactor
+            nud_KGora.Value = CInt(_columnCounts(nud_NrKorektyPZ.Value) * SettingsExporter.ScaleFactor)
+            nud_KGora.Minimum = (CInt(_columnCounts(nud_NrKorektyPZ.Value) * SettingsExporter.ScaleFactor) - 100)
+            nud_KGora.Maximum = (CInt(_columnCounts(nud_NrKorektyPZ.Value) * SettingsExporter.ScaleFactor) + 100)
+            _flagOne = mem
+        Catch ex As Exception
+        End Try
+    End Sub
+
+    Private Sub OnPzCorrectionValueChanged(ByVal d As Object, ByVal e As EventArgs) Handles nud_KGora.ValueChanged
+        ' Stored into the slot picked by nud_NrKorektyPZ, converted through UnitScale like the
+        ' other edge.
+        _columnCounts(nud_NrKorektyPZ.Value) = (nud_KGora.Value * SettingsExporter.UnitScale)
+
+        Narysuj_podglad()
+    End Sub
+End Class
+End Namespace

@@ -1,0 +1,72 @@
+Namespace Prinera
+Partial Class Form_Glowna
+    Inherits DevComponents.DotNetBar.Office2007RibbonForm
+
+    Friend WithEvents OpenFileDialog1 As OpenFileDialog
+    Friend WithEvents ToolStripStatusLabel1 As ToolStripStatusLabel
+    Friend WithEvents ToolStripStatusLabel2 As ToolStripStatusLabel
+    Friend WithEvents SaveFileDialog1 As System.Windows.Forms.SaveFileDialog
+    Friend WithEvents NumericUpDown1 As NumericUpDown
+    Friend WithEvents Label35 As Label
+    Friend WithEvents Label36 As Label
+    Friend WithEvents Label37 As Label
+    Friend WithEvents Label38 As Label
+    Friend WithEvents GroupBox14 As GroupBox
+    Friend WithEvents Label39 As Label
+    Friend WithEvents Label40 As Label
+    Friend WithEvents NumericUpDown3 As NumericUpDown
+    Friend WithEvents Label41 As Label
+    Friend WithEvents Label42 As Label
+    Friend WithEvents Label43 As Label
+    Friend WithEvents NumericUpDown4 As NumericUpDown
+    Friend WithEvents Label44 As Label
+    Friend WithEvents Label45 As Label
+    Friend WithEvents Label46 As Label
+    Friend WithEvents NumericUpDown5 As NumericUpDown
+    Friend WithEvents NumericUpDown6 As NumericUpDown
+    Friend WithEvents Label47 As Label
+    Friend WithEvents Label48 As Label
+    Friend WithEvents NumericUpDown7 As NumericUpDown
+    Friend WithEvents Label49 As Label
+    Friend WithEvents NumericUpDown8 As NumericUpDown
+    Friend WithEvents ToolStripMenuItem1 As ToolStripMenuItem
+    Friend WithEvents NarzędziaDodatkoweToolStripMenuItem As ToolStripMenuItem
+    Friend WithEvents Label34 As Label
+    Friend WithEvents NumericUpDown12 As NumericUpDown
+    Friend WithEvents Label33 As Label
+    Friend WithEvents NumericUpDown11 As NumericUpDown
+    Friend WithEvents Label30 As Label
+    Friend WithEvents NumericUpDown10 As NumericUpDown
+    Friend WithEvents GroupBox_ParametryWycinki As GroupBox
+    Friend WithEvents Label76 As Label
+    Friend WithEvents NUD_OdsuniecieZnacznikaWycinki As NumericUpDown
+    Friend WithEvents Label77 As Label
+    Friend WithEvents GroupBox12 As GroupBox
+    Friend WithEvents RadioButton12 As RadioButton
+    Friend WithEvents GroupBox_WycinkaSzerokosc As GroupBox
+    Friend WithEvents NumericUpDown2 As NumericUpDown
+    Friend WithEvents Label26 As Label
+    Friend WithEvents NumericUpDown9 As NumericUpDown
+    Friend WithEvents Label29 As Label
+    Friend WithEvents Label72 As Label
+    Friend WithEvents Label62 As Label
+    Friend WithEvents GroupBox17 As GroupBox
+    Friend WithEvents Label9 As Label
+    Friend WithEvents NUD_SzerokoscWycinka As NumericUpDown
+    Friend WithEvents NUD_OdlegloscWycinka As NumericUpDown
+    Friend WithEvents GroupBox16 As GroupBox
+    Friend WithEvents RB_StronaNadSpad_Zami As RadioButton
+    Friend WithEvents RB_StronaPodSpad_Zami As RadioButton
+    Friend WithEvents Label5 As Label
+    Friend WithEvents GroupBox18 As GroupBox
+    Friend WithEvents RB_WycinkiNadNaroznikami As RadioButton
+    Friend WithEvents RB_WycinkiPodNaroznikami As RadioButton
+    Friend WithEvents Label17 As Label
+    Friend WithEvents TableLayoutPanel5 As TableLayoutPanel
+    Friend WithEvents ButtonX_Jednostronny As DevComponents.DotNetBar.ButtonX
+    Friend WithEvents ButtonX_DwustronnyNiepelnyC As DevComponents.DotNetBar.ButtonX
+    Friend WithEvents ButtonX_DwustronnyNiepelnyB As DevComponents.DotNetBar.ButtonX
+    Friend WithEvents GP_ListaStronMono As DevComponents.DotNetBar.Controls.GroupPanel
+    Friend WithEvents DGW_ListaPlikowI As DevComponents.DotNetBar.Controls.DataGridViewX
+End Class
+End Namespace

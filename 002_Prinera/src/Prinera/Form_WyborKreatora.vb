@@ -1,0 +1,1176 @@
+Imports ceTe.DynamicPDF
+Imports System.IO
+Imports KeyHandling
+
+Namespace Prinera
+Public Class Form_WyborKreatora
+
+    Private Sub btn_OK1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btn_OK1.Click
+
+
+        ' FormatIndex is shared by both series, so RBA2 and RBB2 both store 2. If no format button
+        ' is checked, FormatIndex and FormatSeries keep whatever values they held before.
+        If Me.RBA1.Checked Then SheetData.FormatIndex = 1
+        If Me.RBA2.Checked Then SheetData.FormatIndex = 2
+        If Me.RBA3.Checked Then SheetData.FormatIndex = 3
+        If Me.RBA1.Checked Then SheetData.FormatSeries = "A"
+        If Me.RBA2.Checked Then SheetData.FormatSeries = "A"
+        If Me.RBA3.Checked Then SheetData.FormatSeries = "A"
+        If Me.RBB1.Checked Then SheetData.FormatIndex = 1
+        If Me.RBB2.Checked Then SheetData.FormatIndex = 2
+        If Me.RBB3.Checked Then SheetData.FormatIndex = 3
+        If Me.RBB1.Checked Then SheetData.FormatSeries = "B"
+        If Me.RBB2.Checked Then SheetData.FormatSeries = "B"
+        If Me.RBB3.Checked Then SheetData.FormatSeries = "B"
+        ' Each branch writes all five flags, so exactly one of them ends True. Full KB sets
+        ' DoubleSided, full KC sets Mirrored, partial KB sets PartialDoubleSided, and partial KC
+        ' sets PartialMirrored. With no layout button checked, the flags stay as they were.
+        If Me.ButtonX_JednostronnyK.Checked Then
+            SheetData.SingleSided = True
+            SheetData.PartialDoubleSided = False
+            SheetData.PartialMirrored = False
+            SheetData.DoubleSided = False
+            SheetData.Mirrored = False
+        End If
+        If Me.ButtonX_DwustronnyPelnyKB.Checked Then
+            SheetData.SingleSided = False
+            SheetData.PartialDoubleSided = False
+            SheetData.DoubleSided = True
+            SheetData.Mirrored = False
+            SheetData.PartialMirrored = False
+        End If
+        If Me.ButtonX_DwustronnyPelnyKC.Checked Then
+            SheetData.SingleSided = False
+            SheetData.PartialDoubleSided = False
+            SheetData.DoubleSided = False
+            SheetData.Mirrored = True
+            SheetData.PartialMirrored = False
+        End If
+        If Me.ButtonX_DwustronnyNiepelnyKB.Checked Then
+            SheetData.SingleSided = False
+            SheetData.PartialDoubleSided = True
+            SheetData.PartialMirrored = False
+            SheetData.DoubleSided = False
+            SheetData.Mirrored = False
+        End If
+        If Me.ButtonX_DwustronnyNiepelnyKC.Checked Then
+            SheetData.SingleSided = False
+            SheetData.PartialDoubleSided = False
+            SheetData.PartialMirrored = True
+            SheetData.DoubleSided = False
+            SheetData.Mirrored = False
+        End If
+
+        ' This call receives the series stored just above, so the FormatSeries assignments must
+        ' stay before it.
+        Ui.AppServices.Forms.Form_PapieryWyjscioweKreator.
+            WyliczSzereg(SheetData.FormatSeries)
+
+        ' Which tables are built depends only on FormatIndex, so B1 runs InicjacjaTabelA1 just as
+        ' A1 does. These methods read SheetData.PartialMirrored, so the layout flags must already
+        ' be set at this point.
+        If SheetData.FormatIndex = 1 Then
+            InicjacjaTabelA1()
+        End If
+        If SheetData.FormatIndex = 2 Then
+            InicjacjaTabelA2()
+        End If
+        If SheetData.FormatIndex = 3 Then
+            InicjacjaTabelA3()
+        End If
+        ' DialogResult is set before Close so the caller reads OK. Cancel comes from
+        ' ButtonX_Anuluj1, whose DialogResult is set to Cancel in the designer.
+        DialogResult = Windows.Forms.DialogResult.OK
+        Me.Close()
+    End Sub
+
+    Private Sub Form_WyborKreatora_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+
+
+        ' Opacity 0 keeps the form invisible while Load applies colours and resets the buttons.
+        ' Form_WyborKreatora_Shown raises it again.
+        Me.Opacity = 0.0
+
+        SettingsExport.SettingsExporter.ApplyColorScheme(Me)
+
+        ' These lines run after ApplyColorScheme, so the five layout buttons end up orange
+        ' whatever the scheme assigned to them.
+        ButtonX_JednostronnyK.ColorTable = DevComponents.DotNetBar.eButtonColor.OrangeWithBackground
+        ButtonX_DwustronnyPelnyKB.ColorTable = DevComponents.DotNetBar.eButtonColor.OrangeWithBackground
+        ButtonX_DwustronnyPelnyKC.ColorTable = DevComponents.DotNetBar.eButtonColor.OrangeWithBackground
+        ButtonX_DwustronnyNiepelnyKB.ColorTable = DevComponents.DotNetBar.eButtonColor.OrangeWithBackground
+        ButtonX_DwustronnyNiepelnyKC.ColorTable = DevComponents.DotNetBar.eButtonColor.OrangeWithBackground
+
+        ' The reset runs only while IsGripperSingleMode is False. The flag is set True at the end
+        ' of this block, so later loads skip the reset and keep the buttons' current Checked
+        ' state.
+        If App.Geometry.ImpositionState.IsGripperSingleMode = False Then
+
+
+            ' All checks are cleared first. Then PerformClick raises Click on one button per
+            ' group, so the exclusive handlers select single-sided and RBA1 and leave everything
+            ' else unchecked.
+            ButtonX_JednostronnyK.Checked = False
+            ButtonX_DwustronnyPelnyKB.Checked = False
+            ButtonX_DwustronnyPelnyKC.Checked = False
+            ButtonX_DwustronnyNiepelnyKB.Checked = False
+            ButtonX_DwustronnyNiepelnyKC.Checked = False
+
+            RBA1.ColorTable = DevComponents.DotNetBar.eButtonColor.OrangeWithBackground
+            RBA2.ColorTable = DevComponents.DotNetBar.eButtonColor.OrangeWithBackground
+            RBA3.ColorTable = DevComponents.DotNetBar.eButtonColor.OrangeWithBackground
+
+            RBB1.ColorTable = DevComponents.DotNetBar.eButtonColor.OrangeWithBackground
+            RBB2.ColorTable = DevComponents.DotNetBar.eButtonColor.OrangeWithBackground
+            RBB3.ColorTable = DevComponents.DotNetBar.eButtonColor.OrangeWithBackground
+
+            RBA1.Checked = False
+            RBA2.Checked = False
+            RBA3.Checked = False
+
+            RBB1.Checked = False
+            RBB2.Checked = False
+            RBB3.Checked = False
+
+
+            ButtonX_JednostronnyK.PerformClick()
+            RBA1.PerformClick()
+
+            App.Geometry.ImpositionState.IsGripperSingleMode = True
+        End If
+
+        ' ButtonX1_Click builds the same six label texts. A change to this format has to be made
+        ' there as well. Example: values 210 and 297 give "210 x 297 mm".
+        Lbl_Wyjsciowy_A1.Text = Ui.AppServices.Forms.Form_PapieryWyjscioweKreator.kpaA1S &
+                                " x " & Ui.AppServices.Forms.Form_PapieryWyjscioweKreator.kpaA1W & " mm"
+
+        Lbl_Wyjsciowy_A2.Text = Ui.AppServices.Forms.Form_PapieryWyjscioweKreator.kpaA2S &
+                                " x " & Ui.AppServices.Forms.Form_PapieryWyjscioweKreator.kpaA2W & " mm"
+
+        Lbl_Wyjsciowy_A3.Text = Ui.AppServices.Forms.Form_PapieryWyjscioweKreator.kpaA3S &
+                                " x " & Ui.AppServices.Forms.Form_PapieryWyjscioweKreator.kpaA3W & " mm"
+
+        Lbl_Wyjsciowy_B1.Text = Ui.AppServices.Forms.Form_PapieryWyjscioweKreator.kpaB1S &
+                                " x " & Ui.AppServices.Forms.Form_PapieryWyjscioweKreator.kpaB1W & " mm"
+
+        Lbl_Wyjsciowy_B2.Text = Ui.AppServices.Forms.Form_PapieryWyjscioweKreator.kpaB2S &
+                                " x " & Ui.AppServices.Forms.Form_PapieryWyjscioweKreator.kpaB2W & " mm"
+
+        Lbl_Wyjsciowy_B3.Text = Ui.AppServices.Forms.Form_PapieryWyjscioweKreator.kpaB3S &
+                                " x " & Ui.AppServices.Forms.Form_PapieryWyjscioweKreator.kpaB3W & " mm"
+
+
+    End Sub
+
+    ''' <summary>
+    ''' The five layout buttons act as one radio group. The clicked button ends checked and the
+    ''' other four end unchecked. btn_OK1_Click depends on at most one being checked, because each
+    ''' of its branches overwrites all five SheetData layout flags.
+    ''' </summary>
+    Private Sub ButtonsRozkladu(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ButtonX_JednostronnyK.Click, ButtonX_DwustronnyPelnyKB.Click, ButtonX_DwustronnyPelnyKC.Click, ButtonX_DwustronnyNiepelnyKB.Click, ButtonX_DwustronnyNiepelnyKC.Click
+
+
+        ' sender is typed Object, so .Name is resolved late-bound at run time. The match is
+        ' against the designer Name strings. If a button is renamed without updating these
+        ' literals, its click no longer changes any Checked state.
+        If sender.Name.ToString() = "ButtonX_JednostronnyK" Then
+
+            ButtonX_JednostronnyK.Checked = True
+            ButtonX_DwustronnyPelnyKB.Checked = False
+            ButtonX_DwustronnyPelnyKC.Checked = False
+            ButtonX_DwustronnyNiepelnyKB.Checked = False
+            ButtonX_DwustronnyNiepelnyKC.Checked = False
+
+        End If
+
+        If sender.Name.ToString() = "ButtonX_DwustronnyPelnyKB" Then
+
+
+            ButtonX_JednostronnyK.Checked = False
+            ButtonX_DwustronnyPelnyKB.Checked = True
+            ButtonX_DwustronnyPelnyKC.Checked = False
+            ButtonX_DwustronnyNiepelnyKB.Checked = False
+            ButtonX_DwustronnyNiepelnyKC.Checked = False
+
+        End If
+
+        If sender.Name.ToString() = "ButtonX_DwustronnyPelnyKC" Then
+
+            ButtonX_JednostronnyK.Checked = False
+            ButtonX_DwustronnyPelnyKB.Checked = False
+            ButtonX_DwustronnyPelnyKC.Checked = True
+            ButtonX_DwustronnyNiepelnyKB.Checked = False
+            ButtonX_DwustronnyNiepelnyKC.Checked = False
+
+        End If
+
+        If sender.Name.ToString() = "ButtonX_DwustronnyNiepelnyKB" Then
+
+
+            ButtonX_JednostronnyK.Checked = False
+            ButtonX_DwustronnyPelnyKB.Checked = False
+            ButtonX_DwustronnyPelnyKC.Checked = False
+            ButtonX_DwustronnyNiepelnyKB.Checked = True
+            ButtonX_DwustronnyNiepelnyKC.Checked = False
+
+        End If
+
+        If sender.Name.ToString() = "ButtonX_DwustronnyNiepelnyKC" Then
+
+
+            ButtonX_JednostronnyK.Checked = False
+            ButtonX_DwustronnyPelnyKB.Checked = False
+            ButtonX_DwustronnyPelnyKC.Checked = False
+            ButtonX_DwustronnyNiepelnyKB.Checked = False
+            ButtonX_DwustronnyNiepelnyKC.Checked = True
+
+        End If
+
+    End Sub
+
+    Private Sub Form_WyborKreatora_Shown(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Shown
+
+
+        Me.Opacity = 100.0
+        ' OK gets the initial focus, and it is also the form's AcceptButton, so Enter confirms the
+        ' dialog.
+        btn_OK1.Focus()
+
+    End Sub
+
+
+    ''' <summary>
+    ''' The A and B rows form a single six-way group, not two groups of three. Choosing any format
+    ''' unchecks the other five. This keeps btn_OK1_Click from seeing an A and a B button checked
+    ''' together, where the B assignments would win because they run later.
+    ''' </summary>
+    Private Sub RadioButtons(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles RBA1.Click, RBA2.Click, RBA3.Click, RBB1.Click, _
+        RBB2.Click, RBB3.Click
+        If sender.Name.ToString() = "RBA1" Then
+
+            RBA1.Checked = True
+            RBA2.Checked = False
+            RBA3.Checked = False
+
+            RBB1.Checked = False
+            RBB2.Checked = False
+            RBB3.Checked = False
+
+        End If
+
+
+        If sender.Name.ToString() = "RBA2" Then
+
+            RBA1.Checked = False
+            RBA2.Checked = True
+            RBA3.Checked = False
+
+            RBB1.Checked = False
+            RBB2.Checked = False
+            RBB3.Checked = False
+
+        End If
+
+        If sender.Name.ToString() = "RBA3" Then
+
+            RBA1.Checked = False
+            RBA2.Checked = False
+            RBA3.Checked = True
+
+            RBB1.Checked = False
+            RBB2.Checked = False
+            RBB3.Checked = False
+
+        End If
+
+        If sender.Name.ToString() = "RBB1" Then
+
+            RBA1.Checked = False
+            RBA2.Checked = False
+            RBA3.Checked = False
+
+            RBB1.Checked = True
+            RBB2.Checked = False
+            RBB3.Checked = False
+
+        End If
+
+
+        If sender.Name.ToString() = "RBB2" Then
+
+            RBA1.Checked = False
+            RBA2.Checked = False
+            RBA3.Checked = False
+
+            RBB1.Checked = False
+            RBB2.Checked = True
+            RBB3.Checked = False
+
+        End If
+
+        If sender.Name.ToString() = "RBB3" Then
+
+            RBA1.Checked = False
+            RBA2.Checked = False
+            RBA3.Checked = False
+
+            RBB1.Checked = False
+            RBB2.Checked = False
+            RBB3.Checked = True
+
+        End If
+
+    End Sub
+
+    ''' <summary>
+    ''' This opens the output-paper editor modally. Only an OK result exports the settings and
+    ''' rebuilds the labels. Any other result leaves the labels showing the earlier sizes.
+    ''' </summary>
+    Private Sub ButtonX1_Click(sender As Object, e As EventArgs) Handles ButtonX1.Click
+
+
+        Ui.AppServices.Forms.Form_PapieryWyjscioweKreator.ShowDialog()
+
+        If (Ui.AppServices.Forms.Form_PapieryWyjscioweKreator.DialogResult = Windows.Forms.DialogResult.OK) Then
+
+
+            ' This persists the edited formats. The labels below read the kpa fields of the editor
+            ' form itself, not the exported settings.
+            SettingsExport.SettingsExporter.ExportSettings()
+
+            Lbl_Wyjsciowy_A1.Text = Ui.AppServices.Forms.Form_PapieryWyjscioweKreator.kpaA1S &
+                                    " x " & Ui.AppServices.Forms.Form_PapieryWyjscioweKreator.kpaA1W & " mm"
+
+            Lbl_Wyjsciowy_A2.Text = Ui.AppServices.Forms.Form_PapieryWyjscioweKreator.kpaA2S &
+                                    " x " & Ui.AppServices.Forms.Form_PapieryWyjscioweKreator.kpaA2W & " mm"
+
+            Lbl_Wyjsciowy_A3.Text = Ui.AppServices.Forms.Form_PapieryWyjscioweKreator.kpaA3S &
+                                    " x " & Ui.AppServices.Forms.Form_PapieryWyjscioweKreator.kpaA3W & " mm"
+
+            Lbl_Wyjsciowy_B1.Text = Ui.AppServices.Forms.Form_PapieryWyjscioweKreator.kpaB1S &
+                                    " x " & Ui.AppServices.Forms.Form_PapieryWyjscioweKreator.kpaB1W & " mm"
+
+            Lbl_Wyjsciowy_B2.Text = Ui.AppServices.Forms.Form_PapieryWyjscioweKreator.kpaB2S &
+                                    " x " & Ui.AppServices.Forms.Form_PapieryWyjscioweKreator.kpaB2W & " mm"
+
+            Lbl_Wyjsciowy_B3.Text = Ui.AppServices.Forms.Form_PapieryWyjscioweKreator.kpaB3S &
+                                    " x " & Ui.AppServices.Forms.Form_PapieryWyjscioweKreator.kpaB3W & " mm"
+
+            Me.Refresh()
+        End If
+
+    End Sub
+
+#Region "Inicjacje Rozkładów"
+
+    ''' <summary>
+    ''' Sizes and resets every layout table for format index 1. It then switches on the entries for
+    ''' the chosen layout and creates any missing blank preview files. ReDim without Preserve
+    ''' discards the earlier contents, so positions, sizes, rotations and labels return to their
+    ''' defaults on every call.
+    ''' </summary>
+    Public Sub InicjacjaTabelA1()
+
+
+        ' ----------------------------- Inicjacja A1 ---------------------------------------
+
+        Dim i As Integer = 0
+        Dim j As Integer = 0
+        Dim x As Integer = 0
+        Dim k As Integer = 0
+
+        ' --------------------------------- KOLOR ARKUSZA OBCIĘŚCIA -----------------------------------
+
+        ReDim SheetData.TrimSheetColorsAlt(0 To 0, 0 To 0, 0 To 1, 0 To 10)
+        ReDim SheetData.TrimSheetVisible(0 To 0, 0 To 0, 0 To 1)
+
+        ReDim SheetData.PlacementsH(0 To 0, 0 To 0, 0 To 1, 0 To 10)
+        ReDim SheetData.TrimSheetY1(0 To 0, 0 To 0, 0 To 1, 0 To 10)
+        ReDim SheetData.TrimSheetY2(0 To 0, 0 To 0, 0 To 1, 0 To 10)
+        ReDim SheetData.TrimSheetWidth(0 To 0, 0 To 0, 0 To 1)
+        ReDim SheetData.TrimSheetHeight(0 To 0, 0 To 0, 0 To 1)
+        ReDim SheetData.TrimSheetRotation(0 To 0, 0 To 0, 0 To 1, 0 To 10)
+        ReDim SheetData.TrimSheetLabel(0 To 0, 0 To 0, 0 To 1)
+
+        SheetData.TrimSheetVisible(0, 0, 1) = True
+        SheetData.TrimSheetVisible(0, 0, 0) = True
+
+        ' Colour loops start k at 1. Slot 0 of each colour array's last dimension is therefore
+        ' left at the default Color value.
+        For k = 1 To 10
+
+            SheetData.TrimSheetColors(0, 0, 1, k) = Color.White
+
+        Next
+
+        ' ------------------------------- PODSTRONICOWANIE -------------------------------------------
+
+        ReDim SheetData.SubPageColors(0 To 1, 0 To 0, 0 To 1, 0 To 10)
+        ReDim SheetData.SubPageVisible(0 To 1, 0 To 0, 0 To 1)
+        ReDim SheetData.PlacementsG(0 To 1, 0 To 0, 0 To 1, 0 To 10)
+        ReDim SheetData.SubPageY1(0 To 1, 0 To 0, 0 To 1, 0 To 10)
+        ReDim SheetData.SubPageY2(0 To 1, 0 To 0, 0 To 1, 0 To 10)
+        ReDim SheetData.SubPageWidth(0 To 1, 0 To 0, 0 To 1)
+        ReDim SheetData.SubPageHeight(0 To 1, 0 To 0, 0 To 1)
+        ReDim SheetData.SubPageRotation(0 To 1, 0 To 0, 0 To 1, 0 To 10)
+        ReDim SheetData.SubPageLabel(0 To 1, 0 To 0, 0 To 1)
+
+        ' These loops clear every Visible flag. The entries to show are switched on only after all
+        ' the tables are built, further down.
+        For i = 0 To 1
+            For x = 0 To 0
+                For j = 0 To 1
+                    For k = 1 To 10
+                        SheetData.SubPageVisible(i, x, j) = False
+                        SheetData.SubPageColors(i, x, j, k) = Color.White
+                    Next
+
+                Next
+            Next
+        Next
+
+        ' --------------------------- DZIELENIE - ROZKŁADANIE ---------------------------------------------------
+
+        ReDim SheetData.SplitColors(0 To 1, 0 To 1, 0 To 1, 0 To 10)          ' - kolor arkuszy
+        ReDim SheetData.SplitVisible(0 To 1, 0 To 1, 0 To 1)                   ' - flaga czy wyświetlać
+        ReDim SheetData.PlacementsF(0 To 1, 0 To 1, 0 To 1, 0 To 10)          ' - X1
+        ReDim SheetData.SplitY1(0 To 1, 0 To 1, 0 To 1, 0 To 10)          ' - Y1
+        ReDim SheetData.SplitY2(0 To 1, 0 To 1, 0 To 1, 0 To 10)         ' - Y2
+        ReDim SheetData.SplitWidth(0 To 1, 0 To 1, 0 To 1)                   ' - szerokość
+        ReDim SheetData.SplitHeight(0 To 1, 0 To 1, 0 To 1)                   ' - wysokość
+        ReDim SheetData.SplitRotation(0 To 1, 0 To 1, 0 To 1, 0 To 10)          ' - rotacja
+        ReDim SheetData.SplitLabel(0 To 1, 0 To 1, 0 To 1)                   ' - etykieta
+
+        ' Split is indexed as (x, i, j) here. All three ranges are 0 to 1, so the order of the
+        ' loop variables makes no difference.
+        For j = 0 To 1
+            For x = 0 To 1
+                For i = 0 To 1
+                    For k = 1 To 10
+                        SheetData.SplitVisible(x, i, j) = False
+                        SheetData.SplitColors(x, i, j, k) = Color.White
+                    Next
+
+                Next
+            Next
+        Next
+
+
+        ' ---------------------------- BIGOWANIE -----------------------------------------
+
+        ReDim SheetData.CreaseColors(0 To 3, 0 To 1, 0 To 1, 0 To 10)
+        ReDim SheetData.CreaseVisible(0 To 3, 0 To 1, 0 To 1)
+        ReDim SheetData.PlacementsE(0 To 3, 0 To 1, 0 To 1, 0 To 10)
+        ReDim SheetData.CreaseY1(0 To 3, 0 To 1, 0 To 1, 0 To 10)
+        ReDim SheetData.CreaseY2(0 To 3, 0 To 1, 0 To 1, 0 To 10)
+        ReDim SheetData.CreaseWidth(0 To 3, 0 To 1, 0 To 1)
+        ReDim SheetData.CreaseHeight(0 To 3, 0 To 1, 0 To 1)
+        ReDim SheetData.CreaseRotation(0 To 3, 0 To 1, 0 To 1, 0 To 10)
+        ReDim SheetData.CreaseLabel(0 To 3, 0 To 1, 0 To 1)
+
+        ' Loop bounds must match the ReDim bounds above. If one is widened without the other, the
+        ' code throws IndexOutOfRangeException or leaves entries unset.
+        For i = 0 To 3
+            For j = 0 To 1
+                For x = 0 To 1
+                    For k = 1 To 10
+
+                        SheetData.CreaseVisible(i, j, x) = False
+                        SheetData.CreaseColors(i, j, x, k) = Color.White
+
+                    Next
+                Next
+            Next
+        Next
+
+        ' ------------------------------ DOGIĘCIE -------------------------------------------
+        ReDim SheetData.FoldColors(0 To 3, 0 To 3, 0 To 1, 0 To 10)
+        ReDim SheetData.FoldVisible(0 To 3, 0 To 3, 0 To 1)
+        ReDim SheetData.PlacementsD(0 To 3, 0 To 3, 0 To 1, 0 To 10)
+        ReDim SheetData.FoldY1(0 To 3, 0 To 3, 0 To 1, 0 To 10)
+        ReDim SheetData.FoldY2(0 To 3, 0 To 3, 0 To 1, 0 To 10)
+        ReDim SheetData.FoldWidth(0 To 3, 0 To 3, 0 To 1)
+        ReDim SheetData.FoldHeight(0 To 3, 0 To 3, 0 To 1)
+        ReDim SheetData.FoldRotation(0 To 3, 0 To 3, 0 To 1, 0 To 10)
+        ReDim SheetData.FoldLabel(0 To 3, 0 To 3, 0 To 1)
+
+        For i = 0 To 3
+            For j = 0 To 3
+                For x = 0 To 1
+                    For k = 1 To 10
+
+                        SheetData.FoldVisible(i, j, x) = False
+                        SheetData.FoldColors(i, j, x, k) = Color.White
+
+                    Next
+                Next
+            Next
+        Next
+
+        ' ------------------------------ RANDOMY -------------------------------------------
+
+        ReDim SheetData.Random1Colors(0 To 7, 0 To 3, 0 To 1, 0 To 10)
+        ReDim SheetData.Random1Visible(0 To 7, 0 To 3, 0 To 1)
+        ReDim SheetData.Random1X1(0 To 7, 0 To 3, 0 To 1, 0 To 10)
+        ReDim SheetData.Random1Y1(0 To 7, 0 To 7, 0 To 1, 0 To 10)
+        ReDim SheetData.Random1Y2(0 To 7, 0 To 7, 0 To 1, 0 To 10)
+        ReDim SheetData.Random1Width(0 To 7, 0 To 7, 0 To 1)
+        ReDim SheetData.Random1Height(0 To 7, 0 To 7, 0 To 1)
+        ReDim SheetData.Random1Rotation(0 To 7, 0 To 7, 0 To 1, 0 To 10)
+        ReDim SheetData.Random1Label(0 To 7, 0 To 7, 0 To 1)
+
+        For i = 0 To 7
+            For j = 0 To 3
+                For x = 0 To 1
+                    For k = 1 To 10
+
+                        SheetData.Random1Visible(i, j, x) = False
+                        SheetData.Random1Colors(i, j, x, k) = Color.White
+
+                    Next
+                Next
+            Next
+        Next
+
+        ReDim SheetData.Random2Colors(0 To 7, 0 To 7, 0 To 1, 0 To 10)
+        ReDim SheetData.Random2Visible(0 To 7, 0 To 7, 0 To 1)
+        ReDim SheetData.PlacementsA(0 To 7, 0 To 7, 0 To 1, 0 To 10)
+        ReDim SheetData.Random2Y1(0 To 7, 0 To 7, 0 To 1, 0 To 10)
+        ReDim SheetData.Random2Y2(0 To 7, 0 To 7, 0 To 1, 0 To 10)
+        ReDim SheetData.Random2Width(0 To 7, 0 To 7, 0 To 1)
+        ReDim SheetData.Random2Height(0 To 7, 0 To 7, 0 To 1)
+        ReDim SheetData.Random2Rotation(0 To 7, 0 To 7, 0 To 1, 0 To 10)
+        ReDim SheetData.Random2Label(0 To 7, 0 To 7, 0 To 1)
+
+        For i = 0 To 7
+            For j = 0 To 7
+                For x = 0 To 1
+                    For k = 1 To 10
+
+                        SheetData.Random2Visible(i, j, x) = False
+                        SheetData.Random2Colors(i, j, x, k) = Color.White
+
+                    Next
+                Next
+            Next
+        Next
+
+        ReDim SheetData.Random3Colors(0 To 3, 0 To 5, 0 To 1, 0 To 10)          ' - kolor arkuszy
+        ReDim SheetData.Random3Visible(0 To 3, 0 To 5, 0 To 1)                   ' - flaga czy wyświetlać
+        ReDim SheetData.PlacementsC(0 To 3, 0 To 5, 0 To 1, 0 To 10)          ' - X1
+        ReDim SheetData.Random3Y1(0 To 3, 0 To 5, 0 To 1, 0 To 10)          ' - Y1
+        ReDim SheetData.Random3Y2(0 To 3, 0 To 5, 0 To 1, 0 To 10)          ' - Y2
+        ReDim SheetData.Random3Width(0 To 3, 0 To 5, 0 To 1)                   ' - szerokość
+        ReDim SheetData.Random3Height(0 To 3, 0 To 5, 0 To 1)                   ' - wysokość
+        ReDim SheetData.Random3Rotation(0 To 3, 0 To 5, 0 To 1, 0 To 10)          ' - rotacja
+        ReDim SheetData.Random3Label(0 To 3, 0 To 5, 0 To 1)                   ' - etykieta
+
+
+        For i = 0 To 3
+            For j = 0 To 5
+                For x = 0 To 1
+                    For k = 1 To 10
+
+                        SheetData.Random3Visible(i, j, x) = False
+                        SheetData.Random3Colors(i, j, x, k) = Color.White
+
+                    Next
+                Next
+            Next
+        Next
+
+        ' ------------------------------------------------------------------------------------------
+
+        SheetData.TrimSheetVisible(0, 0, 1) = False
+        SheetData.TrimSheetVisible(0, 0, 0) = False
+
+        ' When not partial-mirrored, 2 SubPage entries are shown for each value of the third
+        ' index. When partial-mirrored, SubPage is hidden and 4 Split entries per value are shown
+        ' instead.
+        If SheetData.PartialMirrored = False Then
+
+            '---------------------------------- PODSTRONICOWANIE -------------------------------
+            SheetData.SubPageVisible(0, 0, 0) = True
+            SheetData.SubPageVisible(1, 0, 0) = True
+
+            SheetData.SubPageVisible(0, 0, 1) = True
+            SheetData.SubPageVisible(1, 0, 1) = True
+
+        Else
+            '---------------------------------- PODSTRONICOWANIE -------------------------------
+            SheetData.SubPageVisible(0, 0, 0) = False
+            SheetData.SubPageVisible(1, 0, 0) = False
+
+            SheetData.SubPageVisible(0, 0, 1) = False
+            SheetData.SubPageVisible(1, 0, 1) = False
+
+            '---------------------------------- DZIELENIE - ROZKŁADANIE -----------------------------------
+            SheetData.SplitVisible(0, 0, 0) = True
+            SheetData.SplitVisible(1, 0, 0) = True
+            SheetData.SplitVisible(0, 1, 0) = True
+            SheetData.SplitVisible(1, 1, 0) = True
+
+            SheetData.SplitVisible(0, 0, 1) = True
+            SheetData.SplitVisible(1, 0, 1) = True
+            SheetData.SplitVisible(0, 1, 1) = True
+            SheetData.SplitVisible(1, 1, 1) = True
+
+
+        End If
+
+        Dim C As Integer = 1
+
+        ' Writes Podgląd1.pdf through Podgląd8.pdf, each a single blank page. An existing file is
+        ' never overwritten, so previews already drawn are kept. The path is plain concatenation,
+        ' so BasePath must end with a directory separator.
+        For C = 1 To 8
+
+            Dim pdfDocument As New ceTe.DynamicPDF.Document
+            ' Square page with side 700 times UnitScale and zero margin. For example, UnitScale 2
+            ' gives a page of 1400 by 1400 points.
+            Dim page As New ceTe.DynamicPDF.Page(700 * SettingsExport.SettingsExporter.UnitScale, 700 * SettingsExport.SettingsExporter.UnitScale, 0.0F)
+
+            pdfDocument.Pages.Add(page)
+
+            If File.Exists(SettingsExport.SettingsExporter.BasePath & "Podgląd" & C & ".pdf") = False Then
+
+                pdfDocument.Draw(SettingsExport.SettingsExporter.BasePath & "Podgląd" & C & ".pdf")
+
+            End If
+
+
+        Next
+
+
+    End Sub
+
+
+    ''' <summary>
+    ''' Same sequence as InicjacjaTabelA1, sized for format index 2. ReDim without Preserve again
+    ''' drops all earlier table contents.
+    ''' </summary>
+    Public Sub InicjacjaTabelA2()
+
+        ' ----------------------------- Inicjacja A2 ---------------------------------------
+
+        Dim i As Integer = 0
+        Dim j As Integer = 0
+        Dim x As Integer = 0
+        Dim k As Integer = 0
+
+        ' --------------------------------- KOLOR ARKUSZA OBCIĘŚCIA -----------------------------------
+
+        ReDim SheetData.TrimSheetColors(0 To 0, 0 To 0, 0 To 1, 0 To 10)
+
+        ReDim SheetData.TrimSheetVisible(0 To 0, 0 To 0, 0 To 1)
+
+        SheetData.TrimSheetVisible(0, 0, 1) = False
+        SheetData.TrimSheetVisible(0, 0, 0) = False
+
+        For k = 1 To 10
+
+            SheetData.TrimSheetColors(0, 0, 0, k) = Color.White
+            SheetData.TrimSheetColors(0, 0, 1, k) = Color.White
+
+        Next
+
+        ' ------------------------------- PODSTRONICOWANIE -------------------------------------------
+
+        ReDim SheetData.SubPageColors(0 To 0, 0 To 0, 0 To 1, 0 To 10)
+        ReDim SheetData.SubPageVisible(0 To 0, 0 To 0, 0 To 1)
+        ReDim SheetData.PlacementsG(0 To 0, 0 To 0, 0 To 1, 0 To 10)
+        ReDim SheetData.SubPageY1(0 To 0, 0 To 0, 0 To 1, 0 To 10)
+        ReDim SheetData.SubPageY2(0 To 0, 0 To 0, 0 To 1, 0 To 10)
+        ReDim SheetData.SubPageWidth(0 To 0, 0 To 0, 0 To 1)
+        ReDim SheetData.SubPageHeight(0 To 0, 0 To 0, 0 To 1)
+        ReDim SheetData.SubPageRotation(0 To 0, 0 To 0, 0 To 1, 0 To 10)
+        ReDim SheetData.SubPageLabel(0 To 0, 0 To 0, 0 To 1)
+
+        SheetData.SubPageVisible(0, 0, 1) = True
+        SheetData.SubPageVisible(0, 0, 0) = True
+
+
+        For k = 1 To 10
+
+            SheetData.SubPageColors(0, 0, 0, k) = Color.White
+            SheetData.SubPageColors(0, 0, 1, k) = Color.White
+
+        Next
+
+        ' --------------------------- DZIELENIE - ROZKŁADANIE ---------------------------------------------------
+
+        ReDim SheetData.SplitColors(0 To 1, 0 To 0, 0 To 1, 0 To 10)          ' - kolor arkuszy
+        ReDim SheetData.SplitVisible(0 To 1, 0 To 0, 0 To 1)                   ' - flaga czy wyświetlać
+        ReDim SheetData.PlacementsF(0 To 1, 0 To 0, 0 To 1, 0 To 10)          ' - X1
+        ReDim SheetData.SplitY1(0 To 1, 0 To 0, 0 To 1, 0 To 10)          ' - Y1
+        ReDim SheetData.SplitY2(0 To 1, 0 To 0, 0 To 1, 0 To 10)         ' - Y2
+        ReDim SheetData.SplitWidth(0 To 1, 0 To 0, 0 To 1)                   ' - szerokość
+        ReDim SheetData.SplitHeight(0 To 1, 0 To 0, 0 To 1)                   ' - wysokość
+        ReDim SheetData.SplitRotation(0 To 1, 0 To 0, 0 To 1, 0 To 10)          ' - rotacja
+        ReDim SheetData.SplitLabel(0 To 1, 0 To 0, 0 To 1)                   ' - etykieta
+
+        ' Bounds follow the ReDim above. The second dimension is 0 to 0 here, not 0 to 1 as in
+        ' InicjacjaTabelA1.
+        For i = 0 To 1
+            For j = 0 To 0
+                For x = 0 To 1
+                    For k = 1 To 10
+                        SheetData.SplitVisible(i, j, x) = False
+                        SheetData.SplitColors(i, j, x, k) = Color.White
+
+                    Next
+
+                Next
+            Next
+        Next
+
+        ' ---------------------------- BIGOWANIE -----------------------------------------
+
+        ReDim SheetData.CreaseColors(0 To 1, 0 To 1, 0 To 1, 0 To 10)
+        ReDim SheetData.CreaseVisible(0 To 1, 0 To 1, 0 To 1)
+        ReDim SheetData.PlacementsE(0 To 1, 0 To 1, 0 To 1, 0 To 10)
+        ReDim SheetData.CreaseY1(0 To 1, 0 To 1, 0 To 1, 0 To 10)
+        ReDim SheetData.CreaseY2(0 To 1, 0 To 1, 0 To 1, 0 To 10)
+        ReDim SheetData.CreaseWidth(0 To 1, 0 To 1, 0 To 1)
+        ReDim SheetData.CreaseHeight(0 To 1, 0 To 1, 0 To 1)
+        ReDim SheetData.CreaseRotation(0 To 1, 0 To 1, 0 To 1, 0 To 10)
+        ReDim SheetData.CreaseLabel(0 To 1, 0 To 1, 0 To 1)
+
+        For i = 0 To 1
+            For j = 0 To 1
+                For x = 0 To 1
+                    For k = 1 To 10
+
+                        SheetData.CreaseVisible(i, j, x) = False
+                        SheetData.CreaseColors(i, j, x, k) = Color.White
+
+                    Next
+                Next
+            Next
+        Next
+
+        ' ------------------------------ DOGIĘCIE -------------------------------------------
+        ReDim SheetData.FoldColors(0 To 3, 0 To 1, 0 To 1, 0 To 10)
+        ReDim SheetData.FoldVisible(0 To 3, 0 To 1, 0 To 1)
+        ReDim SheetData.PlacementsD(0 To 3, 0 To 1, 0 To 1, 0 To 10)
+        ReDim SheetData.FoldY1(0 To 3, 0 To 1, 0 To 1, 0 To 10)
+        ReDim SheetData.FoldY2(0 To 3, 0 To 1, 0 To 1, 0 To 10)
+        ReDim SheetData.FoldWidth(0 To 3, 0 To 1, 0 To 1)
+        ReDim SheetData.FoldHeight(0 To 3, 0 To 1, 0 To 1)
+        ReDim SheetData.FoldRotation(0 To 3, 0 To 1, 0 To 1, 0 To 10)
+        ReDim SheetData.FoldLabel(0 To 3, 0 To 1, 0 To 1)
+
+        For i = 0 To 3
+            For j = 0 To 1
+                For x = 0 To 1
+                    For k = 1 To 10
+
+                        SheetData.FoldVisible(i, j, x) = False
+                        SheetData.FoldColors(i, j, x, k) = Color.White
+
+                    Next
+                Next
+            Next
+        Next
+
+        ' ------------------------------ RANDOMY -------------------------------------------
+
+        ReDim SheetData.Random1Colors(0 To 3, 0 To 3, 0 To 1, 0 To 10)
+        ReDim SheetData.Random1Visible(0 To 3, 0 To 3, 0 To 1)
+        ReDim SheetData.Random1X1(0 To 3, 0 To 3, 0 To 1, 0 To 10)
+        ReDim SheetData.Random1Y1(0 To 3, 0 To 3, 0 To 1, 0 To 10)
+        ReDim SheetData.Random1Y2(0 To 3, 0 To 3, 0 To 1, 0 To 10)
+        ReDim SheetData.Random1Width(0 To 3, 0 To 3, 0 To 1)
+        ReDim SheetData.Random1Height(0 To 3, 0 To 3, 0 To 1)
+        ReDim SheetData.Random1Rotation(0 To 3, 0 To 3, 0 To 1, 0 To 10)
+        ReDim SheetData.Random1Label(0 To 3, 0 To 3, 0 To 1)
+
+        For i = 0 To 3
+            For j = 0 To 3
+                For x = 0 To 1
+                    For k = 1 To 10
+
+                        SheetData.Random1Visible(i, j, x) = False
+                        SheetData.Random1Colors(i, j, x, k) = Color.White
+
+                    Next
+                Next
+            Next
+        Next
+
+
+        ReDim SheetData.Random2Colors(0 To 7, 0 To 3, 0 To 1, 0 To 10)
+        ReDim SheetData.Random2Visible(0 To 7, 0 To 3, 0 To 1)
+        ReDim SheetData.PlacementsA(0 To 7, 0 To 3, 0 To 1, 0 To 10)
+        ReDim SheetData.Random2Y1(0 To 7, 0 To 3, 0 To 1, 0 To 10)
+        ReDim SheetData.Random2Y2(0 To 7, 0 To 3, 0 To 1, 0 To 10)
+        ReDim SheetData.Random2Width(0 To 7, 0 To 3, 0 To 1)
+        ReDim SheetData.Random2Height(0 To 7, 0 To 3, 0 To 1)
+        ReDim SheetData.Random2Rotation(0 To 7, 0 To 3, 0 To 1, 0 To 10)
+        ReDim SheetData.Random2Label(0 To 7, 0 To 3, 0 To 1)
+
+        For i = 0 To 7
+            For j = 0 To 3
+                For x = 0 To 1
+                    For k = 1 To 10
+
+                        SheetData.Random2Visible(i, j, x) = False
+                        SheetData.Random2Colors(i, j, x, k) = Color.White
+
+                    Next
+                Next
+            Next
+        Next
+
+        ReDim SheetData.Random3Colors(0 To 5, 0 To 1, 0 To 1, 0 To 10)          ' - kolor arkuszy
+        ReDim SheetData.Random3Visible(0 To 5, 0 To 1, 0 To 1)                   ' - flaga czy wyświetlać
+        ReDim SheetData.PlacementsC(0 To 5, 0 To 1, 0 To 1, 0 To 10)          ' - X1
+        ReDim SheetData.Random3Y1(0 To 5, 0 To 1, 0 To 1, 0 To 10)          ' - Y1
+        ReDim SheetData.Random3Y2(0 To 5, 0 To 1, 0 To 1, 0 To 10)          ' - Y2
+        ReDim SheetData.Random3Width(0 To 5, 0 To 1, 0 To 1)                   ' - szerokość
+        ReDim SheetData.Random3Height(0 To 5, 0 To 1, 0 To 1)                   ' - wysokość
+        ReDim SheetData.Random3Rotation(0 To 5, 0 To 1, 0 To 1, 0 To 10)          ' - rotacja
+        ReDim SheetData.Random3Label(0 To 5, 0 To 1, 0 To 1)                   ' - etykieta
+
+        For i = 0 To 5
+            For j = 0 To 1
+                For x = 0 To 1
+                    For k = 1 To 10
+
+                        SheetData.Random3Visible(i, j, x) = False
+                        SheetData.Random3Colors(i, j, x, k) = Color.White
+
+                    Next
+                Next
+            Next
+        Next
+
+        ' ------------------------------------------------------------------------------------------
+
+
+        SheetData.SubPageVisible(0, 0, 1) = False
+        SheetData.SubPageVisible(0, 0, 0) = False
+
+        ' When not partial-mirrored, 2 Split entries are shown for each third-index value. When
+        ' partial-mirrored, Split is hidden and 4 Crease entries are shown instead.
+        If SheetData.PartialMirrored = False Then
+
+            '---------------------------------- DZIELENIE - ROZKŁADANIE -----------------------------------
+            SheetData.SplitVisible(0, 0, 0) = True
+            SheetData.SplitVisible(1, 0, 0) = True
+
+            SheetData.SplitVisible(0, 0, 1) = True
+            SheetData.SplitVisible(1, 0, 1) = True
+
+
+        Else
+
+            '---------------------------------- DZIELENIE - ROZKŁADANIE -----------------------------------
+            SheetData.SplitVisible(0, 0, 0) = False
+            SheetData.SplitVisible(1, 0, 0) = False
+
+            SheetData.SplitVisible(0, 0, 1) = False
+            SheetData.SplitVisible(1, 0, 1) = False
+
+            '---------------------------------- BIGOWANIE -----------------------------------------
+
+            SheetData.CreaseVisible(0, 0, 0) = True
+            SheetData.CreaseVisible(1, 0, 0) = True
+            SheetData.CreaseVisible(0, 1, 0) = True
+            SheetData.CreaseVisible(1, 1, 0) = True
+
+
+            SheetData.CreaseVisible(0, 0, 1) = True
+            SheetData.CreaseVisible(1, 0, 1) = True
+            SheetData.CreaseVisible(0, 1, 1) = True
+            SheetData.CreaseVisible(1, 1, 1) = True
+
+
+        End If
+
+
+        Dim C As Integer = 1
+
+        ' Same preview loop as in InicjacjaTabelA1. Files that already exist are left untouched.
+        For C = 1 To 8
+
+            Dim pdfDocument As New ceTe.DynamicPDF.Document
+            Dim page As New ceTe.DynamicPDF.Page(700 * SettingsExport.SettingsExporter.UnitScale, 700 * SettingsExport.SettingsExporter.UnitScale, 0.0F)
+
+            pdfDocument.Pages.Add(page)
+
+            If File.Exists(SettingsExport.SettingsExporter.BasePath & "Podgląd" & C & ".pdf") = False Then
+
+                pdfDocument.Draw(SettingsExport.SettingsExporter.BasePath & "Podgląd" & C & ".pdf")
+
+            End If
+
+
+        Next
+
+
+    End Sub
+
+    ''' <summary>
+    ''' Same sequence for format index 3, sized with the smallest tables. All earlier table contents
+    ''' are discarded.
+    ''' </summary>
+    Public Sub InicjacjaTabelA3()
+
+        ' ----------------------------- Inicjacja A3 ---------------------------------------
+
+        Dim i As Integer = 0
+        Dim j As Integer = 0
+        Dim x As Integer = 0
+        Dim k As Integer = 0
+
+        ' --------------------------------- KOLOR ARKUSZA OBCIĘŚCIA -----------------------------------
+
+        ReDim SheetData.SubPageColors(0 To 0, 0 To 0, 0 To 1, 0 To 10)
+        ReDim SheetData.SubPageVisible(0 To 0, 0 To 0, 0 To 1)
+        ReDim SheetData.PlacementsG(0 To 0, 0 To 0, 0 To 1, 0 To 10)
+        ReDim SheetData.SubPageY1(0 To 0, 0 To 0, 0 To 1, 0 To 10)
+        ReDim SheetData.SubPageY2(0 To 0, 0 To 0, 0 To 1, 0 To 10)
+        ReDim SheetData.SubPageWidth(0 To 0, 0 To 0, 0 To 1)
+        ReDim SheetData.SubPageHeight(0 To 0, 0 To 0, 0 To 1)
+        ReDim SheetData.SubPageRotation(0 To 0, 0 To 0, 0 To 1, 0 To 10)
+        ReDim SheetData.SubPageLabel(0 To 0, 0 To 0, 0 To 1)
+
+        For k = 1 To 10
+
+            SheetData.TrimSheetColors(0, 0, 0, k) = Color.White
+            SheetData.TrimSheetColors(0, 0, 1, k) = Color.White
+
+        Next
+
+        ' -------------------------------PODSTRONICOWANIE ------------------------------------------
+
+        ReDim SheetData.SubPageColors(0 To 0, 0 To 0, 0 To 1, 0 To 10)
+        ReDim SheetData.SubPageVisible(0 To 0, 0 To 0, 0 To 1)
+        ReDim SheetData.PlacementsG(0 To 0, 0 To 0, 0 To 1, 0 To 10)
+        ReDim SheetData.SubPageY1(0 To 0, 0 To 0, 0 To 1, 0 To 10)
+        ReDim SheetData.SubPageY2(0 To 0, 0 To 0, 0 To 1, 0 To 10)
+        ReDim SheetData.SubPageWidth(0 To 0, 0 To 0, 0 To 1)
+        ReDim SheetData.SubPageHeight(0 To 0, 0 To 0, 0 To 1)
+        ReDim SheetData.SubPageRotation(0 To 0, 0 To 0, 0 To 1, 0 To 10)
+        ReDim SheetData.SubPageLabel(0 To 0, 0 To 0, 0 To 1)
+
+        For k = 1 To 10
+
+            SheetData.SubPageColors(0, 0, 0, k) = Color.White
+            SheetData.SubPageColors(0, 0, 1, k) = Color.White
+
+        Next
+
+
+        ' --------------------------- DZIELENIE - ROZKŁADANIE ---------------------------------------------------
+
+        ReDim SheetData.SplitColors(0 To 0, 0 To 0, 0 To 1, 0 To 10)          ' - kolor arkuszy
+        ReDim SheetData.SplitVisible(0 To 0, 0 To 0, 0 To 1)                   ' - flaga czy wyświetlać
+        ReDim SheetData.PlacementsF(0 To 0, 0 To 0, 0 To 1, 0 To 10)          ' - X1
+        ReDim SheetData.SplitY1(0 To 0, 0 To 0, 0 To 1, 0 To 10)          ' - Y1
+        ReDim SheetData.SplitY2(0 To 0, 0 To 0, 0 To 1, 0 To 10)         ' - Y2
+        ReDim SheetData.SplitWidth(0 To 0, 0 To 0, 0 To 1)                   ' - szerokość
+        ReDim SheetData.SplitHeight(0 To 0, 0 To 0, 0 To 1)                   ' - wysokość
+        ReDim SheetData.SplitRotation(0 To 0, 0 To 0, 0 To 1, 0 To 10)          ' - rotacja
+        ReDim SheetData.SplitLabel(0 To 0, 0 To 0, 0 To 1)                   ' - etykieta
+
+        SheetData.SplitVisible(0, 0, 1) = True
+        SheetData.SplitVisible(0, 0, 0) = True
+
+        For k = 1 To 10
+
+            SheetData.SplitColors(0, 0, 0, k) = Color.White
+            SheetData.SplitColors(0, 0, 1, k) = Color.White
+
+        Next
+
+        ' ---------------------------- BIGOWANIE -----------------------------------------
+
+        ReDim SheetData.CreaseColors(0 To 1, 0 To 0, 0 To 1, 0 To 10)
+        ReDim SheetData.CreaseVisible(0 To 1, 0 To 0, 0 To 1)
+        ReDim SheetData.PlacementsE(0 To 1, 0 To 0, 0 To 1, 0 To 10)
+        ReDim SheetData.CreaseY1(0 To 1, 0 To 0, 0 To 1, 0 To 10)
+        ReDim SheetData.CreaseY2(0 To 1, 0 To 0, 0 To 1, 0 To 10)
+        ReDim SheetData.CreaseWidth(0 To 1, 0 To 0, 0 To 1)
+        ReDim SheetData.CreaseHeight(0 To 1, 0 To 0, 0 To 1)
+        ReDim SheetData.CreaseRotation(0 To 1, 0 To 0, 0 To 1, 0 To 10)
+        ReDim SheetData.CreaseLabel(0 To 1, 0 To 0, 0 To 1)
+
+        For i = 0 To 1
+            For j = 0 To 0
+                For x = 0 To 1
+                    For k = 1 To 10
+
+                        SheetData.CreaseVisible(i, j, x) = False
+                        SheetData.CreaseColors(i, j, x, k) = Color.White
+
+                    Next
+                Next
+            Next
+        Next
+
+        ' ------------------------------ DOGIĘCIE -------------------------------------------
+        ReDim SheetData.FoldColors(0 To 1, 0 To 1, 0 To 1, 0 To 10)
+        ReDim SheetData.FoldVisible(0 To 1, 0 To 1, 0 To 1)
+        ReDim SheetData.PlacementsD(0 To 1, 0 To 1, 0 To 1, 0 To 10)
+        ReDim SheetData.FoldY1(0 To 1, 0 To 1, 0 To 1, 0 To 10)
+        ReDim SheetData.FoldY2(0 To 1, 0 To 1, 0 To 1, 0 To 10)
+        ReDim SheetData.FoldWidth(0 To 1, 0 To 1, 0 To 1)
+        ReDim SheetData.FoldHeight(0 To 1, 0 To 1, 0 To 1)
+        ReDim SheetData.FoldRotation(0 To 1, 0 To 1, 0 To 1, 0 To 10)
+        ReDim SheetData.FoldLabel(0 To 1, 0 To 1, 0 To 1)
+
+        For i = 0 To 1
+            For j = 0 To 1
+                For x = 0 To 1
+                    For k = 1 To 10
+
+                        SheetData.FoldVisible(i, j, x) = False
+                        SheetData.FoldColors(i, j, x, k) = Color.White
+
+                    Next
+                Next
+            Next
+        Next
+
+        ' ------------------------------ RANDOMY -------------------------------------------
+
+        ReDim SheetData.Random1Colors(0 To 3, 0 To 1, 0 To 1, 0 To 10)
+        ReDim SheetData.Random1Visible(0 To 3, 0 To 1, 0 To 1)
+        ReDim SheetData.Random1X1(0 To 3, 0 To 1, 0 To 1, 0 To 10)
+        ReDim SheetData.Random1Y1(0 To 3, 0 To 1, 0 To 1, 0 To 10)
+        ReDim SheetData.Random1Y2(0 To 3, 0 To 1, 0 To 1, 0 To 10)
+        ReDim SheetData.Random1Width(0 To 3, 0 To 1, 0 To 1)
+        ReDim SheetData.Random1Height(0 To 3, 0 To 1, 0 To 1)
+        ReDim SheetData.Random1Rotation(0 To 3, 0 To 1, 0 To 1, 0 To 10)
+        ReDim SheetData.Random1Label(0 To 3, 0 To 1, 0 To 1)
+
+        For i = 0 To 3
+            For j = 0 To 1
+                For x = 0 To 1
+                    For k = 1 To 10
+
+                        SheetData.Random1Visible(i, j, x) = False
+                        SheetData.Random1Colors(i, j, x, k) = Color.White
+
+                    Next
+                Next
+            Next
+        Next
+
+        ReDim SheetData.Random2Colors(0 To 3, 0 To 3, 0 To 1, 0 To 10)
+        ReDim SheetData.Random2Visible(0 To 3, 0 To 3, 0 To 1)
+        ReDim SheetData.PlacementsA(0 To 3, 0 To 3, 0 To 1, 0 To 10)
+        ReDim SheetData.Random2Y1(0 To 3, 0 To 3, 0 To 1, 0 To 10)
+        ReDim SheetData.Random2Y2(0 To 3, 0 To 3, 0 To 1, 0 To 10)
+        ReDim SheetData.Random2Width(0 To 3, 0 To 3, 0 To 1)
+        ReDim SheetData.Random2Height(0 To 3, 0 To 3, 0 To 1)
+        ReDim SheetData.Random2Rotation(0 To 3, 0 To 3, 0 To 1, 0 To 10)
+        ReDim SheetData.Random2Label(0 To 3, 0 To 3, 0 To 10)
+
+        For i = 0 To 3
+            For j = 0 To 3
+                For x = 0 To 1
+                    For k = 1 To 10
+
+                        SheetData.Random2Visible(i, j, x) = False
+                        SheetData.Random2Colors(i, j, x, k) = Color.White
+
+                    Next
+                Next
+            Next
+        Next
+
+        ReDim SheetData.Random3Colors(0 To 1, 0 To 2, 0 To 1, 0 To 10)          ' - kolor arkuszy
+        ReDim SheetData.Random3Visible(0 To 1, 0 To 2, 0 To 1)                   ' - flaga czy wyświetlać
+        ReDim SheetData.PlacementsC(0 To 1, 0 To 2, 0 To 1, 0 To 10)          ' - X1
+        ReDim SheetData.Random3Y1(0 To 1, 0 To 2, 0 To 1, 0 To 10)          ' - Y1
+        ReDim SheetData.Random3Y2(0 To 1, 0 To 2, 0 To 1, 0 To 10)          ' - Y2
+        ReDim SheetData.Random3Width(0 To 1, 0 To 2, 0 To 1)                   ' - szerokość
+        ReDim SheetData.Random3Height(0 To 1, 0 To 2, 0 To 1)                   ' - wysokość
+        ReDim SheetData.Random3Rotation(0 To 1, 0 To 2, 0 To 1, 0 To 10)          ' - rotacja
+        ReDim SheetData.Random3Label(0 To 1, 0 To 2, 0 To 1)                   ' - etykieta
+
+        For i = 0 To 1
+            For j = 0 To 2
+                For x = 0 To 1
+                    For k = 1 To 10
+
+                        SheetData.Random3Visible(i, j, x) = False
+                        SheetData.Random3Colors(i, j, x, k) = Color.White
+
+                    Next
+                Next
+            Next
+        Next
+
+        ' ------------------------------------------------------------------------------------------
+
+        SheetData.SplitVisible(0, 0, 1) = False
+        SheetData.SplitVisible(0, 0, 0) = False
+
+        ' When not partial-mirrored, 2 Crease entries are shown for each third-index value. When
+        ' partial-mirrored, Crease is hidden and 4 Fold entries are shown instead.
+        If SheetData.PartialMirrored = False Then
+
+            '---------------------------------- BIGOWANIE -----------------------------------------
+            SheetData.CreaseVisible(0, 0, 0) = True
+            SheetData.CreaseVisible(1, 0, 0) = True
+
+            SheetData.CreaseVisible(0, 0, 1) = True
+            SheetData.CreaseVisible(1, 0, 1) = True
+
+
+        Else
+
+            '---------------------------------- BIGOWANIE -----------------------------------------
+            SheetData.CreaseVisible(0, 0, 0) = False
+            SheetData.CreaseVisible(1, 0, 0) = False
+
+            SheetData.CreaseVisible(0, 0, 1) = False
+            SheetData.CreaseVisible(1, 0, 1) = False
+
+            '---------------------------------- DOGIĘCIE -------------------------------------------
+
+            SheetData.FoldVisible(0, 0, 0) = True
+            SheetData.FoldVisible(1, 0, 0) = True
+            SheetData.FoldVisible(0, 1, 0) = True
+            SheetData.FoldVisible(1, 1, 0) = True
+
+
+            SheetData.FoldVisible(0, 0, 1) = True
+            SheetData.FoldVisible(1, 0, 1) = True
+            SheetData.FoldVisible(0, 1, 1) = True
+            SheetData.FoldVisible(1, 1, 1) = True
+
+
+        End If
+
+        Dim C As Integer = 1
+
+        ' Same preview loop as in InicjacjaTabelA1. All three init methods create the same eight
+        ' file names, so whichever runs first creates them.
+        For C = 1 To 8
+
+            Dim pdfDocument As New ceTe.DynamicPDF.Document
+            Dim page As New ceTe.DynamicPDF.Page(700 * SettingsExport.SettingsExporter.UnitScale, 700 * SettingsExport.SettingsExporter.UnitScale, 0.0F)
+
+            pdfDocument.Pages.Add(page)
+
+            If File.Exists(SettingsExport.SettingsExporter.BasePath & "Podgląd" & C & ".pdf") = False Then
+
+                pdfDocument.Draw(SettingsExport.SettingsExporter.BasePath & "Podgląd" & C & ".pdf")
+
+            End If
+
+
+        Next
+
+
+    End Sub
+
+#End Region
+
+End Class
+End Namespace

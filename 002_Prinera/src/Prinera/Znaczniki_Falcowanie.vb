@@ -1,0 +1,155 @@
+Imports SettingsExport.SettingsExporter
+Imports App.Geometry.ImpositionState
+Imports ceTe.DynamicPDF
+Imports DevComponents.DotNetBar.Controls
+
+Namespace Prinera
+Public Class Znaczniki_Falcowanie
+
+#Region "Właściwości Między Forms"
+    'Kolor
+    Public zFK_Spot As Boolean
+    Public zFK_SpotName As String
+    Public zFK_SpotTinta As Byte
+    Public Cyan, Magenta, Yellow, Black As Integer
+
+#End Region
+    ''' <summary>
+    ''' Every close reloads the stored settings, so unsaved edits are dropped on cancel; after OK
+    ''' the reload returns what was just saved. IsSplitPages is set only for the duration of that
+    ''' load.
+    ''' </summary>
+    Private Sub Znaczniki_Falcowanie_FormClosing(sender As Object, e As FormClosingEventArgs) Handles MyBase.FormClosing
+
+        IsSplitPages = True
+        LoadMarkingSettings(BasePath & GetFormatSettings, True)
+        IsSplitPages = False
+        ' The preview is redrawn only when nothing was saved, to show the restored settings again.
+        If Zapisanie_Domyslne = False Then
+            Form_Glowna.Rysuj_ctp(False)
+        End If
+
+    End Sub
+    Public _selectedColor As ceTe.DynamicPDF.Color = Nothing
+    Private Zapisanie_Domyslne As Boolean = False
+    Private Sub Znaczniki_Falcowanie_Load(sender As Object, e As EventArgs) Handles MyBase.Load
+        ' Kept invisible until Shown so loading and positioning don't flash. Opacity runs 0 to 1;
+        ' 100 is clamped to fully opaque.
+        Me.Opacity = 0
+        ApplyColorScheme(Me)
+        LoadMarkingSettings(BasePath & GetFormatSettings, True)
+
+        ' Placed 68 px in from the main form's right edge and centred vertically: main height 800
+        ' and dialog 300 give a top offset of 250.
+        Me.Location = New System.Drawing.Point(Form_Glowna.Location.X + Form_Glowna.Width - Me.Width - 68, Form_Glowna.Location.Y + ((Form_Glowna.Height - Me.Height) / 2))
+
+        If zFK_Spot = False Then CrossColorButton.Text = My.Resources.ResourceStrings.txtKolor + ": " + Cyan.ToString + "-" + Magenta.ToString + "-" + Yellow.ToString + "-" + Black.ToString
+        If zFK_Spot Then CrossColorButton.Text = My.Resources.ResourceStrings.txtKolor + ": " + zFK_SpotName + " (" + My.Resources.ResourceStrings.txtOdcien + " " + zFK_SpotTinta.ToString + "%)"
+
+        Form_Glowna.ButtonX_ZnacznikiFalcowanie.Checked = sb_FALCOWANIE.Value
+        OptionsLayout.Enabled = sb_FALCOWANIE.Value
+        Zapisanie_Domyslne = False
+    End Sub
+
+    Private Sub btn_OK_Click(sender As Object, e As EventArgs) Handles btn_OK.Click
+
+        ' Saved before closing, because FormClosing reloads from the stored settings.
+        SaveFoldingSettings(My.Settings.Zestaw, False)
+        Zapisanie_Domyslne = True
+
+        Me.Close()
+
+    End Sub
+
+    Private Sub btn_KolorZnacznikaKrzyzowego_Click(sender As Object, e As EventArgs) Handles CrossColorButton.Click
+
+        ' Form_Kolor works on these shared fields, so they are loaded first and copied back only
+        ' on OK; cancelling leaves the colour unchanged.
+        GapHeight = Cyan
+        RowGap = Magenta
+        PrintCopies = Yellow
+        ColumnGap = Black
+        IsFlipped = zFK_Spot
+        ProfileName = zFK_SpotName
+        zFK_KolorTint = zFK_SpotTinta
+        Form_Kolor.ShowDialog()
+
+
+        If Form_Kolor.DialogResult = DialogResult.OK Then
+
+            Cyan = GapHeight
+            Magenta = RowGap
+            Yellow = PrintCopies
+            Black = ColumnGap
+            zFK_Spot = IsFlipped
+            zFK_SpotName = ProfileName
+            zFK_SpotTinta = zFK_KolorTint
+
+            If zFK_Spot = False Then CrossColorButton.Text = My.Resources.ResourceStrings.txtKolor + ": " + Cyan.ToString + "-" + Magenta.ToString + "-" + Yellow.ToString + "-" + Black.ToString
+            If zFK_Spot Then CrossColorButton.Text = My.Resources.ResourceStrings.txtKolor + ": " + zFK_SpotName + " (" + My.Resources.ResourceStrings.txtOdcien + " " + zFK_SpotTinta.ToString + "%)"
+
+            ' Percentages of 0 to 100 become DynamicPDF's 0 to 1 range, e.g. Cyan 40 gives 0.4.
+            If zFK_Spot = False Then _selectedColor = New ceTe.DynamicPDF.CmykColor(Cyan / 100, Magenta / 100, Yellow / 100, Black / 100)
+            If zFK_Spot Then
+                Dim mCMYK As New CmykColor(Cyan / 100, Magenta / 100, Yellow / 100, Black / 100)
+                Dim mSpotInk As New SpotColorInk(zFK_SpotName, mCMYK)
+                _selectedColor = New SpotColor(zFK_SpotTinta / 100, mSpotInk)
+                ' This name overrides the ink just built with CutMarkInk and is never put in
+                ' FontCache.
+                If zFK_SpotName = "Brak (Biały)" Then _selectedColor = New SpotColor(zFK_SpotTinta / 100, CutMarkInk)
+                If zFK_SpotName <> "Brak (Biały)" Then
+                    FontCache.Remove(zFK_SpotName)
+                    FontCache.Add(zFK_SpotName, Cyan & "-" & Magenta & "-" & Yellow & "-" & Black)
+                End If
+            End If
+
+            Form_Glowna.Rysuj_ctp(False)
+        End If
+
+    End Sub
+
+    Private Sub btn_Anuluj_Click(sender As Object, e As EventArgs) Handles btn_Anuluj.Click
+        Me.Close()
+    End Sub
+
+    Private Sub sb_FALCOWANIE_ValueChanged(sender As Object, e As EventArgs) Handles sb_FALCOWANIE.ValueChanged
+        Form_Glowna.ButtonX_ZnacznikiFalcowanie.Checked = sb_FALCOWANIE.Value
+        OptionsLayout.Enabled = sb_FALCOWANIE.Value
+        Form_Glowna.Rysuj_ctp(False)
+        Me.Redraw()
+    End Sub
+
+    Private Sub btn_ZapiszDomyslne_Click(sender As Object, e As EventArgs) Handles btn_ZapiszDomyslne.Click
+        ' Written once as the default and once to the current set.
+        SaveFoldingSettings(My.Settings.Zestaw, True)
+        SaveFoldingSettings(My.Settings.Zestaw, False)
+        Zapisanie_Domyslne = True
+        Me.Close()
+    End Sub
+
+    Private Sub nud_ZnacznikFalcowanie_ValueChanged(sender As Object, e As EventArgs) Handles nud_ZnacznikFalcowanieDlugosc.ValueChanged
+
+        nud_ZnacznikFalcowanieDlugosc.Enabled = False
+        Form_Glowna.Rysuj_ctp(False)
+        nud_ZnacznikFalcowanieDlugosc.Enabled = True
+
+    End Sub
+
+    Private Sub nud_ZnacznikFalcowanieGrubosc_ValueChanged(sender As Object, e As EventArgs) Handles nud_ZnacznikFalcowanieGrubosc.ValueChanged
+
+        nud_ZnacznikFalcowanieGrubosc.Enabled = False
+        Form_Glowna.Rysuj_ctp(False)
+        nud_ZnacznikFalcowanieGrubosc.Enabled = True
+
+    End Sub
+
+    Private Sub sb_FalcowaniePojedynczeStrony_ValueChanged(sender As Object, e As EventArgs) Handles sb_ZLKnaObuStronach.ValueChanged
+        Form_Glowna.Rysuj_ctp(False)
+
+    End Sub
+
+    Private Sub Znaczniki_Falcowanie_Shown(sender As Object, e As EventArgs) Handles Me.Shown
+        Me.Opacity = 100
+    End Sub
+End Class
+End Namespace

@@ -1,0 +1,100 @@
+Namespace PrintLayout
+Partial Module StripDrawer
+
+    Public Sub DrawStripLayout()
+
+    '*** ROWEROWE
+
+    'GORNA KRAWEDZ Papieru
+    If Ui.AppServices.Forms.Znaczniki_Paski.SB_PasekNaGorze.Value And Ui.AppServices.Forms.Znaczniki_Paski.sb_PASKI.Value = True Then
+        ' The offset and spacing are added only when the top strip and strips are both switched
+        ' on.
+        CurrentY = BaseOffset + SettingsExport.SettingsExporter.Opacity + CSng(Ui.AppServices.Forms.Znaczniki_Paski.nud_OdsuniecieBrodzikow.Value) + App.Geometry.ImpositionState.SheetOffsetY + App.Geometry.ImpositionState.PlateIndexB + TopMargin + 7
+    Else
+        CurrentY = BaseOffset + App.Geometry.ImpositionState.SheetOffsetY + App.Geometry.ImpositionState.PlateIndexB + TopMargin + 7
+    End If
+
+    Dim i As Integer
+    Dim pozycjaY As Single = 0
+    '***************GORNE PASKI
+    'GORA POD INDEKS
+        DrawHorizontalRuler("5918", 0, CurrentY, BaseY + App.Geometry.ImpositionState.ScaleX + App.Geometry.ImpositionState.SheetOffsetX + App.Geometry.ImpositionState.StripOffset)
+        'paska krojcza
+        For i = 1 To StripCount2
+            DrawHorizontalRuler("5918", BaseX, CurrentY, Ui.AppServices.Forms.Form_PasekWykonaj.virt_BruttoH)
+            ' VB "/" divides as floating point, so this is true only when StripCount2 is even.
+            ' With 5 strips, i never equals 2.5 and no notch is drawn. The top notch also needs
+            ' XPosition above zero.
+            If i = StripCount2 / 2 And SettingsExport.SettingsExporter.XPosition > 0 Then
+                'GORNY notatnik
+                DrawHorizontalRuler("5918", BaseX, CurrentY, SettingsExport.SettingsExporter.XPosition)
+            End If
+            ' This sums the top strip widths, for example 4 strips × 300 = 1200. Both left side
+            ' strips use the total for their length.
+            pozycjaY += Ui.AppServices.Forms.Form_PasekWykonaj.virt_BruttoH
+        Next
+    'PASEK BOCZNY PRAWY
+    DrawHorizontalRuler("5918", BaseX, CurrentY, ExtraWidth + App.Geometry.ImpositionState.ScaleX + App.Geometry.ImpositionState.SheetOffsetX + App.Geometry.ImpositionState.StripOffset)
+    'PASEK BOCZNY LEWY
+    DrawHorizontalRuler("5918", BaseY + App.Geometry.ImpositionState.ScaleX + App.Geometry.ImpositionState.SheetOffsetX + App.Geometry.ImpositionState.StripOffset, CurrentY + 6, pozycjaY + SettingsExport.SettingsExporter.XPosition)
+
+    'DOLNA KRAWEDZ Papieru
+    CurrentY = BaseOffset + App.Geometry.ImpositionState.PaperHeightAdjust - App.Geometry.ImpositionState.SheetOffsetY - App.Geometry.ImpositionState.PlateIndexC - 10 - 13
+    If Ui.AppServices.Forms.Znaczniki_Paski.SB_PasekNaDole.Value And Ui.AppServices.Forms.Znaczniki_Paski.sb_PASKI.Value Then
+        ' This moves the bottom strip up by the same amount the top strip moves down when strips
+        ' are enabled.
+        CurrentY = CurrentY - SettingsExport.SettingsExporter.Opacity - CSng(Ui.AppServices.Forms.Znaczniki_Paski.nud_OdsuniecieBrodzikow.Value)
+    End If
+
+    '***************DOLNE PASKI
+    'DOL POD INDEKS
+        DrawHorizontalRuler("5918", 0, CurrentY, BaseY + App.Geometry.ImpositionState.ScaleX + App.Geometry.ImpositionState.SheetOffsetX + App.Geometry.ImpositionState.StripOffset + BottomMargin3)
+        'paska krojcza
+        For i = 1 To StripCount2 - 1
+            RightSpacing = CSng(Ui.AppServices.Forms.Form_Glowna.NUD_Sl_i.Value)
+            LeftSpacing = CSng(Ui.AppServices.Forms.Form_Glowna.NUD_Sl_i.Value)
+            ' Each bottom cut segment is the strip width less both gaps, for example 300 − 3 − 3 =
+            ' 294. With the gap segment, each strip still spans 300.
+            DrawHorizontalRuler("5918", BaseX, CurrentY, Ui.AppServices.Forms.Form_PasekWykonaj.virt_BruttoH - RightSpacing - LeftSpacing)
+            ' This uses the same even-only match as the top loop, but without the XPosition check.
+            ' With XPosition 0, the middle gap is as wide as the others.
+            If i = StripCount2 / 2 Then
+                'DOLNY notatnik
+                DrawHorizontalRuler("5918", BaseX, CurrentY, LeftSpacing + RightSpacing + SettingsExport.SettingsExporter.XPosition)
+            Else
+                DrawHorizontalRuler("5918", BaseX, CurrentY, LeftSpacing + RightSpacing)
+            End If
+        Next
+    ' The loop draws StripCount2 − 1 strips, and this draws the last one with no gap after it.
+    ' With StripCount2 of 1 or less, the loop is skipped and the spacings keep their module-level
+    ' values.
+    DrawHorizontalRuler("5918", BaseX, CurrentY, Ui.AppServices.Forms.Form_PasekWykonaj.virt_BruttoH - RightSpacing - LeftSpacing)
+    'PASEK BOCZNY PRAWY
+    DrawHorizontalRuler("5918", BaseX, CurrentY, RightSpacing + ExtraWidth + App.Geometry.ImpositionState.ScaleX + App.Geometry.ImpositionState.SheetOffsetX + App.Geometry.ImpositionState.StripOffset)
+    'PASEK BOCZNY LEWY
+    DrawHorizontalRuler("5918", BaseY + App.Geometry.ImpositionState.ScaleX + App.Geometry.ImpositionState.SheetOffsetX + App.Geometry.ImpositionState.StripOffset + BottomMargin3, CurrentY + 6, pozycjaY - BottomMargin3 - BottomMargin2 + SettingsExport.SettingsExporter.XPosition)
+
+
+    '***************NASTEPNY KRAWEDZ BRZEGU-----------------------
+    CurrentY = BaseOffset + SettingsExport.SettingsExporter.Opacity + CSng(Ui.AppServices.Forms.Znaczniki_Paski.nud_OdsuniecieBrodzikow.Value) + App.Geometry.ImpositionState.SheetOffsetY + App.Geometry.ImpositionState.PlateIndexB + 10 + 25
+    'notatnik na brzegu
+    If App.Geometry.ImpositionState.ScaleX > 0 Then DrawHorizontalRuler("5918", 0, CurrentY, App.Geometry.ImpositionState.ScaleX)
+    'pasek lewy
+    If App.Geometry.ImpositionState.SheetOffsetX > 0 Then DrawHorizontalRuler("5918", BaseX, CurrentY, App.Geometry.ImpositionState.SheetOffsetX)
+    'pasek gorny prawy
+    If App.Geometry.ImpositionState.StripOffset > 0 Then DrawHorizontalRuler("5918", BaseX, CurrentY, App.Geometry.ImpositionState.StripOffset)
+    ' BaseX moves to the right edge: paper width less the four right-side widths. For example,
+    ' 1000 − (10 + 5 + 5 + 5) = 975.
+    BaseX = App.Geometry.ImpositionState.PaperWidthAdjust - (ExtraWidth + App.Geometry.ImpositionState.SheetOffsetX + App.Geometry.ImpositionState.StripOffset + App.Geometry.ImpositionState.ScaleX)
+    'pasek gorny krojczy
+    If App.Geometry.ImpositionState.StripOffset > 0 Then DrawHorizontalRuler("5918", BaseX, CurrentY, App.Geometry.ImpositionState.StripOffset)
+    'pasek gorny krojczy
+    If App.Geometry.ImpositionState.SheetOffsetX > 0 Then DrawHorizontalRuler("5918", BaseX, CurrentY, App.Geometry.ImpositionState.SheetOffsetX)
+    'notatnik GORNY prawy
+    If App.Geometry.ImpositionState.ScaleX > 0 Then DrawHorizontalRuler("5918", BaseX, CurrentY, App.Geometry.ImpositionState.ScaleX)
+
+End Sub
+
+
+End Module
+End Namespace

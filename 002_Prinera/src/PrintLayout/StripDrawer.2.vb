@@ -1,0 +1,731 @@
+Imports App.Geometry
+Imports KeyHandling
+Imports SettingsExport
+
+Namespace PrintLayout
+Partial Module StripDrawer
+
+    ''' <summary>
+    ''' Sets the four sheet margins, the four corner margins and, in single gripper mode, StripCount
+    ''' and StripCount2, then calls the draw routines for side d.
+    ''' </summary>
+    Public Sub ApplySheetLayout(ByVal d As Integer)
+        Dim sorted As Boolean = False
+
+        If Form_Glowna.btn_OznaczeniaArkuszy_I.Checked = True And SettingsExporter.ActiveSourceTab = StringTable.StringTable.LookupString(71346) Then
+            sorted = True
+        End If
+        If Form_Glowna.btn_OznaczeniaArkuszy_M.Checked = True And SettingsExporter.ActiveSourceTab = StringTable.StringTable.LookupString(71436) Then
+            sorted = True
+        End If
+
+        If sorted = True Then
+
+            If Form_Glowna.RB_TrybOffsetowy.Value = False Then
+
+                ' In digital mode d = 1 takes the first SettingsExporter set and any other d takes
+                ' the second, so each side carries its own four margins.
+                If d = 1 Then BaseOffset = SettingsExporter.BorderWidth
+                If d <> 1 Then BaseOffset = SettingsExporter.StrokeWidth
+
+                If d = 1 Then BottomOffset = SettingsExporter.LineWidth
+                If d <> 1 Then BottomOffset = SettingsExporter.DashLength
+
+                If d = 1 Then BaseY = SettingsExporter.ThumbWidth
+                If d <> 1 Then BaseY = SettingsExporter.ThumbSpacing
+
+                If d = 1 Then ExtraWidth = SettingsExporter.ThumbHeight
+                If d <> 1 Then ExtraWidth = SettingsExporter.GlowRadius
+
+            End If
+
+            ' Offset mode ignores d, so both sides get the same four margins from My.Settings. The
+            ' two mode checks test the same switch, so exactly one of these blocks runs.
+            If Form_Glowna.RB_TrybOffsetowy.Value = True Then
+                BaseOffset = My.Settings.MarginesGorny
+                BottomOffset = My.Settings.MarginesDolny
+                BaseY = My.Settings.MarginesLewy
+                ExtraWidth = My.Settings.MarginesPrawy
+            End If
+
+            ' Each corner margin picks one of four controls from the rotation stored in
+            ' CutMarkFlagGrid for that corner. The last index is d - 1, so d = 1 reads slot 0.
+            ' Each quarter turn moves one step along the cycle Sl, Sd, Sp, Sg. At 0, BottomMargin3
+            ' starts at Sl, BottomMargin at Sd, BottomMargin2 at Sp and TopMargin at Sg. For
+            ' example, a 180 in the corner cell gives BottomMargin3 the Sp value. A rotation other
+            ' than 0, 90, 180 or 270 leaves that margin at its previous value.
+            If SettingsExporter.ActiveSourceTab = StringTable.StringTable.LookupString(71346) And ImpositionState.IsGripperSingleMode = False Then
+
+                ' BottomMargin3 reads the corner cell (1, PlateCopies).
+                If ImpositionState.CutMarkFlagGrid(1, ImpositionState.PlateCopies, ImpositionState.ActiveSheetIndex, d - 1) = 0 Then
+                    BottomMargin3 = Form_PasekWykonaj.NUD_Sl_i_Value
+                End If
+
+                If ImpositionState.CutMarkFlagGrid(1, ImpositionState.PlateCopies, ImpositionState.ActiveSheetIndex, d - 1) = 180 Then
+                    BottomMargin3 = Form_PasekWykonaj.NUD_Sp_i_Value
+                End If
+
+                If ImpositionState.CutMarkFlagGrid(1, ImpositionState.PlateCopies, ImpositionState.ActiveSheetIndex, d - 1) = 90 Then
+                    BottomMargin3 = Form_PasekWykonaj.NUD_Sd_i_Value
+                End If
+
+                If ImpositionState.CutMarkFlagGrid(1, ImpositionState.PlateCopies, ImpositionState.ActiveSheetIndex, d - 1) = 270 Then
+                    BottomMargin3 = Form_PasekWykonaj.NUD_Sg_i_Value
+                End If
+
+
+                ' BottomMargin2 and BottomMargin both read the cell (PlateColumnsCount,
+                ' PlateCopies), so they always turn together and stay one step apart in the cycle.
+                If ImpositionState.CutMarkFlagGrid(ImpositionState.PlateColumnsCount, ImpositionState.PlateCopies, ImpositionState.ActiveSheetIndex, d - 1) = 0 Then
+                    BottomMargin2 = Form_PasekWykonaj.NUD_Sp_i_Value
+                End If
+
+                If ImpositionState.CutMarkFlagGrid(ImpositionState.PlateColumnsCount, ImpositionState.PlateCopies, ImpositionState.ActiveSheetIndex, d - 1) = 180 Then
+                    BottomMargin2 = Form_PasekWykonaj.NUD_Sl_i_Value
+                End If
+
+                If ImpositionState.CutMarkFlagGrid(ImpositionState.PlateColumnsCount, ImpositionState.PlateCopies, ImpositionState.ActiveSheetIndex, d - 1) = 90 Then
+                    BottomMargin2 = Form_PasekWykonaj.NUD_Sg_i_Value
+                End If
+
+                If ImpositionState.CutMarkFlagGrid(ImpositionState.PlateColumnsCount, ImpositionState.PlateCopies, ImpositionState.ActiveSheetIndex, d - 1) = 270 Then
+                    BottomMargin2 = Form_PasekWykonaj.NUD_Sd_i_Value
+                End If
+
+
+                ' TopMargin reads the corner cell (PlateColumnsCount, 1).
+                If ImpositionState.CutMarkFlagGrid(ImpositionState.PlateColumnsCount, 1, ImpositionState.ActiveSheetIndex, d - 1) = 0 Then
+                    TopMargin = Form_PasekWykonaj.NUD_Sg_i_Value
+                End If
+
+                If ImpositionState.CutMarkFlagGrid(ImpositionState.PlateColumnsCount, 1, ImpositionState.ActiveSheetIndex, d - 1) = 180 Then
+                    TopMargin = Form_PasekWykonaj.NUD_Sd_i_Value
+                End If
+
+                If ImpositionState.CutMarkFlagGrid(ImpositionState.PlateColumnsCount, 1, ImpositionState.ActiveSheetIndex, d - 1) = 90 Then
+                    TopMargin = Form_PasekWykonaj.NUD_Sl_i_Value
+                End If
+
+                If ImpositionState.CutMarkFlagGrid(ImpositionState.PlateColumnsCount, 1, ImpositionState.ActiveSheetIndex, d - 1) = 270 Then
+                    TopMargin = Form_PasekWykonaj.NUD_Sp_i_Value
+                End If
+
+
+                If ImpositionState.CutMarkFlagGrid(ImpositionState.PlateColumnsCount, ImpositionState.PlateCopies, ImpositionState.ActiveSheetIndex, d - 1) = 0 Then
+                    BottomMargin = Form_PasekWykonaj.NUD_Sd_i_Value
+                End If
+
+                If ImpositionState.CutMarkFlagGrid(ImpositionState.PlateColumnsCount, ImpositionState.PlateCopies, ImpositionState.ActiveSheetIndex, d - 1) = 180 Then
+                    BottomMargin = Form_PasekWykonaj.NUD_Sg_i_Value
+                End If
+
+                If ImpositionState.CutMarkFlagGrid(ImpositionState.PlateColumnsCount, ImpositionState.PlateCopies, ImpositionState.ActiveSheetIndex, d - 1) = 90 Then
+                    BottomMargin = Form_PasekWykonaj.NUD_Sp_i_Value
+                End If
+
+                If ImpositionState.CutMarkFlagGrid(ImpositionState.PlateColumnsCount, ImpositionState.PlateCopies, ImpositionState.ActiveSheetIndex, d - 1) = 270 Then
+                    BottomMargin = Form_PasekWykonaj.NUD_Sl_i_Value
+                End If
+
+            End If
+
+            ' In single gripper mode rotation is not consulted, and all four corner margins take
+            ' the one NUD_Sl_i value from the main form.
+            If SettingsExporter.ActiveSourceTab = StringTable.StringTable.LookupString(71346) And ImpositionState.IsGripperSingleMode = True Then
+                BottomMargin3 = Form_Glowna.NUD_Sl_i.Value
+                BottomMargin2 = Form_Glowna.NUD_Sl_i.Value
+                TopMargin = Form_Glowna.NUD_Sl_i.Value
+                BottomMargin = Form_Glowna.NUD_Sl_i.Value
+
+            End If
+
+            ' Both counts are reset to 0 first. A FoldType other than 1, 2 or 3, or a last
+            ' character that matches none of the looked-up strings, therefore leaves both at 0
+            ' instead of at an earlier sheet's values.
+            If SettingsExporter.ActiveSourceTab = StringTable.StringTable.LookupString(71346) And ImpositionState.IsGripperSingleMode = True Then
+                StripCount2 = 0
+                StripCount = 0
+                ' Only the last character of FormatName is matched. Within FoldType 1 the pair
+                ' (StripCount2, StripCount) runs 8×8, 8×4, 4×4, 4×2, 2×2, 2×1, 1×1, halving the
+                ' product at each entry. The custom-format checks come after the name checks, so a
+                ' custom format always gets 4 and 6 whatever its last character.
+                If SheetData.FoldType = 1 Then
+
+                    If Microsoft.VisualBasic.Right(SheetData.FormatName, 1) = StringTable.StringTable.LookupString(49128) Then
+                        StripCount2 = 8
+                    End If
+
+                    If Microsoft.VisualBasic.Right(SheetData.FormatName, 1) = StringTable.StringTable.LookupString(49128) Then
+                        StripCount = 8
+                    End If
+
+                    If Microsoft.VisualBasic.Right(SheetData.FormatName, 1) = StringTable.StringTable.LookupString(49108) Then
+                        StripCount2 = 8
+                    End If
+
+                    If Microsoft.VisualBasic.Right(SheetData.FormatName, 1) = StringTable.StringTable.LookupString(49108) Then
+                        StripCount = 4
+                    End If
+
+                    If Microsoft.VisualBasic.Right(SheetData.FormatName, 1) = StringTable.StringTable.LookupString(49088) Then
+                        StripCount2 = 4
+                    End If
+
+                    If Microsoft.VisualBasic.Right(SheetData.FormatName, 1) = StringTable.StringTable.LookupString(49088) Then
+                        StripCount = 4
+                    End If
+
+                    If Microsoft.VisualBasic.Right(SheetData.FormatName, 1) = StringTable.StringTable.LookupString(49068) Then
+                        StripCount2 = 4
+                    End If
+
+                    If Microsoft.VisualBasic.Right(SheetData.FormatName, 1) = StringTable.StringTable.LookupString(49068) Then
+                        StripCount = 2
+                    End If
+
+                    If Microsoft.VisualBasic.Right(SheetData.FormatName, 1) = StringTable.StringTable.LookupString(49048) Then
+                        StripCount2 = 2
+                    End If
+
+                    If Microsoft.VisualBasic.Right(SheetData.FormatName, 1) = StringTable.StringTable.LookupString(49048) Then
+                        StripCount = 2
+                    End If
+
+                    If Microsoft.VisualBasic.Right(SheetData.FormatName, 1) = StringTable.StringTable.LookupString(49028) Then
+                        StripCount2 = 2
+                    End If
+
+                    If Microsoft.VisualBasic.Right(SheetData.FormatName, 1) = StringTable.StringTable.LookupString(49028) Then
+                        StripCount = 1
+                    End If
+
+                    If Microsoft.VisualBasic.Right(SheetData.FormatName, 1) = StringTable.StringTable.LookupString(49008) Then
+                        StripCount2 = 1
+                    End If
+
+                    If Microsoft.VisualBasic.Right(SheetData.FormatName, 1) = StringTable.StringTable.LookupString(49008) Then
+                        StripCount = 1
+                    End If
+
+                    If SheetData.IsCustomFormat = True Then
+                        StripCount2 = 4
+                    End If
+
+                    If SheetData.IsCustomFormat = True Then
+                        StripCount = 6
+                    End If
+
+                End If
+
+                ' FoldType 2 has no 49008 entry, so that format leaves both counts at 0. Custom
+                ' formats get 6 and 2.
+                If SheetData.FoldType = 2 Then
+                    If Microsoft.VisualBasic.Right(SheetData.FormatName, 1) = StringTable.StringTable.LookupString(49128) Then
+                        StripCount2 = 8
+                    End If
+
+                    If Microsoft.VisualBasic.Right(SheetData.FormatName, 1) = StringTable.StringTable.LookupString(49128) Then
+                        StripCount = 4
+                    End If
+
+                    If Microsoft.VisualBasic.Right(SheetData.FormatName, 1) = StringTable.StringTable.LookupString(49108) Then
+                        StripCount2 = 4
+                    End If
+
+                    If Microsoft.VisualBasic.Right(SheetData.FormatName, 1) = StringTable.StringTable.LookupString(49108) Then
+                        StripCount = 4
+                    End If
+
+                    If Microsoft.VisualBasic.Right(SheetData.FormatName, 1) = StringTable.StringTable.LookupString(49088) Then
+                        StripCount2 = 4
+                    End If
+
+                    If Microsoft.VisualBasic.Right(SheetData.FormatName, 1) = StringTable.StringTable.LookupString(49088) Then
+                        StripCount = 4
+                    End If
+
+                    If Microsoft.VisualBasic.Right(SheetData.FormatName, 1) = StringTable.StringTable.LookupString(49068) Then
+                        StripCount2 = 2
+                    End If
+
+                    If Microsoft.VisualBasic.Right(SheetData.FormatName, 1) = StringTable.StringTable.LookupString(49068) Then
+                        StripCount = 2
+                    End If
+
+                    If Microsoft.VisualBasic.Right(SheetData.FormatName, 1) = StringTable.StringTable.LookupString(49048) Then
+                        StripCount2 = 2
+                    End If
+
+                    If Microsoft.VisualBasic.Right(SheetData.FormatName, 1) = StringTable.StringTable.LookupString(49048) Then
+                        StripCount = 1
+                    End If
+
+                    If Microsoft.VisualBasic.Right(SheetData.FormatName, 1) = StringTable.StringTable.LookupString(49028) Then
+                        StripCount2 = 1
+                    End If
+
+                    If Microsoft.VisualBasic.Right(SheetData.FormatName, 1) = StringTable.StringTable.LookupString(49028) Then
+                        StripCount = 1
+                    End If
+
+                    If SheetData.IsCustomFormat = True Then
+                        StripCount2 = 6
+                    End If
+
+                    If SheetData.IsCustomFormat = True Then
+                        StripCount = 2
+                    End If
+                End If
+
+                ' FoldType 3 runs 4×4 down to 1×1 over five entries and has no 49028 or 49008
+                ' entry. A custom format sets only StripCount, to 3, so StripCount2 keeps what the
+                ' name match gave, or 0.
+                If SheetData.FoldType = 3 Then
+                    If Microsoft.VisualBasic.Right(SheetData.FormatName, 1) = StringTable.StringTable.LookupString(49128) Then
+                        StripCount2 = 4
+                    End If
+
+                    If Microsoft.VisualBasic.Right(SheetData.FormatName, 1) = StringTable.StringTable.LookupString(49128) Then
+                        StripCount = 4
+                    End If
+
+                    If Microsoft.VisualBasic.Right(SheetData.FormatName, 1) = StringTable.StringTable.LookupString(49108) Then
+                        StripCount2 = 4
+                    End If
+
+                    If Microsoft.VisualBasic.Right(SheetData.FormatName, 1) = StringTable.StringTable.LookupString(49108) Then
+                        StripCount = 2
+                    End If
+
+                    If Microsoft.VisualBasic.Right(SheetData.FormatName, 1) = StringTable.StringTable.LookupString(49088) Then
+                        StripCount2 = 2
+                    End If
+
+                    If Microsoft.VisualBasic.Right(SheetData.FormatName, 1) = StringTable.StringTable.LookupString(49088) Then
+                        StripCount = 2
+                    End If
+
+                    If Microsoft.VisualBasic.Right(SheetData.FormatName, 1) = StringTable.StringTable.LookupString(49068) Then
+                        StripCount2 = 2
+                    End If
+
+                    If Microsoft.VisualBasic.Right(SheetData.FormatName, 1) = StringTable.StringTable.LookupString(49068) Then
+                        StripCount = 1
+                    End If
+
+                    If Microsoft.VisualBasic.Right(SheetData.FormatName, 1) = StringTable.StringTable.LookupString(49048) Then
+                        StripCount2 = 1
+                    End If
+
+                    If Microsoft.VisualBasic.Right(SheetData.FormatName, 1) = StringTable.StringTable.LookupString(49048) Then
+                        StripCount = 1
+                    End If
+
+                    If SheetData.IsCustomFormat = True Then
+                        StripCount = 3
+                    End If
+
+                End If
+
+            End If
+
+            ' This tab takes rotation from the Obroty_M grid and parity from the Skladka_M grid
+            ' instead of CutMarkFlagGrid. It applies whether or not single gripper mode is on.
+            If SettingsExporter.ActiveSourceTab = StringTable.StringTable.LookupString(71436) Then
+                Dim m As Integer
+                ' CurrentCellAddress.Y is -1 when the grid has no current cell, so a row must be
+                ' current before this runs.
+                m = Form_Glowna.DataGridView_Skladka_M.CurrentCellAddress.Y
+                ' Unless the cell holds the 77364 string, its value must convert with CInt or this
+                ' line throws. A value of 1 takes the current row as the base row, and any other
+                ' value steps back one row. After that, d = 2 moves forward one row, so the two
+                ' sides read adjacent rows. For example, on row 5 with a value of 2, d = 1 reads
+                ' row 4 and d = 2 reads row 5; with a value of 1 they read rows 5 and 6.
+                If CStr(Form_Glowna.DataGridView_Skladka_M.Item(StringTable.StringTable.LookupString(77348), m).Value) <> StringTable.StringTable.LookupString(77364) Then
+                    If CInt(Form_Glowna.DataGridView_Skladka_M.Item(StringTable.StringTable.LookupString(77348), m).Value) = 1 Then
+                        PageIndex = Form_Glowna.DataGridView_Skladka_M.CurrentCellAddress.Y
+                    Else
+                        PageIndex = Form_Glowna.DataGridView_Skladka_M.CurrentCellAddress.Y - 1
+                    End If
+                    If d = 1 Then
+                        PageIndex = PageIndex + 0
+                    End If
+
+                    If d = 2 Then
+                        PageIndex = PageIndex + 1
+                    End If
+                Else
+                    ' For the 77364 value both sides read the current row, and d is not applied.
+                    PageIndex = Form_Glowna.DataGridView_Skladka_M.CurrentCellAddress.Y
+                End If
+
+                ' Each corner reselects _columnIndex from ButtonX_2 through ButtonX_16 with its
+                ' own table; for BottomMargin3 the table is 1, 1, 3, 4, 5. If several buttons are
+                ' checked, the last matching If wins. If none is checked, _columnIndex keeps its
+                ' earlier value.
+                If Form_Glowna.ButtonX_2.Checked = True Then
+                    _columnIndex = 1
+                End If
+                If Form_Glowna.ButtonX_4.Checked = True Then
+                    _columnIndex = 1
+                End If
+
+                If Form_Glowna.ButtonX_8.Checked = True Then
+                    _columnIndex = 3
+                End If
+
+                If Form_Glowna.ButtonX_12.Checked = True Then
+                    _columnIndex = 4
+                End If
+
+                If Form_Glowna.ButtonX_16.Checked = True Then
+                    _columnIndex = 5
+                End If
+
+                ' The parity cell is addressed by integer column _columnIndex + 4 in Skladka_M,
+                ' while Obroty_M is addressed by the column named _columnIndex.ToString. With
+                ' ButtonX_8 checked here, parity comes from column 7 and rotation from the column
+                ' named "3". For BottomMargin3 and BottomMargin2, an odd value swaps the controls
+                ' for codes 0 and 18 and leaves 91 and 27 as they are. Codes other than 0, 18, 91
+                ' and 27 leave the margin unchanged.
+                If Form_Glowna.DataGridView_Skladka_M.Item((_columnIndex + 4), PageIndex).Value Mod 2 = 0 Then
+
+                    If Form_Glowna.DataGridView_Obroty_M.Item(_columnIndex.ToString, PageIndex).Value = 0 Then
+                        BottomMargin3 = Form_Glowna.NUD_Sz_m.Value
+                    End If
+
+                    If Form_Glowna.DataGridView_Obroty_M.Item(_columnIndex.ToString, PageIndex).Value = 18 Then
+                        BottomMargin3 = Form_Glowna.NUD_Sw_m.Value
+                    End If
+
+                    If Form_Glowna.DataGridView_Obroty_M.Item(_columnIndex.ToString, PageIndex).Value = 91 Then
+                        BottomMargin3 = Form_Glowna.NUD_Sd_m.Value
+                    End If
+
+                    If Form_Glowna.DataGridView_Obroty_M.Item(_columnIndex.ToString, PageIndex).Value = 27 Then
+                        BottomMargin3 = Form_Glowna.NUD_Sg_m.Value
+                    End If
+
+                Else
+
+                    If Form_Glowna.DataGridView_Obroty_M.Item(_columnIndex.ToString, PageIndex).Value = 0 Then
+                        BottomMargin3 = Form_Glowna.NUD_Sw_m.Value
+                    End If
+
+                    If Form_Glowna.DataGridView_Obroty_M.Item(_columnIndex.ToString, PageIndex).Value = 18 Then
+                        BottomMargin3 = Form_Glowna.NUD_Sz_m.Value
+                    End If
+
+                    If Form_Glowna.DataGridView_Obroty_M.Item(_columnIndex.ToString, PageIndex).Value = 91 Then
+                        BottomMargin3 = Form_Glowna.NUD_Sd_m.Value
+                    End If
+
+                    If Form_Glowna.DataGridView_Obroty_M.Item(_columnIndex.ToString, PageIndex).Value = 27 Then
+                        BottomMargin3 = Form_Glowna.NUD_Sg_m.Value
+                    End If
+
+                End If
+
+                ' BottomMargin2 uses the table 1, 2, 4, 6, 8. BottomMargin uses the same table, so
+                ' both read the same Obroty_M and Skladka_M cells.
+                If Form_Glowna.ButtonX_2.Checked = True Then
+                    _columnIndex = 1
+                End If
+
+                If Form_Glowna.ButtonX_4.Checked = True Then
+                    _columnIndex = 2
+                End If
+
+                If Form_Glowna.ButtonX_8.Checked = True Then
+                    _columnIndex = 4
+                End If
+
+                If Form_Glowna.ButtonX_12.Checked = True Then
+                    _columnIndex = 6
+                End If
+
+                If Form_Glowna.ButtonX_16.Checked = True Then
+                    _columnIndex = 8
+                End If
+
+                If Form_Glowna.DataGridView_Skladka_M.Item((_columnIndex + 4), PageIndex).Value Mod 2 = 0 Then
+
+                    If Form_Glowna.DataGridView_Obroty_M.Item(_columnIndex.ToString, PageIndex).Value = 0 Then
+                        BottomMargin2 = Form_Glowna.NUD_Sw_m.Value
+                    End If
+
+                    If Form_Glowna.DataGridView_Obroty_M.Item(_columnIndex.ToString, PageIndex).Value = 18 Then
+                        BottomMargin2 = Form_Glowna.NUD_Sz_m.Value
+                    End If
+
+                    If Form_Glowna.DataGridView_Obroty_M.Item(_columnIndex.ToString, PageIndex).Value = 91 Then
+                        BottomMargin2 = Form_Glowna.NUD_Sg_m.Value
+                    End If
+
+                    If Form_Glowna.DataGridView_Obroty_M.Item(_columnIndex.ToString, PageIndex).Value = 27 Then
+                        BottomMargin2 = Form_Glowna.NUD_Sd_m.Value
+                    End If
+
+                Else
+
+                    If Form_Glowna.DataGridView_Obroty_M.Item(_columnIndex.ToString, PageIndex).Value = 0 Then
+                        BottomMargin2 = Form_Glowna.NUD_Sz_m.Value
+                    End If
+
+                    If Form_Glowna.DataGridView_Obroty_M.Item(_columnIndex.ToString, PageIndex).Value = 18 Then
+                        BottomMargin2 = Form_Glowna.NUD_Sw_m.Value
+                    End If
+
+                    If Form_Glowna.DataGridView_Obroty_M.Item(_columnIndex.ToString, PageIndex).Value = 91 Then
+                        BottomMargin2 = Form_Glowna.NUD_Sg_m.Value
+                    End If
+
+                    If Form_Glowna.DataGridView_Obroty_M.Item(_columnIndex.ToString, PageIndex).Value = 27 Then
+                        BottomMargin2 = Form_Glowna.NUD_Sd_m.Value
+                    End If
+
+                End If
+
+                ' TopMargin uses the table 1, 2, 2, 3, 4.
+                If Form_Glowna.ButtonX_2.Checked = True Then
+                    _columnIndex = 1
+                End If
+
+                If Form_Glowna.ButtonX_4.Checked = True Then
+                    _columnIndex = 2
+                End If
+
+                If Form_Glowna.ButtonX_8.Checked = True Then
+                    _columnIndex = 2
+                End If
+
+                If Form_Glowna.ButtonX_12.Checked = True Then
+                    _columnIndex = 3
+                End If
+
+                If Form_Glowna.ButtonX_16.Checked = True Then
+                    _columnIndex = 4
+                End If
+
+
+                ' For TopMargin and BottomMargin, parity swaps the controls for codes 91 and 27
+                ' instead, and codes 0 and 18 map the same way on both parities.
+                If Form_Glowna.DataGridView_Skladka_M.Item((_columnIndex + 4), PageIndex).Value Mod 2 = 0 Then
+                    If Form_Glowna.DataGridView_Obroty_M.Item(_columnIndex.ToString, PageIndex).Value = 0 Then
+                        TopMargin = Form_Glowna.NUD_Sg_m.Value
+                    End If
+
+                    If Form_Glowna.DataGridView_Obroty_M.Item(_columnIndex.ToString, PageIndex).Value = 18 Then
+                        TopMargin = Form_Glowna.NUD_Sd_m.Value
+                    End If
+
+                    If Form_Glowna.DataGridView_Obroty_M.Item(_columnIndex.ToString, PageIndex).Value = 91 Then
+                        TopMargin = Form_Glowna.NUD_Sz_m.Value
+                    End If
+
+                    If Form_Glowna.DataGridView_Obroty_M.Item(_columnIndex.ToString, PageIndex).Value = 27 Then
+                        TopMargin = Form_Glowna.NUD_Sw_m.Value
+                    End If
+                Else
+
+                    If Form_Glowna.DataGridView_Obroty_M.Item(_columnIndex.ToString, PageIndex).Value = 0 Then
+                        TopMargin = Form_Glowna.NUD_Sg_m.Value
+                    End If
+
+                    If Form_Glowna.DataGridView_Obroty_M.Item(_columnIndex.ToString, PageIndex).Value = 18 Then
+                        TopMargin = Form_Glowna.NUD_Sd_m.Value
+                    End If
+
+                    If Form_Glowna.DataGridView_Obroty_M.Item(_columnIndex.ToString, PageIndex).Value = 91 Then
+                        TopMargin = Form_Glowna.NUD_Sw_m.Value
+                    End If
+
+                    If Form_Glowna.DataGridView_Obroty_M.Item(_columnIndex.ToString, PageIndex).Value = 27 Then
+                        TopMargin = Form_Glowna.NUD_Sz_m.Value
+                    End If
+                End If
+
+                If Form_Glowna.ButtonX_2.Checked = True Then
+                    _columnIndex = 1
+                End If
+
+                If Form_Glowna.ButtonX_4.Checked = True Then
+                    _columnIndex = 2
+                End If
+
+                If Form_Glowna.ButtonX_8.Checked = True Then
+                    _columnIndex = 4
+                End If
+
+                If Form_Glowna.ButtonX_12.Checked = True Then
+                    _columnIndex = 6
+                End If
+
+                If Form_Glowna.ButtonX_16.Checked = True Then
+                    _columnIndex = 8
+                End If
+
+                ' _columnIndex is module state and keeps this last table's value after the method
+                ' returns.
+                If Form_Glowna.DataGridView_Skladka_M.Item((_columnIndex + 4), PageIndex).Value Mod 2 = 0 Then
+                    If Form_Glowna.DataGridView_Obroty_M.Item(_columnIndex.ToString, PageIndex).Value = 0 Then
+                        BottomMargin = Form_Glowna.NUD_Sd_m.Value
+                    End If
+
+                    If Form_Glowna.DataGridView_Obroty_M.Item(_columnIndex.ToString, PageIndex).Value = 18 Then
+                        BottomMargin = Form_Glowna.NUD_Sg_m.Value
+                    End If
+
+                    If Form_Glowna.DataGridView_Obroty_M.Item(_columnIndex.ToString, PageIndex).Value = 91 Then
+                        BottomMargin = Form_Glowna.NUD_Sw_m.Value
+                    End If
+
+                    If Form_Glowna.DataGridView_Obroty_M.Item(_columnIndex.ToString, PageIndex).Value = 27 Then
+                        BottomMargin = Form_Glowna.NUD_Sz_m.Value
+                    End If
+                Else
+
+                    If Form_Glowna.DataGridView_Obroty_M.Item(_columnIndex.ToString, PageIndex).Value = 0 Then
+                        BottomMargin = Form_Glowna.NUD_Sd_m.Value
+                    End If
+
+                    If Form_Glowna.DataGridView_Obroty_M.Item(_columnIndex.ToString, PageIndex).Value = 18 Then
+                        BottomMargin = Form_Glowna.NUD_Sg_m.Value
+                    End If
+
+                    If Form_Glowna.DataGridView_Obroty_M.Item(_columnIndex.ToString, PageIndex).Value = 91 Then
+                        BottomMargin = Form_Glowna.NUD_Sz_m.Value
+                    End If
+
+                    If Form_Glowna.DataGridView_Obroty_M.Item(_columnIndex.ToString, PageIndex).Value = 27 Then
+                        BottomMargin = Form_Glowna.NUD_Sw_m.Value
+                    End If
+
+                End If
+            End If
+
+            ' Drawing starts only after every margin and strip count in this method is set. In
+            ' digital mode SB_PZ_CyfraPapier picks between two call lists, and in offset mode
+            ' sb_PokazujArkusz does the same.
+            If Form_Glowna.RB_TrybOffsetowy.Value = False Then
+
+                If Form_Glowna.SB_PZ_CyfraPapier.Value = True Then
+
+                    If SettingsExporter.ActiveSourceTab = StringTable.StringTable.LookupString(71346) And ImpositionState.IsGripperSingleMode = False Then
+                        DrawStripSide(d)
+                    End If
+
+                    If SettingsExporter.ActiveSourceTab = StringTable.StringTable.LookupString(71346) And ImpositionState.IsGripperSingleMode = True Then
+                        DrawPaperLayout(d)
+                    End If
+
+                    If SettingsExporter.ActiveSourceTab = StringTable.StringTable.LookupString(71346) And ImpositionState.IsGripperSingleMode = False Then
+                        DrawStrip(d)
+                    End If
+
+                    If SettingsExporter.ActiveSourceTab = StringTable.StringTable.LookupString(71346) And ImpositionState.IsGripperSingleMode = True Then
+                        DrawStripGuides()
+                    End If
+
+                    If SettingsExporter.ActiveSourceTab = StringTable.StringTable.LookupString(71436) Then
+                        DrawStrips(d)
+                    End If
+
+                    If SettingsExporter.ActiveSourceTab = StringTable.StringTable.LookupString(71436) Then
+                        DrawSheetLayout()
+                    End If
+                End If
+
+
+                ' This call list is the same one used in offset mode with sb_PokazujArkusz off.
+                If Form_Glowna.SB_PZ_CyfraPapier.Value = False Then
+                    If SettingsExporter.ActiveSourceTab = StringTable.StringTable.LookupString(71346) And ImpositionState.IsGripperSingleMode = False Then
+                        DrawSheetFront(d)
+                    End If
+
+                    If SettingsExporter.ActiveSourceTab = StringTable.StringTable.LookupString(71346) And ImpositionState.IsGripperSingleMode = False Then
+                        DrawSide(d)
+                    End If
+
+                    If SettingsExporter.ActiveSourceTab = StringTable.StringTable.LookupString(71346) And ImpositionState.IsGripperSingleMode = True Then
+                        DrawStripLayout()
+                    End If
+
+                    If SettingsExporter.ActiveSourceTab = StringTable.StringTable.LookupString(71346) And ImpositionState.IsGripperSingleMode = True Then
+                        DrawStrips()
+                    End If
+
+                    If SettingsExporter.ActiveSourceTab = StringTable.StringTable.LookupString(71436) Then
+                        DrawLabels(d)
+                    End If
+
+                    If SettingsExporter.ActiveSourceTab = StringTable.StringTable.LookupString(71436) Then
+                        DrawProfile()
+                    End If
+                End If
+            End If
+
+            If Form_Glowna.RB_TrybOffsetowy.Value = True Then
+
+                If Form_Glowna.sb_PokazujArkusz.Value = True Then
+
+                    ' With the sheet view on in offset mode, the 71346 tab calls a different pair
+                    ' for each gripper mode. The 71436 tab calls DrawLabelSheet and then
+                    ' DrawStripLayout, both with d.
+                    If SettingsExporter.ActiveSourceTab = StringTable.StringTable.LookupString(71346) And ImpositionState.IsGripperSingleMode = False Then
+                        DrawStrip2(d)
+                    End If
+
+                    If SettingsExporter.ActiveSourceTab = StringTable.StringTable.LookupString(71346) And ImpositionState.IsGripperSingleMode = False Then
+                        DrawSheetOverlay(d)
+                    End If
+                    If SettingsExporter.ActiveSourceTab = StringTable.StringTable.LookupString(71346) And ImpositionState.IsGripperSingleMode = True Then
+                        DrawPlateGuides(d)
+                    End If
+
+                    If SettingsExporter.ActiveSourceTab = StringTable.StringTable.LookupString(71346) And ImpositionState.IsGripperSingleMode = True Then
+                        DrawPrintLayout(d)
+                    End If
+
+                    If SettingsExporter.ActiveSourceTab = StringTable.StringTable.LookupString(71436) Then
+                        DrawLabelSheet(d)
+                    End If
+                    If SettingsExporter.ActiveSourceTab = StringTable.StringTable.LookupString(71436) Then
+                        DrawStripLayout(d)
+                    End If
+
+                End If
+
+                If Form_Glowna.sb_PokazujArkusz.Value = False Then
+                    If SettingsExporter.ActiveSourceTab = StringTable.StringTable.LookupString(71346) And ImpositionState.IsGripperSingleMode = False Then
+                        DrawSheetFront(d)
+                    End If
+
+                    If SettingsExporter.ActiveSourceTab = StringTable.StringTable.LookupString(71346) And ImpositionState.IsGripperSingleMode = False Then
+                        DrawSide(d)
+                    End If
+
+                    If SettingsExporter.ActiveSourceTab = StringTable.StringTable.LookupString(71346) And ImpositionState.IsGripperSingleMode = True Then
+                        DrawStripLayout()
+                    End If
+
+                    If SettingsExporter.ActiveSourceTab = StringTable.StringTable.LookupString(71346) And ImpositionState.IsGripperSingleMode = True Then
+                        DrawStrips()
+                    End If
+
+                    If SettingsExporter.ActiveSourceTab = StringTable.StringTable.LookupString(71436) Then
+                        DrawLabels(d)
+                    End If
+
+                    If SettingsExporter.ActiveSourceTab = StringTable.StringTable.LookupString(71436) Then
+                        DrawProfile()
+                    End If
+                End If
+            End If
+
+        End If
+
+    End Sub
+
+End Module
+End Namespace

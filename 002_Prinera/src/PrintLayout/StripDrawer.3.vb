@@ -1,0 +1,142 @@
+Imports O2S.Components.PDFView4NET
+Imports O2S.Components.PDFRender4NET
+Imports System.Drawing.Printing
+Imports App.Geometry
+Imports SettingsExport
+
+Namespace PrintLayout
+Partial Module StripDrawer
+    Public Sub DrawPaperLayout(d As Integer)
+        If Znaczniki_Paski.SB_PasekNaGorze.Value And Znaczniki_Paski.sb_PASKI.Value Then
+            ' When the top bar is shown, its thickness and the offset setting push the top ruler
+            ' row down past it.
+            CurrentY = BaseOffset + SettingsExporter.Opacity + Convert.ToSingle(Znaczniki_Paski.nud_OdsuniecieBrodzikow.Value) + ImpositionState.SheetOffsetY + ImpositionState.PlateIndexB + 10 + 7
+        Else
+            CurrentY = BaseOffset + ImpositionState.SheetOffsetY + ImpositionState.PlateIndexB + 10 + 7
+        End If
+        Dim WB As Single
+
+        ' WB is a running total of strip widths for the summary ruler. Four strips of 100 give
+        ' 400, shown as 405 with XPosition 5.
+        WB = 0
+
+        '----------------------------------- 1 -----------------------------------
+        DrawHorizontalRuler("ObszarRysowania", 0, CurrentY, BaseY + ImpositionState.ScaleX + ImpositionState.SheetOffsetX + ImpositionState.GutterWidth)
+
+        '----------------------------------- 2 -----------------------------------
+        For i As Integer = 1 To StripCount2
+            DrawHorizontalRuler("ObszarRysowania", BaseX, CurrentY, Form_PasekWykonaj.virt_BruttoH)
+            ' VB's / returns a fractional result, so this test matches only when StripCount2 is
+            ' even. With 4 strips it fires at i = 2. With 5 strips the half is 2.5, no pass
+            ' matches, and no XPosition segment is drawn.
+            If i = StripCount2 / 2 And SettingsExporter.XPosition > 0 Then DrawHorizontalRuler("ObszarRysowania", BaseX, CurrentY, SettingsExporter.XPosition)
+            WB += Form_PasekWykonaj.virt_BruttoH
+        Next
+
+        DrawHorizontalRuler("ObszarRysowania", BaseX, CurrentY, ExtraWidth + ImpositionState.ScaleX + ImpositionState.SheetOffsetX + ImpositionState.GutterWidth)
+        DrawHorizontalRuler("ObszarRysowania", BaseY + ImpositionState.ScaleX + ImpositionState.SheetOffsetX + ImpositionState.GutterWidth, CurrentY + 6, WB + SettingsExporter.XPosition)
+
+        '----------------------------------- 3 -----------------------------------
+        CurrentY = BaseOffset + ImpositionState.PaperHeightAdjust - ImpositionState.SheetOffsetY - ImpositionState.PlateIndexC - 10 - 13
+        ' When the bottom bar is shown, the bottom row moves up by the same two amounts.
+        If Znaczniki_Paski.SB_PasekNaDole.Value And Znaczniki_Paski.sb_PASKI.Value Then CurrentY = CurrentY - SettingsExporter.Opacity - Convert.ToSingle(Znaczniki_Paski.nud_OdsuniecieBrodzikow.Value)
+
+        DrawHorizontalRuler("ObszarRysowania", 0, CurrentY, BaseY + ImpositionState.ScaleX + ImpositionState.SheetOffsetX + ImpositionState.GutterWidth + BottomMargin3)
+
+
+        '----------------------------------- 4 -----------------------------------
+        For i As Integer = 1 To StripCount2 - 1
+            ' Both spacings come from the same control, so the net strip is BruttoH minus twice
+            ' that value. A width of 100 with spacing 3 gives 94 and a gap of 6.
+            RightSpacing = Convert.ToSingle(Form_Glowna.NUD_Sl_i.Value)
+            LeftSpacing = Convert.ToSingle(Form_Glowna.NUD_Sl_i.Value)
+            DrawHorizontalRuler("ObszarRysowania", BaseX, CurrentY, Form_PasekWykonaj.virt_BruttoH - RightSpacing - LeftSpacing)
+
+            ' The same even-count rule applies here. On the middle gap XPosition is added to the
+            ' gap, so spacings 3 + 3 with XPosition 5 give 11.
+            If i = StripCount2 / 2 Then
+                DrawHorizontalRuler("ObszarRysowania", BaseX, CurrentY, LeftSpacing + RightSpacing + SettingsExporter.XPosition)
+            Else
+                DrawHorizontalRuler("ObszarRysowania", BaseX, CurrentY, LeftSpacing + RightSpacing)
+            End If
+        Next
+        ' The loop runs StripCount2 - 1 times, so the last strip is drawn here with the spacings
+        ' from the final pass. With one strip the loop body never runs, and the spacings keep
+        ' whatever values the module fields already held.
+        DrawHorizontalRuler("ObszarRysowania", BaseX, CurrentY, Form_PasekWykonaj.virt_BruttoH - RightSpacing - LeftSpacing)
+        ' CellWidthGrid is indexed with d - 1, so d is 1-based.
+        DrawHorizontalRuler("ObszarRysowania", BaseX, CurrentY, RightSpacing + ImpositionState.CellWidthGrid(ImpositionState.PlateColumnsCount, d - 1) + ExtraWidth + ImpositionState.ScaleX + ImpositionState.SheetOffsetX + ImpositionState.GutterWidth)
+
+        DrawHorizontalRuler("ObszarRysowania", BaseY + ImpositionState.ScaleX + ImpositionState.SheetOffsetX + ImpositionState.GutterWidth + BottomMargin3, CurrentY + 6, WB - BottomMargin3 - BottomMargin2 + SettingsExporter.XPosition)
+
+        '----------------------------------- Ramki -----------------------------------
+        CurrentY = BaseOffset + SettingsExporter.Opacity + Convert.ToSingle(Znaczniki_Paski.nud_OdsuniecieBrodzikow.Value) + ImpositionState.SheetOffsetY + ImpositionState.PlateIndexB + 10 + 15
+        DrawHorizontalRuler("ObszarRysowania", 0, CurrentY + 12, BaseY)
+
+        ' Zero or negative widths are skipped, so no empty ruler segment is drawn.
+        If ImpositionState.ScaleX > 0 Then DrawHorizontalRuler("ObszarRysowania", BaseX, CurrentY, ImpositionState.ScaleX)
+        If ImpositionState.SheetOffsetX > 0 Then DrawHorizontalRuler("ObszarRysowania", BaseX, CurrentY, ImpositionState.SheetOffsetX)
+        If ImpositionState.GutterWidth > 0 Then DrawHorizontalRuler("ObszarRysowania", BaseX, CurrentY, ImpositionState.GutterWidth)
+
+        ' BaseX is a module field, so this value is still in place when the next call draws its
+        ' strip rulers. A paper width of 1000 with widths 20 + 10 + 5 + 15 gives 950.
+        BaseX = Convert.ToSingle(Form_Glowna.NUD_RPapieru_Szer_Cyfra.Value) - (ExtraWidth + ImpositionState.SheetOffsetX + ImpositionState.GutterWidth + ImpositionState.ScaleX)
+        ' The right side draws the same parts as the left side in reverse order, mirroring it.
+        If ImpositionState.GutterWidth > 0 Then DrawHorizontalRuler("ObszarRysowania", BaseX, CurrentY, ImpositionState.GutterWidth)
+        If ImpositionState.SheetOffsetX > 0 Then DrawHorizontalRuler("ObszarRysowania", BaseX, CurrentY, ImpositionState.SheetOffsetX)
+        If ImpositionState.ScaleX > 0 Then DrawHorizontalRuler("ObszarRysowania", BaseX, CurrentY, ImpositionState.ScaleX)
+
+        DrawHorizontalRuler("ObszarRysowania", BaseX, CurrentY, ExtraWidth)
+
+        ' d = 1 uses the DI_*_Nieparzysta values and d = 2 the DI_*_Parzysta ones. Any other d
+        ' draws no centre-offset rulers.
+        If d = 1 Then
+            '----------------------------------- Kładka pozioma 1 ------------------------------------------
+            'od lewej
+            If Form_Glowna.DI_X_Nieparzysta.Value > 0 Then DrawHorizontalRuler("ObszarRysowania", Convert.ToSingle(Form_Glowna.NUD_RPapieru_Szer_Cyfra.Value / 2), 2.5, Convert.ToSingle(Math.Abs(Form_Glowna.DI_X_Nieparzysta.Value)))
+            ' A negative offset starts the ruler |offset| left of the paper centre, so it ends at
+            ' the centre. A width of 700 with offset -12 gives start 338 and length 12. A zero
+            ' offset draws nothing. The rows sit 2.5 in from the top and bottom edges.
+            If Form_Glowna.DI_X_Nieparzysta.Value < 0 Then DrawHorizontalRuler("ObszarRysowania", Convert.ToSingle(Form_Glowna.NUD_RPapieru_Szer_Cyfra.Value / 2 - Math.Abs(Form_Glowna.DI_X_Nieparzysta.Value)), 2.5, Convert.ToSingle(Math.Abs(Form_Glowna.DI_X_Nieparzysta.Value)))
+            'od prawej
+            If Form_Glowna.DI_X_Nieparzysta.Value > 0 Then DrawHorizontalRuler("ObszarRysowania", Convert.ToSingle(Form_Glowna.NUD_RPapieru_Szer_Cyfra.Value / 2), Form_Glowna.NUD_RPapieru_Wys_Cyfra.Value - 2.5, Convert.ToSingle(Math.Abs(Form_Glowna.DI_X_Nieparzysta.Value)))
+            If Form_Glowna.DI_X_Nieparzysta.Value < 0 Then DrawHorizontalRuler("ObszarRysowania", Convert.ToSingle(Form_Glowna.NUD_RPapieru_Szer_Cyfra.Value / 2 - Math.Abs(Form_Glowna.DI_X_Nieparzysta.Value)), Form_Glowna.NUD_RPapieru_Wys_Cyfra.Value - 2.5, Convert.ToSingle(Math.Abs(Form_Glowna.DI_X_Nieparzysta.Value)))
+
+            '----------------------------------- Kładka Pionowa 1 ------------------------------------------
+            'od góry
+            If Form_Glowna.DI_Y_Nieparzysta.Value > 0 Then DrawVerticalRuler("ObszarRysowania", 2.5, Convert.ToSingle(Form_Glowna.NUD_RPapieru_Wys_Cyfra.Value / 2), Convert.ToSingle(Math.Abs(Form_Glowna.DI_Y_Nieparzysta.Value)))
+            ' The same rule applies vertically, measured from half the paper height, with the
+            ' rulers 2.5 in from the left and right edges.
+            If Form_Glowna.DI_Y_Nieparzysta.Value < 0 Then DrawVerticalRuler("ObszarRysowania", 2.5, Convert.ToSingle(Form_Glowna.NUD_RPapieru_Wys_Cyfra.Value / 2 - Math.Abs(Form_Glowna.DI_Y_Nieparzysta.Value)), Convert.ToSingle(Math.Abs(Form_Glowna.DI_Y_Nieparzysta.Value)))
+
+            'od dołu
+            If Form_Glowna.DI_Y_Nieparzysta.Value > 0 Then DrawVerticalRuler("ObszarRysowania", Form_Glowna.NUD_RPapieru_Szer_Cyfra.Value - 2.5, Convert.ToSingle(Form_Glowna.NUD_RPapieru_Wys_Cyfra.Value / 2), Convert.ToSingle(Math.Abs(Form_Glowna.DI_Y_Nieparzysta.Value)))
+            If Form_Glowna.DI_Y_Nieparzysta.Value < 0 Then DrawVerticalRuler("ObszarRysowania", Form_Glowna.NUD_RPapieru_Szer_Cyfra.Value - 2.5, Convert.ToSingle(Form_Glowna.NUD_RPapieru_Wys_Cyfra.Value / 2 - Math.Abs(Form_Glowna.DI_Y_Nieparzysta.Value)), Convert.ToSingle(Math.Abs(Form_Glowna.DI_Y_Nieparzysta.Value)))
+
+        End If
+
+
+        If d = 2 Then
+            '----------------------------------- Kładka pozioma 2 ------------------------------------------
+            'od lewej
+            If Form_Glowna.DI_X_Parzysta.Value > 0 Then DrawHorizontalRuler("ObszarRysowania", Convert.ToSingle(Form_Glowna.NUD_RPapieru_Szer_Cyfra.Value / 2), 2.5, Convert.ToSingle(Math.Abs(Form_Glowna.DI_X_Parzysta.Value)))
+            ' This follows the same layout as d = 1, using the DI_*_Parzysta values.
+            If Form_Glowna.DI_X_Parzysta.Value < 0 Then DrawHorizontalRuler("ObszarRysowania", Convert.ToSingle(Form_Glowna.NUD_RPapieru_Szer_Cyfra.Value / 2 - Math.Abs(Form_Glowna.DI_X_Parzysta.Value)), 2.5, Convert.ToSingle(Math.Abs(Form_Glowna.DI_X_Parzysta.Value)))
+            'od prawej
+            If Form_Glowna.DI_X_Parzysta.Value > 0 Then DrawHorizontalRuler("ObszarRysowania", Convert.ToSingle(Form_Glowna.NUD_RPapieru_Szer_Cyfra.Value / 2), Form_Glowna.NUD_RPapieru_Wys_Cyfra.Value - 2.5, Convert.ToSingle(Math.Abs(Form_Glowna.DI_X_Parzysta.Value)))
+            If Form_Glowna.DI_X_Parzysta.Value < 0 Then DrawHorizontalRuler("ObszarRysowania", Convert.ToSingle(Form_Glowna.NUD_RPapieru_Szer_Cyfra.Value / 2 - Math.Abs(Form_Glowna.DI_X_Parzysta.Value)), Form_Glowna.NUD_RPapieru_Wys_Cyfra.Value - 2.5, Convert.ToSingle(Math.Abs(Form_Glowna.DI_X_Parzysta.Value)))
+
+            '----------------------------------- Kładka Pionowa 2 ------------------------------------------
+            'od góry
+            If Form_Glowna.DI_Y_Parzysta.Value > 0 Then DrawVerticalRuler("ObszarRysowania", 2.5, Convert.ToSingle(Form_Glowna.NUD_RPapieru_Wys_Cyfra.Value / 2), Convert.ToSingle(Math.Abs(Form_Glowna.DI_Y_Parzysta.Value)))
+            If Form_Glowna.DI_Y_Parzysta.Value < 0 Then DrawVerticalRuler("ObszarRysowania", 2.5, Convert.ToSingle(Form_Glowna.NUD_RPapieru_Wys_Cyfra.Value / 2 - Math.Abs(Form_Glowna.DI_Y_Parzysta.Value)), Convert.ToSingle(Math.Abs(Form_Glowna.DI_Y_Parzysta.Value)))
+
+            'od dołu
+            If Form_Glowna.DI_Y_Parzysta.Value > 0 Then DrawVerticalRuler("ObszarRysowania", Form_Glowna.NUD_RPapieru_Szer_Cyfra.Value - 2.5, Convert.ToSingle(Form_Glowna.NUD_RPapieru_Wys_Cyfra.Value / 2), Convert.ToSingle(Math.Abs(Form_Glowna.DI_Y_Parzysta.Value)))
+            If Form_Glowna.DI_Y_Parzysta.Value < 0 Then DrawVerticalRuler("ObszarRysowania", Form_Glowna.NUD_RPapieru_Szer_Cyfra.Value - 2.5, Convert.ToSingle(Form_Glowna.NUD_RPapieru_Wys_Cyfra.Value / 2 - Math.Abs(Form_Glowna.DI_Y_Parzysta.Value)), Convert.ToSingle(Math.Abs(Form_Glowna.DI_Y_Parzysta.Value)))
+        End If
+
+    End Sub
+
+End Module
+End Namespace

@@ -1,0 +1,197 @@
+Imports App.Geometry
+Imports SettingsExport
+Imports Ui
+
+Namespace PrintLayout
+Partial Module StripDrawer
+
+    ''' <summary>
+    ''' Draws three columns of rulers for one sheet side. d is 1-based, since every grid is read at
+    ''' d - 1. The first column chains the top stack, each copy with its gap, and the bottom stack.
+    ''' The second does the same from the far edge, adding margins and per-plate angle offsets. The
+    ''' third splits the top and bottom stacks into their parts.
+    ''' </summary>
+    Public Sub DrawStrip(ByVal d As Integer)
+
+        ' First column, 17 units beyond the scaled sheet offset and frame margin.
+        BaseX = BaseY + ImpositionState.ScaleX + ImpositionState.SheetOffsetX + ImpositionState.FrameMargin + 10 + 7
+
+        Dim aktualna_wysokosc As Single = 0
+
+        ' The top strip counts only when both switches are on. It then adds
+        ' SettingsExporter.Opacity and the nud_OdsuniecieBrodzikow spacing to the top segment,
+        ' which starts at y = 0.
+        If AppServices.Forms.Znaczniki_Paski.SB_PasekNaGorze.Value And AppServices.Forms.Znaczniki_Paski.sb_PASKI.Value Then
+            DrawVerticalRuler(StringTable.StringTable.LookupString(56918), BaseX, 0, BaseOffset + SettingsExporter.Opacity + System.Convert.ToSingle(AppServices.Forms.Znaczniki_Paski.nud_OdsuniecieBrodzikow.Value) + ImpositionState.SheetOffsetY + ImpositionState.PlateIndexB)
+        Else
+            DrawVerticalRuler(StringTable.StringTable.LookupString(56918), BaseX, 0, BaseOffset + ImpositionState.SheetOffsetY + ImpositionState.PlateIndexB)
+        End If
+
+        For k As Integer = 1 To ImpositionState.PlateCopies
+
+            DrawVerticalRuler(StringTable.StringTable.LookupString(56918), BaseX, CurrentY, SettingsExporter.ResultMatrix(k, d - 1))
+
+            If ImpositionState.CellHeightGrid(k, d - 1) > 0 Then
+                DrawVerticalRuler(StringTable.StringTable.LookupString(56918), BaseX, CurrentY, ImpositionState.CellHeightGrid(k, d - 1))
+            End If
+
+            ' PlateCopies / 2 is a floating-point division, so this test and the next match only
+            ' for an even number of copies. With an odd count, this loop draws no middle ruler.
+            If k = ImpositionState.PlateCopies / 2 And SettingsExporter.StripHeightLimit > 0 Then
+                DrawVerticalRuler(StringTable.StringTable.LookupString(56918), BaseX, CurrentY, SettingsExporter.StripHeightLimit)
+            End If
+
+            If k = ImpositionState.PlateCopies / 2 Then
+                ' Backs up from CurrentY by the middle gap and StripHeightLimit, so the combined
+                ' middle ruler drawn after the loop spans exactly these two lengths.
+                MiddleLabelY = CurrentY - ImpositionState.CellHeightGrid(CInt(ImpositionState.PlateCopies / 2), d - 1) - SettingsExporter.StripHeightLimit
+            End If
+            ' Running height of all copies and gaps. Copies of 100 with gaps of 3 and 0 give 203,
+            ' and the overall ruler adds StripHeightLimit, so a limit of 5 gives 208.
+            aktualna_wysokosc = aktualna_wysokosc + SettingsExporter.ResultMatrix(k, d - 1) + ImpositionState.CellHeightGrid(k, d - 1)
+        Next
+
+        If AppServices.Forms.Znaczniki_Paski.SB_PasekNaDole.Value And AppServices.Forms.Znaczniki_Paski.sb_PASKI.Value Then
+            DrawVerticalRuler(StringTable.StringTable.LookupString(56918), BaseX, CurrentY, BottomOffset + ImpositionState.SheetOffsetY + SettingsExporter.Opacity + System.Convert.ToSingle(AppServices.Forms.Znaczniki_Paski.nud_OdsuniecieBrodzikow.Value) + ImpositionState.PlateIndexB)
+        Else
+            DrawVerticalRuler(StringTable.StringTable.LookupString(56918), BaseX, CurrentY, BottomOffset + ImpositionState.SheetOffsetY + ImpositionState.PlateIndexB)
+        End If
+
+        If AppServices.Forms.Znaczniki_Paski.SB_PasekNaGorze.Value And AppServices.Forms.Znaczniki_Paski.sb_PASKI.Value Then
+            DrawVerticalRuler(StringTable.StringTable.LookupString(56918), BaseX + 6, BaseOffset + SettingsExporter.Opacity + System.Convert.ToSingle(AppServices.Forms.Znaczniki_Paski.nud_OdsuniecieBrodzikow.Value) + ImpositionState.SheetOffsetY + ImpositionState.PlateIndexB, aktualna_wysokosc + SettingsExporter.StripHeightLimit)
+        Else
+            DrawVerticalRuler(StringTable.StringTable.LookupString(56918), BaseX + 6, BaseOffset + ImpositionState.SheetOffsetY + ImpositionState.PlateIndexB, aktualna_wysokosc + SettingsExporter.StripHeightLimit)
+        End If
+
+        ' CInt rounds half to even, so 5 copies read row 2 and 7 copies read row 4.
+        If ImpositionState.CellHeightGrid(CInt(ImpositionState.PlateCopies / 2), d - 1) > 0 And SettingsExporter.StripHeightLimit > 0 Then
+            DrawVerticalRuler(StringTable.StringTable.LookupString(56918), BaseX - 12, MiddleLabelY, ImpositionState.CellHeightGrid(CInt(ImpositionState.PlateCopies / 2), d - 1) + SettingsExporter.StripHeightLimit)
+        End If
+
+        ' Mirrors the first column from the far side: the same terms are subtracted from
+        ' PaperWidthAdjust, 23 units in.
+        BaseX = BaseY + ImpositionState.PaperWidthAdjust - ImpositionState.ScaleX - ImpositionState.SheetOffsetX - ImpositionState.FrameMargin - 10 - 13
+
+        If AppServices.Forms.Znaczniki_Paski.SB_PasekNaGorze.Value And AppServices.Forms.Znaczniki_Paski.sb_PASKI.Value Then
+            DrawVerticalRuler(StringTable.StringTable.LookupString(56918), BaseX, 0, BaseOffset + SettingsExporter.Opacity + System.Convert.ToSingle(AppServices.Forms.Znaczniki_Paski.nud_OdsuniecieBrodzikow.Value) + ImpositionState.SheetOffsetY + ImpositionState.PlateIndexB + TopMargin)
+        Else
+            DrawVerticalRuler(StringTable.StringTable.LookupString(56918), BaseX, 0, BaseOffset + ImpositionState.SheetOffsetY + ImpositionState.PlateIndexB + TopMargin)
+        End If
+
+        ' Walks adjacent pairs of copies, so it stops one short of PlateCopies; the last copy's
+        ' offset is drawn after the loop.
+        For s As Integer = 1 To ImpositionState.PlateCopies - 1
+
+            ' The plate angle picks which offset the current copy contributes. Any angle other
+            ' than 0, 90, 180 or 270 keeps the value from the previous pair or the previous call,
+            ' because these are module fields.
+            If ImpositionState.CutMarkFlagGrid(ImpositionState.PlateColumnsCount, s, ImpositionState.ActiveSheetIndex, d - 1) = 0 Then
+                CurrentAngleOffset = AppServices.Forms.Form_PasekWykonaj.NUD_Sd_i_Value
+            End If
+            If ImpositionState.CutMarkFlagGrid(ImpositionState.PlateColumnsCount, s, ImpositionState.ActiveSheetIndex, d - 1) = 180 Then
+                CurrentAngleOffset = AppServices.Forms.Form_PasekWykonaj.NUD_Sg_i_Value
+            End If
+            If ImpositionState.CutMarkFlagGrid(ImpositionState.PlateColumnsCount, s, ImpositionState.ActiveSheetIndex, d - 1) = 90 Then
+                CurrentAngleOffset = AppServices.Forms.Form_PasekWykonaj.NUD_Sp_i_Value
+            End If
+            If ImpositionState.CutMarkFlagGrid(ImpositionState.PlateColumnsCount, s, ImpositionState.ActiveSheetIndex, d - 1) = 270 Then
+                CurrentAngleOffset = AppServices.Forms.Form_PasekWykonaj.NUD_Sl_i_Value
+            End If
+            ' For the next copy the mapping is swapped: 0 and 180 exchange fields, as do 90 and
+            ' 270.
+            If ImpositionState.CutMarkFlagGrid(ImpositionState.PlateColumnsCount, s + 1, ImpositionState.ActiveSheetIndex, d - 1) = 0 Then
+                NextAngleOffset = AppServices.Forms.Form_PasekWykonaj.NUD_Sg_i_Value
+            End If
+            If ImpositionState.CutMarkFlagGrid(ImpositionState.PlateColumnsCount, s + 1, ImpositionState.ActiveSheetIndex, d - 1) = 180 Then
+                NextAngleOffset = AppServices.Forms.Form_PasekWykonaj.NUD_Sd_i_Value
+            End If
+            If ImpositionState.CutMarkFlagGrid(ImpositionState.PlateColumnsCount, s + 1, ImpositionState.ActiveSheetIndex, d - 1) = 90 Then
+                NextAngleOffset = AppServices.Forms.Form_PasekWykonaj.NUD_Sl_i_Value
+            End If
+            If ImpositionState.CutMarkFlagGrid(ImpositionState.PlateColumnsCount, s + 1, ImpositionState.ActiveSheetIndex, d - 1) = 270 Then
+                NextAngleOffset = AppServices.Forms.Form_PasekWykonaj.NUD_Sp_i_Value
+            End If
+
+            DrawVerticalRuler(StringTable.StringTable.LookupString(56918), BaseX, CurrentY, ImpositionState.OffsetGrid(s, d - 1))
+
+            ' The middle gap also holds StripHeightLimit. As in the first loop, this matches only
+            ' for an even copy count.
+            If s = ImpositionState.PlateCopies / 2 Then
+                DrawVerticalRuler(StringTable.StringTable.LookupString(56918), BaseX, CurrentY, NextAngleOffset + CurrentAngleOffset + ImpositionState.CellHeightGrid(s, d - 1) + SettingsExporter.StripHeightLimit)
+            Else
+                DrawVerticalRuler(StringTable.StringTable.LookupString(56918), BaseX, CurrentY, CurrentAngleOffset + NextAngleOffset + ImpositionState.CellHeightGrid(s, d - 1))
+            End If
+        Next
+
+        DrawVerticalRuler(StringTable.StringTable.LookupString(56918), BaseX, CurrentY, ImpositionState.OffsetGrid(ImpositionState.PlateCopies, d - 1))
+
+        If AppServices.Forms.Znaczniki_Paski.SB_PasekNaDole.Value And AppServices.Forms.Znaczniki_Paski.sb_PASKI.Value Then
+            ' This bottom segment also takes BottomMargin and the last copy's cell height, and
+            ' ends with PlateIndexC rather than PlateIndexB.
+            DrawVerticalRuler(StringTable.StringTable.LookupString(56918), BaseX, CurrentY, BottomMargin + ImpositionState.CellHeightGrid(ImpositionState.PlateCopies, d - 1) + BottomOffset + SettingsExporter.Opacity + System.Convert.ToSingle(AppServices.Forms.Znaczniki_Paski.nud_OdsuniecieBrodzikow.Value) + ImpositionState.SheetOffsetY + ImpositionState.PlateIndexC)
+        Else
+            DrawVerticalRuler(StringTable.StringTable.LookupString(56918), BaseX, CurrentY, BottomMargin + ImpositionState.CellHeightGrid(ImpositionState.PlateCopies, d - 1) + BottomOffset + ImpositionState.SheetOffsetY + ImpositionState.PlateIndexC)
+        End If
+
+        If AppServices.Forms.Znaczniki_Paski.SB_PasekNaGorze.Value And AppServices.Forms.Znaczniki_Paski.sb_PASKI.Value Then
+            ' Overall height between the margins: the first column's total less TopMargin and
+            ' BottomMargin.
+            DrawVerticalRuler(StringTable.StringTable.LookupString(56918), BaseX + 6, BaseOffset + SettingsExporter.Opacity + System.Convert.ToSingle(AppServices.Forms.Znaczniki_Paski.nud_OdsuniecieBrodzikow.Value) + ImpositionState.SheetOffsetY + ImpositionState.PlateIndexB + TopMargin, aktualna_wysokosc + SettingsExporter.StripHeightLimit - TopMargin - BottomMargin)
+        Else
+            DrawVerticalRuler(StringTable.StringTable.LookupString(56918), BaseX + 6, BaseOffset + ImpositionState.SheetOffsetY + ImpositionState.PlateIndexB + TopMargin, aktualna_wysokosc + SettingsExporter.StripHeightLimit - TopMargin - BottomMargin)
+        End If
+
+        ' Third column, 37 units in, itemising the stacks. Zero-length parts are skipped, except
+        ' BaseOffset and BottomOffset.
+        BaseX = BaseY + ImpositionState.ScaleX + ImpositionState.SheetOffsetX + ImpositionState.FrameMargin + 10 + 27
+
+        DrawVerticalRuler(StringTable.StringTable.LookupString(56918), BaseX, 0, BaseOffset)
+
+        If AppServices.Forms.Znaczniki_Paski.SB_PasekNaGorze.Value And AppServices.Forms.Znaczniki_Paski.sb_PASKI.Value And SettingsExporter.Opacity > 0 Then
+            DrawVerticalRuler(StringTable.StringTable.LookupString(56918), BaseX, CurrentY, SettingsExporter.Opacity)
+        End If
+
+        If AppServices.Forms.Znaczniki_Paski.SB_PasekNaGorze.Value And AppServices.Forms.Znaczniki_Paski.sb_PASKI.Value And AppServices.Forms.Znaczniki_Paski.nud_OdsuniecieBrodzikow.Value > 0 Then
+            DrawVerticalRuler(StringTable.StringTable.LookupString(56918), BaseX, CurrentY, System.Convert.ToSingle(AppServices.Forms.Znaczniki_Paski.nud_OdsuniecieBrodzikow.Value))
+        End If
+
+        If ImpositionState.SheetOffsetY > 0 Then
+            DrawVerticalRuler(StringTable.StringTable.LookupString(56918), BaseX, CurrentY, ImpositionState.SheetOffsetY)
+        End If
+
+        If ImpositionState.PlateIndexB > 0 Then
+            DrawVerticalRuler(StringTable.StringTable.LookupString(56918), BaseX, CurrentY, ImpositionState.PlateIndexB)
+        End If
+
+        If AppServices.Forms.Znaczniki_Paski.SB_PasekNaDole.Value And AppServices.Forms.Znaczniki_Paski.sb_PASKI.Value Then
+            ' Restarts at the paper height minus the whole bottom stack, so the parts drawn below
+            ' end at the paper edge. A height of 700 with BottomOffset 10, SheetOffsetY 5 and
+            ' PlateIndexC 3 gives 682, and 682 + 3 + 5 + 10 = 700.
+            CurrentY = System.Convert.ToSingle(AppServices.Forms.Form_Glowna.NUD_RPapieru_Wys_Cyfra.Value) - (BottomOffset + ImpositionState.SheetOffsetY + ImpositionState.PlateIndexC + SettingsExporter.Opacity + System.Convert.ToSingle(AppServices.Forms.Znaczniki_Paski.nud_OdsuniecieBrodzikow.Value))
+        Else
+            CurrentY = System.Convert.ToSingle(AppServices.Forms.Form_Glowna.NUD_RPapieru_Wys_Cyfra.Value) - (BottomOffset + ImpositionState.SheetOffsetY + ImpositionState.PlateIndexC)
+        End If
+
+        ' Bottom parts are drawn in the reverse order of the top ones, ending with BottomOffset.
+        If ImpositionState.PlateIndexC > 0 Then
+            DrawVerticalRuler(StringTable.StringTable.LookupString(56918), BaseX, CurrentY, ImpositionState.PlateIndexC)
+        End If
+
+        If ImpositionState.SheetOffsetY > 0 Then
+            DrawVerticalRuler(StringTable.StringTable.LookupString(56918), BaseX, CurrentY, ImpositionState.SheetOffsetY)
+        End If
+
+        If AppServices.Forms.Znaczniki_Paski.SB_PasekNaDole.Value And AppServices.Forms.Znaczniki_Paski.sb_PASKI.Value And AppServices.Forms.Znaczniki_Paski.nud_OdsuniecieBrodzikow.Value > 0 Then
+            DrawVerticalRuler(StringTable.StringTable.LookupString(56918), BaseX, CurrentY, System.Convert.ToSingle(AppServices.Forms.Znaczniki_Paski.nud_OdsuniecieBrodzikow.Value))
+        End If
+
+        If AppServices.Forms.Znaczniki_Paski.SB_PasekNaDole.Value And AppServices.Forms.Znaczniki_Paski.sb_PASKI.Value And SettingsExporter.Opacity > 0 Then
+            DrawVerticalRuler(StringTable.StringTable.LookupString(56918), BaseX, CurrentY, SettingsExporter.Opacity)
+        End If
+
+        DrawVerticalRuler(StringTable.StringTable.LookupString(56918), BaseX, CurrentY, BottomOffset)
+
+    End Sub
+
+End Module
+End Namespace
