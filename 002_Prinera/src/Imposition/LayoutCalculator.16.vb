@@ -150,7 +150,7 @@ Partial Module LayoutCalculator
             Select Case GroupSize
                 Case 16 : BindingRowFormatter.FillGridRows()
                 Case 12 : BindingColorizer.FillAlternatingRounds()
-                Case 8 : LayoutBuilder.AddRepeatedSheetRows()
+                Case 8 : LayoutBuilder.AddDuplicatedPageSheets()
                 Case 4 : GridRowBuilder.BuildPageRows()
                 Case Else
             End Select
@@ -170,7 +170,7 @@ Partial Module LayoutCalculator
         End If
         If Form_Glowna.BI_ZeszytowaAWA.Checked Then EmitItems(1, SettingsExporter.RowTotal, 1, "Do clejowaniaAWA")
         If Form_Glowna.BI_SzytoKlejona.Checked Then
-            PrepareBlockData()
+            CalculateBlocks()
             RebuildOutputColumns()
             Dim blockNo As Integer = 0
             For blockNo = 1 To BlockCount
@@ -196,34 +196,34 @@ Partial Module LayoutCalculator
                 Select Case GroupSize
                     Case 16
                         If ItemKinds(itemNo) = 16 Then
-                            FillPremiumGrids(XPositions(itemNo), ItemPageCounts(itemNo), ItemNumbers(itemNo), ItemNumbers(itemNo), "Do Resta szycia klejenia")
+                            FillPremiumGrids(XPositions(itemNo), EndPositions(itemNo), ItemNumbers(itemNo), ItemNumbers(itemNo), "Do Resta szycia klejenia")
                         End If
-                        If ItemKinds(itemNo) = 8 Then BindingRowFormatter.AddSignatureRow(XPositions(itemNo), ItemPageCounts(itemNo), ItemNumbers(itemNo) & My.Resources.ResourceStrings.skrotOkladkaNiekompletna & Labels(itemNo) & My.Resources.ResourceStrings.skrotOkladkaNiekompletna, ItemNumbers(itemNo), "Do Resta szycia klejenia")
-                        If ItemKinds(itemNo) = 4 Then BindingRowFormatter.AddSubscriptionRow(XPositions(itemNo), ItemPageCounts(itemNo), ItemNumbers(itemNo) & My.Resources.ResourceStrings.skrotOkladkaNiekompletna & Labels(itemNo) & My.Resources.ResourceStrings.skrotOkladkaNiekompletna, ItemNumbers(itemNo), "Do Resta szycia klejenia")
-                        If ItemKinds(itemNo) = 2 Then BindingRowFormatter.AddGridRow(XPositions(itemNo), ItemPageCounts(itemNo), ItemNumbers(itemNo) & My.Resources.ResourceStrings.skrotOkladkaNiekompletna & Labels(itemNo) & My.Resources.ResourceStrings.skrotOkladkaNiekompletna, ItemNumbers(itemNo), "Do Resta szycia klejenia")
+                        If ItemKinds(itemNo) = 8 Then BindingRowFormatter.AddSignatureRow(XPositions(itemNo), EndPositions(itemNo), ItemNumbers(itemNo) & My.Resources.ResourceStrings.skrotOkladkaNiekompletna & Labels(itemNo) & My.Resources.ResourceStrings.skrotOkladkaNiekompletna, ItemNumbers(itemNo), "Do Resta szycia klejenia")
+                        If ItemKinds(itemNo) = 4 Then BindingRowFormatter.AddSubscriptionRow(XPositions(itemNo), EndPositions(itemNo), ItemNumbers(itemNo) & My.Resources.ResourceStrings.skrotOkladkaNiekompletna & Labels(itemNo) & My.Resources.ResourceStrings.skrotOkladkaNiekompletna, ItemNumbers(itemNo), "Do Resta szycia klejenia")
+                        If ItemKinds(itemNo) = 2 Then BindingRowFormatter.AddGridRow(XPositions(itemNo), EndPositions(itemNo), ItemNumbers(itemNo) & My.Resources.ResourceStrings.skrotOkladkaNiekompletna & Labels(itemNo) & My.Resources.ResourceStrings.skrotOkladkaNiekompletna, ItemNumbers(itemNo), "Do Resta szycia klejenia")
                     Case 12
                         If ItemKinds(itemNo) = 12 Then
-                            FillPremiumGrids(XPositions(itemNo), ItemPageCounts(itemNo), ItemNumbers(itemNo), ItemNumbers(itemNo), "Do Resta szycia klejenia")
+                            FillPremiumGrids(XPositions(itemNo), EndPositions(itemNo), ItemNumbers(itemNo), ItemNumbers(itemNo), "Do Resta szycia klejenia")
                         End If
-                        If ItemKinds(itemNo) = 10 Then BindingColorizer.FillPremiumRows(XPositions(itemNo), ItemPageCounts(itemNo), ItemNumbers(itemNo) & My.Resources.ResourceStrings.skrotOkladkaNiekompletna & Labels(itemNo) & My.Resources.ResourceStrings.skrotOkladkaNiekompletna, ItemNumbers(itemNo), "Do Resta szycia klejenia")
-                        If ItemKinds(itemNo) = 8 Then BindingColorizer.FillPremiumRows2(XPositions(itemNo), ItemPageCounts(itemNo), ItemNumbers(itemNo) & My.Resources.ResourceStrings.skrotOkladkaNiekompletna & Labels(itemNo) & My.Resources.ResourceStrings.skrotOkladkaNiekompletna, ItemNumbers(itemNo), "Do Resta szycia klejenia")
-                        If ItemKinds(itemNo) = 6 Then BindingColorizer.AppendSignatureRow2(XPositions(itemNo), ItemPageCounts(itemNo), ItemNumbers(itemNo) & My.Resources.ResourceStrings.skrotOkladkaNiekompletna & Labels(itemNo) & My.Resources.ResourceStrings.skrotOkladkaNiekompletna, ItemNumbers(itemNo), "Do Resta szycia klejenia")
-                        If ItemKinds(itemNo) = 4 Then BindingColorizer.AppendSignatureRow(XPositions(itemNo), ItemPageCounts(itemNo), ItemNumbers(itemNo) & My.Resources.ResourceStrings.skrotOkladkaNiekompletna & Labels(itemNo) & My.Resources.ResourceStrings.skrotOkladkaNiekompletna, ItemNumbers(itemNo), "Do Resta szycia klejenia")
-                        If ItemKinds(itemNo) = 2 Then BindingColorizer.AddSignatureRow(XPositions(itemNo), ItemPageCounts(itemNo), ItemNumbers(itemNo) & My.Resources.ResourceStrings.skrotOkladkaNiekompletna & Labels(itemNo) & My.Resources.ResourceStrings.skrotOkladkaNiekompletna, ItemNumbers(itemNo), "Do Resta szycia klejenia")
+                        If ItemKinds(itemNo) = 10 Then BindingColorizer.FillPremiumRows(XPositions(itemNo), EndPositions(itemNo), ItemNumbers(itemNo) & My.Resources.ResourceStrings.skrotOkladkaNiekompletna & Labels(itemNo) & My.Resources.ResourceStrings.skrotOkladkaNiekompletna, ItemNumbers(itemNo), "Do Resta szycia klejenia")
+                        If ItemKinds(itemNo) = 8 Then BindingColorizer.FillPremiumRows2(XPositions(itemNo), EndPositions(itemNo), ItemNumbers(itemNo) & My.Resources.ResourceStrings.skrotOkladkaNiekompletna & Labels(itemNo) & My.Resources.ResourceStrings.skrotOkladkaNiekompletna, ItemNumbers(itemNo), "Do Resta szycia klejenia")
+                        If ItemKinds(itemNo) = 6 Then BindingColorizer.AppendSignatureRow2(XPositions(itemNo), EndPositions(itemNo), ItemNumbers(itemNo) & My.Resources.ResourceStrings.skrotOkladkaNiekompletna & Labels(itemNo) & My.Resources.ResourceStrings.skrotOkladkaNiekompletna, ItemNumbers(itemNo), "Do Resta szycia klejenia")
+                        If ItemKinds(itemNo) = 4 Then BindingColorizer.AppendSignatureRow(XPositions(itemNo), EndPositions(itemNo), ItemNumbers(itemNo) & My.Resources.ResourceStrings.skrotOkladkaNiekompletna & Labels(itemNo) & My.Resources.ResourceStrings.skrotOkladkaNiekompletna, ItemNumbers(itemNo), "Do Resta szycia klejenia")
+                        If ItemKinds(itemNo) = 2 Then BindingColorizer.AddSignatureRow(XPositions(itemNo), EndPositions(itemNo), ItemNumbers(itemNo) & My.Resources.ResourceStrings.skrotOkladkaNiekompletna & Labels(itemNo) & My.Resources.ResourceStrings.skrotOkladkaNiekompletna, ItemNumbers(itemNo), "Do Resta szycia klejenia")
                     Case 8
                         If ItemKinds(itemNo) = 8 Then
-                            FillPremiumGrids(XPositions(itemNo), ItemPageCounts(itemNo), ItemNumbers(itemNo), ItemNumbers(itemNo), "Do Resta szycia klejenia")
+                            FillPremiumGrids(XPositions(itemNo), EndPositions(itemNo), ItemNumbers(itemNo), ItemNumbers(itemNo), "Do Resta szycia klejenia")
                         End If
-                        If ItemKinds(itemNo) = 4 Then LayoutBuilder.AddSheetRows(XPositions(itemNo), ItemPageCounts(itemNo), ItemNumbers(itemNo) & My.Resources.ResourceStrings.skrotOkladkaNiekompletna & Labels(itemNo) & My.Resources.ResourceStrings.skrotOkladkaNiekompletna, ItemNumbers(itemNo), "Do Resta szycia klejenia")
-                        If ItemKinds(itemNo) = 2 Then LayoutBuilder.AddSingleSheetRows(XPositions(itemNo), ItemPageCounts(itemNo), ItemNumbers(itemNo) & My.Resources.ResourceStrings.skrotOkladkaNiekompletna & Labels(itemNo) & My.Resources.ResourceStrings.skrotOkladkaNiekompletna, ItemNumbers(itemNo), "Do Resta szycia klejenia")
+                        If ItemKinds(itemNo) = 4 Then LayoutBuilder.AddSheetRows(XPositions(itemNo), EndPositions(itemNo), ItemNumbers(itemNo) & My.Resources.ResourceStrings.skrotOkladkaNiekompletna & Labels(itemNo) & My.Resources.ResourceStrings.skrotOkladkaNiekompletna, ItemNumbers(itemNo), "Do Resta szycia klejenia")
+                        If ItemKinds(itemNo) = 2 Then LayoutBuilder.AddSingleSheetRows(XPositions(itemNo), EndPositions(itemNo), ItemNumbers(itemNo) & My.Resources.ResourceStrings.skrotOkladkaNiekompletna & Labels(itemNo) & My.Resources.ResourceStrings.skrotOkladkaNiekompletna, ItemNumbers(itemNo), "Do Resta szycia klejenia")
                     Case 4
                         If ItemKinds(itemNo) = 4 Then
-                            FillPremiumGrids(XPositions(itemNo), ItemPageCounts(itemNo), ItemNumbers(itemNo), ItemNumbers(itemNo), "Do Resta szycia klejenia")
+                            FillPremiumGrids(XPositions(itemNo), EndPositions(itemNo), ItemNumbers(itemNo), ItemNumbers(itemNo), "Do Resta szycia klejenia")
                         End If
-                        If ItemKinds(itemNo) = 2 Then GridRowBuilder.AppendEntryRow(XPositions(itemNo), ItemPageCounts(itemNo), ItemNumbers(itemNo) & My.Resources.ResourceStrings.skrotOkladkaNiekompletna & Labels(itemNo) & My.Resources.ResourceStrings.skrotOkladkaNiekompletna, ItemNumbers(itemNo), "Do Resta szycia klejenia")
+                        If ItemKinds(itemNo) = 2 Then GridRowBuilder.AppendEntryRow(XPositions(itemNo), EndPositions(itemNo), ItemNumbers(itemNo) & My.Resources.ResourceStrings.skrotOkladkaNiekompletna & Labels(itemNo) & My.Resources.ResourceStrings.skrotOkladkaNiekompletna, ItemNumbers(itemNo), "Do Resta szycia klejenia")
                     Case 2
                         If ItemKinds(itemNo) = 2 Then
-                            FillPremiumGrids(XPositions(itemNo), ItemPageCounts(itemNo), ItemNumbers(itemNo), ItemNumbers(itemNo), "Do Resta szycia klejenia")
+                            FillPremiumGrids(XPositions(itemNo), EndPositions(itemNo), ItemNumbers(itemNo), ItemNumbers(itemNo), "Do Resta szycia klejenia")
                         End If
                     Case Else
                 End Select
@@ -314,7 +314,7 @@ Partial Module LayoutCalculator
         ' The flag stays False while the rows above are built and turns True just before export
         ' data is prepared.
         ImpositionState.IsDoubleSidedOutput = True
-        SettingsExporter.PrepareExportData()
+        SettingsExporter.MarkUsedFiles()
 
 
         If Form_Glowna.RibbonTabItem_MULTI.Checked Then Form_Glowna.PrzenumerujM()

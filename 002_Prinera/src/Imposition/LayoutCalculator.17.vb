@@ -185,7 +185,7 @@ Partial Module LayoutCalculator
 
 
         ' ReDim clears all four tables to zero for the new layout. The last dimension spans 0..2.
-        ReDim PositionOffsets(CurrentMode, ColumnCount, 2)
+        ReDim PositionValues(CurrentMode, ColumnCount, 2)
         ReDim PositionWeights(CurrentMode, ColumnCount, 2)
         ReDim PositionDeltas(CurrentMode, ColumnCount, 2)
         ReDim PositionLimits(CurrentMode, ColumnCount, 2)

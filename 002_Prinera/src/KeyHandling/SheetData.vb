@@ -6,7 +6,7 @@ Namespace KeyHandling
 ''' arrays, and the routines below walk every group and sheet in full. Adding a group means adding
 ''' it to every routine by hand.
 ''' </summary>
-Module SheetData
+Partial Module SheetData
 
     Public Measure1 As Single
     Public Measure2 As Single

@@ -296,6 +296,18 @@ Namespace My
                 Me("LicenseServerPort") = value
             End Set
         End Property
+        
+        <Global.System.Configuration.UserScopedSettingAttribute(),  _
+         Global.System.Diagnostics.DebuggerNonUserCodeAttribute(),  _
+         Global.System.Configuration.DefaultSettingValueAttribute("ObszarRysowania")>  _
+        Public Property kolor_TLO() As String
+            Get
+                Return CType(Me("kolor_TLO"),String)
+            End Get
+            Set
+                Me("kolor_TLO") = value
+            End Set
+        End Property
     End Class
 End Namespace
 

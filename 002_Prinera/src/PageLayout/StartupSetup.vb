@@ -4,6 +4,8 @@ Module StartupSetup
     Public LastSetupMessage As String
     Public StartupFlag As Boolean = False
     Public ResourcesChecked As Boolean = False
+    '  Set when a reinstall is detected (the demo key was authenticated before); it keeps the demo lock on.
+    Public InstalacjaWykryta As Boolean = False
 
     Public RecentPdfButtons(21) As DevComponents.DotNetBar.ButtonItem
     Public RecentPrButtons(21) As DevComponents.DotNetBar.ButtonItem

@@ -380,7 +380,7 @@ Public Class DodatkoweEAN128
         App.Geometry.ImpositionState.IsFlipped = False
         App.Geometry.ImpositionState.ProfileName = ""
 
-        App.Geometry.ImpositionState.Opacity = 100
+        App.Geometry.ImpositionState.SpotTint = 100
 
         ' Spot colour is disabled for this dialog only and re-enabled afterwards, since Form_Kolor
         ' is reached through a shared path.
@@ -430,7 +430,7 @@ Public Class DodatkoweEAN128
         App.Geometry.ImpositionState.IsFlipped = False
         App.Geometry.ImpositionState.ProfileName = ""
 
-        App.Geometry.ImpositionState.Opacity = 100
+        App.Geometry.ImpositionState.SpotTint = 100
 
         Ui.AppServices.Forms.Form_Kolor.ButtonX_ColorSpot.Enabled = False
         Ui.AppServices.Forms.Form_Kolor.ButtonX_ColorCMYK.Checked = True
@@ -461,7 +461,7 @@ Public Class DodatkoweEAN128
         App.Geometry.ImpositionState.IsFlipped = False
         App.Geometry.ImpositionState.ProfileName = ""
 
-        App.Geometry.ImpositionState.Opacity = 100
+        App.Geometry.ImpositionState.SpotTint = 100
 
         Ui.AppServices.Forms.Form_Kolor.ButtonX_ColorSpot.Enabled = False
         Ui.AppServices.Forms.Form_Kolor.ButtonX_ColorCMYK.Checked = True

@@ -414,7 +414,7 @@ Public Class DodatkoweEAN13
         ImpositionState.ColumnGap = CInt(Kolor_Kodu_Black)
         ImpositionState.IsFlipped = False
         ImpositionState.ProfileName = ""
-        ImpositionState.OpacityPercent = 100
+        ImpositionState.SpotTint = 100
         ' Spot colour is turned off so only CMYK can be picked. It is turned back on whatever the
         ' dialog result.
         Form_Kolor.ButtonX_ColorSpot.Enabled = False
@@ -461,7 +461,7 @@ Public Class DodatkoweEAN13
         ImpositionState.ColumnGap = CInt(Kolor_Tekstu_Black)
         ImpositionState.IsFlipped = False
         ImpositionState.ProfileName = ""
-        ImpositionState.OpacityPercent = 100
+        ImpositionState.SpotTint = 100
         Form_Kolor.ButtonX_ColorSpot.Enabled = False
         Form_Kolor.ButtonX_ColorCMYK.Checked = True
         Form_Kolor.ShowDialog()
@@ -488,7 +488,7 @@ Public Class DodatkoweEAN13
         ImpositionState.ColumnGap = CInt(Kolor_Tla_Black)
         ImpositionState.IsFlipped = False
         ImpositionState.ProfileName = ""
-        ImpositionState.OpacityPercent = 100
+        ImpositionState.SpotTint = 100
         Form_Kolor.ButtonX_ColorSpot.Enabled = False
         Form_Kolor.ButtonX_ColorCMYK.Checked = True
         Form_Kolor.ShowDialog()

@@ -54,7 +54,7 @@ Partial Class Dodatkowe_Autoobliczanie
         Me.MenuPK = New DevComponents.DotNetBar.ButtonItem
         Me.WstawWiersz = New DevComponents.DotNetBar.ButtonItem
         Me.UsunWiersz = New DevComponents.DotNetBar.ButtonItem
-        Me.SetToolTip2(New System.Windows.Forms.ToolTip(Me._components))
+        Me.ToolTip1 = New System.Windows.Forms.ToolTip(Me._components)
         Me.SaveFileDialog1 = New System.Windows.Forms.SaveFileDialog
         CType(Me.NUD_IloscArkuszy, System.ComponentModel.ISupportInitialize).BeginInit()
         Me.TableLayoutPanel1.SuspendLayout()
@@ -166,7 +166,7 @@ Partial Class Dodatkowe_Autoobliczanie
         Me.Btn_Zapisz.Style = DevComponents.DotNetBar.eDotNetBarStyle.Windows7
         Me.Btn_Zapisz.Symbol = Global.Microsoft.VisualBasic.ChrW(57690)
         Me.Btn_Zapisz.SymbolSize = 10.0!
-        Me.GetToolTip().SetToolTip(Me.Btn_Zapisz, resources.GetString("Btn_Zapisz.ToolTip"))
+        Me.ToolTip1.SetToolTip(Me.Btn_Zapisz, resources.GetString("Btn_Zapisz.ToolTip"))
         '
         'TableLayoutPanel2
         '
@@ -241,7 +241,7 @@ Partial Class Dodatkowe_Autoobliczanie
         Me.DGWX.ShowCellToolTips = False
         Me.DGWX.ShowEditingIcon = False
         Me.DGWX.ShowRowErrors = False
-        Me.GetToolTip().SetToolTip(Me.DGWX, resources.GetString("DGWX.ToolTip"))
+        Me.ToolTip1.SetToolTip(Me.DGWX, resources.GetString("DGWX.ToolTip"))
         '
         'Nazwa
         '
@@ -308,7 +308,7 @@ Partial Class Dodatkowe_Autoobliczanie
         Me.chb_NWD.Checked = True
         Me.chb_NWD.CheckState = System.Windows.Forms.CheckState.Checked
         Me.chb_NWD.Name = "chb_NWD"
-        Me.GetToolTip().SetToolTip(Me.chb_NWD, resources.GetString("chb_NWD.ToolTip"))
+        Me.ToolTip1.SetToolTip(Me.chb_NWD, resources.GetString("chb_NWD.ToolTip"))
         Me.chb_NWD.UseVisualStyleBackColor = True
         '
         'nud_IloscProb
@@ -317,7 +317,7 @@ Partial Class Dodatkowe_Autoobliczanie
         Me.nud_IloscProb.Maximum = New Decimal(New Integer() {1000000, 0, 0, 0})
         Me.nud_IloscProb.Minimum = New Decimal(New Integer() {2, 0, 0, 0})
         Me.nud_IloscProb.Name = "nud_IloscProb"
-        Me.GetToolTip().SetToolTip(Me.nud_IloscProb, resources.GetString("nud_IloscProb.ToolTip"))
+        Me.ToolTip1.SetToolTip(Me.nud_IloscProb, resources.GetString("nud_IloscProb.ToolTip"))
         Me.nud_IloscProb.Value = New Decimal(New Integer() {3, 0, 0, 0})
         '
         'ch_RozkladNonFull
@@ -326,7 +326,7 @@ Partial Class Dodatkowe_Autoobliczanie
         Me.ch_RozkladNonFull.Checked = True
         Me.ch_RozkladNonFull.CheckState = System.Windows.Forms.CheckState.Checked
         Me.ch_RozkladNonFull.Name = "ch_RozkladNonFull"
-        Me.GetToolTip().SetToolTip(Me.ch_RozkladNonFull, resources.GetString("ch_RozkladNonFull.ToolTip"))
+        Me.ToolTip1.SetToolTip(Me.ch_RozkladNonFull, resources.GetString("ch_RozkladNonFull.ToolTip"))
         Me.ch_RozkladNonFull.UseVisualStyleBackColor = True
         '
         'GroupPanel4
@@ -552,9 +552,9 @@ Partial Class Dodatkowe_Autoobliczanie
         '
         'ToolTip1
         '
-        Me.GetToolTip().AutoPopDelay = 10000
-        Me.GetToolTip().InitialDelay = 500
-        Me.GetToolTip().ReshowDelay = 100
+        Me.ToolTip1.AutoPopDelay = 10000
+        Me.ToolTip1.InitialDelay = 500
+        Me.ToolTip1.ReshowDelay = 100
         '
         'SaveFileDialog1
         '

@@ -335,7 +335,7 @@ Public Class Dodatkowe_Code128
                     Loop
 
                     FileClose(1)
-                    If SettingsExporter.Dodatki_Wstepne_Zakoncz_Zapisz_Otworz(MyDocument_in, SaveFileDialog1.FileName, False) = True Then
+                    If SettingsExporter.SaveDocument(MyDocument_in, SaveFileDialog1.FileName, False) = True Then
                         Try
                             System.Diagnostics.Process.Start(Path.GetDirectoryName(KanalNF), Me.TopMost)
                             System.Diagnostics.Process.Start(KanalNF, Me.TopMost)
@@ -465,7 +465,7 @@ Public Class Dodatkowe_Code128
 
                             If ImpositionState.IsOutputFileLocked = False Then
                                 Try
-                                    SettingsExporter.Dodatki_Wstepne_Zakoncz_Zapisz_Otworz(MyDocument_out_jeden, KanalNF, False)
+                                    SettingsExporter.SaveDocument(MyDocument_out_jeden, KanalNF, False)
                                 Catch ex As Exception
                                     SettingsExporter.ShowMessageDialog(My.Resources.ResourceStrings.txtWiersz & " " & CP.Value & ": " & TMP_S & ": " & ex.Message.ToString() & vbCrLf & My.Resources.ResourceStrings.txtWykonywanieModuluZostaniePrzerwane, My.Resources.ResourceStrings.txtKomunikat, "", "", "", "?"c, False)
                                     FileClose(1)
@@ -520,7 +520,7 @@ Public Class Dodatkowe_Code128
 
         ImpositionState.IsFlipped = kkSpot
         ImpositionState.ProfileName = kkSpotName
-        ImpositionState.f_Kolor_Spot_Tinta = kkSpotTinta
+        ImpositionState.SpotTint = kkSpotTinta
         Form_Kolor.ShowDialog()
 
         ' Values are copied back only on OK, so cancelling the colour dialog leaves the code
@@ -533,7 +533,7 @@ Public Class Dodatkowe_Code128
 
             kkSpot = ImpositionState.IsFlipped
             kkSpotName = ImpositionState.ProfileName
-            kkSpotTinta = ImpositionState.f_Kolor_Spot_Tinta
+            kkSpotTinta = ImpositionState.SpotTint
 
 
             If kkSpot = False Then btn_KolorKodu.Text = My.Resources.ResourceStrings.txtKolor_kodu & ": c" & Kolor_K1 & " m" & Kolor_K2 & " y" & Kolor_K3 & " k" & Kolor_K4
@@ -554,7 +554,7 @@ Public Class Dodatkowe_Code128
 
         ImpositionState.IsFlipped = ktSpot
         ImpositionState.ProfileName = ktSpotName
-        ImpositionState.f_Kolor_Spot_Tinta = ktSpotTinta
+        ImpositionState.SpotTint = ktSpotTinta
         Form_Kolor.ShowDialog()
 
         If Form_Kolor.DialogResult = Windows.Forms.DialogResult.OK Then
@@ -565,7 +565,7 @@ Public Class Dodatkowe_Code128
 
             ktSpot = ImpositionState.IsFlipped
             ktSpotName = ImpositionState.ProfileName
-            ktSpotTinta = ImpositionState.f_Kolor_Spot_Tinta
+            ktSpotTinta = ImpositionState.SpotTint
 
             If ktSpot = False Then btn_KolorTla.Text = My.Resources.ResourceStrings.txtKolor_tla & ": c" & Kolor_T1 & " m" & Kolor_T2 & " y" & Kolor_T3 & " k" & Kolor_T4
             If ktSpot = True Then btn_KolorTla.Text = My.Resources.ResourceStrings.txtKolor_tla & ": " & ktSpotName & " " & My.Resources.ResourceStrings.txtOdcien & ": " & ktSpotTinta & "%"
@@ -674,7 +674,7 @@ Public Class Dodatkowe_Code128
 
         If SaveFileDialog1.ShowDialog = Windows.Forms.DialogResult.OK Then
             TMP_Dane_do_zapisu = SaveFileDialog1.FileName
-            If SettingsExporter.Dodatki_Wstepne_Zakoncz_Zapisz_Otworz(MyDocument, SaveFileDialog1.FileName, False) = True Then
+            If SettingsExporter.SaveDocument(MyDocument, SaveFileDialog1.FileName, False) = True Then
                 Try
                     System.Diagnostics.Process.Start(Path.GetDirectoryName(TMP_Dane_do_zapisu), Me.TopMost)
                     System.Diagnostics.Process.Start(TMP_Dane_do_zapisu, Me.TopMost)

@@ -296,7 +296,7 @@ Partial Public Class Dodatkowe_EAN13_v1
                     FileClose(1)
 
                     ' Writes the collected pages to the path chosen in the save dialog.
-                    If SettingsExporter.DrawSinglePage_Layers(myDocument1, SaveFileDialog1.FileName, False) Then
+                    If SettingsExporter.SaveDocument(myDocument1, SaveFileDialog1.FileName, False) Then
                         Try
                             Process.Start(Path.GetDirectoryName(Sciezka), TopMost)
                             Process.Start(Sciezka, TopMost)
@@ -524,7 +524,7 @@ Partial Public Class Dodatkowe_EAN13_v1
                             ' this code gets no file.
                             If Not ImpositionState.IsOutputFileLocked Then
                                 Try
-                                    SettingsExporter.DrawSinglePage_Layers(myDocument1, Sciezka, False)
+                                    SettingsExporter.SaveDocument(myDocument1, Sciezka, False)
                                 Catch ex As Exception
                                     Select Case ex.Message
                                         Case My.Resources.Resources.Invalid_character_found_in_argument

@@ -21,7 +21,7 @@ Partial Public Class Dodatkowe_EAN13_v1
         ImpositionState.ColumnGap = CInt(CodeBlack)
         ImpositionState.IsFlipped = kkSpot
         ImpositionState.ProfileName = kkSpotName
-        ImpositionState.TintPercent = kkSpotTinta
+        ImpositionState.SpotTint = kkSpotTinta
         AppServices.Forms.Form_Kolor.ShowDialog()
         ' Values are copied back only on OK, so Cancel leaves the bar colour and the button text
         ' unchanged.
@@ -32,7 +32,7 @@ Partial Public Class Dodatkowe_EAN13_v1
             CodeBlack = ImpositionState.ColumnGap
             kkSpot = ImpositionState.IsFlipped
             kkSpotName = ImpositionState.ProfileName
-            kkSpotTinta = ImpositionState.TintPercent
+            kkSpotTinta = ImpositionState.SpotTint
             ' The button shows CMYK percentages for a process colour, or the ink name and tint
             ' when a spot colour is chosen.
             If kkSpot = False Then btn_KolorKodu.Text = My.Resources.ResourceStrings.txtKolor_kodu & ": C=" & CodeCyan & " M=" & CodeMagenta & " Y=" & CodeYellow & " K=" & CodeBlack
@@ -53,7 +53,7 @@ Partial Public Class Dodatkowe_EAN13_v1
         ImpositionState.ColumnGap = CInt(BackgroundBlack)
         ImpositionState.IsFlipped = ktSpot
         ImpositionState.ProfileName = ktSpotName
-        ImpositionState.TintPercent = ktSpotTinta
+        ImpositionState.SpotTint = ktSpotTinta
         AppServices.Forms.Form_Kolor.ShowDialog()
         If AppServices.Forms.Form_Kolor.DialogResult = Windows.Forms.DialogResult.OK Then
             BackgroundCyan = ImpositionState.GapHeight
@@ -62,7 +62,7 @@ Partial Public Class Dodatkowe_EAN13_v1
             BackgroundBlack = ImpositionState.ColumnGap
             ktSpot = ImpositionState.IsFlipped
             ktSpotName = ImpositionState.ProfileName
-            ktSpotTinta = ImpositionState.TintPercent
+            ktSpotTinta = ImpositionState.SpotTint
             If ktSpot = False Then btn_KolorTla.Text = My.Resources.ResourceStrings.txtKolor_tla & ": C=" & BackgroundCyan & " M=" & BackgroundMagenta & " Y=" & BackgroundYellow & " K=" & BackgroundBlack
             If ktSpot = True Then btn_KolorTla.Text = My.Resources.ResourceStrings.txtKolor_tla & ": " & ktSpotName & " " & My.Resources.ResourceStrings.txtOdcien & ": " & ktSpotTinta & "%"
         End If
@@ -257,7 +257,7 @@ Partial Public Class Dodatkowe_EAN13_v1
         If SaveFileDialog1.ShowDialog() = Windows.Forms.DialogResult.OK Then
             directory = SaveFileDialog1.FileName
             ' The folder and the file are opened only when saving succeeds.
-            If SettingsExporter.SavePdfDocument(doc, SaveFileDialog1.FileName, False) Then
+            If SettingsExporter.SaveDocument(doc, SaveFileDialog1.FileName, False) Then
                 ' Errors from opening the folder or the viewer are ignored, because the PDF has
                 ' already been written.
                 Try

@@ -30,7 +30,9 @@ Partial Class Dodatkowe_Falcownica_OK
     Friend WithEvents TableLayoutPanel11 As System.Windows.Forms.TableLayoutPanel
     Friend WithEvents TableLayoutPanel12 As System.Windows.Forms.TableLayoutPanel
     Friend WithEvents TableLayoutPanel13 As System.Windows.Forms.TableLayoutPanel
+#If False Then ' the same component as ToolTip1 (Dodatkowe_Falcownica_OK.vb)
     Friend WithEvents _toolTip As System.Windows.Forms.ToolTip
+#End If
     Friend WithEvents GP_Viewer As DevComponents.DotNetBar.Controls.GroupPanel
     Friend WithEvents Panel2 As System.Windows.Forms.Panel
     Friend WithEvents TableLayoutPanel14 As System.Windows.Forms.TableLayoutPanel

@@ -154,7 +154,7 @@ Partial Public Class Dodatkowe_Falcownica_OK
 
         ' The document is written once, after all pages are built. This path must match the one
         ' opened below.
-        SettingsExporter.MergeDocuments(outputDocument, System.IO.Path.GetDirectoryName(_currentFilePath) + StringTable.StringTable.LookupString(43462) + System.IO.Path.GetFileNameWithoutExtension(_currentFilePath) + SettingsExporter.OutputFileSuffix + StringTable.StringTable.LookupString(43468), ChB_Optymalizacja.Value)
+        SettingsExporter.SaveDocument(outputDocument, System.IO.Path.GetDirectoryName(_currentFilePath) + StringTable.StringTable.LookupString(43462) + System.IO.Path.GetFileNameWithoutExtension(_currentFilePath) + SettingsExporter.OutputFileSuffix + StringTable.StringTable.LookupString(43468), ChB_Optymalizacja.Value)
 
         System.Windows.Forms.Cursor.Current = Cursors.Default
         CP.Visible = False

@@ -87,7 +87,7 @@ Partial Public Class Dodatkowe_Falcownica_OK
             ImpositionState.ColumnGap = ink.AlternateColor.K * 100
             ImpositionState.IsFlipped = True
             ImpositionState.ProfileName = ink.Name.Replace("", "")
-            ImpositionState.Tint = spot.Tint * 100
+            ImpositionState.SpotTint = spot.Tint * 100
         End If
 
         If _lineColor.ToString.ToLower = ("DynamicPDF.CmykColor").ToLower Then
@@ -107,9 +107,9 @@ Partial Public Class Dodatkowe_Falcownica_OK
             ' SpotInk and _lineColor are replaced together so the next dialog opening reads the
             ' ink that matches.
             SpotInk = New SpotColorInk(ImpositionState.ProfileName, yellowFalc)
-            _lineColor = New SpotColor(ImpositionState.Tint / 100, SpotInk)
+            _lineColor = New SpotColor(ImpositionState.SpotTint / 100, SpotInk)
 
-            Button_KolorZnacznikaFalcu.Text = My.Resources.ResourceStrings.txtKolor & "" & ImpositionState.ProfileName & "" & My.Resources.ResourceStrings.txtOdcien & "" & CStr(ImpositionState.Tint) & ""
+            Button_KolorZnacznikaFalcu.Text = My.Resources.ResourceStrings.txtKolor & "" & ImpositionState.ProfileName & "" & My.Resources.ResourceStrings.txtOdcien & "" & CStr(ImpositionState.SpotTint) & ""
 
         End If
         If ImpositionState.IsFlipped = False Then
@@ -272,14 +272,14 @@ Partial Public Class Dodatkowe_Falcownica_OK
         End If
     End Sub
 
-    Private Sub OnSchematicRoundedScaleChanged(sender As Object, e As EventArgs) Handles ZoneParam1.ValueChanged, ZoneParam2.ValueChanged, ZoneParam3.ValueChanged, ZoneParam4.ValueChanged, ZoneParam5.ValueChanged, ZoneParam6.ValueChanged
+    Private Sub OnSchematicRoundedScaleChanged(sender As Object, e As EventArgs) Handles PageSpinner1.ValueChanged, PageSpinner2.ValueChanged, PageSpinner3.ValueChanged, PageSpinner4.ValueChanged, PageSpinner5.ValueChanged, PageSpinner6.ValueChanged
         If _isDirty Then
             ConfigXml.GetElementsByTagName(CStr(sender.name))(ListaSchematow.SelectedIndex).InnerText = CStr(Math.Round(sender.value * SettingsExporter.UnitScale, 1)).ToString(InvariantCulture)
             GenerujPodglad(Convert.ToInt32(nud_Filepage.Value))
         End If
     End Sub
 
-    Private Sub OnSchematicRoundedScaleChangedAlt(sender As Object, e As EventArgs) Handles InsetParam1.ValueChanged, InsetParam2.ValueChanged, InsetParam3.ValueChanged, InsetParam4.ValueChanged, InsetParam5.ValueChanged, InsetParam6.ValueChanged
+    Private Sub OnSchematicRoundedScaleChangedAlt(sender As Object, e As EventArgs) Handles FoldRowSpinner1.ValueChanged, FoldRowSpinner2.ValueChanged, FoldRowSpinner3.ValueChanged, FoldRowSpinner4.ValueChanged, FoldRowSpinner5.ValueChanged, PI6.ValueChanged
         If _isDirty Then
             ConfigXml.GetElementsByTagName(CStr(sender.name))(ListaSchematow.SelectedIndex).InnerText = CStr(Math.Round(sender.value * SettingsExporter.UnitScale, 1)).ToString(InvariantCulture)
             GenerujPodglad(Convert.ToInt32(nud_Filepage.Value))

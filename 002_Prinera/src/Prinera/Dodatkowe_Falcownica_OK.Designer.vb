@@ -75,7 +75,7 @@ Partial Class Dodatkowe_Falcownica_OK
     Me.btn_PreviewTrue = New DevComponents.DotNetBar.ButtonX()
     Me.btn_Wymiarowanie = New DevComponents.DotNetBar.ButtonX()
     Me.Viewer = New ceTe.DynamicPDF.Viewer.PdfViewer()
-    SetToolTip3(New System.Windows.Forms.ToolTip(Me._components))
+    Me.ToolTip1 = New System.Windows.Forms.ToolTip(Me._components)
     Me.GP_Parametry.SuspendLayout()
     Me.TableLayoutPanel10.SuspendLayout()
     Me.TableLayoutPanel9.SuspendLayout()
@@ -541,7 +541,7 @@ Partial Class Dodatkowe_Falcownica_OK
     Me.ButtonX_New.ShowSubItems = False
     Me.ButtonX_New.Style = DevComponents.DotNetBar.eDotNetBarStyle.Office2010
     Me.ButtonX_New.SubItemsExpandWidth = 30
-    GetToolTip().SetToolTip(Me.ButtonX_New, resources.GetString("ButtonX_New.ToolTip"))
+    ToolTip1.SetToolTip(Me.ButtonX_New, resources.GetString("ButtonX_New.ToolTip"))
     '
     'ListaSchematow
     '
@@ -746,7 +746,7 @@ Partial Class Dodatkowe_Falcownica_OK
     Me.btn_ViewerSzerokosc.ShowSubItems = False
     Me.btn_ViewerSzerokosc.Style = DevComponents.DotNetBar.eDotNetBarStyle.Office2010
     Me.btn_ViewerSzerokosc.SymbolSize = 12.0!
-    GetToolTip().SetToolTip(Me.btn_ViewerSzerokosc, resources.GetString("btn_ViewerSzerokosc.ToolTip"))
+    ToolTip1.SetToolTip(Me.btn_ViewerSzerokosc, resources.GetString("btn_ViewerSzerokosc.ToolTip"))
     '
     'btn_ViewerFit
     '
@@ -762,7 +762,7 @@ Partial Class Dodatkowe_Falcownica_OK
     Me.btn_ViewerFit.Shape = New DevComponents.DotNetBar.RoundRectangleShapeDescriptor()
     Me.btn_ViewerFit.Style = DevComponents.DotNetBar.eDotNetBarStyle.Office2010
     Me.btn_ViewerFit.SymbolSize = 12.0!
-    GetToolTip().SetToolTip(Me.btn_ViewerFit, resources.GetString("btn_ViewerFit.ToolTip"))
+    ToolTip1.SetToolTip(Me.btn_ViewerFit, resources.GetString("btn_ViewerFit.ToolTip"))
     '
     'btn_ViewerWysokosc
     '
@@ -778,7 +778,7 @@ Partial Class Dodatkowe_Falcownica_OK
     Me.btn_ViewerWysokosc.ShowSubItems = False
     Me.btn_ViewerWysokosc.Style = DevComponents.DotNetBar.eDotNetBarStyle.Office2010
     Me.btn_ViewerWysokosc.SymbolSize = 12.0!
-    GetToolTip().SetToolTip(Me.btn_ViewerWysokosc, resources.GetString("btn_ViewerWysokosc.ToolTip"))
+    ToolTip1.SetToolTip(Me.btn_ViewerWysokosc, resources.GetString("btn_ViewerWysokosc.ToolTip"))
     '
     'btn_Zoom100
     '
@@ -794,7 +794,7 @@ Partial Class Dodatkowe_Falcownica_OK
     Me.btn_Zoom100.Shape = New DevComponents.DotNetBar.RoundRectangleShapeDescriptor()
     Me.btn_Zoom100.Style = DevComponents.DotNetBar.eDotNetBarStyle.Office2010
     Me.btn_Zoom100.SymbolSize = 12.0!
-    GetToolTip().SetToolTip(Me.btn_Zoom100, resources.GetString("btn_Zoom100.ToolTip"))
+    ToolTip1.SetToolTip(Me.btn_Zoom100, resources.GetString("btn_Zoom100.ToolTip"))
     '
     'btn_ZoomPlus30
     '
@@ -810,7 +810,7 @@ Partial Class Dodatkowe_Falcownica_OK
     Me.btn_ZoomPlus30.Shape = New DevComponents.DotNetBar.RoundRectangleShapeDescriptor()
     Me.btn_ZoomPlus30.Style = DevComponents.DotNetBar.eDotNetBarStyle.Office2010
     Me.btn_ZoomPlus30.SymbolSize = 12.0!
-    GetToolTip().SetToolTip(Me.btn_ZoomPlus30, resources.GetString("btn_ZoomPlus30.ToolTip"))
+    ToolTip1.SetToolTip(Me.btn_ZoomPlus30, resources.GetString("btn_ZoomPlus30.ToolTip"))
     '
     'btn_ZoomMinus30
     '
@@ -826,7 +826,7 @@ Partial Class Dodatkowe_Falcownica_OK
     Me.btn_ZoomMinus30.Shape = New DevComponents.DotNetBar.RoundRectangleShapeDescriptor()
     Me.btn_ZoomMinus30.Style = DevComponents.DotNetBar.eDotNetBarStyle.Office2010
     Me.btn_ZoomMinus30.SymbolSize = 12.0!
-    GetToolTip().SetToolTip(Me.btn_ZoomMinus30, resources.GetString("btn_ZoomMinus30.ToolTip"))
+    ToolTip1.SetToolTip(Me.btn_ZoomMinus30, resources.GetString("btn_ZoomMinus30.ToolTip"))
     '
     'btn_WorkMode
     '
@@ -842,7 +842,7 @@ Partial Class Dodatkowe_Falcownica_OK
     Me.btn_WorkMode.Name = "btn_WorkMode"
     Me.btn_WorkMode.Style = DevComponents.DotNetBar.eDotNetBarStyle.Office2010
     Me.btn_WorkMode.SymbolSize = 12.0!
-    GetToolTip().SetToolTip(Me.btn_WorkMode, resources.GetString("btn_WorkMode.ToolTip"))
+    ToolTip1.SetToolTip(Me.btn_WorkMode, resources.GetString("btn_WorkMode.ToolTip"))
     '
     'btn_Lupka
     '
@@ -858,7 +858,7 @@ Partial Class Dodatkowe_Falcownica_OK
     Me.btn_Lupka.Name = "btn_Lupka"
     Me.btn_Lupka.Style = DevComponents.DotNetBar.eDotNetBarStyle.Office2010
     Me.btn_Lupka.SymbolSize = 12.0!
-    GetToolTip().SetToolTip(Me.btn_Lupka, resources.GetString("btn_Lupka.ToolTip"))
+    ToolTip1.SetToolTip(Me.btn_Lupka, resources.GetString("btn_Lupka.ToolTip"))
     '
     'btn_PaskiPrzewijania
     '
@@ -874,7 +874,7 @@ Partial Class Dodatkowe_Falcownica_OK
     Me.btn_PaskiPrzewijania.Name = "btn_PaskiPrzewijania"
     Me.btn_PaskiPrzewijania.Style = DevComponents.DotNetBar.eDotNetBarStyle.Office2010
     Me.btn_PaskiPrzewijania.SymbolSize = 12.0!
-    GetToolTip().SetToolTip(Me.btn_PaskiPrzewijania, resources.GetString("btn_PaskiPrzewijania.ToolTip"))
+    ToolTip1.SetToolTip(Me.btn_PaskiPrzewijania, resources.GetString("btn_PaskiPrzewijania.ToolTip"))
     '
     'btn_SIATKA_I
     '
@@ -890,7 +890,7 @@ Partial Class Dodatkowe_Falcownica_OK
     Me.btn_SIATKA_I.Name = "btn_SIATKA_I"
     Me.btn_SIATKA_I.Style = DevComponents.DotNetBar.eDotNetBarStyle.Office2010
     Me.btn_SIATKA_I.SymbolSize = 12.0!
-    GetToolTip().SetToolTip(Me.btn_SIATKA_I, resources.GetString("btn_SIATKA_I.ToolTip"))
+    ToolTip1.SetToolTip(Me.btn_SIATKA_I, resources.GetString("btn_SIATKA_I.ToolTip"))
     '
     'btn_PreviewTrue
     '
@@ -905,7 +905,7 @@ Partial Class Dodatkowe_Falcownica_OK
     Me.btn_PreviewTrue.Name = "btn_PreviewTrue"
     Me.btn_PreviewTrue.Style = DevComponents.DotNetBar.eDotNetBarStyle.Office2010
     Me.btn_PreviewTrue.SymbolSize = 13.0!
-    GetToolTip().SetToolTip(Me.btn_PreviewTrue, resources.GetString("btn_PreviewTrue.ToolTip"))
+    ToolTip1.SetToolTip(Me.btn_PreviewTrue, resources.GetString("btn_PreviewTrue.ToolTip"))
     '
     'btn_Wymiarowanie
     '
@@ -921,7 +921,7 @@ Partial Class Dodatkowe_Falcownica_OK
     Me.btn_Wymiarowanie.Name = "btn_Wymiarowanie"
     Me.btn_Wymiarowanie.Style = DevComponents.DotNetBar.eDotNetBarStyle.Office2010
     Me.btn_Wymiarowanie.SymbolSize = 13.0!
-    GetToolTip().SetToolTip(Me.btn_Wymiarowanie, resources.GetString("btn_Wymiarowanie.ToolTip"))
+    ToolTip1.SetToolTip(Me.btn_Wymiarowanie, resources.GetString("btn_Wymiarowanie.ToolTip"))
     '
     'Viewer
     '

@@ -2,20 +2,20 @@ Namespace Prinera
 Partial Class Dodatkowe_GeneratorPaskow
     Inherits DevComponents.DotNetBar.Office2007Form
 
-    Friend WithEvents ProgramGroupPanel As DevComponents.DotNetBar.Controls.GroupPanel
+    Friend WithEvents gp_Programowy As DevComponents.DotNetBar.Controls.GroupPanel
     Friend WithEvents SecondLayoutPanel As TableLayoutPanel
     Friend WithEvents InfoLabel5 As DevComponents.DotNetBar.LabelX
     Friend WithEvents OpenFileDialogCCS As OpenFileDialog
-    Friend WithEvents SaveCssDialog As SaveFileDialog
+    Friend WithEvents SaveFileDialogCCS As SaveFileDialog
     Friend WithEvents InfoLabel3 As DevComponents.DotNetBar.LabelX
     Friend WithEvents InfoLabel2 As DevComponents.DotNetBar.LabelX
     Friend WithEvents InfoLabel1 As DevComponents.DotNetBar.LabelX
     Friend WithEvents OkButtonsPanel As TableLayoutPanel
-    Friend Shadows WithEvents CancelButton As DevComponents.DotNetBar.ButtonX
-    Friend WithEvents OkButton As DevComponents.DotNetBar.ButtonX
-    Friend WithEvents StripZoneCountUpDown As NumericUpDown
-    Friend WithEvents CellWidthUpDown As NumericUpDown
-    Friend WithEvents CellHeightUpDown As NumericUpDown
+    Friend WithEvents btn_Anuluj As DevComponents.DotNetBar.ButtonX
+    Friend WithEvents btn_OK As DevComponents.DotNetBar.ButtonX
+    Friend WithEvents nud_PaskiIloscStref As NumericUpDown
+    Friend WithEvents nud_PaskiSzerokoscKostki As NumericUpDown
+    Friend WithEvents nud_PaskiWysokoscKostki As NumericUpDown
     Friend WithEvents ToolTip As ToolTip
     Friend WithEvents FirstLayoutPanel As TableLayoutPanel
     Friend WithEvents OptionCheckBox9 As CheckBox
@@ -30,22 +30,22 @@ Partial Class Dodatkowe_GeneratorPaskow
     Friend WithEvents OptionCheckBox6 As CheckBox
     Friend WithEvents OptionCheckBox5 As CheckBox
     Friend WithEvents OptionCheckBox4 As CheckBox
-    Friend WithEvents PredefinedStripParametersLayoutPanel As TableLayoutPanel
+    Friend WithEvents tlp_ParametryPaskadefiniowanego As TableLayoutPanel
     Friend WithEvents SequencePdfDocument As O2S.Components.PDFView4NET.PDFDocument
-    Friend WithEvents ContextMenuBar As DevComponents.DotNetBar.ContextMenuBar
-    Friend WithEvents CellColorsMenu As DevComponents.DotNetBar.ButtonItem
-    Friend WithEvents UpperCellColorButton As DevComponents.DotNetBar.ButtonItem
-    Friend WithEvents LowerCellColorButton As DevComponents.DotNetBar.ButtonItem
-    Public WithEvents SequenceViewer As O2S.Components.PDFView4NET.PDFPageView
-    Friend WithEvents StripPreviewGroupPanel As DevComponents.DotNetBar.Controls.GroupPanel
-    Friend WithEvents LayoutPanelFive As TableLayoutPanel
-    Friend WithEvents DrawBottomStripsSwitch As DevComponents.DotNetBar.Controls.SwitchButton
-    Friend WithEvents SavePredefinedStripButton As DevComponents.DotNetBar.ButtonX
-    Friend WithEvents OpenPredefinedStripButton As DevComponents.DotNetBar.ButtonX
-    Friend WithEvents GroupPanelOne As DevComponents.DotNetBar.Controls.GroupPanel
-    Public WithEvents StripViewer As O2S.Components.PDFView4NET.PDFPageView
+    Friend WithEvents ContextMenuBar1 As DevComponents.DotNetBar.ContextMenuBar
+    Friend WithEvents MenuKoloryKostek As DevComponents.DotNetBar.ButtonItem
+    Friend WithEvents BtnKolorKostkiGornej As DevComponents.DotNetBar.ButtonItem
+    Friend WithEvents BtnKolorKostkiDolnej As DevComponents.DotNetBar.ButtonItem
+    Public WithEvents ViewerSekwencji As O2S.Components.PDFView4NET.PDFPageView
+    Friend WithEvents gp_PodgladPaska As DevComponents.DotNetBar.Controls.GroupPanel
+    Friend WithEvents TableLayoutPanel5 As TableLayoutPanel
+    Friend WithEvents sb_PaskiRysujDolne As DevComponents.DotNetBar.Controls.SwitchButton
+    Friend WithEvents btn_ZapiszPasekDefiniowany As DevComponents.DotNetBar.ButtonX
+    Friend WithEvents btn_OtworzPasekDefiniowany As DevComponents.DotNetBar.ButtonX
+    Friend WithEvents GroupPanel1 As DevComponents.DotNetBar.Controls.GroupPanel
+    Public WithEvents ViewerPaska As O2S.Components.PDFView4NET.PDFPageView
     Friend WithEvents StripPdfDocument As O2S.Components.PDFView4NET.PDFDocument
-    Friend WithEvents SavePdfDialog As SaveFileDialog
-    Friend WithEvents SaveCssItem As DevComponents.DotNetBar.CheckBoxItem
+    Friend WithEvents SaveFileDialogPDF As SaveFileDialog
+    Friend WithEvents ZapiszPlikCSS As DevComponents.DotNetBar.CheckBoxItem
 End Class
 End Namespace

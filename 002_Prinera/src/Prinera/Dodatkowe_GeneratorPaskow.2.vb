@@ -85,7 +85,7 @@ Namespace Prinera
 
                 ' A tint of 0.4 becomes 40. It is divided by 100 again when the SpotColor is
                 ' rebuilt.
-                ImpositionState.TintPercent = sc2sp.Tint * 100
+                ImpositionState.SpotTint = sc2sp.Tint * 100
 
             End If
 
@@ -126,7 +126,7 @@ Namespace Prinera
                     ' A new ink is built each time, so the cell no longer shares the ink object it
                     ' had before.
                     _lowerSpotInks(Numer_kostki) = New SpotColorInk(ImpositionState.ProfileName, akolor)
-                    LowerCellColors(Numer_kostki) = New SpotColor(ImpositionState.TintPercent / 100, _lowerSpotInks(Numer_kostki))
+                    LowerCellColors(Numer_kostki) = New SpotColor(ImpositionState.SpotTint / 100, _lowerSpotInks(Numer_kostki))
 
                 End If
             End If
@@ -173,18 +173,18 @@ Namespace Prinera
 
             ' Index 0 to 11 maps to OptionCheckBox1 to OptionCheckBox12, and any other index sets
             ' no tooltip.
-            If Numer_kostki = 0 Then Me.GetToolTipInstance().SetToolTip(Me.OptionCheckBox1, tooltipPantone + vbCrLf + tooltipPantone1)
-            If Numer_kostki = 1 Then Me.GetToolTipInstance().SetToolTip(Me.OptionCheckBox2, tooltipPantone + vbCrLf + tooltipPantone1)
-            If Numer_kostki = 2 Then Me.GetToolTipInstance().SetToolTip(Me.OptionCheckBox3, tooltipPantone + vbCrLf + tooltipPantone1)
-            If Numer_kostki = 3 Then Me.GetToolTipInstance().SetToolTip(Me.OptionCheckBox4, tooltipPantone + vbCrLf + tooltipPantone1)
-            If Numer_kostki = 4 Then Me.GetToolTipInstance().SetToolTip(Me.OptionCheckBox5, tooltipPantone + vbCrLf + tooltipPantone1)
-            If Numer_kostki = 5 Then Me.GetToolTipInstance().SetToolTip(Me.OptionCheckBox6, tooltipPantone + vbCrLf + tooltipPantone1)
-            If Numer_kostki = 6 Then Me.GetToolTipInstance().SetToolTip(Me.OptionCheckBox7, tooltipPantone + vbCrLf + tooltipPantone1)
-            If Numer_kostki = 7 Then Me.GetToolTipInstance().SetToolTip(Me.OptionCheckBox8, tooltipPantone + vbCrLf + tooltipPantone1)
-            If Numer_kostki = 8 Then Me.GetToolTipInstance().SetToolTip(Me.OptionCheckBox9, tooltipPantone + vbCrLf + tooltipPantone1)
-            If Numer_kostki = 9 Then Me.GetToolTipInstance().SetToolTip(Me.OptionCheckBox10, tooltipPantone + vbCrLf + tooltipPantone1)
-            If Numer_kostki = 10 Then Me.GetToolTipInstance().SetToolTip(Me.OptionCheckBox11, tooltipPantone + vbCrLf + tooltipPantone1)
-            If Numer_kostki = 11 Then Me.GetToolTipInstance().SetToolTip(Me.OptionCheckBox12, tooltipPantone + vbCrLf + tooltipPantone1)
+            If Numer_kostki = 0 Then Me.ToolTip.SetToolTip(Me.OptionCheckBox1, tooltipPantone + vbCrLf + tooltipPantone1)
+            If Numer_kostki = 1 Then Me.ToolTip.SetToolTip(Me.OptionCheckBox2, tooltipPantone + vbCrLf + tooltipPantone1)
+            If Numer_kostki = 2 Then Me.ToolTip.SetToolTip(Me.OptionCheckBox3, tooltipPantone + vbCrLf + tooltipPantone1)
+            If Numer_kostki = 3 Then Me.ToolTip.SetToolTip(Me.OptionCheckBox4, tooltipPantone + vbCrLf + tooltipPantone1)
+            If Numer_kostki = 4 Then Me.ToolTip.SetToolTip(Me.OptionCheckBox5, tooltipPantone + vbCrLf + tooltipPantone1)
+            If Numer_kostki = 5 Then Me.ToolTip.SetToolTip(Me.OptionCheckBox6, tooltipPantone + vbCrLf + tooltipPantone1)
+            If Numer_kostki = 6 Then Me.ToolTip.SetToolTip(Me.OptionCheckBox7, tooltipPantone + vbCrLf + tooltipPantone1)
+            If Numer_kostki = 7 Then Me.ToolTip.SetToolTip(Me.OptionCheckBox8, tooltipPantone + vbCrLf + tooltipPantone1)
+            If Numer_kostki = 8 Then Me.ToolTip.SetToolTip(Me.OptionCheckBox9, tooltipPantone + vbCrLf + tooltipPantone1)
+            If Numer_kostki = 9 Then Me.ToolTip.SetToolTip(Me.OptionCheckBox10, tooltipPantone + vbCrLf + tooltipPantone1)
+            If Numer_kostki = 10 Then Me.ToolTip.SetToolTip(Me.OptionCheckBox11, tooltipPantone + vbCrLf + tooltipPantone1)
+            If Numer_kostki = 11 Then Me.ToolTip.SetToolTip(Me.OptionCheckBox12, tooltipPantone + vbCrLf + tooltipPantone1)
 
         End Sub
 
@@ -220,7 +220,7 @@ Namespace Prinera
                 ImpositionState.ProfileName = sc2sp2.Name.Replace("pantone", "") ' numer koloru Pantone
 
 
-                ImpositionState.TintPercent = sc2sp.Tint * 100
+                ImpositionState.SpotTint = sc2sp.Tint * 100
 
             End If
 
@@ -248,7 +248,7 @@ Namespace Prinera
             If ImpositionState.IsFlipped = True Then
                 Dim akolor As New CmykColor(ImpositionState.GapHeight / 100, ImpositionState.RowGap / 100, ImpositionState.PrintCopies / 100, ImpositionState.ColumnGap / 100)
                 _upperSpotInks(Numer_kostki) = New SpotColorInk(ImpositionState.ProfileName, akolor)
-                CellColors(Numer_kostki) = New SpotColor(ImpositionState.TintPercent / 100, _upperSpotInks(Numer_kostki))
+                CellColors(Numer_kostki) = New SpotColor(ImpositionState.SpotTint / 100, _upperSpotInks(Numer_kostki))
 
             End If
 
@@ -289,18 +289,18 @@ Namespace Prinera
             End If
 
 
-            If Numer_kostki = 0 Then Me.GetToolTipInstance().SetToolTip(Me.OptionCheckBox1, tooltipPantone + vbCrLf + tooltipPantone1)
-            If Numer_kostki = 1 Then Me.GetToolTipInstance().SetToolTip(Me.OptionCheckBox2, tooltipPantone + vbCrLf + tooltipPantone1)
-            If Numer_kostki = 2 Then Me.GetToolTipInstance().SetToolTip(Me.OptionCheckBox3, tooltipPantone + vbCrLf + tooltipPantone1)
-            If Numer_kostki = 3 Then Me.GetToolTipInstance().SetToolTip(Me.OptionCheckBox4, tooltipPantone + vbCrLf + tooltipPantone1)
-            If Numer_kostki = 4 Then Me.GetToolTipInstance().SetToolTip(Me.OptionCheckBox5, tooltipPantone + vbCrLf + tooltipPantone1)
-            If Numer_kostki = 5 Then Me.GetToolTipInstance().SetToolTip(Me.OptionCheckBox6, tooltipPantone + vbCrLf + tooltipPantone1)
-            If Numer_kostki = 6 Then Me.GetToolTipInstance().SetToolTip(Me.OptionCheckBox7, tooltipPantone + vbCrLf + tooltipPantone1)
-            If Numer_kostki = 7 Then Me.GetToolTipInstance().SetToolTip(Me.OptionCheckBox8, tooltipPantone + vbCrLf + tooltipPantone1)
-            If Numer_kostki = 8 Then Me.GetToolTipInstance().SetToolTip(Me.OptionCheckBox9, tooltipPantone + vbCrLf + tooltipPantone1)
-            If Numer_kostki = 9 Then Me.GetToolTipInstance().SetToolTip(Me.OptionCheckBox10, tooltipPantone + vbCrLf + tooltipPantone1)
-            If Numer_kostki = 10 Then Me.GetToolTipInstance().SetToolTip(Me.OptionCheckBox11, tooltipPantone + vbCrLf + tooltipPantone1)
-            If Numer_kostki = 11 Then Me.GetToolTipInstance().SetToolTip(Me.OptionCheckBox12, tooltipPantone + vbCrLf + tooltipPantone1)
+            If Numer_kostki = 0 Then Me.ToolTip.SetToolTip(Me.OptionCheckBox1, tooltipPantone + vbCrLf + tooltipPantone1)
+            If Numer_kostki = 1 Then Me.ToolTip.SetToolTip(Me.OptionCheckBox2, tooltipPantone + vbCrLf + tooltipPantone1)
+            If Numer_kostki = 2 Then Me.ToolTip.SetToolTip(Me.OptionCheckBox3, tooltipPantone + vbCrLf + tooltipPantone1)
+            If Numer_kostki = 3 Then Me.ToolTip.SetToolTip(Me.OptionCheckBox4, tooltipPantone + vbCrLf + tooltipPantone1)
+            If Numer_kostki = 4 Then Me.ToolTip.SetToolTip(Me.OptionCheckBox5, tooltipPantone + vbCrLf + tooltipPantone1)
+            If Numer_kostki = 5 Then Me.ToolTip.SetToolTip(Me.OptionCheckBox6, tooltipPantone + vbCrLf + tooltipPantone1)
+            If Numer_kostki = 6 Then Me.ToolTip.SetToolTip(Me.OptionCheckBox7, tooltipPantone + vbCrLf + tooltipPantone1)
+            If Numer_kostki = 7 Then Me.ToolTip.SetToolTip(Me.OptionCheckBox8, tooltipPantone + vbCrLf + tooltipPantone1)
+            If Numer_kostki = 8 Then Me.ToolTip.SetToolTip(Me.OptionCheckBox9, tooltipPantone + vbCrLf + tooltipPantone1)
+            If Numer_kostki = 9 Then Me.ToolTip.SetToolTip(Me.OptionCheckBox10, tooltipPantone + vbCrLf + tooltipPantone1)
+            If Numer_kostki = 10 Then Me.ToolTip.SetToolTip(Me.OptionCheckBox11, tooltipPantone + vbCrLf + tooltipPantone1)
+            If Numer_kostki = 11 Then Me.ToolTip.SetToolTip(Me.OptionCheckBox12, tooltipPantone + vbCrLf + tooltipPantone1)
 
         End Sub
 

@@ -9,8 +9,10 @@ Imports SettingsExport
 Namespace Prinera
 Partial Public Class Dodatkowe_GeneratorPaskow
     Inherits DevComponents.DotNetBar.Office2007Form
+#If False Then ' repeats the declarations in Dodatkowe_GeneratorPaskow.2.Designer.vb
     Public WithEvents ViewerSekwencji As O2S.Components.PDFView4NET.PDFPageView
     Public WithEvents ViewerPaska As O2S.Components.PDFView4NET.PDFPageView
+#End If
 
 
     Private Sub OnFormLoad(ByVal d As Object, ByVal e As EventArgs)
@@ -148,51 +150,51 @@ Partial Public Class Dodatkowe_GeneratorPaskow
             End If
 
             If i = 0 Then
-                GetToolTipInstance().SetToolTip(OptionCheckBox1, _tooltipy_Nazwa & " - Udzial: " & _tooltipy_Udzial)
+                ToolTip.SetToolTip(OptionCheckBox1, _tooltipy_Nazwa & " - Udzial: " & _tooltipy_Udzial)
             End If
 
             If i = 1 Then
-                GetToolTipInstance().SetToolTip(OptionCheckBox2, _tooltipy_Nazwa & " - Udzial: " & _tooltipy_Udzial)
+                ToolTip.SetToolTip(OptionCheckBox2, _tooltipy_Nazwa & " - Udzial: " & _tooltipy_Udzial)
             End If
 
             If i = 2 Then
-                GetToolTipInstance().SetToolTip(OptionCheckBox3, _tooltipy_Nazwa & " - Udzial: " & _tooltipy_Udzial)
+                ToolTip.SetToolTip(OptionCheckBox3, _tooltipy_Nazwa & " - Udzial: " & _tooltipy_Udzial)
             End If
 
             If i = 3 Then
-                GetToolTipInstance().SetToolTip(OptionCheckBox4, _tooltipy_Nazwa & " - Udzial: " & _tooltipy_Udzial)
+                ToolTip.SetToolTip(OptionCheckBox4, _tooltipy_Nazwa & " - Udzial: " & _tooltipy_Udzial)
             End If
 
             If i = 4 Then
-                GetToolTipInstance().SetToolTip(OptionCheckBox5, _tooltipy_Nazwa & " - Udzial: " & _tooltipy_Udzial)
+                ToolTip.SetToolTip(OptionCheckBox5, _tooltipy_Nazwa & " - Udzial: " & _tooltipy_Udzial)
             End If
 
             If i = 5 Then
-                GetToolTipInstance().SetToolTip(OptionCheckBox6, _tooltipy_Nazwa & " - Udzial: " & _tooltipy_Udzial)
+                ToolTip.SetToolTip(OptionCheckBox6, _tooltipy_Nazwa & " - Udzial: " & _tooltipy_Udzial)
             End If
 
             If i = 6 Then
-                GetToolTipInstance().SetToolTip(OptionCheckBox7, _tooltipy_Nazwa & " - Udzial: " & _tooltipy_Udzial)
+                ToolTip.SetToolTip(OptionCheckBox7, _tooltipy_Nazwa & " - Udzial: " & _tooltipy_Udzial)
             End If
 
             If i = 7 Then
-                GetToolTipInstance().SetToolTip(OptionCheckBox8, _tooltipy_Nazwa & " - Udzial: " & _tooltipy_Udzial)
+                ToolTip.SetToolTip(OptionCheckBox8, _tooltipy_Nazwa & " - Udzial: " & _tooltipy_Udzial)
             End If
 
             If i = 8 Then
-                GetToolTipInstance().SetToolTip(OptionCheckBox9, _tooltipy_Nazwa & " - Udzial: " & _tooltipy_Udzial)
+                ToolTip.SetToolTip(OptionCheckBox9, _tooltipy_Nazwa & " - Udzial: " & _tooltipy_Udzial)
             End If
 
             If i = 9 Then
-                GetToolTipInstance().SetToolTip(OptionCheckBox10, _tooltipy_Nazwa & " - Udzial: " & _tooltipy_Udzial)
+                ToolTip.SetToolTip(OptionCheckBox10, _tooltipy_Nazwa & " - Udzial: " & _tooltipy_Udzial)
             End If
 
             If i = 10 Then
-                GetToolTipInstance().SetToolTip(OptionCheckBox11, _tooltipy_Nazwa & " - Udzial: " & _tooltipy_Udzial)
+                ToolTip.SetToolTip(OptionCheckBox11, _tooltipy_Nazwa & " - Udzial: " & _tooltipy_Udzial)
             End If
 
             If i = 11 Then
-                GetToolTipInstance().SetToolTip(OptionCheckBox12, _tooltipy_Nazwa & " - Udzial: " & _tooltipy_Udzial)
+                ToolTip.SetToolTip(OptionCheckBox12, _tooltipy_Nazwa & " - Udzial: " & _tooltipy_Udzial)
             End If
         Next
 
@@ -275,7 +277,7 @@ Partial Public Class Dodatkowe_GeneratorPaskow
         ' SecondPdfStream holds the only rendered strip; OnSaveClick writes this stream, so what
         ' is saved is the last preview drawn.
         SecondaryDocument.Draw(Me.SecondPdfStream)
-        GetStripPdfDocument().Load(Me.SecondPdfStream)
+        StripPdfDocument.Load(Me.SecondPdfStream)
 
         ViewerPaska.Visible = True
         Cursor.Current = Cursors.Default
@@ -317,7 +319,7 @@ Partial Public Class Dodatkowe_GeneratorPaskow
 
             Me.MainDocument.Pages.Add(FirstPage)
             MainDocument.Draw(Me.PdfStream)
-            GetSequencePdfDocument().Load(Me.PdfStream)
+            SequencePdfDocument.Load(Me.PdfStream)
             ViewerSekwencji.Visible = True
         End If
         Cursor.Current = Cursors.Default

@@ -27,7 +27,7 @@ Partial Public Class Dodatkowe_GeneratorPaskow
         ' Skipped while updates are suppressed, so setting the control from code does not trigger
         ' a redraw.
         If Not Me._suppressUpdates Then
-            Me.GapWidth = Convert.ToSingle (Me.nud_PaskiWysokoscKostki.Value)*GlobalState.LayoutOptions.UnitScale
+            Me.GapWidth = Convert.ToSingle (Me.nud_PaskiWysokoscKostki.Value)*SettingsExport.SettingsExporter.UnitScale
             ' The width control is disabled while both previews redraw and is enabled again
             ' afterwards.
             Me.nud_PaskiSzerokoscKostki.Enabled = False
@@ -85,7 +85,7 @@ Partial Public Class Dodatkowe_GeneratorPaskow
     ''' Nothing is written back while options are loading.
     ''' </summary>
     Private Sub OnXmlValueChanged (d As Object, e As EventArgs)
-        If Not GlobalState.LayoutOptions.IsLoading Then
+        If Not SettingsExport.SettingsExporter.IsLoading Then
             Me._stripDefinition.GetElementsByTagName (CStr (d.Tag))(0).InnerText = CStr (d.Text)
         End If
     End Sub

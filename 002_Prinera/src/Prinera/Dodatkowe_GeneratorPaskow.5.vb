@@ -38,7 +38,7 @@ Partial Public Class Dodatkowe_GeneratorPaskow
 
             ' The sequence preview is closed and hidden before the controls change, and is redrawn
             ' only after all twelve patches are loaded.
-            GetSequencePdfDocument().Close()
+            SequencePdfDocument.Close()
             ViewerSekwencji.Visible = False
             ' Handlers that check this flag can skip work while each control is set; it is cleared
             ' before the single recalculation and redraw below.
@@ -116,18 +116,18 @@ Partial Public Class Dodatkowe_GeneratorPaskow
 
                 ' The tooltip shows the upper colour on the first line and the lower colour on the
                 ' second; a side matching neither branch leaves its line empty.
-                If x = 0 Then GetToolTipInstance().SetToolTip(OptionCheckBox1, upperText & vbNewLine & lowerText)
-                If x = 1 Then GetToolTipInstance().SetToolTip(OptionCheckBox2, upperText & vbNewLine & lowerText)
-                If x = 2 Then GetToolTipInstance().SetToolTip(OptionCheckBox3, upperText & vbNewLine & lowerText)
-                If x = 3 Then GetToolTipInstance().SetToolTip(OptionCheckBox4, upperText & vbNewLine & lowerText)
-                If x = 4 Then GetToolTipInstance().SetToolTip(OptionCheckBox5, upperText & vbNewLine & lowerText)
-                If x = 5 Then GetToolTipInstance().SetToolTip(OptionCheckBox6, upperText & vbNewLine & lowerText)
-                If x = 6 Then GetToolTipInstance().SetToolTip(OptionCheckBox7, upperText & vbNewLine & lowerText)
-                If x = 7 Then GetToolTipInstance().SetToolTip(OptionCheckBox8, upperText & vbNewLine & lowerText)
-                If x = 8 Then GetToolTipInstance().SetToolTip(OptionCheckBox9, upperText & vbNewLine & lowerText)
-                If x = 9 Then GetToolTipInstance().SetToolTip(OptionCheckBox10, upperText & vbNewLine & lowerText)
-                If x = 10 Then GetToolTipInstance().SetToolTip(OptionCheckBox11, upperText & vbNewLine & lowerText)
-                If x = 11 Then GetToolTipInstance().SetToolTip(OptionCheckBox12, upperText & vbNewLine & lowerText)
+                If x = 0 Then ToolTip.SetToolTip(OptionCheckBox1, upperText & vbNewLine & lowerText)
+                If x = 1 Then ToolTip.SetToolTip(OptionCheckBox2, upperText & vbNewLine & lowerText)
+                If x = 2 Then ToolTip.SetToolTip(OptionCheckBox3, upperText & vbNewLine & lowerText)
+                If x = 3 Then ToolTip.SetToolTip(OptionCheckBox4, upperText & vbNewLine & lowerText)
+                If x = 4 Then ToolTip.SetToolTip(OptionCheckBox5, upperText & vbNewLine & lowerText)
+                If x = 5 Then ToolTip.SetToolTip(OptionCheckBox6, upperText & vbNewLine & lowerText)
+                If x = 6 Then ToolTip.SetToolTip(OptionCheckBox7, upperText & vbNewLine & lowerText)
+                If x = 7 Then ToolTip.SetToolTip(OptionCheckBox8, upperText & vbNewLine & lowerText)
+                If x = 8 Then ToolTip.SetToolTip(OptionCheckBox9, upperText & vbNewLine & lowerText)
+                If x = 9 Then ToolTip.SetToolTip(OptionCheckBox10, upperText & vbNewLine & lowerText)
+                If x = 10 Then ToolTip.SetToolTip(OptionCheckBox11, upperText & vbNewLine & lowerText)
+                If x = 11 Then ToolTip.SetToolTip(OptionCheckBox12, upperText & vbNewLine & lowerText)
 
             Next
 

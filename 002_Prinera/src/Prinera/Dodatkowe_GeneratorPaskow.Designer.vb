@@ -37,14 +37,14 @@ Partial Class Dodatkowe_GeneratorPaskow
         Me.InfoLabel1 = New DevComponents.DotNetBar.LabelX()
         Me.InfoLabel2 = New DevComponents.DotNetBar.LabelX()
         Me.ViewerSekwencji = New O2S.Components.PDFView4NET.PDFPageView()
-        Me.SetSequencePdfDocument(New O2S.Components.PDFView4NET.PDFDocument(Me._components))
+        Me.SequencePdfDocument = New O2S.Components.PDFView4NET.PDFDocument(Me._components)
         Me.OpenFileDialogCCS = New System.Windows.Forms.OpenFileDialog()
         Me.SaveFileDialogCCS = New System.Windows.Forms.SaveFileDialog()
         Me.OkButtonsPanel = New System.Windows.Forms.TableLayoutPanel()
         Me.btn_Anuluj = New DevComponents.DotNetBar.ButtonX()
         Me.btn_OK = New DevComponents.DotNetBar.ButtonX()
         Me.ZapiszPlikCSS = New DevComponents.DotNetBar.CheckBoxItem()
-        Me.SetToolTipInstance(New System.Windows.Forms.ToolTip(Me._components))
+        Me.ToolTip = New System.Windows.Forms.ToolTip(Me._components)
         Me.ContextMenuBar1 = New DevComponents.DotNetBar.ContextMenuBar()
         Me.MenuKoloryKostek = New DevComponents.DotNetBar.ButtonItem()
         Me.BtnKolorKostkiGornej = New DevComponents.DotNetBar.ButtonItem()
@@ -52,7 +52,7 @@ Partial Class Dodatkowe_GeneratorPaskow
         Me.gp_PodgladPaska = New DevComponents.DotNetBar.Controls.GroupPanel()
         Me.GroupPanel1 = New DevComponents.DotNetBar.Controls.GroupPanel()
         Me.ViewerPaska = New O2S.Components.PDFView4NET.PDFPageView()
-        Me.SetStripPdfDocument(New O2S.Components.PDFView4NET.PDFDocument(Me._components))
+        Me.StripPdfDocument = New O2S.Components.PDFView4NET.PDFDocument(Me._components)
         Me.SaveFileDialogPDF = New System.Windows.Forms.SaveFileDialog()
         CType(Me.nud_PaskiSzerokoscKostki, System.ComponentModel.ISupportInitialize).BeginInit()
         CType(Me.nud_PaskiWysokoscKostki, System.ComponentModel.ISupportInitialize).BeginInit()
@@ -156,7 +156,7 @@ Partial Class Dodatkowe_GeneratorPaskow
         Me.sb_PaskiRysujDolne.Name = "sb_PaskiRysujDolne"
         Me.sb_PaskiRysujDolne.ReadOnlyMarkerColor = System.Drawing.Color.Empty
         Me.sb_PaskiRysujDolne.Style = DevComponents.DotNetBar.eDotNetBarStyle.Office2010
-        Me.GetToolTipInstance().SetToolTip(Me.sb_PaskiRysujDolne, resources.GetString("sb_PaskiRysujDolne.ToolTip"))
+        Me.ToolTip.SetToolTip(Me.sb_PaskiRysujDolne, resources.GetString("sb_PaskiRysujDolne.ToolTip"))
         '
         'btn_ZapiszPasekDefiniowany
         '
@@ -173,7 +173,7 @@ Partial Class Dodatkowe_GeneratorPaskow
         Me.btn_ZapiszPasekDefiniowany.Name = "btn_ZapiszPasekDefiniowany"
         Me.btn_ZapiszPasekDefiniowany.Style = DevComponents.DotNetBar.eDotNetBarStyle.Office2010
         Me.btn_ZapiszPasekDefiniowany.SymbolSize = 12.0!
-        Me.GetToolTipInstance().SetToolTip(Me.btn_ZapiszPasekDefiniowany, resources.GetString("btn_ZapiszPasekDefiniowany.ToolTip"))
+        Me.ToolTip.SetToolTip(Me.btn_ZapiszPasekDefiniowany, resources.GetString("btn_ZapiszPasekDefiniowany.ToolTip"))
         '
         'btn_OtworzPasekDefiniowany
         '
@@ -190,7 +190,7 @@ Partial Class Dodatkowe_GeneratorPaskow
         Me.btn_OtworzPasekDefiniowany.Name = "btn_OtworzPasekDefiniowany"
         Me.btn_OtworzPasekDefiniowany.Style = DevComponents.DotNetBar.eDotNetBarStyle.Office2010
         Me.btn_OtworzPasekDefiniowany.SymbolSize = 12.0!
-        Me.GetToolTipInstance().SetToolTip(Me.btn_OtworzPasekDefiniowany, resources.GetString("btn_OtworzPasekDefiniowany.ToolTip"))
+        Me.ToolTip.SetToolTip(Me.btn_OtworzPasekDefiniowany, resources.GetString("btn_OtworzPasekDefiniowany.ToolTip"))
         '
         'InfoLabel5
         '
@@ -398,7 +398,7 @@ Partial Class Dodatkowe_GeneratorPaskow
         Me.ViewerSekwencji.DefaultInkAnnotationWidth = 1.0R
         Me.ViewerSekwencji.DefaultRectangleAnnotationBorderWidth = 1.0R
         resources.ApplyResources(Me.ViewerSekwencji, "ViewerSekwencji")
-        Me.ViewerSekwencji.Document = Me.GetSequencePdfDocument()
+        Me.ViewerSekwencji.Document = Me.SequencePdfDocument
         Me.ViewerSekwencji.DownscaleLargeImages = False
         Me.ViewerSekwencji.EnableRepeatedKeys = False
         Me.ViewerSekwencji.Name = "ViewerSekwencji"
@@ -413,11 +413,11 @@ Partial Class Dodatkowe_GeneratorPaskow
         Me.ViewerSekwencji.TextSelectionColor = System.Drawing.Color.Transparent
         Me.ViewerSekwencji.WorkMode = O2S.Components.PDFView4NET.UserInteractiveWorkMode.Default
         Me.ViewerSekwencji.ZoomMode = O2S.Components.PDFView4NET.PDFZoomMode.FitToBounds
-        Me.GetSequencePdfDocument().Metadata = Nothing
-        Me.GetSequencePdfDocument().PageLayout = O2S.Components.PDFView4NET.PDFPageLayout.SinglePage
-        Me.GetSequencePdfDocument().PageMode = O2S.Components.PDFView4NET.PDFPageMode.UseNone
-        Me.GetSequencePdfDocument().PrerenderDocumentPages = True
-        Me.GetSequencePdfDocument().SerialNumber = "PDFVIEW4NET-SERIAL-PLACEHOLDER"
+        Me.SequencePdfDocument.Metadata = Nothing
+        Me.SequencePdfDocument.PageLayout = O2S.Components.PDFView4NET.PDFPageLayout.SinglePage
+        Me.SequencePdfDocument.PageMode = O2S.Components.PDFView4NET.PDFPageMode.UseNone
+        Me.SequencePdfDocument.PrerenderDocumentPages = True
+        Me.SequencePdfDocument.SerialNumber = "PDFVIEW4NET-SERIAL-PLACEHOLDER"
         '
         'OpenFileDialogCCS
         '
@@ -466,7 +466,7 @@ Partial Class Dodatkowe_GeneratorPaskow
         Me.btn_OK.Style = DevComponents.DotNetBar.eDotNetBarStyle.Office2010
         Me.btn_OK.SubItems.AddRange(New DevComponents.DotNetBar.BaseItem() {Me.ZapiszPlikCSS})
         Me.btn_OK.SubItemsExpandWidth = 32
-        Me.GetToolTipInstance().SetToolTip(Me.btn_OK, resources.GetString("btn_OK.ToolTip"))
+        Me.ToolTip.SetToolTip(Me.btn_OK, resources.GetString("btn_OK.ToolTip"))
         '
         'ZapiszPlikCSS
         '
@@ -599,7 +599,7 @@ Partial Class Dodatkowe_GeneratorPaskow
         Me.ViewerPaska.DefaultInkAnnotationWidth = 1.0R
         Me.ViewerPaska.DefaultRectangleAnnotationBorderWidth = 1.0R
         resources.ApplyResources(Me.ViewerPaska, "ViewerPaska")
-        Me.ViewerPaska.Document = Me.GetStripPdfDocument()
+        Me.ViewerPaska.Document = Me.StripPdfDocument
         Me.ViewerPaska.DownscaleLargeImages = False
         Me.ViewerPaska.EnableRepeatedKeys = False
         Me.ViewerPaska.Name = "ViewerPaska"
@@ -614,11 +614,11 @@ Partial Class Dodatkowe_GeneratorPaskow
         Me.ViewerPaska.TextSelectionColor = System.Drawing.Color.Transparent
         Me.ViewerPaska.WorkMode = O2S.Components.PDFView4NET.UserInteractiveWorkMode.Default
         Me.ViewerPaska.ZoomMode = O2S.Components.PDFView4NET.PDFZoomMode.FitToPageWidth
-        Me.GetStripPdfDocument().Metadata = Nothing
-        Me.GetStripPdfDocument().PageLayout = O2S.Components.PDFView4NET.PDFPageLayout.SinglePage
-        Me.GetStripPdfDocument().PageMode = O2S.Components.PDFView4NET.PDFPageMode.UseNone
-        Me.GetStripPdfDocument().PrerenderDocumentPages = True
-        Me.GetStripPdfDocument().SerialNumber = "PDFVIEW4NET-SERIAL-PLACEHOLDER"
+        Me.StripPdfDocument.Metadata = Nothing
+        Me.StripPdfDocument.PageLayout = O2S.Components.PDFView4NET.PDFPageLayout.SinglePage
+        Me.StripPdfDocument.PageMode = O2S.Components.PDFView4NET.PDFPageMode.UseNone
+        Me.StripPdfDocument.PrerenderDocumentPages = True
+        Me.StripPdfDocument.SerialNumber = "PDFVIEW4NET-SERIAL-PLACEHOLDER"
         '
         'SaveFileDialogPDF
         '

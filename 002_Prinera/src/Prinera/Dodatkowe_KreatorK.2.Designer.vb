@@ -2,7 +2,9 @@ Namespace Prinera
 Partial Class Dodatkowe_KreatorK
     Inherits DevComponents.DotNetBar.Office2007Form
 
+#If False Then ' the same component as PdfDocument1 (Dodatkowe_KreatorK.vb)
     Friend WithEvents Viewer_Old As O2S.Components.PDFView4NET.PDFDocument
+#End If
     Friend WithEvents OpenFileDialog1 As System.Windows.Forms.OpenFileDialog
     Friend WithEvents tlp As System.Windows.Forms.TableLayoutPanel
     Friend WithEvents nud_Left As System.Windows.Forms.NumericUpDown

@@ -78,7 +78,7 @@ Namespace Prinera
                 Viewer.Visible = False
                 ' The viewer's document is closed before the working file is deleted and redrawn.
                 ' It is reloaded only in preview mode.
-                GetPdfDocument().Close()
+                PdfDocument1.Close()
 
                 pdfFile = New ceTe.DynamicPDF.Document
 
@@ -534,7 +534,7 @@ Namespace Prinera
                 pdfFile = Nothing
                 If tryb = False Then
                     ' Only the preview reloads the working file that was drawn above.
-                    GetPdfDocument().Load(SettingsExporter.BasePath & StringTable.StringTable.LookupString(56778))
+                    PdfDocument1.Load(SettingsExporter.BasePath & StringTable.StringTable.LookupString(56778))
                 End If
                 Viewer.Zoom = _fontScale
                 ' Math.Abs turns the saved scroll readings positive before they are assigned back.

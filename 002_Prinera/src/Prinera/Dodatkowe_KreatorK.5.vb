@@ -124,8 +124,8 @@ Partial Public Class Dodatkowe_KreatorK
     End Sub
 
     Private Sub OnFillColorChanged(ByVal d As Object, ByVal e As System.EventArgs) Handles _
-    bi1.Click, bi3.Click, bi4.Click, bi9.Click, bi10.Click, bi11.Click, bi13.Click, bi12.Click, _
-    bi14.Click, bi15.Click, bi7.Click, bi8.Click, bi2.Click, bi5.Click, bi6.Click, bi16.Click
+    bi1.Click, bi3.Click, MenuItem4.Click, MenuItem9.Click, MenuItem10.Click, MenuItem11.Click, MenuItem13.Click, MenuItem12.Click, _
+    MenuItem14.Click, MenuItem15.Click, MenuItem7.Click, MenuItem8.Click, MenuItem2.Click, OptionItem5.Click, OptionItem6.Click, bi16.Click
         ' The index comes from the sender's Name, not the field name, so "ButtonItem12" gives 12.
         ' Val returns 0 when no leading digits remain.
         _fillColorIndex = Val(d.Name.ToString.Replace("ButtonItem", ""))

@@ -30,7 +30,7 @@ Partial Public Class Dodatkowe_KreatorK
         ImpositionState.IsFlipped = ab_Kolorowe_Tlo(_fillColorIndex)
 
         ImpositionState.ProfileName = ColorNames(_fillColorIndex)
-        ImpositionState.Folder_Kolor_plik = ShadeLevels(_fillColorIndex)
+        ImpositionState.SpotTint = ShadeLevels(_fillColorIndex)
 
         Form_Kolor.ShowDialog()
         If (Form_Kolor.DialogResult = Windows.Forms.DialogResult.OK) Then
@@ -42,7 +42,7 @@ Partial Public Class Dodatkowe_KreatorK
             ab_Kolorowe_Tlo(_fillColorIndex) = ImpositionState.IsFlipped
 
             ColorNames(_fillColorIndex) = ImpositionState.ProfileName
-            ShadeLevels(_fillColorIndex) = ImpositionState.Folder_Kolor_plik
+            ShadeLevels(_fillColorIndex) = ImpositionState.SpotTint
 
             ' A slot with ab_Kolorowe_Tlo False is labelled with its four percentage values. A
             ' True slot is labelled with the colour name and shade.
@@ -76,7 +76,7 @@ Partial Public Class Dodatkowe_KreatorK
         btn_ElementTekstowy.ShowSubItems = True
     End Sub
 
-    Private Sub SelectTextElement(ByVal d As Object, ByVal e As System.EventArgs) Handles be2.Click, be1.Click, be4.Click, be7.Click, be8.Click, be6.Click, be10.Click, be9.Click, be3.Click, be5.Click, be13.Click, be11.Click, be14.Click, be12.Click, be15.Click
+    Private Sub SelectTextElement(ByVal d As Object, ByVal e As System.EventArgs) Handles EditItem2.Click, EditItem1.Click, EditItem4.Click, EditItem7.Click, EditItem8.Click, EditItem6.Click, EditItem10.Click, EditItem9.Click, EditItem3.Click, EditItem5.Click, EditItem13.Click, PresetItem11.Click, PresetItem14.Click, PresetItem12.Click, PresetItem15.Click
         ' The number in the sender's name picks the slot in every per-element array below, so each
         ' array needs an entry for every "be" item.
         al_Wybrany_element = CInt(Val(d.Name.ToString.Replace("DotNetBar.ButtonItem: be", "")))
@@ -112,7 +112,7 @@ Partial Public Class Dodatkowe_KreatorK
         ImpositionState.IsFlipped = ab_Kolorowe_Tlo(17)
 
         ImpositionState.ProfileName = ColorNames(17)
-        ImpositionState.Folder_Kolor_plik = ShadeLevels(17)
+        ImpositionState.SpotTint = ShadeLevels(17)
 
         Form_Kolor.ShowDialog()
         If (Form_Kolor.DialogResult = Windows.Forms.DialogResult.OK) Then
@@ -124,7 +124,7 @@ Partial Public Class Dodatkowe_KreatorK
             ab_Kolorowe_Tlo(17) = ImpositionState.IsFlipped
 
             ColorNames(17) = ImpositionState.ProfileName
-            ShadeLevels(17) = ImpositionState.Folder_Kolor_plik
+            ShadeLevels(17) = ImpositionState.SpotTint
 
             If ab_Kolorowe_Tlo(17) = False Then
                 btn_KolorRamki.Text = "[" & CStr(FirstColorComponent(17)) & "%]-[" & CStr(GreenValues(17)) & "%]-[" & CStr(BlueValues(17)) & "%]-[" & CStr(AlphaValues(17))
@@ -137,7 +137,7 @@ Partial Public Class Dodatkowe_KreatorK
 #End Region
     End Sub
 
-    Private Sub UpdateSelectedFileLabel(ByVal d As Object, ByVal e As System.EventArgs) Handles pw1.Click, pw2.Click, pw3.Click
+    Private Sub UpdateSelectedFileLabel(ByVal d As Object, ByVal e As System.EventArgs) Handles PasswordItem1.Click, PasswordItem2.Click, PasswordItem3.Click
         ' The slot number comes from the pw1 to pw3 item names. An empty path shows the "no
         ' choice" text instead of a file name.
         _selectedFileIndex = CInt(Val(d.Name.ToString.Replace("pw", "")))

@@ -19,10 +19,10 @@ Partial Class Dodatkowe_KreatorK
     ''' button's name carries the year, e.g. "r2017" gives 2017.
     ''' </summary>
     Private Sub HandleYearChanged(ByVal d As Object, ByVal e As EventArgs) Handles _
-        r2015.Click, r2016.Click, r2017.Click, r2018.Click, r2019.Click,
-        r2020.Click, r2021.Click, r2022.Click, r2023.Click, r2024.Click,
-        r2025.Click, r2026.Click, r2027.Click, r2028.Click, r2029.Click,
-        r2030.Click
+        YearItem2015.Click, YearItem2016.Click, YearItem2017.Click, YearItem2018.Click, YearItem2019.Click,
+        YearItem2020.Click, YearItem2021.Click, ScaleItem1.Click, ScaleItem2.Click, ScaleItem3.Click,
+        ScaleItem4.Click, ScaleItem5.Click, ScaleItem6.Click, ScaleItem7.Click, ScaleItem8.Click,
+        ScaleItem9.Click
 
         Dim poprzedni_rok As Integer = _borderWidth
         _borderWidth = Val(CallByName(d, StringTable.StringTable.LookupString(44474), CallType.Get).ToString.Replace("r", ""))
@@ -344,7 +344,7 @@ Partial Class Dodatkowe_KreatorK
     ''' checked.
     ''' </summary>
     Private Sub HandleMonthChanged(ByVal d As Object, ByVal e As EventArgs) Handles _
-        m12.Click, m11.Click, m10.Click, m9.Click, m8.Click, m7.Click, m6.Click, m5.Click, m4.Click, m3.Click, m2.Click, m1.Click
+        ScaleButton12.Click, ScaleButton11.Click, ScaleButton10.Click, ScaleButton9.Click, ScaleButton8.Click, ScaleButton7.Click, ScaleButton6.Click, ScaleButton5.Click, ScaleButton4.Click, ScaleButton3.Click, ScaleButton2.Click, ScaleButton1.Click
 
         _previewPage = Val(CallByName(d, StringTable.StringTable.LookupString(44474), CallType.Get).ToString.Replace("m", ""))
 

@@ -9,7 +9,7 @@ Partial Class Dodatkowe_KreatorK
     Private Sub InitializeComponent()
         Me._components = New System.ComponentModel.Container()
         Dim resources As System.ComponentModel.ComponentResourceManager = New System.ComponentModel.ComponentResourceManager(GetType(Dodatkowe_KreatorK))
-        SetPdfDocument(New O2S.Components.PDFView4NET.PDFDocument(Me._components))
+        Me.PdfDocument1 = New O2S.Components.PDFView4NET.PDFDocument(Me._components)
         Me.OpenFileDialog1 = New System.Windows.Forms.OpenFileDialog
         Me.nud_Top = New System.Windows.Forms.NumericUpDown
         Me.nud_Left = New System.Windows.Forms.NumericUpDown
@@ -225,10 +225,10 @@ Partial Class Dodatkowe_KreatorK
         '
         'PDFDocument2
         '
-        GetPdfDocument().Metadata = Nothing
-        GetPdfDocument().PageLayout = O2S.Components.PDFView4NET.PDFPageLayout.[Single]
-        GetPdfDocument().PageMode = O2S.Components.PDFView4NET.PDFPageMode.[Default]
-        GetPdfDocument().SerialNumber = "YOUR-PDFVIEW4NET-SERIAL-NUMBER"
+        PdfDocument1.Metadata = Nothing
+        PdfDocument1.PageLayout = O2S.Components.PDFView4NET.PDFPageLayout.[Single]
+        PdfDocument1.PageMode = O2S.Components.PDFView4NET.PDFPageMode.[Default]
+        PdfDocument1.SerialNumber = "YOUR-PDFVIEW4NET-SERIAL-NUMBER"
         '
         'OpenFileDialog1
         '
@@ -1039,7 +1039,7 @@ Partial Class Dodatkowe_KreatorK
         Me.Viewer.DefaultEllipseAnnotationBorderWidth = 1.0R
         Me.Viewer.DefaultInkAnnotationWidth = 1.0R
         Me.Viewer.DefaultRectangleAnnotationBorderWidth = 1.0R
-        Me.Viewer.Document = GetPdfDocument()
+        Me.Viewer.Document = PdfDocument1
         Me.Viewer.DownscaleLargeImages = False
         Me.Viewer.EnableRepeatedKeys = False
         Me.Viewer.Name = "Viewer"

@@ -232,7 +232,7 @@ nastepny2:
                     Exit Sub
                 End If
 
-                Do_zapisu_pdf(doc2, Path.GetDirectoryName(nnazwapliku) & "\" & Path.GetFileNameWithoutExtension(nnazwapliku) & SettingsExporter.OutputFileSuffix & s2 & ".pdf", ChB_Optymalizacja.Value)
+                SaveDocument(doc2, Path.GetDirectoryName(nnazwapliku) & "\" & Path.GetFileNameWithoutExtension(nnazwapliku) & SettingsExporter.OutputFileSuffix & s2 & ".pdf", ChB_Optymalizacja.Value)
 
                 ' Keeps the full path of each part for merging and deleting.
                 nazwyplikow(j) = Path.GetDirectoryName(nnazwapliku) & "\" & Path.GetFileNameWithoutExtension(nnazwapliku) & SettingsExporter.OutputFileSuffix & s2 & ".pdf"
@@ -298,7 +298,7 @@ nastepny:
 
                     ProgressBar_Postep.Value = 0
                     Try
-                        Do_zapisu_pdf(nap, _sourceFilePath, ChB_Optymalizacja.Value)
+                        SaveDocument(nap, _sourceFilePath, ChB_Optymalizacja.Value)
                     Catch f As Exception
                         ProgressBar_Postep.Visible = False
                         ProgressBar_Postep.Text = ""

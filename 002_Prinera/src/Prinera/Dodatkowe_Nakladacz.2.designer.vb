@@ -33,7 +33,9 @@ Partial Class Dodatkowe_Nakladacz
     Friend WithEvents btn_ViewerSzerokosc As DevComponents.DotNetBar.ButtonX
     Friend WithEvents TableLayoutPanel11 As TableLayoutPanel
     Friend WithEvents LabelX3 As DevComponents.DotNetBar.LabelX
+#If False Then ' the same component as PdfDocument1 (Dodatkowe_Nakladacz.vb)
     Friend WithEvents PdfDocument As O2S.Components.PDFView4NET.PDFDocument
+#End If
     Friend WithEvents II_MnoznikBazowy As NumericUpDown
     Friend WithEvents II_DoStronyBazowy As NumericUpDown
     Friend WithEvents II_OdStronyBazowy As NumericUpDown

@@ -122,7 +122,7 @@ Partial Public Class Dodatkowe_Nakladacz
         Me.LabelX3 = New DevComponents.DotNetBar.LabelX()
         Me.II_PokazStrone = New System.Windows.Forms.NumericUpDown()
         Me.Viewer1 = New O2S.Components.PDFView4NET.PDFPageView()
-        SetPdfDocument(New PDFDocument(Me._components))
+        Me.PdfDocument1 = New PDFDocument(Me._components)
         Me.tlp_ZoomViewer = New System.Windows.Forms.TableLayoutPanel()
         Me.SaveFileDialog_GK = New System.Windows.Forms.SaveFileDialog()
         Me.OpenFileDialog_GK = New System.Windows.Forms.OpenFileDialog()
@@ -1513,7 +1513,7 @@ Partial Public Class Dodatkowe_Nakladacz
         Me.Viewer1.DefaultEllipseAnnotationBorderWidth = 1.0R
         Me.Viewer1.DefaultInkAnnotationWidth = 1.0R
         Me.Viewer1.DefaultRectangleAnnotationBorderWidth = 1.0R
-        Me.Viewer1.Document = GetPdfDocument()
+        Me.Viewer1.Document = PdfDocument1
         Me.Viewer1.DownscaleLargeImages = False
         Me.Viewer1.EnableRepeatedKeys = False
         Me.Viewer1.MouseWheelScrollDelta = 3
@@ -1530,10 +1530,10 @@ Partial Public Class Dodatkowe_Nakladacz
         Me.Viewer1.SubstituteFonts = Nothing
         Me.Viewer1.WorkMode = O2S.Components.PDFView4NET.UserInteractiveWorkMode.None
         Me.Viewer1.ZoomMode = O2S.Components.PDFView4NET.PDFZoomMode.Custom
-        GetPdfDocument().Metadata = Nothing
-        GetPdfDocument().PageLayout = O2S.Components.PDFView4NET.PDFPageLayout.SinglePage
-        GetPdfDocument().PageMode = O2S.Components.PDFView4NET.PDFPageMode.UseNone
-        GetPdfDocument().SerialNumber = "PDFVIEW4NET-SERIAL-PLACEHOLDER"
+        PdfDocument1.Metadata = Nothing
+        PdfDocument1.PageLayout = O2S.Components.PDFView4NET.PDFPageLayout.SinglePage
+        PdfDocument1.PageMode = O2S.Components.PDFView4NET.PDFPageMode.UseNone
+        PdfDocument1.SerialNumber = "PDFVIEW4NET-SERIAL-PLACEHOLDER"
         '
         'tlp_ZoomViewer
         '

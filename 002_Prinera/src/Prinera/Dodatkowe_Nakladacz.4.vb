@@ -463,7 +463,7 @@ Partial Public Class Dodatkowe_Nakladacz
                         HowMany = d_b & HowMany
                     End If
 
-                    SettingsExport.SettingsExporter.PRODUKCJA_PDF_FINAL(output_document_NK_temp_page, Path.GetDirectoryName(nazwa_pliku_wyjsciowego) & "\" & Path.GetFileNameWithoutExtension(nazwa_pliku_wyjsciowego) & SettingsExport.SettingsExporter.OutputFileSuffix & ".TMP." & HowMany & ".pdf", False)
+                    SettingsExport.SettingsExporter.SaveDocument(output_document_NK_temp_page, Path.GetDirectoryName(nazwa_pliku_wyjsciowego) & "\" & Path.GetFileNameWithoutExtension(nazwa_pliku_wyjsciowego) & SettingsExport.SettingsExporter.OutputFileSuffix & ".TMP." & HowMany & ".pdf", False)
                 End If
                 ProgressIndicator.Value = ProgressIndicator.Value + 1
             Next
@@ -471,7 +471,7 @@ Partial Public Class Dodatkowe_Nakladacz
             ' Łączy pliki tymczasowe jeżeli wymagane przez użytkownika
             If SB_Polacz.Enabled = True And SB_Polacz.Value = True Then
                 MergedOutputPath = Path.GetDirectoryName(nazwa_pliku_wyjsciowego) & "\" & Path.GetFileNameWithoutExtension(nazwa_pliku_wyjsciowego) & SettingsExport.SettingsExporter.OutputFileSuffix & ".pdf"
-                SettingsExport.SettingsExporter.PRODUKCJA_PDF_FINAL(output_document_NK_temp_page, MergedOutputPath, False)
+                SettingsExport.SettingsExporter.SaveDocument(output_document_NK_temp_page, MergedOutputPath, False)
             End If
 
             ' If a folder or file fails to open, only the progress display is reset. The exception

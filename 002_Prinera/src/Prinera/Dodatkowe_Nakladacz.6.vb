@@ -31,7 +31,7 @@ Partial Public Class Dodatkowe_Nakladacz
                 _isLoading = True
                 ' The viewer's document is closed first, because the same output file is written
                 ' again at the end of this method and then reloaded.
-                GetPdfDocument().Close()
+                PdfDocument1.Close()
                 Dim nazwapliku As String = SettingsExport.SettingsExporter.BasePath & StringTable.StringTable.LookupString(50078)
                 ' Retries until the output file can be prepared. It stops early if the file is
                 ' reported locked, and then no preview is built.
@@ -208,7 +208,7 @@ Partial Public Class Dodatkowe_Nakladacz
 
                 ' The viewer shows the saved file, not the in-memory document.
                 SettingsExport.SettingsExporter.SaveDocument(Document2, nazwapliku, False)
-                GetPdfDocument().Load(nazwapliku)
+                PdfDocument1.Load(nazwapliku)
 
                 Me.Cursor = Cursors.Default
                 _isLoading = False

@@ -337,7 +337,7 @@ Public Class Dodatkowe_Obracacz_OK
         ' IsMergeEnabled is cleared for this save and then restored to its earlier value.
         Dim bb As Boolean = IsMergeEnabled
         IsMergeEnabled = False
-        If Zapisz_do_plliku(mergeDocument, LastError, ChB_Optymalizacja.Value) = False Then
+        If SaveDocument(mergeDocument, LastError, ChB_Optymalizacja.Value) = False Then
             Me.DialogResult = System.Windows.Forms.DialogResult.Cancel
         Else
             Me.DialogResult = System.Windows.Forms.DialogResult.OK
@@ -644,7 +644,7 @@ Public Class Dodatkowe_Obracacz_OK
         Next
 
         ' The opening below runs whatever this call returns.
-        Zapisz_do_plliku(mergeDocument, nazwa_obrobionego_pliku, ChB_Optymalizacja.Value)
+        SaveDocument(mergeDocument, nazwa_obrobionego_pliku, ChB_Optymalizacja.Value)
 
         Try
             ' A failure to launch the viewer or the folder is swallowed. The progress display is
@@ -897,7 +897,7 @@ Public Class Dodatkowe_Obracacz_OK
 
         ' Exceptions from the save are swallowed, and the path is returned unchanged.
         Try
-            If Zapisz_do_plliku(mergeDocument, nazwaWyniku, False) = False Then
+            If SaveDocument(mergeDocument, nazwaWyniku, False) = False Then
                 nazwaWyniku = ""
             End If
         Catch ex As Exception

@@ -737,7 +737,7 @@ Partial Public Class Dodatkowe_Oczkowator2
             End If
 
             pdfFile.Pages.Add(strona)
-            SettingsExporter.zapisz(pdfFile, SettingsExporter.BasePath & "\podglad.pdf", False)
+            SettingsExporter.SaveDocument(pdfFile, SettingsExporter.BasePath & "\podglad.pdf", False)
 
             pdfFile = Nothing
             Viewer.Open(SettingsExporter.BasePath & "\podglad.pdf")

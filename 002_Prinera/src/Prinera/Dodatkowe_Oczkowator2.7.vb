@@ -548,7 +548,7 @@ Partial Public Class Dodatkowe_Oczkowator2
                         ' A failed save stops the run with a warning chosen by the bleed-fill
                         ' mode. Pages already saved stay on disk.
                         Try
-                            SettingsExporter.ZapiszKliszeDzialka(pdfFile, _headerText, False)
+                            SettingsExporter.SaveDocument(pdfFile, _headerText, False)
                         Catch ex As Exception
                             If sb_WypelnienieWycinkiem.Value = True Then
                                 Call SettingsExporter.ShowMessageDialog(My.Resources.ResourceStrings.txtOczkowator1, My.Resources.ResourceStrings.txtOstrzezenie)
@@ -707,7 +707,7 @@ Partial Public Class Dodatkowe_Oczkowator2
                                         End If
 
                                         Try
-                                            SettingsExporter.ZapiszKliszeDzialka(plikpdfout, System.IO.Path.GetDirectoryName(_headerText) & OsobnikD.Backslash & System.IO.Path.GetFileNameWithoutExtension(_headerText) & SettingsExporter.OutputFileSuffix & skrotKol & Format_plikow_PDF, False)
+                                            SettingsExporter.SaveDocument(plikpdfout, System.IO.Path.GetDirectoryName(_headerText) & OsobnikD.Backslash & System.IO.Path.GetFileNameWithoutExtension(_headerText) & SettingsExporter.OutputFileSuffix & skrotKol & Format_plikow_PDF, False)
                                             plikpdfout = Nothing
                                         Catch ex As Exception
                                             If sb_WypelnienieWycinkiem.Value = True Then

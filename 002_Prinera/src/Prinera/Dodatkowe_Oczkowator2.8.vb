@@ -162,7 +162,7 @@ Partial Class Dodatkowe_Oczkowator2
         ImpositionState.ColumnGap = _colorAlpha
         ImpositionState.IsFlipped = _flagThree
         ImpositionState.ProfileName = _colorName
-        ImpositionState.ColorTint = _byteOne
+        ImpositionState.SpotTint = _byteOne
 
         My.Forms.Form_Kolor.ShowDialog()
         ' The values are read back after the dialog closes, whatever button closed it.
@@ -172,7 +172,7 @@ Partial Class Dodatkowe_Oczkowator2
         _colorAlpha = ImpositionState.ColumnGap
         _flagThree = ImpositionState.IsFlipped
         _colorName = ImpositionState.ProfileName
-        _byteOne = ImpositionState.ColorTint
+        _byteOne = ImpositionState.SpotTint
         ' When _flagThree is set, the button shows the colour name and tint; otherwise it shows
         ' the RGBA parts.
         If Not _flagThree Then

@@ -14,7 +14,7 @@ Partial Class Dodatkowe_Oczkowator2
         ImpositionState.ColumnGap = _eyeAlpha
         ImpositionState.IsFlipped = _eyeShade
         ImpositionState.ProfileName = _eyeColorName
-        ImpositionState.ColorTint = _alignmentIndex
+        ImpositionState.SpotTint = _alignmentIndex
 
         ' The dialog result is not checked, so whatever values ImpositionState holds afterwards
         ' become the eye colour.
@@ -26,7 +26,7 @@ Partial Class Dodatkowe_Oczkowator2
         _eyeAlpha = ImpositionState.ColumnGap
         _eyeShade = ImpositionState.IsFlipped
         _eyeColorName = ImpositionState.ProfileName
-        _alignmentIndex = ImpositionState.ColorTint
+        _alignmentIndex = ImpositionState.SpotTint
 
         ' Without a named shade the caption shows the four CMYK components. With a named shade it
         ' shows the name and tint percentage instead.
@@ -43,7 +43,7 @@ Partial Class Dodatkowe_Oczkowator2
         ImpositionState.ColumnGap = _contourAlpha
         ImpositionState.IsFlipped = _contourShade
         ImpositionState.ProfileName = _contourColorName
-        ImpositionState.ColorTint = _contourTint
+        ImpositionState.SpotTint = _contourTint
 
         Form_Kolor.ShowDialog()
 
@@ -53,7 +53,7 @@ Partial Class Dodatkowe_Oczkowator2
         _contourAlpha = ImpositionState.ColumnGap
         _contourShade = ImpositionState.IsFlipped
         _contourColorName = ImpositionState.ProfileName
-        _contourTint = ImpositionState.ColorTint
+        _contourTint = ImpositionState.SpotTint
 
         If Not _contourShade Then btn_KolorKontur.Text = My.Resources.ResourceStrings.txtKontur & ": C" & _contourRed & " M" & _contourGreen & " Y" & _contourBlue & " K" & _contourAlpha
         If _contourShade Then btn_KolorKontur.Text = My.Resources.ResourceStrings.txtKontur & ": " & _contourColorName & " " & My.Resources.ResourceStrings.txtOdcien & ": " & _contourTint & "%"

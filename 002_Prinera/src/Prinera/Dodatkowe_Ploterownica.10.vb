@@ -110,7 +110,7 @@ Partial Public Class Dodatkowe_Ploterownica
             ImpositionState.IsFlipped = True
             ImpositionState.ProfileName = xmlInterface.GetElementsByTagName(NazwaNode)(0).ChildNodes(1).InnerText
             ' CByte throws if the stored tint is above 255.
-            ImpositionState.SPOT_Odcien = CByte(CInt(xmlInterface.GetElementsByTagName(NazwaNode)(0).ChildNodes(6).InnerText))
+            ImpositionState.SpotTint = CByte(CInt(xmlInterface.GetElementsByTagName(NazwaNode)(0).ChildNodes(6).InnerText))
         End If
 
 
@@ -131,12 +131,12 @@ Partial Public Class Dodatkowe_Ploterownica
         If ImpositionState.IsFlipped = True Then
             ' Name and tint are saved only for spot colours.
             xmlInterface.GetElementsByTagName(NazwaNode)(0).ChildNodes(1).InnerText = ImpositionState.ProfileName
-            xmlInterface.GetElementsByTagName(NazwaNode)(0).ChildNodes(6).InnerText = CStr((ImpositionState.SPOT_Odcien))
+            xmlInterface.GetElementsByTagName(NazwaNode)(0).ChildNodes(6).InnerText = CStr((ImpositionState.SpotTint))
 
             Dim dane_kolor_cmyk As ceTe.DynamicPDF.CmykColor = New ceTe.DynamicPDF.CmykColor(ImpositionState.GapHeight / 100, ImpositionState.RowGap / 100, ImpositionState.PrintCopies / 100, ImpositionState.ColumnGap / 100)
             Dim dane_kolor_spot As ceTe.DynamicPDF.SpotColorInk = New ceTe.DynamicPDF.SpotColorInk(ImpositionState.ProfileName, dane_kolor_cmyk)
-            kolor_cmyk_rgb = New ceTe.DynamicPDF.SpotColor(CSng(ImpositionState.SPOT_Odcien / 100), dane_kolor_spot)
-            Klawisz.Text = ImpositionState.ProfileName & " ; " & My.Resources.ResourceStrings.txtOdcien & " : " & CStr((ImpositionState.SPOT_Odcien)) & "%"
+            kolor_cmyk_rgb = New ceTe.DynamicPDF.SpotColor(CSng(ImpositionState.SpotTint / 100), dane_kolor_spot)
+            Klawisz.Text = ImpositionState.ProfileName & " ; " & My.Resources.ResourceStrings.txtOdcien & " : " & CStr((ImpositionState.SpotTint)) & "%"
         End If
 
         'ustawienia CMYK

@@ -118,7 +118,7 @@ Partial Public Class Dodatkowe_Ploterownica
         If files(0) <> "" Then
             _currentFilePath = files(0)
             nud_Filepage.Value = 1
-            GetFolderDialog().SelectedPath = Path.GetDirectoryName(_currentFilePath)
+            FolderBrowserDialog1.SelectedPath = Path.GetDirectoryName(_currentFilePath)
             ' A non-empty result means the conversion succeeded. Otherwise the viewer stays
             ' disabled and no document counts as loaded.
             If ImpositionState.ConvertSourceToPdf(_currentFilePath, CInt(nud_Filepage.Value)) <> "" Then

@@ -2,11 +2,13 @@ Namespace Prinera
 Partial Class Dodatkowe_Ploterownica
     Inherits DevComponents.DotNetBar.Office2007Form
 
+#If False Then ' repeats the declarations in Dodatkowe_Ploterownica.vb
     Private _markerOffsetY As Single
     Private _gridWidth As Single
     Private _gridHeight As Single
     Private _bottomMargin As Single
     Private _cellHeight As Single
+#End If
     Private _outerHeight As Single
 
     ''' <summary>

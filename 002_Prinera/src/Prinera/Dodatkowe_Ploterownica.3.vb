@@ -50,7 +50,7 @@ Partial Public Class Dodatkowe_Ploterownica
 
             pdfFile.Producer = SettingsExporter.ProducerName
             pdfFile.Creator = SettingsExporter.CreatorName
-            SettingsExporter.SavePdf(pdfFile, SettingsExporter.BasePath & "ploterowka.pdf", False)
+            SettingsExporter.SaveDocument(pdfFile, SettingsExporter.BasePath & "ploterowka.pdf", False)
 
             If ReadInt(NameOf(Page_Rotate)) <> 0 Then
                 ' Rotation is applied to the saved file using the unrotated page dimensions.

@@ -177,7 +177,7 @@ Partial Public Class Dodatkowe_Ploterownica
 
                     If App.Geometry.ImpositionState.IsOutputFileLocked Then Exit Sub
 
-                    SettingsExport.SettingsExporter.DrawOutputFile(outputFile, tempFileName, ReadBool(StringTable.StringTable.LookupString(64580)))
+                    SettingsExport.SettingsExporter.SaveDocument(outputFile, tempFileName, ReadBool(StringTable.StringTable.LookupString(64580)))
 
                     ' The single-page result replaces the input file under its original name.
                     If File.Exists(nazwapliku) = True Then

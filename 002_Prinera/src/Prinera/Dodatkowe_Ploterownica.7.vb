@@ -23,11 +23,11 @@ Partial Public Class Dodatkowe_Ploterownica
 #Region "Do ploterowania"
     'Zdarzenia dla nowej wersji
     Private Sub ProcessFolder(d As Object, e As EventArgs)
-        If (GetFolderDialog().ShowDialog = DialogResult.OK) Then
+        If (FolderBrowserDialog1.ShowDialog = DialogResult.OK) Then
 
             ' Directory.GetFiles returns an empty array when nothing matches, so the loop below
             ' does not run and the progress dialog only opens and closes.
-            Dim textFiles() As String = Directory.GetFiles(GetFolderDialog().SelectedPath, StringTable.StringTable.LookupString(38750))
+            Dim textFiles() As String = Directory.GetFiles(FolderBrowserDialog1.SelectedPath, StringTable.StringTable.LookupString(38750))
 
             ' The bar's Maximum is the file count, but Value is the zero-based index of the file
             ' being started. With 4 files, the third file shows 2/4 = 50%.
@@ -57,7 +57,7 @@ Partial Public Class Dodatkowe_Ploterownica
                             ' Scaling is recalculated for each page before markers are added, so
                             ' each page uses its own sizing.
                             Oblicz_Skalowanie(False)
-                            DodajMarkeryDoPlikuPDF(textFiles(NrBoksu), textFiles(NrBoksu), PageNum)
+                            If PageNum = 1 Then PrzetworzPlik(textFiles(NrBoksu))
                         End If
                     Next
                 End If
@@ -65,7 +65,7 @@ Partial Public Class Dodatkowe_Ploterownica
             Next
             ' Passing the folder path to Process.Start opens that folder in the shell once all
             ' files are done.
-            Process.Start(GetFolderDialog().SelectedPath, CStr(TopMost))
+            Process.Start(FolderBrowserDialog1.SelectedPath, CStr(TopMost))
             Cursor = Cursors.Default
 
             Form_PasekWykonajPloterownica.Close()

@@ -34,8 +34,8 @@ Partial Class Dodatkowe_Ploterownica
 
         ' Stored lengths are multiplied by ScaleFactor for display. A stored 10 with a factor of
         ' 2.5 shows as 25.
-        nud_SzerokoscWartosc.Value = ReadFloat("PLOTE_SKALUJ_MM_X") * GlobalState.LayoutOptions.ScaleFactor
-        nud_WysokoscWartosc.Value = ReadFloat("PLOTE_SKALUJ_MM_Y") * GlobalState.LayoutOptions.ScaleFactor
+        nud_SzerokoscWartosc.Value = ReadFloat("PLOTE_SKALUJ_MM_X") * SettingsExport.SettingsExporter.ScaleFactor
+        nud_WysokoscWartosc.Value = ReadFloat("PLOTE_SKALUJ_MM_Y") * SettingsExport.SettingsExporter.ScaleFactor
 
         chb_RysujPoleOchronne.Checked = ReadBool("PLOTE_RYSUJ_POLE_OCHRONNE")
 
@@ -45,8 +45,8 @@ Partial Class Dodatkowe_Ploterownica
         If ReadString("PLOTE_MARKER_STYL") = "D" Then chbMarkerD.Checked = True
         If ReadString("PLOTE_MARKER_STYL") = "E" Then chbMarkerE.Checked = True
 
-        nud_MarkerRozmiar.Value = ReadFloat("PLOTE_MARKER_ROZMIAR") * GlobalState.LayoutOptions.ScaleFactor
-        nud_MarkerGrubosc.Value = ReadFloat("PLOTE_MARKER_GRUBOSC") * GlobalState.LayoutOptions.ScaleFactor
+        nud_MarkerRozmiar.Value = ReadFloat("PLOTE_MARKER_ROZMIAR") * SettingsExport.SettingsExporter.ScaleFactor
+        nud_MarkerGrubosc.Value = ReadFloat("PLOTE_MARKER_GRUBOSC") * SettingsExport.SettingsExporter.ScaleFactor
 
         sb_PosrednieKrotkie.Value = ReadBool("PLOTE_MARKER_KROTKIE")
 
@@ -55,7 +55,7 @@ Partial Class Dodatkowe_Ploterownica
         If ReadInt("PLOTE_KRAWEDZ_FORMA") = 1 Then rb_Nieparzyste.Checked = True
 
         sb_Krawedz.Value = ReadBool("PLOTE_KRAWEDZ_AKTYWNA")
-        nud_KrawedzSzerokosc.Value = ReadFloat("PLOTE_KRAWEDZ_ROZMIAR_PKT") * GlobalState.LayoutOptions.ScaleFactor
+        nud_KrawedzSzerokosc.Value = ReadFloat("PLOTE_KRAWEDZ_ROZMIAR_PKT") * SettingsExport.SettingsExporter.ScaleFactor
 
         MarkerKolor = UtworzKolorZNode(xmlInterface, "PLOTE_MARKER_KOLOR", btn_MarkerKolor)
 
@@ -63,10 +63,10 @@ Partial Class Dodatkowe_Ploterownica
         nud_LiczbaOsXGorna.Value = ReadInt("PLOTE_Max_X_Dl_Img_Gora")
         nud_LiczbaOsXDolna.Value = ReadInt("PLOTE_Max_X_Dl_Img_Dol")
 
-        nud_MarginesCzolowy.Value = ReadFloat("PLOTE_MARGINES_CZOLOWY") * GlobalState.LayoutOptions.ScaleFactor
-        nud_MarginesTylny.Value = ReadFloat("PLOTE_MARGINES_TYLNY") * GlobalState.LayoutOptions.ScaleFactor
-        nud_MPDF_X.Value = ReadFloat("PLOTE_MPDF_X") * GlobalState.LayoutOptions.ScaleFactor
-        nud_MPDF_Y.Value = ReadFloat("PLOTE_MPDF_Y") * GlobalState.LayoutOptions.ScaleFactor
+        nud_MarginesCzolowy.Value = ReadFloat("PLOTE_MARGINES_CZOLOWY") * SettingsExport.SettingsExporter.ScaleFactor
+        nud_MarginesTylny.Value = ReadFloat("PLOTE_MARGINES_TYLNY") * SettingsExport.SettingsExporter.ScaleFactor
+        nud_MPDF_X.Value = ReadFloat("PLOTE_MPDF_X") * SettingsExport.SettingsExporter.ScaleFactor
+        nud_MPDF_Y.Value = ReadFloat("PLOTE_MPDF_Y") * SettingsExport.SettingsExporter.ScaleFactor
 
         chb_Optymalizacja.Checked = ReadBool("PLOTE_OPTYMALIZACJA")
         ExPanelObroty.TitleText = StringResources.StringTable.LookupString(68454) & ReadInt("PLOTE_ROT_IN") & StringResources.StringTable.LookupString(68488) & ReadInt("PLOTE_ROT_OUT") & StringResources.StringTable.LookupString(68500)

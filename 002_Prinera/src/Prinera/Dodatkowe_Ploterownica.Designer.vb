@@ -74,7 +74,7 @@ Partial Class Dodatkowe_Ploterownica
         Me.nud_MPDF_Y = New System.Windows.Forms.NumericUpDown()
         Me.ItemContainer2 = New DevComponents.DotNetBar.ItemContainer()
         Me.ItemContainer1 = New DevComponents.DotNetBar.ItemContainer()
-        SetFolderBrowserDialog1(New System.Windows.Forms.FolderBrowserDialog())
+        Me.FolderBrowserDialog1 = New System.Windows.Forms.FolderBrowserDialog()
         Me.gp_Podglad = New DevComponents.DotNetBar.Controls.GroupPanel()
         Me.TableLayoutPanel10 = New System.Windows.Forms.TableLayoutPanel()
         Me.tlp_ZoomViewer = New System.Windows.Forms.TableLayoutPanel()
@@ -128,7 +128,7 @@ Partial Class Dodatkowe_Ploterownica
         Me.LabelTwo = New DevComponents.DotNetBar.LabelX()
         Me.sb_PropSzerokosc = New DevComponents.DotNetBar.Controls.SwitchButton()
         Me.sb_PropWysokosc = New DevComponents.DotNetBar.Controls.SwitchButton()
-        SetToolTip4(New System.Windows.Forms.ToolTip(Me._components))
+        Me.ToolTip1 = New System.Windows.Forms.ToolTip(Me._components)
         CType(Me.nud_MarkerRozmiar, System.ComponentModel.ISupportInitialize).BeginInit()
         CType(Me.nud_MarkerGrubosc, System.ComponentModel.ISupportInitialize).BeginInit()
         CType(Me.nud_LiczbaOsXGorna, System.ComponentModel.ISupportInitialize).BeginInit()
@@ -478,13 +478,13 @@ Partial Class Dodatkowe_Ploterownica
         Me.LabelX18.Name = "LabelX18"
         Me.LabelX18.Style = DevComponents.DotNetBar.eDotNetBarStyle.Office2007
         Me.LabelX18.TextAlignment = System.Drawing.StringAlignment.Far
-        GetToolTip().SetToolTip(Me.LabelX18, resources.GetString("LabelX18.ToolTip"))
+        ToolTip1.SetToolTip(Me.LabelX18, resources.GetString("LabelX18.ToolTip"))
         '
         'chb_RysujPoleOchronne
         '
         resources.ApplyResources(Me.chb_RysujPoleOchronne, "chb_RysujPoleOchronne")
         Me.chb_RysujPoleOchronne.Name = "chb_RysujPoleOchronne"
-        GetToolTip().SetToolTip(Me.chb_RysujPoleOchronne, resources.GetString("chb_RysujPoleOchronne.ToolTip"))
+        ToolTip1.SetToolTip(Me.chb_RysujPoleOchronne, resources.GetString("chb_RysujPoleOchronne.ToolTip"))
         Me.chb_RysujPoleOchronne.UseVisualStyleBackColor = True
         '
         'GroupPanel4
@@ -753,7 +753,7 @@ Partial Class Dodatkowe_Ploterownica
         Me.LabelX8.Name = "LabelX8"
         Me.LabelX8.Style = DevComponents.DotNetBar.eDotNetBarStyle.Office2007
         Me.LabelX8.TextAlignment = System.Drawing.StringAlignment.Far
-        GetToolTip().SetToolTip(Me.LabelX8, resources.GetString("LabelX8.ToolTip"))
+        ToolTip1.SetToolTip(Me.LabelX8, resources.GetString("LabelX8.ToolTip"))
         '
         'nud_MarginesCzolowy
         '
@@ -780,7 +780,7 @@ Partial Class Dodatkowe_Ploterownica
         Me.LabelX15.Name = "LabelX15"
         Me.LabelX15.Style = DevComponents.DotNetBar.eDotNetBarStyle.Office2007
         Me.LabelX15.TextAlignment = System.Drawing.StringAlignment.Far
-        GetToolTip().SetToolTip(Me.LabelX15, resources.GetString("LabelX15.ToolTip"))
+        ToolTip1.SetToolTip(Me.LabelX15, resources.GetString("LabelX15.ToolTip"))
         '
         'nud_MarginesTylny
         '
@@ -807,7 +807,7 @@ Partial Class Dodatkowe_Ploterownica
         Me.LabelX10.Name = "LabelX10"
         Me.LabelX10.Style = DevComponents.DotNetBar.eDotNetBarStyle.Office2007
         Me.LabelX10.TextAlignment = System.Drawing.StringAlignment.Far
-        GetToolTip().SetToolTip(Me.LabelX10, resources.GetString("LabelX10.ToolTip"))
+        ToolTip1.SetToolTip(Me.LabelX10, resources.GetString("LabelX10.ToolTip"))
         '
         'nud_MarginesLewyPrawy
         '
@@ -845,7 +845,7 @@ Partial Class Dodatkowe_Ploterownica
         Me.LabelX16.Name = "LabelX16"
         Me.LabelX16.Style = DevComponents.DotNetBar.eDotNetBarStyle.Office2007
         Me.LabelX16.TextAlignment = System.Drawing.StringAlignment.Far
-        GetToolTip().SetToolTip(Me.LabelX16, resources.GetString("LabelX16.ToolTip"))
+        ToolTip1.SetToolTip(Me.LabelX16, resources.GetString("LabelX16.ToolTip"))
         '
         'nud_MPDF_X
         '
@@ -872,7 +872,7 @@ Partial Class Dodatkowe_Ploterownica
         Me.LabelX19.Name = "LabelX19"
         Me.LabelX19.Style = DevComponents.DotNetBar.eDotNetBarStyle.Office2007
         Me.LabelX19.TextAlignment = System.Drawing.StringAlignment.Far
-        GetToolTip().SetToolTip(Me.LabelX19, resources.GetString("LabelX19.ToolTip"))
+        ToolTip1.SetToolTip(Me.LabelX19, resources.GetString("LabelX19.ToolTip"))
         '
         'nud_MPDF_Y
         '
@@ -1057,7 +1057,7 @@ Partial Class Dodatkowe_Ploterownica
         Me.btn_ZoomPlus30.Shape = New DevComponents.DotNetBar.RoundRectangleShapeDescriptor()
         Me.btn_ZoomPlus30.Style = DevComponents.DotNetBar.eDotNetBarStyle.Office2007
         Me.btn_ZoomPlus30.SymbolSize = 12.0!
-        GetToolTip().SetToolTip(Me.btn_ZoomPlus30, resources.GetString("btn_ZoomPlus30.ToolTip"))
+        ToolTip1.SetToolTip(Me.btn_ZoomPlus30, resources.GetString("btn_ZoomPlus30.ToolTip"))
         '
         'btn_ZoomMinus30
         '
@@ -1073,7 +1073,7 @@ Partial Class Dodatkowe_Ploterownica
         Me.btn_ZoomMinus30.Shape = New DevComponents.DotNetBar.RoundRectangleShapeDescriptor()
         Me.btn_ZoomMinus30.Style = DevComponents.DotNetBar.eDotNetBarStyle.Office2007
         Me.btn_ZoomMinus30.SymbolSize = 12.0!
-        GetToolTip().SetToolTip(Me.btn_ZoomMinus30, resources.GetString("btn_ZoomMinus30.ToolTip"))
+        ToolTip1.SetToolTip(Me.btn_ZoomMinus30, resources.GetString("btn_ZoomMinus30.ToolTip"))
         '
         'btn_WorkMode
         '
@@ -1119,7 +1119,7 @@ Partial Class Dodatkowe_Ploterownica
         Me.btn_PaskiPrzewijania.Name = "btn_PaskiPrzewijania"
         Me.btn_PaskiPrzewijania.Style = DevComponents.DotNetBar.eDotNetBarStyle.Office2007
         Me.btn_PaskiPrzewijania.SymbolSize = 12.0!
-        GetToolTip().SetToolTip(Me.btn_PaskiPrzewijania, resources.GetString("btn_PaskiPrzewijania.ToolTip"))
+        ToolTip1.SetToolTip(Me.btn_PaskiPrzewijania, resources.GetString("btn_PaskiPrzewijania.ToolTip"))
         '
         'btn_SIATKA
         '

@@ -141,7 +141,7 @@ Public Class Dodatkowe_Powielacz
             End If
             CP.Value = CP.Value + 1
         Next i
-        SettingsExporter.Zapisz_PDF(PDF_KopiixyzOut, Plik_PDF_Output, ChB_Optymalizacja.Value)
+        SettingsExporter.SaveDocument(PDF_KopiixyzOut, Plik_PDF_Output, ChB_Optymalizacja.Value)
         Try
             Process.Start(Plik_PDF_Output, Me.TopMost)
             Process.Start(IO.Path.GetDirectoryName(Plik_PDF_Output), Me.TopMost)

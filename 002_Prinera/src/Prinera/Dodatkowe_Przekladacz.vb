@@ -133,7 +133,7 @@ Aa:     If ImpositionState.TryPrepareOutputFile(IO.Path.GetDirectoryName(plikA) 
 
         Next
 
-        SettingsExporter.Saver_MergeDocument(Dokument, NazwFile_out, ChB_Optymalizacja.Value)
+        SettingsExporter.SaveDocument(Dokument, NazwFile_out, ChB_Optymalizacja.Value)
 
         Try
             ' Opens the result and then its folder. A failure hides the progress without
@@ -214,7 +214,7 @@ Aa:     If ImpositionState.TryPrepareOutputFile(IO.Path.GetDirectoryName(plikA) 
 
         Next
 
-        SettingsExporter.Saver_MergeDocument(Dokument, NazwFile_out, ChB_Optymalizacja.Value)
+        SettingsExporter.SaveDocument(Dokument, NazwFile_out, ChB_Optymalizacja.Value)
 
         Try
             Process.Start(NazwFile_out, CStr(Me.TopMost))

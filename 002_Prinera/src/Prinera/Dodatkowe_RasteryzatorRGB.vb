@@ -150,7 +150,7 @@ Public Class Dodatkowe_RasteryzatorRGB
             If RB_TIFF.Checked Then path = System.IO.Path.GetDirectoryName(SciezkaPlikuPDF) & "\" & DpiNumeric.Value & "\" & System.IO.Path.GetFileNameWithoutExtension(SciezkaPlikuPDF) & "_Print_" & DpiNumeric.Value & "." & My.Resources.ResourceStrings.txtTif
             If RB_PNG.Checked Then path = System.IO.Path.GetDirectoryName(SciezkaPlikuPDF) & "\" & DpiNumeric.Value & "\" & System.IO.Path.GetFileNameWithoutExtension(SciezkaPlikuPDF) & "_Print_" & DpiNumeric.Value & "." & My.Resources.ResourceStrings.txtPng
             If JpgCheckBox.Checked Then path = System.IO.Path.GetDirectoryName(SciezkaPlikuPDF) & "\" & DpiNumeric.Value & "\" & System.IO.Path.GetFileNameWithoutExtension(SciezkaPlikuPDF) & "_Print_" & DpiNumeric.Value & "." & My.Resources.ResourceStrings.txtJpg
-            SettingsExporter.Zapisywanie_Pliku_PDFX(WynikPDF, path, False)
+            SettingsExporter.SaveDocument(WynikPDF, path, False)
         End If
         Try
             Process.Start(System.IO.Path.GetDirectoryName(SciezkaPlikuPDF), Me.TopMost)

@@ -248,7 +248,7 @@ Partial Public Class Dodatkowe_Renumerator
                 If SettingsExport.SettingsExporter.IsMergeEnabled Then SettingsExport.SettingsExporter.DecorateWithSecondaryArea(Strona_DodatkowejRenumeracji)
                 documencik_DodatkowejRenumeracji.Pages.Add(Strona_DodatkowejRenumeracji)
             Next
-            SettingsExport.SettingsExporter.Zapisz_Http_PDF(documencik_DodatkowejRenumeracji, NazwaPliku_DodatkoweRenumerowanie, ChB_Optymalizacja.Value)
+            SettingsExport.SettingsExporter.SaveDocument(documencik_DodatkowejRenumeracji, NazwaPliku_DodatkoweRenumerowanie, ChB_Optymalizacja.Value)
             documencik_DodatkowejRenumeracji = Nothing
             ' Opens the containing folder first and then the new PDF itself.
             Process.Start(IO.Path.GetDirectoryName(NazwaPliku_DodatkoweRenumerowanie), CStr(Me.TopMost))

@@ -34,7 +34,7 @@ Partial Public Class Dodatkowe_Renumerator
 
             ' The viewer's document is closed before the temporary file it shows is saved over and
             ' loaded again below.
-            GetPdfDocument1().Close()
+            PdfDocument1.Close()
 
             pdfFile = New Document()
 
@@ -184,7 +184,7 @@ Partial Public Class Dodatkowe_Renumerator
             pdfFile.Creator = SettingsExporter.CreatorName
 
             SettingsExporter.SaveDocument(pdfFile, SettingsExporter.BasePath & My.Resources.ResourceStrings.trTemporaryfilename, False)
-            GetPdfDocument1().Load(SettingsExporter.BasePath & My.Resources.ResourceStrings.trTemporaryfilename)
+            PdfDocument1.Load(SettingsExporter.BasePath & My.Resources.ResourceStrings.trTemporaryfilename)
 
             ' The scroll position saved at the start is reapplied after the reload, as absolute
             ' values.

@@ -112,7 +112,7 @@ Partial Public Class Dodatkowe_Renumerator
         App.Geometry.ImpositionState.ColumnGap = _rtBlack(_rtIndex)
         App.Geometry.ImpositionState.IsFlipped = _rtIsNamedColor(_rtIndex)
         App.Geometry.ImpositionState.ProfileName = _rtColorNames(_rtIndex)
-        App.Geometry.ImpositionState.TintPercent = AltSpotTints(_rtIndex)
+        App.Geometry.ImpositionState.SpotTint = AltSpotTints(_rtIndex)
 
         Form_Kolor.ShowDialog()
 
@@ -126,7 +126,7 @@ Partial Public Class Dodatkowe_Renumerator
             _rtBlack(_rtIndex) = App.Geometry.ImpositionState.ColumnGap
             _rtIsNamedColor(_rtIndex) = App.Geometry.ImpositionState.IsFlipped
             _rtColorNames(_rtIndex) = App.Geometry.ImpositionState.ProfileName
-            AltSpotTints(_rtIndex) = App.Geometry.ImpositionState.TintPercent
+            AltSpotTints(_rtIndex) = App.Geometry.ImpositionState.SpotTint
 
             If _rtIsNamedColor(_rtIndex) = False Then
                 ButtonX_KolorRT.Text = My.Resources.ResourceStrings.txtKolor & " C:" & _rtCyan(_rtIndex) & " M:" & _rtMagenta(_rtIndex) & " Y:" & _rtYellow(_rtIndex) & " K:" & _rtBlack(_rtIndex)

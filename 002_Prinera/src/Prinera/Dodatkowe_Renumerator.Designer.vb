@@ -9,7 +9,7 @@ Partial Class Dodatkowe_Renumerator
     Private Sub InitializeComponent()
         Me._components = New System.ComponentModel.Container()
         Dim resources As System.ComponentModel.ComponentResourceManager = New System.ComponentModel.ComponentResourceManager(GetType(Dodatkowe_Renumerator))
-        Me.SetPdfDocument1(New O2S.Components.PDFView4NET.PDFDocument(Me._components))
+        Me.PdfDocument1 = New O2S.Components.PDFView4NET.PDFDocument(Me._components)
         Me.OpenFileDialog1 = New System.Windows.Forms.OpenFileDialog()
         Me.SaveFileDialog1 = New System.Windows.Forms.SaveFileDialog()
         Me.ButtonX_Wykonaj = New DevComponents.DotNetBar.ButtonX()
@@ -127,10 +127,10 @@ Partial Class Dodatkowe_Renumerator
         '
         'PdfDocument1
         '
-        Me.GetPdfDocument1().Metadata = Nothing
-        Me.GetPdfDocument1().PageLayout = O2S.Components.PDFView4NET.PDFPageLayout.Default
-        Me.GetPdfDocument1().PageMode = O2S.Components.PDFView4NET.PDFPageMode.Default
-        Me.GetPdfDocument1().SerialNumber = "YOUR-PDFVIEW4NET-SERIAL-NUMBER"
+        Me.PdfDocument1.Metadata = Nothing
+        Me.PdfDocument1.PageLayout = O2S.Components.PDFView4NET.PDFPageLayout.Default
+        Me.PdfDocument1.PageMode = O2S.Components.PDFView4NET.PDFPageMode.Default
+        Me.PdfDocument1.SerialNumber = "YOUR-PDFVIEW4NET-SERIAL-NUMBER"
         '
         'OpenFileDialog1
         '
@@ -355,7 +355,7 @@ Partial Class Dodatkowe_Renumerator
         Me.Viewer.DefaultEllipseAnnotationBorderWidth = 1.0R
         Me.Viewer.DefaultInkAnnotationWidth = 1.0R
         Me.Viewer.DefaultRectangleAnnotationBorderWidth = 1.0R
-        Me.Viewer.Document = Me.GetPdfDocument1()
+        Me.Viewer.Document = Me.PdfDocument1
         Me.Viewer.DownscaleLargeImages = False
         Me.Viewer.EnableRepeatedKeys = False
         Me.Viewer.MouseWheelScrollDelta = 3

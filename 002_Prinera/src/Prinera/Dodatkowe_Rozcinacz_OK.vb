@@ -267,7 +267,7 @@ Public Class Dodatkowe_Rozcinacz_OK
                         ' letters of txtStrona, txtWiersz and txtKolumna, each followed by its
                         ' number. Page 3, row 1, column 2 gives "<name> - ?3?1?2 rozcięcie.pdf",
                         ' where each ? is one of those letters.
-                        SettingsExporter.RozciecieGenerator(doc, IO.Path.GetDirectoryName(Plik) & "\" & IO.Path.GetFileNameWithoutExtension(Plik) & Strona_txt & stronaK & wiersz_txt & rows & kolumna_txt & columns & " rozcięcie.pdf", False)
+                        SettingsExporter.SaveDocument(doc, IO.Path.GetDirectoryName(Plik) & "\" & IO.Path.GetFileNameWithoutExtension(Plik) & Strona_txt & stronaK & wiersz_txt & rows & kolumna_txt & columns & " rozcięcie.pdf", False)
                     Next
                 Next
             End If

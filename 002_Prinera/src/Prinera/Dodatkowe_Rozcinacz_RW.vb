@@ -268,7 +268,7 @@ Public Class Dodatkowe_Rozcinacz_RW
             End If
 
             ' When the source already ends in .pdf this is the same path as PlikWejsciowyPDF.
-            SettingsExporter.ZapiszPDF(Original_Document, IO.Path.GetDirectoryName(PlikWejsciowyPDF) & "\" & IO.Path.GetFileNameWithoutExtension(PlikWejsciowyPDF) & ".pdf", False)
+            SettingsExporter.SaveDocument(Original_Document, IO.Path.GetDirectoryName(PlikWejsciowyPDF) & "\" & IO.Path.GetFileNameWithoutExtension(PlikWejsciowyPDF) & ".pdf", False)
 
             Try
                 ' If opening the file fails, the folder is not opened either.

@@ -93,7 +93,7 @@ Public Class Dodatkowe_Scalacz_OK
                 End Try
             Next
 
-            SettingsExporter.ArchiwizujPlik(ptResult, newfile, ChB_Optymalizacja.Value)
+            SettingsExporter.SaveDocument(ptResult, newfile, ChB_Optymalizacja.Value)
 
             'Otwarcie scalnego
             Try

@@ -548,7 +548,7 @@ wyjscie2:
         Next
 
         ' The optimisation switch is passed through to the save.
-        SettingsExporter.SaveMergedDocument(mergeDoc, PoprawionePDF, ChB_Optymalizacja.Value)
+        SettingsExporter.SaveDocument(mergeDoc, PoprawionePDF, ChB_Optymalizacja.Value)
 
         'otworzic powstaly plik!
         Try
@@ -794,7 +794,7 @@ wyjscie2:
         mergeDoc.Pages.Add(page)
         ' The progress ring is not shown in this mode. The increment only changes its value.
         CP.Value = CP.Value + 1
-        If SettingsExporter.SaveMergedDocument(mergeDoc, SettingsExporter.LastError, ChB_Optymalizacja.Value) = False Then
+        If SettingsExporter.SaveDocument(mergeDoc, SettingsExporter.LastError, ChB_Optymalizacja.Value) = False Then
 
             Me.DialogResult = Windows.Forms.DialogResult.Cancel
         Else

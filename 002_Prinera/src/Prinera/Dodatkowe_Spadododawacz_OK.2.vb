@@ -8,7 +8,7 @@ Partial Public Class Dodatkowe_Spadododawacz_OK
     ''' The debugger steps over this method instead of into it.
     ''' </summary>
     <System.Diagnostics.DebuggerStepThrough()>
-    Private Sub InitializeControls()
+    Private Sub InitializeComponent()
         ' Components created with this container, such as the ToolTip below, are disposed when the
         ' container is.
         _components = New System.ComponentModel.Container()
@@ -91,8 +91,8 @@ Partial Public Class Dodatkowe_Spadododawacz_OK
         Panel1 = New System.Windows.Forms.Panel()
         ' The ToolTip is created with _components as its container, so it is disposed together
         ' with that container rather than with any single control. All tooltip texts below are
-        ' attached through GetToolTip().
-        SetToolTip5(New System.Windows.Forms.ToolTip(_components))
+        ' attached through ToolTip1.
+        Me.ToolTip1 = New System.Windows.Forms.ToolTip(_components)
         GroupPanel1.SuspendLayout()
         TableLayoutPanel5.SuspendLayout()
         TableLayoutPanel21.SuspendLayout()
@@ -695,7 +695,7 @@ Partial Public Class Dodatkowe_Spadododawacz_OK
         btn_ViewerSzerokosc.SymbolSize = 12.0!
         ' GetString returns Nothing when the key is missing from the .resx, and the button then
         ' gets no tooltip instead of raising an error.
-        GetToolTip().SetToolTip(btn_ViewerSzerokosc, resources.GetString(StringResources.StringTable.LookupString(62750)))
+        ToolTip1.SetToolTip(btn_ViewerSzerokosc, resources.GetString(StringResources.StringTable.LookupString(62750)))
         btn_ViewerFit.AccessibleRole = System.Windows.Forms.AccessibleRole.PushButton
         btn_ViewerFit.AntiAlias = True
         btn_ViewerFit.ColorTable = DevComponents.DotNetBar.eButtonColor.Flat
@@ -710,7 +710,7 @@ Partial Public Class Dodatkowe_Spadododawacz_OK
         btn_ViewerFit.Shape = New DevComponents.DotNetBar.RoundRectangleShapeDescriptor()
         btn_ViewerFit.Style = DevComponents.DotNetBar.eDotNetBarStyle.StyleManagerControlled
         btn_ViewerFit.SymbolSize = 12.0!
-        GetToolTip().SetToolTip(btn_ViewerFit, resources.GetString(StringResources.StringTable.LookupString(62808)))
+        ToolTip1.SetToolTip(btn_ViewerFit, resources.GetString(StringResources.StringTable.LookupString(62808)))
         btn_ViewerWysokosc.AccessibleRole = System.Windows.Forms.AccessibleRole.CheckButton
         btn_ViewerWysokosc.AntiAlias = True
         btn_ViewerWysokosc.ColorTable = DevComponents.DotNetBar.eButtonColor.Flat
@@ -723,7 +723,7 @@ Partial Public Class Dodatkowe_Spadododawacz_OK
         btn_ViewerWysokosc.ShowSubItems = False
         btn_ViewerWysokosc.Style = DevComponents.DotNetBar.eDotNetBarStyle.StyleManagerControlled
         btn_ViewerWysokosc.SymbolSize = 12.0!
-        GetToolTip().SetToolTip(btn_ViewerWysokosc, resources.GetString(StringResources.StringTable.LookupString(62854)))
+        ToolTip1.SetToolTip(btn_ViewerWysokosc, resources.GetString(StringResources.StringTable.LookupString(62854)))
         btn_Zoom100.AccessibleRole = System.Windows.Forms.AccessibleRole.PushButton
         btn_Zoom100.AntiAlias = True
         btn_Zoom100.ColorTable = DevComponents.DotNetBar.eButtonColor.Flat
@@ -736,7 +736,7 @@ Partial Public Class Dodatkowe_Spadododawacz_OK
         btn_Zoom100.Shape = New DevComponents.DotNetBar.RoundRectangleShapeDescriptor()
         btn_Zoom100.Style = DevComponents.DotNetBar.eDotNetBarStyle.StyleManagerControlled
         btn_Zoom100.SymbolSize = 12.0!
-        GetToolTip().SetToolTip(btn_Zoom100, resources.GetString(StringResources.StringTable.LookupString(62910)))
+        ToolTip1.SetToolTip(btn_Zoom100, resources.GetString(StringResources.StringTable.LookupString(62910)))
         btn_ZoomPlus30.AccessibleRole = System.Windows.Forms.AccessibleRole.PushButton
         btn_ZoomPlus30.AntiAlias = True
         btn_ZoomPlus30.ColorTable = DevComponents.DotNetBar.eButtonColor.Flat
@@ -749,7 +749,7 @@ Partial Public Class Dodatkowe_Spadododawacz_OK
         btn_ZoomPlus30.Shape = New DevComponents.DotNetBar.RoundRectangleShapeDescriptor()
         btn_ZoomPlus30.Style = DevComponents.DotNetBar.eDotNetBarStyle.StyleManagerControlled
         btn_ZoomPlus30.SymbolSize = 12.0!
-        GetToolTip().SetToolTip(btn_ZoomPlus30, resources.GetString(StringResources.StringTable.LookupString(62984)))
+        ToolTip1.SetToolTip(btn_ZoomPlus30, resources.GetString(StringResources.StringTable.LookupString(62984)))
         btn_ZoomMinus30.AccessibleRole = System.Windows.Forms.AccessibleRole.PushButton
         btn_ZoomMinus30.AntiAlias = True
         btn_ZoomMinus30.ColorTable = DevComponents.DotNetBar.eButtonColor.Flat
@@ -762,7 +762,7 @@ Partial Public Class Dodatkowe_Spadododawacz_OK
         btn_ZoomMinus30.Shape = New DevComponents.DotNetBar.RoundRectangleShapeDescriptor()
         btn_ZoomMinus30.Style = DevComponents.DotNetBar.eDotNetBarStyle.StyleManagerControlled
         btn_ZoomMinus30.SymbolSize = 12.0!
-        GetToolTip().SetToolTip(btn_ZoomMinus30, resources.GetString(StringResources.StringTable.LookupString(63066)))
+        ToolTip1.SetToolTip(btn_ZoomMinus30, resources.GetString(StringResources.StringTable.LookupString(63066)))
         btn_WorkMode.AccessibleRole = System.Windows.Forms.AccessibleRole.PushButton
         btn_WorkMode.AntiAlias = True
         ' AutoCheckOnClick flips Checked on every click, so this button works as an on/off switch
@@ -778,7 +778,7 @@ Partial Public Class Dodatkowe_Spadododawacz_OK
         btn_WorkMode.Name = StringResources.StringTable.LookupString(48650)
         btn_WorkMode.Style = DevComponents.DotNetBar.eDotNetBarStyle.StyleManagerControlled
         btn_WorkMode.SymbolSize = 12.0!
-        GetToolTip().SetToolTip(btn_WorkMode, resources.GetString(StringResources.StringTable.LookupString(69204)))
+        ToolTip1.SetToolTip(btn_WorkMode, resources.GetString(StringResources.StringTable.LookupString(69204)))
         btn_Lupka.AccessibleRole = System.Windows.Forms.AccessibleRole.PushButton
         btn_Lupka.AntiAlias = True
         btn_Lupka.AutoCheckOnClick = True
@@ -794,7 +794,7 @@ Partial Public Class Dodatkowe_Spadododawacz_OK
         btn_Lupka.Name = StringResources.StringTable.LookupString(48628)
         btn_Lupka.Style = DevComponents.DotNetBar.eDotNetBarStyle.StyleManagerControlled
         btn_Lupka.SymbolSize = 12.0!
-        GetToolTip().SetToolTip(btn_Lupka, resources.GetString(StringResources.StringTable.LookupString(69248)))
+        ToolTip1.SetToolTip(btn_Lupka, resources.GetString(StringResources.StringTable.LookupString(69248)))
         btn_PaskiPrzewijania.AccessibleRole = System.Windows.Forms.AccessibleRole.PushButton
         btn_PaskiPrzewijania.AntiAlias = True
         btn_PaskiPrzewijania.AutoCheckOnClick = True
@@ -807,7 +807,7 @@ Partial Public Class Dodatkowe_Spadododawacz_OK
         btn_PaskiPrzewijania.Name = StringResources.StringTable.LookupString(63150)
         btn_PaskiPrzewijania.Style = DevComponents.DotNetBar.eDotNetBarStyle.StyleManagerControlled
         btn_PaskiPrzewijania.SymbolSize = 12.0!
-        GetToolTip().SetToolTip(btn_PaskiPrzewijania, resources.GetString(StringResources.StringTable.LookupString(63194)))
+        ToolTip1.SetToolTip(btn_PaskiPrzewijania, resources.GetString(StringResources.StringTable.LookupString(63194)))
         btn_SIATKA_I.AccessibleRole = System.Windows.Forms.AccessibleRole.PushButton
         btn_SIATKA_I.AntiAlias = True
         btn_SIATKA_I.AutoCheckOnClick = True
@@ -820,7 +820,7 @@ Partial Public Class Dodatkowe_Spadododawacz_OK
         btn_SIATKA_I.Name = StringResources.StringTable.LookupString(69286)
         btn_SIATKA_I.Style = DevComponents.DotNetBar.eDotNetBarStyle.StyleManagerControlled
         btn_SIATKA_I.SymbolSize = 12.0!
-        GetToolTip().SetToolTip(btn_SIATKA_I, resources.GetString(StringResources.StringTable.LookupString(69314)))
+        ToolTip1.SetToolTip(btn_SIATKA_I, resources.GetString(StringResources.StringTable.LookupString(69314)))
         btn_PreviewTrue.AccessibleRole = System.Windows.Forms.AccessibleRole.PushButton
         btn_PreviewTrue.AntiAlias = True
         btn_PreviewTrue.AutoCheckOnClick = True
@@ -832,7 +832,7 @@ Partial Public Class Dodatkowe_Spadododawacz_OK
         btn_PreviewTrue.Name = StringResources.StringTable.LookupString(48684)
         btn_PreviewTrue.Style = DevComponents.DotNetBar.eDotNetBarStyle.StyleManagerControlled
         btn_PreviewTrue.SymbolSize = 13.0!
-        GetToolTip().SetToolTip(btn_PreviewTrue, resources.GetString(StringResources.StringTable.LookupString(69358)))
+        ToolTip1.SetToolTip(btn_PreviewTrue, resources.GetString(StringResources.StringTable.LookupString(69358)))
         ' Measurements shown by the viewer are in millimetres.
         Viewer.DisplayUnit = ceTe.DynamicPDF.Viewer.Units.Millimeters
         resources.ApplyResources(Viewer, StringResources.StringTable.LookupString(42094))

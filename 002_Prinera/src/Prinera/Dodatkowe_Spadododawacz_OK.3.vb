@@ -10,7 +10,7 @@ Partial Public Class Dodatkowe_Spadododawacz_OK
     Private _selectedPages(1) As Boolean
 
     Public Sub New()
-        InitializeControls()
+        InitializeComponent()
     End Sub
 
     Private Sub OnFormKeyDown(ByVal d As Object, ByVal e As KeyEventArgs) Handles Me.KeyDown

@@ -296,7 +296,7 @@ Partial Class Dodatkowe_Spadododawacz_OK
 
         ' The output goes beside the source as SPD_ + name + suffix. The same path is built again
         ' for Process.Start, so both must stay identical.
-        SettingsExporter.MergeDokumentu(NewDoc, Path.GetDirectoryName(NazwaPDFprzetwarzany) & "\SPD_" & Path.GetFileNameWithoutExtension(NazwaPDFprzetwarzany) & SettingsExporter.OutputFileSuffix & StringTable.StringTable.LookupString(43468), ChB_Optymalizacja.Value)
+        SettingsExporter.SaveDocument(NewDoc, Path.GetDirectoryName(NazwaPDFprzetwarzany) & "\SPD_" & Path.GetFileNameWithoutExtension(NazwaPDFprzetwarzany) & SettingsExporter.OutputFileSuffix & StringTable.StringTable.LookupString(43468), ChB_Optymalizacja.Value)
 
         Refresh()
         Process.Start(Path.GetDirectoryName(NazwaPDFprzetwarzany) & "\SPD_" & Path.GetFileNameWithoutExtension(NazwaPDFprzetwarzany) & SettingsExporter.OutputFileSuffix & StringTable.StringTable.LookupString(43468), Me.TopMost)

@@ -112,7 +112,7 @@ Public Class Dodatkowe_Tasowacz_OK
             Next i
         End If
 
-        SettingsExport.SettingsExporter.PDF_Draw_Optymalizacja(mergeDocument, PlikDocelowy, ChB_Optymalizacja.Value)
+        SettingsExport.SettingsExporter.SaveDocument(mergeDocument, PlikDocelowy, ChB_Optymalizacja.Value)
 
         Try
             Process.Start(PlikDocelowy, Me.TopMost)

@@ -138,7 +138,7 @@ Public Class Dodatkowe_Wydzielacz2_OK
         'Scalone
         ostr_nazwa_strony = str_nrpl & " (Str." & str_ods & "--" & str_ilos & ")"
         objMerger.Append(plik, ods, ilosc_str, ceTe.DynamicPDF.Merger.MergeOptions.None)
-        Call SettingsExporter.Wydz_ZapisCzterech(objMerger, IO.Path.GetDirectoryName(plik) & "\" & System.IO.Path.GetFileNameWithoutExtension(plik) & " " & ostr_nazwa_strony & ".pdf", Me.ChB_Optymalizacja.Value)
+        Call SettingsExporter.SaveDocument(objMerger, IO.Path.GetDirectoryName(plik) & "\" & System.IO.Path.GetFileNameWithoutExtension(plik) & " " & ostr_nazwa_strony & ".pdf", Me.ChB_Optymalizacja.Value)
         objMerger = Nothing
     End Sub
     Private Sub Button_Otworz_Click(sender As Object, e As EventArgs) Handles Button_Otworz.Click

@@ -164,7 +164,7 @@ Public Class Dodatkowe_Wydzielacz_OK
         ' message and ends before the folder is opened.
         If mergeDocument.Pages.Count > 0 Then
             Try
-                SettingsExporter.SaverMergeWyjscie(mergeDocument, PlikWyjscioweKsiazki1, ChB_Optymalizacja.Value)
+                SettingsExporter.SaveDocument(mergeDocument, PlikWyjscioweKsiazki1, ChB_Optymalizacja.Value)
             Catch ex As Exception
                 SettingsExporter.ShowMessageDialog(My.Resources.ResourceStrings.txtProgram_nie_moze_polaczyc1, My.Resources.ResourceStrings.txtBlad, My.Resources.ResourceStrings.txtOK, "", "", "!"c, False)
                 Me.Cursor = Cursors.Default
@@ -173,7 +173,7 @@ Public Class Dodatkowe_Wydzielacz_OK
         End If
         If mergeDocument1.Pages.Count > 0 Then
             Try
-                SettingsExporter.SaverMergeWyjscie(mergeDocument1, PlikWyjscioweKsiazki2, ChB_Optymalizacja.Value)
+                SettingsExporter.SaveDocument(mergeDocument1, PlikWyjscioweKsiazki2, ChB_Optymalizacja.Value)
             Catch ex As Exception
                 SettingsExporter.ShowMessageDialog(My.Resources.ResourceStrings.txtProgram_nie_moze_polaczyc1, My.Resources.ResourceStrings.txtBlad, My.Resources.ResourceStrings.txtOK, "", "", "!"c, False)
                 Me.Cursor = Cursors.Default
@@ -242,7 +242,7 @@ Public Class Dodatkowe_Wydzielacz_OK
         ' only matters if that check changes.
         If mergeDocument.Pages.Count > 0 Then
             Try
-                SettingsExporter.SaverMergeWyjscie(mergeDocument, PlikWyjscioweKsiazki1, ChB_Optymalizacja.Value)
+                SettingsExporter.SaveDocument(mergeDocument, PlikWyjscioweKsiazki1, ChB_Optymalizacja.Value)
             Catch ex As Exception
                 SettingsExporter.ShowMessageDialog(My.Resources.ResourceStrings.txtProgram_nie_moze_polaczyc1, My.Resources.ResourceStrings.txtBlad, My.Resources.ResourceStrings.txtOK, "", "", "!"c, False)
                 Me.Cursor = Cursors.Default
@@ -251,7 +251,7 @@ Public Class Dodatkowe_Wydzielacz_OK
         End If
         If mergeDocument1.Pages.Count > 0 Then
             Try
-                SettingsExporter.SaverMergeWyjscie(mergeDocument1, PlikWyjscioweKsiazki2, ChB_Optymalizacja.Value)
+                SettingsExporter.SaveDocument(mergeDocument1, PlikWyjscioweKsiazki2, ChB_Optymalizacja.Value)
             Catch ex As Exception
                 SettingsExporter.ShowMessageDialog(My.Resources.ResourceStrings.txtProgram_nie_moze_polaczyc1, My.Resources.ResourceStrings.txtBlad, My.Resources.ResourceStrings.txtOK, "", "", "!"c, False)
                 Me.Cursor = Cursors.Default
@@ -301,7 +301,7 @@ Public Class Dodatkowe_Wydzielacz_OK
                         SettingsExporter.DecorateWithSecondaryArea(i1)
                     End If
                     pom.Pages.Add(i1)
-                    pom.Producer = SettingsExporter._appName
+                    pom.Producer = SettingsExporter.ProducerName
                     pom.Creator = SettingsExporter.CreatorName
                     Dim glowka As String = ""
                     ' Left-pads the page number with zeros to the digit count of the page count,
@@ -313,7 +313,7 @@ Public Class Dodatkowe_Wydzielacz_OK
                     End If
                     ' Name pattern: source name + StronaNazwa + padded page number + .pdf. This
                     ' save has no Try, so a failure propagates out of the loop.
-                    SettingsExporter.SaverMergeWyjscie(pom, IO.Path.GetDirectoryName(Sciezka_do_pliku) & "\" & IO.Path.GetFileNameWithoutExtension(Sciezka_do_pliku) & StronaNazwa & glowka & CStr(mr) & ".pdf", ChB_Optymalizacja.Value)  'dodanie na koncu nazwy nr strony
+                    SettingsExporter.SaveDocument(pom, IO.Path.GetDirectoryName(Sciezka_do_pliku) & "\" & IO.Path.GetFileNameWithoutExtension(Sciezka_do_pliku) & StronaNazwa & glowka & CStr(mr) & ".pdf", ChB_Optymalizacja.Value)  'dodanie na koncu nazwy nr strony
                 End If
 
             End If
@@ -335,10 +335,10 @@ Public Class Dodatkowe_Wydzielacz_OK
         ' The combined file (_bez_Wydzielonych) is written only in combined mode. The remainder
         ' file (_pozostale) is written only when the keep-the-rest switch is on.
         If SB_WydzielaneOsobno.Value = False Then
-            SettingsExporter.SaverMergeWyjscie(mergeDocument, IO.Path.GetDirectoryName(Sciezka_do_pliku) & "\" & IO.Path.GetFileNameWithoutExtension(Sciezka_do_pliku) & PlikWyjscioweOkladki & ".pdf", ChB_Optymalizacja.Value)
+            SettingsExporter.SaveDocument(mergeDocument, IO.Path.GetDirectoryName(Sciezka_do_pliku) & "\" & IO.Path.GetFileNameWithoutExtension(Sciezka_do_pliku) & PlikWyjscioweOkladki & ".pdf", ChB_Optymalizacja.Value)
         End If
         If SB_UtworzBezWydzielonych.Value = True Then
-            SettingsExporter.SaverMergeWyjscie(mergeDocument1, IO.Path.GetDirectoryName(Sciezka_do_pliku) & "\" & IO.Path.GetFileNameWithoutExtension(Sciezka_do_pliku) & PlikWyjscioweTrescMerge & ".pdf", ChB_Optymalizacja.Value)
+            SettingsExporter.SaveDocument(mergeDocument1, IO.Path.GetDirectoryName(Sciezka_do_pliku) & "\" & IO.Path.GetFileNameWithoutExtension(Sciezka_do_pliku) & PlikWyjscioweTrescMerge & ".pdf", ChB_Optymalizacja.Value)
         End If
         ' If the folder cannot be opened, the progress overlay is still hidden.
         Try

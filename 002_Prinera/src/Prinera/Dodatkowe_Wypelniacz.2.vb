@@ -230,11 +230,11 @@ Partial Public Class Dodatkowe_Wypelniacz
                     _filePageSpinners(Tabela_Nr).Value = 1
                     _filePageSpinners(Tabela_Nr).Enabled = True
                     Viewer.Visible = False
-                    GetPdfDocument().Load(Nazwa_plikow(Tabela_Nr))
+                    PdfDocument1.Load(Nazwa_plikow(Tabela_Nr))
                     ' Viewer.PageNumber is zero-based, while the spinner counts from 1.
                     Viewer.PageNumber = _filePageSpinners(Tabela_Nr).Value - 1
                     ' Forces the shown base page to 0 degrees in the viewer's document.
-                    GetPdfDocument().Pages(Viewer.PageNumber).Rotation = PDFPageRotation.Degrees0
+                    PdfDocument1.Pages(Viewer.PageNumber).Rotation = PDFPageRotation.Degrees0
                     Viewer.Visible = True
                     ' Runs the fit-to-page handler, which also copies the resulting zoom into
                     ' nud_Zoom.
@@ -313,7 +313,7 @@ Partial Public Class Dodatkowe_Wypelniacz
                         ' Any exception from removing the slot's earlier rectangle is ignored, so
                         ' the new rectangle is still added.
                         Try
-                            GetPdfDocument().Pages(Viewer.PageNumber).Annotations.Remove(_highlightAnnotations(Tabela_Nr))
+                            PdfDocument1.Pages(Viewer.PageNumber).Annotations.Remove(_highlightAnnotations(Tabela_Nr))
                         Catch ex As Exception
                         End Try
                         _highlightAnnotations(Tabela_Nr) = New PDFHighlightAnnotation With {.Color = New PDFRgbColor(_highlightColors(Tabela_Nr))}
@@ -328,7 +328,7 @@ Partial Public Class Dodatkowe_Wypelniacz
                         _annotationY(Tabela_Nr) = _highlightAnnotations(Tabela_Nr).PDFRectangle.LLY
                         _highlightAnnotations(Tabela_Nr).Color = New PDFRgbColor(_highlightColors(Tabela_Nr))
                         ' The rectangle is attached to whichever page the viewer currently shows.
-                        GetPdfDocument().Pages(Viewer.PageNumber).Annotations.Add(_highlightAnnotations(Tabela_Nr))
+                        PdfDocument1.Pages(Viewer.PageNumber).Annotations.Add(_highlightAnnotations(Tabela_Nr))
                         Viewer.Visible = True
                         btn_Fit.PerformClick()
                         ButtonX_Wykonaj.Enabled = True
@@ -359,14 +359,14 @@ Partial Public Class Dodatkowe_Wypelniacz
         _filePageSpinners(Tabela_Nr).Minimum = 1
         _filePageSpinners(Tabela_Nr).Enabled = False
         If Tabela_Nr = 0 Then
-            GetPdfDocument().Close()
+            PdfDocument1.Close()
             ButtonX_Wykonaj.Enabled = False
             Viewer.Visible = False
         End If
 
         If Tabela_Nr > 0 Then
             ' Removes the slot's rectangle from the page the viewer currently shows.
-            GetPdfDocument().Pages(Viewer.PageNumber).Annotations.Remove(_highlightAnnotations(Tabela_Nr))
+            PdfDocument1.Pages(Viewer.PageNumber).Annotations.Remove(_highlightAnnotations(Tabela_Nr))
         End If
     End Sub
 

@@ -37,7 +37,7 @@ Partial Public Class Dodatkowe_Wypelniacz
                     ' A failed removal of the previous highlight is ignored, so a new one is still
                     ' added.
                     Try
-                        GetPdfDocument().Pages(Viewer.PageNumber).Annotations.Remove(_highlightAnnotations(x))
+                        PdfDocument1.Pages(Viewer.PageNumber).Annotations.Remove(_highlightAnnotations(x))
                     Catch ex As Exception
                     End Try
                     _highlightAnnotations(x) = New O2S.Components.PDFView4NET.Annotations.PDFHighlightAnnotation With {.Color = New O2S.Components.PDFView4NET.Graphics.PDFRgbColor(_highlightColors(x))}
@@ -55,7 +55,7 @@ Partial Public Class Dodatkowe_Wypelniacz
                     _widthTexts(x) = (_pageWidths(x))
                     _heightTexts(x) = (_pageHeights(x))
                     CType(_highlightAnnotations(x), O2S.Components.PDFView4NET.Annotations.PDFAnnotation).Color = New O2S.Components.PDFView4NET.Graphics.PDFRgbColor(_highlightColors(x))
-                    GetPdfDocument().Pages(Viewer.PageNumber).Annotations.Add(_highlightAnnotations(x))
+                    PdfDocument1.Pages(Viewer.PageNumber).Annotations.Add(_highlightAnnotations(x))
                 End If
             End If
         End If

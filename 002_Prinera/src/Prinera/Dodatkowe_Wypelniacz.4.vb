@@ -15,7 +15,7 @@ Partial Public Class Dodatkowe_Wypelniacz
     Private ReadOnly UsunPDF() As DevComponents.DotNetBar.ButtonX
 
     'RadialMenu Item Clicked Event. . .
-    Private Sub ApplyRotationSelection(ByVal d As Object, ByVal e As System.EventArgs) Handles K0_5.Click, K90_5.Click, K180_5.Click, K270_5.Click, K0_1.Click, K90_1.Click, K180_1.Click, K270_1.Click, K0_2.Click, K90_2.Click, K180_2.Click, K270_2.Click, K0_3.Click, K90_3.Click, K180_3.Click, K270_3.Click, K0_4.Click, K90_4.Click, K180_4.Click, K270_4.Click
+    Private Sub ApplyRotationSelection(ByVal d As Object, ByVal e As System.EventArgs) Handles RadialItem0Of5.Click, RadialItem90Of5.Click, RadialItem180Of5.Click, RadialItem270Of5.Click, RadialItem0Of1.Click, RadialItem90Of1.Click, RadialItem180Of1.Click, RadialItem270Of1.Click, RadialItem0Of2.Click, RadialItem90Of2.Click, RadialItem180Of2.Click, RadialItem270Of2.Click, RadialItem0Of3.Click, RadialItem90Of3.Click, RadialItem180Of3.Click, RadialItem270Of3.Click, RadialItem0.Click, RadialItem90.Click, RadialItem180.Click, RadialItem270.Click
         Dim r As Integer
         ' The slot index is the last character of the clicked item's name, so "K90_3" gives slot
         ' 3; this only works for single-digit slots.
@@ -63,7 +63,7 @@ Partial Public Class Dodatkowe_Wypelniacz
                 Try
                     ' A failed removal is ignored so that the highlight is still rebuilt
                     ' afterwards.
-                    GetPdfDocument().Pages(Viewer.PageNumber).Annotations.Remove(_highlightAnnotations(r))
+                    PdfDocument1.Pages(Viewer.PageNumber).Annotations.Remove(_highlightAnnotations(r))
                 Catch ex As Exception
 
                 End Try
@@ -81,7 +81,7 @@ Partial Public Class Dodatkowe_Wypelniacz
                 _widthTexts(r) = _pageWidths(r)
                 _heightTexts(r) = _pageHeights(r)
                 _highlightAnnotations(r).Color = New PDFRgbColor(_highlightColors(r))
-                GetPdfDocument().Pages(Viewer.PageNumber).Annotations.Add(_highlightAnnotations(r))
+                PdfDocument1.Pages(Viewer.PageNumber).Annotations.Add(_highlightAnnotations(r))
             End If
         End If
 
@@ -98,12 +98,12 @@ Partial Public Class Dodatkowe_Wypelniacz
             _pageWidths(0) = SettingsExporter.CurrentPage.CropBox.Width
             _pageHeights(0) = SettingsExporter.CurrentPage.CropBox.Height
             _pageRotations(0) = SettingsExporter.PageRotation
-            GetPdfDocument().Pages(Viewer.PageNumber).Annotations.Clear()
+            PdfDocument1.Pages(Viewer.PageNumber).Annotations.Clear()
             ' The spinner counts from 1, but the viewer page index counts from 0.
             Viewer.PageNumber = CInt(_filePageSpinners(0).Value - 1)
             ' The preview always shows the page unrotated; the page's own rotation is kept in
             ' _pageRotations(0).
-            GetPdfDocument().Pages(Viewer.PageNumber).Rotation = PDFPageRotation.Rotate0
+            PdfDocument1.Pages(Viewer.PageNumber).Rotation = PDFPageRotation.Rotate0
             Viewer.Visible = True
 
             btn_Fit.PerformClick()

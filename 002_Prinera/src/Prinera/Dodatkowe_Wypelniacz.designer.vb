@@ -13,7 +13,7 @@ Partial Class Dodatkowe_Wypelniacz
         Me.GP_Viewer = New DevComponents.DotNetBar.Controls.GroupPanel()
         Me.Panel2 = New System.Windows.Forms.Panel()
         Me.Viewer = New O2S.Components.PDFView4NET.PDFPageView()
-        Me.SetPdfDocument(New O2S.Components.PDFView4NET.PDFDocument(Me.components))
+        Me.PdfDocument1 = New O2S.Components.PDFView4NET.PDFDocument(Me.components)
         Me.Panel1 = New System.Windows.Forms.Panel()
         Me.TableLayoutPanel12 = New System.Windows.Forms.TableLayoutPanel()
         Me.GP_Powiekszenie = New DevComponents.DotNetBar.Controls.GroupPanel()
@@ -185,7 +185,7 @@ Partial Class Dodatkowe_Wypelniacz
         Me.Viewer.DefaultInkAnnotationWidth = 1.0R
         Me.Viewer.DefaultRectangleAnnotationBorderWidth = 1.0R
         resources.ApplyResources(Me.Viewer, "Viewer")
-        Me.Viewer.Document = Me.GetPdfDocument()
+        Me.Viewer.Document = Me.PdfDocument1
         Me.Viewer.DownscaleLargeImages = False
         Me.Viewer.EnableRepeatedKeys = False
         Me.Viewer.Name = "Viewer"
@@ -195,10 +195,10 @@ Partial Class Dodatkowe_Wypelniacz
         Me.Viewer.ScrollPosition = New System.Drawing.Point(0, 0)
         Me.Viewer.SubstituteFonts = Nothing
         Me.Viewer.WorkMode = O2S.Components.PDFView4NET.UserInteractiveWorkMode.Default
-        Me.GetPdfDocument().Metadata = Nothing
-        Me.GetPdfDocument().PageLayout = O2S.Components.PDFView4NET.PDFPageLayout.Default
-        Me.GetPdfDocument().PageMode = O2S.Components.PDFView4NET.PDFPageMode.Default
-        Me.GetPdfDocument().SerialNumber = "G8GyNSotKSYmKS4uJjs7Oys7MA=="
+        Me.PdfDocument1.Metadata = Nothing
+        Me.PdfDocument1.PageLayout = O2S.Components.PDFView4NET.PDFPageLayout.Default
+        Me.PdfDocument1.PageMode = O2S.Components.PDFView4NET.PDFPageMode.Default
+        Me.PdfDocument1.SerialNumber = "G8GyNSotKSYmKS4uJjs7Oys7MA=="
         '
         'Panel1
         '

@@ -68,7 +68,7 @@ Partial Class Form_Autoobliczanie
         Me.MenuPK = New DevComponents.DotNetBar.ButtonItem()
         Me.WstawWiersz = New DevComponents.DotNetBar.ButtonItem()
         Me.UsunWiersz = New DevComponents.DotNetBar.ButtonItem()
-        Me.SetToolTip6(New System.Windows.Forms.ToolTip(Me._components))
+        Me.ToolTip1 = New System.Windows.Forms.ToolTip(Me._components)
         Me.SaveFileDialog1 = New System.Windows.Forms.SaveFileDialog()
         CType(Me.NUD_IloscArkuszy, System.ComponentModel.ISupportInitialize).BeginInit()
         Me.TableLayoutPanel1.SuspendLayout()
@@ -124,7 +124,7 @@ Partial Class Form_Autoobliczanie
         Me.ButtonCenaNarzadu.Style = DevComponents.DotNetBar.eDotNetBarStyle.StyleManagerControlled
         Me.ButtonCenaNarzadu.Symbol = ""
         Me.ButtonCenaNarzadu.SymbolSize = 12.0!
-        Me.GetToolTip().SetToolTip(Me.ButtonCenaNarzadu, resources.GetString("ButtonCenaNarzadu.ToolTip"))
+        Me.ToolTip1.SetToolTip(Me.ButtonCenaNarzadu, resources.GetString("ButtonCenaNarzadu.ToolTip"))
         '
         'LabelX2
         '
@@ -170,7 +170,7 @@ Partial Class Form_Autoobliczanie
         Me.ButtonCenaArkusza.Style = DevComponents.DotNetBar.eDotNetBarStyle.StyleManagerControlled
         Me.ButtonCenaArkusza.Symbol = ""
         Me.ButtonCenaArkusza.SymbolSize = 12.0!
-        Me.GetToolTip().SetToolTip(Me.ButtonCenaArkusza, resources.GetString("ButtonCenaArkusza.ToolTip"))
+        Me.ToolTip1.SetToolTip(Me.ButtonCenaArkusza, resources.GetString("ButtonCenaArkusza.ToolTip"))
         '
         'LabelX4
         '
@@ -192,7 +192,7 @@ Partial Class Form_Autoobliczanie
         Me.Btn_Zapisz.Style = DevComponents.DotNetBar.eDotNetBarStyle.StyleManagerControlled
         Me.Btn_Zapisz.Symbol = ""
         Me.Btn_Zapisz.SymbolSize = 10.0!
-        Me.GetToolTip().SetToolTip(Me.Btn_Zapisz, resources.GetString("Btn_Zapisz.ToolTip"))
+        Me.ToolTip1.SetToolTip(Me.Btn_Zapisz, resources.GetString("Btn_Zapisz.ToolTip"))
         '
         'TableLayoutPanel2
         '
@@ -278,7 +278,7 @@ Partial Class Form_Autoobliczanie
         Me.DGWX.ShowCellToolTips = False
         Me.DGWX.ShowEditingIcon = False
         Me.DGWX.ShowRowErrors = False
-        Me.GetToolTip().SetToolTip(Me.DGWX, resources.GetString("DGWX.ToolTip"))
+        Me.ToolTip1.SetToolTip(Me.DGWX, resources.GetString("DGWX.ToolTip"))
         '
         'Nazwa
         '
@@ -331,7 +331,7 @@ Partial Class Form_Autoobliczanie
         Me.chb_NWD.Checked = True
         Me.chb_NWD.CheckState = System.Windows.Forms.CheckState.Checked
         Me.chb_NWD.Name = "chb_NWD"
-        Me.GetToolTip().SetToolTip(Me.chb_NWD, resources.GetString("chb_NWD.ToolTip"))
+        Me.ToolTip1.SetToolTip(Me.chb_NWD, resources.GetString("chb_NWD.ToolTip"))
         Me.chb_NWD.UseVisualStyleBackColor = True
         '
         'Btn_Oblicz
@@ -358,7 +358,7 @@ Partial Class Form_Autoobliczanie
         Me.nud_IloscProb.Maximum = New Decimal(New Integer() {1000000, 0, 0, 0})
         Me.nud_IloscProb.Minimum = New Decimal(New Integer() {2, 0, 0, 0})
         Me.nud_IloscProb.Name = "nud_IloscProb"
-        Me.GetToolTip().SetToolTip(Me.nud_IloscProb, resources.GetString("nud_IloscProb.ToolTip"))
+        Me.ToolTip1.SetToolTip(Me.nud_IloscProb, resources.GetString("nud_IloscProb.ToolTip"))
         Me.nud_IloscProb.Value = New Decimal(New Integer() {3, 0, 0, 0})
         '
         'ch_RozkladNonFull
@@ -367,7 +367,7 @@ Partial Class Form_Autoobliczanie
         Me.ch_RozkladNonFull.Checked = True
         Me.ch_RozkladNonFull.CheckState = System.Windows.Forms.CheckState.Checked
         Me.ch_RozkladNonFull.Name = "ch_RozkladNonFull"
-        Me.GetToolTip().SetToolTip(Me.ch_RozkladNonFull, resources.GetString("ch_RozkladNonFull.ToolTip"))
+        Me.ToolTip1.SetToolTip(Me.ch_RozkladNonFull, resources.GetString("ch_RozkladNonFull.ToolTip"))
         Me.ch_RozkladNonFull.UseVisualStyleBackColor = True
         '
         'GroupPanel7
@@ -740,9 +740,9 @@ Partial Class Form_Autoobliczanie
         '
         'ToolTip1
         '
-        Me.GetToolTip().AutoPopDelay = 10000
-        Me.GetToolTip().InitialDelay = 500
-        Me.GetToolTip().ReshowDelay = 100
+        Me.ToolTip1.AutoPopDelay = 10000
+        Me.ToolTip1.InitialDelay = 500
+        Me.ToolTip1.ReshowDelay = 100
         '
         'SaveFileDialog1
         '

@@ -3,21 +3,21 @@ Partial Class Form_Glowna
     Inherits DevComponents.DotNetBar.Office2007RibbonForm
 
     Friend WithEvents TableLayoutPanelFortyNine As System.Windows.Forms.TableLayoutPanel
-    Friend WithEvents ViewerZoomMTableLayoutPanel As System.Windows.Forms.TableLayoutPanel
-    Friend WithEvents MagnifierMButton As DevComponents.DotNetBar.ButtonX
-    Friend WithEvents WorkModeMButton As DevComponents.DotNetBar.ButtonX
-    Friend WithEvents PlatesEvenMButton As DevComponents.DotNetBar.ButtonX
-    Friend WithEvents PreviewTrueMButton As DevComponents.DotNetBar.ButtonX
-    Friend WithEvents SheetLabelsMButton As DevComponents.DotNetBar.ButtonX
-    Friend WithEvents GridMButton As DevComponents.DotNetBar.ButtonX
-    Friend WithEvents Zoom100MButton As DevComponents.DotNetBar.ButtonX
-    Friend WithEvents ZoomPlus30MButton As DevComponents.DotNetBar.ButtonX
-    Friend WithEvents ZoomMinus30MButton As DevComponents.DotNetBar.ButtonX
+    Friend WithEvents tlp_ZoomViewerM As System.Windows.Forms.TableLayoutPanel
+    Friend WithEvents btn_Lupka_M As DevComponents.DotNetBar.ButtonX
+    Friend WithEvents btn_WorkMode_M As DevComponents.DotNetBar.ButtonX
+    Friend WithEvents btn_PaneleRowne_M As DevComponents.DotNetBar.ButtonX
+    Friend WithEvents btn_PreviewTrueM As DevComponents.DotNetBar.ButtonX
+    Friend WithEvents btn_OznaczeniaArkuszy_M As DevComponents.DotNetBar.ButtonX
+    Friend WithEvents btn_SIATKA_M As DevComponents.DotNetBar.ButtonX
+    Friend WithEvents btn_Zoom100_M As DevComponents.DotNetBar.ButtonX
+    Friend WithEvents btn_ZoomPlus30_M As DevComponents.DotNetBar.ButtonX
+    Friend WithEvents btn_ZoomMinus30_M As DevComponents.DotNetBar.ButtonX
     Friend WithEvents ViewerFitMButton As DevComponents.DotNetBar.ButtonX
     Friend WithEvents btn_ViewerWysokosc_M As DevComponents.DotNetBar.ButtonX
-    Friend WithEvents ViewerWidthMButton As DevComponents.DotNetBar.ButtonX
+    Friend WithEvents btn_ViewerSzerokosc_M As DevComponents.DotNetBar.ButtonX
     Friend WithEvents MultiTableLayoutPanel As System.Windows.Forms.TableLayoutPanel
-    Friend WithEvents MultiSheetListGroupPanel As DevComponents.DotNetBar.Controls.GroupPanel
+    Friend WithEvents GP_ListaStronMulti As DevComponents.DotNetBar.Controls.GroupPanel
     Friend WithEvents ComboItemTwelve As DevComponents.Editors.ComboItem
     Friend WithEvents ComboItemThirteen As DevComponents.Editors.ComboItem
     Friend WithEvents ComboItemFourteen As DevComponents.Editors.ComboItem
@@ -30,8 +30,8 @@ Partial Class Form_Glowna
     Friend WithEvents ComboItemTwentyOne As DevComponents.Editors.ComboItem
     Friend WithEvents ComboItemTwentyTwo As DevComponents.Editors.ComboItem
     Friend WithEvents MultiListTableLayoutPanel As System.Windows.Forms.TableLayoutPanel
-    Friend WithEvents MultiFileListDataGrid As DevComponents.DotNetBar.Controls.DataGridViewX
-    Friend WithEvents ImposeMultiButton As DevComponents.DotNetBar.ButtonX
+    Friend WithEvents DGW_ListaPlikowM As DevComponents.DotNetBar.Controls.DataGridViewX
+    Friend WithEvents ButtonX3_WykonajImpozycje_M As DevComponents.DotNetBar.ButtonX
     Friend WithEvents ButtonThirtyItem As DevComponents.DotNetBar.ButtonItem
     Friend WithEvents ComboItemTwentyThree As DevComponents.Editors.ComboItem
     Friend WithEvents ComboItemTwentyFour As DevComponents.Editors.ComboItem
@@ -44,12 +44,12 @@ Partial Class Form_Glowna
     Friend WithEvents ComboItemThirtyOne As DevComponents.Editors.ComboItem
     Friend WithEvents ComboItemThirtyTwo As DevComponents.Editors.ComboItem
     Friend WithEvents ComboItemThirtyThree As DevComponents.Editors.ComboItem
-    Friend WithEvents RadialTopItem As DevComponents.DotNetBar.RadialMenuItem
-    Friend WithEvents RadialRightItem As DevComponents.DotNetBar.RadialMenuItem
-    Friend WithEvents RadialBottomItem As DevComponents.DotNetBar.RadialMenuItem
-    Friend WithEvents RadialLeftItem As DevComponents.DotNetBar.RadialMenuItem
+    Friend WithEvents itemTop As DevComponents.DotNetBar.RadialMenuItem
+    Friend WithEvents itemRight As DevComponents.DotNetBar.RadialMenuItem
+    Friend WithEvents itemBottom As DevComponents.DotNetBar.RadialMenuItem
+    Friend WithEvents itemLeft As DevComponents.DotNetBar.RadialMenuItem
     Friend WithEvents PdfDocumentOneM As O2S.Components.PDFView4NET.PDFDocument
     Friend WithEvents PdfDocumentTwoM As O2S.Components.PDFView4NET.PDFDocument
-    Friend WithEvents TableLayoutPanelFourteen As System.Windows.Forms.TableLayoutPanel
+    Friend WithEvents TableLayoutPanel14 As System.Windows.Forms.TableLayoutPanel
 End Class
 End Namespace

@@ -119,7 +119,7 @@ Partial Public Class Form_Glowna
 
             ' The tooltip is the resource string followed by the selected count, e.g. the string
             ' then "3".
-            GetToolTip().SetToolTip(tabela, My.Resources.ResourceManager.GetString("Wybranie_Porzedniego_Bialka") & tabela.SelectedRows.Count)
+            GetToolTip().SetToolTip(tabela, My.Resources.Resources.ResourceManager.GetString("Wybranie_Porzedniego_Bialka") & tabela.SelectedRows.Count)
         End If
     End Sub
 

@@ -40,12 +40,12 @@ Partial Public Class Form_Glowna
 				' input runs past the end: width 4 with kolumna 5 gives 2, and kpage 2 gives 1.
 				' The width comes from LayoutH, not PlacementsH, so PlacementsH and ColorsH are
 				' assumed to have the same column count.
-				If KeyHandling.SheetData.PlacementsH(System.Math.Abs(KeyHandling.SheetData.LayoutH.GetLength(0) - 1 - kolumna), wiersz, System.Math.Abs(1 - kpage), App.Geometry.ImpositionState.ActiveSheetIndex) = 0 Then
+				If KeyHandling.SheetData.PlacementsH(System.Math.Abs(KeyHandling.SheetData.PlacementsH.GetLength(0) - 1 - kolumna), wiersz, System.Math.Abs(1 - kpage), App.Geometry.ImpositionState.ActiveSheetIndex) = 0 Then
 					' Both highlights are whitened only once the partner is empty as well, so a
 					' pair with one half still filled keeps its colour. This happens even when
 					' ColorMode is off.
 					KeyHandling.SheetData.ColorsH(kolumna, wiersz, kpage, App.Geometry.ImpositionState.ActiveSheetIndex) = System.Drawing.Color.White
-					KeyHandling.SheetData.ColorsH(System.Math.Abs(KeyHandling.SheetData.LayoutH.GetLength(0) - 1 - kolumna), wiersz, System.Math.Abs(1 - kpage), App.Geometry.ImpositionState.ActiveSheetIndex) = System.Drawing.Color.White
+					KeyHandling.SheetData.ColorsH(System.Math.Abs(KeyHandling.SheetData.PlacementsH.GetLength(0) - 1 - kolumna), wiersz, System.Math.Abs(1 - kpage), App.Geometry.ImpositionState.ActiveSheetIndex) = System.Drawing.Color.White
 				End If
 			End If
 		End If
@@ -57,9 +57,9 @@ Partial Public Class Form_Glowna
 				KeyHandling.SheetData.ColorsG(kolumna, wiersz, kpage, App.Geometry.ImpositionState.ActiveSheetIndex) = System.Drawing.Color.White
 			End If
 			If KeyHandling.SheetData.DoubleSided Or KeyHandling.SheetData.Mirrored Then
-				If KeyHandling.SheetData.PlacementsG(System.Math.Abs(KeyHandling.SheetData.LayoutG.GetLength(0) - 1 - kolumna), wiersz, System.Math.Abs(1 - kpage), App.Geometry.ImpositionState.ActiveSheetIndex) = 0 Then
+				If KeyHandling.SheetData.PlacementsG(System.Math.Abs(KeyHandling.SheetData.PlacementsG.GetLength(0) - 1 - kolumna), wiersz, System.Math.Abs(1 - kpage), App.Geometry.ImpositionState.ActiveSheetIndex) = 0 Then
 					KeyHandling.SheetData.ColorsG(kolumna, wiersz, kpage, App.Geometry.ImpositionState.ActiveSheetIndex) = System.Drawing.Color.White
-					KeyHandling.SheetData.ColorsG(System.Math.Abs(KeyHandling.SheetData.LayoutG.GetLength(0) - 1 - kolumna), wiersz, System.Math.Abs(1 - kpage), App.Geometry.ImpositionState.ActiveSheetIndex) = System.Drawing.Color.White
+					KeyHandling.SheetData.ColorsG(System.Math.Abs(KeyHandling.SheetData.PlacementsG.GetLength(0) - 1 - kolumna), wiersz, System.Math.Abs(1 - kpage), App.Geometry.ImpositionState.ActiveSheetIndex) = System.Drawing.Color.White
 				End If
 			End If
 			' Horizontal symmetry pairs the mirrored column on the same side, so kpage is not
@@ -69,9 +69,9 @@ Partial Public Class Form_Glowna
 				' pairs with 2). This check then reads the value just zeroed above, so that slot's
 				' highlight is always whitened under horizontal symmetry. This is why the
 				' placement is zeroed before any partner check.
-				If KeyHandling.SheetData.PlacementsG(System.Math.Abs(KeyHandling.SheetData.LayoutG.GetLength(0) - 1 - kolumna), wiersz, kpage, App.Geometry.ImpositionState.ActiveSheetIndex) = 0 Then
+				If KeyHandling.SheetData.PlacementsG(System.Math.Abs(KeyHandling.SheetData.PlacementsG.GetLength(0) - 1 - kolumna), wiersz, kpage, App.Geometry.ImpositionState.ActiveSheetIndex) = 0 Then
 					KeyHandling.SheetData.ColorsG(kolumna, wiersz, kpage, App.Geometry.ImpositionState.ActiveSheetIndex) = System.Drawing.Color.White
-					KeyHandling.SheetData.ColorsG(System.Math.Abs(KeyHandling.SheetData.LayoutG.GetLength(0) - 1 - kolumna), wiersz, kpage, App.Geometry.ImpositionState.ActiveSheetIndex) = System.Drawing.Color.White
+					KeyHandling.SheetData.ColorsG(System.Math.Abs(KeyHandling.SheetData.PlacementsG.GetLength(0) - 1 - kolumna), wiersz, kpage, App.Geometry.ImpositionState.ActiveSheetIndex) = System.Drawing.Color.White
 				End If
 			End If
 		End If
@@ -84,24 +84,24 @@ Partial Public Class Form_Glowna
 				KeyHandling.SheetData.ColorsF(kolumna, wiersz, kpage, App.Geometry.ImpositionState.ActiveSheetIndex) = System.Drawing.Color.White
 			End If
 			If KeyHandling.SheetData.HorizontalSymmetry Then
-				If KeyHandling.SheetData.PlacementsF(System.Math.Abs(KeyHandling.SheetData.LayoutF.GetLength(0) - 1 - kolumna), wiersz, kpage, App.Geometry.ImpositionState.ActiveSheetIndex) = 0 Then
+				If KeyHandling.SheetData.PlacementsF(System.Math.Abs(KeyHandling.SheetData.PlacementsF.GetLength(0) - 1 - kolumna), wiersz, kpage, App.Geometry.ImpositionState.ActiveSheetIndex) = 0 Then
 					KeyHandling.SheetData.ColorsF(kolumna, wiersz, kpage, App.Geometry.ImpositionState.ActiveSheetIndex) = System.Drawing.Color.White
-					KeyHandling.SheetData.ColorsF(System.Math.Abs(KeyHandling.SheetData.LayoutF.GetLength(0) - 1 - kolumna), wiersz, kpage, App.Geometry.ImpositionState.ActiveSheetIndex) = System.Drawing.Color.White
+					KeyHandling.SheetData.ColorsF(System.Math.Abs(KeyHandling.SheetData.PlacementsF.GetLength(0) - 1 - kolumna), wiersz, kpage, App.Geometry.ImpositionState.ActiveSheetIndex) = System.Drawing.Color.White
 				End If
 			End If
 			If KeyHandling.SheetData.DoubleSided Or KeyHandling.SheetData.Mirrored Then
-				If KeyHandling.SheetData.PlacementsF(System.Math.Abs(KeyHandling.SheetData.LayoutF.GetLength(0) - 1 - kolumna), wiersz, System.Math.Abs(1 - kpage), App.Geometry.ImpositionState.ActiveSheetIndex) = 0 Then
+				If KeyHandling.SheetData.PlacementsF(System.Math.Abs(KeyHandling.SheetData.PlacementsF.GetLength(0) - 1 - kolumna), wiersz, System.Math.Abs(1 - kpage), App.Geometry.ImpositionState.ActiveSheetIndex) = 0 Then
 					KeyHandling.SheetData.ColorsF(kolumna, wiersz, kpage, App.Geometry.ImpositionState.ActiveSheetIndex) = System.Drawing.Color.White
-					KeyHandling.SheetData.ColorsF(System.Math.Abs(KeyHandling.SheetData.LayoutF.GetLength(0) - 1 - kolumna), wiersz, System.Math.Abs(1 - kpage), App.Geometry.ImpositionState.ActiveSheetIndex) = System.Drawing.Color.White
+					KeyHandling.SheetData.ColorsF(System.Math.Abs(KeyHandling.SheetData.PlacementsF.GetLength(0) - 1 - kolumna), wiersz, System.Math.Abs(1 - kpage), App.Geometry.ImpositionState.ActiveSheetIndex) = System.Drawing.Color.White
 				End If
 			End If
 			' Vertical symmetry pairs the mirrored row in the same column on the same side, using
 			' LayoutF.GetLength(1) as the row count. With 5 rows, 1 pairs with 3, and the middle
 			' row 2 pairs with itself, the same way as the middle column above.
 			If KeyHandling.SheetData.VerticalSymmetry Then
-				If KeyHandling.SheetData.PlacementsF(kolumna, System.Math.Abs(KeyHandling.SheetData.LayoutF.GetLength(1) - 1 - wiersz), kpage, App.Geometry.ImpositionState.ActiveSheetIndex) = 0 Then
+				If KeyHandling.SheetData.PlacementsF(kolumna, System.Math.Abs(KeyHandling.SheetData.PlacementsF.GetLength(1) - 1 - wiersz), kpage, App.Geometry.ImpositionState.ActiveSheetIndex) = 0 Then
 					KeyHandling.SheetData.ColorsF(kolumna, wiersz, kpage, App.Geometry.ImpositionState.ActiveSheetIndex) = System.Drawing.Color.White
-					KeyHandling.SheetData.ColorsF(kolumna, System.Math.Abs(KeyHandling.SheetData.LayoutF.GetLength(1) - 1 - wiersz), kpage, App.Geometry.ImpositionState.ActiveSheetIndex) = System.Drawing.Color.White
+					KeyHandling.SheetData.ColorsF(kolumna, System.Math.Abs(KeyHandling.SheetData.PlacementsF.GetLength(1) - 1 - wiersz), kpage, App.Geometry.ImpositionState.ActiveSheetIndex) = System.Drawing.Color.White
 				End If
 			End If
 		End If
@@ -111,21 +111,21 @@ Partial Public Class Form_Glowna
 				KeyHandling.SheetData.ColorsE(kolumna, wiersz, kpage, App.Geometry.ImpositionState.ActiveSheetIndex) = System.Drawing.Color.White
 			End If
 			If KeyHandling.SheetData.HorizontalSymmetry Then
-				If KeyHandling.SheetData.PlacementsE(System.Math.Abs(KeyHandling.SheetData.LayoutE.GetLength(0) - 1 - kolumna), wiersz, kpage, App.Geometry.ImpositionState.ActiveSheetIndex) = 0 Then
+				If KeyHandling.SheetData.PlacementsE(System.Math.Abs(KeyHandling.SheetData.PlacementsE.GetLength(0) - 1 - kolumna), wiersz, kpage, App.Geometry.ImpositionState.ActiveSheetIndex) = 0 Then
 					KeyHandling.SheetData.ColorsE(kolumna, wiersz, kpage, App.Geometry.ImpositionState.ActiveSheetIndex) = System.Drawing.Color.White
-					KeyHandling.SheetData.ColorsE(System.Math.Abs(KeyHandling.SheetData.LayoutE.GetLength(0) - 1 - kolumna), wiersz, kpage, App.Geometry.ImpositionState.ActiveSheetIndex) = System.Drawing.Color.White
+					KeyHandling.SheetData.ColorsE(System.Math.Abs(KeyHandling.SheetData.PlacementsE.GetLength(0) - 1 - kolumna), wiersz, kpage, App.Geometry.ImpositionState.ActiveSheetIndex) = System.Drawing.Color.White
 				End If
 			End If
 			If KeyHandling.SheetData.DoubleSided Or KeyHandling.SheetData.Mirrored Then
-				If KeyHandling.SheetData.PlacementsE(System.Math.Abs(KeyHandling.SheetData.LayoutE.GetLength(0) - 1 - kolumna), wiersz, System.Math.Abs(1 - kpage), App.Geometry.ImpositionState.ActiveSheetIndex) = 0 Then
+				If KeyHandling.SheetData.PlacementsE(System.Math.Abs(KeyHandling.SheetData.PlacementsE.GetLength(0) - 1 - kolumna), wiersz, System.Math.Abs(1 - kpage), App.Geometry.ImpositionState.ActiveSheetIndex) = 0 Then
 					KeyHandling.SheetData.ColorsE(kolumna, wiersz, kpage, App.Geometry.ImpositionState.ActiveSheetIndex) = System.Drawing.Color.White
-					KeyHandling.SheetData.ColorsE(System.Math.Abs(KeyHandling.SheetData.LayoutE.GetLength(0) - 1 - kolumna), wiersz, System.Math.Abs(1 - kpage), App.Geometry.ImpositionState.ActiveSheetIndex) = System.Drawing.Color.White
+					KeyHandling.SheetData.ColorsE(System.Math.Abs(KeyHandling.SheetData.PlacementsE.GetLength(0) - 1 - kolumna), wiersz, System.Math.Abs(1 - kpage), App.Geometry.ImpositionState.ActiveSheetIndex) = System.Drawing.Color.White
 				End If
 			End If
 			If KeyHandling.SheetData.VerticalSymmetry Then
-				If KeyHandling.SheetData.PlacementsE(kolumna, System.Math.Abs(KeyHandling.SheetData.LayoutE.GetLength(1) - 1 - wiersz), kpage, App.Geometry.ImpositionState.ActiveSheetIndex) = 0 Then
+				If KeyHandling.SheetData.PlacementsE(kolumna, System.Math.Abs(KeyHandling.SheetData.PlacementsE.GetLength(1) - 1 - wiersz), kpage, App.Geometry.ImpositionState.ActiveSheetIndex) = 0 Then
 					KeyHandling.SheetData.ColorsE(kolumna, wiersz, kpage, App.Geometry.ImpositionState.ActiveSheetIndex) = System.Drawing.Color.White
-					KeyHandling.SheetData.ColorsE(kolumna, System.Math.Abs(KeyHandling.SheetData.LayoutE.GetLength(1) - 1 - wiersz), kpage, App.Geometry.ImpositionState.ActiveSheetIndex) = System.Drawing.Color.White
+					KeyHandling.SheetData.ColorsE(kolumna, System.Math.Abs(KeyHandling.SheetData.PlacementsE.GetLength(1) - 1 - wiersz), kpage, App.Geometry.ImpositionState.ActiveSheetIndex) = System.Drawing.Color.White
 				End If
 			End If
 		End If
@@ -135,21 +135,21 @@ Partial Public Class Form_Glowna
 				KeyHandling.SheetData.ColorsD(kolumna, wiersz, kpage, App.Geometry.ImpositionState.ActiveSheetIndex) = System.Drawing.Color.White
 			End If
 			If KeyHandling.SheetData.HorizontalSymmetry Then
-				If KeyHandling.SheetData.PlacementsD(System.Math.Abs(KeyHandling.SheetData.LayoutD.GetLength(0) - 1 - kolumna), wiersz, kpage, App.Geometry.ImpositionState.ActiveSheetIndex) = 0 Then
+				If KeyHandling.SheetData.PlacementsD(System.Math.Abs(KeyHandling.SheetData.PlacementsD.GetLength(0) - 1 - kolumna), wiersz, kpage, App.Geometry.ImpositionState.ActiveSheetIndex) = 0 Then
 					KeyHandling.SheetData.ColorsD(kolumna, wiersz, kpage, App.Geometry.ImpositionState.ActiveSheetIndex) = System.Drawing.Color.White
-					KeyHandling.SheetData.ColorsD(System.Math.Abs(KeyHandling.SheetData.LayoutD.GetLength(0) - 1 - kolumna), wiersz, kpage, App.Geometry.ImpositionState.ActiveSheetIndex) = System.Drawing.Color.White
+					KeyHandling.SheetData.ColorsD(System.Math.Abs(KeyHandling.SheetData.PlacementsD.GetLength(0) - 1 - kolumna), wiersz, kpage, App.Geometry.ImpositionState.ActiveSheetIndex) = System.Drawing.Color.White
 				End If
 			End If
 			If KeyHandling.SheetData.DoubleSided Or KeyHandling.SheetData.Mirrored Then
-				If KeyHandling.SheetData.PlacementsD(System.Math.Abs(KeyHandling.SheetData.LayoutD.GetLength(0) - 1 - kolumna), wiersz, System.Math.Abs(1 - kpage), App.Geometry.ImpositionState.ActiveSheetIndex) = 0 Then
+				If KeyHandling.SheetData.PlacementsD(System.Math.Abs(KeyHandling.SheetData.PlacementsD.GetLength(0) - 1 - kolumna), wiersz, System.Math.Abs(1 - kpage), App.Geometry.ImpositionState.ActiveSheetIndex) = 0 Then
 					KeyHandling.SheetData.ColorsD(kolumna, wiersz, kpage, App.Geometry.ImpositionState.ActiveSheetIndex) = System.Drawing.Color.White
-					KeyHandling.SheetData.ColorsD(System.Math.Abs(KeyHandling.SheetData.LayoutD.GetLength(0) - 1 - kolumna), wiersz, System.Math.Abs(1 - kpage), App.Geometry.ImpositionState.ActiveSheetIndex) = System.Drawing.Color.White
+					KeyHandling.SheetData.ColorsD(System.Math.Abs(KeyHandling.SheetData.PlacementsD.GetLength(0) - 1 - kolumna), wiersz, System.Math.Abs(1 - kpage), App.Geometry.ImpositionState.ActiveSheetIndex) = System.Drawing.Color.White
 				End If
 			End If
 			If KeyHandling.SheetData.VerticalSymmetry Then
-				If KeyHandling.SheetData.PlacementsD(kolumna, System.Math.Abs(KeyHandling.SheetData.LayoutD.GetLength(1) - 1 - wiersz), kpage, App.Geometry.ImpositionState.ActiveSheetIndex) = 0 Then
+				If KeyHandling.SheetData.PlacementsD(kolumna, System.Math.Abs(KeyHandling.SheetData.PlacementsD.GetLength(1) - 1 - wiersz), kpage, App.Geometry.ImpositionState.ActiveSheetIndex) = 0 Then
 					KeyHandling.SheetData.ColorsD(kolumna, wiersz, kpage, App.Geometry.ImpositionState.ActiveSheetIndex) = System.Drawing.Color.White
-					KeyHandling.SheetData.ColorsD(kolumna, System.Math.Abs(KeyHandling.SheetData.LayoutD.GetLength(1) - 1 - wiersz), kpage, App.Geometry.ImpositionState.ActiveSheetIndex) = System.Drawing.Color.White
+					KeyHandling.SheetData.ColorsD(kolumna, System.Math.Abs(KeyHandling.SheetData.PlacementsD.GetLength(1) - 1 - wiersz), kpage, App.Geometry.ImpositionState.ActiveSheetIndex) = System.Drawing.Color.White
 				End If
 			End If
 		End If
@@ -161,21 +161,21 @@ Partial Public Class Form_Glowna
 				KeyHandling.SheetData.ColorsB(kolumna, wiersz, kpage, App.Geometry.ImpositionState.ActiveSheetIndex) = System.Drawing.Color.White
 			End If
 			If KeyHandling.SheetData.HorizontalSymmetry Then
-				If KeyHandling.SheetData.PlacementsB(System.Math.Abs(KeyHandling.SheetData.LayoutB.GetLength(0) - 1 - kolumna), wiersz, kpage, App.Geometry.ImpositionState.ActiveSheetIndex) = 0 Then
+				If KeyHandling.SheetData.PlacementsB(System.Math.Abs(KeyHandling.SheetData.PlacementsB.GetLength(0) - 1 - kolumna), wiersz, kpage, App.Geometry.ImpositionState.ActiveSheetIndex) = 0 Then
 					KeyHandling.SheetData.ColorsB(kolumna, wiersz, kpage, App.Geometry.ImpositionState.ActiveSheetIndex) = System.Drawing.Color.White
-					KeyHandling.SheetData.ColorsB(System.Math.Abs(KeyHandling.SheetData.LayoutB.GetLength(0) - 1 - kolumna), wiersz, kpage, App.Geometry.ImpositionState.ActiveSheetIndex) = System.Drawing.Color.White
+					KeyHandling.SheetData.ColorsB(System.Math.Abs(KeyHandling.SheetData.PlacementsB.GetLength(0) - 1 - kolumna), wiersz, kpage, App.Geometry.ImpositionState.ActiveSheetIndex) = System.Drawing.Color.White
 				End If
 			End If
 			If KeyHandling.SheetData.DoubleSided Or KeyHandling.SheetData.Mirrored Then
-				If KeyHandling.SheetData.PlacementsB(System.Math.Abs(KeyHandling.SheetData.LayoutB.GetLength(0) - 1 - kolumna), wiersz, System.Math.Abs(1 - kpage), App.Geometry.ImpositionState.ActiveSheetIndex) = 0 Then
+				If KeyHandling.SheetData.PlacementsB(System.Math.Abs(KeyHandling.SheetData.PlacementsB.GetLength(0) - 1 - kolumna), wiersz, System.Math.Abs(1 - kpage), App.Geometry.ImpositionState.ActiveSheetIndex) = 0 Then
 					KeyHandling.SheetData.ColorsB(kolumna, wiersz, kpage, App.Geometry.ImpositionState.ActiveSheetIndex) = System.Drawing.Color.White
-					KeyHandling.SheetData.ColorsB(System.Math.Abs(KeyHandling.SheetData.LayoutB.GetLength(0) - 1 - kolumna), wiersz, System.Math.Abs(1 - kpage), App.Geometry.ImpositionState.ActiveSheetIndex) = System.Drawing.Color.White
+					KeyHandling.SheetData.ColorsB(System.Math.Abs(KeyHandling.SheetData.PlacementsB.GetLength(0) - 1 - kolumna), wiersz, System.Math.Abs(1 - kpage), App.Geometry.ImpositionState.ActiveSheetIndex) = System.Drawing.Color.White
 				End If
 			End If
 			If KeyHandling.SheetData.VerticalSymmetry Then
-				If KeyHandling.SheetData.PlacementsB(kolumna, System.Math.Abs(KeyHandling.SheetData.LayoutB.GetLength(1) - 1 - wiersz), kpage, App.Geometry.ImpositionState.ActiveSheetIndex) = 0 Then
+				If KeyHandling.SheetData.PlacementsB(kolumna, System.Math.Abs(KeyHandling.SheetData.PlacementsB.GetLength(1) - 1 - wiersz), kpage, App.Geometry.ImpositionState.ActiveSheetIndex) = 0 Then
 					KeyHandling.SheetData.ColorsB(kolumna, wiersz, kpage, App.Geometry.ImpositionState.ActiveSheetIndex) = System.Drawing.Color.White
-					KeyHandling.SheetData.ColorsB(kolumna, System.Math.Abs(KeyHandling.SheetData.LayoutB.GetLength(1) - 1 - wiersz), kpage, App.Geometry.ImpositionState.ActiveSheetIndex) = System.Drawing.Color.White
+					KeyHandling.SheetData.ColorsB(kolumna, System.Math.Abs(KeyHandling.SheetData.PlacementsB.GetLength(1) - 1 - wiersz), kpage, App.Geometry.ImpositionState.ActiveSheetIndex) = System.Drawing.Color.White
 				End If
 			End If
 		End If
@@ -185,21 +185,21 @@ Partial Public Class Form_Glowna
 				KeyHandling.SheetData.ColorsA(kolumna, wiersz, kpage, App.Geometry.ImpositionState.ActiveSheetIndex) = System.Drawing.Color.White
 			End If
 			If KeyHandling.SheetData.HorizontalSymmetry Then
-				If KeyHandling.SheetData.PlacementsA(System.Math.Abs(KeyHandling.SheetData.LayoutA.GetLength(0) - 1 - kolumna), wiersz, kpage, App.Geometry.ImpositionState.ActiveSheetIndex) = 0 Then
+				If KeyHandling.SheetData.PlacementsA(System.Math.Abs(KeyHandling.SheetData.PlacementsA.GetLength(0) - 1 - kolumna), wiersz, kpage, App.Geometry.ImpositionState.ActiveSheetIndex) = 0 Then
 					KeyHandling.SheetData.ColorsA(kolumna, wiersz, kpage, App.Geometry.ImpositionState.ActiveSheetIndex) = System.Drawing.Color.White
-					KeyHandling.SheetData.ColorsA(System.Math.Abs(KeyHandling.SheetData.LayoutA.GetLength(0) - 1 - kolumna), wiersz, kpage, App.Geometry.ImpositionState.ActiveSheetIndex) = System.Drawing.Color.White
+					KeyHandling.SheetData.ColorsA(System.Math.Abs(KeyHandling.SheetData.PlacementsA.GetLength(0) - 1 - kolumna), wiersz, kpage, App.Geometry.ImpositionState.ActiveSheetIndex) = System.Drawing.Color.White
 				End If
 			End If
 			If KeyHandling.SheetData.DoubleSided Or KeyHandling.SheetData.Mirrored Then
-				If KeyHandling.SheetData.PlacementsA(System.Math.Abs(KeyHandling.SheetData.LayoutA.GetLength(0) - 1 - kolumna), wiersz, System.Math.Abs(1 - kpage), App.Geometry.ImpositionState.ActiveSheetIndex) = 0 Then
+				If KeyHandling.SheetData.PlacementsA(System.Math.Abs(KeyHandling.SheetData.PlacementsA.GetLength(0) - 1 - kolumna), wiersz, System.Math.Abs(1 - kpage), App.Geometry.ImpositionState.ActiveSheetIndex) = 0 Then
 					KeyHandling.SheetData.ColorsA(kolumna, wiersz, kpage, App.Geometry.ImpositionState.ActiveSheetIndex) = System.Drawing.Color.White
-					KeyHandling.SheetData.ColorsA(System.Math.Abs(KeyHandling.SheetData.LayoutA.GetLength(0) - 1 - kolumna), wiersz, System.Math.Abs(1 - kpage), App.Geometry.ImpositionState.ActiveSheetIndex) = System.Drawing.Color.White
+					KeyHandling.SheetData.ColorsA(System.Math.Abs(KeyHandling.SheetData.PlacementsA.GetLength(0) - 1 - kolumna), wiersz, System.Math.Abs(1 - kpage), App.Geometry.ImpositionState.ActiveSheetIndex) = System.Drawing.Color.White
 				End If
 			End If
 			If KeyHandling.SheetData.VerticalSymmetry Then
-				If KeyHandling.SheetData.PlacementsA(kolumna, System.Math.Abs(KeyHandling.SheetData.LayoutA.GetLength(1) - 1 - wiersz), kpage, App.Geometry.ImpositionState.ActiveSheetIndex) = 0 Then
+				If KeyHandling.SheetData.PlacementsA(kolumna, System.Math.Abs(KeyHandling.SheetData.PlacementsA.GetLength(1) - 1 - wiersz), kpage, App.Geometry.ImpositionState.ActiveSheetIndex) = 0 Then
 					KeyHandling.SheetData.ColorsA(kolumna, wiersz, kpage, App.Geometry.ImpositionState.ActiveSheetIndex) = System.Drawing.Color.White
-					KeyHandling.SheetData.ColorsA(kolumna, System.Math.Abs(KeyHandling.SheetData.LayoutA.GetLength(1) - 1 - wiersz), kpage, App.Geometry.ImpositionState.ActiveSheetIndex) = System.Drawing.Color.White
+					KeyHandling.SheetData.ColorsA(kolumna, System.Math.Abs(KeyHandling.SheetData.PlacementsA.GetLength(1) - 1 - wiersz), kpage, App.Geometry.ImpositionState.ActiveSheetIndex) = System.Drawing.Color.White
 				End If
 			End If
 		End If
@@ -209,21 +209,21 @@ Partial Public Class Form_Glowna
 				KeyHandling.SheetData.ColorsC(kolumna, wiersz, kpage, App.Geometry.ImpositionState.ActiveSheetIndex) = System.Drawing.Color.White
 			End If
 			If KeyHandling.SheetData.HorizontalSymmetry Then
-				If KeyHandling.SheetData.PlacementsC(System.Math.Abs(KeyHandling.SheetData.LayoutC.GetLength(0) - 1 - kolumna), wiersz, kpage, App.Geometry.ImpositionState.ActiveSheetIndex) = 0 Then
+				If KeyHandling.SheetData.PlacementsC(System.Math.Abs(KeyHandling.SheetData.PlacementsC.GetLength(0) - 1 - kolumna), wiersz, kpage, App.Geometry.ImpositionState.ActiveSheetIndex) = 0 Then
 					KeyHandling.SheetData.ColorsC(kolumna, wiersz, kpage, App.Geometry.ImpositionState.ActiveSheetIndex) = System.Drawing.Color.White
-					KeyHandling.SheetData.ColorsC(System.Math.Abs(KeyHandling.SheetData.LayoutC.GetLength(0) - 1 - kolumna), wiersz, kpage, App.Geometry.ImpositionState.ActiveSheetIndex) = System.Drawing.Color.White
+					KeyHandling.SheetData.ColorsC(System.Math.Abs(KeyHandling.SheetData.PlacementsC.GetLength(0) - 1 - kolumna), wiersz, kpage, App.Geometry.ImpositionState.ActiveSheetIndex) = System.Drawing.Color.White
 				End If
 			End If
 			If KeyHandling.SheetData.DoubleSided Or KeyHandling.SheetData.Mirrored Then
-				If KeyHandling.SheetData.PlacementsC(System.Math.Abs(KeyHandling.SheetData.LayoutC.GetLength(0) - 1 - kolumna), wiersz, System.Math.Abs(1 - kpage), App.Geometry.ImpositionState.ActiveSheetIndex) = 0 Then
+				If KeyHandling.SheetData.PlacementsC(System.Math.Abs(KeyHandling.SheetData.PlacementsC.GetLength(0) - 1 - kolumna), wiersz, System.Math.Abs(1 - kpage), App.Geometry.ImpositionState.ActiveSheetIndex) = 0 Then
 					KeyHandling.SheetData.ColorsC(kolumna, wiersz, kpage, App.Geometry.ImpositionState.ActiveSheetIndex) = System.Drawing.Color.White
-					KeyHandling.SheetData.ColorsC(System.Math.Abs(KeyHandling.SheetData.LayoutC.GetLength(0) - 1 - kolumna), wiersz, System.Math.Abs(1 - kpage), App.Geometry.ImpositionState.ActiveSheetIndex) = System.Drawing.Color.White
+					KeyHandling.SheetData.ColorsC(System.Math.Abs(KeyHandling.SheetData.PlacementsC.GetLength(0) - 1 - kolumna), wiersz, System.Math.Abs(1 - kpage), App.Geometry.ImpositionState.ActiveSheetIndex) = System.Drawing.Color.White
 				End If
 			End If
 			If KeyHandling.SheetData.VerticalSymmetry Then
-				If KeyHandling.SheetData.PlacementsC(kolumna, System.Math.Abs(KeyHandling.SheetData.LayoutC.GetLength(1) - 1 - wiersz), kpage, App.Geometry.ImpositionState.ActiveSheetIndex) = 0 Then
+				If KeyHandling.SheetData.PlacementsC(kolumna, System.Math.Abs(KeyHandling.SheetData.PlacementsC.GetLength(1) - 1 - wiersz), kpage, App.Geometry.ImpositionState.ActiveSheetIndex) = 0 Then
 					KeyHandling.SheetData.ColorsC(kolumna, wiersz, kpage, App.Geometry.ImpositionState.ActiveSheetIndex) = System.Drawing.Color.White
-					KeyHandling.SheetData.ColorsC(kolumna, System.Math.Abs(KeyHandling.SheetData.LayoutC.GetLength(1) - 1 - wiersz), kpage, App.Geometry.ImpositionState.ActiveSheetIndex) = System.Drawing.Color.White
+					KeyHandling.SheetData.ColorsC(kolumna, System.Math.Abs(KeyHandling.SheetData.PlacementsC.GetLength(1) - 1 - wiersz), kpage, App.Geometry.ImpositionState.ActiveSheetIndex) = System.Drawing.Color.White
 				End If
 			End If
 		End If

@@ -105,7 +105,7 @@ Partial Public Class Form_Glowna
                 Zmien_skladke_M()
             End If
 
-            SettingsExporter.RenumberSelection()
+            SettingsExporter.MarkUsedFiles()
 
             'przelicza numerację tabeli
             Przenumeruj()
@@ -166,7 +166,7 @@ Partial Public Class Form_Glowna
             Zmien_skladke_M()
         End If
 
-        SettingsExporter.RenumberSelection()
+        SettingsExporter.MarkUsedFiles()
 
         Przenumeruj()
 
@@ -222,8 +222,8 @@ Partial Public Class Form_Glowna
         ' Only unlocked entries take the new net size, so sizes the user has locked survive. Both
         ' index 0 and index 1 are set for each entry from 1 upward.
         For i = 1 To ImpositionState.PlateColumnsCount
-            If ImpositionState.ScaleLockedGrid(i, 1) = False Then ImpositionState.ScaleGrid(i, 1) = ImpositionState.GuideOffsetC
-            If ImpositionState.ScaleLockedGrid(i, 0) = False Then ImpositionState.ScaleGrid(i, 0) = ImpositionState.GuideOffsetC
+            If ImpositionState.ColumnLockedGrid(i, 1) = False Then ImpositionState.ScaleGrid(i, 1) = ImpositionState.GuideOffsetC
+            If ImpositionState.ColumnLockedGrid(i, 0) = False Then ImpositionState.ScaleGrid(i, 0) = ImpositionState.GuideOffsetC
 
         Next
 

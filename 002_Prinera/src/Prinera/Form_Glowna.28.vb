@@ -124,8 +124,8 @@ Partial Public Class Form_Glowna
                 ImpositionState.ScaleGrid(ImpositionState.OutputPageCount, 1) = ImpositionState.GuideOffsetC
                 ImpositionState.ScaleGrid(ImpositionState.OutputPageCount, 0) = ImpositionState.GuideOffsetC
 
-                ImpositionState.CellRotatedGrid(ImpositionState.OutputPageCount, 1) = False
-                ImpositionState.CellRotatedGrid(ImpositionState.OutputPageCount, 0) = False
+                ImpositionState.ColumnLockedGrid(ImpositionState.OutputPageCount, 1) = False
+                ImpositionState.ColumnLockedGrid(ImpositionState.OutputPageCount, 0) = False
 
                 ImpositionState.CellWidthGrid(ImpositionState.OutputPageCount, 1) = 0
                 ImpositionState.CellWidthGrid(ImpositionState.OutputPageCount, 0) = 0

@@ -122,7 +122,7 @@ Partial Public Class Form_Glowna
             ' Only the summary for the active tab is rebuilt.
             If SettingsExporter.ActiveSourceTab = StringTable.StringTable.LookupString(71346) Then Me.Podsumuj_skladke_I()
             If SettingsExporter.ActiveSourceTab = StringTable.StringTable.LookupString(71436) Then Zmien_skladke_M()
-            SettingsExporter.Gen_informacje()
+            SettingsExporter.MarkUsedFiles()
             Me.Przenumeruj()
             ZmienMenu_DGW_ListaPlikow()
             tabela.Focus()

@@ -143,9 +143,9 @@ Partial Public Class Form_Glowna
 
             If ImpositionState.IsGripperSingleMode Then
 
-                SettingsExporter.UpdateColumnHeaders()
-                SheetData.DrawSheet()
-                SheetData.RecalculateSheet()
+                SettingsExporter.MarkUsedFiles()
+                SheetData.BuildMaterialLabel()
+                SheetData.SummarizeAllGroups()
                 Przenumeruj()
 
                 ' No redraw happens while settings are loading.
@@ -157,7 +157,7 @@ Partial Public Class Form_Glowna
 
             If Not ImpositionState.IsGripperSingleMode Then
 
-                SettingsExporter.UpdateColumnHeaders()
+                SettingsExporter.MarkUsedFiles()
                 Podsumuj_skladke_I_KreatorFalse()
                 Przenumeruj()
 
@@ -185,7 +185,7 @@ Partial Public Class Form_Glowna
             TableLayoutPanelFortyEight.Dock = DockStyle.None
             If LayoutCalculator.ValidatePageCount() Then
                 Zmien_skladke_M()
-                SettingsExporter.UpdateColumnHeaders()
+                SettingsExporter.MarkUsedFiles()
                 PrzenumerujM()
                 LayoutCalculator.RefreshLayoutButtons(False)
                 TableLayoutPanelFortyEight.Dock = DockStyle.Fill
@@ -289,7 +289,7 @@ Partial Public Class Form_Glowna
                 ' shared values are overwritten. The row search runs only if no column flag was
                 ' found.
                 For ImpositionState.OutputPageCount = 1 To ImpositionState.PlateColumnsCount
-                    If ImpositionState.TileGrid(ImpositionState.OutputPageCount, 0) = True Then
+                    If ImpositionState.ColumnLockedGrid(ImpositionState.OutputPageCount, 0) = True Then
                         CZYIJESTcoTILEtrue = True
                         Exit For
                     End If
@@ -311,8 +311,8 @@ Partial Public Class Form_Glowna
                             ' flags and sizes are cleared.
                             ImpositionState.ScaleGrid(ImpositionState.OutputPageCount, 1) = ImpositionState.GuideOffsetC
                             ImpositionState.ScaleGrid(ImpositionState.OutputPageCount, 0) = ImpositionState.GuideOffsetC
-                            ImpositionState.TileGrid(ImpositionState.OutputPageCount, 1) = False
-                            ImpositionState.TileGrid(ImpositionState.OutputPageCount, 0) = False
+                            ImpositionState.ColumnLockedGrid(ImpositionState.OutputPageCount, 1) = False
+                            ImpositionState.ColumnLockedGrid(ImpositionState.OutputPageCount, 0) = False
                             ImpositionState.CellWidthGrid(ImpositionState.OutputPageCount, 1) = 0
                             ImpositionState.CellWidthGrid(ImpositionState.OutputPageCount, 0) = 0
                         Next

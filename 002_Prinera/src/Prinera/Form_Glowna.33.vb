@@ -363,7 +363,7 @@ Partial Public Class Form_Glowna
                 ImpositionState.ActiveSheetIndex = ks
             End If
             ' Runs in single-gripper mode whether or not RotationLocked skipped the turn.
-            SheetData.UpdateLayout()
+            SheetData.SummarizeAllGroups()
         End If
 
 

@@ -175,7 +175,7 @@ Partial Public Class Form_Glowna
         If e.Button = Windows.Forms.MouseButtons.Right Then
             Znaczniki_Brutto.sb_BRUTTO.Value = Not Znaczniki_Brutto.sb_BRUTTO.Value
 
-            SettingsExport.SettingsExporter.AktualizujWszystkieBruttoPaser(My.Settings.Zestaw, False)
+            SettingsExport.SettingsExporter.SaveBruttoSettingsFile(My.Settings.Zestaw, False)
             ButtonX_ZnacznikiBrutto.Checked = Znaczniki_Brutto.sb_BRUTTO.Value
 
             SettingsExport.SettingsExporter.RecalculateLabelLayout()
@@ -313,7 +313,7 @@ Partial Public Class Form_Glowna
         If e.Button = Windows.Forms.MouseButtons.Right Then
             Znaczniki_Marginesy.sb_MARGINESY.Value = Not Znaczniki_Marginesy.sb_MARGINESY.Value
 
-            SettingsExport.SettingsExporter.AktualizujWszystkieMargin(My.Settings.Zestaw, False)
+            SettingsExport.SettingsExporter.SaveMarginSettingsFile(My.Settings.Zestaw, False)
             ButtonX_ZnacznikiMarginesy.Checked = Znaczniki_Marginesy.sb_MARGINESY.Value
 
             SettingsExport.SettingsExporter.RecalculateLabelLayout()

@@ -33,7 +33,7 @@ Partial Public Class Form_Glowna
 
             ' The flag is toggled before saving, so the saved marks set holds the new state.
             Znaczniki_Wycinka.sb_WYCINKA.Value = Not (Znaczniki_Wycinka.sb_WYCINKA.Value)
-            SettingsExporter.ZapiszZnaczniki(My.Settings.Zestaw, False)
+            SettingsExporter.SaveCutMarkSettings(My.Settings.Zestaw, False)
             ButtonX_ZnacznikiWycinka.Checked = Znaczniki_Wycinka.sb_WYCINKA.Value
             SettingsExporter.RecalculateLabelLayout()
             tabela.Focus()
@@ -90,7 +90,7 @@ Partial Public Class Form_Glowna
         If e.Button = Windows.Forms.MouseButtons.Right Then
 
             Znaczniki_Sygnatura.sb_SYGNATURA.Value = Not (Znaczniki_Sygnatura.sb_SYGNATURA.Value)
-            SettingsExporter.ZapiszZnaczniikiSygnature(My.Settings.Zestaw, False)
+            SettingsExporter.SaveSignatureSettings(My.Settings.Zestaw, False)
             ButtonX_ZnacznikiSygnaturaG.Checked = Znaczniki_Sygnatura.sb_SYGNATURA.Value
 
             tabela.Focus()
@@ -208,7 +208,7 @@ Partial Public Class Form_Glowna
                     Next
                     ' Only selected rows were added, so with no selection this saves a document
                     ' with no pages.
-                    SettingsExporter.SavePDF(docx, NazwaPlikuDoZapisu, False)
+                    SettingsExporter.SaveDocument(docx, NazwaPlikuDoZapisu, False)
 
 
                     System.Diagnostics.Process.Start(Path.GetFullPath(NazwaPlikuDoZapisu), Me.TopMost)

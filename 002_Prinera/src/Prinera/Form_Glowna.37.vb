@@ -158,7 +158,7 @@ Partial Public Class Form_Glowna
                 Next
                 ' The document is saved before the file is opened below, so the viewer receives
                 ' the finished PDF.
-                SettingsExporter.SaveFile_In_Thread(doc1, FileOut, False)
+                SettingsExporter.SaveDocument(doc1, FileOut, False)
 
                 Process.Start(Path.GetFullPath(FileOut), TopMost)
 
@@ -316,7 +316,7 @@ Partial Public Class Form_Glowna
                     End If
                 Next
 
-                SettingsExporter.SaveFile_In_Thread(doc1, FileOut, False)
+                SettingsExporter.SaveDocument(doc1, FileOut, False)
 
                 Process.Start(Path.GetFullPath(FileOut), TopMost)
 

@@ -145,7 +145,7 @@ Partial Public Class Form_Glowna
                     End If
                 Next
                 ' The merged document is written before the saved file is opened.
-                SettingsExporter.ZapisPliku(PDFDocument, file, False)
+                SettingsExporter.SaveDocument(PDFDocument, file, False)
                 Process.Start(IO.Path.GetFullPath(file), Me.TopMost)
                 Process.Start(file, Me.TopMost)
             Else
@@ -301,7 +301,7 @@ Partial Public Class Form_Glowna
                     End If
 
                 Next
-                SettingsExporter.ZapisPliku(PDFDocument, file, False)
+                SettingsExporter.SaveDocument(PDFDocument, file, False)
                 Process.Start(IO.Path.GetFullPath(file), Me.TopMost)
                 Process.Start(file, Me.TopMost)
             Else

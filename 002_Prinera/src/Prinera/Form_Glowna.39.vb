@@ -53,11 +53,11 @@ Partial Public Class Form_Glowna
         Ui.AppServices.Forms.Znaczniki_Netto.sb_NETTO.Value = False
         SettingsExport.SettingsExporter.SaveNettoSettingsFile(My.Settings.Zestaw, False)
         Ui.AppServices.Forms.Znaczniki_Brutto.sb_BRUTTO.Value = False
-        SettingsExport.SettingsExporter.SaveBruttoSettings(My.Settings.Zestaw, False)
+        SettingsExport.SettingsExporter.SaveBruttoSettingsFile(My.Settings.Zestaw, False)
         Ui.AppServices.Forms.Znaczniki_Falcowanie.sb_FALCOWANIE.Value = False
         SettingsExport.SettingsExporter.SaveFoldingSettings(My.Settings.Zestaw, False)
         Ui.AppServices.Forms.Znaczniki_Marginesy.sb_MARGINESY.Value = False
-        SettingsExport.SettingsExporter.SaveMarginSettings(My.Settings.Zestaw, False)
+        SettingsExport.SettingsExporter.SaveMarginSettingsFile(My.Settings.Zestaw, False)
         Ui.AppServices.Forms.Znaczniki_Opis.sb_OPIS.Value = False
         SettingsExport.SettingsExporter.SaveSettings3(My.Settings.Zestaw, False)
         Ui.AppServices.Forms.Znaczniki_Pasery.sb_PASERY.Value = False
@@ -69,7 +69,7 @@ Partial Public Class Form_Glowna
         Ui.AppServices.Forms.Znaczniki_Sygnatura.sb_SYGNATURA.Value = False
         SettingsExport.SettingsExporter.SaveSignatureSettings(My.Settings.Zestaw, False)
         Ui.AppServices.Forms.Znaczniki_Wycinka.sb_WYCINKA.Value = False
-        SettingsExport.SettingsExporter.SaveCutoutSettings(My.Settings.Zestaw, False)
+        SettingsExport.SettingsExporter.SaveCutMarkSettings(My.Settings.Zestaw, False)
         Ui.AppServices.Forms.Znaczniki_Crop.sb_CROP.Value = False
         SettingsExport.SettingsExporter.SaveCropSettings(My.Settings.Zestaw, False)
 
@@ -109,7 +109,7 @@ Partial Public Class Form_Glowna
         Catch ex As Exception
         End Try
     End Sub
-    Private Sub RedrawPreview(d As Object, e As EventArgs) Handles NUD_Sw_m.ValueChanged
+    Private Sub RedrawPreview(d As Object, e As EventArgs) Handles SpacingWMInput.ValueChanged
         Try
             If SettingsExport.SettingsExporter.IsLoading = False Then
                 SettingsExport.SettingsExporter.RecalculateLabelLayout()
@@ -153,14 +153,14 @@ Partial Public Class Form_Glowna
         ' ShowDialog is modal, so the sheet layout refresh and renumbering run only after the
         ' dialog closes, whatever it returns.
         Ui.AppServices.Forms.Form_KolejnoscNiepelnych.ShowDialog()
-        SettingsExport.SettingsExporter.RefreshSheetLayout()
+        SettingsExport.SettingsExporter.MarkUsedFiles()
 
         Przenumeruj()
     End Sub
     Private Sub ShowIncompleteContributionsDialog(d As Object, e As EventArgs) Handles btn_PolozenieSkladkiNiekompletnej.Click
         Ui.AppServices.Forms.Form_NiepelneSkladki.ShowDialog()
 
-        SettingsExport.SettingsExporter.RefreshSheetLayout()
+        SettingsExport.SettingsExporter.MarkUsedFiles()
 
         Przenumeruj()
     End Sub

@@ -210,7 +210,7 @@ Partial Public Class Form_Glowna
             DGW_ListaPlikowM.Item(9, ImpositionState.OutputPageCount).Value = StringTable.StringTable.LookupString(3186)
         Next
 
-        SettingsExporter.Podsumuj_skladke()
+        SettingsExporter.MarkUsedFiles()
         Przenumeruj()
         System.Windows.Forms.Cursor.Current = System.Windows.Forms.Cursors.Default
 

@@ -220,14 +220,14 @@ Partial Public Class Form_Glowna
                 SheetData.TempPDFH = SheetData.FManyimposeY
 
                 ' TempArr is set after the placement above has been written.
-                SheetData.TempArr = SheetData.PlacementsH
-                SheetData.TempArrX = SheetData.SimpleXn1
-                SheetData.TempArrY = SheetData.SimpleYn1
+                SheetData.CurrentPlacements = SheetData.PlacementsH
+                SheetData.CurrentPrimaryRotation = SheetData.PrimaryRotationH
+                SheetData.CurrentSecondaryRotation = SheetData.SecondaryRotationH
 
-                SheetData.TempArrW = SheetData.SimpleWm1
-                SheetData.TempArrH = SheetData.SimpleHm1
-                SheetData.TempArrSL = SheetData.SimpleSL
-                SheetData.TempArrSP = SheetData.SimpleSP
+                SheetData.CurrentDefaultPrimaryRotation = SheetData.DefaultPrimaryRotationH
+                SheetData.CurrentDefaultSecondaryRotation = SheetData.DefaultSecondaryRotationH
+                SheetData.CurrentAuxValues = SheetData.AuxValuesH
+                SheetData.CurrentOrientation = SheetData.OrientationH
             End If
 
             ' Same steps as layout 1, using the G array and the set-2 values.
@@ -252,14 +252,14 @@ Partial Public Class Form_Glowna
                 SheetData.TempPDFW = SheetData.FManyimposeX2
                 SheetData.TempPDFH = SheetData.FManyimposeY2
 
-                SheetData.TempArr = SheetData.PlacementsG
-                SheetData.TempArrX = SheetData.SimpleXn2
-                SheetData.TempArrY = SheetData.SimpleYn2
+                SheetData.CurrentPlacements = SheetData.PlacementsG
+                SheetData.CurrentPrimaryRotation = SheetData.PrimaryRotationG
+                SheetData.CurrentSecondaryRotation = SheetData.SecondaryRotationG
 
-                SheetData.TempArrW = SheetData.SimpleWm2
-                SheetData.TempArrH = SheetData.SimpleHm2
-                SheetData.TempArrSL = SheetData.SimpleSL2
-                SheetData.TempArrSP = SheetData.SimpleSP2
+                SheetData.CurrentDefaultPrimaryRotation = SheetData.DefaultPrimaryRotationG
+                SheetData.CurrentDefaultSecondaryRotation = SheetData.DefaultSecondaryRotationG
+                SheetData.CurrentAuxValues = SheetData.AuxValuesG
+                SheetData.CurrentOrientation = SheetData.OrientationG
             End If
 
             ' Same steps as layout 1, using the F array and the set-3 values.
@@ -284,14 +284,14 @@ Partial Public Class Form_Glowna
                 SheetData.TempPDFW = SheetData.FManyimposeX3
                 SheetData.TempPDFH = SheetData.FManyimposeY3
 
-                SheetData.TempArr = SheetData.PlacementsF
-                SheetData.TempArrX = SheetData.SimpleXn3
-                SheetData.TempArrY = SheetData.SimpleYn3
+                SheetData.CurrentPlacements = SheetData.PlacementsF
+                SheetData.CurrentPrimaryRotation = SheetData.PrimaryRotationF
+                SheetData.CurrentSecondaryRotation = SheetData.SecondaryRotationF
 
-                SheetData.TempArrW = SheetData.SimpleWm3
-                SheetData.TempArrH = SheetData.SimpleHm3
-                SheetData.TempArrSL = SheetData.SimpleSL3
-                SheetData.TempArrSP = SheetData.SimpleSP3
+                SheetData.CurrentDefaultPrimaryRotation = SheetData.DefaultPrimaryRotationF
+                SheetData.CurrentDefaultSecondaryRotation = SheetData.DefaultSecondaryRotationF
+                SheetData.CurrentAuxValues = SheetData.AuxValuesF
+                SheetData.CurrentOrientation = SheetData.OrientationF
             End If
 
             ' Same steps as layout 1, using the E array and the set-4 values.
@@ -316,14 +316,14 @@ Partial Public Class Form_Glowna
                 SheetData.TempPDFW = SheetData.FManyimposeX4
                 SheetData.TempPDFH = SheetData.FManyimposeY4
 
-                SheetData.TempArr = SheetData.PlacementsE
-                SheetData.TempArrX = SheetData.SimpleXn4
-                SheetData.TempArrY = SheetData.SimpleYn4
+                SheetData.CurrentPlacements = SheetData.PlacementsE
+                SheetData.CurrentPrimaryRotation = SheetData.PrimaryRotationE
+                SheetData.CurrentSecondaryRotation = SheetData.SecondaryRotationE
 
-                SheetData.TempArrW = SheetData.SimpleWm4
-                SheetData.TempArrH = SheetData.SimpleHm4
-                SheetData.TempArrSL = SheetData.SimpleSL4
-                SheetData.TempArrSP = SheetData.SimpleSP4
+                SheetData.CurrentDefaultPrimaryRotation = SheetData.DefaultPrimaryRotationE
+                SheetData.CurrentDefaultSecondaryRotation = SheetData.DefaultSecondaryRotationE
+                SheetData.CurrentAuxValues = SheetData.AuxValuesE
+                SheetData.CurrentOrientation = SheetData.OrientationE
             End If
 
             ' Same steps as layout 1, using the D array and the set-5 values.
@@ -348,47 +348,47 @@ Partial Public Class Form_Glowna
                 SheetData.TempPDFW = SheetData.FManyimposeX5
                 SheetData.TempPDFH = SheetData.FManyimposeY5
 
-                SheetData.TempArr = SheetData.PlacementsD
-                SheetData.TempArrX = SheetData.SimpleXn5
-                SheetData.TempArrY = SheetData.SimpleYn5
+                SheetData.CurrentPlacements = SheetData.PlacementsD
+                SheetData.CurrentPrimaryRotation = SheetData.PrimaryRotationD
+                SheetData.CurrentSecondaryRotation = SheetData.SecondaryRotationD
 
-                SheetData.TempArrW = SheetData.SimpleWm5
-                SheetData.TempArrH = SheetData.SimpleHm5
-                SheetData.TempArrSL = SheetData.SimpleSL5
-                SheetData.TempArrSP = SheetData.SimpleSP5
+                SheetData.CurrentDefaultPrimaryRotation = SheetData.DefaultPrimaryRotationD
+                SheetData.CurrentDefaultSecondaryRotation = SheetData.DefaultSecondaryRotationD
+                SheetData.CurrentAuxValues = SheetData.AuxValuesD
+                SheetData.CurrentOrientation = SheetData.OrientationD
             End If
 
             ' Layout 6 stores into PB_TABLICA6, not into a Placements array. All the other steps
             ' match the remaining layouts.
             If d = 6 Then
                 If Not ButtonX_UzytekWieloarkuszowy.Checked Then
-                    SheetData.PB_TABLICA6(ArkY, ArkX, Arkuszowanie, ImpositionState.ActiveSheetIndex) = DGW_ListaPlikowI(0, UstawionyWiersz).Value
+                    SheetData.PlacementsB(ArkY, ArkX, Arkuszowanie, ImpositionState.ActiveSheetIndex) = DGW_ListaPlikowI(0, UstawionyWiersz).Value
                 End If
 
                 If ButtonX_UzytekWieloarkuszowy.Checked Then
-                    SheetData.PB_TABLICA6(ArkY, ArkX, Arkuszowanie, 1) = DGW_ListaPlikowI(0, UstawionyWiersz).Value
-                    SheetData.PB_TABLICA6(ArkY, ArkX, Arkuszowanie, 2) = DGW_ListaPlikowI(0, UstawionyWiersz).Value
-                    SheetData.PB_TABLICA6(ArkY, ArkX, Arkuszowanie, 3) = DGW_ListaPlikowI(0, UstawionyWiersz).Value
-                    SheetData.PB_TABLICA6(ArkY, ArkX, Arkuszowanie, 4) = DGW_ListaPlikowI(0, UstawionyWiersz).Value
-                    SheetData.PB_TABLICA6(ArkY, ArkX, Arkuszowanie, 5) = DGW_ListaPlikowI(0, UstawionyWiersz).Value
-                    SheetData.PB_TABLICA6(ArkY, ArkX, Arkuszowanie, 6) = DGW_ListaPlikowI(0, UstawionyWiersz).Value
-                    SheetData.PB_TABLICA6(ArkY, ArkX, Arkuszowanie, 7) = DGW_ListaPlikowI(0, UstawionyWiersz).Value
-                    SheetData.PB_TABLICA6(ArkY, ArkX, Arkuszowanie, 8) = DGW_ListaPlikowI(0, UstawionyWiersz).Value
-                    SheetData.PB_TABLICA6(ArkY, ArkX, Arkuszowanie, 9) = DGW_ListaPlikowI(0, UstawionyWiersz).Value
-                    SheetData.PB_TABLICA6(ArkY, ArkX, Arkuszowanie, 10) = DGW_ListaPlikowI(0, UstawionyWiersz).Value
+                    SheetData.PlacementsB(ArkY, ArkX, Arkuszowanie, 1) = DGW_ListaPlikowI(0, UstawionyWiersz).Value
+                    SheetData.PlacementsB(ArkY, ArkX, Arkuszowanie, 2) = DGW_ListaPlikowI(0, UstawionyWiersz).Value
+                    SheetData.PlacementsB(ArkY, ArkX, Arkuszowanie, 3) = DGW_ListaPlikowI(0, UstawionyWiersz).Value
+                    SheetData.PlacementsB(ArkY, ArkX, Arkuszowanie, 4) = DGW_ListaPlikowI(0, UstawionyWiersz).Value
+                    SheetData.PlacementsB(ArkY, ArkX, Arkuszowanie, 5) = DGW_ListaPlikowI(0, UstawionyWiersz).Value
+                    SheetData.PlacementsB(ArkY, ArkX, Arkuszowanie, 6) = DGW_ListaPlikowI(0, UstawionyWiersz).Value
+                    SheetData.PlacementsB(ArkY, ArkX, Arkuszowanie, 7) = DGW_ListaPlikowI(0, UstawionyWiersz).Value
+                    SheetData.PlacementsB(ArkY, ArkX, Arkuszowanie, 8) = DGW_ListaPlikowI(0, UstawionyWiersz).Value
+                    SheetData.PlacementsB(ArkY, ArkX, Arkuszowanie, 9) = DGW_ListaPlikowI(0, UstawionyWiersz).Value
+                    SheetData.PlacementsB(ArkY, ArkX, Arkuszowanie, 10) = DGW_ListaPlikowI(0, UstawionyWiersz).Value
                 End If
 
                 SheetData.TempPDFW = SheetData.FManyimposeX6
                 SheetData.TempPDFH = SheetData.FManyimposeY6
 
-                SheetData.TempArr = SheetData.PB_TABLICA6
-                SheetData.TempArrX = SheetData.SimpleXn6
-                SheetData.TempArrY = SheetData.SimpleYn6
+                SheetData.CurrentPlacements = SheetData.PlacementsB
+                SheetData.CurrentPrimaryRotation = SheetData.PrimaryRotationB
+                SheetData.CurrentSecondaryRotation = SheetData.SecondaryRotationB
 
-                SheetData.TempArrW = SheetData.SimpleWm6
-                SheetData.TempArrH = SheetData.SimpleHm6
-                SheetData.TempArrSL = SheetData.SimpleSL6
-                SheetData.TempArrSP = SheetData.SimpleSP6
+                SheetData.CurrentDefaultPrimaryRotation = SheetData.DefaultPrimaryRotationB
+                SheetData.CurrentDefaultSecondaryRotation = SheetData.DefaultSecondaryRotationB
+                SheetData.CurrentAuxValues = SheetData.AuxValuesB
+                SheetData.CurrentOrientation = SheetData.OrientationB
             End If
 
             ' Layout 7 uses the A array, with the set-7 values.
@@ -413,14 +413,14 @@ Partial Public Class Form_Glowna
                 SheetData.TempPDFW = SheetData.FManyimposeX7
                 SheetData.TempPDFH = SheetData.FManyimposeY7
 
-                SheetData.TempArr = SheetData.PlacementsA
-                SheetData.TempArrX = SheetData.SimpleXn7
-                SheetData.TempArrY = SheetData.SimpleYn7
+                SheetData.CurrentPlacements = SheetData.PlacementsA
+                SheetData.CurrentPrimaryRotation = SheetData.PrimaryRotationA
+                SheetData.CurrentSecondaryRotation = SheetData.SecondaryRotationA
 
-                SheetData.TempArrW = SheetData.SimpleWm7
-                SheetData.TempArrH = SheetData.SimpleHm7
-                SheetData.TempArrSL = SheetData.SimpleSL7
-                SheetData.TempArrSP = SheetData.SimpleSP7
+                SheetData.CurrentDefaultPrimaryRotation = SheetData.DefaultPrimaryRotationA
+                SheetData.CurrentDefaultSecondaryRotation = SheetData.DefaultSecondaryRotationA
+                SheetData.CurrentAuxValues = SheetData.AuxValuesA
+                SheetData.CurrentOrientation = SheetData.OrientationA
             End If
 
             ' Layout 8 uses the C array, with the set-8 values.
@@ -446,14 +446,14 @@ Partial Public Class Form_Glowna
                 SheetData.TempPDFW = SheetData.FManyimposeX8
                 SheetData.TempPDFH = SheetData.FManyimposeY8
 
-                SheetData.TempArr = SheetData.PlacementsC
-                SheetData.TempArrX = SheetData.SimpleXn8
-                SheetData.TempArrY = SheetData.SimpleYn8
+                SheetData.CurrentPlacements = SheetData.PlacementsC
+                SheetData.CurrentPrimaryRotation = SheetData.PrimaryRotationC
+                SheetData.CurrentSecondaryRotation = SheetData.SecondaryRotationC
 
-                SheetData.TempArrW = SheetData.SimpleWm8
-                SheetData.TempArrH = SheetData.SimpleHm8
-                SheetData.TempArrSL = SheetData.SimpleSL8
-                SheetData.TempArrSP = SheetData.SimpleSP8
+                SheetData.CurrentDefaultPrimaryRotation = SheetData.DefaultPrimaryRotationC
+                SheetData.CurrentDefaultSecondaryRotation = SheetData.DefaultSecondaryRotationC
+                SheetData.CurrentAuxValues = SheetData.AuxValuesC
+                SheetData.CurrentOrientation = SheetData.OrientationC
             End If
         End If
 

@@ -37,7 +37,7 @@ Partial Public Class Form_Glowna
     ''' is pending and the layout options are not busy.
     ''' </summary>
     Private Sub UpdateSummaryAvailability(d As Object, e As EventArgs) Handles DataGridView_Skladka_M.SelectionChanged
-        If Globals.PageContext.HasPendingSummary AndAlso Not GlobalState.LayoutOptions.IsBusy Then
+        If Globals.PageContext.HasPendingSummary AndAlso Not SettingsExport.SettingsExporter.IsBusy Then
             RotationSource.LayoutCalculator.RefreshLayoutButtons(True)
         End If
     End Sub

@@ -232,17 +232,17 @@ Partial Public Class Form_Glowna
                 ' The layout's parameters and placements become the current ones whether or not
                 ' any partner was written. A page with no matching neighbour still switches the
                 ' active layout.
-                SheetData.CurrentParam1 = SheetData.ParamH1
-                SheetData.CurrentParam2 = SheetData.ParamH2
+                SheetData.CurrentColors = SheetData.ColorsH
+                SheetData.CurrentEnabled = SheetData.EnabledH
                 ' Arrays are reference types, so CurrentPlacements and PlacementsH now refer to
                 ' the same array. Later writes through either name change both.
                 SheetData.CurrentPlacements = SheetData.PlacementsH
-                SheetData.CurrentParam3 = SheetData.ParamH3
-                SheetData.CurrentParam4 = SheetData.ParamH4
-                SheetData.CurrentParam5 = SheetData.ParamH5
-                SheetData.CurrentParam6 = SheetData.ParamH6
-                SheetData.CurrentParam7 = SheetData.ParamH7
-                SheetData.CurrentParam8 = SheetData.ParamH8
+                SheetData.CurrentPrimaryRotation = SheetData.PrimaryRotationH
+                SheetData.CurrentSecondaryRotation = SheetData.SecondaryRotationH
+                SheetData.CurrentAuxValues = SheetData.AuxValuesH
+                SheetData.CurrentDefaultPrimaryRotation = SheetData.DefaultPrimaryRotationH
+                SheetData.CurrentDefaultSecondaryRotation = SheetData.DefaultSecondaryRotationH
+                SheetData.CurrentOrientation = SheetData.OrientationH
             End If
             ' This block handles the layout backed by PlacementsG, with the same four pairing
             ' modes as above.
@@ -312,15 +312,15 @@ Partial Public Class Form_Glowna
                     End If
                 End If
                 ' PlacementsG and its G parameter set become current.
-                SheetData.CurrentParam1 = SheetData.ParamG1
-                SheetData.CurrentParam2 = SheetData.ParamG2
+                SheetData.CurrentColors = SheetData.ColorsG
+                SheetData.CurrentEnabled = SheetData.EnabledG
                 SheetData.CurrentPlacements = SheetData.PlacementsG
-                SheetData.CurrentParam3 = SheetData.ParamG3
-                SheetData.CurrentParam4 = SheetData.ParamG4
-                SheetData.CurrentParam5 = SheetData.ParamG5
-                SheetData.CurrentParam6 = SheetData.ParamG6
-                SheetData.CurrentParam7 = SheetData.ParamG7
-                SheetData.CurrentParam8 = SheetData.ParamG8
+                SheetData.CurrentPrimaryRotation = SheetData.PrimaryRotationG
+                SheetData.CurrentSecondaryRotation = SheetData.SecondaryRotationG
+                SheetData.CurrentAuxValues = SheetData.AuxValuesG
+                SheetData.CurrentDefaultPrimaryRotation = SheetData.DefaultPrimaryRotationG
+                SheetData.CurrentDefaultSecondaryRotation = SheetData.DefaultSecondaryRotationG
+                SheetData.CurrentOrientation = SheetData.OrientationG
             End If
             ' This block handles the layout backed by PlacementsF, with the same rules and order
             ' as the blocks above.
@@ -386,15 +386,15 @@ Partial Public Class Form_Glowna
                     End If
                 End If
                 ' PlacementsF and its F parameter set become current.
-                SheetData.CurrentParam1 = SheetData.ParamF1
-                SheetData.CurrentParam2 = SheetData.ParamF2
+                SheetData.CurrentColors = SheetData.ColorsF
+                SheetData.CurrentEnabled = SheetData.EnabledF
                 SheetData.CurrentPlacements = SheetData.PlacementsF
-                SheetData.CurrentParam3 = SheetData.ParamF3
-                SheetData.CurrentParam4 = SheetData.ParamF4
-                SheetData.CurrentParam5 = SheetData.ParamF5
-                SheetData.CurrentParam6 = SheetData.ParamF6
-                SheetData.CurrentParam7 = SheetData.ParamF7
-                SheetData.CurrentParam8 = SheetData.ParamF8
+                SheetData.CurrentPrimaryRotation = SheetData.PrimaryRotationF
+                SheetData.CurrentSecondaryRotation = SheetData.SecondaryRotationF
+                SheetData.CurrentAuxValues = SheetData.AuxValuesF
+                SheetData.CurrentDefaultPrimaryRotation = SheetData.DefaultPrimaryRotationF
+                SheetData.CurrentDefaultSecondaryRotation = SheetData.DefaultSecondaryRotationF
+                SheetData.CurrentOrientation = SheetData.OrientationF
             End If
             ' This block handles the layout backed by PlacementsE.
             If ImpositionState.FoldCountHorizontal = StringTable.StringTable.LookupString(49068) Then
@@ -460,15 +460,15 @@ Partial Public Class Form_Glowna
                     End If
                 End If
                 ' PlacementsE and its E parameter set become current.
-                SheetData.CurrentParam1 = SheetData.ParamE1
-                SheetData.CurrentParam2 = SheetData.ParamE2
+                SheetData.CurrentColors = SheetData.ColorsE
+                SheetData.CurrentEnabled = SheetData.EnabledE
                 SheetData.CurrentPlacements = SheetData.PlacementsE
-                SheetData.CurrentParam3 = SheetData.ParamE3
-                SheetData.CurrentParam4 = SheetData.ParamE4
-                SheetData.CurrentParam5 = SheetData.ParamE5
-                SheetData.CurrentParam6 = SheetData.ParamE6
-                SheetData.CurrentParam7 = SheetData.ParamE7
-                SheetData.CurrentParam8 = SheetData.ParamE8
+                SheetData.CurrentPrimaryRotation = SheetData.PrimaryRotationE
+                SheetData.CurrentSecondaryRotation = SheetData.SecondaryRotationE
+                SheetData.CurrentAuxValues = SheetData.AuxValuesE
+                SheetData.CurrentDefaultPrimaryRotation = SheetData.DefaultPrimaryRotationE
+                SheetData.CurrentDefaultSecondaryRotation = SheetData.DefaultSecondaryRotationE
+                SheetData.CurrentOrientation = SheetData.OrientationE
             End If
             ' This block handles the layout backed by PlacementsD.
             If ImpositionState.FoldCountHorizontal = StringTable.StringTable.LookupString(49088) Then
@@ -533,15 +533,15 @@ Partial Public Class Form_Glowna
                     End If
                 End If
                 ' PlacementsD and its D parameter set become current.
-                SheetData.CurrentParam1 = SheetData.ParamD1
-                SheetData.CurrentParam2 = SheetData.ParamD2
+                SheetData.CurrentColors = SheetData.ColorsD
+                SheetData.CurrentEnabled = SheetData.EnabledD
                 SheetData.CurrentPlacements = SheetData.PlacementsD
-                SheetData.CurrentParam3 = SheetData.ParamD3
-                SheetData.CurrentParam4 = SheetData.ParamD4
-                SheetData.CurrentParam5 = SheetData.ParamD5
-                SheetData.CurrentParam6 = SheetData.ParamD6
-                SheetData.CurrentParam7 = SheetData.ParamD7
-                SheetData.CurrentParam8 = SheetData.ParamD8
+                SheetData.CurrentPrimaryRotation = SheetData.PrimaryRotationD
+                SheetData.CurrentSecondaryRotation = SheetData.SecondaryRotationD
+                SheetData.CurrentAuxValues = SheetData.AuxValuesD
+                SheetData.CurrentDefaultPrimaryRotation = SheetData.DefaultPrimaryRotationD
+                SheetData.CurrentDefaultSecondaryRotation = SheetData.DefaultSecondaryRotationD
+                SheetData.CurrentOrientation = SheetData.OrientationD
             End If
             ' This block handles the layout backed by PlacementsB.
             If ImpositionState.FoldCountHorizontal = StringTable.StringTable.LookupString(49108) Then
@@ -606,15 +606,15 @@ Partial Public Class Form_Glowna
                     End If
                 End If
                 ' PlacementsB and its B parameter set become current.
-                SheetData.CurrentParam1 = SheetData.ParamB1
-                SheetData.CurrentParam2 = SheetData.ParamB2
+                SheetData.CurrentColors = SheetData.ColorsB
+                SheetData.CurrentEnabled = SheetData.EnabledB
                 SheetData.CurrentPlacements = SheetData.PlacementsB
-                SheetData.CurrentParam3 = SheetData.ParamB3
-                SheetData.CurrentParam4 = SheetData.ParamB4
-                SheetData.CurrentParam5 = SheetData.ParamB5
-                SheetData.CurrentParam6 = SheetData.ParamB6
-                SheetData.CurrentParam7 = SheetData.ParamB7
-                SheetData.CurrentParam8 = SheetData.ParamB8
+                SheetData.CurrentPrimaryRotation = SheetData.PrimaryRotationB
+                SheetData.CurrentSecondaryRotation = SheetData.SecondaryRotationB
+                SheetData.CurrentAuxValues = SheetData.AuxValuesB
+                SheetData.CurrentDefaultPrimaryRotation = SheetData.DefaultPrimaryRotationB
+                SheetData.CurrentDefaultSecondaryRotation = SheetData.DefaultSecondaryRotationB
+                SheetData.CurrentOrientation = SheetData.OrientationB
             End If
             ' This block handles the layout backed by PlacementsA. Here the same-job test compares
             ' grid column 7 instead of column 6, in all four modes.
@@ -682,15 +682,15 @@ Partial Public Class Form_Glowna
                     End If
                 End If
                 ' PlacementsA and its A parameter set become current.
-                SheetData.CurrentParam1 = SheetData.ParamA1
-                SheetData.CurrentParam2 = SheetData.ParamA2
+                SheetData.CurrentColors = SheetData.ColorsA
+                SheetData.CurrentEnabled = SheetData.EnabledA
                 SheetData.CurrentPlacements = SheetData.PlacementsA
-                SheetData.CurrentParam3 = SheetData.ParamA3
-                SheetData.CurrentParam4 = SheetData.ParamA4
-                SheetData.CurrentParam5 = SheetData.ParamA5
-                SheetData.CurrentParam6 = SheetData.ParamA6
-                SheetData.CurrentParam7 = SheetData.ParamA7
-                SheetData.CurrentParam8 = SheetData.ParamA8
+                SheetData.CurrentPrimaryRotation = SheetData.PrimaryRotationA
+                SheetData.CurrentSecondaryRotation = SheetData.SecondaryRotationA
+                SheetData.CurrentAuxValues = SheetData.AuxValuesA
+                SheetData.CurrentDefaultPrimaryRotation = SheetData.DefaultPrimaryRotationA
+                SheetData.CurrentDefaultSecondaryRotation = SheetData.DefaultSecondaryRotationA
+                SheetData.CurrentOrientation = SheetData.OrientationA
             End If
             ' This block handles the layout backed by PlacementsC, with column 6 as the job key.
             If ImpositionState.FoldCountHorizontal = StringTable.StringTable.LookupString(49148) Then
@@ -750,15 +750,15 @@ Partial Public Class Form_Glowna
                     End If
                 End If
                 ' PlacementsC and its C parameter set become current.
-                SheetData.CurrentParam1 = SheetData.ParamC1
-                SheetData.CurrentParam2 = SheetData.ParamC2
+                SheetData.CurrentColors = SheetData.ColorsC
+                SheetData.CurrentEnabled = SheetData.EnabledC
                 SheetData.CurrentPlacements = SheetData.PlacementsC
-                SheetData.CurrentParam3 = SheetData.ParamC3
-                SheetData.CurrentParam4 = SheetData.ParamC4
-                SheetData.CurrentParam5 = SheetData.ParamC5
-                SheetData.CurrentParam6 = SheetData.ParamC6
-                SheetData.CurrentParam7 = SheetData.ParamC7
-                SheetData.CurrentParam8 = SheetData.ParamC8
+                SheetData.CurrentPrimaryRotation = SheetData.PrimaryRotationC
+                SheetData.CurrentSecondaryRotation = SheetData.SecondaryRotationC
+                SheetData.CurrentAuxValues = SheetData.AuxValuesC
+                SheetData.CurrentDefaultPrimaryRotation = SheetData.DefaultPrimaryRotationC
+                SheetData.CurrentDefaultSecondaryRotation = SheetData.DefaultSecondaryRotationC
+                SheetData.CurrentOrientation = SheetData.OrientationC
             End If
         End If
     End Sub

@@ -201,8 +201,8 @@ Partial Public Class Form_Glowna
         End If
 
         SettingsExporter.RecalculateLabelLayout()
-        SheetData.SummarizeSheets()
-        SheetData.UpdateUsageTotals()
+        SheetData.SummarizeAllGroups()
+        SheetData.DetectUsedGroups()
         Przenumeruj()
 
         Rysuj_ctp(False)
@@ -229,8 +229,8 @@ Partial Public Class Form_Glowna
             ImpositionState.ActiveSheetIndex = tmp_ktory_as
         End If
 
-        SheetData.SummarizeSheets()
-        SheetData.UpdateUsageTotals()
+        SheetData.SummarizeAllGroups()
+        SheetData.DetectUsedGroups()
         Przenumeruj()
 
         Rysuj_ctp(False)
@@ -254,7 +254,7 @@ Partial Public Class Form_Glowna
 
         ' Rotation refreshes only the usage totals and drawing, not the summaries or label layout
         ' that clearing recalculates.
-        SheetData.UpdateUsageTotals()
+        SheetData.DetectUsedGroups()
         Rysuj_ctp(False)
     End Sub
     Public Sub CzyszczenieArkuszy()

@@ -79,8 +79,8 @@ Partial Public Class Form_Glowna
         wybrany_wiersz = 0
         For x As Integer = 1 To LayoutCalculator.CurrentMode
             For y As Integer = 1 To LayoutCalculator.ColumnCount
-                If xpoint > LayoutCalculator.PositionOffsets(x, y, wybrana_strona) And xpoint < LayoutCalculator.PositionWeights(x, y, wybrana_strona) Then
-                    If LayoutCalculator.PositionOffsets(x, y, wybrana_strona) > 0.0 Then
+                If xpoint > LayoutCalculator.PositionValues(x, y, wybrana_strona) And xpoint < LayoutCalculator.PositionWeights(x, y, wybrana_strona) Then
+                    If LayoutCalculator.PositionValues(x, y, wybrana_strona) > 0.0 Then
                         If ypoint > LayoutCalculator.PositionDeltas(x, y, wybrana_strona) And ypoint < LayoutCalculator.PositionLimits(x, y, wybrana_strona) Then
                             If LayoutCalculator.PositionDeltas(x, y, wybrana_strona) > 0.0 Then
                                 wybrana_kolumna = x
@@ -237,8 +237,8 @@ Partial Public Class Form_Glowna
     ''' Each settings group is saved twice, once with each flag value, for the same Zestaw.
     ''' </summary>
     Private Overloads Sub ApplyZestawSettings(ByVal sender As Object, ByVal e As System.EventArgs) Handles Button_Zapisz.Click
-        SettingsExporter.SaveBaseSettings(My.Settings.Zestaw, True)
-        SettingsExporter.SaveBaseSettings(My.Settings.Zestaw, False)
+        SettingsExporter.SaveBruttoSettingsFile(My.Settings.Zestaw, True)
+        SettingsExporter.SaveBruttoSettingsFile(My.Settings.Zestaw, False)
 
         SettingsExporter.SaveCropSettings(My.Settings.Zestaw, True)
         SettingsExporter.SaveCropSettings(My.Settings.Zestaw, False)
@@ -246,8 +246,8 @@ Partial Public Class Form_Glowna
         SettingsExporter.SaveFoldingSettings(My.Settings.Zestaw, True)
         SettingsExporter.SaveFoldingSettings(My.Settings.Zestaw, False)
 
-        SettingsExporter.SaveExtraSettings(My.Settings.Zestaw, True)
-        SettingsExporter.SaveExtraSettings(My.Settings.Zestaw, False)
+        SettingsExporter.SaveMarginSettingsFile(My.Settings.Zestaw, True)
+        SettingsExporter.SaveMarginSettingsFile(My.Settings.Zestaw, False)
 
         SettingsExporter.SaveNettoSettingsFile(My.Settings.Zestaw, True)
         SettingsExporter.SaveNettoSettingsFile(My.Settings.Zestaw, False)
@@ -264,14 +264,14 @@ Partial Public Class Form_Glowna
         SettingsExporter.SaveGeneralSettings(My.Settings.Zestaw, True)
         SettingsExporter.SaveGeneralSettings(My.Settings.Zestaw, False)
 
-        SettingsExporter.SaveOffsetSettings(My.Settings.Zestaw, True)
-        SettingsExporter.SaveOffsetSettings(My.Settings.Zestaw, False)
+        SettingsExporter.SaveSignatureSettings(My.Settings.Zestaw, True)
+        SettingsExporter.SaveSignatureSettings(My.Settings.Zestaw, False)
 
         SettingsExporter.SaveSettings(My.Settings.Zestaw, True)
         SettingsExporter.SaveSettings(My.Settings.Zestaw, False)
 
-        SettingsExporter.SaveOutputSettings(My.Settings.Zestaw, True)
-        SettingsExporter.SaveOutputSettings(My.Settings.Zestaw, False)
+        SettingsExporter.SaveCutMarkSettings(My.Settings.Zestaw, True)
+        SettingsExporter.SaveCutMarkSettings(My.Settings.Zestaw, False)
 
         SettingsExporter.SaveMarkSettings(My.Settings.Zestaw, True)
         SettingsExporter.SaveMarkSettings(My.Settings.Zestaw, False)
@@ -317,7 +317,7 @@ Partial Public Class Form_Glowna
     End Sub
 
     Private Sub CallPrimaryAction(ByVal sender As Object, ByVal e As System.EventArgs) Handles ZapiszWstegaImpo.Click
-        SettingsExporter.SaveJobNames()
+        SettingsExporter.SaveImpositionSettings()
     End Sub
     Private Sub CallSecondaryAction(ByVal sender As Object, ByVal e As System.EventArgs) Handles ZapiszWstegaMulti.Click
         SettingsExporter.SaveSettings()

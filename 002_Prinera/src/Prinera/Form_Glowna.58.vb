@@ -27,7 +27,7 @@ Partial Public Class Form_Glowna
                 Exit Sub
             End If
 
-            If StartupSetup.m_FakeDialog_Kod_DEMO Then
+            If StartupSetup.InstalacjaWykryta Then
                 My.Application.Dialog_version()
                 Exit Sub
             End If

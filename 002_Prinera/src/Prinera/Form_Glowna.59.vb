@@ -66,7 +66,7 @@ Partial Public Class Form_Glowna
     ''' imposition click runs and is 0 again afterwards.
     ''' </summary>
     Private Sub OnRunOnlyThisSheetClicked(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btn_WykonajBezTegoArkusza.Click 'wykonaj pomin 
-        ImpositionState.pokazArkusz = ImpositionState.ActiveSheetIndex
+        ImpositionState.NumerOryginalu = ImpositionState.ActiveSheetIndex
         ReDim SettingsExporter.PageSelectionFlags(0)
         ' ReDim without Preserve gives a fresh all-False array of ColumnCount + 1 entries. For 4
         ' columns that is indices 0..4; the loop fills 1..4 and slot 0 stays False.
@@ -78,7 +78,7 @@ Partial Public Class Form_Glowna
         ' this slot was already False and every column stays selected.
         SettingsExporter.PageSelectionFlags(ImpositionState.ActiveSheetIndex) = False
         ButtonX3_WykonajImpozycje.PerformClick()
-        ImpositionState.pokazArkusz = 0
+        ImpositionState.NumerOryginalu = 0
     End Sub
 
     Private Sub btn_WykonajTylkoTenArkusz_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btn_WykonajTylkoTenArkusz.Click 'wykonaj tylko 

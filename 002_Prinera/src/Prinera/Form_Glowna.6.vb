@@ -432,8 +432,8 @@ Partial Public Class Form_Glowna
 
         ' Each settings group is written twice for the current set, once for each value of the
         ' Boolean argument.
-        SettingsExporter.SaveViewSettings(My.Settings.Zestaw, True)
-        SettingsExporter.SaveViewSettings(My.Settings.Zestaw, False)
+        SettingsExporter.SaveBruttoSettingsFile(My.Settings.Zestaw, True)
+        SettingsExporter.SaveBruttoSettingsFile(My.Settings.Zestaw, False)
 
         SplashScreen1.ProgressBar_Splash1.Value += 1
 
@@ -447,8 +447,8 @@ Partial Public Class Form_Glowna
 
         SplashScreen1.ProgressBar_Splash1.Value += 1
 
-        SettingsExporter.SaveOffsetSettings(My.Settings.Zestaw, True)
-        SettingsExporter.SaveOffsetSettings(My.Settings.Zestaw, False)
+        SettingsExporter.SaveMarginSettingsFile(My.Settings.Zestaw, True)
+        SettingsExporter.SaveMarginSettingsFile(My.Settings.Zestaw, False)
 
         SplashScreen1.ProgressBar_Splash1.Value += 1
 
@@ -472,16 +472,16 @@ Partial Public Class Form_Glowna
 
         SettingsExporter.SaveGeneralSettings(My.Settings.Zestaw, True)
         SettingsExporter.SaveGeneralSettings(My.Settings.Zestaw, False)
-        SettingsExporter.SaveLayoutSettings(My.Settings.Zestaw, True)
-        SettingsExporter.SaveLayoutSettings(My.Settings.Zestaw, False)
+        SettingsExporter.SaveSignatureSettings(My.Settings.Zestaw, True)
+        SettingsExporter.SaveSignatureSettings(My.Settings.Zestaw, False)
         SettingsExporter.SaveSettings(My.Settings.Zestaw, True)
         SettingsExporter.SaveSettings(My.Settings.Zestaw, False)
 
         SplashScreen1.ProgressBar_Splash1.Value += 1
         Znaczniki_UCHIDA.ZapiszBiezaceUstawienia_CutterDef()
 
-        SettingsExporter.SaveTrimSettings(My.Settings.Zestaw, True)
-        SettingsExporter.SaveTrimSettings(My.Settings.Zestaw, False)
+        SettingsExporter.SaveCutMarkSettings(My.Settings.Zestaw, True)
+        SettingsExporter.SaveCutMarkSettings(My.Settings.Zestaw, False)
 
         SplashScreen1.ProgressBar_Splash1.Value += 1
 
@@ -531,7 +531,7 @@ Partial Public Class Form_Glowna
             If SettingsExporter.PageCountLimit >= 30 Then
                 SettingsExporter.IsMergeEnabled = True
             Else
-                If StartupSetup.IsConsentGiven = True Then
+                If StartupSetup.InstalacjaWykryta = True Then
                     SettingsExporter.IsMergeEnabled = True
                 End If
             End If

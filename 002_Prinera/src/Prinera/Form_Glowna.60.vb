@@ -334,8 +334,8 @@ Partial Public Class Form_Glowna
         ' the same order: labels, both sheet views, numbering, drawing.
         Dzielenie_uzytka_kreator(ImpositionState.FoldCountHorizontal, wybrana_kolumna, wybrany_wiersz, SheetData.G_SprawdzUtworzPlikPomiarowy)
         SettingsExporter.RecalculateLabelLayout()
-        SheetData.PokazSkladkeArkuszeM()
-        SheetData.PokazSkladkeArkuszeI()
+        SheetData.DetectUsedGroups()
+        SheetData.SummarizeAllGroups()
         Przenumeruj()
         Rysuj_ctp(False)
     End Sub
@@ -343,8 +343,8 @@ Partial Public Class Form_Glowna
     Private Sub OnSplitUsageDlClick(d As Object, e As EventArgs) Handles Btn_Podzielna3.Click
         Dzielenie_uzytkaDL_kreator(ImpositionState.FoldCountHorizontal, wybrana_kolumna, wybrany_wiersz, SheetData.G_SprawdzUtworzPlikPomiarowy)
         SettingsExporter.RecalculateLabelLayout()
-        SheetData.PokazSkladkeArkuszeM()
-        SheetData.PokazSkladkeArkuszeI()
+        SheetData.DetectUsedGroups()
+        SheetData.SummarizeAllGroups()
         Przenumeruj()
         Rysuj_ctp(False)
     End Sub
@@ -352,8 +352,8 @@ Partial Public Class Form_Glowna
     Private Sub OnRemoveSplitClick(d As Object, e As EventArgs) Handles Btn_UsunPodzial.Click
         UsunPodzial_kreator(ImpositionState.FoldCountHorizontal, wybrana_kolumna, wybrany_wiersz, SheetData.G_SprawdzUtworzPlikPomiarowy)
         SettingsExporter.RecalculateLabelLayout()
-        SheetData.PokazSkladkeArkuszeM()
-        SheetData.PokazSkladkeArkuszeI()
+        SheetData.DetectUsedGroups()
+        SheetData.SummarizeAllGroups()
         Przenumeruj()
         Rysuj_ctp(False)
     End Sub
@@ -370,8 +370,8 @@ Partial Public Class Form_Glowna
 
         ImpositionState.ActiveSheetIndex = ktory_arkusz_kers_tmp
         SettingsExporter.RecalculateLabelLayout()
-        SheetData.PokazSkladkeArkuszeM()
-        SheetData.PokazSkladkeArkuszeI()
+        SheetData.DetectUsedGroups()
+        SheetData.SummarizeAllGroups()
         Przenumeruj()
         Rysuj_ctp(False)
     End Sub

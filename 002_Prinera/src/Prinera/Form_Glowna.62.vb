@@ -16,7 +16,7 @@ Partial Public Class Form_Glowna
     ''' last step; there is no Try/Finally, so an exception on the way leaves it True.
     ''' </summary>
     Public Sub InicjacjaKreatora()
-        SheetData.InicjacjaTablic()
+        SheetData.InitializeRotations()
         zmiana_kolorow = True
         GetPdfDocument().Close()
         GetSecondaryPdfDocument().Close()

@@ -123,7 +123,7 @@ Partial Public Class Form_Glowna
 
                     If LayoutCalculator.ValidatePageCount() Then
                         Zmien_skladke_M()
-                        SettingsExporter.SortFileListM()
+                        SettingsExporter.MarkUsedFiles()
                         PrzenumerujM()
                         LayoutCalculator.RefreshLayoutButtons(False)
                         TableLayoutPanelFortyEight.Dock = DockStyle.Fill

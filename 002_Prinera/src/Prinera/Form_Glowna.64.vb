@@ -297,7 +297,7 @@ Partial Public Class Form_Glowna
             LayoutCalculator.FillSchemaList(LayoutCalculator.GroupSize)
             CBox_SchematFalcowania.Focus()
             If LayoutCalculator.ValidatePageCount() Then
-                SettingsExporter.UpdateLayoutPreview()
+                SettingsExporter.MarkUsedFiles()
                 DGW_ListaPlikowM.Focus()
                 PrzenumerujM()
                 LayoutCalculator.RefreshLayoutButtons(False)
@@ -352,7 +352,7 @@ Partial Public Class Form_Glowna
                 ' The signature is rebuilt before the preview so the preview reflects the new
                 ' group size.
                 Zmien_skladke_M()
-                SettingsExporter.UpdateLayoutPreview()
+                SettingsExporter.MarkUsedFiles()
                 PrzenumerujM()
                 LayoutCalculator.RefreshLayoutButtons(False)
                 TableLayoutPanelFortyEight.Dock = DockStyle.Fill
@@ -474,7 +474,7 @@ Partial Public Class Form_Glowna
             LayoutCalculator.FillSchemaList(LayoutCalculator.GroupSize)
             CBox_SchematFalcowania.Focus()
             If LayoutCalculator.ValidatePageCount() Then
-                SettingsExporter.UpdateLayoutPreview()
+                SettingsExporter.MarkUsedFiles()
                 DGW_ListaPlikowM.Focus()
                 PrzenumerujM()
                 LayoutCalculator.RefreshLayoutButtons(False)
@@ -573,7 +573,7 @@ Partial Public Class Form_Glowna
             CBox_SchematFalcowania.Focus()
 
             If LayoutCalculator.ValidatePageCount() Then
-                SettingsExporter.UpdateLayoutPreview()
+                SettingsExporter.MarkUsedFiles()
                 DGW_ListaPlikowM.Focus()
                 PrzenumerujM()
                 LayoutCalculator.RefreshLayoutButtons(False)

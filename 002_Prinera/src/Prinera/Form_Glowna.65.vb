@@ -182,7 +182,7 @@ Partial Public Class Form_Glowna
             CBox_SchematFalcowania.Focus()
 
             If LayoutCalculator.ValidatePageCount() = True Then
-                SettingsExporter.xadow()
+                SettingsExporter.MarkUsedFiles()
                 DGW_ListaPlikowM.Focus()
                 PrzenumerujM()
                 LayoutCalculator.RefreshLayoutButtons(False)
@@ -291,7 +291,7 @@ Partial Public Class Form_Glowna
             LayoutCalculator.FillSchemaList(LayoutCalculator.GroupSize)
             CBox_SchematFalcowania.Focus()
             If LayoutCalculator.ValidatePageCount() = True Then
-                SettingsExporter.xadow()
+                SettingsExporter.MarkUsedFiles()
                 DGW_ListaPlikowM.Focus()
                 PrzenumerujM()
                 LayoutCalculator.RefreshLayoutButtons(False)
@@ -376,7 +376,7 @@ Partial Public Class Form_Glowna
             LayoutCalculator.FillSchemaList(LayoutCalculator.GroupSize)
             CBox_SchematFalcowania.Focus()
             If LayoutCalculator.ValidatePageCount() = True Then
-                SettingsExporter.xadow()
+                SettingsExporter.MarkUsedFiles()
                 DGW_ListaPlikowM.Focus()
                 PrzenumerujM()
                 LayoutCalculator.RefreshLayoutButtons(False)
@@ -464,7 +464,7 @@ Partial Public Class Form_Glowna
             CBox_SchematFalcowania.Focus()
 
             If LayoutCalculator.ValidatePageCount() = True Then
-                SettingsExporter.xadow()
+                SettingsExporter.MarkUsedFiles()
                 DGW_ListaPlikowM.Focus()
                 PrzenumerujM()
                 LayoutCalculator.RefreshLayoutButtons(False)

@@ -62,7 +62,7 @@ Partial Public Class Form_Glowna
             LayoutCalculator.FillSchemaList(LayoutCalculator.GroupSize)
             CBox_SchematFalcowania.Focus()
             If LayoutCalculator.ValidatePageCount() Then
-                SettingsExporter.DisplayPagesFromListOfPagesToImposeToTapeM()
+                SettingsExporter.MarkUsedFiles()
                 Me.DGW_ListaPlikowM.Focus()
                 PrzenumerujM()
                 LayoutCalculator.RefreshLayoutButtons(False)
@@ -116,7 +116,7 @@ Partial Public Class Form_Glowna
             LayoutCalculator.FillSchemaList(LayoutCalculator.GroupSize)
             CBox_SchematFalcowania.Focus()
             If LayoutCalculator.ValidatePageCount() Then
-                SettingsExporter.DisplayPagesFromListOfPagesToImposeToTapeM()
+                SettingsExporter.MarkUsedFiles()
                 Me.DGW_ListaPlikowM.Focus()
                 PrzenumerujM()
                 LayoutCalculator.RefreshLayoutButtons(False)
@@ -214,7 +214,7 @@ Partial Public Class Form_Glowna
             LayoutCalculator.FillSchemaList(LayoutCalculator.GroupSize)
             CBox_SchematFalcowania.Focus()
             If LayoutCalculator.ValidatePageCount() Then
-                SettingsExporter.DisplayPagesFromListOfPagesToImposeToTapeM()
+                SettingsExporter.MarkUsedFiles()
                 Me.DGW_ListaPlikowM.Focus()
                 PrzenumerujM()
                 LayoutCalculator.RefreshLayoutButtons(False)

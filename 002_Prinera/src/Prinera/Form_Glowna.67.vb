@@ -47,8 +47,8 @@ Partial Public Class Form_Glowna
         Next
         ' Same rule for columns. OutputPageCount is left at PlateColumnsCount + 1.
         For ImpositionState.OutputPageCount = 1 To ImpositionState.PlateColumnsCount
-            If ImpositionState.pzC(ImpositionState.OutputPageCount, 1) = False Then ImpositionState.ScaleGrid(ImpositionState.OutputPageCount, 1) = ImpositionState.GuideOffsetC
-            If ImpositionState.pzC(ImpositionState.OutputPageCount, 0) = False Then ImpositionState.ScaleGrid(ImpositionState.OutputPageCount, 0) = ImpositionState.GuideOffsetC
+            If ImpositionState.ColumnLockedGrid(ImpositionState.OutputPageCount, 1) = False Then ImpositionState.ScaleGrid(ImpositionState.OutputPageCount, 1) = ImpositionState.GuideOffsetC
+            If ImpositionState.ColumnLockedGrid(ImpositionState.OutputPageCount, 0) = False Then ImpositionState.ScaleGrid(ImpositionState.OutputPageCount, 0) = ImpositionState.GuideOffsetC
         Next
         ' A square page (width equal to height) takes this first glyph. Exactly one of the two
         ' branches applies.
@@ -105,8 +105,8 @@ Partial Public Class Form_Glowna
             For j = 1 To ImpositionState.PlateColumnsCount
                 ImpositionState.ScaleGrid(j, 1) = ImpositionState.GuideOffsetC
                 ImpositionState.ScaleGrid(j, 0) = ImpositionState.GuideOffsetC
-                ImpositionState.pzC(j, 1) = False
-                ImpositionState.pzC(j, 0) = False
+                ImpositionState.ColumnLockedGrid(j, 1) = False
+                ImpositionState.ColumnLockedGrid(j, 0) = False
                 ImpositionState.CellWidthGrid(j, 1) = 0
                 ImpositionState.CellWidthGrid(j, 0) = 0
             Next
@@ -185,8 +185,8 @@ Partial Public Class Form_Glowna
             For j = 1 To ImpositionState.PlateColumnsCount
                 ImpositionState.ScaleGrid(j, 1) = ImpositionState.GuideOffsetC
                 ImpositionState.ScaleGrid(j, 0) = ImpositionState.GuideOffsetC
-                ImpositionState.pzC(j, 1) = False
-                ImpositionState.pzC(j, 0) = False
+                ImpositionState.ColumnLockedGrid(j, 1) = False
+                ImpositionState.ColumnLockedGrid(j, 0) = False
                 ImpositionState.CellWidthGrid(j, 1) = 0
                 ImpositionState.CellWidthGrid(j, 0) = 0
             Next
@@ -253,8 +253,8 @@ Partial Public Class Form_Glowna
             For j = 1 To ImpositionState.PlateColumnsCount
                 ImpositionState.ScaleGrid(j, 1) = ImpositionState.GuideOffsetC
                 ImpositionState.ScaleGrid(j, 0) = ImpositionState.GuideOffsetC
-                ImpositionState.pzC(j, 1) = False
-                ImpositionState.pzC(j, 0) = False
+                ImpositionState.ColumnLockedGrid(j, 1) = False
+                ImpositionState.ColumnLockedGrid(j, 0) = False
                 ImpositionState.CellWidthGrid(j, 1) = 0
                 ImpositionState.CellWidthGrid(j, 0) = 0
             Next

@@ -36,7 +36,7 @@ Partial Public Class Form_Glowna
         SettingsExporter.WriteDefaultPrintLayout(False)
         SplashScreen1.ProgressBar_Splash1.Value = SplashScreen1.ProgressBar_Splash1.Value + 1
 
-        SettingsExporter.WritePresetSettings(False)
+        SettingsExporter.EnsureDefaultSettingsFiles(False)
         SplashScreen1.ProgressBar_Splash1.Value = SplashScreen1.ProgressBar_Splash1.Value + 1
 
         SettingsExporter.EnsureSettingsFiles(False)
@@ -67,10 +67,10 @@ Partial Public Class Form_Glowna
         SettingsExporter.WriteVersionAndPresetFiles(False)
         SplashScreen1.ProgressBar_Splash1.Value = SplashScreen1.ProgressBar_Splash1.Value + 1
 
-        SettingsExporter.WriteSettingsSetFour(False)
+        SettingsExporter.EnsureDefaultOptionFiles(False)
         SplashScreen1.ProgressBar_Splash1.Value = SplashScreen1.ProgressBar_Splash1.Value + 1
 
-        SettingsExporter.WriteSettingsSetFive(False)
+        SettingsExporter.EnsureDefaultProfileFiles(False)
         SplashScreen1.ProgressBar_Splash1.Value = SplashScreen1.ProgressBar_Splash1.Value + 1
 
         SettingsExporter.WriteAllSettings(False)
@@ -79,7 +79,7 @@ Partial Public Class Form_Glowna
         SettingsExporter.WriteInfoFile2(False)
         SplashScreen1.ProgressBar_Splash1.Value = SplashScreen1.ProgressBar_Splash1.Value + 1
 
-        SettingsExporter.WriteInfoFile3(False)
+        SettingsExporter.WriteDefaultsFile(False)
         SplashScreen1.ProgressBar_Splash1.Value = SplashScreen1.ProgressBar_Splash1.Value + 1
 
         SettingsExporter.WriteSettingsFile(False)

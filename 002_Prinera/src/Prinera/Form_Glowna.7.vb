@@ -147,7 +147,7 @@ Partial Public Class Form_Glowna
             If LayoutCalculator.ValidatePageCount() = True Then
                 Zmien_skladke_M()
 
-                SettingsExporter.WyrownajSzerokoscKolumnArkuszaN()
+                SettingsExporter.MarkUsedFiles()
 
                 PrzenumerujM()
                 LayoutCalculator.RefreshLayoutButtons(False)
@@ -308,7 +308,7 @@ Partial Public Class Form_Glowna
             ' column keeps its own value.
             For o = 1 To ImpositionState.PlateColumnsCount / 2
                 ImpositionState.ScaleGrid(ImpositionState.PlateColumnsCount - o + 1, 0) = ImpositionState.ScaleGrid(o, 0)
-                ImpositionState.BottomAlignedGrid(ImpositionState.PlateColumnsCount - o + 1, 0) = ImpositionState.BottomAlignedGrid(o, 0)
+                ImpositionState.ColumnLockedGrid(ImpositionState.PlateColumnsCount - o + 1, 0) = ImpositionState.ColumnLockedGrid(o, 0)
             Next
         End If
 
@@ -317,7 +317,7 @@ Partial Public Class Form_Glowna
                 ' Side 1 receives side 0 reversed, so with 3 columns it gets 3-2-1. Offsets and
                 ' locks below are copied row for row.
                 ImpositionState.ScaleGrid(ImpositionState.PlateColumnsCount - o + 1, 1) = ImpositionState.ScaleGrid(o, 0)
-                ImpositionState.BottomAlignedGrid(ImpositionState.PlateColumnsCount - o + 1, 1) = ImpositionState.BottomAlignedGrid(o, 0)
+                ImpositionState.ColumnLockedGrid(ImpositionState.PlateColumnsCount - o + 1, 1) = ImpositionState.ColumnLockedGrid(o, 0)
             Next
             For u = 1 To ImpositionState.PlateCopies
 
@@ -361,7 +361,7 @@ Partial Public Class Form_Glowna
 
             For o = 1 To ImpositionState.PlateColumnsCount
                 ImpositionState.ScaleGrid(o, 1) = ImpositionState.ScaleGrid(o, 0)
-                ImpositionState.BottomAlignedGrid(o, 1) = ImpositionState.BottomAlignedGrid(o, 0)
+                ImpositionState.ColumnLockedGrid(o, 1) = ImpositionState.ColumnLockedGrid(o, 0)
             Next
 
         End If
@@ -385,7 +385,7 @@ Partial Public Class Form_Glowna
                     jestMakroN = False
                     nazwaMakroN_wiersza_tabeli = "N/A"
                 End If
-                If ImpositionState.BottomAlignedGrid(o, astrona) = False Then 'obsługa A1+A1 u góry arkusza
+                If ImpositionState.ColumnLockedGrid(o, astrona) = False Then 'obsługa A1+A1 u góry arkusza
                     If jestMakroN = True Then
                         If ImpositionState.DefaultCellText <> nazwaMakroN_wiersza_tabeli Then
                             ' Source values always come from set 1, whatever akomplet is.

@@ -6,7 +6,7 @@ Namespace Prinera
 Partial Public Class Form_Glowna
     Inherits DevComponents.DotNetBar.Office2007RibbonForm
 
-    Private Sub InitializeStartup(d As Object, e As EventArgs) Handles CMD_OdczytywanieZnacznikow.Executed
+    Private Sub InitializeStartup(d As Object, e As EventArgs) Handles ReadMarksCommand.Executed
 
         ' The splash bar is stepped 24 times in this method, so adding or removing a step changes
         ' how far the bar can advance by the end of startup.
@@ -44,7 +44,7 @@ Partial Public Class Form_Glowna
         SettingsExporter.FillPaperSizes()
         SplashScreen1.ProgressBar_Splash1.Value = SplashScreen1.ProgressBar_Splash1.Value + 1
 
-        SettingsExporter.LoadStartupSettings()
+        SettingsExporter.FillBoardSizes()
 
         SplashScreen1.ProgressBar_Splash1.Value = SplashScreen1.ProgressBar_Splash1.Value + 1
 
@@ -84,34 +84,34 @@ Partial Public Class Form_Glowna
         ' A missing .msk file disables the matching custom mark button. This method only ever
         ' disables these buttons and never enables them.
         If File.Exists(SettingsExporter.BasePath + "\Znacznik_Wlasny\8x1L.msk") = False Then
-            Znaczniki_Wlasny.sb_1L.Enabled = False
+            CustomMarksDialog.OddLeftSwitch.Enabled = False
         End If
 
         If File.Exists(SettingsExporter.BasePath + "\Znacznik_Wlasny\8x1P.msk") = False Then
-            Znaczniki_Wlasny.sb_1R.Enabled = False
+            CustomMarksDialog.OddRightSwitch.Enabled = False
         End If
 
         If File.Exists(SettingsExporter.BasePath + "\Znacznik_Wlasny\8x2L.msk") = False Then
-            Znaczniki_Wlasny.sb_2L.Enabled = False
+            CustomMarksDialog.EvenLeftSwitch.Enabled = False
         End If
 
         If File.Exists(SettingsExporter.BasePath + "\Znacznik_Wlasny\8x2P.msk") = False Then
-            Znaczniki_Wlasny.sb_2R.Enabled = False
+            CustomMarksDialog.EvenRightSwitch.Enabled = False
         End If
 
         ' These lines run after the file checks so that the horizontal and vertical items copy the
         ' final enabled state of their button.
-        Znaczniki_Wlasny.ii_1Lh.Enabled = Znaczniki_Wlasny.sb_1L.Enabled
-        Znaczniki_Wlasny.ii_1Lv.Enabled = Znaczniki_Wlasny.sb_1L.Enabled
+        CustomMarksDialog.OddLeftHorizontal.Enabled = CustomMarksDialog.OddLeftSwitch.Enabled
+        CustomMarksDialog.OddLeftVertical.Enabled = CustomMarksDialog.OddLeftSwitch.Enabled
 
-        Znaczniki_Wlasny.ii_1Rh.Enabled = Znaczniki_Wlasny.sb_1R.Enabled
-        Znaczniki_Wlasny.ii_1Rv.Enabled = Znaczniki_Wlasny.sb_1R.Enabled
+        CustomMarksDialog.OddRightHorizontal.Enabled = CustomMarksDialog.OddRightSwitch.Enabled
+        CustomMarksDialog.OddRightVertical.Enabled = CustomMarksDialog.OddRightSwitch.Enabled
 
-        Znaczniki_Wlasny.ii_2Lh.Enabled = Znaczniki_Wlasny.sb_2L.Enabled
-        Znaczniki_Wlasny.ii_2Lv.Enabled = Znaczniki_Wlasny.sb_2L.Enabled
+        CustomMarksDialog.EvenLeftHorizontal.Enabled = CustomMarksDialog.EvenLeftSwitch.Enabled
+        CustomMarksDialog.EvenLeftVertical.Enabled = CustomMarksDialog.EvenLeftSwitch.Enabled
 
-        Znaczniki_Wlasny.ii_2Rh.Enabled = Znaczniki_Wlasny.sb_2R.Enabled
-        Znaczniki_Wlasny.ii_2Rv.Enabled = Znaczniki_Wlasny.sb_2R.Enabled
+        CustomMarksDialog.EvenRightHorizontal.Enabled = CustomMarksDialog.EvenRightSwitch.Enabled
+        CustomMarksDialog.EvenRightVertical.Enabled = CustomMarksDialog.EvenRightSwitch.Enabled
 
         ' With no selection, SelectedItem is Nothing and ToString throws. The exception is
         ' swallowed, so the failing field and any after it keep their previous values, which is

@@ -90,7 +90,7 @@ Partial Public Class Form_Glowna
             If Not SettingsExporter.IsLoading Then
                 If LayoutCalculator.ValidatePageCount() = True Then
                     Zmien_skladke_M()
-                    SettingsExporter.ApplyFoldSchema()
+                    SettingsExporter.MarkUsedFiles()
                     PrzenumerujM()
                     LayoutCalculator.RefreshLayoutButtons(False)
                     TableLayoutPanelFortyEight.Dock = DockStyle.Fill
@@ -140,7 +140,7 @@ Partial Public Class Form_Glowna
             If Not SettingsExporter.IsLoading Then
                 If LayoutCalculator.ValidatePageCount() = True Then
                     Zmien_skladke_M()
-                    SettingsExporter.ApplyFoldSchema()
+                    SettingsExporter.MarkUsedFiles()
                     PrzenumerujM()
                     LayoutCalculator.RefreshLayoutButtons(False)
 
@@ -191,7 +191,7 @@ Partial Public Class Form_Glowna
 
                 If LayoutCalculator.ValidatePageCount() = True Then
                     Zmien_skladke_M()
-                    SettingsExporter.ApplyFoldSchema()
+                    SettingsExporter.MarkUsedFiles()
                     PrzenumerujM()
                     LayoutCalculator.RefreshLayoutButtons(False)
                     TableLayoutPanelFortyEight.Dock = DockStyle.Fill

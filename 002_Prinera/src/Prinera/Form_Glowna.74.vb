@@ -139,7 +139,7 @@ Partial Public Class Form_Glowna
 
     Private Sub OnMainFormLoad(ByVal d As Object, ByVal e As System.EventArgs) Handles Button_Aktywacja.Click
 
-        My.Application.Rejestruj()
+        My.Application.ShowLicenseInstallDialog()
         UpdateLicense()
 
         SettingsExporter.IsMergeEnabled = False
@@ -149,7 +149,7 @@ Partial Public Class Form_Glowna
                 SettingsExporter.IsMergeEnabled = True
             Else
 
-                If PageLayout.StartupSetup.DemoLicznik = True Then
+                If PageLayout.StartupSetup.InstalacjaWykryta = True Then
                     SettingsExporter.IsMergeEnabled = True
                 End If
             End If
@@ -225,10 +225,10 @@ Partial Public Class Form_Glowna
 
 
         For k As Integer = 1 To ImpositionState.PlateColumnsCount
-            If ImpositionState.WybranoKolumneWykrojnik_H(k, 1) = False Then
+            If ImpositionState.ColumnLockedGrid(k, 1) = False Then
                 ImpositionState.ScaleGrid(k, 1) = ImpositionState.GuideOffsetC
             End If
-            If ImpositionState.WybranoKolumneWykrojnik_H(k, 0) = False Then
+            If ImpositionState.ColumnLockedGrid(k, 0) = False Then
                 ImpositionState.ScaleGrid(k, 0) = ImpositionState.GuideOffsetC
             End If
         Next
@@ -333,7 +333,7 @@ Partial Public Class Form_Glowna
 
 #End Region
 
-    Private Sub OnEmptyHandler(d As Object, e As EventArgs) Handles lblEDU.Click
+    Private Sub OnEmptyHandler(d As Object, e As EventArgs) Handles EduLabelItem.Click
 
     End Sub
 
@@ -349,7 +349,7 @@ Partial Public Class Form_Glowna
 
         Dim updateDiffColor As String
 
-        If ImpositionState.WybranoKolumneWykrojnik_H(akolumna, astrona) = True Or ImpositionState.CellLockedGrid(awiersz, astrona) = True Then
+        If ImpositionState.ColumnLockedGrid(akolumna, astrona) = True Or ImpositionState.CellLockedGrid(awiersz, astrona) = True Then
             If ImpositionState.ScaleGrid(akolumna, astrona) <= ImpositionState.OffsetGrid(awiersz, astrona) Then
                 updateDiffColor = "#00aa00"
             Else

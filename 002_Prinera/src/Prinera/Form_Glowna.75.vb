@@ -206,7 +206,7 @@ Partial Public Class Form_Glowna
             ' DockStyle.None set at the start.
             If LayoutCalculator.ValidatePageCount() Then
                 Zmien_skladke_M()
-                SettingsExporter.RefreshState()
+                SettingsExporter.MarkUsedFiles()
                 PrzenumerujM()
                 LayoutCalculator.RefreshLayoutButtons(False)
                 TableLayoutPanelFortyEight.Dock = System.Windows.Forms.DockStyle.Fill
@@ -306,13 +306,13 @@ Partial Public Class Form_Glowna
             ' Both paths refresh state, renumber and redraw. They differ only in how the sheets
             ' are prepared.
             If ImpositionState.IsGripperSingleMode Then
-                SettingsExporter.RefreshState()
-                SheetData.LoadSheets()
-                SheetData.ApplySheets()
+                SettingsExporter.MarkUsedFiles()
+                SheetData.ResetInvalidPlacements()
+                SheetData.SummarizeAllGroups()
                 Przenumeruj()
                 Rysuj_ctp(False)
             Else
-                SettingsExporter.RefreshState()
+                SettingsExporter.MarkUsedFiles()
                 Podsumuj_skladke_I()
                 Przenumeruj()
                 Rysuj_ctp(False)

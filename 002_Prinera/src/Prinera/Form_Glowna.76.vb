@@ -47,7 +47,7 @@ Partial Public Class Form_Glowna
             ' The fields are separated by "•": variant, then language, then an optional user. At
             ' least two fields must be present. Only a missing third field is handled, and it
             ' leaves Lic_User empty.
-            Dim splLicense As String() = Ui.AppServices.Application.LicenseData.AuthenticationData.Split("•"c)
+            Dim splLicense As String() = Ui.AppServices.Application.CurrentLicense.AuthenticationData.Split("•"c)
             EvaluationMonitor.Lic_Wariant = splLicense(0)
             EvaluationMonitor.Lic_Language = splLicense(1)
             Try

@@ -385,7 +385,7 @@ Partial Public Class Form_Glowna
                 ' PendingFilePath holds the new file on success and is emptied on failure. If
                 ' saving throws, the function returns False and PendingFilePath keeps its earlier
                 ' value.
-                If SettingsExporter.SaveMergedDocument(MergeDocument, nazwapliku, False) = True Then
+                If SettingsExporter.SaveDocument(MergeDocument, nazwapliku, False) = True Then
                     WasitPDF = True
                     ImpositionState.PendingFilePath = (nazwapliku)
                 Else

@@ -215,7 +215,7 @@ Partial Public Class Form_Glowna
         Try
             ' A False result records the new file as LastOpenedFile, and True clears it. A failure
             ' while saving is swallowed, so the writer is still closed below.
-            If Not SettingsExporter.ZAPISZ_PLIK_PDF(doc_out, Path.GetDirectoryName(Nazwa_p) & "\" & Path.GetFileNameWithoutExtension(Nazwa_p) & SettingsExporter.OutputFileSuffix & ".pdf", False) Then
+            If Not SettingsExporter.SaveDocument(doc_out, Path.GetDirectoryName(Nazwa_p) & "\" & Path.GetFileNameWithoutExtension(Nazwa_p) & SettingsExporter.OutputFileSuffix & ".pdf", False) Then
                 ImpositionState.LastOpenedFile = Path.GetDirectoryName(Nazwa_p) & "\" & Path.GetFileNameWithoutExtension(Nazwa_p) & SettingsExporter.OutputFileSuffix & ".pdf"
             Else : ImpositionState.LastOpenedFile = ""
             End If

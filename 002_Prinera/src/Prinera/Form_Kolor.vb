@@ -131,7 +131,7 @@ Public Class Form_Kolor
 
         ' IsFlipped False means CMYK, and the tint resets to 100.
         If ButtonX_ColorCMYK.Checked = True Then 'Zasilenie zmiennych przy powrocie do CMYK
-            ImpositionState.IsFlipped = False : ImpositionState.CMYK_Spot_Odcien = 100
+            ImpositionState.IsFlipped = False : ImpositionState.SpotTint = 100
         End If
         ' Spot mode is checked again because the save block above runs only for edited inks.
         If ButtonX_ColorSpot.Checked = True Then 'Zasilenie do zmiennych przy wyborze 'SPOT
@@ -142,7 +142,7 @@ Public Class Form_Kolor
             Else
                 ImpositionState.ProfileName = CBox_ListaSpot.Text
                 ImpositionState.IsFlipped = True
-                ImpositionState.CMYK_Spot_Odcien = SliderTinta.Value
+                ImpositionState.SpotTint = SliderTinta.Value
             End If
         End If
         ' C, M, Y and K are stored in GapHeight, RowGap, PrintCopies and ColumnGap. Load and
@@ -248,7 +248,7 @@ Public Class Form_Kolor
         CMYKY_PDF = ImpositionState.PrintCopies
         CMYK_PDF = ImpositionState.IsFlipped
         SpotNazwa_PDF = ImpositionState.ProfileName
-        Tinta_PDF = ImpositionState.CMYK_Spot_Odcien
+        Tinta_PDF = ImpositionState.SpotTint
         ' Kept invisible until Shown while the setup below redraws the controls.
         Me.Opacity = 0
         SettingsExporter.ApplyColorScheme(Me)
@@ -258,7 +258,7 @@ Public Class Form_Kolor
         ' The CMYK command reads these back from ImpositionState. The spot command replaces them
         ' with the saved ink's values.
         nudC.Value = ImpositionState.GapHeight : nudM.Value = ImpositionState.RowGap : nudY.Value = ImpositionState.PrintCopies : nudK.Value = ImpositionState.ColumnGap
-        SliderTinta.Value = ImpositionState.CMYK_Spot_Odcien : CBox_ListaSpot.Text = ImpositionState.ProfileName
+        SliderTinta.Value = ImpositionState.SpotTint : CBox_ListaSpot.Text = ImpositionState.ProfileName
 
         ' Exactly one command runs, chosen by IsFlipped.
         If ImpositionState.IsFlipped = False Then
@@ -281,7 +281,7 @@ Public Class Form_Kolor
         If ButtonX_ColorSpot.Checked = True Then
             Stop_Update_CMYK_SPOT = False
         End If
-        ImpositionState.CMYK_Spot_Odcien = SliderTinta.Value
+        ImpositionState.SpotTint = SliderTinta.Value
         Pokaz_kolor()
     End Sub
 
@@ -410,7 +410,7 @@ Public Class Form_Kolor
             ImpositionState.PrintCopies = CMYKY_PDF
             ImpositionState.IsFlipped = CMYK_PDF
             ImpositionState.ProfileName = SpotNazwa_PDF
-            ImpositionState.CMYK_Spot_Odcien = Tinta_PDF
+            ImpositionState.SpotTint = Tinta_PDF
             Cursor.Current = System.Windows.Forms.Cursors.Default
         End If
 

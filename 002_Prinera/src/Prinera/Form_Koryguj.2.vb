@@ -4,10 +4,10 @@ Partial Public Class Form_Koryguj
 
     ''' <summary>
     ''' There is no Handles clause, so this runs only once attached with AddHandler. If both this
-    ''' and HandleFormClosed are attached, GetDocument().Close() is called twice during one closing.
+    ''' and HandleFormClosed are attached, PdfDocumentPrev.Close() is called twice during one closing.
     ''' </summary>
     Private Sub HandleFormClose(ByVal sender As System.Object, ByVal e As System.EventArgs)
-        GetDocument().Close()
+        PdfDocumentPrev.Close()
     End Sub
 
     ''' <summary>
@@ -15,7 +15,7 @@ Partial Public Class Form_Koryguj
     ''' window was shut, including a Close() call from code.
     ''' </summary>
     Private Sub HandleFormClosed(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosedEventArgs)
-        GetDocument().Close()
+        PdfDocumentPrev.Close()
     End Sub
 
 End Class

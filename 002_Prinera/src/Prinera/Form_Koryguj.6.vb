@@ -30,8 +30,8 @@ Partial Public Class Form_Koryguj
                                 Form_Glowna.tabela.Item(4, i).Value = NUD_VNetto.Value
                                 ' Columns 10 and 11 hold the net size multiplied by UnitScale,
                                 ' e.g. 210 × 2.5 = 525.
-                                Form_Glowna.tabela.Item(10, i).Value = Convert.ToSingle(NUD_HNetto.Value) * GlobalState.LayoutOptions.UnitScale
-                                Form_Glowna.tabela.Item(11, i).Value = Convert.ToSingle(NUD_VNetto.Value) * GlobalState.LayoutOptions.UnitScale
+                                Form_Glowna.tabela.Item(10, i).Value = Convert.ToSingle(NUD_HNetto.Value) * SettingsExport.SettingsExporter.UnitScale
+                                Form_Glowna.tabela.Item(11, i).Value = Convert.ToSingle(NUD_VNetto.Value) * SettingsExport.SettingsExporter.UnitScale
                                 Form_Glowna.tabela.Item(12, i).Value = NUD_Crop_Hnl.Value
                                 Form_Glowna.tabela.Item(13, i).Value = NUD_Crop_Hnp.Value
                                 Form_Glowna.tabela.Item(14, i).Value = NUD_Crop_Vng.Value
@@ -66,8 +66,8 @@ Partial Public Class Form_Koryguj
                                     'ingerencja w tabele
                                     Form_Glowna.tabela.Item(3, i).Value = NUD_HNetto.Value
                                     Form_Glowna.tabela.Item(4, i).Value = NUD_VNetto.Value
-                                    Form_Glowna.tabela.Item(10, i).Value = Convert.ToSingle(NUD_HNetto.Value) * GlobalState.LayoutOptions.UnitScale
-                                    Form_Glowna.tabela.Item(11, i).Value = Convert.ToSingle(NUD_VNetto.Value) * GlobalState.LayoutOptions.UnitScale
+                                    Form_Glowna.tabela.Item(10, i).Value = Convert.ToSingle(NUD_HNetto.Value) * SettingsExport.SettingsExporter.UnitScale
+                                    Form_Glowna.tabela.Item(11, i).Value = Convert.ToSingle(NUD_VNetto.Value) * SettingsExport.SettingsExporter.UnitScale
                                     Form_Glowna.tabela.Item(12, i).Value = NUD_Crop_Hnl.Value
                                     Form_Glowna.tabela.Item(13, i).Value = NUD_Crop_Hnp.Value
                                     Form_Glowna.tabela.Item(14, i).Value = NUD_Crop_Vng.Value
@@ -80,8 +80,8 @@ Partial Public Class Form_Koryguj
                                 Else
                                     Form_Glowna.tabela.Item(3, i).Value = NUD_HNetto.Value
                                     Form_Glowna.tabela.Item(4, i).Value = NUD_VNetto.Value
-                                    Form_Glowna.tabela.Item(10, i).Value = Convert.ToSingle(NUD_HNetto.Value) * GlobalState.LayoutOptions.UnitScale
-                                    Form_Glowna.tabela.Item(11, i).Value = Convert.ToSingle(NUD_VNetto.Value) * GlobalState.LayoutOptions.UnitScale
+                                    Form_Glowna.tabela.Item(10, i).Value = Convert.ToSingle(NUD_HNetto.Value) * SettingsExport.SettingsExporter.UnitScale
+                                    Form_Glowna.tabela.Item(11, i).Value = Convert.ToSingle(NUD_VNetto.Value) * SettingsExport.SettingsExporter.UnitScale
                                     ' Only the horizontal crops are mirrored, and top and bottom
                                     ' stay as entered.
                                     Form_Glowna.tabela.Item(12, i).Value = NUD_Crop_Hnp.Value
@@ -114,8 +114,8 @@ Partial Public Class Form_Koryguj
                         'ingerencja w tabele
                         Form_Glowna.tabela.Item(3, i).Value = NUD_HNetto.Value
                         Form_Glowna.tabela.Item(4, i).Value = NUD_VNetto.Value
-                        Form_Glowna.tabela.Item(10, i).Value = Convert.ToSingle(NUD_HNetto.Value) * GlobalState.LayoutOptions.UnitScale
-                        Form_Glowna.tabela.Item(11, i).Value = Convert.ToSingle(NUD_VNetto.Value) * GlobalState.LayoutOptions.UnitScale
+                        Form_Glowna.tabela.Item(10, i).Value = Convert.ToSingle(NUD_HNetto.Value) * SettingsExport.SettingsExporter.UnitScale
+                        Form_Glowna.tabela.Item(11, i).Value = Convert.ToSingle(NUD_VNetto.Value) * SettingsExport.SettingsExporter.UnitScale
                         Form_Glowna.tabela.Item(12, i).Value = NUD_Crop_Hnl.Value
                         Form_Glowna.tabela.Item(13, i).Value = NUD_Crop_Hnp.Value
                         Form_Glowna.tabela.Item(14, i).Value = NUD_Crop_Vng.Value

@@ -87,7 +87,7 @@ Partial Public Class Form_Koryguj
 			' An existing output is deleted first. A file held open elsewhere fails here and lands
 			' in the catch.
 			If File.Exists(Sciezka_plik) Then File.Delete(Sciezka_plik)
-			SettingsExporter.SavePDF(pdfDocument, Sciezka_plik, False)
+			SettingsExporter.SaveDocument(pdfDocument, Sciezka_plik, False)
 			SettingsExporter.ShowMessageDialog(My.Resources.ResourceStrings.txtPlik & vbCrLf & vbCrLf & Sciezka_plik & vbCrLf & vbCrLf & My.Resources.ResourceStrings.txtZostal_utworzony, My.Resources.ResourceStrings.txtKomunikat, "OK", "", "", "!"c, False)
 
 			System.Diagnostics.Process.Start(Path.GetDirectoryName(plik), CStr(Me.TopMost))

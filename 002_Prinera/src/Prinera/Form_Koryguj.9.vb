@@ -75,18 +75,18 @@ Partial Public Class Form_Koryguj
                 ' close the document, set blad and close the form. That way nothing below runs on
                 ' a page that was not loaded.
                 SettingsExporter.ShowMessageDialog(My.Resources.ResourceStrings.txtProgram_nie_moze_wyswietlic_strony + ChrW(160) + CStr(Val(Form_Glowna.tabela.Item(1, Form_Glowna.tabela.CurrentRow.Index).Value)) + ChrW(160) + My.Resources.ResourceStrings.txtStrony_z_pliku + ChrW(160) + Path.GetFileName(CStr(Form_Glowna.tabela.Item(6, Form_Glowna.tabela.CurrentRow.Index).Value)) + ChrW(160) + My.Resources.ResourceStrings.txtSprawdz_plik, My.Resources.ResourceStrings.txtBlad, ChrW(160), "", "", "!"c, False)
-                GetDocument().Close()
+                PdfDocumentPrev.Close()
                 blad = True
                 Me.Close()
                 Exit Sub
             End If
             ' Existing annotations are cleared so that netto_prev is not added twice when the page
             ' is reloaded.
-            GetDocument().Pages(Viewer.PageNumber).Annotations.Clear()
+            PdfDocumentPrev.Pages(Viewer.PageNumber).Annotations.Clear()
             Viewer.Visible = True
         Catch ex As Exception
             SettingsExporter.ShowMessageDialog(My.Resources.ResourceStrings.txtProgram_nie_moze_wyswietlic_strony + ChrW(160) + CStr(Val(Form_Glowna.tabela.Item(1, Form_Glowna.tabela.CurrentRow.Index).Value)) + ChrW(160) + My.Resources.ResourceStrings.txtStrony_z_pliku + ChrW(160) + Path.GetFileName(CStr(Form_Glowna.tabela.Item(6, Form_Glowna.tabela.CurrentRow.Index).Value)) + ChrW(160) + My.Resources.ResourceStrings.txtSprawdz_plik, My.Resources.ResourceStrings.txtBlad, ChrW(160), "", "", "!"c, False)
-            GetDocument().Close()
+            PdfDocumentPrev.Close()
             blad = True
             Me.Close()
             Exit Sub
@@ -110,9 +110,9 @@ Partial Public Class Form_Koryguj
         zamiana = True
 
         ' The page size is cached after the reload, so it reflects the page just measured.
-        _pageHeight = GetDocument().Pages(Viewer.PageNumber).Height : _pageWidth = GetDocument().Pages(Viewer.PageNumber).Width
+        _pageHeight = PdfDocumentPrev.Pages(Viewer.PageNumber).Height : _pageWidth = PdfDocumentPrev.Pages(Viewer.PageNumber).Width
 
-        GetDocument().Pages(Viewer.PageNumber).Annotations.Add(netto_prev)
+        PdfDocumentPrev.Pages(Viewer.PageNumber).Annotations.Add(netto_prev)
         Dim AnnotationsView As New PDFAnnotationsView
         AnnotationsView.SelectedAnnotation = netto_prev
         Viewer.WorkMode = CType(3, UserInteractiveWorkMode)

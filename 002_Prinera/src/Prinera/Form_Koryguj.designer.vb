@@ -16,7 +16,7 @@ Partial Class Form_Koryguj
         Me.ToolStrip_KadrujBrutto = New System.Windows.Forms.ToolStripMenuItem()
         Me.Panel2 = New System.Windows.Forms.Panel()
         Me.Viewer = New O2S.Components.PDFView4NET.PDFPageView()
-        SetDocument(New O2S.Components.PDFView4NET.PDFDocument(Me._components))
+        Me.PdfDocumentPrev = New O2S.Components.PDFView4NET.PDFDocument(Me._components)
         Me.Panel1 = New System.Windows.Forms.Panel()
         Me.TableLayoutPanel12 = New System.Windows.Forms.TableLayoutPanel()
         Me.GP_Powiekszenie = New DevComponents.DotNetBar.Controls.GroupPanel()
@@ -94,7 +94,7 @@ Partial Class Form_Koryguj
         Me.ButtonX_Anuluj = New DevComponents.DotNetBar.ButtonX()
         Me.ButtonX_Koryguj = New DevComponents.DotNetBar.ButtonX()
         Me.Wczytaj_na_nowo = New DevComponents.DotNetBar.ButtonItem()
-        SetToolTip8(New System.Windows.Forms.ToolTip(Me._components))
+        Me.ToolTip1 = New System.Windows.Forms.ToolTip(Me._components)
         Me.TableLayoutPanel10.SuspendLayout()
         Me.GP_Viewer.SuspendLayout()
         Me.Menu_Kadruj.SuspendLayout()
@@ -183,7 +183,7 @@ Partial Class Form_Koryguj
         Me.Viewer.DefaultInkAnnotationWidth = 1.0R
         Me.Viewer.DefaultRectangleAnnotationBorderWidth = 1.0R
         resources.ApplyResources(Me.Viewer, "Viewer")
-        Me.Viewer.Document = GetDocument()
+        Me.Viewer.Document = PdfDocumentPrev
         Me.Viewer.DownscaleLargeImages = False
         Me.Viewer.EnableRepeatedKeys = False
         Me.Viewer.Name = "Viewer"
@@ -193,10 +193,10 @@ Partial Class Form_Koryguj
         Me.Viewer.ScrollPosition = New System.Drawing.Point(0, 0)
         Me.Viewer.SubstituteFonts = Nothing
         Me.Viewer.WorkMode = O2S.Components.PDFView4NET.UserInteractiveWorkMode.None
-        GetDocument().Metadata = Nothing
-        GetDocument().PageLayout = O2S.Components.PDFView4NET.PDFPageLayout.SinglePage
-        GetDocument().PageMode = O2S.Components.PDFView4NET.PDFPageMode.UseNone
-        GetDocument().SerialNumber = "YOUR-PDFVIEW4NET-SERIAL"
+        PdfDocumentPrev.Metadata = Nothing
+        PdfDocumentPrev.PageLayout = O2S.Components.PDFView4NET.PDFPageLayout.SinglePage
+        PdfDocumentPrev.PageMode = O2S.Components.PDFView4NET.PDFPageMode.UseNone
+        PdfDocumentPrev.SerialNumber = "YOUR-PDFVIEW4NET-SERIAL"
         'Panel1
         Me.Panel1.Controls.Add(Me.TableLayoutPanel12)
         resources.ApplyResources(Me.Panel1, "Panel1")
@@ -329,7 +329,7 @@ Partial Class Form_Koryguj
         Me.RadialMenu1.Name = "RadialMenu1"
         Me.RadialMenu1.Symbol = ""
         Me.RadialMenu1.SymbolSize = 11.0!
-        GetToolTip().SetToolTip(Me.RadialMenu1, resources.GetString("RadialMenu1.ToolTip"))
+        ToolTip1.SetToolTip(Me.RadialMenu1, resources.GetString("RadialMenu1.ToolTip"))
         'green
         Me.green.CircularBackColor = System.Drawing.Color.Green
         Me.green.CircularMenuDiameter = 25
@@ -912,10 +912,10 @@ Partial Class Form_Koryguj
         Me.Wczytaj_na_nowo.Name = "Wczytaj_na_nowo"
         resources.ApplyResources(Me.Wczytaj_na_nowo, "Wczytaj_na_nowo")
         'ToolTip
-        GetToolTip().AutomaticDelay = 1000
-        GetToolTip().AutoPopDelay = 10000
-        GetToolTip().InitialDelay = 100
-        GetToolTip().ReshowDelay = 200
+        ToolTip1.AutomaticDelay = 1000
+        ToolTip1.AutoPopDelay = 10000
+        ToolTip1.InitialDelay = 100
+        ToolTip1.ReshowDelay = 200
         'Form_Koryguj
         Me.AutoScaleMode = System.Windows.Forms.AutoScaleMode.None
         Me.BottomLeftCornerSize = 0

@@ -10,6 +10,7 @@ Partial Public Class Form_Koryguj
     ''' WithEvents lets the Handles clauses follow whatever instance a field holds. Replacing a
     ''' control here moves its handlers to the new instance and drops them from the old one.
     ''' </summary>
+#If False Then ' repeats, under other names, the declarations in Form_Koryguj.2.Designer.vb
     Friend WithEvents TableLayoutPanel102 As System.Windows.Forms.TableLayoutPanel
     Friend WithEvents GpViewer As DevComponents.DotNetBar.Controls.GroupPanel
     Friend WithEvents Panel22 As System.Windows.Forms.Panel
@@ -67,24 +68,25 @@ Partial Public Class Form_Koryguj
     Friend WithEvents Viewer2 As O2S.Components.PDFView4NET.PDFPageView
     Friend WithEvents Btn50 As DevComponents.DotNetBar.ButtonX
     Friend WithEvents BtnWys As DevComponents.DotNetBar.ButtonX
-    Friend WithEvents Btn100 As DevComponents.DotNetBar.ButtonX
-    Friend WithEvents Btn500 As DevComponents.DotNetBar.ButtonX
-    Friend WithEvents Btn1000 As DevComponents.DotNetBar.ButtonX
+#End If
+    Friend WithEvents btn_100 As DevComponents.DotNetBar.ButtonX
+    Friend WithEvents btn_500 As DevComponents.DotNetBar.ButtonX
+    Friend WithEvents btn_1000 As DevComponents.DotNetBar.ButtonX
     ''' <summary>
     ''' The zoom buttons and this field all act on one view, so a change from one of them should
     ''' show up in the others.
     ''' </summary>
-    Friend WithEvents NudZoom As System.Windows.Forms.NumericUpDown
-    Friend WithEvents RadialMenu12 As DevComponents.DotNetBar.RadialMenu
-    Friend WithEvents RadialGreen As DevComponents.DotNetBar.RadialMenuItem
-    Friend WithEvents RadialRed As DevComponents.DotNetBar.RadialMenuItem
-    Friend WithEvents RadialBlue As DevComponents.DotNetBar.RadialMenuItem
-    Friend WithEvents RadialBlack As DevComponents.DotNetBar.RadialMenuItem
-    Friend WithEvents RadialYellow As DevComponents.DotNetBar.RadialMenuItem
-    Friend WithEvents LabelX13 As DevComponents.DotNetBar.LabelX
-    Friend WithEvents BtnFit As DevComponents.DotNetBar.ButtonX
-    Friend WithEvents TableLayoutPanel92 As System.Windows.Forms.TableLayoutPanel
-    Friend WithEvents TableLayoutPanel62 As System.Windows.Forms.TableLayoutPanel
+    Friend WithEvents nud_Zoom As System.Windows.Forms.NumericUpDown
+    Friend WithEvents RadialMenu1 As DevComponents.DotNetBar.RadialMenu
+    Friend WithEvents green As DevComponents.DotNetBar.RadialMenuItem
+    Friend WithEvents red As DevComponents.DotNetBar.RadialMenuItem
+    Friend WithEvents blue As DevComponents.DotNetBar.RadialMenuItem
+    Friend WithEvents black As DevComponents.DotNetBar.RadialMenuItem
+    Friend WithEvents yellow As DevComponents.DotNetBar.RadialMenuItem
+    Friend WithEvents LabelX1 As DevComponents.DotNetBar.LabelX
+    Friend WithEvents btn_Fit As DevComponents.DotNetBar.ButtonX
+    Friend WithEvents TableLayoutPanel9 As System.Windows.Forms.TableLayoutPanel
+    Friend WithEvents TableLayoutPanel6 As System.Windows.Forms.TableLayoutPanel
     ''' <summary>
     ''' Nine check boxes form the anchor grid from which the correction is measured.
     ''' </summary>
@@ -97,12 +99,12 @@ Partial Public Class Form_Koryguj
     Friend WithEvents RbCb As DevComponents.DotNetBar.Controls.CheckBoxX
     Friend WithEvents RbCc As DevComponents.DotNetBar.Controls.CheckBoxX
     Friend WithEvents RbRb As DevComponents.DotNetBar.Controls.CheckBoxX
-    Friend WithEvents TableLayoutPanel142 As System.Windows.Forms.TableLayoutPanel
-    Friend WithEvents TableLayoutPanel162 As System.Windows.Forms.TableLayoutPanel
-    Friend WithEvents SbKorektaZakres As DevComponents.DotNetBar.Controls.SwitchButton
-    Friend WithEvents TlpZakres As System.Windows.Forms.TableLayoutPanel
-    Friend WithEvents SbZakresPlik As DevComponents.DotNetBar.Controls.SwitchButton
-    Friend WithEvents GroupPanel12 As DevComponents.DotNetBar.Controls.GroupPanel
+    Friend WithEvents TableLayoutPanel14 As System.Windows.Forms.TableLayoutPanel
+    Friend WithEvents TableLayoutPanel16 As System.Windows.Forms.TableLayoutPanel
+    Friend WithEvents sb_KorektaZakres As DevComponents.DotNetBar.Controls.SwitchButton
+    Friend WithEvents tlp_Zakres As System.Windows.Forms.TableLayoutPanel
+    Friend WithEvents sb_ZakresPlik As DevComponents.DotNetBar.Controls.SwitchButton
+    Friend WithEvents GroupPanel1 As DevComponents.DotNetBar.Controls.GroupPanel
     Friend WithEvents ToolTip1 As System.Windows.Forms.ToolTip
 
     'Flaga okreslajaca czy mozna zamknac okno - jezeli nie to pytamy o zapisanie zmian jezeli one byly.

@@ -95,7 +95,7 @@ Partial Public Class Form_Opcje
         End Try
         ' The plate list follows the same capture, reload and restore order as the paper lists.
         Dim plytaI As Integer = Form_Glowna.CB_plyty_I.SelectedIndex
-        SettingsExporter.Wczytaj_definicje_rodzaje_plyt()
+        SettingsExporter.FillBoardSizes()
         Try
             Form_Glowna.CB_plyty_I.SelectedIndex = plytaI
         Catch ex As Exception

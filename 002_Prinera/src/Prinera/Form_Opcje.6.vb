@@ -35,7 +35,7 @@ Partial Public Class Form_Opcje
         ImpositionState.ColumnGap = sum_n_K
         ImpositionState.IsFlipped = sum_n_Spot
         ImpositionState.ProfileName = sum_n_Name
-        ImpositionState.ColorTint = sum_n_Tinta
+        ImpositionState.SpotTint = sum_n_Tinta
 
         Form_Kolor.ShowDialog()
         If Form_Kolor.DialogResult = Windows.Forms.DialogResult.OK Then
@@ -46,7 +46,7 @@ Partial Public Class Form_Opcje
             sum_n_K = ImpositionState.ColumnGap
             sum_n_Spot = ImpositionState.IsFlipped
             sum_n_Name = ImpositionState.ProfileName
-            sum_n_Tinta = ImpositionState.ColorTint
+            sum_n_Tinta = ImpositionState.SpotTint
 
             If sum_n_Spot = False Then
                 ' Percent values become the 0 to 1 fractions CmykColor takes, so C=40 gives 0.4.
@@ -102,7 +102,7 @@ Partial Public Class Form_Opcje
         ImpositionState.ColumnGap = sum_m_K
         ImpositionState.IsFlipped = sum_m_Spot
         ImpositionState.ProfileName = sum_m_Name
-        ImpositionState.ColorTint = sum_m_Tinta
+        ImpositionState.SpotTint = sum_m_Tinta
 
         Form_Kolor.ShowDialog()
         If Form_Kolor.DialogResult = Windows.Forms.DialogResult.OK Then
@@ -113,7 +113,7 @@ Partial Public Class Form_Opcje
             sum_m_K = ImpositionState.ColumnGap
             sum_m_Spot = ImpositionState.IsFlipped
             sum_m_Name = ImpositionState.ProfileName
-            sum_m_Tinta = ImpositionState.ColorTint
+            sum_m_Tinta = ImpositionState.SpotTint
 
             If sum_m_Spot = False Then
                 K_sum_m = New ceTe.DynamicPDF.CmykColor(sum_m_C / 100, sum_m_M / 100, sum_m_Y / 100, sum_m_K / 100)
@@ -156,7 +156,7 @@ Partial Public Class Form_Opcje
         ImpositionState.ColumnGap = sum_txt_K
         ImpositionState.IsFlipped = sum_txt_Spot
         ImpositionState.ProfileName = sum_txt_Name
-        ImpositionState.ColorTint = sum_txt_Tinta
+        ImpositionState.SpotTint = sum_txt_Tinta
 
         Form_Kolor.ShowDialog()
         If Form_Kolor.DialogResult = Windows.Forms.DialogResult.OK Then
@@ -167,7 +167,7 @@ Partial Public Class Form_Opcje
             sum_txt_K = ImpositionState.ColumnGap
             sum_txt_Spot = ImpositionState.IsFlipped
             sum_txt_Name = ImpositionState.ProfileName
-            sum_txt_Tinta = ImpositionState.ColorTint
+            sum_txt_Tinta = ImpositionState.SpotTint
 
             If sum_txt_Spot = False Then
                 Me.K_sum_txt = New ceTe.DynamicPDF.CmykColor(sum_txt_C / 100, sum_txt_M / 100, sum_txt_Y / 100, sum_txt_K / 100)
@@ -211,7 +211,7 @@ Partial Public Class Form_Opcje
         ImpositionState.ColumnGap = sum_cnt_K
         ImpositionState.IsFlipped = sum_cnt_Spot
         ImpositionState.ProfileName = sum_cnt_Name
-        ImpositionState.ColorTint = sum_cnt_Tinta
+        ImpositionState.SpotTint = sum_cnt_Tinta
 
         Form_Kolor.ShowDialog()
         If Form_Kolor.DialogResult = Windows.Forms.DialogResult.OK Then
@@ -222,7 +222,7 @@ Partial Public Class Form_Opcje
             sum_cnt_K = ImpositionState.ColumnGap
             sum_cnt_Spot = ImpositionState.IsFlipped
             sum_cnt_Name = ImpositionState.ProfileName
-            sum_cnt_Tinta = ImpositionState.ColorTint
+            sum_cnt_Tinta = ImpositionState.SpotTint
 
             If sum_cnt_Spot = False Then
                 K_sum_cnt = New ceTe.DynamicPDF.CmykColor(sum_cnt_C / 100, sum_cnt_M / 100, sum_cnt_Y / 100, sum_cnt_K / 100)

@@ -8,7 +8,7 @@ Partial Public Class Form_OznaczenieRodzajuPracy
     ''' Makes the blue keypad behave like radio buttons: the clicked key is checked and the other 35
     ''' are cleared. Keys are matched by control name through late-bound d.name.
     ''' </summary>
-    Private Sub SyncBlueKeyChecks(d As Object, e As EventArgs) Handles BAN.Click, BBN.Click, BCN.Click, BDN.Click, BEN.Click, BJN.Click, BIN.Click, BHN.Click, BGN.Click, BFN.Click, BON.Click, BNN.Click, BMN.Click, BLN.Click, BKN.Click, BTN.Click, BSN.Click, BRN.Click, BQN.Click, BPN.Click, BYN.Click, BXN.Click, BWN.Click, BVN.Click, BUN.Click, B4N.Click, B3N.Click, B2N.Click, B1N.Click, BZN.Click, B9N.Click, B8N.Click, B7N.Click, B6N.Click, B5N.Click, B0N.Click
+    Private Sub SyncBlueKeyChecks(d As Object, e As EventArgs) Handles WorkTypeButton1.Click, WorkTypeButton2.Click, WorkTypeButton3.Click, WorkTypeButton4.Click, WorkTypeButton5.Click, WorkTypeButton6.Click, WorkTypeButton7.Click, WorkTypeButton8.Click, WorkTypeButton9.Click, WorkTypeButton10.Click, WorkTypeButton11.Click, WorkTypeButton12.Click, WorkTypeButton13.Click, WorkTypeButton14.Click, WorkTypeButton15.Click, WorkTypeButton16.Click, WorkTypeButton17.Click, WorkTypeButton18.Click, WorkTypeButton19.Click, WorkTypeButton20.Click, WorkTypeButton21.Click, WorkTypeButton22.Click, WorkTypeButton23.Click, WorkTypeButton24.Click, WorkTypeButton25.Click, WorkTypeButton26.Click, WorkTypeButton27.Click, WorkTypeButton28.Click, WorkTypeButton29.Click, WorkTypeButton30.Click, WorkTypeButton31.Click, WorkTypeButton32.Click, WorkTypeButton33.Click, WorkTypeButton34.Click, WorkTypeButton35.Click, WorkTypeButton36.Click
         For i As Integer = 1 To 36
             If d.name.ToString = Tabela_klawiszy_Niebieskie_nazwy(i).ToString Then
                 Tabela_klawiszy_Niebieskie(i).Checked = True
@@ -21,7 +21,7 @@ Partial Public Class Form_OznaczenieRodzajuPracy
     ''' <summary>
     ''' Same single-selection rule for the orange keypad.
     ''' </summary>
-    Private Sub SyncOrangeKeyChecks(d As Object, e As EventArgs) Handles BAO.Click, BBO.Click, BCO.Click, BDO.Click, BEO.Click, BFO.Click, BGO.Click, BHO.Click, BIO.Click, BJO.Click, BKO.Click, BLO.Click, BMO.Click, BNO.Click, BOO.Click, BPO.Click, BQO.Click, BRO.Click, BSO.Click, BTO.Click, BUO.Click, BVO.Click, BWO.Click, BXO.Click, BYO.Click, BZO.Click, B1O.Click, B2O.Click, B3O.Click, B4O.Click, B5O.Click, B6O.Click, B7O.Click, B8O.Click, B9O.Click, B0O.Click
+    Private Sub SyncOrangeKeyChecks(d As Object, e As EventArgs) Handles ChoiceButton01.Click, ChoiceButton02.Click, ChoiceButton03.Click, ChoiceButton04.Click, ChoiceButton05.Click, ChoiceButton06.Click, ChoiceButton07.Click, ChoiceButton08.Click, ChoiceButton09.Click, ChoiceButton10.Click, ChoiceButton11.Click, ChoiceButton12.Click, ChoiceButton13.Click, ChoiceButton14.Click, ChoiceButton15.Click, ChoiceButton16.Click, ChoiceButton17.Click, ChoiceButton18.Click, ChoiceButton19.Click, ChoiceButton20.Click, ChoiceButton21.Click, ChoiceButton22.Click, ChoiceButton23.Click, ChoiceButton24.Click, ChoiceButton25.Click, ChoiceButton26.Click, ChoiceButton27.Click, ChoiceButton28.Click, ChoiceButton29.Click, ChoiceButton30.Click, ChoiceButton31.Click, ChoiceButton32.Click, ChoiceButton33.Click, ChoiceButton34.Click, ChoiceButton35.Click, ChoiceButton36.Click
         For i As Integer = 1 To 36
             If d.name.ToString = Tabela_klawiszy_Orange_nazwy(i).ToString Then
                 Tabela_klawiszy_Orange(i).Checked = True

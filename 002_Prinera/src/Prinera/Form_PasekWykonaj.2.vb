@@ -141,8 +141,8 @@ Partial Public Class Form_PasekWykonaj
 
             If nazwaFolderu = "" Then
                 ' Cancelling the dialog ends the whole run with nothing generated.
-                If GetFolderBrowserDialog().ShowDialog() = System.Windows.Forms.DialogResult.OK Then
-                    nazwaFolderu = GetFolderBrowserDialog().SelectedPath
+                If FolderBrowserDialog1.ShowDialog() = System.Windows.Forms.DialogResult.OK Then
+                    nazwaFolderu = FolderBrowserDialog1.SelectedPath
                 Else
                     Form_Glowna.sc_VieweryI.Visible = True
                     Exit Sub
@@ -292,7 +292,7 @@ Nazwanowa:
 
                 ' If saving fails, settings are restored and the run stops without adding the file
                 ' to the list.
-                If Not SavePDF(D_PDF_temp, nazwapliku, False) Then
+                If Not SaveDocument(D_PDF_temp, nazwapliku, False) Then
                     My.Settings.MarginesLewy = tm1
                     My.Settings.MarginesPrawy = tm2
                     My.Settings.MarginesGorny = tm3

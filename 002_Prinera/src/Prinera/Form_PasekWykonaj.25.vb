@@ -269,7 +269,7 @@ Partial Public Class Form_PasekWykonaj
 
             ' Runs once per series, after that series' counts and offsets are set and before any
             ' of its pages are placed.
-            SheetData.PrzeliczKorekte()
+            Imposition.LayoutCalculator.CalculateReductionOffsets()
 
             ' Rows outer, columns inner, both counted from 1. A count of 0 skips the series
             ' entirely.

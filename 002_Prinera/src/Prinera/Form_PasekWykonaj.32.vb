@@ -10,7 +10,7 @@ Partial Public Class Form_PasekWykonaj
     Public Sub RysujZnacznikiBrutto(ByVal aktualna_dla_akcydensow As Integer, ByVal arkusz As Integer)
 
 
-        If GlobalState.LayoutOptions.ActiveSourceTab = Tekst_NowyRozdzial_Nowa_Strona And Globals.PageContext.IsGripperSingleMode = False Then
+        If SettingsExport.SettingsExporter.ActiveSourceTab = Tekst_NowyRozdzial_Nowa_Strona And Globals.PageContext.IsGripperSingleMode = False Then
             'żeby nie rysował rzeru na pierwszym arkuszu gdy jest przesuniecie ze storny 1
             If Znaczniki_Brutto.Sb_NaArkuszuPierwszymB.Value = True And Globals.PageContext.ActiveSheetIndex = 1 Then
                 ' Reads as (RB_ZBNP and value 2) OrElse (RB_ZBP and value 1). With the first-sheet
@@ -23,7 +23,7 @@ Partial Public Class Form_PasekWykonaj
                 OrElse Znaczniki_Brutto.RB_ZBP.Checked = True And aktualna_dla_akcydensow = 1 Then Exit Sub Else RysujZnacznikiBrutto_Normal(aktualna_dla_akcydensow)
             End If
         End If
-        If GlobalState.LayoutOptions.ActiveSourceTab = Tekst_NowyRozdzial_Nowa_Strona_Multikreator And Globals.PageContext.IsGripperSingleMode = False Then
+        If SettingsExport.SettingsExporter.ActiveSourceTab = Tekst_NowyRozdzial_Nowa_Strona_Multikreator And Globals.PageContext.IsGripperSingleMode = False Then
             'żeby nie rysował rzeru na pierwszym arkuszu gdy jest przesuniecie ze storny 1
             If Znaczniki_Brutto.Sb_NaArkuszuPierwszymB.Value = True And CStr(Form_Glowna.DataGridView_Skladka_M.Item(Kolumna_Podtyt, arkusz).Value) = Tekst_KreatorMultiwydanie Then
                 ' And does not short-circuit, so every cell is read even when its radio button is

@@ -182,7 +182,7 @@ Partial Public Class Form_PasekWykonaj
                     If Form_Glowna.SB_PZ_CyfraPapier.Value = True Then
                         If Form_Glowna.NUD_RPapieru_Szer_Cyfra.Value > 0 Then
                             My.Settings.MarginesPrawy = SettingsExporter.GlowRadius
-                            My.Settings.MarginesLewy = SettingsExporter.LeftMargin2
+                            My.Settings.MarginesLewy = SettingsExporter.EvenLeftOffset
                         Else
                             My.Settings.MarginesPrawy = 0
                             My.Settings.MarginesLewy = 0

@@ -36,7 +36,7 @@ Partial Public Class Form_PasekWykonaj
 
         ' Saddle-stitch preparation runs only for these three binding types.
         If Form_Glowna.BI_ZeszytowaAWA.Checked Or Form_Glowna.BI_ZeszytowaANA.Checked Or Form_Glowna.BI_4Powielone.Checked Then
-            LayoutCalculator.PrepareSaddleStitch()
+            LayoutCalculator.BuildLayout()
         End If
         ' ReDim without Preserve clears both tables on every call, so nothing from an earlier
         ' signature carries over.
@@ -173,7 +173,7 @@ Partial Public Class Form_PasekWykonaj
                 If CStr(Form_Glowna.DataGridView_Skladka_M.Item(77348, Kompletm).Value) = "Nie" AndAlso Form_Glowna.SB_PZ_CyfraPapier.Value = True Then
                     If Form_Glowna.NUD_RPapieru_Szer_Cyfra.Value > 0 Then
                         My.Settings.MarginesPrawy = SettingsExporter.GlowRadius
-                        My.Settings.MarginesLewy = SettingsExporter.AltLeftMargin
+                        My.Settings.MarginesLewy = SettingsExporter.EvenLeftOffset
                     Else
                         My.Settings.MarginesPrawy = 0
                         My.Settings.MarginesLewy = 0
@@ -461,7 +461,7 @@ Partial Public Class Form_PasekWykonaj
 
             If Form_Glowna.sb_PokazujArkusz.Value Then RysujPasekPoziomy(ImpositionState.SourcePage)
 
-            SettingsExporter.RefreshPreview()
+            SettingsExporter.Wczytaj_Marginesy_Draw()
             If SettingsExporter.DecorationsEnabled Then RysowanieSiatkiMM()
             ' In streaming mode (btn_PreviewTrueM unchecked), the last trim and the marks are
             ' drawn as well. They are left out of the saved preview file.
@@ -588,7 +588,7 @@ Partial Public Class Form_PasekWykonaj
                 ' Preview mode saves a file. Otherwise the page is drawn into one of the output
                 ' streams chosen by pass number.
                 If Form_Glowna.btn_PreviewTrueM.Checked Then
-                    SettingsExporter.ZapiszPDFuDouta_(pdfDocument, ImpositionState.OutputDirectory, False)
+                    SettingsExporter.SaveDocument(pdfDocument, ImpositionState.OutputDirectory, False)
 
                 Else
                     Try

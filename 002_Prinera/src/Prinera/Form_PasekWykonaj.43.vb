@@ -225,7 +225,7 @@ Partial Public Class Form_PasekWykonaj
                                     'tryb  niesklejony cyfrowy
                                     If Form_Glowna.NUD_RPapieru_Szer_Cyfra.Value > 0 Then
                                         My.Settings.MarginesPrawy = SettingsExporter.GlowRadius
-                                        My.Settings.MarginesLewy = SettingsExporter.SavedLeftMarginEven
+                                        My.Settings.MarginesLewy = SettingsExporter.EvenLeftOffset
                                     Else
                                         My.Settings.MarginesPrawy = 0
                                         My.Settings.MarginesLewy = 0
@@ -347,7 +347,7 @@ Partial Public Class Form_PasekWykonaj
                                     'tryb  niesklejony cyfrowy
                                     If Form_Glowna.NUD_RPapieru_Szer_Cyfra.Value > 0 Then
                                         My.Settings.MarginesPrawy = SettingsExporter.GlowRadius
-                                        My.Settings.MarginesLewy = SettingsExporter.SavedLeftMarginEven
+                                        My.Settings.MarginesLewy = SettingsExporter.EvenLeftOffset
                                     Else
                                         My.Settings.MarginesPrawy = 0
                                         My.Settings.MarginesLewy = 0
@@ -687,7 +687,7 @@ Partial Public Class Form_PasekWykonaj
                     ' The dimensions are captured before the trim box is applied. The trim box and
                     ' the perfecting boxes are both built on this same Edge and Body.
                     Dim pagedimensions As PageDimensions = ImpositionState.SourcePage.Dimensions
-                    SettingsExporter.ResetujWymiarNewpage()
+                    SettingsExporter.Wczytaj_Marginesy_Draw()
 
                     'dodajemy TrimBox do strony
                     If Form_Glowna.SB_DodajTrimBox.Value = True Then
@@ -843,7 +843,7 @@ Partial Public Class Form_PasekWykonaj
                         MyDocumentMergeStrona.Pages.Add(ImpositionState.SourcePage)
                         ' Me.Close is not followed by Exit Sub, so the loop goes on with the next
                         ' pass after a failed write.
-                        If SettingsExporter.CzyDodacStroneNaKoncuDehelpera(MyDocumentMergeStrona, ImpositionState.OutputDirectory, Form_Glowna.ChB_Optymalizacja.Value) = False Then Me.Close()
+                        If SettingsExporter.SaveDocument(MyDocumentMergeStrona, ImpositionState.OutputDirectory, Form_Glowna.ChB_Optymalizacja.Value) = False Then Me.Close()
                     End If
 
                     ' The collated document only receives pages when RecentCount is above 1.
@@ -881,7 +881,7 @@ Partial Public Class Form_PasekWykonaj
                                 MyDocumentMergeArkusz.Pages.Add(ImpositionState.SourcePage)
                             End If
                             If CStr(Form_Glowna.DataGridView_Skladka_M.Item(ColumnNazwaPliku2_GridSkladka.Value, _countC).Value) = "P" Then
-                                If SettingsExporter.CzyDodacStroneNaKoncuDehelpera(MyDocumentMergeArkusz, ImpositionState.TemplateName, False) = False Then
+                                If SettingsExporter.SaveDocument(MyDocumentMergeArkusz, ImpositionState.TemplateName, False) = False Then
                                     Me.Close()
                                 End If
                                 ImpositionState.ProductCode = ImpositionState.TemplateName
@@ -913,7 +913,7 @@ Partial Public Class Form_PasekWykonaj
                                 MyDocumentMergeArkusz.Pages.Add(ImpositionState.SourcePage)
                             End If
                             If aktualna = 2 Then
-                                If SettingsExporter.CzyDodacStroneNaKoncuDehelpera(MyDocumentMergeArkusz, ImpositionState.TemplateName, False) = False Then
+                                If SettingsExporter.SaveDocument(MyDocumentMergeArkusz, ImpositionState.TemplateName, False) = False Then
                                     Me.Close()
                                 End If
 
@@ -930,7 +930,7 @@ Partial Public Class Form_PasekWykonaj
 
                             MyDocumentMergeArkusz.Pages.Add(ImpositionState.SourcePage)
 
-                            If SettingsExporter.CzyDodacStroneNaKoncuDehelpera(MyDocumentMergeArkusz, ImpositionState.OutputDirectory, False) = False Then Me.Close()
+                            If SettingsExporter.SaveDocument(MyDocumentMergeArkusz, ImpositionState.OutputDirectory, False) = False Then Me.Close()
 
 
                         End If

@@ -221,7 +221,7 @@ Partial Public Class Form_PasekWykonaj
                                 If Form_Glowna.SB_PZ_CyfraPapier.Value = True Then
                                     If Form_Glowna.NUD_RPapieru_Szer_Cyfra.Value > 0 Then
                                         My.Settings.MarginesPrawy = SettingsExporter.GlowRadius
-                                        My.Settings.MarginesLewy = SettingsExporter.ctmLP
+                                        My.Settings.MarginesLewy = SettingsExporter.EvenLeftOffset
                                     Else
                                         My.Settings.MarginesPrawy = 0
                                         My.Settings.MarginesLewy = 0
@@ -335,7 +335,7 @@ Partial Public Class Form_PasekWykonaj
                                 If Form_Glowna.SB_PZ_CyfraPapier.Value = True Then
                                     If Form_Glowna.NUD_RPapieru_Szer_Cyfra.Value > 0 Then
                                         My.Settings.MarginesPrawy = SettingsExporter.GlowRadius
-                                        My.Settings.MarginesLewy = SettingsExporter.ctmLP
+                                        My.Settings.MarginesLewy = SettingsExporter.EvenLeftOffset
                                     Else
                                         My.Settings.MarginesPrawy = 0
                                         My.Settings.MarginesLewy = 0
@@ -640,7 +640,7 @@ Partial Public Class Form_PasekWykonaj
                     'ustawimy biale przyciecie na ustalony rozmiar.
                     Dim Rr As PageDimensions
                     Rr = ImpositionState.SourcePage.Dimensions
-                    SettingsExporter.Ustaw_wymiary_strony()
+                    SettingsExporter.Wczytaj_Marginesy_Draw()
                     ' Trim box: the sheet minus the margins and crop offsets on each side, in PDF
                     ' units. In digital mode the side's X offset widens the box on the right by
                     ' twice its value. Example: JW 935, left margin 5, crop offset 3, cell offset
@@ -760,7 +760,7 @@ Partial Public Class Form_PasekWykonaj
                         MyDocumentMergeStrona.Pages.Add(ImpositionState.SourcePage)
                         ' When FilmowanieStron returns False the form is closed, but Me.Close does
                         ' not leave this method, so the loop carries on.
-                        If SettingsExporter.FilmowanieStron(MyDocumentMergeStrona, ImpositionState.OutputDirectory, Form_Glowna.ChB_Optymalizacja.Value) = False Then Me.Close()
+                        If SettingsExporter.SaveDocument(MyDocumentMergeStrona, ImpositionState.OutputDirectory, Form_Glowna.ChB_Optymalizacja.Value) = False Then Me.Close()
                     End If
                     ' With collation the page is also appended to MyDocumentMerge, which spans all
                     ' rows and is not written here.
@@ -790,7 +790,7 @@ Partial Public Class Form_PasekWykonaj
                                 MyDocumentMergeArkusz.Pages.Add(ImpositionState.SourcePage)
                             End If
                             If CStr(Form_Glowna.DataGridView_Skladka_M.Item(Rodzaj_papieru_M, StripDrawer.PageIndex).Value) = My.Resources.ResourceStrings.txtStrParz Then
-                                If SettingsExporter.FilmowanieStron(MyDocumentMergeArkusz, ImpositionState.TemplateName, Form_Glowna.ChB_Optymalizacja.Value) = False Then Me.Close()
+                                If SettingsExporter.SaveDocument(MyDocumentMergeArkusz, ImpositionState.TemplateName, Form_Glowna.ChB_Optymalizacja.Value) = False Then Me.Close()
                                 ImpositionState.ProductCode = ImpositionState.TemplateName
                             End If
                         End If
@@ -808,7 +808,7 @@ Partial Public Class Form_PasekWykonaj
                                 MyDocumentMergeArkusz.Pages.Add(ImpositionState.SourcePage)
                             End If
                             If aktualna = 2 Then
-                                If SettingsExporter.FilmowanieStron(MyDocumentMergeArkusz, ImpositionState.TemplateName, Form_Glowna.ChB_Optymalizacja.Value) = False Then Me.Close()
+                                If SettingsExporter.SaveDocument(MyDocumentMergeArkusz, ImpositionState.TemplateName, Form_Glowna.ChB_Optymalizacja.Value) = False Then Me.Close()
                                 ImpositionState.ProductCode = ImpositionState.TemplateName
                             End If
                         End If
@@ -817,7 +817,7 @@ Partial Public Class Form_PasekWykonaj
                             MyDocumentMergeArkusz = New MergeDocument
                             If SettingsExporter.IsMergeEnabled Then SettingsExporter.DecorateWithSecondaryArea(ImpositionState.SourcePage)
                             MyDocumentMergeArkusz.Pages.Add(ImpositionState.SourcePage)
-                            If SettingsExporter.FilmowanieStron(MyDocumentMergeArkusz, ImpositionState.OutputDirectory, Form_Glowna.ChB_Optymalizacja.Value) = False Then Me.Close()
+                            If SettingsExporter.SaveDocument(MyDocumentMergeArkusz, ImpositionState.OutputDirectory, Form_Glowna.ChB_Optymalizacja.Value) = False Then Me.Close()
                         End If
                     End If
                 Next 'strona parzysta lub nieparzysta

@@ -124,7 +124,7 @@ Partial Public Class Form_PasekWykonaj
                 If i = 2 AndAlso Form_Glowna.SB_PZ_CyfraPapier.Value = True Then
                     If Form_Glowna.NUD_RPapieru_Szer_Cyfra.Value > 0 Then
                         My.Settings.MarginesPrawy = SettingsExporter.GlowRadius
-                        My.Settings.MarginesLewy = SettingsExporter.Marg_prawy_cyfra
+                        My.Settings.MarginesLewy = SettingsExporter.EvenLeftOffset
                     Else
                         My.Settings.MarginesPrawy = 0
                         My.Settings.MarginesLewy = 0
@@ -378,7 +378,7 @@ Partial Public Class Form_PasekWykonaj
             If saveplik = True Then
                 If SettingsExporter.IsMergeEnabled = True Then SettingsExporter.DecorateWithSecondaryArea(ImpositionState.SourcePage)
                 MyDocumentMergeStrona.Pages.Add(ImpositionState.SourcePage)
-                If SettingsExporter.SaveDoc(MyDocumentMergeStrona, ImpositionState.OutputDirectory, Form_Glowna.ChB_Optymalizacja.Value) = False Then Me.Close()
+                If SettingsExporter.SaveDocument(MyDocumentMergeStrona, ImpositionState.OutputDirectory, Form_Glowna.ChB_Optymalizacja.Value) = False Then Me.Close()
             End If
             'utworzenie następnego pliku do złączenia - tylko 1 kolor
             If SettingsExporter.IsCollated = True And SettingsExporter.RecentCount > 1 Then
@@ -408,7 +408,7 @@ Partial Public Class Form_PasekWykonaj
                     MyDocumentMergeArkusz.Pages.Add(ImpositionState.SourcePage)
                 End If
                 If i = 2 Then
-                    If SettingsExporter.SaveDoc(MyDocumentMergeArkusz, ImpositionState.TemplateName, Form_Glowna.ChB_Optymalizacja.Value) = False Then Me.Close()
+                    If SettingsExporter.SaveDocument(MyDocumentMergeArkusz, ImpositionState.TemplateName, Form_Glowna.ChB_Optymalizacja.Value) = False Then Me.Close()
                     ' After saving, ProductCode points at the sheet file just written.
                     ImpositionState.ProductCode = ImpositionState.TemplateName
                 End If

@@ -132,7 +132,7 @@ Partial Public Class Form_PasekWykonaj
         Dim BT As Boolean
         ' The temporary file goes to a path built from the table row number. Each row therefore
         ' gets its own file, and rerunning the same row reuses the same path.
-        BT = SettingsExporter.SavingDynamicPDF(doc, sciezka_temp, AppServices.Forms.Form_Glowna.ChB_Optymalizacja.Value)
+        BT = SettingsExporter.SaveDocument(doc, sciezka_temp, AppServices.Forms.Form_Glowna.ChB_Optymalizacja.Value)
 
         ' A False result from SavingDynamicPDF closes this form.
         If BT = False Then Me.Close()

@@ -264,7 +264,7 @@ Partial Public Class Form_PasekWykonaj
             ' The output name is BasePath + lookup string 68246 + row number + ".pdf". The
             ' optimisation checkbox is passed through. A False result closes the form, but the
             ' code below still runs.
-            If SettingsExporter.Wywolaj_plik_wynikowy_rotate_z_listy_plikow(doc, SettingsExporter.BasePath & StringTable.StringTable.LookupString(68246) & CStr(strona_z_listy) & ".pdf", Form_Glowna.ChB_Optymalizacja.Value) = False Then
+            If SettingsExporter.SaveDocument(doc, SettingsExporter.BasePath & StringTable.StringTable.LookupString(68246) & CStr(strona_z_listy) & ".pdf", Form_Glowna.ChB_Optymalizacja.Value) = False Then
                 Me.Close()
             End If
 

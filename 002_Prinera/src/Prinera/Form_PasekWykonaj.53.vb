@@ -233,7 +233,7 @@ Partial Public Class Form_PasekWykonaj
 
         ' When the save fails the form closes, but the function still returns the path below, and
         ' that file may not exist.
-        If SettingsExport.SettingsExporter.Sprawdzsave(doc, SettingsExport.SettingsExporter.BasePath & "99_" & strona & ".pdf", False) = False Then
+        If SettingsExport.SettingsExporter.SaveDocument(doc, SettingsExport.SettingsExporter.BasePath & "99_" & strona & ".pdf", False) = False Then
             Me.Close()
         End If
 

@@ -180,7 +180,7 @@ Partial Public Class Form_PasekWykonaj
                 If (aktualnaStronaNakladu = 2 AndAlso Form_Glowna.SB_PZ_CyfraPapier.Value) Then
                     If (Form_Glowna.NUD_RPapieru_Szer_Cyfra.Value > 0) Then
                         My.Settings.MarginesPrawy = GlowRadius
-                        My.Settings.MarginesLewy = SecondSideLeftMargin
+                        My.Settings.MarginesLewy = EvenLeftOffset
                     Else
                         My.Settings.MarginesPrawy = 0
                         My.Settings.MarginesLewy = 0

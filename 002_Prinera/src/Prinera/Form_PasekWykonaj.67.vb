@@ -30,7 +30,7 @@ Partial Public Class Form_PasekWykonaj
             DeltaX = 0
             DeltaY = 0
 
-            Imposition.LayoutCalculator.PositionStarts(kolumna, wiersz, Strona_arkusza - 1) = iar.X + DeltaX
+            Imposition.LayoutCalculator.PositionValues(kolumna, wiersz, Strona_arkusza - 1) = iar.X + DeltaX
             Imposition.LayoutCalculator.PositionWeights(kolumna, wiersz, Strona_arkusza - 1) = iar.X + iar.Width + DeltaX
             Imposition.LayoutCalculator.PositionDeltas(kolumna, wiersz, Strona_arkusza - 1) = iar.Y + DeltaY
             Imposition.LayoutCalculator.PositionLimits(kolumna, wiersz, Strona_arkusza - 1) = iar.Y + CType(iar, RotatingPageElement).Height + DeltaY
@@ -43,7 +43,7 @@ Partial Public Class Form_PasekWykonaj
         If Obrot_sym = 180 Then
             DeltaX = -iar.Width
             DeltaY = -CType(iar, RotatingPageElement).Height
-            Imposition.LayoutCalculator.PositionStarts(kolumna, wiersz, Strona_arkusza - 1) = iar.X + DeltaX
+            Imposition.LayoutCalculator.PositionValues(kolumna, wiersz, Strona_arkusza - 1) = iar.X + DeltaX
             Imposition.LayoutCalculator.PositionWeights(kolumna, wiersz, Strona_arkusza - 1) = iar.X + iar.Width + DeltaX
             Imposition.LayoutCalculator.PositionDeltas(kolumna, wiersz, Strona_arkusza - 1) = iar.Y + DeltaY
             Imposition.LayoutCalculator.PositionLimits(kolumna, wiersz, Strona_arkusza - 1) = iar.Y + CType(iar, RotatingPageElement).Height + DeltaY
@@ -55,7 +55,7 @@ Partial Public Class Form_PasekWykonaj
             DeltaX = -CType(iar, RotatingPageElement).Height
             DeltaY = 0
 
-            Imposition.LayoutCalculator.PositionStarts(kolumna, wiersz, Strona_arkusza - 1) = iar.X + DeltaX
+            Imposition.LayoutCalculator.PositionValues(kolumna, wiersz, Strona_arkusza - 1) = iar.X + DeltaX
             Imposition.LayoutCalculator.PositionWeights(kolumna, wiersz, Strona_arkusza - 1) = iar.X + CType(iar, RotatingPageElement).Height + DeltaX
             Imposition.LayoutCalculator.PositionDeltas(kolumna, wiersz, Strona_arkusza - 1) = iar.Y + DeltaY
             Imposition.LayoutCalculator.PositionLimits(kolumna, wiersz, Strona_arkusza - 1) = iar.Y + iar.Width + DeltaY
@@ -65,7 +65,7 @@ Partial Public Class Form_PasekWykonaj
         If Obrot_sym = 270 Then
             DeltaX = 0
             DeltaY = -iar.Width
-            Imposition.LayoutCalculator.PositionStarts(kolumna, wiersz, Strona_arkusza - 1) = iar.X + DeltaX
+            Imposition.LayoutCalculator.PositionValues(kolumna, wiersz, Strona_arkusza - 1) = iar.X + DeltaX
             Imposition.LayoutCalculator.PositionWeights(kolumna, wiersz, Strona_arkusza - 1) = iar.X + CType(iar, RotatingPageElement).Height + DeltaX
             Imposition.LayoutCalculator.PositionDeltas(kolumna, wiersz, Strona_arkusza - 1) = iar.Y + DeltaY
             Imposition.LayoutCalculator.PositionLimits(kolumna, wiersz, Strona_arkusza - 1) = iar.Y + iar.Width + DeltaY

@@ -131,7 +131,7 @@ Partial Public Class Form_PasekWykonaj
             dod_y = 0
             ' The arrays are indexed by the raw kolumna and wiersz, not by _kolumna. Any angle
             ' other than 0, 90, 180 or 270 leaves the stored entries unchanged.
-            Imposition.LayoutCalculator.PositionStarts(kolumna, wiersz, 1) = rec.X + dod_x
+            Imposition.LayoutCalculator.PositionValues(kolumna, wiersz, 1) = rec.X + dod_x
             Imposition.LayoutCalculator.PositionWeights(kolumna, wiersz, 1) = rec.X + rec.Width + dod_x
 
             Imposition.LayoutCalculator.PositionDeltas(kolumna, wiersz, 1) = rec.Y + dod_y
@@ -141,7 +141,7 @@ Partial Public Class Form_PasekWykonaj
         If Obrot_sym = 180 Then
             dod_x = -rec.Width
             dod_y = -rec.Height
-            Imposition.LayoutCalculator.PositionStarts(kolumna, wiersz, 1) = rec.X + dod_x
+            Imposition.LayoutCalculator.PositionValues(kolumna, wiersz, 1) = rec.X + dod_x
             Imposition.LayoutCalculator.PositionWeights(kolumna, wiersz, 1) = rec.X + rec.Width + dod_x
 
             Imposition.LayoutCalculator.PositionDeltas(kolumna, wiersz, 1) = rec.Y + dod_y
@@ -151,7 +151,7 @@ Partial Public Class Form_PasekWykonaj
         If Obrot_sym = 90 Then
             dod_x = -rec.Height
             dod_y = 0
-            Imposition.LayoutCalculator.PositionStarts(kolumna, wiersz, 1) = rec.X + dod_x
+            Imposition.LayoutCalculator.PositionValues(kolumna, wiersz, 1) = rec.X + dod_x
             Imposition.LayoutCalculator.PositionWeights(kolumna, wiersz, 1) = rec.X + rec.Height + dod_x
 
             Imposition.LayoutCalculator.PositionDeltas(kolumna, wiersz, 1) = rec.Y + dod_y
@@ -161,7 +161,7 @@ Partial Public Class Form_PasekWykonaj
         If Obrot_sym = 270 Then
             dod_x = 0
             dod_y = -rec.Width
-            Imposition.LayoutCalculator.PositionStarts(kolumna, wiersz, 1) = rec.X + dod_x
+            Imposition.LayoutCalculator.PositionValues(kolumna, wiersz, 1) = rec.X + dod_x
             Imposition.LayoutCalculator.PositionWeights(kolumna, wiersz, 1) = rec.X + rec.Height + dod_x
 
             Imposition.LayoutCalculator.PositionDeltas(kolumna, wiersz, 1) = rec.Y + dod_y

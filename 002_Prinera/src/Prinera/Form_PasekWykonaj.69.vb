@@ -83,7 +83,7 @@ Partial Public Class Form_PasekWykonaj
         If Obrot_sym = 0 Then
             deltax = 0
             deltay = 0
-            LayoutCalculator.Data_obroty_m(kolumna, wiersz, aktualna - 1) = Path1_.X + deltax
+            LayoutCalculator.PositionValues(kolumna, wiersz, aktualna - 1) = Path1_.X + deltax
             LayoutCalculator.PositionWeights(kolumna, wiersz, aktualna - 1) = Path1_.X + Path1_.Width + deltax
             LayoutCalculator.PositionDeltas(kolumna, wiersz, aktualna - 1) = Path1_.Y + deltay
             LayoutCalculator.PositionLimits(kolumna, wiersz, aktualna - 1) = Path1_.Y + Path1_.Height + deltay
@@ -91,7 +91,7 @@ Partial Public Class Form_PasekWykonaj
         If Obrot_sym = 180 Then
             deltax = -Path1_.Width
             deltay = -Path1_.Height
-            LayoutCalculator.Data_obroty_m(kolumna, wiersz, aktualna - 1) = Path1_.X + deltax
+            LayoutCalculator.PositionValues(kolumna, wiersz, aktualna - 1) = Path1_.X + deltax
             LayoutCalculator.PositionWeights(kolumna, wiersz, aktualna - 1) = Path1_.X + Path1_.Width + deltax
             LayoutCalculator.PositionDeltas(kolumna, wiersz, aktualna - 1) = Path1_.Y + deltay
             LayoutCalculator.PositionLimits(kolumna, wiersz, aktualna - 1) = Path1_.Y + Path1_.Height + deltay
@@ -99,7 +99,7 @@ Partial Public Class Form_PasekWykonaj
         If Obrot_sym = 90 Then
             deltax = -Path1_.Height
             deltay = 0
-            LayoutCalculator.Data_obroty_m(kolumna, wiersz, aktualna - 1) = Path1_.X + deltax
+            LayoutCalculator.PositionValues(kolumna, wiersz, aktualna - 1) = Path1_.X + deltax
             LayoutCalculator.PositionWeights(kolumna, wiersz, aktualna - 1) = Path1_.X + Path1_.Height + deltax
             LayoutCalculator.PositionDeltas(kolumna, wiersz, aktualna - 1) = Path1_.Y + deltay
             LayoutCalculator.PositionLimits(kolumna, wiersz, aktualna - 1) = Path1_.Y + Path1_.Width + deltay
@@ -107,7 +107,7 @@ Partial Public Class Form_PasekWykonaj
         If Obrot_sym = 270 Then
             deltax = 0
             deltay = -Path1_.Width
-            LayoutCalculator.Data_obroty_m(kolumna, wiersz, aktualna - 1) = Path1_.X + deltax
+            LayoutCalculator.PositionValues(kolumna, wiersz, aktualna - 1) = Path1_.X + deltax
             LayoutCalculator.PositionWeights(kolumna, wiersz, aktualna - 1) = Path1_.X + Path1_.Height + deltax
             LayoutCalculator.PositionDeltas(kolumna, wiersz, aktualna - 1) = Path1_.Y + deltay
             LayoutCalculator.PositionLimits(kolumna, wiersz, aktualna - 1) = Path1_.Y + Path1_.Width + deltay

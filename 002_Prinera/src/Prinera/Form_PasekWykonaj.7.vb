@@ -233,7 +233,7 @@ Partial Public Class Form_PasekWykonaj
                         If Form_Glowna.NUD_RPapieru_Szer_Cyfra.Value > 0 Then
 
                             My.Settings.MarginesPrawy = SettingsExporter.GlowRadius
-                            My.Settings.MarginesLewy = SettingsExporter.GlowSpread
+                            My.Settings.MarginesLewy = SettingsExporter.EvenLeftOffset
 
 
                         Else
@@ -687,7 +687,7 @@ Partial Public Class Form_PasekWykonaj
 
                 MyDocumentMergeStrona.Pages.Add(ImpositionState.SourcePage)
 
-                If Not SettingsExporter.SaveMergedDocument(MyDocumentMergeStrona, ImpositionState.OutputDirectory, Form_Glowna.ChB_Optymalizacja.Value) Then
+                If Not SettingsExporter.SaveDocument(MyDocumentMergeStrona, ImpositionState.OutputDirectory, Form_Glowna.ChB_Optymalizacja.Value) Then
 
                     Me.Close()
 
@@ -735,7 +735,7 @@ Partial Public Class Form_PasekWykonaj
                     End If
 
                     If kk = 2 Then
-                        If Not SettingsExporter.SaveMergedDocument(MyDocumentMergeArkusz, ImpositionState.TemplateName, Form_Glowna.ChB_Optymalizacja.Value) Then
+                        If Not SettingsExporter.SaveDocument(MyDocumentMergeArkusz, ImpositionState.TemplateName, Form_Glowna.ChB_Optymalizacja.Value) Then
 
                             Me.Close()
 

@@ -154,7 +154,7 @@ Partial Public Class Form_PasekWykonaj
 
             tmp_x = 0
             tmp_y = 0
-            Imposition.LayoutCalculator.PositionOrigins(kolumna, wiersz, aktualna - 1) = RotRect.X + tmp_x
+            Imposition.LayoutCalculator.PositionValues(kolumna, wiersz, aktualna - 1) = RotRect.X + tmp_x
             Imposition.LayoutCalculator.PositionWeights(kolumna, wiersz, aktualna - 1) = RotRect.X + RotRect.Width + tmp_x
             Imposition.LayoutCalculator.PositionDeltas(kolumna, wiersz, aktualna - 1) = RotRect.Y + tmp_y
             Imposition.LayoutCalculator.PositionLimits(kolumna, wiersz, aktualna - 1) = RotRect.Y + RotRect.Height + tmp_y
@@ -166,7 +166,7 @@ Partial Public Class Form_PasekWykonaj
 
             tmp_x = -RotRect.Width
             tmp_y = -RotRect.Height
-            Imposition.LayoutCalculator.PositionOrigins(kolumna, wiersz, aktualna - 1) = RotRect.X + tmp_x
+            Imposition.LayoutCalculator.PositionValues(kolumna, wiersz, aktualna - 1) = RotRect.X + tmp_x
             Imposition.LayoutCalculator.PositionWeights(kolumna, wiersz, aktualna - 1) = RotRect.X + RotRect.Width + tmp_x
             Imposition.LayoutCalculator.PositionDeltas(kolumna, wiersz, aktualna - 1) = RotRect.Y + tmp_y
             Imposition.LayoutCalculator.PositionLimits(kolumna, wiersz, aktualna - 1) = RotRect.Y + RotRect.Height + tmp_y
@@ -178,7 +178,7 @@ Partial Public Class Form_PasekWykonaj
 
             tmp_x = -RotRect.Height
             tmp_y = 0
-            Imposition.LayoutCalculator.PositionOrigins(kolumna, wiersz, aktualna - 1) = RotRect.X + tmp_x
+            Imposition.LayoutCalculator.PositionValues(kolumna, wiersz, aktualna - 1) = RotRect.X + tmp_x
             Imposition.LayoutCalculator.PositionWeights(kolumna, wiersz, aktualna - 1) = RotRect.X + RotRect.Height + tmp_x
             Imposition.LayoutCalculator.PositionDeltas(kolumna, wiersz, aktualna - 1) = RotRect.Y + tmp_y
             Imposition.LayoutCalculator.PositionLimits(kolumna, wiersz, aktualna - 1) = RotRect.Y + RotRect.Width + tmp_y
@@ -189,7 +189,7 @@ Partial Public Class Form_PasekWykonaj
 
             tmp_x = 0
             tmp_y = -RotRect.Width
-            Imposition.LayoutCalculator.PositionOrigins(kolumna, wiersz, aktualna - 1) = RotRect.X + tmp_x
+            Imposition.LayoutCalculator.PositionValues(kolumna, wiersz, aktualna - 1) = RotRect.X + tmp_x
             Imposition.LayoutCalculator.PositionWeights(kolumna, wiersz, aktualna - 1) = RotRect.X + RotRect.Height + tmp_x
             Imposition.LayoutCalculator.PositionDeltas(kolumna, wiersz, aktualna - 1) = RotRect.Y + tmp_y
             Imposition.LayoutCalculator.PositionLimits(kolumna, wiersz, aktualna - 1) = RotRect.Y + RotRect.Width + tmp_y

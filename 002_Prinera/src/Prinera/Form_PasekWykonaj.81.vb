@@ -322,7 +322,7 @@ Partial Public Class Form_PasekWykonaj
                         ' The summary, layout and numbering are recomputed after rows are removed
                         ' so the next pass uses the reduced list.
                         Form_Glowna.Podsumuj_skladke_I_KreatorFalse()
-                        SettingsExporter.PrzeliczUklad()
+                        SettingsExporter.MarkUsedFiles()
                         Form_Glowna.Przenumeruj()
                         If ImpositionState.IsRotated = True Then
                             Me.Close()
@@ -348,7 +348,7 @@ Partial Public Class Form_PasekWykonaj
                         Next
                     Next
                     Form_Glowna.Podsumuj_skladke_I_KreatorFalse()
-                    SettingsExporter.PrzeliczUklad()
+                    SettingsExporter.MarkUsedFiles()
                     Form_Glowna.Przenumeruj()
 
                 End If
@@ -388,7 +388,7 @@ Partial Public Class Form_PasekWykonaj
 
                         ' A failed save closes the form, but the method keeps running. ProductCode
                         ' is still set to _outputPath.
-                        If SettingsExporter.ZapiszScalonyDokument(MyDocumentMerge, _outputPath, Form_Glowna.ChB_Optymalizacja.Value) = False Then
+                        If SettingsExporter.SaveDocument(MyDocumentMerge, _outputPath, Form_Glowna.ChB_Optymalizacja.Value) = False Then
                             Me.Close()
                         End If
                         Label_Summary.Visible = False

@@ -290,7 +290,7 @@ Partial Public Class Form_PasekWykonaj
                 For i = 1 To Convert.ToInt32(Form_Glowna.NUD_UzytkiKolumny.Value)
                     DGV_Projekt_Fraza1 = ImpositionState.ScaleGrid(i, o).ToString(InvariantCulture)
                     DGV_Projekt_Fraza2 = ImpositionState.CellWidthGrid(i, o).ToString(InvariantCulture)
-                    DGV_Projekt_Fraza3 = ImpositionState.DGV_Projekt_Z(i, o)
+                    DGV_Projekt_Fraza3 = ImpositionState.ColumnLockedGrid(i, o)
                     PlikTxt.WriteLine(DGV_Projekt_Fraza1 & vbTab & DGV_Projekt_Fraza2 & vbTab & DGV_Projekt_Fraza3)
                 Next
             Next
@@ -442,20 +442,20 @@ Partial Public Class Form_PasekWykonaj
             ' These writers append to the same stream in this fixed order. Moving a call moves its
             ' block within the file.
             SettingsExporter.WriteNettoSettings(PlikTxt)
-            SettingsExporter.WriteViewSettings(PlikTxt)
+            SettingsExporter.WriteBruttoSettings(PlikTxt)
             SettingsExporter.WritePaserSettings(PlikTxt)
             SettingsExporter.WriteReport(PlikTxt)
-            SettingsExporter.WriteFormatSettings(PlikTxt)
+            SettingsExporter.WriteEdgeStripSettings(PlikTxt)
             SettingsExporter.WriteMarginSettings(PlikTxt)
             SettingsExporter.WriteCropMarks(PlikTxt)
             SettingsExporter.WriteFoldingSettings(PlikTxt)
             SettingsExporter.WriteReductionReport(PlikTxt)
             SettingsExporter.WriteSignatureSettings(PlikTxt)
-            SettingsExporter.WriteLineSettings(PlikTxt)
+            SettingsExporter.nSSVavaXp1j(PlikTxt)
             SettingsExporter.WriteCropSettings(PlikTxt)
             SettingsExporter.WriteHeader(PlikTxt)
-            SettingsExporter.WriteTextSettings(PlikTxt)
-            SettingsExporter.WriteColorSettings(PlikTxt)
+            SettingsExporter.WriteBruttoPaserSettings(PlikTxt)
+            SettingsExporter.WriteCustomMarks(PlikTxt)
 
             PlikTxt.WriteLine("FazaBig_i_Linii")
             ' The flag is written in both modes, so the file always records whether the template
@@ -467,88 +467,88 @@ Partial Public Class Form_PasekWykonaj
                 PlikTxt.WriteLine(SheetData.TemplateHeight)
                 PlikTxt.WriteLine(SheetData.FrontPageCount & vbTab & SheetData.BackPageCount & vbTab & SheetData.SheetCount & vbTab & SheetData.DoubleSided & vbTab & SheetData.Mirrored)
 
-                For i = 0 To SheetData.PageMapA.GetLength(0) - 1
-                    For k = 0 To SheetData.PageMapA.GetLength(1) - 1
+                For i = 0 To SheetData.EnabledA.GetLength(0) - 1
+                    For k = 0 To SheetData.EnabledA.GetLength(1) - 1
                         ' Each line is the layer value followed directly by i with no separator,
                         ' then a tab and k. For example, value 7 at i = 3, k = 0 gives "73<tab>0".
                         ' Layer 0 of each map is written in full before its layer 1.
-                        PlikTxt.WriteLine(SheetData.PageMapA(i, k, 0) & "" & i & vbTab & k & "")
+                        PlikTxt.WriteLine(SheetData.EnabledA(i, k, 0) & "" & i & vbTab & k & "")
                     Next
                 Next
-                For i = 0 To SheetData.PageMapA.GetLength(0) - 1
-                    For k = 0 To SheetData.PageMapA.GetLength(1) - 1
-                        PlikTxt.WriteLine(SheetData.PageMapA(i, k, 1) & "" & i & vbTab & k & "")
+                For i = 0 To SheetData.EnabledA.GetLength(0) - 1
+                    For k = 0 To SheetData.EnabledA.GetLength(1) - 1
+                        PlikTxt.WriteLine(SheetData.EnabledA(i, k, 1) & "" & i & vbTab & k & "")
                     Next
                 Next
-                For i = 0 To SheetData.PageMapB.GetLength(0) - 1
-                    For k = 0 To SheetData.PageMapB.GetLength(1) - 1
-                        PlikTxt.WriteLine(SheetData.PageMapB(i, k, 0) & "" & i & vbTab & k & "")
+                For i = 0 To SheetData.EnabledB.GetLength(0) - 1
+                    For k = 0 To SheetData.EnabledB.GetLength(1) - 1
+                        PlikTxt.WriteLine(SheetData.EnabledB(i, k, 0) & "" & i & vbTab & k & "")
                     Next
                 Next
-                For i = 0 To SheetData.PageMapB.GetLength(0) - 1
-                    For k = 0 To SheetData.PageMapB.GetLength(1) - 1
-                        PlikTxt.WriteLine(SheetData.PageMapB(i, k, 1) & "" & i & vbTab & k & "")
+                For i = 0 To SheetData.EnabledB.GetLength(0) - 1
+                    For k = 0 To SheetData.EnabledB.GetLength(1) - 1
+                        PlikTxt.WriteLine(SheetData.EnabledB(i, k, 1) & "" & i & vbTab & k & "")
                     Next
                 Next
-                For i = 0 To SheetData.PageMapC.GetLength(0) - 1
-                    For k = 0 To SheetData.PageMapC.GetLength(1) - 1
-                        PlikTxt.WriteLine(SheetData.PageMapC(i, k, 0) & "" & i & vbTab & k & "")
+                For i = 0 To SheetData.EnabledC.GetLength(0) - 1
+                    For k = 0 To SheetData.EnabledC.GetLength(1) - 1
+                        PlikTxt.WriteLine(SheetData.EnabledC(i, k, 0) & "" & i & vbTab & k & "")
                     Next
                 Next
-                For i = 0 To SheetData.PageMapC.GetLength(0) - 1
-                    For k = 0 To SheetData.PageMapC.GetLength(1) - 1
-                        PlikTxt.WriteLine(SheetData.PageMapC(i, k, 1) & "" & i & vbTab & k & "")
+                For i = 0 To SheetData.EnabledC.GetLength(0) - 1
+                    For k = 0 To SheetData.EnabledC.GetLength(1) - 1
+                        PlikTxt.WriteLine(SheetData.EnabledC(i, k, 1) & "" & i & vbTab & k & "")
                     Next
                 Next
-                For i = 0 To SheetData.PageMapD.GetLength(0) - 1
-                    For k = 0 To SheetData.PageMapD.GetLength(1) - 1
-                        PlikTxt.WriteLine(SheetData.PageMapD(i, k, 0) & "" & i & vbTab & k & "")
+                For i = 0 To SheetData.EnabledD.GetLength(0) - 1
+                    For k = 0 To SheetData.EnabledD.GetLength(1) - 1
+                        PlikTxt.WriteLine(SheetData.EnabledD(i, k, 0) & "" & i & vbTab & k & "")
                     Next
                 Next
-                For i = 0 To SheetData.PageMapD.GetLength(0) - 1
-                    For k = 0 To SheetData.PageMapD.GetLength(1) - 1
-                        PlikTxt.WriteLine(SheetData.PageMapD(i, k, 1) & "" & i & vbTab & k & "")
+                For i = 0 To SheetData.EnabledD.GetLength(0) - 1
+                    For k = 0 To SheetData.EnabledD.GetLength(1) - 1
+                        PlikTxt.WriteLine(SheetData.EnabledD(i, k, 1) & "" & i & vbTab & k & "")
                     Next
                 Next
                 DGV_Projekt_Fraza1 = ""
-                For i = 0 To SheetData.PageMapE.GetLength(0) - 1
-                    For k = 0 To SheetData.PageMapE.GetLength(1) - 1
-                        PlikTxt.WriteLine(SheetData.PageMapE(i, k, 0) & "" & i & vbTab & k & "")
+                For i = 0 To SheetData.EnabledE.GetLength(0) - 1
+                    For k = 0 To SheetData.EnabledE.GetLength(1) - 1
+                        PlikTxt.WriteLine(SheetData.EnabledE(i, k, 0) & "" & i & vbTab & k & "")
                     Next
                 Next
-                For i = 0 To SheetData.PageMapE.GetLength(0) - 1
-                    For k = 0 To SheetData.PageMapE.GetLength(1) - 1
-                        PlikTxt.WriteLine(SheetData.PageMapE(i, k, 1) & "" & i & vbTab & k & "")
+                For i = 0 To SheetData.EnabledE.GetLength(0) - 1
+                    For k = 0 To SheetData.EnabledE.GetLength(1) - 1
+                        PlikTxt.WriteLine(SheetData.EnabledE(i, k, 1) & "" & i & vbTab & k & "")
                     Next
                 Next
-                For i = 0 To SheetData.PageMapF.GetLength(0) - 1
-                    For k = 0 To SheetData.PageMapF.GetLength(1) - 1
-                        PlikTxt.WriteLine(SheetData.PageMapF(i, k, 0) & "" & i & vbTab & k & "")
+                For i = 0 To SheetData.EnabledF.GetLength(0) - 1
+                    For k = 0 To SheetData.EnabledF.GetLength(1) - 1
+                        PlikTxt.WriteLine(SheetData.EnabledF(i, k, 0) & "" & i & vbTab & k & "")
                     Next
                 Next
-                For i = 0 To SheetData.PageMapF.GetLength(0) - 1
-                    For k = 0 To SheetData.PageMapF.GetLength(1) - 1
-                        PlikTxt.WriteLine(SheetData.PageMapF(i, k, 1) & "" & i & vbTab & k & "")
+                For i = 0 To SheetData.EnabledF.GetLength(0) - 1
+                    For k = 0 To SheetData.EnabledF.GetLength(1) - 1
+                        PlikTxt.WriteLine(SheetData.EnabledF(i, k, 1) & "" & i & vbTab & k & "")
                     Next
                 Next
-                For i = 0 To SheetData.PageMapG.GetLength(0) - 1
-                    For k = 0 To SheetData.PageMapG.GetLength(1) - 1
-                        PlikTxt.WriteLine(SheetData.PageMapG(i, k, 0) & "" & i & vbTab & k & "")
+                For i = 0 To SheetData.EnabledG.GetLength(0) - 1
+                    For k = 0 To SheetData.EnabledG.GetLength(1) - 1
+                        PlikTxt.WriteLine(SheetData.EnabledG(i, k, 0) & "" & i & vbTab & k & "")
                     Next
                 Next
-                For i = 0 To SheetData.PageMapG.GetLength(0) - 1
-                    For k = 0 To SheetData.PageMapG.GetLength(1) - 1
-                        PlikTxt.WriteLine(SheetData.PageMapG(i, k, 1) & "" & i & vbTab & k & "")
+                For i = 0 To SheetData.EnabledG.GetLength(0) - 1
+                    For k = 0 To SheetData.EnabledG.GetLength(1) - 1
+                        PlikTxt.WriteLine(SheetData.EnabledG(i, k, 1) & "" & i & vbTab & k & "")
                     Next
                 Next
-                For i = 0 To SheetData.PageMapH.GetLength(0) - 1
-                    For k = 0 To SheetData.PageMapH.GetLength(1) - 1
-                        PlikTxt.WriteLine(SheetData.PageMapH(i, k, 0) & "" & i & vbTab & k & "")
+                For i = 0 To SheetData.EnabledH.GetLength(0) - 1
+                    For k = 0 To SheetData.EnabledH.GetLength(1) - 1
+                        PlikTxt.WriteLine(SheetData.EnabledH(i, k, 0) & "" & i & vbTab & k & "")
                     Next
                 Next
-                For i = 0 To SheetData.PageMapH.GetLength(0) - 1
-                    For k = 0 To SheetData.PageMapH.GetLength(1) - 1
-                        PlikTxt.WriteLine(SheetData.PageMapH(i, k, 1) & "" & i & vbTab & k & "")
+                For i = 0 To SheetData.EnabledH.GetLength(0) - 1
+                    For k = 0 To SheetData.EnabledH.GetLength(1) - 1
+                        PlikTxt.WriteLine(SheetData.EnabledH(i, k, 1) & "" & i & vbTab & k & "")
                     Next
                 Next
                 ba = 0
@@ -562,8 +562,8 @@ Partial Public Class Form_PasekWykonaj
                             ' followed by the four indices.
                             For ba = 1 To 10
                                 DGV_Projekt_Fraza1 = SheetData.PlacementsH(i, k, o, ba)
-                                DGV_Projekt_Fraza2 = SheetData.PlacementsHOffset(i, k, o, ba)
-                                DGV_Projekt_Fraza3 = SheetData.PlacementsHAngle(i, k, o, ba)
+                                DGV_Projekt_Fraza2 = SheetData.PrimaryRotationH(i, k, o, ba)
+                                DGV_Projekt_Fraza3 = SheetData.SecondaryRotationH(i, k, o, ba)
                                 PlikTxt.WriteLine(DGV_Projekt_Fraza1 & vbTab & DGV_Projekt_Fraza2 & vbTab & DGV_Projekt_Fraza3 & "" & i & vbTab & k & vbTab & o & vbTab & ba & "")
                             Next
                         Next
@@ -574,8 +574,8 @@ Partial Public Class Form_PasekWykonaj
                         For o = 0 To SheetData.PlacementsG.GetLength(2) - 1
                             For ba = 1 To 10
                                 DGV_Projekt_Fraza1 = SheetData.PlacementsG(i, k, o, ba)
-                                DGV_Projekt_Fraza2 = SheetData.PlacementsGOffset(i, k, o, ba)
-                                DGV_Projekt_Fraza3 = SheetData.PlacementsGAngle(i, k, o, ba)
+                                DGV_Projekt_Fraza2 = SheetData.PrimaryRotationG(i, k, o, ba)
+                                DGV_Projekt_Fraza3 = SheetData.SecondaryRotationG(i, k, o, ba)
                                 PlikTxt.WriteLine(DGV_Projekt_Fraza1 & vbTab & DGV_Projekt_Fraza2 & vbTab & DGV_Projekt_Fraza3 & "" & i & vbTab & k & vbTab & o & vbTab & ba & "")
                             Next
                         Next
@@ -586,8 +586,8 @@ Partial Public Class Form_PasekWykonaj
                         For o = 0 To SheetData.PlacementsF.GetLength(2) - 1
                             For ba = 1 To 10
                                 DGV_Projekt_Fraza1 = SheetData.PlacementsF(i, k, o, ba)
-                                DGV_Projekt_Fraza2 = SheetData.PlacementsFOffset(i, k, o, ba)
-                                DGV_Projekt_Fraza3 = SheetData.PlacementsFAngle(i, k, o, ba)
+                                DGV_Projekt_Fraza2 = SheetData.PrimaryRotationF(i, k, o, ba)
+                                DGV_Projekt_Fraza3 = SheetData.SecondaryRotationF(i, k, o, ba)
                                 PlikTxt.WriteLine(DGV_Projekt_Fraza1 & vbTab & DGV_Projekt_Fraza2 & vbTab & DGV_Projekt_Fraza3 & "" & i & vbTab & k & vbTab & o & vbTab & ba & "")
                             Next
                         Next
@@ -598,8 +598,8 @@ Partial Public Class Form_PasekWykonaj
                         For o = 0 To SheetData.PlacementsE.GetLength(2) - 1
                             For ba = 1 To 10
                                 DGV_Projekt_Fraza1 = SheetData.PlacementsE(i, k, o, ba)
-                                DGV_Projekt_Fraza2 = SheetData.PlacementsEOffset(i, k, o, ba)
-                                DGV_Projekt_Fraza3 = SheetData.PlacementsEAngle(i, k, o, ba)
+                                DGV_Projekt_Fraza2 = SheetData.PrimaryRotationE(i, k, o, ba)
+                                DGV_Projekt_Fraza3 = SheetData.SecondaryRotationE(i, k, o, ba)
                                 PlikTxt.WriteLine(DGV_Projekt_Fraza1 & vbTab & DGV_Projekt_Fraza2 & vbTab & DGV_Projekt_Fraza3 & "" & i & vbTab & k & vbTab & o & vbTab & ba & "")
                             Next
                         Next
@@ -610,8 +610,8 @@ Partial Public Class Form_PasekWykonaj
                         For o = 0 To SheetData.PlacementsD.GetLength(2) - 1
                             For ba = 1 To 10
                                 DGV_Projekt_Fraza1 = SheetData.PlacementsD(i, k, o, ba)
-                                DGV_Projekt_Fraza2 = SheetData.PlacementsDOffset(i, k, o, ba)
-                                DGV_Projekt_Fraza3 = SheetData.PlacementsDAngle(i, k, o, ba)
+                                DGV_Projekt_Fraza2 = SheetData.PrimaryRotationD(i, k, o, ba)
+                                DGV_Projekt_Fraza3 = SheetData.SecondaryRotationD(i, k, o, ba)
                                 PlikTxt.WriteLine(DGV_Projekt_Fraza1 & vbTab & DGV_Projekt_Fraza2 & vbTab & DGV_Projekt_Fraza3 & "" & i & vbTab & k & vbTab & o & vbTab & ba & "")
                             Next
                         Next
@@ -622,8 +622,8 @@ Partial Public Class Form_PasekWykonaj
                         For o = 0 To SheetData.PlacementsB.GetLength(2) - 1
                             For ba = 1 To 10
                                 DGV_Projekt_Fraza1 = SheetData.PlacementsB(i, k, o, ba)
-                                DGV_Projekt_Fraza2 = SheetData.PlacementsBOffset(i, k, o, ba)
-                                DGV_Projekt_Fraza3 = SheetData.PlacementsBAngle(i, k, o, ba)
+                                DGV_Projekt_Fraza2 = SheetData.PrimaryRotationB(i, k, o, ba)
+                                DGV_Projekt_Fraza3 = SheetData.SecondaryRotationB(i, k, o, ba)
                                 PlikTxt.WriteLine(DGV_Projekt_Fraza1 & vbTab & DGV_Projekt_Fraza2 & vbTab & DGV_Projekt_Fraza3 & "" & i & vbTab & k & vbTab & o & vbTab & ba & "")
                             Next
                         Next
@@ -634,8 +634,8 @@ Partial Public Class Form_PasekWykonaj
                         For o = 0 To SheetData.PlacementsA.GetLength(2) - 1
                             For ba = 1 To 10
                                 DGV_Projekt_Fraza1 = SheetData.PlacementsA(i, k, o, ba)
-                                DGV_Projekt_Fraza2 = SheetData.PlacementsAOffset(i, k, o, ba)
-                                DGV_Projekt_Fraza3 = SheetData.PlacementsAAngle(i, k, o, ba)
+                                DGV_Projekt_Fraza2 = SheetData.PrimaryRotationA(i, k, o, ba)
+                                DGV_Projekt_Fraza3 = SheetData.SecondaryRotationA(i, k, o, ba)
                                 PlikTxt.WriteLine(DGV_Projekt_Fraza1 & vbTab & DGV_Projekt_Fraza2 & vbTab & DGV_Projekt_Fraza3 & "" & i & vbTab & k & vbTab & o & vbTab & ba & "")
                             Next
                         Next
@@ -646,8 +646,8 @@ Partial Public Class Form_PasekWykonaj
                         For o = 0 To SheetData.PlacementsC.GetLength(2) - 1
                             For ba = 1 To 10
                                 DGV_Projekt_Fraza1 = SheetData.PlacementsC(i, k, o, ba)
-                                DGV_Projekt_Fraza2 = SheetData.PlacementsCOffset(i, k, o, ba)
-                                DGV_Projekt_Fraza3 = SheetData.PlacementsCAngle(i, k, o, ba)
+                                DGV_Projekt_Fraza2 = SheetData.PrimaryRotationC(i, k, o, ba)
+                                DGV_Projekt_Fraza3 = SheetData.SecondaryRotationC(i, k, o, ba)
                                 PlikTxt.WriteLine(DGV_Projekt_Fraza1 & vbTab & DGV_Projekt_Fraza2 & vbTab & DGV_Projekt_Fraza3 & "" & i & vbTab & k & vbTab & o & vbTab & ba & "")
                             Next
                         Next

@@ -75,7 +75,7 @@ Partial Public Class Form_PasekWykonaj
 
             LabelX1.Text = "Zmieniam typ kameleonów w tablicy L"
             SettingsExporter.LoadTagConfig(nazwa_pliku, False)
-            SettingsExporter.SaveTagSettings(My.Settings.Zestaw, False)
+            SettingsExporter.SaveBruttoSettingsFile(My.Settings.Zestaw, False)
             ProgressBarX2.Value = 12
             ProgressBarX2.Text = ProgressBarX2.Value & " %"
 
@@ -100,13 +100,13 @@ Partial Public Class Form_PasekWykonaj
 
             LabelX1.Text = "Zmieniam typ kameleonów w tablicy P"
             SettingsExporter.LoadMarginSettings(nazwa_pliku, False)
-            SettingsExporter.SaveMarginSettings(My.Settings.Zestaw, False)
+            SettingsExporter.SaveMarginSettingsFile(My.Settings.Zestaw, False)
             ProgressBarX2.Value = 28
             ProgressBarX2.Text = ProgressBarX2.Value & " %"
 
             LabelX1.Text = "Zmieniam typ kameleonów w tablicy Q"
             SettingsExporter.LoadSettings(nazwa_pliku, False)
-            SettingsExporter.SaveLoadedSettings(My.Settings.Zestaw, False)
+            SettingsExporter.SaveCutMarkSettings(My.Settings.Zestaw, False)
             ProgressBarX2.Value = 32
             ProgressBarX2.Text = ProgressBarX2.Value & " %"
 
@@ -263,7 +263,7 @@ Partial Public Class Form_PasekWykonaj
                 Form_Glowna.CMD_RibbonTabItem_MONO_Click.Execute()
 
                 ImpositionState.IsDoubleSidedOutput = False
-                SheetFileLoader.LoadPlateData(nazwa_pliku)
+                SheetFileLoader.LoadFileListI(nazwa_pliku)
 
                 ProgressBarX2.Value = 58
                 ProgressBarX2.Text = ProgressBarX2.Value & " %"
@@ -303,7 +303,7 @@ Partial Public Class Form_PasekWykonaj
                 ' holds PlateColumnsCount + 1. The same applies to ImposedPageCount in the second
                 ' scan.
                 For ImpositionState.OutputPageCount = 1 To ImpositionState.PlateColumnsCount
-                    If ImpositionState.PlateLockedGrid(ImpositionState.OutputPageCount, 0) = True Then
+                    If ImpositionState.ColumnLockedGrid(ImpositionState.OutputPageCount, 0) = True Then
                         Form_Glowna.jest_zmianZWlubZK = True
                         Exit For
                     End If
@@ -472,7 +472,7 @@ Partial Public Class Form_PasekWykonaj
 
                 Form_Glowna.TLP48.Dock = DockStyle.None
 
-                SettingsExporter.RenumberSheets()
+                SettingsExporter.MarkUsedFiles()
             End If
             ProgressBarX2.Value = 96
             ProgressBarX2.Text = ProgressBarX2.Value & " %"

@@ -381,39 +381,39 @@ Public Class Form_WyborKreatora
 
         ' --------------------------------- KOLOR ARKUSZA OBCIĘŚCIA -----------------------------------
 
-        ReDim SheetData.TrimSheetColorsAlt(0 To 0, 0 To 0, 0 To 1, 0 To 10)
-        ReDim SheetData.TrimSheetVisible(0 To 0, 0 To 0, 0 To 1)
+        ReDim SheetData.ColorsH(0 To 0, 0 To 0, 0 To 1, 0 To 10)
+        ReDim SheetData.EnabledH(0 To 0, 0 To 0, 0 To 1)
 
         ReDim SheetData.PlacementsH(0 To 0, 0 To 0, 0 To 1, 0 To 10)
-        ReDim SheetData.TrimSheetY1(0 To 0, 0 To 0, 0 To 1, 0 To 10)
-        ReDim SheetData.TrimSheetY2(0 To 0, 0 To 0, 0 To 1, 0 To 10)
-        ReDim SheetData.TrimSheetWidth(0 To 0, 0 To 0, 0 To 1)
-        ReDim SheetData.TrimSheetHeight(0 To 0, 0 To 0, 0 To 1)
-        ReDim SheetData.TrimSheetRotation(0 To 0, 0 To 0, 0 To 1, 0 To 10)
-        ReDim SheetData.TrimSheetLabel(0 To 0, 0 To 0, 0 To 1)
+        ReDim SheetData.PrimaryRotationH(0 To 0, 0 To 0, 0 To 1, 0 To 10)
+        ReDim SheetData.SecondaryRotationH(0 To 0, 0 To 0, 0 To 1, 0 To 10)
+        ReDim SheetData.DefaultPrimaryRotationH(0 To 0, 0 To 0, 0 To 1)
+        ReDim SheetData.DefaultSecondaryRotationH(0 To 0, 0 To 0, 0 To 1)
+        ReDim SheetData.AuxValuesH(0 To 0, 0 To 0, 0 To 1, 0 To 10)
+        ReDim SheetData.OrientationH(0 To 0, 0 To 0, 0 To 1)
 
-        SheetData.TrimSheetVisible(0, 0, 1) = True
-        SheetData.TrimSheetVisible(0, 0, 0) = True
+        SheetData.EnabledH(0, 0, 1) = True
+        SheetData.EnabledH(0, 0, 0) = True
 
         ' Colour loops start k at 1. Slot 0 of each colour array's last dimension is therefore
         ' left at the default Color value.
         For k = 1 To 10
 
-            SheetData.TrimSheetColors(0, 0, 1, k) = Color.White
+            SheetData.ColorsH(0, 0, 1, k) = Color.White
 
         Next
 
         ' ------------------------------- PODSTRONICOWANIE -------------------------------------------
 
-        ReDim SheetData.SubPageColors(0 To 1, 0 To 0, 0 To 1, 0 To 10)
-        ReDim SheetData.SubPageVisible(0 To 1, 0 To 0, 0 To 1)
+        ReDim SheetData.ColorsG(0 To 1, 0 To 0, 0 To 1, 0 To 10)
+        ReDim SheetData.EnabledG(0 To 1, 0 To 0, 0 To 1)
         ReDim SheetData.PlacementsG(0 To 1, 0 To 0, 0 To 1, 0 To 10)
-        ReDim SheetData.SubPageY1(0 To 1, 0 To 0, 0 To 1, 0 To 10)
-        ReDim SheetData.SubPageY2(0 To 1, 0 To 0, 0 To 1, 0 To 10)
-        ReDim SheetData.SubPageWidth(0 To 1, 0 To 0, 0 To 1)
-        ReDim SheetData.SubPageHeight(0 To 1, 0 To 0, 0 To 1)
-        ReDim SheetData.SubPageRotation(0 To 1, 0 To 0, 0 To 1, 0 To 10)
-        ReDim SheetData.SubPageLabel(0 To 1, 0 To 0, 0 To 1)
+        ReDim SheetData.PrimaryRotationG(0 To 1, 0 To 0, 0 To 1, 0 To 10)
+        ReDim SheetData.SecondaryRotationG(0 To 1, 0 To 0, 0 To 1, 0 To 10)
+        ReDim SheetData.DefaultPrimaryRotationG(0 To 1, 0 To 0, 0 To 1)
+        ReDim SheetData.DefaultSecondaryRotationG(0 To 1, 0 To 0, 0 To 1)
+        ReDim SheetData.AuxValuesG(0 To 1, 0 To 0, 0 To 1, 0 To 10)
+        ReDim SheetData.OrientationG(0 To 1, 0 To 0, 0 To 1)
 
         ' These loops clear every Visible flag. The entries to show are switched on only after all
         ' the tables are built, further down.
@@ -421,8 +421,8 @@ Public Class Form_WyborKreatora
             For x = 0 To 0
                 For j = 0 To 1
                     For k = 1 To 10
-                        SheetData.SubPageVisible(i, x, j) = False
-                        SheetData.SubPageColors(i, x, j, k) = Color.White
+                        SheetData.EnabledG(i, x, j) = False
+                        SheetData.ColorsG(i, x, j, k) = Color.White
                     Next
 
                 Next
@@ -431,15 +431,15 @@ Public Class Form_WyborKreatora
 
         ' --------------------------- DZIELENIE - ROZKŁADANIE ---------------------------------------------------
 
-        ReDim SheetData.SplitColors(0 To 1, 0 To 1, 0 To 1, 0 To 10)          ' - kolor arkuszy
-        ReDim SheetData.SplitVisible(0 To 1, 0 To 1, 0 To 1)                   ' - flaga czy wyświetlać
+        ReDim SheetData.ColorsF(0 To 1, 0 To 1, 0 To 1, 0 To 10)          ' - kolor arkuszy
+        ReDim SheetData.EnabledF(0 To 1, 0 To 1, 0 To 1)                   ' - flaga czy wyświetlać
         ReDim SheetData.PlacementsF(0 To 1, 0 To 1, 0 To 1, 0 To 10)          ' - X1
-        ReDim SheetData.SplitY1(0 To 1, 0 To 1, 0 To 1, 0 To 10)          ' - Y1
-        ReDim SheetData.SplitY2(0 To 1, 0 To 1, 0 To 1, 0 To 10)         ' - Y2
-        ReDim SheetData.SplitWidth(0 To 1, 0 To 1, 0 To 1)                   ' - szerokość
-        ReDim SheetData.SplitHeight(0 To 1, 0 To 1, 0 To 1)                   ' - wysokość
-        ReDim SheetData.SplitRotation(0 To 1, 0 To 1, 0 To 1, 0 To 10)          ' - rotacja
-        ReDim SheetData.SplitLabel(0 To 1, 0 To 1, 0 To 1)                   ' - etykieta
+        ReDim SheetData.PrimaryRotationF(0 To 1, 0 To 1, 0 To 1, 0 To 10)          ' - Y1
+        ReDim SheetData.SecondaryRotationF(0 To 1, 0 To 1, 0 To 1, 0 To 10)         ' - Y2
+        ReDim SheetData.DefaultPrimaryRotationF(0 To 1, 0 To 1, 0 To 1)                   ' - szerokość
+        ReDim SheetData.DefaultSecondaryRotationF(0 To 1, 0 To 1, 0 To 1)                   ' - wysokość
+        ReDim SheetData.AuxValuesF(0 To 1, 0 To 1, 0 To 1, 0 To 10)          ' - rotacja
+        ReDim SheetData.OrientationF(0 To 1, 0 To 1, 0 To 1)                   ' - etykieta
 
         ' Split is indexed as (x, i, j) here. All three ranges are 0 to 1, so the order of the
         ' loop variables makes no difference.
@@ -447,8 +447,8 @@ Public Class Form_WyborKreatora
             For x = 0 To 1
                 For i = 0 To 1
                     For k = 1 To 10
-                        SheetData.SplitVisible(x, i, j) = False
-                        SheetData.SplitColors(x, i, j, k) = Color.White
+                        SheetData.EnabledF(x, i, j) = False
+                        SheetData.ColorsF(x, i, j, k) = Color.White
                     Next
 
                 Next
@@ -458,15 +458,15 @@ Public Class Form_WyborKreatora
 
         ' ---------------------------- BIGOWANIE -----------------------------------------
 
-        ReDim SheetData.CreaseColors(0 To 3, 0 To 1, 0 To 1, 0 To 10)
-        ReDim SheetData.CreaseVisible(0 To 3, 0 To 1, 0 To 1)
+        ReDim SheetData.ColorsE(0 To 3, 0 To 1, 0 To 1, 0 To 10)
+        ReDim SheetData.EnabledE(0 To 3, 0 To 1, 0 To 1)
         ReDim SheetData.PlacementsE(0 To 3, 0 To 1, 0 To 1, 0 To 10)
-        ReDim SheetData.CreaseY1(0 To 3, 0 To 1, 0 To 1, 0 To 10)
-        ReDim SheetData.CreaseY2(0 To 3, 0 To 1, 0 To 1, 0 To 10)
-        ReDim SheetData.CreaseWidth(0 To 3, 0 To 1, 0 To 1)
-        ReDim SheetData.CreaseHeight(0 To 3, 0 To 1, 0 To 1)
-        ReDim SheetData.CreaseRotation(0 To 3, 0 To 1, 0 To 1, 0 To 10)
-        ReDim SheetData.CreaseLabel(0 To 3, 0 To 1, 0 To 1)
+        ReDim SheetData.PrimaryRotationE(0 To 3, 0 To 1, 0 To 1, 0 To 10)
+        ReDim SheetData.SecondaryRotationE(0 To 3, 0 To 1, 0 To 1, 0 To 10)
+        ReDim SheetData.DefaultPrimaryRotationE(0 To 3, 0 To 1, 0 To 1)
+        ReDim SheetData.DefaultSecondaryRotationE(0 To 3, 0 To 1, 0 To 1)
+        ReDim SheetData.AuxValuesE(0 To 3, 0 To 1, 0 To 1, 0 To 10)
+        ReDim SheetData.OrientationE(0 To 3, 0 To 1, 0 To 1)
 
         ' Loop bounds must match the ReDim bounds above. If one is widened without the other, the
         ' code throws IndexOutOfRangeException or leaves entries unset.
@@ -475,8 +475,8 @@ Public Class Form_WyborKreatora
                 For x = 0 To 1
                     For k = 1 To 10
 
-                        SheetData.CreaseVisible(i, j, x) = False
-                        SheetData.CreaseColors(i, j, x, k) = Color.White
+                        SheetData.EnabledE(i, j, x) = False
+                        SheetData.ColorsE(i, j, x, k) = Color.White
 
                     Next
                 Next
@@ -484,23 +484,23 @@ Public Class Form_WyborKreatora
         Next
 
         ' ------------------------------ DOGIĘCIE -------------------------------------------
-        ReDim SheetData.FoldColors(0 To 3, 0 To 3, 0 To 1, 0 To 10)
-        ReDim SheetData.FoldVisible(0 To 3, 0 To 3, 0 To 1)
+        ReDim SheetData.ColorsD(0 To 3, 0 To 3, 0 To 1, 0 To 10)
+        ReDim SheetData.EnabledD(0 To 3, 0 To 3, 0 To 1)
         ReDim SheetData.PlacementsD(0 To 3, 0 To 3, 0 To 1, 0 To 10)
-        ReDim SheetData.FoldY1(0 To 3, 0 To 3, 0 To 1, 0 To 10)
-        ReDim SheetData.FoldY2(0 To 3, 0 To 3, 0 To 1, 0 To 10)
-        ReDim SheetData.FoldWidth(0 To 3, 0 To 3, 0 To 1)
-        ReDim SheetData.FoldHeight(0 To 3, 0 To 3, 0 To 1)
-        ReDim SheetData.FoldRotation(0 To 3, 0 To 3, 0 To 1, 0 To 10)
-        ReDim SheetData.FoldLabel(0 To 3, 0 To 3, 0 To 1)
+        ReDim SheetData.PrimaryRotationD(0 To 3, 0 To 3, 0 To 1, 0 To 10)
+        ReDim SheetData.SecondaryRotationD(0 To 3, 0 To 3, 0 To 1, 0 To 10)
+        ReDim SheetData.DefaultPrimaryRotationD(0 To 3, 0 To 3, 0 To 1)
+        ReDim SheetData.DefaultSecondaryRotationD(0 To 3, 0 To 3, 0 To 1)
+        ReDim SheetData.AuxValuesD(0 To 3, 0 To 3, 0 To 1, 0 To 10)
+        ReDim SheetData.OrientationD(0 To 3, 0 To 3, 0 To 1)
 
         For i = 0 To 3
             For j = 0 To 3
                 For x = 0 To 1
                     For k = 1 To 10
 
-                        SheetData.FoldVisible(i, j, x) = False
-                        SheetData.FoldColors(i, j, x, k) = Color.White
+                        SheetData.EnabledD(i, j, x) = False
+                        SheetData.ColorsD(i, j, x, k) = Color.White
 
                     Next
                 Next
@@ -509,61 +509,61 @@ Public Class Form_WyborKreatora
 
         ' ------------------------------ RANDOMY -------------------------------------------
 
-        ReDim SheetData.Random1Colors(0 To 7, 0 To 3, 0 To 1, 0 To 10)
-        ReDim SheetData.Random1Visible(0 To 7, 0 To 3, 0 To 1)
-        ReDim SheetData.Random1X1(0 To 7, 0 To 3, 0 To 1, 0 To 10)
-        ReDim SheetData.Random1Y1(0 To 7, 0 To 7, 0 To 1, 0 To 10)
-        ReDim SheetData.Random1Y2(0 To 7, 0 To 7, 0 To 1, 0 To 10)
-        ReDim SheetData.Random1Width(0 To 7, 0 To 7, 0 To 1)
-        ReDim SheetData.Random1Height(0 To 7, 0 To 7, 0 To 1)
-        ReDim SheetData.Random1Rotation(0 To 7, 0 To 7, 0 To 1, 0 To 10)
-        ReDim SheetData.Random1Label(0 To 7, 0 To 7, 0 To 1)
+        ReDim SheetData.ColorsB(0 To 7, 0 To 3, 0 To 1, 0 To 10)
+        ReDim SheetData.EnabledB(0 To 7, 0 To 3, 0 To 1)
+        ReDim SheetData.PlacementsB(0 To 7, 0 To 3, 0 To 1, 0 To 10)
+        ReDim SheetData.PrimaryRotationB(0 To 7, 0 To 7, 0 To 1, 0 To 10)
+        ReDim SheetData.SecondaryRotationB(0 To 7, 0 To 7, 0 To 1, 0 To 10)
+        ReDim SheetData.DefaultPrimaryRotationB(0 To 7, 0 To 7, 0 To 1)
+        ReDim SheetData.DefaultSecondaryRotationB(0 To 7, 0 To 7, 0 To 1)
+        ReDim SheetData.AuxValuesB(0 To 7, 0 To 7, 0 To 1, 0 To 10)
+        ReDim SheetData.OrientationB(0 To 7, 0 To 7, 0 To 1)
 
         For i = 0 To 7
             For j = 0 To 3
                 For x = 0 To 1
                     For k = 1 To 10
 
-                        SheetData.Random1Visible(i, j, x) = False
-                        SheetData.Random1Colors(i, j, x, k) = Color.White
+                        SheetData.EnabledB(i, j, x) = False
+                        SheetData.ColorsB(i, j, x, k) = Color.White
 
                     Next
                 Next
             Next
         Next
 
-        ReDim SheetData.Random2Colors(0 To 7, 0 To 7, 0 To 1, 0 To 10)
-        ReDim SheetData.Random2Visible(0 To 7, 0 To 7, 0 To 1)
+        ReDim SheetData.ColorsA(0 To 7, 0 To 7, 0 To 1, 0 To 10)
+        ReDim SheetData.EnabledA(0 To 7, 0 To 7, 0 To 1)
         ReDim SheetData.PlacementsA(0 To 7, 0 To 7, 0 To 1, 0 To 10)
-        ReDim SheetData.Random2Y1(0 To 7, 0 To 7, 0 To 1, 0 To 10)
-        ReDim SheetData.Random2Y2(0 To 7, 0 To 7, 0 To 1, 0 To 10)
-        ReDim SheetData.Random2Width(0 To 7, 0 To 7, 0 To 1)
-        ReDim SheetData.Random2Height(0 To 7, 0 To 7, 0 To 1)
-        ReDim SheetData.Random2Rotation(0 To 7, 0 To 7, 0 To 1, 0 To 10)
-        ReDim SheetData.Random2Label(0 To 7, 0 To 7, 0 To 1)
+        ReDim SheetData.PrimaryRotationA(0 To 7, 0 To 7, 0 To 1, 0 To 10)
+        ReDim SheetData.SecondaryRotationA(0 To 7, 0 To 7, 0 To 1, 0 To 10)
+        ReDim SheetData.DefaultPrimaryRotationA(0 To 7, 0 To 7, 0 To 1)
+        ReDim SheetData.DefaultSecondaryRotationA(0 To 7, 0 To 7, 0 To 1)
+        ReDim SheetData.AuxValuesA(0 To 7, 0 To 7, 0 To 1, 0 To 10)
+        ReDim SheetData.OrientationA(0 To 7, 0 To 7, 0 To 1)
 
         For i = 0 To 7
             For j = 0 To 7
                 For x = 0 To 1
                     For k = 1 To 10
 
-                        SheetData.Random2Visible(i, j, x) = False
-                        SheetData.Random2Colors(i, j, x, k) = Color.White
+                        SheetData.EnabledA(i, j, x) = False
+                        SheetData.ColorsA(i, j, x, k) = Color.White
 
                     Next
                 Next
             Next
         Next
 
-        ReDim SheetData.Random3Colors(0 To 3, 0 To 5, 0 To 1, 0 To 10)          ' - kolor arkuszy
-        ReDim SheetData.Random3Visible(0 To 3, 0 To 5, 0 To 1)                   ' - flaga czy wyświetlać
+        ReDim SheetData.ColorsC(0 To 3, 0 To 5, 0 To 1, 0 To 10)          ' - kolor arkuszy
+        ReDim SheetData.EnabledC(0 To 3, 0 To 5, 0 To 1)                   ' - flaga czy wyświetlać
         ReDim SheetData.PlacementsC(0 To 3, 0 To 5, 0 To 1, 0 To 10)          ' - X1
-        ReDim SheetData.Random3Y1(0 To 3, 0 To 5, 0 To 1, 0 To 10)          ' - Y1
-        ReDim SheetData.Random3Y2(0 To 3, 0 To 5, 0 To 1, 0 To 10)          ' - Y2
-        ReDim SheetData.Random3Width(0 To 3, 0 To 5, 0 To 1)                   ' - szerokość
-        ReDim SheetData.Random3Height(0 To 3, 0 To 5, 0 To 1)                   ' - wysokość
-        ReDim SheetData.Random3Rotation(0 To 3, 0 To 5, 0 To 1, 0 To 10)          ' - rotacja
-        ReDim SheetData.Random3Label(0 To 3, 0 To 5, 0 To 1)                   ' - etykieta
+        ReDim SheetData.PrimaryRotationC(0 To 3, 0 To 5, 0 To 1, 0 To 10)          ' - Y1
+        ReDim SheetData.SecondaryRotationC(0 To 3, 0 To 5, 0 To 1, 0 To 10)          ' - Y2
+        ReDim SheetData.DefaultPrimaryRotationC(0 To 3, 0 To 5, 0 To 1)                   ' - szerokość
+        ReDim SheetData.DefaultSecondaryRotationC(0 To 3, 0 To 5, 0 To 1)                   ' - wysokość
+        ReDim SheetData.AuxValuesC(0 To 3, 0 To 5, 0 To 1, 0 To 10)          ' - rotacja
+        ReDim SheetData.OrientationC(0 To 3, 0 To 5, 0 To 1)                   ' - etykieta
 
 
         For i = 0 To 3
@@ -571,8 +571,8 @@ Public Class Form_WyborKreatora
                 For x = 0 To 1
                     For k = 1 To 10
 
-                        SheetData.Random3Visible(i, j, x) = False
-                        SheetData.Random3Colors(i, j, x, k) = Color.White
+                        SheetData.EnabledC(i, j, x) = False
+                        SheetData.ColorsC(i, j, x, k) = Color.White
 
                     Next
                 Next
@@ -581,8 +581,8 @@ Public Class Form_WyborKreatora
 
         ' ------------------------------------------------------------------------------------------
 
-        SheetData.TrimSheetVisible(0, 0, 1) = False
-        SheetData.TrimSheetVisible(0, 0, 0) = False
+        SheetData.EnabledH(0, 0, 1) = False
+        SheetData.EnabledH(0, 0, 0) = False
 
         ' When not partial-mirrored, 2 SubPage entries are shown for each value of the third
         ' index. When partial-mirrored, SubPage is hidden and 4 Split entries per value are shown
@@ -590,30 +590,30 @@ Public Class Form_WyborKreatora
         If SheetData.PartialMirrored = False Then
 
             '---------------------------------- PODSTRONICOWANIE -------------------------------
-            SheetData.SubPageVisible(0, 0, 0) = True
-            SheetData.SubPageVisible(1, 0, 0) = True
+            SheetData.EnabledG(0, 0, 0) = True
+            SheetData.EnabledG(1, 0, 0) = True
 
-            SheetData.SubPageVisible(0, 0, 1) = True
-            SheetData.SubPageVisible(1, 0, 1) = True
+            SheetData.EnabledG(0, 0, 1) = True
+            SheetData.EnabledG(1, 0, 1) = True
 
         Else
             '---------------------------------- PODSTRONICOWANIE -------------------------------
-            SheetData.SubPageVisible(0, 0, 0) = False
-            SheetData.SubPageVisible(1, 0, 0) = False
+            SheetData.EnabledG(0, 0, 0) = False
+            SheetData.EnabledG(1, 0, 0) = False
 
-            SheetData.SubPageVisible(0, 0, 1) = False
-            SheetData.SubPageVisible(1, 0, 1) = False
+            SheetData.EnabledG(0, 0, 1) = False
+            SheetData.EnabledG(1, 0, 1) = False
 
             '---------------------------------- DZIELENIE - ROZKŁADANIE -----------------------------------
-            SheetData.SplitVisible(0, 0, 0) = True
-            SheetData.SplitVisible(1, 0, 0) = True
-            SheetData.SplitVisible(0, 1, 0) = True
-            SheetData.SplitVisible(1, 1, 0) = True
+            SheetData.EnabledF(0, 0, 0) = True
+            SheetData.EnabledF(1, 0, 0) = True
+            SheetData.EnabledF(0, 1, 0) = True
+            SheetData.EnabledF(1, 1, 0) = True
 
-            SheetData.SplitVisible(0, 0, 1) = True
-            SheetData.SplitVisible(1, 0, 1) = True
-            SheetData.SplitVisible(0, 1, 1) = True
-            SheetData.SplitVisible(1, 1, 1) = True
+            SheetData.EnabledF(0, 0, 1) = True
+            SheetData.EnabledF(1, 0, 1) = True
+            SheetData.EnabledF(0, 1, 1) = True
+            SheetData.EnabledF(1, 1, 1) = True
 
 
         End If
@@ -660,54 +660,54 @@ Public Class Form_WyborKreatora
 
         ' --------------------------------- KOLOR ARKUSZA OBCIĘŚCIA -----------------------------------
 
-        ReDim SheetData.TrimSheetColors(0 To 0, 0 To 0, 0 To 1, 0 To 10)
+        ReDim SheetData.ColorsH(0 To 0, 0 To 0, 0 To 1, 0 To 10)
 
-        ReDim SheetData.TrimSheetVisible(0 To 0, 0 To 0, 0 To 1)
+        ReDim SheetData.EnabledH(0 To 0, 0 To 0, 0 To 1)
 
-        SheetData.TrimSheetVisible(0, 0, 1) = False
-        SheetData.TrimSheetVisible(0, 0, 0) = False
+        SheetData.EnabledH(0, 0, 1) = False
+        SheetData.EnabledH(0, 0, 0) = False
 
         For k = 1 To 10
 
-            SheetData.TrimSheetColors(0, 0, 0, k) = Color.White
-            SheetData.TrimSheetColors(0, 0, 1, k) = Color.White
+            SheetData.ColorsH(0, 0, 0, k) = Color.White
+            SheetData.ColorsH(0, 0, 1, k) = Color.White
 
         Next
 
         ' ------------------------------- PODSTRONICOWANIE -------------------------------------------
 
-        ReDim SheetData.SubPageColors(0 To 0, 0 To 0, 0 To 1, 0 To 10)
-        ReDim SheetData.SubPageVisible(0 To 0, 0 To 0, 0 To 1)
+        ReDim SheetData.ColorsG(0 To 0, 0 To 0, 0 To 1, 0 To 10)
+        ReDim SheetData.EnabledG(0 To 0, 0 To 0, 0 To 1)
         ReDim SheetData.PlacementsG(0 To 0, 0 To 0, 0 To 1, 0 To 10)
-        ReDim SheetData.SubPageY1(0 To 0, 0 To 0, 0 To 1, 0 To 10)
-        ReDim SheetData.SubPageY2(0 To 0, 0 To 0, 0 To 1, 0 To 10)
-        ReDim SheetData.SubPageWidth(0 To 0, 0 To 0, 0 To 1)
-        ReDim SheetData.SubPageHeight(0 To 0, 0 To 0, 0 To 1)
-        ReDim SheetData.SubPageRotation(0 To 0, 0 To 0, 0 To 1, 0 To 10)
-        ReDim SheetData.SubPageLabel(0 To 0, 0 To 0, 0 To 1)
+        ReDim SheetData.PrimaryRotationG(0 To 0, 0 To 0, 0 To 1, 0 To 10)
+        ReDim SheetData.SecondaryRotationG(0 To 0, 0 To 0, 0 To 1, 0 To 10)
+        ReDim SheetData.DefaultPrimaryRotationG(0 To 0, 0 To 0, 0 To 1)
+        ReDim SheetData.DefaultSecondaryRotationG(0 To 0, 0 To 0, 0 To 1)
+        ReDim SheetData.AuxValuesG(0 To 0, 0 To 0, 0 To 1, 0 To 10)
+        ReDim SheetData.OrientationG(0 To 0, 0 To 0, 0 To 1)
 
-        SheetData.SubPageVisible(0, 0, 1) = True
-        SheetData.SubPageVisible(0, 0, 0) = True
+        SheetData.EnabledG(0, 0, 1) = True
+        SheetData.EnabledG(0, 0, 0) = True
 
 
         For k = 1 To 10
 
-            SheetData.SubPageColors(0, 0, 0, k) = Color.White
-            SheetData.SubPageColors(0, 0, 1, k) = Color.White
+            SheetData.ColorsG(0, 0, 0, k) = Color.White
+            SheetData.ColorsG(0, 0, 1, k) = Color.White
 
         Next
 
         ' --------------------------- DZIELENIE - ROZKŁADANIE ---------------------------------------------------
 
-        ReDim SheetData.SplitColors(0 To 1, 0 To 0, 0 To 1, 0 To 10)          ' - kolor arkuszy
-        ReDim SheetData.SplitVisible(0 To 1, 0 To 0, 0 To 1)                   ' - flaga czy wyświetlać
+        ReDim SheetData.ColorsF(0 To 1, 0 To 0, 0 To 1, 0 To 10)          ' - kolor arkuszy
+        ReDim SheetData.EnabledF(0 To 1, 0 To 0, 0 To 1)                   ' - flaga czy wyświetlać
         ReDim SheetData.PlacementsF(0 To 1, 0 To 0, 0 To 1, 0 To 10)          ' - X1
-        ReDim SheetData.SplitY1(0 To 1, 0 To 0, 0 To 1, 0 To 10)          ' - Y1
-        ReDim SheetData.SplitY2(0 To 1, 0 To 0, 0 To 1, 0 To 10)         ' - Y2
-        ReDim SheetData.SplitWidth(0 To 1, 0 To 0, 0 To 1)                   ' - szerokość
-        ReDim SheetData.SplitHeight(0 To 1, 0 To 0, 0 To 1)                   ' - wysokość
-        ReDim SheetData.SplitRotation(0 To 1, 0 To 0, 0 To 1, 0 To 10)          ' - rotacja
-        ReDim SheetData.SplitLabel(0 To 1, 0 To 0, 0 To 1)                   ' - etykieta
+        ReDim SheetData.PrimaryRotationF(0 To 1, 0 To 0, 0 To 1, 0 To 10)          ' - Y1
+        ReDim SheetData.SecondaryRotationF(0 To 1, 0 To 0, 0 To 1, 0 To 10)         ' - Y2
+        ReDim SheetData.DefaultPrimaryRotationF(0 To 1, 0 To 0, 0 To 1)                   ' - szerokość
+        ReDim SheetData.DefaultSecondaryRotationF(0 To 1, 0 To 0, 0 To 1)                   ' - wysokość
+        ReDim SheetData.AuxValuesF(0 To 1, 0 To 0, 0 To 1, 0 To 10)          ' - rotacja
+        ReDim SheetData.OrientationF(0 To 1, 0 To 0, 0 To 1)                   ' - etykieta
 
         ' Bounds follow the ReDim above. The second dimension is 0 to 0 here, not 0 to 1 as in
         ' InicjacjaTabelA1.
@@ -715,8 +715,8 @@ Public Class Form_WyborKreatora
             For j = 0 To 0
                 For x = 0 To 1
                     For k = 1 To 10
-                        SheetData.SplitVisible(i, j, x) = False
-                        SheetData.SplitColors(i, j, x, k) = Color.White
+                        SheetData.EnabledF(i, j, x) = False
+                        SheetData.ColorsF(i, j, x, k) = Color.White
 
                     Next
 
@@ -726,23 +726,23 @@ Public Class Form_WyborKreatora
 
         ' ---------------------------- BIGOWANIE -----------------------------------------
 
-        ReDim SheetData.CreaseColors(0 To 1, 0 To 1, 0 To 1, 0 To 10)
-        ReDim SheetData.CreaseVisible(0 To 1, 0 To 1, 0 To 1)
+        ReDim SheetData.ColorsE(0 To 1, 0 To 1, 0 To 1, 0 To 10)
+        ReDim SheetData.EnabledE(0 To 1, 0 To 1, 0 To 1)
         ReDim SheetData.PlacementsE(0 To 1, 0 To 1, 0 To 1, 0 To 10)
-        ReDim SheetData.CreaseY1(0 To 1, 0 To 1, 0 To 1, 0 To 10)
-        ReDim SheetData.CreaseY2(0 To 1, 0 To 1, 0 To 1, 0 To 10)
-        ReDim SheetData.CreaseWidth(0 To 1, 0 To 1, 0 To 1)
-        ReDim SheetData.CreaseHeight(0 To 1, 0 To 1, 0 To 1)
-        ReDim SheetData.CreaseRotation(0 To 1, 0 To 1, 0 To 1, 0 To 10)
-        ReDim SheetData.CreaseLabel(0 To 1, 0 To 1, 0 To 1)
+        ReDim SheetData.PrimaryRotationE(0 To 1, 0 To 1, 0 To 1, 0 To 10)
+        ReDim SheetData.SecondaryRotationE(0 To 1, 0 To 1, 0 To 1, 0 To 10)
+        ReDim SheetData.DefaultPrimaryRotationE(0 To 1, 0 To 1, 0 To 1)
+        ReDim SheetData.DefaultSecondaryRotationE(0 To 1, 0 To 1, 0 To 1)
+        ReDim SheetData.AuxValuesE(0 To 1, 0 To 1, 0 To 1, 0 To 10)
+        ReDim SheetData.OrientationE(0 To 1, 0 To 1, 0 To 1)
 
         For i = 0 To 1
             For j = 0 To 1
                 For x = 0 To 1
                     For k = 1 To 10
 
-                        SheetData.CreaseVisible(i, j, x) = False
-                        SheetData.CreaseColors(i, j, x, k) = Color.White
+                        SheetData.EnabledE(i, j, x) = False
+                        SheetData.ColorsE(i, j, x, k) = Color.White
 
                     Next
                 Next
@@ -750,23 +750,23 @@ Public Class Form_WyborKreatora
         Next
 
         ' ------------------------------ DOGIĘCIE -------------------------------------------
-        ReDim SheetData.FoldColors(0 To 3, 0 To 1, 0 To 1, 0 To 10)
-        ReDim SheetData.FoldVisible(0 To 3, 0 To 1, 0 To 1)
+        ReDim SheetData.ColorsD(0 To 3, 0 To 1, 0 To 1, 0 To 10)
+        ReDim SheetData.EnabledD(0 To 3, 0 To 1, 0 To 1)
         ReDim SheetData.PlacementsD(0 To 3, 0 To 1, 0 To 1, 0 To 10)
-        ReDim SheetData.FoldY1(0 To 3, 0 To 1, 0 To 1, 0 To 10)
-        ReDim SheetData.FoldY2(0 To 3, 0 To 1, 0 To 1, 0 To 10)
-        ReDim SheetData.FoldWidth(0 To 3, 0 To 1, 0 To 1)
-        ReDim SheetData.FoldHeight(0 To 3, 0 To 1, 0 To 1)
-        ReDim SheetData.FoldRotation(0 To 3, 0 To 1, 0 To 1, 0 To 10)
-        ReDim SheetData.FoldLabel(0 To 3, 0 To 1, 0 To 1)
+        ReDim SheetData.PrimaryRotationD(0 To 3, 0 To 1, 0 To 1, 0 To 10)
+        ReDim SheetData.SecondaryRotationD(0 To 3, 0 To 1, 0 To 1, 0 To 10)
+        ReDim SheetData.DefaultPrimaryRotationD(0 To 3, 0 To 1, 0 To 1)
+        ReDim SheetData.DefaultSecondaryRotationD(0 To 3, 0 To 1, 0 To 1)
+        ReDim SheetData.AuxValuesD(0 To 3, 0 To 1, 0 To 1, 0 To 10)
+        ReDim SheetData.OrientationD(0 To 3, 0 To 1, 0 To 1)
 
         For i = 0 To 3
             For j = 0 To 1
                 For x = 0 To 1
                     For k = 1 To 10
 
-                        SheetData.FoldVisible(i, j, x) = False
-                        SheetData.FoldColors(i, j, x, k) = Color.White
+                        SheetData.EnabledD(i, j, x) = False
+                        SheetData.ColorsD(i, j, x, k) = Color.White
 
                     Next
                 Next
@@ -775,23 +775,23 @@ Public Class Form_WyborKreatora
 
         ' ------------------------------ RANDOMY -------------------------------------------
 
-        ReDim SheetData.Random1Colors(0 To 3, 0 To 3, 0 To 1, 0 To 10)
-        ReDim SheetData.Random1Visible(0 To 3, 0 To 3, 0 To 1)
-        ReDim SheetData.Random1X1(0 To 3, 0 To 3, 0 To 1, 0 To 10)
-        ReDim SheetData.Random1Y1(0 To 3, 0 To 3, 0 To 1, 0 To 10)
-        ReDim SheetData.Random1Y2(0 To 3, 0 To 3, 0 To 1, 0 To 10)
-        ReDim SheetData.Random1Width(0 To 3, 0 To 3, 0 To 1)
-        ReDim SheetData.Random1Height(0 To 3, 0 To 3, 0 To 1)
-        ReDim SheetData.Random1Rotation(0 To 3, 0 To 3, 0 To 1, 0 To 10)
-        ReDim SheetData.Random1Label(0 To 3, 0 To 3, 0 To 1)
+        ReDim SheetData.ColorsB(0 To 3, 0 To 3, 0 To 1, 0 To 10)
+        ReDim SheetData.EnabledB(0 To 3, 0 To 3, 0 To 1)
+        ReDim SheetData.PlacementsB(0 To 3, 0 To 3, 0 To 1, 0 To 10)
+        ReDim SheetData.PrimaryRotationB(0 To 3, 0 To 3, 0 To 1, 0 To 10)
+        ReDim SheetData.SecondaryRotationB(0 To 3, 0 To 3, 0 To 1, 0 To 10)
+        ReDim SheetData.DefaultPrimaryRotationB(0 To 3, 0 To 3, 0 To 1)
+        ReDim SheetData.DefaultSecondaryRotationB(0 To 3, 0 To 3, 0 To 1)
+        ReDim SheetData.AuxValuesB(0 To 3, 0 To 3, 0 To 1, 0 To 10)
+        ReDim SheetData.OrientationB(0 To 3, 0 To 3, 0 To 1)
 
         For i = 0 To 3
             For j = 0 To 3
                 For x = 0 To 1
                     For k = 1 To 10
 
-                        SheetData.Random1Visible(i, j, x) = False
-                        SheetData.Random1Colors(i, j, x, k) = Color.White
+                        SheetData.EnabledB(i, j, x) = False
+                        SheetData.ColorsB(i, j, x, k) = Color.White
 
                     Next
                 Next
@@ -799,46 +799,46 @@ Public Class Form_WyborKreatora
         Next
 
 
-        ReDim SheetData.Random2Colors(0 To 7, 0 To 3, 0 To 1, 0 To 10)
-        ReDim SheetData.Random2Visible(0 To 7, 0 To 3, 0 To 1)
+        ReDim SheetData.ColorsA(0 To 7, 0 To 3, 0 To 1, 0 To 10)
+        ReDim SheetData.EnabledA(0 To 7, 0 To 3, 0 To 1)
         ReDim SheetData.PlacementsA(0 To 7, 0 To 3, 0 To 1, 0 To 10)
-        ReDim SheetData.Random2Y1(0 To 7, 0 To 3, 0 To 1, 0 To 10)
-        ReDim SheetData.Random2Y2(0 To 7, 0 To 3, 0 To 1, 0 To 10)
-        ReDim SheetData.Random2Width(0 To 7, 0 To 3, 0 To 1)
-        ReDim SheetData.Random2Height(0 To 7, 0 To 3, 0 To 1)
-        ReDim SheetData.Random2Rotation(0 To 7, 0 To 3, 0 To 1, 0 To 10)
-        ReDim SheetData.Random2Label(0 To 7, 0 To 3, 0 To 1)
+        ReDim SheetData.PrimaryRotationA(0 To 7, 0 To 3, 0 To 1, 0 To 10)
+        ReDim SheetData.SecondaryRotationA(0 To 7, 0 To 3, 0 To 1, 0 To 10)
+        ReDim SheetData.DefaultPrimaryRotationA(0 To 7, 0 To 3, 0 To 1)
+        ReDim SheetData.DefaultSecondaryRotationA(0 To 7, 0 To 3, 0 To 1)
+        ReDim SheetData.AuxValuesA(0 To 7, 0 To 3, 0 To 1, 0 To 10)
+        ReDim SheetData.OrientationA(0 To 7, 0 To 3, 0 To 1)
 
         For i = 0 To 7
             For j = 0 To 3
                 For x = 0 To 1
                     For k = 1 To 10
 
-                        SheetData.Random2Visible(i, j, x) = False
-                        SheetData.Random2Colors(i, j, x, k) = Color.White
+                        SheetData.EnabledA(i, j, x) = False
+                        SheetData.ColorsA(i, j, x, k) = Color.White
 
                     Next
                 Next
             Next
         Next
 
-        ReDim SheetData.Random3Colors(0 To 5, 0 To 1, 0 To 1, 0 To 10)          ' - kolor arkuszy
-        ReDim SheetData.Random3Visible(0 To 5, 0 To 1, 0 To 1)                   ' - flaga czy wyświetlać
+        ReDim SheetData.ColorsC(0 To 5, 0 To 1, 0 To 1, 0 To 10)          ' - kolor arkuszy
+        ReDim SheetData.EnabledC(0 To 5, 0 To 1, 0 To 1)                   ' - flaga czy wyświetlać
         ReDim SheetData.PlacementsC(0 To 5, 0 To 1, 0 To 1, 0 To 10)          ' - X1
-        ReDim SheetData.Random3Y1(0 To 5, 0 To 1, 0 To 1, 0 To 10)          ' - Y1
-        ReDim SheetData.Random3Y2(0 To 5, 0 To 1, 0 To 1, 0 To 10)          ' - Y2
-        ReDim SheetData.Random3Width(0 To 5, 0 To 1, 0 To 1)                   ' - szerokość
-        ReDim SheetData.Random3Height(0 To 5, 0 To 1, 0 To 1)                   ' - wysokość
-        ReDim SheetData.Random3Rotation(0 To 5, 0 To 1, 0 To 1, 0 To 10)          ' - rotacja
-        ReDim SheetData.Random3Label(0 To 5, 0 To 1, 0 To 1)                   ' - etykieta
+        ReDim SheetData.PrimaryRotationC(0 To 5, 0 To 1, 0 To 1, 0 To 10)          ' - Y1
+        ReDim SheetData.SecondaryRotationC(0 To 5, 0 To 1, 0 To 1, 0 To 10)          ' - Y2
+        ReDim SheetData.DefaultPrimaryRotationC(0 To 5, 0 To 1, 0 To 1)                   ' - szerokość
+        ReDim SheetData.DefaultSecondaryRotationC(0 To 5, 0 To 1, 0 To 1)                   ' - wysokość
+        ReDim SheetData.AuxValuesC(0 To 5, 0 To 1, 0 To 1, 0 To 10)          ' - rotacja
+        ReDim SheetData.OrientationC(0 To 5, 0 To 1, 0 To 1)                   ' - etykieta
 
         For i = 0 To 5
             For j = 0 To 1
                 For x = 0 To 1
                     For k = 1 To 10
 
-                        SheetData.Random3Visible(i, j, x) = False
-                        SheetData.Random3Colors(i, j, x, k) = Color.White
+                        SheetData.EnabledC(i, j, x) = False
+                        SheetData.ColorsC(i, j, x, k) = Color.White
 
                     Next
                 Next
@@ -848,42 +848,42 @@ Public Class Form_WyborKreatora
         ' ------------------------------------------------------------------------------------------
 
 
-        SheetData.SubPageVisible(0, 0, 1) = False
-        SheetData.SubPageVisible(0, 0, 0) = False
+        SheetData.EnabledG(0, 0, 1) = False
+        SheetData.EnabledG(0, 0, 0) = False
 
         ' When not partial-mirrored, 2 Split entries are shown for each third-index value. When
         ' partial-mirrored, Split is hidden and 4 Crease entries are shown instead.
         If SheetData.PartialMirrored = False Then
 
             '---------------------------------- DZIELENIE - ROZKŁADANIE -----------------------------------
-            SheetData.SplitVisible(0, 0, 0) = True
-            SheetData.SplitVisible(1, 0, 0) = True
+            SheetData.EnabledF(0, 0, 0) = True
+            SheetData.EnabledF(1, 0, 0) = True
 
-            SheetData.SplitVisible(0, 0, 1) = True
-            SheetData.SplitVisible(1, 0, 1) = True
+            SheetData.EnabledF(0, 0, 1) = True
+            SheetData.EnabledF(1, 0, 1) = True
 
 
         Else
 
             '---------------------------------- DZIELENIE - ROZKŁADANIE -----------------------------------
-            SheetData.SplitVisible(0, 0, 0) = False
-            SheetData.SplitVisible(1, 0, 0) = False
+            SheetData.EnabledF(0, 0, 0) = False
+            SheetData.EnabledF(1, 0, 0) = False
 
-            SheetData.SplitVisible(0, 0, 1) = False
-            SheetData.SplitVisible(1, 0, 1) = False
+            SheetData.EnabledF(0, 0, 1) = False
+            SheetData.EnabledF(1, 0, 1) = False
 
             '---------------------------------- BIGOWANIE -----------------------------------------
 
-            SheetData.CreaseVisible(0, 0, 0) = True
-            SheetData.CreaseVisible(1, 0, 0) = True
-            SheetData.CreaseVisible(0, 1, 0) = True
-            SheetData.CreaseVisible(1, 1, 0) = True
+            SheetData.EnabledE(0, 0, 0) = True
+            SheetData.EnabledE(1, 0, 0) = True
+            SheetData.EnabledE(0, 1, 0) = True
+            SheetData.EnabledE(1, 1, 0) = True
 
 
-            SheetData.CreaseVisible(0, 0, 1) = True
-            SheetData.CreaseVisible(1, 0, 1) = True
-            SheetData.CreaseVisible(0, 1, 1) = True
-            SheetData.CreaseVisible(1, 1, 1) = True
+            SheetData.EnabledE(0, 0, 1) = True
+            SheetData.EnabledE(1, 0, 1) = True
+            SheetData.EnabledE(0, 1, 1) = True
+            SheetData.EnabledE(1, 1, 1) = True
 
 
         End If
@@ -926,84 +926,84 @@ Public Class Form_WyborKreatora
 
         ' --------------------------------- KOLOR ARKUSZA OBCIĘŚCIA -----------------------------------
 
-        ReDim SheetData.SubPageColors(0 To 0, 0 To 0, 0 To 1, 0 To 10)
-        ReDim SheetData.SubPageVisible(0 To 0, 0 To 0, 0 To 1)
+        ReDim SheetData.ColorsG(0 To 0, 0 To 0, 0 To 1, 0 To 10)
+        ReDim SheetData.EnabledG(0 To 0, 0 To 0, 0 To 1)
         ReDim SheetData.PlacementsG(0 To 0, 0 To 0, 0 To 1, 0 To 10)
-        ReDim SheetData.SubPageY1(0 To 0, 0 To 0, 0 To 1, 0 To 10)
-        ReDim SheetData.SubPageY2(0 To 0, 0 To 0, 0 To 1, 0 To 10)
-        ReDim SheetData.SubPageWidth(0 To 0, 0 To 0, 0 To 1)
-        ReDim SheetData.SubPageHeight(0 To 0, 0 To 0, 0 To 1)
-        ReDim SheetData.SubPageRotation(0 To 0, 0 To 0, 0 To 1, 0 To 10)
-        ReDim SheetData.SubPageLabel(0 To 0, 0 To 0, 0 To 1)
+        ReDim SheetData.PrimaryRotationG(0 To 0, 0 To 0, 0 To 1, 0 To 10)
+        ReDim SheetData.SecondaryRotationG(0 To 0, 0 To 0, 0 To 1, 0 To 10)
+        ReDim SheetData.DefaultPrimaryRotationG(0 To 0, 0 To 0, 0 To 1)
+        ReDim SheetData.DefaultSecondaryRotationG(0 To 0, 0 To 0, 0 To 1)
+        ReDim SheetData.AuxValuesG(0 To 0, 0 To 0, 0 To 1, 0 To 10)
+        ReDim SheetData.OrientationG(0 To 0, 0 To 0, 0 To 1)
 
         For k = 1 To 10
 
-            SheetData.TrimSheetColors(0, 0, 0, k) = Color.White
-            SheetData.TrimSheetColors(0, 0, 1, k) = Color.White
+            SheetData.ColorsH(0, 0, 0, k) = Color.White
+            SheetData.ColorsH(0, 0, 1, k) = Color.White
 
         Next
 
         ' -------------------------------PODSTRONICOWANIE ------------------------------------------
 
-        ReDim SheetData.SubPageColors(0 To 0, 0 To 0, 0 To 1, 0 To 10)
-        ReDim SheetData.SubPageVisible(0 To 0, 0 To 0, 0 To 1)
+        ReDim SheetData.ColorsG(0 To 0, 0 To 0, 0 To 1, 0 To 10)
+        ReDim SheetData.EnabledG(0 To 0, 0 To 0, 0 To 1)
         ReDim SheetData.PlacementsG(0 To 0, 0 To 0, 0 To 1, 0 To 10)
-        ReDim SheetData.SubPageY1(0 To 0, 0 To 0, 0 To 1, 0 To 10)
-        ReDim SheetData.SubPageY2(0 To 0, 0 To 0, 0 To 1, 0 To 10)
-        ReDim SheetData.SubPageWidth(0 To 0, 0 To 0, 0 To 1)
-        ReDim SheetData.SubPageHeight(0 To 0, 0 To 0, 0 To 1)
-        ReDim SheetData.SubPageRotation(0 To 0, 0 To 0, 0 To 1, 0 To 10)
-        ReDim SheetData.SubPageLabel(0 To 0, 0 To 0, 0 To 1)
+        ReDim SheetData.PrimaryRotationG(0 To 0, 0 To 0, 0 To 1, 0 To 10)
+        ReDim SheetData.SecondaryRotationG(0 To 0, 0 To 0, 0 To 1, 0 To 10)
+        ReDim SheetData.DefaultPrimaryRotationG(0 To 0, 0 To 0, 0 To 1)
+        ReDim SheetData.DefaultSecondaryRotationG(0 To 0, 0 To 0, 0 To 1)
+        ReDim SheetData.AuxValuesG(0 To 0, 0 To 0, 0 To 1, 0 To 10)
+        ReDim SheetData.OrientationG(0 To 0, 0 To 0, 0 To 1)
 
         For k = 1 To 10
 
-            SheetData.SubPageColors(0, 0, 0, k) = Color.White
-            SheetData.SubPageColors(0, 0, 1, k) = Color.White
+            SheetData.ColorsG(0, 0, 0, k) = Color.White
+            SheetData.ColorsG(0, 0, 1, k) = Color.White
 
         Next
 
 
         ' --------------------------- DZIELENIE - ROZKŁADANIE ---------------------------------------------------
 
-        ReDim SheetData.SplitColors(0 To 0, 0 To 0, 0 To 1, 0 To 10)          ' - kolor arkuszy
-        ReDim SheetData.SplitVisible(0 To 0, 0 To 0, 0 To 1)                   ' - flaga czy wyświetlać
+        ReDim SheetData.ColorsF(0 To 0, 0 To 0, 0 To 1, 0 To 10)          ' - kolor arkuszy
+        ReDim SheetData.EnabledF(0 To 0, 0 To 0, 0 To 1)                   ' - flaga czy wyświetlać
         ReDim SheetData.PlacementsF(0 To 0, 0 To 0, 0 To 1, 0 To 10)          ' - X1
-        ReDim SheetData.SplitY1(0 To 0, 0 To 0, 0 To 1, 0 To 10)          ' - Y1
-        ReDim SheetData.SplitY2(0 To 0, 0 To 0, 0 To 1, 0 To 10)         ' - Y2
-        ReDim SheetData.SplitWidth(0 To 0, 0 To 0, 0 To 1)                   ' - szerokość
-        ReDim SheetData.SplitHeight(0 To 0, 0 To 0, 0 To 1)                   ' - wysokość
-        ReDim SheetData.SplitRotation(0 To 0, 0 To 0, 0 To 1, 0 To 10)          ' - rotacja
-        ReDim SheetData.SplitLabel(0 To 0, 0 To 0, 0 To 1)                   ' - etykieta
+        ReDim SheetData.PrimaryRotationF(0 To 0, 0 To 0, 0 To 1, 0 To 10)          ' - Y1
+        ReDim SheetData.SecondaryRotationF(0 To 0, 0 To 0, 0 To 1, 0 To 10)         ' - Y2
+        ReDim SheetData.DefaultPrimaryRotationF(0 To 0, 0 To 0, 0 To 1)                   ' - szerokość
+        ReDim SheetData.DefaultSecondaryRotationF(0 To 0, 0 To 0, 0 To 1)                   ' - wysokość
+        ReDim SheetData.AuxValuesF(0 To 0, 0 To 0, 0 To 1, 0 To 10)          ' - rotacja
+        ReDim SheetData.OrientationF(0 To 0, 0 To 0, 0 To 1)                   ' - etykieta
 
-        SheetData.SplitVisible(0, 0, 1) = True
-        SheetData.SplitVisible(0, 0, 0) = True
+        SheetData.EnabledF(0, 0, 1) = True
+        SheetData.EnabledF(0, 0, 0) = True
 
         For k = 1 To 10
 
-            SheetData.SplitColors(0, 0, 0, k) = Color.White
-            SheetData.SplitColors(0, 0, 1, k) = Color.White
+            SheetData.ColorsF(0, 0, 0, k) = Color.White
+            SheetData.ColorsF(0, 0, 1, k) = Color.White
 
         Next
 
         ' ---------------------------- BIGOWANIE -----------------------------------------
 
-        ReDim SheetData.CreaseColors(0 To 1, 0 To 0, 0 To 1, 0 To 10)
-        ReDim SheetData.CreaseVisible(0 To 1, 0 To 0, 0 To 1)
+        ReDim SheetData.ColorsE(0 To 1, 0 To 0, 0 To 1, 0 To 10)
+        ReDim SheetData.EnabledE(0 To 1, 0 To 0, 0 To 1)
         ReDim SheetData.PlacementsE(0 To 1, 0 To 0, 0 To 1, 0 To 10)
-        ReDim SheetData.CreaseY1(0 To 1, 0 To 0, 0 To 1, 0 To 10)
-        ReDim SheetData.CreaseY2(0 To 1, 0 To 0, 0 To 1, 0 To 10)
-        ReDim SheetData.CreaseWidth(0 To 1, 0 To 0, 0 To 1)
-        ReDim SheetData.CreaseHeight(0 To 1, 0 To 0, 0 To 1)
-        ReDim SheetData.CreaseRotation(0 To 1, 0 To 0, 0 To 1, 0 To 10)
-        ReDim SheetData.CreaseLabel(0 To 1, 0 To 0, 0 To 1)
+        ReDim SheetData.PrimaryRotationE(0 To 1, 0 To 0, 0 To 1, 0 To 10)
+        ReDim SheetData.SecondaryRotationE(0 To 1, 0 To 0, 0 To 1, 0 To 10)
+        ReDim SheetData.DefaultPrimaryRotationE(0 To 1, 0 To 0, 0 To 1)
+        ReDim SheetData.DefaultSecondaryRotationE(0 To 1, 0 To 0, 0 To 1)
+        ReDim SheetData.AuxValuesE(0 To 1, 0 To 0, 0 To 1, 0 To 10)
+        ReDim SheetData.OrientationE(0 To 1, 0 To 0, 0 To 1)
 
         For i = 0 To 1
             For j = 0 To 0
                 For x = 0 To 1
                     For k = 1 To 10
 
-                        SheetData.CreaseVisible(i, j, x) = False
-                        SheetData.CreaseColors(i, j, x, k) = Color.White
+                        SheetData.EnabledE(i, j, x) = False
+                        SheetData.ColorsE(i, j, x, k) = Color.White
 
                     Next
                 Next
@@ -1011,23 +1011,23 @@ Public Class Form_WyborKreatora
         Next
 
         ' ------------------------------ DOGIĘCIE -------------------------------------------
-        ReDim SheetData.FoldColors(0 To 1, 0 To 1, 0 To 1, 0 To 10)
-        ReDim SheetData.FoldVisible(0 To 1, 0 To 1, 0 To 1)
+        ReDim SheetData.ColorsD(0 To 1, 0 To 1, 0 To 1, 0 To 10)
+        ReDim SheetData.EnabledD(0 To 1, 0 To 1, 0 To 1)
         ReDim SheetData.PlacementsD(0 To 1, 0 To 1, 0 To 1, 0 To 10)
-        ReDim SheetData.FoldY1(0 To 1, 0 To 1, 0 To 1, 0 To 10)
-        ReDim SheetData.FoldY2(0 To 1, 0 To 1, 0 To 1, 0 To 10)
-        ReDim SheetData.FoldWidth(0 To 1, 0 To 1, 0 To 1)
-        ReDim SheetData.FoldHeight(0 To 1, 0 To 1, 0 To 1)
-        ReDim SheetData.FoldRotation(0 To 1, 0 To 1, 0 To 1, 0 To 10)
-        ReDim SheetData.FoldLabel(0 To 1, 0 To 1, 0 To 1)
+        ReDim SheetData.PrimaryRotationD(0 To 1, 0 To 1, 0 To 1, 0 To 10)
+        ReDim SheetData.SecondaryRotationD(0 To 1, 0 To 1, 0 To 1, 0 To 10)
+        ReDim SheetData.DefaultPrimaryRotationD(0 To 1, 0 To 1, 0 To 1)
+        ReDim SheetData.DefaultSecondaryRotationD(0 To 1, 0 To 1, 0 To 1)
+        ReDim SheetData.AuxValuesD(0 To 1, 0 To 1, 0 To 1, 0 To 10)
+        ReDim SheetData.OrientationD(0 To 1, 0 To 1, 0 To 1)
 
         For i = 0 To 1
             For j = 0 To 1
                 For x = 0 To 1
                     For k = 1 To 10
 
-                        SheetData.FoldVisible(i, j, x) = False
-                        SheetData.FoldColors(i, j, x, k) = Color.White
+                        SheetData.EnabledD(i, j, x) = False
+                        SheetData.ColorsD(i, j, x, k) = Color.White
 
                     Next
                 Next
@@ -1036,69 +1036,69 @@ Public Class Form_WyborKreatora
 
         ' ------------------------------ RANDOMY -------------------------------------------
 
-        ReDim SheetData.Random1Colors(0 To 3, 0 To 1, 0 To 1, 0 To 10)
-        ReDim SheetData.Random1Visible(0 To 3, 0 To 1, 0 To 1)
-        ReDim SheetData.Random1X1(0 To 3, 0 To 1, 0 To 1, 0 To 10)
-        ReDim SheetData.Random1Y1(0 To 3, 0 To 1, 0 To 1, 0 To 10)
-        ReDim SheetData.Random1Y2(0 To 3, 0 To 1, 0 To 1, 0 To 10)
-        ReDim SheetData.Random1Width(0 To 3, 0 To 1, 0 To 1)
-        ReDim SheetData.Random1Height(0 To 3, 0 To 1, 0 To 1)
-        ReDim SheetData.Random1Rotation(0 To 3, 0 To 1, 0 To 1, 0 To 10)
-        ReDim SheetData.Random1Label(0 To 3, 0 To 1, 0 To 1)
+        ReDim SheetData.ColorsB(0 To 3, 0 To 1, 0 To 1, 0 To 10)
+        ReDim SheetData.EnabledB(0 To 3, 0 To 1, 0 To 1)
+        ReDim SheetData.PlacementsB(0 To 3, 0 To 1, 0 To 1, 0 To 10)
+        ReDim SheetData.PrimaryRotationB(0 To 3, 0 To 1, 0 To 1, 0 To 10)
+        ReDim SheetData.SecondaryRotationB(0 To 3, 0 To 1, 0 To 1, 0 To 10)
+        ReDim SheetData.DefaultPrimaryRotationB(0 To 3, 0 To 1, 0 To 1)
+        ReDim SheetData.DefaultSecondaryRotationB(0 To 3, 0 To 1, 0 To 1)
+        ReDim SheetData.AuxValuesB(0 To 3, 0 To 1, 0 To 1, 0 To 10)
+        ReDim SheetData.OrientationB(0 To 3, 0 To 1, 0 To 1)
 
         For i = 0 To 3
             For j = 0 To 1
                 For x = 0 To 1
                     For k = 1 To 10
 
-                        SheetData.Random1Visible(i, j, x) = False
-                        SheetData.Random1Colors(i, j, x, k) = Color.White
+                        SheetData.EnabledB(i, j, x) = False
+                        SheetData.ColorsB(i, j, x, k) = Color.White
 
                     Next
                 Next
             Next
         Next
 
-        ReDim SheetData.Random2Colors(0 To 3, 0 To 3, 0 To 1, 0 To 10)
-        ReDim SheetData.Random2Visible(0 To 3, 0 To 3, 0 To 1)
+        ReDim SheetData.ColorsA(0 To 3, 0 To 3, 0 To 1, 0 To 10)
+        ReDim SheetData.EnabledA(0 To 3, 0 To 3, 0 To 1)
         ReDim SheetData.PlacementsA(0 To 3, 0 To 3, 0 To 1, 0 To 10)
-        ReDim SheetData.Random2Y1(0 To 3, 0 To 3, 0 To 1, 0 To 10)
-        ReDim SheetData.Random2Y2(0 To 3, 0 To 3, 0 To 1, 0 To 10)
-        ReDim SheetData.Random2Width(0 To 3, 0 To 3, 0 To 1)
-        ReDim SheetData.Random2Height(0 To 3, 0 To 3, 0 To 1)
-        ReDim SheetData.Random2Rotation(0 To 3, 0 To 3, 0 To 1, 0 To 10)
-        ReDim SheetData.Random2Label(0 To 3, 0 To 3, 0 To 10)
+        ReDim SheetData.PrimaryRotationA(0 To 3, 0 To 3, 0 To 1, 0 To 10)
+        ReDim SheetData.SecondaryRotationA(0 To 3, 0 To 3, 0 To 1, 0 To 10)
+        ReDim SheetData.DefaultPrimaryRotationA(0 To 3, 0 To 3, 0 To 1)
+        ReDim SheetData.DefaultSecondaryRotationA(0 To 3, 0 To 3, 0 To 1)
+        ReDim SheetData.AuxValuesA(0 To 3, 0 To 3, 0 To 1, 0 To 10)
+        ReDim SheetData.OrientationA(0 To 3, 0 To 3, 0 To 10)
 
         For i = 0 To 3
             For j = 0 To 3
                 For x = 0 To 1
                     For k = 1 To 10
 
-                        SheetData.Random2Visible(i, j, x) = False
-                        SheetData.Random2Colors(i, j, x, k) = Color.White
+                        SheetData.EnabledA(i, j, x) = False
+                        SheetData.ColorsA(i, j, x, k) = Color.White
 
                     Next
                 Next
             Next
         Next
 
-        ReDim SheetData.Random3Colors(0 To 1, 0 To 2, 0 To 1, 0 To 10)          ' - kolor arkuszy
-        ReDim SheetData.Random3Visible(0 To 1, 0 To 2, 0 To 1)                   ' - flaga czy wyświetlać
+        ReDim SheetData.ColorsC(0 To 1, 0 To 2, 0 To 1, 0 To 10)          ' - kolor arkuszy
+        ReDim SheetData.EnabledC(0 To 1, 0 To 2, 0 To 1)                   ' - flaga czy wyświetlać
         ReDim SheetData.PlacementsC(0 To 1, 0 To 2, 0 To 1, 0 To 10)          ' - X1
-        ReDim SheetData.Random3Y1(0 To 1, 0 To 2, 0 To 1, 0 To 10)          ' - Y1
-        ReDim SheetData.Random3Y2(0 To 1, 0 To 2, 0 To 1, 0 To 10)          ' - Y2
-        ReDim SheetData.Random3Width(0 To 1, 0 To 2, 0 To 1)                   ' - szerokość
-        ReDim SheetData.Random3Height(0 To 1, 0 To 2, 0 To 1)                   ' - wysokość
-        ReDim SheetData.Random3Rotation(0 To 1, 0 To 2, 0 To 1, 0 To 10)          ' - rotacja
-        ReDim SheetData.Random3Label(0 To 1, 0 To 2, 0 To 1)                   ' - etykieta
+        ReDim SheetData.PrimaryRotationC(0 To 1, 0 To 2, 0 To 1, 0 To 10)          ' - Y1
+        ReDim SheetData.SecondaryRotationC(0 To 1, 0 To 2, 0 To 1, 0 To 10)          ' - Y2
+        ReDim SheetData.DefaultPrimaryRotationC(0 To 1, 0 To 2, 0 To 1)                   ' - szerokość
+        ReDim SheetData.DefaultSecondaryRotationC(0 To 1, 0 To 2, 0 To 1)                   ' - wysokość
+        ReDim SheetData.AuxValuesC(0 To 1, 0 To 2, 0 To 1, 0 To 10)          ' - rotacja
+        ReDim SheetData.OrientationC(0 To 1, 0 To 2, 0 To 1)                   ' - etykieta
 
         For i = 0 To 1
             For j = 0 To 2
                 For x = 0 To 1
                     For k = 1 To 10
 
-                        SheetData.Random3Visible(i, j, x) = False
-                        SheetData.Random3Colors(i, j, x, k) = Color.White
+                        SheetData.EnabledC(i, j, x) = False
+                        SheetData.ColorsC(i, j, x, k) = Color.White
 
                     Next
                 Next
@@ -1107,42 +1107,42 @@ Public Class Form_WyborKreatora
 
         ' ------------------------------------------------------------------------------------------
 
-        SheetData.SplitVisible(0, 0, 1) = False
-        SheetData.SplitVisible(0, 0, 0) = False
+        SheetData.EnabledF(0, 0, 1) = False
+        SheetData.EnabledF(0, 0, 0) = False
 
         ' When not partial-mirrored, 2 Crease entries are shown for each third-index value. When
         ' partial-mirrored, Crease is hidden and 4 Fold entries are shown instead.
         If SheetData.PartialMirrored = False Then
 
             '---------------------------------- BIGOWANIE -----------------------------------------
-            SheetData.CreaseVisible(0, 0, 0) = True
-            SheetData.CreaseVisible(1, 0, 0) = True
+            SheetData.EnabledE(0, 0, 0) = True
+            SheetData.EnabledE(1, 0, 0) = True
 
-            SheetData.CreaseVisible(0, 0, 1) = True
-            SheetData.CreaseVisible(1, 0, 1) = True
+            SheetData.EnabledE(0, 0, 1) = True
+            SheetData.EnabledE(1, 0, 1) = True
 
 
         Else
 
             '---------------------------------- BIGOWANIE -----------------------------------------
-            SheetData.CreaseVisible(0, 0, 0) = False
-            SheetData.CreaseVisible(1, 0, 0) = False
+            SheetData.EnabledE(0, 0, 0) = False
+            SheetData.EnabledE(1, 0, 0) = False
 
-            SheetData.CreaseVisible(0, 0, 1) = False
-            SheetData.CreaseVisible(1, 0, 1) = False
+            SheetData.EnabledE(0, 0, 1) = False
+            SheetData.EnabledE(1, 0, 1) = False
 
             '---------------------------------- DOGIĘCIE -------------------------------------------
 
-            SheetData.FoldVisible(0, 0, 0) = True
-            SheetData.FoldVisible(1, 0, 0) = True
-            SheetData.FoldVisible(0, 1, 0) = True
-            SheetData.FoldVisible(1, 1, 0) = True
+            SheetData.EnabledD(0, 0, 0) = True
+            SheetData.EnabledD(1, 0, 0) = True
+            SheetData.EnabledD(0, 1, 0) = True
+            SheetData.EnabledD(1, 1, 0) = True
 
 
-            SheetData.FoldVisible(0, 0, 1) = True
-            SheetData.FoldVisible(1, 0, 1) = True
-            SheetData.FoldVisible(0, 1, 1) = True
-            SheetData.FoldVisible(1, 1, 1) = True
+            SheetData.EnabledD(0, 0, 1) = True
+            SheetData.EnabledD(1, 0, 1) = True
+            SheetData.EnabledD(0, 1, 1) = True
+            SheetData.EnabledD(1, 1, 1) = True
 
 
         End If

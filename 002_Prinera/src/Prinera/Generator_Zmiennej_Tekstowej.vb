@@ -87,7 +87,7 @@ Partial Public Class Generator_Zmiennej_Tekstowej
     Friend WithEvents cb9 As DevComponents.Editors.ComboItem
     Friend WithEvents cb10 As DevComponents.Editors.ComboItem
     Friend WithEvents ExP As DevComponents.DotNetBar.ExpandablePanel
-    Friend WithEvents PdfDocument1 As O2S.Components.PDFView4NET.PDFDocument
+    Friend WithEvents PdfDocument2 As O2S.Components.PDFView4NET.PDFDocument
     Friend WithEvents TableLayoutPanel14 As TableLayoutPanel
     Friend WithEvents ButtonX1 As DevComponents.DotNetBar.ButtonX
     Friend WithEvents TableLayoutPanel13 As TableLayoutPanel

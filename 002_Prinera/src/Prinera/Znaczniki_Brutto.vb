@@ -66,7 +66,7 @@ Public Class Znaczniki_Brutto
 	Private Sub btn_OK_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles btn_OK.Click
 
 
-		SettingsExporter.SaveBrutto(My.Settings.Zestaw, False)
+		SettingsExporter.SaveBruttoSettingsFile(My.Settings.Zestaw, False)
 
 		fc = True
 
@@ -155,8 +155,8 @@ Public Class Znaczniki_Brutto
 
 	Private Sub btn_ZapiszDomyslne_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles btn_ZapiszDomyslne.Click
 		' The False call is the same save that OK makes.
-		SettingsExporter.SaveBrutto(My.Settings.Zestaw, True)
-		SettingsExporter.SaveBrutto(My.Settings.Zestaw, False)
+		SettingsExporter.SaveBruttoSettingsFile(My.Settings.Zestaw, True)
+		SettingsExporter.SaveBruttoSettingsFile(My.Settings.Zestaw, False)
 
 		fc = True
 

@@ -77,7 +77,7 @@ Partial Public Class Znaczniki_Marginesy
         ImpositionState.ColumnGap = Black
         ImpositionState.IsFlipped = kaSpot
         ImpositionState.ProfileName = kaSpotName
-        ImpositionState.kolor_spotName = kaSpotTinta
+        ImpositionState.SpotTint = kaSpotTinta
 
         AppServices.Forms.Form_Kolor.ShowDialog()
 
@@ -89,7 +89,7 @@ Partial Public Class Znaczniki_Marginesy
             Black = ImpositionState.ColumnGap
             kaSpot = ImpositionState.IsFlipped
             kaSpotName = ImpositionState.ProfileName
-            kaSpotTinta = ImpositionState.kolor_spotName
+            kaSpotTinta = ImpositionState.SpotTint
 
             If Not kaSpot Then btn_KolorPapieru.Text = (My.Resources.ResourceStrings.txt_Kolor_apli + ": C=" & Cyan & " M=" & Magenta & " Y=" & Yellow & " K=" & Black)
             If kaSpot Then btn_KolorPapieru.Text = (My.Resources.ResourceStrings.txt_Kolor_apli + ": " + kaSpotName + " " + My.Resources.ResourceStrings.txtOdcien + ": " & kaSpotTinta & "%")
@@ -134,7 +134,7 @@ Partial Public Class Znaczniki_Marginesy
     Private Sub btn_OK_Click(ByVal sender As Object, _
                                  ByVal e As System.EventArgs) _
                                  Handles btn_OK.Click
-        SettingsExporter.zapisz_ustawienia_wzor(My.Settings.Zestaw, False)
+        SettingsExporter.SaveMarginSettingsFile(My.Settings.Zestaw, False)
         Anuluj = True
         Me.Close()
     End Sub
@@ -187,8 +187,8 @@ Partial Public Class Znaczniki_Marginesy
     ''' skipped.
     ''' </summary>
     Private Sub BTN_ZapiszDomyslne_Click_1(ByVal sender As Object, ByVal e As EventArgs) Handles btn_ZapiszDomyslne.Click
-        SettingsExporter.zapisz_ustawienia_wzor(My.Settings.Zestaw, True)
-        SettingsExporter.zapisz_ustawienia_wzor(My.Settings.Zestaw, False)
+        SettingsExporter.SaveMarginSettingsFile(My.Settings.Zestaw, True)
+        SettingsExporter.SaveMarginSettingsFile(My.Settings.Zestaw, False)
         Anuluj = True
         Me.Close()
     End Sub

@@ -187,7 +187,7 @@ Public Class Znaczniki_Pasery
         ImpositionState.ColumnGap = zpK
         ImpositionState.IsFlipped = zpSpot
         ImpositionState.ProfileName = zpSpotName
-        ImpositionState.Paser_TintaSpot = zpSpotTinta
+        ImpositionState.SpotTint = zpSpotTinta
         Form_Kolor.ShowDialog()
         If Form_Kolor.DialogResult = DialogResult.OK Then
             zpC = ImpositionState.GapHeight
@@ -196,7 +196,7 @@ Public Class Znaczniki_Pasery
             zpK = ImpositionState.ColumnGap
             zpSpot = ImpositionState.IsFlipped
             zpSpotName = ImpositionState.ProfileName
-            zpSpotTinta = ImpositionState.Paser_TintaSpot
+            zpSpotTinta = ImpositionState.SpotTint
 
             If zpSpot = False Then
                 ' VB "/" yields a Double, so percentages 0–100 become fractions 0–1 without

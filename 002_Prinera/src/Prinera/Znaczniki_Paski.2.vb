@@ -19,7 +19,7 @@ Partial Public Class Znaczniki_Paski
         ImpositionState.PrintCopies = SettingsExporter.PageRotations(Numer_kostki)
         ImpositionState.ColumnGap = SettingsExporter.PageWidths(Numer_kostki)
         ImpositionState.IsFlipped = SettingsExporter.PageEnabled(Numer_kostki)
-        ImpositionState.Dzial = SettingsExporter.PageFlags(Numer_kostki)
+        ImpositionState.SpotTint = SettingsExporter.PageFlags(Numer_kostki)
 
         ' An empty label is replaced with RGB(255, 255, 240), so that value is written back if the
         ' colour dialog leaves it unchanged.
@@ -37,7 +37,7 @@ Partial Public Class Znaczniki_Paski
         SettingsExporter.PageWidths(Numer_kostki) = ImpositionState.ColumnGap
         SettingsExporter.PageEnabled(Numer_kostki) = ImpositionState.IsFlipped
         SettingsExporter.PageLabels(Numer_kostki) = ImpositionState.ProfileName
-        SettingsExporter.PageFlags(Numer_kostki) = ImpositionState.Dzial
+        SettingsExporter.PageFlags(Numer_kostki) = ImpositionState.SpotTint
 
         Odswiez_kostki()
         Form_Glowna.Rysuj_ctp(False)

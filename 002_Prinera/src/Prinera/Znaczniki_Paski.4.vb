@@ -7,7 +7,7 @@ Partial Public Class Znaczniki_Paski
 
 
     Private Sub ShowStripInfo(ByVal d As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles _
-            K1.MouseMove, K2.MouseMove, K3.MouseMove, K4.MouseMove, K5.MouseMove, K6.MouseMove, K7.MouseMove, K8.MouseMove, K9.MouseMove, K10.MouseMove, K11.MouseMove, K12.MouseMove
+            OptionCheckBox1.MouseMove, OptionCheckBox2.MouseMove, OptionCheckBox3.MouseMove, OptionCheckBox4.MouseMove, OptionCheckBox5.MouseMove, OptionCheckBox6.MouseMove, OptionCheckBox7.MouseMove, OptionCheckBox8.MouseMove, OptionCheckBox9.MouseMove, OptionCheckBox10.MouseMove, OptionCheckBox11.MouseMove, OptionCheckBox12.MouseMove
         Dim numer As Integer
 
         ' A white background marks an unused marker, and the label is cleared.

@@ -133,7 +133,7 @@ Public Class Znaczniki_Wycinka
         ImpositionState.ColumnGap = BlackValue
         ImpositionState.IsFlipped = zwSpot
         ImpositionState.ProfileName = zwSpotName
-        ImpositionState.ColorTint = zwSpotTinta
+        ImpositionState.SpotTint = zwSpotTinta
         Form_Kolor.ShowDialog()
         If Form_Kolor.DialogResult = DialogResult.OK Then
             CyanValue = ImpositionState.GapHeight
@@ -143,7 +143,7 @@ Public Class Znaczniki_Wycinka
 
             zwSpot = ImpositionState.IsFlipped
             zwSpotName = ImpositionState.ProfileName
-            zwSpotTinta = ImpositionState.ColorTint
+            zwSpotTinta = ImpositionState.SpotTint
 
             If zwSpot = False Then
                 btn_KolorZnacznikaWycinki.Text = My.Resources.ResourceStrings.txtKolor & " C:" & CyanValue & " M:" & MagentaValue & " Y:" & YellowValue & " K:" & BlackValue

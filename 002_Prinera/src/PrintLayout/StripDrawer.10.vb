@@ -18,7 +18,7 @@ Partial Module StripDrawer
     Dim pozycjaY As Single = 0
     '***************GORNE PASKI
     'GORA POD INDEKS
-        DrawHorizontalRuler("5918", 0, CurrentY, BaseY + App.Geometry.ImpositionState.ScaleX + App.Geometry.ImpositionState.SheetOffsetX + App.Geometry.ImpositionState.StripOffset)
+        DrawHorizontalRuler("5918", 0, CurrentY, BaseY + App.Geometry.ImpositionState.ScaleX + App.Geometry.ImpositionState.SheetOffsetX + App.Geometry.ImpositionState.SideMarginMarkLength)
         'paska krojcza
         For i = 1 To StripCount2
             DrawHorizontalRuler("5918", BaseX, CurrentY, Ui.AppServices.Forms.Form_PasekWykonaj.virt_BruttoH)
@@ -34,9 +34,9 @@ Partial Module StripDrawer
             pozycjaY += Ui.AppServices.Forms.Form_PasekWykonaj.virt_BruttoH
         Next
     'PASEK BOCZNY PRAWY
-    DrawHorizontalRuler("5918", BaseX, CurrentY, ExtraWidth + App.Geometry.ImpositionState.ScaleX + App.Geometry.ImpositionState.SheetOffsetX + App.Geometry.ImpositionState.StripOffset)
+    DrawHorizontalRuler("5918", BaseX, CurrentY, ExtraWidth + App.Geometry.ImpositionState.ScaleX + App.Geometry.ImpositionState.SheetOffsetX + App.Geometry.ImpositionState.SideMarginMarkLength)
     'PASEK BOCZNY LEWY
-    DrawHorizontalRuler("5918", BaseY + App.Geometry.ImpositionState.ScaleX + App.Geometry.ImpositionState.SheetOffsetX + App.Geometry.ImpositionState.StripOffset, CurrentY + 6, pozycjaY + SettingsExport.SettingsExporter.XPosition)
+    DrawHorizontalRuler("5918", BaseY + App.Geometry.ImpositionState.ScaleX + App.Geometry.ImpositionState.SheetOffsetX + App.Geometry.ImpositionState.SideMarginMarkLength, CurrentY + 6, pozycjaY + SettingsExport.SettingsExporter.XPosition)
 
     'DOLNA KRAWEDZ Papieru
     CurrentY = BaseOffset + App.Geometry.ImpositionState.PaperHeightAdjust - App.Geometry.ImpositionState.SheetOffsetY - App.Geometry.ImpositionState.PlateIndexC - 10 - 13
@@ -48,7 +48,7 @@ Partial Module StripDrawer
 
     '***************DOLNE PASKI
     'DOL POD INDEKS
-        DrawHorizontalRuler("5918", 0, CurrentY, BaseY + App.Geometry.ImpositionState.ScaleX + App.Geometry.ImpositionState.SheetOffsetX + App.Geometry.ImpositionState.StripOffset + BottomMargin3)
+        DrawHorizontalRuler("5918", 0, CurrentY, BaseY + App.Geometry.ImpositionState.ScaleX + App.Geometry.ImpositionState.SheetOffsetX + App.Geometry.ImpositionState.SideMarginMarkLength + BottomMargin3)
         'paska krojcza
         For i = 1 To StripCount2 - 1
             RightSpacing = CSng(Ui.AppServices.Forms.Form_Glowna.NUD_Sl_i.Value)
@@ -70,9 +70,9 @@ Partial Module StripDrawer
     ' values.
     DrawHorizontalRuler("5918", BaseX, CurrentY, Ui.AppServices.Forms.Form_PasekWykonaj.virt_BruttoH - RightSpacing - LeftSpacing)
     'PASEK BOCZNY PRAWY
-    DrawHorizontalRuler("5918", BaseX, CurrentY, RightSpacing + ExtraWidth + App.Geometry.ImpositionState.ScaleX + App.Geometry.ImpositionState.SheetOffsetX + App.Geometry.ImpositionState.StripOffset)
+    DrawHorizontalRuler("5918", BaseX, CurrentY, RightSpacing + ExtraWidth + App.Geometry.ImpositionState.ScaleX + App.Geometry.ImpositionState.SheetOffsetX + App.Geometry.ImpositionState.SideMarginMarkLength)
     'PASEK BOCZNY LEWY
-    DrawHorizontalRuler("5918", BaseY + App.Geometry.ImpositionState.ScaleX + App.Geometry.ImpositionState.SheetOffsetX + App.Geometry.ImpositionState.StripOffset + BottomMargin3, CurrentY + 6, pozycjaY - BottomMargin3 - BottomMargin2 + SettingsExport.SettingsExporter.XPosition)
+    DrawHorizontalRuler("5918", BaseY + App.Geometry.ImpositionState.ScaleX + App.Geometry.ImpositionState.SheetOffsetX + App.Geometry.ImpositionState.SideMarginMarkLength + BottomMargin3, CurrentY + 6, pozycjaY - BottomMargin3 - BottomMargin2 + SettingsExport.SettingsExporter.XPosition)
 
 
     '***************NASTEPNY KRAWEDZ BRZEGU-----------------------
@@ -82,12 +82,12 @@ Partial Module StripDrawer
     'pasek lewy
     If App.Geometry.ImpositionState.SheetOffsetX > 0 Then DrawHorizontalRuler("5918", BaseX, CurrentY, App.Geometry.ImpositionState.SheetOffsetX)
     'pasek gorny prawy
-    If App.Geometry.ImpositionState.StripOffset > 0 Then DrawHorizontalRuler("5918", BaseX, CurrentY, App.Geometry.ImpositionState.StripOffset)
+    If App.Geometry.ImpositionState.SideMarginMarkLength > 0 Then DrawHorizontalRuler("5918", BaseX, CurrentY, App.Geometry.ImpositionState.SideMarginMarkLength)
     ' BaseX moves to the right edge: paper width less the four right-side widths. For example,
     ' 1000 − (10 + 5 + 5 + 5) = 975.
-    BaseX = App.Geometry.ImpositionState.PaperWidthAdjust - (ExtraWidth + App.Geometry.ImpositionState.SheetOffsetX + App.Geometry.ImpositionState.StripOffset + App.Geometry.ImpositionState.ScaleX)
+    BaseX = App.Geometry.ImpositionState.PaperWidthAdjust - (ExtraWidth + App.Geometry.ImpositionState.SheetOffsetX + App.Geometry.ImpositionState.SideMarginMarkLength + App.Geometry.ImpositionState.ScaleX)
     'pasek gorny krojczy
-    If App.Geometry.ImpositionState.StripOffset > 0 Then DrawHorizontalRuler("5918", BaseX, CurrentY, App.Geometry.ImpositionState.StripOffset)
+    If App.Geometry.ImpositionState.SideMarginMarkLength > 0 Then DrawHorizontalRuler("5918", BaseX, CurrentY, App.Geometry.ImpositionState.SideMarginMarkLength)
     'pasek gorny krojczy
     If App.Geometry.ImpositionState.SheetOffsetX > 0 Then DrawHorizontalRuler("5918", BaseX, CurrentY, App.Geometry.ImpositionState.SheetOffsetX)
     'notatnik GORNY prawy

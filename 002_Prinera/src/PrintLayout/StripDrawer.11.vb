@@ -14,32 +14,32 @@ Partial Module StripDrawer
             CurrentY = BaseOffset + ImpositionState.SheetOffsetY + ImpositionState.PlateIndexB + TopMargin + 7
         End If
 
-        DrawHorizontalRuler(Xs_elem.Znacznik, 0, CurrentY, BaseY + ImpositionState.ScaleX + ImpositionState.SheetOffsetX + ImpositionState.EdgeMargin)
+        DrawHorizontalRuler(StringTable.StringTable.LookupString(56918), 0, CurrentY, BaseY + ImpositionState.ScaleX + ImpositionState.SheetOffsetX + ImpositionState.SideMarginMarkLength)
         Dim x0 As Single = 0
         Dim i As Integer
         For i = 1 To ImpositionState.PlateColumnsCount
-            DrawHorizontalRuler(Xs_elem.Znacznik, BaseX, CurrentY, SettingsExporter.SourceMatrix(i, d - 1))
-            If ImpositionState.CellWidthGrid(i, d - 1) > 0 Then DrawHorizontalRuler(Xs_elem.Znacznik, BaseX, CurrentY, ImpositionState.CellWidthGrid(i, d - 1))
+            DrawHorizontalRuler(StringTable.StringTable.LookupString(56918), BaseX, CurrentY, SettingsExporter.SourceMatrix(i, d - 1))
+            If ImpositionState.CellWidthGrid(i, d - 1) > 0 Then DrawHorizontalRuler(StringTable.StringTable.LookupString(56918), BaseX, CurrentY, ImpositionState.CellWidthGrid(i, d - 1))
             ' PlateColumnsCount / 2 is a Double, so with an odd count (5 gives 2.5) no i matches
             ' and these middle-column steps are skipped.
-            If i = ImpositionState.PlateColumnsCount / 2 And SettingsExporter.XPosition > 0 Then DrawHorizontalRuler(Xs_elem.Znacznik, BaseX, CurrentY, SettingsExporter.XPosition)
+            If i = ImpositionState.PlateColumnsCount / 2 And SettingsExporter.XPosition > 0 Then DrawHorizontalRuler(StringTable.StringTable.LookupString(56918), BaseX, CurrentY, SettingsExporter.XPosition)
             If i = ImpositionState.PlateColumnsCount / 2 Then _indentWidth = BaseX - ImpositionState.CellWidthGrid(CInt(ImpositionState.PlateColumnsCount / 2), d - 1) - SettingsExporter.XPosition
             x0 = x0 + SettingsExporter.SourceMatrix(i, d - 1) + ImpositionState.CellWidthGrid(i, d - 1)
 
         Next
 
-        DrawHorizontalRuler(Xs_elem.Znacznik, BaseX, CurrentY, ExtraWidth + ImpositionState.ScaleX + ImpositionState.SheetOffsetX + ImpositionState.EdgeMargin)
+        DrawHorizontalRuler(StringTable.StringTable.LookupString(56918), BaseX, CurrentY, ExtraWidth + ImpositionState.ScaleX + ImpositionState.SheetOffsetX + ImpositionState.SideMarginMarkLength)
 
-        DrawHorizontalRuler(Xs_elem.Znacznik, BaseY + ImpositionState.ScaleX + ImpositionState.SheetOffsetX + ImpositionState.EdgeMargin, CurrentY + 6, x0 + SettingsExporter.XPosition)
+        DrawHorizontalRuler(StringTable.StringTable.LookupString(56918), BaseY + ImpositionState.ScaleX + ImpositionState.SheetOffsetX + ImpositionState.SideMarginMarkLength, CurrentY + 6, x0 + SettingsExporter.XPosition)
         ' CInt rounds halves to even, so with 7 columns this reads column 4, while with 5 it reads
         ' column 2.
-        If ImpositionState.CellWidthGrid(CInt(ImpositionState.PlateColumnsCount / 2), d - 1) > 0 And SettingsExporter.XPosition > 0 Then DrawHorizontalRuler(Xs_elem.Znacznik, _indentWidth, CurrentY - 12, ImpositionState.CellWidthGrid(CInt(ImpositionState.PlateColumnsCount / 2), d - 1) + SettingsExporter.XPosition)
+        If ImpositionState.CellWidthGrid(CInt(ImpositionState.PlateColumnsCount / 2), d - 1) > 0 And SettingsExporter.XPosition > 0 Then DrawHorizontalRuler(StringTable.StringTable.LookupString(56918), _indentWidth, CurrentY - 12, ImpositionState.CellWidthGrid(CInt(ImpositionState.PlateColumnsCount / 2), d - 1) + SettingsExporter.XPosition)
         ' The bottom strip is measured up from the adjusted paper height; when the bottom bar is
         ' on, it moves further up by the bar and the nudge spacing.
         CurrentY = BaseOffset + ImpositionState.PaperHeightAdjust - ImpositionState.SheetOffsetY - ImpositionState.PlateIndexC - 10 - 13
         If (My.Forms.Znaczniki_Paski.SB_PasekNaDole.Value And My.Forms.Znaczniki_Paski.sb_PASKI.Value) Then CurrentY = CurrentY - SettingsExporter.Opacity - System.Convert.ToSingle(My.Forms.Znaczniki_Paski.nud_OdsuniecieBrodzikow.Value)
 
-        DrawHorizontalRuler(Xs_elem.Znacznik, 0, CurrentY, BaseY + ImpositionState.ScaleX + ImpositionState.SheetOffsetX + ImpositionState.EdgeMargin + BottomMargin3)
+        DrawHorizontalRuler(StringTable.StringTable.LookupString(56918), 0, CurrentY, BaseY + ImpositionState.ScaleX + ImpositionState.SheetOffsetX + ImpositionState.SideMarginMarkLength + BottomMargin3)
         ' Each step pairs column i with i + 1, so the last column is drawn after the loop. A
         ' single column skips the loop.
         For i = 1 To ImpositionState.PlateColumnsCount - 1
@@ -57,30 +57,30 @@ Partial Module StripDrawer
             If ImpositionState.CutMarkFlagGrid(i + 1, ImpositionState.PlateCopies, ImpositionState.ActiveSheetIndex, d - 1) = 90 Then LeftSpacing = My.Forms.Form_PasekWykonaj.NUD_Sd_i_Value
             If ImpositionState.CutMarkFlagGrid(i + 1, ImpositionState.PlateCopies, ImpositionState.ActiveSheetIndex, d - 1) = 270 Then LeftSpacing = My.Forms.Form_PasekWykonaj.NUD_Sg_i_Value
 
-            DrawHorizontalRuler(Xs_elem.Znacznik, BaseX, CurrentY, ImpositionState.ScaleGrid(i, d - 1))
+            DrawHorizontalRuler(StringTable.StringTable.LookupString(56918), BaseX, CurrentY, ImpositionState.ScaleGrid(i, d - 1))
             If i = ImpositionState.PlateColumnsCount / 2 Then
-                DrawHorizontalRuler(Xs_elem.Znacznik, BaseX, CurrentY, LeftSpacing + RightSpacing + ImpositionState.CellWidthGrid(i, d - 1) + SettingsExporter.XPosition)
+                DrawHorizontalRuler(StringTable.StringTable.LookupString(56918), BaseX, CurrentY, LeftSpacing + RightSpacing + ImpositionState.CellWidthGrid(i, d - 1) + SettingsExporter.XPosition)
             Else
-                DrawHorizontalRuler(Xs_elem.Znacznik, BaseX, CurrentY, LeftSpacing + RightSpacing + ImpositionState.CellWidthGrid(i, d - 1))
+                DrawHorizontalRuler(StringTable.StringTable.LookupString(56918), BaseX, CurrentY, LeftSpacing + RightSpacing + ImpositionState.CellWidthGrid(i, d - 1))
             End If
         Next
-        DrawHorizontalRuler(Xs_elem.Znacznik, BaseX, CurrentY, ImpositionState.ScaleGrid(ImpositionState.PlateColumnsCount, d - 1))
-        DrawHorizontalRuler(Xs_elem.Znacznik, BaseX, CurrentY, RightSpacing + ImpositionState.CellWidthGrid(ImpositionState.PlateColumnsCount, d - 1) + ExtraWidth + ImpositionState.ScaleX + ImpositionState.SheetOffsetX + ImpositionState.EdgeMargin)
+        DrawHorizontalRuler(StringTable.StringTable.LookupString(56918), BaseX, CurrentY, ImpositionState.ScaleGrid(ImpositionState.PlateColumnsCount, d - 1))
+        DrawHorizontalRuler(StringTable.StringTable.LookupString(56918), BaseX, CurrentY, RightSpacing + ImpositionState.CellWidthGrid(ImpositionState.PlateColumnsCount, d - 1) + ExtraWidth + ImpositionState.ScaleX + ImpositionState.SheetOffsetX + ImpositionState.SideMarginMarkLength)
 
-        DrawHorizontalRuler(Xs_elem.Znacznik, BaseY + ImpositionState.ScaleX + ImpositionState.SheetOffsetX + ImpositionState.EdgeMargin + BottomMargin3, CurrentY + 6, x0 - BottomMargin3 - BottomMargin2 + SettingsExporter.XPosition)
+        DrawHorizontalRuler(StringTable.StringTable.LookupString(56918), BaseY + ImpositionState.ScaleX + ImpositionState.SheetOffsetX + ImpositionState.SideMarginMarkLength + BottomMargin3, CurrentY + 6, x0 - BottomMargin3 - BottomMargin2 + SettingsExporter.XPosition)
         ' This row always includes the bar offset, whether or not the top bar is enabled.
         CurrentY = BaseOffset + SettingsExporter.Opacity + System.Convert.ToSingle(My.Forms.Znaczniki_Paski.nud_OdsuniecieBrodzikow.Value) + ImpositionState.SheetOffsetY + ImpositionState.PlateIndexB + 10 + 25
 
-        If ImpositionState.ScaleX > 0 Then DrawHorizontalRuler(Xs_elem.Znacznik, 0, CurrentY, ImpositionState.ScaleX)
-        If ImpositionState.SheetOffsetX > 0 Then DrawHorizontalRuler(Xs_elem.Znacznik, BaseX, CurrentY, ImpositionState.SheetOffsetX)
-        If ImpositionState.EdgeMargin > 0 Then DrawHorizontalRuler(Xs_elem.Znacznik, BaseX, CurrentY, ImpositionState.EdgeMargin)
+        If ImpositionState.ScaleX > 0 Then DrawHorizontalRuler(StringTable.StringTable.LookupString(56918), 0, CurrentY, ImpositionState.ScaleX)
+        If ImpositionState.SheetOffsetX > 0 Then DrawHorizontalRuler(StringTable.StringTable.LookupString(56918), BaseX, CurrentY, ImpositionState.SheetOffsetX)
+        If ImpositionState.SideMarginMarkLength > 0 Then DrawHorizontalRuler(StringTable.StringTable.LookupString(56918), BaseX, CurrentY, ImpositionState.SideMarginMarkLength)
         ' BaseX is moved to mirror the left markers from the right paper edge. It stays changed
         ' after this call.
-        BaseX = ImpositionState.PaperWidthAdjust - (ExtraWidth + ImpositionState.SheetOffsetX + ImpositionState.EdgeMargin + ImpositionState.ScaleX)
+        BaseX = ImpositionState.PaperWidthAdjust - (ExtraWidth + ImpositionState.SheetOffsetX + ImpositionState.SideMarginMarkLength + ImpositionState.ScaleX)
         ' These are drawn in reverse order, so the right side reads as a mirror image of the left.
-        If ImpositionState.EdgeMargin > 0 Then DrawHorizontalRuler(Xs_elem.Znacznik, BaseX, CurrentY, ImpositionState.EdgeMargin)
-        If ImpositionState.SheetOffsetX > 0 Then DrawHorizontalRuler(Xs_elem.Znacznik, BaseX, CurrentY, ImpositionState.SheetOffsetX)
-        If ImpositionState.ScaleX > 0 Then DrawHorizontalRuler(Xs_elem.Znacznik, BaseX, CurrentY, ImpositionState.ScaleX)
+        If ImpositionState.SideMarginMarkLength > 0 Then DrawHorizontalRuler(StringTable.StringTable.LookupString(56918), BaseX, CurrentY, ImpositionState.SideMarginMarkLength)
+        If ImpositionState.SheetOffsetX > 0 Then DrawHorizontalRuler(StringTable.StringTable.LookupString(56918), BaseX, CurrentY, ImpositionState.SheetOffsetX)
+        If ImpositionState.ScaleX > 0 Then DrawHorizontalRuler(StringTable.StringTable.LookupString(56918), BaseX, CurrentY, ImpositionState.ScaleX)
 
 
     End Sub

@@ -10,7 +10,7 @@ Partial Module StripDrawer
     ''' already holds.
     ''' </summary>
     Public Sub DrawStrips()
-        BaseX = BaseY + ImpositionState.ScaleX + ImpositionState.SheetOffsetX + ImpositionState.RulerOffsetX + 10 + 7
+        BaseX = BaseY + ImpositionState.ScaleX + ImpositionState.SheetOffsetX + ImpositionState.SideMarginMarkLength + 10 + 7
 
         Dim bruttoNaSlupach As Single = 0
 
@@ -48,7 +48,7 @@ Partial Module StripDrawer
 
         ' This column is mirrored from the paper's right edge, using the same terms subtracted
         ' from PaperWidthAdjust.
-        BaseX = BaseY + ImpositionState.PaperWidthAdjust - ImpositionState.ScaleX - ImpositionState.SheetOffsetX - ImpositionState.RulerOffsetX - 10 - 13
+        BaseX = BaseY + ImpositionState.PaperWidthAdjust - ImpositionState.ScaleX - ImpositionState.SheetOffsetX - ImpositionState.SideMarginMarkLength - 10 - 13
 
         If AppServices.Forms.Znaczniki_Paski.SB_PasekNaGorze.Value = True And AppServices.Forms.Znaczniki_Paski.sb_PASKI.Value = True Then
             DrawVerticalRuler(StringTable.StringTable.LookupString(56918), BaseX, 0, BaseOffset + SettingsExporter.Opacity + Convert.ToSingle(AppServices.Forms.Znaczniki_Paski.nud_OdsuniecieBrodzikow.Value) + ImpositionState.SheetOffsetY + ImpositionState.PlateIndexB + TopMargin)
@@ -92,7 +92,7 @@ Partial Module StripDrawer
             DrawVerticalRuler(StringTable.StringTable.LookupString(56918), BaseX + 6, BaseOffset + ImpositionState.SheetOffsetY + ImpositionState.PlateIndexB + TopMargin, bruttoNaSlupach + SettingsExporter.StripHeightLimit - TopMargin - BottomMargin)
         End If
 
-        BaseX = BaseY + ImpositionState.ScaleX + ImpositionState.SheetOffsetX + ImpositionState.RulerOffsetX + 10 + 27
+        BaseX = BaseY + ImpositionState.ScaleX + ImpositionState.SheetOffsetX + ImpositionState.SideMarginMarkLength + 10 + 27
 
         ' Each component gets its own section only when it is positive, so zero-length sections
         ' are not drawn.

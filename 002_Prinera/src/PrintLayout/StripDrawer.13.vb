@@ -12,7 +12,7 @@ Partial Module StripDrawer
     ''' </summary>
     Public Sub DrawSide(ByVal d As Integer) 'sloty z biekami
 
-        BaseX = BaseY + ImpositionState.ScaleX + ImpositionState.SheetOffsetX + ImpositionState.SideMargin + 10 + 7
+        BaseX = BaseY + ImpositionState.ScaleX + ImpositionState.SheetOffsetX + ImpositionState.SideMarginMarkLength + 10 + 7
 
         Dim Odsunecie As Single = 0
 
@@ -67,7 +67,7 @@ Partial Module StripDrawer
 
         ' The second column is measured back from PaperWidthAdjust, using 10 + 13 where the first
         ' column uses 10 + 7.
-        BaseX = BaseY + ImpositionState.PaperWidthAdjust - ImpositionState.ScaleX - ImpositionState.SheetOffsetX - ImpositionState.SideMargin - 10 - 13
+        BaseX = BaseY + ImpositionState.PaperWidthAdjust - ImpositionState.ScaleX - ImpositionState.SheetOffsetX - ImpositionState.SideMarginMarkLength - 10 - 13
 
         If Znaczniki_Paski.SB_PasekNaGorze.Value And Znaczniki_Paski.sb_PASKI.Value Then
             DrawVerticalRuler("3", BaseX, 0, BaseOffset + SettingsExporter.Opacity + Convert.ToSingle(Znaczniki_Paski.nud_OdsuniecieBrodzikow.Value) + ImpositionState.SheetOffsetY + ImpositionState.PlateIndexB + TopMargin)
@@ -138,7 +138,7 @@ Partial Module StripDrawer
 
         ' The third column sits 20 units right of the first and splits the top and bottom offsets
         ' into their parts. Any part that is zero is skipped.
-        BaseX = BaseY + ImpositionState.ScaleX + ImpositionState.SheetOffsetX + ImpositionState.SideMargin + 10 + 27
+        BaseX = BaseY + ImpositionState.ScaleX + ImpositionState.SheetOffsetX + ImpositionState.SideMarginMarkLength + 10 + 27
 
         If Znaczniki_Paski.SB_PasekNaGorze.Value And Znaczniki_Paski.sb_PASKI.Value And SettingsExporter.Opacity > 0 Then
             DrawVerticalRuler("3", BaseX, 0, SettingsExporter.Opacity)

@@ -33,7 +33,7 @@ Partial Module StripDrawer
 
         ' Lead-in from x = 0 up to the first page column: the left margin plus ScaleX,
         ' SheetOffsetX and MarkEndX.
-        DrawHorizontalRuler(StringTable.StringTable.LookupString(56918), 0.0!, CurrentY, My.Settings.MarginesLewy + ImpositionState.ScaleX + ImpositionState.SheetOffsetX + ImpositionState.MarkEndX)
+        DrawHorizontalRuler(StringTable.StringTable.LookupString(56918), 0.0!, CurrentY, My.Settings.MarginesLewy + ImpositionState.ScaleX + ImpositionState.SheetOffsetX + ImpositionState.SideMarginMarkLength)
 
         ' One strip per column. Sadd ends as CurrentMode * StripWidth, so 4 columns of 210 give
         ' 840.
@@ -74,7 +74,7 @@ Partial Module StripDrawer
         Next
 
         ' The closing segment uses the right margin instead of the left.
-        DrawHorizontalRuler(StringTable.StringTable.LookupString(56918), BaseX, CurrentY, My.Settings.MarginesPrawy + ImpositionState.ScaleX + ImpositionState.SheetOffsetX + ImpositionState.MarkEndX)
+        DrawHorizontalRuler(StringTable.StringTable.LookupString(56918), BaseX, CurrentY, My.Settings.MarginesPrawy + ImpositionState.ScaleX + ImpositionState.SheetOffsetX + ImpositionState.SideMarginMarkLength)
         ' The trim gap enters the overall length whenever the 12-up layout runs in either mode,
         ' not only at the column where it was drawn.
         If AppServices.Forms.Form_Glowna.ButtonX_12.Checked = True And (LayoutCalculator.Mode = StringTable.StringTable.LookupString(76062) Or LayoutCalculator.Mode = StringTable.StringTable.LookupString(76088)) Then
@@ -85,7 +85,7 @@ Partial Module StripDrawer
 
         ' Overall dimension line, 6 units below the row, spanning all columns plus the centre gap
         ' and trim gap, e.g. 840 + 10 + 3 = 853.
-        DrawHorizontalRuler(StringTable.StringTable.LookupString(56918), My.Settings.MarginesLewy + ImpositionState.ScaleX + ImpositionState.SheetOffsetX + ImpositionState.MarkEndX, CurrentY + 6.0!, Sadd + SettingsExporter.XPosition + ZapasNaObciecie)
+        DrawHorizontalRuler(StringTable.StringTable.LookupString(56918), My.Settings.MarginesLewy + ImpositionState.ScaleX + ImpositionState.SheetOffsetX + ImpositionState.SideMarginMarkLength, CurrentY + 6.0!, Sadd + SettingsExporter.XPosition + ZapasNaObciecie)
 
         ' CInt rounds halves to even, so 5 columns read index 2 and 7 columns read index 4.
         If ImpositionState.CellWidthGrid(CInt(ImpositionState.PlateColumnsCount / 2), d - 1) > 0 And SettingsExporter.XPosition > 0 Then
@@ -98,7 +98,7 @@ Partial Module StripDrawer
         If AppServices.Forms.Znaczniki_Paski.SB_PasekNaDole.Value = True And AppServices.Forms.Znaczniki_Paski.sb_PASKI.Value = True Then
             CurrentY = CurrentY - (SettingsExporter.Opacity) - (Convert.ToSingle(AppServices.Forms.Znaczniki_Paski.nud_OdsuniecieBrodzikow.Value))
         End If
-        DrawHorizontalRuler(StringTable.StringTable.LookupString(56918), 0.0!, CurrentY, My.Settings.MarginesLewy + ImpositionState.ScaleX + ImpositionState.SheetOffsetX + ImpositionState.MarkEndX + BottomMargin3)
+        DrawHorizontalRuler(StringTable.StringTable.LookupString(56918), 0.0!, CurrentY, My.Settings.MarginesLewy + ImpositionState.ScaleX + ImpositionState.SheetOffsetX + ImpositionState.SideMarginMarkLength + BottomMargin3)
 
         ' Inclusive column range per pages-per-sheet button: 2-up and 4-up use 1..1, 8-up 3..3,
         ' 12-up 4..5 and 16-up 5..7. If several buttons are checked the later check wins; with
@@ -278,16 +278,16 @@ Partial Module StripDrawer
             DrawHorizontalRuler(StringTable.StringTable.LookupString(56918), BaseX, CurrentY, _pageWidth)
 
             ' Closing segment on the right edge.
-            DrawHorizontalRuler(StringTable.StringTable.LookupString(56918), BaseX, CurrentY, BottomMargin2 + ExtraWidth + ImpositionState.ScaleX + ImpositionState.SheetOffsetX + ImpositionState.MarkEndX)
+            DrawHorizontalRuler(StringTable.StringTable.LookupString(56918), BaseX, CurrentY, BottomMargin2 + ExtraWidth + ImpositionState.ScaleX + ImpositionState.SheetOffsetX + ImpositionState.SideMarginMarkLength)
 
             ' Starts BottomMargin3 further right than the top dimension line, and its length drops
             ' BottomMargin3 and BottomMargin2 from Sadd.
-            DrawHorizontalRuler(StringTable.StringTable.LookupString(56918), My.Settings.MarginesLewy + ImpositionState.ScaleX + ImpositionState.SheetOffsetX + ImpositionState.MarkEndX + BottomMargin3, CurrentY + 6.0!, Sadd - BottomMargin3 - BottomMargin2 + SettingsExporter.XPosition + ZapasNaObciecie)
+            DrawHorizontalRuler(StringTable.StringTable.LookupString(56918), My.Settings.MarginesLewy + ImpositionState.ScaleX + ImpositionState.SheetOffsetX + ImpositionState.SideMarginMarkLength + BottomMargin3, CurrentY + 6.0!, Sadd - BottomMargin3 - BottomMargin2 + SettingsExporter.XPosition + ZapasNaObciecie)
         Else
-            DrawHorizontalRuler(StringTable.StringTable.LookupString(56918), BaseX, CurrentY, BottomMargin2 + ExtraWidth + ImpositionState.ScaleX + ImpositionState.SheetOffsetX + ImpositionState.MarkEndX)
+            DrawHorizontalRuler(StringTable.StringTable.LookupString(56918), BaseX, CurrentY, BottomMargin2 + ExtraWidth + ImpositionState.ScaleX + ImpositionState.SheetOffsetX + ImpositionState.SideMarginMarkLength)
 
 
-            DrawHorizontalRuler(StringTable.StringTable.LookupString(56918), My.Settings.MarginesLewy + ImpositionState.ScaleX + ImpositionState.SheetOffsetX + ImpositionState.MarkEndX + BottomMargin3, CurrentY + 6.0!, Sadd - BottomMargin3 - BottomMargin2 + SettingsExporter.XPosition + ZapasNaObciecie)
+            DrawHorizontalRuler(StringTable.StringTable.LookupString(56918), My.Settings.MarginesLewy + ImpositionState.ScaleX + ImpositionState.SheetOffsetX + ImpositionState.SideMarginMarkLength + BottomMargin3, CurrentY + 6.0!, Sadd - BottomMargin3 - BottomMargin2 + SettingsExporter.XPosition + ZapasNaObciecie)
         End If
         ' Info-block row. Unlike the top row, Opacity and the strip offset are added regardless of
         ' the strip switches; together with the 12 added below, the fixed part is 25 + 12 = 37.
@@ -324,8 +324,8 @@ Partial Module StripDrawer
             DrawHorizontalRuler(StringTable.StringTable.LookupString(56918), BaseX, CurrentY, ImpositionState.SheetOffsetX)
         End If
 
-        If ImpositionState.MarkEndX > 0 Then
-            DrawHorizontalRuler(StringTable.StringTable.LookupString(56918), BaseX, CurrentY, ImpositionState.MarkEndX)
+        If ImpositionState.SideMarginMarkLength > 0 Then
+            DrawHorizontalRuler(StringTable.StringTable.LookupString(56918), BaseX, CurrentY, ImpositionState.SideMarginMarkLength)
         End If
 
 
@@ -333,13 +333,13 @@ Partial Module StripDrawer
         ' 4) = 1068. The full width is Final_HPZ when sb_RozmiarMakiety is on, otherwise the plate
         ' width.
         If AppServices.Forms.Form_Glowna.sb_RozmiarMakiety.Checked = True Then
-            BaseX = AppServices.Forms.Form_Glowna.Final_HPZ - (ExtraWidth + ImpositionState.SheetOffsetX + ImpositionState.MarkEndX + ImpositionState.ScaleX)
+            BaseX = AppServices.Forms.Form_Glowna.Final_HPZ - (ExtraWidth + ImpositionState.SheetOffsetX + ImpositionState.SideMarginMarkLength + ImpositionState.ScaleX)
         End If
-        If AppServices.Forms.Form_Glowna.sb_RozmiarMakiety.Checked = False Then BaseX = Convert.ToSingle(AppServices.Forms.Form_Glowna.NUD_RPlyty_Szer_I.Value) - (ExtraWidth + ImpositionState.SheetOffsetX + ImpositionState.MarkEndX + ImpositionState.ScaleX)
+        If AppServices.Forms.Form_Glowna.sb_RozmiarMakiety.Checked = False Then BaseX = Convert.ToSingle(AppServices.Forms.Form_Glowna.NUD_RPlyty_Szer_I.Value) - (ExtraWidth + ImpositionState.SheetOffsetX + ImpositionState.SideMarginMarkLength + ImpositionState.ScaleX)
 
         ' The right side mirrors the left: the same parts in reverse order, ending with Xprim.
-        If ImpositionState.MarkEndX > 0 Then
-            DrawHorizontalRuler(StringTable.StringTable.LookupString(56918), BaseX, CurrentY, ImpositionState.MarkEndX)
+        If ImpositionState.SideMarginMarkLength > 0 Then
+            DrawHorizontalRuler(StringTable.StringTable.LookupString(56918), BaseX, CurrentY, ImpositionState.SideMarginMarkLength)
         End If
 
         If ImpositionState.SheetOffsetX > 0 Then

@@ -10,7 +10,7 @@ Partial Module StripDrawer
             CurrentY = My.Settings.MarginesGorny + App.Geometry.ImpositionState.SheetOffsetY + App.Geometry.ImpositionState.PlateIndexB + 10 + 7
         End If
         Dim T1 As Single = 0
-        DrawHorizontalRuler(StringTable.StringTable.LookupString(56918), 0, CurrentY, My.Settings.MarginesLewy + App.Geometry.ImpositionState.ScaleX + App.Geometry.ImpositionState.SheetOffsetX + App.Geometry.ImpositionState.InnerMargin)
+        DrawHorizontalRuler(StringTable.StringTable.LookupString(56918), 0, CurrentY, My.Settings.MarginesLewy + App.Geometry.ImpositionState.ScaleX + App.Geometry.ImpositionState.SheetOffsetX + App.Geometry.ImpositionState.SideMarginMarkLength)
         For Licznik = 1 To StripCount2
             DrawHorizontalRuler(StringTable.StringTable.LookupString(56918), BaseX, CurrentY, Ui.AppServices.Forms.Form_PasekWykonaj.virt_BruttoH)
             ' / is floating-point division, so with an odd StripCount2 this never matches and no
@@ -21,13 +21,13 @@ Partial Module StripDrawer
             ' T1 is the total gross height of all strips. For example, 4 strips of 100 give 400.
             T1 += Ui.AppServices.Forms.Form_PasekWykonaj.virt_BruttoH
         Next
-        DrawHorizontalRuler(StringTable.StringTable.LookupString(56918), BaseX, CurrentY, My.Settings.MarginesPrawy + App.Geometry.ImpositionState.ScaleX + App.Geometry.ImpositionState.SheetOffsetX + App.Geometry.ImpositionState.InnerMargin)
+        DrawHorizontalRuler(StringTable.StringTable.LookupString(56918), BaseX, CurrentY, My.Settings.MarginesPrawy + App.Geometry.ImpositionState.ScaleX + App.Geometry.ImpositionState.SheetOffsetX + App.Geometry.ImpositionState.SideMarginMarkLength)
         ' A second row 6 below spans from the left margin across all strips.
-        DrawHorizontalRuler(StringTable.StringTable.LookupString(56918), My.Settings.MarginesLewy + App.Geometry.ImpositionState.ScaleX + App.Geometry.ImpositionState.SheetOffsetX + App.Geometry.ImpositionState.InnerMargin, CurrentY + 6, T1 + SettingsExport.SettingsExporter.XPosition)
+        DrawHorizontalRuler(StringTable.StringTable.LookupString(56918), My.Settings.MarginesLewy + App.Geometry.ImpositionState.ScaleX + App.Geometry.ImpositionState.SheetOffsetX + App.Geometry.ImpositionState.SideMarginMarkLength, CurrentY + 6, T1 + SettingsExport.SettingsExporter.XPosition)
         ' The bottom row is measured upward from the adjusted paper height.
         CurrentY = My.Settings.MarginesGorny + App.Geometry.ImpositionState.PaperHeightAdjust - App.Geometry.ImpositionState.SheetOffsetY - App.Geometry.ImpositionState.PlateIndexC - 10 - 13
         If Ui.AppServices.Forms.Znaczniki_Paski.SB_PasekNaDole.Value = True And Ui.AppServices.Forms.Znaczniki_Paski.sb_PASKI.Value = True Then : CurrentY = CurrentY - SettingsExport.SettingsExporter.Opacity - Convert.ToSingle(Ui.AppServices.Forms.Znaczniki_Paski.nud_OdsuniecieBrodzikow.Value) : End If
-        DrawHorizontalRuler(StringTable.StringTable.LookupString(56918), 0, CurrentY, My.Settings.MarginesLewy + App.Geometry.ImpositionState.ScaleX + App.Geometry.ImpositionState.SheetOffsetX + App.Geometry.ImpositionState.InnerMargin + BottomMargin3)
+        DrawHorizontalRuler(StringTable.StringTable.LookupString(56918), 0, CurrentY, My.Settings.MarginesLewy + App.Geometry.ImpositionState.ScaleX + App.Geometry.ImpositionState.SheetOffsetX + App.Geometry.ImpositionState.SideMarginMarkLength + BottomMargin3)
         ' Only StripCount2 - 1 strips are drawn here. The last one follows the loop, using the
         ' spacing values left by the final pass. With one strip or fewer, those values stay from
         ' the previous call.
@@ -44,9 +44,9 @@ Partial Module StripDrawer
             End If
         Next
         DrawHorizontalRuler(StringTable.StringTable.LookupString(56918), BaseX, CurrentY, Ui.AppServices.Forms.Form_PasekWykonaj.virt_BruttoH - RightSpacing - LeftSpacing)
-        DrawHorizontalRuler(StringTable.StringTable.LookupString(56918), BaseX, CurrentY, RightSpacing + My.Settings.MarginesPrawy + App.Geometry.ImpositionState.ScaleX + App.Geometry.ImpositionState.SheetOffsetX + App.Geometry.ImpositionState.InnerMargin)
+        DrawHorizontalRuler(StringTable.StringTable.LookupString(56918), BaseX, CurrentY, RightSpacing + My.Settings.MarginesPrawy + App.Geometry.ImpositionState.ScaleX + App.Geometry.ImpositionState.SheetOffsetX + App.Geometry.ImpositionState.SideMarginMarkLength)
         ' The bottom total excludes both bottom margins.
-        DrawHorizontalRuler(StringTable.StringTable.LookupString(56918), My.Settings.MarginesLewy + App.Geometry.ImpositionState.ScaleX + App.Geometry.ImpositionState.SheetOffsetX + App.Geometry.ImpositionState.InnerMargin + BottomMargin3, CurrentY + 6, T1 - BottomMargin3 - BottomMargin2 + SettingsExport.SettingsExporter.XPosition)
+        DrawHorizontalRuler(StringTable.StringTable.LookupString(56918), My.Settings.MarginesLewy + App.Geometry.ImpositionState.ScaleX + App.Geometry.ImpositionState.SheetOffsetX + App.Geometry.ImpositionState.SideMarginMarkLength + BottomMargin3, CurrentY + 6, T1 - BottomMargin3 - BottomMargin2 + SettingsExport.SettingsExporter.XPosition)
         ' This Y always includes the strip allowance, whichever switches are set.
         CurrentY = My.Settings.MarginesGorny + SettingsExport.SettingsExporter.Opacity + Convert.ToSingle(Ui.AppServices.Forms.Znaczniki_Paski.nud_OdsuniecieBrodzikow.Value) + App.Geometry.ImpositionState.SheetOffsetY + App.Geometry.ImpositionState.PlateIndexB + 10 + 15
         BaseX = 0
@@ -65,12 +65,12 @@ Partial Module StripDrawer
         DrawHorizontalRuler(StringTable.StringTable.LookupString(56918), BaseX, CurrentY, My.Settings.MarginesLewy - Convert.ToSingle((Ui.AppServices.Forms.Form_Glowna.NUD_RPlyty_Szer_I.Value - Ui.AppServices.Forms.Form_Glowna.NUD_RPapieru_Szer_I.Value) / 2) - Przesuniecie_Z)
         If App.Geometry.ImpositionState.ScaleX > 0 Then DrawHorizontalRuler(StringTable.StringTable.LookupString(56918), BaseX, CurrentY, App.Geometry.ImpositionState.ScaleX)
         If App.Geometry.ImpositionState.SheetOffsetX > 0 Then DrawHorizontalRuler(StringTable.StringTable.LookupString(56918), BaseX, CurrentY, App.Geometry.ImpositionState.SheetOffsetX)
-        If App.Geometry.ImpositionState.InnerMargin > 0 Then DrawHorizontalRuler(StringTable.StringTable.LookupString(56918), BaseX, CurrentY, App.Geometry.ImpositionState.InnerMargin)
+        If App.Geometry.ImpositionState.SideMarginMarkLength > 0 Then DrawHorizontalRuler(StringTable.StringTable.LookupString(56918), BaseX, CurrentY, App.Geometry.ImpositionState.SideMarginMarkLength)
         ' The right-hand group starts at the full width minus its four parts, then draws them in
         ' the reverse order of the left-hand group.
-        If Ui.AppServices.Forms.Form_Glowna.sb_RozmiarMakiety.Checked = True Then BaseX = Ui.AppServices.Forms.Form_Glowna.Final_HPZ - (My.Settings.MarginesPrawy + App.Geometry.ImpositionState.SheetOffsetX + App.Geometry.ImpositionState.InnerMargin + App.Geometry.ImpositionState.ScaleX)
-        If Ui.AppServices.Forms.Form_Glowna.sb_RozmiarMakiety.Checked = False Then BaseX = Convert.ToSingle(Ui.AppServices.Forms.Form_Glowna.NUD_RPlyty_Szer_I.Value) - (My.Settings.MarginesPrawy + App.Geometry.ImpositionState.SheetOffsetX + App.Geometry.ImpositionState.InnerMargin + App.Geometry.ImpositionState.ScaleX)
-        If App.Geometry.ImpositionState.InnerMargin > 0 Then DrawHorizontalRuler(StringTable.StringTable.LookupString(56918), BaseX, CurrentY, App.Geometry.ImpositionState.InnerMargin)
+        If Ui.AppServices.Forms.Form_Glowna.sb_RozmiarMakiety.Checked = True Then BaseX = Ui.AppServices.Forms.Form_Glowna.Final_HPZ - (My.Settings.MarginesPrawy + App.Geometry.ImpositionState.SheetOffsetX + App.Geometry.ImpositionState.SideMarginMarkLength + App.Geometry.ImpositionState.ScaleX)
+        If Ui.AppServices.Forms.Form_Glowna.sb_RozmiarMakiety.Checked = False Then BaseX = Convert.ToSingle(Ui.AppServices.Forms.Form_Glowna.NUD_RPlyty_Szer_I.Value) - (My.Settings.MarginesPrawy + App.Geometry.ImpositionState.SheetOffsetX + App.Geometry.ImpositionState.SideMarginMarkLength + App.Geometry.ImpositionState.ScaleX)
+        If App.Geometry.ImpositionState.SideMarginMarkLength > 0 Then DrawHorizontalRuler(StringTable.StringTable.LookupString(56918), BaseX, CurrentY, App.Geometry.ImpositionState.SideMarginMarkLength)
         If App.Geometry.ImpositionState.SheetOffsetX > 0 Then DrawHorizontalRuler(StringTable.StringTable.LookupString(56918), BaseX, CurrentY, App.Geometry.ImpositionState.SheetOffsetX)
         If App.Geometry.ImpositionState.ScaleX > 0 Then DrawHorizontalRuler(StringTable.StringTable.LookupString(56918), BaseX, CurrentY, App.Geometry.ImpositionState.ScaleX)
         DrawHorizontalRuler(StringTable.StringTable.LookupString(56918), BaseX, CurrentY, My.Settings.MarginesLewy - Convert.ToSingle((Ui.AppServices.Forms.Form_Glowna.NUD_RPlyty_Szer_I.Value - Ui.AppServices.Forms.Form_Glowna.NUD_RPapieru_Szer_I.Value) / 2) - Przesuniecie_Z)

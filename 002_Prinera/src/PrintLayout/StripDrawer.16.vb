@@ -16,7 +16,7 @@ Namespace PrintLayout
             End If
             Dim Y As Single = 0
 
-            DrawHorizontalRuler(StringTable.StringTable.LookupString(56918), 0, CurrentY, My.Settings.MarginesLewy + ImpositionState.ScaleX + ImpositionState.SheetOffsetX + ImpositionState.Licowanie_BlisterFrame_X)
+            DrawHorizontalRuler(StringTable.StringTable.LookupString(56918), 0, CurrentY, My.Settings.MarginesLewy + ImpositionState.ScaleX + ImpositionState.SheetOffsetX + ImpositionState.SideMarginMarkLength)
 
             'Legowanie w poziomie
             For col = 1 To ImpositionState.PlateColumnsCount
@@ -43,9 +43,9 @@ Namespace PrintLayout
                 Y = Y + SettingsExporter.SourceMatrix(col, d - 1) + ImpositionState.CellWidthGrid(col, d - 1)
             Next
 
-            DrawHorizontalRuler(StringTable.StringTable.LookupString(56918), BaseX, CurrentY, My.Settings.MarginesPrawy + ImpositionState.ScaleX + ImpositionState.SheetOffsetX + ImpositionState.Licowanie_BlisterFrame_X)
+            DrawHorizontalRuler(StringTable.StringTable.LookupString(56918), BaseX, CurrentY, My.Settings.MarginesPrawy + ImpositionState.ScaleX + ImpositionState.SheetOffsetX + ImpositionState.SideMarginMarkLength)
 
-            DrawHorizontalRuler(StringTable.StringTable.LookupString(56918), My.Settings.MarginesLewy + ImpositionState.ScaleX + ImpositionState.SheetOffsetX + ImpositionState.Licowanie_BlisterFrame_X, CurrentY + 6, Y + SettingsExporter.XPosition)
+            DrawHorizontalRuler(StringTable.StringTable.LookupString(56918), My.Settings.MarginesLewy + ImpositionState.ScaleX + ImpositionState.SheetOffsetX + ImpositionState.SideMarginMarkLength, CurrentY + 6, Y + SettingsExporter.XPosition)
 
 
             If ImpositionState.CellWidthGrid(CInt(ImpositionState.PlateColumnsCount / 2), d - 1) > 0 And SettingsExporter.XPosition > 0 Then
@@ -62,7 +62,7 @@ Namespace PrintLayout
             End If
 
             'Odcinek przed kratkami składowymi
-            DrawHorizontalRuler(StringTable.StringTable.LookupString(56918), 0, CurrentY, My.Settings.MarginesLewy + ImpositionState.ScaleX + ImpositionState.SheetOffsetX + ImpositionState.Licowanie_BlisterFrame_X + BottomMargin3)
+            DrawHorizontalRuler(StringTable.StringTable.LookupString(56918), 0, CurrentY, My.Settings.MarginesLewy + ImpositionState.ScaleX + ImpositionState.SheetOffsetX + ImpositionState.SideMarginMarkLength + BottomMargin3)
 
             ' The loop stops one short because it reads row + 1. The last column is drawn after
             ' the loop.
@@ -113,8 +113,8 @@ Namespace PrintLayout
             DrawHorizontalRuler(StringTable.StringTable.LookupString(56918), BaseX, CurrentY, ImpositionState.ScaleGrid((ImpositionState.PlateColumnsCount), d - 1))
             ' RightSpacing still holds the value from the last loop pass (row = count - 1). With a
             ' single column the loop never runs, so it comes from an earlier call.
-            DrawHorizontalRuler(StringTable.StringTable.LookupString(56918), BaseX, CurrentY, RightSpacing + ImpositionState.CellWidthGrid((ImpositionState.PlateColumnsCount), d - 1) + My.Settings.MarginesPrawy + ImpositionState.ScaleX + ImpositionState.SheetOffsetX + ImpositionState.Licowanie_BlisterFrame_X)
-            DrawHorizontalRuler(StringTable.StringTable.LookupString(56918), My.Settings.MarginesLewy + ImpositionState.ScaleX + ImpositionState.SheetOffsetX + ImpositionState.Licowanie_BlisterFrame_X + BottomMargin3, CurrentY + 6, Y - BottomMargin3 - BottomMargin2 + SettingsExporter.XPosition)
+            DrawHorizontalRuler(StringTable.StringTable.LookupString(56918), BaseX, CurrentY, RightSpacing + ImpositionState.CellWidthGrid((ImpositionState.PlateColumnsCount), d - 1) + My.Settings.MarginesPrawy + ImpositionState.ScaleX + ImpositionState.SheetOffsetX + ImpositionState.SideMarginMarkLength)
+            DrawHorizontalRuler(StringTable.StringTable.LookupString(56918), My.Settings.MarginesLewy + ImpositionState.ScaleX + ImpositionState.SheetOffsetX + ImpositionState.SideMarginMarkLength + BottomMargin3, CurrentY + 6, Y - BottomMargin3 - BottomMargin2 + SettingsExporter.XPosition)
 
             CurrentY = My.Settings.MarginesGorny + SettingsExporter.Opacity + Convert.ToSingle(Znaczniki_Paski.nud_OdsuniecieBrodzikow.Value) + ImpositionState.SheetOffsetY + ImpositionState.PlateIndexB + 10 + 15
 
@@ -136,15 +136,15 @@ Namespace PrintLayout
             DrawHorizontalRuler(StringTable.StringTable.LookupString(56918), BaseX, CurrentY, My.Settings.MarginesLewy - (Convert.ToSingle((Form_Glowna.NUD_RPlyty_Szer_I.Value - Form_Glowna.NUD_RPapieru_Szer_I.Value) / 2)) - yAdd)
             If ImpositionState.ScaleX > 0 Then DrawHorizontalRuler(StringTable.StringTable.LookupString(56918), BaseX, CurrentY, ImpositionState.ScaleX)
             If ImpositionState.SheetOffsetX > 0 Then DrawHorizontalRuler(StringTable.StringTable.LookupString(56918), BaseX, CurrentY, ImpositionState.SheetOffsetX)
-            If ImpositionState.Licowanie_BlisterFrame_X > 0 Then DrawHorizontalRuler(StringTable.StringTable.LookupString(56918), BaseX, CurrentY, ImpositionState.Licowanie_BlisterFrame_X)
+            If ImpositionState.SideMarginMarkLength > 0 Then DrawHorizontalRuler(StringTable.StringTable.LookupString(56918), BaseX, CurrentY, ImpositionState.SideMarginMarkLength)
 
             ' The right side starts this far from the right edge, then repeats the left-side
             ' segments in reverse order.
-            If Form_Glowna.sb_RozmiarMakiety.Checked Then BaseX = Form_Glowna.Final_HPZ - (My.Settings.MarginesPrawy + ImpositionState.SheetOffsetX + ImpositionState.Licowanie_BlisterFrame_X + ImpositionState.ScaleX)
-            If Not Form_Glowna.sb_RozmiarMakiety.Checked Then BaseX = Convert.ToSingle(Form_Glowna.NUD_RPlyty_Szer_I.Value) - (My.Settings.MarginesPrawy + ImpositionState.SheetOffsetX + ImpositionState.Licowanie_BlisterFrame_X + ImpositionState.ScaleX)
+            If Form_Glowna.sb_RozmiarMakiety.Checked Then BaseX = Form_Glowna.Final_HPZ - (My.Settings.MarginesPrawy + ImpositionState.SheetOffsetX + ImpositionState.SideMarginMarkLength + ImpositionState.ScaleX)
+            If Not Form_Glowna.sb_RozmiarMakiety.Checked Then BaseX = Convert.ToSingle(Form_Glowna.NUD_RPlyty_Szer_I.Value) - (My.Settings.MarginesPrawy + ImpositionState.SheetOffsetX + ImpositionState.SideMarginMarkLength + ImpositionState.ScaleX)
 
 
-            If ImpositionState.Licowanie_BlisterFrame_X > 0 Then DrawHorizontalRuler(StringTable.StringTable.LookupString(56918), BaseX, CurrentY, ImpositionState.Licowanie_BlisterFrame_X)
+            If ImpositionState.SideMarginMarkLength > 0 Then DrawHorizontalRuler(StringTable.StringTable.LookupString(56918), BaseX, CurrentY, ImpositionState.SideMarginMarkLength)
             If ImpositionState.SheetOffsetX > 0 Then DrawHorizontalRuler(StringTable.StringTable.LookupString(56918), BaseX, CurrentY, ImpositionState.SheetOffsetX)
             If ImpositionState.ScaleX > 0 Then DrawHorizontalRuler(StringTable.StringTable.LookupString(56918), BaseX, CurrentY, ImpositionState.ScaleX)
             DrawHorizontalRuler(StringTable.StringTable.LookupString(56918), BaseX, CurrentY, My.Settings.MarginesLewy - (Convert.ToSingle((Form_Glowna.NUD_RPlyty_Szer_I.Value - Form_Glowna.NUD_RPapieru_Szer_I.Value) / 2)) - yAdd)

@@ -5,7 +5,7 @@ Namespace PrintLayout
 Partial Module StripDrawer
     Public Sub DrawSheetLayout()
 
-        BaseX = BaseY + ImpositionState.ScaleX + ImpositionState.SheetOffsetX + ImpositionState.ExtraOffsetX + 10 + 7
+        BaseX = BaseY + ImpositionState.ScaleX + ImpositionState.SheetOffsetX + ImpositionState.SideMarginMarkLength + 10 + 7
         Dim d As Single = 0
         ' Opacity and the nud_OdsuniecieBrodzikow value join the top block only when both the top
         ' strip switch and sb_PASKI are on. Every top and bottom branch below follows the same
@@ -45,7 +45,7 @@ Partial Module StripDrawer
 
         ' This is the second side, measured back from BaseY + PaperWidthAdjust using the same
         ' offsets as the first side.
-        BaseX = BaseY + ImpositionState.PaperWidthAdjust - ImpositionState.ScaleX - ImpositionState.SheetOffsetX - ImpositionState.ExtraOffsetX - 10 - 13
+        BaseX = BaseY + ImpositionState.PaperWidthAdjust - ImpositionState.ScaleX - ImpositionState.SheetOffsetX - ImpositionState.SideMarginMarkLength - 10 - 13
 
         If Znaczniki_Paski.SB_PasekNaGorze.Value And Znaczniki_Paski.sb_PASKI.Value Then
             DrawVerticalRuler(StringTable.StringTable.LookupString(56918), BaseX, 0, BaseOffset + SettingsExport.SettingsExporter.Opacity + System.Convert.ToSingle(Znaczniki_Paski.nud_OdsuniecieBrodzikow.Value) + ImpositionState.SheetOffsetY + ImpositionState.PlateIndexB + TopMargin)
@@ -115,12 +115,12 @@ Partial Module StripDrawer
         ' The rotation of fold "1" picks the guide: 0 or 18 takes GuideOffsetF, and any other
         ' value takes GuideOffsetE.
         If Form_Glowna.DataGridView_Obroty_M(CStr(1).ToString, PageIndex).Value = 0 Or Form_Glowna.DataGridView_Obroty_M(CStr(1).ToString, PageIndex).Value = 18 Then
-            GuideOffset = ImpositionState.GuideOffsetF
+            _pageHeight = ImpositionState.GuideOffsetF
         Else
-            GuideOffset = ImpositionState.GuideOffsetE
+            _pageHeight = ImpositionState.GuideOffsetE
         End If
 
-        DrawVerticalRuler(StringTable.StringTable.LookupString(56918), BaseX, CurrentY, GuideOffset)
+        DrawVerticalRuler(StringTable.StringTable.LookupString(56918), BaseX, CurrentY, _pageHeight)
 
         ' The angle segment is drawn only in the 8, 12 and 16 modes, where it spans both fold
         ' offsets plus StripHeightLimit.
@@ -141,7 +141,7 @@ Partial Module StripDrawer
         'buchmechaniki na dole
         If LayoutCalculator.ColumnCount = 2 Then
             ' Only a two-column layout gets a second GuideOffset segment before the bottom block.
-            DrawVerticalRuler(StringTable.StringTable.LookupString(56918), BaseX, CurrentY, GuideOffset)
+            DrawVerticalRuler(StringTable.StringTable.LookupString(56918), BaseX, CurrentY, _pageHeight)
 
             If Znaczniki_Paski.SB_PasekNaDole.Value And Znaczniki_Paski.sb_PASKI.Value Then
                 DrawVerticalRuler(StringTable.StringTable.LookupString(56918), BaseX, CurrentY, BottomMargin + BottomOffset + SettingsExport.SettingsExporter.Opacity + System.Convert.ToSingle(Znaczniki_Paski.nud_OdsuniecieBrodzikow.Value) + ImpositionState.SheetOffsetY + ImpositionState.PlateIndexC)
@@ -167,7 +167,7 @@ Partial Module StripDrawer
         End If
 
         ' This is the third x position, 20 units right of the first (27 against 7).
-        BaseX = BaseY + ImpositionState.ScaleX + ImpositionState.SheetOffsetX + ImpositionState.ExtraOffsetX + 10 + 27
+        BaseX = BaseY + ImpositionState.ScaleX + ImpositionState.SheetOffsetX + ImpositionState.SideMarginMarkLength + 10 + 27
 
         DrawVerticalRuler(StringTable.StringTable.LookupString(56918), BaseX, 0, BaseOffset)
 

@@ -3,7 +3,7 @@ Partial Module StripDrawer
     ''' <summary>
     ''' Draws the vertical rulers for PageIndex using module state (BaseY, BaseOffset, TopMargin,
     ''' BottomMargin). It leaves BaseX, CurrentY, CurrentAngleOffset, NextAngleOffset and
-    ''' ActiveGuideOffset changed. d selects which side's paper-size marks are drawn.
+    ''' _pageHeight changed. d selects which side's paper-size marks are drawn.
     ''' </summary>
     Public Sub DrawStripLayout(d As Integer)
 
@@ -15,7 +15,7 @@ Partial Module StripDrawer
 
         ' Each ruler column is this base sum plus a fixed step: 7 here, 27 for the third column
         ' and 45 for the bottom-margin column.
-        BaseX = My.Settings.MarginesLewy + App.Geometry.ImpositionState.ScaleX + App.Geometry.ImpositionState.SheetOffsetX + App.Geometry.ImpositionState.GripWidth + 10 + 7
+        BaseX = My.Settings.MarginesLewy + App.Geometry.ImpositionState.ScaleX + App.Geometry.ImpositionState.SheetOffsetX + App.Geometry.ImpositionState.SideMarginMarkLength + 10 + 7
 
         Dim akum_dol As Single = 0
 
@@ -66,7 +66,7 @@ Partial Module StripDrawer
 
         ' This column mirrors the first: the margin, offset and grip terms are subtracted from
         ' BaseY + PaperWidthAdjust instead of added, with 13 in place of 7.
-        BaseX = BaseY + App.Geometry.ImpositionState.PaperWidthAdjust - App.Geometry.ImpositionState.ScaleX - App.Geometry.ImpositionState.SheetOffsetX - App.Geometry.ImpositionState.GripWidth - 10 - 13
+        BaseX = BaseY + App.Geometry.ImpositionState.PaperWidthAdjust - App.Geometry.ImpositionState.ScaleX - App.Geometry.ImpositionState.SheetOffsetX - App.Geometry.ImpositionState.SideMarginMarkLength - 10 - 13
 
         If Ui.AppServices.Forms.Znaczniki_Paski.SB_PasekNaGorze.Value = True And Ui.AppServices.Forms.Znaczniki_Paski.sb_PASKI.Value = True Then
             DrawVerticalRuler(StringTable.StringTable.LookupString(56918), BaseX, 0, BaseOffset + SettingsExport.SettingsExporter.Opacity + System.Convert.ToSingle(Ui.AppServices.Forms.Znaczniki_Paski.nud_OdsuniecieBrodzikow.Value) + App.Geometry.ImpositionState.SheetOffsetY + App.Geometry.ImpositionState.PlateIndexB + TopMargin)
@@ -176,15 +176,15 @@ Partial Module StripDrawer
         ' The guide offset depends only on the code in the column named after ColumnCount. A code
         ' of 0 or 18 selects GuideOffsetF, and any other value selects GuideOffsetE.
         If Ui.AppServices.Forms.Form_Glowna.DataGridView_Obroty_M.Item(CInt(Imposition.LayoutCalculator.ColumnCount).ToString, PageIndex).Value = 0 Or Ui.AppServices.Forms.Form_Glowna.DataGridView_Obroty_M.Item(CInt(Imposition.LayoutCalculator.ColumnCount).ToString, PageIndex).Value = 18 Then
-            ActiveGuideOffset = App.Geometry.ImpositionState.GuideOffsetF
+            _pageHeight = App.Geometry.ImpositionState.GuideOffsetF
         Else
-            ActiveGuideOffset = App.Geometry.ImpositionState.GuideOffsetE
+            _pageHeight = App.Geometry.ImpositionState.GuideOffsetE
         End If
 
 
         ' The guide segment is drawn first. For ButtonX_8, 12 and 16 the two angle offsets and
         ' StripHeightLimit follow as one combined segment, while ButtonX_2 and ButtonX_4 get none.
-        DrawVerticalRuler(StringTable.StringTable.LookupString(56918), BaseX, CurrentY, ActiveGuideOffset)
+        DrawVerticalRuler(StringTable.StringTable.LookupString(56918), BaseX, CurrentY, _pageHeight)
         If Ui.AppServices.Forms.Form_Glowna.ButtonX_2.Checked = False Then
 
             If Ui.AppServices.Forms.Form_Glowna.ButtonX_8.Checked = True Then DrawVerticalRuler(StringTable.StringTable.LookupString(56918), BaseX, CurrentY, NextAngleOffset + CurrentAngleOffset + SettingsExport.SettingsExporter.StripHeightLimit)
@@ -193,7 +193,7 @@ Partial Module StripDrawer
         End If
 
         If Imposition.LayoutCalculator.ColumnCount = 2 Then
-            DrawVerticalRuler(StringTable.StringTable.LookupString(56918), BaseX, CurrentY, ActiveGuideOffset)
+            DrawVerticalRuler(StringTable.StringTable.LookupString(56918), BaseX, CurrentY, _pageHeight)
             If Ui.AppServices.Forms.Znaczniki_Paski.SB_PasekNaDole.Value = True And Ui.AppServices.Forms.Znaczniki_Paski.sb_PASKI.Value = True Then
                 ' This bottom segment adds BottomMargin and uses PlateIndexC, where the first
                 ' column used PlateIndexB.
@@ -220,7 +220,7 @@ Partial Module StripDrawer
 
         ' The third column gives each margin component its own segment, and any component that is
         ' zero is skipped. BaseOffset and dolny_marg are the exceptions and are always drawn.
-        BaseX = My.Settings.MarginesLewy + App.Geometry.ImpositionState.ScaleX + App.Geometry.ImpositionState.SheetOffsetX + App.Geometry.ImpositionState.GripWidth + 10 + 27
+        BaseX = My.Settings.MarginesLewy + App.Geometry.ImpositionState.ScaleX + App.Geometry.ImpositionState.SheetOffsetX + App.Geometry.ImpositionState.SideMarginMarkLength + 10 + 27
         DrawVerticalRuler(StringTable.StringTable.LookupString(56918), BaseX, 0, BaseOffset)
 
 
@@ -256,7 +256,7 @@ Partial Module StripDrawer
 
         DrawVerticalRuler(StringTable.StringTable.LookupString(56918), BaseX, CurrentY, dolny_marg)
         '-----------------------------------------------------------------------------------------------------------------------------
-        BaseX = BaseY + App.Geometry.ImpositionState.ScaleX + App.Geometry.ImpositionState.SheetOffsetX + App.Geometry.ImpositionState.GripWidth + 10 + 36
+        BaseX = BaseY + App.Geometry.ImpositionState.ScaleX + App.Geometry.ImpositionState.SheetOffsetX + App.Geometry.ImpositionState.SideMarginMarkLength + 10 + 36
 
 
         CurrentY = 0
@@ -305,7 +305,7 @@ Partial Module StripDrawer
         ' of 10 it runs from 1010 to 1020.
         DrawVerticalRuler(StringTable.StringTable.LookupString(56918), BaseX, V_lengthB - CSng(Ui.AppServices.Forms.Form_Glowna.NUD_MarginesDolny_I.Value), CSng(Ui.AppServices.Forms.Form_Glowna.NUD_Lapki_I.Value))
         DrawVerticalRuler(StringTable.StringTable.LookupString(56918), BaseX, CurrentY, CSng(Ui.AppServices.Forms.Form_Glowna.NUD_MarginesDolny_I.Value - Ui.AppServices.Forms.Form_Glowna.NUD_Lapki_I.Value))
-        BaseX = My.Settings.MarginesLewy + App.Geometry.ImpositionState.ScaleX + App.Geometry.ImpositionState.SheetOffsetX + App.Geometry.ImpositionState.GripWidth + 10 + 45
+        BaseX = My.Settings.MarginesLewy + App.Geometry.ImpositionState.ScaleX + App.Geometry.ImpositionState.SheetOffsetX + App.Geometry.ImpositionState.SideMarginMarkLength + 10 + 45
         ' The column at +45 shows the whole bottom margin from the same start, so the Lapki
         ' segment and the margin remainder can be read against it.
         DrawVerticalRuler(StringTable.StringTable.LookupString(56918), BaseX, V_lengthB - CSng(Ui.AppServices.Forms.Form_Glowna.NUD_MarginesDolny_I.Value), CSng(Ui.AppServices.Forms.Form_Glowna.NUD_MarginesDolny_I.Value))

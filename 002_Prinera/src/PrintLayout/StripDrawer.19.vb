@@ -16,7 +16,7 @@ Namespace PrintLayout
             ' from 140 on read NUD_MarginesDolny_I directly.
             If Form_Glowna.sb_PoleZadruku.Checked = True Then MARGINES_DOLNY = Form_Glowna.NUD_MarginesDolny_I.Value
 
-            BaseX = My.Settings.MarginesLewy + ImpositionState.ScaleX + ImpositionState.SheetOffsetX + ImpositionState.InnerOffsetX + 10 + 7
+            BaseX = My.Settings.MarginesLewy + ImpositionState.ScaleX + ImpositionState.SheetOffsetX + ImpositionState.SideMarginMarkLength + 10 + 7
 
             Dim _dh As Single = 0
 
@@ -65,7 +65,7 @@ Namespace PrintLayout
             Dim tmp_markH As Single = CurrentY
 
             'TOP
-            BaseX = BaseY + ImpositionState.PaperWidthAdjust - ImpositionState.ScaleX - ImpositionState.SheetOffsetX - ImpositionState.InnerOffsetX - 10 - 13
+            BaseX = BaseY + ImpositionState.PaperWidthAdjust - ImpositionState.ScaleX - ImpositionState.SheetOffsetX - ImpositionState.SideMarginMarkLength - 10 - 13
 
             If Znaczniki_Paski.SB_PasekNaGorze.Value = True And Znaczniki_Paski.sb_PASKI.Value = True Then
                 DrawVerticalRuler(StringTable.StringTable.LookupString(56918), BaseX, 0, My.Settings.MarginesGorny + SettingsExporter.Opacity + Znaczniki_Paski.nud_OdsuniecieBrodzikow.Value + ImpositionState.SheetOffsetY + ImpositionState.PlateIndexB + TopMargin)
@@ -114,7 +114,7 @@ Namespace PrintLayout
             End If
 
             '############### PASKI ###########################################
-            BaseX = My.Settings.MarginesLewy + ImpositionState.ScaleX + ImpositionState.SheetOffsetX + ImpositionState.InnerOffsetX + 10 + 27
+            BaseX = My.Settings.MarginesLewy + ImpositionState.ScaleX + ImpositionState.SheetOffsetX + ImpositionState.SideMarginMarkLength + 10 + 27
             DrawVerticalRuler(StringTable.StringTable.LookupString(56918), BaseX, 0, BaseOffset)
             ' Zero-height pieces are skipped. Going down from BaseOffset, the top pieces run
             ' Opacity, gap, SheetOffsetY, PlateIndexB.
@@ -152,7 +152,7 @@ Namespace PrintLayout
             DrawVerticalRuler(StringTable.StringTable.LookupString(56918), BaseX, CurrentY, MARGINES_DOLNY)
 
             'OFFSET?
-            BaseX = BaseY + ImpositionState.ScaleX + ImpositionState.SheetOffsetX + ImpositionState.InnerOffsetX + 10 + 36
+            BaseX = BaseY + ImpositionState.ScaleX + ImpositionState.SheetOffsetX + ImpositionState.SideMarginMarkLength + 10 + 36
 
             ' This column measures from the top of the sheet, apart from the strip chain.
             CurrentY = 0
@@ -207,7 +207,7 @@ Namespace PrintLayout
             ' it. The whole margin is drawn as one ruler in the next column at 172.
             DrawVerticalRuler(StringTable.StringTable.LookupString(56918), BaseX, REAL_Y_R - Form_Glowna.NUD_MarginesDolny_I.Value, Form_Glowna.NUD_Lapki_I.Value)
             DrawVerticalRuler(StringTable.StringTable.LookupString(56918), BaseX, CurrentY, Form_Glowna.NUD_MarginesDolny_I.Value - Form_Glowna.NUD_Lapki_I.Value)
-            BaseX = My.Settings.MarginesLewy + ImpositionState.ScaleX + ImpositionState.SheetOffsetX + ImpositionState.InnerOffsetX + 10 + 45
+            BaseX = My.Settings.MarginesLewy + ImpositionState.ScaleX + ImpositionState.SheetOffsetX + ImpositionState.SideMarginMarkLength + 10 + 45
             DrawVerticalRuler(StringTable.StringTable.LookupString(56918), BaseX, REAL_Y_R - Form_Glowna.NUD_MarginesDolny_I.Value, Form_Glowna.NUD_MarginesDolny_I.Value)
             '##################################################################################################
 

@@ -32,7 +32,7 @@ Partial Module StripDrawer
                 If d <> 1 Then BottomOffset = SettingsExporter.DashLength
 
                 If d = 1 Then BaseY = SettingsExporter.ThumbWidth
-                If d <> 1 Then BaseY = SettingsExporter.ThumbSpacing
+                If d <> 1 Then BaseY = SettingsExporter.EvenLeftOffset
 
                 If d = 1 Then ExtraWidth = SettingsExporter.ThumbHeight
                 If d <> 1 Then ExtraWidth = SettingsExporter.GlowRadius
@@ -640,7 +640,7 @@ Partial Module StripDrawer
                 ' This call list is the same one used in offset mode with sb_PokazujArkusz off.
                 If Form_Glowna.SB_PZ_CyfraPapier.Value = False Then
                     If SettingsExporter.ActiveSourceTab = StringTable.StringTable.LookupString(71346) And ImpositionState.IsGripperSingleMode = False Then
-                        DrawSheetFront(d)
+                        DrawStripRulers(d)
                     End If
 
                     If SettingsExporter.ActiveSourceTab = StringTable.StringTable.LookupString(71346) And ImpositionState.IsGripperSingleMode = False Then
@@ -677,7 +677,7 @@ Partial Module StripDrawer
                     End If
 
                     If SettingsExporter.ActiveSourceTab = StringTable.StringTable.LookupString(71346) And ImpositionState.IsGripperSingleMode = False Then
-                        DrawSheetOverlay(d)
+                        DrawSideRulers(d)
                     End If
                     If SettingsExporter.ActiveSourceTab = StringTable.StringTable.LookupString(71346) And ImpositionState.IsGripperSingleMode = True Then
                         DrawPlateGuides(d)
@@ -698,7 +698,7 @@ Partial Module StripDrawer
 
                 If Form_Glowna.sb_PokazujArkusz.Value = False Then
                     If SettingsExporter.ActiveSourceTab = StringTable.StringTable.LookupString(71346) And ImpositionState.IsGripperSingleMode = False Then
-                        DrawSheetFront(d)
+                        DrawStripRulers(d)
                     End If
 
                     If SettingsExporter.ActiveSourceTab = StringTable.StringTable.LookupString(71346) And ImpositionState.IsGripperSingleMode = False Then

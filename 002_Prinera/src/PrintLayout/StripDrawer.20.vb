@@ -17,7 +17,7 @@ Partial Module StripDrawer
         ' setting for every bottom ruler below.
         If Form_Glowna.sb_PoleZadruku.Checked Then marginesdolny = Form_Glowna.NUD_MarginesDolny_I.Value
 
-        BaseX = My.Settings.MarginesLewy + ImpositionState.ScaleX + ImpositionState.SheetOffsetX + ImpositionState.ZnaczDlugosc + 10.0F + 7
+        BaseX = My.Settings.MarginesLewy + ImpositionState.ScaleX + ImpositionState.SheetOffsetX + ImpositionState.SideMarginMarkLength + 10.0F + 7
 
         Dim dlugosc As Single = 0.0F
         ' Opacity plus nud_OdsuniecieBrodzikow is added to a top length only when both the global
@@ -73,7 +73,7 @@ Partial Module StripDrawer
 
 
 
-        BaseX = BaseY + ImpositionState.PaperWidthAdjust - ImpositionState.ScaleX - ImpositionState.SheetOffsetX - ImpositionState.ZnaczDlugosc - 10.0F - 13
+        BaseX = BaseY + ImpositionState.PaperWidthAdjust - ImpositionState.ScaleX - ImpositionState.SheetOffsetX - ImpositionState.SideMarginMarkLength - 10.0F - 13
 
         If Znaczniki_Paski.SB_PasekNaGorze.Value And Znaczniki_Paski.sb_PASKI.Value Then
             DrawVerticalRuler(StringTable.StringTable.LookupString(56918), BaseX, 0.0F, My.Settings.MarginesGorny + SettingsExporter.Opacity + Convert.ToSingle(Znaczniki_Paski.nud_OdsuniecieBrodzikow.Value) + ImpositionState.SheetOffsetY + ImpositionState.PlateIndexB + TopMargin)
@@ -118,7 +118,7 @@ Partial Module StripDrawer
             DrawVerticalRuler(StringTable.StringTable.LookupString(56918), BaseX + 6, My.Settings.MarginesGorny + ImpositionState.SheetOffsetY + ImpositionState.PlateIndexB + TopMargin, dlugosc + SettingsExporter.StripHeightLimit - TopMargin - BottomMargin)
         End If
 
-        BaseX = My.Settings.MarginesLewy + ImpositionState.ScaleX + ImpositionState.SheetOffsetX + ImpositionState.ZnaczDlugosc + 10.0F + 27
+        BaseX = My.Settings.MarginesLewy + ImpositionState.ScaleX + ImpositionState.SheetOffsetX + ImpositionState.SideMarginMarkLength + 10.0F + 27
 
         ' Splits the top into its parts, in the same order they are summed above. Each part is
         ' skipped when it is zero.
@@ -155,7 +155,7 @@ Partial Module StripDrawer
 
         DrawVerticalRuler(StringTable.StringTable.LookupString(56918), BaseX, CurrentY, marginesdolny)
 
-        BaseX = BaseY + ImpositionState.ScaleX + ImpositionState.SheetOffsetX + ImpositionState.ZnaczDlugosc + 10.0F + 36
+        BaseX = BaseY + ImpositionState.ScaleX + ImpositionState.SheetOffsetX + ImpositionState.SideMarginMarkLength + 10.0F + 36
 
         CurrentY = 0.0F
 
@@ -202,7 +202,7 @@ Partial Module StripDrawer
         DrawVerticalRuler(StringTable.StringTable.LookupString(56918), BaseX, wysokoscPlyty - Form_Glowna.NUD_MarginesDolny_I.Value, Form_Glowna.NUD_Lapki_I.Value)
 
         DrawVerticalRuler(StringTable.StringTable.LookupString(56918), BaseX, CurrentY, Form_Glowna.NUD_MarginesDolny_I.Value - Form_Glowna.NUD_Lapki_I.Value)
-        BaseX = My.Settings.MarginesLewy + ImpositionState.ScaleX + ImpositionState.SheetOffsetX + ImpositionState.ZnaczDlugosc + 10.0F + 45
+        BaseX = My.Settings.MarginesLewy + ImpositionState.ScaleX + ImpositionState.SheetOffsetX + ImpositionState.SideMarginMarkLength + 10.0F + 45
 
         DrawVerticalRuler(StringTable.StringTable.LookupString(56918), BaseX, wysokoscPlyty - Form_Glowna.NUD_MarginesDolny_I.Value, Form_Glowna.NUD_MarginesDolny_I.Value)
 

@@ -26,7 +26,7 @@ Partial Module StripDrawer
 
         ' Leading span from x = 0 up to the first column.
         DrawHorizontalRuler(StringTable.StringTable.LookupString(56918), 0, CurrentY,
-                      BaseY + ImpositionState.ScaleX + ImpositionState.SheetOffsetX + ImpositionState.SplitWidth)
+                      BaseY + ImpositionState.ScaleX + ImpositionState.SheetOffsetX + ImpositionState.SideMarginMarkLength)
 
         For i As Integer = 1 To ImpositionState.PlateColumnsCount
 
@@ -51,11 +51,11 @@ Partial Module StripDrawer
         Next i
 
         DrawHorizontalRuler(StringTable.StringTable.LookupString(56918), BaseX, CurrentY,
-                      ExtraWidth + ImpositionState.ScaleX + ImpositionState.SheetOffsetX + ImpositionState.SplitWidth)
+                      ExtraWidth + ImpositionState.ScaleX + ImpositionState.SheetOffsetX + ImpositionState.SideMarginMarkLength)
         ' Overall ruler, 6 units below the column rulers, spanning the summed columns plus
         ' XPosition.
         DrawHorizontalRuler(StringTable.StringTable.LookupString(56918),
-                      BaseY + ImpositionState.ScaleX + ImpositionState.SheetOffsetX + ImpositionState.SplitWidth,
+                      BaseY + ImpositionState.ScaleX + ImpositionState.SheetOffsetX + ImpositionState.SideMarginMarkLength,
                       CurrentY + 6, Temp_A4 + SettingsExporter.XPosition)
         ' CInt rounds half to even, so a count of 5 checks column 2 and a count of 7 checks column
         ' 4.
@@ -73,7 +73,7 @@ Partial Module StripDrawer
         End If
 
         DrawHorizontalRuler(StringTable.StringTable.LookupString(56918), 0, CurrentY,
-                      BaseY + ImpositionState.ScaleX + ImpositionState.SheetOffsetX + ImpositionState.SplitWidth + BottomMargin3)
+                      BaseY + ImpositionState.ScaleX + ImpositionState.SheetOffsetX + ImpositionState.SideMarginMarkLength + BottomMargin3)
         For i As Integer = 1 To ImpositionState.PlateColumnsCount - 1
             ' The rotation of column i (0, 90, 180 or 270) picks which spacing lies on its right:
             ' 180 swaps the left and right values, and 90 and 270 use Sg and Sd. Any other angle
@@ -122,11 +122,11 @@ Partial Module StripDrawer
         ' column the loop does not run, so it keeps whatever value it already had.
         DrawHorizontalRuler(StringTable.StringTable.LookupString(56918), BaseX, CurrentY,
                       RightSpacing + ImpositionState.CellWidthGrid(ImpositionState.PlateColumnsCount, d - 1) + ExtraWidth _
-                      + ImpositionState.ScaleX + ImpositionState.SheetOffsetX + ImpositionState.SplitWidth)
+                      + ImpositionState.ScaleX + ImpositionState.SheetOffsetX + ImpositionState.SideMarginMarkLength)
         ' Starts after BottomMargin3 and is shortened by BottomMargin3 + BottomMargin2 so it
         ' matches the bottom layout.
         DrawHorizontalRuler(StringTable.StringTable.LookupString(56918),
-                      BaseY + ImpositionState.ScaleX + ImpositionState.SheetOffsetX + ImpositionState.SplitWidth + BottomMargin3,
+                      BaseY + ImpositionState.ScaleX + ImpositionState.SheetOffsetX + ImpositionState.SideMarginMarkLength + BottomMargin3,
                       CurrentY + 6, Temp_A4 - BottomMargin3 - BottomMargin2 + SettingsExporter.XPosition)
 
         CurrentY = BaseOffset + SettingsExporter.Opacity + CSng(Znaczniki_Paski.nud_OdsuniecieBrodzikow.Value) _
@@ -139,16 +139,16 @@ Partial Module StripDrawer
         If ImpositionState.SheetOffsetX > 0 Then
             DrawHorizontalRuler(StringTable.StringTable.LookupString(56918), BaseX, CurrentY, ImpositionState.SheetOffsetX)
         End If
-        If ImpositionState.SplitWidth > 0 Then
-            DrawHorizontalRuler(StringTable.StringTable.LookupString(56918), BaseX, CurrentY, ImpositionState.SplitWidth)
+        If ImpositionState.SideMarginMarkLength > 0 Then
+            DrawHorizontalRuler(StringTable.StringTable.LookupString(56918), BaseX, CurrentY, ImpositionState.SideMarginMarkLength)
         End If
 
         ' Restarts at the right edge. The right margin parts are drawn in the reverse order of the
         ' left ones, so they mirror it. Example: width 700, ExtraWidth 5, SheetOffsetX 3,
         ' SplitWidth 2, ScaleX 10 gives BaseX = 680.
-        BaseX = CSng(Form_Glowna.NUD_RPapieru_Szer_Cyfra.Value) - (ExtraWidth + ImpositionState.SheetOffsetX + ImpositionState.SplitWidth + ImpositionState.ScaleX)
-        If ImpositionState.SplitWidth > 0 Then
-            DrawHorizontalRuler(StringTable.StringTable.LookupString(56918), BaseX, CurrentY, ImpositionState.SplitWidth)
+        BaseX = CSng(Form_Glowna.NUD_RPapieru_Szer_Cyfra.Value) - (ExtraWidth + ImpositionState.SheetOffsetX + ImpositionState.SideMarginMarkLength + ImpositionState.ScaleX)
+        If ImpositionState.SideMarginMarkLength > 0 Then
+            DrawHorizontalRuler(StringTable.StringTable.LookupString(56918), BaseX, CurrentY, ImpositionState.SideMarginMarkLength)
         End If
         If ImpositionState.SheetOffsetX > 0 Then
             DrawHorizontalRuler(StringTable.StringTable.LookupString(56918), BaseX, CurrentY, ImpositionState.SheetOffsetX)

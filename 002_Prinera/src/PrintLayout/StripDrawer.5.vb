@@ -22,7 +22,7 @@ Partial Module StripDrawer
         End If
 
         'Granice składek w marginesach APS dla HI
-        DrawHorizontalRuler(StringTable.StringTable.LookupString(56918), 0, CurrentY, BaseY + App.Geometry.ImpositionState.ScaleX + App.Geometry.ImpositionState.SheetOffsetX + App.Geometry.ImpositionState.MarginWidth)
+        DrawHorizontalRuler(StringTable.StringTable.LookupString(56918), 0, CurrentY, BaseY + App.Geometry.ImpositionState.ScaleX + App.Geometry.ImpositionState.SheetOffsetX + App.Geometry.ImpositionState.SideMarginMarkLength)
 
         For i1 As Integer = 1 To Imposition.LayoutCalculator.CurrentMode
             DrawHorizontalRuler(StringTable.StringTable.LookupString(56918), BaseX, CurrentY, App.Geometry.ImpositionState.StripWidth)
@@ -58,7 +58,7 @@ Partial Module StripDrawer
             y = y + App.Geometry.ImpositionState.StripWidth
         Next
 
-        DrawHorizontalRuler(StringTable.StringTable.LookupString(56918), BaseX, CurrentY, ExtraWidth + App.Geometry.ImpositionState.ScaleX + App.Geometry.ImpositionState.SheetOffsetX + App.Geometry.ImpositionState.MarginWidth)
+        DrawHorizontalRuler(StringTable.StringTable.LookupString(56918), BaseX, CurrentY, ExtraWidth + App.Geometry.ImpositionState.ScaleX + App.Geometry.ImpositionState.SheetOffsetX + App.Geometry.ImpositionState.SideMarginMarkLength)
 
         'Granice składek w marginesach APS dla NI
         If Ui.AppServices.Forms.Form_Glowna.ButtonX_12.Checked _
@@ -73,7 +73,7 @@ Partial Module StripDrawer
 
         ' This line sits 6 below the labels and starts after the left margin block. Its span is y
         ' + XPosition + w. For example, 200 + 8 + 12 = 220.
-        DrawHorizontalRuler(StringTable.StringTable.LookupString(56918), BaseY + App.Geometry.ImpositionState.ScaleX + App.Geometry.ImpositionState.SheetOffsetX + App.Geometry.ImpositionState.MarginWidth, CurrentY + 6, y + SettingsExport.SettingsExporter.XPosition + w)
+        DrawHorizontalRuler(StringTable.StringTable.LookupString(56918), BaseY + App.Geometry.ImpositionState.ScaleX + App.Geometry.ImpositionState.SheetOffsetX + App.Geometry.ImpositionState.SideMarginMarkLength, CurrentY + 6, y + SettingsExport.SettingsExporter.XPosition + w)
 
         ' The bottom row mirrors the top one, measured up from PaperHeightAdjust. Its bar offset
         ' is subtracted only when the bottom bar and the bars are both on.
@@ -81,7 +81,7 @@ Partial Module StripDrawer
         If Ui.AppServices.Forms.Znaczniki_Paski.SB_PasekNaDole.Value And Ui.AppServices.Forms.Znaczniki_Paski.sb_PASKI.Value Then
             CurrentY = CurrentY - SettingsExport.SettingsExporter.Opacity - Ui.AppServices.Forms.Znaczniki_Paski.nud_OdsuniecieBrodzikow.Value
         End If
-        DrawHorizontalRuler(StringTable.StringTable.LookupString(56918), 0, CurrentY, BaseY + App.Geometry.ImpositionState.ScaleX + App.Geometry.ImpositionState.SheetOffsetX + App.Geometry.ImpositionState.MarginWidth + BottomMargin3)
+        DrawHorizontalRuler(StringTable.StringTable.LookupString(56918), 0, CurrentY, BaseY + App.Geometry.ImpositionState.ScaleX + App.Geometry.ImpositionState.SheetOffsetX + App.Geometry.ImpositionState.SideMarginMarkLength + BottomMargin3)
 
         ' A later checked button overrides an earlier one, giving the range c..s: 2 and 4 pages
         ' give 1..1, 8 gives 3..3, 12 gives 4..5 and 16 gives 5..7. With none checked, c = s = 0
@@ -251,16 +251,16 @@ Partial Module StripDrawer
         If Not Ui.AppServices.Forms.Form_Glowna.ButtonX_2.Checked Then
 
             DrawHorizontalRuler(StringTable.StringTable.LookupString(56918), BaseX, CurrentY, _pageWidth)
-            DrawHorizontalRuler(StringTable.StringTable.LookupString(56918), BaseX, CurrentY, BottomMargin2 + ExtraWidth + App.Geometry.ImpositionState.ScaleX + App.Geometry.ImpositionState.SheetOffsetX + App.Geometry.ImpositionState.MarginWidth)
+            DrawHorizontalRuler(StringTable.StringTable.LookupString(56918), BaseX, CurrentY, BottomMargin2 + ExtraWidth + App.Geometry.ImpositionState.ScaleX + App.Geometry.ImpositionState.SheetOffsetX + App.Geometry.ImpositionState.SideMarginMarkLength)
             ' This line starts BottomMargin3 further right than the top line. It is shortened by
             ' BottomMargin3 + BottomMargin2 so the two margin rulers are not counted twice.
-            DrawHorizontalRuler(StringTable.StringTable.LookupString(56918), BaseY + App.Geometry.ImpositionState.ScaleX + App.Geometry.ImpositionState.SheetOffsetX + App.Geometry.ImpositionState.MarginWidth + BottomMargin3, CurrentY + 6, y - BottomMargin3 - BottomMargin2 + SettingsExport.SettingsExporter.XPosition + w)
+            DrawHorizontalRuler(StringTable.StringTable.LookupString(56918), BaseY + App.Geometry.ImpositionState.ScaleX + App.Geometry.ImpositionState.SheetOffsetX + App.Geometry.ImpositionState.SideMarginMarkLength + BottomMargin3, CurrentY + 6, y - BottomMargin3 - BottomMargin2 + SettingsExport.SettingsExporter.XPosition + w)
 
         Else
 
             ' With 2 pages, the repeated _pageWidth ruler is left out.
-            DrawHorizontalRuler(StringTable.StringTable.LookupString(56918), BaseX, CurrentY, BottomMargin2 + ExtraWidth + App.Geometry.ImpositionState.ScaleX + App.Geometry.ImpositionState.SheetOffsetX + App.Geometry.ImpositionState.MarginWidth)
-            DrawHorizontalRuler(StringTable.StringTable.LookupString(56918), BaseY + App.Geometry.ImpositionState.ScaleX + App.Geometry.ImpositionState.SheetOffsetX + App.Geometry.ImpositionState.MarginWidth + BottomMargin3, CurrentY + 6, y - BottomMargin3 - BottomMargin2 + SettingsExport.SettingsExporter.XPosition + w)
+            DrawHorizontalRuler(StringTable.StringTable.LookupString(56918), BaseX, CurrentY, BottomMargin2 + ExtraWidth + App.Geometry.ImpositionState.ScaleX + App.Geometry.ImpositionState.SheetOffsetX + App.Geometry.ImpositionState.SideMarginMarkLength)
+            DrawHorizontalRuler(StringTable.StringTable.LookupString(56918), BaseY + App.Geometry.ImpositionState.ScaleX + App.Geometry.ImpositionState.SheetOffsetX + App.Geometry.ImpositionState.SideMarginMarkLength + BottomMargin3, CurrentY + 6, y - BottomMargin3 - BottomMargin2 + SettingsExport.SettingsExporter.XPosition + w)
         End If
 
         ' Unlike the first row, this row always includes the bar height and offset, whatever the
@@ -281,16 +281,16 @@ Partial Module StripDrawer
             DrawHorizontalRuler(StringTable.StringTable.LookupString(56918), BaseX, CurrentY, App.Geometry.ImpositionState.SheetOffsetX)
         End If
 
-        If App.Geometry.ImpositionState.MarginWidth > 0 Then
-            DrawHorizontalRuler(StringTable.StringTable.LookupString(56918), BaseX, CurrentY, App.Geometry.ImpositionState.MarginWidth)
+        If App.Geometry.ImpositionState.SideMarginMarkLength > 0 Then
+            DrawHorizontalRuler(StringTable.StringTable.LookupString(56918), BaseX, CurrentY, App.Geometry.ImpositionState.SideMarginMarkLength)
         End If
 
         ' The right group is drawn in reverse order. For example, with width 1000, ExtraWidth 5,
         ' SheetOffsetX 10, MarginWidth 15 and ScaleX 20, BaseX is 950. The widths then add up to
         ' 995, which leaves ExtraWidth at the far edge.
-        BaseX = App.Geometry.ImpositionState.PaperWidthAdjust - (ExtraWidth + App.Geometry.ImpositionState.SheetOffsetX + App.Geometry.ImpositionState.MarginWidth + App.Geometry.ImpositionState.ScaleX)
-        If App.Geometry.ImpositionState.MarginWidth > 0 Then
-            DrawHorizontalRuler(StringTable.StringTable.LookupString(56918), BaseX, CurrentY, App.Geometry.ImpositionState.MarginWidth)
+        BaseX = App.Geometry.ImpositionState.PaperWidthAdjust - (ExtraWidth + App.Geometry.ImpositionState.SheetOffsetX + App.Geometry.ImpositionState.SideMarginMarkLength + App.Geometry.ImpositionState.ScaleX)
+        If App.Geometry.ImpositionState.SideMarginMarkLength > 0 Then
+            DrawHorizontalRuler(StringTable.StringTable.LookupString(56918), BaseX, CurrentY, App.Geometry.ImpositionState.SideMarginMarkLength)
         End If
 
         If App.Geometry.ImpositionState.SheetOffsetX > 0 Then

@@ -19,7 +19,7 @@ Partial Module StripDrawer
         End If
         Dim Dodatek As Single
         Dim lf As Single = 0
-        DrawHorizontalRuler(My.Settings.kolor_TLO, 0, CurrentY, BaseY + App.Geometry.ImpositionState.ScaleX + App.Geometry.ImpositionState.SheetOffsetX + App.Geometry.ImpositionState.SheetMarginX)
+        DrawHorizontalRuler(My.Settings.kolor_TLO, 0, CurrentY, BaseY + App.Geometry.ImpositionState.ScaleX + App.Geometry.ImpositionState.SheetOffsetX + App.Geometry.ImpositionState.SideMarginMarkLength)
         For ii As Integer = 1 To Imposition.LayoutCalculator.CurrentMode
             DrawHorizontalRuler(My.Settings.kolor_TLO, BaseX, CurrentY, App.Geometry.ImpositionState.StripWidth)
             ' The extra NUD_Odstep12 gap follows one strip only. For d = 1 that is ii = 2 in DRUK
@@ -52,7 +52,7 @@ Partial Module StripDrawer
             End If
             lf = lf + App.Geometry.ImpositionState.StripWidth
         Next
-        DrawHorizontalRuler(My.Settings.kolor_TLO, BaseX, CurrentY, ExtraWidth + App.Geometry.ImpositionState.ScaleX + App.Geometry.ImpositionState.SheetOffsetX + App.Geometry.ImpositionState.SheetMarginX)
+        DrawHorizontalRuler(My.Settings.kolor_TLO, BaseX, CurrentY, ExtraWidth + App.Geometry.ImpositionState.ScaleX + App.Geometry.ImpositionState.SheetOffsetX + App.Geometry.ImpositionState.SideMarginMarkLength)
 
         ' Unlike the gaps in the loop, this depends only on ButtonX_12 and the mode, not on d or
         ' the brand.
@@ -66,7 +66,7 @@ Partial Module StripDrawer
         ' The x here equals the length of the leading segment drawn from 0, so the second row, 6
         ' lower, starts at that segment's end. With CurrentMode 4, StripWidth 50, XPosition 3 and
         ' NUD_Odstep12 2, the length is 200 + 3 + 2 = 205.
-        DrawHorizontalRuler(My.Settings.kolor_TLO, BaseY + App.Geometry.ImpositionState.ScaleX + App.Geometry.ImpositionState.SheetOffsetX + App.Geometry.ImpositionState.SheetMarginX, CurrentY + 6, lf + SettingsExport.SettingsExporter.XPosition + Dodatek)
+        DrawHorizontalRuler(My.Settings.kolor_TLO, BaseY + App.Geometry.ImpositionState.ScaleX + App.Geometry.ImpositionState.SheetOffsetX + App.Geometry.ImpositionState.SideMarginMarkLength, CurrentY + 6, lf + SettingsExport.SettingsExporter.XPosition + Dodatek)
 
         ' The bottom row mirrors the top one. The sheet offset and PlateIndexC are subtracted from
         ' PaperHeightAdjust, and 10 + 13 is taken off instead of adding 10 + 7.
@@ -77,7 +77,7 @@ Partial Module StripDrawer
             CurrentY = CurrentY - SettingsExport.SettingsExporter.Opacity - Convert.ToSingle(My.Forms.Znaczniki_Paski.nud_OdsuniecieBrodzikow.Value)
         End If
 
-        DrawHorizontalRuler(My.Settings.kolor_TLO, 0, CurrentY, BaseY + App.Geometry.ImpositionState.ScaleX + App.Geometry.ImpositionState.SheetOffsetX + App.Geometry.ImpositionState.SheetMarginX + BottomMargin3)
+        DrawHorizontalRuler(My.Settings.kolor_TLO, 0, CurrentY, BaseY + App.Geometry.ImpositionState.ScaleX + App.Geometry.ImpositionState.SheetOffsetX + App.Geometry.ImpositionState.SideMarginMarkLength + BottomMargin3)
 
         Dim Poczotkowa_Naddatki As Integer = 0
         Dim Koncowa_Naddatki As Integer = 0
@@ -256,14 +256,14 @@ Partial Module StripDrawer
         ' reuses the width chosen for the last ii.
         If My.Forms.Form_Glowna.ButtonX_2.Checked = False Then
             DrawHorizontalRuler(My.Settings.kolor_TLO, BaseX, CurrentY, _pageWidth)
-            DrawHorizontalRuler(My.Settings.kolor_TLO, BaseX, CurrentY, BottomMargin2 + ExtraWidth + App.Geometry.ImpositionState.ScaleX + App.Geometry.ImpositionState.SheetOffsetX + App.Geometry.ImpositionState.SheetMarginX)
+            DrawHorizontalRuler(My.Settings.kolor_TLO, BaseX, CurrentY, BottomMargin2 + ExtraWidth + App.Geometry.ImpositionState.ScaleX + App.Geometry.ImpositionState.SheetOffsetX + App.Geometry.ImpositionState.SideMarginMarkLength)
             ' The length reuses lf from the top loop, so the bottom bar covers the same strip
             ' count as the top one. The bottom loop never changes lf, so without the top loop it
             ' would stay 0.
-            DrawHorizontalRuler(My.Settings.kolor_TLO, BaseY + App.Geometry.ImpositionState.ScaleX + App.Geometry.ImpositionState.SheetOffsetX + App.Geometry.ImpositionState.SheetMarginX + BottomMargin3, CurrentY + 6, lf - BottomMargin3 - BottomMargin2 + SettingsExport.SettingsExporter.XPosition + Dodatek)
+            DrawHorizontalRuler(My.Settings.kolor_TLO, BaseY + App.Geometry.ImpositionState.ScaleX + App.Geometry.ImpositionState.SheetOffsetX + App.Geometry.ImpositionState.SideMarginMarkLength + BottomMargin3, CurrentY + 6, lf - BottomMargin3 - BottomMargin2 + SettingsExport.SettingsExporter.XPosition + Dodatek)
         Else
-            DrawHorizontalRuler(My.Settings.kolor_TLO, BaseX, CurrentY, BottomMargin2 + ExtraWidth + App.Geometry.ImpositionState.ScaleX + App.Geometry.ImpositionState.SheetOffsetX + App.Geometry.ImpositionState.SheetMarginX)
-            DrawHorizontalRuler(My.Settings.kolor_TLO, BaseY + App.Geometry.ImpositionState.ScaleX + App.Geometry.ImpositionState.SheetOffsetX + App.Geometry.ImpositionState.SheetMarginX + BottomMargin3, CurrentY + 6, lf - BottomMargin3 - BottomMargin2 + SettingsExport.SettingsExporter.XPosition + Dodatek)
+            DrawHorizontalRuler(My.Settings.kolor_TLO, BaseX, CurrentY, BottomMargin2 + ExtraWidth + App.Geometry.ImpositionState.ScaleX + App.Geometry.ImpositionState.SheetOffsetX + App.Geometry.ImpositionState.SideMarginMarkLength)
+            DrawHorizontalRuler(My.Settings.kolor_TLO, BaseY + App.Geometry.ImpositionState.ScaleX + App.Geometry.ImpositionState.SheetOffsetX + App.Geometry.ImpositionState.SideMarginMarkLength + BottomMargin3, CurrentY + 6, lf - BottomMargin3 - BottomMargin2 + SettingsExport.SettingsExporter.XPosition + Dodatek)
         End If
         ' This row always includes Opacity and nud_OdsuniecieBrodzikow, whether or not the top
         ' strip is on, and adds 10 + 15.
@@ -278,16 +278,16 @@ Partial Module StripDrawer
         If App.Geometry.ImpositionState.SheetOffsetX > 0 Then
             DrawHorizontalRuler(My.Settings.kolor_TLO, BaseX, CurrentY, App.Geometry.ImpositionState.SheetOffsetX)
         End If
-        If App.Geometry.ImpositionState.SheetMarginX > 0 Then
-            DrawHorizontalRuler(My.Settings.kolor_TLO, BaseX, CurrentY, App.Geometry.ImpositionState.SheetMarginX)
+        If App.Geometry.ImpositionState.SideMarginMarkLength > 0 Then
+            DrawHorizontalRuler(My.Settings.kolor_TLO, BaseX, CurrentY, App.Geometry.ImpositionState.SideMarginMarkLength)
         End If
 
         ' BaseX is moved so the right-hand segments, drawn in reverse order, span exactly up to
         ' the paper width. Width 1020 with ExtraWidth 10, SheetOffsetX 5, SheetMarginX 3 and
         ' ScaleX 2 gives BaseX 1000. BaseX keeps this value after the method returns.
-        BaseX = Convert.ToSingle(My.Forms.Form_Glowna.NUD_RPapieru_Szer_Cyfra.Value) - (ExtraWidth + App.Geometry.ImpositionState.SheetOffsetX + App.Geometry.ImpositionState.SheetMarginX + App.Geometry.ImpositionState.ScaleX)
-        If App.Geometry.ImpositionState.SheetMarginX > 0 Then
-            DrawHorizontalRuler(My.Settings.kolor_TLO, BaseX, CurrentY, App.Geometry.ImpositionState.SheetMarginX)
+        BaseX = Convert.ToSingle(My.Forms.Form_Glowna.NUD_RPapieru_Szer_Cyfra.Value) - (ExtraWidth + App.Geometry.ImpositionState.SheetOffsetX + App.Geometry.ImpositionState.SideMarginMarkLength + App.Geometry.ImpositionState.ScaleX)
+        If App.Geometry.ImpositionState.SideMarginMarkLength > 0 Then
+            DrawHorizontalRuler(My.Settings.kolor_TLO, BaseX, CurrentY, App.Geometry.ImpositionState.SideMarginMarkLength)
         End If
         If App.Geometry.ImpositionState.SheetOffsetX > 0 Then
             DrawHorizontalRuler(My.Settings.kolor_TLO, BaseX, CurrentY, App.Geometry.ImpositionState.SheetOffsetX)

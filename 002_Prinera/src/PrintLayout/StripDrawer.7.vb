@@ -4,7 +4,7 @@ Partial Module StripDrawer
 
 
     Public Sub DrawProfile()
-        BaseX = BaseY + App.Geometry.ImpositionState.ScaleX + App.Geometry.ImpositionState.SheetOffsetX + App.Geometry.ImpositionState.ExtraOffsetX + 10 + 7
+        BaseX = BaseY + App.Geometry.ImpositionState.ScaleX + App.Geometry.ImpositionState.SheetOffsetX + App.Geometry.ImpositionState.SideMarginMarkLength + 10 + 7
         ' This is reset on every call so the overall height covers only this sheet's rows.
         Dim WysTabChartL As Single = 0
 
@@ -48,7 +48,7 @@ Partial Module StripDrawer
 
         ' The right-hand ruler mirrors the left one from PaperWidthAdjust, using 13 instead of the
         ' 7 used on the left.
-        BaseX = BaseY + App.Geometry.ImpositionState.PaperWidthAdjust - App.Geometry.ImpositionState.ScaleX - App.Geometry.ImpositionState.SheetOffsetX - App.Geometry.ImpositionState.ExtraOffsetX - 10 - 13
+        BaseX = BaseY + App.Geometry.ImpositionState.PaperWidthAdjust - App.Geometry.ImpositionState.ScaleX - App.Geometry.ImpositionState.SheetOffsetX - App.Geometry.ImpositionState.SideMarginMarkLength - 10 - 13
         If Ui.AppServices.Forms.Znaczniki_Paski.SB_PasekNaGorze.Value = True And Ui.AppServices.Forms.Znaczniki_Paski.sb_PASKI.Value = True Then
             ' On this side the top segment also includes TopMargin.
             DrawVerticalRuler(StringTable.StringTable.LookupString(56918), BaseX, 0, BaseOffset + SettingsExport.SettingsExporter.Opacity + Ui.AppServices.Forms.Znaczniki_Paski.nud_OdsuniecieBrodzikow.Value + App.Geometry.ImpositionState.SheetOffsetY + App.Geometry.ImpositionState.PlateIndexB + TopMargin)
@@ -169,12 +169,12 @@ Partial Module StripDrawer
         ' The rotation of the last row, read from the column named after ColumnCount, chooses the
         ' guide: 0 or 18 use GuideOffsetF, any other value GuideOffsetE.
         If Ui.AppServices.Forms.Form_Glowna.DataGridView_Obroty_M(Imposition.LayoutCalculator.ColumnCount.ToString, PageIndex).Value = 0 Or Ui.AppServices.Forms.Form_Glowna.DataGridView_Obroty_M(Imposition.LayoutCalculator.ColumnCount.ToString, PageIndex).Value = 18 Then
-            SelectedGuideOffset = App.Geometry.ImpositionState.GuideOffsetF
+            _pageHeight = App.Geometry.ImpositionState.GuideOffsetF
         Else
-            SelectedGuideOffset = App.Geometry.ImpositionState.GuideOffsetE
+            _pageHeight = App.Geometry.ImpositionState.GuideOffsetE
         End If
 
-        DrawVerticalRuler(StringTable.StringTable.LookupString(56918), BaseX, CurrentY, SelectedGuideOffset)
+        DrawVerticalRuler(StringTable.StringTable.LookupString(56918), BaseX, CurrentY, _pageHeight)
 
         ' ButtonX_4 sets r and L_w_r but draws no combined marker here; only the 8, 12 and 16
         ' layouts do. Example: 3 + 3 + 2 = 8 for the two angle offsets plus StripHeightLimit.
@@ -195,7 +195,7 @@ Partial Module StripDrawer
         ' A two-row layout draws the guide offset a second time before the bottom gap. Otherwise
         ' both branches draw the same bottom segment.
         If Imposition.LayoutCalculator.ColumnCount = 2 Then
-            DrawVerticalRuler(StringTable.StringTable.LookupString(56918), BaseX, CurrentY, SelectedGuideOffset)
+            DrawVerticalRuler(StringTable.StringTable.LookupString(56918), BaseX, CurrentY, _pageHeight)
 
             If Ui.AppServices.Forms.Znaczniki_Paski.SB_PasekNaDole.Value = True And Ui.AppServices.Forms.Znaczniki_Paski.sb_PASKI.Value = True Then
                 DrawVerticalRuler(StringTable.StringTable.LookupString(56918), BaseX, CurrentY, BottomMargin + BottomOffset + SettingsExport.SettingsExporter.Opacity + Ui.AppServices.Forms.Znaczniki_Paski.nud_OdsuniecieBrodzikow.Value + App.Geometry.ImpositionState.SheetOffsetY + App.Geometry.ImpositionState.PlateIndexC)
@@ -219,7 +219,7 @@ Partial Module StripDrawer
         End If
 
         ' The detail ruler sits 20 units right of the first ruler, at +27 instead of +7.
-        BaseX = BaseY + App.Geometry.ImpositionState.ScaleX + App.Geometry.ImpositionState.SheetOffsetX + App.Geometry.ImpositionState.ExtraOffsetX + 10 + 27
+        BaseX = BaseY + App.Geometry.ImpositionState.ScaleX + App.Geometry.ImpositionState.SheetOffsetX + App.Geometry.ImpositionState.SideMarginMarkLength + 10 + 27
 
         ' Zero-width pieces are skipped so no empty marker is drawn.
         If Ui.AppServices.Forms.Znaczniki_Paski.SB_PasekNaGorze.Value = True And Ui.AppServices.Forms.Znaczniki_Paski.sb_PASKI.Value = True And SettingsExport.SettingsExporter.Opacity > 0 Then

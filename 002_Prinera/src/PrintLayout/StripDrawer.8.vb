@@ -6,7 +6,7 @@ Partial Module StripDrawer
 	''' ruler uses the same table string.
 	''' </summary>
 	Public Sub DrawStripGuides()
-		BaseX = BaseY + App.Geometry.ImpositionState.ScaleX + App.Geometry.ImpositionState.SheetOffsetX + App.Geometry.ImpositionState.TabMargin + 10 + 7
+		BaseX = BaseY + App.Geometry.ImpositionState.ScaleX + App.Geometry.ImpositionState.SheetOffsetX + App.Geometry.ImpositionState.SideMarginMarkLength + 10 + 7
 		' Running total of strip heights, filled by the first loop and reused by the inner rulers
 		' of both columns. It stays 0 when StripCount is below 1.
 		Dim Margines_Dolny As Single = 0
@@ -41,7 +41,7 @@ Partial Module StripDrawer
 		End If
 		' Mirrors the left column, measured back from PaperWidthAdjust with the same offsets, but
 		' with 13 instead of 7.
-		BaseX = BaseY + App.Geometry.ImpositionState.PaperWidthAdjust - App.Geometry.ImpositionState.ScaleX - App.Geometry.ImpositionState.SheetOffsetX - App.Geometry.ImpositionState.TabMargin - 10 - 13
+		BaseX = BaseY + App.Geometry.ImpositionState.PaperWidthAdjust - App.Geometry.ImpositionState.ScaleX - App.Geometry.ImpositionState.SheetOffsetX - App.Geometry.ImpositionState.SideMarginMarkLength - 10 - 13
 		If Ui.AppServices.Forms.Znaczniki_Paski.SB_PasekNaGorze.Value And Ui.AppServices.Forms.Znaczniki_Paski.sb_PASKI.Value Then
 			DrawVerticalRuler(StringTable.StringTable.LookupString(56918), BaseX, 0, BaseOffset + SettingsExport.SettingsExporter.Opacity + Convert.ToSingle(Ui.AppServices.Forms.Znaczniki_Paski.nud_OdsuniecieBrodzikow.Value) + App.Geometry.ImpositionState.SheetOffsetY + App.Geometry.ImpositionState.PlateIndexB + TopMargin)
 		Else
@@ -77,7 +77,7 @@ Partial Module StripDrawer
 		Else
 			DrawVerticalRuler(StringTable.StringTable.LookupString(56918), BaseX + 6, BaseOffset + App.Geometry.ImpositionState.SheetOffsetY + App.Geometry.ImpositionState.PlateIndexB + TopMargin, Margines_Dolny + SettingsExport.SettingsExporter.StripHeightLimit - TopMargin - BottomMargin)
 		End If
-		BaseX = BaseY + App.Geometry.ImpositionState.ScaleX + App.Geometry.ImpositionState.SheetOffsetX + App.Geometry.ImpositionState.TabMargin + 10 + 27
+		BaseX = BaseY + App.Geometry.ImpositionState.ScaleX + App.Geometry.ImpositionState.SheetOffsetX + App.Geometry.ImpositionState.SideMarginMarkLength + 10 + 27
 		' Draws the top stack piece by piece, in the order the other columns sum it. The optional
 		' pieces are skipped when zero or less.
 		DrawVerticalRuler(StringTable.StringTable.LookupString(56918), BaseX, 0, BaseOffset)

@@ -14,7 +14,7 @@ Partial Module StripDrawer
     Public Sub DrawStrip(ByVal d As Integer)
 
         ' First column, 17 units beyond the scaled sheet offset and frame margin.
-        BaseX = BaseY + ImpositionState.ScaleX + ImpositionState.SheetOffsetX + ImpositionState.FrameMargin + 10 + 7
+        BaseX = BaseY + ImpositionState.ScaleX + ImpositionState.SheetOffsetX + ImpositionState.SideMarginMarkLength + 10 + 7
 
         Dim aktualna_wysokosc As Single = 0
 
@@ -70,7 +70,7 @@ Partial Module StripDrawer
 
         ' Mirrors the first column from the far side: the same terms are subtracted from
         ' PaperWidthAdjust, 23 units in.
-        BaseX = BaseY + ImpositionState.PaperWidthAdjust - ImpositionState.ScaleX - ImpositionState.SheetOffsetX - ImpositionState.FrameMargin - 10 - 13
+        BaseX = BaseY + ImpositionState.PaperWidthAdjust - ImpositionState.ScaleX - ImpositionState.SheetOffsetX - ImpositionState.SideMarginMarkLength - 10 - 13
 
         If AppServices.Forms.Znaczniki_Paski.SB_PasekNaGorze.Value And AppServices.Forms.Znaczniki_Paski.sb_PASKI.Value Then
             DrawVerticalRuler(StringTable.StringTable.LookupString(56918), BaseX, 0, BaseOffset + SettingsExporter.Opacity + System.Convert.ToSingle(AppServices.Forms.Znaczniki_Paski.nud_OdsuniecieBrodzikow.Value) + ImpositionState.SheetOffsetY + ImpositionState.PlateIndexB + TopMargin)
@@ -143,7 +143,7 @@ Partial Module StripDrawer
 
         ' Third column, 37 units in, itemising the stacks. Zero-length parts are skipped, except
         ' BaseOffset and BottomOffset.
-        BaseX = BaseY + ImpositionState.ScaleX + ImpositionState.SheetOffsetX + ImpositionState.FrameMargin + 10 + 27
+        BaseX = BaseY + ImpositionState.ScaleX + ImpositionState.SheetOffsetX + ImpositionState.SideMarginMarkLength + 10 + 27
 
         DrawVerticalRuler(StringTable.StringTable.LookupString(56918), BaseX, 0, BaseOffset)
 

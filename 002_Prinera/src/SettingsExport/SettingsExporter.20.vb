@@ -116,7 +116,7 @@ Partial Module SettingsExporter
                     File.Delete(pathOpenFile)
                 End If
 
-                SaveMarginSettings(False)
+                EnsureDefaultOptionFiles(False)
                 Exit Do
             End If
         Loop

@@ -22,7 +22,7 @@ Namespace SettingsExport
                 If reader.EndOfStream = True Then
                     headerMissing = True : reader.Close()
                     If File.Exists(filePath) And deleteIfInvalid = True Then File.Delete(filePath)
-                    ResetCutMarkSettings(False)
+                    EnsureDefaultSettingsFiles(False)
                     Exit While
                 End If
             End While
@@ -172,10 +172,10 @@ Namespace SettingsExport
         Public Sub WriteCustomMarks(ByVal writer As StreamWriter)
             writer.WriteLine(StringTable.LookupString(161296))
             writer.WriteLine(StringTable.LookupString(160222) & My.Application.Info.Version.Major & StringTable.LookupString(40474) & My.Application.Info.Version.Minor)
-            writer.WriteLine(My.Forms.Znaczniki_Wlasny.sb_1L.Value & StringTable.LookupString(40474) & My.Forms.Znaczniki_Wlasny.ii_1Lh.Value & StringTable.LookupString(40474) & My.Forms.Znaczniki_Wlasny.ii_1Lv.Value)
-            writer.WriteLine(My.Forms.Znaczniki_Wlasny.sb_1R.Value & StringTable.LookupString(40474) & My.Forms.Znaczniki_Wlasny.ii_1Rh.Value & StringTable.LookupString(40474) & My.Forms.Znaczniki_Wlasny.ii_1Rv.Value)
-            writer.WriteLine(My.Forms.Znaczniki_Wlasny.sb_2L.Value & StringTable.LookupString(40474) & My.Forms.Znaczniki_Wlasny.ii_2Lh.Value & StringTable.LookupString(40474) & My.Forms.Znaczniki_Wlasny.ii_2Lv.Value)
-            writer.WriteLine(My.Forms.Znaczniki_Wlasny.sb_2R.Value & StringTable.LookupString(40474) & My.Forms.Znaczniki_Wlasny.ii_2Rh.Value & StringTable.LookupString(40474) & My.Forms.Znaczniki_Wlasny.ii_2Rv.Value)
+            writer.WriteLine(My.Forms.CustomMarksDialog.OddLeftSwitch.Value & StringTable.LookupString(40474) & My.Forms.CustomMarksDialog.OddLeftHorizontal.Value & StringTable.LookupString(40474) & My.Forms.CustomMarksDialog.OddLeftVertical.Value)
+            writer.WriteLine(My.Forms.CustomMarksDialog.OddRightSwitch.Value & StringTable.LookupString(40474) & My.Forms.CustomMarksDialog.OddRightHorizontal.Value & StringTable.LookupString(40474) & My.Forms.CustomMarksDialog.OddRightVertical.Value)
+            writer.WriteLine(My.Forms.CustomMarksDialog.EvenLeftSwitch.Value & StringTable.LookupString(40474) & My.Forms.CustomMarksDialog.EvenLeftHorizontal.Value & StringTable.LookupString(40474) & My.Forms.CustomMarksDialog.EvenLeftVertical.Value)
+            writer.WriteLine(My.Forms.CustomMarksDialog.EvenRightSwitch.Value & StringTable.LookupString(40474) & My.Forms.CustomMarksDialog.EvenRightHorizontal.Value & StringTable.LookupString(40474) & My.Forms.CustomMarksDialog.EvenRightVertical.Value)
             writer.WriteLine(My.Forms.Form_Glowna.ButtonX_ZnacznikiUniversal.Checked)
         End Sub
 

@@ -70,7 +70,7 @@ Partial Module SettingsExporter
         Catch wyjatek As Exception
             ' The Catch branch has the same rules as the paper block: the list is reset and its
             ' first entry is saved. If that entry is not temporary, it needs at least three words.
-            ZerujRozmiarPlyty()
+            FillBoardSizes()
             Form_Glowna.CB_plyty_I.SelectedIndex = 0
             Dim ARyPL() As String = Form_Glowna.CB_plyty_I.SelectedItem.ToString.Split()
             If ARyPL(0) = My.Resources.ResourceStrings.txtTymczasowy Then

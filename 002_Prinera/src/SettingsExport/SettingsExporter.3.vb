@@ -171,7 +171,7 @@ Namespace SettingsExport
                 If ImpositionState.IsGripperSingleMode Then
                     IsLoadComplete = True
                     IsDirty = True
-                    SheetData.UpdateFoldState()
+                    SheetData.SummarizeAllGroups()
 
                     If SheetData.FoldType = 2 And SheetData.FoldOptionA Then
                         IsLoadComplete = False
@@ -382,7 +382,7 @@ Namespace SettingsExport
                     If ImpositionState.IsGripperSingleMode Then
                         ' ApplyFoldLayout and UpdateRanges must run before this, because OffsetX
                         ' and OffsetY are derived back from the totals they leave.
-                        SheetData.ApplyFoldLayout()
+                        SheetData.SummarizeAllGroups()
                         UpdateRanges()
                         OffsetX = ImpositionState.MinimumMarginY - 2 * ImpositionState.CropOffsetLeft - XPosition
                         OffsetY = ImpositionState.SpacingTop - (ImpositionState.ExtraOffsetTop + ImpositionState.ComputedBaseOffset) - StripHeightLimit

@@ -60,7 +60,7 @@ Partial Module SettingsExporter
         Try
             Cursor.Current = Cursors.WaitCursor
 
-            WriteBannerSettings(SW)
+            WriteEdgeStripSettings(SW)
 
             Cursor.Current = Cursors.Default
 

@@ -15,7 +15,7 @@ Partial Module SettingsExporter
                 If IO.File.Exists(sciezka) And usunPlik Then
                     IO.File.Delete(sciezka)
                 End If
-                SaveMarkSettings(False)
+                EnsureDefaultProfileFiles(False)
                 Exit Do
             End If
         Loop

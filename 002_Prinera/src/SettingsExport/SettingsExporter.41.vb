@@ -151,26 +151,26 @@ odczytaj_dalej:
         Dim marker1L() As String = lines(1).Split()
         ' The Decimal conversions below use the current culture, so the decimal separator in the
         ' file must match it.
-        Znaczniki_Wlasny.sb_1L.Value = CType(marker1L(0), Boolean)
-        Znaczniki_Wlasny.ii_1Lh.Value = CType(marker1L(1), Decimal)
-        Znaczniki_Wlasny.ii_1Lv.Value = CType(marker1L(2), Decimal)
+        CustomMarksDialog.OddLeftSwitch.Value = CType(marker1L(0), Boolean)
+        CustomMarksDialog.OddLeftHorizontal.Value = CType(marker1L(1), Decimal)
+        CustomMarksDialog.OddLeftVertical.Value = CType(marker1L(2), Decimal)
         Dim marker1R() As String = lines(2).Split()
-        Znaczniki_Wlasny.sb_1R.Value = CType(marker1R(0), Boolean)
-        Znaczniki_Wlasny.ii_1Rh.Value = CType(marker1R(1), Decimal)
-        Znaczniki_Wlasny.ii_1Rv.Value = CType(marker1R(2), Decimal)
+        CustomMarksDialog.OddRightSwitch.Value = CType(marker1R(0), Boolean)
+        CustomMarksDialog.OddRightHorizontal.Value = CType(marker1R(1), Decimal)
+        CustomMarksDialog.OddRightVertical.Value = CType(marker1R(2), Decimal)
         Dim marker2L() As String = lines(3).Split()
-        Znaczniki_Wlasny.sb_2L.Value = CType(marker2L(0), Boolean)
-        Znaczniki_Wlasny.ii_2Lh.Value = CType(marker2L(1), Decimal)
-        Znaczniki_Wlasny.ii_2Lv.Value = CType(marker2L(2), Decimal)
+        CustomMarksDialog.EvenLeftSwitch.Value = CType(marker2L(0), Boolean)
+        CustomMarksDialog.EvenLeftHorizontal.Value = CType(marker2L(1), Decimal)
+        CustomMarksDialog.EvenLeftVertical.Value = CType(marker2L(2), Decimal)
         Dim marker2R() As String = lines(4).Split()
-        Znaczniki_Wlasny.sb_2R.Value = CType(marker2R(0), Boolean)
-        Znaczniki_Wlasny.ii_2Rh.Value = CType(marker2R(1), Decimal)
-        Znaczniki_Wlasny.ii_2Rv.Value = CType(marker2R(2), Decimal)
+        CustomMarksDialog.EvenRightSwitch.Value = CType(marker2R(0), Boolean)
+        CustomMarksDialog.EvenRightHorizontal.Value = CType(marker2R(1), Decimal)
+        CustomMarksDialog.EvenRightVertical.Value = CType(marker2R(2), Decimal)
         ' The fifth line is a single Boolean. It is also mirrored onto the main form's toggle
         ' button.
-        Znaczniki_Wlasny.sb_UNIWERSALNY.Value = CType(lines(5), Boolean)
+        CustomMarksDialog.sb_UNIWERSALNY.Value = CType(lines(5), Boolean)
 
-        Form_Glowna.ButtonX_ZnacznikiUniversal.Checked = Znaczniki_Wlasny.sb_UNIWERSALNY.Value
+        Form_Glowna.ButtonX_ZnacznikiUniversal.Checked = CustomMarksDialog.sb_UNIWERSALNY.Value
 
         reader.Close()
     End Sub

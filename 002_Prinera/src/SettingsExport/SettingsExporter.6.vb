@@ -30,7 +30,7 @@ Partial Module SettingsExporter
             ' Only the first file of a dialog load can clear the grid, and only when the append
             ' flag is off. Later files are always appended.
             If plik = 0 And Not AppServices.Forms.Form_Glowna.wczytywanie_dragdrop Then
-                If Not SheetData.czy_dodac_kolejne_pdf Then
+                If Not SheetData.IsAppending Then
                     AppServices.Forms.Form_Glowna.DGW_ListaPlikowM.RowCount = 0
                 End If
             End If
@@ -155,7 +155,7 @@ Partial Module SettingsExporter
                 RecalculateLabelLayout()
                 If LayoutCalculator.ValidatePageCount() Then
                     AppServices.Forms.Form_Glowna.Zmien_skladke_M()
-                    UstawMiejscePoczatkoweWProgramieM()
+                    MarkUsedFiles()
                     AppServices.Forms.Form_Glowna.PrzenumerujM()
                     LayoutCalculator.RefreshLayoutButtons(False)
                     AppServices.Forms.Form_Glowna.TLP48.Dock = DockStyle.Fill

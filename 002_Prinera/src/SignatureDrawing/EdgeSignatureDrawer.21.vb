@@ -45,7 +45,7 @@ Partial Module EdgeSignatureDrawer
                 DrawEdgeSignaturesMirrored(d, i, k)
             End If
             If Imposition.LayoutCalculator.Mode = StringTable.StringTable.LookupString(76330) Then
-                DrawEdgeSignaturesReversed(d, i, k)
+                Wstaw_znacznikDataMatrix_rDtrDtrBB_Ddor_HD_WD_HG_WG_D2P(d, i, k)
             End If
             If Imposition.LayoutCalculator.Mode = StringTable.StringTable.LookupString(76374) Then
                 DrawEdgeSignatures(d, i, k)

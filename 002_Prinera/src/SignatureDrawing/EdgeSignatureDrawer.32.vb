@@ -1,7 +1,7 @@
 Imports Ui
 
 Namespace SignatureDrawing
-Friend Module EdgeSignatureDrawer
+Partial Friend Module EdgeSignatureDrawer
 
     ''' <summary>
     ''' Draws up to eight stripes per call: constituents 1 to 4 on slup 0, then the same four on

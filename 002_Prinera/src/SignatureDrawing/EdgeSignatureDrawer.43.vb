@@ -97,7 +97,7 @@ Partial Module EdgeSignatureDrawer
                 DrawMarkers(d, e, i)
             End If
             If LayoutCalculator.Mode = StringTable.StringTable.LookupString(76832) Then
-                DrawSignature8(d, e, i)
+                DrawSignaturesForFormat(d, e, i)
             End If
             If LayoutCalculator.Mode = StringTable.StringTable.LookupString(76884) Then
                 DrawEdgeSignature(d, e, i)
@@ -127,7 +127,7 @@ Partial Module EdgeSignatureDrawer
                 DrawEdgeSignature2(d, e, i)
             End If
             If LayoutCalculator.Mode = StringTable.StringTable.LookupString(77076) Then
-                DrawEdgeSignature3(d, e, i)
+                DrawProductSignatures(d, e, i)
             End If
             If LayoutCalculator.Mode = StringTable.StringTable.LookupString(77102) Then
                 DrawSignature7(d, e, i)

@@ -1,7 +1,7 @@
 Imports Ui
 
 Namespace SignatureDrawing
-    Module EdgeSignatureDrawer
+    Partial Module EdgeSignatureDrawer
 
         ''' <summary>
         ''' Draws everything for one sheet: the glue strips first, then the signature marks. Any

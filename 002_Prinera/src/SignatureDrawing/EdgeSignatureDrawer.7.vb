@@ -15,7 +15,7 @@ Partial Module EdgeSignatureDrawer
 
         ' The back-side D2F branch below has the same body, so front and back give identical marks
         ' in this mode. The same holds for the two D2P branches.
-        If ImpositionState.BlankCellText = Tekst_PP_Przedni And LayoutCalculator.Mode = Tekst_DF_D2F Then
+        If ImpositionState.BlankCellText = StringTable.StringTable.LookupString(6392) And LayoutCalculator.Mode = StringTable.StringTable.LookupString(76194) Then
 
             ' The two glue strips sit symmetrically about the centre. For example, XPosition = 10
             ' gives offsets -5 and 5.
@@ -37,7 +37,7 @@ Partial Module EdgeSignatureDrawer
         ' Compared with D2F, the B and C edges swap their arguments here: B uses 1 and 180
         ' degrees, C uses 0 and 0 degrees. The A mark turns 90 degrees instead of 270 and passes
         ' False.
-        If ImpositionState.BlankCellText = Tekst_PP_Przedni And LayoutCalculator.Mode = Tekst_DF_D2P Then
+        If ImpositionState.BlankCellText = StringTable.StringTable.LookupString(6392) And LayoutCalculator.Mode = StringTable.StringTable.LookupString(76204) Then
 
             DrawGlueStrip(1, 1, -SettingsExporter.XPosition / 2)
             DrawGlueStrip(1, 1, SettingsExporter.XPosition / 2)
@@ -56,7 +56,7 @@ Partial Module EdgeSignatureDrawer
 
         End If
 
-        If ImpositionState.BlankCellText = Tekst_PP_Tylny And LayoutCalculator.Mode = Tekst_DF_D2F Then
+        If ImpositionState.BlankCellText = StringTable.StringTable.LookupString(6296) And LayoutCalculator.Mode = StringTable.StringTable.LookupString(76194) Then
 
             DrawGlueStrip(1, 1, -SettingsExporter.XPosition / 2)
             DrawGlueStrip(1, 1, SettingsExporter.XPosition / 2)
@@ -75,7 +75,7 @@ Partial Module EdgeSignatureDrawer
             If My.Forms.Znaczniki_Sygnatura.sb_SygnaturaNaKrawedzi.Value And (My.Forms.Znaczniki_Sygnatura.RadioSg.Checked Or My.Forms.Znaczniki_Sygnatura.RadioSgd.Checked) Then AddSignatureMarks(d, e, 2, 0, False, My.Forms.Znaczniki_Sygnatura.SignatureSource, 0, 0, 0)
         End If
 
-        If ImpositionState.BlankCellText = Tekst_PP_Tylny And LayoutCalculator.Mode = Tekst_DF_D2P Then
+        If ImpositionState.BlankCellText = StringTable.StringTable.LookupString(6296) And LayoutCalculator.Mode = StringTable.StringTable.LookupString(76204) Then
 
             DrawGlueStrip(1, 1, -SettingsExporter.XPosition / 2)
             DrawGlueStrip(1, 1, SettingsExporter.XPosition / 2)
@@ -96,7 +96,7 @@ Partial Module EdgeSignatureDrawer
 
         ' This mode only runs for the back side. The front side in either inserting mode gets no
         ' marks from this method.
-        If ImpositionState.BlankCellText = Tekst_PP_Tylny And LayoutCalculator.Mode = Tekst_DF_D2P_WKladaniu_WDmuchawie Then
+        If ImpositionState.BlankCellText = StringTable.StringTable.LookupString(6296) And LayoutCalculator.Mode = StringTable.StringTable.LookupString(76114) Then
             ' l is read per current set and shifts both derived indices down by l. For d = 3, l =
             ' 0 gives 5 and 6; l = 1 gives 4 and 5.
             Dim l As Integer = My.Forms.Form_PasekWykonaj.Licznik_niepelnych_F_po_rozcięciu_D2P(My.Forms.Form_PasekWykonaj.licznik_niepelnych_F_po_rozcięciu_D2P_aktualnykomplet)
@@ -128,7 +128,7 @@ Partial Module EdgeSignatureDrawer
         End If
         ' Same layout as the previous mode but with the index pairing reversed. The even index (2
         ' - l) takes third argument 2 and False, and the odd index (1 - l) takes 1 and True.
-        If ImpositionState.BlankCellText = Tekst_PP_Tylny And LayoutCalculator.Mode = Tekst_DF_D2P_WKladaniu_DoWklejania Then
+        If ImpositionState.BlankCellText = StringTable.StringTable.LookupString(6296) And LayoutCalculator.Mode = StringTable.StringTable.LookupString(76154) Then
             Dim l As Integer = My.Forms.Form_PasekWykonaj.Licznik_niepelnych_F_po_rozcięciu_D2P(My.Forms.Form_PasekWykonaj.licznik_niepelnych_F_po_rozcięciu_D2P_aktualnykomplet)
 
             DrawStripRectangle(2, 1, 0)

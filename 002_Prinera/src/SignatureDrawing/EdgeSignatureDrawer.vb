@@ -74,7 +74,7 @@ Partial Module EdgeSignatureDrawer
                 Case 12
                     PlaceLabels(LG, odstepTotal)
                 Case 16
-                    PaskiNaDygestoriumAllKlejona(LG, odstepTotal, roznicaOdstepow1, roznicaOdstepow2)
+                    DispatchMarkers(LG, odstepTotal, roznicaOdstepow1, roznicaOdstepow2)
             End Select
 
         End If

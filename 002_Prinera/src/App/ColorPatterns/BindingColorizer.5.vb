@@ -86,7 +86,7 @@ Namespace App.ColorPatterns
 				Form_Glowna.DataGridView_Skladka_M(ImpositionState.PlatePageCount, Form_Glowna.DataGridView_Skladka_M.RowCount - 1).Style.BackColor = Color.LightGray
 			Next
 
-			ApplyPattern()
+			ApplyModeColors(d)
 
 			' Example: a GroupSize of 16 gives columns "1" through "8". Each column with those
 			' names must exist, because cells are addressed by column name.

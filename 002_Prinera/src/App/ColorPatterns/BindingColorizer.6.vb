@@ -106,7 +106,7 @@ Partial Module BindingColorizer
         For ImpositionState.PlatePageCount = 1 To 4 : AppServices.Forms.Form_Glowna.DataGridView_Skladka_M.Item(ImpositionState.PlatePageCount, AppServices.Forms.Form_Glowna.DataGridView_Skladka_M.RowCount - 1).Style.BackColor = Color.LightGray : Next
 
         'nowe ****
-        ReplaceSpaceDataGridView_SkladkaRozmiar(d)
+        ApplyColors(d)
 
         ' This runs after the size replacement so that the copied BackColor is the final one.
         For colIndex = 1 To LayoutCalculator.GroupSize / 2

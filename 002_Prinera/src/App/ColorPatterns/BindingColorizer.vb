@@ -86,7 +86,7 @@ Partial Module BindingColorizer
         For ImpositionState.PlatePageCount = 1 To 4
             AppServices.Forms.Form_Glowna.DataGridView_Skladka_M(ImpositionState.PlatePageCount, AppServices.Forms.Form_Glowna.DataGridView_Skladka_M.RowCount - 1).Style.BackColor = Color.LightGray
         Next
-        ApplyStandardColors(d)
+        ApplyModeColors(d)
         ' CInt rounds half to even, so a GroupSize of 5 covers columns "1" and "2", and a
         ' GroupSize of 7 covers "1" to "4".
         Dim x As Integer = CInt(LayoutCalculator.GroupSize / 2)

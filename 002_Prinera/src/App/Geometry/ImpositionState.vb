@@ -10,7 +10,7 @@ Namespace App.Geometry
 ''' This module holds the layout state shared across the whole process. The forms and the routines
 ''' below read and overwrite these fields directly.
 ''' </summary>
-Module ImpositionState
+Partial Module ImpositionState
     Public MarkOffsetMargin As Integer = 0
     Public MarkLineWidth As Single = 0
     Public CutMarkSpotColor As ceTe.DynamicPDF.SpotColor = New ceTe.DynamicPDF.SpotColor(1, CutMarkInk)
@@ -645,7 +645,7 @@ Pon:
                     End If
                     GoTo Pon
                 End If
-                SettingsExporter.SavePdfDocument(m, f, False)
+                SettingsExporter.SaveDocument(m, f, False)
 
                 d = f
                 LastOpenedFile = d
@@ -1032,7 +1032,7 @@ Koniec:
                                 SettingsExporter.MinFrontLimit = CSng(Form_Glowna.NUD_Sl_i.Value)
                             End If
                         End If
-                        If SettingsExporter.ActiveSourceTab = StringTable.LookupString(71436) Then SettingsExporter.ComputeLimitsFromStrips()
+                        If SettingsExporter.ActiveSourceTab = StringTable.LookupString(71436) Then SettingsExporter.Wczytaj_Marginesy_Draw()
 
                         If Form_Glowna.KeyPoint.Symbol = Form_Glowna.itemTop.Symbol Then offsetZnacznikow = SettingsExporter.CropTop
                         If Form_Glowna.KeyPoint.Symbol = Form_Glowna.itemBottom.Symbol Then offsetZnacznikow = SettingsExporter.CropLeft

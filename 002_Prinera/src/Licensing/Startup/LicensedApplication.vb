@@ -1,10 +1,11 @@
+Imports Infralution.Licensing
 Imports Infralution.Licensing.Forms
 Imports PrineraLicenseService
 Imports PageLayout
 Imports SettingsExport
 
-Namespace Licensing.Startup
-Friend Class LicensedApplication
+Namespace My
+Partial Friend Class MyApplication
     Inherits Microsoft.VisualBasic.ApplicationServices.WindowsFormsApplicationBase
 
     Private ReadOnly LicenseID As String
@@ -16,6 +17,7 @@ Friend Class LicensedApplication
     Private Shared MyBasicLicense As FloatingLicense
     Private ReauthenticationTimer As Timer
 
+#If _MyType <> "WindowsForms" Then ' the compiler writes this Main for MyType WindowsForms
     <STAThread()>
     <Global.System.ComponentModel.EditorBrowsable(Global.System.ComponentModel.EditorBrowsableState.Advanced)>
     <Global.System.Diagnostics.DebuggerHidden()>
@@ -25,6 +27,7 @@ Friend Class LicensedApplication
         System.Windows.Forms.Application.SetCompatibleTextRenderingDefault(UseCompatibleTextRendering)
         My.Application.Run(args)
     End Sub
+#End If
 
     Private Sub App_Startup(sender As Object, e As Microsoft.VisualBasic.ApplicationServices.StartupEventArgs) Handles Me.Startup
 
@@ -140,6 +143,13 @@ Friend Class LicensedApplication
             SettingsExporter.PageCountLimit = monitor.DaysInUse
 
         End If
+    End Sub
+
+    ''' <summary>
+    ''' Shown instead of saving when the evaluation period is over (Form_Glowna.ExportListFiles).
+    ''' </summary>
+    Public Sub Dialog_version()
+        SettingsExporter.ShowMessageDialog("The evaluation period has ended. Install a licence to continue.", "Prinera", "OK", "", "", "!"c, False)
     End Sub
 
     Public ReadOnly Property HasAnyLicense As Boolean

@@ -2765,5 +2765,569 @@ Namespace My.Resources
 			End Get
 		End Property
 		
+		Friend ReadOnly Property Arkusze() As String
+			Get
+				Return ResourceManager.GetString("Arkusze", resourceCulture)
+			End Get
+		End Property
+		
+		Friend ReadOnly Property Brakuje() As String
+			Get
+				Return ResourceManager.GetString("Brakuje", resourceCulture)
+			End Get
+		End Property
+		
+		Friend ReadOnly Property ImgWarningMsg() As String
+			Get
+				Return ResourceManager.GetString("ImgWarningMsg", resourceCulture)
+			End Get
+		End Property
+		
+		Friend ReadOnly Property InficjacjaFormy() As String
+			Get
+				Return ResourceManager.GetString("InficjacjaFormy", resourceCulture)
+			End Get
+		End Property
+		
+		Friend ReadOnly Property NaArkuszu() As String
+			Get
+				Return ResourceManager.GetString("NaArkuszu", resourceCulture)
+			End Get
+		End Property
+		
+		Friend ReadOnly Property NaDobre1() As String
+			Get
+				Return ResourceManager.GetString("NaDobre1", resourceCulture)
+			End Get
+		End Property
+		
+		Friend ReadOnly Property NaDobre2() As String
+			Get
+				Return ResourceManager.GetString("NaDobre2", resourceCulture)
+			End Get
+		End Property
+		
+		Friend ReadOnly Property Pokazane() As String
+			Get
+				Return ResourceManager.GetString("Pokazane", resourceCulture)
+			End Get
+		End Property
+		
+		Friend ReadOnly Property PozycjeW() As String
+			Get
+				Return ResourceManager.GetString("PozycjeW", resourceCulture)
+			End Get
+		End Property
+		
+		Friend ReadOnly Property TitleOpen_FileDialog() As String
+			Get
+				Return ResourceManager.GetString("TitleOpen_FileDialog", resourceCulture)
+			End Get
+		End Property
+		
+		Friend ReadOnly Property Znaczniki_Sygnatura_StringZ1() As String
+			Get
+				Return ResourceManager.GetString("Znaczniki_Sygnatura_StringZ1", resourceCulture)
+			End Get
+		End Property
+		
+		Friend ReadOnly Property _2enter() As String
+			Get
+				Return ResourceManager.GetString("_2enter", resourceCulture)
+			End Get
+		End Property
+		
+		Friend ReadOnly Property arkuszy() As String
+			Get
+				Return ResourceManager.GetString("arkuszy", resourceCulture)
+			End Get
+		End Property
+		
+		Friend ReadOnly Property bpozostalo() As String
+			Get
+				Return ResourceManager.GetString("bpozostalo", resourceCulture)
+			End Get
+		End Property
+		
+		Friend ReadOnly Property [do]() As String
+			Get
+				Return ResourceManager.GetString("do", resourceCulture)
+			End Get
+		End Property
+		
+		Friend ReadOnly Property dwukropekSpacja() As String
+			Get
+				Return ResourceManager.GetString("dwukropekSpacja", resourceCulture)
+			End Get
+		End Property
+		
+		Friend ReadOnly Property mamNowaLinie() As String
+			Get
+				Return ResourceManager.GetString("mamNowaLinie", resourceCulture)
+			End Get
+		End Property
+		
+		Friend ReadOnly Property nawiasZamykajacy() As String
+			Get
+				Return ResourceManager.GetString("nawiasZamykajacy", resourceCulture)
+			End Get
+		End Property
+		
+		Friend ReadOnly Property nie_ma_skladki() As String
+			Get
+				Return ResourceManager.GetString("nie_ma_skladki", resourceCulture)
+			End Get
+		End Property
+		
+		Friend ReadOnly Property skrotOkladkaNiekompletna() As String
+			Get
+				Return ResourceManager.GetString("skrotOkladkaNiekompletna", resourceCulture)
+			End Get
+		End Property
+		
+		Friend ReadOnly Property slash() As String
+			Get
+				Return ResourceManager.GetString("slash", resourceCulture)
+			End Get
+		End Property
+		
+		Friend ReadOnly Property str1() As String
+			Get
+				Return ResourceManager.GetString("str1", resourceCulture)
+			End Get
+		End Property
+		
+		Friend ReadOnly Property str_rozklad_arkusza_impozycji() As String
+			Get
+				Return ResourceManager.GetString("str_rozklad_arkusza_impozycji", resourceCulture)
+			End Get
+		End Property
+		
+		Friend ReadOnly Property szt() As String
+			Get
+				Return ResourceManager.GetString("szt", resourceCulture)
+			End Get
+		End Property
+		
+		Friend ReadOnly Property trTemporaryfilename() As String
+			Get
+				Return ResourceManager.GetString("trTemporaryfilename", resourceCulture)
+			End Get
+		End Property
+		
+		Friend ReadOnly Property txt2Nwl() As String
+			Get
+				Return ResourceManager.GetString("txt2Nwl", resourceCulture)
+			End Get
+		End Property
+		
+		Friend ReadOnly Property txtArkusz2_RO() As String
+			Get
+				Return ResourceManager.GetString("txtArkusz2_RO", resourceCulture)
+			End Get
+		End Property
+		
+		Friend ReadOnly Property txtArkusz2_RO2() As String
+			Get
+				Return ResourceManager.GetString("txtArkusz2_RO2", resourceCulture)
+			End Get
+		End Property
+		
+		Friend ReadOnly Property txtArkusz2_RP() As String
+			Get
+				Return ResourceManager.GetString("txtArkusz2_RP", resourceCulture)
+			End Get
+		End Property
+		
+		Friend ReadOnly Property txtArkusz4_RO() As String
+			Get
+				Return ResourceManager.GetString("txtArkusz4_RO", resourceCulture)
+			End Get
+		End Property
+		
+		Friend ReadOnly Property txtArkusz4_RP() As String
+			Get
+				Return ResourceManager.GetString("txtArkusz4_RP", resourceCulture)
+			End Get
+		End Property
+		
+		Friend ReadOnly Property txtArkusz8_RP() As String
+			Get
+				Return ResourceManager.GetString("txtArkusz8_RP", resourceCulture)
+			End Get
+		End Property
+		
+		Friend ReadOnly Property txtArkusz_M() As String
+			Get
+				Return ResourceManager.GetString("txtArkusz_M", resourceCulture)
+			End Get
+		End Property
+		
+		Friend ReadOnly Property txtCMYK0() As String
+			Get
+				Return ResourceManager.GetString("txtCMYK0", resourceCulture)
+			End Get
+		End Property
+		
+		Friend ReadOnly Property txtCMYK1() As String
+			Get
+				Return ResourceManager.GetString("txtCMYK1", resourceCulture)
+			End Get
+		End Property
+		
+		Friend ReadOnly Property txtCMYK2() As String
+			Get
+				Return ResourceManager.GetString("txtCMYK2", resourceCulture)
+			End Get
+		End Property
+		
+		Friend ReadOnly Property txtCMYK3() As String
+			Get
+				Return ResourceManager.GetString("txtCMYK3", resourceCulture)
+			End Get
+		End Property
+		
+		Friend ReadOnly Property txtClose() As String
+			Get
+				Return ResourceManager.GetString("txtClose", resourceCulture)
+			End Get
+		End Property
+		
+		Friend ReadOnly Property txtDrukOmKomp() As String
+			Get
+				Return ResourceManager.GetString("txtDrukOmKomp", resourceCulture)
+			End Get
+		End Property
+		
+		Friend ReadOnly Property txtDruk_M() As String
+			Get
+				Return ResourceManager.GetString("txtDruk_M", resourceCulture)
+			End Get
+		End Property
+		
+		Friend ReadOnly Property txtGeneruje() As String
+			Get
+				Return ResourceManager.GetString("txtGeneruje", resourceCulture)
+			End Get
+		End Property
+		
+		Friend ReadOnly Property txtID() As String
+			Get
+				Return ResourceManager.GetString("txtID", resourceCulture)
+			End Get
+		End Property
+		
+		Friend ReadOnly Property txtJpg() As String
+			Get
+				Return ResourceManager.GetString("txtJpg", resourceCulture)
+			End Get
+		End Property
+		
+		Friend ReadOnly Property txtKolorSpotowy() As String
+			Get
+				Return ResourceManager.GetString("txtKolorSpotowy", resourceCulture)
+			End Get
+		End Property
+		
+		Friend ReadOnly Property txtKrzyznowa() As String
+			Get
+				Return ResourceManager.GetString("txtKrzyznowa", resourceCulture)
+			End Get
+		End Property
+		
+		Friend ReadOnly Property txtKulki() As String
+			Get
+				Return ResourceManager.GetString("txtKulki", resourceCulture)
+			End Get
+		End Property
+		
+		Friend ReadOnly Property txtMM() As String
+			Get
+				Return ResourceManager.GetString("txtMM", resourceCulture)
+			End Get
+		End Property
+		
+		Friend ReadOnly Property txtNieDostepna() As String
+			Get
+				Return ResourceManager.GetString("txtNieDostepna", resourceCulture)
+			End Get
+		End Property
+		
+		Friend ReadOnly Property txtNiewybrany() As String
+			Get
+				Return ResourceManager.GetString("txtNiewybrany", resourceCulture)
+			End Get
+		End Property
+		
+		Friend ReadOnly Property txtNowyAkapit() As String
+			Get
+				Return ResourceManager.GetString("txtNowyAkapit", resourceCulture)
+			End Get
+		End Property
+		
+		Friend ReadOnly Property txtOK() As String
+			Get
+				Return ResourceManager.GetString("txtOK", resourceCulture)
+			End Get
+		End Property
+		
+		Friend ReadOnly Property txtObrocona_zostanie_przy_optymalizacji() As String
+			Get
+				Return ResourceManager.GetString("txtObrocona_zostanie_przy_optymalizacji", resourceCulture)
+			End Get
+		End Property
+		
+		Friend ReadOnly Property txtOdPrzedstawiciela() As String
+			Get
+				Return ResourceManager.GetString("txtOdPrzedstawiciela", resourceCulture)
+			End Get
+		End Property
+		
+		Friend ReadOnly Property txtOkl() As String
+			Get
+				Return ResourceManager.GetString("txtOkl", resourceCulture)
+			End Get
+		End Property
+		
+		Friend ReadOnly Property txtPageIn() As String
+			Get
+				Return ResourceManager.GetString("txtPageIn", resourceCulture)
+			End Get
+		End Property
+		
+		Friend ReadOnly Property txtPages() As String
+			Get
+				Return ResourceManager.GetString("txtPages", resourceCulture)
+			End Get
+		End Property
+		
+		Friend ReadOnly Property txtPersonalizowany() As String
+			Get
+				Return ResourceManager.GetString("txtPersonalizowany", resourceCulture)
+			End Get
+		End Property
+		
+		Friend ReadOnly Property txtPion() As String
+			Get
+				Return ResourceManager.GetString("txtPion", resourceCulture)
+			End Get
+		End Property
+		
+		Friend ReadOnly Property txtPng() As String
+			Get
+				Return ResourceManager.GetString("txtPng", resourceCulture)
+			End Get
+		End Property
+		
+		Friend ReadOnly Property txtPopioly() As String
+			Get
+				Return ResourceManager.GetString("txtPopioly", resourceCulture)
+			End Get
+		End Property
+		
+		Friend ReadOnly Property txtPoziom() As String
+			Get
+				Return ResourceManager.GetString("txtPoziom", resourceCulture)
+			End Get
+		End Property
+		
+		Friend ReadOnly Property txtProcent() As String
+			Get
+				Return ResourceManager.GetString("txtProcent", resourceCulture)
+			End Get
+		End Property
+		
+		Friend ReadOnly Property txtProgram_nie_moze_polaczyc2() As String
+			Get
+				Return ResourceManager.GetString("txtProgram_nie_moze_polaczyc2", resourceCulture)
+			End Get
+		End Property
+		
+		Friend ReadOnly Property txtPrzezN() As String
+			Get
+				Return ResourceManager.GetString("txtPrzezN", resourceCulture)
+			End Get
+		End Property
+		
+		Friend ReadOnly Property txtPrzezNondObojetnie() As String
+			Get
+				Return ResourceManager.GetString("txtPrzezNondObojetnie", resourceCulture)
+			End Get
+		End Property
+		
+		Friend ReadOnly Property txtRegistrationColorDeutsch() As String
+			Get
+				Return ResourceManager.GetString("txtRegistrationColorDeutsch", resourceCulture)
+			End Get
+		End Property
+		
+		Friend ReadOnly Property txtSkladka_M() As String
+			Get
+				Return ResourceManager.GetString("txtSkladka_M", resourceCulture)
+			End Get
+		End Property
+		
+		Friend ReadOnly Property txtStrNiep() As String
+			Get
+				Return ResourceManager.GetString("txtStrNiep", resourceCulture)
+			End Get
+		End Property
+		
+		Friend ReadOnly Property txtStrNiepParz() As String
+			Get
+				Return ResourceManager.GetString("txtStrNiepParz", resourceCulture)
+			End Get
+		End Property
+		
+		Friend ReadOnly Property txtStrParz() As String
+			Get
+				Return ResourceManager.GetString("txtStrParz", resourceCulture)
+			End Get
+		End Property
+		
+		Friend ReadOnly Property txtStrona_M() As String
+			Get
+				Return ResourceManager.GetString("txtStrona_M", resourceCulture)
+			End Get
+		End Property
+		
+		Friend ReadOnly Property txtTif() As String
+			Get
+				Return ResourceManager.GetString("txtTif", resourceCulture)
+			End Get
+		End Property
+		
+		Friend ReadOnly Property txtTrwa_generowanie_okladek() As String
+			Get
+				Return ResourceManager.GetString("txtTrwa_generowanie_okladek", resourceCulture)
+			End Get
+		End Property
+		
+		Friend ReadOnly Property txtUczestnik_napis() As String
+			Get
+				Return ResourceManager.GetString("txtUczestnik_napis", resourceCulture)
+			End Get
+		End Property
+		
+		Friend ReadOnly Property txtWK_BoczSpad() As String
+			Get
+				Return ResourceManager.GetString("txtWK_BoczSpad", resourceCulture)
+			End Get
+		End Property
+		
+		Friend ReadOnly Property txtWydzielony_fragment() As String
+			Get
+				Return ResourceManager.GetString("txtWydzielony_fragment", resourceCulture)
+			End Get
+		End Property
+		
+		Friend ReadOnly Property txtWykrojnik() As String
+			Get
+				Return ResourceManager.GetString("txtWykrojnik", resourceCulture)
+			End Get
+		End Property
+		
+		Friend ReadOnly Property txtWymiaryStrony() As String
+			Get
+				Return ResourceManager.GetString("txtWymiaryStrony", resourceCulture)
+			End Get
+		End Property
+		
+		Friend ReadOnly Property txtZapisywanie_projektu() As String
+			Get
+				Return ResourceManager.GetString("txtZapisywanie_projektu", resourceCulture)
+			End Get
+		End Property
+		
+		Friend ReadOnly Property txtZaznaczoneFiltry() As String
+			Get
+				Return ResourceManager.GetString("txtZaznaczoneFiltry", resourceCulture)
+			End Get
+		End Property
+		
+		Friend ReadOnly Property txt_Dodaj_Wczytane_z_pliku() As String
+			Get
+				Return ResourceManager.GetString("txt_Dodaj_Wczytane_z_pliku", resourceCulture)
+			End Get
+		End Property
+		
+		Friend ReadOnly Property txt_ObrocTwierdzenieNapis() As String
+			Get
+				Return ResourceManager.GetString("txt_ObrocTwierdzenieNapis", resourceCulture)
+			End Get
+		End Property
+		
+		Friend ReadOnly Property txt_Szt() As String
+			Get
+				Return ResourceManager.GetString("txt_Szt", resourceCulture)
+			End Get
+		End Property
+		
+		Friend ReadOnly Property txtnaBokach() As String
+			Get
+				Return ResourceManager.GetString("txtnaBokach", resourceCulture)
+			End Get
+		End Property
+		
+		Friend ReadOnly Property txtnaRogach() As String
+			Get
+				Return ResourceManager.GetString("txtnaRogach", resourceCulture)
+			End Get
+		End Property
+		
+		Friend ReadOnly Property txtrelatywnie() As String
+			Get
+				Return ResourceManager.GetString("txtrelatywnie", resourceCulture)
+			End Get
+		End Property
+		
+		Friend ReadOnly Property txtst() As String
+			Get
+				Return ResourceManager.GetString("txtst", resourceCulture)
+			End Get
+		End Property
+		
+		Friend ReadOnly Property txtwBloki() As String
+			Get
+				Return ResourceManager.GetString("txtwBloki", resourceCulture)
+			End Get
+		End Property
+		
+		Friend ReadOnly Property txtwKolumneNaCalymArkuszu() As String
+			Get
+				Return ResourceManager.GetString("txtwKolumneNaCalymArkuszu", resourceCulture)
+			End Get
+		End Property
+		
+		Friend ReadOnly Property txtwKolumnie() As String
+			Get
+				Return ResourceManager.GetString("txtwKolumnie", resourceCulture)
+			End Get
+		End Property
+		
+		Friend ReadOnly Property txtwWierszu() As String
+			Get
+				Return ResourceManager.GetString("txtwWierszu", resourceCulture)
+			End Get
+		End Property
+		
+		Friend ReadOnly Property [while]() As String
+			Get
+				Return ResourceManager.GetString("while", resourceCulture)
+			End Get
+		End Property
+		
+		Friend ReadOnly Property witam() As String
+			Get
+				Return ResourceManager.GetString("witam", resourceCulture)
+			End Get
+		End Property
+		
+		Friend ReadOnly Property zTblanki() As String
+			Get
+				Return ResourceManager.GetString("zTblanki", resourceCulture)
+			End Get
+		End Property
+		
 	End Module
 End Namespace

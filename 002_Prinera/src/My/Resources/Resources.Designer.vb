@@ -1255,5 +1255,50 @@ Namespace My.Resources
                 Return CType(obj, System.Drawing.Bitmap)
             End Get
         End Property
+
+        '''<summary>
+        '''  Looks up a localized string.
+        '''</summary>
+        Friend ReadOnly Property PublicKey() As String
+            Get
+                Return ResourceManager.GetString("PublicKey", resourceCulture)
+            End Get
+        End Property
+
+        '''<summary>
+        '''  Looks up a localized string.
+        '''</summary>
+        Friend ReadOnly Property FloatingPublicKey() As String
+            Get
+                Return ResourceManager.GetString("FloatingPublicKey", resourceCulture)
+            End Get
+        End Property
+
+        '''<summary>
+        '''  Looks up a localized string.
+        '''</summary>
+        Friend ReadOnly Property A3() As String
+            Get
+                Return ResourceManager.GetString("A3", resourceCulture)
+            End Get
+        End Property
+
+        '''<summary>
+        '''  Looks up a localized string.
+        '''</summary>
+        Friend ReadOnly Property A4() As String
+            Get
+                Return ResourceManager.GetString("A4", resourceCulture)
+            End Get
+        End Property
+
+        '''<summary>
+        '''  Looks up a localized string.
+        '''</summary>
+        Friend ReadOnly Property Invalid_character_found_in_argument() As String
+            Get
+                Return ResourceManager.GetString("Invalid_character_found_in_argument", resourceCulture)
+            End Get
+        End Property
     End Module
 End Namespace

@@ -118,7 +118,7 @@ Namespace Prinera.SheetFiles
                 ' counts just read, and the second index selects side 0 or 1.
                 ReDim ImpositionState.ScaleGrid(0 To Form_Glowna.NUD_UzytkiKolumny.Value, 0 To 1)
                 ReDim ImpositionState.CellWidthGrid(0 To Form_Glowna.NUD_UzytkiKolumny.Value, 0 To 1)
-                ReDim ImpositionState.RozmieszczenieUzytkow(0 To Form_Glowna.NUD_UzytkiKolumny.Value, 0 To 1)
+                ReDim ImpositionState.ColumnLockedGrid(0 To Form_Glowna.NUD_UzytkiKolumny.Value, 0 To 1)
                 ReDim ImpositionState.OffsetGrid(0 To Form_Glowna.NUD_UzytkiWiersze.Value, 0 To 1)
                 ReDim ImpositionState.CellHeightGrid(0 To Form_Glowna.NUD_UzytkiWiersze.Value, 0 To 1)
                 ReDim ImpositionState.CellLockedGrid(0 To Form_Glowna.NUD_UzytkiWiersze.Value, 0 To 1)
@@ -134,7 +134,7 @@ Namespace Prinera.SheetFiles
                         ' Every decimal read in this module follows the same pattern.
                         ImpositionState.ScaleGrid(k, r) = Decimal.Parse(liniaK(0).Replace(StringTable.StringTable.LookupString(40490), StringTable.StringTable.LookupString(40496)), CultureInfo.InvariantCulture)
                         ImpositionState.CellWidthGrid(k, r) = Decimal.Parse(liniaK(1).Replace(StringTable.StringTable.LookupString(40490), StringTable.StringTable.LookupString(40496)), CultureInfo.InvariantCulture)
-                        ImpositionState.RozmieszczenieUzytkow(k, r) = liniaK(2)
+                        ImpositionState.ColumnLockedGrid(k, r) = liniaK(2)
                     Next
                 Next
 
@@ -223,100 +223,100 @@ Namespace Prinera.SheetFiles
                     ' table set-up above has just sized. The set-up has to run first, or the loops
                     ' read the wrong number of lines. The group order H, G, F, E, D, B, A, C, with
                     ' side 0 before side 1, has to match the file exactly.
-                    For k = 0 To UBound(SheetData.FlagsH, 1)
-                        For i = 0 To UBound(SheetData.FlagsH, 2)
+                    For k = 0 To UBound(SheetData.EnabledH, 1)
+                        For i = 0 To UBound(SheetData.EnabledH, 2)
                             Dim linefeed As String() = objReader.ReadLine.Split
-                            SheetData.FlagsH(k, i, 0) = linefeed(0)
+                            SheetData.EnabledH(k, i, 0) = linefeed(0)
                         Next
                     Next
-                    For k = 0 To UBound(SheetData.FlagsH, 1)
-                        For i = 0 To UBound(SheetData.FlagsH, 2)
+                    For k = 0 To UBound(SheetData.EnabledH, 1)
+                        For i = 0 To UBound(SheetData.EnabledH, 2)
                             Dim linefeed As String() = objReader.ReadLine.Split
-                            SheetData.FlagsH(k, i, 1) = linefeed(0)
+                            SheetData.EnabledH(k, i, 1) = linefeed(0)
                         Next
                     Next
-                    For k = 0 To UBound(SheetData.FlagsG, 1)
-                        For i = 0 To UBound(SheetData.FlagsG, 2)
+                    For k = 0 To UBound(SheetData.EnabledG, 1)
+                        For i = 0 To UBound(SheetData.EnabledG, 2)
                             Dim linefeed As String() = objReader.ReadLine.Split
-                            SheetData.FlagsG(k, i, 0) = linefeed(0)
+                            SheetData.EnabledG(k, i, 0) = linefeed(0)
                         Next
                     Next
-                    For k = 0 To UBound(SheetData.FlagsG, 1)
-                        For i = 0 To UBound(SheetData.FlagsG, 2)
+                    For k = 0 To UBound(SheetData.EnabledG, 1)
+                        For i = 0 To UBound(SheetData.EnabledG, 2)
                             Dim linefeed As String() = objReader.ReadLine.Split
-                            SheetData.FlagsG(k, i, 1) = linefeed(0)
+                            SheetData.EnabledG(k, i, 1) = linefeed(0)
                         Next
                     Next
-                    For k = 0 To UBound(SheetData.FlagsF, 1)
-                        For i = 0 To UBound(SheetData.FlagsF, 2)
+                    For k = 0 To UBound(SheetData.EnabledF, 1)
+                        For i = 0 To UBound(SheetData.EnabledF, 2)
                             Dim linefeed As String() = objReader.ReadLine.Split
-                            SheetData.FlagsF(k, i, 0) = linefeed(0)
+                            SheetData.EnabledF(k, i, 0) = linefeed(0)
                         Next
                     Next
-                    For k = 0 To UBound(SheetData.FlagsF, 1)
-                        For i = 0 To UBound(SheetData.FlagsF, 2)
+                    For k = 0 To UBound(SheetData.EnabledF, 1)
+                        For i = 0 To UBound(SheetData.EnabledF, 2)
                             Dim linefeed As String() = objReader.ReadLine.Split
-                            SheetData.FlagsF(k, i, 1) = linefeed(0)
+                            SheetData.EnabledF(k, i, 1) = linefeed(0)
                         Next
                     Next
-                    For k = 0 To UBound(SheetData.FlagsE, 1)
-                        For i = 0 To UBound(SheetData.FlagsE, 2)
+                    For k = 0 To UBound(SheetData.EnabledE, 1)
+                        For i = 0 To UBound(SheetData.EnabledE, 2)
                             Dim linefeed As String() = objReader.ReadLine.Split
-                            SheetData.FlagsE(k, i, 0) = linefeed(0)
+                            SheetData.EnabledE(k, i, 0) = linefeed(0)
                         Next
                     Next
-                    For k = 0 To UBound(SheetData.FlagsE, 1)
-                        For i = 0 To UBound(SheetData.FlagsE, 2)
+                    For k = 0 To UBound(SheetData.EnabledE, 1)
+                        For i = 0 To UBound(SheetData.EnabledE, 2)
                             Dim linefeed As String() = objReader.ReadLine.Split
-                            SheetData.FlagsE(k, i, 1) = linefeed(0)
+                            SheetData.EnabledE(k, i, 1) = linefeed(0)
                         Next
                     Next
-                    For k = 0 To UBound(SheetData.FlagsD, 1)
-                        For i = 0 To UBound(SheetData.FlagsD, 2)
+                    For k = 0 To UBound(SheetData.EnabledD, 1)
+                        For i = 0 To UBound(SheetData.EnabledD, 2)
                             Dim linefeed As String() = objReader.ReadLine.Split
-                            SheetData.FlagsD(k, i, 0) = linefeed(0)
+                            SheetData.EnabledD(k, i, 0) = linefeed(0)
                         Next
                     Next
-                    For k = 0 To UBound(SheetData.FlagsD, 1)
-                        For i = 0 To UBound(SheetData.FlagsD, 2)
+                    For k = 0 To UBound(SheetData.EnabledD, 1)
+                        For i = 0 To UBound(SheetData.EnabledD, 2)
                             Dim linefeed As String() = objReader.ReadLine.Split
-                            SheetData.FlagsD(k, i, 1) = linefeed(0)
+                            SheetData.EnabledD(k, i, 1) = linefeed(0)
                         Next
                     Next
-                    For k = 0 To UBound(SheetData.FlagsB, 1)
-                        For i = 0 To UBound(SheetData.FlagsB, 2)
+                    For k = 0 To UBound(SheetData.EnabledB, 1)
+                        For i = 0 To UBound(SheetData.EnabledB, 2)
                             Dim linefeed As String() = objReader.ReadLine.Split
-                            SheetData.FlagsB(k, i, 0) = linefeed(0)
+                            SheetData.EnabledB(k, i, 0) = linefeed(0)
                         Next
                     Next
-                    For k = 0 To UBound(SheetData.FlagsB, 1)
-                        For i = 0 To UBound(SheetData.FlagsB, 2)
+                    For k = 0 To UBound(SheetData.EnabledB, 1)
+                        For i = 0 To UBound(SheetData.EnabledB, 2)
                             Dim linefeed As String() = objReader.ReadLine.Split
-                            SheetData.FlagsB(k, i, 1) = linefeed(0)
+                            SheetData.EnabledB(k, i, 1) = linefeed(0)
                         Next
                     Next
-                    For k = 0 To UBound(SheetData.FlagsA, 1)
-                        For i = 0 To UBound(SheetData.FlagsA, 2)
+                    For k = 0 To UBound(SheetData.EnabledA, 1)
+                        For i = 0 To UBound(SheetData.EnabledA, 2)
                             Dim linefeed As String() = objReader.ReadLine.Split
-                            SheetData.FlagsA(k, i, 0) = linefeed(0)
+                            SheetData.EnabledA(k, i, 0) = linefeed(0)
                         Next
                     Next
-                    For k = 0 To UBound(SheetData.FlagsA, 1)
-                        For i = 0 To UBound(SheetData.FlagsA, 2)
+                    For k = 0 To UBound(SheetData.EnabledA, 1)
+                        For i = 0 To UBound(SheetData.EnabledA, 2)
                             Dim linefeed As String() = objReader.ReadLine.Split
-                            SheetData.FlagsA(k, i, 1) = linefeed(0)
+                            SheetData.EnabledA(k, i, 1) = linefeed(0)
                         Next
                     Next
-                    For k = 0 To UBound(SheetData.FlagsC, 1)
-                        For i = 0 To UBound(SheetData.FlagsC, 2)
+                    For k = 0 To UBound(SheetData.EnabledC, 1)
+                        For i = 0 To UBound(SheetData.EnabledC, 2)
                             Dim linefeed As String() = objReader.ReadLine.Split
-                            SheetData.FlagsC(k, i, 0) = linefeed(0)
+                            SheetData.EnabledC(k, i, 0) = linefeed(0)
                         Next
                     Next
-                    For k = 0 To UBound(SheetData.FlagsC, 1)
-                        For i = 0 To UBound(SheetData.FlagsC, 2)
+                    For k = 0 To UBound(SheetData.EnabledC, 1)
+                        For i = 0 To UBound(SheetData.EnabledC, 2)
                             Dim linefeed As String() = objReader.ReadLine.Split
-                            SheetData.FlagsC(k, i, 1) = linefeed(0)
+                            SheetData.EnabledC(k, i, 1) = linefeed(0)
                         Next
                     Next
 
@@ -336,8 +336,8 @@ Namespace Prinera.SheetFiles
                                 For s = 1 To 10
                                     Dim linefeed As String() = objReader.ReadLine.Split
                                     SheetData.PlacementsH(k, i, r, s) = linefeed(0)
-                                    SheetData.PositionsYH(k, i, r, s) = linefeed(1)
-                                    SheetData.PositionsXH(k, i, r, s) = linefeed(2)
+                                    SheetData.PrimaryRotationH(k, i, r, s) = linefeed(1)
+                                    SheetData.SecondaryRotationH(k, i, r, s) = linefeed(2)
                                 Next
                             Next
                         Next
@@ -349,8 +349,8 @@ Namespace Prinera.SheetFiles
                                 For s = 1 To 10
                                     Dim linefeed As String() = objReader.ReadLine.Split
                                     SheetData.PlacementsG(k, i, r, s) = linefeed(0)
-                                    SheetData.PositionsYG(k, i, r, s) = linefeed(1)
-                                    SheetData.PositionsXG(k, i, r, s) = linefeed(2)
+                                    SheetData.PrimaryRotationG(k, i, r, s) = linefeed(1)
+                                    SheetData.SecondaryRotationG(k, i, r, s) = linefeed(2)
                                 Next
                             Next
                         Next
@@ -362,8 +362,8 @@ Namespace Prinera.SheetFiles
                                 For s = 1 To 10
                                     Dim linefeed As String() = objReader.ReadLine.Split
                                     SheetData.PlacementsF(k, i, r, s) = linefeed(0)
-                                    SheetData.PositionsYF(k, i, r, s) = linefeed(1)
-                                    SheetData.PositionsXF(k, i, r, s) = linefeed(2)
+                                    SheetData.PrimaryRotationF(k, i, r, s) = linefeed(1)
+                                    SheetData.SecondaryRotationF(k, i, r, s) = linefeed(2)
                                 Next
                             Next
                         Next
@@ -375,8 +375,8 @@ Namespace Prinera.SheetFiles
                                 For s = 1 To 10
                                     Dim linefeed As String() = objReader.ReadLine.Split
                                     SheetData.PlacementsE(k, i, r, s) = linefeed(0)
-                                    SheetData.PositionsYE(k, i, r, s) = linefeed(1)
-                                    SheetData.PositionsXE(k, i, r, s) = linefeed(2)
+                                    SheetData.PrimaryRotationE(k, i, r, s) = linefeed(1)
+                                    SheetData.SecondaryRotationE(k, i, r, s) = linefeed(2)
                                 Next
                             Next
                         Next
@@ -388,8 +388,8 @@ Namespace Prinera.SheetFiles
                                 For s = 1 To 10
                                     Dim linefeed As String() = objReader.ReadLine.Split
                                     SheetData.PlacementsD(k, i, r, s) = linefeed(0)
-                                    SheetData.PositionsYD(k, i, r, s) = linefeed(1)
-                                    SheetData.PositionsXD(k, i, r, s) = linefeed(2)
+                                    SheetData.PrimaryRotationD(k, i, r, s) = linefeed(1)
+                                    SheetData.SecondaryRotationD(k, i, r, s) = linefeed(2)
                                 Next
                             Next
                         Next
@@ -401,8 +401,8 @@ Namespace Prinera.SheetFiles
                                 For s = 1 To 10
                                     Dim linefeed As String() = objReader.ReadLine.Split
                                     SheetData.PlacementsB(k, i, r, s) = linefeed(0)
-                                    SheetData.PositionsYB(k, i, r, s) = linefeed(1)
-                                    SheetData.PositionsXB(k, i, r, s) = linefeed(2)
+                                    SheetData.PrimaryRotationB(k, i, r, s) = linefeed(1)
+                                    SheetData.SecondaryRotationB(k, i, r, s) = linefeed(2)
                                 Next
                             Next
                         Next
@@ -414,8 +414,8 @@ Namespace Prinera.SheetFiles
                                 For s = 1 To 10
                                     Dim linefeed As String() = objReader.ReadLine.Split
                                     SheetData.PlacementsA(k, i, r, s) = linefeed(0)
-                                    SheetData.PositionsYA(k, i, r, s) = linefeed(1)
-                                    SheetData.PositionsXA(k, i, r, s) = linefeed(2)
+                                    SheetData.PrimaryRotationA(k, i, r, s) = linefeed(1)
+                                    SheetData.SecondaryRotationA(k, i, r, s) = linefeed(2)
                                 Next
                             Next
                         Next
@@ -427,8 +427,8 @@ Namespace Prinera.SheetFiles
                                 For s = 1 To 10
                                     Dim linefeed As String() = objReader.ReadLine.Split
                                     SheetData.PlacementsC(k, i, r, s) = linefeed(0)
-                                    SheetData.PositionsYC(k, i, r, s) = linefeed(1)
-                                    SheetData.PositionsXC(k, i, r, s) = linefeed(2)
+                                    SheetData.PrimaryRotationC(k, i, r, s) = linefeed(1)
+                                    SheetData.SecondaryRotationC(k, i, r, s) = linefeed(2)
                                 Next
                             Next
                         Next
@@ -440,92 +440,92 @@ Namespace Prinera.SheetFiles
                     Dim w As Integer = 1
                     For w = 1 To 8
                         If w = StringTable.StringTable.LookupString(49008) Then
-                            SheetData.CurrentScheme = SheetData.SchemeH
-                            SheetData.CurrentFlags = SheetData.FlagsH
+                            SheetData.CurrentColors = SheetData.ColorsH
+                            SheetData.CurrentEnabled = SheetData.EnabledH
                             SheetData.CurrentPlacements = SheetData.PlacementsH
-                            SheetData.CurrentPositionsY = SheetData.PositionsYH
-                            SheetData.CurrentPositionsX = SheetData.PositionsXH
-                            SheetData.CurrentAuxA = SheetData.AuxAH
-                            SheetData.CurrentAuxB = SheetData.AuxBH
-                            SheetData.CurrentAuxC = SheetData.AuxCH
-                            SheetData.CurrentAuxD = SheetData.AuxDH
+                            SheetData.CurrentPrimaryRotation = SheetData.PrimaryRotationH
+                            SheetData.CurrentSecondaryRotation = SheetData.SecondaryRotationH
+                            SheetData.CurrentDefaultPrimaryRotation = SheetData.DefaultPrimaryRotationH
+                            SheetData.CurrentDefaultSecondaryRotation = SheetData.DefaultSecondaryRotationH
+                            SheetData.CurrentAuxValues = SheetData.AuxValuesH
+                            SheetData.CurrentOrientation = SheetData.OrientationH
                         End If
                         If w = StringTable.StringTable.LookupString(49028) Then
-                            SheetData.CurrentScheme = SheetData.SchemeG
-                            SheetData.CurrentFlags = SheetData.FlagsG
+                            SheetData.CurrentColors = SheetData.ColorsG
+                            SheetData.CurrentEnabled = SheetData.EnabledG
                             SheetData.CurrentPlacements = SheetData.PlacementsG
-                            SheetData.CurrentPositionsY = SheetData.PositionsYG
-                            SheetData.CurrentPositionsX = SheetData.PositionsXG
-                            SheetData.CurrentAuxA = SheetData.AuxAG
-                            SheetData.CurrentAuxB = SheetData.AuxBG
-                            SheetData.CurrentAuxC = SheetData.AuxCG
-                            SheetData.CurrentAuxD = SheetData.AuxDG
+                            SheetData.CurrentPrimaryRotation = SheetData.PrimaryRotationG
+                            SheetData.CurrentSecondaryRotation = SheetData.SecondaryRotationG
+                            SheetData.CurrentDefaultPrimaryRotation = SheetData.DefaultPrimaryRotationG
+                            SheetData.CurrentDefaultSecondaryRotation = SheetData.DefaultSecondaryRotationG
+                            SheetData.CurrentAuxValues = SheetData.AuxValuesG
+                            SheetData.CurrentOrientation = SheetData.OrientationG
                         End If
                         If w = StringTable.StringTable.LookupString(49048) Then
-                            SheetData.CurrentScheme = SheetData.SchemeF
-                            SheetData.CurrentFlags = SheetData.FlagsF
+                            SheetData.CurrentColors = SheetData.ColorsF
+                            SheetData.CurrentEnabled = SheetData.EnabledF
                             SheetData.CurrentPlacements = SheetData.PlacementsF
-                            SheetData.CurrentPositionsY = SheetData.PositionsYF
-                            SheetData.CurrentPositionsX = SheetData.PositionsXF
-                            SheetData.CurrentAuxA = SheetData.AuxAF
-                            SheetData.CurrentAuxB = SheetData.AuxBF
-                            SheetData.CurrentAuxC = SheetData.AuxCF
-                            SheetData.CurrentAuxD = SheetData.AuxDF
+                            SheetData.CurrentPrimaryRotation = SheetData.PrimaryRotationF
+                            SheetData.CurrentSecondaryRotation = SheetData.SecondaryRotationF
+                            SheetData.CurrentDefaultPrimaryRotation = SheetData.DefaultPrimaryRotationF
+                            SheetData.CurrentDefaultSecondaryRotation = SheetData.DefaultSecondaryRotationF
+                            SheetData.CurrentAuxValues = SheetData.AuxValuesF
+                            SheetData.CurrentOrientation = SheetData.OrientationF
                         End If
                         If w = StringTable.StringTable.LookupString(49068) Then
-                            SheetData.CurrentScheme = SheetData.SchemeE
-                            SheetData.CurrentFlags = SheetData.FlagsE
+                            SheetData.CurrentColors = SheetData.ColorsE
+                            SheetData.CurrentEnabled = SheetData.EnabledE
                             SheetData.CurrentPlacements = SheetData.PlacementsE
-                            SheetData.CurrentPositionsY = SheetData.PositionsYE
-                            SheetData.CurrentPositionsX = SheetData.PositionsXE
-                            SheetData.CurrentAuxA = SheetData.AuxAE
-                            SheetData.CurrentAuxB = SheetData.AuxBE
-                            SheetData.CurrentAuxC = SheetData.AuxCE
-                            SheetData.CurrentAuxD = SheetData.AuxDE
+                            SheetData.CurrentPrimaryRotation = SheetData.PrimaryRotationE
+                            SheetData.CurrentSecondaryRotation = SheetData.SecondaryRotationE
+                            SheetData.CurrentDefaultPrimaryRotation = SheetData.DefaultPrimaryRotationE
+                            SheetData.CurrentDefaultSecondaryRotation = SheetData.DefaultSecondaryRotationE
+                            SheetData.CurrentAuxValues = SheetData.AuxValuesE
+                            SheetData.CurrentOrientation = SheetData.OrientationE
                         End If
                         If w = StringTable.StringTable.LookupString(49088) Then
-                            SheetData.CurrentScheme = SheetData.SchemeD
-                            SheetData.CurrentFlags = SheetData.FlagsD
+                            SheetData.CurrentColors = SheetData.ColorsD
+                            SheetData.CurrentEnabled = SheetData.EnabledD
                             SheetData.CurrentPlacements = SheetData.PlacementsD
-                            SheetData.CurrentPositionsY = SheetData.PositionsYD
-                            SheetData.CurrentPositionsX = SheetData.PositionsXD
-                            SheetData.CurrentAuxA = SheetData.AuxAD
-                            SheetData.CurrentAuxB = SheetData.AuxBD
-                            SheetData.CurrentAuxC = SheetData.AuxCD
-                            SheetData.CurrentAuxD = SheetData.AuxDD
+                            SheetData.CurrentPrimaryRotation = SheetData.PrimaryRotationD
+                            SheetData.CurrentSecondaryRotation = SheetData.SecondaryRotationD
+                            SheetData.CurrentDefaultPrimaryRotation = SheetData.DefaultPrimaryRotationD
+                            SheetData.CurrentDefaultSecondaryRotation = SheetData.DefaultSecondaryRotationD
+                            SheetData.CurrentAuxValues = SheetData.AuxValuesD
+                            SheetData.CurrentOrientation = SheetData.OrientationD
                         End If
                         If w = StringTable.StringTable.LookupString(49108) Then
-                            SheetData.CurrentScheme = SheetData.SchemeB
-                            SheetData.CurrentFlags = SheetData.FlagsB
+                            SheetData.CurrentColors = SheetData.ColorsB
+                            SheetData.CurrentEnabled = SheetData.EnabledB
                             SheetData.CurrentPlacements = SheetData.PlacementsB
-                            SheetData.CurrentPositionsY = SheetData.PositionsYB
-                            SheetData.CurrentPositionsX = SheetData.PositionsXB
-                            SheetData.CurrentAuxA = SheetData.AuxAB
-                            SheetData.CurrentAuxB = SheetData.AuxBB
-                            SheetData.CurrentAuxC = SheetData.AuxCB
-                            SheetData.CurrentAuxD = SheetData.AuxDB
+                            SheetData.CurrentPrimaryRotation = SheetData.PrimaryRotationB
+                            SheetData.CurrentSecondaryRotation = SheetData.SecondaryRotationB
+                            SheetData.CurrentDefaultPrimaryRotation = SheetData.DefaultPrimaryRotationB
+                            SheetData.CurrentDefaultSecondaryRotation = SheetData.DefaultSecondaryRotationB
+                            SheetData.CurrentAuxValues = SheetData.AuxValuesB
+                            SheetData.CurrentOrientation = SheetData.OrientationB
                         End If
                         If w = StringTable.StringTable.LookupString(49128) Then
-                            SheetData.CurrentScheme = SheetData.SchemeA
-                            SheetData.CurrentFlags = SheetData.FlagsA
+                            SheetData.CurrentColors = SheetData.ColorsA
+                            SheetData.CurrentEnabled = SheetData.EnabledA
                             SheetData.CurrentPlacements = SheetData.PlacementsA
-                            SheetData.CurrentPositionsY = SheetData.PositionsYA
-                            SheetData.CurrentPositionsX = SheetData.PositionsXA
-                            SheetData.CurrentAuxA = SheetData.AuxAA
-                            SheetData.CurrentAuxB = SheetData.AuxBA
-                            SheetData.CurrentAuxC = SheetData.AuxCA
-                            SheetData.CurrentAuxD = SheetData.AuxDA
+                            SheetData.CurrentPrimaryRotation = SheetData.PrimaryRotationA
+                            SheetData.CurrentSecondaryRotation = SheetData.SecondaryRotationA
+                            SheetData.CurrentDefaultPrimaryRotation = SheetData.DefaultPrimaryRotationA
+                            SheetData.CurrentDefaultSecondaryRotation = SheetData.DefaultSecondaryRotationA
+                            SheetData.CurrentAuxValues = SheetData.AuxValuesA
+                            SheetData.CurrentOrientation = SheetData.OrientationA
                         End If
                         If w = StringTable.StringTable.LookupString(49148) Then
-                            SheetData.CurrentScheme = SheetData.SchemeC
-                            SheetData.CurrentFlags = SheetData.FlagsC
+                            SheetData.CurrentColors = SheetData.ColorsC
+                            SheetData.CurrentEnabled = SheetData.EnabledC
                             SheetData.CurrentPlacements = SheetData.PlacementsC
-                            SheetData.CurrentPositionsY = SheetData.PositionsYC
-                            SheetData.CurrentPositionsX = SheetData.PositionsXC
-                            SheetData.CurrentAuxA = SheetData.AuxAC
-                            SheetData.CurrentAuxB = SheetData.AuxBC
-                            SheetData.CurrentAuxC = SheetData.AuxCC
-                            SheetData.CurrentAuxD = SheetData.AuxDC
+                            SheetData.CurrentPrimaryRotation = SheetData.PrimaryRotationC
+                            SheetData.CurrentSecondaryRotation = SheetData.SecondaryRotationC
+                            SheetData.CurrentDefaultPrimaryRotation = SheetData.DefaultPrimaryRotationC
+                            SheetData.CurrentDefaultSecondaryRotation = SheetData.DefaultSecondaryRotationC
+                            SheetData.CurrentAuxValues = SheetData.AuxValuesC
+                            SheetData.CurrentOrientation = SheetData.OrientationC
                         End If
 
                         ImpositionState.ActiveSheetIndex = 1
@@ -813,7 +813,7 @@ Namespace Prinera.SheetFiles
             If PoprzedniaWersjaImportprogramu <= 33 Then
                 ReDim ImpositionState.ScaleGrid(0 To Form_Glowna.NUD_UzytkiKolumny.Value, 0 To 1)
                 ReDim ImpositionState.CellWidthGrid(0 To Form_Glowna.NUD_UzytkiKolumny.Value, 0 To 1)
-                ReDim ImpositionState.RozmieszczenieUzytkow(0 To Form_Glowna.NUD_UzytkiKolumny.Value, 0 To 1)
+                ReDim ImpositionState.ColumnLockedGrid(0 To Form_Glowna.NUD_UzytkiKolumny.Value, 0 To 1)
                 ReDim ImpositionState.OffsetGrid(0 To Form_Glowna.NUD_UzytkiWiersze.Value, 0 To 1)
                 ReDim ImpositionState.CellHeightGrid(0 To Form_Glowna.NUD_UzytkiWiersze.Value, 0 To 1)
                 ReDim ImpositionState.CellLockedGrid(0 To Form_Glowna.NUD_UzytkiWiersze.Value, 0 To 1)
@@ -825,7 +825,7 @@ Namespace Prinera.SheetFiles
                         For iK = 1 To Form_Glowna.NUD_UzytkiKolumny.Value
                             ImpositionState.ScaleGrid(iK, s) = Form_Glowna.NUD_HNetto_i.Value
                             ImpositionState.CellWidthGrid(iK, s) = 0
-                            ImpositionState.RozmieszczenieUzytkow(iK, s) = False
+                            ImpositionState.ColumnLockedGrid(iK, s) = False
                         Next
                     Next
                     For s = 0 To 1
@@ -840,7 +840,7 @@ Namespace Prinera.SheetFiles
                         For iK = 1 To Form_Glowna.NUD_UzytkiKolumny.Value
                             ImpositionState.ScaleGrid(iK, s) = Form_Glowna.NUD_VNetto_i.Value
                             ImpositionState.CellWidthGrid(iK, s) = 0
-                            ImpositionState.RozmieszczenieUzytkow(iK, s) = False
+                            ImpositionState.ColumnLockedGrid(iK, s) = False
                         Next
                     Next
                     For s = 0 To 1

@@ -1,0 +1,23 @@
+' Stand-in for DevComponents DotNetBar: forms, built on WinForms controls.
+
+Namespace DevComponents.DotNetBar
+
+    ''' <summary>A form whose TitleText is shown as its caption.</summary>
+    Public Class Office2007Form
+        Inherits Form
+        Private _titleText As String
+        Public Property TitleText As String
+            Get
+                Return _titleText
+            End Get
+            Set(value As String)
+                _titleText = value : Text = value
+            End Set
+        End Property
+    End Class
+
+    Public Class Office2007RibbonForm
+        Inherits Form
+    End Class
+
+End Namespace
