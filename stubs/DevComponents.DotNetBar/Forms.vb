@@ -14,6 +14,17 @@ Namespace DevComponents.DotNetBar
                 _titleText = value : Text = value
             End Set
         End Property
+        Public Property TopLeftCornerSize As Integer
+        Public Property TopRightCornerSize As Integer
+        Public Property BottomLeftCornerSize As Integer
+        Public Property BottomRightCornerSize As Integer
+        Public Property CaptionFont As Font
+        Public Property CaptionAntiAlias As Boolean
+        Public Property EnableGlass As Boolean
+        Public Property RenderFormIcon As Boolean
+        Public Sub Redraw()
+            Invalidate(True)
+        End Sub
     End Class
 
     Public Class Office2007RibbonForm

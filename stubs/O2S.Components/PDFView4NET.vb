@@ -55,6 +55,7 @@ Namespace O2S.Components.PDFView4NET
     Public Enum PDFPageLayout
         [Default] = 0
         SinglePage = 1
+        [Single] = 2
     End Enum
 
     Public Enum PDFPageMode

@@ -476,6 +476,12 @@ Namespace ceTe.DynamicPDF.PageElements
             MyBase.Add(c)
             Return c
         End Function
+        Public Overloads Function Add(text As String, font As Font, fontSize As Single) As Cell2
+            Return Add(text, font, fontSize, Nothing, Nothing, 1)
+        End Function
+        Public Overloads Function Add(text As String, font As Font, fontSize As Single, textColor As Color) As Cell2
+            Return Add(text, font, fontSize, textColor, Nothing, 1)
+        End Function
         Public Overloads Function Add(text As String, font As Font, fontSize As Single, textColor As Color, backgroundColor As Color) As Cell2
             Return Add(text, font, fontSize, textColor, backgroundColor, 1)
         End Function
@@ -504,6 +510,15 @@ Namespace ceTe.DynamicPDF.PageElements
         Inherits System.Collections.ObjectModel.Collection(Of Row2)
         Public Overloads Function Add() As Row2
             Return Add(0, Nothing, 12, Nothing, Nothing)
+        End Function
+        Public Overloads Function Add(height As Single) As Row2
+            Return Add(height, Nothing, 12, Nothing, Nothing)
+        End Function
+        Public Overloads Function Add(height As Single, font As Font, fontSize As Single) As Row2
+            Return Add(height, font, fontSize, Nothing, Nothing)
+        End Function
+        Public Overloads Function Add(height As Single, font As Font, fontSize As Single, textColor As Color) As Row2
+            Return Add(height, font, fontSize, textColor, Nothing)
         End Function
         Public Overloads Function Add(height As Single, font As Font, fontSize As Single, textColor As Color, backgroundColor As Color) As Row2
             Dim r As New Row2 With {.Height = height, .Font = font, .FontSize = If(fontSize > 0, fontSize, 12), .TextColor = textColor, .BackgroundColor = backgroundColor}

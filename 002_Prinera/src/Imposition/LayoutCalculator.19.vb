@@ -73,9 +73,9 @@ Partial Module LayoutCalculator
                 End If
 
             End If
-            ' Any warning undocks TLP48 and blocks the layout job.
+            ' Any warning undocks TableLayoutPanelFortyEight and blocks the layout job.
             If ((SettingsExport.SettingsExporter.RowTotal <> 0) And (switch_aktualizuj_txt = False)) Then
-                Form_Glowna.TLP48.Dock = DockStyle.None
+                Form_Glowna.TableLayoutPanelFortyEight.Dock = DockStyle.None
                 Form_Glowna.ButtonX3_WykonajImpozycje_M.Enabled = False
             End If
             Form_Glowna.Refresh()

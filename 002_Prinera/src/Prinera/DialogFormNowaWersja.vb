@@ -4,6 +4,8 @@ Imports SettingsExport
 
 Namespace Prinera
 Public Class DialogFormNowaWersja
+    ' The download page opened by ButtonX_Wykonaj (same host as the version notes below).
+    Friend widac As String = "http://updates.example/prinera/"
 
 
     Private Sub ButtonX_Wykonaj_Click(sender As System.Object, e As System.EventArgs) Handles ButtonX_Wykonaj.Click

@@ -13,6 +13,7 @@ Namespace Prinera
 Public Class DodatkoweEAN128
 
     Dim WizualneZwiekszenie As Boolean = False    'Widok po zwiększeniu
+    Dim NazwaProgramu As String = Application.StartupPath & "\"    ' the first button's text, as DodatkoweEAN13 passes it
     Dim Czy_kod_poprawny As Boolean = False
     Dim Ilosc_kodow_w_pliku As Integer = 0
 

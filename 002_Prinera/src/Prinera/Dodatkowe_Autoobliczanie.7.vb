@@ -240,7 +240,7 @@ Partial Public Class Dodatkowe_Autoobliczanie
                 Dim wartosc As Single = DGWKoszt(0, 0).Value
                 ' Cost rows are indexed from the minimum sheet count, so row 0 is
                 ' MinimalnaIloscArkuszy sheets.
-                DGWKoszt(0, (NUD_IloscArkuszy.Value - MinimalnaIloscArkuszy)).Value = koszt
+                DGWKoszt(0, CInt(NUD_IloscArkuszy.Value - MinimalnaIloscArkuszy)).Value = koszt
                 DGWKoszt.SelectAll()
                 For w = 0 To DGWKoszt.Rows.Count - 1
                     DGWKoszt(0, w).Selected = False

@@ -38,10 +38,10 @@ Partial Public Class Dodatkowe_EAN13_v1
             If Not ktSpot Then
                 ' Each percentage becomes a fraction. VB's / always divides in floating point, so
                 ' 50 / 100 gives 0.5, not 0.
-                kolor1 = New ceTe.DynamicPDF.CmykColor(BackgroundCyan / 100, BackgroundMagenta / 100, BackgroundYellow / 100, K / 100)
+                kolor1 = New ceTe.DynamicPDF.CmykColor(BackgroundCyan / 100, BackgroundMagenta / 100, BackgroundYellow / 100, BackgroundBlack / 100)
             End If
             If ktSpot Then
-                Dim KolorC As New ceTe.DynamicPDF.CmykColor(BackgroundCyan / 100, BackgroundMagenta / 100, BackgroundYellow / 100, K / 100)
+                Dim KolorC As New ceTe.DynamicPDF.CmykColor(BackgroundCyan / 100, BackgroundMagenta / 100, BackgroundYellow / 100, BackgroundBlack / 100)
                 Dim KolorCinka As New ceTe.DynamicPDF.SpotColorInk(ktSpotName, KolorC)
                 kolor1 = New ceTe.DynamicPDF.SpotColor(ktSpotTinta, KolorCinka)
                 ' A spot named Registration Marks reuses ImpositionState.CutMarkInk instead of the
@@ -55,16 +55,16 @@ Partial Public Class Dodatkowe_EAN13_v1
                     ' holding the current CMYK. The value joins the four percentages with "x": C
                     ' 0, M 100, Y 100, K 0 is stored as "0x100x100x0".
                     SettingsExporter.FontCache.Remove(ktSpotName)
-                    SettingsExporter.FontCache.Add(ktSpotName, BackgroundCyan & "x" & BackgroundMagenta & "x" & BackgroundYellow & "x" & K)
+                    SettingsExporter.FontCache.Add(ktSpotName, BackgroundCyan & "x" & BackgroundMagenta & "x" & BackgroundYellow & "x" & BackgroundBlack)
                 End If
             End If
 
             Dim kolor0 As ceTe.DynamicPDF.Color = Nothing
             If Not kkSpot Then
-                kolor0 = New ceTe.DynamicPDF.CmykColor(CodeCyan / 100, Mk / 100, CodeYellow / 100, CodeBlack / 100)
+                kolor0 = New ceTe.DynamicPDF.CmykColor(CodeCyan / 100, CodeMagenta / 100, CodeYellow / 100, CodeBlack / 100)
             End If
             If kkSpot Then
-                Dim KolorCk As New ceTe.DynamicPDF.CmykColor(CodeCyan / 100, Mk / 100, CodeYellow / 100, CodeBlack / 100)
+                Dim KolorCk As New ceTe.DynamicPDF.CmykColor(CodeCyan / 100, CodeMagenta / 100, CodeYellow / 100, CodeBlack / 100)
                 Dim KolorCinka As New ceTe.DynamicPDF.SpotColorInk(kkSpotName, KolorCk)
                 kolor0 = New ceTe.DynamicPDF.SpotColor(kkSpotTinta, KolorCinka)
                 If kkSpotName = "Registration Marks" Then
@@ -76,7 +76,7 @@ Partial Public Class Dodatkowe_EAN13_v1
                 ' any other name is replaced with the current bar CMYK.
                 If kkSpotName <> "Registration Marks" Then
                     SettingsExporter.FontCache.Remove(kkSpotName)
-                    SettingsExporter.FontCache.Add(kkSpotName, CodeCyan & "x" & Mk & "x" & CodeYellow & "x" & CodeBlack)
+                    SettingsExporter.FontCache.Add(kkSpotName, CodeCyan & "x" & CodeMagenta & "x" & CodeYellow & "x" & CodeBlack)
                 End If
             End If
 

@@ -4,7 +4,7 @@ Namespace Prinera
 Partial Public Class Dodatkowe_EAN13_v1
     Inherits DevComponents.DotNetBar.Office2007Form
 
-    Private escapePressed As Boolean
+    Private przerwac_dzialanie_modulu As Boolean
 #Enable Warning IDE0052 ' Remove unread private members
 #Enable Warning IDE0052 ' Remove unread private members
 #Enable Warning IDE0060 ' Usuń nieużywany parametr
@@ -48,7 +48,7 @@ Partial Public Class Dodatkowe_EAN13_v1
 #Enable Warning IDE0051 ' Usuń nieużywane prywatne składowe
         If e.KeyCode = Keys.Escape Then
             ' Only set here, never cleared.
-            escapePressed = True
+            przerwac_dzialanie_modulu = True
         End If
     End Sub
 #Enable Warning IDE0060 ' Usuń nieużywany parametr

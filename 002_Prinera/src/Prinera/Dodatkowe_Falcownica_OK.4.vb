@@ -95,7 +95,7 @@ Partial Public Class Dodatkowe_Falcownica_OK
 
         Viewer.Visible = False
 
-        Dim xwwz As New FileStream(SettingsExporter.BasePath & XmlFalcownic, FileMode.Open, FileAccess.Read)
+        Dim xwwz As New FileStream(SettingsExporter.BasePath & "\xml\schematy.xml", FileMode.Open, FileAccess.Read)
         ' ConfigXml is declared without New, so it must be assigned before this runs or Load
         ' fails.
         ConfigXml.Load(xwwz)

@@ -48,12 +48,12 @@ Namespace Prinera
                     ' weekday and last two days, 14 out-of-month days, 15 name-day text, 16 a
                     ' NameDayTexts match, 17 lines.
                     _colors(ImpositionState.OutputPageCount) = Nothing
-                    If _isSpotColor(ImpositionState.OutputPageCount) = False Then
+                    If ab_Kolorowe_Tlo(ImpositionState.OutputPageCount) = False Then
                         ' Components are stored as percentages, and VB's / is floating division,
                         ' so 50 / 100 gives 0.5 rather than 0, as the 0 to 1 CMYK range needs.
                         _colors(ImpositionState.OutputPageCount) = New ceTe.DynamicPDF.CmykColor((FirstColorComponent(ImpositionState.OutputPageCount) / 100), (GreenValues(ImpositionState.OutputPageCount) / 100), (BlueValues(ImpositionState.OutputPageCount) / 100), (AlphaValues(ImpositionState.OutputPageCount) / 100))
                     End If
-                    If _isSpotColor(ImpositionState.OutputPageCount) = True Then
+                    If ab_Kolorowe_Tlo(ImpositionState.OutputPageCount) = True Then
                         _cmykColors(ImpositionState.OutputPageCount) = New ceTe.DynamicPDF.CmykColor((FirstColorComponent(ImpositionState.OutputPageCount) / 100), (GreenValues(ImpositionState.OutputPageCount) / 100), (BlueValues(ImpositionState.OutputPageCount) / 100), (AlphaValues(ImpositionState.OutputPageCount) / 100))
                         ' A spot colour is built as a CMYK equivalent, then an ink named by
                         ' ColorNames, then a shade of that ink; the plain CMYK slot stays Nothing
@@ -313,7 +313,7 @@ Namespace Prinera
                             ' compared with cumulative month ends: if MonthEndDays(miesiac - 1)
                             ' were 31 and MonthEndDays(miesiac) 59, only 32 to 59 keep their
                             ' colour. When miesiac is 1, index 0 is read.
-                            If _calendarCells(miesiac, ImpositionState.OutputPageCount, ImpositionState.ImposedPageCount) > MonthEndDays(miesiac) Or _calendarCells(miesiac, ImpositionState.OutputPageCount, ImpositionState.ImposedPageCount) < MonthEndDays(miesiac - 1) + 1 Then KDni = _colors(14)
+                            If _calendarCells(miesiac, ImpositionState.OutputPageCount, ImpositionState.ImposedPageCount) > Tabela_dni_miesiecy(miesiac) Or _calendarCells(miesiac, ImpositionState.OutputPageCount, ImpositionState.ImposedPageCount) < Tabela_dni_miesiecy(miesiac - 1) + 1 Then KDni = _colors(14)
                         End If
                         'ImieninyKolorDnia
                         If sb_ImieninyKolorDnia.Value = True Then

@@ -170,19 +170,19 @@ Partial Public Class Dodatkowe_KreatorK
 
         ' Slot 17 feeds the frame colour button. An unnamed colour shows its four numbers. A named
         ' colour shows its name and shade level.
-        If Not IsNamedColor(17) Then
+        If Not ab_Kolorowe_Tlo(17) Then
             btn_KolorRamki.Text = StringTable.StringTable.LookupString(6182) & CStr(FirstColorComponent(17)) & StringTable.StringTable.LookupString(43306) & CStr(GreenValues(17)) & StringTable.StringTable.LookupString(43318) & CStr(BlueValues(17)) & StringTable.StringTable.LookupString(43330) & CStr(AlphaValues(17))
         End If
-        If IsNamedColor(17) Then
+        If ab_Kolorowe_Tlo(17) Then
             btn_KolorRamki.Text = ColorNames(17) & StringTable.StringTable.LookupString(43368) & My.Resources.ResourceStrings.txtOdcien & StringTable.StringTable.LookupString(41552) & CStr(ShadeLevels(17)) & StringTable.StringTable.LookupString(44466)
         End If
 
         ' Fill colour slot 1 is shown first. Its sub-item key is the looked-up prefix plus "1".
         _fillColorIndex = 1
-        If Not IsNamedColor(_fillColorIndex) Then
+        If Not ab_Kolorowe_Tlo(_fillColorIndex) Then
             btn_KolorWypelnienia.Text = btn_KolorWypelnienia.SubItems(StringTable.StringTable.LookupString(56882) & CStr(_fillColorIndex)).Text & StringTable.StringTable.LookupString(56890) & CStr(FirstColorComponent(_fillColorIndex)) & StringTable.StringTable.LookupString(43306) & CStr(GreenValues(_fillColorIndex)) & StringTable.StringTable.LookupString(43318) & CStr(BlueValues(_fillColorIndex)) & StringTable.StringTable.LookupString(43330) & CStr(AlphaValues(_fillColorIndex))
         End If
-        If IsNamedColor(_fillColorIndex) Then
+        If ab_Kolorowe_Tlo(_fillColorIndex) Then
             btn_KolorWypelnienia.Text = btn_KolorWypelnienia.SubItems(StringTable.StringTable.LookupString(56882) & CStr(_fillColorIndex)).Text & StringTable.StringTable.LookupString(46014) & ColorNames(_fillColorIndex) & StringTable.StringTable.LookupString(43368) & My.Resources.ResourceStrings.txtOdcien & StringTable.StringTable.LookupString(41552) & CStr(ShadeLevels(_fillColorIndex)) & StringTable.StringTable.LookupString(44466)
         End If
 
@@ -316,7 +316,7 @@ Partial Public Class Dodatkowe_KreatorK
                     ' name, shade. Alpha comes third here, not last as on the buttons. The
                     ' separator inside a colour name is replaced so that the field count stays
                     ' seven.
-                    writer.WriteLine(CStr(IsNamedColor(ImpositionState.OutputPageCount)) & StringTable.StringTable.LookupString(40474) & CStr(FirstColorComponent(ImpositionState.OutputPageCount)) & StringTable.StringTable.LookupString(40474) & CStr(AlphaValues(ImpositionState.OutputPageCount)) & StringTable.StringTable.LookupString(40474) & CStr(GreenValues(ImpositionState.OutputPageCount)) & StringTable.StringTable.LookupString(40474) & CStr(BlueValues(ImpositionState.OutputPageCount)) & StringTable.StringTable.LookupString(40474) & ColorNames(ImpositionState.OutputPageCount).Replace(StringTable.StringTable.LookupString(40474), StringTable.StringTable.LookupString(45912)) & StringTable.StringTable.LookupString(40474) & CStr(ShadeLevels(ImpositionState.OutputPageCount)))
+                    writer.WriteLine(CStr(ab_Kolorowe_Tlo(ImpositionState.OutputPageCount)) & StringTable.StringTable.LookupString(40474) & CStr(FirstColorComponent(ImpositionState.OutputPageCount)) & StringTable.StringTable.LookupString(40474) & CStr(AlphaValues(ImpositionState.OutputPageCount)) & StringTable.StringTable.LookupString(40474) & CStr(GreenValues(ImpositionState.OutputPageCount)) & StringTable.StringTable.LookupString(40474) & CStr(BlueValues(ImpositionState.OutputPageCount)) & StringTable.StringTable.LookupString(40474) & ColorNames(ImpositionState.OutputPageCount).Replace(StringTable.StringTable.LookupString(40474), StringTable.StringTable.LookupString(45912)) & StringTable.StringTable.LookupString(40474) & CStr(ShadeLevels(ImpositionState.OutputPageCount)))
                 Next
 
                 For ImpositionState.OutputPageCount = 1 To 15

@@ -1,5 +1,6 @@
 Imports System.IO
 Imports ceTe.DynamicPDF
+Imports Font = System.Drawing.Font
 Imports SettingsExport
 
 Namespace Prinera
@@ -130,10 +131,10 @@ Partial Public Class Dodatkowe_KreatorK
         ' Val returns 0 when no leading digits remain.
         _fillColorIndex = Val(d.Name.ToString.Replace("ButtonItem", ""))
         ' Numeric colours show four components, and named ones show the name and shade level.
-        If _usesNamedColor(_fillColorIndex) = False Then
+        If ab_Kolorowe_Tlo(_fillColorIndex) = False Then
             btn_KolorWypelnienia.Text = btn_KolorWypelnienia.SubItems("ButtonItem" & _fillColorIndex).Text & ": " & FirstColorComponent(_fillColorIndex) & " (kolor: " & GreenValues(_fillColorIndex) & ", " & BlueValues(_fillColorIndex) & ", " & AlphaValues(_fillColorIndex)
         End If
-        If _usesNamedColor(_fillColorIndex) Then
+        If ab_Kolorowe_Tlo(_fillColorIndex) Then
             btn_KolorWypelnienia.Text = btn_KolorWypelnienia.SubItems("ButtonItem" & _fillColorIndex).Text & ": " & ColorNames(_fillColorIndex) & ", " & My.Resources.ResourceStrings.txtOdcien & ": " & ShadeLevels(_fillColorIndex)
 
         End If
@@ -273,7 +274,7 @@ Partial Public Class Dodatkowe_KreatorK
             ' These are implicit conversions from text. The first field must read as a Boolean
             ' ("True", "False" or a number), the next four as integers and the last as a byte from
             ' 0 to 255, or the load throws.
-            _usesNamedColor(r) = wiersz(0)
+            ab_Kolorowe_Tlo(r) = wiersz(0)
             FirstColorComponent(r) = wiersz(1)
             AlphaValues(r) = wiersz(2)
             GreenValues(r) = wiersz(3)

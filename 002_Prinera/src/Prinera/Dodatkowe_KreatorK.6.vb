@@ -15,7 +15,7 @@ Partial Public Class Dodatkowe_KreatorK
     ''' Per-element settings are kept in parallel arrays that share one index.
     ''' </summary>
     Private al_Wybrany_element As Int32
-    Private ReadOnly ab_Kolorowe_Tlo() As Boolean
+    Private ReadOnly ab_Kolorowe_Tlo(17) As Boolean
 #End Region
 
     Private Sub EditFillColorClick(ByVal d As Object, ByVal e As System.EventArgs) Handles btn_KolorWypelnienia.Click

@@ -9,7 +9,7 @@ Partial Class Dodatkowe_KreatorK
     Private received_pagetotal As Integer
     Private received_index As Integer
 
-    Private ReadOnly Tabela_dni_miesiecy As Integer()
+    Private ReadOnly Tabela_dni_miesiecy(12) As Integer
 
 #End Region
 

@@ -37,7 +37,7 @@ Partial Public Class Dodatkowe_KreatorK
                 ' The separator string is replaced inside colour names before writing, so each
                 ' name stays one field. The loader reverses the replacement. Slots 1 to 17 are
                 ' written, and slot 17 is the frame colour.
-                StrmWr.WriteLine(NamedColorFlags(App.Geometry.ImpositionState.OutputPageCount) & StringTable.StringTable.LookupString(40474) & FirstColorComponent(App.Geometry.ImpositionState.OutputPageCount) & StringTable.StringTable.LookupString(40474) & AlphaValues(App.Geometry.ImpositionState.OutputPageCount) & StringTable.StringTable.LookupString(40474) & GreenValues(App.Geometry.ImpositionState.OutputPageCount) & StringTable.StringTable.LookupString(40474) & BlueValues(App.Geometry.ImpositionState.OutputPageCount) & StringTable.StringTable.LookupString(40474) & ColorNames(App.Geometry.ImpositionState.OutputPageCount).Replace(StringTable.StringTable.LookupString(40474), StringTable.StringTable.LookupString(45912)) & StringTable.StringTable.LookupString(40474) & ShadeLevels(App.Geometry.ImpositionState.OutputPageCount))
+                StrmWr.WriteLine(ab_Kolorowe_Tlo(App.Geometry.ImpositionState.OutputPageCount) & StringTable.StringTable.LookupString(40474) & FirstColorComponent(App.Geometry.ImpositionState.OutputPageCount) & StringTable.StringTable.LookupString(40474) & AlphaValues(App.Geometry.ImpositionState.OutputPageCount) & StringTable.StringTable.LookupString(40474) & GreenValues(App.Geometry.ImpositionState.OutputPageCount) & StringTable.StringTable.LookupString(40474) & BlueValues(App.Geometry.ImpositionState.OutputPageCount) & StringTable.StringTable.LookupString(40474) & ColorNames(App.Geometry.ImpositionState.OutputPageCount).Replace(StringTable.StringTable.LookupString(40474), StringTable.StringTable.LookupString(45912)) & StringTable.StringTable.LookupString(40474) & ShadeLevels(App.Geometry.ImpositionState.OutputPageCount))
             Next
 
             For App.Geometry.ImpositionState.OutputPageCount = 1 To 15
@@ -102,7 +102,7 @@ Partial Public Class Dodatkowe_KreatorK
             Next
             For i = 1 To 17
                 Dim t() As String = tabTxt(i).Split()
-                NamedColorFlags(i) = t(0)
+                ab_Kolorowe_Tlo(i) = t(0)
                 FirstColorComponent(i) = CInt(t(1))
                 AlphaValues(i) = CInt(t(2))
                 GreenValues(i) = CInt(t(3))
@@ -207,22 +207,22 @@ Partial Public Class Dodatkowe_KreatorK
 
             ' Slot 17 is the frame colour. Its flag decides whether it is shown as a named colour
             ' with shade or as numeric components.
-            If (NamedColorFlags(17) = False) Then
+            If (ab_Kolorowe_Tlo(17) = False) Then
                 btn_KolorRamki.Text = StringTable.StringTable.LookupString(6182) & FirstColorComponent(17) & StringTable.StringTable.LookupString(43306) & GreenValues(17) & StringTable.StringTable.LookupString(43318) & BlueValues(17) & StringTable.StringTable.LookupString(43330) & AlphaValues(17)
             End If
 
-            If (NamedColorFlags(17) = True) Then
+            If (ab_Kolorowe_Tlo(17) = True) Then
                 btn_KolorRamki.Text = ColorNames(17) & StringTable.StringTable.LookupString(43368) + My.Resources.ResourceStrings.txtOdcien & StringTable.StringTable.LookupString(41552) & ShadeLevels(17) & StringTable.StringTable.LookupString(44466)
             End If
 
 
             ' After a load, the fill button always shows slot 1.
             _fillColorIndex = 1
-            If (NamedColorFlags(_fillColorIndex) = False) Then
+            If (ab_Kolorowe_Tlo(_fillColorIndex) = False) Then
                 btn_KolorWypelnienia.Text = btn_KolorWypelnienia.SubItems(StringTable.StringTable.LookupString(56882) & _fillColorIndex).Text + StringTable.StringTable.LookupString(56890) & FirstColorComponent(_fillColorIndex) & StringTable.StringTable.LookupString(43306) & GreenValues(_fillColorIndex) & StringTable.StringTable.LookupString(43318) & BlueValues(_fillColorIndex) & StringTable.StringTable.LookupString(43330) & AlphaValues(_fillColorIndex)
             End If
 
-            If (NamedColorFlags(_fillColorIndex) = True) Then
+            If (ab_Kolorowe_Tlo(_fillColorIndex) = True) Then
                 btn_KolorWypelnienia.Text = btn_KolorWypelnienia.SubItems(StringTable.StringTable.LookupString(56882) & _fillColorIndex).Text + StringTable.StringTable.LookupString(46014) & ColorNames(_fillColorIndex) + StringTable.StringTable.LookupString(43368) + My.Resources.ResourceStrings.txtOdcien + StringTable.StringTable.LookupString(41552) & ShadeLevels(_fillColorIndex) & StringTable.StringTable.LookupString(44466)
             End If
 

@@ -139,7 +139,7 @@ Partial Public Class Dodatkowe_NakStary
         _secondComboBoxes(6) = WV6
         _secondComboBoxes(7) = WV7
         _secondComboBoxes(8) = WV8
-        _secondComboBoxes(9) = WV9
+        _secondComboBoxes(9) = WV0
 
         _keyButtons(0) = Button_K0
         _keyButtons(1) = Button_K1

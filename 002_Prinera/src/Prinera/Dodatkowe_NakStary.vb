@@ -40,7 +40,7 @@ Partial Public Class Dodatkowe_NakStary
 #End Region
 
     Private CurrentPage As Page
-    Private strona1 As ImportedPageArea
+    Private ImportedPage1 As ImportedPageArea
     Private _sourceFilePath As String
 
 End Class

@@ -237,7 +237,7 @@ Partial Public Class Dodatkowe_Nakladacz
                 DI_pion_0.Value = 0
             End If
 
-            _fileNames(ActiveItemIndex) = Path.GetFileName(BasePdfPath)
+            _fileNames(ActiveItemIndex) = IO.Path.GetFileName(BasePdfPath)
             FilePaths(ActiveItemIndex) = BasePdfPath
             Label_S0.Text = _fileNames(Me.ActiveItemIndex)
 

@@ -159,7 +159,7 @@ Partial Public Class Dodatkowe_Nakladacz
             Me.II_OdStronyBazowy.Maximum = Me.ItemToPages(0)
             Me.II_DoStronyBazowy.Value = Me.ItemToPages(0)
             Me.II_OdStronyBazowy.Value = 1
-            Me._fileNames(0) = Path.GetFileName(Me.BasePdfPath)
+            Me._fileNames(0) = IO.Path.GetFileName(Me.BasePdfPath)
             Me.FilePaths(0) = BasePdfPath
             Me.lbl_PdfBazowyNazwa.Text = Me._fileNames(0)
             UpdatePageCount()

@@ -325,7 +325,7 @@ Public Class Dodatkowe_Obracacz_OK
 
         Cursor.Current = Cursors.WaitCursor
         ' The folder is created on demand next to LastOpenedFile, not next to the processed file.
-        Dim new_folder As String = System.IO.Path.Combine(System.IO.Path.GetDirectoryName(LastOpenedFile), "Rotator")
+        Dim new_folder As String = System.IO.Path.Combine(System.IO.Path.GetDirectoryName(ImpositionState.LastOpenedFile), "Rotator")
         If Not Directory.Exists(new_folder) Then
             Directory.CreateDirectory(new_folder)
         End If

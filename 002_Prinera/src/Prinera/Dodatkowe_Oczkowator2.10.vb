@@ -142,7 +142,7 @@ Partial Public Class Dodatkowe_Oczkowator2
     End Sub
 
     Private Sub ToggleDrawingPanels(ByVal sender As Object, ByVal e As System.EventArgs) Handles sb_RysujOczka.ValueChanged
-        MarginLayout.Enabled = sb_RysujOczka.Value
+        tlp.Enabled = sb_RysujOczka.Value
         tlp_PolozenieOczek.Enabled = sb_RysujOczka.Value
         Narysuj_podglad()
     End Sub
@@ -262,7 +262,7 @@ Partial Public Class Dodatkowe_Oczkowator2
         If (e.Data.GetDataPresent(DataFormats.FileDrop)) Then
             Dim Waiting As Boolean = False
             ' Only the first dropped file decides the effect. Other files are ignored.
-            If Path.GetExtension(files(0)).ToLower = ".pdf" Then
+            If IO.Path.GetExtension(files(0)).ToLower = ".pdf" Then
                 Waiting = True
             End If
 
@@ -293,7 +293,7 @@ Partial Public Class Dodatkowe_Oczkowator2
             Me.Cursor = Cursors.WaitCursor
 
             _footerText = Plik_Temp(0)
-            If Path.GetExtension(_footerText).ToLower <> ".pdf" Then
+            If IO.Path.GetExtension(_footerText).ToLower <> ".pdf" Then
                 _footerText = App.Geometry.ImpositionState.ConvertSourceToPdf(OpenFileDialog1.FileName, 1)
             End If
 

@@ -57,7 +57,7 @@ Partial Public Class Dodatkowe_Oczkowator2
                 Dim ESpotSymulowany As CmykColor = New CmykColor(_contourRed / 100, _contourGreen / 100, _contourBlue / 100, _contourAlpha / 100)
 
                 Dim Spot_S As SpotColorInk = New SpotColorInk(_contourColorName, ESpotSymulowany)
-                obrysColor = New SpotColor(_contourPercent / 100, Spot_S)
+                obrysColor = New SpotColor(_contourTint / 100, Spot_S)
 
                 If _contourColorName = "All" Then 'Rejestration
                     obrysColor = New SpotColor(100, App.Geometry.ImpositionState.CutMarkInk)

@@ -56,7 +56,7 @@ Partial Public Class Dodatkowe_Oczkowator2
             btn_KolorKontur.Text = My.Resources.ResourceStrings.txtKontur & StringTable.StringTable.LookupString(43296) & _contourRed & StringTable.StringTable.LookupString(43306) & _contourGreen & StringTable.StringTable.LookupString(43318) & _contourBlue & StringTable.StringTable.LookupString(43330) & _contourAlpha
         End If
         If _contourShade = True Then
-            btn_KolorKontur.Text = My.Resources.ResourceStrings.txtKontur & StringTable.StringTable.LookupString(41552) & _contourColorName & StringTable.StringTable.LookupString(43368) & My.Resources.ResourceStrings.txtOdcien & StringTable.StringTable.LookupString(41552) & _contourShadePercent & StringTable.StringTable.LookupString(44466)
+            btn_KolorKontur.Text = My.Resources.ResourceStrings.txtKontur & StringTable.StringTable.LookupString(41552) & _contourColorName & StringTable.StringTable.LookupString(43368) & My.Resources.ResourceStrings.txtOdcien & StringTable.StringTable.LookupString(41552) & _contourTint & StringTable.StringTable.LookupString(44466)
         End If
 
         'odsuniecie oczek od wybranybch elementow stonki nie wylaczaj 

@@ -551,9 +551,9 @@ Partial Public Class Dodatkowe_Oczkowator2
                             SettingsExporter.SaveDocument(pdfFile, _headerText, False)
                         Catch ex As Exception
                             If sb_WypelnienieWycinkiem.Value = True Then
-                                Call SettingsExporter.ShowMessageDialog(My.Resources.ResourceStrings.txtOczkowator1, My.Resources.ResourceStrings.txtOstrzezenie)
+                                Call SettingsExporter.ShowMessageDialog(My.Resources.ResourceStrings.txtOczkowator1, My.Resources.ResourceStrings.txtOstrzezenie, StringTable.StringTable.LookupString(40466), "", "", "!"c, False)
                             Else
-                                Call SettingsExporter.ShowMessageDialog(My.Resources.ResourceStrings.txtOczkowator2, My.Resources.ResourceStrings.txtOstrzezenie)
+                                Call SettingsExporter.ShowMessageDialog(My.Resources.ResourceStrings.txtOczkowator2, My.Resources.ResourceStrings.txtOstrzezenie, StringTable.StringTable.LookupString(40466), "", "", "!"c, False)
                             End If
                             Cursor = Cursors.Default
                             Me.Visible = True
@@ -711,9 +711,9 @@ Partial Public Class Dodatkowe_Oczkowator2
                                             plikpdfout = Nothing
                                         Catch ex As Exception
                                             If sb_WypelnienieWycinkiem.Value = True Then
-                                                Call SettingsExporter.ShowMessageDialog(My.Resources.ResourceStrings.txtOczkowator1, My.Resources.ResourceStrings.txtOstrzezenie)
+                                                Call SettingsExporter.ShowMessageDialog(My.Resources.ResourceStrings.txtOczkowator1, My.Resources.ResourceStrings.txtOstrzezenie, StringTable.StringTable.LookupString(40466), "", "", "!"c, False)
                                             Else
-                                                Call SettingsExporter.ShowMessageDialog(My.Resources.ResourceStrings.txtOczkowator2, My.Resources.ResourceStrings.txtOstrzezenie)
+                                                Call SettingsExporter.ShowMessageDialog(My.Resources.ResourceStrings.txtOczkowator2, My.Resources.ResourceStrings.txtOstrzezenie, StringTable.StringTable.LookupString(40466), "", "", "!"c, False)
                                             End If
                                             plikpdfout = Nothing
                                             Cursor = Cursors.Default

@@ -160,10 +160,10 @@ Partial Class Dodatkowe_Ploterownica
         ' Full sheet length: both margins, the element, the gaps on both sides and, outside
         ' multi-use mode, the marker size twice.
         _markerSpacingY = ReadFloat("MarginesCzolowy") + ReadFloat("MarginesMiedzyMarkerem") + _marginOffset + _elementWidth + ReadFloat("MarginesMiedzyMarkerem") + _marginOffset + ReadFloat("MarginesTylny")
-        _outerHeight = ReadFloat("MarginesLewyPrawy") + _marginOffset + ReadFloat("MarginesMiedzyMarkerem") + _columnCount + ReadFloat("MarginesMiedzyMarkerem") + _marginOffset + ReadFloat("MarginesLewyPrawy")
+        _printPaperHeight = ReadFloat("MarginesLewyPrawy") + _marginOffset + ReadFloat("MarginesMiedzyMarkerem") + _columnCount + ReadFloat("MarginesMiedzyMarkerem") + _marginOffset + ReadFloat("MarginesLewyPrawy")
 
         _innerWidth = _markerSpacingY - ReadFloat("MarginesTylny") - ReadFloat("MarginesCzolowy")
-        _innerHeight = _outerHeight - ReadFloat("MarginesLewyPrawy") - ReadFloat("MarginesLewyPrawy")
+        _innerHeight = _printPaperHeight - ReadFloat("MarginesLewyPrawy") - ReadFloat("MarginesLewyPrawy")
 
         ' Shows both steps in display units to one decimal place. Abs keeps the text positive.
         _horizontalScaleText = Math.Round((Math.Abs(_horizontalStep) * SettingsExport.SettingsExporter.ScaleFactor), 1) & " x " & Math.Round((Math.Abs(_bottomMargin) * SettingsExport.SettingsExporter.ScaleFactor), 1)

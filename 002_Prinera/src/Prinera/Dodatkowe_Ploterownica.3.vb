@@ -23,11 +23,11 @@ Partial Public Class Dodatkowe_Ploterownica
             pdfFile = New ceTe.DynamicPDF.Document()
 
             Oblicz_podglad()
-            If ReadInt(NameOf(Page_Rotate)) = 0 Or ReadInt(NameOf(Page_Rotate)) = 180 Then
+            If ReadInt("PLOTE_ROT_OUT") = 0 Or ReadInt("PLOTE_ROT_OUT") = 180 Then
                 gp_Podglad.Text = My.Resources.ResourceStrings.txtPloterownicaTytul & ": " & Math.Round(Math.Abs(_markerSpacingY) * SettingsExporter.ScaleFactor, 1) & " x " & Math.Round(Math.Abs(_printPaperHeight) * SettingsExporter.ScaleFactor, 1) & " " & My.Resources.ResourceStrings.txtPloterOdlegloscMX & ": " & _horizontalScaleText & " " & My.Resources.ResourceStrings.txtPloterOdlegloscMY & ": " & _lastSavedFile
             End If
             ' At 90 or 270 degrees the title swaps the two sizes to show the rotated sheet.
-            If ReadInt(NameOf(Page_Rotate)) = 90 Or ReadInt(NameOf(Page_Rotate)) = 270 Then
+            If ReadInt("PLOTE_ROT_OUT") = 90 Or ReadInt("PLOTE_ROT_OUT") = 270 Then
                 gp_Podglad.Text = My.Resources.ResourceStrings.txtPloterownicaTytul & ": " & Math.Round(Math.Abs(_printPaperHeight) * SettingsExporter.ScaleFactor, 1) & " x " & Math.Round(Math.Abs(_markerSpacingY) * SettingsExporter.ScaleFactor, 1) & " " & My.Resources.ResourceStrings.txtPloterOdlegloscMX & ": " & _horizontalScaleText & " " & My.Resources.ResourceStrings.txtPloterOdlegloscMY & ": " & _lastSavedFile
             End If
 
@@ -43,8 +43,8 @@ Partial Public Class Dodatkowe_Ploterownica
             DodajStrone(pdfPage, _currentFilePath, CInt(nud_Filepage.Value))
             ' With ViewPDFFile 0 markers go on every page, 1 only on odd pages, 2 only on even
             ' pages. For example, page 3 with ViewPDFFile 2 gets none.
-            If (nud_Filepage.Value Mod 2 = 0) And (ReadInt(NameOf(ViewPDFFile)) = 0 Or ReadInt(NameOf(ViewPDFFile)) = 2) Then DodajMarkery(pdfPage)
-            If (nud_Filepage.Value Mod 2 = 1) And (ReadInt(NameOf(ViewPDFFile)) = 0 Or ReadInt(NameOf(ViewPDFFile)) = 1) Then DodajMarkery(pdfPage)
+            If (nud_Filepage.Value Mod 2 = 0) And (ReadInt("PLOTE_KRAWEDZ_FORMA") = 0 Or ReadInt("PLOTE_KRAWEDZ_FORMA") = 2) Then DodajMarkery(pdfPage)
+            If (nud_Filepage.Value Mod 2 = 1) And (ReadInt("PLOTE_KRAWEDZ_FORMA") = 0 Or ReadInt("PLOTE_KRAWEDZ_FORMA") = 1) Then DodajMarkery(pdfPage)
 
             pdfFile.Pages.Add(pdfPage)
 
@@ -52,9 +52,9 @@ Partial Public Class Dodatkowe_Ploterownica
             pdfFile.Creator = SettingsExporter.CreatorName
             SettingsExporter.SaveDocument(pdfFile, SettingsExporter.BasePath & "ploterowka.pdf", False)
 
-            If ReadInt(NameOf(Page_Rotate)) <> 0 Then
+            If ReadInt("PLOTE_ROT_OUT") <> 0 Then
                 ' Rotation is applied to the saved file using the unrotated page dimensions.
-                ObrotStronyWyjsciowej(SettingsExporter.BasePath & "ploterowka.pdf", ReadInt(NameOf(Page_Rotate)), pdfFile.Pages.Item(0).Dimensions.Width, pdfFile.Pages.Item(0).Dimensions.Height)
+                ObrotStronyWyjsciowej(SettingsExporter.BasePath & "ploterowka.pdf", ReadInt("PLOTE_ROT_OUT"), pdfFile.Pages.Item(0).Dimensions.Width, pdfFile.Pages.Item(0).Dimensions.Height)
             End If
 
             Viewer.Open(SettingsExporter.BasePath & "ploterowka.pdf")

@@ -6,6 +6,7 @@ Namespace Prinera
 Partial Public Class Dodatkowe_Ploterownica
     Inherits DevComponents.DotNetBar.Office2007Form
 
+    Private _halfLineWidth, _innerMarkerOffset, XxtImgOKx1 As Single
 
     ''' <summary>
     ''' Adds the registration marks for the selected plotter type to MyPage. It only appends
@@ -522,25 +523,25 @@ Partial Public Class Dodatkowe_Ploterownica
 
             If ReadString(StringResources.StringTable.LookupString(67694)) = StringResources.StringTable.LookupString(56930) Then
 
-                MyPage.Elements.Add(New ceTe.DynamicPDF.PageElements.Line(ReadFloat(StringResources.StringTable.LookupString(65434)), ReadFloat(StringResources.StringTable.LookupString(65586)) + _marginOffset + _markerSizeRounded + _markerSizeRounded + _markerSizeRounded, ReadFloat(StringResources.StringTable.LookupString(65434)), _pageLength - ReadFloat(StringResources.StringTable.LookupString(65586)) - _marginOffset - _markerSizeRounded - _markerSizeRounded - _markerSizeRounded, XxtImgOKx1, MarkerKolor))
+                MyPage.Elements.Add(New ceTe.DynamicPDF.PageElements.Line(ReadFloat(StringResources.StringTable.LookupString(65434)), ReadFloat(StringResources.StringTable.LookupString(65586)) + _marginOffset + _markerSizeRounded + _markerSizeRounded + _markerSizeRounded, ReadFloat(StringResources.StringTable.LookupString(65434)), _printPaperHeight - ReadFloat(StringResources.StringTable.LookupString(65586)) - _marginOffset - _markerSizeRounded - _markerSizeRounded - _markerSizeRounded, XxtImgOKx1, MarkerKolor))
 
             End If
 
             If ReadString(StringResources.StringTable.LookupString(67694)) = StringResources.StringTable.LookupString(2992) Then
 
-                MyPage.Elements.Add(New ceTe.DynamicPDF.PageElements.Line(ReadFloat(StringResources.StringTable.LookupString(65434)) + XxtImgOKx1 / 2F, ReadFloat(StringResources.StringTable.LookupString(65586)) + _marginOffset + _markerSizeRounded + _markerSizeRounded, ReadFloat(StringResources.StringTable.LookupString(65434)) + XxtImgOKx1 / 2F, _pageLength - ReadFloat(StringResources.StringTable.LookupString(65586)) - _marginOffset - _markerSizeRounded - _markerSizeRounded, XxtImgOKx1, MarkerKolor))
+                MyPage.Elements.Add(New ceTe.DynamicPDF.PageElements.Line(ReadFloat(StringResources.StringTable.LookupString(65434)) + XxtImgOKx1 / 2F, ReadFloat(StringResources.StringTable.LookupString(65586)) + _marginOffset + _markerSizeRounded + _markerSizeRounded, ReadFloat(StringResources.StringTable.LookupString(65434)) + XxtImgOKx1 / 2F, _printPaperHeight - ReadFloat(StringResources.StringTable.LookupString(65586)) - _marginOffset - _markerSizeRounded - _markerSizeRounded, XxtImgOKx1, MarkerKolor))
 
             End If
 
             If ReadString(StringResources.StringTable.LookupString(67694)) = StringResources.StringTable.LookupString(6182) Then
 
-                MyPage.Elements.Add(New ceTe.DynamicPDF.PageElements.Line(ReadFloat(StringResources.StringTable.LookupString(65434)) + _markerSizeRounded / 2, ReadFloat(StringResources.StringTable.LookupString(65586)) + _marginOffset + _markerSizeRounded + _markerSizeRounded, ReadFloat(StringResources.StringTable.LookupString(65434)) + _markerSizeRounded / 2, _pageLength - ReadFloat(StringResources.StringTable.LookupString(65586)) - _marginOffset - _markerSizeRounded - _markerSizeRounded, XxtImgOKx1, MarkerKolor))
+                MyPage.Elements.Add(New ceTe.DynamicPDF.PageElements.Line(ReadFloat(StringResources.StringTable.LookupString(65434)) + _markerSizeRounded / 2, ReadFloat(StringResources.StringTable.LookupString(65586)) + _marginOffset + _markerSizeRounded + _markerSizeRounded, ReadFloat(StringResources.StringTable.LookupString(65434)) + _markerSizeRounded / 2, _printPaperHeight - ReadFloat(StringResources.StringTable.LookupString(65586)) - _marginOffset - _markerSizeRounded - _markerSizeRounded, XxtImgOKx1, MarkerKolor))
 
             End If
 
             If ReadString(StringResources.StringTable.LookupString(67694)) = StringResources.StringTable.LookupString(67760) Then
 
-                MyPage.Elements.Add(New ceTe.DynamicPDF.PageElements.Line(ReadFloat(StringResources.StringTable.LookupString(65434)) + _markerSizeRounded / 2, ReadFloat(StringResources.StringTable.LookupString(65586)) + _marginOffset + _markerSizeRounded + _markerSizeRounded, ReadFloat(StringResources.StringTable.LookupString(65434)) + _markerSizeRounded / 2, _pageLength - ReadFloat(StringResources.StringTable.LookupString(65586)) - _marginOffset - _markerSizeRounded - _markerSizeRounded, XxtImgOKx1, MarkerKolor))
+                MyPage.Elements.Add(New ceTe.DynamicPDF.PageElements.Line(ReadFloat(StringResources.StringTable.LookupString(65434)) + _markerSizeRounded / 2, ReadFloat(StringResources.StringTable.LookupString(65586)) + _marginOffset + _markerSizeRounded + _markerSizeRounded, ReadFloat(StringResources.StringTable.LookupString(65434)) + _markerSizeRounded / 2, _printPaperHeight - ReadFloat(StringResources.StringTable.LookupString(65586)) - _marginOffset - _markerSizeRounded - _markerSizeRounded, XxtImgOKx1, MarkerKolor))
 
             End If
 

@@ -6,6 +6,8 @@ Imports App.Geometry
 
 Namespace Prinera
 Public Class Dodatkowe_Przekladacz
+    ' Ending of the output file name checked before interleaving (both modes write <name>_Przelozone.pdf).
+    Private Const Predruk_Tmp As String = "_Przelozone.pdf"
 
     ''' <summary>
     ''' Set by KeyDown, which receives keys first because KeyPreview is on. Polled by both

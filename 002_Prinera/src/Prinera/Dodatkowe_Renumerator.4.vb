@@ -10,6 +10,8 @@ Imports System.IO
 Namespace Prinera
 Partial Public Class Dodatkowe_Renumerator
     Inherits DevComponents.DotNetBar.Office2007Form
+    ' Suffix of the renumbered output file: "<name>_Renumerowane.pdf" beside the source.
+    Private Const MX7 As String = "_Renumerowane"
 
     ''' <summary>
     ''' Runs once per application session: the font scan happens only while IsBleedEnabled is still
@@ -76,7 +78,7 @@ Partial Public Class Dodatkowe_Renumerator
         Viewer.Visible = False
         SourceFilePath = ""
         ButtonX_Otworz.Text = My.Resources.ResourceStrings.txtOtworz
-        OdczytajBiezaceUstawienia_Renumerator(SettingsExport.SettingsExporter.BasePath + EnvirotmentDodatkoweUstawienia_Renumerator)
+        OdczytajBiezaceUstawienia_Renumerator(SettingsExport.SettingsExporter.BasePath & StringTable.StringTable.LookupString(53200))
         ' A named colour is shown by name with its tint in percent; otherwise the four CMYK
         ' components are listed.
         If Not _pmIsNamedColor(_pmIndex) Then

@@ -43,7 +43,7 @@ Partial Public Class Dodatkowe_Spadododawacz_OK
         Dim plik2 As New ceTe.DynamicPDF.Document
         Dim sourceDocument As New PdfDocument(NazwaPDFprzetwarzany)
 
-        Dim temp As String = Path.Combine(Path.GetDirectoryName(ImpositionState.LastOpenedFile), Nazwy_plików.KatalogRobboczy)
+        Dim temp As String = Path.Combine(Path.GetDirectoryName(ImpositionState.LastOpenedFile), "Roboczy")
         If Not Directory.Exists(temp) Then
             Directory.CreateDirectory(temp)
         End If

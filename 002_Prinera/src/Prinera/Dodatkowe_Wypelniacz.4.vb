@@ -24,20 +24,20 @@ Partial Public Class Dodatkowe_Wypelniacz
         ' be detected below.
         Dim one As Integer = CInt(_radialMenus(r).Symbol)
         Dim t As Boolean = False
-        If d.Name = K90_1.Name Or d.Name = K90_2.Name Or d.Name = K90_3.Name Or d.Name = K90_4.Name Or d.Name = K90_5.Name Then
+        If d.Name = RadialItem90Of1.Name Or d.Name = RadialItem90Of2.Name Or d.Name = RadialItem90Of3.Name Or d.Name = RadialItem90.Name Or d.Name = RadialItem90Of5.Name Then
             _radialMenus(r).Symbol = 90
         End If
 
-        If d.Name = K0_1.Name Or d.Name = K0_2.Name Or d.Name = K0_3.Name Or d.Name = K0_4.Name Or d.Name = K0_5.Name Then
+        If d.Name = RadialItem0Of1.Name Or d.Name = RadialItem0Of2.Name Or d.Name = RadialItem0Of3.Name Or d.Name = RadialItem0.Name Or d.Name = RadialItem0Of5.Name Then
             _radialMenus(r).Symbol = 0
         End If
 
-        If d.Name = K180_1.Name Or d.Name = K180_2.Name Or d.Name = K180_3.Name Or d.Name = K180_4.Name Or d.Name = K180_5.Name Then
+        If d.Name = RadialItem180Of1.Name Or d.Name = RadialItem180Of2.Name Or d.Name = RadialItem180Of3.Name Or d.Name = RadialItem180.Name Or d.Name = RadialItem180Of5.Name Then
             _radialMenus(r).Symbol = 180
         End If
 
 
-        If d.Name = K270_1.Name Or d.Name = K270_2.Name Or d.Name = K270_3.Name Or d.Name = K270_4.Name Or d.Name = K270_5.Name Then
+        If d.Name = RadialItem270Of1.Name Or d.Name = RadialItem270Of2.Name Or d.Name = RadialItem270Of3.Name Or d.Name = RadialItem270.Name Or d.Name = RadialItem270Of5.Name Then
             _radialMenus(r).Symbol = 270
         End If
 

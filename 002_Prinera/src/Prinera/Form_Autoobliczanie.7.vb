@@ -271,7 +271,7 @@ Partial Public Class Form_Autoobliczanie
         Allowed = True
         Me.Refresh()
 
-        SettingsExport.SettingsExporter.ShowMessageDialog(My.Resources.ResourceStrings.InficjacjaFormy, My.Resources.ResourceStrings.txtKomunikat, , "", "", "!"c, False)
+        SettingsExport.SettingsExporter.ShowMessageDialog(My.Resources.ResourceStrings.InficjacjaFormy, My.Resources.ResourceStrings.txtKomunikat, StringTable.StringTable.LookupString(40466), "", "", "!"c, False)
     End Sub
 
     Private Sub OnSheetPriceChanged(sender As Object, e As EventArgs) Handles NUD_CenaArkusza.ValueChanged

@@ -15,8 +15,8 @@ Partial Public Class Form_Glowna
         App.Geometry.ImpositionState.PlateColumnsCount = NUD_UzytkiKolumny.Value
         App.Geometry.ImpositionState.PlateCopies = NUD_UzytkiWiersze.Value
         ' Each flag is True exactly when its count is even; odd counts clear it.
-        If App.Geometry.ImpositionState.PlateColumnsCount Mod 2 = 0 Then Prinera.SettingsExporter.IsLoadComplete = True Else Prinera.SettingsExporter.IsLoadComplete = False
-        If App.Geometry.ImpositionState.PlateCopies Mod 2 = 0 Then Prinera.SettingsExporter.IsDirty = True Else Prinera.SettingsExporter.IsDirty = False
+        If App.Geometry.ImpositionState.PlateColumnsCount Mod 2 = 0 Then SettingsExport.SettingsExporter.IsLoadComplete = True Else SettingsExport.SettingsExporter.IsLoadComplete = False
+        If App.Geometry.ImpositionState.PlateCopies Mod 2 = 0 Then SettingsExport.SettingsExporter.IsDirty = True Else SettingsExport.SettingsExporter.IsDirty = False
         ' The two incomplete-duplex buttons follow the same parity: B tracks the column count, C
         ' tracks PlateCopies.
         If App.Geometry.ImpositionState.PlateColumnsCount Mod 2 = 0 Then ButtonX_DwustronnyNiepelnyB.Enabled = True Else ButtonX_DwustronnyNiepelnyB.Enabled = False

@@ -240,20 +240,20 @@ Partial Public Class Form_Glowna
     End Sub
 
 
-    Private Sub ResetSpadyFocus(ByVal sender As Object, ByVal e As System.EventArgs) Handles SpacingWMInput.GotFocus
+    Private Sub ResetSpadyFocus(ByVal sender As Object, ByVal e As System.EventArgs) Handles NUD_Sw_m.GotFocus
         ' This only applies while bleeds are shown. The entered field turns red and the other
         ' three bleed fields take the colour of NUD_HNetto_m. Refresh repaints each of them at
         ' once.
-        If SpacingWMInput.Focused And btn_PokazSpadyM.Checked = True Then
-            SpacingWMInput.BackColor = Color.Red
-            SpacingZMInput.BackColor = NUD_HNetto_m.BackColor
-            SpacingZMInput.Refresh()
+        If NUD_Sw_m.Focused And btn_PokazSpadyM.Checked = True Then
+            NUD_Sw_m.BackColor = Color.Red
+            NUD_Sz_m.BackColor = NUD_HNetto_m.BackColor
+            NUD_Sz_m.Refresh()
             fokusaIZm = False
-            SpacingDMInput.BackColor = NUD_HNetto_m.BackColor
-            SpacingDMInput.Refresh()
+            NUD_Sd_m.BackColor = NUD_HNetto_m.BackColor
+            NUD_Sd_m.Refresh()
             fokusaIDm = False
-            SpacingGMInput.BackColor = NUD_HNetto_m.BackColor
-            SpacingGMInput.Refresh()
+            NUD_Sg_m.BackColor = NUD_HNetto_m.BackColor
+            NUD_Sg_m.Refresh()
             fokusaIGm = False
             ' fokusaIWm marks this field as already active, so repeated focus events redraw only
             ' while it is False. Nothing is redrawn during loading.

@@ -30,14 +30,14 @@ Partial Class Form_Glowna
     Friend WithEvents sb_PominKrancowe As DevComponents.DotNetBar.Controls.SwitchButton
     Friend WithEvents GroupPanel2 As DevComponents.DotNetBar.Controls.GroupPanel
     Friend WithEvents ColumnLayoutPanel As TableLayoutPanel
-    Friend WithEvents ShowDieSwitch2 As DevComponents.DotNetBar.Controls.SwitchButton
-    Friend WithEvents DieTextBox As DevComponents.DotNetBar.Controls.TextBoxX
+    Friend WithEvents sb_PokazujWykrojnik As DevComponents.DotNetBar.Controls.SwitchButton
+    Friend WithEvents DieCutText As DevComponents.DotNetBar.Controls.TextBoxX
     Friend WithEvents ButtonX_Wyzeruj As DevComponents.DotNetBar.ButtonX
     Friend WithEvents GroupPanel1 As DevComponents.DotNetBar.Controls.GroupPanel
     Friend WithEvents tlp_Wiersz As TableLayoutPanel
-    Friend WithEvents RowPositionNumeric As NumericUpDown
+    Friend WithEvents PageHeightNumeric As NumericUpDown
     Friend WithEvents sb_PrzesuniecieWierszy As DevComponents.DotNetBar.Controls.SwitchButton
-    Friend WithEvents ColumnPositionNumeric As NumericUpDown
+    Friend WithEvents PageWidthNumeric As NumericUpDown
     Friend WithEvents SuwakWiersz As DevComponents.DotNetBar.ButtonItem
     Friend WithEvents SliderWiersz As DevComponents.DotNetBar.SliderItem
     Friend WithEvents SuwakKolumna As DevComponents.DotNetBar.ButtonItem

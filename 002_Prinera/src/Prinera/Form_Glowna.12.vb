@@ -28,8 +28,8 @@ Partial Public Class Form_Glowna
       End If
       ' If none of the seven join options is set, the first one is set, so generation always has a
       ' join mode.
-      If Not Form_LaczeniePlikow.JoinCheck1.Checked And Not Form_LaczeniePlikow.ChB_1O.Checked And Not Form_LaczeniePlikow.ChB_1A.Checked And Not Form_LaczeniePlikow.JoinCheckA.Checked And Not Form_LaczeniePlikow.ChB_AO.Checked And Not Form_LaczeniePlikow.ChB_1AO.Checked And Not Form_LaczeniePlikow.JoinCheckO.Checked Then
-         Form_LaczeniePlikow.JoinCheck1.Checked = True
+      If Not Form_LaczeniePlikow.ChB_1.Checked And Not Form_LaczeniePlikow.ChB_1O.Checked And Not Form_LaczeniePlikow.ChB_1A.Checked And Not Form_LaczeniePlikow.ChB_A.Checked And Not Form_LaczeniePlikow.ChB_AO.Checked And Not Form_LaczeniePlikow.ChB_1AO.Checked And Not Form_LaczeniePlikow.ChB_O.Checked Then
+         Form_LaczeniePlikow.ChB_1.Checked = True
       End If
       Dim flaga_blad As Boolean = False
       ' Each enabled description position needs at least 2 units of room on its side. Any
@@ -46,7 +46,7 @@ Partial Public Class Form_Glowna
          If odp = 2 Then GoTo koniec
       End If
 
-      If SettingsExporter.ActiveSourceTab = komunikat_OFFSET Then
+      If SettingsExporter.ActiveSourceTab = StringTable.LookupString(71346) Then
          If SB_PytajZakres2.Value = True Then
             ' When the range question is on but the sheet is duplex or a digital printer mode is
             ' set, no dialog is shown. PageSelectionFlags then keeps whatever the previous run
@@ -69,7 +69,7 @@ Partial Public Class Form_Glowna
             Next
          End If
       End If
-      If SettingsExporter.ActiveSourceTab = komunikat_MAGAZYN Then
+      If SettingsExporter.ActiveSourceTab = StringTable.LookupString(71436) Then
          If SB_PytajZakres2.Value = True Then
             Dim dr As Integer = Form_ZakresArkuszy.ShowDialog() ' wybiera zakres
             If dr = System.Windows.Forms.DialogResult.Cancel Then
@@ -100,13 +100,13 @@ Partial Public Class Form_Glowna
       Okresl_Startowy_nazwa_testpdf_full()
 
       SettingsExporter.ErrorLevelSetting = "Start: "
-      If SettingsExporter.ActiveSourceTab = komunikat_MAGAZYN Then ' gdy skladamy tylko z magazynu
+      If SettingsExporter.ActiveSourceTab = StringTable.LookupString(71436) Then ' gdy skladamy tylko z magazynu
          Dim nazwamarki_pelnazostana As String = ""
          Dim las As Boolean = True
-         If rm_Marki.Symbol = rmMC.Symbol Then
+         If rm_Marki.Symbol = BrandC.Symbol Then
             nazwamarki_pelnazostana = My.Resources.ResourceStrings.skrotMC
          End If
-         If rm_Marki.Symbol = rmMB.Symbol Then
+         If rm_Marki.Symbol = BrandB.Symbol Then
             nazwamarki_pelnazostana = My.Resources.ResourceStrings.skrotMB
          End If
          Dim tresc_komunikatu As String = My.Resources.ResourceStrings.komunikat_o_skladce_z_inna_marka
@@ -114,7 +114,7 @@ Partial Public Class Form_Glowna
             For ImpositionState.OutputPageCount = 0 To DataGridView_Skladka_M.RowCount - 1
                ' The scan stops at the first row whose name column does not contain the brand
                ' abbreviation. The OutputPageCount state is used as the counter.
-               If InStr(DataGridView_Skladka_M.Item(komunikat_NAZWA_KOLUMNY_1, ImpositionState.OutputPageCount).Value, nazwamarki_pelnazostana) = 0 Then
+               If InStr(DataGridView_Skladka_M.Item(StringTable.LookupString(76618), ImpositionState.OutputPageCount).Value, nazwamarki_pelnazostana) = 0 Then
                   las = False
                   Exit For
                End If
@@ -162,38 +162,38 @@ Partial Public Class Form_Glowna
          SaveFileDialog1.FileName = ""
       End If
 
-      If SettingsExporter.ActiveSourceTab = komunikat_OFFSET Then
+      If SettingsExporter.ActiveSourceTab = StringTable.LookupString(71346) Then
          If Not ImpositionState.IsGripperSingleMode Then
             If Not ChB_SpadyRowne_i.Checked Then
                ' flattirs stops the checks after the first mismatch, so at most one prompt
                ' appears. The six pairs cover every combination of the four bleeds.
                Dim flattirs As Boolean = True
-               If SpacingDIInput.Value <> SpacingGIInput.Value And flattirs = True Then
+               If NUD_Sd_i.Value <> NUD_Sg_i.Value And flattirs = True Then
                   Dim odp As Integer = SettingsExporter.ShowMessageDialog(My.Resources.ResourceStrings.txtAkcydensy_rozne_spady1 & StringTable.LookupString(44406) & My.Resources.ResourceStrings.txtKontynuowac, My.Resources.ResourceStrings.txtKomunikat, My.Resources.ResourceStrings.txtTak, My.Resources.ResourceStrings.txtNie, "", "?"c, False)
                   If odp = 2 Then GoTo koniec
                   flattirs = False
                End If
-               If SpacingLIInput.Value <> SpacingPIInput.Value And flattirs = True Then
+               If NUD_Sl_i.Value <> NUD_Sp_i.Value And flattirs = True Then
                   Dim odp As Integer = SettingsExporter.ShowMessageDialog(My.Resources.ResourceStrings.txtAkcydensy_rozne_spady1 & StringTable.LookupString(44406) & My.Resources.ResourceStrings.txtKontynuowac, My.Resources.ResourceStrings.txtKomunikat, My.Resources.ResourceStrings.txtTak, My.Resources.ResourceStrings.txtNie, "", "?"c, False)
                   If odp = 2 Then GoTo koniec
                   flattirs = False
                End If
-               If SpacingDIInput.Value <> SpacingLIInput.Value And flattirs = True Then
+               If NUD_Sd_i.Value <> NUD_Sl_i.Value And flattirs = True Then
                   Dim odp As Integer = SettingsExporter.ShowMessageDialog(My.Resources.ResourceStrings.txtAkcydensy_rozne_spady1 & StringTable.LookupString(44406) & My.Resources.ResourceStrings.txtKontynuowac, My.Resources.ResourceStrings.txtKomunikat, My.Resources.ResourceStrings.txtTak, My.Resources.ResourceStrings.txtNie, "", "?"c, False)
                   If odp = 2 Then GoTo koniec
                   flattirs = False
                End If
-               If SpacingDIInput.Value <> SpacingPIInput.Value And flattirs = True Then
+               If NUD_Sd_i.Value <> NUD_Sp_i.Value And flattirs = True Then
                   Dim odp As Integer = SettingsExporter.ShowMessageDialog(My.Resources.ResourceStrings.txtAkcydensy_rozne_spady1 & StringTable.LookupString(44406) & My.Resources.ResourceStrings.txtKontynuowac, My.Resources.ResourceStrings.txtKomunikat, My.Resources.ResourceStrings.txtTak, My.Resources.ResourceStrings.txtNie, "", "?"c, False)
                   If odp = 2 Then GoTo koniec
                   flattirs = False
                End If
-               If SpacingGIInput.Value <> SpacingLIInput.Value And flattirs = True Then
+               If NUD_Sg_i.Value <> NUD_Sl_i.Value And flattirs = True Then
                   Dim odp As Integer = SettingsExporter.ShowMessageDialog(My.Resources.ResourceStrings.txtAkcydensy_rozne_spady1 & StringTable.LookupString(44406) & My.Resources.ResourceStrings.txtKontynuowac, My.Resources.ResourceStrings.txtKomunikat, My.Resources.ResourceStrings.txtTak, My.Resources.ResourceStrings.txtNie, "", "?"c, False)
                   If odp = 2 Then GoTo koniec
                   flattirs = False
                End If
-               If SpacingGIInput.Value <> SpacingPIInput.Value And flattirs = True Then
+               If NUD_Sg_i.Value <> NUD_Sp_i.Value And flattirs = True Then
                   Dim odp As Integer = SettingsExporter.ShowMessageDialog(My.Resources.ResourceStrings.txtAkcydensy_rozne_spady1 & StringTable.LookupString(44406) & My.Resources.ResourceStrings.txtKontynuowac, My.Resources.ResourceStrings.txtKomunikat, My.Resources.ResourceStrings.txtTak, My.Resources.ResourceStrings.txtNie, "", "?"c, False)
                   If odp = 2 Then GoTo koniec
                   flattirs = False
@@ -277,7 +277,7 @@ Partial Public Class Form_Glowna
          End If
       End If
 
-      If SettingsExporter.ActiveSourceTab = komunikat_MAGAZYN Then
+      If SettingsExporter.ActiveSourceTab = StringTable.LookupString(71436) Then
          Dim bez_bledu_tabeli_stron As Boolean = True
          Dim bez_bledu_wybor_stron_montazowych_do_wykonania As Boolean = True
          Dim odp_pytanie_jesli_spad_dolny_rozny_od_gornego_ale_tylko_w_drukach_powielanych As Boolean = True
@@ -289,11 +289,11 @@ Partial Public Class Form_Glowna
          End If
          ObliczIloscGenerowanychPlikow(False)
          If ButtonX_8.Checked And NUD_HNetto_m.Value < NUD_VNetto_m.Value And BI_StronyPowielone.Checked = True Then ' DLA DRUKU Sztywna i przy p
-            If LayoutCalculator.Mode = komunikat_DO_PIONU_1 And SpacingZMInput.Value <> SpacingWMInput.Value Then
+            If LayoutCalculator.Mode = komunikat_DO_PIONU_1 And NUD_Sz_m.Value <> NUD_Sw_m.Value Then
                Form_Wariant.PictureBox1.Image = My.Resources.Resources.wariant3
                Form_Wariant.ShowDialog()
             End If
-            If LayoutCalculator.Mode = komunikat_DO_PIONU_2 And SpacingZMInput.Value <> SpacingWMInput.Value Then
+            If LayoutCalculator.Mode = komunikat_DO_PIONU_2 And NUD_Sz_m.Value <> NUD_Sw_m.Value Then
                Form_Wariant.PictureBox1.Image = My.Resources.Resources.wariant4
                Form_Wariant.ShowDialog()
             End If
@@ -303,19 +303,19 @@ Partial Public Class Form_Glowna
             ' For these binding options a value above zero in SpacingWMInput is questioned. Answer
             ' 1 sets it to 0, answer 2 keeps it, and answer 3 blocks generation but still falls
             ' through to Refresh.
-            If (SpacingWMInput.Value > 0 And (BI_ZeszytowaAWA.Checked = True Or BI_ZeszytowaANA.Checked = True Or BI_4Powielone.Checked = True Or BI_SzytoKlejona.Checked = True)) Then
+            If (NUD_Sw_m.Value > 0 And (BI_ZeszytowaAWA.Checked = True Or BI_ZeszytowaANA.Checked = True Or BI_4Powielone.Checked = True Or BI_SzytoKlejona.Checked = True)) Then
                Dim uu As Integer = SettingsExporter.ShowMessageDialog(My.Resources.ResourceStrings.txtFrez_wiekszy_od_0a, My.Resources.ResourceStrings.txtOstrzezenie, My.Resources.ResourceStrings.txtTak, My.Resources.ResourceStrings.txtNie, My.Resources.ResourceStrings.txtAnuluj, "?"c, False)
                If uu = 1 Then
-                  SpacingWMInput.Value = 0
+                  NUD_Sw_m.Value = 0
                   bez_bledu_tabeli_stron = True
                End If
                If uu = 2 Then
                   bez_bledu_tabeli_stron = True
-                  SpacingWMInput.Focus()
+                  NUD_Sw_m.Focus()
                End If
                If uu = 3 Then
                   bez_bledu_tabeli_stron = False
-                  SpacingWMInput.Focus()
+                  NUD_Sw_m.Focus()
                End If
             End If
          Else
@@ -324,7 +324,7 @@ Partial Public Class Form_Glowna
          If (bez_bledu_wybor_stron_montazowych_do_wykonania = True) Then
             ' Different top and bottom bleeds are questioned only for duplicated pages. Otherwise
             ' the answer counts as yes.
-            If SpacingGMInput.Value <> SpacingDMInput.Value Then
+            If NUD_Sg_m.Value <> NUD_Sd_m.Value Then
                If BI_StronyPowielone.Checked = True Then
                   If SettingsExporter.ShowMessageDialog(My.Resources.ResourceStrings.txtSpadDG_rozne_1 & StringTable.LookupString(46014) & My.Resources.ResourceStrings.txtSpadDG_rozne_2 & StringTable.LookupString(44406) & My.Resources.ResourceStrings.txtKontynuowac, My.Resources.ResourceStrings.txtOstrzezenie, My.Resources.ResourceStrings.txtTak, My.Resources.ResourceStrings.txtNie, "", "?"c, False) = 1 Then
                      odp_pytanie_jesli_spad_dolny_rozny_od_gornego_ale_tylko_w_drukach_powielanych = True
@@ -363,7 +363,7 @@ Partial Public Class Form_Glowna
                   Next
                   ' A warning count above zero after generation means not every page was placed,
                   ' and the user is told so.
-                  If SettingsExporter.ActiveSourceTab = komunikat_MAGAZYN And SettingsExporter.WarningCount > 0 Then
+                  If SettingsExporter.ActiveSourceTab = StringTable.LookupString(71436) And SettingsExporter.WarningCount > 0 Then
                      Dim r As Integer = SettingsExporter.ShowMessageDialog(My.Resources.ResourceStrings.txtNie_wszystkie_ujete, My.Resources.ResourceStrings.txtOstrzezenie, 1, "", "", ChrW(&HF095), False)
                   End If
                   ' If IsRotated is True after the passes, the method returns before the cursor is
@@ -378,7 +378,7 @@ Partial Public Class Form_Glowna
                   Form_PasekWykonaj.GENERUJ_ARKUSZE_IMPOZYCYJNE(True)
                   Form_PasekWykonaj.Dispose()
                Next
-               If SettingsExporter.ActiveSourceTab = komunikat_MAGAZYN And SettingsExporter.WarningCount > 0 Then
+               If SettingsExporter.ActiveSourceTab = StringTable.LookupString(71436) And SettingsExporter.WarningCount > 0 Then
                   Dim r As Integer = SettingsExporter.ShowMessageDialog(My.Resources.ResourceStrings.txtNie_wszystkie_ujete, My.Resources.ResourceStrings.txtOstrzezenie, 1, "", "", ChrW(&HF095), False)
                End If
                If ImpositionState.IsRotated = True Then Exit Sub

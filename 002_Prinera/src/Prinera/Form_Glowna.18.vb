@@ -61,8 +61,8 @@ Partial Public Class Form_Glowna
 
             If pokazuj_pasek_postepu Then
                 ' Only the progress bar of the active source tab advances.
-                If SettingsExporter.ActiveSourceTab = txtCP_PagePDF_i Then CP_PagePDF_i.Value = licznik
-                If SettingsExporter.ActiveSourceTab = txtCP_PagePDF_m Then CP_PagePDF_m.Value = licznik
+                If SettingsExporter.ActiveSourceTab = StringTable.LookupString(71346) Then CP_PagePDF_i.Value = licznik
+                If SettingsExporter.ActiveSourceTab = StringTable.LookupString(71436) Then CP_PagePDF_m.Value = licznik
             End If
 
 

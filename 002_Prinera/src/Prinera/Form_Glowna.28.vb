@@ -288,8 +288,8 @@ Partial Public Class Form_Glowna
                     ' 36, which is below 37 and allows the bleed check; a non-numeric result
                     ' throws InvalidCastException, which nothing here catches.
                     If CInt(SettingsExporter.ExportFolder & SettingsExporter.RecentFilePath) < 37 Then
-                        Dim roznica_SpadL As Single = CSng(SpacingLIInput.Value - SpacingPIInput.Value)
-                        Dim roznica_SpadG As Single = CSng(SpacingGIInput.Value - SpacingDIInput.Value)
+                        Dim roznica_SpadL As Single = CSng(NUD_Sl_i.Value - NUD_Sp_i.Value)
+                        Dim roznica_SpadG As Single = CSng(NUD_Sg_i.Value - NUD_Sd_i.Value)
                         ' Warns when left and right bleeds differ or top and bottom differ, for
                         ' example 3 and 2 give a difference of 1.
                         If roznica_SpadL <> 0 Or roznica_SpadG <> 0 Or (roznica_SpadG - roznica_SpadL) <> 0 Then

@@ -133,26 +133,26 @@ Partial Public Class Form_Glowna
     ''' </summary>
     Private Sub OnEqualHeightsChanged(ByVal d As Object, ByVal e As DevComponents.DotNetBar.CheckBoxChangeEventArgs) Handles ChB_SpadyRowne_m.CheckedChanged
         If ChB_SpadyRowne_m.Checked = True Then
-            SpacingDMInput.Enabled = False
-            SpacingGMInput.Enabled = False
+            NUD_Sd_m.Enabled = False
+            NUD_Sg_m.Enabled = False
             Label_Gorny_m.Enabled = False
             Label_Dolny_m.Enabled = False
-            SpacingDMInput.BackColor = SpacingZMInput.BackColor
-            SpacingGMInput.BackColor = SpacingZMInput.BackColor
+            NUD_Sd_m.BackColor = NUD_Sz_m.BackColor
+            NUD_Sg_m.BackColor = NUD_Sz_m.BackColor
             ' While settings are loading, the stored spacing values are left as they are and no
             ' recalculation runs. Only the enabled state and colours follow the checkbox.
             If SettingsExport.SettingsExporter.IsLoading = False Then
-                SpacingDMInput.Value = SpacingZMInput.Value
-                SpacingGMInput.Value = SpacingZMInput.Value
+                NUD_Sd_m.Value = NUD_Sz_m.Value
+                NUD_Sg_m.Value = NUD_Sz_m.Value
                 SettingsExport.SettingsExporter.RecalculateLabelLayout()
             End If
         Else
-            SpacingDMInput.Enabled = True
-            SpacingGMInput.Enabled = True
+            NUD_Sd_m.Enabled = True
+            NUD_Sg_m.Enabled = True
             Label_Gorny_m.Enabled = True
             Label_Dolny_m.Enabled = True
-            SpacingDMInput.BackColor = NUD_HNetto_m.BackColor
-            SpacingGMInput.BackColor = NUD_HNetto_m.BackColor
+            NUD_Sd_m.BackColor = NUD_HNetto_m.BackColor
+            NUD_Sg_m.BackColor = NUD_HNetto_m.BackColor
             If SettingsExport.SettingsExporter.IsLoading = False Then SettingsExport.SettingsExporter.RecalculateLabelLayout()
         End If
 

@@ -268,20 +268,20 @@ Partial Public Class Form_Glowna
         If Not ImpositionState.IsGripperSingleMode Then
 
             If ChB_SpadyRowne_i.Checked = True Then
-                SpacingDIInput.Enabled = False
-                SpacingGIInput.Enabled = False
-                SpacingPIInput.Enabled = False
+                NUD_Sd_i.Enabled = False
+                NUD_Sg_i.Enabled = False
+                NUD_Sp_i.Enabled = False
                 ' Locked inputs take the left input's colour. Unlocked ones take the net-height
                 ' input's colour.
-                SpacingDIInput.BackColor = SpacingLIInput.BackColor
-                SpacingGIInput.BackColor = SpacingLIInput.BackColor
-                SpacingPIInput.BackColor = SpacingLIInput.BackColor
+                NUD_Sd_i.BackColor = NUD_Sl_i.BackColor
+                NUD_Sg_i.BackColor = NUD_Sl_i.BackColor
+                NUD_Sp_i.BackColor = NUD_Sl_i.BackColor
                 Label_Gorny_i.Enabled = False
                 Label_Dolny_i.Enabled = False
                 LabelItemPS.Enabled = False
-                SpacingDIInput.Value = SpacingLIInput.Value
-                SpacingGIInput.Value = SpacingLIInput.Value
-                SpacingPIInput.Value = SpacingLIInput.Value
+                NUD_Sd_i.Value = NUD_Sl_i.Value
+                NUD_Sg_i.Value = NUD_Sl_i.Value
+                NUD_Sp_i.Value = NUD_Sl_i.Value
                 SettingsExporter.RecalculateLabelLayout()
             Else
                 Dim CZYIJESTcoTILEtrue As Boolean = False
@@ -324,12 +324,12 @@ Partial Public Class Form_Glowna
                             ImpositionState.CellHeightGrid(ImpositionState.ImposedPageCount, 1) = 0
                             ImpositionState.CellHeightGrid(ImpositionState.ImposedPageCount, 0) = 0
                         Next
-                        SpacingDIInput.Enabled = True
-                        SpacingGIInput.Enabled = True
-                        SpacingPIInput.Enabled = True
-                        SpacingDIInput.BackColor = NUD_HNetto_i.BackColor
-                        SpacingGIInput.BackColor = NUD_HNetto_i.BackColor
-                        SpacingPIInput.BackColor = NUD_HNetto_i.BackColor
+                        NUD_Sd_i.Enabled = True
+                        NUD_Sg_i.Enabled = True
+                        NUD_Sp_i.Enabled = True
+                        NUD_Sd_i.BackColor = NUD_HNetto_i.BackColor
+                        NUD_Sg_i.BackColor = NUD_HNetto_i.BackColor
+                        NUD_Sp_i.BackColor = NUD_HNetto_i.BackColor
                         Label_Gorny_i.Enabled = True
                         Label_Dolny_i.Enabled = True
                         LabelItemPS.Enabled = True
@@ -340,12 +340,12 @@ Partial Public Class Form_Glowna
                         ChB_SpadyRowne_i.Checked = True
                     End If
                 Else
-                    SpacingDIInput.Enabled = True
-                    SpacingGIInput.Enabled = True
-                    SpacingPIInput.Enabled = True
-                    SpacingDIInput.BackColor = NUD_HNetto_i.BackColor
-                    SpacingGIInput.BackColor = NUD_HNetto_i.BackColor
-                    SpacingPIInput.BackColor = NUD_HNetto_i.BackColor
+                    NUD_Sd_i.Enabled = True
+                    NUD_Sg_i.Enabled = True
+                    NUD_Sp_i.Enabled = True
+                    NUD_Sd_i.BackColor = NUD_HNetto_i.BackColor
+                    NUD_Sg_i.BackColor = NUD_HNetto_i.BackColor
+                    NUD_Sp_i.BackColor = NUD_HNetto_i.BackColor
                     Label_Gorny_i.Enabled = True
                     Label_Dolny_i.Enabled = True
                     LabelItemPS.Enabled = True

@@ -8,19 +8,19 @@ Partial Public Class Form_Glowna
     Inherits DevComponents.DotNetBar.Office2007RibbonForm
 
 #Region "EVENTS"
-    Private Sub OnSpacingCheckChanged(ByVal d As Object, ByVal e As System.EventArgs) Handles SpacingLIInput.ValueChanged
+    Private Sub OnSpacingCheckChanged(ByVal d As Object, ByVal e As System.EventArgs) Handles NUD_Sl_i.ValueChanged
         Try
             If ChB_SpadyRowne_i.Checked = True Then
                 ' The flag is raised while the three copies are written, because each write fires
                 ' that input's ValueChanged handler. Those handlers also see the box checked and
                 ' skip their work, so the layout is recalculated only once, below.
                 SettingsExport.SettingsExporter.IsLoading = True
-                SpacingGIInput.Value = SpacingLIInput.Value
-                SpacingDIInput.Value = SpacingLIInput.Value
-                SpacingPIInput.Value = SpacingLIInput.Value
-                SpacingGIInput.Enabled = False
-                SpacingDIInput.Enabled = False
-                SpacingPIInput.Enabled = False
+                NUD_Sg_i.Value = NUD_Sl_i.Value
+                NUD_Sd_i.Value = NUD_Sl_i.Value
+                NUD_Sp_i.Value = NUD_Sl_i.Value
+                NUD_Sg_i.Enabled = False
+                NUD_Sd_i.Enabled = False
+                NUD_Sp_i.Enabled = False
                 SettingsExport.SettingsExporter.IsLoading = False
             End If
             ' This runs after the copies, so when the box is checked the layout sees all four
@@ -36,7 +36,7 @@ Partial Public Class Form_Glowna
         Catch ex As Exception
         End Try
     End Sub
-    Private Sub RefreshPreviewOnValueChange(ByVal d As Object, ByVal e As System.EventArgs) Handles SpacingPIInput.ValueChanged
+    Private Sub RefreshPreviewOnValueChange(ByVal d As Object, ByVal e As System.EventArgs) Handles NUD_Sp_i.ValueChanged
         Try
             ' In gripper single mode, changes to this side neither recalculate nor redraw. The
             ' wizard's Cancel path clears that mode.
@@ -58,7 +58,7 @@ Partial Public Class Form_Glowna
     ''' Runs on every ValueChanged of SpacingGIInput and follows the same rules as the
     ''' SpacingPIInput handler.
     ''' </summary>
-    Private Sub RefreshPreviewOnLeave(ByVal d As Object, ByVal e As System.EventArgs) Handles SpacingGIInput.ValueChanged
+    Private Sub RefreshPreviewOnLeave(ByVal d As Object, ByVal e As System.EventArgs) Handles NUD_Sg_i.ValueChanged
         Try
             If App.Geometry.ImpositionState.IsGripperSingleMode = False Then
                 If ChB_SpadyRowne_i.Checked = False Then
@@ -75,7 +75,7 @@ Partial Public Class Form_Glowna
     ''' Runs on every ValueChanged of SpacingDIInput and follows the same rules as the
     ''' SpacingPIInput handler.
     ''' </summary>
-    Private Sub RefreshPreviewOnClick(ByVal d As Object, ByVal e As System.EventArgs) Handles SpacingDIInput.ValueChanged
+    Private Sub RefreshPreviewOnClick(ByVal d As Object, ByVal e As System.EventArgs) Handles NUD_Sd_i.ValueChanged
         Try
             If App.Geometry.ImpositionState.IsGripperSingleMode = False Then
                 If ChB_SpadyRowne_i.Checked = False Then
@@ -266,11 +266,11 @@ Partial Public Class Form_Glowna
             itemLeft.CircularForeColor = Color.Black
             itemBottom.CircularForeColor = Color.Black
             itemRight.CircularForeColor = Color.Black
-            rmMC.CircularBackColor = ColorOrange
-            rmMB.CircularBackColor = ColorOrange
+            BrandC.CircularBackColor = ColorOrange
+            BrandB.CircularBackColor = ColorOrange
 
-            rmMC.CircularForeColor = Color.Black
-            rmMB.CircularForeColor = Color.Black
+            BrandC.CircularForeColor = Color.Black
+            BrandB.CircularForeColor = Color.Black
 
             ButtonItem_NowaImpozycja2.ForeColor = Color.Black
             Button_WczytajPDF3.ForeColor = Color.Black
@@ -332,11 +332,11 @@ Partial Public Class Form_Glowna
             itemLeft.CircularForeColor = Color.White
             itemBottom.CircularForeColor = Color.White
             itemRight.CircularForeColor = Color.White
-            rmMC.CircularBackColor = ColorBlue
-            rmMB.CircularBackColor = ColorBlue
+            BrandC.CircularBackColor = ColorBlue
+            BrandB.CircularBackColor = ColorBlue
 
-            rmMC.CircularForeColor = Color.White
-            rmMB.CircularForeColor = Color.White
+            BrandC.CircularForeColor = Color.White
+            BrandB.CircularForeColor = Color.White
 
             ButtonItem_NowaImpozycja2.ForeColor = Color.White
             Button_WczytajPDF3.ForeColor = Color.White

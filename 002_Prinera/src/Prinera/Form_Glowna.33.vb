@@ -80,129 +80,129 @@ Partial Public Class Form_Glowna
                 ' dimensions. These indexes start at 0.
                 For u = 0 To 1
                     'PIERWSZY WYMIAR TO ELEMENTY W ARKUSZU -> ORAZ OBROCENE ELEMENTY
-                    For y = 0 To SheetData.Grid1.GetLength(0) - 1
+                    For y = 0 To SheetData.EnabledH.GetLength(0) - 1
                         'DRUGI WYMIAR TO NR ARKUSZA NA WYMIAR-PRZECHOWUJE ARK.- SKLADKI DLA ELENETOW
-                        For z = 0 To SheetData.Grid1.GetLength(1) - 1
+                        For z = 0 To SheetData.EnabledH.GetLength(1) - 1
                             'TRZECI WYMIAR JEST OBROCONY
-                            SheetData.Rotation1A(y, z, u) = SheetData.Rotation1A(y, z, u) + 180
+                            SheetData.DefaultPrimaryRotationH(y, z, u) = SheetData.DefaultPrimaryRotationH(y, z, u) + 180
                             ' A and B of each pair always get the same turn, so the two stay 0 or
                             ' 180 degrees apart if they started that way.
-                            SheetData.Rotation1B(y, z, u) = SheetData.Rotation1B(y, z, u) + 180
+                            SheetData.DefaultSecondaryRotationH(y, z, u) = SheetData.DefaultSecondaryRotationH(y, z, u) + 180
 
                             ' Same wrap as in the other branch: 200 + 180 = 380 becomes 20.
-                            If (SheetData.Rotation1A(y, z, u) >= 360) Then
-                                SheetData.Rotation1A(y, z, u) = SheetData.Rotation1A(y, z, u) - 360
+                            If (SheetData.DefaultPrimaryRotationH(y, z, u) >= 360) Then
+                                SheetData.DefaultPrimaryRotationH(y, z, u) = SheetData.DefaultPrimaryRotationH(y, z, u) - 360
                             End If
 
-                            If (SheetData.Rotation1B(y, z, u) >= 360) Then
-                                SheetData.Rotation1B(y, z, u) = SheetData.Rotation1B(y, z, u) - 360
+                            If (SheetData.DefaultSecondaryRotationH(y, z, u) >= 360) Then
+                                SheetData.DefaultSecondaryRotationH(y, z, u) = SheetData.DefaultSecondaryRotationH(y, z, u) - 360
                             End If
                         Next
 
                     Next
                     ' Sets 2 to 8 repeat the same turn. Each set is bounded only by its own GridN
                     ' array.
-                    For y = 0 To SheetData.Grid2.GetLength(0) - 1
-                        For z = 0 To SheetData.Grid2.GetLength(1) - 1
-                            SheetData.Rotation2A(y, z, u) = SheetData.Rotation2A(y, z, u) + 180
-                            SheetData.Rotation2B(y, z, u) = SheetData.Rotation2B(y, z, u) + 180
+                    For y = 0 To SheetData.EnabledG.GetLength(0) - 1
+                        For z = 0 To SheetData.EnabledG.GetLength(1) - 1
+                            SheetData.DefaultPrimaryRotationG(y, z, u) = SheetData.DefaultPrimaryRotationG(y, z, u) + 180
+                            SheetData.DefaultSecondaryRotationG(y, z, u) = SheetData.DefaultSecondaryRotationG(y, z, u) + 180
 
-                            If (SheetData.Rotation2A(y, z, u) >= 360) Then
-                                SheetData.Rotation2A(y, z, u) = SheetData.Rotation2A(y, z, u) - 360
+                            If (SheetData.DefaultPrimaryRotationG(y, z, u) >= 360) Then
+                                SheetData.DefaultPrimaryRotationG(y, z, u) = SheetData.DefaultPrimaryRotationG(y, z, u) - 360
                             End If
 
-                            If (SheetData.Rotation2B(y, z, u) >= 360) Then
-                                SheetData.Rotation2B(y, z, u) = SheetData.Rotation2B(y, z, u) - 360
-                            End If
-                        Next
-
-                    Next
-                    For y = 0 To SheetData.Grid3.GetLength(0) - 1
-                        For z = 0 To SheetData.Grid3.GetLength(1) - 1
-                            SheetData.Rotation3A(y, z, u) = SheetData.Rotation3A(y, z, u) + 180
-                            SheetData.Rotation3B(y, z, u) = SheetData.Rotation3B(y, z, u) + 180
-
-                            If (SheetData.Rotation3A(y, z, u) >= 360) Then
-                                SheetData.Rotation3A(y, z, u) = SheetData.Rotation3A(y, z, u) - 360
-                            End If
-
-                            If (SheetData.Rotation3B(y, z, u) >= 360) Then
-                                SheetData.Rotation3B(y, z, u) = SheetData.Rotation3B(y, z, u) - 360
+                            If (SheetData.DefaultSecondaryRotationG(y, z, u) >= 360) Then
+                                SheetData.DefaultSecondaryRotationG(y, z, u) = SheetData.DefaultSecondaryRotationG(y, z, u) - 360
                             End If
                         Next
 
                     Next
-                    For y = 0 To SheetData.Grid4.GetLength(0) - 1
-                        For z = 0 To SheetData.Grid4.GetLength(1) - 1
-                            SheetData.Rotation4A(y, z, u) = SheetData.Rotation4A(y, z, u) + 180
-                            SheetData.Rotation4B(y, z, u) = SheetData.Rotation4B(y, z, u) + 180
+                    For y = 0 To SheetData.EnabledF.GetLength(0) - 1
+                        For z = 0 To SheetData.EnabledF.GetLength(1) - 1
+                            SheetData.DefaultPrimaryRotationF(y, z, u) = SheetData.DefaultPrimaryRotationF(y, z, u) + 180
+                            SheetData.DefaultSecondaryRotationF(y, z, u) = SheetData.DefaultSecondaryRotationF(y, z, u) + 180
 
-                            If (SheetData.Rotation4A(y, z, u) >= 360) Then
-                                SheetData.Rotation4A(y, z, u) = SheetData.Rotation4A(y, z, u) - 360
+                            If (SheetData.DefaultPrimaryRotationF(y, z, u) >= 360) Then
+                                SheetData.DefaultPrimaryRotationF(y, z, u) = SheetData.DefaultPrimaryRotationF(y, z, u) - 360
                             End If
 
-                            If (SheetData.Rotation4B(y, z, u) >= 360) Then
-                                SheetData.Rotation4B(y, z, u) = SheetData.Rotation4B(y, z, u) - 360
-                            End If
-                        Next
-
-                    Next
-                    For y = 0 To SheetData.Grid5.GetLength(0) - 1
-                        For z = 0 To SheetData.Grid5.GetLength(1) - 1
-                            SheetData.Rotation5A(y, z, u) = SheetData.Rotation5A(y, z, u) + 180
-                            SheetData.Rotation5B(y, z, u) = SheetData.Rotation5B(y, z, u) + 180
-
-                            If (SheetData.Rotation5A(y, z, u) >= 360) Then
-                                SheetData.Rotation5A(y, z, u) = SheetData.Rotation5A(y, z, u) - 360
-                            End If
-
-                            If (SheetData.Rotation5B(y, z, u) >= 360) Then
-                                SheetData.Rotation5B(y, z, u) = SheetData.Rotation5B(y, z, u) - 360
+                            If (SheetData.DefaultSecondaryRotationF(y, z, u) >= 360) Then
+                                SheetData.DefaultSecondaryRotationF(y, z, u) = SheetData.DefaultSecondaryRotationF(y, z, u) - 360
                             End If
                         Next
 
                     Next
-                    For y = 0 To SheetData.Grid6.GetLength(0) - 1
-                        For z = 0 To SheetData.Grid6.GetLength(1) - 1
-                            SheetData.Rotation6A(y, z, u) = SheetData.Rotation6A(y, z, u) + 180
-                            SheetData.Rotation6B(y, z, u) = SheetData.Rotation6B(y, z, u) + 180
+                    For y = 0 To SheetData.EnabledE.GetLength(0) - 1
+                        For z = 0 To SheetData.EnabledE.GetLength(1) - 1
+                            SheetData.DefaultPrimaryRotationE(y, z, u) = SheetData.DefaultPrimaryRotationE(y, z, u) + 180
+                            SheetData.DefaultSecondaryRotationE(y, z, u) = SheetData.DefaultSecondaryRotationE(y, z, u) + 180
 
-                            If (SheetData.Rotation6A(y, z, u) >= 360) Then
-                                SheetData.Rotation6A(y, z, u) = SheetData.Rotation6A(y, z, u) - 360
+                            If (SheetData.DefaultPrimaryRotationE(y, z, u) >= 360) Then
+                                SheetData.DefaultPrimaryRotationE(y, z, u) = SheetData.DefaultPrimaryRotationE(y, z, u) - 360
                             End If
 
-                            If (SheetData.Rotation6B(y, z, u) >= 360) Then
-                                SheetData.Rotation6B(y, z, u) = SheetData.Rotation6B(y, z, u) - 360
-                            End If
-                        Next
-
-                    Next
-                    For y = 0 To SheetData.Grid7.GetLength(0) - 1
-                        For z = 0 To SheetData.Grid7.GetLength(1) - 1
-                            SheetData.Rotation7A(y, z, u) = SheetData.Rotation7A(y, z, u) + 180
-                            SheetData.Rotation7B(y, z, u) = SheetData.Rotation7B(y, z, u) + 180
-
-                            If (SheetData.Rotation7A(y, z, u) >= 360) Then
-                                SheetData.Rotation7A(y, z, u) = SheetData.Rotation7A(y, z, u) - 360
-                            End If
-
-                            If (SheetData.Rotation7B(y, z, u) >= 360) Then
-                                SheetData.Rotation7B(y, z, u) = SheetData.Rotation7B(y, z, u) - 360
+                            If (SheetData.DefaultSecondaryRotationE(y, z, u) >= 360) Then
+                                SheetData.DefaultSecondaryRotationE(y, z, u) = SheetData.DefaultSecondaryRotationE(y, z, u) - 360
                             End If
                         Next
 
                     Next
-                    For y = 0 To SheetData.Grid8.GetLength(0) - 1
-                        For z = 0 To SheetData.Grid8.GetLength(1) - 1
-                            SheetData.Rotation8A(y, z, u) = SheetData.Rotation8A(y, z, u) + 180
-                            SheetData.Rotation8B(y, z, u) = SheetData.Rotation8B(y, z, u) + 180
+                    For y = 0 To SheetData.EnabledD.GetLength(0) - 1
+                        For z = 0 To SheetData.EnabledD.GetLength(1) - 1
+                            SheetData.DefaultPrimaryRotationD(y, z, u) = SheetData.DefaultPrimaryRotationD(y, z, u) + 180
+                            SheetData.DefaultSecondaryRotationD(y, z, u) = SheetData.DefaultSecondaryRotationD(y, z, u) + 180
 
-                            If (SheetData.Rotation8A(y, z, u) >= 360) Then
-                                SheetData.Rotation8A(y, z, u) = SheetData.Rotation8A(y, z, u) - 360
+                            If (SheetData.DefaultPrimaryRotationD(y, z, u) >= 360) Then
+                                SheetData.DefaultPrimaryRotationD(y, z, u) = SheetData.DefaultPrimaryRotationD(y, z, u) - 360
                             End If
 
-                            If (SheetData.Rotation8B(y, z, u) >= 360) Then
-                                SheetData.Rotation8B(y, z, u) = SheetData.Rotation8B(y, z, u) - 360
+                            If (SheetData.DefaultSecondaryRotationD(y, z, u) >= 360) Then
+                                SheetData.DefaultSecondaryRotationD(y, z, u) = SheetData.DefaultSecondaryRotationD(y, z, u) - 360
+                            End If
+                        Next
+
+                    Next
+                    For y = 0 To SheetData.EnabledB.GetLength(0) - 1
+                        For z = 0 To SheetData.EnabledB.GetLength(1) - 1
+                            SheetData.DefaultPrimaryRotationB(y, z, u) = SheetData.DefaultPrimaryRotationB(y, z, u) + 180
+                            SheetData.DefaultSecondaryRotationB(y, z, u) = SheetData.DefaultSecondaryRotationB(y, z, u) + 180
+
+                            If (SheetData.DefaultPrimaryRotationB(y, z, u) >= 360) Then
+                                SheetData.DefaultPrimaryRotationB(y, z, u) = SheetData.DefaultPrimaryRotationB(y, z, u) - 360
+                            End If
+
+                            If (SheetData.DefaultSecondaryRotationB(y, z, u) >= 360) Then
+                                SheetData.DefaultSecondaryRotationB(y, z, u) = SheetData.DefaultSecondaryRotationB(y, z, u) - 360
+                            End If
+                        Next
+
+                    Next
+                    For y = 0 To SheetData.EnabledA.GetLength(0) - 1
+                        For z = 0 To SheetData.EnabledA.GetLength(1) - 1
+                            SheetData.DefaultPrimaryRotationA(y, z, u) = SheetData.DefaultPrimaryRotationA(y, z, u) + 180
+                            SheetData.DefaultSecondaryRotationA(y, z, u) = SheetData.DefaultSecondaryRotationA(y, z, u) + 180
+
+                            If (SheetData.DefaultPrimaryRotationA(y, z, u) >= 360) Then
+                                SheetData.DefaultPrimaryRotationA(y, z, u) = SheetData.DefaultPrimaryRotationA(y, z, u) - 360
+                            End If
+
+                            If (SheetData.DefaultSecondaryRotationA(y, z, u) >= 360) Then
+                                SheetData.DefaultSecondaryRotationA(y, z, u) = SheetData.DefaultSecondaryRotationA(y, z, u) - 360
+                            End If
+                        Next
+
+                    Next
+                    For y = 0 To SheetData.EnabledC.GetLength(0) - 1
+                        For z = 0 To SheetData.EnabledC.GetLength(1) - 1
+                            SheetData.DefaultPrimaryRotationC(y, z, u) = SheetData.DefaultPrimaryRotationC(y, z, u) + 180
+                            SheetData.DefaultSecondaryRotationC(y, z, u) = SheetData.DefaultSecondaryRotationC(y, z, u) + 180
+
+                            If (SheetData.DefaultPrimaryRotationC(y, z, u) >= 360) Then
+                                SheetData.DefaultPrimaryRotationC(y, z, u) = SheetData.DefaultPrimaryRotationC(y, z, u) - 360
+                            End If
+
+                            If (SheetData.DefaultSecondaryRotationC(y, z, u) >= 360) Then
+                                SheetData.DefaultSecondaryRotationC(y, z, u) = SheetData.DefaultSecondaryRotationC(y, z, u) - 360
                             End If
                         Next
 
@@ -224,135 +224,135 @@ Partial Public Class Form_Glowna
                         ' The fourth index of each SheetRotationN array is the sheet slot. The
                         ' first two are bounded by GridN as in the loops above, and A, B and C all
                         ' get the same turn.
-                        For y = 0 To SheetData.Grid1.GetLength(0) - 1
-                            For z = 0 To SheetData.Grid1.GetLength(1) - 1
-                                SheetData.SheetRotation1A(y, z, u, ImpositionState.ActiveSheetIndex) = SheetData.SheetRotation1A(y, z, u, ImpositionState.ActiveSheetIndex) + 180
-                                SheetData.SheetRotation1B(y, z, u, ImpositionState.ActiveSheetIndex) = SheetData.SheetRotation1B(y, z, u, ImpositionState.ActiveSheetIndex) + 180
-                                SheetData.SheetRotation1C(y, z, u, ImpositionState.ActiveSheetIndex) = SheetData.SheetRotation1C(y, z, u, ImpositionState.ActiveSheetIndex) + 180
+                        For y = 0 To SheetData.EnabledH.GetLength(0) - 1
+                            For z = 0 To SheetData.EnabledH.GetLength(1) - 1
+                                SheetData.PrimaryRotationH(y, z, u, ImpositionState.ActiveSheetIndex) = SheetData.PrimaryRotationH(y, z, u, ImpositionState.ActiveSheetIndex) + 180
+                                SheetData.SecondaryRotationH(y, z, u, ImpositionState.ActiveSheetIndex) = SheetData.SecondaryRotationH(y, z, u, ImpositionState.ActiveSheetIndex) + 180
+                                SheetData.AuxValuesH(y, z, u, ImpositionState.ActiveSheetIndex) = SheetData.AuxValuesH(y, z, u, ImpositionState.ActiveSheetIndex) + 180
                                 ' Same single-subtraction wrap as above, applied separately to A,
                                 ' B and C.
-                                If (SheetData.SheetRotation1A(y, z, u, ImpositionState.ActiveSheetIndex) >= 360) Then
-                                    SheetData.SheetRotation1A(y, z, u, ImpositionState.ActiveSheetIndex) = SheetData.SheetRotation1A(y, z, u, ImpositionState.ActiveSheetIndex) - 360
+                                If (SheetData.PrimaryRotationH(y, z, u, ImpositionState.ActiveSheetIndex) >= 360) Then
+                                    SheetData.PrimaryRotationH(y, z, u, ImpositionState.ActiveSheetIndex) = SheetData.PrimaryRotationH(y, z, u, ImpositionState.ActiveSheetIndex) - 360
                                 End If
-                                If (SheetData.SheetRotation1B(y, z, u, ImpositionState.ActiveSheetIndex) >= 360) Then
-                                    SheetData.SheetRotation1B(y, z, u, ImpositionState.ActiveSheetIndex) = SheetData.SheetRotation1B(y, z, u, ImpositionState.ActiveSheetIndex) - 360
+                                If (SheetData.SecondaryRotationH(y, z, u, ImpositionState.ActiveSheetIndex) >= 360) Then
+                                    SheetData.SecondaryRotationH(y, z, u, ImpositionState.ActiveSheetIndex) = SheetData.SecondaryRotationH(y, z, u, ImpositionState.ActiveSheetIndex) - 360
                                 End If
-                                If (SheetData.SheetRotation1C(y, z, u, ImpositionState.ActiveSheetIndex) >= 360) Then
-                                    SheetData.SheetRotation1C(y, z, u, ImpositionState.ActiveSheetIndex) = SheetData.SheetRotation1C(y, z, u, ImpositionState.ActiveSheetIndex) - 360
-                                End If
-                            Next
-                        Next
-                        For y = 0 To SheetData.Grid2.GetLength(0) - 1
-                            For z = 0 To SheetData.Grid2.GetLength(1) - 1
-                                SheetData.SheetRotation2A(y, z, u, ImpositionState.ActiveSheetIndex) = SheetData.SheetRotation2A(y, z, u, ImpositionState.ActiveSheetIndex) + 180
-                                SheetData.SheetRotation2B(y, z, u, ImpositionState.ActiveSheetIndex) = SheetData.SheetRotation2B(y, z, u, ImpositionState.ActiveSheetIndex) + 180
-                                SheetData.SheetRotation2C(y, z, u, ImpositionState.ActiveSheetIndex) = SheetData.SheetRotation2C(y, z, u, ImpositionState.ActiveSheetIndex) + 180
-                                If (SheetData.SheetRotation2A(y, z, u, ImpositionState.ActiveSheetIndex) >= 360) Then
-                                    SheetData.SheetRotation2A(y, z, u, ImpositionState.ActiveSheetIndex) = SheetData.SheetRotation2A(y, z, u, ImpositionState.ActiveSheetIndex) - 360
-                                End If
-                                If (SheetData.SheetRotation2B(y, z, u, ImpositionState.ActiveSheetIndex) >= 360) Then
-                                    SheetData.SheetRotation2B(y, z, u, ImpositionState.ActiveSheetIndex) = SheetData.SheetRotation2B(y, z, u, ImpositionState.ActiveSheetIndex) - 360
-                                End If
-                                If (SheetData.SheetRotation2C(y, z, u, ImpositionState.ActiveSheetIndex) >= 360) Then
-                                    SheetData.SheetRotation2C(y, z, u, ImpositionState.ActiveSheetIndex) = SheetData.SheetRotation2C(y, z, u, ImpositionState.ActiveSheetIndex) - 360
+                                If (SheetData.AuxValuesH(y, z, u, ImpositionState.ActiveSheetIndex) >= 360) Then
+                                    SheetData.AuxValuesH(y, z, u, ImpositionState.ActiveSheetIndex) = SheetData.AuxValuesH(y, z, u, ImpositionState.ActiveSheetIndex) - 360
                                 End If
                             Next
                         Next
-                        For y = 0 To SheetData.Grid3.GetLength(0) - 1
-                            For z = 0 To SheetData.Grid3.GetLength(1) - 1
-                                SheetData.SheetRotation3A(y, z, u, ImpositionState.ActiveSheetIndex) = SheetData.SheetRotation3A(y, z, u, ImpositionState.ActiveSheetIndex) + 180
-                                SheetData.SheetRotation3B(y, z, u, ImpositionState.ActiveSheetIndex) = SheetData.SheetRotation3B(y, z, u, ImpositionState.ActiveSheetIndex) + 180
-                                SheetData.SheetRotation3C(y, z, u, ImpositionState.ActiveSheetIndex) = SheetData.SheetRotation3C(y, z, u, ImpositionState.ActiveSheetIndex) + 180
-                                If (SheetData.SheetRotation3A(y, z, u, ImpositionState.ActiveSheetIndex) >= 360) Then
-                                    SheetData.SheetRotation3A(y, z, u, ImpositionState.ActiveSheetIndex) = SheetData.SheetRotation3A(y, z, u, ImpositionState.ActiveSheetIndex) - 360
+                        For y = 0 To SheetData.EnabledG.GetLength(0) - 1
+                            For z = 0 To SheetData.EnabledG.GetLength(1) - 1
+                                SheetData.PrimaryRotationG(y, z, u, ImpositionState.ActiveSheetIndex) = SheetData.PrimaryRotationG(y, z, u, ImpositionState.ActiveSheetIndex) + 180
+                                SheetData.SecondaryRotationG(y, z, u, ImpositionState.ActiveSheetIndex) = SheetData.SecondaryRotationG(y, z, u, ImpositionState.ActiveSheetIndex) + 180
+                                SheetData.AuxValuesG(y, z, u, ImpositionState.ActiveSheetIndex) = SheetData.AuxValuesG(y, z, u, ImpositionState.ActiveSheetIndex) + 180
+                                If (SheetData.PrimaryRotationG(y, z, u, ImpositionState.ActiveSheetIndex) >= 360) Then
+                                    SheetData.PrimaryRotationG(y, z, u, ImpositionState.ActiveSheetIndex) = SheetData.PrimaryRotationG(y, z, u, ImpositionState.ActiveSheetIndex) - 360
                                 End If
-                                If (SheetData.SheetRotation3B(y, z, u, ImpositionState.ActiveSheetIndex) >= 360) Then
-                                    SheetData.SheetRotation3B(y, z, u, ImpositionState.ActiveSheetIndex) = SheetData.SheetRotation3B(y, z, u, ImpositionState.ActiveSheetIndex) - 360
+                                If (SheetData.SecondaryRotationG(y, z, u, ImpositionState.ActiveSheetIndex) >= 360) Then
+                                    SheetData.SecondaryRotationG(y, z, u, ImpositionState.ActiveSheetIndex) = SheetData.SecondaryRotationG(y, z, u, ImpositionState.ActiveSheetIndex) - 360
                                 End If
-                                If (SheetData.SheetRotation3C(y, z, u, ImpositionState.ActiveSheetIndex) >= 360) Then
-                                    SheetData.SheetRotation3C(y, z, u, ImpositionState.ActiveSheetIndex) = SheetData.SheetRotation3C(y, z, u, ImpositionState.ActiveSheetIndex) - 360
-                                End If
-                            Next
-                        Next
-                        For y = 0 To SheetData.Grid4.GetLength(0) - 1
-                            For z = 0 To SheetData.Grid4.GetLength(1) - 1
-                                SheetData.SheetRotation4A(y, z, u, ImpositionState.ActiveSheetIndex) = SheetData.SheetRotation4A(y, z, u, ImpositionState.ActiveSheetIndex) + 180
-                                SheetData.SheetRotation4B(y, z, u, ImpositionState.ActiveSheetIndex) = SheetData.SheetRotation4B(y, z, u, ImpositionState.ActiveSheetIndex) + 180
-                                SheetData.SheetRotation4C(y, z, u, ImpositionState.ActiveSheetIndex) = SheetData.SheetRotation4C(y, z, u, ImpositionState.ActiveSheetIndex) + 180
-                                If (SheetData.SheetRotation4A(y, z, u, ImpositionState.ActiveSheetIndex) >= 360) Then
-                                    SheetData.SheetRotation4A(y, z, u, ImpositionState.ActiveSheetIndex) = SheetData.SheetRotation4A(y, z, u, ImpositionState.ActiveSheetIndex) - 360
-                                End If
-                                If (SheetData.SheetRotation4B(y, z, u, ImpositionState.ActiveSheetIndex) >= 360) Then
-                                    SheetData.SheetRotation4B(y, z, u, ImpositionState.ActiveSheetIndex) = SheetData.SheetRotation4B(y, z, u, ImpositionState.ActiveSheetIndex) - 360
-                                End If
-                                If (SheetData.SheetRotation4C(y, z, u, ImpositionState.ActiveSheetIndex) >= 360) Then
-                                    SheetData.SheetRotation4C(y, z, u, ImpositionState.ActiveSheetIndex) = SheetData.SheetRotation4C(y, z, u, ImpositionState.ActiveSheetIndex) - 360
+                                If (SheetData.AuxValuesG(y, z, u, ImpositionState.ActiveSheetIndex) >= 360) Then
+                                    SheetData.AuxValuesG(y, z, u, ImpositionState.ActiveSheetIndex) = SheetData.AuxValuesG(y, z, u, ImpositionState.ActiveSheetIndex) - 360
                                 End If
                             Next
                         Next
-                        For y = 0 To SheetData.Grid5.GetLength(0) - 1
-                            For z = 0 To SheetData.Grid5.GetLength(1) - 1
-                                SheetData.SheetRotation5A(y, z, u, ImpositionState.ActiveSheetIndex) = SheetData.SheetRotation5A(y, z, u, ImpositionState.ActiveSheetIndex) + 180
-                                SheetData.SheetRotation5B(y, z, u, ImpositionState.ActiveSheetIndex) = SheetData.SheetRotation5B(y, z, u, ImpositionState.ActiveSheetIndex) + 180
-                                SheetData.SheetRotation5C(y, z, u, ImpositionState.ActiveSheetIndex) = SheetData.SheetRotation5C(y, z, u, ImpositionState.ActiveSheetIndex) + 180
-                                If (SheetData.SheetRotation5A(y, z, u, ImpositionState.ActiveSheetIndex) >= 360) Then
-                                    SheetData.SheetRotation5A(y, z, u, ImpositionState.ActiveSheetIndex) = SheetData.SheetRotation5A(y, z, u, ImpositionState.ActiveSheetIndex) - 360
+                        For y = 0 To SheetData.EnabledF.GetLength(0) - 1
+                            For z = 0 To SheetData.EnabledF.GetLength(1) - 1
+                                SheetData.PrimaryRotationF(y, z, u, ImpositionState.ActiveSheetIndex) = SheetData.PrimaryRotationF(y, z, u, ImpositionState.ActiveSheetIndex) + 180
+                                SheetData.SecondaryRotationF(y, z, u, ImpositionState.ActiveSheetIndex) = SheetData.SecondaryRotationF(y, z, u, ImpositionState.ActiveSheetIndex) + 180
+                                SheetData.AuxValuesF(y, z, u, ImpositionState.ActiveSheetIndex) = SheetData.AuxValuesF(y, z, u, ImpositionState.ActiveSheetIndex) + 180
+                                If (SheetData.PrimaryRotationF(y, z, u, ImpositionState.ActiveSheetIndex) >= 360) Then
+                                    SheetData.PrimaryRotationF(y, z, u, ImpositionState.ActiveSheetIndex) = SheetData.PrimaryRotationF(y, z, u, ImpositionState.ActiveSheetIndex) - 360
                                 End If
-                                If (SheetData.SheetRotation5B(y, z, u, ImpositionState.ActiveSheetIndex) >= 360) Then
-                                    SheetData.SheetRotation5B(y, z, u, ImpositionState.ActiveSheetIndex) = SheetData.SheetRotation5B(y, z, u, ImpositionState.ActiveSheetIndex) - 360
+                                If (SheetData.SecondaryRotationF(y, z, u, ImpositionState.ActiveSheetIndex) >= 360) Then
+                                    SheetData.SecondaryRotationF(y, z, u, ImpositionState.ActiveSheetIndex) = SheetData.SecondaryRotationF(y, z, u, ImpositionState.ActiveSheetIndex) - 360
                                 End If
-                                If (SheetData.SheetRotation5C(y, z, u, ImpositionState.ActiveSheetIndex) >= 360) Then
-                                    SheetData.SheetRotation5C(y, z, u, ImpositionState.ActiveSheetIndex) = SheetData.SheetRotation5C(y, z, u, ImpositionState.ActiveSheetIndex) - 360
+                                If (SheetData.AuxValuesF(y, z, u, ImpositionState.ActiveSheetIndex) >= 360) Then
+                                    SheetData.AuxValuesF(y, z, u, ImpositionState.ActiveSheetIndex) = SheetData.AuxValuesF(y, z, u, ImpositionState.ActiveSheetIndex) - 360
+                                End If
+                            Next
+                        Next
+                        For y = 0 To SheetData.EnabledE.GetLength(0) - 1
+                            For z = 0 To SheetData.EnabledE.GetLength(1) - 1
+                                SheetData.PrimaryRotationE(y, z, u, ImpositionState.ActiveSheetIndex) = SheetData.PrimaryRotationE(y, z, u, ImpositionState.ActiveSheetIndex) + 180
+                                SheetData.SecondaryRotationE(y, z, u, ImpositionState.ActiveSheetIndex) = SheetData.SecondaryRotationE(y, z, u, ImpositionState.ActiveSheetIndex) + 180
+                                SheetData.AuxValuesE(y, z, u, ImpositionState.ActiveSheetIndex) = SheetData.AuxValuesE(y, z, u, ImpositionState.ActiveSheetIndex) + 180
+                                If (SheetData.PrimaryRotationE(y, z, u, ImpositionState.ActiveSheetIndex) >= 360) Then
+                                    SheetData.PrimaryRotationE(y, z, u, ImpositionState.ActiveSheetIndex) = SheetData.PrimaryRotationE(y, z, u, ImpositionState.ActiveSheetIndex) - 360
+                                End If
+                                If (SheetData.SecondaryRotationE(y, z, u, ImpositionState.ActiveSheetIndex) >= 360) Then
+                                    SheetData.SecondaryRotationE(y, z, u, ImpositionState.ActiveSheetIndex) = SheetData.SecondaryRotationE(y, z, u, ImpositionState.ActiveSheetIndex) - 360
+                                End If
+                                If (SheetData.AuxValuesE(y, z, u, ImpositionState.ActiveSheetIndex) >= 360) Then
+                                    SheetData.AuxValuesE(y, z, u, ImpositionState.ActiveSheetIndex) = SheetData.AuxValuesE(y, z, u, ImpositionState.ActiveSheetIndex) - 360
+                                End If
+                            Next
+                        Next
+                        For y = 0 To SheetData.EnabledD.GetLength(0) - 1
+                            For z = 0 To SheetData.EnabledD.GetLength(1) - 1
+                                SheetData.PrimaryRotationD(y, z, u, ImpositionState.ActiveSheetIndex) = SheetData.PrimaryRotationD(y, z, u, ImpositionState.ActiveSheetIndex) + 180
+                                SheetData.SecondaryRotationD(y, z, u, ImpositionState.ActiveSheetIndex) = SheetData.SecondaryRotationD(y, z, u, ImpositionState.ActiveSheetIndex) + 180
+                                SheetData.AuxValuesD(y, z, u, ImpositionState.ActiveSheetIndex) = SheetData.AuxValuesD(y, z, u, ImpositionState.ActiveSheetIndex) + 180
+                                If (SheetData.PrimaryRotationD(y, z, u, ImpositionState.ActiveSheetIndex) >= 360) Then
+                                    SheetData.PrimaryRotationD(y, z, u, ImpositionState.ActiveSheetIndex) = SheetData.PrimaryRotationD(y, z, u, ImpositionState.ActiveSheetIndex) - 360
+                                End If
+                                If (SheetData.SecondaryRotationD(y, z, u, ImpositionState.ActiveSheetIndex) >= 360) Then
+                                    SheetData.SecondaryRotationD(y, z, u, ImpositionState.ActiveSheetIndex) = SheetData.SecondaryRotationD(y, z, u, ImpositionState.ActiveSheetIndex) - 360
+                                End If
+                                If (SheetData.AuxValuesD(y, z, u, ImpositionState.ActiveSheetIndex) >= 360) Then
+                                    SheetData.AuxValuesD(y, z, u, ImpositionState.ActiveSheetIndex) = SheetData.AuxValuesD(y, z, u, ImpositionState.ActiveSheetIndex) - 360
                                 End If
                             Next
                         Next
                         ' Set 7 is handled before set 6. Each set is independent of the others, so
                         ' the order has no effect on the result.
-                        For y = 0 To SheetData.Grid7.GetLength(0) - 1
-                            For z = 0 To SheetData.Grid7.GetLength(1) - 1
-                                SheetData.SheetRotation7A(y, z, u, ImpositionState.ActiveSheetIndex) = SheetData.SheetRotation7A(y, z, u, ImpositionState.ActiveSheetIndex) + 180
-                                SheetData.SheetRotation7B(y, z, u, ImpositionState.ActiveSheetIndex) = SheetData.SheetRotation7B(y, z, u, ImpositionState.ActiveSheetIndex) + 180
-                                SheetData.SheetRotation7C(y, z, u, ImpositionState.ActiveSheetIndex) = SheetData.SheetRotation7C(y, z, u, ImpositionState.ActiveSheetIndex) + 180
-                                If (SheetData.SheetRotation7A(y, z, u, ImpositionState.ActiveSheetIndex) >= 360) Then
-                                    SheetData.SheetRotation7A(y, z, u, ImpositionState.ActiveSheetIndex) = SheetData.SheetRotation7A(y, z, u, ImpositionState.ActiveSheetIndex) - 360
+                        For y = 0 To SheetData.EnabledA.GetLength(0) - 1
+                            For z = 0 To SheetData.EnabledA.GetLength(1) - 1
+                                SheetData.PrimaryRotationA(y, z, u, ImpositionState.ActiveSheetIndex) = SheetData.PrimaryRotationA(y, z, u, ImpositionState.ActiveSheetIndex) + 180
+                                SheetData.SecondaryRotationA(y, z, u, ImpositionState.ActiveSheetIndex) = SheetData.SecondaryRotationA(y, z, u, ImpositionState.ActiveSheetIndex) + 180
+                                SheetData.AuxValuesA(y, z, u, ImpositionState.ActiveSheetIndex) = SheetData.AuxValuesA(y, z, u, ImpositionState.ActiveSheetIndex) + 180
+                                If (SheetData.PrimaryRotationA(y, z, u, ImpositionState.ActiveSheetIndex) >= 360) Then
+                                    SheetData.PrimaryRotationA(y, z, u, ImpositionState.ActiveSheetIndex) = SheetData.PrimaryRotationA(y, z, u, ImpositionState.ActiveSheetIndex) - 360
                                 End If
-                                If (SheetData.SheetRotation7B(y, z, u, ImpositionState.ActiveSheetIndex) >= 360) Then
-                                    SheetData.SheetRotation7B(y, z, u, ImpositionState.ActiveSheetIndex) = SheetData.SheetRotation7B(y, z, u, ImpositionState.ActiveSheetIndex) - 360
+                                If (SheetData.SecondaryRotationA(y, z, u, ImpositionState.ActiveSheetIndex) >= 360) Then
+                                    SheetData.SecondaryRotationA(y, z, u, ImpositionState.ActiveSheetIndex) = SheetData.SecondaryRotationA(y, z, u, ImpositionState.ActiveSheetIndex) - 360
                                 End If
-                                If (SheetData.SheetRotation7C(y, z, u, ImpositionState.ActiveSheetIndex) >= 360) Then
-                                    SheetData.SheetRotation7C(y, z, u, ImpositionState.ActiveSheetIndex) = SheetData.SheetRotation7C(y, z, u, ImpositionState.ActiveSheetIndex) - 360
-                                End If
-                            Next
-                        Next
-                        For y = 0 To SheetData.Grid6.GetLength(0) - 1
-                            For z = 0 To SheetData.Grid6.GetLength(1) - 1
-                                SheetData.SheetRotation6A(y, z, u, ImpositionState.ActiveSheetIndex) = SheetData.SheetRotation6A(y, z, u, ImpositionState.ActiveSheetIndex) + 180
-                                SheetData.SheetRotation6B(y, z, u, ImpositionState.ActiveSheetIndex) = SheetData.SheetRotation6B(y, z, u, ImpositionState.ActiveSheetIndex) + 180
-                                SheetData.SheetRotation6C(y, z, u, ImpositionState.ActiveSheetIndex) = SheetData.SheetRotation6C(y, z, u, ImpositionState.ActiveSheetIndex) + 180
-                                If (SheetData.SheetRotation6A(y, z, u, ImpositionState.ActiveSheetIndex) >= 360) Then
-                                    SheetData.SheetRotation6A(y, z, u, ImpositionState.ActiveSheetIndex) = SheetData.SheetRotation6A(y, z, u, ImpositionState.ActiveSheetIndex) - 360
-                                End If
-                                If (SheetData.SheetRotation6B(y, z, u, ImpositionState.ActiveSheetIndex) >= 360) Then
-                                    SheetData.SheetRotation6B(y, z, u, ImpositionState.ActiveSheetIndex) = SheetData.SheetRotation6B(y, z, u, ImpositionState.ActiveSheetIndex) - 360
-                                End If
-                                If (SheetData.SheetRotation6C(y, z, u, ImpositionState.ActiveSheetIndex) >= 360) Then
-                                    SheetData.SheetRotation6C(y, z, u, ImpositionState.ActiveSheetIndex) = SheetData.SheetRotation6C(y, z, u, ImpositionState.ActiveSheetIndex) - 360
+                                If (SheetData.AuxValuesA(y, z, u, ImpositionState.ActiveSheetIndex) >= 360) Then
+                                    SheetData.AuxValuesA(y, z, u, ImpositionState.ActiveSheetIndex) = SheetData.AuxValuesA(y, z, u, ImpositionState.ActiveSheetIndex) - 360
                                 End If
                             Next
                         Next
-                        For y = 0 To SheetData.Grid8.GetLength(0) - 1
-                            For z = 0 To SheetData.Grid8.GetLength(1) - 1
-                                SheetData.SheetRotation8A(y, z, u, ImpositionState.ActiveSheetIndex) = SheetData.SheetRotation8A(y, z, u, ImpositionState.ActiveSheetIndex) + 180
-                                SheetData.SheetRotation8B(y, z, u, ImpositionState.ActiveSheetIndex) = SheetData.SheetRotation8B(y, z, u, ImpositionState.ActiveSheetIndex) + 180
-                                SheetData.SheetRotation8C(y, z, u, ImpositionState.ActiveSheetIndex) = SheetData.SheetRotation8C(y, z, u, ImpositionState.ActiveSheetIndex) + 180
-                                If (SheetData.SheetRotation8A(y, z, u, ImpositionState.ActiveSheetIndex) >= 360) Then
-                                    SheetData.SheetRotation8A(y, z, u, ImpositionState.ActiveSheetIndex) = SheetData.SheetRotation8A(y, z, u, ImpositionState.ActiveSheetIndex) - 360
+                        For y = 0 To SheetData.EnabledB.GetLength(0) - 1
+                            For z = 0 To SheetData.EnabledB.GetLength(1) - 1
+                                SheetData.PrimaryRotationB(y, z, u, ImpositionState.ActiveSheetIndex) = SheetData.PrimaryRotationB(y, z, u, ImpositionState.ActiveSheetIndex) + 180
+                                SheetData.SecondaryRotationB(y, z, u, ImpositionState.ActiveSheetIndex) = SheetData.SecondaryRotationB(y, z, u, ImpositionState.ActiveSheetIndex) + 180
+                                SheetData.AuxValuesB(y, z, u, ImpositionState.ActiveSheetIndex) = SheetData.AuxValuesB(y, z, u, ImpositionState.ActiveSheetIndex) + 180
+                                If (SheetData.PrimaryRotationB(y, z, u, ImpositionState.ActiveSheetIndex) >= 360) Then
+                                    SheetData.PrimaryRotationB(y, z, u, ImpositionState.ActiveSheetIndex) = SheetData.PrimaryRotationB(y, z, u, ImpositionState.ActiveSheetIndex) - 360
                                 End If
-                                If (SheetData.SheetRotation8B(y, z, u, ImpositionState.ActiveSheetIndex) >= 360) Then
-                                    SheetData.SheetRotation8B(y, z, u, ImpositionState.ActiveSheetIndex) = SheetData.SheetRotation8B(y, z, u, ImpositionState.ActiveSheetIndex) - 360
+                                If (SheetData.SecondaryRotationB(y, z, u, ImpositionState.ActiveSheetIndex) >= 360) Then
+                                    SheetData.SecondaryRotationB(y, z, u, ImpositionState.ActiveSheetIndex) = SheetData.SecondaryRotationB(y, z, u, ImpositionState.ActiveSheetIndex) - 360
                                 End If
-                                If (SheetData.SheetRotation8C(y, z, u, ImpositionState.ActiveSheetIndex) >= 360) Then
-                                    SheetData.SheetRotation8C(y, z, u, ImpositionState.ActiveSheetIndex) = SheetData.SheetRotation8C(y, z, u, ImpositionState.ActiveSheetIndex) - 360
+                                If (SheetData.AuxValuesB(y, z, u, ImpositionState.ActiveSheetIndex) >= 360) Then
+                                    SheetData.AuxValuesB(y, z, u, ImpositionState.ActiveSheetIndex) = SheetData.AuxValuesB(y, z, u, ImpositionState.ActiveSheetIndex) - 360
+                                End If
+                            Next
+                        Next
+                        For y = 0 To SheetData.EnabledC.GetLength(0) - 1
+                            For z = 0 To SheetData.EnabledC.GetLength(1) - 1
+                                SheetData.PrimaryRotationC(y, z, u, ImpositionState.ActiveSheetIndex) = SheetData.PrimaryRotationC(y, z, u, ImpositionState.ActiveSheetIndex) + 180
+                                SheetData.SecondaryRotationC(y, z, u, ImpositionState.ActiveSheetIndex) = SheetData.SecondaryRotationC(y, z, u, ImpositionState.ActiveSheetIndex) + 180
+                                SheetData.AuxValuesC(y, z, u, ImpositionState.ActiveSheetIndex) = SheetData.AuxValuesC(y, z, u, ImpositionState.ActiveSheetIndex) + 180
+                                If (SheetData.PrimaryRotationC(y, z, u, ImpositionState.ActiveSheetIndex) >= 360) Then
+                                    SheetData.PrimaryRotationC(y, z, u, ImpositionState.ActiveSheetIndex) = SheetData.PrimaryRotationC(y, z, u, ImpositionState.ActiveSheetIndex) - 360
+                                End If
+                                If (SheetData.SecondaryRotationC(y, z, u, ImpositionState.ActiveSheetIndex) >= 360) Then
+                                    SheetData.SecondaryRotationC(y, z, u, ImpositionState.ActiveSheetIndex) = SheetData.SecondaryRotationC(y, z, u, ImpositionState.ActiveSheetIndex) - 360
+                                End If
+                                If (SheetData.AuxValuesC(y, z, u, ImpositionState.ActiveSheetIndex) >= 360) Then
+                                    SheetData.AuxValuesC(y, z, u, ImpositionState.ActiveSheetIndex) = SheetData.AuxValuesC(y, z, u, ImpositionState.ActiveSheetIndex) - 360
                                 End If
                             Next
                         Next

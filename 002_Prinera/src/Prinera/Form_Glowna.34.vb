@@ -208,7 +208,7 @@ Partial Public Class Form_Glowna
 
     End Sub
 
-    Public Sub CBox_SchematFalcowania_SelectedIndexChanged(sender As Object, e As EventArgs) Handles rmMC.Click, rmMB.Click
+    Public Sub CBox_SchematFalcowania_SelectedIndexChanged(sender As Object, e As EventArgs) Handles BrandC.Click, BrandB.Click
 
         ' When the watermark flag is off, a click changes neither the symbol nor the folding
         ' scheme.

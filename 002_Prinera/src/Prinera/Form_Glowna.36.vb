@@ -116,7 +116,7 @@ Partial Public Class Form_Glowna
 
             ' Only the active tab swaps its file list for the progress bars. The file bar shows a
             ' single file, and the layout is restored after the export.
-            If SettingsExporter.ActiveSourceTab = ExportPDF_ImpoM Then
+            If SettingsExporter.ActiveSourceTab = StringTable.LookupString(71346) Then
                 CP_FilePDF_i.Maximum = 1
                 CP_FilePDF_i.Value = 1
                 CP_PagePDF_i.Value = 0
@@ -128,7 +128,7 @@ Partial Public Class Form_Glowna
 
             End If
 
-            If SettingsExporter.ActiveSourceTab = ExportPDF_ImpoX Then
+            If SettingsExporter.ActiveSourceTab = StringTable.LookupString(71436) Then
                 CP_FilePDF_m.Maximum = 1
                 CP_FilePDF_m.Value = 1
                 CP_PagePDF_m.Value = 0
@@ -167,8 +167,8 @@ Partial Public Class Form_Glowna
                     For i = 0 To tabela.RowCount - 1
                         ' The page bar counts every row, including unselected ones, so its Maximum
                         ' is RowCount.
-                        If SettingsExporter.ActiveSourceTab = ExportPDF_ImpoM Then CP_PagePDF_i.Value = i + 1
-                        If SettingsExporter.ActiveSourceTab = ExportPDF_ImpoX Then CP_PagePDF_m.Value = i + 1
+                        If SettingsExporter.ActiveSourceTab = StringTable.LookupString(71346) Then CP_PagePDF_i.Value = i + 1
+                        If SettingsExporter.ActiveSourceTab = StringTable.LookupString(71436) Then CP_PagePDF_m.Value = i + 1
                         If tabela.Rows(i).Selected Then
                             ' The first number is the row's position in the whole table, so it can
                             ' be larger than the selected count shown after it.
@@ -199,7 +199,7 @@ Partial Public Class Form_Glowna
                                 ' The blank page is the net size plus both margins, scaled. For
                                 ' example, a net width of 210 with side spacings of 3 and 3 and a
                                 ' UnitScale of 2 gives a width of 432.
-                                ImpositionState.SourcePage = New ceTe.DynamicPDF.Page(((NUD_HNetto_i.Value + SpacingLIInput.Value + SpacingPIInput.Value) * SettingsExporter.UnitScale), ((NUD_VNetto_i.Value + SpacingGIInput.Value + SpacingDIInput.Value) * SettingsExporter.UnitScale), 0)
+                                ImpositionState.SourcePage = New ceTe.DynamicPDF.Page(((NUD_HNetto_i.Value + NUD_Sl_i.Value + NUD_Sp_i.Value) * SettingsExporter.UnitScale), ((NUD_VNetto_i.Value + NUD_Sg_i.Value + NUD_Sd_i.Value) * SettingsExporter.UnitScale), 0)
                                 If SettingsExporter.IsMergeEnabled Then SettingsExporter.DecorateWithSecondaryArea(ImpositionState.SourcePage)
                                 docx.Pages.Add(ImpositionState.SourcePage)
 
@@ -225,7 +225,7 @@ Partial Public Class Form_Glowna
 
         ' This restores the layout that was hidden at the start of the export. It runs whatever
         ' the dialog result was.
-        If SettingsExporter.ActiveSourceTab = ExportPDF_ImpoM Then
+        If SettingsExporter.ActiveSourceTab = StringTable.LookupString(71346) Then
             CP_FilePDF_i.Value = 0
             CP_PagePDF_i.Value = 0
             CP_FilePDF_i.Visible = False
@@ -235,7 +235,7 @@ Partial Public Class Form_Glowna
             TLP_OpenPDF_i.RowStyles(1).Height = 0
 
         End If
-        If SettingsExporter.ActiveSourceTab = ExportPDF_ImpoX Then
+        If SettingsExporter.ActiveSourceTab = StringTable.LookupString(71436) Then
             CP_FilePDF_m.Value = 0
             CP_PagePDF_m.Value = 0
             CP_FilePDF_m.Visible = False

@@ -80,7 +80,7 @@ Partial Public Class Form_Glowna
         Rysuj_ctp(False)
     End Sub
 
-    Private Sub SyncSpacingAndRedraw(d As Object, e As EventArgs) Handles SpacingZMInput.ValueChanged
+    Private Sub SyncSpacingAndRedraw(d As Object, e As EventArgs) Handles NUD_Sz_m.ValueChanged
         Try
             If SettingsExport.SettingsExporter.IsLoading = False Then
                 ' With equal bleeds checked this input drives the other two, and they are locked
@@ -90,10 +90,10 @@ Partial Public Class Form_Glowna
                     ' ValueChanged handlers return early. Layout is then recalculated once, below,
                     ' instead of three times.
                     SettingsExport.SettingsExporter.IsLoading = True
-                    SpacingGMInput.Value = SpacingZMInput.Value
-                    SpacingDMInput.Value = SpacingZMInput.Value
-                    SpacingGMInput.Enabled = False
-                    SpacingDMInput.Enabled = False
+                    NUD_Sg_m.Value = NUD_Sz_m.Value
+                    NUD_Sd_m.Value = NUD_Sz_m.Value
+                    NUD_Sg_m.Enabled = False
+                    NUD_Sd_m.Enabled = False
                     SettingsExport.SettingsExporter.IsLoading = False
                 End If
                 SettingsExport.SettingsExporter.RecalculateLabelLayout()
@@ -109,7 +109,7 @@ Partial Public Class Form_Glowna
         Catch ex As Exception
         End Try
     End Sub
-    Private Sub RedrawPreview(d As Object, e As EventArgs) Handles SpacingWMInput.ValueChanged
+    Private Sub RedrawPreview(d As Object, e As EventArgs) Handles NUD_Sw_m.ValueChanged
         Try
             If SettingsExport.SettingsExporter.IsLoading = False Then
                 SettingsExport.SettingsExporter.RecalculateLabelLayout()
@@ -120,7 +120,7 @@ Partial Public Class Form_Glowna
         Catch ex As Exception
         End Try
     End Sub
-    Private Sub RedrawPreviewUnlessEqualSpacing(d As Object, e As EventArgs) Handles SpacingGMInput.ValueChanged
+    Private Sub RedrawPreviewUnlessEqualSpacing(d As Object, e As EventArgs) Handles NUD_Sg_m.ValueChanged
         Try
             If SettingsExport.SettingsExporter.IsLoading = False Then
                 ' With equal bleeds checked this input follows SpacingZMInput, whose handler
@@ -135,7 +135,7 @@ Partial Public Class Form_Glowna
         Catch ex As Exception
         End Try
     End Sub
-    Private Sub RedrawPreviewOnValueChange(d As Object, e As EventArgs) Handles SpacingDMInput.ValueChanged
+    Private Sub RedrawPreviewOnValueChange(d As Object, e As EventArgs) Handles NUD_Sd_m.ValueChanged
         Try
             If SettingsExport.SettingsExporter.IsLoading = False Then
                 If ChB_SpadyRowne_m.Checked = False Then

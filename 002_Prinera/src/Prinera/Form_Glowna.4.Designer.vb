@@ -45,9 +45,9 @@ Partial Class Form_Glowna
     Friend WithEvents ComboItem1 As DevComponents.Editors.ComboItem
     Friend WithEvents ComboItem2 As DevComponents.Editors.ComboItem
     Friend WithEvents ComboItem3 As DevComponents.Editors.ComboItem
-    Friend WithEvents AwsButtonTwo As DevComponents.DotNetBar.ButtonItem
-    Friend WithEvents AwsButtonThree As DevComponents.DotNetBar.ButtonItem
-    Friend WithEvents AwsButtonFour As DevComponents.DotNetBar.ButtonItem
-    Friend WithEvents AwsButtonFive As DevComponents.DotNetBar.ButtonItem
+    Friend WithEvents AWS2 As DevComponents.DotNetBar.ButtonItem
+    Friend WithEvents AWS3 As DevComponents.DotNetBar.ButtonItem
+    Friend WithEvents AWS4 As DevComponents.DotNetBar.ButtonItem
+    Friend WithEvents AWS5 As DevComponents.DotNetBar.ButtonItem
 End Class
 End Namespace

@@ -49,7 +49,7 @@ Partial Public Class Form_Glowna
                 ' skipped and at most one warning is shown.
                 Dim Maj_rozne_spady As Boolean = True
 
-                If SpacingDIInput.Value <> SpacingGIInput.Value And Maj_rozne_spady = True Then
+                If NUD_Sd_i.Value <> NUD_Sg_i.Value And Maj_rozne_spady = True Then
                     If SettingsExport.SettingsExporter.ShowMessageDialog(My.Resources.ResourceStrings.txtAkcydensy_rozne_spady1 & "" & My.Resources.ResourceStrings.txtKontynuowac, My.Resources.ResourceStrings.txtKomunikat, My.Resources.ResourceStrings.txtTak, My.Resources.ResourceStrings.txtNie, "", "?"c, False) = 2 Then
                         Exit Sub
                     Else
@@ -57,7 +57,7 @@ Partial Public Class Form_Glowna
                     End If
                 End If
 
-                If SpacingLIInput.Value <> SpacingPIInput.Value And Maj_rozne_spady = True Then
+                If NUD_Sl_i.Value <> NUD_Sp_i.Value And Maj_rozne_spady = True Then
                     If SettingsExport.SettingsExporter.ShowMessageDialog(My.Resources.ResourceStrings.txtAkcydensy_rozne_spady1 & "" & My.Resources.ResourceStrings.txtKontynuowac, My.Resources.ResourceStrings.txtKomunikat, My.Resources.ResourceStrings.txtTak, My.Resources.ResourceStrings.txtNie, "", "?"c, False) = 2 Then
                         Exit Sub
                     Else
@@ -65,7 +65,7 @@ Partial Public Class Form_Glowna
                     End If
                 End If
 
-                If SpacingDIInput.Value <> SpacingLIInput.Value And Maj_rozne_spady = True Then
+                If NUD_Sd_i.Value <> NUD_Sl_i.Value And Maj_rozne_spady = True Then
                     If SettingsExport.SettingsExporter.ShowMessageDialog(My.Resources.ResourceStrings.txtAkcydensy_rozne_spady1 & "" & My.Resources.ResourceStrings.txtKontynuowac, My.Resources.ResourceStrings.txtKomunikat, My.Resources.ResourceStrings.txtTak, My.Resources.ResourceStrings.txtNie, "", "?"c, False) = 2 Then
                         Exit Sub
                     Else
@@ -73,7 +73,7 @@ Partial Public Class Form_Glowna
                     End If
                 End If
 
-                If SpacingDIInput.Value <> SpacingPIInput.Value And Maj_rozne_spady = True Then
+                If NUD_Sd_i.Value <> NUD_Sp_i.Value And Maj_rozne_spady = True Then
                     If SettingsExport.SettingsExporter.ShowMessageDialog(My.Resources.ResourceStrings.txtAkcydensy_rozne_spady1 & "" & My.Resources.ResourceStrings.txtKontynuowac, My.Resources.ResourceStrings.txtKomunikat, My.Resources.ResourceStrings.txtTak, My.Resources.ResourceStrings.txtNie, "", "?"c, False) = 2 Then
                         Exit Sub
                     Else
@@ -81,7 +81,7 @@ Partial Public Class Form_Glowna
                     End If
                 End If
 
-                If SpacingGIInput.Value <> SpacingLIInput.Value And Maj_rozne_spady = True Then
+                If NUD_Sg_i.Value <> NUD_Sl_i.Value And Maj_rozne_spady = True Then
                     If SettingsExport.SettingsExporter.ShowMessageDialog(My.Resources.ResourceStrings.txtAkcydensy_rozne_spady1 & "" & My.Resources.ResourceStrings.txtKontynuowac, My.Resources.ResourceStrings.txtKomunikat, My.Resources.ResourceStrings.txtTak, My.Resources.ResourceStrings.txtNie, "", "?"c, False) = 2 Then
                         Exit Sub
                     Else
@@ -89,7 +89,7 @@ Partial Public Class Form_Glowna
                     End If
                 End If
 
-                If SpacingGIInput.Value <> SpacingPIInput.Value And Maj_rozne_spady = True Then
+                If NUD_Sg_i.Value <> NUD_Sp_i.Value And Maj_rozne_spady = True Then
                     If SettingsExport.SettingsExporter.ShowMessageDialog(My.Resources.ResourceStrings.txtAkcydensy_rozne_spady1 & "" & My.Resources.ResourceStrings.txtKontynuowac, My.Resources.ResourceStrings.txtKomunikat, My.Resources.ResourceStrings.txtTak, My.Resources.ResourceStrings.txtNie, "", "?"c, False) = 2 Then
                         Exit Sub
                     End If

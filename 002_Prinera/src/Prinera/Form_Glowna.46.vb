@@ -116,8 +116,8 @@ Partial Public Class Form_Glowna
             LabelX_PZ_I.Text = Math.Round(Final_HPZ, 1) & " x " & Math.Round(Final_VPZ, 1) & " mm"
             ImpositionState.ApplyPaperMargins()
             ' These maxima are read after ApplyPaperMargins has run for the current values.
-            Form_Opcje.ii_ZMBN.Maximum = CDec(ImpositionState.ExtraOffsetBottom)
-            Form_Opcje.ii_ZMBP.Maximum = CDec(ImpositionState.ExtraOffsetBottom)
+            Form_Opcje.ValueSpinnerSecondary.Maximum = CDec(ImpositionState.ExtraOffsetBottom)
+            Form_Opcje.ValueSpinnerPrimary.Maximum = CDec(ImpositionState.ExtraOffsetBottom)
             ImpositionState.IsWatermarkEnabled = True
         End If
         If RB_TrybOffsetowy.Value = False Then

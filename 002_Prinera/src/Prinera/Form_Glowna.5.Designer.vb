@@ -2,9 +2,9 @@ Namespace Prinera
 Partial Class Form_Glowna
     Inherits DevComponents.DotNetBar.Office2007RibbonForm
 
-    Friend WithEvents ButtonItemSix As DevComponents.DotNetBar.ButtonItem
-    Friend WithEvents ButtonItemSeven As DevComponents.DotNetBar.ButtonItem
-    Friend WithEvents ButtonItemEight As DevComponents.DotNetBar.ButtonItem
+    Friend WithEvents AWS6 As DevComponents.DotNetBar.ButtonItem
+    Friend WithEvents AWS7 As DevComponents.DotNetBar.ButtonItem
+    Friend WithEvents AWS8 As DevComponents.DotNetBar.ButtonItem
     Friend WithEvents buttonChangeStyle As DevComponents.DotNetBar.ButtonItem
 
     Friend WithEvents buttonBialy2014 As DevComponents.DotNetBar.ButtonItem

@@ -19,11 +19,11 @@ Partial Public Class Form_Glowna
     ''' </summary>
     Sub Podsumuj_skladke_I()
 
-        If Globals.PageContext.IsLocked Then
+        If App.Geometry.ImpositionState.IsGripperSingleMode Then
             Podsumuj_skladke_I_KreatorTrue()
         End If
 
-        If Not Globals.PageContext.IsLocked Then
+        If Not App.Geometry.ImpositionState.IsGripperSingleMode Then
             Podsumuj_skladke_I_KreatorFalse()
 
 
@@ -37,8 +37,8 @@ Partial Public Class Form_Glowna
     ''' is pending and the layout options are not busy.
     ''' </summary>
     Private Sub UpdateSummaryAvailability(d As Object, e As EventArgs) Handles DataGridView_Skladka_M.SelectionChanged
-        If Globals.PageContext.HasPendingSummary AndAlso Not SettingsExport.SettingsExporter.IsBusy Then
-            RotationSource.LayoutCalculator.RefreshLayoutButtons(True)
+        If Imposition.LayoutCalculator.ValidatePageCount() AndAlso Not SettingsExport.SettingsExporter.IsLoading Then
+            Imposition.LayoutCalculator.RefreshLayoutButtons(True)
         End If
     End Sub
     Private Sub HandleMarkerHotkey(d As Object, e As KeyPressEventArgs)
@@ -171,8 +171,8 @@ Partial Public Class Form_Glowna
         End If
         If Asc(e.KeyChar) = Keys.U Or Asc(e.KeyChar) = Keys.U + 32 Then
             If Me.ButtonX_ZnacznikiUniversal.Enabled = True And Me.ButtonX_ZnacznikiUniversal.Visible = True Then
-                Znaczniki_Wlasny.ShowDialog()
-                ButtonX_ZnacznikiUniversal.Checked = Znaczniki_Wlasny.sb_UNIWERSALNY.Value
+                CustomMarksDialog.ShowDialog()
+                ButtonX_ZnacznikiUniversal.Checked = CustomMarksDialog.sb_UNIWERSALNY.Value
                 Me.tabela.Focus()
 
 

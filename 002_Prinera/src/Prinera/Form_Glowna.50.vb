@@ -31,7 +31,7 @@ Partial Public Class Form_Glowna
                     ' pages.
                     If KreatorPlus180Click = False Then
                         If NowyKreatorKlikniete = False Then
-                            DodajStronePlusOrazMinus1DoKreatora(FoldCountHorizontal, wybrana_kolumna, wybrany_wiersz, aktualnie_wybrane_arkusze)
+                            Wypelnij_pojedyncza_tablice_wzorow(FoldCountHorizontal, wybrana_kolumna, wybrany_wiersz, CurrentSide)
                             If Not ButtonX_UzytekWieloarkuszowy.Checked Then
                                 Podsumuj_skladke_I_KreatorTrue()
                             End If
@@ -42,21 +42,21 @@ Partial Public Class Form_Glowna
                             Rysuj_ctp(False)
                         End If
                         If NowyKreatorKlikniete = True Then
-                            DodajStronePlusOrazMinus1DoKreatora(FoldCountHorizontal, wybrana_kolumna, wybrany_wiersz, aktualnie_wybrane_arkusze)
+                            Wypelnij_pojedyncza_tablice_wzorow(FoldCountHorizontal, wybrana_kolumna, wybrany_wiersz, CurrentSide)
                             If Not ButtonX_UzytekWieloarkuszowy.Checked Then
                                 ' Keep the user's value, because the summary below is forced to
                                 ' run with 0 and then with 1. Restoring it lets the renumber and
                                 ' redraw that follow use the original value.
-                                Dim int_aktualnie_wybrane_arkusze As Integer = aktualnie_wybrane_arkusze
+                                Dim int_aktualnie_wybrane_arkusze As Integer = CurrentSide
 
-                                ValidateAndLinkRows(wybrana_kolumna, wybrany_wiersz, aktualnie_wybrane_arkusze)
+                                ValidateAndLinkRows(wybrana_kolumna, wybrany_wiersz, CurrentSide)
 
-                                aktualnie_wybrane_arkusze = 0
+                                CurrentSide = 0
                                 Podsumuj_skladke_I_KreatorTrue()
-                                aktualnie_wybrane_arkusze = 1
+                                CurrentSide = 1
                                 Podsumuj_skladke_I_KreatorTrue()
 
-                                aktualnie_wybrane_arkusze = int_aktualnie_wybrane_arkusze
+                                CurrentSide = int_aktualnie_wybrane_arkusze
                             End If
 
                             If ButtonX_UzytekWieloarkuszowy.Checked Then
@@ -68,7 +68,7 @@ Partial Public Class Form_Glowna
 
                                 ActiveSheetIndex = 1
                                 Do Until ActiveSheetIndex > 10
-                                    ValidateAndLinkRows(wybrana_kolumna, wybrany_wiersz, aktualnie_wybrane_arkusze)
+                                    ValidateAndLinkRows(wybrana_kolumna, wybrany_wiersz, CurrentSide)
 
                                     ActiveSheetIndex += 1
                                 Loop
@@ -97,44 +97,44 @@ Partial Public Class Form_Glowna
                     End If
 
                     If FoldCountHorizontal = 1 Then
-                        If IloscUzytkow_Num(wybrana_kolumna, wybrany_wiersz, aktualnie_wybrane_arkusze) = False Then
+                        If EnabledH(wybrana_kolumna, wybrany_wiersz, CurrentSide) = False Then
                             ktore_klikniete = False
                         End If
                     End If
                     If FoldCountHorizontal = 2 Then
-                        If IloscUzytkow_Num_V(wybrana_kolumna, wybrany_wiersz, aktualnie_wybrane_arkusze) = False Then
+                        If EnabledG(wybrana_kolumna, wybrany_wiersz, CurrentSide) = False Then
                             ktore_klikniete = False
                         End If
                     End If
                     If FoldCountHorizontal = 3 Then
-                        If IloscUzytkow_Num_Z(wybrana_kolumna, wybrany_wiersz, aktualnie_wybrane_arkusze) = False Then
+                        If EnabledF(wybrana_kolumna, wybrany_wiersz, CurrentSide) = False Then
                             ktore_klikniete = False
                         End If
                     End If
                     If FoldCountHorizontal = 4 Then
-                        If IloscUzytkow_Num_PZ(wybrana_kolumna, wybrany_wiersz, aktualnie_wybrane_arkusze) = False Then
+                        If EnabledE(wybrana_kolumna, wybrany_wiersz, CurrentSide) = False Then
                             ktore_klikniete = False
                         End If
                     End If
                     If FoldCountHorizontal = 5 Then
-                        If IloscUzytkow_Num_M(wybrana_kolumna, wybrany_wiersz, aktualnie_wybrane_arkusze) = False Then
+                        If EnabledD(wybrana_kolumna, wybrany_wiersz, CurrentSide) = False Then
                             ktore_klikniete = False
                         End If
                     End If
                     If FoldCountHorizontal = 6 Then
-                        If IloscUzytkow_Num_CL(wybrana_kolumna, wybrany_wiersz, aktualnie_wybrane_arkusze) = False Then
+                        If EnabledB(wybrana_kolumna, wybrany_wiersz, CurrentSide) = False Then
                             ktore_klikniete = False
                         End If
                     End If
 
                     If FoldCountHorizontal = 7 Then
-                        If IloscUzytkow_Num_CMYK(wybrana_kolumna, wybrany_wiersz, aktualnie_wybrane_arkusze) = False Then
+                        If EnabledA(wybrana_kolumna, wybrany_wiersz, CurrentSide) = False Then
                             ktore_klikniete = False
                         End If
                     End If
 
                     If FoldCountHorizontal = 8 Then
-                        If IloscUzytkow_Num_Kolor(wybrana_kolumna, wybrany_wiersz, aktualnie_wybrane_arkusze) = False Then
+                        If EnabledC(wybrana_kolumna, wybrany_wiersz, CurrentSide) = False Then
                             ktore_klikniete = False
                         End If
                     End If

@@ -57,7 +57,7 @@ Partial Public Class Form_Glowna
             ' For left or right orientation, the lengthwise table feeds sg and the crosswise table
             ' feeds sl; preview mode swaps them. If the symbol matches no direction item, sg and
             ' sl stay 0, so all four spacings become 0.
-            If SymbolStyle.Symbol = itemLeft.Symbol Or SymbolStyle.Symbol = itemRight.Symbol Then
+            If KeyPoint.Symbol = itemLeft.Symbol Or KeyPoint.Symbol = itemRight.Symbol Then
                 If SettingsExporter.IsPreviewMode = False Then
                     sg = AppServices.Forms.Znaczniki_UCHIDA.UCHIDA_II_OdstepWzdluzne(SettingsExporter.ConfigRevision)
                     sl = AppServices.Forms.Znaczniki_UCHIDA.UCHIDA_II_OdstepPoprzeczne(SettingsExporter.ConfigRevision)
@@ -69,7 +69,7 @@ Partial Public Class Form_Glowna
             End If
             ' Top or bottom orientation uses the opposite pairing to left and right, and preview
             ' mode swaps it again.
-            If SymbolStyle.Symbol = itemTop.Symbol Or SymbolStyle.Symbol = itemBottom.Symbol Then
+            If KeyPoint.Symbol = itemTop.Symbol Or KeyPoint.Symbol = itemBottom.Symbol Then
                 If SettingsExporter.IsPreviewMode = False Then
                     sg = AppServices.Forms.Znaczniki_UCHIDA.UCHIDA_II_OdstepPoprzeczne(SettingsExporter.ConfigRevision)
                     sl = AppServices.Forms.Znaczniki_UCHIDA.UCHIDA_II_OdstepWzdluzne(SettingsExporter.ConfigRevision)
@@ -81,10 +81,10 @@ Partial Public Class Form_Glowna
             End If
             ' Each edge gets half its table value, e.g. sl = 10 gives left 5 and right 5. Left and
             ' right use sl; top and bottom use sg.
-            SpacingLIInput.Value = sl / 2
-            SpacingPIInput.Value = sl / 2
-            SpacingGIInput.Value = sg / 2
-            SpacingDIInput.Value = sg / 2
+            NUD_Sl_i.Value = sl / 2
+            NUD_Sp_i.Value = sl / 2
+            NUD_Sg_i.Value = sg / 2
+            NUD_Sd_i.Value = sg / 2
         End If
 
 
@@ -93,8 +93,8 @@ Partial Public Class Form_Glowna
     End Sub
 
     Private Sub OnSymbolSelected(sender As Object, e As EventArgs) Handles itemLeft.Click, itemRight.Click, itemTop.Click, itemBottom.Click
-        SymbolStyle.Symbol = CStr(CallByName(sender, StringTable.StringTable.LookupString(49982), CallType.Get))
-        SymbolStyle.SymbolSize = 28
+        KeyPoint.Symbol = CStr(CallByName(sender, StringTable.StringTable.LookupString(49982), CallType.Get))
+        KeyPoint.SymbolSize = 28
         If ImpositionState.IsWatermarkEnabled And Not ImpositionState.IsSplitPages Then
             ' Spacings are recalculated while IsSplitPages is True. The flag is back to False
             ' before the redraw.

@@ -60,20 +60,20 @@ Partial Public Class Form_Glowna
         ButtonX_ZnacznikiWycinarek.Enabled = True
 
         'Włącz ustawianie opcji Impozycji
-        SpacingLIInput.Value = oldNUD_Sl_i
-        SpacingPIInput.Value = oldNUD_Sp_i
-        SpacingGIInput.Value = oldNUD_Sg_i
-        SpacingDIInput.Value = oldNUD_Sd_i
+        NUD_Sl_i.Value = oldNUD_Sl_i
+        NUD_Sp_i.Value = oldNUD_Sp_i
+        NUD_Sg_i.Value = oldNUD_Sg_i
+        NUD_Sd_i.Value = oldNUD_Sd_i
 
         ChB_SpadyRowne_i.Checked = oldChB_SpadyRowne_i
         ChB_SpadyRowne_i.Enabled = True
         ' With equal bleeds checked, the four spacing inputs keep their current Enabled state.
         If ChB_SpadyRowne_i.Checked = False Then
 
-            SpacingLIInput.Enabled = True
-            SpacingPIInput.Enabled = True
-            SpacingGIInput.Enabled = True
-            SpacingDIInput.Enabled = True
+            NUD_Sl_i.Enabled = True
+            NUD_Sp_i.Enabled = True
+            NUD_Sg_i.Enabled = True
+            NUD_Sd_i.Enabled = True
 
         End If
 

@@ -21,8 +21,8 @@ Partial Public Class Form_Glowna
         ' the search. On an early Exit Sub it stays at the sheet number of the hit.
         For ImpositionState.FoldCountHorizontal = 1 To 8
             If ImpositionState.FoldCountHorizontal = 1 Then
-                For k = 0 To SheetData.EnabledA.GetLength(0) - 1
-                    For m = 0 To SheetData.EnabledA.GetLength(1) - 1
+                For k = 0 To SheetData.EnabledH.GetLength(0) - 1
+                    For m = 0 To SheetData.EnabledH.GetLength(1) - 1
                         ' Bounds are exclusive, so a click exactly on a cell edge matches nothing.
                         If xpoint > SheetData.xiA(k, m, SheetData.aktualnaStrona) And xpoint < SheetData.xprawyiA(k, m, SheetData.aktualnaStrona) Then
                             ' Cells with a negative left edge are skipped, and AndAlso then skips
@@ -36,7 +36,7 @@ Partial Public Class Form_Glowna
                                     sheet = ImpositionState.FoldCountHorizontal
                                     ' Leaving here bypasses the final assignment, so
                                     ' FoldCountHorizontal keeps the matching sheet number.
-                                    If SheetData.EnabledA(k, m, SheetData.aktualnaStrona) = True Then Exit Sub
+                                    If SheetData.EnabledH(k, m, SheetData.aktualnaStrona) = True Then Exit Sub
                                 End If
                             End If
                         End If
@@ -44,96 +44,11 @@ Partial Public Class Form_Glowna
                 Next
             End If
             If ImpositionState.FoldCountHorizontal = 2 Then
-                For k = 0 To SheetData.EnabledB.GetLength(0) - 1
-                    For m = 0 To SheetData.EnabledB.GetLength(1) - 1
+                For k = 0 To SheetData.EnabledG.GetLength(0) - 1
+                    For m = 0 To SheetData.EnabledG.GetLength(1) - 1
                         If xpoint > SheetData.xiB(k, m, SheetData.aktualnaStrona) And xpoint < SheetData.xprawyiB(k, m, SheetData.aktualnaStrona) Then
                             If SheetData.xiB(k, m, SheetData.aktualnaStrona) >= 0 AndAlso (ypoint > SheetData.yiB(k, m, SheetData.aktualnaStrona) And ypoint < SheetData.yprawyiB(k, m, SheetData.aktualnaStrona)) Then
                                 If SheetData.yiB(k, m, SheetData.aktualnaStrona) >= 0 Then
-                                    wybrana_kolumna = k
-                                    wybrany_wiersz = m
-                                    sheet = ImpositionState.FoldCountHorizontal
-                                    If SheetData.EnabledB(k, m, SheetData.aktualnaStrona) = True Then Exit Sub
-
-                                End If
-                            End If
-                        End If
-                    Next
-                Next
-            End If
-            If ImpositionState.FoldCountHorizontal = 3 Then
-                For k = 0 To SheetData.EnabledC.GetLength(0) - 1
-                    For m = 0 To SheetData.EnabledC.GetLength(1) - 1
-                        If xpoint > SheetData.xiC(k, m, SheetData.aktualnaStrona) And xpoint < SheetData.xprawyiC(k, m, SheetData.aktualnaStrona) Then
-                            If SheetData.xiC(k, m, SheetData.aktualnaStrona) >= 0 AndAlso (ypoint > SheetData.yiC(k, m, SheetData.aktualnaStrona) And ypoint < SheetData.yprawyiC(k, m, SheetData.aktualnaStrona)) Then
-                                If SheetData.yiC(k, m, SheetData.aktualnaStrona) >= 0 Then
-                                    wybrana_kolumna = k
-                                    wybrany_wiersz = m
-                                    sheet = ImpositionState.FoldCountHorizontal
-                                    If SheetData.EnabledC(k, m, SheetData.aktualnaStrona) = True Then Exit Sub
-
-                                End If
-                            End If
-                        End If
-                    Next
-                Next
-            End If
-            If ImpositionState.FoldCountHorizontal = 4 Then
-                For k = 0 To SheetData.EnabledD.GetLength(0) - 1
-                    For m = 0 To SheetData.EnabledD.GetLength(1) - 1
-                        If xpoint > SheetData.xiD(k, m, SheetData.aktualnaStrona) And xpoint < SheetData.xprawyiD(k, m, SheetData.aktualnaStrona) Then
-                            If SheetData.xiD(k, m, SheetData.aktualnaStrona) >= 0 AndAlso (ypoint > SheetData.yiD(k, m, SheetData.aktualnaStrona) And ypoint < SheetData.yprawyiD(k, m, SheetData.aktualnaStrona)) Then
-                                If SheetData.yiD(k, m, SheetData.aktualnaStrona) >= 0 Then
-                                    wybrana_kolumna = k
-                                    wybrany_wiersz = m
-                                    sheet = ImpositionState.FoldCountHorizontal
-                                    If SheetData.EnabledD(k, m, SheetData.aktualnaStrona) = True Then Exit Sub
-
-                                End If
-                            End If
-                        End If
-                    Next
-                Next
-            End If
-            If ImpositionState.FoldCountHorizontal = 5 Then
-                For k = 0 To SheetData.EnabledE.GetLength(0) - 1
-                    For m = 0 To SheetData.EnabledE.GetLength(1) - 1
-                        If xpoint > SheetData.xiE(k, m, SheetData.aktualnaStrona) And xpoint < SheetData.xprawyiE(k, m, SheetData.aktualnaStrona) Then
-                            If SheetData.xiE(k, m, SheetData.aktualnaStrona) >= 0 AndAlso (ypoint > SheetData.yiE(k, m, SheetData.aktualnaStrona) And ypoint < SheetData.yprawyiE(k, m, SheetData.aktualnaStrona)) Then
-                                If SheetData.yiE(k, m, SheetData.aktualnaStrona) >= 0 Then
-                                    wybrana_kolumna = k
-                                    wybrany_wiersz = m
-                                    sheet = ImpositionState.FoldCountHorizontal
-                                    If SheetData.EnabledE(k, m, SheetData.aktualnaStrona) = True Then Exit Sub
-
-                                End If
-                            End If
-                        End If
-                    Next
-                Next
-            End If
-            If ImpositionState.FoldCountHorizontal = 6 Then
-                For k = 0 To SheetData.EnabledF.GetLength(0) - 1
-                    For m = 0 To SheetData.EnabledF.GetLength(1) - 1
-                        If xpoint > SheetData.xiF(k, m, SheetData.aktualnaStrona) And xpoint < SheetData.xprawyiF(k, m, SheetData.aktualnaStrona) Then
-                            If SheetData.xiF(k, m, SheetData.aktualnaStrona) >= 0 AndAlso (ypoint > SheetData.yiF(k, m, SheetData.aktualnaStrona) And ypoint < SheetData.yprawyiF(k, m, SheetData.aktualnaStrona)) Then
-                                If SheetData.yiF(k, m, SheetData.aktualnaStrona) >= 0 Then
-                                    wybrana_kolumna = k
-                                    wybrany_wiersz = m
-                                    sheet = ImpositionState.FoldCountHorizontal
-                                    If SheetData.EnabledF(k, m, SheetData.aktualnaStrona) = True Then Exit Sub
-
-                                End If
-                            End If
-                        End If
-                    Next
-                Next
-            End If
-            If ImpositionState.FoldCountHorizontal = 7 Then
-                For k = 0 To SheetData.EnabledG.GetLength(0) - 1
-                    For m = 0 To SheetData.EnabledG.GetLength(1) - 1
-                        If xpoint > SheetData.xiG(k, m, SheetData.aktualnaStrona) And xpoint < SheetData.xprawyiG(k, m, SheetData.aktualnaStrona) Then
-                            If SheetData.xiG(k, m, SheetData.aktualnaStrona) >= 0 AndAlso (ypoint > SheetData.yiG(k, m, SheetData.aktualnaStrona) And ypoint < SheetData.yprawyiG(k, m, SheetData.aktualnaStrona)) Then
-                                If SheetData.yiG(k, m, SheetData.aktualnaStrona) >= 0 Then
                                     wybrana_kolumna = k
                                     wybrany_wiersz = m
                                     sheet = ImpositionState.FoldCountHorizontal
@@ -145,16 +60,101 @@ Partial Public Class Form_Glowna
                     Next
                 Next
             End If
+            If ImpositionState.FoldCountHorizontal = 3 Then
+                For k = 0 To SheetData.EnabledF.GetLength(0) - 1
+                    For m = 0 To SheetData.EnabledF.GetLength(1) - 1
+                        If xpoint > SheetData.xiC(k, m, SheetData.aktualnaStrona) And xpoint < SheetData.xprawyiC(k, m, SheetData.aktualnaStrona) Then
+                            If SheetData.xiC(k, m, SheetData.aktualnaStrona) >= 0 AndAlso (ypoint > SheetData.yiC(k, m, SheetData.aktualnaStrona) And ypoint < SheetData.yprawyiC(k, m, SheetData.aktualnaStrona)) Then
+                                If SheetData.yiC(k, m, SheetData.aktualnaStrona) >= 0 Then
+                                    wybrana_kolumna = k
+                                    wybrany_wiersz = m
+                                    sheet = ImpositionState.FoldCountHorizontal
+                                    If SheetData.EnabledF(k, m, SheetData.aktualnaStrona) = True Then Exit Sub
+
+                                End If
+                            End If
+                        End If
+                    Next
+                Next
+            End If
+            If ImpositionState.FoldCountHorizontal = 4 Then
+                For k = 0 To SheetData.EnabledE.GetLength(0) - 1
+                    For m = 0 To SheetData.EnabledE.GetLength(1) - 1
+                        If xpoint > SheetData.xiD(k, m, SheetData.aktualnaStrona) And xpoint < SheetData.xprawyiD(k, m, SheetData.aktualnaStrona) Then
+                            If SheetData.xiD(k, m, SheetData.aktualnaStrona) >= 0 AndAlso (ypoint > SheetData.yiD(k, m, SheetData.aktualnaStrona) And ypoint < SheetData.yprawyiD(k, m, SheetData.aktualnaStrona)) Then
+                                If SheetData.yiD(k, m, SheetData.aktualnaStrona) >= 0 Then
+                                    wybrana_kolumna = k
+                                    wybrany_wiersz = m
+                                    sheet = ImpositionState.FoldCountHorizontal
+                                    If SheetData.EnabledE(k, m, SheetData.aktualnaStrona) = True Then Exit Sub
+
+                                End If
+                            End If
+                        End If
+                    Next
+                Next
+            End If
+            If ImpositionState.FoldCountHorizontal = 5 Then
+                For k = 0 To SheetData.EnabledD.GetLength(0) - 1
+                    For m = 0 To SheetData.EnabledD.GetLength(1) - 1
+                        If xpoint > SheetData.xiE(k, m, SheetData.aktualnaStrona) And xpoint < SheetData.xprawyiE(k, m, SheetData.aktualnaStrona) Then
+                            If SheetData.xiE(k, m, SheetData.aktualnaStrona) >= 0 AndAlso (ypoint > SheetData.yiE(k, m, SheetData.aktualnaStrona) And ypoint < SheetData.yprawyiE(k, m, SheetData.aktualnaStrona)) Then
+                                If SheetData.yiE(k, m, SheetData.aktualnaStrona) >= 0 Then
+                                    wybrana_kolumna = k
+                                    wybrany_wiersz = m
+                                    sheet = ImpositionState.FoldCountHorizontal
+                                    If SheetData.EnabledD(k, m, SheetData.aktualnaStrona) = True Then Exit Sub
+
+                                End If
+                            End If
+                        End If
+                    Next
+                Next
+            End If
+            If ImpositionState.FoldCountHorizontal = 6 Then
+                For k = 0 To SheetData.EnabledB.GetLength(0) - 1
+                    For m = 0 To SheetData.EnabledB.GetLength(1) - 1
+                        If xpoint > SheetData.xiF(k, m, SheetData.aktualnaStrona) And xpoint < SheetData.xprawyiF(k, m, SheetData.aktualnaStrona) Then
+                            If SheetData.xiF(k, m, SheetData.aktualnaStrona) >= 0 AndAlso (ypoint > SheetData.yiF(k, m, SheetData.aktualnaStrona) And ypoint < SheetData.yprawyiF(k, m, SheetData.aktualnaStrona)) Then
+                                If SheetData.yiF(k, m, SheetData.aktualnaStrona) >= 0 Then
+                                    wybrana_kolumna = k
+                                    wybrany_wiersz = m
+                                    sheet = ImpositionState.FoldCountHorizontal
+                                    If SheetData.EnabledB(k, m, SheetData.aktualnaStrona) = True Then Exit Sub
+
+                                End If
+                            End If
+                        End If
+                    Next
+                Next
+            End If
+            If ImpositionState.FoldCountHorizontal = 7 Then
+                For k = 0 To SheetData.EnabledA.GetLength(0) - 1
+                    For m = 0 To SheetData.EnabledA.GetLength(1) - 1
+                        If xpoint > SheetData.xiG(k, m, SheetData.aktualnaStrona) And xpoint < SheetData.xprawyiG(k, m, SheetData.aktualnaStrona) Then
+                            If SheetData.xiG(k, m, SheetData.aktualnaStrona) >= 0 AndAlso (ypoint > SheetData.yiG(k, m, SheetData.aktualnaStrona) And ypoint < SheetData.yprawyiG(k, m, SheetData.aktualnaStrona)) Then
+                                If SheetData.yiG(k, m, SheetData.aktualnaStrona) >= 0 Then
+                                    wybrana_kolumna = k
+                                    wybrany_wiersz = m
+                                    sheet = ImpositionState.FoldCountHorizontal
+                                    If SheetData.EnabledA(k, m, SheetData.aktualnaStrona) = True Then Exit Sub
+
+                                End If
+                            End If
+                        End If
+                    Next
+                Next
+            End If
             If ImpositionState.FoldCountHorizontal = 8 Then
-                For k = 0 To SheetData.EnabledH.GetLength(0) - 1
-                    For m = 0 To SheetData.EnabledH.GetLength(1) - 1
+                For k = 0 To SheetData.EnabledC.GetLength(0) - 1
+                    For m = 0 To SheetData.EnabledC.GetLength(1) - 1
                         If xpoint > SheetData.xiH(k, m, SheetData.aktualnaStrona) And xpoint < SheetData.xprawyiH(k, m, SheetData.aktualnaStrona) Then
                             If SheetData.xiH(k, m, SheetData.aktualnaStrona) >= 0 AndAlso (ypoint > SheetData.yiH(k, m, SheetData.aktualnaStrona) And ypoint < SheetData.yprawyiH(k, m, SheetData.aktualnaStrona)) Then
                                 If SheetData.yiH(k, m, SheetData.aktualnaStrona) >= 0 Then
                                     wybrana_kolumna = k
                                     wybrany_wiersz = m
                                     sheet = ImpositionState.FoldCountHorizontal
-                                    If SheetData.EnabledH(k, m, SheetData.aktualnaStrona) = True Then Exit Sub
+                                    If SheetData.EnabledC(k, m, SheetData.aktualnaStrona) = True Then Exit Sub
 
                                 End If
                             End If

@@ -12,7 +12,7 @@ Partial Public Class Form_Glowna
         ' Turning the shift off always clears IsProcessingCanceled. Turning it on clears it only
         ' when both row and column positions are 0; otherwise it keeps its value.
         If tlp_Wiersz.Enabled = False Then ImpositionState.IsProcessingCanceled = False
-        If tlp_Wiersz.Enabled = True And RowPositionNumeric.Value = 0 And ColumnPositionNumeric.Value = 0 Then ImpositionState.IsProcessingCanceled = False
+        If tlp_Wiersz.Enabled = True And PageHeightNumeric.Value = 0 And PageWidthNumeric.Value = 0 Then ImpositionState.IsProcessingCanceled = False
         AktualizujWierszeKolumnyWykrojnik()
         Rysuj_ctp(False)
     End Sub
@@ -112,8 +112,8 @@ Partial Public Class Form_Glowna
 
     Private Sub OnUniversalMarkMouseUp(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles ButtonX_ZnacznikiUniversal.MouseUp
         If e.Button = MouseButtons.Left Then
-            Znaczniki_Wlasny.ShowDialog()
-            ButtonX_ZnacznikiUniversal.Checked = Znaczniki_Wlasny.sb_UNIWERSALNY.Value
+            CustomMarksDialog.ShowDialog()
+            ButtonX_ZnacznikiUniversal.Checked = CustomMarksDialog.sb_UNIWERSALNY.Value
             SettingsExporter.RecalculateLabelLayout()
             tabela.Focus()
         End If
@@ -121,10 +121,10 @@ Partial Public Class Form_Glowna
         ' A right click toggles the switch without opening the dialog and saves it straight into
         ' the current settings set.
         If e.Button = MouseButtons.Right Then
-            Znaczniki_Wlasny.sb_UNIWERSALNY.Value = Not Znaczniki_Wlasny.sb_UNIWERSALNY.Value
+            CustomMarksDialog.sb_UNIWERSALNY.Value = Not CustomMarksDialog.sb_UNIWERSALNY.Value
             SettingsExporter.SaveSettings2(My.Settings.Zestaw, False)
             ' The button reflects the switch only after the saved value is set.
-            ButtonX_ZnacznikiUniversal.Checked = Znaczniki_Wlasny.sb_UNIWERSALNY.Value
+            ButtonX_ZnacznikiUniversal.Checked = CustomMarksDialog.sb_UNIWERSALNY.Value
             tabela.Focus()
         End If
     End Sub
@@ -153,25 +153,25 @@ Partial Public Class Form_Glowna
     End Sub
 
 
-    Private Sub OnSlIFocused(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles SpacingLIInput.GotFocus 'kolorowanie pól spadów fokus
-        If SpacingLIInput.Focused = True And btn_PokazSpadyI.Checked = True Then
-            SpacingLIInput.BackColor = Color.Red
+    Private Sub OnSlIFocused(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles NUD_Sl_i.GotFocus 'kolorowanie pól spadów fokus
+        If NUD_Sl_i.Focused = True And btn_PokazSpadyI.Checked = True Then
+            NUD_Sl_i.BackColor = Color.Red
             ' With equal bleeds on, all four fields share the red highlight, and the other fields'
             ' flags are left as they are.
             If ChB_SpadyRowne_i.Checked = True Then
-                SpacingDIInput.BackColor = SpacingLIInput.BackColor
-                SpacingGIInput.BackColor = SpacingLIInput.BackColor
-                SpacingPIInput.BackColor = SpacingLIInput.BackColor
+                NUD_Sd_i.BackColor = NUD_Sl_i.BackColor
+                NUD_Sg_i.BackColor = NUD_Sl_i.BackColor
+                NUD_Sp_i.BackColor = NUD_Sl_i.BackColor
             Else
                 ' NUD_HNetto_i.BackColor is the normal colour that every bleed field returns to.
-                SpacingDIInput.BackColor = NUD_HNetto_i.BackColor
-                SpacingDIInput.Refresh()
+                NUD_Sd_i.BackColor = NUD_HNetto_i.BackColor
+                NUD_Sd_i.Refresh()
                 fokusaID = False
-                SpacingGIInput.BackColor = NUD_HNetto_i.BackColor
-                SpacingGIInput.Refresh()
+                NUD_Sg_i.BackColor = NUD_HNetto_i.BackColor
+                NUD_Sg_i.Refresh()
                 fokusaIG = False
-                SpacingPIInput.BackColor = NUD_HNetto_i.BackColor
-                SpacingPIInput.Refresh()
+                NUD_Sp_i.BackColor = NUD_HNetto_i.BackColor
+                NUD_Sp_i.Refresh()
                 fokusaIP = False
             End If
             ' The fokusa flag makes a field redraw only once per highlight. It is cleared when
@@ -181,49 +181,49 @@ Partial Public Class Form_Glowna
         End If
     End Sub
 
-    Private Sub OnSdIFocused(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles SpacingDIInput.GotFocus 'kolorowanie pól spadów fokus
-        If SpacingDIInput.Focused = True And btn_PokazSpadyI.Checked = True Then
-            SpacingDIInput.BackColor = Color.Red
-            SpacingLIInput.BackColor = NUD_HNetto_i.BackColor
-            SpacingLIInput.Refresh()
+    Private Sub OnSdIFocused(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles NUD_Sd_i.GotFocus 'kolorowanie pól spadów fokus
+        If NUD_Sd_i.Focused = True And btn_PokazSpadyI.Checked = True Then
+            NUD_Sd_i.BackColor = Color.Red
+            NUD_Sl_i.BackColor = NUD_HNetto_i.BackColor
+            NUD_Sl_i.Refresh()
             fokusaIL = False
-            SpacingGIInput.BackColor = NUD_HNetto_i.BackColor
-            SpacingGIInput.Refresh()
+            NUD_Sg_i.BackColor = NUD_HNetto_i.BackColor
+            NUD_Sg_i.Refresh()
             fokusaIG = False
-            SpacingPIInput.BackColor = NUD_HNetto_i.BackColor
-            SpacingPIInput.Refresh()
+            NUD_Sp_i.BackColor = NUD_HNetto_i.BackColor
+            NUD_Sp_i.Refresh()
             fokusaIP = False
             If SettingsExporter.IsLoading = False And fokusaID = False Then fokusaID = True : Rysuj_ctp(False)
         End If
     End Sub
 
-    Private Sub OnSgIFocused(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles SpacingGIInput.GotFocus 'kolorowanie pól spadów fokus
-        If SpacingGIInput.Focused = True And btn_PokazSpadyI.Checked = True Then
-            SpacingGIInput.BackColor = Color.Red
-            SpacingLIInput.BackColor = NUD_HNetto_i.BackColor
-            SpacingLIInput.Refresh()
+    Private Sub OnSgIFocused(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles NUD_Sg_i.GotFocus 'kolorowanie pól spadów fokus
+        If NUD_Sg_i.Focused = True And btn_PokazSpadyI.Checked = True Then
+            NUD_Sg_i.BackColor = Color.Red
+            NUD_Sl_i.BackColor = NUD_HNetto_i.BackColor
+            NUD_Sl_i.Refresh()
             fokusaIL = False
-            SpacingPIInput.BackColor = NUD_HNetto_i.BackColor
-            SpacingPIInput.Refresh()
+            NUD_Sp_i.BackColor = NUD_HNetto_i.BackColor
+            NUD_Sp_i.Refresh()
             fokusaIP = False
-            SpacingDIInput.BackColor = NUD_HNetto_i.BackColor
-            SpacingDIInput.Refresh()
+            NUD_Sd_i.BackColor = NUD_HNetto_i.BackColor
+            NUD_Sd_i.Refresh()
             fokusaID = False
             If SettingsExporter.IsLoading = False And fokusaIG = False Then fokusaIG = True : Rysuj_ctp(False)
         End If
     End Sub
 
-    Private Sub OnSpIFocused(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles SpacingPIInput.GotFocus 'kolorowanie pól spadów fokus
-        If SpacingPIInput.Focused = True And btn_PokazSpadyI.Checked = True Then
-            SpacingPIInput.BackColor = Color.Red
-            SpacingLIInput.BackColor = NUD_HNetto_i.BackColor
-            SpacingLIInput.Refresh()
+    Private Sub OnSpIFocused(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles NUD_Sp_i.GotFocus 'kolorowanie pól spadów fokus
+        If NUD_Sp_i.Focused = True And btn_PokazSpadyI.Checked = True Then
+            NUD_Sp_i.BackColor = Color.Red
+            NUD_Sl_i.BackColor = NUD_HNetto_i.BackColor
+            NUD_Sl_i.Refresh()
             fokusaIL = False
-            SpacingGIInput.BackColor = NUD_HNetto_i.BackColor
-            SpacingGIInput.Refresh()
+            NUD_Sg_i.BackColor = NUD_HNetto_i.BackColor
+            NUD_Sg_i.Refresh()
             fokusaIG = False
-            SpacingDIInput.BackColor = NUD_HNetto_i.BackColor
-            SpacingDIInput.Refresh()
+            NUD_Sd_i.BackColor = NUD_HNetto_i.BackColor
+            NUD_Sd_i.Refresh()
             fokusaID = False
             If SettingsExporter.IsLoading = False And fokusaIP = False Then fokusaIP = True : Rysuj_ctp(False)
         End If
@@ -232,42 +232,42 @@ Partial Public Class Form_Glowna
     ''' <summary>
     ''' Only a focused field is painted, and only while btn_PokazSpadyM is checked.
     ''' </summary>
-    Private Sub OnSzMFocused(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles SpacingZMInput.GotFocus 'kolorowanie pól spadów fokus składki
-        If SpacingZMInput.Focused = True And btn_PokazSpadyM.Checked = True Then
-            SpacingZMInput.BackColor = Color.Red
+    Private Sub OnSzMFocused(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles NUD_Sz_m.GotFocus 'kolorowanie pól spadów fokus składki
+        If NUD_Sz_m.Focused = True And btn_PokazSpadyM.Checked = True Then
+            NUD_Sz_m.BackColor = Color.Red
             ' In equal mode only D and G turn red with Z; W is reset to the normal colour.
             If ChB_SpadyRowne_m.Checked = True Then
-                SpacingWMInput.BackColor = NUD_HNetto_m.BackColor
-                SpacingWMInput.Refresh()
+                NUD_Sw_m.BackColor = NUD_HNetto_m.BackColor
+                NUD_Sw_m.Refresh()
                 fokusaIWm = False
-                SpacingDMInput.BackColor = Color.Red
-                SpacingGMInput.BackColor = Color.Red
+                NUD_Sd_m.BackColor = Color.Red
+                NUD_Sg_m.BackColor = Color.Red
             Else
-                SpacingDMInput.BackColor = NUD_HNetto_m.BackColor
-                SpacingDMInput.Refresh()
+                NUD_Sd_m.BackColor = NUD_HNetto_m.BackColor
+                NUD_Sd_m.Refresh()
                 fokusaIDm = False
-                SpacingGMInput.BackColor = NUD_HNetto_m.BackColor
-                SpacingGMInput.Refresh()
+                NUD_Sg_m.BackColor = NUD_HNetto_m.BackColor
+                NUD_Sg_m.Refresh()
                 fokusaIGm = False
-                SpacingWMInput.BackColor = NUD_HNetto_m.BackColor
-                SpacingWMInput.Refresh()
+                NUD_Sw_m.BackColor = NUD_HNetto_m.BackColor
+                NUD_Sw_m.Refresh()
                 fokusaIWm = False
             End If
             If SettingsExporter.IsLoading = False And fokusaIZm = False Then fokusaIZm = True : Rysuj_ctp(False)
         End If
     End Sub
 
-    Private Sub OnSgMFocused(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles SpacingGMInput.GotFocus 'kolorowanie pól spadów fokus składki
-        If SpacingGMInput.Focused = True And btn_PokazSpadyM.Checked = True Then
-            SpacingGMInput.BackColor = Color.Red
-            SpacingZMInput.BackColor = NUD_HNetto_m.BackColor
-            SpacingZMInput.Refresh()
+    Private Sub OnSgMFocused(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles NUD_Sg_m.GotFocus 'kolorowanie pól spadów fokus składki
+        If NUD_Sg_m.Focused = True And btn_PokazSpadyM.Checked = True Then
+            NUD_Sg_m.BackColor = Color.Red
+            NUD_Sz_m.BackColor = NUD_HNetto_m.BackColor
+            NUD_Sz_m.Refresh()
             fokusaIZm = False
-            SpacingDMInput.BackColor = NUD_HNetto_m.BackColor
-            SpacingDMInput.Refresh()
+            NUD_Sd_m.BackColor = NUD_HNetto_m.BackColor
+            NUD_Sd_m.Refresh()
             fokusaIDm = False
-            SpacingWMInput.BackColor = NUD_HNetto_m.BackColor
-            SpacingWMInput.Refresh()
+            NUD_Sw_m.BackColor = NUD_HNetto_m.BackColor
+            NUD_Sw_m.Refresh()
             fokusaIWm = False
             If SettingsExporter.IsLoading = False And fokusaIGm = False Then fokusaIGm = True : Rysuj_ctp(False)
         End If
@@ -292,17 +292,17 @@ Partial Public Class Form_Glowna
         Rysuj_ctp(False)
     End Sub
 
-    Private Sub OnSdMFocused(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles SpacingDMInput.GotFocus 'kolorowanie pól spadów fokus składki
-        If SpacingDMInput.Focused = True And btn_PokazSpadyM.Checked = True Then
-            SpacingDMInput.BackColor = Color.Red
-            SpacingZMInput.BackColor = NUD_HNetto_m.BackColor
-            SpacingZMInput.Refresh()
+    Private Sub OnSdMFocused(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles NUD_Sd_m.GotFocus 'kolorowanie pól spadów fokus składki
+        If NUD_Sd_m.Focused = True And btn_PokazSpadyM.Checked = True Then
+            NUD_Sd_m.BackColor = Color.Red
+            NUD_Sz_m.BackColor = NUD_HNetto_m.BackColor
+            NUD_Sz_m.Refresh()
             fokusaIZm = False
-            SpacingGMInput.BackColor = NUD_HNetto_m.BackColor
-            SpacingGMInput.Refresh()
+            NUD_Sg_m.BackColor = NUD_HNetto_m.BackColor
+            NUD_Sg_m.Refresh()
             fokusaIGm = False
-            SpacingWMInput.BackColor = NUD_HNetto_m.BackColor
-            SpacingWMInput.Refresh()
+            NUD_Sw_m.BackColor = NUD_HNetto_m.BackColor
+            NUD_Sw_m.Refresh()
             fokusaIWm = False
             If SettingsExporter.IsLoading = False And fokusaIDm = False Then fokusaIDm = True : Rysuj_ctp(False)
         End If
@@ -318,19 +318,19 @@ Partial Public Class Form_Glowna
             btn_PokazSpadyI.Symbol = StringTable.StringTable.LookupString(51484)
             ' The test must stay ahead of the colour resets below: it redraws only if a highlight
             ' was actually on screen, and once the colours are reset it could never be true.
-            If (SpacingLIInput.BackColor = Color.Red Or SpacingPIInput.BackColor = Color.Red Or SpacingGIInput.BackColor = Color.Red Or SpacingDIInput.BackColor = Color.Red) And SettingsExporter.IsLoading = False Then Rysuj_ctp(False)
-            SpacingLIInput.BackColor = NUD_HNetto_i.BackColor
-            SpacingDIInput.BackColor = NUD_HNetto_i.BackColor
-            SpacingGIInput.BackColor = NUD_HNetto_i.BackColor
-            SpacingPIInput.BackColor = NUD_HNetto_i.BackColor
+            If (NUD_Sl_i.BackColor = Color.Red Or NUD_Sp_i.BackColor = Color.Red Or NUD_Sg_i.BackColor = Color.Red Or NUD_Sd_i.BackColor = Color.Red) And SettingsExporter.IsLoading = False Then Rysuj_ctp(False)
+            NUD_Sl_i.BackColor = NUD_HNetto_i.BackColor
+            NUD_Sd_i.BackColor = NUD_HNetto_i.BackColor
+            NUD_Sg_i.BackColor = NUD_HNetto_i.BackColor
+            NUD_Sp_i.BackColor = NUD_HNetto_i.BackColor
             fokusaIL = False
             fokusaIP = False
             fokusaIG = False
             fokusaID = False
-            SpacingLIInput.Refresh()
-            SpacingDIInput.Refresh()
-            SpacingGIInput.Refresh()
-            SpacingPIInput.Refresh()
+            NUD_Sl_i.Refresh()
+            NUD_Sd_i.Refresh()
+            NUD_Sg_i.Refresh()
+            NUD_Sp_i.Refresh()
         End If
     End Sub
 
@@ -341,19 +341,19 @@ Partial Public Class Form_Glowna
 
         If btn_PokazSpadyM.Checked = False Then
             btn_PokazSpadyM.Symbol = StringTable.StringTable.LookupString(51484)
-            If (SpacingZMInput.BackColor = Color.Red Or SpacingWMInput.BackColor = Color.Red Or SpacingGMInput.BackColor = Color.Red Or SpacingDMInput.BackColor = Color.Red) And SettingsExporter.IsLoading = False Then Rysuj_ctp(False)
-            SpacingWMInput.BackColor = NUD_HNetto_m.BackColor
-            SpacingZMInput.BackColor = NUD_HNetto_m.BackColor
-            SpacingGMInput.BackColor = NUD_HNetto_m.BackColor
-            SpacingDMInput.BackColor = NUD_HNetto_m.BackColor
+            If (NUD_Sz_m.BackColor = Color.Red Or NUD_Sw_m.BackColor = Color.Red Or NUD_Sg_m.BackColor = Color.Red Or NUD_Sd_m.BackColor = Color.Red) And SettingsExporter.IsLoading = False Then Rysuj_ctp(False)
+            NUD_Sw_m.BackColor = NUD_HNetto_m.BackColor
+            NUD_Sz_m.BackColor = NUD_HNetto_m.BackColor
+            NUD_Sg_m.BackColor = NUD_HNetto_m.BackColor
+            NUD_Sd_m.BackColor = NUD_HNetto_m.BackColor
             fokusaIWm = False
             fokusaIZm = False
             fokusaIGm = False
             fokusaIDm = False
-            SpacingWMInput.Refresh()
-            SpacingZMInput.Refresh()
-            SpacingGMInput.Refresh()
-            SpacingDMInput.Refresh()
+            NUD_Sw_m.Refresh()
+            NUD_Sz_m.Refresh()
+            NUD_Sg_m.Refresh()
+            NUD_Sd_m.Refresh()
         End If
     End Sub
 

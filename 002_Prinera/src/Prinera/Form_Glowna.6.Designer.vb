@@ -24,18 +24,18 @@ Partial Class Form_Glowna
     Friend WithEvents ButtonX_DwustronnyPelnyC As DevComponents.DotNetBar.ButtonX
     Friend WithEvents ControlContainerItem33 As DevComponents.DotNetBar.ControlContainerItem
     Friend WithEvents ButtonX_ZnacznikiCrop As DevComponents.DotNetBar.ButtonX
-    Friend WithEvents SpacingDMInput As System.Windows.Forms.NumericUpDown
-    Friend WithEvents SpacingGMInput As System.Windows.Forms.NumericUpDown
-    Friend WithEvents SpacingWMInput As System.Windows.Forms.NumericUpDown
-    Friend WithEvents SpacingZMInput As System.Windows.Forms.NumericUpDown
+    Friend WithEvents NUD_Sd_m As System.Windows.Forms.NumericUpDown
+    Friend WithEvents NUD_Sg_m As System.Windows.Forms.NumericUpDown
+    Friend WithEvents NUD_Sw_m As System.Windows.Forms.NumericUpDown
+    Friend WithEvents NUD_Sz_m As System.Windows.Forms.NumericUpDown
     Friend WithEvents ControlContainerItem31 As DevComponents.DotNetBar.ControlContainerItem
     Friend WithEvents ControlContainerItem32 As DevComponents.DotNetBar.ControlContainerItem
     Friend WithEvents ControlContainerItem34 As DevComponents.DotNetBar.ControlContainerItem
     Friend WithEvents ControlContainerItem35 As DevComponents.DotNetBar.ControlContainerItem
-    Friend WithEvents SpacingLIInput As System.Windows.Forms.NumericUpDown
-    Friend WithEvents SpacingPIInput As System.Windows.Forms.NumericUpDown
-    Friend WithEvents SpacingGIInput As System.Windows.Forms.NumericUpDown
-    Friend WithEvents SpacingDIInput As System.Windows.Forms.NumericUpDown
+    Friend WithEvents NUD_Sl_i As System.Windows.Forms.NumericUpDown
+    Friend WithEvents NUD_Sp_i As System.Windows.Forms.NumericUpDown
+    Friend WithEvents NUD_Sg_i As System.Windows.Forms.NumericUpDown
+    Friend WithEvents NUD_Sd_i As System.Windows.Forms.NumericUpDown
     Friend WithEvents ControlContainerItem17 As DevComponents.DotNetBar.ControlContainerItem
     Friend WithEvents ControlContainerItem30 As DevComponents.DotNetBar.ControlContainerItem
     Friend WithEvents ControlContainerItem36 As DevComponents.DotNetBar.ControlContainerItem

@@ -198,7 +198,7 @@ Partial Public Class Form_Glowna
         Me.tlp_Wiersz.Enabled = Me.sb_PrzesuniecieOnOff.Value
         ' VB And does not short-circuit, so all three operands are evaluated. The flag is cleared
         ' only when the offset switch is on and both positions are 0.
-        If Me.tlp_Wiersz.Enabled = True And RowPositionNumeric.Value = 0 And ColumnPositionNumeric.Value = 0 Then
+        If Me.tlp_Wiersz.Enabled = True And PageHeightNumeric.Value = 0 And PageWidthNumeric.Value = 0 Then
             ImpositionState.IsProcessingCanceled = False
         End If
 
@@ -371,10 +371,10 @@ Partial Public Class Form_Glowna
         ' When none of the seven join options is checked, JoinCheck1 becomes the default. The
         ' blocks below run in order, so if several are checked the last one wins. IsLandscape
         ' decides which preview controls are enabled further down.
-        If Form_LaczeniePlikow.JoinCheck1.Checked = False And Form_LaczeniePlikow.ChB_1O.Checked = False And Form_LaczeniePlikow.ChB_1A.Checked = False And Form_LaczeniePlikow.JoinCheckA.Checked = False And Form_LaczeniePlikow.ChB_AO.Checked = False And Form_LaczeniePlikow.ChB_1AO.Checked = False And Form_LaczeniePlikow.JoinCheckO.Checked = False Then
-            Form_LaczeniePlikow.JoinCheck1.Checked = True
+        If Form_LaczeniePlikow.ChB_1.Checked = False And Form_LaczeniePlikow.ChB_1O.Checked = False And Form_LaczeniePlikow.ChB_1A.Checked = False And Form_LaczeniePlikow.ChB_A.Checked = False And Form_LaczeniePlikow.ChB_AO.Checked = False And Form_LaczeniePlikow.ChB_1AO.Checked = False And Form_LaczeniePlikow.ChB_O.Checked = False Then
+            Form_LaczeniePlikow.ChB_1.Checked = True
         End If
-        If Form_LaczeniePlikow.JoinCheck1.Checked = True Then
+        If Form_LaczeniePlikow.ChB_1.Checked = True Then
             SettingsExporter.IsDuplexPrint = False
             SettingsExporter.IsCollated = True
             SettingsExporter.IsLandscape = False
@@ -389,7 +389,7 @@ Partial Public Class Form_Glowna
             SettingsExporter.IsCollated = True
             SettingsExporter.IsLandscape = False
         End If
-        If Form_LaczeniePlikow.JoinCheckA.Checked = True Then
+        If Form_LaczeniePlikow.ChB_A.Checked = True Then
             SettingsExporter.IsDuplexPrint = True
             SettingsExporter.IsCollated = False
             SettingsExporter.IsLandscape = False
@@ -404,7 +404,7 @@ Partial Public Class Form_Glowna
             SettingsExporter.IsCollated = True
             SettingsExporter.IsLandscape = True
         End If
-        If Form_LaczeniePlikow.JoinCheckO.Checked = True Then
+        If Form_LaczeniePlikow.ChB_O.Checked = True Then
             SettingsExporter.IsDuplexPrint = False
             SettingsExporter.IsCollated = False
             SettingsExporter.IsLandscape = True

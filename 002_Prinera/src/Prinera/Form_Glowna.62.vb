@@ -43,23 +43,23 @@ Partial Public Class Form_Glowna
 
 
         'zapisz do oldNN
-        oldNUD_Sl_i = SpacingLIInput.Value
-        oldNUD_Sp_i = SpacingPIInput.Value
-        oldNUD_Sg_i = SpacingGIInput.Value
-        oldNUD_Sd_i = SpacingDIInput.Value
+        oldNUD_Sl_i = NUD_Sl_i.Value
+        oldNUD_Sp_i = NUD_Sp_i.Value
+        oldNUD_Sg_i = NUD_Sg_i.Value
+        oldNUD_Sd_i = NUD_Sd_i.Value
 
         ' Saved before being forced to True, so the user's choice is not lost.
         oldChB_SpadyRowne_i = ChB_SpadyRowne_i.Checked
         ChB_SpadyRowne_i.Checked = True
         'Spady na wyłączenie
-        SpacingPIInput.Value = SpacingLIInput.Value
-        SpacingGIInput.Value = SpacingLIInput.Value
-        SpacingDIInput.Value = SpacingLIInput.Value
+        NUD_Sp_i.Value = NUD_Sl_i.Value
+        NUD_Sg_i.Value = NUD_Sl_i.Value
+        NUD_Sd_i.Value = NUD_Sl_i.Value
         ' The three copied inputs are locked so they cannot drift from the left value while this
         ' mode is active.
-        SpacingPIInput.Enabled = False
-        SpacingGIInput.Enabled = False
-        SpacingDIInput.Enabled = False
+        NUD_Sp_i.Enabled = False
+        NUD_Sg_i.Enabled = False
+        NUD_Sd_i.Enabled = False
         ChB_SpadyRowne_i.Enabled = False
 
         ' wyłączenie rozmiarów podstawowych

@@ -254,8 +254,8 @@ Partial Public Class Form_Glowna
                         If CInt(String.Concat(SettingsExporter.ExportFolder, SettingsExporter.RecentFilePath)) < 37 Then
                             ' Warns when SpacingLIInput differs from SpacingPIInput, or
                             ' SpacingGIInput differs from SpacingDIInput.
-                            Dim formatka_odstep1 As Single = SpacingLIInput.Value - SpacingPIInput.Value
-                            Dim formatka_odstep2 As Single = SpacingGIInput.Value - SpacingDIInput.Value
+                            Dim formatka_odstep1 As Single = NUD_Sl_i.Value - NUD_Sp_i.Value
+                            Dim formatka_odstep2 As Single = NUD_Sg_i.Value - NUD_Sd_i.Value
                             If formatka_odstep1 <> 0 Or formatka_odstep2 <> 0 Or (formatka_odstep2 - formatka_odstep2 <> 0) Then
                                 SettingsExporter.ShowMessageDialog(My.Resources.ResourceStrings.txtRozneSpadyOstrzezenie, My.Resources.ResourceStrings.txtKomunikat, "", "", "", "?"c, False)
                             End If

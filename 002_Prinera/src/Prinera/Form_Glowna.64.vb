@@ -191,7 +191,7 @@ Partial Public Class Form_Glowna
     End Sub
 #End Region
 
-    Private Sub UpdateItemVisibility(sender As Object, e As DevComponents.DotNetBar.Events.CancelableEventSourceArgs) Handles KP.BeforeMenuOpen
+    Private Sub UpdateItemVisibility(sender As Object, e As DevComponents.DotNetBar.Events.CancelableEventSourceArgs) Handles KeyPoint.BeforeMenuOpen
         ' With custom signature marks and their help both on, all four sides are offered whatever
         ' the binding.
         If SheetData.CustomSignatureMarks And SheetData.SignatureMarksHelp Then

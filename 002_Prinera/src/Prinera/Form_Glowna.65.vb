@@ -78,26 +78,26 @@ Partial Public Class Form_Glowna
         ' A step of 0 or less leaves the sheets-per-section buttons and GridStep as they were, so
         ' the captions below show the old GridStep.
         If iloscStronWSklejce > 0 Then
-            ToolbarButtonAws.Checked = False
-            AwsButtonTwo.Checked = False
-            AwsButtonThree.Checked = False
-            AwsButtonFour.Checked = False
-            AwsButtonFive.Checked = False
-            ButtonItemSix.Checked = False
-            ButtonItemSeven.Checked = False
-            ButtonItemEight.Checked = False
+            AWS1.Checked = False
+            AWS2.Checked = False
+            AWS3.Checked = False
+            AWS4.Checked = False
+            AWS5.Checked = False
+            AWS6.Checked = False
+            AWS7.Checked = False
+            AWS8.Checked = False
             ActionButtonNine.Checked = False
             ActionButtonTen.Checked = False
             ActionButtonEleven.Checked = False
             ActionButtonTwelve.Checked = False
-            ToolbarButtonAws.Enabled = True
-            AwsButtonTwo.Enabled = True
-            AwsButtonThree.Enabled = True
-            AwsButtonFour.Enabled = True
-            AwsButtonFive.Enabled = True
-            ButtonItemSix.Enabled = True
-            ButtonItemSeven.Enabled = True
-            ButtonItemEight.Enabled = True
+            AWS1.Enabled = True
+            AWS2.Enabled = True
+            AWS3.Enabled = True
+            AWS4.Enabled = True
+            AWS5.Enabled = True
+            AWS6.Enabled = True
+            AWS7.Enabled = True
+            AWS8.Enabled = True
             ActionButtonNine.Enabled = True
             ActionButtonTen.Enabled = True
             ActionButtonEleven.Enabled = True
@@ -116,28 +116,28 @@ Partial Public Class Form_Glowna
             ' GridStep is read back after assignment, so the button chosen matches the stored
             ' value.
             If SettingsExporter.GridStep = 1 Then
-                ToolbarButtonAws.Checked = True
+                AWS1.Checked = True
             End If
             If SettingsExporter.GridStep = 2 Then
-                AwsButtonTwo.Checked = True
+                AWS2.Checked = True
             End If
             If SettingsExporter.GridStep = 3 Then
-                AwsButtonThree.Checked = True
+                AWS3.Checked = True
             End If
             If SettingsExporter.GridStep = 4 Then
-                AwsButtonFour.Checked = True
+                AWS4.Checked = True
             End If
             If SettingsExporter.GridStep = 5 Then
-                AwsButtonFive.Checked = True
+                AWS5.Checked = True
             End If
             If SettingsExporter.GridStep = 6 Then
-                ButtonItemSix.Checked = True
+                AWS6.Checked = True
             End If
             If SettingsExporter.GridStep = 7 Then
-                ButtonItemSeven.Checked = True
+                AWS7.Checked = True
             End If
             If SettingsExporter.GridStep = 8 Then
-                ButtonItemEight.Checked = True
+                AWS8.Checked = True
             End If
             If SettingsExporter.GridStep = 9 Then
                 ActionButtonNine.Checked = True

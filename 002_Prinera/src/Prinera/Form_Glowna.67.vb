@@ -30,10 +30,10 @@ Partial Public Class Form_Glowna
         ImpositionState.GuideOffsetD = NUD_VNetto_i.Value
         ' Row offsets are limited to plus or minus the net height, e.g. 210 gives -210 to 210.
         ' NumericUpDown pulls its current Value into the new range.
-        Me.RowPositionNumeric.Maximum = Me.NUD_VNetto_i.Value
-        Me.RowPositionNumeric.Minimum = Me.NUD_VNetto_i.Value * -1
-        Me.ColumnPositionNumeric.Maximum = Me.NUD_HNetto_i.Value
-        Me.ColumnPositionNumeric.Minimum = Me.NUD_HNetto_i.Value * -1
+        Me.PageHeightNumeric.Maximum = Me.NUD_VNetto_i.Value
+        Me.PageHeightNumeric.Minimum = Me.NUD_VNetto_i.Value * -1
+        Me.PageWidthNumeric.Maximum = Me.NUD_HNetto_i.Value
+        Me.PageWidthNumeric.Minimum = Me.NUD_HNetto_i.Value * -1
 
         ' Kept False while the offset grids are rewritten, then set back to True before the
         ' recalculations run.

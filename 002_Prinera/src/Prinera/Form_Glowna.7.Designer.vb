@@ -6,7 +6,7 @@ Partial Class Form_Glowna
     Friend WithEvents Item_UmiescNaUzytkachWiersz As DevComponents.DotNetBar.ButtonItem
     Friend WithEvents Item_UmiescNaUzytkachKolumna As DevComponents.DotNetBar.ButtonItem
     Friend WithEvents Item_WyczyscKolumne As DevComponents.DotNetBar.ButtonItem
-    Friend WithEvents ToolbarButtonAws As DevComponents.DotNetBar.ButtonItem
+    Friend WithEvents AWS1 As DevComponents.DotNetBar.ButtonItem
     Friend WithEvents btn_PolozenieArkuszyNiepelnych As DevComponents.DotNetBar.ButtonItem
     Friend WithEvents btn_KolejnoscDomyslna As DevComponents.DotNetBar.ButtonItem
     Friend WithEvents btn_PrzerzucDoNastepnej As DevComponents.DotNetBar.ButtonItem

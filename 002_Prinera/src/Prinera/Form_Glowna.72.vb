@@ -37,10 +37,10 @@ Partial Public Class Form_Glowna
         ' are restored.
         SettingsExporter.IsLoading = True
 
-        Sl_i = Convert.ToSingle(SpacingLIInput.Value)
-        Sp_i = Convert.ToSingle(SpacingPIInput.Value)
-        Sg_i = Convert.ToSingle(SpacingGIInput.Value)
-        Sd_i = Convert.ToSingle(SpacingDIInput.Value)
+        Sl_i = Convert.ToSingle(NUD_Sl_i.Value)
+        Sp_i = Convert.ToSingle(NUD_Sp_i.Value)
+        Sg_i = Convert.ToSingle(NUD_Sg_i.Value)
+        Sd_i = Convert.ToSingle(NUD_Sd_i.Value)
         zmiana_kolorow = True
         ' Schemes 1 to 3 use Metro with a black, white or silver base. Set 1 gives a blue accent
         ' and set 2 gives orange. Scheme 4 switches to Office2007Black and leaves
@@ -112,10 +112,10 @@ Partial Public Class Form_Glowna
 
 
         ' Written back after every load, so these values override anything the loads set.
-        SpacingLIInput.Value = Sl_i
-        SpacingPIInput.Value = Sp_i
-        SpacingGIInput.Value = Sg_i
-        SpacingDIInput.Value = Sd_i
+        NUD_Sl_i.Value = Sl_i
+        NUD_Sp_i.Value = Sp_i
+        NUD_Sg_i.Value = Sg_i
+        NUD_Sd_i.Value = Sd_i
 
         zmiana_kolorow = False
         SettingsExporter.IsLoading = False

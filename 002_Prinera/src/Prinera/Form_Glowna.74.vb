@@ -16,8 +16,8 @@ Partial Public Class Form_Glowna
         SettingsExporter.IsBorderVisible = True
 
         'wybierz plik
-        My.Forms.Dodatkowe_Skalowacz_OK.ProcessingPdfName = tabela.Item(6, tabela.CurrentRow.Index).Value
-        My.Forms.Dodatkowe_Skalowacz_OK.Button_Otworz.Text = SettingsExporter.Abbreviate(My.Forms.Dodatkowe_Skalowacz_OK.ProcessingPdfName, 48)
+        My.Forms.Dodatkowe_Skalowacz_OK.NazwaPDFprzetwarzany = tabela.Item(6, tabela.CurrentRow.Index).Value
+        My.Forms.Dodatkowe_Skalowacz_OK.Button_Otworz.Text = SettingsExporter.Abbreviate(My.Forms.Dodatkowe_Skalowacz_OK.NazwaPDFprzetwarzany, 48)
 
         'powiększ plik
         My.Forms.Dodatkowe_Skalowacz_OK.TextBox_Zakres.Text = CStr(tabela.Item(1, tabela.CurrentRow.Index).Value)
@@ -159,7 +159,7 @@ Partial Public Class Form_Glowna
 
             Try
                 If IO.File.Exists(Application.StartupPath & "\watermark.xml") = False Then
-                    My.Computer.Network.DownloadFile("http://licencje.example/program_aktualizacja/watermark.xml", Path.Combine(Application.StartupPath & "\watermark.xml"), "", "", False, 2000, True)
+                    My.Computer.Network.DownloadFile("http://licencje.example/program_aktualizacja/watermark.xml", IO.Path.Combine(Application.StartupPath & "\watermark.xml"), "", "", False, 2000, True)
                 End If
             Catch ex As Exception
 
@@ -168,7 +168,7 @@ Partial Public Class Form_Glowna
             Try
                 If IO.File.Exists(Application.StartupPath & "\watermark.xml") = False Then
 
-                    My.Computer.Network.DownloadFile("http://licencje.example/program_aktualizacja/watermark_setup.txt", Path.Combine(Application.StartupPath & "\watermark.xml"), "USERNAME_PLACEHOLDER", "PASSWORD_PLACEHOLDER", False, 1500, True)
+                    My.Computer.Network.DownloadFile("http://licencje.example/program_aktualizacja/watermark_setup.txt", IO.Path.Combine(Application.StartupPath & "\watermark.xml"), "USERNAME_PLACEHOLDER", "PASSWORD_PLACEHOLDER", False, 1500, True)
                 End If
             Catch ex As Exception
 

@@ -89,7 +89,7 @@ Partial Public Class Form_Glowna
     Public Sub AutoobliczanieKolejno()
         Dim i As Integer
         ' The upper bound is the ups per sheet, so slots 1 to UzytkowNaArkuszu are usable.
-        Dim arraytemp(Form_Autoobliczanie.UzytkowNaArkuszu) As Object
+        Dim arraytemp(Form_Autoobliczanie.UsagePerSheet) As Object
         Dim iloscarkuszyAA As Integer = Convert.ToInt32(Form_Autoobliczanie.NUD_IloscArkuszy.Value)
 
         Dim xStart As Integer

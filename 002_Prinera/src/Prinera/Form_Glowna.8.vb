@@ -57,7 +57,7 @@ Namespace Prinera
             TempUzytkiArkuszBackup = MarkLabelGrid
             TempUzytkiSkalowanieBackup = ScaleGrid
             TempUzytkiProcentBackup = CellWidthGrid
-            TempArkuszeOrientBackup = SheetOrientationGrid
+            TempArkuszeOrientBackup = ColumnLockedGrid
 
             ' Upper bounds equal the counts and the loops start at 1, so index 0 of the column,
             ' row and sheet dimensions is never written here. The last dimension holds the two
@@ -74,7 +74,7 @@ Namespace Prinera
             ReDim ScaleGrid(PlateColumnsCount, 1)
             ReDim CellWidthGrid(PlateColumnsCount, 1)
 
-            ReDim SheetOrientationGrid(PlateColumnsCount, 1)
+            ReDim ColumnLockedGrid(PlateColumnsCount, 1)
 
             ' This runs after the ReDim and before the copies. New cells take their flags and
             ' labels from SideFlagGrid and SideLabelGrid as they stand after this call.
@@ -97,7 +97,7 @@ Namespace Prinera
                                 MarkLabelGrid(i, j, ActiveSheetIndex, 0) = TempUzytkiArkuszBackup(i, j, ActiveSheetIndex, 0)
                                 ScaleGrid(i, 0) = TempUzytkiSkalowanieBackup(i, 0)
                                 CellWidthGrid(i, 0) = TempUzytkiProcentBackup(i, 0)
-                                SheetOrientationGrid(i, 0) = TempArkuszeOrientBackup(i, 0)
+                                ColumnLockedGrid(i, 0) = TempArkuszeOrientBackup(i, 0)
                             Else
                                 ' A new column gets no fold flag, its cut flag and label from
                                 ' SideFlagGrid and SideLabelGrid, scale GuideOffsetC, zero width
@@ -107,7 +107,7 @@ Namespace Prinera
                                 MarkLabelGrid(i, j, ActiveSheetIndex, 0) = SideLabelGrid(i, j, 1, 0)
                                 ScaleGrid(i, 0) = GuideOffsetC
                                 CellWidthGrid(i, 0) = 0
-                                SheetOrientationGrid(i, 0) = False
+                                ColumnLockedGrid(i, 0) = False
                             End If
                         Next
                     Next
@@ -125,28 +125,28 @@ Namespace Prinera
                                 MarkLabelGrid(i, j, ActiveSheetIndex, 0) = TempUzytkiArkuszBackup(i, j, ActiveSheetIndex, 0)
                                 ScaleGrid(i, 0) = TempUzytkiSkalowanieBackup(i, 0)
                                 CellWidthGrid(i, 0) = TempUzytkiProcentBackup(i, 0)
-                                SheetOrientationGrid(i, 0) = TempArkuszeOrientBackup(i, 0)
+                                ColumnLockedGrid(i, 0) = TempArkuszeOrientBackup(i, 0)
 
                                 FoldMarkFlagGrid(i, j, ActiveSheetIndex, 1) = TempUzytkiOrientBackup(i, j, ActiveSheetIndex, 1)
                                 CutMarkFlagGrid(i, j, ActiveSheetIndex, 1) = TempUzytkiKatyBackup(i, j, ActiveSheetIndex, 1)
                                 MarkLabelGrid(i, j, ActiveSheetIndex, 1) = TempUzytkiArkuszBackup(i, j, ActiveSheetIndex, 1)
                                 ScaleGrid(i, 1) = TempUzytkiSkalowanieBackup(i, 1)
                                 CellWidthGrid(i, 1) = TempUzytkiProcentBackup(i, 1)
-                                SheetOrientationGrid(i, 1) = TempArkuszeOrientBackup(i, 1)
+                                ColumnLockedGrid(i, 1) = TempArkuszeOrientBackup(i, 1)
                             Else
                                 FoldMarkFlagGrid(i, j, ActiveSheetIndex, 0) = Nothing
                                 CutMarkFlagGrid(i, j, ActiveSheetIndex, 0) = SideFlagGrid(i, j, 1, 0)
                                 MarkLabelGrid(i, j, ActiveSheetIndex, 0) = SideLabelGrid(i, j, 1, 0)
                                 ScaleGrid(i, 0) = GuideOffsetC
                                 CellWidthGrid(i, 0) = 0
-                                SheetOrientationGrid(i, 0) = False
+                                ColumnLockedGrid(i, 0) = False
 
                                 FoldMarkFlagGrid(i, j, ActiveSheetIndex, 1) = Nothing
                                 CutMarkFlagGrid(i, j, ActiveSheetIndex, 1) = SideFlagGrid(i, j, 1, 1)
                                 MarkLabelGrid(i, j, ActiveSheetIndex, 1) = SideLabelGrid(i, j, 1, 1)
                                 ScaleGrid(i, 1) = GuideOffsetC
                                 CellWidthGrid(i, 1) = 0
-                                SheetOrientationGrid(i, 1) = False
+                                ColumnLockedGrid(i, 1) = False
                             End If
                         Next
                     Next
@@ -168,14 +168,14 @@ Namespace Prinera
                                 MarkLabelGrid(i, j, ActiveSheetIndex, 0) = TempUzytkiArkuszBackup(i, j, ActiveSheetIndex, 0)
                                 ScaleGrid(i, 0) = TempUzytkiSkalowanieBackup(i, 0)
                                 CellWidthGrid(i, 0) = TempUzytkiProcentBackup(i, 0)
-                                SheetOrientationGrid(i, 0) = TempArkuszeOrientBackup(i, 0)
+                                ColumnLockedGrid(i, 0) = TempArkuszeOrientBackup(i, 0)
                             Else
                                 FoldMarkFlagGrid(i, j, ActiveSheetIndex, 0) = Nothing
                                 CutMarkFlagGrid(i, j, ActiveSheetIndex, 0) = SideFlagGrid(i, j, 1, 0)
                                 MarkLabelGrid(i, j, ActiveSheetIndex, 0) = SideLabelGrid(i, j, 1, 0)
                                 ScaleGrid(i, 0) = GuideOffsetC
                                 CellWidthGrid(i, 0) = 0
-                                SheetOrientationGrid(i, 0) = False
+                                ColumnLockedGrid(i, 0) = False
                             End If
                         Next
 
@@ -195,14 +195,14 @@ Namespace Prinera
                                 MarkLabelGrid(iIterator, j, ActiveSheetIndex, 0) = TempUzytkiArkuszBackup(iIterator - (PlateColumnsCount - UzytkiKolumny_Old), j, ActiveSheetIndex, 0)
                                 ScaleGrid(iIterator, 0) = TempUzytkiSkalowanieBackup(iIterator - (PlateColumnsCount - UzytkiKolumny_Old), 0)
                                 CellWidthGrid(iIterator, 0) = TempUzytkiProcentBackup(iIterator - (PlateColumnsCount - UzytkiKolumny_Old), 0)
-                                SheetOrientationGrid(iIterator, 0) = TempArkuszeOrientBackup(iIterator - (PlateColumnsCount - UzytkiKolumny_Old), 0)
+                                ColumnLockedGrid(iIterator, 0) = TempArkuszeOrientBackup(iIterator - (PlateColumnsCount - UzytkiKolumny_Old), 0)
                             Else
                                 FoldMarkFlagGrid(iIterator, j, ActiveSheetIndex, 0) = Nothing
                                 CutMarkFlagGrid(iIterator, j, ActiveSheetIndex, 0) = SideFlagGrid(iIterator, j, 1, 0)
                                 MarkLabelGrid(iIterator, j, ActiveSheetIndex, 0) = SideLabelGrid(iIterator, j, 1, 0)
                                 ScaleGrid(iIterator, 0) = GuideOffsetC
                                 CellWidthGrid(iIterator, 0) = 0
-                                SheetOrientationGrid(iIterator, 0) = False
+                                ColumnLockedGrid(iIterator, 0) = False
                             End If
                         Next
                     Next
@@ -222,14 +222,14 @@ Namespace Prinera
                                 MarkLabelGrid(i, j, ActiveSheetIndex, 0) = TempUzytkiArkuszBackup(i, j, ActiveSheetIndex, 0)
                                 ScaleGrid(i, 0) = TempUzytkiSkalowanieBackup(i, 0)
                                 CellWidthGrid(i, 0) = TempUzytkiProcentBackup(i, 0)
-                                SheetOrientationGrid(i, 0) = TempArkuszeOrientBackup(i, 0)
+                                ColumnLockedGrid(i, 0) = TempArkuszeOrientBackup(i, 0)
                             Else
                                 FoldMarkFlagGrid(i, j, ActiveSheetIndex, 0) = Nothing
                                 CutMarkFlagGrid(i, j, ActiveSheetIndex, 0) = SideFlagGrid(i, j, 1, 0)
                                 MarkLabelGrid(i, j, ActiveSheetIndex, 0) = SideLabelGrid(i, j, 1, 0)
                                 ScaleGrid(i, 0) = GuideOffsetC
                                 CellWidthGrid(i, 0) = 0
-                                SheetOrientationGrid(i, 0) = False
+                                ColumnLockedGrid(i, 0) = False
                             End If
                         Next
 
@@ -242,14 +242,14 @@ Namespace Prinera
                                 MarkLabelGrid(iIterator, j, ActiveSheetIndex, 1) = TempUzytkiArkuszBackup(((iIterator)) - (PlateColumnsCount - UzytkiKolumny_Old), j, ActiveSheetIndex, 1)
                                 ScaleGrid(iIterator, 1) = TempUzytkiSkalowanieBackup(((iIterator)) - (PlateColumnsCount - UzytkiKolumny_Old), 1)
                                 CellWidthGrid(iIterator, 1) = TempUzytkiProcentBackup(((iIterator)) - (PlateColumnsCount - UzytkiKolumny_Old), 1)
-                                SheetOrientationGrid(iIterator, 1) = TempArkuszeOrientBackup(((iIterator)) - (PlateColumnsCount - UzytkiKolumny_Old), 1)
+                                ColumnLockedGrid(iIterator, 1) = TempArkuszeOrientBackup(((iIterator)) - (PlateColumnsCount - UzytkiKolumny_Old), 1)
                             Else
                                 FoldMarkFlagGrid(iIterator, j, ActiveSheetIndex, 1) = Nothing
                                 CutMarkFlagGrid(iIterator, j, ActiveSheetIndex, 1) = SideFlagGrid(iIterator, j, 1, 1)
                                 MarkLabelGrid(iIterator, j, ActiveSheetIndex, 1) = SideLabelGrid(iIterator, j, 1, 1)
                                 ScaleGrid(iIterator, 1) = GuideOffsetC
                                 CellWidthGrid(iIterator, 1) = 0
-                                SheetOrientationGrid(iIterator, 1) = False
+                                ColumnLockedGrid(iIterator, 1) = False
                             End If
                         Next
                     Next

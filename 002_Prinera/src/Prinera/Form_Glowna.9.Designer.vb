@@ -21,7 +21,7 @@ Partial Class Form_Glowna
     Friend WithEvents DI_X_Nieparzysta As System.Windows.Forms.NumericUpDown
     Friend WithEvents DI_Y_Nieparzysta As System.Windows.Forms.NumericUpDown
     Friend WithEvents TableLayoutPanel17 As System.Windows.Forms.TableLayoutPanel
-    Friend WithEvents KP As DevComponents.DotNetBar.RadialMenu
+    Friend WithEvents KeyPoint As DevComponents.DotNetBar.RadialMenu
     Friend WithEvents GP_PrzesuniecieParzystej_I As DevComponents.DotNetBar.Controls.GroupPanel
     Friend WithEvents TLP_PrzesuniecieParzystej_I As System.Windows.Forms.TableLayoutPanel
     Friend WithEvents ShiftLabel As DevComponents.DotNetBar.LabelX

@@ -77,8 +77,8 @@ Partial Class Form_Glowna
         Me.DI_X_Nieparzysta = New System.Windows.Forms.NumericUpDown()
         Me.DI_Y_Nieparzysta = New System.Windows.Forms.NumericUpDown()
         Me.tlp_Wiersz = New TableLayoutPanel()
-        Me.RowPositionNumeric = New NumericUpDown()
-        Me.ColumnPositionNumeric = New NumericUpDown()
+        Me.PageHeightNumeric = New NumericUpDown()
+        Me.PageWidthNumeric = New NumericUpDown()
         Me.tlp_Centrowanie = New TableLayoutPanel()
         Me.btn_Centrowanie = New DevComponents.DotNetBar.ButtonX()
         Me.rb_Centruj = New RadioButton()
@@ -115,7 +115,7 @@ Partial Class Form_Glowna
         Me.sb_PrzesuniecieWierszy = New DevComponents.DotNetBar.Controls.SwitchButton()
         Me.sb_PrzesuniecieOnOff = New DevComponents.DotNetBar.Controls.SwitchButton()
         Me.GB_Offset_I = New DevComponents.DotNetBar.Controls.GroupPanel()
-        Me.KP = New DevComponents.DotNetBar.RadialMenu()
+        Me.KeyPoint = New DevComponents.DotNetBar.RadialMenu()
         Me.ButtonX_Zamiana = New DevComponents.DotNetBar.ButtonX()
         Me.LabelX_PZ_I = New DevComponents.DotNetBar.LabelX()
         Me.sb_OsiePapieru = New DevComponents.DotNetBar.Controls.SwitchButton()
@@ -142,10 +142,10 @@ Partial Class Form_Glowna
         Me.nud_OstatniaScinka = New System.Windows.Forms.NumericUpDown()
         Me.sb_OstatniaScinka = New DevComponents.DotNetBar.Controls.SwitchButton()
         Me.GroupPanel_PRINERA = New DevComponents.DotNetBar.Controls.GroupPanel()
-        Me.SpacingDIInput = New System.Windows.Forms.NumericUpDown()
-        Me.SpacingGIInput = New System.Windows.Forms.NumericUpDown()
-        Me.SpacingPIInput = New System.Windows.Forms.NumericUpDown()
-        Me.SpacingLIInput = New System.Windows.Forms.NumericUpDown()
+        Me.NUD_Sd_i = New System.Windows.Forms.NumericUpDown()
+        Me.NUD_Sg_i = New System.Windows.Forms.NumericUpDown()
+        Me.NUD_Sp_i = New System.Windows.Forms.NumericUpDown()
+        Me.NUD_Sl_i = New System.Windows.Forms.NumericUpDown()
         Me.ButtonX_DwustronnyNiepelnyC = New DevComponents.DotNetBar.ButtonX()
         Me.ButtonX_DwustronnyNiepelnyB = New DevComponents.DotNetBar.ButtonX()
         Me.ButtonX_DwustronnyPelnyC = New DevComponents.DotNetBar.ButtonX()
@@ -172,10 +172,10 @@ Partial Class Form_Glowna
         Me.Panel_ParametryM = New System.Windows.Forms.Panel()
         Me.DataGridView_Obroty_M = New System.Windows.Forms.DataGridView()
         Me.DataGridView_Skladka_M = New System.Windows.Forms.DataGridView()
-        Me.SpacingDMInput = New System.Windows.Forms.NumericUpDown()
-        Me.SpacingGMInput = New System.Windows.Forms.NumericUpDown()
-        Me.SpacingWMInput = New System.Windows.Forms.NumericUpDown()
-        Me.SpacingZMInput = New System.Windows.Forms.NumericUpDown()
+        Me.NUD_Sd_m = New System.Windows.Forms.NumericUpDown()
+        Me.NUD_Sg_m = New System.Windows.Forms.NumericUpDown()
+        Me.NUD_Sw_m = New System.Windows.Forms.NumericUpDown()
+        Me.NUD_Sz_m = New System.Windows.Forms.NumericUpDown()
         Me.NUD_VNetto_m = New System.Windows.Forms.NumericUpDown()
         Me.NUD_HNetto_m = New System.Windows.Forms.NumericUpDown()
         Me.GP_ListaStronMono = New DevComponents.DotNetBar.Controls.GroupPanel()
@@ -291,8 +291,8 @@ Partial Class Form_Glowna
         Me.itemTop = New DevComponents.DotNetBar.RadialMenuItem()
         Me.itemRight = New DevComponents.DotNetBar.RadialMenuItem()
         Me.itemBottom = New DevComponents.DotNetBar.RadialMenuItem()
-        Me.rmMC = New DevComponents.DotNetBar.RadialMenuItem()
-        Me.rmMB = New DevComponents.DotNetBar.RadialMenuItem()
+        Me.BrandC = New DevComponents.DotNetBar.RadialMenuItem()
+        Me.BrandB = New DevComponents.DotNetBar.RadialMenuItem()
         Me.RibbonBar5 = New DevComponents.DotNetBar.RibbonBar()
         Me.Button_WczytajPDF = New DevComponents.DotNetBar.ButtonItem()
         Me.Button_WczytajPR = New DevComponents.DotNetBar.ButtonItem()
@@ -343,13 +343,13 @@ Partial Class Form_Glowna
         Me.BI_KlejonaANA = New DevComponents.DotNetBar.ButtonItem()
         Me.BI_ZeszytowaANA = New DevComponents.DotNetBar.ButtonItem()
         Me.BI_StronyPowielone = New DevComponents.DotNetBar.ButtonItem()
-        Me.AwsButtonTwo = New DevComponents.DotNetBar.ButtonItem()
-        Me.AwsButtonThree = New DevComponents.DotNetBar.ButtonItem()
-        Me.AwsButtonFour = New DevComponents.DotNetBar.ButtonItem()
-        Me.AwsButtonFive = New DevComponents.DotNetBar.ButtonItem()
-        Me.ButtonItemSix = New DevComponents.DotNetBar.ButtonItem()
-        Me.ButtonItemSeven = New DevComponents.DotNetBar.ButtonItem()
-        Me.ButtonItemEight = New DevComponents.DotNetBar.ButtonItem()
+        Me.AWS2 = New DevComponents.DotNetBar.ButtonItem()
+        Me.AWS3 = New DevComponents.DotNetBar.ButtonItem()
+        Me.AWS4 = New DevComponents.DotNetBar.ButtonItem()
+        Me.AWS5 = New DevComponents.DotNetBar.ButtonItem()
+        Me.AWS6 = New DevComponents.DotNetBar.ButtonItem()
+        Me.AWS7 = New DevComponents.DotNetBar.ButtonItem()
+        Me.AWS8 = New DevComponents.DotNetBar.ButtonItem()
         Me.BI_4Powielone = New DevComponents.DotNetBar.ButtonItem()
         Me.BI_KartkiPowieloneK = New DevComponents.DotNetBar.ButtonItem()
         Me.BI_SzytoKlejona4 = New DevComponents.DotNetBar.ButtonItem()
@@ -357,7 +357,7 @@ Partial Class Form_Glowna
         Me.AWSC2 = New DevComponents.DotNetBar.ButtonItem()
         Me.AWSC3 = New DevComponents.DotNetBar.ButtonItem()
         Me.AWSC4 = New DevComponents.DotNetBar.ButtonItem()
-        Me.ToolbarButtonAws = New DevComponents.DotNetBar.ButtonItem()
+        Me.AWS1 = New DevComponents.DotNetBar.ButtonItem()
         Me.btn_PrzerzucDoNastepnej = New DevComponents.DotNetBar.ButtonItem()
         Me.btn_PrzerzucDoPoprzedniej = New DevComponents.DotNetBar.ButtonItem()
         Me.btn_PrzerzucDoPoprzedniej_Wew = New DevComponents.DotNetBar.ButtonItem()
@@ -679,10 +679,10 @@ Partial Class Form_Glowna
         Me.tlp_Wiersz.RowCount = 2
         Me.tlp_Wiersz.Dock = System.Windows.Forms.DockStyle.Top
         Me.tlp_Wiersz.Height = 66
-        Me.RowPositionNumeric.Name = "RowPositionNumeric"
-        Me.RowPositionNumeric.Dock = System.Windows.Forms.DockStyle.Fill
-        Me.ColumnPositionNumeric.Name = "ColumnPositionNumeric"
-        Me.ColumnPositionNumeric.Dock = System.Windows.Forms.DockStyle.Fill
+        Me.PageHeightNumeric.Name = "PageHeightNumeric"
+        Me.PageHeightNumeric.Dock = System.Windows.Forms.DockStyle.Fill
+        Me.PageWidthNumeric.Name = "PageWidthNumeric"
+        Me.PageWidthNumeric.Dock = System.Windows.Forms.DockStyle.Fill
         Me.tlp_Centrowanie.Name = "tlp_Centrowanie"
         Me.tlp_Centrowanie.ColumnCount = 2
         Me.tlp_Centrowanie.RowCount = 4
@@ -821,9 +821,9 @@ Partial Class Form_Glowna
         Me.GB_Offset_I.Dock = System.Windows.Forms.DockStyle.Top
         Me.GB_Offset_I.Height = 804
         Me.GB_Offset_I.Text = "Offset I"
-        Me.KP.Name = "KP"
-        Me.KP.Dock = System.Windows.Forms.DockStyle.Top
-        Me.KP.Height = 26
+        Me.KeyPoint.Name = "KeyPoint"
+        Me.KeyPoint.Dock = System.Windows.Forms.DockStyle.Top
+        Me.KeyPoint.Height = 26
         Me.ButtonX_Zamiana.Name = "ButtonX_Zamiana"
         Me.ButtonX_Zamiana.Dock = System.Windows.Forms.DockStyle.Top
         Me.ButtonX_Zamiana.Height = 26
@@ -915,18 +915,18 @@ Partial Class Form_Glowna
         Me.GroupPanel_PRINERA.Dock = System.Windows.Forms.DockStyle.Top
         Me.GroupPanel_PRINERA.Height = 548
         Me.GroupPanel_PRINERA.Text = "Group Panel PRINERA"
-        Me.SpacingDIInput.Name = "SpacingDIInput"
-        Me.SpacingDIInput.Dock = System.Windows.Forms.DockStyle.Top
-        Me.SpacingDIInput.Height = 26
-        Me.SpacingGIInput.Name = "SpacingGIInput"
-        Me.SpacingGIInput.Dock = System.Windows.Forms.DockStyle.Top
-        Me.SpacingGIInput.Height = 26
-        Me.SpacingPIInput.Name = "SpacingPIInput"
-        Me.SpacingPIInput.Dock = System.Windows.Forms.DockStyle.Top
-        Me.SpacingPIInput.Height = 26
-        Me.SpacingLIInput.Name = "SpacingLIInput"
-        Me.SpacingLIInput.Dock = System.Windows.Forms.DockStyle.Top
-        Me.SpacingLIInput.Height = 26
+        Me.NUD_Sd_i.Name = "NUD_Sd_i"
+        Me.NUD_Sd_i.Dock = System.Windows.Forms.DockStyle.Top
+        Me.NUD_Sd_i.Height = 26
+        Me.NUD_Sg_i.Name = "NUD_Sg_i"
+        Me.NUD_Sg_i.Dock = System.Windows.Forms.DockStyle.Top
+        Me.NUD_Sg_i.Height = 26
+        Me.NUD_Sp_i.Name = "NUD_Sp_i"
+        Me.NUD_Sp_i.Dock = System.Windows.Forms.DockStyle.Top
+        Me.NUD_Sp_i.Height = 26
+        Me.NUD_Sl_i.Name = "NUD_Sl_i"
+        Me.NUD_Sl_i.Dock = System.Windows.Forms.DockStyle.Top
+        Me.NUD_Sl_i.Height = 26
         Me.ButtonX_DwustronnyNiepelnyC.Name = "ButtonX_DwustronnyNiepelnyC"
         Me.ButtonX_DwustronnyNiepelnyC.Dock = System.Windows.Forms.DockStyle.Top
         Me.ButtonX_DwustronnyNiepelnyC.Height = 26
@@ -1023,18 +1023,18 @@ Partial Class Form_Glowna
         Me.DataGridView_Skladka_M.Name = "DataGridView_Skladka_M"
         Me.DataGridView_Skladka_M.Dock = System.Windows.Forms.DockStyle.Top
         Me.DataGridView_Skladka_M.Height = 160
-        Me.SpacingDMInput.Name = "SpacingDMInput"
-        Me.SpacingDMInput.Dock = System.Windows.Forms.DockStyle.Top
-        Me.SpacingDMInput.Height = 26
-        Me.SpacingGMInput.Name = "SpacingGMInput"
-        Me.SpacingGMInput.Dock = System.Windows.Forms.DockStyle.Top
-        Me.SpacingGMInput.Height = 26
-        Me.SpacingWMInput.Name = "SpacingWMInput"
-        Me.SpacingWMInput.Dock = System.Windows.Forms.DockStyle.Top
-        Me.SpacingWMInput.Height = 26
-        Me.SpacingZMInput.Name = "SpacingZMInput"
-        Me.SpacingZMInput.Dock = System.Windows.Forms.DockStyle.Top
-        Me.SpacingZMInput.Height = 26
+        Me.NUD_Sd_m.Name = "NUD_Sd_m"
+        Me.NUD_Sd_m.Dock = System.Windows.Forms.DockStyle.Top
+        Me.NUD_Sd_m.Height = 26
+        Me.NUD_Sg_m.Name = "NUD_Sg_m"
+        Me.NUD_Sg_m.Dock = System.Windows.Forms.DockStyle.Top
+        Me.NUD_Sg_m.Height = 26
+        Me.NUD_Sw_m.Name = "NUD_Sw_m"
+        Me.NUD_Sw_m.Dock = System.Windows.Forms.DockStyle.Top
+        Me.NUD_Sw_m.Height = 26
+        Me.NUD_Sz_m.Name = "NUD_Sz_m"
+        Me.NUD_Sz_m.Dock = System.Windows.Forms.DockStyle.Top
+        Me.NUD_Sz_m.Height = 26
         Me.NUD_VNetto_m.Name = "NUD_VNetto_m"
         Me.NUD_VNetto_m.Dock = System.Windows.Forms.DockStyle.Top
         Me.NUD_VNetto_m.Height = 26
@@ -1103,8 +1103,16 @@ Partial Class Form_Glowna
         Me.PanelExM_podklad.Text = "Panel Ex M podklad"
         Me.DiesExpandablePanel.Name = "DiesExpandablePanel"
         Me.DiesExpandablePanel.Dock = System.Windows.Forms.DockStyle.Top
-        Me.DiesExpandablePanel.Height = 30
+        Me.DiesExpandablePanel.Height = 90
         Me.DiesExpandablePanel.Text = "Dies Expandable Panel"
+        Me.sb_PokazujWykrojnik = New DevComponents.DotNetBar.Controls.SwitchButton()
+        Me.sb_PokazujWykrojnik.Name = "sb_PokazujWykrojnik"
+        Me.sb_PokazujWykrojnik.Dock = System.Windows.Forms.DockStyle.Top
+        Me.DieCutText = New DevComponents.DotNetBar.Controls.TextBoxX()
+        Me.DieCutText.Name = "DieCutText"
+        Me.DieCutText.Dock = System.Windows.Forms.DockStyle.Top
+        Me.DiesExpandablePanel.Controls.Add(Me.DieCutText)
+        Me.DiesExpandablePanel.Controls.Add(Me.sb_PokazujWykrojnik)
         Me.exp_OpcjeWykonczeniowe.Name = "exp_OpcjeWykonczeniowe"
         Me.exp_OpcjeWykonczeniowe.Dock = System.Windows.Forms.DockStyle.Right
         Me.exp_OpcjeWykonczeniowe.Width = 260
@@ -1326,10 +1334,10 @@ Partial Class Form_Glowna
         Me.itemRight.Text = "item Right"
         Me.itemBottom.Name = "itemBottom"
         Me.itemBottom.Text = "item Bottom"
-        Me.rmMC.Name = "rmMC"
-        Me.rmMC.Text = "rm MC"
-        Me.rmMB.Name = "rmMB"
-        Me.rmMB.Text = "rm MB"
+        Me.BrandC.Name = "BrandC"
+        Me.BrandC.Text = "rm MC"
+        Me.BrandB.Name = "BrandB"
+        Me.BrandB.Text = "rm MB"
         Me.RibbonBar5.Name = "RibbonBar5"
         Me.RibbonBar5.Dock = System.Windows.Forms.DockStyle.Left
         Me.RibbonBar5.Width = 420
@@ -1444,20 +1452,20 @@ Partial Class Form_Glowna
         Me.BI_StronyPowielone.Name = "BI_StronyPowielone"
         Me.BI_StronyPowielone.Command = Me.CMD_BI_StronyPowielone
         Me.BI_StronyPowielone.Text = "BI Strony Powielone"
-        Me.AwsButtonTwo.Name = "AwsButtonTwo"
-        Me.AwsButtonTwo.Text = "Aws Button Two"
-        Me.AwsButtonThree.Name = "AwsButtonThree"
-        Me.AwsButtonThree.Text = "Aws Button Three"
-        Me.AwsButtonFour.Name = "AwsButtonFour"
-        Me.AwsButtonFour.Text = "Aws Button Four"
-        Me.AwsButtonFive.Name = "AwsButtonFive"
-        Me.AwsButtonFive.Text = "Aws Button Five"
-        Me.ButtonItemSix.Name = "ButtonItemSix"
-        Me.ButtonItemSix.Text = "Button Item Six"
-        Me.ButtonItemSeven.Name = "ButtonItemSeven"
-        Me.ButtonItemSeven.Text = "Button Item Seven"
-        Me.ButtonItemEight.Name = "ButtonItemEight"
-        Me.ButtonItemEight.Text = "Button Item Eight"
+        Me.AWS2.Name = "AWS2"
+        Me.AWS2.Text = "Aws Button Two"
+        Me.AWS3.Name = "AWS3"
+        Me.AWS3.Text = "Aws Button Three"
+        Me.AWS4.Name = "AWS4"
+        Me.AWS4.Text = "Aws Button Four"
+        Me.AWS5.Name = "AWS5"
+        Me.AWS5.Text = "Aws Button Five"
+        Me.AWS6.Name = "AWS6"
+        Me.AWS6.Text = "Button Item Six"
+        Me.AWS7.Name = "AWS7"
+        Me.AWS7.Text = "Button Item Seven"
+        Me.AWS8.Name = "AWS8"
+        Me.AWS8.Text = "Button Item Eight"
         Me.BI_4Powielone.Name = "BI_4Powielone"
         Me.BI_4Powielone.Command = Me.CMD_BI_4Powielone
         Me.BI_4Powielone.Text = "BI 4Powielone"
@@ -1475,8 +1483,8 @@ Partial Class Form_Glowna
         Me.AWSC3.Text = "AWSC3"
         Me.AWSC4.Name = "AWSC4"
         Me.AWSC4.Text = "AWSC4"
-        Me.ToolbarButtonAws.Name = "ToolbarButtonAws"
-        Me.ToolbarButtonAws.Text = "Toolbar Button Aws"
+        Me.AWS1.Name = "AWS1"
+        Me.AWS1.Text = "Toolbar Button Aws"
         Me.btn_PrzerzucDoNastepnej.Name = "btn_PrzerzucDoNastepnej"
         Me.btn_PrzerzucDoNastepnej.Text = "Przerzuc Do Nastepnej"
         Me.btn_PrzerzucDoPoprzedniej.Name = "btn_PrzerzucDoPoprzedniej"
@@ -1732,9 +1740,9 @@ Partial Class Form_Glowna
         Me.TLP_PrzesuniecieNieparzystej_I.Controls.Add(New System.Windows.Forms.Label() With {.Text = "X Nieparzysta", .AutoSize = False, .Dock = System.Windows.Forms.DockStyle.Fill}, 0, 0)
         Me.TLP_PrzesuniecieNieparzystej_I.Controls.Add(Me.DI_Y_Nieparzysta, 1, 1)
         Me.TLP_PrzesuniecieNieparzystej_I.Controls.Add(New System.Windows.Forms.Label() With {.Text = "Y Nieparzysta", .AutoSize = False, .Dock = System.Windows.Forms.DockStyle.Fill}, 0, 1)
-        Me.tlp_Wiersz.Controls.Add(Me.RowPositionNumeric, 1, 0)
+        Me.tlp_Wiersz.Controls.Add(Me.PageHeightNumeric, 1, 0)
         Me.tlp_Wiersz.Controls.Add(New System.Windows.Forms.Label() With {.Text = "Row Position Numeric", .AutoSize = False, .Dock = System.Windows.Forms.DockStyle.Fill}, 0, 0)
-        Me.tlp_Wiersz.Controls.Add(Me.ColumnPositionNumeric, 1, 1)
+        Me.tlp_Wiersz.Controls.Add(Me.PageWidthNumeric, 1, 1)
         Me.tlp_Wiersz.Controls.Add(New System.Windows.Forms.Label() With {.Text = "Column Position Numeric", .AutoSize = False, .Dock = System.Windows.Forms.DockStyle.Fill}, 0, 1)
         Me.tlp_Centrowanie.Controls.Add(Me.btn_Centrowanie, 0, 0)
         Me.tlp_Centrowanie.Controls.Add(Me.rb_Centruj, 0, 1)
@@ -1771,7 +1779,7 @@ Partial Class Form_Glowna
         Me.exp_PrzesunieciePolaZadruku_I.Controls.Add(Me.sb_PrzesuniecieOnOff)
         Me.GB_Offset_I.Controls.Add(Me.tlp_Centrowanie)
         Me.GB_Offset_I.Controls.Add(Me.TLP_PZPapier_I)
-        Me.GB_Offset_I.Controls.Add(Me.KP)
+        Me.GB_Offset_I.Controls.Add(Me.KeyPoint)
         Me.GB_Offset_I.Controls.Add(Me.ButtonX_Zamiana)
         Me.GB_Offset_I.Controls.Add(Me.LabelX_PZ_I)
         Me.GB_Offset_I.Controls.Add(Me.sb_OsiePapieru)
@@ -1793,10 +1801,10 @@ Partial Class Form_Glowna
         Me.GB_Offset_I.Controls.Add(New System.Windows.Forms.Label() With {.Text = "RPlyty Szer I", .AutoSize = False, .Dock = System.Windows.Forms.DockStyle.Top, .Height = 16})
         Me.GB_Offset_I.Controls.Add(Me.CB_plyty_I)
         Me.GB_Offset_I.Controls.Add(New System.Windows.Forms.Label() With {.Text = "plyty I", .AutoSize = False, .Dock = System.Windows.Forms.DockStyle.Top, .Height = 16})
-        Me.KP.Items.Add(Me.itemLeft)
-        Me.KP.Items.Add(Me.itemTop)
-        Me.KP.Items.Add(Me.itemRight)
-        Me.KP.Items.Add(Me.itemBottom)
+        Me.KeyPoint.Items.Add(Me.itemLeft)
+        Me.KeyPoint.Items.Add(Me.itemTop)
+        Me.KeyPoint.Items.Add(Me.itemRight)
+        Me.KeyPoint.Items.Add(Me.itemBottom)
         Me.GB_CyfraI.Controls.Add(Me.TLP_Makieta)
         Me.GB_CyfraI.Controls.Add(Me.CB_template_cyfra)
         Me.GB_CyfraI.Controls.Add(New System.Windows.Forms.Label() With {.Text = "template cyfra", .AutoSize = False, .Dock = System.Windows.Forms.DockStyle.Top, .Height = 16})
@@ -1815,13 +1823,13 @@ Partial Class Form_Glowna
         Me.exp_OpcjeDodatkowe_I.Controls.Add(Me.nud_OstatniaScinka)
         Me.exp_OpcjeDodatkowe_I.Controls.Add(New System.Windows.Forms.Label() With {.Text = "Ostatnia Scinka", .AutoSize = False, .Dock = System.Windows.Forms.DockStyle.Top, .Height = 16})
         Me.exp_OpcjeDodatkowe_I.Controls.Add(Me.sb_OstatniaScinka)
-        Me.GroupPanel_PRINERA.Controls.Add(Me.SpacingDIInput)
+        Me.GroupPanel_PRINERA.Controls.Add(Me.NUD_Sd_i)
         Me.GroupPanel_PRINERA.Controls.Add(New System.Windows.Forms.Label() With {.Text = "Spacing DIInput", .AutoSize = False, .Dock = System.Windows.Forms.DockStyle.Top, .Height = 16})
-        Me.GroupPanel_PRINERA.Controls.Add(Me.SpacingGIInput)
+        Me.GroupPanel_PRINERA.Controls.Add(Me.NUD_Sg_i)
         Me.GroupPanel_PRINERA.Controls.Add(New System.Windows.Forms.Label() With {.Text = "Spacing GIInput", .AutoSize = False, .Dock = System.Windows.Forms.DockStyle.Top, .Height = 16})
-        Me.GroupPanel_PRINERA.Controls.Add(Me.SpacingPIInput)
+        Me.GroupPanel_PRINERA.Controls.Add(Me.NUD_Sp_i)
         Me.GroupPanel_PRINERA.Controls.Add(New System.Windows.Forms.Label() With {.Text = "Spacing PIInput", .AutoSize = False, .Dock = System.Windows.Forms.DockStyle.Top, .Height = 16})
-        Me.GroupPanel_PRINERA.Controls.Add(Me.SpacingLIInput)
+        Me.GroupPanel_PRINERA.Controls.Add(Me.NUD_Sl_i)
         Me.GroupPanel_PRINERA.Controls.Add(New System.Windows.Forms.Label() With {.Text = "Spacing LIInput", .AutoSize = False, .Dock = System.Windows.Forms.DockStyle.Top, .Height = 16})
         Me.GroupPanel_PRINERA.Controls.Add(Me.ButtonX_DwustronnyNiepelnyC)
         Me.GroupPanel_PRINERA.Controls.Add(Me.ButtonX_DwustronnyNiepelnyB)
@@ -1852,19 +1860,19 @@ Partial Class Form_Glowna
         Me.TableLayoutPanel14.Controls.Add(New System.Windows.Forms.Label() With {.Text = "Schemat Falcowania", .AutoSize = False, .Dock = System.Windows.Forms.DockStyle.Fill}, 0, 1)
         Me.TableLayoutPanel14.Controls.Add(Me.ButtonX_ZapiszDomyslnySchematFalcowania, 0, 2)
         Me.TableLayoutPanel14.Controls.Add(Me.rm_Marki, 0, 3)
-        Me.rm_Marki.Items.Add(Me.rmMC)
-        Me.rm_Marki.Items.Add(Me.rmMB)
+        Me.rm_Marki.Items.Add(Me.BrandC)
+        Me.rm_Marki.Items.Add(Me.BrandB)
         Me.Panel_ParametryM.Controls.Add(Me.DataGridView_Obroty_M)
         Me.Panel_ParametryM.Controls.Add(Me.DataGridView_Skladka_M)
         Me.Panel_ParametryM.Controls.Add(Me.TableLayoutPanel14)
         Me.Panel_ParametryM.Controls.Add(Me.TableLayoutPanelFortyEight)
-        Me.Panel_ParametryM.Controls.Add(Me.SpacingDMInput)
+        Me.Panel_ParametryM.Controls.Add(Me.NUD_Sd_m)
         Me.Panel_ParametryM.Controls.Add(New System.Windows.Forms.Label() With {.Text = "Spacing DMInput", .AutoSize = False, .Dock = System.Windows.Forms.DockStyle.Top, .Height = 16})
-        Me.Panel_ParametryM.Controls.Add(Me.SpacingGMInput)
+        Me.Panel_ParametryM.Controls.Add(Me.NUD_Sg_m)
         Me.Panel_ParametryM.Controls.Add(New System.Windows.Forms.Label() With {.Text = "Spacing GMInput", .AutoSize = False, .Dock = System.Windows.Forms.DockStyle.Top, .Height = 16})
-        Me.Panel_ParametryM.Controls.Add(Me.SpacingWMInput)
+        Me.Panel_ParametryM.Controls.Add(Me.NUD_Sw_m)
         Me.Panel_ParametryM.Controls.Add(New System.Windows.Forms.Label() With {.Text = "Spacing WMInput", .AutoSize = False, .Dock = System.Windows.Forms.DockStyle.Top, .Height = 16})
-        Me.Panel_ParametryM.Controls.Add(Me.SpacingZMInput)
+        Me.Panel_ParametryM.Controls.Add(Me.NUD_Sz_m)
         Me.Panel_ParametryM.Controls.Add(New System.Windows.Forms.Label() With {.Text = "Spacing ZMInput", .AutoSize = False, .Dock = System.Windows.Forms.DockStyle.Top, .Height = 16})
         Me.Panel_ParametryM.Controls.Add(Me.NUD_VNetto_m)
         Me.Panel_ParametryM.Controls.Add(New System.Windows.Forms.Label() With {.Text = "VNetto m", .AutoSize = False, .Dock = System.Windows.Forms.DockStyle.Top, .Height = 16})
@@ -2032,13 +2040,13 @@ Partial Class Form_Glowna
         Me.RibbonBar_Uzytek_m.Items.Add(Me.BI_KlejonaANA)
         Me.RibbonBar_Uzytek_m.Items.Add(Me.BI_ZeszytowaANA)
         Me.RibbonBar_Uzytek_m.Items.Add(Me.BI_StronyPowielone)
-        Me.RibbonBar_Uzytek_m.Items.Add(Me.AwsButtonTwo)
-        Me.RibbonBar_Uzytek_m.Items.Add(Me.AwsButtonThree)
-        Me.RibbonBar_Uzytek_m.Items.Add(Me.AwsButtonFour)
-        Me.RibbonBar_Uzytek_m.Items.Add(Me.AwsButtonFive)
-        Me.RibbonBar_Uzytek_m.Items.Add(Me.ButtonItemSix)
-        Me.RibbonBar_Uzytek_m.Items.Add(Me.ButtonItemSeven)
-        Me.RibbonBar_Uzytek_m.Items.Add(Me.ButtonItemEight)
+        Me.RibbonBar_Uzytek_m.Items.Add(Me.AWS2)
+        Me.RibbonBar_Uzytek_m.Items.Add(Me.AWS3)
+        Me.RibbonBar_Uzytek_m.Items.Add(Me.AWS4)
+        Me.RibbonBar_Uzytek_m.Items.Add(Me.AWS5)
+        Me.RibbonBar_Uzytek_m.Items.Add(Me.AWS6)
+        Me.RibbonBar_Uzytek_m.Items.Add(Me.AWS7)
+        Me.RibbonBar_Uzytek_m.Items.Add(Me.AWS8)
         Me.RibbonBar_Uzytek_m.Items.Add(Me.BI_4Powielone)
         Me.RibbonBar_Uzytek_m.Items.Add(Me.BI_KartkiPowieloneK)
         Me.RibbonBar_Uzytek_m.Items.Add(Me.BI_SzytoKlejona4)
@@ -2046,7 +2054,7 @@ Partial Class Form_Glowna
         Me.RibbonBar_Uzytek_m.Items.Add(Me.AWSC2)
         Me.RibbonBar_Uzytek_m.Items.Add(Me.AWSC3)
         Me.RibbonBar_Uzytek_m.Items.Add(Me.AWSC4)
-        Me.RibbonBar_Uzytek_m.Items.Add(Me.ToolbarButtonAws)
+        Me.RibbonBar_Uzytek_m.Items.Add(Me.AWS1)
         Me.RibbonBar_Uzytek_m.Items.Add(Me.btn_PrzerzucDoNastepnej)
         Me.RibbonBar_Uzytek_m.Items.Add(Me.btn_PrzerzucDoPoprzedniej)
         Me.RibbonBar_Uzytek_m.Items.Add(Me.btn_PrzerzucDoPoprzedniej_Wew)

@@ -40,8 +40,8 @@ Partial Class Form_Glowna
     Friend WithEvents RibbonBar2 As DevComponents.DotNetBar.RibbonBar
     Friend WithEvents rm_Marki As DevComponents.DotNetBar.RadialMenu
     Friend WithEvents ItemContainer24 As DevComponents.DotNetBar.ItemContainer
-    Friend WithEvents rmMC As DevComponents.DotNetBar.RadialMenuItem
-    Friend WithEvents rmMB As DevComponents.DotNetBar.RadialMenuItem
+    Friend WithEvents BrandC As DevComponents.DotNetBar.RadialMenuItem
+    Friend WithEvents BrandB As DevComponents.DotNetBar.RadialMenuItem
     Friend WithEvents ControlContainerItem15 As DevComponents.DotNetBar.ControlContainerItem
     Friend WithEvents tlp_Centrowanie As TableLayoutPanel
     Friend WithEvents nud_Centrowanie As NumericUpDown

@@ -11,6 +11,8 @@ Namespace Prinera
 ''' captured in Load unless it was closed through OK or Cancel.
 ''' </summary>
 Public Class Form_Kolor
+    ' The fixed spot entry SettingsExporter always adds to DocumentMetadata, and the name a new ink may not keep.
+    Const txtBuiltIn As String = "Registration", txtNowyPantone As String = ""
     Dim CMYKC_PDF, CMYKK_PDF, CMYKM_PDF, CMYKY_PDF As Integer
     Dim CMYK_PDF As Boolean
     Dim SpotNazwa_PDF As String

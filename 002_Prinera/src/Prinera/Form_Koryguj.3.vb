@@ -13,7 +13,7 @@ Partial Public Class Form_Koryguj
         Me.Opacity = 0
         Viewer.Visible = False
 
-        GetDocument.Close()
+        PdfDocumentPrev.Close()
 
         SettingsExport.SettingsExporter.ApplyColorScheme(Me)
 
@@ -106,20 +106,20 @@ Partial Public Class Form_Koryguj
         Try
             ' The earlier document is closed before loading, so the page index and annotations
             ' refer to the newly loaded file.
-            GetDocument.Close()
-            GetDocument.LoadFromFile(My.Forms.Form_Glowna.tabela(6, My.Forms.Form_Glowna.tabela.CurrentRow.Index).Value)
+            PdfDocumentPrev.Close()
+            PdfDocumentPrev.LoadFromFile(My.Forms.Form_Glowna.tabela(6, My.Forms.Form_Glowna.tabela.CurrentRow.Index).Value)
             ' Column 1 holds a 1-based page number and the viewer counts from 0. A non-numeric
             ' cell gives Val 0, page -1, and ends in the Catch.
             Viewer.PageNumber = Val(My.Forms.Form_Glowna.tabela(1, My.Forms.Form_Glowna.tabela.CurrentRow.Index).Value) - 1
 
             ' Existing annotations are cleared so the page shows only the net-area highlight added
             ' next.
-            GetDocument.Pages.Item(Viewer.PageNumber).Annotations.Clear()
-            _pageHeight = GetDocument.Pages.Item(Viewer.PageNumber).Height
-            _pageWidth = GetDocument.Pages.Item(Viewer.PageNumber).Width
+            PdfDocumentPrev.Pages.Item(Viewer.PageNumber).Annotations.Clear()
+            _pageHeight = PdfDocumentPrev.Pages.Item(Viewer.PageNumber).Height
+            _pageWidth = PdfDocumentPrev.Pages.Item(Viewer.PageNumber).Width
 
             netto_prev = New PDFHighlightAnnotation
-            GetDocument.Pages.Item(Viewer.PageNumber).Annotations.Add(netto_prev)
+            PdfDocumentPrev.Pages.Item(Viewer.PageNumber).Annotations.Add(netto_prev)
             ' The MediaBox offsets below are read from SettingsExporter.CurrentPage after this
             ' call, so it must stay before the Select. This call takes the 1-based page number.
             SettingsExport.SettingsExporter.TryMeasureFilePage(My.Forms.Form_Glowna.tabela(6, My.Forms.Form_Glowna.tabela.CurrentRow.Index).Value, Val(My.Forms.Form_Glowna.tabela(1, My.Forms.Form_Glowna.tabela.CurrentRow.Index).Value), False)
@@ -177,7 +177,7 @@ Partial Public Class Form_Koryguj
                                Val(My.Forms.Form_Glowna.tabela(1, My.Forms.Form_Glowna.tabela.CurrentRow.Index).Value) & ", " &
                                My.Resources.ResourceStrings.txtPlik & ": " & Path.GetFileName(My.Forms.Form_Glowna.tabela(6, My.Forms.Form_Glowna.tabela.CurrentRow.Index).Value) & ". " &
                                My.Resources.ResourceStrings.txtProgram_nie_moze_wyswietlic_strony, My.Resources.ResourceStrings.txtBlad, "", "", "", "!"c, False)
-            GetDocument.Close()
+            PdfDocumentPrev.Close()
             blad = True
             Me.Close()
             Exit Sub

@@ -40,7 +40,7 @@ Partial Public Class Form_OznaczenieRodzajuPracy
         Tabela_klawiszy_Niebieskie(19) = WorkTypeButton17
         ' BTN fills slot 20, between WorkTypeButton17 (slot 19) and WorkTypeButton25 (slot 21).
         ' The last slot, 36, holds WorkTypeButton36.
-        Tabela_klawiszy_Niebieskie(20) = BTN
+        Tabela_klawiszy_Niebieskie(20) = WorkTypeButton16
         Tabela_klawiszy_Niebieskie(21) = WorkTypeButton25
         Tabela_klawiszy_Niebieskie(22) = WorkTypeButton24
         Tabela_klawiszy_Niebieskie(23) = WorkTypeButton23
@@ -119,7 +119,7 @@ Partial Public Class Form_OznaczenieRodzajuPracy
         Tabela_klawiszy_Niebieskie_nazwy(17) = WorkTypeButton19.Name
         Tabela_klawiszy_Niebieskie_nazwy(18) = WorkTypeButton18.Name
         Tabela_klawiszy_Niebieskie_nazwy(19) = WorkTypeButton17.Name
-        Tabela_klawiszy_Niebieskie_nazwy(20) = BTN.Name
+        Tabela_klawiszy_Niebieskie_nazwy(20) = WorkTypeButton16.Name
         Tabela_klawiszy_Niebieskie_nazwy(21) = WorkTypeButton25.Name
         Tabela_klawiszy_Niebieskie_nazwy(22) = WorkTypeButton24.Name
         Tabela_klawiszy_Niebieskie_nazwy(23) = WorkTypeButton23.Name
@@ -251,7 +251,7 @@ Partial Public Class Form_OznaczenieRodzajuPracy
         ' BTN is the twentieth test, matching its blue slot 20. Its orange counterpart under the
         ' same key is ChoiceButton20.
         If CStr(My.Settings.Oznaczenie_Zestawu_2) = Global.StringTable.StringTable.LookupString(56924) Then
-            BTN.Checked = True
+            WorkTypeButton16.Checked = True
         End If
         If CStr(My.Settings.Oznaczenie_Zestawu_2) = Global.StringTable.StringTable.LookupString(90396) Then
             WorkTypeButton25.Checked = True

@@ -79,7 +79,7 @@ Partial Public Class Form_PasekWykonaj
                             wysokosc_ZNAKU = (ImpositionState.ExtraOffsetBottom / 3) * 1
                         End If
                         If Form_Opcje.sb_ZMB_N_13.Value = True Then
-                            wysokosc_ZNAKU = Form_Opcje.ii_ZMBN.Value
+                            wysokosc_ZNAKU = Form_Opcje.ValueSpinnerSecondary.Value
                         End If
                     End If
 
@@ -89,14 +89,14 @@ Partial Public Class Form_PasekWykonaj
                     If aktualna_strona = 2 Then
                         If Form_Opcje.sb_ZMB_P_SYM.Value = False Then
                             If Form_Opcje.sb_ZMB_N_13.Value = True Then
-                                wysokosc_ZNAKU = ImpositionState.ExtraOffsetBottom - Form_Opcje.ii_ZMBN.Value
+                                wysokosc_ZNAKU = ImpositionState.ExtraOffsetBottom - Form_Opcje.ValueSpinnerSecondary.Value
                             End If
                             If Form_Opcje.sb_ZMB_N_13.Value = False Then
                                 wysokosc_ZNAKU = (ImpositionState.ExtraOffsetBottom / 3) * 2
                             End If
                         End If
                         If Form_Opcje.sb_ZMB_P_SYM.Value = True Then
-                            wysokosc_ZNAKU = Form_Opcje.ii_ZMBP.Value
+                            wysokosc_ZNAKU = Form_Opcje.ValueSpinnerPrimary.Value
                         End If
                     End If
 

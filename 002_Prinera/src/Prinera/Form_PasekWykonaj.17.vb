@@ -57,30 +57,30 @@ Partial Public Class Form_PasekWykonaj
 
         ' If several options are checked, the last one wins. If none is checked, MarginLeft keeps
         ' its earlier value.
-        If Znaczniki_Opis.RB_5pt.Checked = True Then SettingsExport.SettingsExporter.MarginLeft = 5
-        If Znaczniki_Opis.RB_7pt.Checked = True Then SettingsExport.SettingsExporter.MarginLeft = 7
-        If Znaczniki_Opis.RB_10pt.Checked = True Then SettingsExport.SettingsExporter.MarginLeft = 10
-        If Znaczniki_Opis.RB_12pt.Checked = True Then SettingsExport.SettingsExporter.MarginLeft = 12
-        If Znaczniki_Opis.RB_14pt.Checked = True Then SettingsExport.SettingsExporter.MarginLeft = 14
+        If Znaczniki_Opis.Pt5Box.Checked = True Then SettingsExport.SettingsExporter.MarginLeft = 5
+        If Znaczniki_Opis.Pt7Box.Checked = True Then SettingsExport.SettingsExporter.MarginLeft = 7
+        If Znaczniki_Opis.Pt10Box.Checked = True Then SettingsExport.SettingsExporter.MarginLeft = 10
+        If Znaczniki_Opis.Pt12Box.Checked = True Then SettingsExport.SettingsExporter.MarginLeft = 12
+        If Znaczniki_Opis.Pt14Box.Checked = True Then SettingsExport.SettingsExporter.MarginLeft = 14
 
-        If Znaczniki_Opis.sb_K5.Value = True And Znaczniki_Opis.K5_text.Text <> "" And Znaczniki_Opis.K5_text.Text <> "zespolu" Then
+        If Znaczniki_Opis.InkSwitch5.Value = True And Znaczniki_Opis.K5_text.Text <> "" And Znaczniki_Opis.K5_text.Text <> "zespolu" Then
             ' Removed first so Add never meets an entry left from an earlier run. The value joins
             ' C, M, Y and K with two spaces, for example "0  40  100  0".
             SettingsExport.SettingsExporter.FontCache.Remove(Znaczniki_Opis.K5_text.Text)
             SettingsExport.SettingsExporter.FontCache.Add(Znaczniki_Opis.K5_text.Text, Znaczniki_Opis.Tablica_C_Opis(5) & "  " & Znaczniki_Opis.Tablica_M_Opis(5) & "  " & Znaczniki_Opis.Tablica_Y_Opis(5) & "  " & Znaczniki_Opis.Tablica_K_Opis(5))
         End If
 
-        If Znaczniki_Opis.sb_K6.Value = True And Znaczniki_Opis.K6_text.Text <> "" And Znaczniki_Opis.K6_text.Text <> "zespolu" Then
+        If Znaczniki_Opis.InkSwitch6.Value = True And Znaczniki_Opis.K6_text.Text <> "" And Znaczniki_Opis.K6_text.Text <> "zespolu" Then
             SettingsExport.SettingsExporter.FontCache.Remove(Znaczniki_Opis.K6_text.Text)
             SettingsExport.SettingsExporter.FontCache.Add(Znaczniki_Opis.K6_text.Text, Znaczniki_Opis.Tablica_C_Opis(6) & "  " & Znaczniki_Opis.Tablica_M_Opis(6) & "  " & Znaczniki_Opis.Tablica_Y_Opis(6) & "  " & Znaczniki_Opis.Tablica_K_Opis(6))
         End If
 
-        If Znaczniki_Opis.sb_K7.Value = True And Znaczniki_Opis.K7_text.Text <> "" And Znaczniki_Opis.K7_text.Text <> "zespolu" Then
+        If Znaczniki_Opis.InkSwitch7.Value = True And Znaczniki_Opis.K7_text.Text <> "" And Znaczniki_Opis.K7_text.Text <> "zespolu" Then
             SettingsExport.SettingsExporter.FontCache.Remove(Znaczniki_Opis.K7_text.Text)
             SettingsExport.SettingsExporter.FontCache.Add(Znaczniki_Opis.K7_text.Text, Znaczniki_Opis.Tablica_C_Opis(7) & "  " & Znaczniki_Opis.Tablica_M_Opis(7) & "  " & Znaczniki_Opis.Tablica_Y_Opis(7) & "  " & Znaczniki_Opis.Tablica_K_Opis(7))
         End If
 
-        If Znaczniki_Opis.sb_K8.Value = True And Znaczniki_Opis.K8_text.Text <> "" And Znaczniki_Opis.K8_text.Text <> "zespolu" Then
+        If Znaczniki_Opis.InkSwitch8.Value = True And Znaczniki_Opis.K8_text.Text <> "" And Znaczniki_Opis.K8_text.Text <> "zespolu" Then
             SettingsExport.SettingsExporter.FontCache.Remove(Znaczniki_Opis.K8_text.Text)
             SettingsExport.SettingsExporter.FontCache.Add(Znaczniki_Opis.K8_text.Text, Znaczniki_Opis.Tablica_C_Opis(8) & "  " & Znaczniki_Opis.Tablica_M_Opis(8) & "  " & Znaczniki_Opis.Tablica_Y_Opis(8) & "  " & Znaczniki_Opis.Tablica_K_Opis(8))
         End If

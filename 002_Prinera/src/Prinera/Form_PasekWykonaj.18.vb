@@ -116,21 +116,21 @@ Partial Public Class Form_PasekWykonaj
         Wiersz_tab.CellDefault.Border.LineStyle = ceTe.DynamicPDF.LineStyle.None
 
         ' CMYK Opis Plikow
-        If Ui.AppServices.Forms.Znaczniki_Opis.sb_K1.Value = True Then
+        If Ui.AppServices.Forms.Znaczniki_Opis.InkSwitch1.Value = True Then
             ' Every enabled label adds one column sized to its text and one cell, always as a
             ' pair, so cells line up with columns in this order.
             tabela.Columns.Add(Ui.AppServices.Forms.Form_Glowna.MyFontB.GetTextWidth(Label1Text, rozmiar_liter))
             Wiersz_tab.Cells.Add(Label1Text, Ui.AppServices.Forms.Form_Glowna.MyFontB, rozmiar_liter, Category1Color, Nothing, 0)
         End If
-        If Ui.AppServices.Forms.Znaczniki_Opis.sb_K2.Value = True Then
+        If Ui.AppServices.Forms.Znaczniki_Opis.InkSwitch2.Value = True Then
             tabela.Columns.Add(Ui.AppServices.Forms.Form_Glowna.MyFontB.GetTextWidth(Label2Text, rozmiar_liter))
             Wiersz_tab.Cells.Add(Label2Text, Ui.AppServices.Forms.Form_Glowna.MyFontB, rozmiar_liter, Category2Color, Nothing, 0)
         End If
-        If Ui.AppServices.Forms.Znaczniki_Opis.sb_K3.Value = True Then
+        If Ui.AppServices.Forms.Znaczniki_Opis.InkSwitch3.Value = True Then
             tabela.Columns.Add(Ui.AppServices.Forms.Form_Glowna.MyFontB.GetTextWidth(Label3Text, rozmiar_liter))
             Wiersz_tab.Cells.Add(Label3Text, Ui.AppServices.Forms.Form_Glowna.MyFontB, rozmiar_liter, Category3Color, Nothing, 0)
         End If
-        If Ui.AppServices.Forms.Znaczniki_Opis.sb_K4.Value = True Then
+        If Ui.AppServices.Forms.Znaczniki_Opis.InkSwitch4.Value = True Then
             tabela.Columns.Add(Ui.AppServices.Forms.Form_Glowna.MyFontB.GetTextWidth(Label4Text, rozmiar_liter))
             Wiersz_tab.Cells.Add(Label4Text, Ui.AppServices.Forms.Form_Glowna.MyFontB, rozmiar_liter, DefaultTextColor, Nothing, 0)
         End If

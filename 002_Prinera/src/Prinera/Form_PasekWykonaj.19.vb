@@ -103,25 +103,25 @@ Partial Public Class Form_PasekWykonaj
         wiersz_opis_na_gorze.CellDefault.Border.Left.Width = 0.0
         wiersz_opis_na_gorze.CellDefault.Border.LineStyle = LineStyle.None
 
-        If Ui.AppServices.Forms.Znaczniki_Opis.sb_K1.Value = True Then
+        If Ui.AppServices.Forms.Znaczniki_Opis.InkSwitch1.Value = True Then
             ' Each Columns.Add is paired with one Cells.Add in the same order, so column i holds
             ' cell i. The order of these blocks is the left-to-right order on the strip.
             tabelka.Columns.Add(Ui.AppServices.Forms.Form_Glowna.MyFontB.GetTextWidth(Label1Text, rozmiar_liter))
             wiersz_opis_na_gorze.Cells.Add(Label1Text, Ui.AppServices.Forms.Form_Glowna.MyFontB, rozmiar_liter, Category1Color)
         End If
 
-        If Ui.AppServices.Forms.Znaczniki_Opis.sb_K2.Value = True Then
+        If Ui.AppServices.Forms.Znaczniki_Opis.InkSwitch2.Value = True Then
             tabelka.Columns.Add(Ui.AppServices.Forms.Form_Glowna.MyFontB.GetTextWidth(Label2Text, rozmiar_liter))
             wiersz_opis_na_gorze.Cells.Add(Label2Text, Ui.AppServices.Forms.Form_Glowna.MyFontB, rozmiar_liter, Category2Color)
         End If
 
-        If Ui.AppServices.Forms.Znaczniki_Opis.sb_K3.Value = True Then
+        If Ui.AppServices.Forms.Znaczniki_Opis.InkSwitch3.Value = True Then
             tabelka.Columns.Add(Ui.AppServices.Forms.Form_Glowna.MyFontB.GetTextWidth(Label3Text, rozmiar_liter))
             wiersz_opis_na_gorze.Cells.Add(Label3Text, Ui.AppServices.Forms.Form_Glowna.MyFontB, rozmiar_liter, Category3Color)
         End If
 
 
-        If Ui.AppServices.Forms.Znaczniki_Opis.sb_K4.Value = True Then
+        If Ui.AppServices.Forms.Znaczniki_Opis.InkSwitch4.Value = True Then
             tabelka.Columns.Add(Ui.AppServices.Forms.Form_Glowna.MyFontB.GetTextWidth(Label4Text, rozmiar_liter))
             wiersz_opis_na_gorze.Cells.Add(Label4Text, Ui.AppServices.Forms.Form_Glowna.MyFontB, rozmiar_liter, DefaultTextColor)
         End If

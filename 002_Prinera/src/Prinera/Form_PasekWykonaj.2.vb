@@ -34,11 +34,11 @@ Partial Public Class Form_PasekWykonaj
 
         Dim zOPIS As Boolean = My.Forms.Znaczniki_Opis.sb_OPIS.Value
 
-        Dim ro5 As Boolean = My.Forms.Znaczniki_Opis.RB_5pt.Checked
-        Dim ro7 As Boolean = My.Forms.Znaczniki_Opis.RB_7pt.Checked
-        Dim ro10 As Boolean = My.Forms.Znaczniki_Opis.RB_10pt.Checked
-        Dim ro12 As Boolean = My.Forms.Znaczniki_Opis.RB_12pt.Checked
-        Dim ro14 As Boolean = My.Forms.Znaczniki_Opis.RB_14pt.Checked
+        Dim ro5 As Boolean = My.Forms.Znaczniki_Opis.Pt5Box.Checked
+        Dim ro7 As Boolean = My.Forms.Znaczniki_Opis.Pt7Box.Checked
+        Dim ro10 As Boolean = My.Forms.Znaczniki_Opis.Pt10Box.Checked
+        Dim ro12 As Boolean = My.Forms.Znaczniki_Opis.Pt12Box.Checked
+        Dim ro14 As Boolean = My.Forms.Znaczniki_Opis.Pt14Box.Checked
 
         ' The user's margins are saved here, then zeroed so the helper page is laid out edge to
         ' edge.
@@ -79,11 +79,11 @@ Partial Public Class Form_PasekWykonaj
             My.Forms.Znaczniki_Pasery.sb_PASERY.Value = True
             My.Forms.Znaczniki_Opis.sb_OPIS.Value = True
 
-            My.Forms.Znaczniki_Opis.RB_14pt.Checked = False
-            My.Forms.Znaczniki_Opis.RB_12pt.Checked = False
-            My.Forms.Znaczniki_Opis.RB_10pt.Checked = False
-            My.Forms.Znaczniki_Opis.RB_7pt.Checked = False
-            My.Forms.Znaczniki_Opis.RB_5pt.Checked = True
+            My.Forms.Znaczniki_Opis.Pt14Box.Checked = False
+            My.Forms.Znaczniki_Opis.Pt12Box.Checked = False
+            My.Forms.Znaczniki_Opis.Pt10Box.Checked = False
+            My.Forms.Znaczniki_Opis.Pt7Box.Checked = False
+            My.Forms.Znaczniki_Opis.Pt5Box.Checked = True
 
             My.Forms.Znaczniki_Netto.nud_ZnacznikiNettoDlugoscLP.Value = 2
             My.Forms.Znaczniki_Brutto.nud_ZnacznikiBruttoDlugoscLP.Value = 2
@@ -185,11 +185,11 @@ Nazwanowa:
                 My.Forms.Znaczniki_Opis.sb_OPIS.Value = zOPIS
                 My.Forms.Znaczniki_Paski.sb_PASKI.Value = zPASKI
 
-                My.Forms.Znaczniki_Opis.RB_5pt.Checked = ro5
-                My.Forms.Znaczniki_Opis.RB_7pt.Checked = ro7
-                My.Forms.Znaczniki_Opis.RB_10pt.Checked = ro10
-                My.Forms.Znaczniki_Opis.RB_12pt.Checked = ro12
-                My.Forms.Znaczniki_Opis.RB_14pt.Checked = ro14
+                My.Forms.Znaczniki_Opis.Pt5Box.Checked = ro5
+                My.Forms.Znaczniki_Opis.Pt7Box.Checked = ro7
+                My.Forms.Znaczniki_Opis.Pt10Box.Checked = ro10
+                My.Forms.Znaczniki_Opis.Pt12Box.Checked = ro12
+                My.Forms.Znaczniki_Opis.Pt14Box.Checked = ro14
 
                 My.Forms.Znaczniki_Netto.nud_ZnacznikiNettoDlugoscLP.Value = zZND_LP
                 My.Forms.Znaczniki_Netto.nud_ZnacznikiNettoDlugoscGD.Value = zZND_GD
@@ -239,11 +239,11 @@ Nazwanowa:
                     My.Forms.Znaczniki_Opis.sb_OPIS.Value = zOPIS
                     My.Forms.Znaczniki_Paski.sb_PASKI.Value = zPASKI
 
-                    My.Forms.Znaczniki_Opis.RB_5pt.Checked = ro5
-                    My.Forms.Znaczniki_Opis.RB_7pt.Checked = ro7
-                    My.Forms.Znaczniki_Opis.RB_10pt.Checked = ro10
-                    My.Forms.Znaczniki_Opis.RB_12pt.Checked = ro12
-                    My.Forms.Znaczniki_Opis.RB_14pt.Checked = ro14
+                    My.Forms.Znaczniki_Opis.Pt5Box.Checked = ro5
+                    My.Forms.Znaczniki_Opis.Pt7Box.Checked = ro7
+                    My.Forms.Znaczniki_Opis.Pt10Box.Checked = ro10
+                    My.Forms.Znaczniki_Opis.Pt12Box.Checked = ro12
+                    My.Forms.Znaczniki_Opis.Pt14Box.Checked = ro14
 
                     My.Forms.Znaczniki_Netto.nud_ZnacznikiNettoDlugoscLP.Value = zZND_LP
                     My.Forms.Znaczniki_Netto.nud_ZnacznikiNettoDlugoscGD.Value = zZND_GD
@@ -304,11 +304,11 @@ Nazwanowa:
                     My.Forms.Znaczniki_Opis.sb_OPIS.Value = zOPIS
                     My.Forms.Znaczniki_Paski.sb_PASKI.Value = zPASKI
 
-                    My.Forms.Znaczniki_Opis.RB_5pt.Checked = ro5
-                    My.Forms.Znaczniki_Opis.RB_7pt.Checked = ro7
-                    My.Forms.Znaczniki_Opis.RB_10pt.Checked = ro10
-                    My.Forms.Znaczniki_Opis.RB_12pt.Checked = ro12
-                    My.Forms.Znaczniki_Opis.RB_14pt.Checked = ro14
+                    My.Forms.Znaczniki_Opis.Pt5Box.Checked = ro5
+                    My.Forms.Znaczniki_Opis.Pt7Box.Checked = ro7
+                    My.Forms.Znaczniki_Opis.Pt10Box.Checked = ro10
+                    My.Forms.Znaczniki_Opis.Pt12Box.Checked = ro12
+                    My.Forms.Znaczniki_Opis.Pt14Box.Checked = ro14
 
                     My.Forms.Znaczniki_Netto.nud_ZnacznikiNettoDlugoscLP.Value = zZND_LP
                     My.Forms.Znaczniki_Netto.nud_ZnacznikiNettoDlugoscGD.Value = zZND_GD
@@ -344,11 +344,11 @@ Nazwanowa:
         My.Forms.Znaczniki_Opis.sb_OPIS.Value = zOPIS
         My.Forms.Znaczniki_Paski.sb_PASKI.Value = zPASKI
 
-        My.Forms.Znaczniki_Opis.RB_5pt.Checked = ro5
-        My.Forms.Znaczniki_Opis.RB_7pt.Checked = ro7
-        My.Forms.Znaczniki_Opis.RB_10pt.Checked = ro10
-        My.Forms.Znaczniki_Opis.RB_12pt.Checked = ro12
-        My.Forms.Znaczniki_Opis.RB_14pt.Checked = ro14
+        My.Forms.Znaczniki_Opis.Pt5Box.Checked = ro5
+        My.Forms.Znaczniki_Opis.Pt7Box.Checked = ro7
+        My.Forms.Znaczniki_Opis.Pt10Box.Checked = ro10
+        My.Forms.Znaczniki_Opis.Pt12Box.Checked = ro12
+        My.Forms.Znaczniki_Opis.Pt14Box.Checked = ro14
 
         My.Forms.Znaczniki_Netto.nud_ZnacznikiNettoDlugoscLP.Value = zZND_LP
         My.Forms.Znaczniki_Netto.nud_ZnacznikiNettoDlugoscGD.Value = zZND_GD

@@ -155,10 +155,10 @@ Partial Public Class Form_PasekWykonaj
         ' Each enabled label adds one column sized to its own text and one cell. Columns and cells
         ' must be added in pairs and in the same order, or texts fall into columns of the wrong
         ' width.
-        If AppServices.Forms.Znaczniki_Opis.sb_K1.Value Then tabelaA.Columns.Add(AppServices.Forms.Form_Glowna.MyFontB.GetTextWidth(Label1Text, rozmiar_liter)) : TabelaAW1.Cells.Add(Label1Text, AppServices.Forms.Form_Glowna.MyFontB, rozmiar_liter, Category1Color, Nothing, 0)
-        If AppServices.Forms.Znaczniki_Opis.sb_K2.Value Then tabelaA.Columns.Add(AppServices.Forms.Form_Glowna.MyFontB.GetTextWidth(Label2Text, rozmiar_liter)) : TabelaAW1.Cells.Add(Label2Text, AppServices.Forms.Form_Glowna.MyFontB, rozmiar_liter, Category2Color, Nothing, 0)
-        If AppServices.Forms.Znaczniki_Opis.sb_K3.Value Then tabelaA.Columns.Add(AppServices.Forms.Form_Glowna.MyFontB.GetTextWidth(Label3Text, rozmiar_liter)) : TabelaAW1.Cells.Add(Label3Text, AppServices.Forms.Form_Glowna.MyFontB, rozmiar_liter, Category3Color, Nothing, 0)
-        If AppServices.Forms.Znaczniki_Opis.sb_K4.Value Then tabelaA.Columns.Add(AppServices.Forms.Form_Glowna.MyFontB.GetTextWidth(Label4Text, rozmiar_liter)) : TabelaAW1.Cells.Add(Label4Text, AppServices.Forms.Form_Glowna.MyFontB, rozmiar_liter, DefaultTextColor, Nothing, 0)
+        If AppServices.Forms.Znaczniki_Opis.InkSwitch1.Value Then tabelaA.Columns.Add(AppServices.Forms.Form_Glowna.MyFontB.GetTextWidth(Label1Text, rozmiar_liter)) : TabelaAW1.Cells.Add(Label1Text, AppServices.Forms.Form_Glowna.MyFontB, rozmiar_liter, Category1Color, Nothing, 0)
+        If AppServices.Forms.Znaczniki_Opis.InkSwitch2.Value Then tabelaA.Columns.Add(AppServices.Forms.Form_Glowna.MyFontB.GetTextWidth(Label2Text, rozmiar_liter)) : TabelaAW1.Cells.Add(Label2Text, AppServices.Forms.Form_Glowna.MyFontB, rozmiar_liter, Category2Color, Nothing, 0)
+        If AppServices.Forms.Znaczniki_Opis.InkSwitch3.Value Then tabelaA.Columns.Add(AppServices.Forms.Form_Glowna.MyFontB.GetTextWidth(Label3Text, rozmiar_liter)) : TabelaAW1.Cells.Add(Label3Text, AppServices.Forms.Form_Glowna.MyFontB, rozmiar_liter, Category3Color, Nothing, 0)
+        If AppServices.Forms.Znaczniki_Opis.InkSwitch4.Value Then tabelaA.Columns.Add(AppServices.Forms.Form_Glowna.MyFontB.GetTextWidth(Label4Text, rozmiar_liter)) : TabelaAW1.Cells.Add(Label4Text, AppServices.Forms.Form_Glowna.MyFontB, rozmiar_liter, DefaultTextColor, Nothing, 0)
 
         Dim obraz(AppServices.Forms.Form_Kolor.ComboBoxEx2.Items.Count) As ceTe.DynamicPDF.PageElements.Label
 

@@ -96,24 +96,24 @@ Partial Public Class Form_PasekWykonaj
         ' Rotating by 270 makes the row run along the vertical die-cut line.
         table_pasekwykonaj.Angle = 270
 
-        If Ui.AppServices.Forms.Znaczniki_Opis.sb_K1.Value = True Then
+        If Ui.AppServices.Forms.Znaczniki_Opis.InkSwitch1.Value = True Then
             ' Each column is exactly as wide as its text. With zero padding and spacing below, the
             ' cells sit end to end in the order they are added.
             table_pasekwykonaj.Columns.Add(Ui.AppServices.Forms.Form_Glowna.MyFontB.GetTextWidth(Label1Text, rozmiar_liter))
             tableRow_pasekwykonaj.Cells.Add(Label1Text, Ui.AppServices.Forms.Form_Glowna.MyFontB, rozmiar_liter, Category1Color, Nothing, 0)
         End If
 
-        If Ui.AppServices.Forms.Znaczniki_Opis.sb_K2.Value = True Then
+        If Ui.AppServices.Forms.Znaczniki_Opis.InkSwitch2.Value = True Then
             table_pasekwykonaj.Columns.Add(Ui.AppServices.Forms.Form_Glowna.MyFontB.GetTextWidth(Label2Text, rozmiar_liter))
             tableRow_pasekwykonaj.Cells.Add(Label2Text, Ui.AppServices.Forms.Form_Glowna.MyFontB, rozmiar_liter, Category2Color, Nothing, 0)
         End If
 
-        If Ui.AppServices.Forms.Znaczniki_Opis.sb_K3.Value = True Then
+        If Ui.AppServices.Forms.Znaczniki_Opis.InkSwitch3.Value = True Then
             table_pasekwykonaj.Columns.Add(Ui.AppServices.Forms.Form_Glowna.MyFontB.GetTextWidth(Label3Text, rozmiar_liter))
             tableRow_pasekwykonaj.Cells.Add(Label3Text, Ui.AppServices.Forms.Form_Glowna.MyFontB, rozmiar_liter, Category3Color, Nothing, 0)
         End If
 
-        If Ui.AppServices.Forms.Znaczniki_Opis.sb_K4.Value = True Then
+        If Ui.AppServices.Forms.Znaczniki_Opis.InkSwitch4.Value = True Then
             table_pasekwykonaj.Columns.Add(Ui.AppServices.Forms.Form_Glowna.MyFontB.GetTextWidth(Label4Text, rozmiar_liter))
             tableRow_pasekwykonaj.Cells.Add(Label4Text, Ui.AppServices.Forms.Form_Glowna.MyFontB, rozmiar_liter, DefaultTextColor, Nothing, 0)
         End If

@@ -21,7 +21,7 @@ Partial Public Class Form_PasekWykonaj
     Sub PrzygotujOpis(ByVal aktualna_skladka As String, ByVal aktualny_arkusz As String, ByVal aktualna_strona As String)
 
 
-        If Znaczniki_Opis.sb_K1.Value = True Then
+        If Znaczniki_Opis.InkSwitch1.Value = True Then
             ' The label is uppercased before LookupString(40474) is appended and before the
             ' Replace runs, so the replacement text keeps its own case here. The Replace also
             ' covers the appended suffix.
@@ -30,19 +30,19 @@ Partial Public Class Form_PasekWykonaj
             Label1Text = ""
         End If
 
-        If Znaczniki_Opis.sb_K2.Value = True Then
+        If Znaczniki_Opis.InkSwitch2.Value = True Then
             Label2Text = Replace(CType(Znaczniki_Opis.K2_text, TextBox).Text.ToUpper + StringTable.StringTable.LookupString(40474), StringTable.StringTable.LookupString(44418), StringTable.StringTable.LookupString(39170))
         Else
             Label2Text = ""
         End If
 
-        If Znaczniki_Opis.sb_K3.Value = True Then
+        If Znaczniki_Opis.InkSwitch3.Value = True Then
             Label3Text = Replace(CType(Znaczniki_Opis.K3_text, TextBox).Text.ToUpper + StringTable.StringTable.LookupString(40474), StringTable.StringTable.LookupString(44418), StringTable.StringTable.LookupString(39170))
         Else
             Label3Text = ""
         End If
 
-        If Znaczniki_Opis.sb_K4.Value = True Then
+        If Znaczniki_Opis.InkSwitch4.Value = True Then
             Label4Text = Replace(CType(Znaczniki_Opis.K4_text, TextBox).Text.ToUpper + StringTable.StringTable.LookupString(40474), StringTable.StringTable.LookupString(44418), StringTable.StringTable.LookupString(39170))
         Else
             Label4Text = ""

@@ -14,29 +14,29 @@ Partial Public Class Form_PasekWykonaj
         Dim Opis_zn_KID As String
 
         ' A disabled label is emptied so its length counts as 0 in the table width.
-        If Znaczniki_Opis.sb_K1.Value = True Then
+        If Znaczniki_Opis.InkSwitch1.Value = True Then
             Label1Text = Znaczniki_Opis.K1_text.Text
         Else
             Label1Text = ""
         End If
-        If Znaczniki_Opis.sb_K2.Value = True Then
+        If Znaczniki_Opis.InkSwitch2.Value = True Then
             Label2Text = Znaczniki_Opis.K2_text.Text
         Else
             Label2Text = ""
         End If
-        If Znaczniki_Opis.sb_K3.Value = True Then
+        If Znaczniki_Opis.InkSwitch3.Value = True Then
             Label3Text = Znaczniki_Opis.K3_text.Text
         Else
             Label3Text = ""
         End If
-        If Znaczniki_Opis.sb_K4.Value = True Then
+        If Znaczniki_Opis.InkSwitch4.Value = True Then
             Label4Text = Znaczniki_Opis.K4_text.Text
         Else
             Label4Text = ""
         End If
 
         'dodanie opisu dla kolorów spotowych
-        If (Znaczniki_Opis.sb_K5.Value = True) And (Not (Znaczniki_Opis.K5_text.Text = "")) And (Not (Znaczniki_Opis.K5_text.Text = "Własny kolor")) Then
+        If (Znaczniki_Opis.InkSwitch5.Value = True) And (Not (Znaczniki_Opis.K5_text.Text = "")) And (Not (Znaczniki_Opis.K5_text.Text = "Własny kolor")) Then
             ' Removing first replaces an entry with the same name, so a re-registered spot colour
             ' takes its latest CMYK values.
             SettingsExporter.FontCache.Remove(Znaczniki_Opis.K5_text.Text)
@@ -44,15 +44,15 @@ Partial Public Class Form_PasekWykonaj
             ' the cells are built.
             SettingsExporter.FontCache.Add(Znaczniki_Opis.K5_text.Text, Znaczniki_Opis.Tablica_C_Opis(5) & "," & Znaczniki_Opis.Tablica_M_Opis(5) & "," & Znaczniki_Opis.Tablica_Y_Opis(5) & "," & Znaczniki_Opis.Tablica_K_Opis(5))
         End If
-        If (Znaczniki_Opis.sb_K6.Value = True) And (Not (Znaczniki_Opis.K6_text.Text = "")) And (Not (Znaczniki_Opis.K6_text.Text = "Własny kolor")) Then
+        If (Znaczniki_Opis.InkSwitch6.Value = True) And (Not (Znaczniki_Opis.K6_text.Text = "")) And (Not (Znaczniki_Opis.K6_text.Text = "Własny kolor")) Then
             SettingsExporter.FontCache.Remove(Znaczniki_Opis.K6_text.Text)
             SettingsExporter.FontCache.Add(Znaczniki_Opis.K6_text.Text, Znaczniki_Opis.Tablica_C_Opis(6) & "," & Znaczniki_Opis.Tablica_M_Opis(6) & "," & Znaczniki_Opis.Tablica_Y_Opis(6) & "," & Znaczniki_Opis.Tablica_K_Opis(6))
         End If
-        If (Znaczniki_Opis.sb_K7.Value = True) And (Not (Znaczniki_Opis.K7_text.Text = "")) And (Not (Znaczniki_Opis.K7_text.Text = "Własny kolor")) Then
+        If (Znaczniki_Opis.InkSwitch7.Value = True) And (Not (Znaczniki_Opis.K7_text.Text = "")) And (Not (Znaczniki_Opis.K7_text.Text = "Własny kolor")) Then
             SettingsExporter.FontCache.Remove(Znaczniki_Opis.K7_text.Text)
             SettingsExporter.FontCache.Add(Znaczniki_Opis.K7_text.Text, Znaczniki_Opis.Tablica_C_Opis(7) & "," & Znaczniki_Opis.Tablica_M_Opis(7) & "," & Znaczniki_Opis.Tablica_Y_Opis(7) & "," & Znaczniki_Opis.Tablica_K_Opis(7))
         End If
-        If (Znaczniki_Opis.sb_K8.Value = True) And (Not (Znaczniki_Opis.K8_text.Text = "")) And (Not (Znaczniki_Opis.K8_text.Text = "Własny kolor")) Then
+        If (Znaczniki_Opis.InkSwitch8.Value = True) And (Not (Znaczniki_Opis.K8_text.Text = "")) And (Not (Znaczniki_Opis.K8_text.Text = "Własny kolor")) Then
             SettingsExporter.FontCache.Remove(Znaczniki_Opis.K8_text.Text)
             SettingsExporter.FontCache.Add(Znaczniki_Opis.K8_text.Text, Znaczniki_Opis.Tablica_C_Opis(8) & "," & Znaczniki_Opis.Tablica_M_Opis(8) & "," & Znaczniki_Opis.Tablica_Y_Opis(8) & "," & Znaczniki_Opis.Tablica_K_Opis(8))
         End If
@@ -106,10 +106,10 @@ Partial Public Class Form_PasekWykonaj
         Table_Page_e1.Angle = 270
         With Table_Page_e1
 
-            If Znaczniki_Opis.sb_K1.Value = True Then .Columns.Add((Opis_lenght_c + 1) * Ofset_X) ' dodaję
-            If Znaczniki_Opis.sb_K2.Value = True Then .Columns.Add((Opis_lenght_m + 1) * Ofset_X) ' dodaję
-            If Znaczniki_Opis.sb_K3.Value = True Then .Columns.Add((Opis_lenght_y + 1) * Ofset_X) ' dodaję
-            If Znaczniki_Opis.sb_K4.Value = True Then .Columns.Add((Opis_lenght_k + 1) * Ofset_X) ' dodaję
+            If Znaczniki_Opis.InkSwitch1.Value = True Then .Columns.Add((Opis_lenght_c + 1) * Ofset_X) ' dodaję
+            If Znaczniki_Opis.InkSwitch2.Value = True Then .Columns.Add((Opis_lenght_m + 1) * Ofset_X) ' dodaję
+            If Znaczniki_Opis.InkSwitch3.Value = True Then .Columns.Add((Opis_lenght_y + 1) * Ofset_X) ' dodaję
+            If Znaczniki_Opis.InkSwitch4.Value = True Then .Columns.Add((Opis_lenght_k + 1) * Ofset_X) ' dodaję
             ' Rebinding picks up the entries just added or replaced in FontCache.
             Form_Kolor.ComboBoxEx2.DataSource = New BindingSource(SettingsExporter.FontCache, Nothing)
             Form_Kolor.ComboBoxEx2.DisplayMember = "Key"
@@ -152,10 +152,10 @@ Partial Public Class Form_PasekWykonaj
 
             ' Cells use the same flags and order as the columns above; a mismatch would put text
             ' under another column's width.
-            If Znaczniki_Opis.sb_K1.Value = True Then tableRow1.Cells.Add(Label1Text, st_calibri, 5, Category1Color, Nothing, 0)
-            If Znaczniki_Opis.sb_K2.Value = True Then tableRow1.Cells.Add(Label2Text, st_calibri, 5, Category2Color, Nothing, 0)
-            If Znaczniki_Opis.sb_K3.Value = True Then tableRow1.Cells.Add(Label3Text, st_calibri, 5, Category3Color, Nothing, 0)
-            If Znaczniki_Opis.sb_K4.Value = True Then tableRow1.Cells.Add(Label4Text, st_calibri, 5, DefaultTextColor, Nothing, 0)
+            If Znaczniki_Opis.InkSwitch1.Value = True Then tableRow1.Cells.Add(Label1Text, st_calibri, 5, Category1Color, Nothing, 0)
+            If Znaczniki_Opis.InkSwitch2.Value = True Then tableRow1.Cells.Add(Label2Text, st_calibri, 5, Category2Color, Nothing, 0)
+            If Znaczniki_Opis.InkSwitch3.Value = True Then tableRow1.Cells.Add(Label3Text, st_calibri, 5, Category3Color, Nothing, 0)
+            If Znaczniki_Opis.InkSwitch4.Value = True Then tableRow1.Cells.Add(Label4Text, st_calibri, 5, DefaultTextColor, Nothing, 0)
             If SettingsExporter.FontCache.Count > 0 Then
                 For N = 1 To Form_Kolor.ComboBoxEx2.Items.Count
                     Form_Kolor.ComboBoxEx2.SelectedIndex = N - 1

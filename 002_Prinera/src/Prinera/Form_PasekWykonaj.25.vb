@@ -438,7 +438,7 @@ Partial Public Class Form_PasekWykonaj
                             ' An empty cell still gets a page: a placeholder file whose name is
                             ' built from BasePath and the series number, with page 0 and last
                             ' argument 0.
-                            Umiesc_Strone_Na_arkuszu_I_Kreator(Language.Strings.Form_PasekWykonaj_0, aktualna, 0, SettingsExporter.BasePath & Language.Strings.Form_PasekWykonaj_1 & szereg_temp & Language.Strings.Form_PasekWykonaj_2, _countB, _countA, 0)
+                            Umiesc_Strone_Na_arkuszu_I_Kreator(StringTable.StringTable.LookupString(111610), aktualna, 0, Nothing, _countB, _countA, 0)
                         End If
 
 
@@ -448,12 +448,12 @@ Partial Public Class Form_PasekWykonaj
                             ' place; a row with no value there falls back to the same placeholder
                             ' as an empty cell.
                             If Form_Glowna.DGW_ListaPlikowI.Rows(ImpositionState.PagesPerSheet - 1).Cells(6).Value <> Nothing Then
-                                Umiesc_Strone_Na_arkuszu_I_Kreator(Language.Strings.Form_PasekWykonaj_0, aktualna, ImpositionState.PagesPerSheet, Form_Glowna.DGW_ListaPlikowI.Rows(ImpositionState.PagesPerSheet - 1).Cells(6).Value.ToString, _countB, _countA, CInt(_pendingTextD))
+                                Umiesc_Strone_Na_arkuszu_I_Kreator(StringTable.StringTable.LookupString(111610), aktualna, ImpositionState.PagesPerSheet, Form_Glowna.DGW_ListaPlikowI.Rows(ImpositionState.PagesPerSheet - 1).Cells(6).Value.ToString, _countB, _countA, CInt(_pendingTextD))
                             Else
                                 ' Cleared so the fallback placement is made as an empty cell,
                                 ' matching the branch above.
                                 ImpositionState.PagesPerSheet = 0
-                                Umiesc_Strone_Na_arkuszu_I_Kreator(Language.Strings.Form_PasekWykonaj_0, aktualna, 0, SettingsExporter.BasePath & Language.Strings.Form_PasekWykonaj_1 & szereg_temp & Language.Strings.Form_PasekWykonaj_2, _countB, _countA, 0)
+                                Umiesc_Strone_Na_arkuszu_I_Kreator(StringTable.StringTable.LookupString(111610), aktualna, 0, Nothing, _countB, _countA, 0)
                             End If
                         End If
 

@@ -172,7 +172,7 @@ Partial Public Class Form_PasekWykonaj
 
         End If
         If (maz_n_z_p1n = True AndAlso (Form_Glowna.ButtonX_ZnacznikiNetto.Checked = True And Znaczniki_Netto.nud_ZnacznikiNettoDlugoscGD.Value > 0)) Then
-            ImpositionState.SourcePage.Elements.Add(New ceTe.DynamicPDF.PageElements.Line(P_znacznik_od_cieniu_PO * SettingsExporter.UnitScale, r_gora_klej_gg * SettingsExporter.UnitScale, P_znacznik_od_cieniu_PO * SettingsExporter.UnitScale, (r_gora_klej_gg + Znaczniki_Netto.nud_ZnacznikiNettoDlugoscGD.Value) * SettingsExporter.UnitScale, Znaczniki_Netto.nud_ZnacznikiNettoGrubosc.Value, Znaczniki_Netto.KZN))
+            ImpositionState.SourcePage.Elements.Add(New ceTe.DynamicPDF.PageElements.Line(P_znacznik_od_cieniu_PO * SettingsExporter.UnitScale, r_gora_klej_gg * SettingsExporter.UnitScale, P_znacznik_od_cieniu_PO * SettingsExporter.UnitScale, (r_gora_klej_gg + Znaczniki_Netto.nud_ZnacznikiNettoDlugoscGD.Value) * SettingsExporter.UnitScale, Znaczniki_Netto.nud_ZnacznikiNettoGrubosc.Value, Znaczniki_Netto.LineColor))
         End If
 
 
@@ -200,7 +200,7 @@ Partial Public Class Form_PasekWykonaj
             L_znacznik_od_cieniu_P = przesuniecie_kreski_gorny - Form_Glowna.NUD_Sl_i.Value
         End If
         If (maz_n_z_p1n = True AndAlso (Form_Glowna.ButtonX_ZnacznikiNetto.Checked = True And Znaczniki_Netto.nud_ZnacznikiNettoDlugoscGD.Value > 0)) Then
-            ImpositionState.SourcePage.Elements.Add(New ceTe.DynamicPDF.PageElements.Line(L_znacznik_od_cieniu_P * SettingsExporter.UnitScale, r_gora_klej_gg * SettingsExporter.UnitScale, L_znacznik_od_cieniu_P * SettingsExporter.UnitScale, (r_gora_klej_gg + Znaczniki_Netto.nud_ZnacznikiNettoDlugoscGD.Value) * SettingsExporter.UnitScale, Znaczniki_Netto.nud_ZnacznikiNettoGrubosc.Value, Znaczniki_Netto.KZN))
+            ImpositionState.SourcePage.Elements.Add(New ceTe.DynamicPDF.PageElements.Line(L_znacznik_od_cieniu_P * SettingsExporter.UnitScale, r_gora_klej_gg * SettingsExporter.UnitScale, L_znacznik_od_cieniu_P * SettingsExporter.UnitScale, (r_gora_klej_gg + Znaczniki_Netto.nud_ZnacznikiNettoDlugoscGD.Value) * SettingsExporter.UnitScale, Znaczniki_Netto.nud_ZnacznikiNettoGrubosc.Value, Znaczniki_Netto.LineColor))
         End If
 
 

@@ -109,9 +109,9 @@ Partial Public Class Form_PasekWykonaj
 
                         ' The left/right shift is added on the left and taken off on the right, so
                         ' the sum of the two margins does not change. Example: shift 3 turns 10/10
-                        ' into 13/7. Plate 1 reads ShiftPnpNumeric and plate 2 reads nud_PP.
-                        My.Settings.MarginesLewy = My.Settings.MarginesLewy + korektaH_prev_plyta + CSng(Form_PrzesuniecieLP_na_plycie.ShiftPnpNumeric.Value)
-                        My.Settings.MarginesPrawy = My.Settings.MarginesPrawy + korektaH_prev_plyta - CSng(Form_PrzesuniecieLP_na_plycie.ShiftPnpNumeric.Value)
+                        ' into 13/7. Plate 1 reads nud_PNP and plate 2 reads nud_PP.
+                        My.Settings.MarginesLewy = My.Settings.MarginesLewy + korektaH_prev_plyta + CSng(Form_PrzesuniecieLP_na_plycie.nud_PNP.Value)
+                        My.Settings.MarginesPrawy = My.Settings.MarginesPrawy + korektaH_prev_plyta - CSng(Form_PrzesuniecieLP_na_plycie.nud_PNP.Value)
                         My.Settings.MarginesGorny += korektaV_prev_plyta
                     End If
 
@@ -356,7 +356,7 @@ Partial Public Class Form_PasekWykonaj
                             ' shift. The size and y stay the same for both plates.
                             If zab = 1 Then
                                 'Top Left
-                                ImpositionState.SourcePage.Elements.Add(New PageElements.Rectangle((korektaH_prev_plyta + CSng(Form_PrzesuniecieLP_na_plycie.ShiftPnpNumeric.Value)) * SettingsExporter.UnitScale,
+                                ImpositionState.SourcePage.Elements.Add(New PageElements.Rectangle((korektaH_prev_plyta + CSng(Form_PrzesuniecieLP_na_plycie.nud_PNP.Value)) * SettingsExporter.UnitScale,
                                              CSng(korektaV_prev_plyta * SettingsExporter.UnitScale),
                                              CSng(Form_Glowna.Final_HPZ * SettingsExporter.UnitScale),
                                              CSng(Form_Glowna.Final_VPZ * SettingsExporter.UnitScale),
@@ -395,7 +395,7 @@ Partial Public Class Form_PasekWykonaj
                         Else
                             If zab = 1 Then
                                 'Top Left
-                                ImpositionState.SourcePage.Elements.Add(New PageElements.Rectangle((korektaH_prev_plyta + CSng(Form_PrzesuniecieLP_na_plycie.ShiftPnpNumeric.Value)) * SettingsExporter.UnitScale,
+                                ImpositionState.SourcePage.Elements.Add(New PageElements.Rectangle((korektaH_prev_plyta + CSng(Form_PrzesuniecieLP_na_plycie.nud_PNP.Value)) * SettingsExporter.UnitScale,
                                                  CSng(korektaV_prev_plyta * SettingsExporter.UnitScale),
                                                  CSng(Form_Glowna.Final_HPZ * SettingsExporter.UnitScale),
                                                  CSng(Form_Glowna.Final_VPZ * SettingsExporter.UnitScale),

@@ -242,7 +242,7 @@ Partial Public Class Form_PasekWykonaj
         If Ui.AppServices.Forms.Form_Glowna.przebieg = 1 Then
             ' nazwa_uklad and _outputPath share the directory, base name and suffixes, and differ
             ' only in the last appended string.
-            nazwa_uklad = Path.GetDirectoryName(App.Geometry.ImpositionState.LastErrorCode) + StringTable.StringTable.LookupString(43462) + Path.GetFileNameWithoutExtension(App.Geometry.ImpositionState.LastErrorCode) + fraza2 + SettingsExport.SettingsExporter.LanguageCode + StringTable.StringTable.LookupString(112374)
+            nazwa_uklad = IO.Path.GetDirectoryName(App.Geometry.ImpositionState.LastErrorCode) + StringTable.StringTable.LookupString(43462) + IO.Path.GetFileNameWithoutExtension(App.Geometry.ImpositionState.LastErrorCode) + fraza2 + SettingsExport.SettingsExporter.LanguageCode + StringTable.StringTable.LookupString(112374)
             If Ui.AppServices.Forms.Form_Opcje.SB_ZapisujUstawienia.Value = True And SettingsExport.SettingsExporter.ErrorLevelSetting <> StringTable.StringTable.LookupString(111862) Then
                 ZAPISZ_USTAWIENIA(nazwa_uklad, False) 'Zapisuje ustawianai bez wyswietlania informacji o zapisie
             End If
@@ -251,7 +251,7 @@ Partial Public Class Form_PasekWykonaj
         ' source extension, so the suffixes land before the new ending. For example, dir\job.pdf
         ' gives dir, the looked-up string, job, fraza2, LanguageCode and the ending, in that
         ' order.
-        _outputPath = Path.GetDirectoryName(App.Geometry.ImpositionState.LastErrorCode) + StringTable.StringTable.LookupString(43462) + Path.GetFileNameWithoutExtension(App.Geometry.ImpositionState.LastErrorCode) + fraza2 + SettingsExport.SettingsExporter.LanguageCode + StringTable.StringTable.LookupString(43468)
+        _outputPath = IO.Path.GetDirectoryName(App.Geometry.ImpositionState.LastErrorCode) + StringTable.StringTable.LookupString(43462) + IO.Path.GetFileNameWithoutExtension(App.Geometry.ImpositionState.LastErrorCode) + fraza2 + SettingsExport.SettingsExporter.LanguageCode + StringTable.StringTable.LookupString(43468)
         ' MyDocumentMerge must be assigned before this method runs, or accessing it here throws
         ' NullReferenceException.
         MyDocumentMerge.Producer = SettingsExport.SettingsExporter.ProducerName

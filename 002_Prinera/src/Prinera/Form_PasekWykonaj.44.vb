@@ -30,7 +30,7 @@ Partial Public Class Form_PasekWykonaj
         ImpositionState.IsRotated = False
         ' Page positions are aligned first, for the AWA, ANA and 4Powielone layouts only.
         If Form_Glowna.BI_ZeszytowaAWA.Checked = True Or Form_Glowna.BI_ZeszytowaANA.Checked = True Or Form_Glowna.BI_4Powielone.Checked = True Then
-            LayoutCalculator.Wykonaj_wyrownanie_stron_poloznia_stron_zeszytow()
+            LayoutCalculator.BuildLayout()
         End If
 
         Dim NULLWIERSZ1 As Integer = 0

@@ -917,11 +917,11 @@ Namespace Prinera
 
                             ' Only pages placed without an exception are appended to
                             ' _pageDescription, each followed by przecinek.
-                            _pageDescription = _pageDescription & Strona & przecinek
+                            _pageDescription = _pageDescription & Strona & ", "
                         Catch ex As Exception
                             ' A result of 2 sets IsRotated, selects the failing row and closes
                             ' this form. Any other result leaves the page out and continues.
-                            If SettingsExporter.ShowMessageDialog(My.Resources.ResourceStrings.txtWiersz & tab & Strona & tab & My.Resources.ResourceStrings.txtBlad_wyswietlania1 & tab & My.Resources.ResourceStrings.txtMozesz_pominac_strone, My.Resources.ResourceStrings.txtKomunikat, My.Resources.ResourceStrings.txtPomin_strone, My.Resources.ResourceStrings.txtPrzerwij, "", "!"c, False) = 2 Then
+                            If SettingsExporter.ShowMessageDialog(My.Resources.ResourceStrings.txtWiersz & vbTab & Strona & vbTab & My.Resources.ResourceStrings.txtBlad_wyswietlania1 & vbTab & My.Resources.ResourceStrings.txtMozesz_pominac_strone, My.Resources.ResourceStrings.txtKomunikat, My.Resources.ResourceStrings.txtPomin_strone, My.Resources.ResourceStrings.txtPrzerwij, "", "!"c, False) = 2 Then
 
                                 ImpositionState.IsRotated = True
                                 With Form_Glowna.DGW_ListaPlikowI
@@ -971,9 +971,9 @@ Namespace Prinera
                                     NarysujSymulacje_summaryI(wiersz, kolumna, obrot, Strona_arkusza)
                                 End If
                                 ipaTest3 = Nothing
-                                _pageDescription = _pageDescription & Strona & przecinek
+                                _pageDescription = _pageDescription & Strona & ", "
                             Catch ex As Exception
-                                If SettingsExporter.ShowMessageDialog(My.Resources.ResourceStrings.txtWiersz & tab & Strona & tab & My.Resources.ResourceStrings.txtBlad_wyswietlania1 & tab & My.Resources.ResourceStrings.txtMozesz_pominac_strone, My.Resources.ResourceStrings.txtKomunikat, My.Resources.ResourceStrings.txtPomin_strone, My.Resources.ResourceStrings.txtPrzerwij, "", "!"c, False) = 2 Then
+                                If SettingsExporter.ShowMessageDialog(My.Resources.ResourceStrings.txtWiersz & vbTab & Strona & vbTab & My.Resources.ResourceStrings.txtBlad_wyswietlania1 & vbTab & My.Resources.ResourceStrings.txtMozesz_pominac_strone, My.Resources.ResourceStrings.txtKomunikat, My.Resources.ResourceStrings.txtPomin_strone, My.Resources.ResourceStrings.txtPrzerwij, "", "!"c, False) = 2 Then
 
                                     ImpositionState.IsRotated = True
                                     With Form_Glowna.DGW_ListaPlikowI
@@ -1019,7 +1019,7 @@ Namespace Prinera
                             If ipaTest3.Angle >= 360 Then
                                 ipaTest3.Angle -= 360
                             End If
-                            _pageDescription = _pageDescription & Strona & przecinek
+                            _pageDescription = _pageDescription & Strona & ", "
                             NarysujSymulacjeI(ipaTest3, wiersz, kolumna, ipaTest3.Angle, Strona_arkusza)
                         Else
                             NarysujSymulacjeI(Nothing, wiersz, kolumna, obrot, Strona_arkusza)
@@ -1063,7 +1063,7 @@ Namespace Prinera
                         imp.Angle -= 360
                     End If
 
-                    _pageDescription = _pageDescription & Strona & przecinek
+                    _pageDescription = _pageDescription & Strona & ", "
                     NarysujSymulacjeI(imp, wiersz, kolumna, imp.Angle, Strona_arkusza)
                 Else
                     NarysujSymulacjeI(Nothing, wiersz, kolumna, obrot, Strona_arkusza)

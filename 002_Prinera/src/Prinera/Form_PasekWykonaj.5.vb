@@ -51,8 +51,8 @@ Partial Public Class Form_PasekWykonaj
                     My.Settings.MarginesLewy = MarginesLewy
                     My.Settings.MarginesPrawy = MarginesPrawy
                     If i = 1 Then
-                        My.Settings.MarginesLewy = My.Settings.MarginesLewy + System.Convert.ToSingle(Form_PrzesuniecieLP_na_plycie.ShiftPnpNumeric.Value)
-                        My.Settings.MarginesPrawy = My.Settings.MarginesPrawy - System.Convert.ToSingle(Form_PrzesuniecieLP_na_plycie.ShiftPnpNumeric.Value)
+                        My.Settings.MarginesLewy = My.Settings.MarginesLewy + System.Convert.ToSingle(Form_PrzesuniecieLP_na_plycie.nud_PNP.Value)
+                        My.Settings.MarginesPrawy = My.Settings.MarginesPrawy - System.Convert.ToSingle(Form_PrzesuniecieLP_na_plycie.nud_PNP.Value)
                     End If
                     If i = 2 Then
                         My.Settings.MarginesLewy = My.Settings.MarginesLewy + System.Convert.ToSingle(Form_PrzesuniecieLP_na_plycie.nud_PP.Value)
@@ -63,8 +63,8 @@ Partial Public Class Form_PasekWykonaj
                     My.Settings.MarginesLewy = MarginesLewy
                     My.Settings.MarginesPrawy = MarginesPrawy
                     If i = 1 Then
-                        My.Settings.MarginesLewy = My.Settings.MarginesLewy + System.Convert.ToSingle(Form_PrzesuniecieLP_na_plycie.ShiftPnpNumeric.Value)
-                        My.Settings.MarginesPrawy = My.Settings.MarginesPrawy - System.Convert.ToSingle(Form_PrzesuniecieLP_na_plycie.ShiftPnpNumeric.Value)
+                        My.Settings.MarginesLewy = My.Settings.MarginesLewy + System.Convert.ToSingle(Form_PrzesuniecieLP_na_plycie.nud_PNP.Value)
+                        My.Settings.MarginesPrawy = My.Settings.MarginesPrawy - System.Convert.ToSingle(Form_PrzesuniecieLP_na_plycie.nud_PNP.Value)
                     End If
                     If i = 2 Then
                         My.Settings.MarginesLewy = My.Settings.MarginesLewy + System.Convert.ToSingle(Form_PrzesuniecieLP_na_plycie.nud_PP.Value)
@@ -75,8 +75,8 @@ Partial Public Class Form_PasekWykonaj
                     My.Settings.MarginesLewy = MarginesLewy
                     My.Settings.MarginesPrawy = MarginesPrawy
                     If i = 1 Then
-                        My.Settings.MarginesLewy = My.Settings.MarginesLewy + System.Convert.ToSingle(Form_PrzesuniecieLP_na_plycie.ShiftPnpNumeric.Value)
-                        My.Settings.MarginesPrawy = My.Settings.MarginesPrawy - System.Convert.ToSingle(Form_PrzesuniecieLP_na_plycie.ShiftPnpNumeric.Value)
+                        My.Settings.MarginesLewy = My.Settings.MarginesLewy + System.Convert.ToSingle(Form_PrzesuniecieLP_na_plycie.nud_PNP.Value)
+                        My.Settings.MarginesPrawy = My.Settings.MarginesPrawy - System.Convert.ToSingle(Form_PrzesuniecieLP_na_plycie.nud_PNP.Value)
                     End If
                     If i = 2 Then
                         My.Settings.MarginesLewy = My.Settings.MarginesLewy + System.Convert.ToSingle(Form_PrzesuniecieLP_na_plycie.nud_PP.Value)

@@ -121,9 +121,9 @@ Partial Public Class Form_PasekWykonaj
                         ' The side shift is added on the left and subtracted on the right, so the
                         ' total horizontal margin stays the same and a positive value moves the
                         ' content right. Example: bleed 5, korektaH 145 and shift 3 give left 153
-                        ' and right 147. Side 1 reads ShiftPnpNumeric and side 2 reads nud_PP.
-                        My.Settings.MarginesLewy = My.Settings.MarginesLewy + korektaH_prev_plyta + CSng(Form_PrzesuniecieLP_na_plycie.ShiftPnpNumeric.Value)
-                        My.Settings.MarginesPrawy = My.Settings.MarginesPrawy + korektaH_prev_plyta - CSng(Form_PrzesuniecieLP_na_plycie.ShiftPnpNumeric.Value)
+                        ' and right 147. Side 1 reads nud_PNP and side 2 reads nud_PP.
+                        My.Settings.MarginesLewy = My.Settings.MarginesLewy + korektaH_prev_plyta + CSng(Form_PrzesuniecieLP_na_plycie.nud_PNP.Value)
+                        My.Settings.MarginesPrawy = My.Settings.MarginesPrawy + korektaH_prev_plyta - CSng(Form_PrzesuniecieLP_na_plycie.nud_PNP.Value)
                         My.Settings.MarginesGorny = My.Settings.MarginesGorny + korektaV_prev_plyta
                     End If
                     If (aktualnaStronaNakladu = 2) Then
@@ -331,7 +331,7 @@ Partial Public Class Form_PasekWykonaj
                             If (aktualnaStronaNakladu = 1) Then
                                 ' This adds the same side shift that was applied to the margins,
                                 ' so the outline follows the shifted content.
-                                SourcePage.Elements.Add(New Rectangle(CSng((korektaH_prev_plyta + Form_PrzesuniecieLP_na_plycie.ShiftPnpNumeric.Value) * UnitScale), korektaV_prev_plyta * UnitScale, CSng(Form_Glowna.Final_HPZ * UnitScale), CSng(Form_Glowna.Final_VPZ * UnitScale), clrPoznan, CSng(0.5 * UnitScale), LineStyle.Solid))
+                                SourcePage.Elements.Add(New Rectangle(CSng((korektaH_prev_plyta + Form_PrzesuniecieLP_na_plycie.nud_PNP.Value) * UnitScale), korektaV_prev_plyta * UnitScale, CSng(Form_Glowna.Final_HPZ * UnitScale), CSng(Form_Glowna.Final_VPZ * UnitScale), clrPoznan, CSng(0.5 * UnitScale), LineStyle.Solid))
                             End If
                             If (aktualnaStronaNakladu = 2) Then
                                 SourcePage.Elements.Add(New Rectangle(CSng((korektaH_prev_plyta + Form_PrzesuniecieLP_na_plycie.nud_PP.Value) * UnitScale), korektaV_prev_plyta * UnitScale, CSng(Form_Glowna.Final_HPZ * UnitScale), CSng(Form_Glowna.Final_VPZ * UnitScale), clrPoznan, CSng(0.5 * UnitScale), LineStyle.Solid))
@@ -349,7 +349,7 @@ Partial Public Class Form_PasekWykonaj
                             End If
                         Else
                             If (aktualnaStronaNakladu = 1) Then
-                                SourcePage.Elements.Add(New Rectangle(CSng((korektaH_prev_plyta + Form_PrzesuniecieLP_na_plycie.ShiftPnpNumeric.Value) * UnitScale), korektaV_prev_plyta * UnitScale, CSng(Form_Glowna.Final_HPZ * UnitScale), CSng(Form_Glowna.Final_VPZ * UnitScale), clrPoznan, CSng(0.5 * UnitScale), LineStyle.Solid))
+                                SourcePage.Elements.Add(New Rectangle(CSng((korektaH_prev_plyta + Form_PrzesuniecieLP_na_plycie.nud_PNP.Value) * UnitScale), korektaV_prev_plyta * UnitScale, CSng(Form_Glowna.Final_HPZ * UnitScale), CSng(Form_Glowna.Final_VPZ * UnitScale), clrPoznan, CSng(0.5 * UnitScale), LineStyle.Solid))
                             End If
                             If (aktualnaStronaNakladu = 2) Then
                                 SourcePage.Elements.Add(New Rectangle(CSng((korektaH_prev_plyta + Form_PrzesuniecieLP_na_plycie.nud_PP.Value) * UnitScale), korektaV_prev_plyta * UnitScale, CSng(Form_Glowna.Final_HPZ * UnitScale), CSng(Form_Glowna.Final_VPZ * UnitScale), clrPoznan, CSng(0.5 * UnitScale), LineStyle.Solid))
@@ -685,7 +685,7 @@ Partial Public Class Form_PasekWykonaj
                 ' that side's stream and any error there is ignored, so the message below reports
                 ' only failures outside that inner block.
                 If Form_Glowna.btn_PreviewTrueI.Checked Then
-                    DrawOnPDF(pdfDocWynik, OutputDirectory, False)
+                    SaveDocument(pdfDocWynik, OutputDirectory, False)
                 Else
                     Try
                         If (aktualnaStronaNakladu > 2) Then aktualnaStronaNakladu = 2

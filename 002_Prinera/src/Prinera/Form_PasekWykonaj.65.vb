@@ -218,7 +218,7 @@ If ImpositionState.PagesPerSheet <> Nothing Then
     If Form_Opcje.SB_RysujKod.Value = True Then
         ' The start position and bar height 48 are placeholders here; X and Y are replaced below
         ' once the label geometry is known.
-        Dim barK_sym As Code128 = New Code128(Path.GetFileNameWithoutExtension(Form_Glowna.DGW_ListaPlikowI.Item(2, ImpositionState.PagesPerSheet - 1).Value.ToString), _floatOffsetB, _floatOffsetC, 48, 0.75!)
+        Dim barK_sym As Code128 = New Code128(IO.Path.GetFileNameWithoutExtension(Form_Glowna.DGW_ListaPlikowI.Item(2, ImpositionState.PagesPerSheet - 1).Value.ToString), _floatOffsetB, _floatOffsetC, 48, 0.75!)
         barK_sym.Color = DefaultTextColor
         barK_sym.Font = Form_Glowna.MyFontNormalH
         barK_sym.FontSize = 10
@@ -313,7 +313,7 @@ If ImpositionState.PagesPerSheet <> Nothing Then
             .CellDefault.Border.LineStyle = ceTe.DynamicPDF.LineStyle.None
             ' The caption is the file name without extension from column 2, then column 1 of the
             ' same row, each followed by " / ".
-            .Cells.Add(Path.GetFileNameWithoutExtension(Form_Glowna.DGW_ListaPlikowI.Item(2, ImpositionState.PagesPerSheet - 1).Value.ToString) & " / " & Form_Glowna.DGW_ListaPlikowI.Item(1, ImpositionState.PagesPerSheet - 1).Value.ToString & " / ")
+            .Cells.Add(IO.Path.GetFileNameWithoutExtension(Form_Glowna.DGW_ListaPlikowI.Item(2, ImpositionState.PagesPerSheet - 1).Value.ToString) & " / " & Form_Glowna.DGW_ListaPlikowI.Item(1, ImpositionState.PagesPerSheet - 1).Value.ToString & " / ")
         End With
 
         ' The outer table is placed at the rotation anchor with width and height swapped for

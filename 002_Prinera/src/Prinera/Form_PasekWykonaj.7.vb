@@ -75,14 +75,14 @@ Partial Public Class Form_PasekWykonaj
 
                     ' Shifting the layout adds the shift to the left margin and subtracts it from
                     ' the right, so their sum stays fixed. Example: left 10, right 10 and shift 3
-                    ' give 13 and 7. The front uses ShiftPnpNumeric and the back uses nud_PP.
+                    ' give 13 and 7. The front uses nud_PNP and the back uses nud_PP.
                     My.Settings.MarginesLewy = MarginesyTMP1
                     My.Settings.MarginesPrawy = MarginesyTMP2
 
                     If kk Mod 2 = 1 Then
 
-                        My.Settings.MarginesLewy = My.Settings.MarginesLewy + CType(Form_PrzesuniecieLP_na_plycie.ShiftPnpNumeric.Value, Single)
-                        My.Settings.MarginesPrawy = My.Settings.MarginesPrawy - CType(Form_PrzesuniecieLP_na_plycie.ShiftPnpNumeric.Value, Single)
+                        My.Settings.MarginesLewy = My.Settings.MarginesLewy + CType(Form_PrzesuniecieLP_na_plycie.nud_PNP.Value, Single)
+                        My.Settings.MarginesPrawy = My.Settings.MarginesPrawy - CType(Form_PrzesuniecieLP_na_plycie.nud_PNP.Value, Single)
 
                     End If
 
@@ -106,8 +106,8 @@ Partial Public Class Form_PasekWykonaj
 
                     If kk Mod 2 = 1 Then
 
-                        My.Settings.MarginesLewy = My.Settings.MarginesLewy + CType(Form_PrzesuniecieLP_na_plycie.ShiftPnpNumeric.Value, Single)
-                        My.Settings.MarginesPrawy = My.Settings.MarginesPrawy - CType(Form_PrzesuniecieLP_na_plycie.ShiftPnpNumeric.Value, Single)
+                        My.Settings.MarginesLewy = My.Settings.MarginesLewy + CType(Form_PrzesuniecieLP_na_plycie.nud_PNP.Value, Single)
+                        My.Settings.MarginesPrawy = My.Settings.MarginesPrawy - CType(Form_PrzesuniecieLP_na_plycie.nud_PNP.Value, Single)
 
                     End If
 
@@ -129,8 +129,8 @@ Partial Public Class Form_PasekWykonaj
 
                     If kk Mod 2 = 1 Then
 
-                        My.Settings.MarginesLewy = My.Settings.MarginesLewy + CType(Form_PrzesuniecieLP_na_plycie.ShiftPnpNumeric.Value, Single)
-                        My.Settings.MarginesPrawy = My.Settings.MarginesPrawy - CType(Form_PrzesuniecieLP_na_plycie.ShiftPnpNumeric.Value, Single)
+                        My.Settings.MarginesLewy = My.Settings.MarginesLewy + CType(Form_PrzesuniecieLP_na_plycie.nud_PNP.Value, Single)
+                        My.Settings.MarginesPrawy = My.Settings.MarginesPrawy - CType(Form_PrzesuniecieLP_na_plycie.nud_PNP.Value, Single)
 
                     End If
 

@@ -42,10 +42,10 @@ Partial Public Class Form_PasekWykonaj
 
             ' The two codes are tested separately, so one cell can enable both mark sets. A cell
             ' without either code draws nothing.
-            If InStr(Form_Glowna.DataGridView_Skladka_M.Item(MojString.ustawSkrotM, Kompletm).Value, My.Resources.ResourceStrings.skrotMB) > 0 Then
+            If InStr(Form_Glowna.DataGridView_Skladka_M.Item(StringTable.StringTable.LookupString(76618), Kompletm).Value, My.Resources.ResourceStrings.skrotMB) > 0 Then
                 RysujM1 = True
             End If
-            If InStr(Form_Glowna.DataGridView_Skladka_M.Item(MojString.ustawSkrotM, Kompletm).Value, My.Resources.ResourceStrings.skrotMC) > 0 Then
+            If InStr(Form_Glowna.DataGridView_Skladka_M.Item(StringTable.StringTable.LookupString(76618), Kompletm).Value, My.Resources.ResourceStrings.skrotMC) > 0 Then
                 RysujM2 = True
             End If
 

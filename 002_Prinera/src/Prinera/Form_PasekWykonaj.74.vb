@@ -14,7 +14,7 @@ Partial Public Class Form_PasekWykonaj
 
     ''' <summary>
     ''' Adds cut ticks and an optional dashed last-cut line to ImpositionState.SourcePage on the
-    ''' edge chosen by Form_Glowna.KP. The parameter aktualna, not the field of the same name, picks
+    ''' edge chosen by Form_Glowna.KeyPoint. The parameter aktualna, not the field of the same name, picks
     ''' one of two mirrored layouts, and only 1 and 2 draw anything.
     ''' </summary>
     Public Sub RysowanieOstatniejScinki(ByVal aktualna As Integer)
@@ -29,7 +29,7 @@ Partial Public Class Form_PasekWykonaj
 
         ' The four edge checks are separate Ifs, so each one is tested even after an earlier one
         ' has matched.
-        If Form_Glowna.KP.Symbol = Form_Glowna.itemTop.Symbol Then
+        If Form_Glowna.KeyPoint.Symbol = Form_Glowna.itemTop.Symbol Then
             If aktualna = 1 Then
                 ' The loop counter is the shared ImpositionState.OutputPageCount, so after the
                 ' loop it holds the first value past the end. Starting at -10 lets the row run
@@ -65,7 +65,7 @@ Partial Public Class Form_PasekWykonaj
 
         End If
 
-        If Form_Glowna.KP.Symbol = Form_Glowna.itemBottom.Symbol Then
+        If Form_Glowna.KeyPoint.Symbol = Form_Glowna.itemBottom.Symbol Then
 
             If aktualna = 1 Then
                 For ImpositionState.OutputPageCount = -10 To CInt(SettingsExporter.PaddingTop) Step 5
@@ -95,7 +95,7 @@ Partial Public Class Form_PasekWykonaj
 
         ' The left and right edges swap axes. The loop runs over PaddingLeft, the ticks step along
         ' y, and the dashed line is vertical from y 0 to PaddingLeft.
-        If Form_Glowna.KP.Symbol = Form_Glowna.itemLeft.Symbol Then
+        If Form_Glowna.KeyPoint.Symbol = Form_Glowna.itemLeft.Symbol Then
             If aktualna = 1 Then
                 For ImpositionState.OutputPageCount = -10 To CInt(SettingsExporter.PaddingLeft) Step 5
                     'tnij poziom na marginesie
@@ -123,7 +123,7 @@ Partial Public Class Form_PasekWykonaj
 
         ' The right edge mirrors the left, so its layout 1 matches left layout 2 and its layout 2
         ' matches left layout 1.
-        If Form_Glowna.KP.Symbol = Form_Glowna.itemRight.Symbol Then
+        If Form_Glowna.KeyPoint.Symbol = Form_Glowna.itemRight.Symbol Then
 
             If aktualna = 1 Then
                 For ImpositionState.OutputPageCount = -10 To CInt(SettingsExporter.PaddingLeft) Step 5

@@ -8,20 +8,20 @@ Partial Public Class Form_PasekWykonaj
         Nazwa_pliku = System.IO.Path.GetDirectoryName(App.Geometry.ImpositionState.LastErrorCode)
 
         If SettingsExport.SettingsExporter.ActiveSourceTab = StringResources.StringTable.LookupString(71346) Then
-            If Form_LaczeniePlikow.JoinCheckA.Checked And Form_Glowna.ButtonX_Jednostronny.Checked Then
+            If Form_LaczeniePlikow.ChB_A.Checked And Form_Glowna.ButtonX_Jednostronny.Checked Then
                 Nazwa_pliku = System.IO.Path.GetDirectoryName(App.Geometry.ImpositionState.LastErrorCode)
             End If
 
-            If Form_LaczeniePlikow.JoinCheckA.Checked And (Form_Glowna.ButtonX_DwustronnyNiepelnyB.Checked Or Form_Glowna.ButtonX_DwustronnyNiepelnyC.Checked) And Not Form_Glowna.ChB_Cyfra_DodajParzysta.Value Then
+            If Form_LaczeniePlikow.ChB_A.Checked And (Form_Glowna.ButtonX_DwustronnyNiepelnyB.Checked Or Form_Glowna.ButtonX_DwustronnyNiepelnyC.Checked) And Not Form_Glowna.ChB_Cyfra_DodajParzysta.Value Then
                 Nazwa_pliku = System.IO.Path.GetDirectoryName(App.Geometry.ImpositionState.LastErrorCode)
             End If
         End If
 
         If SettingsExport.SettingsExporter.ActiveSourceTab = StringResources.StringTable.LookupString(71436) Then
-            If Form_LaczeniePlikow.JoinCheckA.Checked And CStr(Form_Glowna.DataGridView_Skladka_M(StringResources.StringTable.LookupString(77348), _countC).Value) = StringResources.StringTable.LookupString(77364) And Form_Glowna.ChB_Cyfra_DodajParzysta.Value Then
+            If Form_LaczeniePlikow.ChB_A.Checked And CStr(Form_Glowna.DataGridView_Skladka_M(StringResources.StringTable.LookupString(77348), _countC).Value) = StringResources.StringTable.LookupString(77364) And Form_Glowna.ChB_Cyfra_DodajParzysta.Value Then
                 Nazwa_pliku = SettingsExport.SettingsExporter.BasePath + StringResources.StringTable.LookupString(73234)
             End If
-            If Form_LaczeniePlikow.JoinCheckA.Checked And CStr(Form_Glowna.DataGridView_Skladka_M(StringResources.StringTable.LookupString(77348), _countC).Value) = StringResources.StringTable.LookupString(77364) And Not Form_Glowna.ChB_Cyfra_DodajParzysta.Value Then
+            If Form_LaczeniePlikow.ChB_A.Checked And CStr(Form_Glowna.DataGridView_Skladka_M(StringResources.StringTable.LookupString(77348), _countC).Value) = StringResources.StringTable.LookupString(77364) And Not Form_Glowna.ChB_Cyfra_DodajParzysta.Value Then
                 Nazwa_pliku = System.IO.Path.GetDirectoryName(App.Geometry.ImpositionState.LastErrorCode)
             End If
         End If

@@ -19,10 +19,10 @@ Partial Public Class Form_PasekWykonaj
         ' With no join option checked, JoinCheck1 becomes the default. The checks below run in
         ' order, so if several options are checked, the last one wins, and JoinCheckO overrides
         ' the rest.
-        If Form_LaczeniePlikow.JoinCheck1.Checked = False And Form_LaczeniePlikow.ChB_1O.Checked = False And Form_LaczeniePlikow.ChB_1A.Checked = False And Form_LaczeniePlikow.JoinCheckA.Checked = False And Form_LaczeniePlikow.ChB_AO.Checked = False And Form_LaczeniePlikow.ChB_1AO.Checked = False And Form_LaczeniePlikow.JoinCheckO.Checked = False Then
-            Form_LaczeniePlikow.JoinCheck1.Checked = True
+        If Form_LaczeniePlikow.ChB_1.Checked = False And Form_LaczeniePlikow.ChB_1O.Checked = False And Form_LaczeniePlikow.ChB_1A.Checked = False And Form_LaczeniePlikow.ChB_A.Checked = False And Form_LaczeniePlikow.ChB_AO.Checked = False And Form_LaczeniePlikow.ChB_1AO.Checked = False And Form_LaczeniePlikow.ChB_O.Checked = False Then
+            Form_LaczeniePlikow.ChB_1.Checked = True
         End If
-        If Form_LaczeniePlikow.JoinCheck1.Checked = True Then
+        If Form_LaczeniePlikow.ChB_1.Checked = True Then
             SettingsExporter.IsDuplexPrint = False
             SettingsExporter.IsCollated = True
             SettingsExporter.IsLandscape = False
@@ -37,7 +37,7 @@ Partial Public Class Form_PasekWykonaj
             SettingsExporter.IsCollated = True
             SettingsExporter.IsLandscape = False
         End If
-        If Form_LaczeniePlikow.JoinCheckA.Checked = True Then
+        If Form_LaczeniePlikow.ChB_A.Checked = True Then
             SettingsExporter.IsDuplexPrint = True
             SettingsExporter.IsCollated = False
             SettingsExporter.IsLandscape = False
@@ -52,7 +52,7 @@ Partial Public Class Form_PasekWykonaj
             SettingsExporter.IsCollated = True
             SettingsExporter.IsLandscape = True
         End If
-        If Form_LaczeniePlikow.JoinCheckO.Checked = True Then
+        If Form_LaczeniePlikow.ChB_O.Checked = True Then
             SettingsExporter.IsDuplexPrint = False
             SettingsExporter.IsCollated = False
             SettingsExporter.IsLandscape = True
@@ -296,7 +296,7 @@ Partial Public Class Form_PasekWykonaj
                         ' only rows equal to Usunieta are left for the next pass. The whole grid
                         ' is put back after the loop.
                         For Each row As DataGridViewRow In Form_Glowna.DGW_ListaPlikowI.Rows
-                            If Form_Glowna.DGW_ListaPlikowI(9, row.Index).Value <> Usunieta Then
+                            If Form_Glowna.DGW_ListaPlikowI(9, row.Index).Value <> "nie dotyczy" Then
                                 Form_Glowna.DGW_ListaPlikowI.Rows(row.Index).Selected = True
                             Else
                                 Form_Glowna.DGW_ListaPlikowI.Rows(row.Index).Selected = False

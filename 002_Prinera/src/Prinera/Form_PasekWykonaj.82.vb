@@ -66,7 +66,7 @@ Partial Public Class Form_PasekWykonaj
             PlikTxt.WriteLine(My.Settings.Zestaw & vbTab & Form_Opcje.SB_zmiana_rozmiaru.Value & vbTab & Form_Opcje.SB_fraza.Value & vbTab & Form_Opcje.SB_PrzeskladajAuto.Value & vbTab & Form_Opcje.SB_ZapisujUstawienia.Value & vbTab & Form_Opcje.SB_Nadpisuj.Value & vbTab & Form_Opcje.SB_ChwytNew.Value & vbTab & Form_Opcje.SB_KreatorRoznicaRozmiarow.Value & vbTab & Form_Opcje.NUD_RoznicaRozmiarow.Value & vbTab & Form_Opcje.NUD_Odstep12.Value & vbTab & "pole nazwy sumowania druków" & vbTab & Form_Opcje.SB_Ukryj.Value & vbTab & Form_Opcje.SB_Wierszami.Value & vbTab & False)
             ' Distance and thickness use the invariant culture. Tabs in the colour name become the
             ' two characters "\t" so that the name cannot split the line into extra fields.
-            PlikTxt.WriteLine(Form_Opcje.ZnacznikiCieciaOdleglosc.Value.ToString(InvariantCulture) & vbTab & Form_Opcje.ZnacznikiCieciaGrubosc.Value.ToString(InvariantCulture) & vbTab & Form_Opcje.zcSpot & vbTab & Form_Opcje.zcC & vbTab & Form_Opcje.zcK & vbTab & Form_Opcje.zcM & vbTab & Form_Opcje.zcY & vbTab & Form_Opcje.zcName.Replace(vbTab, "\t") & vbTab & Form_Opcje.zcTinta & vbTab & Form_Opcje.SB_KreatorDodajZnacznikiCiecia.Value)
+            PlikTxt.WriteLine(Form_Opcje.ZnacznikiCieciaOdleglosc.Value.ToString(InvariantCulture) & vbTab & Form_Opcje.ZnacznikiCieciaGrubosc.Value.ToString(InvariantCulture) & vbTab & Form_Opcje.zcSpot & vbTab & Form_Opcje.CutMarkCyan & vbTab & Form_Opcje.CutMarkBlack & vbTab & Form_Opcje.CutMarkMagenta & vbTab & Form_Opcje.CutMarkYellow & vbTab & Form_Opcje.zcName.Replace(vbTab, "\t") & vbTab & Form_Opcje.zcTinta & vbTab & Form_Opcje.SB_KreatorDodajZnacznikiCiecia.Value)
             PlikTxt.WriteLine(Form_Opcje.TextBoxX_Tytul.Text)
             PlikTxt.WriteLine(Form_Opcje.TextBoxX_Autor.Text)
             PlikTxt.WriteLine(Form_Opcje.TextBoxX_Temat.Text)
@@ -75,8 +75,8 @@ Partial Public Class Form_PasekWykonaj
             PlikTxt.WriteLine(My.Settings.Kod_default)
             ' Six fields: a switch, an integer input and four check boxes. The line below repeats
             ' the same layout for the other side.
-            PlikTxt.WriteLine(Form_Opcje.sb_ZMB_N_13.Value & vbTab & Form_Opcje.ii_ZMBN.Value & vbTab & Form_Opcje.chb_ZMP_N_LR.Checked & vbTab & Form_Opcje.chb_ZMP_N_L.Checked & vbTab & Form_Opcje.chb_ZMP_N_R.Checked & vbTab & Form_Opcje.chb_ZMP_N_X.Checked)
-            PlikTxt.WriteLine(Form_Opcje.sb_ZMB_P_SYM.Value & vbTab & Form_Opcje.ii_ZMBP.Value & vbTab & Form_Opcje.chb_ZMP_P_LR.Checked & vbTab & Form_Opcje.chb_ZMP_P_L.Checked & vbTab & Form_Opcje.chb_ZMP_P_R.Checked & vbTab & Form_Opcje.chb_ZMP_P_X.Checked)
+            PlikTxt.WriteLine(Form_Opcje.sb_ZMB_N_13.Value & vbTab & Form_Opcje.ValueSpinnerSecondary.Value & vbTab & Form_Opcje.chb_ZMP_N_LR.Checked & vbTab & Form_Opcje.chb_ZMP_N_L.Checked & vbTab & Form_Opcje.chb_ZMP_N_R.Checked & vbTab & Form_Opcje.chb_ZMP_N_X.Checked)
+            PlikTxt.WriteLine(Form_Opcje.sb_ZMB_P_SYM.Value & vbTab & Form_Opcje.ValueSpinnerPrimary.Value & vbTab & Form_Opcje.chb_ZMP_P_LR.Checked & vbTab & Form_Opcje.chb_ZMP_P_L.Checked & vbTab & Form_Opcje.chb_ZMP_P_R.Checked & vbTab & Form_Opcje.chb_ZMP_P_X.Checked)
             PlikTxt.WriteLine(Form_Opcje.sb_RysujSrodek12.Value)
             PlikTxt.WriteLine(Form_Opcje.SB_UmiescMakiety.Value)
             PlikTxt.WriteLine(Form_Opcje.SB_fraza2.Value)

@@ -26,7 +26,7 @@ Partial Public Class Form_PasekWykonaj
 
         Me.Refresh()
 
-        Form_Glowna.TLP48.Dock = DockStyle.None
+        Form_Glowna.TableLayoutPanelFortyEight.Dock = DockStyle.None
 
         ' Every value assigned below is a percentage on this 0 to 100 scale.
         ProgressBarX2.Maximum = 100
@@ -195,7 +195,7 @@ Partial Public Class Form_PasekWykonaj
                 ' The checkboxes are tested in this order, so when several are checked the last
                 ' one tested sets the three flags. When none is checked, the flags keep the values
                 ' just loaded from the file.
-                If Form_LaczeniePlikow.JoinCheck1.Checked = True Then
+                If Form_LaczeniePlikow.ChB_1.Checked = True Then
                     SettingsExporter.IsDuplexPrint = False
                     SettingsExporter.IsCollated = True
                     SettingsExporter.IsLandscape = False
@@ -213,7 +213,7 @@ Partial Public Class Form_PasekWykonaj
                     SettingsExporter.IsLandscape = False
                 End If
 
-                If Form_LaczeniePlikow.JoinCheckA.Checked = True Then
+                If Form_LaczeniePlikow.ChB_A.Checked = True Then
                     SettingsExporter.IsDuplexPrint = True
                     SettingsExporter.IsCollated = False
                     SettingsExporter.IsLandscape = False
@@ -231,7 +231,7 @@ Partial Public Class Form_PasekWykonaj
                     SettingsExporter.IsLandscape = True
                 End If
 
-                If Form_LaczeniePlikow.JoinCheckO.Checked = True Then
+                If Form_LaczeniePlikow.ChB_O.Checked = True Then
                     SettingsExporter.IsDuplexPrint = False
                     SettingsExporter.IsCollated = False
                     SettingsExporter.IsLandscape = True
@@ -390,7 +390,7 @@ Partial Public Class Form_PasekWykonaj
                 SettingsExporter.ActiveSourceTab = ""
                 Form_Glowna.CMD_RibbonTabItem_MULTI_Click.Execute()
 
-                Form_Glowna.TLP48.Dock = DockStyle.None
+                Form_Glowna.TableLayoutPanelFortyEight.Dock = DockStyle.None
 
 
                 SheetFileLoader.LoadFileListM(nazwa_pliku)
@@ -398,7 +398,7 @@ Partial Public Class Form_PasekWykonaj
                 ProgressBarX2.Value = 77
                 ProgressBarX2.Text = ProgressBarX2.Value & " %"
                 LabelX1.Text = "Rozpoczynam rysowanie arkusza"
-                Form_Glowna.TLP48.Dock = DockStyle.None
+                Form_Glowna.TableLayoutPanelFortyEight.Dock = DockStyle.None
 
                 Form_Glowna.Weryfikuj_po_wczytaniu()
 
@@ -406,7 +406,7 @@ Partial Public Class Form_PasekWykonaj
                 ProgressBarX2.Value = 80
                 ProgressBarX2.Text = ProgressBarX2.Value & " %"
                 LabelX1.Text = "Podsumowuję stronice netto"
-                Form_Glowna.TLP48.Dock = DockStyle.None
+                Form_Glowna.TableLayoutPanelFortyEight.Dock = DockStyle.None
 
 
                 SheetFileLoader.LoadFoldSettings(nazwa_pliku)
@@ -415,7 +415,7 @@ Partial Public Class Form_PasekWykonaj
                 ProgressBarX2.Value = 84
                 ProgressBarX2.Text = ProgressBarX2.Value & " %"
                 LabelX1.Text = "Szukam ostatniej etykiety kolorów"
-                Form_Glowna.TLP48.Dock = DockStyle.None
+                Form_Glowna.TableLayoutPanelFortyEight.Dock = DockStyle.None
 
                 LayoutCalculator.RebuildOutputColumns()
 
@@ -436,20 +436,20 @@ Partial Public Class Form_PasekWykonaj
                 SettingsExporter.IsGridVisible = False
 
                 SettingsExporter.IsLoading = False
-                Form_Glowna.TLP48.Dock = DockStyle.None
+                Form_Glowna.TableLayoutPanelFortyEight.Dock = DockStyle.None
                 LayoutCalculator.FillSchemaList(LayoutCalculator.GroupSize)
 
                 ProgressBarX2.Value = 88
                 ProgressBarX2.Text = ProgressBarX2.Value & " %"
                 LabelX1.Text = "Sprawdzam ustawienia kierunku przesunięcia"
-                Form_Glowna.TLP48.Dock = DockStyle.None
+                Form_Glowna.TableLayoutPanelFortyEight.Dock = DockStyle.None
                 Form_Glowna.CBox_SchematFalcowania.SelectedItem = LayoutCalculator.SourceFileName
                 LayoutCalculator.ComputeSheetLayout(LayoutCalculator.SourceFileName)
 
                 ProgressBarX2.Value = 90
                 ProgressBarX2.Text = ProgressBarX2.Value & " %"
                 LabelX1.Text = "Szukam ostatniej etykiety kolorów"
-                Form_Glowna.TLP48.Dock = DockStyle.None
+                Form_Glowna.TableLayoutPanelFortyEight.Dock = DockStyle.None
 
                 SheetFileLoader.LoadPremiumGrid(nazwa_pliku)
 
@@ -465,12 +465,12 @@ Partial Public Class Form_PasekWykonaj
                 ProgressBarX2.Value = 94
                 ProgressBarX2.Text = ProgressBarX2.Value & " %"
                 LabelX1.Text = "Szukam ostatniej etykiety kolorów"
-                Form_Glowna.TLP48.Dock = DockStyle.None
+                Form_Glowna.TableLayoutPanelFortyEight.Dock = DockStyle.None
 
                 SettingsExporter.RecalculateLabelLayout()
 
 
-                Form_Glowna.TLP48.Dock = DockStyle.None
+                Form_Glowna.TableLayoutPanelFortyEight.Dock = DockStyle.None
 
                 SettingsExporter.MarkUsedFiles()
             End If
@@ -511,31 +511,31 @@ Partial Public Class Form_PasekWykonaj
 
             SettingsExporter.ActiveSourceTab = ""
             ' The tab command is re-run only when TempFolder matches the looked-up string and that
-            ' tab is visible. TLP48 is docked to Fill only when ValidatePageCount passes.
+            ' tab is visible. TableLayoutPanelFortyEight is docked to Fill only when ValidatePageCount passes.
             ' Otherwise it stays undocked, as it was kept through the whole load.
             If SettingsExporter.TempFolder = StringTable.StringTable.LookupString(71436) And Form_Glowna.RibbonTabItem_MULTI.Visible = True Then
-                Form_Glowna.TLP48.Dock = DockStyle.None
+                Form_Glowna.TableLayoutPanelFortyEight.Dock = DockStyle.None
                 Form_Glowna.CMD_RibbonTabItem_MULTI_Click.Execute()
-                Form_Glowna.TLP48.Dock = DockStyle.None
+                Form_Glowna.TableLayoutPanelFortyEight.Dock = DockStyle.None
 
                 If LayoutCalculator.ValidatePageCount() = True Then
                     LayoutCalculator.RefreshLayoutButtons(False)
-                    Form_Glowna.TLP48.Dock = DockStyle.Fill
+                    Form_Glowna.TableLayoutPanelFortyEight.Dock = DockStyle.Fill
                 End If
             End If
             If SettingsExporter.TempFolder = StringTable.StringTable.LookupString(71346) And Form_Glowna.RibbonTabItem_PRINERA.Visible = True Then
                 Form_Glowna.CMD_RibbonTabItem_MONO_Click.Execute()
                 If LayoutCalculator.ValidatePageCount() = True Then
                     LayoutCalculator.RefreshLayoutButtons(False)
-                    Form_Glowna.TLP48.Dock = DockStyle.Fill
+                    Form_Glowna.TableLayoutPanelFortyEight.Dock = DockStyle.Fill
                 End If
             End If
 
             If SettingsExporter.TempFolder = StringTable.StringTable.LookupString(71346) And Form_Glowna.RibbonTabItem_PRINERA.Visible = False Then
-                Form_Glowna.TLP48.Dock = DockStyle.None
+                Form_Glowna.TableLayoutPanelFortyEight.Dock = DockStyle.None
                 If LayoutCalculator.ValidatePageCount() = True Then
                     LayoutCalculator.RefreshLayoutButtons(False)
-                    Form_Glowna.TLP48.Dock = DockStyle.Fill
+                    Form_Glowna.TableLayoutPanelFortyEight.Dock = DockStyle.Fill
                 End If
             End If
 

@@ -1,4 +1,5 @@
 Imports ceTe.DynamicPDF
+Imports Color = System.Drawing.Color
 Imports System.IO
 Imports KeyHandling
 
@@ -141,23 +142,23 @@ Public Class Form_WyborKreatora
 
         ' ButtonX1_Click builds the same six label texts. A change to this format has to be made
         ' there as well. Example: values 210 and 297 give "210 x 297 mm".
-        Lbl_Wyjsciowy_A1.Text = Ui.AppServices.Forms.Form_PapieryWyjscioweKreator.kpaA1S &
-                                " x " & Ui.AppServices.Forms.Form_PapieryWyjscioweKreator.kpaA1W & " mm"
+        Lbl_Wyjsciowy_A1.Text = Ui.AppServices.Forms.Form_PapieryWyjscioweKreator.PaperA1Width &
+                                " x " & Ui.AppServices.Forms.Form_PapieryWyjscioweKreator.PaperA1Height & " mm"
 
-        Lbl_Wyjsciowy_A2.Text = Ui.AppServices.Forms.Form_PapieryWyjscioweKreator.kpaA2S &
-                                " x " & Ui.AppServices.Forms.Form_PapieryWyjscioweKreator.kpaA2W & " mm"
+        Lbl_Wyjsciowy_A2.Text = Ui.AppServices.Forms.Form_PapieryWyjscioweKreator.PaperA2Width &
+                                " x " & Ui.AppServices.Forms.Form_PapieryWyjscioweKreator.PaperA2Height & " mm"
 
-        Lbl_Wyjsciowy_A3.Text = Ui.AppServices.Forms.Form_PapieryWyjscioweKreator.kpaA3S &
-                                " x " & Ui.AppServices.Forms.Form_PapieryWyjscioweKreator.kpaA3W & " mm"
+        Lbl_Wyjsciowy_A3.Text = Ui.AppServices.Forms.Form_PapieryWyjscioweKreator.PaperA3Width &
+                                " x " & Ui.AppServices.Forms.Form_PapieryWyjscioweKreator.PaperA3Height & " mm"
 
-        Lbl_Wyjsciowy_B1.Text = Ui.AppServices.Forms.Form_PapieryWyjscioweKreator.kpaB1S &
-                                " x " & Ui.AppServices.Forms.Form_PapieryWyjscioweKreator.kpaB1W & " mm"
+        Lbl_Wyjsciowy_B1.Text = Ui.AppServices.Forms.Form_PapieryWyjscioweKreator.PaperB1Width &
+                                " x " & Ui.AppServices.Forms.Form_PapieryWyjscioweKreator.PaperB1Height & " mm"
 
-        Lbl_Wyjsciowy_B2.Text = Ui.AppServices.Forms.Form_PapieryWyjscioweKreator.kpaB2S &
-                                " x " & Ui.AppServices.Forms.Form_PapieryWyjscioweKreator.kpaB2W & " mm"
+        Lbl_Wyjsciowy_B2.Text = Ui.AppServices.Forms.Form_PapieryWyjscioweKreator.PaperB2Width &
+                                " x " & Ui.AppServices.Forms.Form_PapieryWyjscioweKreator.PaperB2Height & " mm"
 
-        Lbl_Wyjsciowy_B3.Text = Ui.AppServices.Forms.Form_PapieryWyjscioweKreator.kpaB3S &
-                                " x " & Ui.AppServices.Forms.Form_PapieryWyjscioweKreator.kpaB3W & " mm"
+        Lbl_Wyjsciowy_B3.Text = Ui.AppServices.Forms.Form_PapieryWyjscioweKreator.PaperB3Width &
+                                " x " & Ui.AppServices.Forms.Form_PapieryWyjscioweKreator.PaperB3Height & " mm"
 
 
     End Sub
@@ -338,23 +339,23 @@ Public Class Form_WyborKreatora
             ' form itself, not the exported settings.
             SettingsExport.SettingsExporter.ExportSettings()
 
-            Lbl_Wyjsciowy_A1.Text = Ui.AppServices.Forms.Form_PapieryWyjscioweKreator.kpaA1S &
-                                    " x " & Ui.AppServices.Forms.Form_PapieryWyjscioweKreator.kpaA1W & " mm"
+            Lbl_Wyjsciowy_A1.Text = Ui.AppServices.Forms.Form_PapieryWyjscioweKreator.PaperA1Width &
+                                    " x " & Ui.AppServices.Forms.Form_PapieryWyjscioweKreator.PaperA1Height & " mm"
 
-            Lbl_Wyjsciowy_A2.Text = Ui.AppServices.Forms.Form_PapieryWyjscioweKreator.kpaA2S &
-                                    " x " & Ui.AppServices.Forms.Form_PapieryWyjscioweKreator.kpaA2W & " mm"
+            Lbl_Wyjsciowy_A2.Text = Ui.AppServices.Forms.Form_PapieryWyjscioweKreator.PaperA2Width &
+                                    " x " & Ui.AppServices.Forms.Form_PapieryWyjscioweKreator.PaperA2Height & " mm"
 
-            Lbl_Wyjsciowy_A3.Text = Ui.AppServices.Forms.Form_PapieryWyjscioweKreator.kpaA3S &
-                                    " x " & Ui.AppServices.Forms.Form_PapieryWyjscioweKreator.kpaA3W & " mm"
+            Lbl_Wyjsciowy_A3.Text = Ui.AppServices.Forms.Form_PapieryWyjscioweKreator.PaperA3Width &
+                                    " x " & Ui.AppServices.Forms.Form_PapieryWyjscioweKreator.PaperA3Height & " mm"
 
-            Lbl_Wyjsciowy_B1.Text = Ui.AppServices.Forms.Form_PapieryWyjscioweKreator.kpaB1S &
-                                    " x " & Ui.AppServices.Forms.Form_PapieryWyjscioweKreator.kpaB1W & " mm"
+            Lbl_Wyjsciowy_B1.Text = Ui.AppServices.Forms.Form_PapieryWyjscioweKreator.PaperB1Width &
+                                    " x " & Ui.AppServices.Forms.Form_PapieryWyjscioweKreator.PaperB1Height & " mm"
 
-            Lbl_Wyjsciowy_B2.Text = Ui.AppServices.Forms.Form_PapieryWyjscioweKreator.kpaB2S &
-                                    " x " & Ui.AppServices.Forms.Form_PapieryWyjscioweKreator.kpaB2W & " mm"
+            Lbl_Wyjsciowy_B2.Text = Ui.AppServices.Forms.Form_PapieryWyjscioweKreator.PaperB2Width &
+                                    " x " & Ui.AppServices.Forms.Form_PapieryWyjscioweKreator.PaperB2Height & " mm"
 
-            Lbl_Wyjsciowy_B3.Text = Ui.AppServices.Forms.Form_PapieryWyjscioweKreator.kpaB3S &
-                                    " x " & Ui.AppServices.Forms.Form_PapieryWyjscioweKreator.kpaB3W & " mm"
+            Lbl_Wyjsciowy_B3.Text = Ui.AppServices.Forms.Form_PapieryWyjscioweKreator.PaperB3Width &
+                                    " x " & Ui.AppServices.Forms.Form_PapieryWyjscioweKreator.PaperB3Height & " mm"
 
             Me.Refresh()
         End If

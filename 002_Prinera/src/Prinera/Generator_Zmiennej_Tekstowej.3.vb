@@ -52,7 +52,7 @@ Partial Class Generator_Zmiennej_Tekstowej
                 SettingsExport.SettingsExporter.FontCache.Add(ThirdBlockText, (ThirdBlockValue1 & ";" & ThirdBlockValue2 & ";" & ThirdBlockValue3 & ";" & ThirdBlockValue4))
             End If
         End If
-        Aktualizuj_Podglad_Dyplom()
+        Podglad_kolor()
 
     End Sub
 

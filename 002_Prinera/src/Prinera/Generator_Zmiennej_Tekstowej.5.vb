@@ -45,7 +45,7 @@ Partial Public Class Generator_Zmiennej_Tekstowej
     End Sub
 
     Private Sub ReloadPreview(d As Object, e As System.EventArgs)
-        Help_Generator_Zmien_T()
+        Podglad_kolor()
     End Sub
 
 

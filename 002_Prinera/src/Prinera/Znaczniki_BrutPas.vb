@@ -6,11 +6,11 @@ Public Class Znaczniki_BrutPas
     Public zp2Spot As Boolean
     Public zp2SpotName As String
     Public zp2SpotTinta As Byte
-    Public Cyan As Integer
-    Public Magenta As Integer
-    Public Yellow As Integer
-    Public Key As Integer
-    Public SelectedColor As ceTe.DynamicPDF.Color = Nothing 'dane o znaczniku 2
+    Public zp2C As Integer
+    Public zp2M As Integer
+    Public zp2Y As Integer
+    Public zp2K As Integer
+    Public KZP2 As ceTe.DynamicPDF.Color = Nothing 'dane o znaczniku 2
 
     Private AnulujLadowanieStrony As Boolean = False
     '----------------------------------------------------------------------------------------------------------------------
@@ -70,10 +70,10 @@ Public Class Znaczniki_BrutPas
     Private Sub btn_KolorPaser2_Click(sender As Object, e As EventArgs) Handles btn_KolorPaser2.Click
         ' The colour dialog reads and writes these ImpositionState fields, so Cyan goes through
         ' GapHeight, Magenta through RowGap, and so on. Values are read back only on OK.
-        App.Geometry.ImpositionState.GapHeight = Cyan
-        App.Geometry.ImpositionState.RowGap = Magenta
-        App.Geometry.ImpositionState.PrintCopies = Yellow
-        App.Geometry.ImpositionState.ColumnGap = Key
+        App.Geometry.ImpositionState.GapHeight = zp2C
+        App.Geometry.ImpositionState.RowGap = zp2M
+        App.Geometry.ImpositionState.PrintCopies = zp2Y
+        App.Geometry.ImpositionState.ColumnGap = zp2K
         App.Geometry.ImpositionState.IsFlipped = zp2Spot
         App.Geometry.ImpositionState.ProfileName = zp2SpotName
         App.Geometry.ImpositionState.SpotTint = zp2SpotTinta
@@ -82,27 +82,27 @@ Public Class Znaczniki_BrutPas
         Ui.AppServices.Forms.Form_Kolor.ShowDialog()
         If Ui.AppServices.Forms.Form_Kolor.DialogResult = Windows.Forms.DialogResult.OK Then
 
-            Cyan = App.Geometry.ImpositionState.GapHeight
-            Magenta = App.Geometry.ImpositionState.RowGap
-            Yellow = App.Geometry.ImpositionState.PrintCopies
-            Key = App.Geometry.ImpositionState.ColumnGap
+            zp2C = App.Geometry.ImpositionState.GapHeight
+            zp2M = App.Geometry.ImpositionState.RowGap
+            zp2Y = App.Geometry.ImpositionState.PrintCopies
+            zp2K = App.Geometry.ImpositionState.ColumnGap
             zp2Spot = App.Geometry.ImpositionState.IsFlipped
             zp2SpotName = App.Geometry.ImpositionState.ProfileName
             zp2SpotTinta = App.Geometry.ImpositionState.SpotTint
 
             ' Percentages become fractions, e.g. Cyan 40 gives 0.4.
-            If zp2Spot = False Then SelectedColor = New ceTe.DynamicPDF.CmykColor(Cyan / 100, Magenta / 100, Yellow / 100, Key / 100)
+            If zp2Spot = False Then KZP2 = New ceTe.DynamicPDF.CmykColor(zp2C / 100, zp2M / 100, zp2Y / 100, zp2K / 100)
             If zp2Spot = True Then
-                Dim KOLORZP1 As New ceTe.DynamicPDF.CmykColor(Cyan / 100, Magenta / 100, Yellow / 100, Key / 100)
+                Dim KOLORZP1 As New ceTe.DynamicPDF.CmykColor(zp2C / 100, zp2M / 100, zp2Y / 100, zp2K / 100)
                 Dim SPOTZP1 As New ceTe.DynamicPDF.SpotColorInk(zp2SpotName, KOLORZP1)
-                SelectedColor = New ceTe.DynamicPDF.SpotColor(zp2SpotTinta / 100, SPOTZP1)
+                KZP2 = New ceTe.DynamicPDF.SpotColor(zp2SpotTinta / 100, SPOTZP1)
                 ' For this ink name, the shared CutMarkInk replaces the ink built above.
-                If zp2SpotName = "Prinera_Cięcie/Perforacja" Then SelectedColor = New ceTe.DynamicPDF.SpotColor(zp2SpotTinta / 100, App.Geometry.ImpositionState.CutMarkInk)
+                If zp2SpotName = "Prinera_Cięcie/Perforacja" Then KZP2 = New ceTe.DynamicPDF.SpotColor(zp2SpotTinta / 100, App.Geometry.ImpositionState.CutMarkInk)
                 If Not zp2SpotName = "Prinera_Cięcie/Perforacja" Then
                     ' Remove then Add replaces any earlier entry for this spot name with
                     ' "C,M,Y,K", e.g. "0,100,0,0".
                     SettingsExport.SettingsExporter.FontCache.Remove(zp2SpotName)
-                    SettingsExport.SettingsExporter.FontCache.Add(zp2SpotName, Cyan & "," & Magenta & "," & Yellow & "," & Key)
+                    SettingsExport.SettingsExporter.FontCache.Add(zp2SpotName, zp2C & "," & zp2M & "," & zp2Y & "," & zp2K)
                 End If
             End If
             Ui.AppServices.Forms.Form_Glowna.Rysuj_ctp(False)

@@ -79,7 +79,7 @@ Public Class Znaczniki_Brutto
 		' IsSplitPages is raised only for this reload and cleared right after it. Keep the three
 		' lines together.
 		ImpositionState.IsSplitPages = True
-		SettingsExporter.LoadTagConfig(SettingsExporter.BasePath & UserSettings_WWW.ZnaczkiBrutto.FileName, True)
+		SettingsExporter.LoadTagConfig(SettingsExporter.BasePath & StringTable.StringTable.LookupString(94448), True)
 		ImpositionState.IsSplitPages = False
 		' fc is True only after OK or saving defaults, so only Cancel or the close box redraws the
 		' preview here.
@@ -94,7 +94,7 @@ Public Class Znaczniki_Brutto
 		Me.Opacity = 0
 		SettingsExporter.ApplyColorScheme(Me)
 
-		SettingsExporter.LoadTagConfig(SettingsExporter.BasePath & UserSettings_WWW.ZnaczkiBrutto.FileName, True)
+		SettingsExporter.LoadTagConfig(SettingsExporter.BasePath & StringTable.StringTable.LookupString(94448), True)
 
 
 		If Not zbSpot Then

@@ -11,7 +11,7 @@ Public Class Znaczniki_Falcowanie
     Public zFK_Spot As Boolean
     Public zFK_SpotName As String
     Public zFK_SpotTinta As Byte
-    Public Cyan, Magenta, Yellow, Black As Integer
+    Public zFK_C, zFK_M, zFK_Y, zFK_K As Integer
 
 #End Region
     ''' <summary>
@@ -22,7 +22,7 @@ Public Class Znaczniki_Falcowanie
     Private Sub Znaczniki_Falcowanie_FormClosing(sender As Object, e As FormClosingEventArgs) Handles MyBase.FormClosing
 
         IsSplitPages = True
-        LoadMarkingSettings(BasePath & GetFormatSettings, True)
+        LoadMarkingSettings(BasePath & "Ustawienia_Adobe.ini", True)
         IsSplitPages = False
         ' The preview is redrawn only when nothing was saved, to show the restored settings again.
         If Zapisanie_Domyslne = False Then
@@ -30,20 +30,20 @@ Public Class Znaczniki_Falcowanie
         End If
 
     End Sub
-    Public _selectedColor As ceTe.DynamicPDF.Color = Nothing
+    Public KZFK As ceTe.DynamicPDF.Color = Nothing
     Private Zapisanie_Domyslne As Boolean = False
     Private Sub Znaczniki_Falcowanie_Load(sender As Object, e As EventArgs) Handles MyBase.Load
         ' Kept invisible until Shown so loading and positioning don't flash. Opacity runs 0 to 1;
         ' 100 is clamped to fully opaque.
         Me.Opacity = 0
         ApplyColorScheme(Me)
-        LoadMarkingSettings(BasePath & GetFormatSettings, True)
+        LoadMarkingSettings(BasePath & "Ustawienia_Adobe.ini", True)
 
         ' Placed 68 px in from the main form's right edge and centred vertically: main height 800
         ' and dialog 300 give a top offset of 250.
         Me.Location = New System.Drawing.Point(Form_Glowna.Location.X + Form_Glowna.Width - Me.Width - 68, Form_Glowna.Location.Y + ((Form_Glowna.Height - Me.Height) / 2))
 
-        If zFK_Spot = False Then CrossColorButton.Text = My.Resources.ResourceStrings.txtKolor + ": " + Cyan.ToString + "-" + Magenta.ToString + "-" + Yellow.ToString + "-" + Black.ToString
+        If zFK_Spot = False Then CrossColorButton.Text = My.Resources.ResourceStrings.txtKolor + ": " + zFK_C.ToString + "-" + zFK_M.ToString + "-" + zFK_Y.ToString + "-" + zFK_K.ToString
         If zFK_Spot Then CrossColorButton.Text = My.Resources.ResourceStrings.txtKolor + ": " + zFK_SpotName + " (" + My.Resources.ResourceStrings.txtOdcien + " " + zFK_SpotTinta.ToString + "%)"
 
         Form_Glowna.ButtonX_ZnacznikiFalcowanie.Checked = sb_FALCOWANIE.Value
@@ -65,41 +65,41 @@ Public Class Znaczniki_Falcowanie
 
         ' Form_Kolor works on these shared fields, so they are loaded first and copied back only
         ' on OK; cancelling leaves the colour unchanged.
-        GapHeight = Cyan
-        RowGap = Magenta
-        PrintCopies = Yellow
-        ColumnGap = Black
+        GapHeight = zFK_C
+        App.Geometry.ImpositionState.RowGap = zFK_M
+        PrintCopies = zFK_Y
+        App.Geometry.ImpositionState.ColumnGap = zFK_K
         IsFlipped = zFK_Spot
         ProfileName = zFK_SpotName
-        zFK_KolorTint = zFK_SpotTinta
+        App.Geometry.ImpositionState.SpotTint = zFK_SpotTinta
         Form_Kolor.ShowDialog()
 
 
         If Form_Kolor.DialogResult = DialogResult.OK Then
 
-            Cyan = GapHeight
-            Magenta = RowGap
-            Yellow = PrintCopies
-            Black = ColumnGap
+            zFK_C = GapHeight
+            zFK_M = App.Geometry.ImpositionState.RowGap
+            zFK_Y = PrintCopies
+            zFK_K = App.Geometry.ImpositionState.ColumnGap
             zFK_Spot = IsFlipped
             zFK_SpotName = ProfileName
-            zFK_SpotTinta = zFK_KolorTint
+            zFK_SpotTinta = App.Geometry.ImpositionState.SpotTint
 
-            If zFK_Spot = False Then CrossColorButton.Text = My.Resources.ResourceStrings.txtKolor + ": " + Cyan.ToString + "-" + Magenta.ToString + "-" + Yellow.ToString + "-" + Black.ToString
+            If zFK_Spot = False Then CrossColorButton.Text = My.Resources.ResourceStrings.txtKolor + ": " + zFK_C.ToString + "-" + zFK_M.ToString + "-" + zFK_Y.ToString + "-" + zFK_K.ToString
             If zFK_Spot Then CrossColorButton.Text = My.Resources.ResourceStrings.txtKolor + ": " + zFK_SpotName + " (" + My.Resources.ResourceStrings.txtOdcien + " " + zFK_SpotTinta.ToString + "%)"
 
             ' Percentages of 0 to 100 become DynamicPDF's 0 to 1 range, e.g. Cyan 40 gives 0.4.
-            If zFK_Spot = False Then _selectedColor = New ceTe.DynamicPDF.CmykColor(Cyan / 100, Magenta / 100, Yellow / 100, Black / 100)
+            If zFK_Spot = False Then KZFK = New ceTe.DynamicPDF.CmykColor(zFK_C / 100, zFK_M / 100, zFK_Y / 100, zFK_K / 100)
             If zFK_Spot Then
-                Dim mCMYK As New CmykColor(Cyan / 100, Magenta / 100, Yellow / 100, Black / 100)
+                Dim mCMYK As New CmykColor(zFK_C / 100, zFK_M / 100, zFK_Y / 100, zFK_K / 100)
                 Dim mSpotInk As New SpotColorInk(zFK_SpotName, mCMYK)
-                _selectedColor = New SpotColor(zFK_SpotTinta / 100, mSpotInk)
+                KZFK = New SpotColor(zFK_SpotTinta / 100, mSpotInk)
                 ' This name overrides the ink just built with CutMarkInk and is never put in
                 ' FontCache.
-                If zFK_SpotName = "Brak (Biały)" Then _selectedColor = New SpotColor(zFK_SpotTinta / 100, CutMarkInk)
+                If zFK_SpotName = "Brak (Biały)" Then KZFK = New SpotColor(zFK_SpotTinta / 100, CutMarkInk)
                 If zFK_SpotName <> "Brak (Biały)" Then
                     FontCache.Remove(zFK_SpotName)
-                    FontCache.Add(zFK_SpotName, Cyan & "-" & Magenta & "-" & Yellow & "-" & Black)
+                    FontCache.Add(zFK_SpotName, zFK_C & "-" & zFK_M & "-" & zFK_Y & "-" & zFK_K)
                 End If
             End If
 

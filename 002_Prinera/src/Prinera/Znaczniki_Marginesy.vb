@@ -9,7 +9,7 @@ Partial Public Class Znaczniki_Marginesy
     Public kaSpot As Boolean
     Public kaSpotName As String
     Public kaSpotTinta As Byte
-    Public Cyan, Magenta, Yellow, Black As Integer
+    Public kaC, kaM, kaY, kaK As Integer
     Public KAPLA As ceTe.DynamicPDF.Color = Nothing
     Dim Anuluj As Boolean = False
 #End Region
@@ -48,7 +48,7 @@ Partial Public Class Znaczniki_Marginesy
         SettingsExporter.ApplyColorScheme(Me)
         SettingsExporter.LoadMarginSettings(SettingsExporter.BasePath + "Znaczniki_Marginesy.xml", True)
 
-        If Not kaSpot Then btn_KolorPapieru.Text = (My.Resources.ResourceStrings.txt_Kolor_apli + ": C=" & Cyan & " M=" & Magenta & " Y=" & Yellow & " K=" & Black)
+        If Not kaSpot Then btn_KolorPapieru.Text = (My.Resources.ResourceStrings.txt_Kolor_apli + ": C=" & kaC & " M=" & kaM & " Y=" & kaY & " K=" & kaK)
         If kaSpot Then btn_KolorPapieru.Text = (My.Resources.ResourceStrings.txt_Kolor_apli + ": " + kaSpotName + " " + My.Resources.ResourceStrings.txtOdcien + ": " & kaSpotTinta & "%")
 
         If nud_OdstepDodatkowy_nud.Value <= 0 Then Me.sb_Spad_Zewnetrzne.Enabled = False Else Me.sb_Spad_Zewnetrzne.Enabled = True
@@ -71,10 +71,10 @@ Partial Public Class Znaczniki_Marginesy
     Private Sub btn_KolorPapieru_Click(ByVal sender As System.Object, _
                                 ByVal e As System.EventArgs) _
                                 Handles btn_KolorPapieru.Click
-        ImpositionState.GapHeight = Cyan
-        ImpositionState.RowGap = Magenta
-        ImpositionState.PrintCopies = Yellow
-        ImpositionState.ColumnGap = Black
+        ImpositionState.GapHeight = kaC
+        ImpositionState.RowGap = kaM
+        ImpositionState.PrintCopies = kaY
+        ImpositionState.ColumnGap = kaK
         ImpositionState.IsFlipped = kaSpot
         ImpositionState.ProfileName = kaSpotName
         ImpositionState.SpotTint = kaSpotTinta
@@ -83,22 +83,22 @@ Partial Public Class Znaczniki_Marginesy
 
         If AppServices.Forms.Form_Kolor.DialogResult = DialogResult.OK Then
 
-            Cyan = ImpositionState.GapHeight
-            Magenta = ImpositionState.RowGap
-            Yellow = ImpositionState.PrintCopies
-            Black = ImpositionState.ColumnGap
+            kaC = ImpositionState.GapHeight
+            kaM = ImpositionState.RowGap
+            kaY = ImpositionState.PrintCopies
+            kaK = ImpositionState.ColumnGap
             kaSpot = ImpositionState.IsFlipped
             kaSpotName = ImpositionState.ProfileName
             kaSpotTinta = ImpositionState.SpotTint
 
-            If Not kaSpot Then btn_KolorPapieru.Text = (My.Resources.ResourceStrings.txt_Kolor_apli + ": C=" & Cyan & " M=" & Magenta & " Y=" & Yellow & " K=" & Black)
+            If Not kaSpot Then btn_KolorPapieru.Text = (My.Resources.ResourceStrings.txt_Kolor_apli + ": C=" & kaC & " M=" & kaM & " Y=" & kaY & " K=" & kaK)
             If kaSpot Then btn_KolorPapieru.Text = (My.Resources.ResourceStrings.txt_Kolor_apli + ": " + kaSpotName + " " + My.Resources.ResourceStrings.txtOdcien + ": " & kaSpotTinta & "%")
 
             ' The percentages 0–100 are scaled to 0–1 for DynamicPDF, so Cyan=40 gives 0.4.
             ' Integer / Integer is floating division in VB, so nothing is truncated.
-            If Not kaSpot Then KAPLA = New ceTe.DynamicPDF.CmykColor(Cyan / 100, Magenta / 100, Yellow / 100, Black / 100)
+            If Not kaSpot Then KAPLA = New ceTe.DynamicPDF.CmykColor(kaC / 100, kaM / 100, kaY / 100, kaK / 100)
             If kaSpot Then
-                Dim cmykcolor1 As New ceTe.DynamicPDF.CmykColor(Cyan / 100, Magenta / 100, Yellow / 100, Black / 100)
+                Dim cmykcolor1 As New ceTe.DynamicPDF.CmykColor(kaC / 100, kaM / 100, kaY / 100, kaK / 100)
                 Dim spotcolorNazwaKoloruPALETY1 As New ceTe.DynamicPDF.SpotColorInk(kaSpotName, cmykcolor1)
                 ' Tint works the same way: kaSpotTinta=75 gives 0.75.
                 KAPLA = New ceTe.DynamicPDF.SpotColor(kaSpotTinta / 100, spotcolorNazwaKoloruPALETY1)
@@ -111,7 +111,7 @@ Partial Public Class Znaczniki_Marginesy
                 ' example "0;100;0;0". The entry is removed before it is added again.
                 If kaSpot AndAlso kaSpotName <> "AppColor" Then
                     SettingsExporter.FontCache.Remove(kaSpotName)
-                    SettingsExporter.FontCache.Add(kaSpotName, Cyan & ";" & Magenta & ";" & Yellow & ";" & Black)
+                    SettingsExporter.FontCache.Add(kaSpotName, kaC & ";" & kaM & ";" & kaY & ";" & kaK)
                 End If
             End If
 
@@ -145,14 +145,14 @@ Partial Public Class Znaczniki_Marginesy
     Private Sub btn_WyzerujSpady_Click(ByVal sender As Object, _
                                        ByVal e As System.EventArgs) _
                                        Handles btn_WyzerujSpady.Click
-        If SettingsExporter.ActiveSourceTab = EN Then
+        If SettingsExporter.ActiveSourceTab = StringTable.StringTable.LookupString(71436) Then
             AppServices.Forms.Form_Glowna.NUD_Sz_m.Value = 0
             AppServices.Forms.Form_Glowna.NUD_Sw_m.Value = 0
             AppServices.Forms.Form_Glowna.NUD_Sg_m.Value = 0
             AppServices.Forms.Form_Glowna.NUD_Sd_m.Value = 0
         End If
 
-        If SettingsExporter.ActiveSourceTab = LF Then
+        If SettingsExporter.ActiveSourceTab = StringTable.StringTable.LookupString(71346) Then
             AppServices.Forms.Form_Glowna.NUD_Sl_i.Value = 0
             AppServices.Forms.Form_Glowna.NUD_Sp_i.Value = 0
             AppServices.Forms.Form_Glowna.NUD_Sd_i.Value = 0
@@ -201,7 +201,7 @@ Partial Public Class Znaczniki_Marginesy
     Private Sub nud_OdstepDodatkowy_nud_ValueChanged(ByVal sender As Object, ByVal e As EventArgs) Handles nud_OdstepDodatkowy_nud.ValueChanged
         Me.nud_OdstepDodatkowy_nud.Enabled = False
         Dim wMax As Single = 0
-        If SettingsExporter.ActiveSourceTab = LF Then
+        If SettingsExporter.ActiveSourceTab = StringTable.StringTable.LookupString(71346) Then
             wMax = AppServices.Forms.Form_Glowna.NUD_Sl_i.Value
             If AppServices.Forms.Form_Glowna.ChB_SpadyRowne_i.Checked = False Then
 
@@ -211,7 +211,7 @@ Partial Public Class Znaczniki_Marginesy
             End If
 
         End If
-        If SettingsExporter.ActiveSourceTab = EN Then
+        If SettingsExporter.ActiveSourceTab = StringTable.StringTable.LookupString(71436) Then
             wMax = AppServices.Forms.Form_Glowna.NUD_Sw_m.Value
             If AppServices.Forms.Form_Glowna.ChB_SpadyRowne_i.Checked = False Then
                 If AppServices.Forms.Form_Glowna.NUD_Sg_m.Value > wMax Then wMax = AppServices.Forms.Form_Glowna.NUD_Sg_m.Value

@@ -36,7 +36,7 @@ Partial Class Znaczniki_Netto
         Me.RB_ZNAll = New DevComponents.DotNetBar.Controls.CheckBoxX()
         Me.gp1 = New DevComponents.DotNetBar.Controls.GroupPanel()
         Me.tlp3 = New System.Windows.Forms.TableLayoutPanel()
-        Me.sb_ZaznaczSrodekNetto = New DevComponents.DotNetBar.Controls.SwitchButton()
+        Me.SwitchNettoCenter = New DevComponents.DotNetBar.Controls.SwitchButton()
         Me.tlp4 = New System.Windows.Forms.TableLayoutPanel()
         Me.nud_ZnacznikiNettoDlugoscLP = New System.Windows.Forms.NumericUpDown()
         Me.nud_ZnacznikiNettoGrubosc = New System.Windows.Forms.NumericUpDown()
@@ -45,7 +45,7 @@ Partial Class Znaczniki_Netto
         Me.sb_LPrGD = New DevComponents.DotNetBar.Controls.SwitchButton()
         Me.GroupPanel2 = New DevComponents.DotNetBar.Controls.GroupPanel()
         Me.TLP_NaroznikiNetto = New System.Windows.Forms.TableLayoutPanel()
-        Me.sb_ZaznaczNaroznikiN = New DevComponents.DotNetBar.Controls.SwitchButton()
+        Me.SwitchNettoCorners = New DevComponents.DotNetBar.Controls.SwitchButton()
         Me.tlp_ZaznaczNarozniki = New System.Windows.Forms.TableLayoutPanel()
         Me.nud_NettoDlugoscKreskiNaroznej = New System.Windows.Forms.NumericUpDown()
         Me.LabelX2 = New DevComponents.DotNetBar.LabelX()
@@ -277,7 +277,7 @@ Partial Class Znaczniki_Netto
         'tlp3
         '
         resources.ApplyResources(Me.tlp3, "tlp3")
-        Me.tlp3.Controls.Add(Me.sb_ZaznaczSrodekNetto, 0, 2)
+        Me.tlp3.Controls.Add(Me.SwitchNettoCenter, 0, 2)
         Me.tlp3.Controls.Add(Me.tlp4, 0, 0)
         Me.tlp3.Controls.Add(Me.btn_KolorZnacznikaNetto, 0, 1)
         Me.tlp3.Name = "tlp3"
@@ -287,12 +287,12 @@ Partial Class Znaczniki_Netto
         '
         '
         '
-        Me.sb_ZaznaczSrodekNetto.BackgroundStyle.CornerType = DevComponents.DotNetBar.eCornerType.Square
-        Me.sb_ZaznaczSrodekNetto.Cursor = System.Windows.Forms.Cursors.Hand
-        resources.ApplyResources(Me.sb_ZaznaczSrodekNetto, "sb_ZaznaczSrodekNetto")
-        Me.sb_ZaznaczSrodekNetto.Name = "sb_ZaznaczSrodekNetto"
-        Me.sb_ZaznaczSrodekNetto.ReadOnlyMarkerColor = System.Drawing.Color.Empty
-        Me.sb_ZaznaczSrodekNetto.Style = DevComponents.DotNetBar.eDotNetBarStyle.StyleManagerControlled
+        Me.SwitchNettoCenter.BackgroundStyle.CornerType = DevComponents.DotNetBar.eCornerType.Square
+        Me.SwitchNettoCenter.Cursor = System.Windows.Forms.Cursors.Hand
+        resources.ApplyResources(Me.SwitchNettoCenter, "SwitchNettoCenter")
+        Me.SwitchNettoCenter.Name = "SwitchNettoCenter"
+        Me.SwitchNettoCenter.ReadOnlyMarkerColor = System.Drawing.Color.Empty
+        Me.SwitchNettoCenter.Style = DevComponents.DotNetBar.eDotNetBarStyle.StyleManagerControlled
         '
         'tlp4
         '
@@ -395,7 +395,7 @@ Partial Class Znaczniki_Netto
         'TLP_NaroznikiNetto
         '
         resources.ApplyResources(Me.TLP_NaroznikiNetto, "TLP_NaroznikiNetto")
-        Me.TLP_NaroznikiNetto.Controls.Add(Me.sb_ZaznaczNaroznikiN, 0, 0)
+        Me.TLP_NaroznikiNetto.Controls.Add(Me.SwitchNettoCorners, 0, 0)
         Me.TLP_NaroznikiNetto.Controls.Add(Me.tlp_ZaznaczNarozniki, 0, 1)
         Me.TLP_NaroznikiNetto.Controls.Add(Me.Tlp_Narozniki, 0, 2)
         Me.TLP_NaroznikiNetto.Name = "TLP_NaroznikiNetto"
@@ -405,12 +405,12 @@ Partial Class Znaczniki_Netto
         '
         '
         '
-        Me.sb_ZaznaczNaroznikiN.BackgroundStyle.CornerType = DevComponents.DotNetBar.eCornerType.Square
-        Me.sb_ZaznaczNaroznikiN.Cursor = System.Windows.Forms.Cursors.Hand
-        resources.ApplyResources(Me.sb_ZaznaczNaroznikiN, "sb_ZaznaczNaroznikiN")
-        Me.sb_ZaznaczNaroznikiN.Name = "sb_ZaznaczNaroznikiN"
-        Me.sb_ZaznaczNaroznikiN.ReadOnlyMarkerColor = System.Drawing.Color.Empty
-        Me.sb_ZaznaczNaroznikiN.Style = DevComponents.DotNetBar.eDotNetBarStyle.StyleManagerControlled
+        Me.SwitchNettoCorners.BackgroundStyle.CornerType = DevComponents.DotNetBar.eCornerType.Square
+        Me.SwitchNettoCorners.Cursor = System.Windows.Forms.Cursors.Hand
+        resources.ApplyResources(Me.SwitchNettoCorners, "SwitchNettoCorners")
+        Me.SwitchNettoCorners.Name = "SwitchNettoCorners"
+        Me.SwitchNettoCorners.ReadOnlyMarkerColor = System.Drawing.Color.Empty
+        Me.SwitchNettoCorners.Style = DevComponents.DotNetBar.eDotNetBarStyle.StyleManagerControlled
         '
         'tlp_ZaznaczNarozniki
         '
@@ -610,9 +610,9 @@ Partial Class Znaczniki_Netto
     Friend WithEvents gp1 As DevComponents.DotNetBar.Controls.GroupPanel
     Friend WithEvents tlp3 As System.Windows.Forms.TableLayoutPanel
     Friend WithEvents tlp4 As System.Windows.Forms.TableLayoutPanel
-    Friend WithEvents sb_ZaznaczSrodekNetto As DevComponents.DotNetBar.Controls.SwitchButton
+    Friend WithEvents SwitchNettoCenter As DevComponents.DotNetBar.Controls.SwitchButton
     Friend WithEvents sb_NETTO As DevComponents.DotNetBar.Controls.SwitchButton
-    Friend WithEvents sb_ZaznaczNaroznikiN As DevComponents.DotNetBar.Controls.SwitchButton
+    Friend WithEvents SwitchNettoCorners As DevComponents.DotNetBar.Controls.SwitchButton
     Friend WithEvents nud_ZnacznikiNettoDlugoscLP As System.Windows.Forms.NumericUpDown
     Friend WithEvents nud_ZnacznikiNettoGrubosc As System.Windows.Forms.NumericUpDown
     Friend WithEvents nud_ZnacznikiNettoDlugoscGD As System.Windows.Forms.NumericUpDown

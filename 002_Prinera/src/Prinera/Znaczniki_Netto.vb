@@ -13,7 +13,7 @@ Public Class Znaczniki_Netto
     Public znY As Integer
     Public znK As Integer
     Dim edycja As Boolean = False
-    Public _activeColor As ceTe.DynamicPDF.Color = Nothing
+    Public LineColor As ceTe.DynamicPDF.Color = Nothing
 
     Private Sub btn_KolorZnacznikaNetto_Click(sender As Object, e As EventArgs) Handles btn_KolorZnacznikaNetto.Click
         ' Form_Kolor exchanges its colour through these ImpositionState fields, so they are filled
@@ -49,7 +49,7 @@ Public Class Znaczniki_Netto
 
             If znSpot = False Then
                 ' Values are percentages and DynamicPDF takes fractions, so C=50 becomes 0.5.
-                _activeColor = New ceTe.DynamicPDF.CmykColor(CSng(znC / 100), CSng(znM / 100), CSng(znY / 100), CSng(znK / 100))
+                LineColor = New ceTe.DynamicPDF.CmykColor(CSng(znC / 100), CSng(znM / 100), CSng(znY / 100), CSng(znK / 100))
             End If
 
             If znSpot = True Then
@@ -60,10 +60,10 @@ Public Class Znaczniki_Netto
                 ' same way: 40% becomes 0.4.
                 Dim c1 As New ceTe.DynamicPDF.CmykColor(CSng(znC / 100), CSng(znM / 100), CSng(znY / 100), CSng(znK / 100))
                 Dim s1 As New ceTe.DynamicPDF.SpotColorInk(znSpotName, c1)
-                _activeColor = New ceTe.DynamicPDF.SpotColor(CSng(znSpotTinta / 100), s1)
+                LineColor = New ceTe.DynamicPDF.SpotColor(CSng(znSpotTinta / 100), s1)
 
                 ' The name "All" replaces the ink built above with ImpositionState.CutMarkInk.
-                If znSpotName = "All" Then _activeColor = New ceTe.DynamicPDF.SpotColor(CSng(znSpotTinta / 100), ImpositionState.CutMarkInk)
+                If znSpotName = "All" Then LineColor = New ceTe.DynamicPDF.SpotColor(CSng(znSpotTinta / 100), ImpositionState.CutMarkInk)
                 If znSpotName <> "All" Then
                     ' Remove comes before Add so re-picking the same ink replaces its entry. C=0,
                     ' M=100, Y=0, K=0 is stored as "0|100|0|0".
@@ -116,8 +116,8 @@ Public Class Znaczniki_Netto
             nud_ZnacznikiNettoDlugoscGD.Enabled = True
         End If
 
-        tlp_ZaznaczNarozniki.Enabled = sb_ZaznaczNaroznikiN.Value
-        Tlp_Narozniki.Enabled = sb_ZaznaczNaroznikiN.Value
+        tlp_ZaznaczNarozniki.Enabled = SwitchNettoCorners.Value
+        Tlp_Narozniki.Enabled = SwitchNettoCorners.Value
         ' Corner marks are unavailable for a TIFF source or in gripper single mode.
         If SettingsExporter.ActiveSourceTab = "TIFF" Then
             TLP_NaroznikiNetto.Enabled = False
@@ -183,15 +183,15 @@ Public Class Znaczniki_Netto
 
     End Sub
 
-    Private Sub sb_ZaznaczSrodekNetto_ValueChanged(sender As Object, e As EventArgs) Handles sb_ZaznaczSrodekNetto.ValueChanged
+    Private Sub sb_ZaznaczSrodekNetto_ValueChanged(sender As Object, e As EventArgs) Handles SwitchNettoCenter.ValueChanged
         AppServices.Forms.Form_Glowna.Rysuj_ctp(False)
 
     End Sub
 
 
-    Private Sub sb_ZaznaczNaroznikiN_ValueChanged(sender As Object, e As EventArgs) Handles sb_ZaznaczNaroznikiN.ValueChanged
-        tlp_ZaznaczNarozniki.Enabled = sb_ZaznaczNaroznikiN.Value
-        Tlp_Narozniki.Enabled = sb_ZaznaczNaroznikiN.Value
+    Private Sub sb_ZaznaczNaroznikiN_ValueChanged(sender As Object, e As EventArgs) Handles SwitchNettoCorners.ValueChanged
+        tlp_ZaznaczNarozniki.Enabled = SwitchNettoCorners.Value
+        Tlp_Narozniki.Enabled = SwitchNettoCorners.Value
         AppServices.Forms.Form_Glowna.Rysuj_ctp(False)
 
     End Sub

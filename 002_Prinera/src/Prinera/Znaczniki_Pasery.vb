@@ -11,7 +11,7 @@ Public Class Znaczniki_Pasery
     Public zpY As Integer
     Public zpK As Integer
 
-    Public SelectedColor As ceTe.DynamicPDF.Color = Nothing
+    Public KZP As ceTe.DynamicPDF.Color = Nothing
 
     Private ZamknijForm As Boolean = False
 
@@ -201,18 +201,18 @@ Public Class Znaczniki_Pasery
             If zpSpot = False Then
                 ' VB "/" yields a Double, so percentages 0–100 become fractions 0–1 without
                 ' integer truncation. For example, zpC = 25 gives 0.25.
-                SelectedColor = New ceTe.DynamicPDF.CmykColor(zpC / 100, zpM / 100, zpY / 100, zpK / 100)
+                KZP = New ceTe.DynamicPDF.CmykColor(zpC / 100, zpM / 100, zpY / 100, zpK / 100)
             End If
 
             If zpSpot = True Then
                 Dim zpColorSpotPaser As New ceTe.DynamicPDF.CmykColor(zpC / 100, zpM / 100, zpY / 100, zpK / 100)
                 Dim zpSpotPaser As New ceTe.DynamicPDF.SpotColorInk(zpSpotName, zpColorSpotPaser)
                 ' The tint is a Byte percentage scaled the same way. For example, 50 gives 0.5.
-                SelectedColor = New ceTe.DynamicPDF.SpotColor(zpSpotTinta / 100, zpSpotPaser)
+                KZP = New ceTe.DynamicPDF.SpotColor(zpSpotTinta / 100, zpSpotPaser)
 
                 ' For the spot name "Biały" the ink just built is replaced by
                 ' ImpositionState.CutMarkInk, and that name is never written to FontCache.
-                If zpSpotName = "Biały" Then SelectedColor = New ceTe.DynamicPDF.SpotColor(zpSpotTinta / 100, ImpositionState.CutMarkInk)
+                If zpSpotName = "Biały" Then KZP = New ceTe.DynamicPDF.SpotColor(zpSpotTinta / 100, ImpositionState.CutMarkInk)
 
                 If zpSpotName <> "Biały" Then
                     ' Removing before adding keeps one entry per spot name. The value is the four

@@ -11,7 +11,7 @@ Public Class Znaczniki_Redukcja
         ' This runs on every close, OK included. OK and save-as-default save before calling Close,
         ' so their save comes before this reload. IsSplitPages is True only for the duration of
         ' the reload.
-        SettingsExport.SettingsExporter.LoadReductionMarks(SettingsExport.SettingsExporter.BasePath & DomyslnaKonfiguracja, True)
+        SettingsExport.SettingsExporter.LoadReductionMarks(SettingsExport.SettingsExporter.BasePath & "uv_offset.inf", True)
         App.Geometry.ImpositionState.IsSplitPages = False
         ' ZZMIENNA_Zamykanie is set to True only by OK and save-as-default. Cancel or the close
         ' box still redraw the preview here.
@@ -22,7 +22,7 @@ Public Class Znaczniki_Redukcja
         ' The form stays transparent until Shown, after values and position have been set here.
         Opacity = 0
         SettingsExport.SettingsExporter.ApplyColorScheme(Me)
-        SettingsExport.SettingsExporter.LoadReductionMarks(SettingsExport.SettingsExporter.BasePath & DomyslnaKonfiguracja, True)
+        SettingsExport.SettingsExporter.LoadReductionMarks(SettingsExport.SettingsExporter.BasePath & "uv_offset.inf", True)
 
         ' Only an even row count is taken as the page count. An odd count leaves 0.
         If Form_Glowna.DGW_ListaPlikowM.Rows.Count Mod 2 = 0 Then

@@ -50,9 +50,9 @@ Partial Class Znaczniki_Sygnatura
         Me.RootLayout = New System.Windows.Forms.TableLayoutPanel()
         Me.ColorModeLayout = New System.Windows.Forms.TableLayoutPanel()
         Me.sb_KrawedzieNaParzystych = New DevComponents.DotNetBar.Controls.SwitchButton()
-        Me.SgCheckBox = New DevComponents.DotNetBar.Controls.CheckBoxX()
-        Me.SdCheckBox = New DevComponents.DotNetBar.Controls.CheckBoxX()
-        Me.SgdCheckBox = New DevComponents.DotNetBar.Controls.CheckBoxX()
+        Me.RadioSg = New DevComponents.DotNetBar.Controls.CheckBoxX()
+        Me.RadioSd = New DevComponents.DotNetBar.Controls.CheckBoxX()
+        Me.RadioSgd = New DevComponents.DotNetBar.Controls.CheckBoxX()
         Me.sb_SygnaturaNaKrawedzi = New DevComponents.DotNetBar.Controls.SwitchButton()
         Me.OptionsGroup.SuspendLayout()
         Me.OptionsLayout.SuspendLayout()
@@ -391,9 +391,9 @@ Partial Class Znaczniki_Sygnatura
         '
         resources.ApplyResources(Me.ColorModeLayout, "tlp_SGD")
         Me.ColorModeLayout.Controls.Add(Me.sb_KrawedzieNaParzystych, 4, 0)
-        Me.ColorModeLayout.Controls.Add(Me.SgCheckBox, 1, 0)
-        Me.ColorModeLayout.Controls.Add(Me.SdCheckBox, 2, 0)
-        Me.ColorModeLayout.Controls.Add(Me.SgdCheckBox, 3, 0)
+        Me.ColorModeLayout.Controls.Add(Me.RadioSg, 1, 0)
+        Me.ColorModeLayout.Controls.Add(Me.RadioSd, 2, 0)
+        Me.ColorModeLayout.Controls.Add(Me.RadioSgd, 3, 0)
         Me.ColorModeLayout.Name = "tlp_SGD"
         '
         'sb_KrawedzieNaParzystych
@@ -409,41 +409,41 @@ Partial Class Znaczniki_Sygnatura
         Me.sb_KrawedzieNaParzystych.Style = DevComponents.DotNetBar.eDotNetBarStyle.Office2007
         Me.sb_KrawedzieNaParzystych.SwitchWidth = 14
         '
-        'SgCheckBox
+        'RadioSg
         '
-        resources.ApplyResources(Me.SgCheckBox, "rb_SG")
-        '
-        '
-        '
-        Me.SgCheckBox.BackgroundStyle.CornerType = DevComponents.DotNetBar.eCornerType.Square
-        Me.SgCheckBox.CheckBoxStyle = DevComponents.DotNetBar.eCheckBoxStyle.RadioButton
-        Me.SgCheckBox.Checked = True
-        Me.SgCheckBox.CheckState = System.Windows.Forms.CheckState.Checked
-        Me.SgCheckBox.CheckValue = "Y"
-        Me.SgCheckBox.Name = "rb_SG"
-        Me.SgCheckBox.Style = DevComponents.DotNetBar.eDotNetBarStyle.Office2007
-        '
-        'SdCheckBox
-        '
-        resources.ApplyResources(Me.SdCheckBox, "rb_SD")
+        resources.ApplyResources(Me.RadioSg, "rb_SG")
         '
         '
         '
-        Me.SdCheckBox.BackgroundStyle.CornerType = DevComponents.DotNetBar.eCornerType.Square
-        Me.SdCheckBox.CheckBoxStyle = DevComponents.DotNetBar.eCheckBoxStyle.RadioButton
-        Me.SdCheckBox.Name = "rb_SD"
-        Me.SdCheckBox.Style = DevComponents.DotNetBar.eDotNetBarStyle.Office2007
+        Me.RadioSg.BackgroundStyle.CornerType = DevComponents.DotNetBar.eCornerType.Square
+        Me.RadioSg.CheckBoxStyle = DevComponents.DotNetBar.eCheckBoxStyle.RadioButton
+        Me.RadioSg.Checked = True
+        Me.RadioSg.CheckState = System.Windows.Forms.CheckState.Checked
+        Me.RadioSg.CheckValue = "Y"
+        Me.RadioSg.Name = "rb_SG"
+        Me.RadioSg.Style = DevComponents.DotNetBar.eDotNetBarStyle.Office2007
         '
-        'SgdCheckBox
+        'RadioSd
         '
-        resources.ApplyResources(Me.SgdCheckBox, "rb_SGD")
+        resources.ApplyResources(Me.RadioSd, "rb_SD")
         '
         '
         '
-        Me.SgdCheckBox.BackgroundStyle.CornerType = DevComponents.DotNetBar.eCornerType.Square
-        Me.SgdCheckBox.CheckBoxStyle = DevComponents.DotNetBar.eCheckBoxStyle.RadioButton
-        Me.SgdCheckBox.Name = "rb_SGD"
-        Me.SgdCheckBox.Style = DevComponents.DotNetBar.eDotNetBarStyle.Office2007
+        Me.RadioSd.BackgroundStyle.CornerType = DevComponents.DotNetBar.eCornerType.Square
+        Me.RadioSd.CheckBoxStyle = DevComponents.DotNetBar.eCheckBoxStyle.RadioButton
+        Me.RadioSd.Name = "rb_SD"
+        Me.RadioSd.Style = DevComponents.DotNetBar.eDotNetBarStyle.Office2007
+        '
+        'RadioSgd
+        '
+        resources.ApplyResources(Me.RadioSgd, "rb_SGD")
+        '
+        '
+        '
+        Me.RadioSgd.BackgroundStyle.CornerType = DevComponents.DotNetBar.eCornerType.Square
+        Me.RadioSgd.CheckBoxStyle = DevComponents.DotNetBar.eCheckBoxStyle.RadioButton
+        Me.RadioSgd.Name = "rb_SGD"
+        Me.RadioSgd.Style = DevComponents.DotNetBar.eDotNetBarStyle.Office2007
         '
         'sb_SygnaturaNaKrawedzi
         '
@@ -525,9 +525,9 @@ Partial Class Znaczniki_Sygnatura
     Friend WithEvents sb_NumerowanieSygnatur As DevComponents.DotNetBar.Controls.SwitchButton
     Friend WithEvents sb_SygnaturaNaKrawedzi As DevComponents.DotNetBar.Controls.SwitchButton
     Friend WithEvents ColorModeLayout As System.Windows.Forms.TableLayoutPanel
-    Friend WithEvents SgCheckBox As DevComponents.DotNetBar.Controls.CheckBoxX
-    Friend WithEvents SdCheckBox As DevComponents.DotNetBar.Controls.CheckBoxX
-    Friend WithEvents SgdCheckBox As DevComponents.DotNetBar.Controls.CheckBoxX
+    Friend WithEvents RadioSg As DevComponents.DotNetBar.Controls.CheckBoxX
+    Friend WithEvents RadioSd As DevComponents.DotNetBar.Controls.CheckBoxX
+    Friend WithEvents RadioSgd As DevComponents.DotNetBar.Controls.CheckBoxX
     Friend WithEvents sb_KrawedzieNaParzystych As DevComponents.DotNetBar.Controls.SwitchButton
     Friend WithEvents PictureBox1 As System.Windows.Forms.PictureBox
 End Class

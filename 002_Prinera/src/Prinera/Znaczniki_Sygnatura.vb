@@ -10,6 +10,8 @@ Namespace Prinera
 ''' Form_Glowna.Rysuj_ctp.
 ''' </summary>
 Public Class Znaczniki_Sygnatura
+    ' The built-in registration entry of the spot list (SettingsExporter adds it), and the C;M;Y;K separator.
+    Private Const RegistrationInkName As String = "Registration", CmykSeparator As String = ";"
 
     Public zSG_Spot As Boolean 'true oznacza kolor spotowy
     Public zSG_SpotName As String
@@ -24,7 +26,7 @@ Public Class Znaczniki_Sygnatura
     ''' <summary>
     ''' Stays Nothing until a colour is accepted in the colour dialog.
     ''' </summary>
-    Public _outputColor As ceTe.DynamicPDF.Color = Nothing
+    Public SignatureSource As ceTe.DynamicPDF.Color = Nothing
     ''' <summary>
     ''' True only when OK or save-as-default closes the form, so FormClosing skips its own redraw.
     ''' </summary>
@@ -116,16 +118,16 @@ Public Class Znaczniki_Sygnatura
 
             If zSG_Spot = False Then
                 ' C 40 gives 0.4.
-                _outputColor = New ceTe.DynamicPDF.CmykColor(zSG_C / 100, zSG_M / 100, zSG_Y / 100, zSG_K / 100)
+                SignatureSource = New ceTe.DynamicPDF.CmykColor(zSG_C / 100, zSG_M / 100, zSG_Y / 100, zSG_K / 100)
             End If
             If zSG_Spot = True Then
                 Dim cmyktmp As New ceTe.DynamicPDF.CmykColor(zSG_C / 100, zSG_M / 100, zSG_Y / 100, zSG_K / 100)
                 Dim SpotColorInkTmp As New ceTe.DynamicPDF.SpotColorInk(zSG_SpotName, cmyktmp)
                 ' The tint is a Byte percentage, so 50 gives 0.5.
-                _outputColor = New ceTe.DynamicPDF.SpotColor(zSG_SpotTinta / 100, SpotColorInkTmp)
+                SignatureSource = New ceTe.DynamicPDF.SpotColor(zSG_SpotTinta / 100, SpotColorInkTmp)
                 ' For the registration ink the shared CutMarkInk replaces the ink built above.
                 If zSG_SpotName = RegistrationInkName Then
-                    _outputColor = New ceTe.DynamicPDF.SpotColor(zSG_SpotTinta / 100, ImpositionState.CutMarkInk)
+                    SignatureSource = New ceTe.DynamicPDF.SpotColor(zSG_SpotTinta / 100, ImpositionState.CutMarkInk)
                 End If
 
                 If zSG_SpotName <> RegistrationInkName Then
@@ -216,22 +218,22 @@ Public Class Znaczniki_Sygnatura
         Form_Glowna.Rysuj_ctp(False)
     End Sub
 
-    Private Sub SgCheckBox_CheckedChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles SgCheckBox.CheckedChanged
+    Private Sub SgCheckBox_CheckedChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles RadioSg.CheckedChanged
         ' Unchecking the previous option also raises CheckedChanged, so only the newly checked one
         ' redraws.
-        If SgCheckBox.Checked = True Then
+        If RadioSg.Checked = True Then
             Form_Glowna.Rysuj_ctp(False)
         End If
     End Sub
 
-    Private Sub SdCheckBox_CheckedChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles SdCheckBox.CheckedChanged
-        If SdCheckBox.Checked = True Then
+    Private Sub SdCheckBox_CheckedChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles RadioSd.CheckedChanged
+        If RadioSd.Checked = True Then
             Form_Glowna.Rysuj_ctp(False)
         End If
     End Sub
 
-    Private Sub SgdCheckBox_CheckedChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles SgdCheckBox.CheckedChanged
-        If SgdCheckBox.Checked = True Then
+    Private Sub SgdCheckBox_CheckedChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles RadioSgd.CheckedChanged
+        If RadioSgd.Checked = True Then
             Form_Glowna.Rysuj_ctp(False)
         End If
     End Sub

@@ -8,11 +8,11 @@ Public Class Znaczniki_Wycinka
     Public zwSpot As Boolean
     Public zwSpotName As String
     Public zwSpotTinta As Byte
-    Public CyanValue As Integer
-    Public MagentaValue As Integer
-    Public YellowValue As Integer
-    Public BlackValue As Integer
-    Public SelectedColor As ceTe.DynamicPDF.Color = Nothing
+    Public zwC As Integer
+    Public zwM As Integer
+    Public zwY As Integer
+    Public zwK As Integer
+    Public KZW As ceTe.DynamicPDF.Color = Nothing
     Private ClosedBySave As Boolean = False
 #End Region
 
@@ -63,7 +63,7 @@ Public Class Znaczniki_Wycinka
             sb_DodajPasekKalibracyjny.Text = My.Resources.ResourceStrings.txtDodaj_pionowy_pasek_kontrolny & " - " & Math.Round(ImpositionState.LeftInnerMargin * SettingsExporter.ScaleFactor, 1) & " mm" & Math.Round(ImpositionState.RightInnerMargin * SettingsExporter.ScaleFactor, 1) & " mm"
         End If
         If zwSpot = False Then
-            btn_KolorZnacznikaWycinki.Text = My.Resources.ResourceStrings.txtKolor & " C:" & CyanValue & " M:" & MagentaValue & " Y:" & YellowValue & " K:" & BlackValue
+            btn_KolorZnacznikaWycinki.Text = My.Resources.ResourceStrings.txtKolor & " C:" & zwC & " M:" & zwM & " Y:" & zwY & " K:" & zwK
         End If
         If zwSpot = True Then
             btn_KolorZnacznikaWycinki.Text = My.Resources.ResourceStrings.txtKolor & " " & zwSpotName & " - " & My.Resources.ResourceStrings.txtOdcien & " " & zwSpotTinta & " %"
@@ -127,26 +127,26 @@ Public Class Znaczniki_Wycinka
     ''' the ink name and ColorTint the tint. Whatever those fields held before is overwritten here.
     ''' </summary>
     Private Sub btn_KolorZnacznikaWycinki_Click(sender As Object, e As EventArgs) Handles btn_KolorZnacznikaWycinki.Click
-        ImpositionState.GapHeight = CyanValue
-        ImpositionState.RowGap = MagentaValue
-        ImpositionState.PrintCopies = YellowValue
-        ImpositionState.ColumnGap = BlackValue
+        ImpositionState.GapHeight = zwC
+        ImpositionState.RowGap = zwM
+        ImpositionState.PrintCopies = zwY
+        ImpositionState.ColumnGap = zwK
         ImpositionState.IsFlipped = zwSpot
         ImpositionState.ProfileName = zwSpotName
         ImpositionState.SpotTint = zwSpotTinta
         Form_Kolor.ShowDialog()
         If Form_Kolor.DialogResult = DialogResult.OK Then
-            CyanValue = ImpositionState.GapHeight
-            MagentaValue = ImpositionState.RowGap
-            YellowValue = ImpositionState.PrintCopies
-            BlackValue = ImpositionState.ColumnGap
+            zwC = ImpositionState.GapHeight
+            zwM = ImpositionState.RowGap
+            zwY = ImpositionState.PrintCopies
+            zwK = ImpositionState.ColumnGap
 
             zwSpot = ImpositionState.IsFlipped
             zwSpotName = ImpositionState.ProfileName
             zwSpotTinta = ImpositionState.SpotTint
 
             If zwSpot = False Then
-                btn_KolorZnacznikaWycinki.Text = My.Resources.ResourceStrings.txtKolor & " C:" & CyanValue & " M:" & MagentaValue & " Y:" & YellowValue & " K:" & BlackValue
+                btn_KolorZnacznikaWycinki.Text = My.Resources.ResourceStrings.txtKolor & " C:" & zwC & " M:" & zwM & " Y:" & zwY & " K:" & zwK
             End If
             If zwSpot = True Then
                 btn_KolorZnacznikaWycinki.Text = My.Resources.ResourceStrings.txtKolor & " " & zwSpotName & " - " & My.Resources.ResourceStrings.txtOdcien & " " & zwSpotTinta & " %"
@@ -154,22 +154,22 @@ Public Class Znaczniki_Wycinka
 
             If zwSpot = False Then
                 ' Percentages of 0 to 100 become fractions of 0 to 1, so C:50 gives 0.5.
-                SelectedColor = New ceTe.DynamicPDF.CmykColor(CyanValue / 100, MagentaValue / 100, YellowValue / 100, BlackValue / 100)
+                KZW = New ceTe.DynamicPDF.CmykColor(zwC / 100, zwM / 100, zwY / 100, zwK / 100)
             End If
             If zwSpot = True Then
-                Dim CMYK As New ceTe.DynamicPDF.CmykColor(CyanValue / 100, MagentaValue / 100, YellowValue / 100, BlackValue / 100)
+                Dim CMYK As New ceTe.DynamicPDF.CmykColor(zwC / 100, zwM / 100, zwY / 100, zwK / 100)
                 Dim Spot As New ceTe.DynamicPDF.SpotColorInk(zwSpotName, CMYK)
-                SelectedColor = New ceTe.DynamicPDF.SpotColor(zwSpotTinta / 100, Spot)
+                KZW = New ceTe.DynamicPDF.SpotColor(zwSpotTinta / 100, Spot)
                 ' This ink name takes ImpositionState.CutMarkInk in place of the ink built above,
                 ' and its CMYK is not cached.
                 If zwSpotName = "CutContourWhiteOVER" Then
-                    SelectedColor = New ceTe.DynamicPDF.SpotColor(zwSpotTinta / 100, ImpositionState.CutMarkInk)
+                    KZW = New ceTe.DynamicPDF.SpotColor(zwSpotTinta / 100, ImpositionState.CutMarkInk)
                 End If
                 If zwSpotName <> "CutContourWhiteOVER" Then
                     ' The entry is removed before Add so that picking the same ink again replaces
                     ' it, stored as "C,M,Y,K", for example "0,100,0,0".
                     SettingsExporter.FontCache.Remove(zwSpotName)
-                    SettingsExporter.FontCache.Add(zwSpotName, CyanValue & "," & MagentaValue & "," & YellowValue & "," & BlackValue)
+                    SettingsExporter.FontCache.Add(zwSpotName, zwC & "," & zwM & "," & zwY & "," & zwK)
                 End If
             End If
 

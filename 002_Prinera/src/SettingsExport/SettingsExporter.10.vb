@@ -173,7 +173,7 @@ Partial Module SettingsExporter
 
             If Znaczniki_Paski.ListBox1.Items.Count > 0 Then
                 ' SelectedIndex is 0-based and the arrays are 1-based, hence the + 1.
-                Znaczniki_Paski.L7.Text = My.Resources.ResourceStrings.txtSzerokosc & ": " & CStr(Math.Round(CSng(CDbl(ImpositionState.TemplateNamesB(CType(Znaczniki_Paski.ListBox1, System.Windows.Forms.ComboBox).SelectedIndex + 1)) * ScaleFactor), 1)) & " mm, " & My.Resources.ResourceStrings.txtWysokosc & ": " & CStr(Math.Round(CSng(CDbl(ImpositionState.TemplateNamesC(CType(Znaczniki_Paski.ListBox1, System.Windows.Forms.ComboBox).SelectedIndex + 1)) * ScaleFactor), 1)) & " mm : " & ImpositionState.TemplateNamesD(CType(Znaczniki_Paski.ListBox1, System.Windows.Forms.ComboBox).SelectedIndex + 1)
+                Znaczniki_Paski.UnitLabel.Text = My.Resources.ResourceStrings.txtSzerokosc & ": " & CStr(Math.Round(CSng(CDbl(ImpositionState.TemplateNamesB(CType(Znaczniki_Paski.ListBox1, System.Windows.Forms.ComboBox).SelectedIndex + 1)) * ScaleFactor), 1)) & " mm, " & My.Resources.ResourceStrings.txtWysokosc & ": " & CStr(Math.Round(CSng(CDbl(ImpositionState.TemplateNamesC(CType(Znaczniki_Paski.ListBox1, System.Windows.Forms.ComboBox).SelectedIndex + 1)) * ScaleFactor), 1)) & " mm : " & ImpositionState.TemplateNamesD(CType(Znaczniki_Paski.ListBox1, System.Windows.Forms.ComboBox).SelectedIndex + 1)
             End If
             Form_Glowna.Label_nazwa.Text = ""
         End If

@@ -120,8 +120,8 @@ Partial Module SettingsExporter
         ' "0.False.False.0.0".
         d.WriteLine(0 & "." & False & "." & False & "." & 0 & "." & 0)
 
-        ' JoinCheck1 is written here and again in the file-joining line further down.
-        d.WriteLine(Form_Glowna.SB_Perfector.Value & "." & Form_LaczeniePlikow.JoinCheck1.Checked & "." & Form_Glowna.ChB_Optymalizacja.Value & "." & Form_Glowna.ChB_OtworzOstatniPlik.Value & "." & Form_Glowna.ChB_OtworzOstatniFolder.Value)
+        ' ChB_1 is written here and again in the file-joining line further down.
+        d.WriteLine(Form_Glowna.SB_Perfector.Value & "." & Form_LaczeniePlikow.ChB_1.Checked & "." & Form_Glowna.ChB_Optymalizacja.Value & "." & Form_Glowna.ChB_OtworzOstatniPlik.Value & "." & Form_Glowna.ChB_OtworzOstatniFolder.Value)
         d.WriteLine(Form_Glowna.sb_RozmiarPlyty_ZMB.Value)
         d.WriteLine(Form_Glowna.RB_MakietaNajwyzej.Value & "." & Form_Glowna.RB_MakietaCyfraNajwyzej.Value)
         d.WriteLine(Form_Glowna.SB_DodajMakieteCyfra.Value & "." & Form_Glowna.CB_template_cyfra.SelectedIndex & "." & Form_Glowna.ChB_GenerujPrevJpg.Value)
@@ -136,8 +136,8 @@ Partial Module SettingsExporter
         d.WriteLine(Form_Glowna.DieCutText.Text)
         d.WriteLine(Form_Glowna.cb_GenerujPrevPpi.Text)
         d.WriteLine(Form_Glowna.rb_Centruj.Checked & "." & Form_Glowna.rb_Przesun.Checked & "." & Form_Glowna.nud_Centrowanie.Value.ToString(Globalization.CultureInfo.InvariantCulture))
-        d.WriteLine(Form_PrzesuniecieLP_na_plycie.ShiftPnpNumeric.Value.ToString(Globalization.CultureInfo.InvariantCulture) & "." & Form_PrzesuniecieLP_na_plycie.nud_PP.Value.ToString(Globalization.CultureInfo.InvariantCulture) & "." & Form_PrzesuniecieLP_na_plycie.sb_ParzystaNiezaleznieOD.Value)
-        d.WriteLine(Form_LaczeniePlikow.JoinCheck1.Checked & "." & Form_LaczeniePlikow.ChB_1O.Checked & "." & Form_LaczeniePlikow.ChB_1A.Checked & "." & Form_LaczeniePlikow.JoinCheckA.Checked & "." & Form_LaczeniePlikow.ChB_AO.Checked & "." & Form_LaczeniePlikow.ChB_1AO.Checked & "." & Form_LaczeniePlikow.JoinCheckO.Checked)
+        d.WriteLine(Form_PrzesuniecieLP_na_plycie.nud_PNP.Value.ToString(Globalization.CultureInfo.InvariantCulture) & "." & Form_PrzesuniecieLP_na_plycie.nud_PP.Value.ToString(Globalization.CultureInfo.InvariantCulture) & "." & Form_PrzesuniecieLP_na_plycie.sb_ParzystaNiezaleznieOD.Value)
+        d.WriteLine(Form_LaczeniePlikow.ChB_1.Checked & "." & Form_LaczeniePlikow.ChB_1O.Checked & "." & Form_LaczeniePlikow.ChB_1A.Checked & "." & Form_LaczeniePlikow.ChB_A.Checked & "." & Form_LaczeniePlikow.ChB_AO.Checked & "." & Form_LaczeniePlikow.ChB_1AO.Checked & "." & Form_LaczeniePlikow.ChB_O.Checked)
         d.WriteLine(Form_Glowna.SB_PytajONazwe2.Value & "." & Form_Glowna.SB_PytajZakres2.Value)
     End Sub
 End Module

@@ -11,7 +11,7 @@ Namespace SettingsExport
             ' version 2.4 gives "wersja2;4".
             d.WriteLine("wersja" & My.Application.Info.Version.Major & ";" & My.Application.Info.Version.Minor)
             '' Parametry główne (podstawowe)
-            d.WriteLine(My.Forms.Znaczniki_Opis.sb_K1.Value & ";" & My.Forms.Znaczniki_Opis.sb_K2.Value & ";" & My.Forms.Znaczniki_Opis.sb_K3.Value & ";" & My.Forms.Znaczniki_Opis.sb_K4.Value & ";" & My.Forms.Znaczniki_Opis.sb_K5.Value & ";" & My.Forms.Znaczniki_Opis.sb_K6.Value & ";" & My.Forms.Znaczniki_Opis.sb_K7.Value & ";" & My.Forms.Znaczniki_Opis.sb_K8.Value)
+            d.WriteLine(My.Forms.Znaczniki_Opis.InkSwitch1.Value & ";" & My.Forms.Znaczniki_Opis.InkSwitch2.Value & ";" & My.Forms.Znaczniki_Opis.InkSwitch3.Value & ";" & My.Forms.Znaczniki_Opis.InkSwitch4.Value & ";" & My.Forms.Znaczniki_Opis.InkSwitch5.Value & ";" & My.Forms.Znaczniki_Opis.InkSwitch6.Value & ";" & My.Forms.Znaczniki_Opis.InkSwitch7.Value & ";" & My.Forms.Znaczniki_Opis.InkSwitch8.Value)
             ' Semicolons are removed from the user texts because they are the field separator. For
             ' example, "A;B" is saved as "AB" rather than being split into two fields.
             d.WriteLine(My.Forms.Znaczniki_Opis.K1_text.Text.Replace(";", "") & ";" & My.Forms.Znaczniki_Opis.K2_text.Text.Replace(";", "") & ";" & My.Forms.Znaczniki_Opis.K3_text.Text.Replace(";", "") & ";" & My.Forms.Znaczniki_Opis.K4_text.Text.Replace(";", "") & ";" & My.Forms.Znaczniki_Opis.K5_text.Text.Replace(";", "") & ";" & My.Forms.Znaczniki_Opis.K6_text.Text.Replace(";", "") & ";" & My.Forms.Znaczniki_Opis.K7_text.Text.Replace(";", "") & ";" & My.Forms.Znaczniki_Opis.K8_text.Text.Replace(";", ""))
@@ -25,7 +25,7 @@ Namespace SettingsExport
             ' This text is the only value on its line, so it is written without removing
             ' semicolons.
             d.WriteLine(My.Forms.Form_InfoDodatkoweDefinicja.OpisD6_OK_text.Text)
-            d.WriteLine(My.Forms.Znaczniki_Opis.RB_5pt.Checked & ";" & My.Forms.Znaczniki_Opis.RB_7pt.Checked & ";" & My.Forms.Znaczniki_Opis.RB_10pt.Checked)
+            d.WriteLine(My.Forms.Znaczniki_Opis.Pt5Box.Checked & ";" & My.Forms.Znaczniki_Opis.Pt7Box.Checked & ";" & My.Forms.Znaczniki_Opis.Pt10Box.Checked)
             '' Parametry dodatkowe (rozszerzone)
             d.WriteLine(My.Forms.Znaczniki_Opis.Tablica_C_Opis(1) & ";" & My.Forms.Znaczniki_Opis.Tablica_C_Opis(2) & ";" & My.Forms.Znaczniki_Opis.Tablica_C_Opis(3) & ";" & My.Forms.Znaczniki_Opis.Tablica_C_Opis(4) & ";" & My.Forms.Znaczniki_Opis.Tablica_C_Opis(5) & ";" & My.Forms.Znaczniki_Opis.Tablica_C_Opis(6) & ";" & My.Forms.Znaczniki_Opis.Tablica_C_Opis(7) & ";" & My.Forms.Znaczniki_Opis.Tablica_C_Opis(8))
             ' Like the C line above it, each of these arrays is saved from index 1 to 8, giving
@@ -43,7 +43,7 @@ Namespace SettingsExport
             ' The 12 and 14 pt options sit on their own line after the placement options, apart
             ' from the 5, 7 and 10 pt line written earlier. Both lines must be read back at their
             ' own positions.
-            d.WriteLine(My.Forms.Znaczniki_Opis.RB_12pt.Checked & ";" & My.Forms.Znaczniki_Opis.RB_14pt.Checked)
+            d.WriteLine(My.Forms.Znaczniki_Opis.Pt12Box.Checked & ";" & My.Forms.Znaczniki_Opis.Pt14Box.Checked)
             d.WriteLine(My.Forms.Znaczniki_Opis.RB_Courier.Checked & ";" & My.Forms.Znaczniki_Opis.RB_Arial.Checked)
         End Sub
 

@@ -108,7 +108,7 @@ Partial Module SettingsExporter
     Public Sub WriteSignatureSettings(ByVal d As System.IO.StreamWriter)
         d.WriteLine("[Znaczniki - Sygnatura]")
         d.WriteLine("Wersja Programu;" & Ui.AppServices.Application.Info.Version.Major & ";" & Ui.AppServices.Application.Info.Version.Minor)
-        d.WriteLine(Ui.AppServices.Forms.Znaczniki_Sygnatura.nud_SG.Value.ToString(System.Globalization.CultureInfo.InvariantCulture) & ";" & _
+        d.WriteLine(Ui.AppServices.Forms.Znaczniki_Sygnatura.SgUpDown.Value.ToString(System.Globalization.CultureInfo.InvariantCulture) & ";" & _
                     Ui.AppServices.Forms.Znaczniki_Sygnatura.zSG_Spot & ";" & _
                     Ui.AppServices.Forms.Znaczniki_Sygnatura.zSG_C & ";" & _
                     Ui.AppServices.Forms.Znaczniki_Sygnatura.zSG_K & ";" & _

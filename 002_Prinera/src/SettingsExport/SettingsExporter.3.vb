@@ -526,8 +526,8 @@ Namespace SettingsExport
                 ImpositionState.ExtraOffsetBottom = ImpositionState.PaperHeightAdjust
 
                 ' Both option limits are capped at the final height.
-                Form_Opcje.ii_ZMBN.Maximum = ImpositionState.ExtraOffsetBottom
-                Form_Opcje.ii_ZMBP.Maximum = ImpositionState.ExtraOffsetBottom
+                Form_Opcje.ValueSpinnerSecondary.Maximum = ImpositionState.ExtraOffsetBottom
+                Form_Opcje.ValueSpinnerPrimary.Maximum = ImpositionState.ExtraOffsetBottom
 
                 If ImpositionState.GripperClearance = 0 Then
                     ' Values are rounded to one decimal place. When a bar adds space, the text

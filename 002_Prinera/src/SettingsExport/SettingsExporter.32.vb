@@ -106,18 +106,18 @@ Partial Module SettingsExporter
         tmpZnacznikiStart5 = Tablica(6).Split()
 
 
-        My.Forms.Znaczniki_Paski.K1.Checked = CBool(tmpZnacznikiStart5(0))
-        My.Forms.Znaczniki_Paski.K2.Checked = CBool(tmpZnacznikiStart5(1))
-        My.Forms.Znaczniki_Paski.K3.Checked = CBool(tmpZnacznikiStart5(2))
-        My.Forms.Znaczniki_Paski.K4.Checked = CBool(tmpZnacznikiStart5(3))
-        My.Forms.Znaczniki_Paski.K5.Checked = CBool(tmpZnacznikiStart5(4))
-        My.Forms.Znaczniki_Paski.K6.Checked = CBool(tmpZnacznikiStart5(5))
-        My.Forms.Znaczniki_Paski.K7.Checked = CBool(tmpZnacznikiStart5(6))
-        My.Forms.Znaczniki_Paski.K8.Checked = CBool(tmpZnacznikiStart5(7))
-        My.Forms.Znaczniki_Paski.K9.Checked = CBool(tmpZnacznikiStart5(8))
-        My.Forms.Znaczniki_Paski.K10.Checked = CBool(tmpZnacznikiStart5(9))
-        My.Forms.Znaczniki_Paski.K11.Checked = CBool(tmpZnacznikiStart5(10))
-        My.Forms.Znaczniki_Paski.K12.Checked = CBool(tmpZnacznikiStart5(11))
+        My.Forms.Znaczniki_Paski.OptionCheckBox1.Checked = CBool(tmpZnacznikiStart5(0))
+        My.Forms.Znaczniki_Paski.OptionCheckBox2.Checked = CBool(tmpZnacznikiStart5(1))
+        My.Forms.Znaczniki_Paski.OptionCheckBox3.Checked = CBool(tmpZnacznikiStart5(2))
+        My.Forms.Znaczniki_Paski.OptionCheckBox4.Checked = CBool(tmpZnacznikiStart5(3))
+        My.Forms.Znaczniki_Paski.OptionCheckBox5.Checked = CBool(tmpZnacznikiStart5(4))
+        My.Forms.Znaczniki_Paski.OptionCheckBox6.Checked = CBool(tmpZnacznikiStart5(5))
+        My.Forms.Znaczniki_Paski.OptionCheckBox7.Checked = CBool(tmpZnacznikiStart5(6))
+        My.Forms.Znaczniki_Paski.OptionCheckBox8.Checked = CBool(tmpZnacznikiStart5(7))
+        My.Forms.Znaczniki_Paski.OptionCheckBox9.Checked = CBool(tmpZnacznikiStart5(8))
+        My.Forms.Znaczniki_Paski.OptionCheckBox10.Checked = CBool(tmpZnacznikiStart5(9))
+        My.Forms.Znaczniki_Paski.OptionCheckBox11.Checked = CBool(tmpZnacznikiStart5(10))
+        My.Forms.Znaczniki_Paski.OptionCheckBox12.Checked = CBool(tmpZnacznikiStart5(11))
 
 
         Dim X6() As String

@@ -149,10 +149,10 @@ Partial Module SettingsExporter
             ' M, Y, K. Every later colour line uses the same token order, so keep both orders in
             ' step when changing either side.
             Form_Opcje.zcSpot = CBool(so_c(2))
-            Form_Opcje.zcC = CInt(so_c(3))
-            Form_Opcje.zcK = CInt(so_c(4))
-            Form_Opcje.zcM = CInt(so_c(5))
-            Form_Opcje.zcY = CInt(so_c(6))
+            Form_Opcje.CutMarkCyan = CInt(so_c(3))
+            Form_Opcje.CutMarkBlack = CInt(so_c(4))
+            Form_Opcje.CutMarkMagenta = CInt(so_c(5))
+            Form_Opcje.CutMarkYellow = CInt(so_c(6))
             Form_Opcje.zcName = so_c(7).Replace(StringTable.StringTable.LookupString(45912), StringTable.StringTable.LookupString(40474))
             If Form_Opcje.zcName = StringTable.StringTable.LookupString(53070) Then
                 Form_Opcje.zcName = StringTable.StringTable.LookupString(41502)
@@ -166,21 +166,21 @@ Partial Module SettingsExporter
             If Form_Opcje.zcSpot = False Then
                 ' In Visual Basic, / is floating division, so C = 20 gives 20 / 100 = 0.2 rather
                 ' than 0. Percentages 0 to 100 map to 0.0 to 1.0.
-                Form_Opcje.KZC = New ceTe.DynamicPDF.CmykColor(CSng((Form_Opcje.zcC / 100)), CSng((Form_Opcje.zcM / 100)), CSng((Form_Opcje.zcY / 100)), CSng((Form_Opcje.zcK / 100)))
+                Form_Opcje.CutMarkColor = New ceTe.DynamicPDF.CmykColor(CSng((Form_Opcje.CutMarkCyan / 100)), CSng((Form_Opcje.CutMarkMagenta / 100)), CSng((Form_Opcje.CutMarkYellow / 100)), CSng((Form_Opcje.CutMarkBlack / 100)))
             End If
 
 
             If Form_Opcje.zcSpot = True Then
-                Dim kol1 = New CmykColor(CSng((Form_Opcje.zcC / 100)), CSng((Form_Opcje.zcM / 100)), CSng((Form_Opcje.zcY / 100)), CSng((Form_Opcje.zcK / 100)))
+                Dim kol1 = New CmykColor(CSng((Form_Opcje.CutMarkCyan / 100)), CSng((Form_Opcje.CutMarkMagenta / 100)), CSng((Form_Opcje.CutMarkYellow / 100)), CSng((Form_Opcje.CutMarkBlack / 100)))
 
                 Dim kol = New SpotColorInk(Form_Opcje.zcName, kol1)
 
-                Form_Opcje.KZC = New SpotColor(CSng((Form_Opcje.zcTinta / 100)), kol)
+                Form_Opcje.CutMarkColor = New SpotColor(CSng((Form_Opcje.zcTinta / 100)), kol)
                 If Form_Opcje.zcName = StringTable.StringTable.LookupString(41502) Then
                     ' For the name in entry 41502, the ink just built is replaced by the shared
                     ' CutMarkInk, and the tint from the file is kept. That name also skips the
                     ' FontCache entry below.
-                    Form_Opcje.KZC = New SpotColor(CSng((Form_Opcje.zcTinta / 100)), App.Geometry.ImpositionState.CutMarkInk)
+                    Form_Opcje.CutMarkColor = New SpotColor(CSng((Form_Opcje.zcTinta / 100)), App.Geometry.ImpositionState.CutMarkInk)
                 End If
 
 
@@ -193,7 +193,7 @@ Partial Module SettingsExporter
                     ' The cached value lists inks in C, M, Y, K order joined by entry 40490, not
                     ' in file order. For example, C 0, M 100, Y 100, K 0 gives 0, 100, 100, 0 with
                     ' that separator between each.
-                    FontCache.Add(Form_Opcje.zcName, Form_Opcje.zcC & StringTable.StringTable.LookupString(40490) & Form_Opcje.zcM & StringTable.StringTable.LookupString(40490) & Form_Opcje.zcY & StringTable.StringTable.LookupString(40490) & Form_Opcje.zcK)
+                    FontCache.Add(Form_Opcje.zcName, Form_Opcje.CutMarkCyan & StringTable.StringTable.LookupString(40490) & Form_Opcje.CutMarkMagenta & StringTable.StringTable.LookupString(40490) & Form_Opcje.CutMarkYellow & StringTable.StringTable.LookupString(40490) & Form_Opcje.CutMarkBlack)
                 End If
             End If
 
@@ -218,14 +218,14 @@ Partial Module SettingsExporter
                 Dim suma_p_ZMB As String() = sr_b(10).Split
                 Try
                     Form_Opcje.sb_ZMB_N_13.Value = CBool(suma_m_ZMB(0))
-                    Form_Opcje.ii_ZMBN.Value = CDec(suma_m_ZMB(1))
+                    Form_Opcje.ValueSpinnerSecondary.Value = CDec(suma_m_ZMB(1))
                     Form_Opcje.chb_ZMP_N_LR.Checked = CBool(suma_m_ZMB(2))
                     Form_Opcje.chb_ZMP_N_L.Checked = CBool(suma_m_ZMB(3))
                     Form_Opcje.chb_ZMP_N_R.Checked = CBool(suma_m_ZMB(4))
                     Form_Opcje.chb_ZMP_N_X.Checked = CBool(suma_m_ZMB(5))
 
                     Form_Opcje.sb_ZMB_P_SYM.Value = CBool(suma_p_ZMB(0))
-                    Form_Opcje.ii_ZMBP.Value = CDec(suma_p_ZMB(1))
+                    Form_Opcje.ValueSpinnerPrimary.Value = CDec(suma_p_ZMB(1))
                     Form_Opcje.chb_ZMP_P_LR.Checked = CBool(suma_p_ZMB(2))
                     Form_Opcje.chb_ZMP_P_L.Checked = CBool(suma_p_ZMB(3))
                     Form_Opcje.chb_ZMP_P_R.Checked = CBool(suma_p_ZMB(4))
@@ -242,14 +242,14 @@ Partial Module SettingsExporter
                     ' Any failure earlier in this block resets every value from both lines to
                     ' these defaults, including values already read.
                     Form_Opcje.sb_ZMB_N_13.Value = False
-                    Form_Opcje.ii_ZMBN.Value = 20
+                    Form_Opcje.ValueSpinnerSecondary.Value = 20
                     Form_Opcje.chb_ZMP_N_LR.Checked = True
                     Form_Opcje.chb_ZMP_N_L.Checked = False
                     Form_Opcje.chb_ZMP_N_R.Checked = False
                     Form_Opcje.chb_ZMP_N_X.Checked = False
 
                     Form_Opcje.sb_ZMB_P_SYM.Value = False
-                    Form_Opcje.ii_ZMBP.Value = 40
+                    Form_Opcje.ValueSpinnerPrimary.Value = 40
                     Form_Opcje.chb_ZMP_P_LR.Checked = True
                     Form_Opcje.chb_ZMP_P_L.Checked = False
                     Form_Opcje.chb_ZMP_P_R.Checked = False
@@ -312,7 +312,7 @@ Partial Module SettingsExporter
             ' Both calls come only after both size lines are applied, whether from the file or
             ' from the fallbacks.
             Form_PapieryWyjscioweKreator.WyliczSzeregA()
-            Form_PapieryWyjscioweKreator.WyliczSzeregB()
+            Form_PapieryWyjscioweKreator.CalculateSeriesB()
 
             Try
                 Dim linia_16 As String

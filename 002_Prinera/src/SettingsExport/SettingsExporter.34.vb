@@ -49,7 +49,7 @@ Partial Module SettingsExporter
         Dim liniaP() As String = linie(1).Split
 
         ' The marker replacement runs before the invariant-culture parse.
-        Ui.AppServices.Forms.Znaczniki_Sygnatura.nud_SG.Value = Decimal.Parse(liniaP(0).Replace("###twi7JWJ5sHE74eQGmP0###", "###twi7JWJ5sHE74eQGmP2###"), Globalization.CultureInfo.InvariantCulture)
+        Ui.AppServices.Forms.Znaczniki_Sygnatura.SgUpDown.Value = Decimal.Parse(liniaP(0).Replace("###twi7JWJ5sHE74eQGmP0###", "###twi7JWJ5sHE74eQGmP2###"), Globalization.CultureInfo.InvariantCulture)
         Ui.AppServices.Forms.Znaczniki_Sygnatura.zSG_Spot = liniaP(1)
         ' In the file the colour order is C, K, M, Y (fields 2 to 5), not C, M, Y, K.
         Ui.AppServices.Forms.Znaczniki_Sygnatura.zSG_C = liniaP(2)

@@ -415,7 +415,7 @@ Partial Module SettingsExporter
 
         tmp = lines(11).Split
         Ui.AppServices.Forms.Form_Glowna.SB_Perfector.Value = CBool(tmp(0))
-        Ui.AppServices.Forms.Form_LaczeniePlikow.JoinCheck1.Checked = CBool(tmp(1))
+        Ui.AppServices.Forms.Form_LaczeniePlikow.ChB_1.Checked = CBool(tmp(1))
         ' Field 2 of this line is not read, and the optimisation option always loads as off.
         Ui.AppServices.Forms.Form_Glowna.ChB_Optymalizacja.Value = False
         Ui.AppServices.Forms.Form_Glowna.ChB_OtworzOstatniPlik.Value = CBool(tmp(3))
@@ -606,12 +606,12 @@ Partial Module SettingsExporter
         '----------------------------------------------------
         Try
             tmp = lines(24).Split
-            Ui.AppServices.Forms.Form_PrzesuniecieLP_na_plycie.ShiftPnpNumeric.Value = CDec(Decimal.Parse(tmp(0).Replace(StringTable.StringTable.LookupString(40490), StringTable.StringTable.LookupString(40496)), System.Globalization.CultureInfo.InvariantCulture))
+            Ui.AppServices.Forms.Form_PrzesuniecieLP_na_plycie.nud_PNP.Value = CDec(Decimal.Parse(tmp(0).Replace(StringTable.StringTable.LookupString(40490), StringTable.StringTable.LookupString(40496)), System.Globalization.CultureInfo.InvariantCulture))
             Ui.AppServices.Forms.Form_PrzesuniecieLP_na_plycie.nud_PP.Value = CDec(Decimal.Parse(tmp(1).Replace(StringTable.StringTable.LookupString(40490), StringTable.StringTable.LookupString(40496)), System.Globalization.CultureInfo.InvariantCulture))
             Ui.AppServices.Forms.Form_PrzesuniecieLP_na_plycie.sb_ParzystaNiezaleznieOD.Value = CBool(tmp(2))
 
         Catch ex As Exception
-            Ui.AppServices.Forms.Form_PrzesuniecieLP_na_plycie.ShiftPnpNumeric.Value = 0
+            Ui.AppServices.Forms.Form_PrzesuniecieLP_na_plycie.nud_PNP.Value = 0
             Ui.AppServices.Forms.Form_PrzesuniecieLP_na_plycie.nud_PP.Value = 0
             Ui.AppServices.Forms.Form_PrzesuniecieLP_na_plycie.sb_ParzystaNiezaleznieOD.Value = False
 
@@ -619,28 +619,28 @@ Partial Module SettingsExporter
 
         Try
             tmp = lines(25).Split
-            Ui.AppServices.Forms.Form_LaczeniePlikow.JoinCheck1.Checked = CBool(tmp(0))
+            Ui.AppServices.Forms.Form_LaczeniePlikow.ChB_1.Checked = CBool(tmp(0))
             Ui.AppServices.Forms.Form_LaczeniePlikow.ChB_1O.Checked = CBool(tmp(1))
             Ui.AppServices.Forms.Form_LaczeniePlikow.ChB_1A.Checked = CBool(tmp(2))
-            Ui.AppServices.Forms.Form_LaczeniePlikow.JoinCheckA.Checked = CBool(tmp(3))
+            Ui.AppServices.Forms.Form_LaczeniePlikow.ChB_A.Checked = CBool(tmp(3))
             Ui.AppServices.Forms.Form_LaczeniePlikow.ChB_AO.Checked = CBool(tmp(4))
             Ui.AppServices.Forms.Form_LaczeniePlikow.ChB_1AO.Checked = CBool(tmp(5))
-            Ui.AppServices.Forms.Form_LaczeniePlikow.JoinCheckO.Checked = CBool(tmp(6))
+            Ui.AppServices.Forms.Form_LaczeniePlikow.ChB_O.Checked = CBool(tmp(6))
 
         Catch ex As Exception
-            Ui.AppServices.Forms.Form_LaczeniePlikow.JoinCheck1.Checked = True
+            Ui.AppServices.Forms.Form_LaczeniePlikow.ChB_1.Checked = True
             Ui.AppServices.Forms.Form_LaczeniePlikow.ChB_1O.Checked = False
             Ui.AppServices.Forms.Form_LaczeniePlikow.ChB_1A.Checked = False
-            Ui.AppServices.Forms.Form_LaczeniePlikow.JoinCheckA.Checked = False
+            Ui.AppServices.Forms.Form_LaczeniePlikow.ChB_A.Checked = False
             Ui.AppServices.Forms.Form_LaczeniePlikow.ChB_AO.Checked = False
             Ui.AppServices.Forms.Form_LaczeniePlikow.ChB_1AO.Checked = False
-            Ui.AppServices.Forms.Form_LaczeniePlikow.JoinCheckO.Checked = False
+            Ui.AppServices.Forms.Form_LaczeniePlikow.ChB_O.Checked = False
 
         End Try
 
-        ' At least one join option always ends up checked. JoinCheck1 is the fallback.
-        If Ui.AppServices.Forms.Form_LaczeniePlikow.JoinCheck1.Checked = False And Ui.AppServices.Forms.Form_LaczeniePlikow.ChB_1O.Checked = False And Ui.AppServices.Forms.Form_LaczeniePlikow.ChB_1A.Checked = False And Ui.AppServices.Forms.Form_LaczeniePlikow.JoinCheckA.Checked = False And Ui.AppServices.Forms.Form_LaczeniePlikow.ChB_AO.Checked = False And Ui.AppServices.Forms.Form_LaczeniePlikow.ChB_1AO.Checked = False And Ui.AppServices.Forms.Form_LaczeniePlikow.JoinCheckO.Checked = False Then
-            Ui.AppServices.Forms.Form_LaczeniePlikow.JoinCheck1.Checked = True
+        ' At least one join option always ends up checked. ChB_1 is the fallback.
+        If Ui.AppServices.Forms.Form_LaczeniePlikow.ChB_1.Checked = False And Ui.AppServices.Forms.Form_LaczeniePlikow.ChB_1O.Checked = False And Ui.AppServices.Forms.Form_LaczeniePlikow.ChB_1A.Checked = False And Ui.AppServices.Forms.Form_LaczeniePlikow.ChB_A.Checked = False And Ui.AppServices.Forms.Form_LaczeniePlikow.ChB_AO.Checked = False And Ui.AppServices.Forms.Form_LaczeniePlikow.ChB_1AO.Checked = False And Ui.AppServices.Forms.Form_LaczeniePlikow.ChB_O.Checked = False Then
+            Ui.AppServices.Forms.Form_LaczeniePlikow.ChB_1.Checked = True
         End If
 
         Try

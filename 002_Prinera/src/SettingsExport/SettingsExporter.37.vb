@@ -66,14 +66,14 @@ Partial Module SettingsExporter
         With Znaczniki_Opis
             ' String tokens are converted implicitly to each control's type. A token that does not
             ' convert throws here.
-            .sb_K1.Value = tablica1(0)
-            .sb_K2.Value = tablica1(1)
-            .sb_K3.Value = tablica1(2)
-            .sb_K4.Value = tablica1(3)
-            .sb_K5.Value = tablica1(4)
-            .sb_K6.Value = tablica1(5)
-            .sb_K7.Value = tablica1(6)
-            .sb_K8.Value = tablica1(7)
+            .InkSwitch1.Value = tablica1(0)
+            .InkSwitch2.Value = tablica1(1)
+            .InkSwitch3.Value = tablica1(2)
+            .InkSwitch4.Value = tablica1(3)
+            .InkSwitch5.Value = tablica1(4)
+            .InkSwitch6.Value = tablica1(5)
+            .InkSwitch7.Value = tablica1(6)
+            .InkSwitch8.Value = tablica1(7)
         End With
 
         Dim tablica2 = pozycja(2).Split()
@@ -160,9 +160,9 @@ Partial Module SettingsExporter
 
         Dim tablica9 = pozycja(9).Split()
         With Znaczniki_Opis
-            .RB_5pt.Checked = tablica9(0)
-            .RB_7pt.Checked = tablica9(1)
-            .RB_10pt.Checked = tablica9(2)
+            .Pt5Box.Checked = tablica9(0)
+            .Pt7Box.Checked = tablica9(1)
+            .Pt10Box.Checked = tablica9(2)
         End With
 
         Dim tablica10 = pozycja(10).Split()
@@ -266,14 +266,14 @@ Partial Module SettingsExporter
         If Znaczniki_Opis.K8_text.Text = StringTable.LookupString(61848) Then Znaczniki_Opis.K8_text.Text = ""
 
         ' An empty text switches its mark off, overriding the switch state read from entry 1.
-        If Znaczniki_Opis.K1_text.Text = "" Then Znaczniki_Opis.sb_K1.Value = False
-        If Znaczniki_Opis.K2_text.Text = "" Then Znaczniki_Opis.sb_K2.Value = False
-        If Znaczniki_Opis.K3_text.Text = "" Then Znaczniki_Opis.sb_K3.Value = False
-        If Znaczniki_Opis.K4_text.Text = "" Then Znaczniki_Opis.sb_K4.Value = False
-        If Znaczniki_Opis.K5_text.Text = "" Then Znaczniki_Opis.sb_K5.Value = False
-        If Znaczniki_Opis.K6_text.Text = "" Then Znaczniki_Opis.sb_K6.Value = False
-        If Znaczniki_Opis.K7_text.Text = "" Then Znaczniki_Opis.sb_K7.Value = False
-        If Znaczniki_Opis.K8_text.Text = "" Then Znaczniki_Opis.sb_K8.Value = False
+        If Znaczniki_Opis.K1_text.Text = "" Then Znaczniki_Opis.InkSwitch1.Value = False
+        If Znaczniki_Opis.K2_text.Text = "" Then Znaczniki_Opis.InkSwitch2.Value = False
+        If Znaczniki_Opis.K3_text.Text = "" Then Znaczniki_Opis.InkSwitch3.Value = False
+        If Znaczniki_Opis.K4_text.Text = "" Then Znaczniki_Opis.InkSwitch4.Value = False
+        If Znaczniki_Opis.K5_text.Text = "" Then Znaczniki_Opis.InkSwitch5.Value = False
+        If Znaczniki_Opis.K6_text.Text = "" Then Znaczniki_Opis.InkSwitch6.Value = False
+        If Znaczniki_Opis.K7_text.Text = "" Then Znaczniki_Opis.InkSwitch7.Value = False
+        If Znaczniki_Opis.K8_text.Text = "" Then Znaczniki_Opis.InkSwitch8.Value = False
 
         ' Entry 17 is used as a whole line, not split.
         Znaczniki_Opis.sb_OPIS.Value = pozycja(17)
@@ -308,11 +308,11 @@ Partial Module SettingsExporter
         ' picks 5pt when no size is left.
         Try
             Dim Tablica_OK_OpisRozmiar = pozycja(19).Split()
-            Znaczniki_Opis.RB_12pt.Checked = Tablica_OK_OpisRozmiar(0)
-            Znaczniki_Opis.RB_14pt.Checked = Tablica_OK_OpisRozmiar(1)
+            Znaczniki_Opis.Pt12Box.Checked = Tablica_OK_OpisRozmiar(0)
+            Znaczniki_Opis.Pt14Box.Checked = Tablica_OK_OpisRozmiar(1)
         Catch ex As Exception
-            Znaczniki_Opis.RB_12pt.Checked = False
-            Znaczniki_Opis.RB_14pt.Checked = False
+            Znaczniki_Opis.Pt12Box.Checked = False
+            Znaczniki_Opis.Pt14Box.Checked = False
         End Try
 
         Try
@@ -371,8 +371,8 @@ Partial Module SettingsExporter
 
         ' Exactly one size must end up selected, so 5pt is the fallback when none of the five is
         ' checked.
-        If Znaczniki_Opis.RB_5pt.Checked = False And Znaczniki_Opis.RB_7pt.Checked = False And Znaczniki_Opis.RB_10pt.Checked = False And Znaczniki_Opis.RB_12pt.Checked = False And Znaczniki_Opis.RB_14pt.Checked = False Then
-            Znaczniki_Opis.RB_5pt.Checked = True
+        If Znaczniki_Opis.Pt5Box.Checked = False And Znaczniki_Opis.Pt7Box.Checked = False And Znaczniki_Opis.Pt10Box.Checked = False And Znaczniki_Opis.Pt12Box.Checked = False And Znaczniki_Opis.Pt14Box.Checked = False Then
+            Znaczniki_Opis.Pt5Box.Checked = True
         End If
 
         If Znaczniki_Opis.RB_Courier.Checked = False And Znaczniki_Opis.RB_Arial.Checked = False Then

@@ -82,13 +82,13 @@ Partial Module SettingsExporter
 
         Ui.AppServices.Forms.Form_Glowna.ButtonX_ZnacznikiPasery.Checked = Ui.AppServices.Forms.Znaczniki_Pasery.sb_PASERY.Value
         Dim cSprawdzPaserPrzyrogach = Ui.AppServices.Forms.Znaczniki_Pasery.sb_PaseryPRZYRogach.Value
-        Ui.AppServices.Forms.Znaczniki_Pasery.tlp12.Visible = Not Ui.AppServices.Forms.Znaczniki_Pasery.sb_PaseryNarozneIKrawedziowe.Value
+        Ui.AppServices.Forms.Znaczniki_Pasery.CornerGrid.Visible = Not Ui.AppServices.Forms.Znaczniki_Pasery.sb_PaseryNarozneIKrawedziowe.Value
         ' With both side lengths zero, the corner-and-edge option is disabled and forced off, and
         ' tlp12 is shown, overriding the visibility set above.
         If Ui.AppServices.Forms.Znaczniki_Pasery.nud_PaseryShortBok.Value = 0 And Ui.AppServices.Forms.Znaczniki_Pasery.nud_PaseryLongBok.Value = 0 Then
             Ui.AppServices.Forms.Znaczniki_Pasery.sb_PaseryNarozneIKrawedziowe.Enabled = False
             Ui.AppServices.Forms.Znaczniki_Pasery.sb_PaseryNarozneIKrawedziowe.Value = False
-            Ui.AppServices.Forms.Znaczniki_Pasery.tlp12.Visible = True
+            Ui.AppServices.Forms.Znaczniki_Pasery.CornerGrid.Visible = True
         Else
             Ui.AppServices.Forms.Znaczniki_Pasery.sb_PaseryNarozneIKrawedziowe.Enabled = True
         End If

@@ -2,7 +2,8 @@ Imports System.IO
 
 Namespace SettingsExport
 Partial Module SettingsExporter
-    Function ShowMessageDialog(message As String, title As String, button1Text As String, button2Text As String, button3Text As String, symbolType As Char, showDontShowAgain As Boolean) As Integer
+    Function ShowMessageDialog(message As String, title As String, Optional button1Text As String = Nothing, Optional button2Text As String = "", Optional button3Text As String = "", Optional symbolType As Char = "!"c, Optional showDontShowAgain As Boolean = False) As Integer
+        If button1Text Is Nothing Then button1Text = StringTable.LookupString(40466) ' an omitted first caption takes the sole button's caption the other callers pass
         ' DialogForm is reused across calls, so every property is set again here, including the
         ' checkbox.
         DialogForm.ChB_NiePokazujKomunikatu.Checked = False

@@ -148,7 +148,7 @@ Partial Module SettingsExporter
                 ImpositionState.IsDoubleSidedOutput = True
 
                 ' The panel stays undocked unless the page count validates below.
-                AppServices.Forms.Form_Glowna.TLP48.Dock = DockStyle.None
+                AppServices.Forms.Form_Glowna.TableLayoutPanelFortyEight.Dock = DockStyle.None
 
                 UpdatePdfFileList()
 
@@ -158,7 +158,7 @@ Partial Module SettingsExporter
                     MarkUsedFiles()
                     AppServices.Forms.Form_Glowna.PrzenumerujM()
                     LayoutCalculator.RefreshLayoutButtons(False)
-                    AppServices.Forms.Form_Glowna.TLP48.Dock = DockStyle.Fill
+                    AppServices.Forms.Form_Glowna.TableLayoutPanelFortyEight.Dock = DockStyle.Fill
                 End If
 
                 ' Watermark and sheet margins are taken from the first table row only.

@@ -12,7 +12,7 @@ Partial Module EdgeSignatureDrawer
     ''' The mark is a filled rectangle; nothing is drawn when the thickness setting is 0 or less.
     ''' </summary>
     Public Sub AddSignatureMarks(ByVal signatureNumber As Integer, ByVal signatureCount As Integer, ByVal column As Integer, ByVal row As Integer, ByVal mirrored As Boolean, ByVal markColor As Color, ByVal offsetX As Single, ByVal offsetY As Single, ByVal angle As Integer)
-        Dim Grubosc_ramki As Single = Convert.ToSingle(Znaczniki_Sygnatura.nud_SG.Value)
+        Dim Grubosc_ramki As Single = Convert.ToSingle(Znaczniki_Sygnatura.SgUpDown.Value)
         If Grubosc_ramki > 0 Then
             Dim SygnaturyLewa As Single, SygnaturyGora As Single, SygnaturyDol As Single
             ' Under this brand and step, the label angle is turned by 180 and wrapped back below

@@ -41,7 +41,7 @@ Partial Module EdgeSignatureDrawer
         ' The extra gap applies only to 12-page groups in mode "Z".
         If LayoutCalculator.GroupSize = 12 And LayoutCalculator.Mode = "Z" Then ex12 = AppServices.Forms.Form_Opcje.NUD_Odstep12.Value Else ex12 = 0
 
-        xTemp = CSng(AppServices.Forms.Znaczniki_Sygnatura.nud_SG.Value)
+        xTemp = CSng(AppServices.Forms.Znaczniki_Sygnatura.SgUpDown.Value)
         ' A thickness of zero or less draws nothing.
         If xTemp > 0 Then
 

@@ -9,7 +9,7 @@ Partial Module EdgeSignatureDrawer
     Sub DrawSignatureMark(ByVal d As Integer, ByVal e As Integer, ByVal i As Integer, ByVal k As Integer, ByVal o As Boolean, ByVal r As ceTe.DynamicPDF.Color, ByVal s As Single, ByVal w As Single, ByVal x As Integer)
 
         ' A width of zero or less turns off both the mark and its number.
-        Dim sg As Single = Convert.ToSingle(Ui.AppServices.Forms.Znaczniki_Sygnatura.nud_SG.Value)
+        Dim sg As Single = Convert.ToSingle(Ui.AppServices.Forms.Znaczniki_Sygnatura.SgUpDown.Value)
 
         If sg > 0 Then
 

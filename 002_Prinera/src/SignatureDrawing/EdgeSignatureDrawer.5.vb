@@ -50,7 +50,7 @@ Partial Module EdgeSignatureDrawer
 			ImpositionState.StripHeight = ImpositionState.GuideOffsetG
 		End If
 
-		X = Znaczniki_Sygnatura.nud_SG.Value
+		X = Znaczniki_Sygnatura.SgUpDown.Value
 
 
 		Dim dod0 As Single = 0

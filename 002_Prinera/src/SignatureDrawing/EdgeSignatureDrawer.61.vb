@@ -6,7 +6,7 @@ Partial Module EdgeSignatureDrawer
     ''' switch. The four blocks are independent If statements, not ElseIf, so each is tested on
     ''' every call.
     ''' </summary>
-    Public Sub PaskiNaDygestorium_SzyteKlejone(ByVal d As Integer, ByVal e As Integer)
+    Public Sub DrawSignatureMarks(ByVal d As Integer, ByVal e As Integer)
         ' Both sides of And are always evaluated, so both lookups run even when the first
         ' comparison fails.
         If App.Geometry.ImpositionState.BlankCellText = StringData.StringTable.LookupString(6392) And Imposition.LayoutCalculator.Mode = StringData.StringTable.LookupString(76194) Then

@@ -85,7 +85,7 @@ Partial Module EdgeSignatureDrawer
 
             Select Case Imposition.LayoutCalculator.GroupSize
                 Case 4
-                    PaskiNaDygestorium_SzyteKlejone(LG, odstepTotal)
+                    DrawSignatureMarks(LG, odstepTotal)
                 Case 8
                     DrawEdgeSignatures2(LG, odstepTotal)
                 Case 12
