@@ -20,9 +20,22 @@ Partial Public Class Form_Glowna
         Return Viewer2M.Document
     End Function
 
-    ''' <summary>Applies the program's colour theme to the main window.</summary>
+    ''' <summary>
+    ''' Gives the window the base colours of the chosen theme. The rest of the theme reaches the
+    ''' controls through the default instance, so it is applied once the window exists.
+    ''' </summary>
     Private Sub SetColors()
-        SettingsExport.SettingsExporter.ApplyColorScheme(Me)
+        Select Case My.Settings.KolorInterfejsu
+            Case 1
+                BackColor = ColorBlack
+                ForeColor = ColorWhite
+            Case 2, 4
+                BackColor = ColorWhite
+                ForeColor = ColorBlack
+            Case 3
+                BackColor = ColorSilver
+                ForeColor = ColorBlack
+        End Select
     End Sub
 End Class
 End Namespace
