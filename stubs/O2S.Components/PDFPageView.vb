@@ -19,7 +19,7 @@ Namespace O2S.Components.PDFView4NET
         Public Event AfterAnnotationResize As EventHandler(Of AfterAnnotationResizeEventArgs)
 
         Public Sub New()
-            SetStyle(ControlStyles.AllPaintingInWmPaint Or ControlStyles.OptimizedDoubleBuffer Or ControlStyles.ResizeRedraw Or ControlStyles.UserPaint, True)
+            SetStyle(ControlStyles.AllPaintingInWmPaint Or ControlStyles.OptimizedDoubleBuffer Or ControlStyles.ResizeRedraw Or ControlStyles.UserPaint Or ControlStyles.SupportsTransparentBackColor, True)
             AutoScroll = True
             BackColor = Color.Gray
         End Sub

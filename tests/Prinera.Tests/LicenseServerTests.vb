@@ -1,6 +1,7 @@
 Imports System.Net.Sockets
 Imports PrineraLicenseService
 
+<Collection("licence server")>
 Public Class LicenseServerTests
 
     ' The server as the README starts it, asked for a seat over remoting the way the program asks.
@@ -15,6 +16,7 @@ Public Class LicenseServerTests
                 Assert.Equal(0, refused.Limit)
             Finally
                 server.Kill()
+                server.WaitForExit()
             End Try
         End Using
     End Sub

@@ -2,7 +2,7 @@ Namespace Prinera
 Partial Public Class Dodatkowe_Autoobliczanie
     Inherits DevComponents.DotNetBar.Office2007Form
 
-    Private Sub ResetCalculator(ByVal d As Object, ByVal e As System.EventArgs)
+    Private Sub ResetCalculator(ByVal d As Object, ByVal e As System.EventArgs) Handles Me.Shown
         SettingsExport.SettingsExporter.ApplyColorScheme(Me)
 
         nud_IloscProb.Enabled = ch_RozkladNonFull.Checked

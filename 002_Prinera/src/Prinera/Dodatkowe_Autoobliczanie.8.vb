@@ -149,7 +149,7 @@ Partial Public Class Dodatkowe_Autoobliczanie
         Me.Close()
     End Sub
 
-    Private Sub OnGridCellMouseClick(ByVal d As Object, ByVal e As DataGridViewCellMouseEventArgs)
+    Private Sub OnGridCellMouseClick(ByVal d As Object, ByVal e As DataGridViewCellMouseEventArgs) Handles DGWX.CellMouseClick
         Try
             Dim row As Integer = e.RowIndex
             Dim kol As Integer = e.ColumnIndex
@@ -234,7 +234,7 @@ Partial Public Class Dodatkowe_Autoobliczanie
 
 #End Region
 
-    Private Sub LoadPriceSettings(ByVal d As Object, ByVal e As EventArgs)
+    Private Sub LoadPriceSettings(ByVal d As Object, ByVal e As EventArgs) Handles Me.Load
         CanUpdate = False
         lblDiag2.Text = ""
         lblDiag1.Text = ""
@@ -246,7 +246,7 @@ Partial Public Class Dodatkowe_Autoobliczanie
         NUD_CenaNarzadu.Value = Single.Parse(My.Settings.CenaNarzadu.ToString.Replace(ChrW(40490), ChrW(40496)), System.Globalization.CultureInfo.InvariantCulture)
     End Sub
 
-    Private Sub OnKeyDownCalculate(ByVal d As Object, ByVal e As KeyEventArgs)
+    Private Sub OnKeyDownCalculate(ByVal d As Object, ByVal e As KeyEventArgs) Handles Me.KeyDown
         If e.KeyCode = Keys.F6 Then
             Calculate()
         End If
@@ -286,18 +286,18 @@ Partial Public Class Dodatkowe_Autoobliczanie
         Cursor = Cursors.Default
     End Sub
 
-    Private Sub SaveSheetPrice(ByVal d As Object, ByVal e As EventArgs)
+    Private Sub SaveSheetPrice(ByVal d As Object, ByVal e As EventArgs) Handles NUD_CenaArkusza.ValueChanged
         ' Saved at once, so the price holds even if the dialog is later cancelled.
         My.Settings.CenaArkusza = Convert.ToSingle(NUD_CenaArkusza.Value)
         My.Settings.Save()
     End Sub
 
-    Private Sub SaveToolPrice(ByVal d As Object, ByVal e As EventArgs)
+    Private Sub SaveToolPrice(ByVal d As Object, ByVal e As EventArgs) Handles NUD_CenaNarzadu.ValueChanged
         My.Settings.CenaNarzadu = Convert.ToSingle(NUD_CenaNarzadu.Value)
         My.Settings.Save()
     End Sub
 
-    Private Sub OnFormClosingPrompt(ByVal d As Object, ByVal e As FormClosingEventArgs)
+    Private Sub OnFormClosingPrompt(ByVal d As Object, ByVal e As FormClosingEventArgs) Handles Me.FormClosing
         ' Prompts only when a layout exists (more than three columns) and no PDF has been written
         ' yet.
         If PlikPDFWygenerowany = False And DGWX.ColumnCount <> 3 Then

@@ -38,7 +38,7 @@ Partial Public Class Dodatkowe_Autoobliczanie
     Private Sub OnRecalculate(sender As Object, e As EventArgs) Handles Btn_Oblicz.Click
         Calculate()
     End Sub
-    Private Sub OnFormKeyDown(sender As Object, e As KeyEventArgs)
+    Private Sub OnFormKeyDown(sender As Object, e As KeyEventArgs) Handles Me.KeyDown
         If e.KeyCode = Keys.Escape Then
             _cancelRequested = True
         End If

@@ -8,7 +8,7 @@ Partial Public Class Dodatkowe_EAN13_v1
     ''' Runs on each opening. It resets export state, shows the current colours and recalculates the
     ''' code, so nothing from an earlier opening carries over.
     ''' </summary>
-    Private Sub OnFormLoad(sender As Object, e As EventArgs)
+    Private Sub OnFormLoad(sender As Object, e As EventArgs) Handles MyBase.Load
 
         Me.Opacity = 0
         SettingsExport.SettingsExporter.ApplyColorScheme(Me)

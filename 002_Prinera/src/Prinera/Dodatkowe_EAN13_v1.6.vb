@@ -44,7 +44,7 @@ Partial Public Class Dodatkowe_EAN13_v1
 #Enable Warning IDE0060 ' Usuń nieużywany parametr
 #Enable Warning IDE0060 ' Usuń nieużywany parametr
 #Disable Warning IDE0051 ' Usuń nieużywane prywatne składowe
-    Private Sub OnFormKeyDown(ByVal d As System.Object, ByVal e As System.Windows.Forms.KeyEventArgs)
+    Private Sub OnFormKeyDown(ByVal d As System.Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles Me.KeyDown
 #Enable Warning IDE0051 ' Usuń nieużywane prywatne składowe
         If e.KeyCode = Keys.Escape Then
             ' Only set here, never cleared.
@@ -56,7 +56,7 @@ Partial Public Class Dodatkowe_EAN13_v1
 #Enable Warning IDE0060 ' Usuń nieużywany parametr
 #Enable Warning IDE0060 ' Usuń nieużywany parametr
 #Disable Warning IDE0051 ' Usuń nieużywane prywatne składowe
-    Private Sub OnFormShown(ByVal d As System.Object, ByVal e As System.EventArgs)
+    Private Sub OnFormShown(ByVal d As System.Object, ByVal e As System.EventArgs) Handles Me.Shown
 #Enable Warning IDE0051 ' Usuń nieużywane prywatne składowe
         ' Opacity runs from 0.0 to 1.0 and larger values are clamped, so 100 means fully opaque.
         Opacity = 100
@@ -67,7 +67,7 @@ Partial Public Class Dodatkowe_EAN13_v1
 #Enable Warning IDE0060 ' Usuń nieużywany parametr
 #Enable Warning IDE0060 ' Usuń nieużywany parametr
 #Disable Warning IDE0051 ' Usuń nieużywane prywatne składowe
-    Private Sub MarkClosing(ByVal d As System.Object, ByVal e As System.ComponentModel.CancelEventArgs)
+    Private Sub MarkClosing(ByVal d As System.Object, ByVal e As System.ComponentModel.CancelEventArgs) Handles Me.Closing
 #Enable Warning IDE0051 ' Usuń nieużywane prywatne składowe
         SettingsExport.SettingsExporter.DecorationsEnabled = True
     End Sub

@@ -17,7 +17,7 @@ Partial Public Class Dodatkowe_Falcownica_OK
     ''' selected scheme allows, then saves and opens the result. Stopping midway discards the pages
     ''' built so far, and nothing is saved.
     ''' </summary>
-    Public Sub Falcuj()
+    Public Sub Falcuj() Handles Button_Falcuj.Click
 
         _cancelRequested = False
 

@@ -47,14 +47,14 @@ Partial Public Class Dodatkowe_Falcownica_OK
 
     End Sub
 
-    Private Sub OnEscapeKeyDown(sender As Object, e As KeyEventArgs)
+    Private Sub OnEscapeKeyDown(sender As Object, e As KeyEventArgs) Handles Me.KeyDown
         ' 27 is the Escape key code. Only the flag is set; the form is not closed here.
         If e.KeyCode = 27 Then
             _cancelRequested = True
         End If
     End Sub
 
-    Private Sub InitializeFoldForm(sender As Object, e As EventArgs)
+    Private Sub InitializeFoldForm(sender As Object, e As EventArgs) Handles Me.Load
 
         ' The form starts fully transparent, and this handler does not restore opacity.
         Me.Opacity = 0

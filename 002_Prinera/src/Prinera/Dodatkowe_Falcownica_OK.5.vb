@@ -90,7 +90,7 @@ Partial Public Class Dodatkowe_Falcownica_OK
         End Using
         System.Windows.Forms.Cursor.Current = Cursors.Default
     End Sub
-    Private Sub RestoreFormOpacity(d As Object, e As EventArgs)
+    Private Sub RestoreFormOpacity(d As Object, e As EventArgs) Handles Me.Shown
         ' Form opacity runs from 0 to 1, and larger values are clamped, so this makes the form
         ' fully opaque.
         Me.Opacity = 100

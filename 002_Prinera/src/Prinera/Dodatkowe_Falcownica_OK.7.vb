@@ -83,7 +83,7 @@ Partial Public Class Dodatkowe_Falcownica_OK
     ''' The Finally block repeats the reset, so the viewer is hidden and the path cleared even when
     ''' disposing the preview stream throws.
     ''' </summary>
-    Private Sub HandleFormClosed(ByVal d As Object, ByVal e As FormClosedEventArgs)
+    Private Sub HandleFormClosed(ByVal d As Object, ByVal e As FormClosedEventArgs) Handles Me.FormClosed
         Try
             _previewStream.Dispose()
             _currentFilePath = ""

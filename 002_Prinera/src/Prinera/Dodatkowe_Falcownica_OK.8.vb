@@ -190,7 +190,7 @@ Partial Public Class Dodatkowe_Falcownica_OK : Inherits DevComponents.DotNetBar.
     ''' <summary>
     ''' Closing the dialog turns decorations back on.
     ''' </summary>
-    Private Sub HandleFormClosing(sender As Object, e As ComponentModel.CancelEventArgs)
+    Private Sub HandleFormClosing(sender As Object, e As ComponentModel.CancelEventArgs) Handles Me.FormClosing
         SettingsExporter.DecorationsEnabled = True
     End Sub
 

@@ -15,7 +15,7 @@ Partial Public Class Dodatkowe_GeneratorPaskow
 #End If
 
 
-    Private Sub OnFormLoad(ByVal d As Object, ByVal e As EventArgs)
+    Private Sub OnFormLoad(ByVal d As Object, ByVal e As EventArgs) Handles Me.Load
         Cursor.Current = Cursors.WaitCursor
         ' The form stays invisible until OnShown raises Opacity, so the repositioning and first
         ' previews are not seen half-drawn.
@@ -392,7 +392,7 @@ wyjscie:
         Me.Close()
     End Sub
 
-    Private Sub OnShown(ByVal d As Object, ByVal e As EventArgs)
+    Private Sub OnShown(ByVal d As Object, ByVal e As EventArgs) Handles Me.Shown
         ' Makes the form visible only once it is shown, after loading has positioned it and drawn
         ' the previews.
         Me.Opacity = 100

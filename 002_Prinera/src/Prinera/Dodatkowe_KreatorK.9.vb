@@ -178,14 +178,14 @@ Partial Public Class Dodatkowe_KreatorK
         If Viewer.Zoom > 30 Then Viewer.Zoom = Viewer.Zoom - 30
     End Sub
 
-    Private Sub OnFormShown(ByVal d As Object, ByVal e As EventArgs)
+    Private Sub OnFormShown(ByVal d As Object, ByVal e As EventArgs) Handles Me.Shown
         ' Form.Opacity takes 0.0 to 1.0, and a value above 1.0 leaves the form fully opaque.
         Opacity = 100
         ' Decorations stay off while the wizard is open. OnFormClosing switches them back on.
         SettingsExport.SettingsExporter.DecorationsEnabled = False
     End Sub
 
-    Private Overloads Sub OnFormClosing(ByVal d As Object, ByVal e As CancelEventArgs)
+    Private Overloads Sub OnFormClosing(ByVal d As Object, ByVal e As CancelEventArgs) Handles Me.Closing
         SettingsExport.SettingsExporter.DecorationsEnabled = True
     End Sub
 

@@ -341,13 +341,13 @@ Partial Public Class Dodatkowe_NakStary
     Private Sub OnEmptyEvent(d As Object, e As EventArgs) Handles ProgressBar_Postep.Click
     End Sub
 
-    Private Sub OnFormShown(d As Object, e As EventArgs)
+    Private Sub OnFormShown(d As Object, e As EventArgs) Handles Me.Shown
         ' Form.Opacity is limited to 1.0, so 100 shows the form fully opaque.
         Me.Opacity = 100
         ' Decorations stay off while this form is open and are turned back on when it closes.
         SettingsExporter.DecorationsEnabled = False
     End Sub
-    Private Sub OnFormClosing(d As Object, e As ComponentModel.CancelEventArgs)
+    Private Sub OnFormClosing(d As Object, e As ComponentModel.CancelEventArgs) Handles Me.Closing
         SettingsExporter.DecorationsEnabled = True
     End Sub
     Private Sub OnBlankEvent(d As Object, e As EventArgs) Handles ProgressBar_Postep.TextChanged

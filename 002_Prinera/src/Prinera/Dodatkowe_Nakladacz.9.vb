@@ -209,14 +209,14 @@ Partial Public Class Dodatkowe_Nakladacz
         Refresh()
     End Sub
 
-    Private Sub OnFormShown(d As Object, e As EventArgs)
+    Private Sub OnFormShown(d As Object, e As EventArgs) Handles Me.Shown
         Opacity = 100.0
         ' Turned off while the dialog is open and turned back on in OnFormClosing. The two
         ' handlers must stay paired.
         SettingsExport.SettingsExporter.DecorationsEnabled = False
     End Sub
 
-    Private Overloads Sub OnFormClosing(d As Object, e As CancelEventArgs)
+    Private Overloads Sub OnFormClosing(d As Object, e As CancelEventArgs) Handles Me.Closing
         SettingsExport.SettingsExporter.DecorationsEnabled = True
     End Sub
 End Class

@@ -244,14 +244,14 @@ Partial Public Class Dodatkowe_Oczkowator2
 
 #Region " Zdarzenia od Dodatkowe_Oczkowator2 (mój formatek) "
 
-    Private Sub MarkFormLoaded(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub MarkFormLoaded(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Me.Shown
         Me.Opacity = 100.0
 
         ' Decorations stay off while this form is open and are turned back on in MarkFormClosing,
         ' so the two must stay paired.
         SettingsExport.SettingsExporter.DecorationsEnabled = False
     End Sub
-    Private Sub MarkFormClosing(ByVal sender As Object, ByVal e As System.ComponentModel.CancelEventArgs)
+    Private Sub MarkFormClosing(ByVal sender As Object, ByVal e As System.ComponentModel.CancelEventArgs) Handles Me.Closing
         SettingsExport.SettingsExporter.DecorationsEnabled = True
     End Sub
 

@@ -12,7 +12,7 @@ Partial Public Class Dodatkowe_Oczkowator2
         End If
     End Sub
 
-    Private Sub ResetForm(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub ResetForm(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Me.Load
         _flagOne = False
         SettingsExport.SettingsExporter.ApplyColorScheme(Me)
 

@@ -33,7 +33,7 @@ Partial Public Class Dodatkowe_Ploterownica
         Me.DodajOpisExPanelSkalowanie()
     End Sub
 
-    Private Sub OnOptimizationCheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub OnOptimizationCheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles chb_Optymalizacja.CheckedChanged
 
         If _isUpdating Then Exit Sub
         ' The Boolean is stored as the text "True" or "False".

@@ -187,7 +187,7 @@ Partial Public Class Dodatkowe_Ploterownica
         End Using
     End Sub
 
-    Private Sub PickMarkerColor(ByVal sender As Object, ByVal e As EventArgs)
+    Private Sub PickMarkerColor(ByVal sender As Object, ByVal e As EventArgs) Handles btn_MarkerKolor.Click
         ' While _isUpdating is True the colour dialog is not opened and the preview is not
         ' redrawn.
         If _isUpdating = True Then Exit Sub

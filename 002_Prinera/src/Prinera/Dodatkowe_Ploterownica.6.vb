@@ -12,7 +12,7 @@ Partial Public Class Dodatkowe_Ploterownica
 
 #Region "Akcja BW CMYK"
 
-    Private Sub OpenFileClick(d As Object, e As EventArgs)
+    Private Sub OpenFileClick(d As Object, e As EventArgs) Handles ButtonX_Otworz.Click
         If OpenFileDialog1.ShowDialog() = DialogResult.OK Then
             _currentFilePath = OpenFileDialog1.FileName
             ' Reset before converting so page 1 is read; the range is set only after a successful

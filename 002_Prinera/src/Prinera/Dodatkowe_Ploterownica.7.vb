@@ -22,7 +22,7 @@ Partial Public Class Dodatkowe_Ploterownica
 
 #Region "Do ploterowania"
     'Zdarzenia dla nowej wersji
-    Private Sub ProcessFolder(d As Object, e As EventArgs)
+    Private Sub ProcessFolder(d As Object, e As EventArgs) Handles btn_WykonajZFolderu.Click
         If (FolderBrowserDialog1.ShowDialog = DialogResult.OK) Then
 
             ' Directory.GetFiles returns an empty array when nothing matches, so the loop below
@@ -117,12 +117,12 @@ Partial Public Class Dodatkowe_Ploterownica
 
         End If
     End Sub
-    Private Sub RestoreFormOpacity(d As Object, e As EventArgs)
+    Private Sub RestoreFormOpacity(d As Object, e As EventArgs) Handles Me.Shown
         ' Form.Opacity ranges from 0 to 1, so 100 is clamped to fully opaque.
         Opacity = 100
         SettingsExporter.DecorationsEnabled = False
     End Sub
-    Private Sub SuspendFormFade(d As Object, e As CancelEventArgs)
+    Private Sub SuspendFormFade(d As Object, e As CancelEventArgs) Handles Me.FormClosing
         SettingsExporter.DecorationsEnabled = True
     End Sub
     '''<summary>

@@ -75,7 +75,7 @@ Public Class Dodatkowe_RasteryzatorRGB
                         If ImpositionState.IsOutputFileLocked Then Exit Sub
                     End While
                     If ImpositionState.IsOutputFileLocked Then Exit Sub
-                    page.Save(String.Format(Plik_PDF, StronaZrodlowa - 1), System.Drawing.Imaging.ImageFormat.Tiff)
+                    page.Save(String.Format(Plik_PDF, StronaZrodlowa - 1).Replace("\"c, System.IO.Path.DirectorySeparatorChar), System.Drawing.Imaging.ImageFormat.Tiff)
                 End If
                 If RB_PNG.Checked Then
                     If Not Directory.Exists(System.IO.Path.GetDirectoryName(SciezkaPlikuPDF) & "\" & DpiNumeric.Value) Then
@@ -87,7 +87,7 @@ Public Class Dodatkowe_RasteryzatorRGB
                         If ImpositionState.IsOutputFileLocked Then Exit Sub
                     End While
                     If ImpositionState.IsOutputFileLocked Then Exit Sub
-                    page.Save(String.Format(Plik_PDF, StronaZrodlowa - 1), System.Drawing.Imaging.ImageFormat.Png)
+                    page.Save(String.Format(Plik_PDF, StronaZrodlowa - 1).Replace("\"c, System.IO.Path.DirectorySeparatorChar), System.Drawing.Imaging.ImageFormat.Png)
                 End If
                 If JpgCheckBox.Checked Then
                     If Not Directory.Exists(System.IO.Path.GetDirectoryName(SciezkaPlikuPDF) & "\" & DpiNumeric.Value) Then
@@ -98,7 +98,7 @@ Public Class Dodatkowe_RasteryzatorRGB
                         If ImpositionState.IsOutputFileLocked Then Exit Sub
                     End While
                     If ImpositionState.IsOutputFileLocked Then Exit Sub
-                    page.Save(String.Format(Plik_PDF, StronaZrodlowa - 1), System.Drawing.Imaging.ImageFormat.Jpeg)
+                    page.Save(String.Format(Plik_PDF, StronaZrodlowa - 1).Replace("\"c, System.IO.Path.DirectorySeparatorChar), System.Drawing.Imaging.ImageFormat.Jpeg)
                 End If
                 ' Merging embeds the image file just saved in Plik_PDF, so the save above must
                 ' come first.

@@ -96,10 +96,10 @@ Public Class Dodatkowe_RenameName
                     CP.Refresh()
                 End If
 
-                ' When Chb_Copy is checked, files are moved out of the source folder. When it is
-                ' unchecked, they are copied.
-                If Chb_Copy.Checked = False Then File.Copy(pdffiles(i), Path.Combine(rnd_stemp, NazwaPliku_Docelowa & "_" & sti & ".pdf"))
-                If Chb_Copy.Checked = True Then File.Move(pdffiles(i), Path.Combine(rnd_stemp, NazwaPliku_Docelowa & "_" & sti & ".pdf"))
+                ' When Chb_Copy is checked, files are copied. When it is
+                ' unchecked, they are moved out of the source folder.
+                If Chb_Copy.Checked = True Then File.Copy(pdffiles(i), Path.Combine(rnd_stemp, NazwaPliku_Docelowa & "_" & sti & ".pdf"))
+                If Chb_Copy.Checked = False Then File.Move(pdffiles(i), Path.Combine(rnd_stemp, NazwaPliku_Docelowa & "_" & sti & ".pdf"))
 
                 ' 20120801 -> Anulowanie dzialania modulu
                 'Wymuszenie wyświetlania modułu po kazdym przebiegu petli - na wypadek duzej ilosci plikow

@@ -18,7 +18,7 @@ Partial Public Class Dodatkowe_Renumerator
     ''' False, and the flag is set to True further down, so later openings reuse the BookmarkMap
     ''' already built.
     ''' </summary>
-    Private Sub OnFormLoad(d As Object, e As EventArgs)
+    Private Sub OnFormLoad(d As Object, e As EventArgs) Handles Me.Load
         Me.Opacity = 0
         Me.Cursor = Cursors.WaitCursor
         If Not SettingsExport.SettingsExporter.IsBleedEnabled Then

@@ -95,14 +95,14 @@ Partial Public Class Dodatkowe_Renumerator
 
     End Sub
 
-    Private Sub RestoreVisibility(ByVal d As Object, ByVal e As EventArgs)
+    Private Sub RestoreVisibility(ByVal d As Object, ByVal e As EventArgs) Handles Me.Shown
         ' Form.Opacity is clamped to 1.0, so this makes the form fully opaque.
         Me.Opacity = 100.0
         ' Paired with HandleFormClosing, which turns decorations back on.
         SettingsExport.SettingsExporter.DecorationsEnabled = False
     End Sub
 
-    Private Sub HandleFormClosing(ByVal d As Object, ByVal e As CancelEventArgs)
+    Private Sub HandleFormClosing(ByVal d As Object, ByVal e As CancelEventArgs) Handles Me.Closing
         SettingsExport.SettingsExporter.DecorationsEnabled = True
     End Sub
 

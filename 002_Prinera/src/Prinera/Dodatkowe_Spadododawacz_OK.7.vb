@@ -37,7 +37,7 @@ Partial Public Class Dodatkowe_Spadododawacz_OK
 
     End Sub
 
-    Private Sub HandleFormShown(sender As Object, e As System.EventArgs)
+    Private Sub HandleFormShown(sender As Object, e As System.EventArgs) Handles Me.Shown
 
         Me.Opacity = 100
 
@@ -47,7 +47,7 @@ Partial Public Class Dodatkowe_Spadododawacz_OK
 
     End Sub
 
-    Private Sub HandleFormClosing(sender As Object, e As System.ComponentModel.CancelEventArgs)
+    Private Sub HandleFormClosing(sender As Object, e As System.ComponentModel.CancelEventArgs) Handles Me.Closing
 
         SettingsExport.SettingsExporter.DecorationsEnabled = True
 

@@ -181,7 +181,7 @@ Public Class Dodatkowe_Wydzielacz_OK
             End Try
         End If
         ' This folder is the source folder, since both outputs are written there.
-        Process.Start(IO.Path.GetDirectoryName(PlikWyjscioweKsiazki1), Me.TopMost)
+        Try : Process.Start(IO.Path.GetDirectoryName(PlikWyjscioweKsiazki1), Me.TopMost) : Catch : End Try
         Me.Refresh()
 
     End Sub
@@ -258,7 +258,7 @@ Public Class Dodatkowe_Wydzielacz_OK
                 Exit Sub
             End Try
         End If
-        Process.Start(IO.Path.GetDirectoryName(PlikWyjscioweKsiazki1), Me.TopMost)
+        Try : Process.Start(IO.Path.GetDirectoryName(PlikWyjscioweKsiazki1), Me.TopMost) : Catch : End Try
         Me.Refresh()
     End Sub
     Public Sub Wydziel()

@@ -12,7 +12,7 @@ Partial Public Class Dodatkowe_Wypelniacz
     Private ReadOnly przyciskiReloadFile() As DevComponents.DotNetBar.ButtonX
 
 
-    Private Sub ResetControls(d As Object, e As EventArgs)
+    Private Sub ResetControls(d As Object, e As EventArgs) Handles Me.Load
         Me.Opacity = 0
         ' These assignments map each control to its slot index. Slot 0 is the base page, and slots
         ' 1 to 5 are the overlays.

@@ -141,7 +141,7 @@ Partial Public Class Dodatkowe_Wypelniacz
 
     End Sub
 
-    Private Sub OnFormShown(sender As Object, e As EventArgs)
+    Private Sub OnFormShown(sender As Object, e As EventArgs) Handles Me.Shown
         ' Opacity is a 0-1 value, so 100 is clamped to fully opaque.
         Me.Opacity = 100
         ' Decorations stay off while this dialog is open and are turned back on when it closes.
@@ -149,7 +149,7 @@ Partial Public Class Dodatkowe_Wypelniacz
     End Sub
 
     'Zamkniecie okienka Dialogowego
-    Private Sub OnFormClosing(sender As Object, e As System.ComponentModel.CancelEventArgs)
+    Private Sub OnFormClosing(sender As Object, e As System.ComponentModel.CancelEventArgs) Handles Me.Closing
         SettingsExporter.DecorationsEnabled = True
     End Sub
 

@@ -138,7 +138,7 @@ Namespace Prinera
         End Sub
 #End Region
 
-        Private Sub OnMainFormKeyDown(d As Object, e As System.Windows.Forms.KeyEventArgs)
+        Private Sub OnMainFormKeyDown(d As Object, e As System.Windows.Forms.KeyEventArgs) Handles Me.KeyDown
             Cursor.Current = Cursors.Default
             ' The = binds tighter than And, so this tests Ctrl held and the key equal to D0.
             ' Unlike the menu handlers, these shortcuts run GENERUJ_ARKUSZE_IMPOZYCYJNE, dispose

@@ -395,7 +395,7 @@ Partial Public Class Form_Glowna
     ''' With no Handles clause, this runs only where it is attached to a KeyUp event. Each release
     ''' clears only the flag tied to that key.
     ''' </summary>
-    Private Sub ResetKeyStateOnKeyUp(ByVal d As Object, ByVal e As System.Windows.Forms.KeyEventArgs)
+    Private Sub ResetKeyStateOnKeyUp(ByVal d As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles Me.KeyUp
         If (e.KeyCode = Keys.F4) Then
             KeyHandling.SheetData.Wydruk_PDF = False
         End If

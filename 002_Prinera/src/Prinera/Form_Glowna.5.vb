@@ -41,7 +41,7 @@ Partial Public Class Form_Glowna
             Imposition.LayoutCalculator.RefreshLayoutButtons(True)
         End If
     End Sub
-    Private Sub HandleMarkerHotkey(d As Object, e As KeyPressEventArgs)
+    Private Sub HandleMarkerHotkey(d As Object, e As KeyPressEventArgs) Handles DGW_ListaPlikowI.KeyPress, DGW_ListaPlikowM.KeyPress
 
         ' Keys values match the uppercase character codes, and adding 32 gives the lowercase code.
         ' For example, Keys.N is 78 for "N", and 110 is "n". Either case opens the dialog.

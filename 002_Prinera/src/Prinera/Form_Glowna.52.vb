@@ -41,7 +41,7 @@ Partial Public Class Form_Glowna
         Rysuj_ctp(False)
     End Sub
 
-    Private Sub OnLayoutChangedRedraw(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub OnLayoutChangedRedraw(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles exp_OpcjeWykonczeniowe.Resize
 
         Rysuj_ctp(False)
     End Sub

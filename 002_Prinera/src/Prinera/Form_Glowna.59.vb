@@ -17,7 +17,7 @@ Partial Public Class Form_Glowna
         Rysuj_ctp(False)
     End Sub
 
-    Private Sub OnEdgeSkipTextRefresh(ByVal sender As Object, ByVal e As EventArgs) Handles sb_PrzesuniecieWierszy.ValueChanged
+    Private Sub OnEdgeSkipTextRefresh(ByVal sender As Object, ByVal e As EventArgs) Handles sb_PrzesuniecieWierszy.ValueChanged, sb_PominKrancowe.ValueChanged
         ' Fills the first label cell with a default before the grid is rebuilt below.
         If ImpositionState.CellLabelGrid(0, 0, 0) = Nothing Then ImpositionState.CellLabelGrid(0, 0, 0) = StringTable.StringTable.LookupString(145250)
         ' The skip-edge switch text follows the value of sb_PrzesuniecieWierszy.

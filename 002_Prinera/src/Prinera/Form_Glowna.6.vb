@@ -17,7 +17,7 @@ Partial Public Class Form_Glowna
     ''' group for both variants, and prepares the watermark page for unlicensed use. It then opens a
     ''' project given on the command line.
     ''' </summary>
-    Private Sub MainForm_Load(ByVal d As System.Object, ByVal e As System.EventArgs)
+    Private Sub MainForm_Load(ByVal d As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
 
         ' The form stays hidden behind the splash screen and is shown only when the language
         ' versions match.
@@ -53,7 +53,7 @@ Partial Public Class Form_Glowna
 
         ' Settings files below are built by appending "\name" to BasePath. The folder is created
         ' on first run.
-        SettingsExporter.BasePath = System.IO.Path.Combine(System.Environment.GetFolderPath(Environment.SpecialFolder.LocalApplicationData), "Prinera")
+        SettingsExporter.BasePath = System.IO.Path.Combine(System.Environment.GetFolderPath(Environment.SpecialFolder.LocalApplicationData), "Prinera") & "\"
         If System.IO.Directory.Exists(SettingsExporter.BasePath) = False Then
             System.IO.Directory.CreateDirectory(SettingsExporter.BasePath)
         End If

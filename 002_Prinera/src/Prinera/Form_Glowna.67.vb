@@ -22,7 +22,7 @@ Partial Public Class Form_Glowna
     ''' Reapplies the net page size to the guides, row and column offset ranges, rotation glyph and
     ''' sheet totals, keeping offsets on locked cells.
     ''' </summary>
-    Private Sub Btn_Obrot_Uzytka_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub Btn_Obrot_Uzytka_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles CMD_MonoObrotUzytka0.Executed
 
         SettingsExporter.IsPreviewMode = False
         Btn_Obrot_Uzytka90.Checked = False
@@ -84,7 +84,7 @@ Partial Public Class Form_Glowna
     ''' only when the type really changes. The three handlers run the same reset and need to stay in
     ''' step.
     ''' </summary>
-    Private Sub ButtonX_Jednostronny_Click(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub ButtonX_Jednostronny_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles CMD_MonoZA_J.Executed
         If SettingsExporter.PendingAction <> "Jednostronny" Then
             PanelExI_podklad.Visible = False
             LayoutCalculator.IsMiddlePageActive = False
@@ -167,7 +167,7 @@ Partial Public Class Form_Glowna
     ''' Full double-sided B turns on the middle page and clears the cancelled flag. The dies panel
     ''' is collapsed and disabled, while the single-sided type re-enables it.
     ''' </summary>
-    Private Sub ButtonX_DwustronnyPelnyB_Click(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub ButtonX_DwustronnyPelnyB_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles CMD_MonoZA_DPMB.Executed
         If SettingsExporter.PendingAction <> "Dwustronny pełny B" Then
             SettingsExporter.PendingAction = "Dwustronny pełny B"
 
@@ -235,7 +235,7 @@ Partial Public Class Form_Glowna
     ''' <summary>
     ''' Same as full B except for the name stored and the button checked.
     ''' </summary>
-    Private Sub ButtonX_DwustronnyPelnyC_Click(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub ButtonX_DwustronnyPelnyC_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles CMD_MonoZA_DPMC.Executed
         If SettingsExporter.PendingAction <> "Dwustronny pełny C" Then
             SettingsExporter.PendingAction = "Dwustronny pełny C"
 

@@ -86,7 +86,7 @@ Partial Public Class Form_Glowna
         Dodatkowe_Renumerator.ShowDialog()
     End Sub
 
-    Private Sub SaveSettingsOnClose(d As Object, e As FormClosingEventArgs)
+    Private Sub SaveSettingsOnClose(d As Object, e As FormClosingEventArgs) Handles Me.FormClosing
         ' All six fonts must be set by now. If one is Nothing, this throws and the settings are
         ' not saved.
         MyFontNormalH.Dispose()

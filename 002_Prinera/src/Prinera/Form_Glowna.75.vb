@@ -122,7 +122,7 @@ Partial Public Class Form_Glowna
 
     End Sub
 
-    Private Sub OnListModeSwitched(ByVal sender As Object, ByVal e As EventArgs) Handles Item_SkopiujZaznaczoneDoTabeli.Click
+    Private Sub OnListModeSwitched(ByVal sender As Object, ByVal e As EventArgs) Handles Item_SkopiujZaznaczoneDoTabeli.Click, ButtonX_SkopiujDoAkcydensów.Click
 
         If SettingsExporter.ActiveSourceTab = StringTable.StringTable.LookupString(71346) Then
 

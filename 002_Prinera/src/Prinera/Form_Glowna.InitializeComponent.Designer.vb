@@ -456,6 +456,16 @@ Partial Class Form_Glowna
         Me.CMD_ZmienSchematFalcowania = New DevComponents.DotNetBar.Command()
         Me.CMD_MonoZA_DNMC = New DevComponents.DotNetBar.Command()
         Me.CMD_MonoZA_DNMB = New DevComponents.DotNetBar.Command()
+        Me.CMD_MonoObrotUzytka0 = New DevComponents.DotNetBar.Command()
+        Me.CMD_MonoZA_J = New DevComponents.DotNetBar.Command()
+        Me.CMD_MonoZA_DPMB = New DevComponents.DotNetBar.Command()
+        Me.CMD_MonoZA_DPMC = New DevComponents.DotNetBar.Command()
+        Me.ButtonX_SkopiujDoAkcydensów = New DevComponents.DotNetBar.ButtonX()
+        Me.ButtonX_Wyzeruj = New DevComponents.DotNetBar.ButtonX()
+        Me.SuwakWiersz = New DevComponents.DotNetBar.ButtonItem()
+        Me.SliderWiersz = New DevComponents.DotNetBar.SliderItem()
+        Me.SuwakKolumna = New DevComponents.DotNetBar.ButtonItem()
+        Me.SliderKolumna = New DevComponents.DotNetBar.SliderItem()
         Me.CMD_TworzenieItemRozmiaryPapieruCyfra = New DevComponents.DotNetBar.Command()
         Me.CMD_OdtwarzanieBrakujacychPlikow = New DevComponents.DotNetBar.Command()
         Me.ReadMarksCommand = New DevComponents.DotNetBar.Command()
@@ -561,6 +571,8 @@ Partial Class Form_Glowna
         Me.btn_Lupka_M.Name = "btn_Lupka_M"
         Me.btn_Lupka_M.Dock = System.Windows.Forms.DockStyle.Fill
         Me.btn_Lupka_M.Text = "Lupka M"
+        Me.btn_Lupka_I.AutoCheckOnClick = True : Me.btn_Lupka_M.AutoCheckOnClick = True
+        Me.btn_WorkMode_I.AutoCheckOnClick = True : Me.btn_WorkMode_M.AutoCheckOnClick = True
         Me.btn_SIATKA_M.Name = "btn_SIATKA_M"
         Me.btn_SIATKA_M.Dock = System.Windows.Forms.DockStyle.Fill
         Me.btn_SIATKA_M.Text = "SIATKA M"
@@ -949,6 +961,9 @@ Partial Class Form_Glowna
         Me.ButtonX_Jednostronny.Dock = System.Windows.Forms.DockStyle.Top
         Me.ButtonX_Jednostronny.Height = 26
         Me.ButtonX_Jednostronny.Text = "Jednostronny"
+        Me.ButtonX_Jednostronny.Command = Me.CMD_MonoZA_J
+        Me.ButtonX_DwustronnyPelnyB.Command = Me.CMD_MonoZA_DPMB
+        Me.ButtonX_DwustronnyPelnyC.Command = Me.CMD_MonoZA_DPMC
         Me.ButtonX_DodatkowyObrot.Name = "ButtonX_DodatkowyObrot"
         Me.ButtonX_DodatkowyObrot.Dock = System.Windows.Forms.DockStyle.Top
         Me.ButtonX_DodatkowyObrot.Height = 26
@@ -1671,6 +1686,26 @@ Partial Class Form_Glowna
         Me.CMD_ZmienSchematFalcowania.Name = "CMD_ZmienSchematFalcowania"
         Me.CMD_MonoZA_DNMC.Name = "CMD_MonoZA_DNMC"
         Me.CMD_MonoZA_DNMB.Name = "CMD_MonoZA_DNMB"
+        Me.CMD_MonoObrotUzytka0.Name = "CMD_MonoObrotUzytka0"
+        Me.CMD_MonoZA_J.Name = "CMD_MonoZA_J"
+        Me.CMD_MonoZA_DPMB.Name = "CMD_MonoZA_DPMB"
+        Me.CMD_MonoZA_DPMC.Name = "CMD_MonoZA_DPMC"
+        Me.ButtonX_SkopiujDoAkcydensów.Name = "ButtonX_SkopiujDoAkcydensów"
+        Me.ButtonX_SkopiujDoAkcydensów.Dock = System.Windows.Forms.DockStyle.Bottom
+        Me.ButtonX_SkopiujDoAkcydensów.Height = 30
+        Me.ButtonX_SkopiujDoAkcydensów.Text = "Skopiuj Do Akcydensow"
+        Me.ButtonX_Wyzeruj.Name = "ButtonX_Wyzeruj"
+        Me.ButtonX_Wyzeruj.Dock = System.Windows.Forms.DockStyle.Top
+        Me.ButtonX_Wyzeruj.Height = 26
+        Me.ButtonX_Wyzeruj.Text = "Wyzeruj"
+        Me.SuwakWiersz.Name = "SuwakWiersz"
+        Me.SuwakWiersz.Text = "Suwak Wiersz"
+        Me.SliderWiersz.Name = "SliderWiersz"
+        Me.SuwakWiersz.SubItems.Add(Me.SliderWiersz)
+        Me.SuwakKolumna.Name = "SuwakKolumna"
+        Me.SuwakKolumna.Text = "Suwak Kolumna"
+        Me.SliderKolumna.Name = "SliderKolumna"
+        Me.SuwakKolumna.SubItems.Add(Me.SliderKolumna)
         Me.CMD_TworzenieItemRozmiaryPapieruCyfra.Name = "CMD_TworzenieItemRozmiaryPapieruCyfra"
         Me.CMD_OdtwarzanieBrakujacychPlikow.Name = "CMD_OdtwarzanieBrakujacychPlikow"
         Me.ReadMarksCommand.Name = "ReadMarksCommand"
@@ -1775,6 +1810,10 @@ Partial Class Form_Glowna
         Me.exp_PrzesunieciePolaZadruku_I.Controls.Add(Me.GP_PrzesuniecieParzystej_I)
         Me.exp_PrzesunieciePolaZadruku_I.Controls.Add(Me.TLP_PrzesuniecieNieparzystej_I)
         Me.exp_PrzesunieciePolaZadruku_I.Controls.Add(Me.tlp_Wiersz)
+        Me.exp_PrzesunieciePolaZadruku_I.Controls.Add(Me.ButtonX_Wyzeruj)
+        Dim barSuwaki As New DevComponents.DotNetBar.Bar() With {.Name = "barSuwaki", .Dock = System.Windows.Forms.DockStyle.Top}
+        barSuwaki.Items.Add(Me.SuwakWiersz) : barSuwaki.Items.Add(Me.SuwakKolumna)
+        Me.exp_PrzesunieciePolaZadruku_I.Controls.Add(barSuwaki)
         Me.exp_PrzesunieciePolaZadruku_I.Controls.Add(Me.sb_PrzesuniecieWierszy)
         Me.exp_PrzesunieciePolaZadruku_I.Controls.Add(Me.sb_PrzesuniecieOnOff)
         Me.GB_Offset_I.Controls.Add(Me.tlp_Centrowanie)
@@ -1838,6 +1877,7 @@ Partial Class Form_Glowna
         Me.GroupPanel_PRINERA.Controls.Add(Me.ButtonX_Jednostronny)
         Me.GroupPanel_PRINERA.Controls.Add(Me.ButtonX_DodatkowyObrot)
         Me.GroupPanel_PRINERA.Controls.Add(Me.Btn_Obrot_Uzytka90)
+        Me.GroupPanel_PRINERA.Controls.Add(New DevComponents.DotNetBar.ButtonX() With {.Name = "Btn_Obrot_Uzytka0", .Text = "Obrot Uzytka 0", .Command = Me.CMD_MonoObrotUzytka0, .Dock = System.Windows.Forms.DockStyle.Top, .Height = 26})
         Me.GroupPanel_PRINERA.Controls.Add(Me.NUD_VNetto_i)
         Me.GroupPanel_PRINERA.Controls.Add(New System.Windows.Forms.Label() With {.Text = "VNetto i", .AutoSize = False, .Dock = System.Windows.Forms.DockStyle.Top, .Height = 16})
         Me.GroupPanel_PRINERA.Controls.Add(Me.NUD_HNetto_i)
@@ -1887,6 +1927,7 @@ Partial Class Form_Glowna
         Me.GP_ListaStronMono.Controls.Add(Me.ListaPlikow)
         Me.GP_ListaStronMono.Controls.Add(Me.TLP_OpenPDF_i)
         Me.GP_ListaStronMulti.Controls.Add(Me.DGW_ListaPlikowM)
+        Me.GP_ListaStronMulti.Controls.Add(Me.ButtonX_SkopiujDoAkcydensów)
         Me.GP_ListaStronMulti.Controls.Add(Me.btn_Zapisz_M)
         Me.GP_ListaStronMulti.Controls.Add(Me.ButtonX_WykonajIMakieteM)
         Me.GP_ListaStronMulti.Controls.Add(Me.ButtonX3_WykonajImpozycje_M)
@@ -2186,6 +2227,7 @@ Partial Class Form_Glowna
         Me.ContextMenuBar1.SetContextMenuEx(Me.DGW_Arkusze, Me.Menu_Arkusze)
         Me.Split_MonoMulti.Panel2.Controls.Add(Me.PanelExM_podklad)
         Me.ClientSize = New System.Drawing.Size(1200, 750)
+        Me.KeyPreview = True
         Me.Text = "Prinera"
         Me.Name = "Form_Glowna"
         Me.Controls.Add(Me.Split_MonoMulti)

@@ -277,7 +277,7 @@ Partial Public Class Form_Koryguj
         tlp_Zakres.Visible = sb_KorektaZakres.Value
     End Sub
 
-    Private Sub OnSetFullOpacity(sender As Object, e As EventArgs)
+    Private Sub OnSetFullOpacity(sender As Object, e As EventArgs) Handles Me.Shown
         Me.Opacity = 100
     End Sub
 

@@ -14,7 +14,7 @@ Partial Public Class Form_Koryguj
     ''' FormClosed is raised after the window has already closed, so the document closes however the
     ''' window was shut, including a Close() call from code.
     ''' </summary>
-    Private Sub HandleFormClosed(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosedEventArgs)
+    Private Sub HandleFormClosed(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosedEventArgs) Handles Me.FormClosed
         PdfDocumentPrev.Close()
     End Sub
 

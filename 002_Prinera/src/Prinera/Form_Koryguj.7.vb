@@ -103,12 +103,12 @@ Partial Public Class Form_Koryguj
 
     Private Sub CropSelectedPageFirst(sender As Object, e As EventArgs) Handles ToolStrip_KadrujNetto.Click
         'Kadruj"n", NazwaPDF, NRsztukuzytki
-        Kadruj("n", Form_Glowna.tabela.Item(6, Form_Glowna.tabela.CurrentRow.Index).Value, Form_Glowna.tabela.Item(1, Form_Glowna.tabela.CurrentRow.Index).Value)
+        Kadruj("Netto", Form_Glowna.tabela.Item(6, Form_Glowna.tabela.CurrentRow.Index).Value, Form_Glowna.tabela.Item(1, Form_Glowna.tabela.CurrentRow.Index).Value)
 
     End Sub
     Private Sub CropSelectedPageSecond(sender As Object, e As EventArgs) Handles ToolStrip_KadrujBrutto.Click
         'Kadruj"n", NazwaPDF, NRsztukuzytki
-        Kadruj("b", Form_Glowna.tabela.Item(6, Form_Glowna.tabela.CurrentRow.Index).Value, Form_Glowna.tabela.Item(1, Form_Glowna.tabela.CurrentRow.Index).Value)
+        Kadruj("Brutto", Form_Glowna.tabela.Item(6, Form_Glowna.tabela.CurrentRow.Index).Value, Form_Glowna.tabela.Item(1, Form_Glowna.tabela.CurrentRow.Index).Value)
 
     End Sub
 

@@ -8,7 +8,7 @@ Namespace Prinera
 Partial Public Class Form_Opcje
     Inherits DevComponents.DotNetBar.Office2007Form
 
-    Private Sub HandleFormClosing(ByVal d As Object, ByVal e As System.Windows.Forms.FormClosingEventArgs)
+    Private Sub HandleFormClosing(ByVal d As Object, ByVal e As System.Windows.Forms.FormClosingEventArgs) Handles Me.FormClosing
         ' The flag is raised only while paper, plate and general settings are reloaded from
         ' storage, and is lowered before any redraw.
         Form_Glowna.zmiana_kolorow = True
@@ -27,7 +27,7 @@ Partial Public Class Form_Opcje
 
     End Sub
 
-    Private Sub InitializeAppearance(ByVal d As Object, ByVal e As EventArgs)
+    Private Sub InitializeAppearance(ByVal d As Object, ByVal e As EventArgs) Handles Me.Load
 
         ' The form stays invisible while styles are applied. InitializeSelections makes it visible
         ' again after the first rows are selected.
@@ -136,7 +136,7 @@ Partial Public Class Form_Opcje
 
     End Sub
 
-    Private Sub InitializeSelections(ByVal d As Object, ByVal e As EventArgs)
+    Private Sub InitializeSelections(ByVal d As Object, ByVal e As EventArgs) Handles Me.Shown
 
         If Me.DGWX_RozmiaryPlyt.Rows.Count >= 1 Then
             ' Selecting the first row gives Edit and Delete a current row to act on.

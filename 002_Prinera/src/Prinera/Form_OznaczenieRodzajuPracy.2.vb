@@ -10,7 +10,7 @@ Partial Public Class Form_OznaczenieRodzajuPracy
     ''' checks the button in each row whose key string equals the saved designation. The (Object,
     ''' EventArgs) signature lets it be attached as an event handler.
     ''' </summary>
-    Private Sub InitializeKeyBindings(ByVal d As Object, ByVal e As EventArgs)
+    Private Sub InitializeKeyBindings(ByVal d As Object, ByVal e As EventArgs) Handles Me.Load
         ' Opacity 0.0 leaves the form fully transparent, and nothing in this method sets it back.
         Me.Opacity = (0.0)
         ' Slots are 1-based, and index 0 of every table is left untouched here. Blue slots 1–5

@@ -54,7 +54,7 @@ Partial Public Class Form_OznaczenieRodzajuPracy
         Me.Close()
     End Sub
 
-    Private Sub ShowFormOpaque(ByVal d As System.Object, ByVal e As System.EventArgs)
+    Private Sub ShowFormOpaque(ByVal d As System.Object, ByVal e As System.EventArgs) Handles Me.Shown
         ' Opacity runs from 0 to 1, and Windows Forms clamps 100.0 to fully opaque.
         Me.Opacity = 100.0
     End Sub

@@ -15,7 +15,7 @@ Partial Class Generator_Zmiennej_Tekstowej
     ''' be loaded before ShowDialog and read back only after OK. The field names there do not
     ''' describe what they carry in this exchange.
     ''' </summary>
-    Private Sub PickTextColor(ByVal d As Object, ByVal e As System.EventArgs)
+    Private Sub PickTextColor(ByVal d As Object, ByVal e As System.EventArgs) Handles ButtonX_KolorTXT.Click
         ImpositionState.GapHeight = FirstBlockValue1
         ImpositionState.RowGap = FirstBlockValue2
         ImpositionState.PrintCopies = FirstBlockValue3
@@ -68,7 +68,7 @@ Partial Class Generator_Zmiennej_Tekstowej
         Podglad_kolor()
     End Sub
 
-    Private Sub SyncBackgroundButtonEnabled(ByVal d As Object, ByVal e As System.EventArgs)
+    Private Sub SyncBackgroundButtonEnabled(ByVal d As Object, ByVal e As System.EventArgs) Handles SB_ZTlem.ValueChanged
         ButtonX_KolorTlo.Enabled = SB_ZTlem.Value
         Podglad_kolor()
     End Sub
@@ -76,7 +76,7 @@ Partial Class Generator_Zmiennej_Tekstowej
     ''' <summary>
     ''' Same exchange as PickTextColor, but it uses the background fields.
     ''' </summary>
-    Private Sub PickBackgroundColor(ByVal d As Object, ByVal e As System.EventArgs)
+    Private Sub PickBackgroundColor(ByVal d As Object, ByVal e As System.EventArgs) Handles ButtonX_KolorTlo.Click
         ImpositionState.GapHeight = _backgroundCyan
         ImpositionState.RowGap = _backgroundMagenta
         ImpositionState.PrintCopies = _backgroundYellow
@@ -144,7 +144,7 @@ Partial Class Generator_Zmiennej_Tekstowej
         End If
     End Sub
 
-    Private Sub SyncFormatPanelEnabled(ByVal d As Object, ByVal e As System.EventArgs)
+    Private Sub SyncFormatPanelEnabled(ByVal d As Object, ByVal e As System.EventArgs) Handles sb_Format.ValueChanged
         tlp_Format.Enabled = sb_Format.Value
     End Sub
 
@@ -152,7 +152,7 @@ Partial Class Generator_Zmiennej_Tekstowej
     ''' Writes one number per line from nud_OD to nud_DO and then opens the file with its associated
     ''' program.
     ''' </summary>
-    Private Sub SaveNumberList(ByVal d As Object, ByVal e As System.EventArgs)
+    Private Sub SaveNumberList(ByVal d As Object, ByVal e As System.EventArgs) Handles ButtonX1.Click
         If SaveFileDialog2.ShowDialog() = Windows.Forms.DialogResult.OK Then
             ' Only the first character of the pad text is used as the fill character.
             If Len(TextBox2.Text) > 1 Then
@@ -239,7 +239,7 @@ Partial Class Generator_Zmiennej_Tekstowej
         Podglad_kolor()
     End Sub
 
-    Private Sub ApplyNameFont(ByVal d As Object, ByVal e As System.EventArgs)
+    Private Sub ApplyNameFont(ByVal d As Object, ByVal e As System.EventArgs) Handles cb_NameFont.SelectedIndexChanged
         ' The font changes only when IsBleedEnabled is set. BookmarkMap turns the selected font
         ' name into its file path.
         If SettingsExporter.IsBleedEnabled Then
@@ -256,14 +256,14 @@ Partial Class Generator_Zmiennej_Tekstowej
     ''' Every zoom action unchecks the hand tool and restores the default mode and cursor, so the
     ''' toggle matches the viewer state.
     ''' </summary>
-    Private Sub ViewerZoomFitWidth(ByVal d As Object, ByVal e As System.EventArgs)
+    Private Sub ViewerZoomFitWidth(ByVal d As Object, ByVal e As System.EventArgs) Handles btn_ViewerSzerokosc.Click
         btn_WorkMode.Checked = False
         Viewer2.WorkMode = O2S.Components.PDFView4NET.UserInteractiveWorkMode.DefaultInteractiveMode
         Viewer2.Cursor = Cursors.Default
         Viewer2.ZoomMode = O2S.Components.PDFView4NET.PDFZoomMode.FitWidth
     End Sub
 
-    Private Sub ViewerZoomFitPage(ByVal d As Object, ByVal e As System.EventArgs)
+    Private Sub ViewerZoomFitPage(ByVal d As Object, ByVal e As System.EventArgs) Handles btn_ViewerWysokosc.Click
         btn_WorkMode.Checked = False
         Viewer2.WorkMode = O2S.Components.PDFView4NET.UserInteractiveWorkMode.DefaultInteractiveMode
         Viewer2.Cursor = Cursors.Default
@@ -271,7 +271,7 @@ Partial Class Generator_Zmiennej_Tekstowej
         Viewer2.ZoomMode = O2S.Components.PDFView4NET.PDFZoomMode.FitHeight
     End Sub
 
-    Private Sub ViewerZoomOutSlightly(ByVal d As Object, ByVal e As System.EventArgs)
+    Private Sub ViewerZoomOutSlightly(ByVal d As Object, ByVal e As System.EventArgs) Handles btn_ViewerFit.Click
         btn_WorkMode.Checked = False
         Viewer2.WorkMode = O2S.Components.PDFView4NET.UserInteractiveWorkMode.DefaultInteractiveMode
         Viewer2.Cursor = Cursors.Default
@@ -280,21 +280,21 @@ Partial Class Generator_Zmiennej_Tekstowej
         Viewer2.Zoom = Viewer2.Zoom - 2
     End Sub
 
-    Private Sub ZoomViewerActualSize(ByVal d As Object, ByVal e As System.EventArgs)
+    Private Sub ZoomViewerActualSize(ByVal d As Object, ByVal e As System.EventArgs) Handles btn_Zoom100.Click
         btn_WorkMode.Checked = False
         Viewer2.WorkMode = O2S.Components.PDFView4NET.UserInteractiveWorkMode.DefaultInteractiveMode
         Viewer2.Cursor = Cursors.Default
         Viewer2.Zoom = 100
     End Sub
 
-    Private Sub ZoomViewerIn(ByVal d As Object, ByVal e As System.EventArgs)
+    Private Sub ZoomViewerIn(ByVal d As Object, ByVal e As System.EventArgs) Handles btn_Zoom200.Click
         btn_WorkMode.Checked = False
         Viewer2.WorkMode = O2S.Components.PDFView4NET.UserInteractiveWorkMode.DefaultInteractiveMode
         Viewer2.Cursor = Cursors.Default
         Viewer2.Zoom = Viewer2.Zoom + 30
     End Sub
 
-    Private Sub ZoomViewerOut(ByVal d As Object, ByVal e As System.EventArgs)
+    Private Sub ZoomViewerOut(ByVal d As Object, ByVal e As System.EventArgs) Handles btn_Zoom500.Click
         btn_WorkMode.Checked = False
         Viewer2.WorkMode = O2S.Components.PDFView4NET.UserInteractiveWorkMode.DefaultInteractiveMode
         Viewer2.Cursor = Cursors.Default
@@ -305,7 +305,7 @@ Partial Class Generator_Zmiennej_Tekstowej
         End If
     End Sub
 
-    Private Sub ToggleHandTool(ByVal d As Object, ByVal e As System.EventArgs)
+    Private Sub ToggleHandTool(ByVal d As Object, ByVal e As System.EventArgs) Handles btn_WorkMode.CheckedChanged
         If btn_WorkMode.Checked = True Then
             Viewer2.WorkMode = O2S.Components.PDFView4NET.UserInteractiveWorkMode.HandInteractiveMode
             Viewer2.Cursor = Cursors.Hand
@@ -318,33 +318,33 @@ Partial Class Generator_Zmiennej_Tekstowej
     ''' <summary>
     ''' Each numbering setting redraws the preview so it matches the current values.
     ''' </summary>
-    Private Sub OnStartNumberChanged(ByVal d As Object, ByVal e As System.EventArgs)
+    Private Sub OnStartNumberChanged(ByVal d As Object, ByVal e As System.EventArgs) Handles nud_OD.ValueChanged
         Podglad_kolor()
     End Sub
 
-    Private Sub OnEndNumberChanged(ByVal d As Object, ByVal e As System.EventArgs)
+    Private Sub OnEndNumberChanged(ByVal d As Object, ByVal e As System.EventArgs) Handles nud_DO.ValueChanged
         Podglad_kolor()
     End Sub
 
-    Private Sub OnStepChanged(ByVal d As Object, ByVal e As System.EventArgs)
+    Private Sub OnStepChanged(ByVal d As Object, ByVal e As System.EventArgs) Handles nud_SKOK.ValueChanged
         Podglad_kolor()
     End Sub
 
-    Private Sub OnDigitsChanged(ByVal d As Object, ByVal e As System.EventArgs)
+    Private Sub OnDigitsChanged(ByVal d As Object, ByVal e As System.EventArgs) Handles nud_CyfrWNumerze.ValueChanged
         Podglad_kolor()
     End Sub
 
-    Private Sub OnFormatChanged(ByVal d As Object, ByVal e As System.EventArgs)
+    Private Sub OnFormatChanged(ByVal d As Object, ByVal e As System.EventArgs) Handles TextBox2.TextChanged
         Podglad_kolor()
     End Sub
 
-    Private Sub FocusStartNumberOnExpand(ByVal d As Object, ByVal e As DevComponents.DotNetBar.ExpandedChangeEventArgs)
+    Private Sub FocusStartNumberOnExpand(ByVal d As Object, ByVal e As DevComponents.DotNetBar.ExpandedChangeEventArgs) Handles ExP.ExpandedChanged
         If ExP.Expanded = True Then
             nud_OD.Focus()
         End If
     End Sub
 
-    Private Sub SyncBorderEnabled(ByVal d As Object, ByVal e As System.EventArgs)
+    Private Sub SyncBorderEnabled(ByVal d As Object, ByVal e As System.EventArgs) Handles SB_Kontur.ValueChanged
         Tlp_Kontur.Enabled = SB_Kontur.Value
         Podglad_kolor()
     End Sub

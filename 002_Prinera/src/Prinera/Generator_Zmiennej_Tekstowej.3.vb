@@ -2,7 +2,7 @@ Namespace Prinera
 Partial Class Generator_Zmiennej_Tekstowej
     Inherits DevComponents.DotNetBar.Office2007Form
 
-    Private Sub OnColorButtonClick(d As Object, e As EventArgs)
+    Private Sub OnColorButtonClick(d As Object, e As EventArgs) Handles ButtonX_KolorKontur.Click
         ' The shared imposition state carries the current outline colour to Form_Kolor, and the
         ' edited values are read back from it only on OK.
         App.Geometry.ImpositionState.GapHeight = ThirdBlockValue1

@@ -7,7 +7,7 @@ Partial Public Class Generator_Zmiennej_Tekstowej
 
 
 
-    Private Sub SaveSettingsToFile(d As Object, e As System.EventArgs)
+    Private Sub SaveSettingsToFile(d As Object, e As System.EventArgs) Handles ButtonX_Zapisz.Click
 
     Dim HandleFileName As String = SettingsExport.SettingsExporter.BasePath + StringResources.StringTable.LookupString(87324)
     Dim PlikUstawien As New System.IO.StreamWriter(HandleFileName)
@@ -44,19 +44,19 @@ Partial Public Class Generator_Zmiennej_Tekstowej
         PlikUstawien.Close()
     End Sub
 
-    Private Sub ReloadPreview(d As Object, e As System.EventArgs)
+    Private Sub ReloadPreview(d As Object, e As System.EventArgs) Handles TextBox_TekstPRZED.TextChanged, TextBox_TekstPO.TextChanged, txtCiagTestowy.TextChanged, NUP_FontRozmiar.ValueChanged, DI_OdstepPrzed.ValueChanged, DI_OdstepNad.ValueChanged, DI_OdstepPo.ValueChanged, DI_OdstepPod.ValueChanged, NUP_PrzesuniecieH.ValueChanged, NUP_PrzesuniecieV.ValueChanged, NUD_GruboscKontur.ValueChanged
         Podglad_kolor()
     End Sub
 
 
-    Private Sub OnViewerMouseDown(d As Object, e As System.Windows.Forms.MouseEventArgs)
+    Private Sub OnViewerMouseDown(d As Object, e As System.Windows.Forms.MouseEventArgs) Handles Viewer2.MouseDown
         ' Stored in PDF page coordinates, so the drag change is in page units, not screen pixels.
         DragStartY = CSng(Viewer2.ConvertScreenPointToPDFPoint(e.Location).Y)
 
 
     End Sub
 
-    Private Sub OnViewerMouseMove(d As Object, e As System.Windows.Forms.MouseEventArgs)
+    Private Sub OnViewerMouseMove(d As Object, e As System.Windows.Forms.MouseEventArgs) Handles Viewer2.MouseUp
 
         DragCurrentY = CSng(Viewer2.ConvertScreenPointToPDFPoint(e.Location).Y)
 
@@ -65,7 +65,7 @@ Partial Public Class Generator_Zmiennej_Tekstowej
         NUP_PrzesuniecieV.Value = NUP_PrzesuniecieV.Value + (DragStartY - DragCurrentY)
     End Sub
 
-    Private Sub OnFormLoad(d As Object, e As System.EventArgs)
+    Private Sub OnFormLoad(d As Object, e As System.EventArgs) Handles Me.Load
         Opacity = 100
     End Sub
 

@@ -55,7 +55,7 @@ Partial Public Class Znaczniki_Paski
         If Not _confirmed Then Form_Glowna.Rysuj_ctp(False)
     End Sub
 
-    Private Sub OnFormLoad(ByVal d As Object, ByVal e As System.EventArgs)
+    Private Sub OnFormLoad(ByVal d As Object, ByVal e As System.EventArgs) Handles Me.Load
         Me.Opacity = 0
         SettingsExporter.ApplyColorScheme(Me)
 

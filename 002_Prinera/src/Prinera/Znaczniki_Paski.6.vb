@@ -201,7 +201,7 @@ Partial Public Class Znaczniki_Paski
     Private Sub RefreshPreview(ByVal d As System.Object, ByVal e As System.EventArgs) Handles SB_Wycentrowany.ValueChanged
         Form_Glowna.Rysuj_ctp(False)
     End Sub
-    Private Sub ResetOpacityAndRefreshCubes(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub ResetOpacityAndRefreshCubes(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Shown
         Me.Opacity = 100
         Odswiez_kostki()
     End Sub

@@ -11,6 +11,7 @@ Partial Module SettingsExporter
     ''' </summary>
     Public Sub LoadTemplates()
         Cursor.Current = Cursors.WaitCursor
+        Directory.CreateDirectory(BasePath & "\Tpl\") : Directory.CreateDirectory(BasePath & "\Stencil\") ' as \JDF\ below
         Dim Rozmiary_Plikow1 = New DirectoryInfo(BasePath & "\Tpl\")
         Dim Pliki = Rozmiary_Plikow1.GetFiles("*.*")
 
@@ -142,6 +143,7 @@ Partial Module SettingsExporter
     ''' </summary>
     Public Sub LoadMarkLabels()
         Cursor.Current = Cursors.WaitCursor
+        Directory.CreateDirectory(BasePath & "\JDF\") ' no folder of this name is made elsewhere: an empty one lists no files
         Dim Rozmiary_Plikow1 = New DirectoryInfo(BasePath & "\JDF\")
         Dim Pliki = Rozmiary_Plikow1.GetFiles("*.*")
 

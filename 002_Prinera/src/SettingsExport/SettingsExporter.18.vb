@@ -120,7 +120,7 @@ Partial Module SettingsExporter
         ' The file's first line holds the entry count k. Each of the next k lines holds a key and
         ' a value separated by whitespace. Any tokens after the second are ignored.
         Dim fs_ini As New IO.StreamReader(BasePath & StringTable.StringTable.LookupString(144408))
-        Dim k As Integer = CInt(fs_ini.ReadLine)
+        Dim k As Integer = Val(fs_ini.ReadLine) ' a count written from a hidden string reads as 0
         ' ImportedBookmarks must already exist. It is emptied first, so a reload replaces the old
         ' entries instead of merging with them.
         ImportedBookmarks.Clear()

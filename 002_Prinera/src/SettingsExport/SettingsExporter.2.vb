@@ -140,6 +140,7 @@ Finish:
         Sub LoadSpotColors()
             Dim loadedCount As Integer = 0
             DocumentMetadata.Clear()
+            If Not IO.File.Exists(BasePath & "\MODELE\mk_colors.txt") Then IO.Directory.CreateDirectory(BasePath & "\MODELE\") : IO.File.WriteAllText(BasePath & "\MODELE\mk_colors.txt", "") ' first start: an empty list
             Using parser As New FileIO.TextFieldParser(BasePath & "\MODELE\mk_colors.txt")
                 parser.TextFieldType = FileIO.FieldType.Delimited
                 parser.SetDelimiters(";")

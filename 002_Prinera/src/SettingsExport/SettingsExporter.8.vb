@@ -191,6 +191,7 @@ Partial Module SettingsExporter
         Dim line2 As String = sr.ReadLine()
         ' The first line holds the row count N. The next N lines each need at least five fields,
         ' or the indexing below throws.
+        If Not IsNumeric(line2) Then sr.Close() : Exit Sub ' a table written from hidden strings holds no count
         Dim N_ As Integer = CType(line2, Integer)
         Dim Line(N_) As String
         Form_Opcje.DGWX_RozmiaryPlyt.RowCount = N_

@@ -8,6 +8,7 @@ Namespace SettingsExport
 Partial Module SettingsExporter
 
     Public Sub LoadPaperSizes()
+        If Not File.Exists(BasePath & "Fpr\" & "Zf.p") Then Exit Sub ' nothing writes it: the paper list then stays empty
         Dim reader As New StreamReader(BasePath & "Fpr\" & "Zf.p")
         ' A first line that is not a whole number throws here. The grid is sized from this value,
         ' not from the lines actually present.

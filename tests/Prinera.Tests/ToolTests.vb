@@ -1,0 +1,346 @@
+Imports System.Linq
+Imports PdfSharp.Drawing
+Imports PdfSharp.Pdf
+Imports PdfSharp.Pdf.IO
+Imports Prinera
+Imports Ui
+
+''' <summary>
+''' The Dodatkowe_* PDF tools, each driven as a user drives it: the form is opened as the main
+''' window opens it, the fields its Open button fills are set, and its action button is clicked.
+''' The written PDF is read back with PDFsharp.
+''' </summary>
+<Collection("Forms")>
+Public Class ToolTests
+    Implements IDisposable
+
+    Private ReadOnly dir As String = Path.Combine(Path.GetTempPath(), "ToolTests_" & Guid.NewGuid().ToString("N"))
+    Private ReadOnly answers As New ModalAnswerer()
+
+    Public Sub New()
+        Directory.CreateDirectory(dir)
+    End Sub
+
+    Public Sub Dispose() Implements IDisposable.Dispose
+        answers.Dispose()
+        Try : Directory.Delete(dir, True) : Catch : End Try
+    End Sub
+
+    ''' <summary>A PDF of pages h points high whose widths (w, w+10, w+20 ...) tell them apart.</summary>
+    Private Function MakePdf(name As String, pages As Integer, Optional w As Double = 200, Optional h As Double = 300) As String
+        Dim file = Path.Combine(dir, name)
+        Using doc As New PdfDocument()
+            For i = 1 To pages
+                Dim p = doc.AddPage()
+                p.Width = PdfSharp.Drawing.XUnit.FromPoint(w + (i - 1) * 10) : p.Height = PdfSharp.Drawing.XUnit.FromPoint(h)
+                Using g = XGraphics.FromPdfPage(p)
+                    g.DrawRectangle(XPens.Black, 10, 10, i * 10, 20)
+                End Using
+            Next
+            doc.Save(file)
+        End Using
+        Return file
+    End Function
+
+    ''' <summary>What a tool's Open button leaves behind for a PDF it accepted (ConvertSourceToPdf's tail).</summary>
+    Private Shared Sub Opened(file As String)
+        App.Geometry.ImpositionState.LastOpenedFile = file
+        SettingsExport.SettingsExporter.TryMeasureFilePage(file, 1, True)
+    End Sub
+
+    ''' <summary>Sets the private field a tool's Open button fills from its file dialog.</summary>
+    Private Shared Sub SetField(form As Object, name As String, value As Object)
+        form.GetType().GetField(name, Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).SetValue(form, value)
+    End Sub
+
+    ''' <summary>The widths of the pages of a written PDF, in order.</summary>
+    Private Shared Function Widths(file As String) As String
+        Using doc = ReadPdf(file)
+            Return String.Join(",", doc.Pages.Cast(Of PdfPage)().Select(Function(p) CInt(p.Width.Point)))
+        End Using
+    End Function
+
+    Private Shared Function ReadPdf(file As String) As PdfDocument
+        Assert.True(System.IO.File.Exists(file), "missing output " & file)
+        Return PdfReader.Open(file, PdfDocumentOpenMode.Import)
+    End Function
+
+    Private Shared Function Size(p As PdfPage) As String
+        Return CInt(p.Width.Point) & "x" & CInt(p.Height.Point)
+    End Function
+
+    <Fact>
+    Public Sub RotatorTurnsEveryPageAQuarter()
+        Dim src = MakePdf("rot.pdf", 2)
+        Dim f = AppServices.Forms.Dodatkowe_Obracacz_OK
+        f.Show()
+        Try
+            Opened(src)
+            f.NazwaPDFprzetwarzany = src
+            f.rb90.Checked = True
+            f.Button_Obroc.PerformClick()
+        Finally
+            f.Close()
+        End Try
+        Using out = ReadPdf(Path.Combine(dir, "rot_R.pdf"))
+            Assert.Equal(2, out.PageCount)
+            Assert.Equal("300x200", Size(out.Pages(0)))
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub ScalerScalesPagesByPercent()
+        Dim src = MakePdf("sc.pdf", 1)
+        Dim f = AppServices.Forms.Dodatkowe_Skalowacz_OK
+        f.Show()
+        Try
+            Opened(src)
+            f.NazwaPDFprzetwarzany = src
+            f.SB_SkalowanieProcentowe.Value = True
+            f.NUD_Hproc.Value = 50
+            f.NUD_Vproc.Value = 50
+            f.Button_Start.PerformClick()
+        Finally
+            f.Close()
+        End Try
+        Using out = ReadPdf(Path.Combine(dir, "sc_CP.pdf"))
+            Assert.Equal("100x150", Size(out.Pages(0)))
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub SplitterWritesOddAndEvenPages()
+        Dim src = MakePdf("sp.pdf", 5)
+        Dim f = AppServices.Forms.Dodatkowe_Wydzielacz_OK
+        f.Show()
+        Try
+            Opened(src)
+            SetField(f, "Sciezka_do_pliku", src)
+            f.ButtonX_WydzielParzyste.RaiseClick()
+        Finally
+            f.Close()
+        End Try
+        Assert.Equal("200,220,240", Widths(Path.Combine(dir, "sp_nieparzyste.pdf")))
+        Assert.Equal("210,230", Widths(Path.Combine(dir, "sp_parzyste.pdf")))
+    End Sub
+
+    <Fact>
+    Public Sub Splitter2WritesFilesOfNPages()
+        Dim src = MakePdf("s2.pdf", 5)
+        Dim f = AppServices.Forms.Dodatkowe_Wydzielacz2_OK
+        f.Show()
+        Try
+            Opened(src)
+            SetField(f, "plik", src)
+            f.II_StronWPliku.Value = 2
+            f.ButtonX_Wydziel.PerformClick()
+        Finally
+            f.Close()
+        End Try
+        Assert.Equal("200,210", Widths(Path.Combine(dir, "s2 1 (Str.1--2).pdf")))
+        Assert.Equal("240", Widths(Path.Combine(dir, "s2 3 (Str.5--5).pdf")))
+    End Sub
+
+    <Fact>
+    Public Sub ShufflerReversesThePageOrder()
+        Dim src = MakePdf("ta.pdf", 3)
+        Dim f = AppServices.Forms.Dodatkowe_Tasowacz_OK
+        f.Show()
+        Try
+            Opened(src)
+            SetField(f, "PlikZrodlowy_Tasowacz", src)
+            f.Button_Tasuj.PerformClick()
+        Finally
+            f.Close()
+        End Try
+        Assert.Equal("220,210,200", Widths(Path.Combine(dir, "ta_tasowanie.pdf")))
+    End Sub
+
+    <Fact>
+    Public Sub DuplicatorRepeatsEveryPage()
+        Dim src = MakePdf("pw.pdf", 2)
+        Dim f = AppServices.Forms.Dodatkowe_Powielacz
+        f.Show()
+        Try
+            Opened(src)
+            SetField(f, "Plik_PDF", src)
+            f.nud_LicznikPowielen.Value = 3
+            f.Button_Start.PerformClick()
+        Finally
+            f.Close()
+        End Try
+        Assert.Equal("200,200,200,210,210,210", Widths(Path.Combine(dir, "pw_powielone.pdf")))
+    End Sub
+
+    <Fact>
+    Public Sub InterleaverPutsASeparatorAfterEveryPage()
+        Dim a = MakePdf("pa.pdf", 2)
+        Dim b = MakePdf("pb.pdf", 2, 100)
+        Dim f = AppServices.Forms.Dodatkowe_Przekladacz
+        f.Show()
+        Try
+            SetField(f, "plikA", a)
+            SetField(f, "pdf_licznik", 2)
+            SetField(f, "plikB", b)
+            f.NUD_StronPrzekladki.MaxValue = 2
+            f.Button_Przeloz.PerformClick()
+        Finally
+            f.Close()
+        End Try
+        Assert.Equal("200,100,210,110", Widths(Path.Combine(dir, "Impozycja", "pa_Przelozone.pdf")))
+    End Sub
+
+    <Fact>
+    Public Sub MergerJoinsTheDroppedFiles()
+        Dim a = MakePdf("ma.pdf", 2)
+        Dim b = MakePdf("mb.pdf", 1, 100)
+        Dim f = AppServices.Forms.Dodatkowe_Scalacz_OK
+        f.Show()
+        Try
+            Dim drop As New DataObject(DataFormats.FileDrop, New String() {a, b})
+            GetType(Form).GetMethod("OnDragDrop", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(f, {New DragEventArgs(drop, 0, 0, 0, DragDropEffects.Copy, DragDropEffects.Copy)})
+            f.ListaPlikow.SelectedIndex = 0
+            f.Button_Polacz.PerformClick()
+        Finally
+            f.Close()
+        End Try
+        Assert.Equal("200,210,100", Widths(Path.Combine(dir, "ma_Merge.pdf")))
+    End Sub
+
+    <Fact>
+    Public Sub CutterCutsEveryPageIntoColumns()
+        Dim src = MakePdf("rc.pdf", 1)
+        Dim f = AppServices.Forms.Dodatkowe_Rozcinacz_OK
+        f.Show()
+        Try
+            Opened(src)
+            SetField(f, "Mk", src)
+            f.czesci_w_kolumnach.Value = 2
+            f.czesci_w_wierszach.Value = 1
+            f.Button_Rozetnij.PerformClick()
+        Finally
+            f.Close()
+        End Try
+        Dim parts = Directory.GetFiles(dir, "rc *rozci*.pdf")
+        Assert.Equal(2, parts.Length)
+        Assert.Equal("100", Widths(parts(0)))
+    End Sub
+
+    <Fact>
+    Public Sub SpreadCutterSplitsSpreadsIntoSinglePages()
+        Dim src = MakePdf("rw.pdf", 2, 400)
+        Dim f = AppServices.Forms.Dodatkowe_Rozcinacz_RW
+        f.Show()
+        Try
+            Opened(src)
+            SetField(f, "PlikWejsciowyPDF", src)
+            f.SB_RozetnijPS.Value = True
+            f.SB_RozetnijOS.Value = True
+            f.Button_Rozetnij.PerformClick()
+        Finally
+            f.Close()
+        End Try
+        Assert.Equal("200,200,205,205", Widths(src))
+    End Sub
+
+    <Fact>
+    Public Sub BleedAdderGrowsEveryPageByTheBleed()
+        Dim src = MakePdf("bl.pdf", 1)
+        Dim f = AppServices.Forms.Dodatkowe_Spadododawacz_OK
+        f.Show()
+        Try
+            Opened(src)
+            f.NazwaPDFprzetwarzany = src
+            f.Button_DodajSpady.Enabled = True
+            For Each n In {f.NUD_SpadL, f.NUD_SpadP, f.NUD_SpadG, f.NUD_SpadD}
+                n.Value = 10
+            Next
+            f.Button_DodajSpady.PerformClick()
+        Finally
+            f.Close()
+        End Try
+        Using out = ReadPdf(Path.Combine(dir, "SPD_bl" & SettingsExport.SettingsExporter.OutputFileSuffix & StringTable.StringTable.LookupString(43468)))
+            Assert.Equal("257x357", Size(out.Pages(0)))
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub FlattenerWritesTheChosenFileFlattened()
+        Dim src = MakePdf("fl.pdf", 2)
+        Dim f = AppServices.Forms.Dodatkowe_FlattenForm
+        f.Show()
+        Try
+            f.OpenFileDialog1.InitialDirectory = dir
+            f.OpenFileDialog1.FileName = src
+            f.Button_OtworzPlik.PerformClick()
+        Finally
+            f.Close()
+        End Try
+        Assert.Equal("200,210", Widths(Path.Combine(dir, "fl - Roz.pdf")))
+    End Sub
+
+    <Fact>
+    Public Sub RasterizerWritesOneImagePerPageAtTheChosenResolution()
+        Dim src = MakePdf("ra.pdf", 2)
+        Dim f = AppServices.Forms.Dodatkowe_RasteryzatorRGB
+        f.Show()
+        Try
+            Opened(src)
+            SetField(f, "SciezkaPlikuPDF", src)
+            SetField(f, "myPDF", O2S.Components.PDFRender4NET.PDFFile.Open(src))
+            f.RB_PNG.Checked = True
+            f.DpiNumeric.Value = 144
+            f.ButtonX_Wykonaj.PerformClick()
+        Finally
+            f.Close()
+        End Try
+        Dim images = Directory.GetFiles(Path.Combine(dir, "144"), "ra_*")
+        Assert.Equal(2, images.Length)
+        Using img = System.Drawing.Image.FromFile(images.OrderBy(Function(n) n).First())
+            Assert.Equal(New System.Drawing.Size(400, 600), img.Size)
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub RenamerCopiesTheFolderPdfsUnderNumberedNames()
+        Dim a = MakePdf("x.pdf", 1)
+        Dim b = MakePdf("y.pdf", 1, 100)
+        Dim f = AppServices.Forms.Dodatkowe_RenameName
+        SetField(f, "Folder_Zrodlowy", dir)
+        f.Show()
+        Dim name = "nr"
+        Try
+            f.TB_NowaNazaPliku.Text = name
+            GetType(Control).GetMethod("OnLeave", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(f.TB_NowaNazaPliku, {EventArgs.Empty})
+            f.Chb_Copy.Checked = True
+            f.Button_Start.PerformClick()
+        Finally
+            f.Close()
+        End Try
+        Dim made = Directory.GetFiles(Path.Combine(dir, name), "*.pdf", SearchOption.AllDirectories).Select(Function(n) Path.GetFileName(n)).OrderBy(Function(n) n)
+        Assert.Equal({name & "_1.pdf", name & "_2.pdf"}, made)
+        Assert.True(System.IO.File.Exists(a) AndAlso System.IO.File.Exists(b))
+    End Sub
+
+    ' The guards every tool rests on: no file chosen, or a range with a character outside digits,
+    ' commas and hyphens, gives a message and writes nothing.
+    <Fact>
+    Public Sub ToolsRefuseToRunWithoutAFileOrWithABadRange()
+        Dim src = MakePdf("g.pdf", 2)
+        Dim f = AppServices.Forms.Dodatkowe_Obracacz_OK
+        f.Show()
+        Try
+            f.Button_Obroc.PerformClick()
+            Opened(src)
+            f.NazwaPDFprzetwarzany = src
+            f.SB_ZakresStron.Value = True
+            f.TextBox_Zakres.Text = "1;2"
+            f.Button_Obroc.PerformClick()
+        Finally
+            f.Close()
+        End Try
+        Assert.Equal({Global.My.Resources.ResourceStrings.txtWybierz_plik_do_przetworzenia, Global.My.Resources.ResourceStrings.txtNiedozwolony_znak_w_definicji_zakresu & vbCrLf & ",;"}, answers.Messages)
+        Assert.Equal({src}, Directory.GetFiles(dir, "*.pdf"))
+    End Sub
+
+End Class
