@@ -195,6 +195,11 @@ Namespace DevComponents.DotNetBar
             SyncViews()
         End Sub
 
+        ''' <summary>The item's text, as callers read it from ToString.</summary>
+        Public Overrides Function ToString() As String
+            Return _text
+        End Function
+
         ''' <summary>Items below changed: the host at the top builds its strip again.</summary>
         Friend Sub OnStructureChanged()
             Dim i As BaseItem = Me

@@ -198,8 +198,8 @@ Namespace DevComponents.DotNetBar.Controls
     Public Class RangeSlider
         Inherits Control
         Public Event ValueChanged As EventHandler
-        Private ReadOnly _min As New TrackBar() With {.Dock = DockStyle.Top, .AutoSize = False, .Height = 22, .TickStyle = TickStyle.None}
-        Private ReadOnly _max As New TrackBar() With {.Dock = DockStyle.Top, .AutoSize = False, .Height = 22, .TickStyle = TickStyle.None}
+        Private ReadOnly _min As New TrackBar() With {.Dock = DockStyle.Left, .AutoSize = False, .TickStyle = TickStyle.None}
+        Private ReadOnly _max As New TrackBar() With {.Dock = DockStyle.Fill, .AutoSize = False, .TickStyle = TickStyle.None}
         Private _busy As Boolean
 
         Public Sub New()
@@ -207,7 +207,13 @@ Namespace DevComponents.DotNetBar.Controls
             _max.Value = _max.Maximum
             AddHandler _min.ValueChanged, Sub() OnTrack(_min)
             AddHandler _max.ValueChanged, Sub() OnTrack(_max)
-            Size = New Size(150, 44)
+            Size = New Size(150, 30)
+        End Sub
+
+        ''' <summary>The two tracks (lower and upper value) share the width side by side.</summary>
+        Protected Overrides Sub OnResize(e As EventArgs)
+            _min.Width = Width \ 2
+            MyBase.OnResize(e)
         End Sub
 
         Public Property BackgroundStyle As New ElementStyle()

@@ -287,6 +287,7 @@ Namespace DevComponents.DotNetBar
 
     Public Class RadialMenuItem
         Inherits ButtonItem
+        Public Property BackColor As Color
         Public Property CircularBackColor As Color
         Public Property CircularBorderColor As Color
         Public Property CircularForeColor As Color

@@ -153,6 +153,8 @@ Partial Class Dodatkowe_NakStary
         Me.MainLayoutPanel.Name = "MainLayoutPanel"
         Me.MainLayoutPanel.ColumnCount = 12
         Me.MainLayoutPanel.RowCount = 11
+        Me.MainLayoutPanel.SetBounds(0, 234, 1100, 352) ' the code undocks it (Dock None) when no progress shows
+        Me.MainLayoutPanel.Anchor = System.Windows.Forms.AnchorStyles.Top Or System.Windows.Forms.AnchorStyles.Bottom Or System.Windows.Forms.AnchorStyles.Left Or System.Windows.Forms.AnchorStyles.Right
         Me.MainLayoutPanel.Dock = System.Windows.Forms.DockStyle.Fill
         Me.MainLayoutPanel.AutoScroll = True
         Me.Button_O0.Name = "Button_O0"
@@ -469,7 +471,7 @@ Partial Class Dodatkowe_NakStary
         Me.NUD_ilosc_stron_NK.Dock = System.Windows.Forms.DockStyle.Fill
         Me.lblIloscStron.Name = "lblIloscStron"
         Me.lblIloscStron.Dock = System.Windows.Forms.DockStyle.Fill
-        Me.lblIloscStron.Text = "lbl Ilosc Stron"
+        Me.lblIloscStron.Text = "0"
         Me.SB_SiatkaMM.Name = "SB_SiatkaMM"
         Me.SB_SiatkaMM.Dock = System.Windows.Forms.DockStyle.Fill
         Me.SB_SiatkaMM.Text = "Siatka MM"

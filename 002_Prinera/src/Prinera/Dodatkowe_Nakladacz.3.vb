@@ -49,7 +49,7 @@ Partial Public Class Dodatkowe_Nakladacz
     ''' </summary>
     Private ReadOnly FileGroups As Integer() = New Integer(8) {}
     Private ReadOnly ItemToPages As Integer() = New Integer(8) {}
-    Private ReadOnly ItemStartPages As Integer() = New Integer(8) {}
+    Private ReadOnly ItemFromPages As Integer() = New Integer(8) {}
     Private ReadOnly ItemCopyCounts As Integer() = New Integer(8) {}
     Private ReadOnly _horizontalOffsets As Single() = New Single(8) {}
     Private ReadOnly _verticalOffsets As Single() = New Single(8) {}
@@ -98,7 +98,7 @@ Partial Public Class Dodatkowe_Nakladacz
 
         II_IloscStronDefiniowany.Value = 1
         ItemToPages(0) = 1
-        ItemStartPages(0) = 1
+        ItemFromPages(0) = 1
         II_DoStronyBazowy.Value = 1
         II_OdStronyBazowy.Value = 1
         _fileNames(0) = ""
@@ -113,14 +113,14 @@ Partial Public Class Dodatkowe_Nakladacz
         For iKolejnyObiekt = 1 To 8
             ItemToPages(iKolejnyObiekt) = 1
             FileGroups(iKolejnyObiekt) = 1
-            ItemStartPages(iKolejnyObiekt) = 1
+            ItemFromPages(iKolejnyObiekt) = 1
             ItemCopyCounts(iKolejnyObiekt) = 1
 
             II_Do_strony_0.Maximum = FileGroups(iKolejnyObiekt)
             II_Od_strony_0.Maximum = FileGroups(iKolejnyObiekt)
             II_Do_strony_0.Value = FileGroups(iKolejnyObiekt)
-            II_Od_strony_0.Value = ItemStartPages(iKolejnyObiekt)
-            II_Zacznij_Od.Value = ItemStartPages(iKolejnyObiekt)
+            II_Od_strony_0.Value = ItemFromPages(iKolejnyObiekt)
+            II_Zacznij_Od.Value = ItemFromPages(iKolejnyObiekt)
             _fileNames(iKolejnyObiekt) = ""
             FilePaths(iKolejnyObiekt) = ""
             _horizontalAlignments(iKolejnyObiekt) = HorizontalAlignCombo.Text
@@ -206,19 +206,19 @@ Partial Public Class Dodatkowe_Nakladacz
             ' SourcePageCountText must hold an integer, or CInt throws.
             ItemToPages(Me.ActiveItemIndex) = CInt(ImpositionState.SourcePageCountText)
             FileGroups(Me.ActiveItemIndex) = CInt(ImpositionState.SourcePageCountText)
-            ItemStartPages(Me.ActiveItemIndex) = 1
+            ItemFromPages(Me.ActiveItemIndex) = 1
             ItemCopyCounts(Me.ActiveItemIndex) = 1
             ' Maximum is written before Value, so a page count larger than the previous slot's
             ' range is accepted when written.
             II_Do_strony_0.Maximum = FileGroups(Me.ActiveItemIndex)
             II_Od_strony_0.Maximum = FileGroups(Me.ActiveItemIndex)
             II_Do_strony_0.Value = FileGroups(Me.ActiveItemIndex)
-            II_Od_strony_0.Value = ItemStartPages(Me.ActiveItemIndex)
-            II_Zacznij_Od.Value = ItemStartPages(Me.ActiveItemIndex)
+            II_Od_strony_0.Value = ItemFromPages(Me.ActiveItemIndex)
+            II_Zacznij_Od.Value = ItemFromPages(Me.ActiveItemIndex)
 
             ' Start is 1 and end is the file's page count, so only a one-page file leaves the
             ' switch enabled.
-            If ItemToPages(Me.ActiveItemIndex) = ItemStartPages(Me.ActiveItemIndex) Then
+            If ItemToPages(Me.ActiveItemIndex) = ItemFromPages(Me.ActiveItemIndex) Then
                 ApplyToAllSwitch.Enabled = True
             Else
                 ApplyToAllSwitch.Value = False
@@ -300,13 +300,13 @@ Partial Public Class Dodatkowe_Nakladacz
         IsInitialized = False
         ItemToPages(ActiveItemIndex) = 1
         FileGroups(ActiveItemIndex) = 1
-        ItemStartPages(ActiveItemIndex) = 1
+        ItemFromPages(ActiveItemIndex) = 1
         ItemCopyCounts(ActiveItemIndex) = 1
         II_Do_strony_0.Maximum = FileGroups(ActiveItemIndex)
         II_Od_strony_0.Maximum = FileGroups(ActiveItemIndex)
         II_Do_strony_0.Value = FileGroups(ActiveItemIndex)
-        II_Od_strony_0.Value = ItemStartPages(ActiveItemIndex)
-        II_Zacznij_Od.Value = ItemStartPages(ActiveItemIndex)
+        II_Od_strony_0.Value = ItemFromPages(ActiveItemIndex)
+        II_Zacznij_Od.Value = ItemFromPages(ActiveItemIndex)
 
         gp_NazwaNakladany.Text = My.Resources.ResourceStrings.txtPlik & " " & My.Resources.ResourceStrings.txtNiewybrany
 
@@ -375,10 +375,10 @@ Partial Public Class Dodatkowe_Nakladacz
         ' Writes made by load, open and clear happen while IsInitialized is False, so they do not
         ' reach the slot arrays or trigger a rebuild here.
         If IsInitialized = True Then
-            ItemStartPages(ActiveItemIndex) = II_Od_strony_0.Value
+            ItemFromPages(ActiveItemIndex) = II_Od_strony_0.Value
             ' The one-page switch stays usable only while start and end pages are equal. For
             ' example, a range of 3 to 3 keeps it enabled, while 1 to 4 turns it off and locks it.
-            If ItemToPages(ActiveItemIndex) = ItemStartPages(ActiveItemIndex) Then
+            If ItemToPages(ActiveItemIndex) = ItemFromPages(ActiveItemIndex) Then
                 ApplyToAllSwitch.Enabled = True
             Else
                 ApplyToAllSwitch.Value = False

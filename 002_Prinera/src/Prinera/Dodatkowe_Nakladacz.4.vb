@@ -16,7 +16,6 @@ Partial Public Class Dodatkowe_Nakladacz
     ' Globalne dla programu obsługującego pliki PDF
 
     ' Parametry obsługujące dokładanie stron bez konieczności kopiowania pliku
-    Private ReadOnly ItemFromPages() As Int32
 
     '////////////////////////////////////////////////////////////////////////////////////////
     Private Sub OnToPageValueChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles II_Do_strony_0.ValueChanged

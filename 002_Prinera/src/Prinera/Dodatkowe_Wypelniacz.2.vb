@@ -8,8 +8,7 @@ Namespace Prinera
 Partial Public Class Dodatkowe_Wypelniacz
     Inherits DevComponents.DotNetBar.Office2007Form
 
-    Private ReadOnly Nazwa_plikow() As String
-    Private ReadOnly przyciskiReloadFile() As DevComponents.DotNetBar.ButtonX
+    Private ReadOnly przyciskiReloadFile(5) As DevComponents.DotNetBar.ButtonX
 
 
     Private Sub ResetControls(d As Object, e As EventArgs) Handles Me.Load

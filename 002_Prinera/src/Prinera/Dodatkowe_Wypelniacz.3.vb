@@ -6,7 +6,6 @@ Partial Public Class Dodatkowe_Wypelniacz
     Inherits DevComponents.DotNetBar.Office2007Form
 
 
-    Private ReadOnly _fileLocations As String()
 
 
     Private Sub RefreshFileEntry(ByVal sender As Object, ByVal e As System.EventArgs) Handles nud_Filepage5.ValueChanged, nud_Filepage1.ValueChanged, nud_Filepage2.ValueChanged, nud_Filepage3.ValueChanged, nud_Filepage4.ValueChanged
@@ -16,10 +15,10 @@ Partial Public Class Dodatkowe_Wypelniacz
         ' 0 is the base page, and 1 to 5 are the extra pages.
         x = Val(Strings.Right(sender.name, 1))
 
-        If _fileLocations(x) <> "" Then
-            If ImpositionState.ConvertSourceToPdf(_fileLocations(x), CInt(_filePageSpinners(x).Value)) <> "" Then
+        If Nazwa_plikow(x) <> "" Then
+            If ImpositionState.ConvertSourceToPdf(Nazwa_plikow(x), CInt(_filePageSpinners(x).Value)) <> "" Then
 
-                _fileNameLabels(x).Text = SettingsExporter.Abbreviate(IO.Path.GetFileName(_fileLocations(x)), 28)
+                _fileNameLabels(x).Text = SettingsExporter.Abbreviate(IO.Path.GetFileName(Nazwa_plikow(x)), 28)
 
                 ' At 90 or 270 degrees the crop box width and height are swapped, so the stored
                 ' size is the size as displayed.
@@ -82,9 +81,9 @@ Partial Public Class Dodatkowe_Wypelniacz
             End If
         End If
 
-        SettingsExporter.TryMeasureFilePage(_fileLocations(0), CInt(nud_Filepage0.Value), False)
+        SettingsExporter.TryMeasureFilePage(Nazwa_plikow(0), CInt(nud_Filepage0.Value), False)
 
-        Dim importedPage0 As New ceTe.DynamicPDF.Merger.ImportedPageArea(Me._fileLocations(0), CInt(Me.nud_Filepage0.Value), 0, 0, 1)
+        Dim importedPage0 As New ceTe.DynamicPDF.Merger.ImportedPageArea(Me.Nazwa_plikow(0), CInt(Me.nud_Filepage0.Value), 0, 0, 1)
 
         Dim offsetToNextPage As New ceTe.DynamicPDF.ExtendedPageDimensions(oPage.Dimensions.Edge, oPage.Dimensions.Body)
         ' Zero margins make element positions measure from the page edge.
@@ -117,9 +116,9 @@ Partial Public Class Dodatkowe_Wypelniacz
         Dim gh1 As Integer = 0
 
         For gh1 = 1 To 5
-            If Me._fileLocations(gh1) <> "" Then
+            If Me.Nazwa_plikow(gh1) <> "" Then
 
-                Dim importedPageB As New ceTe.DynamicPDF.Merger.ImportedPageArea(Me._fileLocations(gh1), CInt(Me._filePageSpinners(gh1).Value), CSng(Me._highlightAnnotations(gh1).DisplayRectangle.Left), CSng(Me._highlightAnnotations(gh1).DisplayRectangle.Top), 1)
+                Dim importedPageB As New ceTe.DynamicPDF.Merger.ImportedPageArea(Me.Nazwa_plikow(gh1), CInt(Me._filePageSpinners(gh1).Value), CSng(Me._highlightAnnotations(gh1).DisplayRectangle.Left), CSng(Me._highlightAnnotations(gh1).DisplayRectangle.Top), 1)
 
                 ' Only rotations of 0, 90, 180 and 270 are placed. Any other value leaves the page
                 ' off the sheet.
@@ -190,7 +189,7 @@ Partial Public Class Dodatkowe_Wypelniacz
 SprawdzCzyPlikJestZajety:
 
         ' The output goes beside the source: job.pdf becomes jobMarkup.pdf.
-        If Not ImpositionState.TryPrepareOutputFile(IO.Path.GetDirectoryName(Me._fileLocations(0)) & "\" & IO.Path.GetFileNameWithoutExtension(Me._fileLocations(0)) & SettingsExporter.OutputFileSuffix & ".pdf") Then
+        If Not ImpositionState.TryPrepareOutputFile(IO.Path.GetDirectoryName(Me.Nazwa_plikow(0)) & "\" & IO.Path.GetFileNameWithoutExtension(Me.Nazwa_plikow(0)) & SettingsExporter.OutputFileSuffix & ".pdf") Then
             If ImpositionState.IsOutputFileLocked = False Then
                 GoTo SprawdzCzyPlikJestZajety
             End If
@@ -200,9 +199,9 @@ SprawdzCzyPlikJestZajety:
         ' Nothing is saved or opened while the output file is locked.
         If ImpositionState.IsOutputFileLocked = False Then
 
-            SettingsExporter.SaveDocument(Markup, IO.Path.GetDirectoryName(Me._fileLocations(0)) & "\" & IO.Path.GetFileNameWithoutExtension(Me._fileLocations(0)) & SettingsExporter.OutputFileSuffix & ".pdf", False)
-            Process.Start(IO.Path.GetDirectoryName(Me._fileLocations(0)), Me.TopMost)
-            Process.Start(IO.Path.GetDirectoryName(Me._fileLocations(0)) & "\" & IO.Path.GetFileNameWithoutExtension(Me._fileLocations(0)) & SettingsExporter.OutputFileSuffix & ".pdf")
+            SettingsExporter.SaveDocument(Markup, IO.Path.GetDirectoryName(Me.Nazwa_plikow(0)) & "\" & IO.Path.GetFileNameWithoutExtension(Me.Nazwa_plikow(0)) & SettingsExporter.OutputFileSuffix & ".pdf", False)
+            Process.Start(IO.Path.GetDirectoryName(Me.Nazwa_plikow(0)), Me.TopMost)
+            Process.Start(IO.Path.GetDirectoryName(Me.Nazwa_plikow(0)) & "\" & IO.Path.GetFileNameWithoutExtension(Me.Nazwa_plikow(0)) & SettingsExporter.OutputFileSuffix & ".pdf")
 
             Me.Refresh()
 

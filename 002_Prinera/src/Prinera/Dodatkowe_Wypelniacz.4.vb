@@ -11,8 +11,6 @@ Partial Public Class Dodatkowe_Wypelniacz
 
 #Region "Deklaracja zmiennych"
 
-    Private ReadOnly plikPath() As String
-    Private ReadOnly UsunPDF() As DevComponents.DotNetBar.ButtonX
 
     'RadialMenu Item Clicked Event. . .
     Private Sub ApplyRotationSelection(ByVal d As Object, ByVal e As System.EventArgs) Handles RadialItem0Of5.Click, RadialItem90Of5.Click, RadialItem180Of5.Click, RadialItem270Of5.Click, RadialItem0Of1.Click, RadialItem90Of1.Click, RadialItem180Of1.Click, RadialItem270Of1.Click, RadialItem0Of2.Click, RadialItem90Of2.Click, RadialItem180Of2.Click, RadialItem270Of2.Click, RadialItem0Of3.Click, RadialItem90Of3.Click, RadialItem180Of3.Click, RadialItem270Of3.Click, RadialItem0.Click, RadialItem90.Click, RadialItem180.Click, RadialItem270.Click
@@ -90,11 +88,11 @@ Partial Public Class Dodatkowe_Wypelniacz
     'Open PDF
     Private Sub LoadSourcePdf(d As Object, e As EventArgs) Handles nud_Filepage0.ValueChanged
         ' Nothing happens until a source file has been chosen.
-        If plikPath(0) <> "" Then
+        If Nazwa_plikow(0) <> "" Then
 
 
             Viewer.Visible = False
-            SettingsExporter.TryMeasureFilePage(plikPath(0), CInt(_filePageSpinners(0).Value), False)
+            SettingsExporter.TryMeasureFilePage(Nazwa_plikow(0), CInt(_filePageSpinners(0).Value), False)
             _pageWidths(0) = SettingsExporter.CurrentPage.CropBox.Width
             _pageHeights(0) = SettingsExporter.CurrentPage.CropBox.Height
             _pageRotations(0) = SettingsExporter.PageRotation
@@ -132,8 +130,8 @@ Partial Public Class Dodatkowe_Wypelniacz
                 _cancelButtons(ff).Checked = False
                 _cancelFileButtons(ff).Enabled = False
                 _filePageSpinners(ff).Enabled = False
-                UsunPDF(ff).Enabled = False
-                plikPath(ff) = ""
+                przyciskiReloadFile(ff).Enabled = False
+                Nazwa_plikow(ff) = ""
                 _filePageSpinners(ff).Value = 1
             Next
             Viewer.Visible = True

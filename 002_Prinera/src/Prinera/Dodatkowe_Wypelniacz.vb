@@ -21,7 +21,7 @@ Partial Public Class Dodatkowe_Wypelniacz
     ''' slot. Every per-slot array below uses the same bound, so any slot index is valid in all of
     ''' them.
     ''' </summary>
-    Private ReadOnly NazwyPlikow(5) As String
+    Private ReadOnly Nazwa_plikow(5) As String
     ''' <summary>
     ''' A ReadOnly field can be assigned only where it is declared or in a constructor of this
     ''' class. Later code can read it but cannot change it.

@@ -17,7 +17,7 @@ Partial Public Class Form_Glowna
     ''' group for both variants, and prepares the watermark page for unlicensed use. It then opens a
     ''' project given on the command line.
     ''' </summary>
-    Private Sub MainForm_Load(ByVal d As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub MainForm_Load(ByVal d As System.Object, ByVal e As System.EventArgs)
 
         ' The form stays hidden behind the splash screen and is shown only when the language
         ' versions match.

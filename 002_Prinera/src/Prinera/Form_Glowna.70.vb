@@ -52,34 +52,34 @@ Partial Public Class Form_Glowna
         SplashScreen1.ProgressBar_Splash1.Value = SplashScreen1.ProgressBar_Splash1.Value + 1
         ' The mark, label and settings loaders below all read from the same base path and get True
         ' as their second argument.
-        SettingsExporter.LoadMarkSettings(SettingsExporter.BasePath + "", True)
+        SettingsExporter.LoadMarkSettings(SettingsExporter.BasePath & StringTable.StringTable.LookupString(160140), True)
         SplashScreen1.ProgressBar_Splash1.Value = SplashScreen1.ProgressBar_Splash1.Value + 1
-        SettingsExporter.LoadTagConfig(SettingsExporter.BasePath + "", True)
+        SettingsExporter.LoadTagConfig(SettingsExporter.BasePath & StringTable.StringTable.LookupString(160660), True)
         SplashScreen1.ProgressBar_Splash1.Value = SplashScreen1.ProgressBar_Splash1.Value + 1
-        SettingsExporter.LoadPaserMarks(SettingsExporter.BasePath + "", True)
-        SettingsExporter.LoadBrutPasMarks(SettingsExporter.BasePath + "", True)
+        SettingsExporter.LoadPaserMarks(SettingsExporter.BasePath & "\rozkladanie.ini", True)
+        SettingsExporter.LoadBrutPasMarks(SettingsExporter.BasePath & StringTable.StringTable.LookupString(148692), True)
         SplashScreen1.ProgressBar_Splash1.Value = SplashScreen1.ProgressBar_Splash1.Value + 1
-        SettingsExporter.LoadLabelSettings(SettingsExporter.BasePath + "", True)
+        SettingsExporter.LoadLabelSettings(SettingsExporter.BasePath & StringTable.StringTable.LookupString(148974), True)
         SplashScreen1.ProgressBar_Splash1.Value = SplashScreen1.ProgressBar_Splash1.Value + 1
-        SettingsExporter.LoadStripeSettings(SettingsExporter.BasePath + "", True)
+        SettingsExporter.LoadStripeSettings(SettingsExporter.BasePath & StringTable.StringTable.LookupString(150508), True)
         SplashScreen1.ProgressBar_Splash1.Value = SplashScreen1.ProgressBar_Splash1.Value + 1
-        SettingsExporter.LoadMarginSettings(SettingsExporter.BasePath + "", True)
+        SettingsExporter.LoadMarginSettings(SettingsExporter.BasePath & StringTable.StringTable.LookupString(159818), True)
         SplashScreen1.ProgressBar_Splash1.Value = SplashScreen1.ProgressBar_Splash1.Value + 1
-        SettingsExporter.LoadSettings(SettingsExporter.BasePath + "", True)
+        SettingsExporter.LoadSettings(SettingsExporter.BasePath & StringTable.StringTable.LookupString(159430), True)
         SplashScreen1.ProgressBar_Splash1.Value = SplashScreen1.ProgressBar_Splash1.Value + 1
-        SettingsExporter.LoadMarkingSettings(SettingsExporter.BasePath + "", True)
+        SettingsExporter.LoadMarkingSettings(SettingsExporter.BasePath & StringTable.StringTable.LookupString(154434), True)
         SplashScreen1.ProgressBar_Splash1.Value = SplashScreen1.ProgressBar_Splash1.Value + 1
-        SettingsExporter.LoadReductionMarks(SettingsExporter.BasePath + "", True)
+        SettingsExporter.LoadReductionMarks(SettingsExporter.BasePath & StringTable.StringTable.LookupString(155416), True)
         SplashScreen1.ProgressBar_Splash1.Value = SplashScreen1.ProgressBar_Splash1.Value + 1
-        SettingsExporter.LoadSignatureMarks(SettingsExporter.BasePath + "", True)
+        SettingsExporter.LoadSignatureMarks(SettingsExporter.BasePath & StringTable.StringTable.LookupString(154764), True)
         SplashScreen1.ProgressBar_Splash1.Value = SplashScreen1.ProgressBar_Splash1.Value + 1
-        SettingsExporter.LoadCropMarks(SettingsExporter.BasePath + "", True)
+        SettingsExporter.LoadCropMarks(SettingsExporter.BasePath & StringTable.StringTable.LookupString(155188), True)
         SplashScreen1.ProgressBar_Splash1.Value = SplashScreen1.ProgressBar_Splash1.Value + 1
-        SettingsExporter.LoadSettingsFile(SettingsExporter.BasePath + "", True)
+        SettingsExporter.LoadSettingsFile(SettingsExporter.BasePath & StringTable.StringTable.LookupString(157106), True)
         SplashScreen1.ProgressBar_Splash1.Value = SplashScreen1.ProgressBar_Splash1.Value + 1
-        SettingsExporter.LoadUchidaMarkers(SettingsExporter.BasePath + "")
-        SettingsExporter.LoadUchidaNames(SettingsExporter.BasePath + "", True)
-        SettingsExporter.LoadCustomMarkers(SettingsExporter.BasePath + "", True)
+        SettingsExporter.LoadUchidaMarkers(SettingsExporter.BasePath & StringTable.StringTable.LookupString(93828))
+        SettingsExporter.LoadUchidaNames(SettingsExporter.BasePath & StringTable.StringTable.LookupString(161912), True)
+        SettingsExporter.LoadCustomMarkers(SettingsExporter.BasePath & StringTable.StringTable.LookupString(163444), True)
 
         ' A missing .msk file disables the matching custom mark button. This method only ever
         ' disables these buttons and never enables them.

@@ -438,6 +438,7 @@ Partial Class Form_Opcje
         Me.NavigationPanePanel7.Text = "Navigation Pane Panel 7"
         Me.NavigationPane.Name = "NavigationPane"
         Me.NavigationPane.Dock = System.Windows.Forms.DockStyle.Fill
+        Me.NavigationPane.Size = New System.Drawing.Size(760, 526)
         Me.ButtonItem1.Name = "ButtonItem1"
         Me.ButtonItem1.Text = "Button Item 1"
         Me.ButtonItem2.Name = "ButtonItem2"
@@ -593,6 +594,7 @@ Partial Class Form_Opcje
         Me.NavigationPane.Controls.Add(Me.NavigationPanePanel7)
         Me.NavigationPane.Controls.Add(Me.NavigationPanePanel8)
         Me.NavigationPane.Controls.Add(Me.NavigationPanePanel9)
+        Me.NavigationPanePanel1.BringToFront()
         Me.SuwakNieparzysty.SubItems.Add(Me.SliderNieparzysty)
         Me.SuwakParzysty.SubItems.Add(Me.SliderParzysty)
         Me.TableLayoutPanel3.Controls.Add(Me.btn_Anuluj, 0, 0)

@@ -1,0 +1,71 @@
+Imports System.Linq
+Imports PdfSharp.Pdf
+Imports PdfSharp.Pdf.Content
+Imports PdfSharp.Pdf.Content.Objects
+Imports Ui
+
+' More Dodatkowe_* tools, driven like those in ToolTests.vb: opened as the main window opens
+' them, inputs set as a user sets them, the action button clicked, the written PDF read back.
+Partial Public Class ToolTests
+
+    ''' <summary>The content operators drawn on a page of a written PDF, in order.</summary>
+    Private Shared Function Ops(file As String, Optional page As Integer = 0) As List(Of String)
+        Using doc = ReadPdf(file)
+            Return ContentReader.ReadContent(doc.Pages(page)).OfType(Of COperator)().Select(Function(o) o.OpCode.Name).ToList()
+        End Using
+    End Function
+
+    <Fact>
+    Public Sub StripDesignerSavesThePreviewedStrip()
+        Dim f = AppServices.Forms.Dodatkowe_GeneratorPaskow
+        f.Show()
+        Try
+            f.SaveFileDialogPDF.InitialDirectory = dir
+            f.SaveFileDialogPDF.FileName = Path.Combine(dir, "pasek.pdf")
+            f.btn_OK.PerformClick()
+        Finally
+            f.Close()
+        End Try
+        Dim out = Path.Combine(dir, "pasek.pdf")
+        Using doc = ReadPdf(out)
+            Assert.Equal(1, doc.PageCount)
+        End Using
+        Assert.True(Ops(out).LongCount(Function(o) o = "re") >= 4)
+    End Sub
+
+    <Fact>
+    Public Sub BitmapConverterJoinsTheImagesIntoOnePdf()
+        Dim imgs = Path.Combine(dir, "img")
+        Directory.CreateDirectory(imgs)
+        Dim files As New List(Of String)
+        For Each w In {144, 72}
+            Dim file = Path.Combine(imgs, "b" & w & ".png")
+            Using bmp As New System.Drawing.Bitmap(w, 72)
+                bmp.Save(file, System.Drawing.Imaging.ImageFormat.Png)
+            End Using
+            files.Add(file)
+        Next
+        Dim f = AppServices.Forms.Dodatkowe_KonwersjaBitmap
+        f.Show()
+        Dim joined = Path.Combine(dir, "razem.pdf")
+        Dim typeName As EventHandler =
+            Sub()
+                Dim box = CType(GetType(FileDialog).GetField("fileNameComboBox", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).GetValue(f.SaveFileDialog1), ComboBox)
+                If box IsNot Nothing AndAlso box.Visible AndAlso box.Text = "" Then box.Text = joined
+            End Sub
+        Try
+            Dim drop As New DataObject(DataFormats.FileDrop, files.ToArray())
+            GetType(Form).GetMethod("OnDragDrop", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(f, {New DragEventArgs(drop, 0, 0, 0, DragDropEffects.Copy, DragDropEffects.Copy)})
+            f.ListaPlikow.SelectedIndex = 0
+            f.NUD_PPI.Value = 72
+            f.SB_Polacz.Value = True
+            AddHandler Application.Idle, typeName
+            f.Button_Polacz.PerformClick()
+        Finally
+            RemoveHandler Application.Idle, typeName
+            f.Close()
+        End Try
+        Assert.Equal("144,72", Widths(joined))
+    End Sub
+
+End Class
