@@ -148,11 +148,34 @@ Namespace DevComponents.DotNetBar.Controls
         Public Property StyleMouseOver As New ElementStyle()
     End Class
 
+    ''' <summary>The range both progress controls keep; a change repaints the control.</summary>
+    Public MustInherit Class ProgressRangeControl
+        Inherits Control
+        Protected _value, _min As Integer
+        Protected _max As Integer = 100
+
+        Public Property Minimum As Integer
+            Get
+                Return _min
+            End Get
+            Set(value As Integer)
+                _min = value : Invalidate()
+            End Set
+        End Property
+
+        Public Property Maximum As Integer
+            Get
+                Return _max
+            End Get
+            Set(value As Integer)
+                _max = value : Invalidate()
+            End Set
+        End Property
+    End Class
+
     ''' <summary>A progress bar that paints its Text over the bar when TextVisible.</summary>
     Public Class ProgressBarX
-        Inherits Control
-        Private _value, _min As Integer
-        Private _max As Integer = 100
+        Inherits ProgressRangeControl
         Private _textVisible As Boolean
 
         Public Sub New()
@@ -172,24 +195,6 @@ Namespace DevComponents.DotNetBar.Controls
             End Get
             Set(value As Boolean)
                 _textVisible = value : Invalidate()
-            End Set
-        End Property
-
-        Public Property Minimum As Integer
-            Get
-                Return _min
-            End Get
-            Set(value As Integer)
-                _min = value : Invalidate()
-            End Set
-        End Property
-
-        Public Property Maximum As Integer
-            Get
-                Return _max
-            End Get
-            Set(value As Integer)
-                _max = value : Invalidate()
             End Set
         End Property
 
@@ -226,10 +231,8 @@ Namespace DevComponents.DotNetBar.Controls
 
     ''' <summary>A round progress indicator: an arc for Value of Maximum, with the value as text.</summary>
     Public Class CircularProgress
-        Inherits Control
+        Inherits ProgressRangeControl
         Public Event ValueChanged As EventHandler
-        Private _value, _min As Integer
-        Private _max As Integer = 100
         Private _running As Boolean
 
         Public Sub New()
@@ -255,24 +258,6 @@ Namespace DevComponents.DotNetBar.Controls
             End Get
             Set(value As Boolean)
                 _running = value : Invalidate()
-            End Set
-        End Property
-
-        Public Property Minimum As Integer
-            Get
-                Return _min
-            End Get
-            Set(value As Integer)
-                _min = value : Invalidate()
-            End Set
-        End Property
-
-        Public Property Maximum As Integer
-            Get
-                Return _max
-            End Get
-            Set(value As Integer)
-                _max = value : Invalidate()
             End Set
         End Property
 
