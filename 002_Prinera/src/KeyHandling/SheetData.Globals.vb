@@ -79,7 +79,8 @@ Partial Module SheetData
     Public ColorsA7(0, 0, 1, 10) As Color
     Public ColorsDL(0, 0, 1, 10) As Color
     Public ColumnPrinter As Boolean
-    Public ContinuousSheetCount As Integer
+    ' The sheet and the sheet count the wizard's end returns to: the first of one sheet, as a new imposition starts.
+    Public ContinuousSheetCount As Integer = 1
     Public CustomSignatureMarks As Boolean
     Public Cx9cx As Double
     Public Cy9cy As Double
@@ -412,7 +413,7 @@ Partial Module SheetData
     Public SelectedPage As Integer
     Public SelectedWizard As Integer
     Public SeriesA1Enabled As Integer
-    Public SheetCount As Integer
+    Public SheetCount As Integer = 1
     Public SheetLayout As Integer
     Public SheetRotation1A(0, 0, 1, 10) As Double
     Public SheetRotation1B(0, 0, 1, 10) As Double

@@ -284,7 +284,7 @@ Partial Public Class Form_Glowna
 
             ' Integer division. A grid 400 wide with 3 sheets gives (400 + 3) \ 3 = 134 per
             ' column. MinimumWidth keeps each column at 42 or more.
-            DGW_Arkusze.Columns(ImpositionState.ActiveSheetIndex - 1).Width = (DGW_Arkusze.Width + DGW_Arkusze.ColumnCount) \ DGW_Arkusze.ColumnCount
+            DGW_Arkusze.Columns(ImpositionState.ActiveSheetIndex - 1).Width = Math.Max(42, (DGW_Arkusze.Width + DGW_Arkusze.ColumnCount) \ DGW_Arkusze.ColumnCount)
         Next
 
         ImpositionState.ActiveSheetIndex = zacyt

@@ -310,7 +310,7 @@ Partial Public Class Form_Glowna
                 DGW_Arkusze.Rows(0).Height = 22
                 ' Integer division of (Width + ColumnCount) by ColumnCount equals Width \
                 ' ColumnCount + 1. For example, a width of 400 over 3 columns gives 134 each.
-                DGW_Arkusze.Columns(ImpositionState.ActiveSheetIndex - 1).Width = (DGW_Arkusze.Width + DGW_Arkusze.ColumnCount) \ DGW_Arkusze.ColumnCount
+                DGW_Arkusze.Columns(ImpositionState.ActiveSheetIndex - 1).Width = Math.Max(42, (DGW_Arkusze.Width + DGW_Arkusze.ColumnCount) \ DGW_Arkusze.ColumnCount)
             Next
             ImpositionState.ActiveSheetIndex = poprzedniArkusz
         End If

@@ -172,7 +172,7 @@ Partial Public Class Form_Glowna
             DGW_Arkusze.Rows(0).Height = 22
             ' Integer division of (width + column count) by column count. For a grid 415 wide:
             ' (415 + 10) \ 10 = 42.
-            DGW_Arkusze.Columns(ImpositionState.ActiveSheetIndex - 1).Width = (DGW_Arkusze.Width + DGW_Arkusze.ColumnCount) \ DGW_Arkusze.ColumnCount
+            DGW_Arkusze.Columns(ImpositionState.ActiveSheetIndex - 1).Width = Math.Max(42, (DGW_Arkusze.Width + DGW_Arkusze.ColumnCount) \ DGW_Arkusze.ColumnCount)
 
             ImpositionState.ActiveSheetIndex += 1
         Loop While ImpositionState.ActiveSheetIndex <= 10

@@ -479,21 +479,20 @@ Partial Class Form_Glowna
         Me.SaveFileDialogUstawienia = New System.Windows.Forms.SaveFileDialog()
         Me.OpenFileDialogUstawienia = New System.Windows.Forms.OpenFileDialog()
         Me.OpenFileDialog1 = New OpenFileDialog()
+        Me.OpenFileDialog1.Multiselect = True
         Me.SaveFileDialog1 = New System.Windows.Forms.SaveFileDialog()
         Me.TLP_OpenPDF_i.Name = "TLP_OpenPDF_i"
         Me.TLP_OpenPDF_i.ColumnCount = 2
-        Me.TLP_OpenPDF_i.RowCount = 1
-        Me.TLP_OpenPDF_i.Dock = System.Windows.Forms.DockStyle.Top
-        Me.TLP_OpenPDF_i.Height = 30
+        Me.TLP_OpenPDF_i.RowCount = 2
+        Me.TLP_OpenPDF_i.Dock = System.Windows.Forms.DockStyle.Fill
         Me.CP_PagePDF_i.Name = "CP_PagePDF_i"
         Me.CP_PagePDF_i.Dock = System.Windows.Forms.DockStyle.Fill
         Me.CP_FilePDF_i.Name = "CP_FilePDF_i"
         Me.CP_FilePDF_i.Dock = System.Windows.Forms.DockStyle.Fill
         Me.TLP_OpenPDF_m.Name = "TLP_OpenPDF_m"
         Me.TLP_OpenPDF_m.ColumnCount = 2
-        Me.TLP_OpenPDF_m.RowCount = 1
-        Me.TLP_OpenPDF_m.Dock = System.Windows.Forms.DockStyle.Top
-        Me.TLP_OpenPDF_m.Height = 30
+        Me.TLP_OpenPDF_m.RowCount = 2
+        Me.TLP_OpenPDF_m.Dock = System.Windows.Forms.DockStyle.Fill
         Me.CP_PagePDF_m.Name = "CP_PagePDF_m"
         Me.CP_PagePDF_m.Dock = System.Windows.Forms.DockStyle.Fill
         Me.CP_FilePDF_m.Name = "CP_FilePDF_m"
@@ -978,6 +977,7 @@ Partial Class Form_Glowna
         Me.NUD_HNetto_i.Name = "NUD_HNetto_i"
         Me.NUD_HNetto_i.Dock = System.Windows.Forms.DockStyle.Top
         Me.NUD_HNetto_i.Height = 26
+        For Each n In {Me.NUD_HNetto_i, Me.NUD_VNetto_i, Me.NUD_HNetto_m, Me.NUD_VNetto_m, Me.NUD_RPapieru_Szer_I, Me.NUD_RPapieru_Wys_I, Me.NUD_RPlyty_Szer_I, Me.NUD_RPlyty_Wys_I, Me.NUD_RPapieru_Szer_Cyfra, Me.NUD_RPapieru_Wys_Cyfra} : n.Maximum = 5000000 : n.DecimalPlaces = 1 : Next
         Me.NUD_UzytkiWiersze.Name = "NUD_UzytkiWiersze"
         Me.NUD_UzytkiWiersze.Dock = System.Windows.Forms.DockStyle.Top
         Me.NUD_UzytkiWiersze.Height = 26
@@ -1021,6 +1021,7 @@ Partial Class Form_Glowna
         Me.ButtonX_RodzajOprawy.Name = "ButtonX_RodzajOprawy"
         Me.ButtonX_RodzajOprawy.Dock = System.Windows.Forms.DockStyle.Fill
         Me.ButtonX_RodzajOprawy.Text = "Rodzaj Oprawy"
+        Me.ButtonX_RodzajOprawy.AutoExpandOnClick = True
         Me.CBox_SchematFalcowania.Name = "CBox_SchematFalcowania"
         Me.CBox_SchematFalcowania.Dock = System.Windows.Forms.DockStyle.Fill
         Me.ButtonX_ZapiszDomyslnySchematFalcowania.Name = "ButtonX_ZapiszDomyslnySchematFalcowania"
@@ -1062,6 +1063,30 @@ Partial Class Form_Glowna
         Me.GP_ListaStronMono.Text = "Lista Stron Mono"
         Me.DGW_ListaPlikowI.Name = "DGW_ListaPlikowI"
         Me.DGW_ListaPlikowI.Dock = System.Windows.Forms.DockStyle.Fill
+        Me.DGW_ListaPlikowI.AllowUserToAddRows = False
+        Me.DGW_ListaPlikowI.SelectionMode = System.Windows.Forms.DataGridViewSelectionMode.FullRowSelect
+        Me.ColumnLpTwoI = New System.Windows.Forms.DataGridViewTextBoxColumn() With {.Name = "ColumnLpTwoI", .HeaderText = "Lp"}
+        Me.ColumnPageTwoI = New System.Windows.Forms.DataGridViewTextBoxColumn() With {.Name = "ColumnPageTwoI", .HeaderText = "Strona"}
+        Me.ColumnFileNameTwoI = New System.Windows.Forms.DataGridViewTextBoxColumn() With {.Name = "ColumnFileNameTwoI", .HeaderText = "Plik"}
+        Me.ColumnPdfWidthMmTwoI = New System.Windows.Forms.DataGridViewTextBoxColumn() With {.Name = "ColumnPdfWidthMmTwoI", .HeaderText = "Szer. mm"}
+        Me.ColumnPdfHeightMmTwoI = New System.Windows.Forms.DataGridViewTextBoxColumn() With {.Name = "ColumnPdfHeightMmTwoI", .HeaderText = "Wys. mm"}
+        Me.ColumnPageCountTwoI = New System.Windows.Forms.DataGridViewTextBoxColumn() With {.Name = "ColumnPageCountTwoI", .HeaderText = "Stron", .Visible = False}
+        Me.ColumnFullNameTwoI = New System.Windows.Forms.DataGridViewTextBoxColumn() With {.Name = "ColumnFullNameTwoI", .HeaderText = "Sciezka", .Visible = False}
+        Me.ColumnPdfWidthPtTwoI = New System.Windows.Forms.DataGridViewTextBoxColumn() With {.Name = "ColumnPdfWidthPtTwoI", .HeaderText = "Szer. pt", .Visible = False}
+        Me.ColumnPdfHeightPtTwoI = New System.Windows.Forms.DataGridViewTextBoxColumn() With {.Name = "ColumnPdfHeightPtTwoI", .HeaderText = "Wys. pt", .Visible = False}
+        Me.ColumnUsedI = New System.Windows.Forms.DataGridViewTextBoxColumn() With {.Name = "ColumnUsedI", .HeaderText = "Uzyty", .Visible = False}
+        Me.ColumnTempHNameI = New System.Windows.Forms.DataGridViewTextBoxColumn() With {.Name = "ColumnTempHNameI", .HeaderText = "Trim szer.", .Visible = False}
+        Me.ColumnTempVNameI = New System.Windows.Forms.DataGridViewTextBoxColumn() With {.Name = "ColumnTempVNameI", .HeaderText = "Trim wys.", .Visible = False}
+        Me.ColumnCropLjmNameI = New System.Windows.Forms.DataGridViewTextBoxColumn() With {.Name = "ColumnCropLjmNameI", .HeaderText = "Crop L", .Visible = False}
+        Me.ColumnCropHnpNameI = New System.Windows.Forms.DataGridViewTextBoxColumn() With {.Name = "ColumnCropHnpNameI", .HeaderText = "Crop P", .Visible = False}
+        Me.ColumnCropVngNameI = New System.Windows.Forms.DataGridViewTextBoxColumn() With {.Name = "ColumnCropVngNameI", .HeaderText = "Crop G", .Visible = False}
+        Me.ColumnCropVndNameI = New System.Windows.Forms.DataGridViewTextBoxColumn() With {.Name = "ColumnCropVndNameI", .HeaderText = "Crop D", .Visible = False}
+        Me.ColumnModifiedI = New System.Windows.Forms.DataGridViewTextBoxColumn() With {.Name = "ColumnModifiedI", .HeaderText = "Orientacja", .Visible = False}
+        Me.ColumnVerificationI = New System.Windows.Forms.DataGridViewTextBoxColumn() With {.Name = "ColumnVerificationI", .HeaderText = "Weryfikacja", .Visible = False}
+        Me.ColumnRotatePageI = New System.Windows.Forms.DataGridViewTextBoxColumn() With {.Name = "ColumnRotatePageI", .HeaderText = "Obrot", .Visible = False}
+        Me.ColumnPdfXI = New System.Windows.Forms.DataGridViewTextBoxColumn() With {.Name = "ColumnPdfXI", .HeaderText = "PDF/X", .Visible = False}
+        Me.ColumnPdfXVisibleI = New System.Windows.Forms.DataGridViewTextBoxColumn() With {.Name = "ColumnPdfXVisibleI", .HeaderText = "PDF/X"}
+        Me.DGW_ListaPlikowI.Columns.AddRange(New System.Windows.Forms.DataGridViewColumn() {Me.ColumnLpTwoI, Me.ColumnPageTwoI, Me.ColumnFileNameTwoI, Me.ColumnPdfWidthMmTwoI, Me.ColumnPdfHeightMmTwoI, Me.ColumnPageCountTwoI, Me.ColumnFullNameTwoI, Me.ColumnPdfWidthPtTwoI, Me.ColumnPdfHeightPtTwoI, Me.ColumnUsedI, Me.ColumnTempHNameI, Me.ColumnTempVNameI, Me.ColumnCropLjmNameI, Me.ColumnCropHnpNameI, Me.ColumnCropVngNameI, Me.ColumnCropVndNameI, Me.ColumnModifiedI, Me.ColumnVerificationI, Me.ColumnRotatePageI, Me.ColumnPdfXI, Me.ColumnPdfXVisibleI})
         Me.ButtonX_SkopiujDoKsiazek.Name = "ButtonX_SkopiujDoKsiazek"
         Me.ButtonX_SkopiujDoKsiazek.Dock = System.Windows.Forms.DockStyle.Bottom
         Me.ButtonX_SkopiujDoKsiazek.Height = 30
@@ -1092,6 +1117,30 @@ Partial Class Form_Glowna
         Me.GP_ListaStronMulti.Text = "Lista Stron Multi"
         Me.DGW_ListaPlikowM.Name = "DGW_ListaPlikowM"
         Me.DGW_ListaPlikowM.Dock = System.Windows.Forms.DockStyle.Fill
+        Me.DGW_ListaPlikowM.AllowUserToAddRows = False
+        Me.DGW_ListaPlikowM.SelectionMode = System.Windows.Forms.DataGridViewSelectionMode.FullRowSelect
+        Me.ColumnLpTwoM = New System.Windows.Forms.DataGridViewTextBoxColumn() With {.Name = "ColumnLpTwoM", .HeaderText = "Lp"}
+        Me.ColumnPageTwoM = New System.Windows.Forms.DataGridViewTextBoxColumn() With {.Name = "ColumnPageTwoM", .HeaderText = "Strona"}
+        Me.ColumnFileNameTwoM = New System.Windows.Forms.DataGridViewTextBoxColumn() With {.Name = "ColumnFileNameTwoM", .HeaderText = "Plik"}
+        Me.ColumnPdfWidthMmTwoM = New System.Windows.Forms.DataGridViewTextBoxColumn() With {.Name = "ColumnPdfWidthMmTwoM", .HeaderText = "Szer. mm"}
+        Me.ColumnPdfHeightMmTwoM = New System.Windows.Forms.DataGridViewTextBoxColumn() With {.Name = "ColumnPdfHeightMmTwoM", .HeaderText = "Wys. mm"}
+        Me.ColumnPageCountTwoM = New System.Windows.Forms.DataGridViewTextBoxColumn() With {.Name = "ColumnPageCountTwoM", .HeaderText = "Stron", .Visible = False}
+        Me.ColumnFullNameTwoM = New System.Windows.Forms.DataGridViewTextBoxColumn() With {.Name = "ColumnFullNameTwoM", .HeaderText = "Sciezka", .Visible = False}
+        Me.ColumnPdfWidthPtTwoM = New System.Windows.Forms.DataGridViewTextBoxColumn() With {.Name = "ColumnPdfWidthPtTwoM", .HeaderText = "Szer. pt", .Visible = False}
+        Me.ColumnPdfHeightPtTwoM = New System.Windows.Forms.DataGridViewTextBoxColumn() With {.Name = "ColumnPdfHeightPtTwoM", .HeaderText = "Wys. pt", .Visible = False}
+        Me.ColumnUsedM = New System.Windows.Forms.DataGridViewTextBoxColumn() With {.Name = "ColumnUsedM", .HeaderText = "Uzyty", .Visible = False}
+        Me.ColumnTempHNameM = New System.Windows.Forms.DataGridViewTextBoxColumn() With {.Name = "ColumnTempHNameM", .HeaderText = "Trim szer.", .Visible = False}
+        Me.ColumnTempVNameM = New System.Windows.Forms.DataGridViewTextBoxColumn() With {.Name = "ColumnTempVNameM", .HeaderText = "Trim wys.", .Visible = False}
+        Me.ColumnCropLjmNameM = New System.Windows.Forms.DataGridViewTextBoxColumn() With {.Name = "ColumnCropLjmNameM", .HeaderText = "Crop L", .Visible = False}
+        Me.ColumnCropHnpNameM = New System.Windows.Forms.DataGridViewTextBoxColumn() With {.Name = "ColumnCropHnpNameM", .HeaderText = "Crop P", .Visible = False}
+        Me.ColumnCropVngNameM = New System.Windows.Forms.DataGridViewTextBoxColumn() With {.Name = "ColumnCropVngNameM", .HeaderText = "Crop G", .Visible = False}
+        Me.ColumnCropVndNameM = New System.Windows.Forms.DataGridViewTextBoxColumn() With {.Name = "ColumnCropVndNameM", .HeaderText = "Crop D", .Visible = False}
+        Me.ColumnModifiedM = New System.Windows.Forms.DataGridViewTextBoxColumn() With {.Name = "ColumnModifiedM", .HeaderText = "Orientacja", .Visible = False}
+        Me.ColumnVerificationM = New System.Windows.Forms.DataGridViewTextBoxColumn() With {.Name = "ColumnVerificationM", .HeaderText = "Weryfikacja", .Visible = False}
+        Me.ColumnRotatePageM = New System.Windows.Forms.DataGridViewTextBoxColumn() With {.Name = "ColumnRotatePageM", .HeaderText = "Obrot", .Visible = False}
+        Me.ColumnPdfXM = New System.Windows.Forms.DataGridViewTextBoxColumn() With {.Name = "ColumnPdfXM", .HeaderText = "PDF/X", .Visible = False}
+        Me.ColumnPdfXVisibleM = New System.Windows.Forms.DataGridViewTextBoxColumn() With {.Name = "ColumnPdfXVisibleM", .HeaderText = "PDF/X"}
+        Me.DGW_ListaPlikowM.Columns.AddRange(New System.Windows.Forms.DataGridViewColumn() {Me.ColumnLpTwoM, Me.ColumnPageTwoM, Me.ColumnFileNameTwoM, Me.ColumnPdfWidthMmTwoM, Me.ColumnPdfHeightMmTwoM, Me.ColumnPageCountTwoM, Me.ColumnFullNameTwoM, Me.ColumnPdfWidthPtTwoM, Me.ColumnPdfHeightPtTwoM, Me.ColumnUsedM, Me.ColumnTempHNameM, Me.ColumnTempVNameM, Me.ColumnCropLjmNameM, Me.ColumnCropHnpNameM, Me.ColumnCropVngNameM, Me.ColumnCropVndNameM, Me.ColumnModifiedM, Me.ColumnVerificationM, Me.ColumnRotatePageM, Me.ColumnPdfXM, Me.ColumnPdfXVisibleM})
         Me.btn_Zapisz_M.Name = "btn_Zapisz_M"
         Me.btn_Zapisz_M.Dock = System.Windows.Forms.DockStyle.Bottom
         Me.btn_Zapisz_M.Height = 30
@@ -1110,6 +1159,9 @@ Partial Class Form_Glowna
         Me.GP_Arkusze_Prinera.Text = "Arkusze Prinera"
         Me.DGW_Arkusze.Name = "DGW_Arkusze"
         Me.DGW_Arkusze.Dock = System.Windows.Forms.DockStyle.Fill
+        Me.DGW_Arkusze.AllowUserToAddRows = False
+        Me.DGW_Arkusze.Columns.Add("1", "1")
+        Me.DGW_Arkusze.RowCount = 1
         Me.PanelExI_podklad.Name = "PanelExI_podklad"
         Me.PanelExI_podklad.Dock = System.Windows.Forms.DockStyle.Fill
         Me.PanelExI_podklad.Text = "Panel Ex I podklad"
@@ -1451,22 +1503,22 @@ Partial Class Form_Glowna
         Me.AWSC12.Text = "AWSC12"
         Me.BI_KlejonaAOA.Name = "BI_KlejonaAOA"
         Me.BI_KlejonaAOA.Command = Me.CMD_BI_KlejonaAOA
-        Me.BI_KlejonaAOA.Text = "BI Klejona AOA"
+        Me.BI_KlejonaAOA.Text = "Klejona • AOA"
         Me.BI_ZeszytowaAWA.Name = "BI_ZeszytowaAWA"
         Me.BI_ZeszytowaAWA.Command = Me.CMD_BI_ZeszytowaAWA
-        Me.BI_ZeszytowaAWA.Text = "BI Zeszytowa AWA"
+        Me.BI_ZeszytowaAWA.Text = "Zeszytowa • AWA"
         Me.BI_SzytoKlejona.Name = "BI_SzytoKlejona"
         Me.BI_SzytoKlejona.Command = Me.CMD_BI_SzytoKlejona
-        Me.BI_SzytoKlejona.Text = "BI Szyto Klejona"
+        Me.BI_SzytoKlejona.Text = "Szyto klejona • arkusze"
         Me.BI_KlejonaANA.Name = "BI_KlejonaANA"
         Me.BI_KlejonaANA.Command = Me.CMD_BI_KlejonaANA
-        Me.BI_KlejonaANA.Text = "BI Klejona ANA"
+        Me.BI_KlejonaANA.Text = "Klejona • ANA"
         Me.BI_ZeszytowaANA.Name = "BI_ZeszytowaANA"
         Me.BI_ZeszytowaANA.Command = Me.CMD_BI_ZeszytowaANA
-        Me.BI_ZeszytowaANA.Text = "BI Zeszytowa ANA"
+        Me.BI_ZeszytowaANA.Text = "Zeszytowa • ANA"
         Me.BI_StronyPowielone.Name = "BI_StronyPowielone"
         Me.BI_StronyPowielone.Command = Me.CMD_BI_StronyPowielone
-        Me.BI_StronyPowielone.Text = "BI Strony Powielone"
+        Me.BI_StronyPowielone.Text = "Strony • powielone"
         Me.AWS2.Name = "AWS2"
         Me.AWS2.Text = "Aws Button Two"
         Me.AWS3.Name = "AWS3"
@@ -1483,13 +1535,13 @@ Partial Class Form_Glowna
         Me.AWS8.Text = "Button Item Eight"
         Me.BI_4Powielone.Name = "BI_4Powielone"
         Me.BI_4Powielone.Command = Me.CMD_BI_4Powielone
-        Me.BI_4Powielone.Text = "BI 4Powielone"
+        Me.BI_4Powielone.Text = "4 • powielone"
         Me.BI_KartkiPowieloneK.Name = "BI_KartkiPowieloneK"
         Me.BI_KartkiPowieloneK.Command = Me.CMD_BI_KartkiPowieloneK
-        Me.BI_KartkiPowieloneK.Text = "BI Kartki Powielone K"
+        Me.BI_KartkiPowieloneK.Text = "Kartki powielone • K"
         Me.BI_SzytoKlejona4.Name = "BI_SzytoKlejona4"
         Me.BI_SzytoKlejona4.Command = Me.CMD_BI_SzytoKlejona4
-        Me.BI_SzytoKlejona4.Text = "BI Szyto Klejona 4"
+        Me.BI_SzytoKlejona4.Text = "Szyto klejona • kartki"
         Me.AWSC1.Name = "AWSC1"
         Me.AWSC1.Text = "AWSC1"
         Me.AWSC2.Name = "AWSC2"
@@ -1715,10 +1767,10 @@ Partial Class Form_Glowna
         Me.CMD_ZmianaZestawuCO.Name = "CMD_ZmianaZestawuCO"
         Me.CMD_RibbonTabItem_MULTI_Click.Name = "CMD_RibbonTabItem_MULTI_Click"
         Me.CMD_RibbonTabItem_MONO_Click.Name = "CMD_RibbonTabItem_MONO_Click"
-        Me.TLP_OpenPDF_i.Controls.Add(Me.CP_PagePDF_i, 0, 0)
-        Me.TLP_OpenPDF_i.Controls.Add(Me.CP_FilePDF_i, 1, 0)
-        Me.TLP_OpenPDF_m.Controls.Add(Me.CP_PagePDF_m, 0, 0)
-        Me.TLP_OpenPDF_m.Controls.Add(Me.CP_FilePDF_m, 1, 0)
+        Me.TLP_OpenPDF_i.Controls.Add(Me.CP_PagePDF_i, 0, 1)
+        Me.TLP_OpenPDF_i.Controls.Add(Me.CP_FilePDF_i, 1, 1)
+        Me.TLP_OpenPDF_m.Controls.Add(Me.CP_PagePDF_m, 0, 1)
+        Me.TLP_OpenPDF_m.Controls.Add(Me.CP_FilePDF_m, 1, 1)
         Me.tlp_ZoomViewerI.Controls.Add(Me.btn_Zoom100_I, 0, 0)
         Me.tlp_ZoomViewerI.Controls.Add(Me.btn_ZoomPlus30_I, 1, 0)
         Me.tlp_ZoomViewerI.Controls.Add(Me.btn_ZoomMinus30_I, 2, 0)
@@ -1918,20 +1970,22 @@ Partial Class Form_Glowna
         Me.Panel_ParametryM.Controls.Add(New System.Windows.Forms.Label() With {.Text = "VNetto m", .AutoSize = False, .Dock = System.Windows.Forms.DockStyle.Top, .Height = 16})
         Me.Panel_ParametryM.Controls.Add(Me.NUD_HNetto_m)
         Me.Panel_ParametryM.Controls.Add(New System.Windows.Forms.Label() With {.Text = "HNetto m", .AutoSize = False, .Dock = System.Windows.Forms.DockStyle.Top, .Height = 16})
-        Me.GP_ListaStronMono.Controls.Add(Me.DGW_ListaPlikowI)
+        Me.GP_ListaStronMono.Controls.Add(Me.TLP_OpenPDF_i)
+        Me.TLP_OpenPDF_i.Controls.Add(Me.DGW_ListaPlikowI, 0, 0)
+        Me.TLP_OpenPDF_i.SetColumnSpan(Me.DGW_ListaPlikowI, 2)
         Me.GP_ListaStronMono.Controls.Add(Me.ButtonX_SkopiujDoKsiazek)
         Me.GP_ListaStronMono.Controls.Add(Me.btn_Zapisz_I)
         Me.GP_ListaStronMono.Controls.Add(Me.ButtonX_WykonajIMakieteI)
         Me.GP_ListaStronMono.Controls.Add(Me.ButtonX3_WykonajImpozycje)
         Me.GP_ListaStronMono.Controls.Add(Me.ButtonX3_WykonajImpozycje_I)
         Me.GP_ListaStronMono.Controls.Add(Me.ListaPlikow)
-        Me.GP_ListaStronMono.Controls.Add(Me.TLP_OpenPDF_i)
-        Me.GP_ListaStronMulti.Controls.Add(Me.DGW_ListaPlikowM)
+        Me.GP_ListaStronMulti.Controls.Add(Me.TLP_OpenPDF_m)
+        Me.TLP_OpenPDF_m.Controls.Add(Me.DGW_ListaPlikowM, 0, 0)
+        Me.TLP_OpenPDF_m.SetColumnSpan(Me.DGW_ListaPlikowM, 2)
         Me.GP_ListaStronMulti.Controls.Add(Me.ButtonX_SkopiujDoAkcydensów)
         Me.GP_ListaStronMulti.Controls.Add(Me.btn_Zapisz_M)
         Me.GP_ListaStronMulti.Controls.Add(Me.ButtonX_WykonajIMakieteM)
         Me.GP_ListaStronMulti.Controls.Add(Me.ButtonX3_WykonajImpozycje_M)
-        Me.GP_ListaStronMulti.Controls.Add(Me.TLP_OpenPDF_m)
         Me.GP_Arkusze_Prinera.Controls.Add(Me.DGW_Arkusze)
         Me.GP_Arkusze_Prinera.Controls.Add(Me.Tlp_Arkusze)
         Me.PanelExI_podklad.Controls.Add(Me.sc_VieweryI)
@@ -2063,39 +2117,21 @@ Partial Class Form_Glowna
         Me.RibbonBar_Uzytek_m.Items.Add(Me.btn_OnOff)
         Me.RibbonBar_Uzytek_m.Items.Add(Me.btn_OffAll)
         Me.RibbonBar_Uzytek_m.Items.Add(Me.btn_OnAll)
-        Me.RibbonBar_Uzytek_m.Items.Add(Me.ActionButtonNine)
-        Me.RibbonBar_Uzytek_m.Items.Add(Me.ActionButtonTen)
-        Me.RibbonBar_Uzytek_m.Items.Add(Me.ActionButtonEleven)
-        Me.RibbonBar_Uzytek_m.Items.Add(Me.ActionButtonTwelve)
-        Me.RibbonBar_Uzytek_m.Items.Add(Me.AWSC5)
-        Me.RibbonBar_Uzytek_m.Items.Add(Me.AWSC6)
-        Me.RibbonBar_Uzytek_m.Items.Add(Me.AWSC7)
-        Me.RibbonBar_Uzytek_m.Items.Add(Me.AWSC8)
-        Me.RibbonBar_Uzytek_m.Items.Add(Me.AWSC9)
-        Me.RibbonBar_Uzytek_m.Items.Add(Me.AWSC10)
-        Me.RibbonBar_Uzytek_m.Items.Add(Me.AWSC11)
-        Me.RibbonBar_Uzytek_m.Items.Add(Me.AWSC12)
-        Me.RibbonBar_Uzytek_m.Items.Add(Me.BI_KlejonaAOA)
-        Me.RibbonBar_Uzytek_m.Items.Add(Me.BI_ZeszytowaAWA)
-        Me.RibbonBar_Uzytek_m.Items.Add(Me.BI_SzytoKlejona)
-        Me.RibbonBar_Uzytek_m.Items.Add(Me.BI_KlejonaANA)
-        Me.RibbonBar_Uzytek_m.Items.Add(Me.BI_ZeszytowaANA)
-        Me.RibbonBar_Uzytek_m.Items.Add(Me.BI_StronyPowielone)
-        Me.RibbonBar_Uzytek_m.Items.Add(Me.AWS2)
-        Me.RibbonBar_Uzytek_m.Items.Add(Me.AWS3)
-        Me.RibbonBar_Uzytek_m.Items.Add(Me.AWS4)
-        Me.RibbonBar_Uzytek_m.Items.Add(Me.AWS5)
-        Me.RibbonBar_Uzytek_m.Items.Add(Me.AWS6)
-        Me.RibbonBar_Uzytek_m.Items.Add(Me.AWS7)
-        Me.RibbonBar_Uzytek_m.Items.Add(Me.AWS8)
-        Me.RibbonBar_Uzytek_m.Items.Add(Me.BI_4Powielone)
-        Me.RibbonBar_Uzytek_m.Items.Add(Me.BI_KartkiPowieloneK)
-        Me.RibbonBar_Uzytek_m.Items.Add(Me.BI_SzytoKlejona4)
-        Me.RibbonBar_Uzytek_m.Items.Add(Me.AWSC1)
-        Me.RibbonBar_Uzytek_m.Items.Add(Me.AWSC2)
-        Me.RibbonBar_Uzytek_m.Items.Add(Me.AWSC3)
-        Me.RibbonBar_Uzytek_m.Items.Add(Me.AWSC4)
-        Me.RibbonBar_Uzytek_m.Items.Add(Me.AWS1)
+        Me.ButtonX_RodzajOprawy.SubItems.Add(Me.BI_KlejonaAOA)
+        Dim sheetsPerSection = {Me.AWS1, Me.AWS2, Me.AWS3, Me.AWS4, Me.AWS5, Me.AWS6, Me.AWS7, Me.AWS8, Me.ActionButtonNine, Me.ActionButtonTen, Me.ActionButtonEleven, Me.ActionButtonTwelve}
+        Dim leavesPerSection = {Me.AWSC1, Me.AWSC2, Me.AWSC3, Me.AWSC4, Me.AWSC5, Me.AWSC6, Me.AWSC7, Me.AWSC8, Me.AWSC9, Me.AWSC10, Me.AWSC11, Me.AWSC12}
+        For i As Integer = 1 To 12
+            sheetsPerSection(i - 1).Text = CStr(i) : sheetsPerSection(i - 1).Command = Me.CMD_BI_SzytoKlejona : sheetsPerSection(i - 1).CommandParameter = i : Me.BI_SzytoKlejona.SubItems.Add(sheetsPerSection(i - 1))
+            leavesPerSection(i - 1).Text = CStr(i) : leavesPerSection(i - 1).Command = Me.CMD_BI_SzytoKlejona4 : leavesPerSection(i - 1).CommandParameter = i : Me.BI_SzytoKlejona4.SubItems.Add(leavesPerSection(i - 1))
+        Next
+        Me.ButtonX_RodzajOprawy.SubItems.Add(Me.BI_ZeszytowaAWA)
+        Me.ButtonX_RodzajOprawy.SubItems.Add(Me.BI_SzytoKlejona)
+        Me.ButtonX_RodzajOprawy.SubItems.Add(Me.BI_KlejonaANA)
+        Me.ButtonX_RodzajOprawy.SubItems.Add(Me.BI_ZeszytowaANA)
+        Me.ButtonX_RodzajOprawy.SubItems.Add(Me.BI_StronyPowielone)
+        Me.ButtonX_RodzajOprawy.SubItems.Add(Me.BI_4Powielone)
+        Me.ButtonX_RodzajOprawy.SubItems.Add(Me.BI_KartkiPowieloneK)
+        Me.ButtonX_RodzajOprawy.SubItems.Add(Me.BI_SzytoKlejona4)
         Me.RibbonBar_Uzytek_m.Items.Add(Me.btn_PrzerzucDoNastepnej)
         Me.RibbonBar_Uzytek_m.Items.Add(Me.btn_PrzerzucDoPoprzedniej)
         Me.RibbonBar_Uzytek_m.Items.Add(Me.btn_PrzerzucDoPoprzedniej_Wew)
@@ -2175,7 +2211,9 @@ Partial Class Form_Glowna
         Me.Bar1.Items.Add(Me.lbl_Trial)
         Me.Bar1.Items.Add(Me.EduLabelItem)
         For i As Integer = 1 To 2 : Me.TLP_OpenPDF_i.ColumnStyles.Add(New System.Windows.Forms.ColumnStyle(System.Windows.Forms.SizeType.Percent, 50)) : Next
+        Me.TLP_OpenPDF_i.RowStyles.Add(New System.Windows.Forms.RowStyle(System.Windows.Forms.SizeType.Percent, 100)) : Me.TLP_OpenPDF_i.RowStyles.Add(New System.Windows.Forms.RowStyle(System.Windows.Forms.SizeType.Percent, 0))
         For i As Integer = 1 To 2 : Me.TLP_OpenPDF_m.ColumnStyles.Add(New System.Windows.Forms.ColumnStyle(System.Windows.Forms.SizeType.Percent, 50)) : Next
+        Me.TLP_OpenPDF_m.RowStyles.Add(New System.Windows.Forms.RowStyle(System.Windows.Forms.SizeType.Percent, 100)) : Me.TLP_OpenPDF_m.RowStyles.Add(New System.Windows.Forms.RowStyle(System.Windows.Forms.SizeType.Percent, 0))
         For i As Integer = 1 To 12 : Me.tlp_ZoomViewerI.ColumnStyles.Add(New System.Windows.Forms.ColumnStyle(System.Windows.Forms.SizeType.Percent, 8)) : Next
         For i As Integer = 1 To 12 : Me.tlp_ZoomViewerM.ColumnStyles.Add(New System.Windows.Forms.ColumnStyle(System.Windows.Forms.SizeType.Percent, 8)) : Next
         For i As Integer = 1 To 2 : Me.sc_VieweryI.ColumnStyles.Add(New System.Windows.Forms.ColumnStyle(System.Windows.Forms.SizeType.Percent, 50)) : Next
@@ -2222,6 +2260,8 @@ Partial Class Form_Glowna
         Me.TableLayoutPanel14.SetColumnSpan(Me.ButtonX_ZapiszDomyslnySchematFalcowania, 2)
         Me.TableLayoutPanel14.SetColumnSpan(Me.rm_Marki, 2)
         Me.Split_MonoMulti.Panel1.Controls.Add(Me.PanelExI_podklad)
+        ' Each preview shows its own PDF document, which GetPdfDocument* hand out to be loaded and closed.
+        For Each v In {Me.Viewer1I, Me.Viewer2I, Me.Viewer1M, Me.Viewer2M} : v.Document = New O2S.Components.PDFView4NET.PDFDocument(Me.Components) : Next
         Me.ContextMenuBar1.SetContextMenuEx(Me.DGW_ListaPlikowI, Me.MenuPK_TabelaStron)
         Me.ContextMenuBar1.SetContextMenuEx(Me.DGW_ListaPlikowM, Me.MenuPK_TabelaStron)
         Me.ContextMenuBar1.SetContextMenuEx(Me.DGW_Arkusze, Me.Menu_Arkusze)

@@ -1,0 +1,56 @@
+Imports System.Drawing
+Imports Ui
+
+''' <summary>
+''' The main window's MONO page list, driven as a user drives it: the tabs are clicked, two images
+''' are picked in "Wczytaj PDF"'s file dialog, the program converts and lists them.
+''' </summary>
+<Collection("Forms")>
+Public Class MainWindowTests
+    Implements IDisposable
+
+    Private ReadOnly dir As String = Path.Combine(Path.GetTempPath(), "MainWindowTests_" & Guid.NewGuid().ToString("N"))
+    Private ReadOnly oldBasePath As String = SettingsExport.SettingsExporter.BasePath
+
+    Public Sub New()
+        Directory.CreateDirectory(dir)
+    End Sub
+
+    ' The load turns the sheet recompute on; off again, a later test can make a new main window.
+    Public Sub Dispose() Implements IDisposable.Dispose
+        SettingsExport.SettingsExporter.BasePath = oldBasePath
+        App.Geometry.ImpositionState.IsWatermarkEnabled = False
+        Try : Directory.Delete(dir, True) : Catch : End Try
+    End Sub
+
+    Private Sub MakeImage(name As String, w As Integer, h As Integer, format As Imaging.ImageFormat)
+        Using b As New Bitmap(w, h)
+            b.Save(Path.Combine(dir, name), format)
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub OpenedImagesAreListedOnTheMonoTab()
+        MakeImage("a.png", 300, 200, Imaging.ImageFormat.Png)
+        MakeImage("b.jpg", 150, 400, Imaging.ImageFormat.Jpeg)
+        ' What the unjoined startup (MainForm_Load) leaves behind: the settings folder with the
+        ' recent-files list, and the mark dialogs read in before the sheet is first recomputed.
+        SettingsExport.SettingsExporter.BasePath = dir & Path.DirectorySeparatorChar
+        File.WriteAllText(Path.Combine(dir, "Prinera_lastfile.txt"), "")
+        Dim marks = {AppServices.Forms.Znaczniki_Opis, AppServices.Forms.Znaczniki_Paski}
+        Dim g = AppServices.Forms.Form_Glowna
+        g.Show()
+        Using New ModalAnswerer()
+            g.RibbonTabItem_PRINERA.RaiseClick()
+            g.RibbonTabItem_MULTI.RaiseClick()
+            g.RibbonTabItem_PRINERA.RaiseClick()
+            g.OpenFileDialog1.InitialDirectory = dir
+            g.OpenFileDialog1.FileName = """a.png"" ""b.jpg"""
+            g.Button_WczytajPDF.RaiseClick()
+        End Using
+        Dim rows = g.DGW_ListaPlikowI.Rows.Cast(Of DataGridViewRow)().Select(Function(r) Path.GetFileName(CStr(r.Cells(6).Value)).Substring(0, 5) & " " & CStr(r.Cells(3).Value) & "x" & CStr(r.Cells(4).Value))
+        Assert.Equal({"a.png 25.4x16.9", "b.jpg 12.7x33.9"}, rows.ToArray())
+        g.Close()
+    End Sub
+
+End Class
