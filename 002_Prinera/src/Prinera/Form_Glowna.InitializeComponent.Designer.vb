@@ -1036,9 +1036,11 @@ Partial Class Form_Glowna
         Me.DataGridView_Obroty_M.Name = "DataGridView_Obroty_M"
         Me.DataGridView_Obroty_M.Dock = System.Windows.Forms.DockStyle.Top
         Me.DataGridView_Obroty_M.Height = 160
+        Me.DataGridView_Obroty_M.AllowUserToAddRows = False
         Me.DataGridView_Skladka_M.Name = "DataGridView_Skladka_M"
         Me.DataGridView_Skladka_M.Dock = System.Windows.Forms.DockStyle.Top
         Me.DataGridView_Skladka_M.Height = 160
+        Me.DataGridView_Skladka_M.AllowUserToAddRows = False
         Me.NUD_Sd_m.Name = "NUD_Sd_m"
         Me.NUD_Sd_m.Dock = System.Windows.Forms.DockStyle.Top
         Me.NUD_Sd_m.Height = 26
