@@ -97,6 +97,7 @@ Partial Public Class Dodatkowe_Autoobliczanie
         End If
     End Sub
     Private Sub UpdateDeleteRowState(sender As Object, e As EventArgs) Handles DGWX.SelectionChanged
+        If DGWX.CurrentCell Is Nothing Then Exit Sub ' Mono raises SelectionChanged with no current cell while the window is shown.
         If DGWX.Rows.Count = 7 Then
             UsunWiersz.Enabled = False
             Exit Sub

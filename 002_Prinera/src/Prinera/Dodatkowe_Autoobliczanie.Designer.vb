@@ -249,7 +249,7 @@ Partial Class Dodatkowe_Autoobliczanie
         DataGridViewCellStyle1.BackColor = System.Drawing.Color.LightGray
         Me.Nazwa.DefaultCellStyle = DataGridViewCellStyle1
         resources.ApplyResources(Me.Nazwa, "Nazwa")
-        Me.Nazwa.Name = "Nazwa"
+        Me.Nazwa.Name = StringTable.StringTable.LookupString(37592)
         Me.Nazwa.SortMode = System.Windows.Forms.DataGridViewColumnSortMode.NotSortable
         '
         'Info
@@ -270,7 +270,7 @@ Partial Class Dodatkowe_Autoobliczanie
         DataGridViewCellStyle3.ForeColor = System.Drawing.Color.Black
         Me.NakladDocelowy.DefaultCellStyle = DataGridViewCellStyle3
         resources.ApplyResources(Me.NakladDocelowy, "NakladDocelowy")
-        Me.NakladDocelowy.Name = "NakladDocelowy"
+        Me.NakladDocelowy.Name = "Column2"
         Me.NakladDocelowy.SortMode = System.Windows.Forms.DataGridViewColumnSortMode.NotSortable
         '
         'TableLayoutPanel7

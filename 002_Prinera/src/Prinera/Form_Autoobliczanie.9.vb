@@ -108,6 +108,7 @@ Partial Public Class Form_Autoobliczanie
     End Sub
 
     Private Sub UpdateAddItemState(sender As Object, e As EventArgs) Handles DGWX.SelectionChanged
+        If DGWX.CurrentCell Is Nothing Then Exit Sub ' Mono raises SelectionChanged with no current cell while the window is shown.
         If DGWX.Rows.Count = 7 Then
             MenuPK.Enabled = False
         ElseIf DGWX.CurrentCell.RowIndex > maxwierszy - 1 Then
