@@ -1480,29 +1480,17 @@ Partial Class Form_Glowna
         Me.btn_OnAll.Name = "btn_OnAll"
         Me.btn_OnAll.Text = "On All"
         Me.ActionButtonNine.Name = "ActionButtonNine"
-        Me.ActionButtonNine.Text = "Action Button Nine"
         Me.ActionButtonTen.Name = "ActionButtonTen"
-        Me.ActionButtonTen.Text = "Action Button Ten"
         Me.ActionButtonEleven.Name = "ActionButtonEleven"
-        Me.ActionButtonEleven.Text = "Action Button Eleven"
         Me.ActionButtonTwelve.Name = "ActionButtonTwelve"
-        Me.ActionButtonTwelve.Text = "Action Button Twelve"
         Me.AWSC5.Name = "AWSC5"
-        Me.AWSC5.Text = "AWSC5"
         Me.AWSC6.Name = "AWSC6"
-        Me.AWSC6.Text = "AWSC6"
         Me.AWSC7.Name = "AWSC7"
-        Me.AWSC7.Text = "AWSC7"
         Me.AWSC8.Name = "AWSC8"
-        Me.AWSC8.Text = "AWSC8"
         Me.AWSC9.Name = "AWSC9"
-        Me.AWSC9.Text = "AWSC9"
         Me.AWSC10.Name = "AWSC10"
-        Me.AWSC10.Text = "AWSC10"
         Me.AWSC11.Name = "AWSC11"
-        Me.AWSC11.Text = "AWSC11"
         Me.AWSC12.Name = "AWSC12"
-        Me.AWSC12.Text = "AWSC12"
         Me.BI_KlejonaAOA.Name = "BI_KlejonaAOA"
         Me.BI_KlejonaAOA.Command = Me.CMD_BI_KlejonaAOA
         Me.BI_KlejonaAOA.Text = "Klejona • AOA"
@@ -1522,19 +1510,12 @@ Partial Class Form_Glowna
         Me.BI_StronyPowielone.Command = Me.CMD_BI_StronyPowielone
         Me.BI_StronyPowielone.Text = "Strony • powielone"
         Me.AWS2.Name = "AWS2"
-        Me.AWS2.Text = "Aws Button Two"
         Me.AWS3.Name = "AWS3"
-        Me.AWS3.Text = "Aws Button Three"
         Me.AWS4.Name = "AWS4"
-        Me.AWS4.Text = "Aws Button Four"
         Me.AWS5.Name = "AWS5"
-        Me.AWS5.Text = "Aws Button Five"
         Me.AWS6.Name = "AWS6"
-        Me.AWS6.Text = "Button Item Six"
         Me.AWS7.Name = "AWS7"
-        Me.AWS7.Text = "Button Item Seven"
         Me.AWS8.Name = "AWS8"
-        Me.AWS8.Text = "Button Item Eight"
         Me.BI_4Powielone.Name = "BI_4Powielone"
         Me.BI_4Powielone.Command = Me.CMD_BI_4Powielone
         Me.BI_4Powielone.Text = "4 • powielone"
@@ -1545,15 +1526,10 @@ Partial Class Form_Glowna
         Me.BI_SzytoKlejona4.Command = Me.CMD_BI_SzytoKlejona4
         Me.BI_SzytoKlejona4.Text = "Szyto klejona • kartki"
         Me.AWSC1.Name = "AWSC1"
-        Me.AWSC1.Text = "AWSC1"
         Me.AWSC2.Name = "AWSC2"
-        Me.AWSC2.Text = "AWSC2"
         Me.AWSC3.Name = "AWSC3"
-        Me.AWSC3.Text = "AWSC3"
         Me.AWSC4.Name = "AWSC4"
-        Me.AWSC4.Text = "AWSC4"
         Me.AWS1.Name = "AWS1"
-        Me.AWS1.Text = "Toolbar Button Aws"
         Me.btn_PrzerzucDoNastepnej.Name = "btn_PrzerzucDoNastepnej"
         Me.btn_PrzerzucDoNastepnej.Text = "Przerzuc Do Nastepnej"
         Me.btn_PrzerzucDoPoprzedniej.Name = "btn_PrzerzucDoPoprzedniej"
@@ -2120,12 +2096,6 @@ Partial Class Form_Glowna
         Me.RibbonBar_Uzytek_m.Items.Add(Me.btn_OffAll)
         Me.RibbonBar_Uzytek_m.Items.Add(Me.btn_OnAll)
         Me.ButtonX_RodzajOprawy.SubItems.Add(Me.BI_KlejonaAOA)
-        Dim sheetsPerSection = {Me.AWS1, Me.AWS2, Me.AWS3, Me.AWS4, Me.AWS5, Me.AWS6, Me.AWS7, Me.AWS8, Me.ActionButtonNine, Me.ActionButtonTen, Me.ActionButtonEleven, Me.ActionButtonTwelve}
-        Dim leavesPerSection = {Me.AWSC1, Me.AWSC2, Me.AWSC3, Me.AWSC4, Me.AWSC5, Me.AWSC6, Me.AWSC7, Me.AWSC8, Me.AWSC9, Me.AWSC10, Me.AWSC11, Me.AWSC12}
-        For i As Integer = 1 To 12
-            sheetsPerSection(i - 1).Text = CStr(i) : sheetsPerSection(i - 1).Command = Me.CMD_BI_SzytoKlejona : sheetsPerSection(i - 1).CommandParameter = i : Me.BI_SzytoKlejona.SubItems.Add(sheetsPerSection(i - 1))
-            leavesPerSection(i - 1).Text = CStr(i) : leavesPerSection(i - 1).Command = Me.CMD_BI_SzytoKlejona4 : leavesPerSection(i - 1).CommandParameter = i : Me.BI_SzytoKlejona4.SubItems.Add(leavesPerSection(i - 1))
-        Next
         Me.ButtonX_RodzajOprawy.SubItems.Add(Me.BI_ZeszytowaAWA)
         Me.ButtonX_RodzajOprawy.SubItems.Add(Me.BI_SzytoKlejona)
         Me.ButtonX_RodzajOprawy.SubItems.Add(Me.BI_KlejonaANA)
@@ -2134,6 +2104,15 @@ Partial Class Form_Glowna
         Me.ButtonX_RodzajOprawy.SubItems.Add(Me.BI_4Powielone)
         Me.ButtonX_RodzajOprawy.SubItems.Add(Me.BI_KartkiPowieloneK)
         Me.ButtonX_RodzajOprawy.SubItems.Add(Me.BI_SzytoKlejona4)
+        ' The sheets (AWS) and leaves (AWSC) per section run their binding's command with the count as parameter.
+        Dim sheetsPerSection = {Me.AWS1, Me.AWS2, Me.AWS3, Me.AWS4, Me.AWS5, Me.AWS6, Me.AWS7, Me.AWS8, Me.ActionButtonNine, Me.ActionButtonTen, Me.ActionButtonEleven, Me.ActionButtonTwelve}
+        Dim leavesPerSection = {Me.AWSC1, Me.AWSC2, Me.AWSC3, Me.AWSC4, Me.AWSC5, Me.AWSC6, Me.AWSC7, Me.AWSC8, Me.AWSC9, Me.AWSC10, Me.AWSC11, Me.AWSC12}
+        For i As Integer = 0 To 11
+            With sheetsPerSection(i) : .Text = CStr(i + 1) : .Command = Me.CMD_BI_SzytoKlejona : .CommandParameter = i + 1 : End With
+            With leavesPerSection(i) : .Text = CStr(i + 1) : .Command = Me.CMD_BI_SzytoKlejona4 : .CommandParameter = i + 1 : End With
+        Next
+        Me.BI_SzytoKlejona.SubItems.AddRange(sheetsPerSection)
+        Me.BI_SzytoKlejona4.SubItems.AddRange(leavesPerSection)
         Me.RibbonBar_Uzytek_m.Items.Add(Me.btn_PrzerzucDoNastepnej)
         Me.RibbonBar_Uzytek_m.Items.Add(Me.btn_PrzerzucDoPoprzedniej)
         Me.RibbonBar_Uzytek_m.Items.Add(Me.btn_PrzerzucDoPoprzedniej_Wew)
