@@ -10,6 +10,7 @@ Public Class CalculatorTests
         Dim runs As New List(Of String)
         Dim drive As EventHandler =
             Sub()
+                If Application.OpenForms.Count = 0 Then Exit Sub
                 Dim top = Application.OpenForms(Application.OpenForms.Count - 1)
                 Dim dialog = TryCast(top, Prinera.DialogForm)
                 Dim calc = TryCast(top, Prinera.Dodatkowe_Autoobliczanie)
