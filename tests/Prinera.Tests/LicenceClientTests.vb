@@ -1,5 +1,3 @@
-Imports System.Net.Sockets
-
 <Collection("licence server")>
 Public Class LicenceClientTests
 
@@ -11,7 +9,7 @@ Public Class LicenceClientTests
         Dim app = CType(Activator.CreateInstance(GetType(Prinera.Form_Glowna).Assembly.GetType("My.MyApplication"), True), Global.My.MyApplication)
         Using server As Process = Process.Start(New ProcessStartInfo("mono", """" & exe & """ /console") With {.UseShellExecute = False})
             Try
-                WaitForPort(19399)
+                LicenseServerTests.WaitForPort(19399)
                 Using answers As New ModalAnswerer(DialogResult.Cancel)
                     Assert.False(app.ActivateFloatingLicense("127.0.0.1", 19399))
                     Assert.Equal({String.Format(Global.My.Resources.LicenseLimitMsg, 0)}, answers.Messages)
@@ -21,18 +19,6 @@ Public Class LicenceClientTests
                 server.WaitForExit()
             End Try
         End Using
-    End Sub
-
-    Private Shared Sub WaitForPort(port As Integer)
-        For i As Integer = 1 To 100
-            Try
-                Using c As New TcpClient("127.0.0.1", port)
-                    Return
-                End Using
-            Catch ex As SocketException
-                Threading.Thread.Sleep(100)
-            End Try
-        Next
     End Sub
 
 End Class

@@ -21,7 +21,7 @@ Public Class LicenseServerTests
         End Using
     End Sub
 
-    Private Shared Sub WaitForPort(port As Integer)
+    Friend Shared Sub WaitForPort(port As Integer)
         For i As Integer = 1 To 100
             Try
                 Using c As New TcpClient("127.0.0.1", port)
