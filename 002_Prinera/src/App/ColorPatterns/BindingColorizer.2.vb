@@ -15,13 +15,13 @@ Partial Module BindingColorizer
             ' Example: PageCount 16, ByeCount 0, firstPage 1 gives 9, 8, 10, 11, 12, 7, 6, 5, in
             ' assignment order.
             Imposition.LayoutCalculator.PageWidth = CInt(Imposition.LayoutCalculator.PageCount / 2 - Imposition.LayoutCalculator.ByeCount / 2 + 1 + Imposition.LayoutCalculator.LastRowIndex)
-            Imposition.LayoutCalculator.RowOffset = Imposition.LayoutCalculator.PageWidth + Imposition.LayoutCalculator.ByeCount - 1 + Imposition.LayoutCalculator.LastRowIndex
-            Imposition.LayoutCalculator.PageHeight = Imposition.LayoutCalculator.PageWidth + 1 + Imposition.LayoutCalculator.LastRowIndex
-            Imposition.LayoutCalculator.LeftMargin = Imposition.LayoutCalculator.PageHeight + 1 + Imposition.LayoutCalculator.LastRowIndex
-            Imposition.LayoutCalculator.RightMargin = Imposition.LayoutCalculator.LeftMargin + 1 + Imposition.LayoutCalculator.LastRowIndex
-            Imposition.LayoutCalculator.SheetCount = Imposition.LayoutCalculator.RowOffset - 1 + Imposition.LayoutCalculator.LastRowIndex
-            Imposition.LayoutCalculator.BottomMargin = Imposition.LayoutCalculator.SheetCount - 1 + Imposition.LayoutCalculator.LastRowIndex
-            Imposition.LayoutCalculator.TopMargin = Imposition.LayoutCalculator.BottomMargin - 1 + Imposition.LayoutCalculator.LastRowIndex
+            Imposition.LayoutCalculator.RowOffset = Imposition.LayoutCalculator.PageWidth + Imposition.LayoutCalculator.ByeCount - 1
+            Imposition.LayoutCalculator.PageHeight = Imposition.LayoutCalculator.PageWidth + 1
+            Imposition.LayoutCalculator.LeftMargin = Imposition.LayoutCalculator.PageHeight + 1
+            Imposition.LayoutCalculator.RightMargin = Imposition.LayoutCalculator.LeftMargin + 1
+            Imposition.LayoutCalculator.SheetCount = Imposition.LayoutCalculator.RowOffset - 1
+            Imposition.LayoutCalculator.BottomMargin = Imposition.LayoutCalculator.SheetCount - 1
+            Imposition.LayoutCalculator.TopMargin = Imposition.LayoutCalculator.BottomMargin - 1
 
         End If
         ' The three style checks are separate Ifs. If several are checked, the last matching block
