@@ -26,10 +26,10 @@ Partial Module BindingColorizer
             o = e \ 4
         End If
         If Form_Glowna.BI_SzytoKlejona4.Checked Then  ' szyto-klejóna naokładkę
-            ' This array is sized by SettingsExporter.RowCount, but the loop below reads columns 1
-            ' to o. o comes from d and e and does not depend on that count.
-            LayoutCalculator.Layout5 = New Integer(4, SettingsExporter.RowCount) {}
-            For r = 1 To SettingsExporter.RowCount
+            ' This array is sized from d and e, so it holds the columns 1 to o that the loop
+            ' below reads.
+            LayoutCalculator.Layout5 = New Integer(4, (e - d + 1) \ 4) {}
+            For r = 1 To (e - d + 1) \ 4
                 ' Page values are offset by d. For example, with d = 3 and e = 18, r = 1 gives 3,
                 ' 4, 17 and 18, and o = (18 - 3 + 1) \ 4 = 4.
                 LayoutCalculator.Layout5(1, r) = 2 * r - 2 + 0 + d
