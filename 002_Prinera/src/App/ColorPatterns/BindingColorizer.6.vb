@@ -21,12 +21,12 @@ Partial Module BindingColorizer
             ' For example, PageCount 16, ByeCount 0 and d = 1 give PageWidth 9, BottomMargin 8,
             ' TopMargin 7, RightMargin 6, PageHeight 10 and LeftMargin 11.
             LayoutCalculator.PageWidth = (LayoutCalculator.PageCount / 2) - (LayoutCalculator.ByeCount / 2) + 1 + LayoutCalculator.LastRowIndex
-            LayoutCalculator.BottomMargin = LayoutCalculator.PageWidth + LayoutCalculator.ByeCount - 1 + LayoutCalculator.LastRowIndex
-            LayoutCalculator.TopMargin = LayoutCalculator.BottomMargin - 1 + LayoutCalculator.LastRowIndex
-            LayoutCalculator.RightMargin = LayoutCalculator.TopMargin - 1 + LayoutCalculator.LastRowIndex
+            LayoutCalculator.BottomMargin = LayoutCalculator.PageWidth + LayoutCalculator.ByeCount - 1
+            LayoutCalculator.TopMargin = LayoutCalculator.BottomMargin - 1
+            LayoutCalculator.RightMargin = LayoutCalculator.TopMargin - 1
             'nowe************
-            LayoutCalculator.PageHeight = LayoutCalculator.PageWidth + 1 + LayoutCalculator.LastRowIndex
-            LayoutCalculator.LeftMargin = LayoutCalculator.PageHeight + 1 + LayoutCalculator.LastRowIndex
+            LayoutCalculator.PageHeight = LayoutCalculator.PageWidth + 1
+            LayoutCalculator.LeftMargin = LayoutCalculator.PageHeight + 1
         End If
         ' This runs after the block above, so if both options are checked these fixed positions
         ' win. If no binding option is checked, the positions keep their earlier values.
