@@ -13,8 +13,6 @@ Namespace App.Geometry
 Partial Module ImpositionState
     Public MarkOffsetMargin As Integer = 0
     Public MarkLineWidth As Single = 0
-    Public CutMarkSpotColor As ceTe.DynamicPDF.SpotColor = New ceTe.DynamicPDF.SpotColor(1, CutMarkInk)
-
     Public DefaultLabelText As String = ""
     Public LastOpenedFile As String = ""
     Public PendingFilePath As String = ""
@@ -55,6 +53,7 @@ Partial Module ImpositionState
     ''' </summary>
     Public CutMarkInk As ceTe.DynamicPDF.SpotColorInk = New SpotColorInk(StringTable.LookupString(45980), BlackCmykColor)
     Public RegistrationColor As ceTe.DynamicPDF.SpotColor = New ceTe.DynamicPDF.SpotColor(1, CutMarkInk)
+    Public CutMarkSpotColor As ceTe.DynamicPDF.SpotColor = New ceTe.DynamicPDF.SpotColor(1, CutMarkInk)
 
     Public OutputDirectory As String
     Public OutputFilePrefix As String
@@ -423,6 +422,8 @@ Partial Module ImpositionState
             IsOutputFileLocked = False
             Return True
         Catch ex As Exception
+            e = False
+            IsOutputFileLocked = True
             ' The exception is matched by its exact type name, so a subclass of that type falls
             ' through to the next check.
             If ex.GetType().Name = StringTable.LookupString(83974) Then
@@ -433,7 +434,7 @@ Partial Module ImpositionState
                     IsOutputFileLocked = False
                     GoTo l2
                 Else
-                    e = True
+                    e = False
                     IsOutputFileLocked = True
                     GoTo l2
                 End If
@@ -1097,7 +1098,7 @@ Koniec:
                         Form_Glowna.sb_ParzystaNiezaleznie.Value = False
                         ' Left and right keys have no strip term, and they zero Y while setting X.
                         ' Top and bottom keys do the reverse.
-                        Form_Glowna.DI_X_Nieparzysta.Value = ((Form_Glowna.NUD_RPapieru_Szer_Cyfra.Value - MinimumMarginY) / 2) - Form_Glowna.nud_OstatniaScinka.Value + SheetOffsetX + offsetZnacznikow + marginesZnaczniki
+                        Form_Glowna.DI_X_Nieparzysta.Value = ((Form_Glowna.NUD_RPapieru_Szer_Cyfra.Value - PaperWidthAdjust) / 2) - Form_Glowna.nud_OstatniaScinka.Value + SheetOffsetX + offsetZnacznikow + marginesZnaczniki
                         Form_Glowna.DI_Y_Nieparzysta.Value = 0
                     End If
                     If Form_Glowna.KeyPoint.Symbol = Form_Glowna.itemRight.Symbol Then
@@ -1108,7 +1109,7 @@ Koniec:
                         End If
 
                         Form_Glowna.sb_ParzystaNiezaleznie.Value = False
-                        Form_Glowna.DI_X_Nieparzysta.Value = -(((Form_Glowna.NUD_RPapieru_Szer_Cyfra.Value - MinimumMarginY) / 2) - Form_Glowna.nud_OstatniaScinka.Value + SheetOffsetX + offsetZnacznikow + marginesZnaczniki)
+                        Form_Glowna.DI_X_Nieparzysta.Value = -(((Form_Glowna.NUD_RPapieru_Szer_Cyfra.Value - PaperWidthAdjust) / 2) - Form_Glowna.nud_OstatniaScinka.Value + SheetOffsetX + offsetZnacznikow + marginesZnaczniki)
                         Form_Glowna.DI_Y_Nieparzysta.Value = 0
                     End If
 
