@@ -208,14 +208,14 @@ Partial Module LayoutCalculator
 
                     EighthSpreadTable(1, i) = 1 + (i - 1) * 2
                     EighthSpreadTable(2, i) = 2 + (i - 1) * 2
-                    EighthSpreadTable(3, i) = d \ 2 - (i - 1) * 2 - (ByeCount / 2)
-                    EighthSpreadTable(4, i) = d \ 2 - (i - 1) * 2 - 1 - (ByeCount / 2)
+                    EighthSpreadTable(3, i) = d \ 2 - (i - 1) * 2 - (ByeCount \ 2)
+                    EighthSpreadTable(4, i) = d \ 2 - (i - 1) * 2 - 1 - (ByeCount \ 2)
 
                     EighthSpreadTable(7, i) = d - (i - 1) * 2
                     EighthSpreadTable(8, i) = d - 1 - (i - 1) * 2
 
-                    EighthSpreadTable(5, i) = d \ 2 + (i - 1) * 2 + 1 + (ByeCount / 2)
-                    EighthSpreadTable(6, i) = d \ 2 + (i - 1) * 2 + 2 + (ByeCount / 2)
+                    EighthSpreadTable(5, i) = d \ 2 + (i - 1) * 2 + 1 + (ByeCount \ 2)
+                    EighthSpreadTable(6, i) = d \ 2 + (i - 1) * 2 + 2 + (ByeCount \ 2)
                 Next
 
 #End Region
@@ -238,8 +238,8 @@ Partial Module LayoutCalculator
                     ' 17, 9, 16. Together they cover 1..24 once.
                     If Mode = StringTable.StringTable.LookupString(76062) Or Mode = StringTable.StringTable.LookupString(76088) Then
 
-                        Layout13(3, i) = d \ 2 - (i - 1) * 2 - (ByeCount / 2)
-                        Layout13(4, i) = d \ 2 + (i - 1) * 2 + 1 + (ByeCount / 2)
+                        Layout13(3, i) = d \ 2 - (i - 1) * 2 - (ByeCount \ 2)
+                        Layout13(4, i) = d \ 2 + (i - 1) * 2 + 1 + (ByeCount \ 2)
 
                         Layout13(5, i) = FullGroupCount * 2 + (i - 1) * 2 + 1
                         Layout13(6, i) = d - FullGroupCount * 2 - (i - 1) * 2
@@ -260,11 +260,11 @@ Partial Module LayoutCalculator
 
                     If Mode = StringTable.StringTable.LookupString(76650) Or Mode = StringTable.StringTable.LookupString(76702) Or Mode = StringTable.StringTable.LookupString(76676) Then
 
-                        Layout13(3, i) = d \ 2 - (FullGroupCount * 2) - (i - 1) * 2 - (ByeCount / 2)
-                        Layout13(4, i) = d \ 2 + (FullGroupCount * 2) + (i - 1) * 2 + 1 + (ByeCount / 2)
+                        Layout13(3, i) = d \ 2 - (FullGroupCount * 2) - (i - 1) * 2 - (ByeCount \ 2)
+                        Layout13(4, i) = d \ 2 + (FullGroupCount * 2) + (i - 1) * 2 + 1 + (ByeCount \ 2)
 
-                        Layout13(5, i) = d \ 2 + ((FullGroupCount) - (i - 1)) * 2 + (ByeCount / 2)
-                        Layout13(6, i) = d \ 2 - ((FullGroupCount) - (i - 1)) * 2 + 1 - (ByeCount / 2)
+                        Layout13(5, i) = d \ 2 + ((FullGroupCount) - (i - 1)) * 2 + (ByeCount \ 2)
+                        Layout13(6, i) = d \ 2 - ((FullGroupCount) - (i - 1)) * 2 + 1 - (ByeCount \ 2)
 
 
                         Layout13(7, i) = Layout13(1, i) + 1
@@ -288,8 +288,8 @@ Partial Module LayoutCalculator
                         Layout13(3, i) = FullGroupCount * 2 + (i - 1) * 2 + 1
                         Layout13(4, i) = d - FullGroupCount * 2 - (i - 1) * 2
 
-                        Layout13(5, i) = d \ 2 - FullGroupCount * 2 + (i - 1) * 2 + 1 - (ByeCount / 2)
-                        Layout13(6, i) = d \ 2 + FullGroupCount * 2 - (i - 1) * 2 + (ByeCount / 2)
+                        Layout13(5, i) = d \ 2 - FullGroupCount * 2 + (i - 1) * 2 + 1 - (ByeCount \ 2)
+                        Layout13(6, i) = d \ 2 + FullGroupCount * 2 - (i - 1) * 2 + (ByeCount \ 2)
 
                         Layout13(7, i) = Layout13(1, i) + 1
                         Layout13(8, i) = Layout13(2, i) - 1
