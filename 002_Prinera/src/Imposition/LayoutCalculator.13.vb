@@ -29,6 +29,7 @@ Partial Friend Module LayoutCalculator
             If c = -1 Then
                 Try
 
+                    Ui.AppServices.Forms.Form_Glowna.DataGridView_Skladka_M.CurrentCell = Ui.AppServices.Forms.Form_Glowna.DataGridView_Skladka_M(0, 0)
                     Ui.AppServices.Forms.Form_Glowna.DataGridView_Skladka_M(0, 0).Selected() = True
                     c = Ui.AppServices.Forms.Form_Glowna.DataGridView_Skladka_M.CurrentCellAddress.Y
                 Catch ex As Exception
