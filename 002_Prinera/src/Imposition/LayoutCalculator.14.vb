@@ -143,14 +143,14 @@ Namespace Imposition
                             Form_Glowna.DataGridView_Skladka_M(StringTable.StringTable.LookupString(77348), p_id_r - 1).Value = rn
                             Form_Glowna.DataGridView_Skladka_M(StringTable.StringTable.LookupString(81086), p_id_r - 1).Value = sh
                             Form_Glowna.DataGridView_Skladka_M(StringTable.StringTable.LookupString(76618), p_id_r - 1).Value = ImpositionState.LastMessageText
-                            For ImpositionState.PlatePageCount = 1 To CInt(GroupSize / 2)
+                            For ImpositionState.PlatePageCount = 1 To GroupSize - CInt(GroupSize / 2)
                                 ' Side 2 reads positions GroupSize/2+1 to GroupSize, for example 9
                                 ' to 16 for a group of 16.
-                                Form_Glowna.DataGridView_Skladka_M(ImpositionState.PlatePageCount.ToString, p_id_r - 1).Value = ResultValues(CInt(ImpositionState.PlatePageCount + GroupSize / 2)) + n_od - 1
-                                Form_Glowna.DataGridView_Skladka_M(ImpositionState.PlatePageCount.ToString, p_id_r - 1).Style.BackColor = ColorPalette(GroupIndexes(CInt(ImpositionState.PlatePageCount + GroupSize / 2)))
-                                Form_Glowna.DataGridView_Skladka_M(ImpositionState.PlatePageCount.ToString, p_id_r - 1).Style.SelectionBackColor = ColorPalette(GroupIndexes(CInt(ImpositionState.PlatePageCount + GroupSize / 2)))
+                                Form_Glowna.DataGridView_Skladka_M(ImpositionState.PlatePageCount.ToString, p_id_r - 1).Value = ResultValues(ImpositionState.PlatePageCount + CInt(GroupSize / 2)) + n_od - 1
+                                Form_Glowna.DataGridView_Skladka_M(ImpositionState.PlatePageCount.ToString, p_id_r - 1).Style.BackColor = ColorPalette(GroupIndexes(ImpositionState.PlatePageCount + CInt(GroupSize / 2)))
+                                Form_Glowna.DataGridView_Skladka_M(ImpositionState.PlatePageCount.ToString, p_id_r - 1).Style.SelectionBackColor = ColorPalette(GroupIndexes(ImpositionState.PlatePageCount + CInt(GroupSize / 2)))
                                 Form_Glowna.DataGridView_Skladka_M(ImpositionState.PlatePageCount.ToString, p_id_r - 1).Style.SelectionForeColor = Drawing.Color.Black
-                                Form_Glowna.DataGridView_Obroty_M(ImpositionState.PlatePageCount.ToString, p_id_r - 1).Value = TurnoverValues(CInt(ImpositionState.PlatePageCount + GroupSize / 2))
+                                Form_Glowna.DataGridView_Obroty_M(ImpositionState.PlatePageCount.ToString, p_id_r - 1).Value = TurnoverValues(ImpositionState.PlatePageCount + CInt(GroupSize / 2))
                             Next
                         End If
                     Next
