@@ -158,17 +158,17 @@ Partial Module LayoutCalculator
                                 AppServices.Forms.Form_Glowna.DataGridView_Skladka_M.Item(StringTable.StringTable.LookupString(81086), rowCount - 1).Value = issueName ' Gazeta
                                 AppServices.Forms.Form_Glowna.DataGridView_Skladka_M.Item(StringTable.StringTable.LookupString(76618), rowCount - 1).Value = ImpositionState.LastMessageText ' Rotacja
                                 '
-                                For ImpositionState.PlatePageCount = 1 To CInt(GroupSize / 2.0#)
+                                For ImpositionState.PlatePageCount = 1 To GroupSize - CInt(GroupSize / 2.0#)
                                     ' Side 2 reads the second half of ResultValues. With GroupSize
                                     ' 8, column 1 shows ResultValues(5) and column 4 shows
                                     ' ResultValues(8).
-                                    AppServices.Forms.Form_Glowna.DataGridView_Skladka_M.Item(CStr(ImpositionState.PlatePageCount).ToString, rowCount - 1).Value = ResultValues(CInt(ImpositionState.PlatePageCount + GroupSize / 2.0#)) + firstPage - 1
+                                    AppServices.Forms.Form_Glowna.DataGridView_Skladka_M.Item(CStr(ImpositionState.PlatePageCount).ToString, rowCount - 1).Value = ResultValues(ImpositionState.PlatePageCount + CInt(GroupSize / 2.0#)) + firstPage - 1
                                     ' The colour comes from the same shifted slot as the page
                                     ' number, so the colour matches the page in that cell.
-                                    AppServices.Forms.Form_Glowna.DataGridView_Skladka_M.Item(CStr(ImpositionState.PlatePageCount).ToString, rowCount - 1).Style.BackColor = ColorPalette(GroupIndexes(CInt(ImpositionState.PlatePageCount + GroupSize / 2.0#)))
-                                    AppServices.Forms.Form_Glowna.DataGridView_Skladka_M.Item(CStr(ImpositionState.PlatePageCount).ToString, rowCount - 1).Style.SelectionBackColor = ColorPalette(GroupIndexes(CInt(ImpositionState.PlatePageCount + GroupSize / 2.0#)))
+                                    AppServices.Forms.Form_Glowna.DataGridView_Skladka_M.Item(CStr(ImpositionState.PlatePageCount).ToString, rowCount - 1).Style.BackColor = ColorPalette(GroupIndexes(ImpositionState.PlatePageCount + CInt(GroupSize / 2.0#)))
+                                    AppServices.Forms.Form_Glowna.DataGridView_Skladka_M.Item(CStr(ImpositionState.PlatePageCount).ToString, rowCount - 1).Style.SelectionBackColor = ColorPalette(GroupIndexes(ImpositionState.PlatePageCount + CInt(GroupSize / 2.0#)))
                                     AppServices.Forms.Form_Glowna.DataGridView_Skladka_M.Item(CStr(ImpositionState.PlatePageCount).ToString, rowCount - 1).Style.SelectionForeColor = Color.Black
-                                    AppServices.Forms.Form_Glowna.DataGridView_Obroty_M.Item(CStr(ImpositionState.PlatePageCount).ToString, rowCount - 1).Value = TurnoverValues(CInt(ImpositionState.PlatePageCount + GroupSize / 2.0#))
+                                    AppServices.Forms.Form_Glowna.DataGridView_Obroty_M.Item(CStr(ImpositionState.PlatePageCount).ToString, rowCount - 1).Value = TurnoverValues(ImpositionState.PlatePageCount + CInt(GroupSize / 2.0#))
                                 Next
                             End If
                         Next
