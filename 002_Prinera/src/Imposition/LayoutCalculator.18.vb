@@ -243,7 +243,7 @@ Partial Module LayoutCalculator
                             End If
                     End Select
 
-                Case False
+                Case Else
 
             End Select
         Else
