@@ -86,10 +86,10 @@ Partial Module LayoutCalculator
                 Select Case IndexC
                     Case Is = 10
                         IndexE = 1
-                        IndexD = IndexD + ExtraSheets
+                        IndexD = IndexD + IndexE
                     Case Is = 8
                         IndexE = 1
-                        IndexD = IndexD + ExtraSheets
+                        IndexD = IndexD + IndexE
                     Case Is = 6
                         IndexE = 1
                         IndexD = IndexD + IndexE
