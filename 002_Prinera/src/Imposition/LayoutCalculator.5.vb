@@ -156,10 +156,11 @@ Namespace Imposition
                             For kindIndex = 0 To kinds16.Length - 1
                                 If flags16(kindIndex) = True Then
                                     ItemNumbers(itemIndex) = itemIndex
-                                    ' Sizes 16 and 8 always step by 2, whatever the previous kind.
+                                    ' Sizes 16 and 8 step by 2, whatever the previous kind, except
+                                    ' item 1, which sits at the seed positions.
                                     ' Sizes 12 and 4 step by half the previous kind.
-                                    XPositions(itemIndex) = XPositions(itemIndex - 1) + 2
-                                    ReversePositions(itemIndex) = ReversePositions(itemIndex - 1) - 2
+                                    XPositions(itemIndex) = XPositions(itemIndex - 1) + If(itemIndex = 1, 0, 2)
+                                    ReversePositions(itemIndex) = ReversePositions(itemIndex - 1) - If(itemIndex = 1, 0, 2)
                                     ItemKinds(itemIndex) = kinds16(kindIndex)
 
                                     If ItemKinds(itemIndex) = GroupSize Then
@@ -204,8 +205,8 @@ Namespace Imposition
 
                                 If flags8(kindIndex) = True Then
                                     ItemNumbers(itemIndex) = itemIndex
-                                    XPositions(itemIndex) = XPositions(itemIndex - 1) + 2
-                                    ReversePositions(itemIndex) = ReversePositions(itemIndex - 1) - 2
+                                    XPositions(itemIndex) = XPositions(itemIndex - 1) + If(itemIndex = 1, 0, 2)
+                                    ReversePositions(itemIndex) = ReversePositions(itemIndex - 1) - If(itemIndex = 1, 0, 2)
                                     ItemKinds(itemIndex) = kinds8(kindIndex)
                                     If ItemKinds(itemIndex) = GroupSize Then
                                         Labels(itemIndex) = My.Resources.ResourceStrings.LocalizedTextAP
