@@ -362,6 +362,7 @@ Partial Module LayoutCalculator
                 Case 2
                     Select Case ByeCount
                         Case 1
+                            ExtraSheets = 1
 
                         Case 0
                             ExtraSheets = 0
