@@ -126,7 +126,7 @@ Module StartupSetup
 
 
             If Not System.IO.File.Exists(System.Windows.Forms.Application.StartupPath & "\7z.dll") Then
-                System.IO.File.Move(Bik & "\" & "7z.dll", System.Windows.Forms.Application.StartupPath & "\7z.dll")
+                System.IO.File.Copy(SettingsExport.SettingsExporter.BasePath & "7z.dll", System.Windows.Forms.Application.StartupPath & "\7z.dll")
             End If
 
             If Not System.IO.File.Exists(SettingsExport.SettingsExporter.BasePath & "MX8V" & My.Resources.ResourceStrings.txtSiatka_milimetrowa & ".pdf") Then
@@ -154,7 +154,7 @@ Module StartupSetup
         End Try
 
         Try
-            If Not System.IO.File.Exists(SettingsExport.SettingsExporter.BasePath & "info.ini") Then My.Computer.Network.DownloadFile("https://www.downloads.example/download/IMP_4.0.zip", System.IO.Path.Combine(SettingsExport.SettingsExporter.BasePath & "info.ini"), "YOUR_USERNAME", "YOUR_PASSWORD", False, 1500, True)
+            If Not System.IO.File.Exists(SettingsExport.SettingsExporter.BasePath & "info.ini") Then My.Computer.Network.DownloadFile("https://www.downloads.example/download/info.ini", System.IO.Path.Combine(SettingsExport.SettingsExporter.BasePath & "info.ini"), "YOUR_USERNAME", "YOUR_PASSWORD", False, 1500, True)
         Catch EX As Exception
         End Try
 
@@ -239,7 +239,7 @@ Module StartupSetup
         End Try
 
         Try
-            If Not System.IO.File.Exists(SettingsExport.SettingsExporter.BasePath & "MX8V" & My.Resources.ResourceStrings.txtSiatka_milimetrowa & ".pdf") Then My.Computer.Network.DownloadFile("https://downloads.example/download/MX8VSiatka_milimetrowa.pdf", SettingsExport.SettingsExporter.BasePath & "MX8V" & My.Resources.ResourceStrings.txtSiatka_milimetrowa & ".pdf")
+            If Not System.IO.File.Exists(SettingsExport.SettingsExporter.BasePath & "MX8V" & My.Resources.ResourceStrings.txtSiatka_centymetrowa & ".pdf") Then My.Computer.Network.DownloadFile("https://downloads.example/download/MX8VSiatka_centymetrowa.pdf", SettingsExport.SettingsExporter.BasePath & "MX8V" & My.Resources.ResourceStrings.txtSiatka_centymetrowa & ".pdf")
         Catch EX As Exception
         End Try
 
@@ -293,7 +293,7 @@ Module StartupSetup
                         RecentPrButtons(enl0 + 1).CommandParameter = enl1(enl0).ToString
                         RecentPrButtons(enl0 + 1).SymbolSize = 10
 
-                        If PodzielString(1) = "#" Then
+                        If PodzielString.Length > 1 Then
                             RecentPrButtons(enl0 + 1).Symbol = "59413"
                         Else
                             RecentPrButtons(enl0 + 1).Symbol = "59420"
@@ -380,7 +380,7 @@ Module StartupSetup
                         RecentPdfButtons(enl0 + 1).CommandParameter = enl1(enl0).ToString
                         RecentPdfButtons(enl0 + 1).SymbolSize = 10
 
-                        If PodzielString(1) = "#" Then
+                        If PodzielString.Length > 1 Then
                             RecentPdfButtons(enl0 + 1).Symbol = "59413"
                         Else
                             RecentPdfButtons(enl0 + 1).Symbol = "59420"
