@@ -321,8 +321,6 @@ Public Class DodatkoweEAN128
             EAN128Barcode.TextColor = New O2S.Components.PDFView4NET.Graphics.PDFCmykColor(Kod_Text_Kolor_Cyjan / 100, Kod_Text_Kolor_Magenta / 100, Kod_Text_Kolor_Yellow / 100, Kod_Text_Kolor_Black / 100)
             EAN128Barcode.BackColor = New O2S.Components.PDFView4NET.Graphics.PDFCmykColor(Kod_Tlo_Kolor_Cyjan / 100, Kod_Tlo_Kolor_Magenta / 100, Kod_Tlo_Kolor_Yellow / 100, Kod_Tlo_Kolor_Black / 100)
 
-            MsgBox(EAN128Barcode.Data)
-
             ' Width and height are shown in millimetres through ScaleFactor, rounded to one
             ' decimal, and Abs keeps the title positive.
             GP_Viewer.Text = My.Resources.ResourceStrings.txtRozmiary_strony & " " & Math.Round(Math.Abs(EAN128Barcode.Width) * SettingsExport.SettingsExporter.ScaleFactor, 1) & "x" & Math.Round(Math.Abs(EAN128Barcode.Height) * SettingsExport.SettingsExporter.ScaleFactor, 1) & " mm"
@@ -638,7 +636,8 @@ Public Class DodatkoweEAN128
         doc3 = New ceTe.DynamicPDF.Document
 
         FileOpen(1, Plik_wej, OpenMode.Input)
-        pagecount = 0
+        Try
+            pagecount = 0
 
         PdfDocument1.Load(poiz_temp_dostopu)
 
@@ -713,12 +712,18 @@ Public Class DodatkoweEAN128
             Dim AnnotCollection As Collection(Of PDFAnnotation) = PdfDocument1.Pages(pagecount - 1).Annotations
             AnnotCollection.Add(PDFBarcodeAnnot_temp)
         Loop
+        Catch
+            FileClose(1)
+            Throw
+        End Try
 
+        Dim Czy_zapisano As Boolean = False
         Try
             Plik_Wynik_EAN = System.IO.Path.GetDirectoryName(Plik_wej) & "\" & System.IO.Path.GetFileNameWithoutExtension(Plik_wej) & " (EAN128).pdf"
 
             PdfDocument1.Save(Plik_Wynik_EAN)
-            PdfDocument1.Dispose()
+            Czy_zapisano = True
+            PdfDocument1.Close()
 
             ' Reloads the preview file once the export document has been saved.
             PdfDocument1.Load(SettingsExport.SettingsExporter.BasePath & "\kod.pdf") ' pokazanie dokumentu
@@ -735,7 +740,7 @@ Public Class DodatkoweEAN128
 
         Cursor.Current = Cursors.Default
 
-        ' File number 1 stays open for the whole second pass and is closed only here.
+        ' File number 1 stays open for the whole second pass and is closed here, or at once if that pass fails.
         FileClose(1)
 
         Try
@@ -746,11 +751,13 @@ Public Class DodatkoweEAN128
             MsgBox(ex.ToString)
         End Try
 
-        SettingsExport.SettingsExporter.ShowMessageDialog(My.Resources.ResourceStrings.txtEAN_Adnotacje, My.Resources.ResourceStrings.txtOstrzezenie, NazwaProgramu, "", "", "i"c, False)
+        If Czy_zapisano Then
+            SettingsExport.SettingsExporter.ShowMessageDialog(My.Resources.ResourceStrings.txtEAN_Adnotacje, My.Resources.ResourceStrings.txtOstrzezenie, NazwaProgramu, "", "", "i"c, False)
 
-        ''odpalenie programu zewnetrzneho
-        System.Diagnostics.Process.Start(IO.Path.GetDirectoryName(Plik_Wynik_EAN), TopMost)
-        System.Diagnostics.Process.Start(Plik_Wynik_EAN, TopMost)
+            ''odpalenie programu zewnetrzneho
+            System.Diagnostics.Process.Start(IO.Path.GetDirectoryName(Plik_Wynik_EAN))
+            System.Diagnostics.Process.Start(Plik_Wynik_EAN)
+        End If
 
         Me.Refresh()
 
