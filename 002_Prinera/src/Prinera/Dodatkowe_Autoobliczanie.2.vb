@@ -97,6 +97,10 @@ Partial Public Class Dodatkowe_Autoobliczanie
         Refresh()
         If _cancelRequested = True Then
             Cursor = Cursors.Default
+            LabelStatus.Text = ""
+            TableLayoutPanel1.Enabled = True
+            TableLayoutPanel10.Enabled = True
+            TLP_PokazujRozklad.Enabled = True
             _cancelRequested = False
             Exit Sub
         End If
@@ -138,6 +142,10 @@ Partial Public Class Dodatkowe_Autoobliczanie
                 ' The flag is cleared on exit so the next run does not stop at once.
                 If _cancelRequested = True Then
                     Cursor = Cursors.Default
+                    LabelStatus.Text = ""
+                    TableLayoutPanel1.Enabled = True
+                    TableLayoutPanel10.Enabled = True
+                    TLP_PokazujRozklad.Enabled = True
                     _cancelRequested = False
                     Exit Sub
                 End If
@@ -158,6 +166,7 @@ Partial Public Class Dodatkowe_Autoobliczanie
                 skorygowana_iloscP = 0
                 kosztnajnizszy = DGWKoszt.Item(0, 0).Value
                 For i As Integer = 0 To DGWKoszt.Rows.Count - 1
+                    DGWKoszt.Item(0, i).Selected = False
                     If Not CStr(DGWKoszt.Item(0, i).Value) = "???" Then
                         If (DGWKoszt.Item(0, i).Value < kosztnajnizszy) Then
                             kosztnajnizszy = DGWKoszt.Item(0, i).Value
@@ -182,6 +191,10 @@ Partial Public Class Dodatkowe_Autoobliczanie
 
                 If _cancelRequested = True Then
                     Cursor = Cursors.Default
+                    LabelStatus.Text = ""
+                    TableLayoutPanel1.Enabled = True
+                    TableLayoutPanel10.Enabled = True
+                    TLP_PokazujRozklad.Enabled = True
                     _cancelRequested = False
                     Exit Sub
                 End If
