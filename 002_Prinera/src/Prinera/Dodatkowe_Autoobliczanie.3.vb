@@ -86,10 +86,9 @@ Partial Class Dodatkowe_Autoobliczanie
                         ' This is the number of positions a job needs at run length nak. For
                         ' example, a run of 1000 at nak 300 needs Ceiling(1000 / 300) = 4.
                         nnj_sprawdzenie(s) = Math.Ceiling(NakladyPrac(s) / nak)
-                        reszta(s) = (nnj_sprawdzenie(s) * nak) - DGWX.Item(2, s).Value
-                        reszta_procentowy_udzial_na_arkuszu(s) = Math.Round((reszta(s) / DGWX.Item(2, s).Value) * 100, 0)
+                        reszta(s) = (nnj_sprawdzenie(s) * nak) - NakladyPrac(s)
+                        reszta_procentowy_udzial_na_arkuszu(s) = Math.Round((reszta(s) / NakladyPrac(s)) * 100, 0)
                         suma_arkusz_maszyny += nnj_sprawdzenie(s)
-                        DGWX.Item(2, s).Value = nnj_sprawdzenie(s)
                     End If
                 Next
                 Dim tmp_uzyt As Integer
@@ -109,6 +108,7 @@ Partial Class Dodatkowe_Autoobliczanie
                     Dim posortowane(maxwierszy - 1) As Integer
                     For i = 0 To maxwierszy - 1
                         posortowane(i) = reszta_procentowy_udzial_na_arkuszu(i)
+                        priorytet(i) = -1
                     Next
                     System.Array.Sort(posortowane)
                     Dim porownaj As Integer = 0
@@ -118,7 +118,7 @@ Partial Class Dodatkowe_Autoobliczanie
                     For g = 0 To maxwierszy - 1
                         porownaj = posortowane(g)
                         For h = 0 To maxwierszy - 1
-                            If reszta_procentowy_udzial_na_arkuszu(h) = porownaj And priorytet(h) = 0 Then
+                            If reszta_procentowy_udzial_na_arkuszu(h) = porownaj And priorytet(h) = -1 Then
                                 priorytet(h) = polowki
                                 polowki += 1
                             End If
@@ -131,11 +131,11 @@ Partial Class Dodatkowe_Autoobliczanie
                     For l = 0 To maxwierszy - 1
                         For s = 0 To maxwierszy - 1
                             If priorytet(s) = l Then
-                                If DGWX.Item(2, s).Value <> Nothing And DGWX.Item(2, s).Value <= UsagePerSheet Then
-                                    suma_arkusz_maszyny += DGWX.Item(2, s).Value
+                                If nnj_sprawdzenie(s) <> 0 And nnj_sprawdzenie(s) <= UsagePerSheet Then
+                                    suma_arkusz_maszyny += nnj_sprawdzenie(s)
                                     If suma_arkusz_maszyny <= UsagePerSheet Then
-                                        DGWX.Item("K" & t, s).Value = DGWX.Item(2, s).Value
-                                        DGWX.Item(2, s).Value = Nothing
+                                        DGWX.Item("K" & t, s).Value = nnj_sprawdzenie(s)
+                                        nnj_sprawdzenie(s) = 0
                                         NakladyPrac(s) = 0
                                     End If
                                 End If
