@@ -217,7 +217,7 @@ Partial Public Class Dodatkowe_Autoobliczanie
 
           If xxx <> Start Then
             If DGWX.Item(ShColumn33 & xxx, OKOKOK).Value <> Nothing And DGWX.Item(ShColumn33 & xxx, OKOKOK).Value > 0 Then
-              ILJEDEN = NakladyArkuszy(xxx) * DGWX.Item(ShColumn33 & xxx, OKOKOK).Value
+              ILJEDEN = ILJEDEN + NakladyArkuszy(xxx) * DGWX.Item(ShColumn33 & xxx, OKOKOK).Value
             End If
           End If
         Next
@@ -343,6 +343,8 @@ Partial Public Class Dodatkowe_Autoobliczanie
           End If
           ' OK is zeroed once a move into an empty cell has been tried, so the Do loop then ends
           ' after this pass.
+          OK = 0
+        Else
           OK = 0
         End If
 
