@@ -16,6 +16,7 @@ Partial Public Class Dodatkowe_Autoobliczanie
                     ' Whole sheet runs of overrun become placements to remove; e.g. an overrun of
                     ' 2500 on a 1000-sheet run removes 2.
                     Dim imp As Integer = DGWX("naklad", j).Value \ NakladyArkuszy(l - 1)
+                    If imp > DGWX("impoz" & (l - 1), j).Value Then imp = DGWX("impoz" & (l - 1), j).Value
                     DGWX("impoz" & (l - 1), j).Value = DGWX("impoz" & (l - 1), j).Value - imp
                 End If
             Next
