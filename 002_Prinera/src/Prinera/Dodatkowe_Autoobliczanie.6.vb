@@ -137,9 +137,9 @@ Partial Public Class Dodatkowe_Autoobliczanie
         Return przerwijwiersz
     End Function
     Private Sub RecalculateMinimumSheets(ByVal sender As Object, ByVal e As System.EventArgs)
-        ' Math.Round rounds halves to even, so 12 jobs at 8 per sheet gives 2, but 20 at 8 gives
-        ' 2, not 3.
-        MinimalnaIloscArkuszy = Math.Round(maxwierszy / UsagePerSheet)
+        ' The count is rounded up, so 12 jobs at 8 per sheet gives 2, and 20 at 8 gives
+        ' 3.
+        MinimalnaIloscArkuszy = Math.Ceiling(maxwierszy / UsagePerSheet)
         NUD_IloscArkuszy.Minimum = MinimalnaIloscArkuszy
     End Sub
     Private Sub HandleGridCellCancel(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewCellCancelEventArgs)
@@ -156,7 +156,7 @@ Partial Public Class Dodatkowe_Autoobliczanie
             NakladyPrac(k) = DGWX.Item("Nakłady prac", k).Value
         Next
         DGWX.Item("Nakłady prac", maxwierszy).Value = RunCount
-        MinimalnaIloscArkuszy = Math.Round(maxwierszy / UsagePerSheet)
+        MinimalnaIloscArkuszy = Math.Ceiling(maxwierszy / UsagePerSheet)
         'Nakłady prostej
         DGWX.Item("Nakłady prac", maxwierszy + 2).Value = RunCount
         DGWX.Item("Nakłady prac", maxwierszy + 3).Value = Math.Ceiling(RunCount / UsagePerSheet)
