@@ -41,6 +41,7 @@ Partial Public Class Dodatkowe_Autoobliczanie
         ReDim naklady(maxwierszy - 1)
         ReDim NakladyPrac(maxwierszy)
 
+        CanUpdate = False
         NUD_IloscArkuszy.Maximum = maxwierszy
 
         ' Layout for maxwierszy = 3 is 8 rows: runs in rows 0–2, the total in row 3, and rows 4–7
@@ -121,7 +122,7 @@ Partial Public Class Dodatkowe_Autoobliczanie
         ' CanUpdate stays False while the sheet-count limits and value are set, so
         ' ShowDistributionTable ignores the ValueChanged events this raises on a half-built grid.
         CanUpdate = False
-        LabelX4.Text = "Aby zmieścić nakład potrzeba minimum: " & MinimalnaIloscArkuszy & " arkuszy 70x100 podzielnych przez " & NUD_IloscArkuszy.Maximum & " (ilość sztuk w zakładce 'Rozmieszczenie/Ilość').'"
+        LabelX4.Text = "Aby zmieścić nakład potrzeba minimum: " & MinimalnaIloscArkuszy & " arkuszy 70x100 podzielnych przez " & UsagePerSheet & " (ilość sztuk w zakładce 'Rozmieszczenie/Ilość').'"
         NUD_IloscArkuszy.Minimum = MinimalnaIloscArkuszy
         NUD_IloscArkuszy.Value = MinimalnaIloscArkuszy
         TLP_PokazujRozklad.Enabled = False
