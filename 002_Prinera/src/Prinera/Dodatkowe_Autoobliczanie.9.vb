@@ -64,7 +64,10 @@ Partial Public Class Dodatkowe_Autoobliczanie
             Return
         End If
         Dim Temp_wartoscKom As Integer
-        Temp_wartoscKom = Math.Abs(CInt(System.Text.RegularExpressions.Regex.Replace(DGWX.Item(2, DGWX.CurrentCell.RowIndex).Value, "[^0-9]+", "")))
+        If Not Integer.TryParse(TK, Temp_wartoscKom) Then
+            DGWX.Item(2, DGWX.CurrentCell.RowIndex).Value = _pageCounter
+            Return
+        End If
         DGWX.Item(2, DGWX.CurrentCell.RowIndex).Value = Temp_wartoscKom
         If Temp_wartoscKom = 0 Then
             Temp_wartoscKom = _pageCounter
