@@ -175,11 +175,11 @@ Public Class Dodatkowe_Code128
                 ' the tint sets its strength.
                 Dim ktSNK As ceTe.DynamicPDF.CmykColor = New ceTe.DynamicPDF.CmykColor(Kolor_T1 / 100, Kolor_T2 / 100, Kolor_T3 / 100, Kolor_T4 / 100)
                 Dim ktSIn As ceTe.DynamicPDF.SpotColorInk = New ceTe.DynamicPDF.SpotColorInk(ktSpotName, ktSNK)
-                TMP_K = New ceTe.DynamicPDF.SpotColor(ktSpotTinta, ktSIn)
+                TMP_K = New ceTe.DynamicPDF.SpotColor(ktSpotTinta / 100, ktSIn)
                 ' The ink named by txtWykrojnik uses the shared ImpositionState.CutMarkInk instead
                 ' of a new ink built from the CMYK values.
                 If ktSpotName = My.Resources.ResourceStrings.txtWykrojnik Then
-                    TMP_K = New ceTe.DynamicPDF.SpotColor(ktSpotTinta, ImpositionState.CutMarkInk)
+                    TMP_K = New ceTe.DynamicPDF.SpotColor(ktSpotTinta / 100, ImpositionState.CutMarkInk)
                 End If
 
                 ' For any other spot name, its FontCache entry is replaced with the current values
@@ -198,9 +198,9 @@ Public Class Dodatkowe_Code128
             If kkSpot = True Then
                 Dim ktSNK As ceTe.DynamicPDF.CmykColor = New ceTe.DynamicPDF.CmykColor(Kolor_K1 / 100, Kolor_K2 / 100, Kolor_K3 / 100, Kolor_K4 / 100)
                 Dim ktSIn As ceTe.DynamicPDF.SpotColorInk = New ceTe.DynamicPDF.SpotColorInk(kkSpotName, ktSNK)
-                TMP_Kod = New ceTe.DynamicPDF.SpotColor(kkSpotTinta, ktSIn)
+                TMP_Kod = New ceTe.DynamicPDF.SpotColor(kkSpotTinta / 100, ktSIn)
                 If kkSpotName = My.Resources.ResourceStrings.txtWykrojnik Then
-                    TMP_Kod = New ceTe.DynamicPDF.SpotColor(kkSpotTinta, ImpositionState.CutMarkInk)
+                    TMP_Kod = New ceTe.DynamicPDF.SpotColor(kkSpotTinta / 100, ImpositionState.CutMarkInk)
                 End If
 
                 If kkSpotName <> My.Resources.ResourceStrings.txtWykrojnik Then
@@ -351,16 +351,6 @@ Public Class Dodatkowe_Code128
 
                     CP.Visible = False
                     CP.Value = 0
-
-                    Try
-                        System.Diagnostics.Process.Start(Path.GetDirectoryName(KanalNF), Me.TopMost)
-                        System.Diagnostics.Process.Start(KanalNF, Me.TopMost)
-
-                    Catch ex As Exception
-                        FileClose(1)
-                        CP.Visible = False
-                        CP.Value = 0
-                    End Try
                 End If
             End If
 
@@ -594,9 +584,9 @@ Public Class Dodatkowe_Code128
         If ktSpot = True Then
             Dim ktSNK As ceTe.DynamicPDF.CmykColor = New ceTe.DynamicPDF.CmykColor(Kolor_T1 / 100, Kolor_T2 / 100, Kolor_T3 / 100, Kolor_T4 / 100)
             Dim ktSIn As ceTe.DynamicPDF.SpotColorInk = New ceTe.DynamicPDF.SpotColorInk(ktSpotName, ktSNK)
-            TMP_K = New ceTe.DynamicPDF.SpotColor(ktSpotTinta, ktSIn)
+            TMP_K = New ceTe.DynamicPDF.SpotColor(ktSpotTinta / 100, ktSIn)
             If ktSpotName = My.Resources.ResourceStrings.txtWykrojnik Then
-                TMP_K = New ceTe.DynamicPDF.SpotColor(ktSpotTinta, ImpositionState.CutMarkInk)
+                TMP_K = New ceTe.DynamicPDF.SpotColor(ktSpotTinta / 100, ImpositionState.CutMarkInk)
             End If
 
             If ktSpotName <> My.Resources.ResourceStrings.txtWykrojnik Then
@@ -613,9 +603,9 @@ Public Class Dodatkowe_Code128
         If kkSpot = True Then
             Dim ktSNK As ceTe.DynamicPDF.CmykColor = New ceTe.DynamicPDF.CmykColor(Kolor_K1 / 100, Kolor_K2 / 100, Kolor_K3 / 100, Kolor_K4 / 100)
             Dim ktSIn As ceTe.DynamicPDF.SpotColorInk = New ceTe.DynamicPDF.SpotColorInk(kkSpotName, ktSNK)
-            TMP_Kod = New ceTe.DynamicPDF.SpotColor(kkSpotTinta, ktSIn)
+            TMP_Kod = New ceTe.DynamicPDF.SpotColor(kkSpotTinta / 100, ktSIn)
             If kkSpotName = My.Resources.ResourceStrings.txtWykrojnik Then
-                TMP_Kod = New ceTe.DynamicPDF.SpotColor(kkSpotTinta, ImpositionState.CutMarkInk)
+                TMP_Kod = New ceTe.DynamicPDF.SpotColor(kkSpotTinta / 100, ImpositionState.CutMarkInk)
             End If
 
             If kkSpotName <> My.Resources.ResourceStrings.txtWykrojnik Then
