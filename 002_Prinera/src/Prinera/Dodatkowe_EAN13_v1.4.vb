@@ -27,7 +27,7 @@ Partial Public Class Dodatkowe_EAN13_v1
             ' Default path next to the input. The combined mode replaces it with the save dialog's
             ' choice, and the per-code mode replaces it with each PDF's name.
             Dim Sciezka As String = Path.GetDirectoryName(OutputPath) & "\" & Path.GetFileNameWithoutExtension(OutputPath) & ".txt"
-            SaveFileDialog1.FileName = Path.GetFileNameWithoutExtension(OutputPath) & ".txt"
+            SaveFileDialog1.FileName = Path.GetFileNameWithoutExtension(OutputPath) & ".pdf"
 
             ' Cleared before each run so that a stop requested during an earlier run does not end
             ' this one at the first line.
@@ -43,11 +43,11 @@ Partial Public Class Dodatkowe_EAN13_v1
             If ktSpot Then
                 Dim KolorC As New ceTe.DynamicPDF.CmykColor(BackgroundCyan / 100, BackgroundMagenta / 100, BackgroundYellow / 100, BackgroundBlack / 100)
                 Dim KolorCinka As New ceTe.DynamicPDF.SpotColorInk(ktSpotName, KolorC)
-                kolor1 = New ceTe.DynamicPDF.SpotColor(ktSpotTinta, KolorCinka)
+                kolor1 = New ceTe.DynamicPDF.SpotColor(ktSpotTinta / 100, KolorCinka)
                 ' A spot named Registration Marks reuses ImpositionState.CutMarkInk instead of the
                 ' ink built above, and it is not recorded in FontCache.
                 If ktSpotName = "Registration Marks" Then
-                    kolor1 = New ceTe.DynamicPDF.SpotColor(ktSpotTinta, ImpositionState.CutMarkInk)
+                    kolor1 = New ceTe.DynamicPDF.SpotColor(ktSpotTinta / 100, ImpositionState.CutMarkInk)
                 End If
 
                 If ktSpotName <> "Registration Marks" Then
@@ -66,9 +66,9 @@ Partial Public Class Dodatkowe_EAN13_v1
             If kkSpot Then
                 Dim KolorCk As New ceTe.DynamicPDF.CmykColor(CodeCyan / 100, CodeMagenta / 100, CodeYellow / 100, CodeBlack / 100)
                 Dim KolorCinka As New ceTe.DynamicPDF.SpotColorInk(kkSpotName, KolorCk)
-                kolor0 = New ceTe.DynamicPDF.SpotColor(kkSpotTinta, KolorCinka)
+                kolor0 = New ceTe.DynamicPDF.SpotColor(kkSpotTinta / 100, KolorCinka)
                 If kkSpotName = "Registration Marks" Then
-                    kolor0 = New ceTe.DynamicPDF.SpotColor(kkSpotTinta, ImpositionState.CutMarkInk)
+                    kolor0 = New ceTe.DynamicPDF.SpotColor(kkSpotTinta / 100, ImpositionState.CutMarkInk)
                 End If
 
 
@@ -310,14 +310,6 @@ Partial Public Class Dodatkowe_EAN13_v1
                     FileClose(1)
                     CP.Visible = False
                     CP.Value = 0
-                    Try
-                        Process.Start(Path.GetDirectoryName(Sciezka), TopMost)
-                        Process.Start(Sciezka, TopMost)
-                    Catch ex As Exception
-                        FileClose(1)
-                        CP.Visible = False
-                        CP.Value = 0
-                    End Try
                 End If
             End If
 
