@@ -86,11 +86,11 @@ Partial Public Class Dodatkowe_EAN13_v1
             ' the separation.
             Dim clr As New CmykColor(CSng(BackgroundCyan / 100), CSng(BackgroundMagenta / 100), CSng(BackgroundYellow / 100), CSng(BackgroundBlack / 100))
             Dim tint As New SpotColorInk(ktSpotName, clr)
-            BgColor = New SpotColor(ktSpotTinta, tint)
+            BgColor = New SpotColor(CSng(ktSpotTinta / 100), tint)
             ' Registration reuses the shared cut-mark ink instead of a new ink of that name, and
             ' it is never written to FontCache.
             If ktSpotName = "Registration" Then
-                BgColor = New SpotColor(ktSpotTinta, ImpositionState.CutMarkInk)
+                BgColor = New SpotColor(CSng(ktSpotTinta / 100), ImpositionState.CutMarkInk)
             End If
             ' Remove before Add replaces any earlier entry for the same ink name. The entry is
             ' stored as "C,M,Y,K", for example "100,0,50,0".
@@ -106,9 +106,9 @@ Partial Public Class Dodatkowe_EAN13_v1
         If kkSpot = True Then
             Dim clr As New CmykColor(CSng(CodeCyan / 100), CSng(CodeMagenta / 100), CSng(CodeYellow / 100), CSng(CodeBlack / 100))
             Dim tint As New SpotColorInk(kkSpotName, clr)
-            BCcolor = New SpotColor(kkSpotTinta, tint)
+            BCcolor = New SpotColor(CSng(kkSpotTinta / 100), tint)
             If kkSpotName = "Registration" Then
-                BCcolor = New SpotColor(kkSpotTinta, ImpositionState.CutMarkInk)
+                BCcolor = New SpotColor(CSng(kkSpotTinta / 100), ImpositionState.CutMarkInk)
             End If
             If kkSpotName <> "Registration" Then SettingsExporter.FontCache.Remove(kkSpotName)
             If kkSpotName <> "Registration" Then SettingsExporter.FontCache.Add(kkSpotName, CodeCyan & "," & CodeMagenta & "," & CodeYellow & "," & CodeBlack)
@@ -261,8 +261,8 @@ Partial Public Class Dodatkowe_EAN13_v1
                 ' Errors from opening the folder or the viewer are ignored, because the PDF has
                 ' already been written.
                 Try
-                    Process.Start(IO.Path.GetDirectoryName(directory), TopMost)
-                    Process.Start(directory, TopMost)
+                    Process.Start(IO.Path.GetDirectoryName(directory))
+                    Process.Start(directory)
                 Catch ex As Exception
                 End Try
             End If
