@@ -164,7 +164,7 @@ Partial Public Class Dodatkowe_Falcownica_OK
 
         Try
             ' If opening the file fails, the error is ignored and the saved file stays in place.
-            Process.Start(System.IO.Path.GetDirectoryName(_currentFilePath) + StringTable.StringTable.LookupString(43462) + System.IO.Path.GetFileNameWithoutExtension(_currentFilePath) + SettingsExporter.OutputFileSuffix + StringTable.StringTable.LookupString(43468), CStr(Me.TopMost))
+            Process.Start(System.IO.Path.GetDirectoryName(_currentFilePath) + StringTable.StringTable.LookupString(43462) + System.IO.Path.GetFileNameWithoutExtension(_currentFilePath) + SettingsExporter.OutputFileSuffix + StringTable.StringTable.LookupString(43468))
         Catch ex As Exception
 
         End Try
