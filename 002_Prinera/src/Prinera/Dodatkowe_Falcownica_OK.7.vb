@@ -30,7 +30,7 @@ Partial Public Class Dodatkowe_Falcownica_OK
         ' height, starting at FoldMarkOffset.
         MyPage.Elements.Add(New ceTe.DynamicPDF.PageElements.Line(xstart + dlugosc, ImpositionState.FoldMarkOffset, xstart + dlugosc, ImpositionState.FoldMarkOffset + SettingsExporter.CurrentPage.TrimBox.Height, 0.5, MyPen, LineStyle.Dash))
 
-        If dlugosc > 8 Then
+        If dlugosc > 8 * SettingsExporter.UnitScale Then
             ' Each arrowhead is a closed, filled triangle 2 units long and 2 units wide, with its
             ' tip on the line end.
             Dim MyPath As ceTe.DynamicPDF.PageElements.Path = New ceTe.DynamicPDF.PageElements.Path(xstart, ystart, MyPen, MyPen, 0, LineStyle.Solid, True)
@@ -51,7 +51,7 @@ Partial Public Class Dodatkowe_Falcownica_OK
 
             Dim MyTBox As ceTe.DynamicPDF.PageElements.Label = New ceTe.DynamicPDF.PageElements.Label(Math.Round(dlugosc * SettingsExporter.ScaleFactor, 1), xstart, ystart - 2.5 * SettingsExporter.UnitScale, dlugosc, 5 * SettingsExporter.UnitScale, _captionFont, 10, ceTe.DynamicPDF.TextAlign.Right, _captionColor)
 
-            Dim dlugoscT = _captionFont.GetTextWidth(dlugosc, 10)
+            Dim dlugoscT = _captionFont.GetTextWidth(Math.Round(dlugosc * SettingsExporter.ScaleFactor, 1), 10)
             ' This bar is 5 units thick and centred on the line. Its width is the measured text
             ' width plus 1 unit on each side. With dlugosc 100, text width 12 and UnitScale 1, it
             ' runs from xstart+43 to xstart+57.
@@ -62,8 +62,8 @@ Partial Public Class Dodatkowe_Falcownica_OK
         Else
             ' Example with ScaleFactor and UnitScale both 1 and dlugosc 5.5: the ceiling gives 6,
             ' and 6+1 > 5.5, so 5 ticks are drawn at 1 to 5 units.
-            Dim ile_lini As Integer = Math.Ceiling(dlugosc * SettingsExporter.ScaleFactor)
-            If ile_lini + 1 * SettingsExporter.UnitScale > dlugosc Then
+            Dim ile_lini As Integer = Math.Ceiling(dlugosc / SettingsExporter.UnitScale)
+            If (ile_lini + 1) * SettingsExporter.UnitScale > dlugosc Then
                 ile_lini = ile_lini - 1
             End If
 
