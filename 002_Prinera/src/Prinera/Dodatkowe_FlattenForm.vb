@@ -50,6 +50,7 @@ Public Class Dodatkowe_FlattenForm
             ' For example, C:\Scans\a.pdf becomes C:\Scans\a - Roz.pdf, next to the source file.
             fn_output = Path.GetDirectoryName(pdfpath) & "\" & Path.GetFileNameWithoutExtension(pdfpath) & " - Roz.pdf"
 
+            Try
             Dim doc As New ceTe.DynamicPDF.Merger.MergeDocument(pdfpath)
             doc.Form.Output = ceTe.DynamicPDF.Forms.FormOutput.Flatten
             doc.Producer = SettingsExport.SettingsExporter.ProducerName
@@ -77,11 +78,16 @@ Public Class Dodatkowe_FlattenForm
             End If
             If Form_Opcje.SB_Linearyzacja.Value Then doc.PdfFormat = ceTe.DynamicPDF.PdfFormat.Linearized
             doc.Draw(fn_output)
+            Catch ex As Exception
+                Cursor.Current = Cursors.Default
+                SettingsExport.SettingsExporter.ShowMessageDialog(ex.Message, My.Resources.ResourceStrings.txtKomunikat, "", "", "0", "?"c, False)
+                Exit Sub
+            End Try
 
             Try
                 ' If opening the folder or the output fails, the error is ignored.
-                Process.Start(Path.GetDirectoryName(fn_output), CStr(Me.TopMost))
-                Process.Start(fn_output, CStr(Me.TopMost))
+                Process.Start(Path.GetDirectoryName(fn_output))
+                Process.Start(fn_output)
             Catch ex As Exception
             End Try
             Cursor.Current = Cursors.Default
@@ -119,7 +125,7 @@ Public Class Dodatkowe_FlattenForm
         If FolderBrowserDialog1.ShowDialog = DialogResult.OK Then
             Cursor.Current = Cursors.WaitCursor
             ' Only the top level of the folder is searched.
-            Dim tablica As String() = IO.Directory.GetFiles(FolderBrowserDialog1.SelectedPath, "*.pdf")
+            Dim tablica As String() = Array.FindAll(IO.Directory.GetFiles(FolderBrowserDialog1.SelectedPath, "*.pdf"), Function(f) LCase(IO.Path.GetExtension(f)) = ".pdf")
             ' Clears any Escape pressed before this batch started, so it does not stop the new run
             ' at once.
             przerwanie = False
