@@ -129,7 +129,7 @@ Partial Public Class Dodatkowe_GeneratorPaskow
         Dim _tooltipy_Udzial As String = ""
 
         For i As Integer = 0 To 11
-            If CellColors(i).ToString.ToLower = "cmyk" Then
+            If TypeOf CellColors(i) Is SpotColor Then
                 Dim spot As SpotColor = CellColors(i)
                 _tooltipy_Nazwa = _upperSpotInks(i).Name & " - udział: " & (spot.Tint * 100) & " %"
             End If
@@ -139,7 +139,7 @@ Partial Public Class Dodatkowe_GeneratorPaskow
                 _tooltipy_Nazwa = "C: " & (color4.C * 100) & ", M: " & (color4.M * 100) & ", Y: " & (color4.Y * 100) & ", K: " & (color4.K * 100)
             End If
 
-            If LowerCellColors(i).ToString.ToLower = "cmyk" Then
+            If TypeOf LowerCellColors(i) Is SpotColor Then
                 Dim spot As SpotColor = LowerCellColors(i)
                 _tooltipy_Udzial = _lowerSpotInks(i).Name & " - udział: " & (spot.Tint * 100) & " %"
             End If
@@ -366,13 +366,12 @@ Partial Public Class Dodatkowe_GeneratorPaskow
 
             If ImpositionState.IsOutputFileLocked = False Then
                 Try
-                    Dim fsfFileStream As FileStream = New FileStream(Me.SaveFileDialogPDF.FileName, FileMode.Create)
-                    SecondPdfStream.Seek(0, SeekOrigin.Begin)
-                    SecondPdfStream.WriteTo(fsfFileStream)
-                    ' The stream is closed once written; only a redraw of the strip preview
-                    ' creates a new one.
-                    SecondPdfStream.Close()
-                    fsfFileStream.Close()
+                    Using fsfFileStream As FileStream = New FileStream(Me.SaveFileDialogPDF.FileName, FileMode.Create)
+                        SecondPdfStream.Seek(0, SeekOrigin.Begin)
+                        SecondPdfStream.WriteTo(fsfFileStream)
+                    End Using
+                    ' The stream stays open once written, so it can be saved again; a redraw of
+                    ' the strip preview replaces it.
                     ' Set only after the PDF has been written, so a failed write leaves the
                     ' previous path.
                     NewStripFilePath = SaveFileDialogPDF.FileName
@@ -382,6 +381,7 @@ Partial Public Class Dodatkowe_GeneratorPaskow
                         ZapiszPasekCCS(System.IO.Path.Combine(System.IO.Path.GetDirectoryName(SaveFileDialogPDF.FileName), System.IO.Path.GetFileNameWithoutExtension(SaveFileDialogPDF.FileName) & ".css"))
                     End If
                 Catch ex As Exception
+                    SettingsExporter.ShowMessageDialog(ex.Message, My.Resources.ResourceStrings.txtOstrzezenie, "", "", "", "!"c, False)
                 End Try
             End If
         End If
