@@ -33,8 +33,14 @@ Partial Public Class Dodatkowe_GeneratorPaskow
 
             Dim Plik_CCS As New IO.FileStream(OpenFileDialogCCS.FileName, IO.FileMode.Open, IO.FileAccess.Read)
 
-            _stripDefinition.Load(Plik_CCS)
-            Plik_CCS.Close()
+            Try
+                _stripDefinition.Load(Plik_CCS)
+            Catch
+                Cursor.Current = Cursors.Default
+                Throw
+            Finally
+                Plik_CCS.Close()
+            End Try
 
             ' The sequence preview is closed and hidden before the controls change, and is redrawn
             ' only after all twelve patches are loaded.
@@ -46,8 +52,8 @@ Partial Public Class Dodatkowe_GeneratorPaskow
 
             ' Stored sizes are multiplied by SettingsExporter.ScaleFactor for display; the file
             ' keeps the unscaled value.
-            nud_PaskiSzerokoscKostki.Value = Single.Parse(_stripDefinition.GetElementsByTagName("nmUNSzerokoscKostki")(0).InnerText.Replace(".", ","), Globalization.CultureInfo.InvariantCulture) * SettingsExporter.ScaleFactor
-            nud_PaskiWysokoscKostki.Value = Single.Parse(_stripDefinition.GetElementsByTagName("nmUNWysokoscKostki")(0).InnerText.Replace(".", ","), Globalization.CultureInfo.InvariantCulture) * SettingsExporter.ScaleFactor
+            nud_PaskiSzerokoscKostki.Value = Single.Parse(_stripDefinition.GetElementsByTagName("nmUNSzerokoscKostki")(0).InnerText.Replace(",", "."), Globalization.CultureInfo.InvariantCulture) * SettingsExporter.ScaleFactor
+            nud_PaskiWysokoscKostki.Value = Single.Parse(_stripDefinition.GetElementsByTagName("nmUNWysokoscKostki")(0).InnerText.Replace(",", "."), Globalization.CultureInfo.InvariantCulture) * SettingsExporter.ScaleFactor
             nud_PaskiIloscStref.Value = CInt(_stripDefinition.GetElementsByTagName("nmUNIloscStref")(0).InnerText)
             sb_PaskiRysujDolne.Value = _stripDefinition.GetElementsByTagName("bdRysujDolnePas")(0).InnerText
 
@@ -190,7 +196,7 @@ Partial Public Class Dodatkowe_GeneratorPaskow
     ''' Reads the node on every call, so values come from the file, unscaled.
     ''' </summary>
     Function NodeSng(NodeName As String) As Single
-        Return Single.Parse(_stripDefinition.GetElementsByTagName(NodeName)(0).InnerText.Replace(".", ","), Globalization.CultureInfo.InvariantCulture)
+        Return Single.Parse(_stripDefinition.GetElementsByTagName(NodeName)(0).InnerText.Replace(",", "."), Globalization.CultureInfo.InvariantCulture)
     End Function
 
     Function NodeInt(NodeName As String) As Integer
