@@ -622,7 +622,7 @@ Partial Class Dodatkowe_GeneratorPaskow
         '
         'SaveFileDialogPDF
         '
-        Me.SaveFileDialogPDF.DefaultExt = "CCS"
+        Me.SaveFileDialogPDF.DefaultExt = "pdf"
         resources.ApplyResources(Me.SaveFileDialogPDF, "SaveFileDialogPDF")
         Me.SaveFileDialogPDF.RestoreDirectory = True
         '
