@@ -72,6 +72,12 @@ Public Class Dodatkowe_KonwersjaBitmap
                     CP.Value = 0
                     CP.Visible = False
                     Przerwac = False
+                    Tlp2.Visible = True
+                    If ListaPlikowError.Items.Count > 0 Then
+                        Lbl_ListaPlikowError.Visible = True
+                        Lbl_ListaPlikowError.Text = My.Resources.ResourceStrings.txtBlad & ":" & ListaPlikowError.Items.Count & " sztuk"
+                        SplitContainer1.SplitterDistance = CInt(SplitContainer1.Width / 2)
+                    End If
                     Exit Sub
                 End If
                 Przerwac = False
