@@ -258,6 +258,7 @@ Partial Public Class Dodatkowe_KreatorK
         ' This is cleared at the start and not set again in this method.
         _isPreviewReady = False
         Dim myReader As StreamReader = New StreamReader(plik)
+        Try
         Dim r As Integer = 1
         Dim wiersz() As String
         ' The first whitespace-separated token of the first line is the number of lines that
@@ -365,8 +366,10 @@ Partial Public Class Dodatkowe_KreatorK
         sb_GlowkaPodKolumnami.Value = wiersz(0)
         sb_DniTygodniaKolorKolumn.Value = wiersz(1)
         sb_ImieninyKolorDnia.Value = wiersz(2)
-        nud_Spad.Value = wiersz(3)
-        myReader.Close()
+        nud_Spad.Value = Decimal.Parse(wiersz(3).Replace(",", "."), System.Globalization.CultureInfo.InvariantCulture)
+        Finally
+            myReader.Close()
+        End Try
     End Sub
 End Class
 End Namespace
