@@ -47,7 +47,7 @@ Partial Public Class Dodatkowe_KreatorK
             ' A slot with ab_Kolorowe_Tlo False is labelled with its four percentage values. A
             ' True slot is labelled with the colour name and shade.
             If ab_Kolorowe_Tlo(_fillColorIndex) = False Then
-                btn_KolorWypelnienia.Text = btn_KolorWypelnienia.SubItems("be" & CStr(_fillColorIndex)).Text & " (white) [" & CStr(FirstColorComponent(_fillColorIndex)) & "%]-[" & CStr(GreenValues(_fillColorIndex)) & "%]-[" & CStr(BlueValues(_fillColorIndex)) & "%]-[" & CStr(AlphaValues(_fillColorIndex))
+                btn_KolorWypelnienia.Text = btn_KolorWypelnienia.SubItems("be" & CStr(_fillColorIndex)).Text & " (white) [" & CStr(FirstColorComponent(_fillColorIndex)) & "%]-[" & CStr(GreenValues(_fillColorIndex)) & "%]-[" & CStr(BlueValues(_fillColorIndex)) & "%]-[" & CStr(AlphaValues(_fillColorIndex)) & "%]"
             End If
             If ab_Kolorowe_Tlo(_fillColorIndex) = True Then
                 btn_KolorWypelnienia.Text = btn_KolorWypelnienia.SubItems("be" & CStr(_fillColorIndex)).Text & " - " & ColorNames(_fillColorIndex) & "-{" & My.Resources.ResourceStrings.txtOdcien & "=" & CStr(ShadeLevels(_fillColorIndex)) & "}"
@@ -79,7 +79,7 @@ Partial Public Class Dodatkowe_KreatorK
     Private Sub SelectTextElement(ByVal d As Object, ByVal e As System.EventArgs) Handles EditItem2.Click, EditItem1.Click, EditItem4.Click, EditItem7.Click, EditItem8.Click, EditItem6.Click, EditItem10.Click, EditItem9.Click, EditItem3.Click, EditItem5.Click, EditItem13.Click, PresetItem11.Click, PresetItem14.Click, PresetItem12.Click, PresetItem15.Click
         ' The number in the sender's name picks the slot in every per-element array below, so each
         ' array needs an entry for every "be" item.
-        al_Wybrany_element = CInt(Val(d.Name.ToString.Replace("DotNetBar.ButtonItem: be", "")))
+        al_Wybrany_element = CInt(Val(d.Name.ToString.Replace("be", "")))
 
         cb_NameFont.Text = _openTypeFonts(al_Wybrany_element).Name
         btn_ElementTekstowy.Text = ColorItems(al_Wybrany_element).Text
@@ -127,7 +127,7 @@ Partial Public Class Dodatkowe_KreatorK
             ShadeLevels(17) = ImpositionState.SpotTint
 
             If ab_Kolorowe_Tlo(17) = False Then
-                btn_KolorRamki.Text = "[" & CStr(FirstColorComponent(17)) & "%]-[" & CStr(GreenValues(17)) & "%]-[" & CStr(BlueValues(17)) & "%]-[" & CStr(AlphaValues(17))
+                btn_KolorRamki.Text = "[" & CStr(FirstColorComponent(17)) & "%]-[" & CStr(GreenValues(17)) & "%]-[" & CStr(BlueValues(17)) & "%]-[" & CStr(AlphaValues(17)) & "%]"
             End If
             If ab_Kolorowe_Tlo(17) = True Then btn_KolorRamki.Text = ColorNames(17) & "-{" & My.Resources.ResourceStrings.txtOdcien & "=" & CStr(ShadeLevels(17)) & "}"
 
