@@ -64,9 +64,8 @@ Partial Public Class Dodatkowe_KreatorK
             StrmWr.WriteLine(nud_SzerArkusz.Value.ToString(CultureInfo.InvariantCulture) + StringTable.StringTable.LookupString(40474) + nud_WysArkusz.Value.ToString(CultureInfo.InvariantCulture) + StringTable.StringTable.LookupString(40474) + nud_Boczek.Value.ToString(CultureInfo.InvariantCulture) + StringTable.StringTable.LookupString(40474) + nud_Glowka.Value.ToString(CultureInfo.InvariantCulture) + StringTable.StringTable.LookupString(40474) + nud_Top.Value.ToString(CultureInfo.InvariantCulture) + StringTable.StringTable.LookupString(40474) + nud_Left.Value.ToString(CultureInfo.InvariantCulture) + StringTable.StringTable.LookupString(40474) + nud_Bottom.Value.ToString(CultureInfo.InvariantCulture) + StringTable.StringTable.LookupString(40474) + nud_Right.Value.ToString(CultureInfo.InvariantCulture))
             StrmWr.WriteLine(sb_RysujTabele.Value & StringTable.StringTable.LookupString(40474) & nud_GruboscKreski.Value.ToString(CultureInfo.InvariantCulture))
 
-            ' nud_Spad is written with & and read with CType, which both use the current culture,
-            ' unlike the invariant-culture numbers above.
-            StrmWr.WriteLine(sb_GlowkaPodKolumnami.Value & StringTable.StringTable.LookupString(40474) & sb_DniTygodniaKolorKolumn.Value & StringTable.StringTable.LookupString(40474) & sb_ImieninyKolorDnia.Value & StringTable.StringTable.LookupString(40474) & nud_Spad.Value)
+            ' nud_Spad is written and read with the invariant culture, like the numbers above.
+            StrmWr.WriteLine(sb_GlowkaPodKolumnami.Value & StringTable.StringTable.LookupString(40474) & sb_DniTygodniaKolorKolumn.Value & StringTable.StringTable.LookupString(40474) & sb_ImieninyKolorDnia.Value & StringTable.StringTable.LookupString(40474) & nud_Spad.Value.ToString(CultureInfo.InvariantCulture))
 
 
             Cursor.Current = Cursors.Default
@@ -195,7 +194,7 @@ Partial Public Class Dodatkowe_KreatorK
             sb_GlowkaPodKolumnami.Value = CBool(tt(0))
             sb_DniTygodniaKolorKolumn.Value = CBool(tt(1))
             sb_ImieninyKolorDnia.Value = CBool(tt(2))
-            nud_Spad.Value = CType(tt(3), Decimal)
+            nud_Spad.Value = Decimal.Parse(tt(3).Replace(StringTable.StringTable.LookupString(40490), StringTable.StringTable.LookupString(40496)), CultureInfo.InvariantCulture)
 
 
             StrmWr.Close()
@@ -231,6 +230,7 @@ Partial Public Class Dodatkowe_KreatorK
             ' Values assigned before the failing line stay applied. The flag reset and preview
             ' redraw below still run.
             StrmWr.Close()
+            SettingsExport.SettingsExporter.ShowMessageDialog(ex.Message, My.Resources.ResourceStrings.txtKomunikat, StringTable.StringTable.LookupString(40466), "", "", "!"c, False)
 
         End Try
         Me._isPreviewReady = True
