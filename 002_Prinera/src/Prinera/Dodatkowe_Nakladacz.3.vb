@@ -200,6 +200,7 @@ Partial Public Class Dodatkowe_Nakladacz
             ' unchanged.
             If BasePdfPath = "" Then
                 Me.Enabled = True
+                IsInitialized = True
                 Exit Sub
             End If
 
