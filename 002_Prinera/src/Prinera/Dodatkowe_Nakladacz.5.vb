@@ -15,30 +15,30 @@ Partial Public Class Dodatkowe_Nakladacz
         ' before this call is overwritten and left at the last counter value. One line is drawn
         ' per millimetre: 2.8346456692913384 is 72/25.4, the PDF points in 1 mm, so 10 mm lands at
         ' 28.35 pt.
-        For ImpositionState.OutputPageCount = 0 To H_strony
+        For ImpositionState.OutputPageCount = 0 To H_strony / 2.8346456692913384
             MyPage.Elements.Add(New Line(ImpositionState.OutputPageCount * 2.8346456692913384, 0, ImpositionState.OutputPageCount * 2.8346456692913384, V_strony + 0 * 2.8346456692913384, 0.1, kolor))
         Next
 
         ' Every 5 mm a thicker 0.3 line is drawn over the 0.1 line already at that position.
-        For ImpositionState.OutputPageCount = 0 To H_strony Step 5
+        For ImpositionState.OutputPageCount = 0 To H_strony / 2.8346456692913384 Step 5
             MyPage.Elements.Add(New Line(ImpositionState.OutputPageCount * 2.8346456692913384, 0, ImpositionState.OutputPageCount * 2.8346456692913384, V_strony + 0 * 2.8346456692913384, 0.3, kolor))
         Next
 
         ' Every 10 mm a 0.6 line is drawn over both thinner ones, so 0, 10, 20... mm carry three
         ' stacked lines.
-        For ImpositionState.OutputPageCount = 0 To H_strony Step 10
+        For ImpositionState.OutputPageCount = 0 To H_strony / 2.8346456692913384 Step 10
             MyPage.Elements.Add(New Line(ImpositionState.OutputPageCount * 2.8346456692913384, 0, ImpositionState.OutputPageCount * 2.8346456692913384, V_strony + 0 * 2.8346456692913384, 0.6, kolor))
         Next
 
-        For ImpositionState.OutputPageCount = 0 To (V_strony + 0)
+        For ImpositionState.OutputPageCount = 0 To (V_strony + 0) / 2.8346456692913384
             MyPage.Elements.Add(New Line(0, ImpositionState.OutputPageCount * 2.8346456692913384, H_strony + 0 * 2.8346456692913384, ImpositionState.OutputPageCount * 2.8346456692913384, 0.1, kolor))
         Next
 
-        For ImpositionState.OutputPageCount = 0 To (V_strony + 0) Step 5
+        For ImpositionState.OutputPageCount = 0 To (V_strony + 0) / 2.8346456692913384 Step 5
             MyPage.Elements.Add(New Line(0, ImpositionState.OutputPageCount * 2.8346456692913384, H_strony + 0 * 2.8346456692913384, ImpositionState.OutputPageCount * 2.8346456692913384, 0.3, kolor))
         Next
 
-        For ImpositionState.OutputPageCount = 0 To (V_strony + 0) Step 10
+        For ImpositionState.OutputPageCount = 0 To (V_strony + 0) / 2.8346456692913384 Step 10
             MyPage.Elements.Add(New Line(0, ImpositionState.OutputPageCount * 2.8346456692913384, H_strony + 0 * 2.8346456692913384, ImpositionState.OutputPageCount * 2.8346456692913384, 0.6, kolor))
         Next
     End Sub
@@ -316,27 +316,27 @@ Partial Public Class Dodatkowe_Nakladacz
         Dim i, n As Integer
 
         n = 0
-        ' Squares are placed at every 1-unit step, but each is 1 mm (about 2.83 pt) wide.
-        ' Neighbouring squares therefore overlap, and later ones paint over earlier ones.
-        For i = 0 To (CurrentPage.Dimensions.Width * 2.8346456692913384)
-            For n = 0 To (CurrentPage.Dimensions.Height * 2.8346456692913384)
+        ' Squares are placed at every 1 mm step, and each is 1 mm (about 2.83 pt) wide.
+        ' Neighbouring squares therefore touch without overlapping.
+        For i = 0 To (CurrentPage.Dimensions.Width / 2.8346456692913384)
+            For n = 0 To (CurrentPage.Dimensions.Height / 2.8346456692913384)
                 ' The colour follows the parity of the row and column. Colour A is used when both
                 ' have the same parity and B when they differ, which gives the alternating
                 ' checker.
                 If n Mod 2 = 0 Then
                     If i Mod 2 = 0 Then
-                        MyPage.Elements.Add(New Rectangle(i, n, (1 * 2.8346457), (1 * 2.8346457), 0, _checkerColorA))
+                        MyPage.Elements.Add(New Rectangle(i * 2.8346457, n * 2.8346457, (1 * 2.8346457), (1 * 2.8346457), 0, _checkerColorA))
                     End If
                     If i Mod 2 = 1 Then
-                        MyPage.Elements.Add(New Rectangle(i, n, (1 * 2.8346457), (1 * 2.8346457), 0, _checkerColorB))
+                        MyPage.Elements.Add(New Rectangle(i * 2.8346457, n * 2.8346457, (1 * 2.8346457), (1 * 2.8346457), 0, _checkerColorB))
                     End If
                 End If
                 If n Mod 2 = 1 Then
                     If i Mod 2 = 0 Then
-                        MyPage.Elements.Add(New Rectangle(i, n, (1 * 2.8346457), (1 * 2.8346457), 0, _checkerColorB))
+                        MyPage.Elements.Add(New Rectangle(i * 2.8346457, n * 2.8346457, (1 * 2.8346457), (1 * 2.8346457), 0, _checkerColorB))
                     End If
                     If i Mod 2 = 1 Then
-                        MyPage.Elements.Add(New Rectangle(i, n, (1 * 2.8346457), (1 * 2.8346457), 0, _checkerColorA))
+                        MyPage.Elements.Add(New Rectangle(i * 2.8346457, n * 2.8346457, (1 * 2.8346457), (1 * 2.8346457), 0, _checkerColorA))
                     End If
                 End If
             Next
