@@ -38,7 +38,10 @@ Partial Public Class Dodatkowe_Nakladacz
                 Do Until App.Geometry.ImpositionState.TryPrepareOutputFile(nazwapliku)
                     If App.Geometry.ImpositionState.IsOutputFileLocked Then Exit Do
                 Loop
-                If App.Geometry.ImpositionState.IsOutputFileLocked Then GoTo Zabezpieczenie
+                If App.Geometry.ImpositionState.IsOutputFileLocked Then
+                    _isLoading = False
+                    GoTo Zabezpieczenie
+                End If
                 _cancelRequested = False
 
                 Cursor.Current = Cursors.WaitCursor
@@ -55,6 +58,8 @@ Partial Public Class Dodatkowe_Nakladacz
                         ProgressIndicator.Visible = False
                         RootLayoutPanel.Visible = False
                         RootLayoutPanel.Dock = DockStyle.None
+                        Cursor.Current = Cursors.Default
+                        _isLoading = False
                         Exit Sub
                     Else
                         _cancelRequested = False
