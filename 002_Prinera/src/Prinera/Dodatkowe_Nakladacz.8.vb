@@ -32,6 +32,7 @@ Partial Public Class Dodatkowe_Nakladacz
                 If Odczyt <> StringTable.StringTable.LookupString(50132) Then
                     SettingsExport.SettingsExporter.ShowMessageDialog(My.Resources.ResourceStrings.txtPlik_nie_Nakladacz, My.Resources.ResourceStrings.txtOstrzezenie & StringTable.StringTable.LookupString(40474) & Path.GetFileName(SelectedFilePath), StringTable.StringTable.LookupString(40466), "", "", "!"c, False)
                     sR.Close()
+                    IsInitialized = True
                     Exit Sub
                 End If
 
@@ -43,6 +44,7 @@ Partial Public Class Dodatkowe_Nakladacz
                 If CInt(Odczyt.Replace(StringTable.StringTable.LookupString(40496), "")) > CInt(My.Application.Info.Version.ToString.Replace(StringTable.StringTable.LookupString(40496), "")) Then
                     SettingsExport.SettingsExporter.ShowMessageDialog(My.Resources.ResourceStrings.txtPlik_z_nowszej_wersji & StringTable.StringTable.LookupString(43368) & Odczyt & StringTable.StringTable.LookupString(50168) & My.Resources.ResourceStrings.txtUaktualnij_program, My.Resources.ResourceStrings.txtOstrzezenie, StringTable.StringTable.LookupString(40466), "", "", "!"c, False)
                     sR.Close()
+                    IsInitialized = True
                     Exit Sub
                 End If
 
@@ -357,6 +359,7 @@ Partial Public Class Dodatkowe_Nakladacz
                 sR.Close()
             Catch ex As Exception
                 sR.Close()
+                SettingsExport.SettingsExporter.ShowMessageDialog(My.Resources.ResourceStrings.txtPlik_nie_Nakladacz, My.Resources.ResourceStrings.txtOstrzezenie & StringTable.StringTable.LookupString(40474) & Path.GetFileName(SelectedFilePath), StringTable.StringTable.LookupString(40466), "", "", "!"c, False)
             End Try
 
             IsInitialized = True
