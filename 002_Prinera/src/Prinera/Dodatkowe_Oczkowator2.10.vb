@@ -20,6 +20,7 @@ Partial Public Class Dodatkowe_Oczkowator2
 
     Sub OdczytajBiezaceUstawienia_Oczkowator(ByVal plik As String)
         Dim RDplik As New StreamReader(plik)
+        Try
 
         Dim bufor As String
         bufor = RDplik.ReadLine()
@@ -128,7 +129,9 @@ Partial Public Class Dodatkowe_Oczkowator2
             sb_RysujOczka.Value = True
         End Try
 
-        RDplik.Close()
+        Finally
+            RDplik.Close()
+        End Try
     End Sub
 
     ''' <summary>
@@ -353,6 +356,7 @@ Partial Public Class Dodatkowe_Oczkowator2
         Else
             _flagOne = False
         End If
+        Me.Cursor = Cursors.Default
         Me.Refresh()
     End Sub
 
