@@ -343,7 +343,7 @@ Partial Public Class Dodatkowe_Oczkowator2
                             End If
 
                         Next
-                        pond = Math.Round((prawy - lewy) / (nud_Bottom.Value - 2 + 1) * SettingsExporter.ScaleFactor, 0)
+                        pond = Math.Round((prawy - lewy - odstep) / (nud_Bottom.Value - 2 + 1) * SettingsExporter.ScaleFactor, 0)
                     End If
 
 
@@ -629,9 +629,9 @@ Partial Public Class Dodatkowe_Oczkowator2
 
             If sb_RamkaBrutto.Value Then
                 ' The gross frame starts one marker thickness in from the top-left corner, and its
-                ' width and height are reduced by one thickness only.
+                ' width and height are reduced by two thicknesses, one for each side.
                 strona.Elements.Add(New Rectangle(nud_GruboscMarkera.Value / 1 * SettingsExporter.UnitScale, nud_GruboscMarkera.Value / 1 * SettingsExporter.UnitScale,
-                                   _cornerRadius - (nud_GruboscMarkera.Value / 1 * SettingsExporter.UnitScale), _lineWidth - (nud_GruboscMarkera.Value / 1 * SettingsExporter.UnitScale),
+                                   _cornerRadius - (nud_GruboscMarkera.Value * 2 * SettingsExporter.UnitScale), _lineWidth - (nud_GruboscMarkera.Value * 2 * SettingsExporter.UnitScale),
                                    obrysColor, 1 * SettingsExporter.UnitScale, LineStyle.Solid))
             End If
 
