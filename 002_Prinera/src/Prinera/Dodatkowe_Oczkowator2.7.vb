@@ -477,7 +477,7 @@ Partial Public Class Dodatkowe_Oczkowator2
                         ' The gross frame is inset by the nud_GruboscMarkera value rather than by
                         ' _countThirteen.
                         If sb_RamkaBrutto.Value = True Then
-                            pagekliszy1.Elements.Add(New Rectangle(nud_GruboscMarkera.Value / 1 * SettingsExporter.UnitScale, nud_GruboscMarkera.Value / 1 * SettingsExporter.UnitScale, _cornerRadius - nud_GruboscMarkera.Value / 1 * SettingsExporter.UnitScale, _lineWidth - nud_GruboscMarkera.Value / 1 * SettingsExporter.UnitScale, kolorOczekaZielony, 1 * SettingsExporter.UnitScale, LineStyle.Solid))
+                            pagekliszy1.Elements.Add(New Rectangle(nud_GruboscMarkera.Value / 1 * SettingsExporter.UnitScale, nud_GruboscMarkera.Value / 1 * SettingsExporter.UnitScale, _cornerRadius - nud_GruboscMarkera.Value * 2 * SettingsExporter.UnitScale, _lineWidth - nud_GruboscMarkera.Value * 2 * SettingsExporter.UnitScale, kolorOczekaZielony, 1 * SettingsExporter.UnitScale, LineStyle.Solid))
                         End If
 
                         'Dodanie opisu
@@ -534,6 +534,7 @@ Partial Public Class Dodatkowe_Oczkowator2
                         Do Until ImpositionState.TryPrepareOutputFile(_headerText) = True
                             If ImpositionState.IsOutputFileLocked = True Then
                                 Cursor = Cursors.Default
+                                Form_PasekWykonajPloterownica.Close()
                                 Exit Sub
                             End If
                         Loop
@@ -542,6 +543,7 @@ Partial Public Class Dodatkowe_Oczkowator2
                         ' still stops the run.
                         If ImpositionState.IsOutputFileLocked = True Then
                             Cursor = Cursors.Default
+                            Form_PasekWykonajPloterownica.Close()
                             Exit Sub
                         End If
 
@@ -557,6 +559,7 @@ Partial Public Class Dodatkowe_Oczkowator2
                             End If
                             Cursor = Cursors.Default
                             Me.Visible = True
+                            Form_PasekWykonajPloterownica.Close()
                             Exit Sub
                         End Try
 
@@ -696,6 +699,7 @@ Partial Public Class Dodatkowe_Oczkowator2
                                             If ImpositionState.IsOutputFileLocked = True Then
                                                 Cursor = Cursors.Default
                                                 Me.Visible = True
+                                                Form_PasekWykonajPloterownica.Close()
                                                 Exit Sub
                                             End If
                                         Loop
@@ -703,6 +707,7 @@ Partial Public Class Dodatkowe_Oczkowator2
                                         If ImpositionState.IsOutputFileLocked = True Then
                                             Cursor = Cursors.Default
                                             Me.Visible = True
+                                            Form_PasekWykonajPloterownica.Close()
                                             Exit Sub
                                         End If
 
@@ -718,6 +723,7 @@ Partial Public Class Dodatkowe_Oczkowator2
                                             plikpdfout = Nothing
                                             Cursor = Cursors.Default
                                             Me.Visible = True
+                                            Form_PasekWykonajPloterownica.Close()
                                             Exit Sub
                                         End Try
 
@@ -740,8 +746,8 @@ Partial Public Class Dodatkowe_Oczkowator2
                 ' ignored.
                 Form_PasekWykonajPloterownica.Close()
                 Try
-                    Process.Start(_headerText, TopMost)
-                    Process.Start(System.IO.Path.GetDirectoryName(_headerText), TopMost)
+                    Process.Start(_headerText)
+                    Process.Start(System.IO.Path.GetDirectoryName(_headerText))
                 Catch ex As Exception
                 End Try
                 Refresh()
