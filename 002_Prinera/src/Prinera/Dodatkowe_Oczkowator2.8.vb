@@ -68,7 +68,7 @@ Partial Class Dodatkowe_Oczkowator2
             ' Each settings line below sits at a fixed position, and fields are split by ";".
             ' Whatever reads this file must expect the same order and field count.
             Dim Plik As String = SettingsExporter.BasePath & "\" & "Dodatkowy_oczkowator_ustawienia.dat"
-            Dim objWriter As New System.IO.StreamWriter(Plik)
+            Using objWriter As New System.IO.StreamWriter(Plik)
             ' The first line records the program version as "w" followed by major;minor.
             objWriter.WriteLine("w" & CStr(My.Application.Info.Version.Major) & ";" & CStr(My.Application.Info.Version.Minor))
             objWriter.WriteLine(CStr(nud_SpadPlik.Value) & ";" & CStr(nud_SpadDodany.Value) & ";" & CStr(sb_WypelnienieWycinkiem.Value) & ";" & CStr(NUD_SWL.Value) & ";" & CStr(NUD_OWL.Value))
@@ -85,6 +85,7 @@ Partial Class Dodatkowe_Oczkowator2
             objWriter.WriteLine(CStr(_contourShade) & ";" & CStr(_contourRed) & ";" & CStr(_contourAlpha) & ";" & CStr(_contourGreen) & ";" & CStr(_contourBlue) & ";" & _contourColorName.Replace(";", "%") & ";" & CStr(_contourTint))
             objWriter.WriteLine(sb_RysujOczka.Value)
             objWriter.Close()
+            End Using
             System.Windows.Forms.Cursor.Current = Cursors.Default
         Catch ex As Exception
             SettingsExporter.ShowMessageDialog(My.Resources.ResourceStrings.txtNie_mozna_zapisac_ustawien_do_pliku & StringTable.StringTable.LookupString(64340), My.Resources.ResourceStrings.txtKomunikat, StringTable.StringTable.LookupString(40466), "", "", "!"c, False)
