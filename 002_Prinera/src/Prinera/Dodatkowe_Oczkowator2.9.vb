@@ -315,8 +315,8 @@ Partial Class Dodatkowe_Oczkowator2
         If nud_CiecPI.Value > 0 Then
             ' The range is first widened to the full length so the new Value is inside it.
             ' NumericUpDown rejects a Value outside Minimum..Maximum.
-            nud_KLewa.Minimum = 0
-            nud_KLewa.Maximum = CInt(_cornerRadius) * SettingsExporter.ScaleFactor
+            nud_KLewa.Minimum = Math.Min(nud_KLewa.Minimum, Math.Min(0D, CDec(CInt(_intArrayOne(nud_NrKorektyPI.Value) * SettingsExporter.ScaleFactor))))
+            nud_KLewa.Maximum = Math.Max(nud_KLewa.Maximum, Math.Max(CDec(CInt(_cornerRadius) * SettingsExporter.ScaleFactor), CDec(CInt(_intArrayOne(nud_NrKorektyPI.Value) * SettingsExporter.ScaleFactor))))
             ' Assigning Value raises ValueChanged if the number changes.
             ' OnPiCorrectionValueChanged then writes it back through UnitScale and redraws.
             nud_KLewa.Value = CInt(_intArrayOne(nud_NrKorektyPI.Value) * SettingsExporter.ScaleFactor)
@@ -361,8 +361,8 @@ Partial Class Dodatkowe_Oczkowator2
         ' Same order as the other edge: widen to the full length, set Value, then narrow to plus
         ' or minus 100 around it.
         If nud_CiecPZ.Value > 0 Then
-            nud_KGora.Minimum = 0
-            nud_KGora.Maximum = CInt(_lineWidth) * SettingsExporter.ScaleFactor
+            nud_KGora.Minimum = Math.Min(nud_KGora.Minimum, Math.Min(0D, CDec(CInt(_columnCounts(nud_NrKorektyPZ.Value) * SettingsExporter.ScaleFactor))))
+            nud_KGora.Maximum = Math.Max(nud_KGora.Maximum, Math.Max(CDec(CInt(_lineWidth) * SettingsExporter.ScaleFactor), CDec(CInt(_columnCounts(nud_NrKorektyPZ.Value) * SettingsExporter.ScaleFactor))))
             nud_KGora.Value = CInt(_columnCounts(nud_NrKorektyPZ.Value) * SettingsExporter.ScaleFactor)
             nud_KGora.Minimum = (CInt(_columnCounts(nud_NrKorektyPZ.Value) * SettingsExporter.ScaleFactor) - 100)
             nud_KGora.Maximum = (CInt(_columnCounts(nud_NrKorektyPZ.Value) * SettingsExporter.ScaleFactor) + 100)
@@ -396,8 +396,8 @@ Partial Class Dodatkowe_Oczkowator2
             mem = _flagOne
             _flagOne = False
 
-            nud_KLewa.Minimum = 0
-            nud_KLewa.Maximum = CInt(_cornerRadius) * SettingsExporter.ScaleFactor
+            nud_KLewa.Minimum = Math.Min(nud_KLewa.Minimum, Math.Min(0D, CDec(CInt(_intArrayOne(nud_NrKorektyPI.Value) * SettingsExporter.ScaleFactor))))
+            nud_KLewa.Maximum = Math.Max(nud_KLewa.Maximum, Math.Max(CDec(CInt(_cornerRadius) * SettingsExporter.ScaleFactor), CDec(CInt(_intArrayOne(nud_NrKorektyPI.Value) * SettingsExporter.ScaleFactor))))
             nud_KLewa.Value = CInt(_intArrayOne(nud_NrKorektyPI.Value) * SettingsExporter.ScaleFactor)
             nud_KLewa.Minimum = (CInt(_intArrayOne(nud_NrKorektyPI.Value) * SettingsExporter.ScaleFactor) - 100)
             nud_KLewa.Maximum = (CInt(_intArrayOne(nud_NrKorektyPI.Value) * SettingsExporter.ScaleFactor) + 100)
@@ -420,8 +420,8 @@ Partial Class Dodatkowe_Oczkowator2
             mem = _flagOne
             _flagOne = False
 
-            nud_KGora.Minimum = 0
-            nud_KGora.Maximum = CInt(_lineWidth) * SettingsExporter.ScaleFactor
+            nud_KGora.Minimum = Math.Min(nud_KGora.Minimum, Math.Min(0D, CDec(CInt(_columnCounts(nud_NrKorektyPZ.Value) * SettingsExporter.ScaleFactor))))
+            nud_KGora.Maximum = Math.Max(nud_KGora.Maximum, Math.Max(CDec(CInt(_lineWidth) * SettingsExporter.ScaleFactor), CDec(CInt(_columnCounts(nud_NrKorektyPZ.Value) * SettingsExporter.ScaleFactor))))
             nud_KGora.Value = CInt(_columnCounts(nud_NrKorektyPZ.Value) * SettingsExporter.ScaleFactor)
             nud_KGora.Minimum = (CInt(_columnCounts(nud_NrKorektyPZ.Value) * SettingsExporter.ScaleFactor) - 100)
             nud_KGora.Maximum = (CInt(_columnCounts(nud_NrKorektyPZ.Value) * SettingsExporter.ScaleFactor) + 100)
