@@ -17,7 +17,7 @@ Partial Public Class Dodatkowe_Ploterownica
     ''' </summary>
     Private Sub OnScaleFactorChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles nud_WysokoscWartosc.ValueChanged, nud_SzerokoscWartosc.ValueChanged
         If _isUpdating Then Exit Sub
-        Me.xmlInterface.GetElementsByTagName(sender.name.ToString)(0).InnerText = CStr(sender.Value * SettingsExporter.UnitScale).ToString(Globalization.CultureInfo.InvariantCulture)
+        Me.xmlInterface.GetElementsByTagName(sender.name.ToString)(0).InnerText = Convert.ToString(sender.Value * SettingsExporter.UnitScale, Globalization.CultureInfo.InvariantCulture)
         ' Recalculate before refreshing the panel description so it shows the new result.
         Oblicz_Skalowanie(True)
         Me.DodajOpisExPanelSkalowanie()
@@ -28,7 +28,7 @@ Partial Public Class Dodatkowe_Ploterownica
     ''' </summary>
     Private Sub OnFieldValueChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles nud_ProcentWysokosc.ValueChanged, nud_ProcentSzerokosc.ValueChanged
         If _isUpdating Then Exit Sub
-        Me.xmlInterface.GetElementsByTagName(sender.name.ToString)(0).InnerText = CStr(sender.Value).ToString(Globalization.CultureInfo.InvariantCulture)
+        Me.xmlInterface.GetElementsByTagName(sender.name.ToString)(0).InnerText = Convert.ToString(sender.Value, Globalization.CultureInfo.InvariantCulture)
         Oblicz_Skalowanie(True)
         Me.DodajOpisExPanelSkalowanie()
     End Sub
@@ -145,7 +145,7 @@ Partial Public Class Dodatkowe_Ploterownica
             Klawisz.Text = "C:" & CStr(ImpositionState.GapHeight) & " ; M:" & CStr(ImpositionState.RowGap) & " ; Y:" & CStr(ImpositionState.PrintCopies) & " ; K:" & CStr(ImpositionState.ColumnGap)
         End If
 
-        xmlInterface.GetElementsByTagName(NazwaNode)(0).ChildNodes(0).InnerText = kolor_cmyk_rgb.ToString
+        xmlInterface.GetElementsByTagName(NazwaNode)(0).ChildNodes(0).InnerText = If(ImpositionState.IsFlipped, "spot", "kolor")
         ' The CMYK percentages are saved for both colour kinds.
         xmlInterface.GetElementsByTagName(NazwaNode)(0).ChildNodes(2).InnerText = CStr(CInt(ImpositionState.GapHeight))
         xmlInterface.GetElementsByTagName(NazwaNode)(0).ChildNodes(3).InnerText = CStr(CInt(ImpositionState.RowGap))
