@@ -17,8 +17,8 @@ Partial Public Class Dodatkowe_Ploterownica
         If ReadBool(StringTable.StringTable.LookupString(67162)) Then
             ' The percentage applies to the crop box, so a width of 595 at 50 gives 297.5. The
             ' invariant culture keeps a decimal point in the XML whatever the user's locale.
-            xmlInterface.GetElementsByTagName(StringTable.StringTable.LookupString(67352))(0).InnerText = CStr((SettingsExporter.CurrentPage.CropBox.Width / 100) * ReadFloat(StringTable.StringTable.LookupString(67266))).ToString(Globalization.CultureInfo.InvariantCulture)
-            xmlInterface.GetElementsByTagName(StringTable.StringTable.LookupString(67310))(0).InnerText = CStr((SettingsExporter.CurrentPage.CropBox.Height / 100) * ReadFloat(StringTable.StringTable.LookupString(67224))).ToString(Globalization.CultureInfo.InvariantCulture)
+            xmlInterface.GetElementsByTagName(StringTable.StringTable.LookupString(67352))(0).InnerText = ((SettingsExporter.CurrentPage.CropBox.Width / 100) * ReadFloat(StringTable.StringTable.LookupString(67266))).ToString(Globalization.CultureInfo.InvariantCulture)
+            xmlInterface.GetElementsByTagName(StringTable.StringTable.LookupString(67310))(0).InnerText = ((SettingsExporter.CurrentPage.CropBox.Height / 100) * ReadFloat(StringTable.StringTable.LookupString(67224))).ToString(Globalization.CultureInfo.InvariantCulture)
 
             ' Save and restore the guard rather than clearing it, so a nested call never switches
             ' it off while an outer update is still running. Setting a control's Value raises its
@@ -35,15 +35,15 @@ Partial Public Class Dodatkowe_Ploterownica
         ' set, nothing is recomputed here.
         If ReadBool(StringTable.StringTable.LookupString(67162)) = False Then
             If ReadBool(StringTable.StringTable.LookupString(67396)) = False And ReadBool(StringTable.StringTable.LookupString(67432)) = False Then
-                xmlInterface.GetElementsByTagName(StringTable.StringTable.LookupString(67352))(0).InnerText = CStr(CSng(nud_SzerokoscWartosc.Value) * SettingsExporter.UnitScale).ToString(Globalization.CultureInfo.InvariantCulture)
-                xmlInterface.GetElementsByTagName(StringTable.StringTable.LookupString(67310))(0).InnerText = CStr(CSng(nud_WysokoscWartosc.Value) * SettingsExporter.UnitScale).ToString(Globalization.CultureInfo.InvariantCulture)
+                xmlInterface.GetElementsByTagName(StringTable.StringTable.LookupString(67352))(0).InnerText = (CSng(nud_SzerokoscWartosc.Value) * SettingsExporter.UnitScale).ToString(Globalization.CultureInfo.InvariantCulture)
+                xmlInterface.GetElementsByTagName(StringTable.StringTable.LookupString(67310))(0).InnerText = (CSng(nud_WysokoscWartosc.Value) * SettingsExporter.UnitScale).ToString(Globalization.CultureInfo.InvariantCulture)
 
                 Dim previousUpdating As Boolean = _isUpdating
                 _isUpdating = True
                 xmlInterface.GetElementsByTagName(StringTable.StringTable.LookupString(67266))(0).InnerText =
-                    (ReadFloat(StringTable.StringTable.LookupString(67352)) / SettingsExporter.CurrentPage.CropBox.Width) * 100.0!
+                    ((ReadFloat(StringTable.StringTable.LookupString(67352)) / SettingsExporter.CurrentPage.CropBox.Width) * 100.0!).ToString(Globalization.CultureInfo.InvariantCulture)
                 xmlInterface.GetElementsByTagName(StringTable.StringTable.LookupString(67224))(0).InnerText =
-                    (ReadFloat(StringTable.StringTable.LookupString(67310)) / SettingsExporter.CurrentPage.CropBox.Height) * 100.0!
+                    ((ReadFloat(StringTable.StringTable.LookupString(67310)) / SettingsExporter.CurrentPage.CropBox.Height) * 100.0!).ToString(Globalization.CultureInfo.InvariantCulture)
                 nud_ProcentSzerokosc.Value = ReadFloat(StringTable.StringTable.LookupString(67266))
                 nud_ProcentWysokosc.Value = ReadFloat(StringTable.StringTable.LookupString(67224))
                 _isUpdating = previousUpdating
@@ -52,10 +52,10 @@ Partial Public Class Dodatkowe_Ploterownica
             ' Height leads and width follows by the same ratio. A 600 by 800 box set to height 400
             ' gives a ratio of 0.5, a width of 300 and 50 for both percentages.
             If ReadBool(StringTable.StringTable.LookupString(67396)) And ReadBool(StringTable.StringTable.LookupString(67432)) = False Then
-                xmlInterface.GetElementsByTagName(StringTable.StringTable.LookupString(67310))(0).InnerText = CStr(CSng(nud_WysokoscWartosc.Value) * SettingsExporter.UnitScale).ToString(Globalization.CultureInfo.InvariantCulture)
+                xmlInterface.GetElementsByTagName(StringTable.StringTable.LookupString(67310))(0).InnerText = (CSng(nud_WysokoscWartosc.Value) * SettingsExporter.UnitScale).ToString(Globalization.CultureInfo.InvariantCulture)
 
                 _heightScale = (ReadFloat(StringTable.StringTable.LookupString(67310)) / SettingsExporter.CurrentPage.CropBox.Height)
-                xmlInterface.GetElementsByTagName(StringTable.StringTable.LookupString(67352))(0).InnerText = CStr(SettingsExporter.CurrentPage.CropBox.Width * _heightScale).ToString(Globalization.CultureInfo.InvariantCulture)
+                xmlInterface.GetElementsByTagName(StringTable.StringTable.LookupString(67352))(0).InnerText = (SettingsExporter.CurrentPage.CropBox.Width * _heightScale).ToString(Globalization.CultureInfo.InvariantCulture)
 
                 Dim previousUpdating As Boolean = _isUpdating
                 _isUpdating = True
@@ -64,9 +64,9 @@ Partial Public Class Dodatkowe_Ploterownica
 
 
                 xmlInterface.GetElementsByTagName(StringTable.StringTable.LookupString(67266))(0).InnerText =
-                    (ReadFloat(StringTable.StringTable.LookupString(67352)) / SettingsExporter.CurrentPage.CropBox.Width) * 100.0!
+                    ((ReadFloat(StringTable.StringTable.LookupString(67352)) / SettingsExporter.CurrentPage.CropBox.Width) * 100.0!).ToString(Globalization.CultureInfo.InvariantCulture)
                 xmlInterface.GetElementsByTagName(StringTable.StringTable.LookupString(67224))(0).InnerText =
-                    (ReadFloat(StringTable.StringTable.LookupString(67310)) / SettingsExporter.CurrentPage.CropBox.Height) * 100.0!
+                    ((ReadFloat(StringTable.StringTable.LookupString(67310)) / SettingsExporter.CurrentPage.CropBox.Height) * 100.0!).ToString(Globalization.CultureInfo.InvariantCulture)
                 nud_ProcentSzerokosc.Value = ReadFloat(StringTable.StringTable.LookupString(67266))
                 nud_ProcentWysokosc.Value = ReadFloat(StringTable.StringTable.LookupString(67224))
                 _isUpdating = previousUpdating
@@ -74,10 +74,10 @@ Partial Public Class Dodatkowe_Ploterownica
             End If
             ' This mirrors the branch above, with width leading and height derived from its ratio.
             If ReadBool(StringTable.StringTable.LookupString(67396)) = False And ReadBool(StringTable.StringTable.LookupString(67432)) Then
-                xmlInterface.GetElementsByTagName(StringTable.StringTable.LookupString(67352))(0).InnerText = CStr(CSng(nud_SzerokoscWartosc.Value) * SettingsExporter.UnitScale).ToString(Globalization.CultureInfo.InvariantCulture)
+                xmlInterface.GetElementsByTagName(StringTable.StringTable.LookupString(67352))(0).InnerText = (CSng(nud_SzerokoscWartosc.Value) * SettingsExporter.UnitScale).ToString(Globalization.CultureInfo.InvariantCulture)
 
                 _scaleY = (ReadFloat(StringTable.StringTable.LookupString(67352)) / SettingsExporter.CurrentPage.CropBox.Width)
-                xmlInterface.GetElementsByTagName(StringTable.StringTable.LookupString(67310))(0).InnerText = CStr(SettingsExporter.CurrentPage.CropBox.Height * _scaleY).ToString(Globalization.CultureInfo.InvariantCulture)
+                xmlInterface.GetElementsByTagName(StringTable.StringTable.LookupString(67310))(0).InnerText = (SettingsExporter.CurrentPage.CropBox.Height * _scaleY).ToString(Globalization.CultureInfo.InvariantCulture)
 
                 Dim previousUpdating As Boolean = _isUpdating
                 _isUpdating = True
@@ -85,9 +85,9 @@ Partial Public Class Dodatkowe_Ploterownica
                 nud_WysokoscWartosc.Value = (ReadFloat(StringTable.StringTable.LookupString(67310)) * SettingsExporter.ScaleFactor)
 
                 xmlInterface.GetElementsByTagName(StringTable.StringTable.LookupString(67266))(0).InnerText =
-                    (ReadFloat(StringTable.StringTable.LookupString(67352)) / SettingsExporter.CurrentPage.CropBox.Width) * 100.0!
+                    ((ReadFloat(StringTable.StringTable.LookupString(67352)) / SettingsExporter.CurrentPage.CropBox.Width) * 100.0!).ToString(Globalization.CultureInfo.InvariantCulture)
                 xmlInterface.GetElementsByTagName(StringTable.StringTable.LookupString(67224))(0).InnerText =
-                    (ReadFloat(StringTable.StringTable.LookupString(67310)) / SettingsExporter.CurrentPage.CropBox.Height) * 100.0!
+                    ((ReadFloat(StringTable.StringTable.LookupString(67310)) / SettingsExporter.CurrentPage.CropBox.Height) * 100.0!).ToString(Globalization.CultureInfo.InvariantCulture)
                 nud_ProcentSzerokosc.Value = ReadFloat(StringTable.StringTable.LookupString(67266))
                 nud_ProcentWysokosc.Value = ReadFloat(StringTable.StringTable.LookupString(67224))
                 _isUpdating = previousUpdating
