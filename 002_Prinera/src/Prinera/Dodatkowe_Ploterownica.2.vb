@@ -18,7 +18,7 @@ Partial Class Dodatkowe_Ploterownica
     ''' </summary>
     Private Sub OnSettingValueChanged(sender As Object, e As System.EventArgs)
         If _isUpdating = True Then Exit Sub
-        xmlInterface.GetElementsByTagName(sender.Tag.ToString)(0).InnerText = CStr(sender.Value * SettingsExport.SettingsExporter.UnitScale).ToString(Globalization.CultureInfo.InvariantCulture)
+        xmlInterface.GetElementsByTagName(sender.Tag.ToString)(0).InnerText = Convert.ToString(sender.Value * SettingsExport.SettingsExporter.UnitScale, Globalization.CultureInfo.InvariantCulture)
 
         ' Saves the flag and restores it afterwards instead of clearing it, so a call made while
         ' an outer update is running leaves that update's guard in place.
@@ -41,12 +41,12 @@ Partial Class Dodatkowe_Ploterownica
         End If
         ' Raising a Minimum or lowering a Maximum can clamp a control's Value while events are
         ' suppressed, so all five values are written back from the controls again.
-        xmlInterface.GetElementsByTagName("MarkerRozmiar")(0).InnerText = CStr(Convert.ToSingle(nud_MarkerRozmiar.Value) * SettingsExport.SettingsExporter.UnitScale).ToString(Globalization.CultureInfo.InvariantCulture)
-        xmlInterface.GetElementsByTagName("MarkerGrubosc")(0).InnerText = CStr(Convert.ToSingle(nud_MarkerGrubosc.Value) * SettingsExport.SettingsExporter.UnitScale).ToString(Globalization.CultureInfo.InvariantCulture)
+        xmlInterface.GetElementsByTagName("MarkerRozmiar")(0).InnerText = (Convert.ToSingle(nud_MarkerRozmiar.Value) * SettingsExport.SettingsExporter.UnitScale).ToString(Globalization.CultureInfo.InvariantCulture)
+        xmlInterface.GetElementsByTagName("MarkerGrubosc")(0).InnerText = (Convert.ToSingle(nud_MarkerGrubosc.Value) * SettingsExport.SettingsExporter.UnitScale).ToString(Globalization.CultureInfo.InvariantCulture)
 
-        xmlInterface.GetElementsByTagName("MarginesCzolowy")(0).InnerText = CStr(Convert.ToSingle(nud_MarginesCzolowy.Value) * SettingsExport.SettingsExporter.UnitScale).ToString(Globalization.CultureInfo.InvariantCulture)
-        xmlInterface.GetElementsByTagName("MarginesLewyPrawy")(0).InnerText = CStr(Convert.ToSingle(nud_MarginesLewyPrawy.Value) * SettingsExport.SettingsExporter.UnitScale).ToString(Globalization.CultureInfo.InvariantCulture)
-        xmlInterface.GetElementsByTagName("MarginesTylny")(0).InnerText = CStr(Convert.ToSingle(nud_MarginesTylny.Value) * SettingsExport.SettingsExporter.UnitScale).ToString(Globalization.CultureInfo.InvariantCulture)
+        xmlInterface.GetElementsByTagName("MarginesCzolowy")(0).InnerText = (Convert.ToSingle(nud_MarginesCzolowy.Value) * SettingsExport.SettingsExporter.UnitScale).ToString(Globalization.CultureInfo.InvariantCulture)
+        xmlInterface.GetElementsByTagName("MarginesLewyPrawy")(0).InnerText = (Convert.ToSingle(nud_MarginesLewyPrawy.Value) * SettingsExport.SettingsExporter.UnitScale).ToString(Globalization.CultureInfo.InvariantCulture)
+        xmlInterface.GetElementsByTagName("MarginesTylny")(0).InnerText = (Convert.ToSingle(nud_MarginesTylny.Value) * SettingsExport.SettingsExporter.UnitScale).ToString(Globalization.CultureInfo.InvariantCulture)
 
         _isUpdating = FlagaTemp
         Narysuj_podglad()
@@ -54,7 +54,7 @@ Partial Class Dodatkowe_Ploterownica
 
     Private Sub nud_MarkerRozmiar_ValueChanged(sender As Object, e As System.EventArgs)
         If _isUpdating = True Then Exit Sub
-        xmlInterface.GetElementsByTagName(sender.Tag.ToString)(0).InnerText = CStr(sender.Value)
+        xmlInterface.GetElementsByTagName(sender.Tag.ToString)(0).InnerText = Convert.ToString(sender.Value * SettingsExport.SettingsExporter.UnitScale, Globalization.CultureInfo.InvariantCulture)
         DodajOpisExPanelMarker()
         Narysuj_podglad()
 
@@ -62,7 +62,7 @@ Partial Class Dodatkowe_Ploterownica
 
     Private Sub OnMarginSettingChanged(sender As Object, e As System.EventArgs)
         If _isUpdating = True Then Exit Sub
-        xmlInterface.GetElementsByTagName(sender.Tag.ToString)(0).InnerText = CStr(sender.Value * SettingsExport.SettingsExporter.UnitScale).ToString(Globalization.CultureInfo.InvariantCulture)
+        xmlInterface.GetElementsByTagName(sender.Tag.ToString)(0).InnerText = Convert.ToString(sender.Value * SettingsExport.SettingsExporter.UnitScale, Globalization.CultureInfo.InvariantCulture)
         DodajOpisExPanelMarginesy()
         Narysuj_podglad()
     End Sub
