@@ -334,8 +334,10 @@ Partial Public Class Dodatkowe_Ploterownica
             End If
         End If
         ' Swaps the rotated file in under the input's name.
-        File.Delete(Plik)
-        Rename(tempFileName, Plik)
+        If File.Exists(tempFileName) Then
+            File.Delete(Plik)
+            Rename(tempFileName, Plik)
+        End If
     End Sub
 
     Private Sub OnSwapOrientationClick(d As Object, e As EventArgs)
