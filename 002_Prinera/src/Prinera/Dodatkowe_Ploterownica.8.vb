@@ -93,12 +93,12 @@ Partial Public Class Dodatkowe_Ploterownica
 
             ' The stored value is the control value times UnitScale, written with InvariantCulture
             ' so it always uses a dot as the decimal separator.
-            Me.xmlInterface.GetElementsByTagName("Marker_Rozmiar")(0).InnerText = CStr(Convert.ToSingle(nud_MarkerRozmiar.Value) * SettingsExport.SettingsExporter.UnitScale).ToString(CultureInfo.InvariantCulture)
-            Me.xmlInterface.GetElementsByTagName("Marker_Grubosc")(0).InnerText = CStr(Convert.ToSingle(nud_MarkerGrubosc.Value) * SettingsExport.SettingsExporter.UnitScale).ToString(CultureInfo.InvariantCulture)
+            Me.xmlInterface.GetElementsByTagName("Marker_Rozmiar")(0).InnerText = (Convert.ToSingle(nud_MarkerRozmiar.Value) * SettingsExport.SettingsExporter.UnitScale).ToString(CultureInfo.InvariantCulture)
+            Me.xmlInterface.GetElementsByTagName("Marker_Grubosc")(0).InnerText = (Convert.ToSingle(nud_MarkerGrubosc.Value) * SettingsExport.SettingsExporter.UnitScale).ToString(CultureInfo.InvariantCulture)
 
-            Me.xmlInterface.GetElementsByTagName("MarginesCzolowy")(0).InnerText = CStr(Convert.ToSingle(nud_MarginesCzolowy.Value) * SettingsExport.SettingsExporter.UnitScale).ToString(CultureInfo.InvariantCulture)
-            Me.xmlInterface.GetElementsByTagName("MarginesLewyPrawy")(0).InnerText = CStr(Convert.ToSingle(nud_MarginesLewyPrawy.Value) * SettingsExport.SettingsExporter.UnitScale).ToString(CultureInfo.InvariantCulture)
-            Me.xmlInterface.GetElementsByTagName("MarginesTylny")(0).InnerText = CStr(Convert.ToSingle(nud_MarginesTylny.Value) * SettingsExport.SettingsExporter.UnitScale).ToString(CultureInfo.InvariantCulture)
+            Me.xmlInterface.GetElementsByTagName("MarginesCzolowy")(0).InnerText = (Convert.ToSingle(nud_MarginesCzolowy.Value) * SettingsExport.SettingsExporter.UnitScale).ToString(CultureInfo.InvariantCulture)
+            Me.xmlInterface.GetElementsByTagName("MarginesLewyPrawy")(0).InnerText = (Convert.ToSingle(nud_MarginesLewyPrawy.Value) * SettingsExport.SettingsExporter.UnitScale).ToString(CultureInfo.InvariantCulture)
+            Me.xmlInterface.GetElementsByTagName("MarginesTylny")(0).InnerText = (Convert.ToSingle(nud_MarginesTylny.Value) * SettingsExport.SettingsExporter.UnitScale).ToString(CultureInfo.InvariantCulture)
 
             Me._isUpdating = tmpBool
 
