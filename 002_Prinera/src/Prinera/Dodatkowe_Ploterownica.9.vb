@@ -11,6 +11,7 @@ Partial Class Dodatkowe_Ploterownica
     Sub PrzywrocWartosciKontrolek()
         Dim wasUpdating As Boolean
         wasUpdating = _isUpdating : _isUpdating = True
+        Try
         ' A radio button is checked only on an exact match. Any other stored value leaves the
         ' group's current selection unchanged.
         If ReadInt("PLOTE_ROT_IN") = 0 Then rbIn0.Checked = True
@@ -123,7 +124,9 @@ Partial Class Dodatkowe_Ploterownica
         DodajOpisExPanelMarker()
         DodajOpisExPanelMarginesy()
 
-        _isUpdating = wasUpdating
+        Finally
+            _isUpdating = wasUpdating
+        End Try
     End Sub
     ''' <summary>
     ''' Reads the first element with the tag. XmlNodeList returns Nothing for a missing index, so an
@@ -175,7 +178,7 @@ Partial Class Dodatkowe_Ploterownica
 
         If _isUpdating = False Then
             If sender.Checked = True Then
-                If rbIn0.Checked = True Then xmlInterface.GetElementsByTagName("PLOTE_ROT_IN")(0).InnerText = "Wszystkie"
+                If rbIn0.Checked = True Then xmlInterface.GetElementsByTagName("PLOTE_ROT_IN")(0).InnerText = "0"
                 If rbIn90.Checked = True Then xmlInterface.GetElementsByTagName("PLOTE_ROT_IN")(0).InnerText = "90"
                 If rbIn180.Checked = True Then xmlInterface.GetElementsByTagName("PLOTE_ROT_IN")(0).InnerText = "180"
                 If rbIn270.Checked = True Then xmlInterface.GetElementsByTagName("PLOTE_ROT_IN")(0).InnerText = "270"
@@ -191,7 +194,7 @@ Partial Class Dodatkowe_Ploterownica
 
         If _isUpdating = False Then
             If sender.Checked = True Then
-                If rbOut0.Checked = True Then xmlInterface.GetElementsByTagName("PLOTE_ROT_OUT")(0).InnerText = "Wszystkie"
+                If rbOut0.Checked = True Then xmlInterface.GetElementsByTagName("PLOTE_ROT_OUT")(0).InnerText = "0"
                 If rbOut90.Checked = True Then xmlInterface.GetElementsByTagName("PLOTE_ROT_OUT")(0).InnerText = "90"
                 If rbOut180.Checked = True Then xmlInterface.GetElementsByTagName("PLOTE_ROT_OUT")(0).InnerText = "180"
                 If rbOut270.Checked = True Then xmlInterface.GetElementsByTagName("PLOTE_ROT_OUT")(0).InnerText = "270"
@@ -218,6 +221,7 @@ Partial Class Dodatkowe_Ploterownica
                 Dim wasUpdating As Boolean
                 wasUpdating = _isUpdating : _isUpdating = True
                 sb_PropWysokosc.Value = False
+                nud_WysokoscWartosc.Enabled = True
                 ' Assigning a Boolean to InnerText stores "False", which ReadBool reads back.
                 xmlInterface.GetElementsByTagName("PLOTE_SKALUJ_PROP_Y")(0).InnerText = False
                 _isUpdating = wasUpdating
@@ -268,6 +272,7 @@ Partial Class Dodatkowe_Ploterownica
                 Dim wasUpdating As Boolean
                 wasUpdating = _isUpdating : _isUpdating = True
                 sb_PropSzerokosc.Value = False
+                nud_SzerokoscWartosc.Enabled = True
                 xmlInterface.GetElementsByTagName("PLOTE_SKALUJ_PROP_X")(0).InnerText = False
                 _isUpdating = wasUpdating
             End If
