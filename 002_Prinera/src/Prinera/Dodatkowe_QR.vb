@@ -148,12 +148,12 @@ Public Class Dodatkowe_QR
                 Dim kolorCmyk As CmykColor = New CmykColor(C_ktSpot / 100, M_ktSpot / 100, Y_ktSpot / 100, K_ktSpot / 100)
 
                 Dim spotK As SpotColorInk = New SpotColorInk(ktSpotName, kolorCmyk)
-                KolorTla = New SpotColor(ktSpotTinta, spotK)
+                KolorTla = New SpotColor(ktSpotTinta / 100, spotK)
 
                 ' The name "All" uses the shared ImpositionState.CutMarkInk instead of a new ink
                 ' built from the CMYK values above.
                 If ktSpotName = "All" Then
-                    KolorTla = New SpotColor(ktSpotTinta, ImpositionState.CutMarkInk)
+                    KolorTla = New SpotColor(ktSpotTinta / 100, ImpositionState.CutMarkInk)
                 End If
 
                 If ktSpotName <> "All" Then
@@ -177,10 +177,10 @@ Public Class Dodatkowe_QR
                 Dim kolorCmyk As CmykColor = New CmykColor(C_kkSpot / 100, M_kkSpot / 100, Y_kkSpot / 100, K_kkSpot / 100)
 
                 Dim spotK As SpotColorInk = New SpotColorInk(kkSpotName, kolorCmyk)
-                KolorKodu = New SpotColor(kkSpotTinta, spotK)
+                KolorKodu = New SpotColor(kkSpotTinta / 100, spotK)
 
                 If kkSpotName = "All" Then
-                    KolorKodu = New SpotColor(kkSpotTinta, ImpositionState.CutMarkInk)
+                    KolorKodu = New SpotColor(kkSpotTinta / 100, ImpositionState.CutMarkInk)
                 End If
 
                 If kkSpotName <> "All" Then
@@ -349,17 +349,6 @@ Public Class Dodatkowe_QR
                     FileClose(1)
                     ProgressCircle.Visible = False
                     ProgressCircle.Value = 0
-
-                    Try
-                        Process.Start(System.IO.Path.GetDirectoryName(SCIEZKA), TopMost)
-                        Process.Start(SCIEZKA, TopMost)
-
-                    Catch ex As Exception
-                        FileClose(1)
-                        ProgressCircle.Visible = False
-                        ProgressCircle.Value = 0
-
-                    End Try
                 End If
             End If
 
@@ -670,7 +659,7 @@ Public Class Dodatkowe_QR
             If Not ktSpot Then btn_KolorTla.Text = My.Resources.ResourceStrings.txtKolor_tla & ": " & C_ktSpot & "," & M_ktSpot & "," & Y_ktSpot & "," & K_ktSpot
 
             ' Spot colours are shown by ink name and tint instead of CMYK values.
-            If ktSpot Then btn_KolorTla.Text = My.Resources.ResourceStrings.txtKolor_tla & ": " & ktSpotName & ", " & My.Resources.ResourceStrings.txtOdcien & ": " & ktSpotTinta & "%%"
+            If ktSpot Then btn_KolorTla.Text = My.Resources.ResourceStrings.txtKolor_tla & ": " & ktSpotName & ", " & My.Resources.ResourceStrings.txtOdcien & ": " & ktSpotTinta & "%"
 
         End If
 
@@ -702,7 +691,7 @@ Public Class Dodatkowe_QR
 
 
             If Not kkSpot Then btn_KolorKodu.Text = My.Resources.ResourceStrings.txtKolor_kodu & ": " & C_kkSpot & "," & M_kkSpot & "," & Y_kkSpot & "," & K_kkSpot
-            If kkSpot Then btn_KolorKodu.Text = My.Resources.ResourceStrings.txtKolor_kodu & ": " & kkSpotName & ", " & My.Resources.ResourceStrings.txtOdcien & ": " & kkSpotTinta & "%%"
+            If kkSpot Then btn_KolorKodu.Text = My.Resources.ResourceStrings.txtKolor_kodu & ": " & kkSpotName & ", " & My.Resources.ResourceStrings.txtOdcien & ": " & kkSpotTinta & "%"
 
         End If
 
@@ -733,10 +722,10 @@ Public Class Dodatkowe_QR
             Dim cmykColor2 As CmykColor = New CmykColor(C_ktSpot / 100, M_ktSpot / 100, Y_ktSpot / 100, K_ktSpot / 100)
 
             Dim spotK As SpotColorInk = New SpotColorInk(ktSpotName, cmykColor2)
-            KolorTla = New SpotColor(ktSpotTinta, spotK)
+            KolorTla = New SpotColor(ktSpotTinta / 100, spotK)
 
             If ktSpotName = "All" Then
-                KolorTla = New SpotColor(ktSpotTinta, ImpositionState.CutMarkInk)
+                KolorTla = New SpotColor(ktSpotTinta / 100, ImpositionState.CutMarkInk)
             End If
 
             If ktSpotName <> "All" Then
@@ -758,10 +747,10 @@ Public Class Dodatkowe_QR
             Dim cmykColor2 As CmykColor = New CmykColor(C_kkSpot / 100, M_kkSpot / 100, Y_kkSpot / 100, K_kkSpot / 100)
 
             Dim spotK As SpotColorInk = New SpotColorInk(kkSpotName, cmykColor2)
-            KolorKodu = New SpotColor(kkSpotTinta, spotK)
+            KolorKodu = New SpotColor(kkSpotTinta / 100, spotK)
 
             If kkSpotName = "All" Then
-                KolorKodu = New SpotColor(kkSpotTinta, ImpositionState.CutMarkInk)
+                KolorKodu = New SpotColor(kkSpotTinta / 100, ImpositionState.CutMarkInk)
             End If
 
             If kkSpotName <> "All" Then
