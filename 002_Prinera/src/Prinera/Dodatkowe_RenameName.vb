@@ -32,10 +32,15 @@ Public Class Dodatkowe_RenameName
                 Directory.CreateDirectory(Folder_Docelowy)
             End If
         Catch ex As Exception
-
+            SettingsExport.SettingsExporter.ShowMessageDialog(ex.Message, My.Resources.ResourceStrings.txtKomunikat, "", "", "OK", "?"c, False)
+            CP.Value = 0
+            CP.Visible = False
+            Tlp2.Visible = True
+            Me.Refresh()
+            Exit Sub
         End Try
         ' GetFiles is not recursive, so files in the new output folder are not listed.
-        Dim pdffiles() As String = Directory.GetFiles(Folder_Zrodlowy, "*.pdf") 'tablica plików '<--- single file extension
+        Dim pdffiles() As String = Array.FindAll(Directory.GetFiles(Folder_Zrodlowy, "*.pdf"), Function(f) LCase(Path.GetExtension(f)) = ".pdf") 'tablica plików '<--- single file extension
         Dim opcja_renamename As Integer
         ' grupowanie w podfolderach
         If Chb_GrupujWPodfolderach.Checked Then
@@ -114,7 +119,7 @@ Public Class Dodatkowe_RenameName
                                 FIP = "0" & FIP
                             Loop
                             Dim FIPK As String = (i + (1).ToString)
-                            If RB_1.Checked = False Then FIPK = (i - (1).ToString)
+                            If RB_1.Checked = False Then FIPK = i.ToString
                             Do While Len(FIPK) < Len(pdffiles.Length.ToString)
                                 FIPK = "0" & FIPK
                             Loop
@@ -217,7 +222,7 @@ Public Class Dodatkowe_RenameName
 
         ToolTip1.SetToolTip(lbl_FolderZrodlowy, nazwafolderu)
         ToolTip1.SetToolTip(lbl_FolderZrodlowy, nazwafolderu)
-        Licznoscfolderu = System.IO.Directory.GetFiles(nazwafolderu, "*.pdf").Count
+        Licznoscfolderu = System.IO.Directory.GetFiles(nazwafolderu, "*.pdf").Count(Function(f) LCase(Path.GetExtension(f)) = ".pdf")
         GP_Foldery.Text = "Lista plików PDF z katalogu źródłowego (" & Licznoscfolderu & ")"
 
         ToolTip1.SetToolTip(Btn_Folder, Nothing)
@@ -325,6 +330,7 @@ Public Class Dodatkowe_RenameName
                 If Znak = pojedynczyznak Then
                     SettingsExport.SettingsExporter.ShowMessageDialog("Nie można odnosić się do zasobu przy użyciu nazwy, która zawiera zabronione znaki: " & Znak, My.Resources.ResourceStrings.txtKomunikat, "", "", "OK", "?"c, False)
                     TB_NowaNazaPliku.Select()
+                    Exit Sub
                 End If
             Next
 
