@@ -45,6 +45,7 @@ Partial Public Class Dodatkowe_Renumerator
                 ' block ended by the separator. A file of one line leaves the dialog untouched.
                 linia = myStream.ReadLine()
                 If myStream.EndOfStream = True Then
+                    SettingsExport.SettingsExporter.IsLoading = False
                     myStream.Close()
                     Exit Sub
 
@@ -104,11 +105,11 @@ Partial Public Class Dodatkowe_Renumerator
 
                 Dim spotcolorinkNew2 As New ceTe.DynamicPDF.CmykColor(_pmCyan(1) / 100, _pmMagenta(1) / 100, _pmYellow(1) / 100, _pmBlack(1) / 100)
                 Dim spotcolorinkNew As New ceTe.DynamicPDF.SpotColorInk(_pmColorNames(1), spotcolorinkNew2)
-                Colors(1) = New ceTe.DynamicPDF.SpotColor(SpotTints(1), spotcolorinkNew)
+                Colors(1) = New ceTe.DynamicPDF.SpotColor(SpotTints(1) / 100, spotcolorinkNew)
                 If _pmColorNames(1) = "Biały" Then
                     ' White reuses CutMarkInk instead of the stored CMYK, and it is never added to
                     ' FontCache.
-                    Colors(1) = New ceTe.DynamicPDF.SpotColor(SpotTints(1), App.Geometry.ImpositionState.CutMarkInk)
+                    Colors(1) = New ceTe.DynamicPDF.SpotColor(SpotTints(1) / 100, App.Geometry.ImpositionState.CutMarkInk)
                 End If
                 If _pmColorNames(1) <> "Biały" Then
                     ' Remove runs before Add so an ink already cached under this name is replaced
@@ -143,10 +144,10 @@ Partial Public Class Dodatkowe_Renumerator
 
                 Dim spotcolorinkNew2 As New ceTe.DynamicPDF.CmykColor(_pmCyan(2) / 100, _pmMagenta(2) / 100, _pmYellow(2) / 100, _pmBlack(2) / 100)
                 Dim spotcolorinkNew As New ceTe.DynamicPDF.SpotColorInk(_pmColorNames(2), spotcolorinkNew2)
-                Colors(2) = New ceTe.DynamicPDF.SpotColor(SpotTints(2), spotcolorinkNew)
+                Colors(2) = New ceTe.DynamicPDF.SpotColor(SpotTints(2) / 100, spotcolorinkNew)
 
                 If _pmColorNames(2) = "Biały" Then
-                    Colors(2) = New ceTe.DynamicPDF.SpotColor(SpotTints(2), App.Geometry.ImpositionState.CutMarkInk)
+                    Colors(2) = New ceTe.DynamicPDF.SpotColor(SpotTints(2) / 100, App.Geometry.ImpositionState.CutMarkInk)
                 End If
                 If _pmColorNames(2) <> "Biały" Then
                     SettingsExport.SettingsExporter.FontCache.Remove(_pmColorNames(2))
@@ -180,9 +181,9 @@ Partial Public Class Dodatkowe_Renumerator
 
                 Dim spotcolorinkNew2 As New ceTe.DynamicPDF.CmykColor(_rtCyan(1) / 100, _rtMagenta(1) / 100, _rtYellow(1) / 100, _rtBlack(1) / 100)
                 Dim spotcolorinkNew As New ceTe.DynamicPDF.SpotColorInk(_rtColorNames(1), spotcolorinkNew2)
-                AltColors(1) = New ceTe.DynamicPDF.SpotColor(AltSpotTints(1), spotcolorinkNew)
+                AltColors(1) = New ceTe.DynamicPDF.SpotColor(AltSpotTints(1) / 100, spotcolorinkNew)
                 If _rtColorNames(1) = "Biały" Then
-                    AltColors(1) = New ceTe.DynamicPDF.SpotColor(AltSpotTints(1), App.Geometry.ImpositionState.CutMarkInk)
+                    AltColors(1) = New ceTe.DynamicPDF.SpotColor(AltSpotTints(1) / 100, App.Geometry.ImpositionState.CutMarkInk)
                 End If
                 If _rtColorNames(1) <> "Biały" Then
                     SettingsExport.SettingsExporter.FontCache.Remove(_rtColorNames(1))
@@ -216,9 +217,9 @@ Partial Public Class Dodatkowe_Renumerator
 
                 Dim spotcolorinkNew2 As New ceTe.DynamicPDF.CmykColor(_rtCyan(2) / 100, _rtMagenta(2) / 100, _rtYellow(2) / 100, _rtBlack(2) / 100)
                 Dim spotcolorinkNew As New ceTe.DynamicPDF.SpotColorInk(_rtColorNames(2), spotcolorinkNew2)
-                AltColors(2) = New ceTe.DynamicPDF.SpotColor(AltSpotTints(2), spotcolorinkNew)
+                AltColors(2) = New ceTe.DynamicPDF.SpotColor(AltSpotTints(2) / 100, spotcolorinkNew)
                 If _rtColorNames(2) = "Biały" Then
-                    AltColors(2) = New ceTe.DynamicPDF.SpotColor(AltSpotTints(2), App.Geometry.ImpositionState.CutMarkInk)
+                    AltColors(2) = New ceTe.DynamicPDF.SpotColor(AltSpotTints(2) / 100, App.Geometry.ImpositionState.CutMarkInk)
                 End If
                 If _rtColorNames(2) <> "Biały" Then
                     SettingsExport.SettingsExporter.FontCache.Remove(_rtColorNames(2))
@@ -230,17 +231,19 @@ Partial Public Class Dodatkowe_Renumerator
             'czcion
             dane = obiektPodglad(11).Split(",")
             If File.Exists(Path.Combine(SettingsExport.SettingsExporter.FontsFolderPath, dane(0))) = True Then
-                ' FontFilePaths is set only when the named file exists. With the arial fallback it
-                ' keeps its previous value.
+                ' FontFilePaths follows the font in use. With the arial fallback it points to
+                ' arial.ttf.
                 FontFilePaths(1) = Path.Combine(SettingsExport.SettingsExporter.FontsFolderPath, dane(0))
                 _fonts(1) = New ceTe.DynamicPDF.Text.OpenTypeFont(Path.Combine(SettingsExport.SettingsExporter.FontsFolderPath, dane(0))) With {.Embed = True}
             Else
+                FontFilePaths(1) = Path.Combine(SettingsExport.SettingsExporter.FontsFolderPath, "arial.ttf")
                 _fonts(1) = New ceTe.DynamicPDF.Text.OpenTypeFont(Path.Combine(SettingsExport.SettingsExporter.FontsFolderPath, "arial.ttf")) With {.Embed = True}
             End If
             If File.Exists(Path.Combine(SettingsExport.SettingsExporter.FontsFolderPath, dane(1))) = True Then
                 FontFilePaths(2) = Path.Combine(SettingsExport.SettingsExporter.FontsFolderPath, dane(1))
                 _fonts(2) = New ceTe.DynamicPDF.Text.OpenTypeFont(Path.Combine(SettingsExport.SettingsExporter.FontsFolderPath, dane(1))) With {.Embed = True}
             Else
+                FontFilePaths(2) = Path.Combine(SettingsExport.SettingsExporter.FontsFolderPath, "arial.ttf")
                 _fonts(2) = New ceTe.DynamicPDF.Text.OpenTypeFont(Path.Combine(SettingsExport.SettingsExporter.FontsFolderPath, "arial.ttf")) With {.Embed = True}
             End If
 
