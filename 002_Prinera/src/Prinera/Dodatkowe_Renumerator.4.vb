@@ -253,8 +253,8 @@ Partial Public Class Dodatkowe_Renumerator
             SettingsExport.SettingsExporter.SaveDocument(documencik_DodatkowejRenumeracji, NazwaPliku_DodatkoweRenumerowanie, ChB_Optymalizacja.Value)
             documencik_DodatkowejRenumeracji = Nothing
             ' Opens the containing folder first and then the new PDF itself.
-            Process.Start(IO.Path.GetDirectoryName(NazwaPliku_DodatkoweRenumerowanie), CStr(Me.TopMost))
-            Process.Start(NazwaPliku_DodatkoweRenumerowanie, CStr(Me.TopMost))
+            Process.Start(IO.Path.GetDirectoryName(NazwaPliku_DodatkoweRenumerowanie))
+            Process.Start(NazwaPliku_DodatkoweRenumerowanie)
             Me.Cursor = Cursors.Default
             Ui.AppServices.Forms.Form_PasekWykonajPloterownica.Close()
         End If
