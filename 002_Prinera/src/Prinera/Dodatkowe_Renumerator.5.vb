@@ -87,15 +87,15 @@ Partial Public Class Dodatkowe_Renumerator
             If EP_PM.Expanded = True Then
                 EP_PM.Style.BackColor1.Color = System.Drawing.Color.DarkRed : EP_PM.Style.BackColor2.Color = System.Drawing.Color.DarkRed
             Else
-                EP_PM.Style.BackColor1.Color = EP_RT.TitleStyle.BackColor1.Color
-                EP_PM.Style.BackColor2.Color = EP_RT.TitleStyle.BackColor2.Color
+                EP_PM.Style.BackColor1.Color = EP_PM.TitleStyle.BackColor1.Color
+                EP_PM.Style.BackColor2.Color = EP_PM.TitleStyle.BackColor2.Color
             End If
             'RT
             If EP_RT.Expanded = True Then
                 EP_RT.Style.BackColor1.Color = System.Drawing.Color.DarkRed : EP_RT.Style.BackColor2.Color = System.Drawing.Color.DarkRed
             Else
-                EP_RT.Style.BackColor1.Color = EP_PM.TitleStyle.BackColor1.Color
-                EP_RT.Style.BackColor2.Color = EP_PM.TitleStyle.BackColor2.Color
+                EP_RT.Style.BackColor1.Color = EP_RT.TitleStyle.BackColor1.Color
+                EP_RT.Style.BackColor2.Color = EP_RT.TitleStyle.BackColor2.Color
             End If
 
             tlp_RamkaTekstowa.Enabled = True
@@ -185,39 +185,39 @@ Partial Public Class Dodatkowe_Renumerator
 #Region "Siatka milimetrowa"
 
     ''' <summary>
-    ''' Draws a grid of H_strony by V_strony units scaled by SettingsExporter.UnitScale. It uses
+    ''' Draws a millimetre grid over an H_strony by V_strony page given in points. It uses
     ''' ImpositionState.OutputPageCount as the loop counter, so that value is overwritten. For
-    ''' example, with V_strony = 297 it is left at 300.
+    ''' example, with V_strony = 842 (297 mm) it is left at 300.
     ''' </summary>
     Public Sub Rysuj_Siatke_mm(MyPage As Page, H_strony As Single, V_strony As Single)
 
         Dim Kolor0_25 As New CmykColor(0.0, 0.0, 0.0, 0.3F)
 
         ' Three passes are laid over each other: every unit at 0.1 width, every 5 at 0.3, and
-        ' every 10 at 0.6. For a width of 210 this gives 211, 43 and 22 vertical lines, so every
+        ' every 10 at 0.6. For a width of 210 mm this gives 211, 43 and 22 vertical lines, so every
         ' tenth line is drawn three times.
-        For ImpositionState.OutputPageCount = 0 To H_strony
-            MyPage.Elements.Add(New Line(ImpositionState.OutputPageCount * SettingsExporter.UnitScale, (0 * SettingsExporter.UnitScale), ImpositionState.OutputPageCount * SettingsExporter.UnitScale, (V_strony * SettingsExporter.UnitScale), 0.1F, Kolor0_25))
+        For ImpositionState.OutputPageCount = 0 To H_strony / SettingsExporter.UnitScale
+            MyPage.Elements.Add(New Line(ImpositionState.OutputPageCount * SettingsExporter.UnitScale, (0 * SettingsExporter.UnitScale), ImpositionState.OutputPageCount * SettingsExporter.UnitScale, V_strony, 0.1F, Kolor0_25))
         Next
 
-        For ImpositionState.OutputPageCount = 0 To H_strony Step 5
-            MyPage.Elements.Add(New Line(ImpositionState.OutputPageCount * SettingsExporter.UnitScale, (0 * SettingsExporter.UnitScale), ImpositionState.OutputPageCount * SettingsExporter.UnitScale, (V_strony * SettingsExporter.UnitScale), 0.3F, Kolor0_25))
+        For ImpositionState.OutputPageCount = 0 To H_strony / SettingsExporter.UnitScale Step 5
+            MyPage.Elements.Add(New Line(ImpositionState.OutputPageCount * SettingsExporter.UnitScale, (0 * SettingsExporter.UnitScale), ImpositionState.OutputPageCount * SettingsExporter.UnitScale, V_strony, 0.3F, Kolor0_25))
         Next
 
-        For ImpositionState.OutputPageCount = 0 To H_strony Step 10
-            MyPage.Elements.Add(New Line(ImpositionState.OutputPageCount * SettingsExporter.UnitScale, (0 * SettingsExporter.UnitScale), ImpositionState.OutputPageCount * SettingsExporter.UnitScale, (V_strony * SettingsExporter.UnitScale), 0.6F, Kolor0_25))
+        For ImpositionState.OutputPageCount = 0 To H_strony / SettingsExporter.UnitScale Step 10
+            MyPage.Elements.Add(New Line(ImpositionState.OutputPageCount * SettingsExporter.UnitScale, (0 * SettingsExporter.UnitScale), ImpositionState.OutputPageCount * SettingsExporter.UnitScale, V_strony, 0.6F, Kolor0_25))
         Next
 
-        For ImpositionState.OutputPageCount = 0 To V_strony + (0) Step 1
-            MyPage.Elements.Add(New Line((0 * SettingsExporter.UnitScale), ImpositionState.OutputPageCount * SettingsExporter.UnitScale, (H_strony * SettingsExporter.UnitScale), ImpositionState.OutputPageCount * SettingsExporter.UnitScale, 0.1F, Kolor0_25))
+        For ImpositionState.OutputPageCount = 0 To (V_strony + (0)) / SettingsExporter.UnitScale Step 1
+            MyPage.Elements.Add(New Line((0 * SettingsExporter.UnitScale), ImpositionState.OutputPageCount * SettingsExporter.UnitScale, H_strony, ImpositionState.OutputPageCount * SettingsExporter.UnitScale, 0.1F, Kolor0_25))
         Next
 
-        For ImpositionState.OutputPageCount = 0 To V_strony + (0) Step 5
-            MyPage.Elements.Add(New Line((0 * SettingsExporter.UnitScale), ImpositionState.OutputPageCount * SettingsExporter.UnitScale, (H_strony * SettingsExporter.UnitScale), ImpositionState.OutputPageCount * SettingsExporter.UnitScale, 0.3F, Kolor0_25))
+        For ImpositionState.OutputPageCount = 0 To (V_strony + (0)) / SettingsExporter.UnitScale Step 5
+            MyPage.Elements.Add(New Line((0 * SettingsExporter.UnitScale), ImpositionState.OutputPageCount * SettingsExporter.UnitScale, H_strony, ImpositionState.OutputPageCount * SettingsExporter.UnitScale, 0.3F, Kolor0_25))
         Next
 
-        For ImpositionState.OutputPageCount = 0 To V_strony + (0) Step 10
-            MyPage.Elements.Add(New Line((0 * SettingsExporter.UnitScale), ImpositionState.OutputPageCount * SettingsExporter.UnitScale, (H_strony * SettingsExporter.UnitScale), ImpositionState.OutputPageCount * SettingsExporter.UnitScale, 0.6F, Kolor0_25))
+        For ImpositionState.OutputPageCount = 0 To (V_strony + (0)) / SettingsExporter.UnitScale Step 10
+            MyPage.Elements.Add(New Line((0 * SettingsExporter.UnitScale), ImpositionState.OutputPageCount * SettingsExporter.UnitScale, H_strony, ImpositionState.OutputPageCount * SettingsExporter.UnitScale, 0.6F, Kolor0_25))
         Next
 
     End Sub
