@@ -17,9 +17,10 @@ Partial Public Class Dodatkowe_Renumerator
 
         filePath = SettingsExport.SettingsExporter.BasePath & StringTable.StringTable.LookupString(53200)
 
-        Dim sw As New System.IO.StreamWriter(filePath)
+        Dim sw As System.IO.StreamWriter = Nothing
 
         Try
+            sw = New System.IO.StreamWriter(filePath)
             Windows.Forms.Cursor.Current = Windows.Forms.Cursors.WaitCursor
 
             sw.WriteLine(StringTable.StringTable.LookupString(53046))
@@ -66,7 +67,7 @@ Partial Public Class Dodatkowe_Renumerator
         Catch ex As Exception
             SettingsExport.SettingsExporter.ShowMessageDialog(My.Resources.ResourceStrings.txtNie_mozna_zapisac_ustawien_do_pliku & StringTable.StringTable.LookupString(53338), My.Resources.ResourceStrings.txtKomunikat, StringTable.StringTable.LookupString(40466), "", "", "!"c, False)
         End Try
-        sw.Close()
+        If sw IsNot Nothing Then sw.Close()
 
     End Sub
 
@@ -147,12 +148,12 @@ Partial Public Class Dodatkowe_Renumerator
                 Dim cmy As New ceTe.DynamicPDF.CmykColor((_rtCyan(_rtIndex) / 100), (_rtMagenta(_rtIndex) / 100), (_rtYellow(_rtIndex) / 100), (_rtBlack(_rtIndex) / 100))
 
                 Dim spotColorInk1 As New ceTe.DynamicPDF.SpotColorInk(_rtColorNames(_rtIndex), cmy)
-                AltColors(_rtIndex) = New ceTe.DynamicPDF.SpotColor((AltSpotTints(_rtIndex)), spotColorInk1)
+                AltColors(_rtIndex) = New ceTe.DynamicPDF.SpotColor((AltSpotTints(_rtIndex) / 100), spotColorInk1)
 
 
                 ' WHITE takes CutMarkInk in place of the ink built just above, and its CMYK values
                 ' are not stored in FontCache.
-                If _rtColorNames(_rtIndex) = "WHITE" Then AltColors(_rtIndex) = New ceTe.DynamicPDF.SpotColor((AltSpotTints(_rtIndex)), App.Geometry.ImpositionState.CutMarkInk)
+                If _rtColorNames(_rtIndex) = "WHITE" Then AltColors(_rtIndex) = New ceTe.DynamicPDF.SpotColor((AltSpotTints(_rtIndex) / 100), App.Geometry.ImpositionState.CutMarkInk)
 
                 If _rtColorNames(_rtIndex) <> "WHITE" Then
                     ' Remove comes before Add so that Add never meets an existing key for this
