@@ -178,7 +178,7 @@ Public Class Dodatkowe_Rozcinacz_OK
                             ' when the tab is on the right.
                             If SB_ZzLewej.Value = True Then przesuniecie_X = (dodatek_KSZ + 1) * SettingsExporter.UnitScale
                             If czesci_w_wierszach.Value = 1 And SB_ZzLewej.Value = False Then przesuniecie_X = Strona.Dimensions.Width - 3.8 * SettingsExporter.UnitScale
-                            If czesci_w_wierszach.Value = 1 And SB_ZzLewej.Value = False Then przesuniecie_y = Strona.Dimensions.Width
+                            If czesci_w_wierszach.Value = 1 And SB_ZzLewej.Value = False Then przesuniecie_y = Strona.Dimensions.Height
                             If czesci_w_wierszach.Value = 1 And SB_ZzLewej.Value = True Then przesuniecie_X = 0
                             If czesci_w_wierszach.Value = 1 And SB_ZzLewej.Value = True Then przesuniecie_y = Strona.Dimensions.Width
                             Dim Tabela As New ceTe.DynamicPDF.PageElements.Table2(przesuniecie_X, przesuniecie_y, 0, 0)
@@ -339,10 +339,10 @@ Public Class Dodatkowe_Rozcinacz_OK
         If zrSpot = True Then
             Dim neSpotColorInkOptNew As ceTe.DynamicPDF.CmykColor = New ceTe.DynamicPDF.CmykColor((_cyan / 100), (_magenta / 100), (_yellow / 100), (_black / 100))
             Dim neSpotColorInkOpt As ceTe.DynamicPDF.SpotColorInk = New ceTe.DynamicPDF.SpotColorInk(zrSpotName, neSpotColorInkOptNew)
-            KolorRozcinaczaXPDF = New ceTe.DynamicPDF.SpotColor(zrSpotTinta, neSpotColorInkOpt)
+            KolorRozcinaczaXPDF = New ceTe.DynamicPDF.SpotColor(zrSpotTinta / 100, neSpotColorInkOpt)
             ' "PANTONE X" reuses the shared ImpositionState.CutMarkInk instead of a new ink under
             ' that name.
-            If zrSpotName = "PANTONE X" Then KolorRozcinaczaXPDF = New ceTe.DynamicPDF.SpotColor(zrSpotTinta, ImpositionState.CutMarkInk)
+            If zrSpotName = "PANTONE X" Then KolorRozcinaczaXPDF = New ceTe.DynamicPDF.SpotColor(zrSpotTinta / 100, ImpositionState.CutMarkInk)
             If zrSpotName <> "PANTONE X" Then
                 ' Remove before Add replaces any entry already stored under this spot name with
                 ' "c,m,y,k".
@@ -400,8 +400,8 @@ Public Class Dodatkowe_Rozcinacz_OK
             If zrSpot = True Then
                 Dim neSpotColorInkOptNew As ceTe.DynamicPDF.CmykColor = New ceTe.DynamicPDF.CmykColor((_cyan / 100), (_magenta / 100), (_yellow / 100), (_black / 100))
                 Dim neSpotColorInkOpt As ceTe.DynamicPDF.SpotColorInk = New ceTe.DynamicPDF.SpotColorInk(zrSpotName, neSpotColorInkOptNew)
-                KolorRozcinaczaXPDF = New ceTe.DynamicPDF.SpotColor(zrSpotTinta, neSpotColorInkOpt)
-                If zrSpotName = "PANTONE X" Then KolorRozcinaczaXPDF = New ceTe.DynamicPDF.SpotColor(zrSpotTinta, ImpositionState.CutMarkInk)
+                KolorRozcinaczaXPDF = New ceTe.DynamicPDF.SpotColor(zrSpotTinta / 100, neSpotColorInkOpt)
+                If zrSpotName = "PANTONE X" Then KolorRozcinaczaXPDF = New ceTe.DynamicPDF.SpotColor(zrSpotTinta / 100, ImpositionState.CutMarkInk)
                 If zrSpotName <> "PANTONE X" Then
                     SettingsExporter.FontCache.Remove(zrSpotName)
                     SettingsExporter.FontCache.Add(zrSpotName, CStr(_cyan & "," & _magenta & "," & _yellow & "," & _black))
