@@ -90,6 +90,7 @@ Public Class Dodatkowe_Scalacz_OK
 
                     Me.Refresh()
                 Catch ex As Exception
+                    SettingsExporter.ShowMessageDialog(CStr(ListaPlikow.Items.Item(cnt)) & ":   " & ex.Message, My.Resources.ResourceStrings.txtKomunikat, "", "", "0", "?"c, False)
                 End Try
             Next
 
@@ -267,7 +268,7 @@ Public Class Dodatkowe_Scalacz_OK
             Cursor.Current = Cursors.WaitCursor
             ' Only the chosen folder itself is searched, not subfolders. Files are appended to the
             ' list, and repeats are not filtered.
-            Dim files() As String = IO.Directory.GetFiles(FolderBrowserDialog1.SelectedPath, "*.pdf")
+            Dim files() As String = Array.FindAll(IO.Directory.GetFiles(FolderBrowserDialog1.SelectedPath, "*.pdf"), Function(f) LCase(IO.Path.GetExtension(f)) = ".pdf")
             For Each File In files
                 ListaPlikow.Items.Add(File)
             Next
