@@ -115,8 +115,8 @@ Public Class Dodatkowe_Tasowacz_OK
         SettingsExport.SettingsExporter.SaveDocument(mergeDocument, PlikDocelowy, ChB_Optymalizacja.Value)
 
         Try
-            Process.Start(PlikDocelowy, Me.TopMost)
-            Process.Start(Path.GetDirectoryName(PlikDocelowy), Me.TopMost)
+            Process.Start(PlikDocelowy)
+            Process.Start(Path.GetDirectoryName(PlikDocelowy))
         Catch ex As Exception
             CP.Visible = False
             CP.Value = 0
