@@ -329,11 +329,11 @@ Public Class Dodatkowe_Wydzielacz_OK
         Next
         PlikWyjscioweOkladki = "_zawartosc"
         PlikWyjscioweTrescMerge = "_tekstowa"
-        PlikWyjscioweOkladki = "_bez_Wydzielonych"
-        PlikWyjscioweTrescMerge = "_pozostale"
+        PlikWyjscioweOkladki = "_pozostale"
+        PlikWyjscioweTrescMerge = "_bez_Wydzielonych"
 
-        ' The combined file (_bez_Wydzielonych) is written only in combined mode. The remainder
-        ' file (_pozostale) is written only when the keep-the-rest switch is on.
+        ' The combined file (_pozostale) is written only in combined mode. The remainder
+        ' file (_bez_Wydzielonych) is written only when the keep-the-rest switch is on.
         If SB_WydzielaneOsobno.Value = False Then
             SettingsExporter.SaveDocument(mergeDocument, IO.Path.GetDirectoryName(Sciezka_do_pliku) & "\" & IO.Path.GetFileNameWithoutExtension(Sciezka_do_pliku) & PlikWyjscioweOkladki & ".pdf", ChB_Optymalizacja.Value)
         End If
