@@ -89,6 +89,7 @@ Partial Public Class Form_Autoobliczanie
         If StopRequested = True Then
             Me.Cursor = Cursors.Default
             StopRequested = False
+            PrzywrocPanele()
             Exit Sub
         End If
 
@@ -135,6 +136,7 @@ Partial Public Class Form_Autoobliczanie
                 If StopRequested = True Then
                     Me.Cursor = Cursors.Default
                     StopRequested = False
+                    PrzywrocPanele()
                     Exit Sub
                 End If
 
@@ -163,6 +165,7 @@ Partial Public Class Form_Autoobliczanie
                 minimalny = DGWKoszt.Item(0, 0).Value
 
                 For k = 0 To Me.DGWKoszt.Rows.Count - 1
+                    DGWKoszt.Item(0, k).Selected = False
                     If CStr(DGWKoszt.Item(0, k).Value) <> StringResources.StringTable.LookupString(39184) Then
                         If DGWKoszt.Item(0, k).Value < minimalny Then
                             minimalny = CSng(DGWKoszt.Item(0, k).Value)
@@ -192,6 +195,7 @@ Partial Public Class Form_Autoobliczanie
                 If StopRequested = True Then
                     Me.Cursor = Cursors.Default
                     StopRequested = False
+                    PrzywrocPanele()
                     Exit Sub
                 End If
 
@@ -217,6 +221,15 @@ Partial Public Class Form_Autoobliczanie
         Me.Btn_Wypelnij.Enabled = True
 
         Allowed = True
+    End Sub
+
+    Private Sub PrzywrocPanele()
+        Me.LabelStatus.Text = ""
+        Me.TableLayoutPanel1.Enabled = True
+        Me.TableLayoutPanel8.Enabled = True
+        Me.TableLayoutPanel4.Enabled = True
+        Me.TableLayoutPanel10.Enabled = True
+        Me.TLP_PokazujRozklad.Enabled = True
     End Sub
 
 
