@@ -74,6 +74,7 @@ Partial Public Class Form_Autoobliczanie
         Dim YReszta(maxwierszy - 1) As Integer
         Dim ProcentReszty(maxwierszy - 1) As Integer
         Dim Posortowane(maxwierszy - 1) As Integer
+        Dim SlotyPracy(maxwierszy - 1) As Integer
 
         ' Sheets are numbered from 1, and index 0 is left unused.
         ReDim NakladyArkuszy(IloscArkuszy)
@@ -117,9 +118,9 @@ Partial Public Class Form_Autoobliczanie
                         ProcentReszty(licznik_n) = Math.Round(YReszta(licznik_n) / DGWX.Item("##", licznik_n).Value * 100, 0)
                         'dodajemy kolejne x danego nakladu z poszczegolnych prac
                         Wynik_Nakladu += NakladNaArkuszu(licznik_n)
-                        ' Column index 9 keeps the slots each job needs at run k. It is read when
+                        ' SlotyPracy keeps the slots each job needs at run k. It is read when
                         ' the sheet is filled and cleared once the job is placed.
-                        DGWX.Item(9, licznik_n).Value = NakladNaArkuszu(licznik_n)
+                        SlotyPracy(licznik_n) = NakladNaArkuszu(licznik_n)
                     End If
                 Next
 
@@ -150,12 +151,15 @@ Partial Public Class Form_Autoobliczanie
                     Next
                     Array.Sort(Posortowaneyry)
                     Dim licznik_ma As Integer = 0
+                    For licznik_n As Integer = 0 To maxwierszy - 1
+                        Posortowane(licznik_n) = -1
+                    Next
                     ' Every job gets a rank by overrun percentage, smallest first. Equal
                     ' percentages are ranked in row order.
                     For licznik_n As Integer = 0 To maxwierszy - 1
                         Dim ak_minimalna = Posortowaneyry(licznik_n)
                         For licznik_m As Integer = 0 To maxwierszy - 1
-                            If ProcentReszty(licznik_m) = ak_minimalna And Posortowane(licznik_m) = 0 Then
+                            If ProcentReszty(licznik_m) = ak_minimalna And Posortowane(licznik_m) = -1 Then
                                 Posortowane(licznik_m) = licznik_ma
                                 licznik_ma += 1
                             End If
@@ -168,13 +172,13 @@ Partial Public Class Form_Autoobliczanie
                     Wynik_Nakladu = 0
                     For sum As Integer = 0 To maxwierszy - 1
                         For licznik_n As Integer = 0 To maxwierszy - 1
-                            If Posortowane(licznik_n) = sum AndAlso (DGWX.Item(9, licznik_n).Value <> Nothing And DGWX.Item(9, licznik_n).Value <= UsagePerSheet) Then
-                                Wynik_Nakladu += DGWX.Item(9, licznik_n).Value
+                            If Posortowane(licznik_n) = sum AndAlso (SlotyPracy(licznik_n) <> 0 And SlotyPracy(licznik_n) <= UsagePerSheet) Then
+                                Wynik_Nakladu += SlotyPracy(licznik_n)
                                 If Wynik_Nakladu <= UsagePerSheet Then
-                                    DGWX.Item("## " & licznik_ivsiz, licznik_n).Value = DGWX.Item(9, licznik_n).Value
+                                    DGWX.Item("## " & licznik_ivsiz, licznik_n).Value = SlotyPracy(licznik_n)
                                     ' Clearing the slot count and the quantity keeps the job out
                                     ' of the calculation for the remaining sheets.
-                                    DGWX.Item(9, licznik_n).Value = Nothing
+                                    SlotyPracy(licznik_n) = 0
                                     NakladyPrac(licznik_n) = 0
                                 End If
                             End If
