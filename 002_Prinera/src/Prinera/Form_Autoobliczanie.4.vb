@@ -276,9 +276,9 @@ Partial Public Class Form_Autoobliczanie
                 For iiArk As Integer = 1 To IloscArkuszy
                     If iiArk <> IndexArkuszyPowtarzalnosc_Usun_Max Then
                         If DGWX(StringTable.StringTable.LookupString(39390) & iiArk, indexMaxRowPosition).Value <> Nothing And DGWX(StringTable.StringTable.LookupString(39390) & iiArk, indexMaxRowPosition).Value > 0 Then
-                            ' The value is assigned, not added, so only the last other sheet in
-                            ' sheet order that carries this row is counted.
-                            repozytystrybutywne = NakladyArkuszy(iiArk) * DGWX(StringTable.StringTable.LookupString(39390) & iiArk, indexMaxRowPosition).Value
+                            ' The value is added, so every other sheet that carries this row is
+                            ' counted.
+                            repozytystrybutywne = repozytystrybutywne + NakladyArkuszy(iiArk) * DGWX(StringTable.StringTable.LookupString(39390) & iiArk, indexMaxRowPosition).Value
                         End If
                     End If
 
@@ -441,12 +441,12 @@ Partial Public Class Form_Autoobliczanie
                     ' Nothing so it reads empty again.
                     If DGWX(StringTable.StringTable.LookupString(39390) & IndexArkuszyPowtarzalnosc_Powiekszyc_Max, iiw2).Value <> ilMaxPowtRozmnoz Then
                         zmniejsz_o = (DGWX(StringTable.StringTable.LookupString(37618), iiw2).Value - (DGWX(StringTable.StringTable.LookupString(39390) & IndexArkuszyPowtarzalnosc_Powiekszyc_Max, iiw2).Value * NakladyArkuszy(IndexArkuszyPowtarzalnosc_Powiekszyc_Max))) \ UsagePerSheet
+                        NakladyArkuszy(iArkPowtarzalnosc_Zmniejszyc_Max) = zmniejsz_o
                         If DGWX(StringTable.StringTable.LookupString(39390) & iArkPowtarzalnosc_Zmniejszyc_Max, iiw2).Value * NakladyArkuszy(iArkPowtarzalnosc_Zmniejszyc_Max) < DGWX(StringTable.StringTable.LookupString(37618), iiw2).Value - (DGWX(StringTable.StringTable.LookupString(39390) & IndexArkuszyPowtarzalnosc_Powiekszyc_Max, iiw2).Value * NakladyArkuszy(IndexArkuszyPowtarzalnosc_Powiekszyc_Max)) Then
 
                             NakladyArkuszy(iArkPowtarzalnosc_Zmniejszyc_Max) = NakladyArkuszy(iArkPowtarzalnosc_Zmniejszyc_Max) + 1
                         End If
 
-                        NakladyArkuszy(iArkPowtarzalnosc_Zmniejszyc_Max) = zmniejsz_o
                     ElseIf DGWX(StringTable.StringTable.LookupString(39390) & IndexArkuszyPowtarzalnosc_Powiekszyc_Max, iiw2).Value = 0 Then
 
                         DGWX(StringTable.StringTable.LookupString(39390) & IndexArkuszyPowtarzalnosc_Powiekszyc_Max, iiw2).Value = Nothing
@@ -457,6 +457,8 @@ Partial Public Class Form_Autoobliczanie
                     ' requires iw > 0.
                     iw = 0
 
+                Else
+                    iw = 0
                 End If
                 ' Called on every pass that found a sheet with spare places, whether or not a row
                 ' was moved.
