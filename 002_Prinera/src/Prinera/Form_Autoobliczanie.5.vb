@@ -20,7 +20,7 @@ Partial Public Class Form_Autoobliczanie
             j = i + 1
             For h = 0 To maxwierszy - 1
                 If DGWX("Po_Prawej_EW", h).Value >= NakladyArkuszy(j - 1) And DGWX("nakladZ" & CStr(j - 1), h).Value > 0 Then
-                    Dim mod2 As Integer = DGWX("Po_Prawej_EW", h).Value \ NakladyArkuszy(j - 1)
+                    Dim mod2 As Integer = Math.Min(CInt(DGWX("Po_Prawej_EW", h).Value \ NakladyArkuszy(j - 1)), CInt(DGWX("nakladZ" & CStr(j - 1), h).Value))
                     DGWX("nakladZ" & CStr(j - 1), h).Value = DGWX("nakladZ" & CStr(j - 1), h).Value - mod2
                 End If
             Next
