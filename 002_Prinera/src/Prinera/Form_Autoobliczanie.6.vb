@@ -146,8 +146,8 @@ Partial Public Class Form_Autoobliczanie
     End Function
 
     Private Sub UpdateMinimumSheetCount(sender As Object, e As EventArgs)
-        ' Math.Round rounds midpoints to even, so 2.5 becomes 2. UsagePerSheet must be above zero.
-        MinimalnaIloscArkuszy = Math.Round(maxwierszy / UsagePerSheet)
+        ' A partly filled sheet counts as a whole sheet. UsagePerSheet must be above zero.
+        MinimalnaIloscArkuszy = Math.Ceiling(maxwierszy / UsagePerSheet)
         NUD_IloscArkuszy.Minimum = MinimalnaIloscArkuszy
     End Sub
 
@@ -164,7 +164,7 @@ Partial Public Class Form_Autoobliczanie
         Next
 
         DGWX("Naklad prac", maxwierszy).Value = CostTotal
-        MinimalnaIloscArkuszy = Math.Round(maxwierszy / UsagePerSheet)
+        MinimalnaIloscArkuszy = Math.Ceiling(maxwierszy / UsagePerSheet)
         DGWX("Naklad prac", maxwierszy + 2).Value = CostTotal
         DGWX("Naklad prac", maxwierszy + 3).Value = Math.Ceiling(CostTotal / UsagePerSheet)
         Allowed = True
