@@ -186,6 +186,7 @@ Partial Public Class Form_Autoobliczanie
         ReDim naklady(maxwierszy - 1)
         ' NakladyPrac has one more slot than naklady.
         ReDim NakladyPrac(maxwierszy)
+        Allowed = False
         NUD_IloscArkuszy.Maximum = maxwierszy
 
         DGWX.RowCount = maxwierszy + 5
