@@ -76,7 +76,14 @@ Partial Public Class Form_Autoobliczanie
             Exit Sub
         Else
             ' A negative entry is kept as its absolute value, so "-250" becomes 250.
-            Dim n As Integer = Math.Abs(CInt(Regex.Replace(CStr(DGWX.Item(2, DGWX.CurrentCell.RowIndex).Value), StringTable.StringTable.LookupString(40052), "")))
+            ' An entry too large for a quantity restores the previous value.
+            Dim n As Integer
+            Try
+                n = Math.Abs(CInt(Regex.Replace(CStr(DGWX.Item(2, DGWX.CurrentCell.RowIndex).Value), StringTable.StringTable.LookupString(40052), "")))
+            Catch ex As OverflowException
+                DGWX.Item(2, DGWX.CurrentCell.RowIndex).Value = _previousCellValue
+                Exit Sub
+            End Try
             DGWX.Item(2, DGWX.CurrentCell.RowIndex).Value = n
             ' Zero is not accepted as a quantity; the value from before the edit comes back.
             If n = 0 Then
