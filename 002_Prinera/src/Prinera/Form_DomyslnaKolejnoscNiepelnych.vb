@@ -355,7 +355,7 @@ Public Class Form_DomyslnaKolejnoscNiepelnych
             .Name = "SG_4"
         End With
         With SG_2
-            .HeaderText = btn_S4.Text
+            .HeaderText = Form_Glowna.ButtonX_2.Text
             .Name = "SG_2"
         End With
 
