@@ -6,6 +6,9 @@ Imports KeyHandling
 Namespace Prinera
 Partial Public Class Form_Glowna : Inherits Office2007RibbonForm
 
+    Private Shared ReadOnly fontArkuszZwykly As New Font("Microsoft Sans Serif", 9.75!, FontStyle.Regular)
+    Private Shared ReadOnly fontArkuszPogrubiony As New Font("Microsoft Sans Serif", 9.75!, FontStyle.Bold)
+
 #Region "Przenumerowanie stron wydruku"
 
     ''' <summary>
@@ -54,7 +57,7 @@ Partial Public Class Form_Glowna : Inherits Office2007RibbonForm
                 SheetData.PageDone(ImpositionState.ActiveSheetIndex) = False
 
                 DGW_Arkusze(ImpositionState.ActiveSheetIndex - 1, 0).Value = ImpositionState.ActiveSheetIndex
-                DGW_Arkusze.Columns(ImpositionState.ActiveSheetIndex - 1).DefaultCellStyle.Font = New Font("Microsoft Sans Serif", 9.75!, FontStyle.Regular)
+                DGW_Arkusze.Columns(ImpositionState.ActiveSheetIndex - 1).DefaultCellStyle.Font = fontArkuszZwykly
 
                 ImpositionState.ActiveSheetIndex = ImpositionState.ActiveSheetIndex + 1
 
@@ -84,7 +87,7 @@ Partial Public Class Form_Glowna : Inherits Office2007RibbonForm
                             ' A used sheet shows its number with a star, so sheet 3 becomes "3*".
                             DGW_Arkusze(ImpositionState.ActiveSheetIndex - 1, 0).Value = CStr(ImpositionState.ActiveSheetIndex) & "*"
 
-                            DGW_Arkusze.Columns(ImpositionState.ActiveSheetIndex - 1).DefaultCellStyle.Font = New Font("Microsoft Sans Serif", 9.75!, FontStyle.Bold)
+                            DGW_Arkusze.Columns(ImpositionState.ActiveSheetIndex - 1).DefaultCellStyle.Font = fontArkuszPogrubiony
 
                         End If
 
@@ -103,7 +106,7 @@ Partial Public Class Form_Glowna : Inherits Office2007RibbonForm
 
                             DGW_Arkusze(ImpositionState.ActiveSheetIndex - 1, 0).Value = CStr(ImpositionState.ActiveSheetIndex) & "*"
 
-                            DGW_Arkusze.Columns(ImpositionState.ActiveSheetIndex - 1).DefaultCellStyle.Font = New Font("Microsoft Sans Serif", 9.75!, FontStyle.Bold)
+                            DGW_Arkusze.Columns(ImpositionState.ActiveSheetIndex - 1).DefaultCellStyle.Font = fontArkuszPogrubiony
                         End If
 
                     Next
@@ -123,7 +126,7 @@ Partial Public Class Form_Glowna : Inherits Office2007RibbonForm
 
                             DGW_Arkusze(ImpositionState.ActiveSheetIndex - 1, 0).Value = CStr(ImpositionState.ActiveSheetIndex) & "*"
 
-                            DGW_Arkusze.Columns(ImpositionState.ActiveSheetIndex - 1).DefaultCellStyle.Font = New Font("Microsoft Sans Serif", 9.75!, FontStyle.Bold)
+                            DGW_Arkusze.Columns(ImpositionState.ActiveSheetIndex - 1).DefaultCellStyle.Font = fontArkuszPogrubiony
 
                         End If
 
@@ -144,7 +147,7 @@ Partial Public Class Form_Glowna : Inherits Office2007RibbonForm
 
                             DGW_Arkusze(ImpositionState.ActiveSheetIndex - 1, 0).Value = CStr(ImpositionState.ActiveSheetIndex) & "*"
 
-                            DGW_Arkusze.Columns(ImpositionState.ActiveSheetIndex - 1).DefaultCellStyle.Font = New Font("Microsoft Sans Serif", 9.75!, FontStyle.Bold)
+                            DGW_Arkusze.Columns(ImpositionState.ActiveSheetIndex - 1).DefaultCellStyle.Font = fontArkuszPogrubiony
                         End If
 
                     Next
@@ -164,7 +167,7 @@ Partial Public Class Form_Glowna : Inherits Office2007RibbonForm
 
                             DGW_Arkusze(ImpositionState.ActiveSheetIndex - 1, 0).Value = CStr(ImpositionState.ActiveSheetIndex) & "*"
 
-                            DGW_Arkusze.Columns(ImpositionState.ActiveSheetIndex - 1).DefaultCellStyle.Font = New Font("Microsoft Sans Serif", 9.75!, FontStyle.Bold)
+                            DGW_Arkusze.Columns(ImpositionState.ActiveSheetIndex - 1).DefaultCellStyle.Font = fontArkuszPogrubiony
                         End If
 
                     Next
@@ -184,7 +187,7 @@ Partial Public Class Form_Glowna : Inherits Office2007RibbonForm
 
                             DGW_Arkusze(ImpositionState.ActiveSheetIndex - 1, 0).Value = CStr(ImpositionState.ActiveSheetIndex) & "*"
 
-                            DGW_Arkusze.Columns(ImpositionState.ActiveSheetIndex - 1).DefaultCellStyle.Font = New Font("Microsoft Sans Serif", 9.75!, FontStyle.Bold)
+                            DGW_Arkusze.Columns(ImpositionState.ActiveSheetIndex - 1).DefaultCellStyle.Font = fontArkuszPogrubiony
                         End If
 
                     Next
@@ -204,7 +207,7 @@ Partial Public Class Form_Glowna : Inherits Office2007RibbonForm
 
                             DGW_Arkusze(ImpositionState.ActiveSheetIndex - 1, 0).Value = CStr(ImpositionState.ActiveSheetIndex) & "*"
 
-                            DGW_Arkusze.Columns(ImpositionState.ActiveSheetIndex - 1).DefaultCellStyle.Font = New Font("Microsoft Sans Serif", 9.75!, FontStyle.Bold)
+                            DGW_Arkusze.Columns(ImpositionState.ActiveSheetIndex - 1).DefaultCellStyle.Font = fontArkuszPogrubiony
                         End If
 
                     Next
@@ -224,7 +227,7 @@ Partial Public Class Form_Glowna : Inherits Office2007RibbonForm
 
                             DGW_Arkusze(ImpositionState.ActiveSheetIndex - 1, 0).Value = CStr(ImpositionState.ActiveSheetIndex) & "*"
 
-                            DGW_Arkusze.Columns(ImpositionState.ActiveSheetIndex - 1).DefaultCellStyle.Font = New Font("Microsoft Sans Serif", 9.75!, FontStyle.Bold)
+                            DGW_Arkusze.Columns(ImpositionState.ActiveSheetIndex - 1).DefaultCellStyle.Font = fontArkuszPogrubiony
                         End If
 
                     Next
@@ -246,7 +249,7 @@ Partial Public Class Form_Glowna : Inherits Office2007RibbonForm
 
                                 DGW_Arkusze(ImpositionState.ActiveSheetIndex - 1, 0).Value = CStr(ImpositionState.ActiveSheetIndex) & "*"
 
-                                DGW_Arkusze.Columns(ImpositionState.ActiveSheetIndex - 1).DefaultCellStyle.Font = New Font("Microsoft Sans Serif", 9.75!, FontStyle.Bold)
+                                DGW_Arkusze.Columns(ImpositionState.ActiveSheetIndex - 1).DefaultCellStyle.Font = fontArkuszPogrubiony
                             End If
 
                         Next
@@ -264,7 +267,7 @@ Partial Public Class Form_Glowna : Inherits Office2007RibbonForm
 
                                 DGW_Arkusze(ImpositionState.ActiveSheetIndex - 1, 0).Value = CStr(ImpositionState.ActiveSheetIndex) & "*"
 
-                                DGW_Arkusze.Columns(ImpositionState.ActiveSheetIndex - 1).DefaultCellStyle.Font = New Font("Microsoft Sans Serif", 9.75!, FontStyle.Bold)
+                                DGW_Arkusze.Columns(ImpositionState.ActiveSheetIndex - 1).DefaultCellStyle.Font = fontArkuszPogrubiony
                             End If
 
                         Next
@@ -284,7 +287,7 @@ Partial Public Class Form_Glowna : Inherits Office2007RibbonForm
 
                                 DGW_Arkusze(ImpositionState.ActiveSheetIndex - 1, 0).Value = CStr(ImpositionState.ActiveSheetIndex) & "*"
 
-                                DGW_Arkusze.Columns(ImpositionState.ActiveSheetIndex - 1).DefaultCellStyle.Font = New Font("Microsoft Sans Serif", 9.75!, FontStyle.Bold)
+                                DGW_Arkusze.Columns(ImpositionState.ActiveSheetIndex - 1).DefaultCellStyle.Font = fontArkuszPogrubiony
 
                             End If
 
@@ -305,7 +308,7 @@ Partial Public Class Form_Glowna : Inherits Office2007RibbonForm
 
                                 DGW_Arkusze(ImpositionState.ActiveSheetIndex - 1, 0).Value = CStr(ImpositionState.ActiveSheetIndex) & "*"
 
-                                DGW_Arkusze.Columns(ImpositionState.ActiveSheetIndex - 1).DefaultCellStyle.Font = New Font("Microsoft Sans Serif", 9.75!, FontStyle.Bold)
+                                DGW_Arkusze.Columns(ImpositionState.ActiveSheetIndex - 1).DefaultCellStyle.Font = fontArkuszPogrubiony
                             End If
 
                         Next
@@ -325,7 +328,7 @@ Partial Public Class Form_Glowna : Inherits Office2007RibbonForm
 
                                 DGW_Arkusze(ImpositionState.ActiveSheetIndex - 1, 0).Value = CStr(ImpositionState.ActiveSheetIndex) & "*"
 
-                                DGW_Arkusze.Columns(ImpositionState.ActiveSheetIndex - 1).DefaultCellStyle.Font = New Font("Microsoft Sans Serif", 9.75!, FontStyle.Bold)
+                                DGW_Arkusze.Columns(ImpositionState.ActiveSheetIndex - 1).DefaultCellStyle.Font = fontArkuszPogrubiony
                             End If
 
                         Next
@@ -346,7 +349,7 @@ Partial Public Class Form_Glowna : Inherits Office2007RibbonForm
                                 DGW_Arkusze(ImpositionState.ActiveSheetIndex - 1, 0).Value = CStr(ImpositionState.ActiveSheetIndex) & "*"
 
 
-                                DGW_Arkusze.Columns(ImpositionState.ActiveSheetIndex - 1).DefaultCellStyle.Font = New Font("Microsoft Sans Serif", 9.75!, FontStyle.Bold)
+                                DGW_Arkusze.Columns(ImpositionState.ActiveSheetIndex - 1).DefaultCellStyle.Font = fontArkuszPogrubiony
                             End If
 
                         Next
@@ -368,7 +371,7 @@ Partial Public Class Form_Glowna : Inherits Office2007RibbonForm
                                 DGW_Arkusze(ImpositionState.ActiveSheetIndex - 1, 0).Value = CStr(ImpositionState.ActiveSheetIndex) & "*"
 
 
-                                DGW_Arkusze.Columns(ImpositionState.ActiveSheetIndex - 1).DefaultCellStyle.Font = New Font("Microsoft Sans Serif", 9.75!, FontStyle.Bold)
+                                DGW_Arkusze.Columns(ImpositionState.ActiveSheetIndex - 1).DefaultCellStyle.Font = fontArkuszPogrubiony
                             End If
 
                         Next
@@ -390,7 +393,7 @@ Partial Public Class Form_Glowna : Inherits Office2007RibbonForm
                                 DGW_Arkusze(ImpositionState.ActiveSheetIndex - 1, 0).Value = CStr(ImpositionState.ActiveSheetIndex) & "*"
 
 
-                                DGW_Arkusze.Columns(ImpositionState.ActiveSheetIndex - 1).DefaultCellStyle.Font = New Font("Microsoft Sans Serif", 9.75!, FontStyle.Bold)
+                                DGW_Arkusze.Columns(ImpositionState.ActiveSheetIndex - 1).DefaultCellStyle.Font = fontArkuszPogrubiony
                             End If
 
                         Next
