@@ -36,6 +36,7 @@ Partial Public Class Form_Glowna
 
 #Region "wklejanie stron"
         For i As Integer = 1 To donumber
+            Dim obrocona As Boolean = False
 
             ' DoEvents lets pending UI input be handled between pages, so the flags tested below
             ' can change mid-load.
@@ -102,6 +103,7 @@ Partial Public Class Form_Glowna
                                 ' ImpositionState.PendingFilePath, so the sizes below come from
                                 ' that file rather than loadedFile.
                                 If ObrocStroneZPliku(loadedFile, i) Then
+                                    obrocona = True
 
                                     SettingsExporter.TryMeasureFilePage(ImpositionState.PendingFilePath, 1, False)
                                     ' Rows.Insert throws ArgumentOutOfRangeException if od_wiersza
@@ -142,6 +144,7 @@ Partial Public Class Form_Glowna
                     Else
                         If Komunikat_ObrotyWPDF = 1 Then
                             If ObrocStroneZPliku(loadedFile, i) Then
+                                obrocona = True
 
                                 SettingsExporter.TryMeasureFilePage(ImpositionState.PendingFilePath, 1, False)
                                 tabela.Rows.Insert(od_wiersza + i, 1)
@@ -196,12 +199,12 @@ Partial Public Class Form_Glowna
 
 #End Region
 
-                ' Columns 0, 1, 2 and 6 are written again here, so these values are what the row
-                ' keeps whichever rotation branch ran.
+                ' Column 0 is written again here, so this value is what the row keeps whichever
+                ' rotation branch ran. A rotated page keeps its columns 1, 2 and 6.
                 tabela.Item(0, od_wiersza + i).Value = i 'nr strony
-                tabela.Item(1, od_wiersza + i).Value = i 'sztuk
+                If Not obrocona Then tabela.Item(1, od_wiersza + i).Value = i 'sztuk
 
-                tabela.Item(2, od_wiersza + i).Value = pliknazwa 'nazwa pliku
+                If Not obrocona Then tabela.Item(2, od_wiersza + i).Value = pliknazwa 'nazwa pliku
                 ' Rounded to one decimal, e.g. 3.14159 becomes 3.1.
                 tabela.Item(3, od_wiersza + i).Value = Math.Round(ImpositionState.ColorBarHeight, 1) 'BleedBox width
                 tabela.Item(4, od_wiersza + i).Value = Math.Round(ImpositionState.ColorBarOffset, 1)           'BleedBox height
@@ -217,7 +220,7 @@ Partial Public Class Form_Glowna
                 'TrimBox wysokość
 
                 tabela.Item(5, od_wiersza + i).Value = ImpositionState.SourcePageCountText ' strony
-                tabela.Item(6, od_wiersza + i).Value = ImpositionState.LastOpenedFile
+                If Not obrocona Then tabela.Item(6, od_wiersza + i).Value = ImpositionState.LastOpenedFile
 
                 tabela.Item(9, od_wiersza + i).Value = My.Resources.ResourceStrings.txtWK_BoczSpad  'spady boczne
 
@@ -242,10 +245,10 @@ Partial Public Class Form_Glowna
 
             End If
             If SettingsExporter.IsPrinterReady Then
-                tabela.Rows.Insert(od_wiersza + i - 1, 1)
-                ' Even pages copy from row 1 and odd pages from row 0, and odd pages get page
-                ' number i + 1. For example, i = 3 gives number 4 from row 0, and i = 4 gives
-                ' number 4 from row 1.
+                tabela.Rows.Insert(od_wiersza + i, 1)
+                ' Even pages copy from row 1 and odd pages from row 0, and both get page number
+                ' i. For example, i = 3 gives number 3 from row 0, and i = 4 gives number 4 from
+                ' row 1.
                 If i Mod 2 = 0 Then     ' wstawianie zwyczajne
                     tabela.Item(0, od_wiersza + i).Value = i 'nr strony
                     tabela.Item(1, od_wiersza + i).Value = i 'sztuk
@@ -274,7 +277,7 @@ Partial Public Class Form_Glowna
                         tabela.Item(16, od_wiersza + i).Value = My.Resources.ResourceStrings.txtPoziom
                     End If
                 Else
-                    tabela.Item(0, od_wiersza + i).Value = i + 1 'nr strony
+                    tabela.Item(0, od_wiersza + i).Value = i 'nr strony
                     tabela.Item(1, od_wiersza + i).Value = i 'sztuk
                     tabela.Item(2, od_wiersza + i).Value = pliknazwa 'nazwa pliku
                     tabela.Item(3, od_wiersza + i).Value = tabela.Item(3, 0).Value 'BleedBox width
