@@ -54,8 +54,8 @@ Partial Public Class Form_Glowna
             ListaPlikow.Sorted = False
 
             ' Set again because the earlier Maximum came from the list before it was refilled.
-            CP_FilePDF_m.Maximum = ListaPlikow.Items.Count
-            CP_FilePDF_i.Maximum = ListaPlikow.Items.Count
+            CP_FilePDF_m.Maximum = ListaPlikow.Items.Count * tabela.SelectedRows.Count
+            CP_FilePDF_i.Maximum = ListaPlikow.Items.Count * tabela.SelectedRows.Count
 
             For Each selectedrow As DataGridViewRow In tabela.SelectedRows
 
