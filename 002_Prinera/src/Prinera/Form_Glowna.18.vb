@@ -300,10 +300,16 @@ Partial Public Class Form_Glowna
                     ' measured.
                     tabela.Item(18, od_wiersza + licznik).Value = "0"
                     tabela.Item(19, od_wiersza + licznik).Value = CStr(ImpositionState.IsPdfXCompliant)
+
+                    If (tabela.Item(3, od_wiersza + licznik).Value <= tabela.Item(4, od_wiersza + licznik).Value) Then
+                        tabela.Item(16, od_wiersza + licznik).Value = "↕"
+                    Else
+                        tabela.Item(16, od_wiersza + licznik).Value = "↔"
+                    End If
                 Else
-                    ' On odd pages column 0 is one ahead of column 1. For example, page 3 gets 4
+                    ' On odd pages column 0 equals column 1. For example, page 3 gets 3
                     ' in column 0 and 3 in column 1.
-                    tabela.Item(0, od_wiersza + licznik).Value = licznik + 1 ' Ustawiamy poprzednią wartość dla Lp na bo jest insert
+                    tabela.Item(0, od_wiersza + licznik).Value = licznik ' Ustawiamy poprzednią wartość dla Lp na bo jest insert
                     tabela.Item(1, od_wiersza + licznik).Value = licznik ' Ustawiamy poprzednią wartość
                     tabela.Item(2, od_wiersza + licznik).Value = PathsStr
                     tabela.Item(3, od_wiersza + licznik).Value = tabela.Item(3, 0).Value
