@@ -78,8 +78,8 @@ Partial Public Class Form_Glowna
 
             ListaPlikow.Sorted = False
 
-            CP_FilePDF_m.Maximum = ListaPlikow.Items.Count
-            CP_FilePDF_i.Maximum = ListaPlikow.Items.Count
+            CP_FilePDF_m.Maximum = ListaPlikow.Items.Count * tabela.SelectedRows.Count
+            CP_FilePDF_i.Maximum = ListaPlikow.Items.Count * tabela.SelectedRows.Count
 
             ' The whole file list is inserted once for each selected row.
             For Each Row As DataGridViewRow In tabela.SelectedRows
