@@ -35,15 +35,15 @@ Partial Public Class Form_Glowna
                 ' Pastefromclipboardtodatagridview splits back into cells. The clipboard throws
                 ' ExternalException when another process holds it.
                 Clipboard.SetDataObject(tabela.GetClipboardContent())
-                For i As Integer = 5 To tabela.ColumnCount - 2
-                    tabela.Columns(i).Visible = False
-
-                Next
             Catch exc As Runtime.InteropServices.ExternalException
                 SettingsExporter.ShowMessageDialog(My.Resources.ResourceStrings.txtSchowek_niedostepny, My.Resources.ResourceStrings.txtOstrzezenie, StringTable.StringTable.LookupString(40466), "", "", "!"c, False)
             End Try
 
         End If
+        For i As Integer = 5 To tabela.ColumnCount - 2
+            tabela.Columns(i).Visible = False
+
+        Next
         'Zaznaczamy fokusem tabele, bo inaczej nie możemy się do niej dostac przez ctrl+c
         tabela.Focus()
 
@@ -72,9 +72,13 @@ Partial Public Class Form_Glowna
             Dim rawclipboardRows As String() = CType(Data_z_Schowka.GetData(DataFormats.Text), String).Split(rowSplitter, StringSplitOptions.RemoveEmptyEntries)
             'get the row and column of selected cell in grid
             Dim r As Integer = dgv.SelectedCells(0).RowIndex
-            ' The first selected cell is the top-left anchor, so pasted values fill rows r onward
+            ' The top-left selected cell is the anchor, so pasted values fill rows r onward
             ' and columns c onward.
             Dim c As Integer = dgv.SelectedCells(0).ColumnIndex
+            For Each zaznaczona As DataGridViewCell In dgv.SelectedCells
+                r = Math.Min(r, zaznaczona.RowIndex)
+                c = Math.Min(c, zaznaczona.ColumnIndex)
+            Next
             ' add rows into grid to fit clipboard lines
             If dgv.Rows.Count < (r + rawclipboardRows.Length) Then
                 ' Only the missing rows are added. For example, with r = 3, four clipboard lines
@@ -121,6 +125,7 @@ Partial Public Class Form_Glowna
 
     Private Sub Item_Wytnij_Click(sender As Object, e As EventArgs) Handles Item_Wytnij.Click
         Dim j As Integer
+        Dim skopiowano As Boolean = False
 
         For j = 5 To tabela.ColumnCount - 2
             tabela.Columns(j).Visible = True
@@ -140,23 +145,26 @@ Partial Public Class Form_Glowna
 
                 Next
                 Clipboard.SetDataObject(tabela.GetClipboardContent())
-                For j = 5 To tabela.ColumnCount - 2
-                    tabela.Columns(j).Visible = False
-
-                Next
+                skopiowano = True
             Catch exc As Runtime.InteropServices.ExternalException
                 SettingsExporter.ShowMessageDialog(My.Resources.ResourceStrings.txtSchowek_niedostepny, My.Resources.ResourceStrings.txtOstrzezenie, StringTable.StringTable.LookupString(40466), "", "", "!"c, False)
             End Try
 
         End If
-
-        For Each dgvr As DataGridViewRow In tabela.SelectedRows
-
-            ' Rows are removed only after the copy, so the clipboard already holds them when they
-            ' leave the table.
-            tabela.Rows.RemoveAt(dgvr.Index)
+        For j = 5 To tabela.ColumnCount - 2
+            tabela.Columns(j).Visible = False
 
         Next
+
+        If skopiowano Then
+            For Each dgvr As DataGridViewRow In tabela.SelectedRows
+
+                ' Rows are removed only after the copy, so the clipboard already holds them when they
+                ' leave the table.
+                tabela.Rows.RemoveAt(dgvr.Index)
+
+            Next
+        End If
 
 
         If SettingsExporter.ActiveSourceTab = "Stary" Then
