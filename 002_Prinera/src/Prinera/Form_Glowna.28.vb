@@ -61,14 +61,19 @@ Partial Public Class Form_Glowna
                 FileOpen(1, SettingsExporter.BasePath & "Update.exe", OpenMode.Input)
                 Dim linia_z_pliku As String
 
-                ' The version text and each downloaded line are compared as whole integers after
-                ' the looked-up separator is removed, so both must use the same layout; a line
-                ' that does not convert jumps to the Catch, which closes and deletes the file.
-                Dim wersja_bierzaca As Integer = CInt(My.Application.Info.Version.ToString.Replace(StringTable.StringTable.LookupString(40496), ""))
+                ' The version text and each downloaded line are split at the looked-up separator
+                ' and compared part by part as whole integers, so both must use the same layout; a
+                ' line that does not convert jumps to the Catch, which closes and deletes the file.
+                Dim wersja_bierzaca As String() = My.Application.Info.Version.ToString.Split({StringTable.StringTable.LookupString(40496)}, StringSplitOptions.None)
 
                 Do While EOF(1) = False
                     linia_z_pliku = LineInput(1)
-                    If CInt(linia_z_pliku.Replace(StringTable.StringTable.LookupString(40496), "")) > wersja_bierzaca Then
+                    Dim wersja_z_pliku As String() = linia_z_pliku.Split({StringTable.StringTable.LookupString(40496)}, StringSplitOptions.None)
+                    Dim nowsza As Boolean = False
+                    For n As Integer = 0 To Math.Min(wersja_z_pliku.Length, wersja_bierzaca.Length) - 1
+                        If CInt(wersja_z_pliku(n)) <> CInt(wersja_bierzaca(n)) Then nowsza = CInt(wersja_z_pliku(n)) > CInt(wersja_bierzaca(n)) : Exit For
+                    Next
+                    If nowsza Then
                         DialogFormNowaWersja.ButtonX_Wykonaj.Text = "Zapraszam do pobrania wersji " & linia_z_pliku & StringTable.StringTable.LookupString(39978)
                         ' The dialog opens once for every newer line in the list, not once in
                         ' total.
