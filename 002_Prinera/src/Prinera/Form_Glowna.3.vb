@@ -13,6 +13,9 @@ Namespace Prinera
 Partial Public Class Form_Glowna
     Inherits Office2007RibbonForm
 
+    Private Shared ReadOnly fontArkuszArialZwykly As New Font("Arial", 9.75, FontStyle.Regular)
+    Private Shared ReadOnly fontArkuszArialPogrubiony As New Font("Arial", 9.75, FontStyle.Bold)
+
     Sub Podsumuj_skladke_I_KreatorFalse()
 
         ' Sheet numbers run from 1 to DGW_Arkusze.ColumnCount, so the step buttons are disabled at
@@ -112,7 +115,7 @@ Partial Public Class Form_Glowna
 
                         ' This is the same scheme as the folding pass, but pages are mirrored
                         ' across rows, so row ix pairs with row PlateCopies - ix + 1.
-                        If ix <= ImpositionState.PlateCopies / 2 Then
+                        If ix <= (ImpositionState.PlateCopies + 1) / 2 Then
                             ImpositionState.ColorGrid(ixx, ix, 0) = ImpositionState.PaletteColors(((ImpositionState.FoldMarkFlagGrid(ixx, ix, ImpositionState.ActiveSheetIndex, 0) - 1) Mod 20) + 1)           ' ROZPOOZNANIE   KOLORU STRONY
                             ImpositionState.ColorGrid(ixx, ImpositionState.PlateCopies - ix + 1, 0) = ImpositionState.ColorGrid(ixx, ix, 0)
 
@@ -126,7 +129,7 @@ Partial Public Class Form_Glowna
                             End If
                         End If
                     Else
-                        If ix <= ImpositionState.PlateCopies / 2 Then
+                        If ix <= (ImpositionState.PlateCopies + 1) / 2 Then
                             ImpositionState.ColorGrid(ixx, ix, 0) = ImpositionState.PaletteColors(0)            ' ROZPOOZNANIE   KOLORU STRONY
                             ImpositionState.ColorGrid(ixx, ImpositionState.PlateCopies - ix + 1, 0) = ImpositionState.ColorGrid(ixx, ix, 0)
                         End If
@@ -235,7 +238,7 @@ Partial Public Class Form_Glowna
             ' Grid column i - 1 shows sheet i. Cells are renumbered and set to regular font before
             ' used sheets are marked in bold.
             DGW_Arkusze(ImpositionState.ActiveSheetIndex - 1, 0).Value = ImpositionState.ActiveSheetIndex
-            DGW_Arkusze.Columns(ImpositionState.ActiveSheetIndex - 1).DefaultCellStyle.Font = New Font("Arial", 9.75, FontStyle.Regular)
+            DGW_Arkusze.Columns(ImpositionState.ActiveSheetIndex - 1).DefaultCellStyle.Font = fontArkuszArialZwykly
         Next
 
         'FORMULARZE MAJA LISTE PLIKOW ZAGNIEZDZONYCH NA STRONACH 
@@ -275,7 +278,7 @@ Partial Public Class Form_Glowna
 
             If ImpositionState.ArrangementFlags(ImpositionState.ActiveSheetIndex) Then
                 DGW_Arkusze(ImpositionState.ActiveSheetIndex - 1, 0).Value = ImpositionState.ActiveSheetIndex & StringResources.StringTable.LookupString(110012)
-                DGW_Arkusze.Columns(ImpositionState.ActiveSheetIndex - 1).DefaultCellStyle.Font = New Font("Arial", 9.75, FontStyle.Bold)
+                DGW_Arkusze.Columns(ImpositionState.ActiveSheetIndex - 1).DefaultCellStyle.Font = fontArkuszArialPogrubiony
                 SettingsExporter.MergeCount += 1
             End If
 
