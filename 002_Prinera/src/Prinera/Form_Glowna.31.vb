@@ -35,7 +35,7 @@ Partial Public Class Form_Glowna
             TLP_OpenPDF_i.RowStyles(1).Height = 100
         End If
         If SettingsExporter.ActiveSourceTab = "m" Then
-            CP_PagePDF_m.Maximum = DGW_ListaPlikowM.SelectedRows.Count
+            CP_PagePDF_m.Maximum = DGW_ListaPlikowM.Rows.Count
             CP_PagePDF_m.Value = 0
             CP_PagePDF_m.Visible = True
             DGW_ListaPlikowM.Visible = False
