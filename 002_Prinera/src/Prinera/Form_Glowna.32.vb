@@ -98,7 +98,8 @@ Partial Public Class Form_Glowna
         Try
             ' Column 6 of the current row is used as the file to start. With no current row, or
             ' when the start fails, the catch shows the message instead of throwing.
-            System.Diagnostics.Process.Start(tabela.Item(6, tabela.CurrentRow.Index).Value)
+            P.FileName = tabela.Item(6, tabela.CurrentRow.Index).Value
+            System.Diagnostics.Process.Start(P)
         Catch ex As Exception
 
             SettingsExport.SettingsExporter.ShowMessageDialog(My.Resources.ResourceStrings.txtWiersz & StringTable.StringTable.LookupString(41552) & App.Geometry.ImpositionState.PagesPerSheet & StringTable.StringTable.LookupString(44406) & My.Resources.ResourceStrings.txtBlad_wyswietlania1, My.Resources.ResourceStrings.txtKomunikat, StringTable.StringTable.LookupString(40466), "", "", "!"c, False)
