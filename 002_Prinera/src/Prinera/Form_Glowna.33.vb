@@ -52,12 +52,14 @@ Partial Public Class Form_Glowna
                             ImpositionState.CutMarkFlagGrid(v, w, ImpositionState.ColumnGap, u) = ImpositionState.CutMarkFlagGrid(v, w, ImpositionState.ColumnGap, u) + 180
                             If ImpositionState.CutMarkFlagGrid(v, w, ImpositionState.ColumnGap, u) >= 360 Then ImpositionState.CutMarkFlagGrid(v, w, ImpositionState.ColumnGap, u) = ImpositionState.CutMarkFlagGrid(v, w, ImpositionState.ColumnGap, u) - 360
                             ' SideFlagGrid and SideOrderGrid use 1 as the third index instead of
-                            ' the sheet counter, so they get one turn for each sheet in the range
-                            ' i to j.
-                            ImpositionState.SideFlagGrid(v, w, 1, u) = ImpositionState.SideFlagGrid(v, w, 1, u) + 180
-                            If ImpositionState.SideFlagGrid(v, w, 1, u) >= 360 Then ImpositionState.SideFlagGrid(v, w, 1, u) = ImpositionState.SideFlagGrid(v, w, 1, u) - 360
-                            ImpositionState.SideOrderGrid(v, w, 1, u) = ImpositionState.SideOrderGrid(v, w, 1, u) + 180
-                            If ImpositionState.SideOrderGrid(v, w, 1, u) >= 360 Then ImpositionState.SideOrderGrid(v, w, 1, u) = ImpositionState.SideOrderGrid(v, w, 1, u) - 360
+                            ' the sheet counter, so they are turned only once, on the first sheet
+                            ' of the range i to j.
+                            If ImpositionState.ColumnGap = i Then
+                                ImpositionState.SideFlagGrid(v, w, 1, u) = ImpositionState.SideFlagGrid(v, w, 1, u) + 180
+                                If ImpositionState.SideFlagGrid(v, w, 1, u) >= 360 Then ImpositionState.SideFlagGrid(v, w, 1, u) = ImpositionState.SideFlagGrid(v, w, 1, u) - 360
+                                ImpositionState.SideOrderGrid(v, w, 1, u) = ImpositionState.SideOrderGrid(v, w, 1, u) + 180
+                                If ImpositionState.SideOrderGrid(v, w, 1, u) >= 360 Then ImpositionState.SideOrderGrid(v, w, 1, u) = ImpositionState.SideOrderGrid(v, w, 1, u) - 360
+                            End If
                         Next
                     Next
                 Next
