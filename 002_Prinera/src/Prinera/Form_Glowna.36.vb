@@ -143,11 +143,10 @@ Partial Public Class Form_Glowna
             Dim NazwaPlikuDoZapisu As String = SaveFileDialog1.FileName
 
 
-            ' The name is rejected only when it is in both RecentFilesList and SkippedFilesList;
-            ' being in just one of them still lets the export go ahead.
-            Dim prawid_ok As Boolean = False
-            If Not ImpositionState.RecentFilesList.Contains(NazwaPlikuDoZapisu) Then prawid_ok = True
-            If Not ImpositionState.SkippedFilesList.Contains(NazwaPlikuDoZapisu) Then prawid_ok = True
+            ' The name is rejected when it is in RecentFilesList or in SkippedFilesList.
+            Dim prawid_ok As Boolean = True
+            If ImpositionState.RecentFilesList.Contains(NazwaPlikuDoZapisu) Then prawid_ok = False
+            If ImpositionState.SkippedFilesList.Contains(NazwaPlikuDoZapisu) Then prawid_ok = False
 
             If prawid_ok Then
                 ' Retries until the output file is prepared, leaving early only once it is
@@ -212,7 +211,6 @@ Partial Public Class Form_Glowna
 
 
                     System.Diagnostics.Process.Start(Path.GetFullPath(NazwaPlikuDoZapisu), Me.TopMost)
-                    System.Diagnostics.Process.Start(NazwaPlikuDoZapisu, Me.TopMost)
 
                 End If
             Else
