@@ -229,7 +229,7 @@ Partial Public Class Form_Glowna
         Rysuj_ctp(False)
     End Sub
     Private Sub FillSelectedRow(d As Object, e As EventArgs) Handles Item_UmiescNaUzytkachWiersz.Click
-        For i = 0 To App.Geometry.ImpositionState.PlateColumnsCount Step 1
+        For i = 1 To App.Geometry.ImpositionState.PlateColumnsCount Step 1
             ZajmijUzytek(i, wybrany_wiersz, App.Geometry.ImpositionState.ActiveSheetIndex, wybrana_strona, CType(DGW_ListaPlikowI.Item(0, DGW_ListaPlikowI.CurrentCell.RowIndex).Value, Integer))
             If ButtonX_UzytekWieloarkuszowy.Checked = True Then
                 Dim jjjj As Integer = App.Geometry.ImpositionState.FoldMarkFlagGrid(i, wybrany_wiersz, App.Geometry.ImpositionState.ActiveSheetIndex, wybrana_strona)
@@ -247,7 +247,7 @@ Partial Public Class Form_Glowna
         Rysuj_ctp(False)
     End Sub
     Private Sub FillSelectedColumn(d As Object, e As EventArgs) Handles Item_UmiescNaUzytkachKolumna.Click
-        For i = 0 To App.Geometry.ImpositionState.PlateCopies Step 1
+        For i = 1 To App.Geometry.ImpositionState.PlateCopies Step 1
             ZajmijUzytek(wybrana_kolumna, i, App.Geometry.ImpositionState.ActiveSheetIndex, wybrana_strona, CType(DGW_ListaPlikowI.Item(0, DGW_ListaPlikowI.CurrentCell.RowIndex).Value, Integer))
             If ButtonX_UzytekWieloarkuszowy.Checked = True Then
                 Dim jjjj As Integer = App.Geometry.ImpositionState.FoldMarkFlagGrid(wybrana_kolumna, i, App.Geometry.ImpositionState.ActiveSheetIndex, wybrana_strona)
