@@ -39,9 +39,9 @@ Partial Public Class Form_Glowna
 
         If ButtonX_Jednostronny.Checked = False Then
             ' In two-sided mode the sequence holds only front values, whatever RB option is
-            ' chosen; backs are derived from them during placement. CInt rounds halves to even, so
-            ' an ilosc_stron_mnoznikF5 of 7 gives upper bound 4 and 5 gives 2.
-            ReDim tablica_kolejnosci_z_powtorzeniami(CInt(ilosc_stron_mnoznikF5 / 2))
+            ' chosen; backs are derived from them during placement. The upper bound is the number
+            ' of front rows, half of the rows rounded up, times the repeat count.
+            ReDim tablica_kolejnosci_z_powtorzeniami(((DGW_ListaPlikowI.RowCount + 1) \ 2) * CInt(Dodatkowe_Autowypelnianie.NUD_IloscPowtorzen.Value))
             If Dodatkowe_Autowypelnianie.Sb_PolozenieParzystychNaKoncu.Value = False Then
 
                 ' Rows 0, 2, 4 and so on become fronts, and each back is later taken as the value
@@ -158,10 +158,10 @@ Partial Public Class Form_Glowna
         Dim PrzesunieciePowtorzenia As Integer = 1
 
         ' With the second half placed at the end, a back value lies half of tabela.Rows.Count
-        ' further on instead of being the next value. The Double result is rounded to even on
-        ' assignment, so 7 rows give 4 and 9 rows also give 4.
+        ' further on instead of being the next value. The half is rounded up to match the first
+        ' half, so 7 rows give 4 and 9 rows give 5.
         If Dodatkowe_Autowypelnianie.Sb_PolozenieParzystychNaKoncu.Value = True Then
-            PrzesunieciePowtorzenia = tabela.Rows.Count / 2
+            PrzesunieciePowtorzenia = (tabela.Rows.Count + 1) \ 2
         End If
 
         Dim ILOSC_POWTORZEN As Integer
