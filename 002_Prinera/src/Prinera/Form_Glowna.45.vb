@@ -40,9 +40,9 @@ Partial Public Class Form_Glowna
                 ' Only rows still at 8 are checked, so each distinct path is tested on disk once
                 ' and its result is copied to all its rows.
                 If tabela.Item(17, n).Value = 8 Then
-                    If Not File.Exists(tabela.Item(6, n).Value) And Folder_otwarcia <> "" Then
+                    If Not File.Exists(tabela.Item(6, n).Value) Then
                         ' Sprawdza czy plik nie został przeniesiony do folderu otwarcia
-                        If File.Exists(Path.Combine(Folder_otwarcia, Path.GetFileName(tabela.Item(6, n).Value))) Then
+                        If Folder_otwarcia <> "" AndAlso File.Exists(Path.Combine(Folder_otwarcia, Path.GetFileName(tabela.Item(6, n).Value))) Then
                             ' The row is relinked to the same file name in the opening folder,
                             ' e.g. C:\a\x.pdf becomes D:\job\x.pdf when the list came from D:\job.
                             tabela.Item(6, n).Value = Path.Combine(Folder_otwarcia, Path.GetFileName(tabela.Item(6, n).Value))
