@@ -163,6 +163,7 @@ Partial Public Class Form_Glowna
         If nowa_impozycja = False Then
             If rysowanie_ctp = False Then
                 rysowanie_ctp = True
+                Try
                 If ImpositionState.IsWatermarkEnabled = True And ImpositionState.IsSplitPages = False And SettingsExporter.IsGridVisible = False And SettingsExporter.IsLoading = False Then
                     ' The viewers are hidden while the documents are rebuilt. They are shown again
                     ' only when a cover page is active and this is not a new imposition.
@@ -269,11 +270,12 @@ Partial Public Class Form_Glowna
                     ' Math.Abs turns a negative reading into the positive offset assigned back.
                     Viewer1I.ScrollPosition = New Point(Math.Abs(sx), Math.Abs(sy))
                 End If
+                Finally
                 ' This runs even when the redraw condition above skipped the rebuild.
                 Cursor.Current = Cursors.Default
                 rysowanie_ctp = False
+                End Try
             End If
-            rysowanie_ctp = False
         End If
     End Sub
 
