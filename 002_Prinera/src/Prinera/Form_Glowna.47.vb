@@ -15,6 +15,7 @@ Partial Public Class Form_Glowna
 
         If Not rysowanie_ctp Then
             rysowanie_ctp = True
+            Try
             If App.Geometry.ImpositionState.IsWatermarkEnabled And Not App.Geometry.ImpositionState.IsSplitPages And Not SettingsExport.SettingsExporter.IsGridVisible And Not SettingsExport.SettingsExporter.IsLoading Then
                 Call Oblicz_pole_zadruku_offset()
 
@@ -42,6 +43,7 @@ Partial Public Class Form_Glowna
                     End Try
 
                 End If
+                If DataGridView_Skladka_M.CurrentCellAddress.Y = -1 Then Exit Sub
                 ' Strona_M is 1-based and the generator takes a 0-based index, so page 3 is passed
                 ' as 2.
                 Ui.AppServices.Forms.Form_PasekWykonaj.GenerujSkladke_MultiPreview(CInt(DataGridView_Skladka_M.Rows(DataGridView_Skladka_M.CurrentCellAddress.Y).Cells("Strona_M").Value) - 1)
@@ -134,11 +136,12 @@ Partial Public Class Form_Glowna
                 Viewer1M.ScrollPosition = New Point(Math.Abs(X_position), Math.Abs(Y_position))
             End If
 
+            Finally
             Cursor.Current = Cursors.Default
             ' The flag is cleared on both paths.
             rysowanie_ctp = False
+            End Try
         End If
-        rysowanie_ctp = False
 
     End Sub
 End Class
