@@ -30,9 +30,9 @@ Partial Public Class Form_Glowna
             UstawionyWiersz = DGW_ListaPlikowI.CurrentRow.Index
 
 
-            ' The size warning runs only when this option is on. Otherwise the file is placed
-            ' without any check.
-            If Form_Opcje.SB_KreatorRoznicaRozmiarow.Value = True Then
+            ' The size warning runs only when this option is on and the layout format is known
+            ' (sort mode 2992). Otherwise the file is placed without any check.
+            If Form_Opcje.SB_KreatorRoznicaRozmiarow.Value = True AndAlso SheetData.Sortowanie = StringTable.StringTable.LookupString(2992) Then
 
 
                 ' The layout format is loaded from FormatX1..FormatY8 only in this sort mode.
