@@ -43,7 +43,7 @@ Partial Public Class Form_Glowna
 
     Private Sub OnGridMouseUp(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles Viewer1M.MouseUp, Viewer2M.MouseUp
 
-        If Not btn_WorkMode_I.Checked And Not btn_Lupka_I.Checked Then
+        If Not btn_WorkMode_M.Checked And Not btn_Lupka_M.Checked Then
             ' These are zeroed first so a cell from an earlier release cannot pass the check
             ' below. Zero means no cell.
             Me.wybrana_kolumna = 0
