@@ -23,10 +23,13 @@ Partial Public Class Form_Glowna
             wybrany_wiersz = 0
 
             If ActiveSourceTab = "Nie" And IsGripperSingleMode = True Then
+                ' Wizard cells are zero-based, so -1 marks a release outside every cell.
+                wybrana_kolumna = -1
+                wybrany_wiersz = -1
                 ' Wizard hit-testing takes Y measured from the opposite edge. For example, with
                 ' PaddingLeft * UnitScale = 800 and Y = 150, the hit-test gets 650.
                 SprawdzKliknietyUzytekKreator(CInt(d.PointToClient(e.Location).X), CInt(PaddingLeft * UnitScale - d.PointToClient(e.Location).Y))
-                If e.Button = MouseButtons.Left Then
+                If e.Button = MouseButtons.Left And wybrana_kolumna >= 0 And wybrany_wiersz >= 0 Then
                     ' When the +180 mode is armed, a left click rotates the cell instead of adding
                     ' pages.
                     If KreatorPlus180Click = False Then
@@ -85,7 +88,7 @@ Partial Public Class Form_Glowna
                         Item_Plus180Kreator.RaiseClick()
                     End If
                 End If
-                If e.Button = MouseButtons.Right Then
+                If e.Button = MouseButtons.Right And wybrana_kolumna >= 0 And wybrany_wiersz >= 0 Then
                     ' The wizard menu opens only if this flag stays True. FoldCountHorizontal must
                     ' exceed Licznik_Kreatorow_Kolorystyka, and for values 1 to 8 the matching
                     ' IloscUzytkow_* check must also pass.
