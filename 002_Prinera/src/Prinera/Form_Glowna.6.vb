@@ -589,7 +589,7 @@ Partial Public Class Form_Glowna
             ' These checks run in order, so the last checked button decides the file name. With
             ' none checked, TargetFilePath keeps its earlier value.
             If ButtonX_DwustronnyPelnyB.Checked = True Then SettingsExporter.TargetFilePath = "A3_2SB.pdf"
-            If ButtonX_DwustronnyPelnyC.Checked = True Then SettingsExporter.TargetFilePath = "A3_2SC"
+            If ButtonX_DwustronnyPelnyC.Checked = True Then SettingsExporter.TargetFilePath = "A3_2SC.pdf"
             If ButtonX_DwustronnyNiepelnyB.Checked = True Then SettingsExporter.TargetFilePath = "A2_SC.pdf"
             If ButtonX_DwustronnyNiepelnyC.Checked = True Then SettingsExporter.TargetFilePath = "A2_SC2.pdf"
             If ButtonX_Jednostronny.Checked = True Then SettingsExporter.TargetFilePath = "A3_2S2.pdf"
