@@ -131,7 +131,10 @@ Partial Public Class Form_Glowna
                         If ImpositionState.IsOutputFileLocked = True Then Exit Do
                     Loop
 
-                    If ImpositionState.IsOutputFileLocked = True Then Exit Sub
+                    If ImpositionState.IsOutputFileLocked = True Then
+                        LayoutCalculator.ForceSecondaryGrid = False
+                        Exit Sub
+                    End If
                 End If
 
                 SettingsExporter.DecorationsEnabled = False
@@ -422,8 +425,12 @@ Partial Public Class Form_Glowna
 
             SaveFileDialog1.OverwritePrompt = False
             ' If no row matched, LastErrorCode keeps its earlier value and the dialog starts in
-            ' that folder.
-            SaveFileDialog1.InitialDirectory = IO.Path.GetDirectoryName(ImpositionState.LastErrorCode)
+            ' that folder, or on the desktop when that value is empty.
+            If ImpositionState.LastErrorCode <> "" Then
+                SaveFileDialog1.InitialDirectory = IO.Path.GetDirectoryName(ImpositionState.LastErrorCode)
+            Else
+                SaveFileDialog1.InitialDirectory = Environment.GetFolderPath(Environment.SpecialFolder.DesktopDirectory)
+            End If
         Else
             ImpositionState.LastErrorCode = ""
             SaveFileDialog1.OverwritePrompt = False
