@@ -213,7 +213,7 @@ Partial Public Class Form_Glowna
         writerFile = New StreamWriter(FileName)
         Try
 
-            For N As Integer = 0 To 19
+            For N As Integer = 1 To 20
                 Try
                     If tab_rezultat(N) <> "" Then
                         writerFile.WriteLine(tab_rezultat(N))
@@ -363,7 +363,7 @@ Partial Public Class Form_Glowna
                         tabela_lastprojektfile(N + 1).Command = CMD_WczytajPlikzLastPROJEKT
                         tabela_lastprojektfile(N + 1).CommandParameter = tab_rezultat(N).ToString
                         tabela_lastprojektfile(N + 1).SymbolSize = 10.0!
-                        If pomoc_tab(1) = "I" Then
+                        If pomoc_tab.Length > 1 AndAlso pomoc_tab(1) = "I" Then
                             tabela_lastprojektfile(N + 1).Symbol = "59374"
                         Else : tabela_lastprojektfile(N + 1).Symbol = "59380"
                         End If
