@@ -166,9 +166,9 @@ Partial Public Class Form_Glowna
         Dim sw As New StreamWriter(SSC)
 
         Try
-            ' Slots 1 to 19 are written, so a twentieth entry read from the file is dropped as
-            ' well.
-            For k As Integer = 0 To 19
+            ' Slots 1 to 20 are written, so every entry read from the file that still exists is
+            ' kept.
+            For k As Integer = 1 To 20
                 Try
                     If lastfiletext(k) <> "" Then
                         sw.WriteLine(lastfiletext(k))
