@@ -156,7 +156,7 @@ Partial Public Class Form_Glowna
 
 
         ' The main caption always shows GridStep, even when the step was not updated above.
-        ButtonX_RodzajOprawy.Text = My.Resources.ResourceStrings.txtSzyto_klejona & " • " & My.Resources.ResourceStrings.txtArkuszy_w_skladce & SettingsExporter.GridStep
+        ButtonX_RodzajOprawy.Text = My.Resources.ResourceStrings.txtSzyto_klejona & " • " & SettingsExporter.GridStep & My.Resources.ResourceStrings.txtArkuszy_w_skladce
 
         ' With watermarks on, sewn-glued is the only binding here that enables the signature mark.
         ' The other bindings disable both mark buttons.
