@@ -312,7 +312,7 @@ Partial Public Class Form_Glowna
     Private Sub ApplyAllRowMarks(d As Object, e As EventArgs) Handles btn_OnAll.Click
 
 
-        Dim i As Integer = DataGridView_Skladka_M.SelectedCells(0).RowIndex
+        Dim i As Integer = If(DataGridView_Skladka_M.SelectedCells.Count > 0, DataGridView_Skladka_M.SelectedCells(0).RowIndex, -1)
 
 
         ' Every row is marked txtTak, and all of its pages are marked bpozostalo, using the same
