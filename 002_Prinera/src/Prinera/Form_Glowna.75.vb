@@ -51,8 +51,8 @@ Partial Public Class Form_Glowna
         ImpositionState.FoldMarkFlagGrid(akolumna, awiersz, akomplet, astrona) = atresc
 
         'sprawdzanie czy znaczek sie zmienia - jesli nie to nie bedzie przenumeracji
-        If atresc - 1 > 0 Then
-            ' This only runs for IDs of 2 or more. For an ID of 0 or 1 the new text stays
+        If atresc - 1 >= 0 Then
+            ' This only runs for IDs of 1 or more. For an ID of 0 or less the new text stays
             ' DefaultCellText.
             anowa_azawartosc = DGW_ListaPlikowI.Item(16, atresc - 1).Value
         End If
