@@ -103,6 +103,7 @@ Partial Public Class Form_Glowna
 
         While ImpositionState.ActiveSheetIndex <= iloscarkuszyAA
             i = 1
+            Array.Clear(arraytemp, 0, arraytemp.Length)
 
             ' Builds a flat list of page labels for the current sheet. Each file row pp is
             ' repeated as many times as its count for this sheet, so counts 3 and 1 give A, A, A,
