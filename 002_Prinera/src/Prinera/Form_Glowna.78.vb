@@ -27,9 +27,10 @@ Partial Public Class Form_Glowna
 
         ' Each line written here is "page,rotation", for example "3,90"; pages with rotation 0 are
         ' not logged.
-        Dim writer As New StreamWriter(Path.GetDirectoryName(Nazwa_p) & "\" & Path.GetFileNameWithoutExtension(Nazwa_p) & SettingsExporter.OutputFileSuffix & ".pdf")
+        Dim writer As New StreamWriter(Path.GetDirectoryName(Nazwa_p) & "\" & Path.GetFileNameWithoutExtension(Nazwa_p) & SettingsExporter.OutputFileSuffix & ".txt")
+        Try
 
-        Label_nazwa.Text = "Plik: " & ImpositionState.SourcePageCountText & " w trakcie przeksztalcen " & My.Resources.ResourceStrings.txtESC
+        Label_nazwa.Text = "Plik: " & Path.GetFileName(Nazwa_p) & " w trakcie przeksztalcen " & My.Resources.ResourceStrings.txtESC
 
         For i As Integer = 1 To ilosc_stron
             ' DoEvents keeps the progress marker repainting and lets input handlers set the cancel
@@ -223,7 +224,9 @@ Partial Public Class Form_Glowna
 
         End Try
 
-        writer.Close()
+        Finally
+            writer.Close()
+        End Try
     End Sub
 
 End Class
