@@ -33,9 +33,9 @@ Partial Public Class Form_Glowna
 
         If ButtonX_Jednostronny.Checked = False Then
             ' In double-sided layouts only the front pages are stored here; the back page is
-            ' worked out later from the front. CInt rounds halves to even, so 7 gives 4 and 5
-            ' gives 2.
-            ReDim tablicaX(CInt(ilosc_stron_mnoznikF5 / 2))
+            ' worked out later from the front. Room is kept for the rounded-up half of the rows,
+            ' once per repeat, so 5 rows give 3 fronts.
+            ReDim tablicaX(CInt(((DGW_ListaPlikowI.RowCount + 1) \ 2) * Dodatkowe_Autowypelnianie.NUD_IloscPowtorzen.Value))
 
 
             If Dodatkowe_Autowypelnianie.Sb_PolozenieParzystychNaKoncu.Value = False Then
@@ -163,10 +163,10 @@ Partial Public Class Form_Glowna
         End If
 
         Dim przeskok As Integer = 1
-        ' The back-page offset is half of tabela's rows, with halves rounded to even: 7 rows give
-        ' 4 and 5 give 2.
+        ' The back-page offset is half of tabela's rows, rounded up: 7 rows give
+        ' 4 and 5 give 3.
         If Dodatkowe_Autowypelnianie.Sb_PolozenieParzystychNaKoncu.Value = True Then _
-         przeskok = CInt(tabela.Rows.Count / 2)
+         przeskok = (tabela.Rows.Count + 1) \ 2
 
         Dim powtorzen As Integer = Dodatkowe_Autowypelnianie.NUD_IloscPowtorzen.Value
 
