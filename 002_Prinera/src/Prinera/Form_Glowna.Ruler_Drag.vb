@@ -68,9 +68,9 @@ Partial Public Class Form_Glowna
 
             For RowLength As Integer = 1 To ImpositionState.PlateCopies
                 For ColumnLength As Integer = 1 To ImpositionState.PlateColumnsCount
-                    ' "/" is floating-point division, so with 5 columns the split falls at 2.5.
-                    ' Columns 1–2 take base angles and columns 3–5 are mirrored.
-                    If ColumnLength <= ImpositionState.PlateColumnsCount / 2 Then
+                    ' "/" is floating-point division, so with 5 columns the split falls at 3.
+                    ' Columns 1–3 take base angles and columns 4–5 are mirrored.
+                    If ColumnLength <= (ImpositionState.PlateColumnsCount + 1) / 2 Then
                         ' No fold below 360 follows in this pattern, so the mirrored half only
                         ' matches sums that are already 0, 90, 180 or 270.
                         If SettingsExporter.IsPreviewMode = False Then
@@ -84,7 +84,7 @@ Partial Public Class Form_Glowna
                             ImpositionState.SideOrderGrid(ColumnLength, RowLength, 1, 0) = 0 + Add180
                         End If
                     End If
-                    If ColumnLength > ImpositionState.PlateColumnsCount / 2 Then
+                    If ColumnLength > (ImpositionState.PlateColumnsCount + 1) / 2 Then
                         ' Right-half cells copy the column mirrored about the sheet centre; for
                         ' example, with 6 columns, column 5 reads column 2, which this row filled
                         ' earlier. A horizontal mirror reverses quarter turns, so 90 and 270 swap
@@ -120,8 +120,8 @@ Partial Public Class Form_Glowna
             For RowLength As Integer = 1 To ImpositionState.PlateCopies
                 For ColumnLength As Integer = 1 To ImpositionState.PlateColumnsCount
                     ' This uses the same floating-point split, now over rows: with 5 rows, rows
-                    ' 1–2 take base angles and rows 3–5 are mirrored.
-                    If RowLength <= ImpositionState.PlateCopies / 2 Then
+                    ' 1–3 take base angles and rows 4–5 are mirrored.
+                    If RowLength <= (ImpositionState.PlateCopies + 1) / 2 Then
                         If SettingsExporter.IsPreviewMode = False Then
                             '________OBROTY
                             ImpositionState.SideFlagGrid(ColumnLength, RowLength, 1, 0) = 0 + Add180
@@ -133,7 +133,7 @@ Partial Public Class Form_Glowna
                             ImpositionState.SideOrderGrid(ColumnLength, RowLength, 1, 0) = 0 + Add180
                         End If
                     End If
-                    If RowLength > ImpositionState.PlateCopies / 2 Then
+                    If RowLength > (ImpositionState.PlateCopies + 1) / 2 Then
                         ' Lower-half rows copy the row mirrored about the sheet centre, which an
                         ' earlier pass of the outer loop filled; for example, with 4 rows, row 3
                         ' reads row 2 and row 4 reads row 1. A vertical mirror turns 0 into 180
