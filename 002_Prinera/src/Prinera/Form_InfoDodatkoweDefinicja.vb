@@ -7,8 +7,8 @@ Public Class Form_InfoDodatkoweDefinicja
 
     Private Sub ButtonOK2_Click(d As Object, e As EventArgs) Handles ButtonOK2.Click
         OpisD6_OK_text.Text = OpisD6_OK_text.Text.Replace("&Uuml;", "Ü")
-        OpisD6_OK_text.Text = OpisD6_OK_text.Text.Replace("&Ouml;", "Ü")
-        OpisD6_OK_text.Text = OpisD6_OK_text.Text.Replace("&Auml;", "Ü")
+        OpisD6_OK_text.Text = OpisD6_OK_text.Text.Replace("&Ouml;", "Ö")
+        OpisD6_OK_text.Text = OpisD6_OK_text.Text.Replace("&Auml;", "Ä")
         Me.Close()
 
     End Sub
