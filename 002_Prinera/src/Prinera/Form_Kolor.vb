@@ -8,7 +8,7 @@ Imports System.IO
 Namespace Prinera
 ''' <summary>
 ''' Dialog that edits the mark colour directly in ImpositionState while open. It restores the values
-''' captured in Load unless it was closed through OK or Cancel.
+''' captured in Load unless it was closed through OK.
 ''' </summary>
 Public Class Form_Kolor
     ' The fixed spot entry SettingsExporter always adds to DocumentMetadata, and the name a new ink may not keep.
@@ -42,7 +42,7 @@ Public Class Form_Kolor
             ' The built-in entry uses ImpositionState.CutMarkInk instead of an ink built from the
             ' dialog's values.
             If CBox_ListaSpot.Text = txtBuiltIn Then
-                Temp_Color = New ceTe.DynamicPDF.SpotColor(SliderTinta.Value, ImpositionState.CutMarkInk)
+                Temp_Color = New ceTe.DynamicPDF.SpotColor(SliderTinta.Value / 100, ImpositionState.CutMarkInk)
             End If
 
         End If
@@ -159,8 +159,8 @@ Public Class Form_Kolor
     Private Sub ButtonAnuluj_Click(d As Object, e As EventArgs) Handles ButtonAnuluj.Click
         DialogResult = System.Windows.Forms.DialogResult.Cancel
         Stop_Update_CMYK_SPOT = True
-        ' Marks this as a deliberate close, so FormClosing skips the restore.
-        Zamkniecie_przez_Ok_Anuluj = True
+        ' Leaves the flag False, so FormClosing restores the snapshot.
+        Zamkniecie_przez_Ok_Anuluj = False
         Me.Close()
     End Sub
 
@@ -349,13 +349,20 @@ Public Class Form_Kolor
             ImpositionState.ProfileName = txtBuiltIn
         End If
         CBox_ListaSpot.Text = ImpositionState.ProfileName
-        ' Expects the name to be a key of DocumentMetadata. Unlike the selection handler, this
-        ' path has no fallback.
-        Dim achArray() As String = Split(SettingsExporter.DocumentMetadata.Item(CBox_ListaSpot.Text).ToString, "!")
-        nudC.Value = CInt(achArray(0))
-        nudM.Value = CInt(achArray(1))
-        nudY.Value = CInt(achArray(2))
-        nudK.Value = CInt(achArray(3))
+        ' Expects the name to be a key of DocumentMetadata. As in the selection handler, a
+        ' missing name or a malformed entry falls back to 0/0/0/100.
+        Try
+            Dim achArray() As String = Split(SettingsExporter.DocumentMetadata.Item(CBox_ListaSpot.Text).ToString, "!")
+            nudC.Value = CInt(achArray(0))
+            nudM.Value = CInt(achArray(1))
+            nudY.Value = CInt(achArray(2))
+            nudK.Value = CInt(achArray(3))
+        Catch ex As Exception
+            nudC.Value = 0
+            nudM.Value = 0
+            nudY.Value = 0
+            nudK.Value = 100
+        End Try
         ImpositionState.GapHeight = nudC.Value : ImpositionState.RowGap = nudM.Value : ImpositionState.PrintCopies = nudY.Value : ImpositionState.ColumnGap = nudK.Value
         If ImpositionState.ProfileName = txtBuiltIn Then
             TableLayoutPanel1.Enabled = False
