@@ -16,9 +16,9 @@ Partial Public Class Form_Koryguj
         If rb_StronyNieparzyste.Checked = True Then
             For i = 0 To Form_Glowna.tabela.RowCount - 1
                 If Form_Glowna.tabela.Item(6, i).Value = plik_korekta Then
-                    ' Rows are zero-based, so indices 0, 2, 4 hold pages 1, 3, 5. This assumes one
-                    ' row per page, in page order.
-                    If i Mod 2 = 0 Then 'sprawdz czy nieparzyste
+                    ' Column 1 holds the page number in the file, which the dialog also uses to
+                    ' offer the odd or even option.
+                    If Val(Form_Glowna.tabela.Item(1, i).Value) Mod 2 = 1 Then 'sprawdz czy nieparzyste
                         ' Sizes are compared at one decimal, so 210.04 and 209.96 both round to
                         ' 210.0 and match. A page of any other size is skipped.
                         If Math.Round(szer_korekta, 1) = Math.Round(Form_Glowna.tabela.Item(7, i).Value, 1) And Math.Round(wys_korekta, 1) = Math.Round(Form_Glowna.tabela.Item(8, i).Value, 1) Then
@@ -58,8 +58,8 @@ Partial Public Class Form_Koryguj
         If rb_StronyParzyste.Checked = True Then
             For i = 0 To Form_Glowna.tabela.RowCount - 1
                 If Form_Glowna.tabela.Item(6, i).Value = plik_korekta Then
-                    ' Indices 1, 3, 5 are pages 2, 4, 6, under the same one-row-per-page order.
-                    If i Mod 2 = 1 Then 'sprawdz czy parzyste
+                    ' Pages 2, 4, 6 by the page number in column 1.
+                    If Val(Form_Glowna.tabela.Item(1, i).Value) Mod 2 = 0 Then 'sprawdz czy parzyste
                         If Math.Round(szer_korekta, 1) = Math.Round(Form_Glowna.tabela.Item(7, i).Value, 1) And Math.Round(wys_korekta, 1) = Math.Round(Form_Glowna.tabela.Item(8, i).Value, 1) Then
                             Form_Glowna.tabela.Item(3, i).Value = NUD_HNetto.Value
                             Form_Glowna.tabela.Item(4, i).Value = NUD_VNetto.Value
