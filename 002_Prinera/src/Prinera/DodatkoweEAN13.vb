@@ -714,8 +714,8 @@ Public Class DodatkoweEAN13
         SettingsExporter.ShowMessageDialog(My.Resources.ResourceStrings.txtEAN_Adnotacje, My.Resources.ResourceStrings.txtOstrzezenie, Application.StartupPath & "\", "", "", "i"c, False)
         ' Opens the output folder and then the PDF with their default shell handlers.
         Try
-        System.Diagnostics.Process.Start(Path.GetDirectoryName(Nazwa_Wynikowego_pliku_PDF), CStr(Me.TopMost))
-        System.Diagnostics.Process.Start(Nazwa_Wynikowego_pliku_PDF, CStr(Me.TopMost))
+        System.Diagnostics.Process.Start(Path.GetDirectoryName(Nazwa_Wynikowego_pliku_PDF))
+        System.Diagnostics.Process.Start(Nazwa_Wynikowego_pliku_PDF)
         Catch ex As Exception
         End Try
 

@@ -108,7 +108,7 @@ Partial Public Class Dodatkowe_Autoobliczanie
 
         Try
             doc.Draw(NazwaPliku)
-            System.Diagnostics.Process.Start(NazwaPliku, Me.TopMost)
+            System.Diagnostics.Process.Start(NazwaPliku)
             ' Set only after both drawing and opening succeed, so the closing prompt still appears
             ' if export fails.
             PlikPDFWygenerowany = True

@@ -337,8 +337,8 @@ Public Class Dodatkowe_Code128
                     FileClose(1)
                     If SettingsExporter.SaveDocument(MyDocument_in, SaveFileDialog1.FileName, False) = True Then
                         Try
-                            System.Diagnostics.Process.Start(Path.GetDirectoryName(KanalNF), Me.TopMost)
-                            System.Diagnostics.Process.Start(KanalNF, Me.TopMost)
+                            System.Diagnostics.Process.Start(Path.GetDirectoryName(KanalNF))
+                            System.Diagnostics.Process.Start(KanalNF)
 
                         Catch ex As Exception
                             SettingsExporter.ShowMessageDialog(My.Resources.ResourceStrings.txtWiersz & " " & CP.Value & ": " & TMP_S & ": " & ex.Message.ToString() & vbCrLf & My.Resources.ResourceStrings.txtWykonywanieModuluZostaniePrzerwane, My.Resources.ResourceStrings.txtKomunikat, "", "", "", "?"c, False)
@@ -485,7 +485,7 @@ Public Class Dodatkowe_Code128
 
                 Try
                     ' Only the folder is opened at the end. KanalNF holds the last numbered name.
-                    System.Diagnostics.Process.Start(Path.GetDirectoryName(KanalNF), Me.TopMost)
+                    System.Diagnostics.Process.Start(Path.GetDirectoryName(KanalNF))
                 Catch ex As Exception
                 End Try
 
@@ -666,8 +666,8 @@ Public Class Dodatkowe_Code128
             TMP_Dane_do_zapisu = SaveFileDialog1.FileName
             If SettingsExporter.SaveDocument(MyDocument, SaveFileDialog1.FileName, False) = True Then
                 Try
-                    System.Diagnostics.Process.Start(Path.GetDirectoryName(TMP_Dane_do_zapisu), Me.TopMost)
-                    System.Diagnostics.Process.Start(TMP_Dane_do_zapisu, Me.TopMost)
+                    System.Diagnostics.Process.Start(Path.GetDirectoryName(TMP_Dane_do_zapisu))
+                    System.Diagnostics.Process.Start(TMP_Dane_do_zapisu)
                 Catch ex As Exception
                 End Try
             End If

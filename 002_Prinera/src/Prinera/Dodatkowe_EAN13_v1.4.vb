@@ -298,8 +298,8 @@ Partial Public Class Dodatkowe_EAN13_v1
                     ' Writes the collected pages to the path chosen in the save dialog.
                     If SettingsExporter.SaveDocument(myDocument1, SaveFileDialog1.FileName, False) Then
                         Try
-                            Process.Start(Path.GetDirectoryName(Sciezka), TopMost)
-                            Process.Start(Sciezka, TopMost)
+                            Process.Start(Path.GetDirectoryName(Sciezka))
+                            Process.Start(Sciezka)
                         Catch ex As Exception
                             FileClose(1)
                             CP.Visible = False
@@ -567,7 +567,7 @@ Partial Public Class Dodatkowe_EAN13_v1
                     ' Sciezka holds the last per-code path, or the .txt default from the start
                     ' when no code was written. Both lie in the input's folder, so this opens that
                     ' folder either way.
-                    Process.Start(Path.GetDirectoryName(Sciezka), TopMost)
+                    Process.Start(Path.GetDirectoryName(Sciezka))
 
                 Catch ex As Exception
                 End Try

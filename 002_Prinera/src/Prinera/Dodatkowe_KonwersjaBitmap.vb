@@ -175,7 +175,7 @@ Public Class Dodatkowe_KonwersjaBitmap
         End If
         If SB_Polacz.Value Then
             Try
-                Process.Start(PlikPolaczony, CStr(Me.TopMost))
+                Process.Start(PlikPolaczony)
                 Process.Start(Path.GetDirectoryName(PlikPolaczony))
             Catch ex As Exception
             End Try

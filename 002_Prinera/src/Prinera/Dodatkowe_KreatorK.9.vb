@@ -119,8 +119,7 @@ Partial Public Class Dodatkowe_KreatorK
             _previewPage = Kk
             Narysuj_podglad(False, _previewPage)
             ' The last month's name is used only for its folder, which all twelve files share.
-            ' TopMost is passed as a string argument.
-            Process.Start(System.IO.Path.GetDirectoryName(_defaultFileName), CStr(TopMost))
+            Process.Start(System.IO.Path.GetDirectoryName(_defaultFileName))
             Viewer.Visible = True
             Cursor = Cursors.Default
         End If

@@ -329,8 +329,8 @@ nastepny5:
                     ProgressBar_Postep.Text = My.Resources.ResourceStrings.txtCzekaj_trwa_usuwanie & " " & My.Resources.ResourceStrings.txtESC
                     If File.Exists(nazwyplikow(k)) Then File.Delete(nazwyplikow(k))
                 Next
-                Process.Start(Path.GetDirectoryName(nnazwapliku), CStr(Me.TopMost))
-                Process.Start(_sourceFilePath, CStr(Me.TopMost))
+                Process.Start(Path.GetDirectoryName(nnazwapliku))
+                Process.Start(_sourceFilePath)
             End If
 
             ' Opens the folder of every loaded slot, one window per slot, whether or not merging

@@ -476,8 +476,8 @@ Partial Public Class Dodatkowe_Nakladacz
             ' If a folder or file fails to open, only the progress display is reset. The exception
             ' is not reported.
             Try
-                Process.Start(Path.GetDirectoryName(nazwa_pliku_wyjsciowego), Me.TopMost)
-                Process.Start(MergedOutputPath, Me.TopMost)
+                Process.Start(Path.GetDirectoryName(nazwa_pliku_wyjsciowego))
+                Process.Start(MergedOutputPath)
             Catch ex As Exception
                 ProgressIndicator.Visible = False
                 ProgressIndicator.Value = 0

@@ -649,8 +649,8 @@ Public Class Dodatkowe_Obracacz_OK
         Try
             ' A failure to launch the viewer or the folder is swallowed. The progress display is
             ' cleared either way.
-            System.Diagnostics.Process.Start(nazwa_obrobionego_pliku, Me.TopMost)
-            System.Diagnostics.Process.Start(Path.GetDirectoryName(nazwa_obrobionego_pliku), Me.TopMost)
+            System.Diagnostics.Process.Start(nazwa_obrobionego_pliku)
+            System.Diagnostics.Process.Start(Path.GetDirectoryName(nazwa_obrobionego_pliku))
         Catch ex As Exception
 
             CP.Visible = False

@@ -65,7 +65,7 @@ Partial Public Class Dodatkowe_Ploterownica
             Next
             ' Passing the folder path to Process.Start opens that folder in the shell once all
             ' files are done.
-            Process.Start(FolderBrowserDialog1.SelectedPath, CStr(TopMost))
+            Process.Start(FolderBrowserDialog1.SelectedPath)
             Cursor = Cursors.Default
 
             Form_PasekWykonajPloterownica.Close()

@@ -143,8 +143,8 @@ Public Class Dodatkowe_Powielacz
         Next i
         SettingsExporter.SaveDocument(PDF_KopiixyzOut, Plik_PDF_Output, ChB_Optymalizacja.Value)
         Try
-            Process.Start(Plik_PDF_Output, Me.TopMost)
-            Process.Start(IO.Path.GetDirectoryName(Plik_PDF_Output), Me.TopMost)
+            Process.Start(Plik_PDF_Output)
+            Process.Start(IO.Path.GetDirectoryName(Plik_PDF_Output))
         Catch ex As Exception
             ' If opening the result fails, the error is dropped and only the progress display is
             ' reset.

@@ -140,8 +140,8 @@ Aa:     If ImpositionState.TryPrepareOutputFile(IO.Path.GetDirectoryName(plikA) 
         Try
             ' Opens the result and then its folder. A failure hides the progress without
             ' reporting.
-            Process.Start(NazwFile_out, CStr(Me.TopMost))
-            Process.Start(IO.Path.GetDirectoryName(NazwFile_out), CStr(Me.TopMost))
+            Process.Start(NazwFile_out)
+            Process.Start(IO.Path.GetDirectoryName(NazwFile_out))
         Catch ex As Exception
             CP.Visible = False
             CP.Value = 0
@@ -219,8 +219,8 @@ Aa:     If ImpositionState.TryPrepareOutputFile(IO.Path.GetDirectoryName(plikA) 
         SettingsExporter.SaveDocument(Dokument, NazwFile_out, ChB_Optymalizacja.Value)
 
         Try
-            Process.Start(NazwFile_out, CStr(Me.TopMost))
-            Process.Start(IO.Path.GetDirectoryName(NazwFile_out), CStr(Me.TopMost))
+            Process.Start(NazwFile_out)
+            Process.Start(IO.Path.GetDirectoryName(NazwFile_out))
         Catch ex As Exception
             CP.Visible = False
             CP.Value = 0

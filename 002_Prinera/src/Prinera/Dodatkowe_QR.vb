@@ -335,8 +335,8 @@ Public Class Dodatkowe_QR
                     If SettingsExporter.SaveDocument(calyUklad, SaveFileDialog1.FileName, False) Then
 
                         Try
-                            Process.Start(System.IO.Path.GetDirectoryName(SCIEZKA), TopMost)
-                            Process.Start(SCIEZKA, TopMost)
+                            Process.Start(System.IO.Path.GetDirectoryName(SCIEZKA))
+                            Process.Start(SCIEZKA)
 
                         Catch ex As Exception
                             FileClose(1)
@@ -528,7 +528,7 @@ Public Class Dodatkowe_QR
                 ProgressCircle.Value = 0
                 Try
                     ' Opens the folder of the last file written.
-                    Process.Start(System.IO.Path.GetDirectoryName(SCIEZKA), TopMost)
+                    Process.Start(System.IO.Path.GetDirectoryName(SCIEZKA))
                 Catch ex As Exception
 
                 End Try
@@ -820,8 +820,8 @@ Public Class Dodatkowe_QR
 
             If SettingsExporter.SaveDocument(_doc, SaveFileDialog1.FileName, False) Then
                 Try
-                    Process.Start(System.IO.Path.GetDirectoryName(SCIEZKA), TopMost)
-                    Process.Start(SCIEZKA, TopMost)
+                    Process.Start(System.IO.Path.GetDirectoryName(SCIEZKA))
+                    Process.Start(SCIEZKA)
                 Catch ex As Exception
 
                 End Try

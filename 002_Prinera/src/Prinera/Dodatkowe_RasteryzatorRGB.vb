@@ -153,7 +153,7 @@ Public Class Dodatkowe_RasteryzatorRGB
             SettingsExporter.SaveDocument(WynikPDF, path, False)
         End If
         Try
-            Process.Start(System.IO.Path.GetDirectoryName(SciezkaPlikuPDF), Me.TopMost)
+            Process.Start(System.IO.Path.GetDirectoryName(SciezkaPlikuPDF))
         Catch ex As Exception
             ' If the folder cannot be opened, the progress display is still hidden and the method
             ' still ends normally.

@@ -277,7 +277,7 @@ Public Class Dodatkowe_Rozcinacz_OK
         Next k
         Try
             ' Opens the output folder. A failure here only hides the progress.
-            System.Diagnostics.Process.Start(IO.Path.GetDirectoryName(Mk), Me.TopMost)
+            System.Diagnostics.Process.Start(IO.Path.GetDirectoryName(Mk))
         Catch ex As Exception
             CP.Visible = False
             CP.Value = 0

@@ -272,8 +272,8 @@ Public Class Dodatkowe_Rozcinacz_RW
 
             Try
                 ' If opening the file fails, the folder is not opened either.
-                Process.Start(IO.Path.GetDirectoryName(PlikWejsciowyPDF) & "\" & IO.Path.GetFileNameWithoutExtension(PlikWejsciowyPDF) & ".pdf", TopMost)
-                Process.Start(IO.Path.GetDirectoryName(PlikWejsciowyPDF), TopMost)
+                Process.Start(IO.Path.GetDirectoryName(PlikWejsciowyPDF) & "\" & IO.Path.GetFileNameWithoutExtension(PlikWejsciowyPDF) & ".pdf")
+                Process.Start(IO.Path.GetDirectoryName(PlikWejsciowyPDF))
 
             Catch ex As Exception
                 CP.Visible = False

@@ -98,7 +98,7 @@ Public Class Dodatkowe_Scalacz_OK
 
             'Otwarcie scalnego
             Try
-                System.Diagnostics.Process.Start(newfile, TopMost)
+                System.Diagnostics.Process.Start(newfile)
                 ' Otwarcie folderu
                 Process.Start(IO.Path.GetDirectoryName(newfile))
 

@@ -552,8 +552,8 @@ wyjscie2:
 
         'otworzic powstaly plik!
         Try
-            Process.Start(PoprawionePDF, CStr(Me.TopMost))
-            Process.Start(Path.GetDirectoryName(PoprawionePDF), CStr(Me.TopMost))
+            Process.Start(PoprawionePDF)
+            Process.Start(Path.GetDirectoryName(PoprawionePDF))
 
         Catch ex As Exception
             CP.Visible = False

@@ -299,7 +299,7 @@ Partial Class Dodatkowe_Spadododawacz_OK
         SettingsExporter.SaveDocument(NewDoc, Path.GetDirectoryName(NazwaPDFprzetwarzany) & "\SPD_" & Path.GetFileNameWithoutExtension(NazwaPDFprzetwarzany) & SettingsExporter.OutputFileSuffix & StringTable.StringTable.LookupString(43468), ChB_Optymalizacja.Value)
 
         Refresh()
-        Try : Process.Start(Path.GetDirectoryName(NazwaPDFprzetwarzany) & "\SPD_" & Path.GetFileNameWithoutExtension(NazwaPDFprzetwarzany) & SettingsExporter.OutputFileSuffix & StringTable.StringTable.LookupString(43468), Me.TopMost) : Catch : End Try
+        Try : Process.Start(Path.GetDirectoryName(NazwaPDFprzetwarzany) & "\SPD_" & Path.GetFileNameWithoutExtension(NazwaPDFprzetwarzany) & SettingsExporter.OutputFileSuffix & StringTable.StringTable.LookupString(43468)) : Catch : End Try
         SpinnerProgress.Visible = False
         SpinnerProgress.Value = 0
         Cursor.Current = Cursors.Default

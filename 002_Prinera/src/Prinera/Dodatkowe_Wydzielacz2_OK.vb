@@ -78,7 +78,7 @@ Public Class Dodatkowe_Wydzielacz2_OK
             Try
                 ' If the output folder cannot be opened, the progress is only hidden. The split
                 ' files are already written by then.
-                Process.Start(System.IO.Path.GetDirectoryName(plik), Me.TopMost)
+                Process.Start(System.IO.Path.GetDirectoryName(plik))
             Catch ex2 As Exception
                 ProgressIndicator.Visible = False
                 ProgressIndicator.Value = 0

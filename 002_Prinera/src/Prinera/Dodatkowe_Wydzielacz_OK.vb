@@ -91,7 +91,7 @@ Public Class Dodatkowe_Wydzielacz_OK
         If sender.Name = "Button_WydzielOkladke" Then WydzielOkladke()
         If sender.Name = "ButtonX_WydzielParzyste" Then WydzielParzyste()
         Try
-            Process.Start(IO.Path.GetDirectoryName(Sciezka_Do_Pliku_Temp), Me.TopMost)
+            Process.Start(IO.Path.GetDirectoryName(Sciezka_Do_Pliku_Temp))
         Catch ex As Exception
             CP.Visible = False
             CP.Value = 0
@@ -181,7 +181,7 @@ Public Class Dodatkowe_Wydzielacz_OK
             End Try
         End If
         ' This folder is the source folder, since both outputs are written there.
-        Try : Process.Start(IO.Path.GetDirectoryName(PlikWyjscioweKsiazki1), Me.TopMost) : Catch : End Try
+        Try : Process.Start(IO.Path.GetDirectoryName(PlikWyjscioweKsiazki1)) : Catch : End Try
         Me.Refresh()
 
     End Sub
@@ -258,7 +258,7 @@ Public Class Dodatkowe_Wydzielacz_OK
                 Exit Sub
             End Try
         End If
-        Try : Process.Start(IO.Path.GetDirectoryName(PlikWyjscioweKsiazki1), Me.TopMost) : Catch : End Try
+        Try : Process.Start(IO.Path.GetDirectoryName(PlikWyjscioweKsiazki1)) : Catch : End Try
         Me.Refresh()
     End Sub
     Public Sub Wydziel()
@@ -342,7 +342,7 @@ Public Class Dodatkowe_Wydzielacz_OK
         End If
         ' If the folder cannot be opened, the progress overlay is still hidden.
         Try
-            Process.Start(IO.Path.GetDirectoryName(Sciezka_do_pliku), Me.TopMost)
+            Process.Start(IO.Path.GetDirectoryName(Sciezka_do_pliku))
         Catch ex As Exception
             CP.Visible = False
             CP.Value = 0

@@ -200,7 +200,7 @@ SprawdzCzyPlikJestZajety:
         If ImpositionState.IsOutputFileLocked = False Then
 
             SettingsExporter.SaveDocument(Markup, IO.Path.GetDirectoryName(Me.Nazwa_plikow(0)) & "\" & IO.Path.GetFileNameWithoutExtension(Me.Nazwa_plikow(0)) & SettingsExporter.OutputFileSuffix & ".pdf", False)
-            Process.Start(IO.Path.GetDirectoryName(Me.Nazwa_plikow(0)), Me.TopMost)
+            Process.Start(IO.Path.GetDirectoryName(Me.Nazwa_plikow(0)))
             Process.Start(IO.Path.GetDirectoryName(Me.Nazwa_plikow(0)) & "\" & IO.Path.GetFileNameWithoutExtension(Me.Nazwa_plikow(0)) & SettingsExporter.OutputFileSuffix & ".pdf")
 
             Me.Refresh()

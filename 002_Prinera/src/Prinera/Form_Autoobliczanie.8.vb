@@ -103,7 +103,7 @@ Partial Public Class Form_Autoobliczanie
     If Form_Opcje.SB_Linearyzacja.Value = True Then d.PdfFormat = ceTe.DynamicPDF.PdfFormat.Linearized
     Try
       d.Draw(NazwaPliku)
-      System.Diagnostics.Process.Start(NazwaPliku, Me.TopMost)
+      System.Diagnostics.Process.Start(NazwaPliku)
       PlikPDFWygenerowany = True
     Catch ex As Exception
       MsgBox(ex.Message)

@@ -157,7 +157,7 @@ Partial Public Class Form_Glowna
 
                 If ImpositionState.IsOutputFileLocked Then
                     ' A locked target gets nothing written; its folder is opened instead.
-                    System.Diagnostics.Process.Start(Path.GetDirectoryName(NazwaPlikuDoZapisu), Me.TopMost)
+                    System.Diagnostics.Process.Start(Path.GetDirectoryName(NazwaPlikuDoZapisu))
 
                 Else
                     CP_PagePDF_m.Maximum = tabela.RowCount
@@ -210,7 +210,7 @@ Partial Public Class Form_Glowna
                     SettingsExporter.SaveDocument(docx, NazwaPlikuDoZapisu, False)
 
 
-                    System.Diagnostics.Process.Start(Path.GetFullPath(NazwaPlikuDoZapisu), Me.TopMost)
+                    System.Diagnostics.Process.Start(Path.GetFullPath(NazwaPlikuDoZapisu))
 
                 End If
             Else

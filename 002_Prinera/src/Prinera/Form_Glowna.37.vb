@@ -68,7 +68,7 @@ Partial Public Class Form_Glowna
                     If ImpositionState.IsOutputFileLocked Then Exit While
                 End While
                 If ImpositionState.IsOutputFileLocked Then
-                    Process.Start(Path.GetDirectoryName(FileOut), TopMost)
+                    Process.Start(Path.GetDirectoryName(FileOut))
                     Exit Sub
                 End If
 
@@ -160,10 +160,10 @@ Partial Public Class Form_Glowna
                 ' the finished PDF.
                 SettingsExporter.SaveDocument(doc1, FileOut, False)
 
-                Process.Start(Path.GetFullPath(FileOut), TopMost)
+                Process.Start(Path.GetFullPath(FileOut))
 
 
-                Process.Start(FileOut, TopMost)
+                Process.Start(FileOut)
 
 
             Else
@@ -247,7 +247,7 @@ Partial Public Class Form_Glowna
                     If ImpositionState.IsOutputFileLocked Then Exit While
                 End While
                 If ImpositionState.IsOutputFileLocked Then
-                    Process.Start(Path.GetDirectoryName(FileOut), TopMost)
+                    Process.Start(Path.GetDirectoryName(FileOut))
                     Exit Sub
                 End If
 
@@ -318,10 +318,10 @@ Partial Public Class Form_Glowna
 
                 SettingsExporter.SaveDocument(doc1, FileOut, False)
 
-                Process.Start(Path.GetFullPath(FileOut), TopMost)
+                Process.Start(Path.GetFullPath(FileOut))
 
 
-                Process.Start(FileOut, TopMost)
+                Process.Start(FileOut)
 
 
             Else

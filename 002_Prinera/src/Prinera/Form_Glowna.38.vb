@@ -70,7 +70,7 @@ Partial Public Class Form_Glowna
                 If ImpositionState.IsOutputFileLocked = True Then
                     ' Returning here skips the restore steps at the end of the method, so
                     ' DecorationsEnabled stays False and the progress panel stays shown.
-                    Process.Start(IO.Path.GetDirectoryName(file), Me.TopMost)
+                    Process.Start(IO.Path.GetDirectoryName(file))
                     Exit Sub
                 End If
 
@@ -146,8 +146,8 @@ Partial Public Class Form_Glowna
                 Next
                 ' The merged document is written before the saved file is opened.
                 SettingsExporter.SaveDocument(PDFDocument, file, False)
-                Process.Start(IO.Path.GetFullPath(file), Me.TopMost)
-                Process.Start(file, Me.TopMost)
+                Process.Start(IO.Path.GetFullPath(file))
+                Process.Start(file)
             Else
                 ' Reached only when the chosen path is in both lists.
                 SettingsExporter.ShowMessageDialog(My.Resources.ResourceStrings.txtNazwa_zajeta & StringTable.StringTable.LookupString(46014) & My.Resources.ResourceStrings.txtPodaj_inna_nazwa_pliku, My.Resources.ResourceStrings.txtOstrzezenie, StringTable.StringTable.LookupString(40466), "", "", "?"c, False)
@@ -235,7 +235,7 @@ Partial Public Class Form_Glowna
                     If ImpositionState.IsOutputFileLocked Then Exit Do
                 Loop
                 If ImpositionState.IsOutputFileLocked = True Then
-                    Process.Start(IO.Path.GetDirectoryName(file), Me.TopMost)
+                    Process.Start(IO.Path.GetDirectoryName(file))
                     Exit Sub
                 End If
 
@@ -302,8 +302,8 @@ Partial Public Class Form_Glowna
 
                 Next
                 SettingsExporter.SaveDocument(PDFDocument, file, False)
-                Process.Start(IO.Path.GetFullPath(file), Me.TopMost)
-                Process.Start(file, Me.TopMost)
+                Process.Start(IO.Path.GetFullPath(file))
+                Process.Start(file)
             Else
                 SettingsExporter.ShowMessageDialog(My.Resources.ResourceStrings.txtNazwa_zajeta & StringTable.StringTable.LookupString(46014) & My.Resources.ResourceStrings.txtPodaj_inna_nazwa_pliku, My.Resources.ResourceStrings.txtOstrzezenie, StringTable.StringTable.LookupString(40466), "", "", "?"c, False)
             End If

@@ -90,7 +90,7 @@ Partial Public Class Form_Koryguj
 			SettingsExporter.SaveDocument(pdfDocument, Sciezka_plik, False)
 			SettingsExporter.ShowMessageDialog(My.Resources.ResourceStrings.txtPlik & vbCrLf & vbCrLf & Sciezka_plik & vbCrLf & vbCrLf & My.Resources.ResourceStrings.txtZostal_utworzony, My.Resources.ResourceStrings.txtKomunikat, "OK", "", "", "!"c, False)
 
-			System.Diagnostics.Process.Start(Path.GetDirectoryName(plik), CStr(Me.TopMost))
+			System.Diagnostics.Process.Start(Path.GetDirectoryName(plik))
 		Catch ex As Exception
 			' Only UnauthorizedAccessException gets the "file in use by another application" text;
 			' every other error shows the generic message.

@@ -406,14 +406,14 @@ Partial Public Class Form_PasekWykonaj
                 Try
                     ' Any exception from starting the viewer is swallowed so it cannot interrupt
                     ' the finish of generation.
-                    If Not ImpositionState.ProductCode = "" Then Process.Start(ImpositionState.ProductCode, TopMost)
+                    If Not ImpositionState.ProductCode = "" Then Process.Start(ImpositionState.ProductCode)
                 Catch ex As Exception
                 End Try
             End If
             If Form_Glowna.ChB_OtworzOstatniFolder.Value = True And SettingsExporter.RecentCount > 0 And ImpositionState.IsSplitPages = False Then
                 Try
                     ' This opens the folder that contains the output file, not the file itself.
-                    If Not ImpositionState.ProductCode = "" Then Process.Start(Path.GetDirectoryName(ImpositionState.ProductCode), TopMost)
+                    If Not ImpositionState.ProductCode = "" Then Process.Start(Path.GetDirectoryName(ImpositionState.ProductCode))
                 Catch ex As Exception
                 End Try
             End If

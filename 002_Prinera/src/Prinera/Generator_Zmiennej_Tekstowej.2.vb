@@ -223,7 +223,7 @@ Partial Class Generator_Zmiennej_Tekstowej
                             Next
                     End Select
                     sw.Close()
-                    System.Diagnostics.Process.Start(plik, Me.TopMost)
+                    System.Diagnostics.Process.Start(plik)
                     Cursor.Current = Cursors.Default
                 Catch ex As Exception
                     SettingsExporter.ShowMessageDialog(My.Resources.ResourceStrings.txtNie_mozna_utworzyc_pliku & " " & plik, My.Resources.ResourceStrings.txtKomunikat, "", "", "", "!"c, False)
