@@ -21,16 +21,16 @@ Partial Module BindingColorizer
             ' 1 this gives 9, the next lines give StripCount 8 and PageHeight 10 up to TopMargin
             ' 13, and ColumnOffset 7 down to BottomMargin 4.
             LayoutCalculator.PageWidth = CInt(((LayoutCalculator.PageCount / 2) - (LayoutCalculator.ByeCount / 2) + 1) + LayoutCalculator.LastRowIndex)
-            LayoutCalculator.StripCount = LayoutCalculator.PageWidth + LayoutCalculator.ByeCount - 1 + LayoutCalculator.LastRowIndex
-            LayoutCalculator.PageHeight = LayoutCalculator.PageWidth + 1 + LayoutCalculator.LastRowIndex
-            LayoutCalculator.LeftMargin = LayoutCalculator.PageHeight + 1 + LayoutCalculator.LastRowIndex
-            LayoutCalculator.RightMargin = LayoutCalculator.LeftMargin + 1 + LayoutCalculator.LastRowIndex
-            LayoutCalculator.TopMargin = LayoutCalculator.RightMargin + 1 + LayoutCalculator.LastRowIndex
+            LayoutCalculator.StripCount = LayoutCalculator.PageWidth + LayoutCalculator.ByeCount - 1
+            LayoutCalculator.PageHeight = LayoutCalculator.PageWidth + 1
+            LayoutCalculator.LeftMargin = LayoutCalculator.PageHeight + 1
+            LayoutCalculator.RightMargin = LayoutCalculator.LeftMargin + 1
+            LayoutCalculator.TopMargin = LayoutCalculator.RightMargin + 1
 
-            LayoutCalculator.ColumnOffset = LayoutCalculator.StripCount - 1 + LayoutCalculator.LastRowIndex
-            LayoutCalculator.RowOffset = LayoutCalculator.ColumnOffset - 1 + LayoutCalculator.LastRowIndex
-            LayoutCalculator.SheetCount = LayoutCalculator.RowOffset - 1 + LayoutCalculator.LastRowIndex
-            LayoutCalculator.BottomMargin = LayoutCalculator.SheetCount - 1 + LayoutCalculator.LastRowIndex
+            LayoutCalculator.ColumnOffset = LayoutCalculator.StripCount - 1
+            LayoutCalculator.RowOffset = LayoutCalculator.ColumnOffset - 1
+            LayoutCalculator.SheetCount = LayoutCalculator.RowOffset - 1
+            LayoutCalculator.BottomMargin = LayoutCalculator.SheetCount - 1
         End If
         ' This block runs after the ANA block, so if an ANA option is also checked, these fixed
         ' values 1 to 10 (plus LastRowIndex) replace the computed ones.
