@@ -19,9 +19,9 @@ Namespace App.ColorPatterns
 				' Example with PageCount 16, ByeCount 0 and d 1 (LastRowIndex 0): PageWidth 9,
 				' RightMargin 8, PageHeight 10, LeftMargin 7.
 				LayoutCalculator.PageWidth = LayoutCalculator.PageCount / 2 - LayoutCalculator.ByeCount / 2 + 1 + LayoutCalculator.LastRowIndex
-				LayoutCalculator.RightMargin = LayoutCalculator.PageWidth + LayoutCalculator.ByeCount - 1 + LayoutCalculator.LastRowIndex
-				LayoutCalculator.PageHeight = LayoutCalculator.PageWidth + 1 + LayoutCalculator.LastRowIndex
-				LayoutCalculator.LeftMargin = LayoutCalculator.RightMargin - 1 + LayoutCalculator.LastRowIndex
+				LayoutCalculator.RightMargin = LayoutCalculator.PageWidth + LayoutCalculator.ByeCount - 1
+				LayoutCalculator.PageHeight = LayoutCalculator.PageWidth + 1
+				LayoutCalculator.LeftMargin = LayoutCalculator.RightMargin - 1
 			End If
 
 			' Four consecutive pages starting at d, so d 1 gives 1, 2, 3, 4.
