@@ -638,7 +638,7 @@ Partial Class Dodatkowe_EAN13_v1
         '
         'SaveFileDialog1
         '
-        Me.SaveFileDialog1.DefaultExt = "xps"
+        Me.SaveFileDialog1.DefaultExt = "pdf"
         resources.ApplyResources(Me.SaveFileDialog1, "SaveFileDialog1")
         '
         'TLP
