@@ -89,4 +89,27 @@ Public Class BarcodeTests
         End Using
     End Sub
 
+    ' The EAN-13 list tool in combined mode: the save dialog's suggested name (no overwrite question)
+    ' gives a PDF beside the list, and the list itself is left as it was.
+    <Fact>
+    Public Sub Ean13ListSavesAPdfBesideTheList()
+        Dim dir = NewFolder("ean13list")
+        Dim lista = Path.Combine(dir, "kody.txt")
+        File.WriteAllLines(lista, {"590123412345", "400638133393"})
+        Dim dlg = Global.My.MyProject.Forms.Dodatkowe_EAN13_v1
+        Using New ModalAnswerer()
+            dlg.Show()
+            dlg.OpenFileDialog1.InitialDirectory = dir
+            dlg.OpenFileDialog1.FileName = "kody.txt"
+            dlg.SaveFileDialog1.InitialDirectory = dir
+            dlg.SaveFileDialog1.OverwritePrompt = False
+            dlg.Button_Otworz1.PerformClick()
+        End Using
+        dlg.Close()
+        Assert.Equal({"590123412345", "400638133393"}, File.ReadAllLines(lista))
+        Using pdf = PdfReader.Open(Path.Combine(dir, "kody.pdf"), PdfDocumentOpenMode.Import)
+            Assert.Equal(2, pdf.PageCount)
+        End Using
+    End Sub
+
 End Class
