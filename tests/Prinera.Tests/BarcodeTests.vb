@@ -1,3 +1,4 @@
+Imports System.Linq
 Imports PdfSharp.Pdf
 Imports PdfSharp.Pdf.IO
 Imports PdfSharp.Pdf.Content
@@ -109,6 +110,28 @@ Public Class BarcodeTests
         Assert.Equal({"590123412345", "400638133393"}, File.ReadAllLines(lista))
         Using pdf = PdfReader.Open(Path.Combine(dir, "kody.pdf"), PdfDocumentOpenMode.Import)
             Assert.Equal(2, pdf.PageCount)
+        End Using
+    End Sub
+
+    ' The EAN-13 tool with its bars in a spot colour at 50 % tint (the colour dialog hands the choice
+    ' back through the tool's spot fields): the bars print at half the strength of the ink's black.
+    <Fact>
+    Public Sub Ean13SpotBarsAtHalfTint()
+        Dim dir = NewFolder("ean13spot")
+        Dim dlg = Global.My.MyProject.Forms.Dodatkowe_EAN13_v1
+        Using New ModalAnswerer()
+            dlg.Show()
+            dlg.kkSpot = True
+            dlg.kkSpotName = "Pantone 300"
+            dlg.kkSpotTinta = 50
+            dlg.TB_SingleCode.Text = "590123412345"
+            dlg.SaveFileDialog1.InitialDirectory = dir
+            dlg.ButtonX_Wykonaj.PerformClick()
+        End Using
+        dlg.Close()
+        Using pdf = PdfReader.Open(Path.Combine(dir, "590123412345.pdf"), PdfDocumentOpenMode.Import)
+            Dim fills = ContentReader.ReadContent(pdf.Pages(0)).OfType(Of Objects.COperator)().Where(Function(o) o.OpCode.Name = "k").Select(Function(o) String.Join(" ", o.Operands.Select(Function(v) v.ToString()))).ToList()
+            Assert.Contains("0 0 0 0.5", fills)
         End Using
     End Sub
 
