@@ -187,7 +187,9 @@ Partial Public Class Dodatkowe_Autoobliczanie
         DGWKoszt.Rows.Clear()
         ReDim naklady(maxwierszy - 1)
         ReDim NakladyPrac(maxwierszy - 1)
+        CanUpdate = False
         NUD_IloscArkuszy.Maximum = maxwierszy
+        CanUpdate = True
         ' Rebuilds the run arrays from "Arkusz 1" and renumbers the row headers 1..n.
         For I = 0 To maxwierszy - 1
             naklady(I) = DGWX.Item("Arkusz 1", I).Value
