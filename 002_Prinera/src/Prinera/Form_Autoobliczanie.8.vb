@@ -187,7 +187,9 @@ Partial Public Class Form_Autoobliczanie
     ReDim naklady(maxwierszy - 1)
     ReDim NakladyPrac(maxwierszy - 1)
     ' The sheet count cannot exceed the number of runs.
+    Allowed = False
     NUD_IloscArkuszy.Maximum = maxwierszy
+    Allowed = True
     For t As Integer = 0 To (maxwierszy - 1)
       naklady(t) = DGWX.Item(StringTable.StringTable.LookupString(37618), t).Value
       NakladyPrac(t) = DGWX.Item(StringTable.StringTable.LookupString(37618), t).Value
