@@ -35,4 +35,44 @@ Public Class CalculatorTests
         Assert.Equal({"1000", "2000", "3000", "6000"}, runs)
     End Sub
 
+    <Fact>
+    Public Sub CalculatorKeepsTheRunWhenATooLongNumberIsTyped()
+        Dim shown As Boolean = False
+        Dim failure As Exception = Nothing
+        Dim run As String = Nothing
+        Dim drive As EventHandler =
+            Sub()
+                If Application.OpenForms.Count = 0 Then Exit Sub
+                Dim top = Application.OpenForms(Application.OpenForms.Count - 1)
+                Dim dialog = TryCast(top, Prinera.DialogForm)
+                Dim calc = TryCast(top, Prinera.Dodatkowe_Autoobliczanie)
+                If dialog IsNot Nothing Then
+                    shown = True
+                    dialog.DialogResult = CType(1, DialogResult)
+                ElseIf calc IsNot Nothing AndAlso shown AndAlso run Is Nothing Then
+                    Try
+                        calc.DGWX.CurrentCell = calc.DGWX("Column2", 0)
+                        calc.DGWX.BeginEdit(False)
+                        calc.DGWX.EditingControl.Text = "99999999999"
+                        calc.DGWX.EndEdit()
+                    Catch ex As Exception
+                        failure = ex
+                    End Try
+                    run = CStr(calc.DGWX("Column2", 0).Value)
+                    calc.Close()
+                End If
+            End Sub
+        AddHandler Application.Idle, drive
+        Try
+            AppServices.Forms.Form_Glowna.ButtonItem33.RaiseClick()
+        Finally
+            RemoveHandler Application.Idle, drive
+            ' A closed dialog is only hidden: the next opening starts on a new one, with its start message.
+            AppServices.Forms.Dodatkowe_Autoobliczanie = Nothing
+        End Try
+        ' An eleven-digit run does not fit a quantity: the run typed before stays.
+        Assert.Null(failure)
+        Assert.Equal("1000", run)
+    End Sub
+
 End Class
