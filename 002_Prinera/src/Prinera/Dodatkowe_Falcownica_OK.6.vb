@@ -23,8 +23,8 @@ Partial Public Class Dodatkowe_Falcownica_OK
         ' registration mark offset.
         MyPage.Elements.Add(New PageElements.Line(ImpositionState.RegistrationMarkOffset, ystart + dlugosc, ImpositionState.RegistrationMarkOffset + SettingsExporter.CurrentPage.TrimBox.Width, ystart + dlugosc, 0.5F, KolorLinii, LineStyle.Dash))
 
-        ' Arrowheads use a fixed threshold of 8, while the label below uses 8 times UnitScale.
-        If dlugosc > 8 Then
+        ' Arrowheads use the same threshold of 8 times UnitScale as the label below.
+        If dlugosc > 8 * SettingsExporter.UnitScale Then
             ' A closed, filled triangle whose tip sits on the start of the line and whose base is
             ' 2 units wide, 2 units inward.
             Dim sciezka = New PageElements.Path(xstart, ystart, KolorLinii, KolorLinii, 0, LineStyle.Solid, True)
@@ -45,7 +45,7 @@ Partial Public Class Dodatkowe_Falcownica_OK
             Dim tekst As String = Math.Round(dlugosc * SettingsExporter.ScaleFactor, 1)
 
             Dim etykieta = New PageElements.Label(tekst, xstart - 2.5 * SettingsExporter.UnitScale, ystart + dlugosc, dlugosc, wysokosc, _captionFont, 10, TextAlign.Right, _captionColor)
-            Dim szerokosc As Single = _captionFont.GetTextWidth(dlugosc, 10)
+            Dim szerokosc As Single = _captionFont.GetTextWidth(tekst, 10)
             ' A band of label height is laid along the middle of the line, covering the text width
             ' plus 1 unit at each end.
             MyPage.Elements.Add(New PageElements.Line(xstart, ystart + dlugosc / 2 - 1 * SettingsExporter.UnitScale - szerokosc / 2, xstart, ystart + dlugosc / 2 + 1 * SettingsExporter.UnitScale + szerokosc / 2, wysokosc, KolorLinii))
@@ -57,8 +57,8 @@ Partial Public Class Dodatkowe_Falcownica_OK
         Else
             ' Short lines get one tick per unit instead of a label. With length 5, ScaleFactor 1
             ' and UnitScale 1, ile is 5, and since 5 + 1 > 5 it drops to 4 ticks at 1 to 4 units.
-            Dim ile As Integer = CInt(Math.Ceiling(dlugosc * SettingsExporter.ScaleFactor))
-            If ile + 1 * SettingsExporter.UnitScale > dlugosc Then ile = ile - 1
+            Dim ile As Integer = CInt(Math.Ceiling(dlugosc / SettingsExporter.UnitScale))
+            If (ile + 1) * SettingsExporter.UnitScale > dlugosc Then ile = ile - 1
             For i = 1 To ile
                 MyPage.Elements.Add(New PageElements.Line(xstart - 1 * SettingsExporter.UnitScale, ystart + i * SettingsExporter.UnitScale, xstart + 1 * SettingsExporter.UnitScale, ystart + i * SettingsExporter.UnitScale, 0.5F, KolorLinii))
             Next
