@@ -13,27 +13,27 @@ Partial Public Class Dodatkowe_NakStary
 
         ' The loop counter is the shared ImpositionState.OutputPageCount, so it keeps the last
         ' grid index after this method returns.
-        For ImpositionState.OutputPageCount = 0 To H_strony Step +1
+        For ImpositionState.OutputPageCount = 0 To H_strony / SettingsExporter.UnitScale Step +1
             ' Each vertical line sits at x = i * UnitScale and runs from 0 to V_strony, which is
             ' used unscaled.
             MyPage.Elements.Add(New ceTe.DynamicPDF.PageElements.Line((ImpositionState.OutputPageCount * SettingsExporter.UnitScale), (0 * SettingsExporter.UnitScale), (ImpositionState.OutputPageCount * SettingsExporter.UnitScale), V_strony + 0 * SettingsExporter.UnitScale, 0.1F, outlineColor))
         Next
         ' The three passes overlay lines at multiples of 5 and 10 with widths 0.3 and 0.6 on top
-        ' of the 0.1 lines. With H_strony = 12, this pass draws at i = 0, 5 and 10.
-        For ImpositionState.OutputPageCount = 0 To H_strony Step +5
+        ' of the 0.1 lines. With a 12 mm width, this pass draws at i = 0, 5 and 10.
+        For ImpositionState.OutputPageCount = 0 To H_strony / SettingsExporter.UnitScale Step +5
             MyPage.Elements.Add(New ceTe.DynamicPDF.PageElements.Line((ImpositionState.OutputPageCount * SettingsExporter.UnitScale), (0 * SettingsExporter.UnitScale), (ImpositionState.OutputPageCount * SettingsExporter.UnitScale), V_strony + 0 * SettingsExporter.UnitScale, 0.3F, outlineColor))
         Next
-        For ImpositionState.OutputPageCount = 0 To H_strony Step +10
+        For ImpositionState.OutputPageCount = 0 To H_strony / SettingsExporter.UnitScale Step +10
             MyPage.Elements.Add(New ceTe.DynamicPDF.PageElements.Line((ImpositionState.OutputPageCount * SettingsExporter.UnitScale), (0 * SettingsExporter.UnitScale), (ImpositionState.OutputPageCount * SettingsExporter.UnitScale), V_strony + 0 * SettingsExporter.UnitScale, 0.6F, outlineColor))
         Next
 
-        For ImpositionState.OutputPageCount = 0 To (V_strony + 0) Step +1
+        For ImpositionState.OutputPageCount = 0 To (V_strony + 0) / SettingsExporter.UnitScale Step +1
             MyPage.Elements.Add(New ceTe.DynamicPDF.PageElements.Line((0 * SettingsExporter.UnitScale), (ImpositionState.OutputPageCount * SettingsExporter.UnitScale), H_strony + 0 * SettingsExporter.UnitScale, (ImpositionState.OutputPageCount * SettingsExporter.UnitScale), 0.1F, outlineColor))
         Next
-        For ImpositionState.OutputPageCount = 0 To (V_strony + 0) Step +5
+        For ImpositionState.OutputPageCount = 0 To (V_strony + 0) / SettingsExporter.UnitScale Step +5
             MyPage.Elements.Add(New ceTe.DynamicPDF.PageElements.Line((0 * SettingsExporter.UnitScale), (ImpositionState.OutputPageCount * SettingsExporter.UnitScale), H_strony + 0 * SettingsExporter.UnitScale, (ImpositionState.OutputPageCount * SettingsExporter.UnitScale), 0.3F, outlineColor))
         Next
-        For ImpositionState.OutputPageCount = 0 To (V_strony + 0) Step +10
+        For ImpositionState.OutputPageCount = 0 To (V_strony + 0) / SettingsExporter.UnitScale Step +10
             MyPage.Elements.Add(New ceTe.DynamicPDF.PageElements.Line((0 * SettingsExporter.UnitScale), (ImpositionState.OutputPageCount * SettingsExporter.UnitScale), H_strony + 0 * SettingsExporter.UnitScale, (ImpositionState.OutputPageCount * SettingsExporter.UnitScale), 0.6F, outlineColor))
         Next
     End Sub
