@@ -280,6 +280,23 @@ Public Class ToolTests
     End Sub
 
     <Fact>
+    Public Sub FlattenerReportsAFileItCannotRead()
+        Dim src = Path.Combine(dir, "bad.pdf")
+        System.IO.File.WriteAllText(src, "not a pdf")
+        Dim f = AppServices.Forms.Dodatkowe_FlattenForm
+        f.Show()
+        Try
+            f.OpenFileDialog1.InitialDirectory = dir
+            f.OpenFileDialog1.FileName = src
+            f.Button_OtworzPlik.PerformClick()
+        Finally
+            f.Close()
+        End Try
+        Assert.False(System.IO.File.Exists(Path.Combine(dir, "bad - Roz.pdf")))
+        Assert.Equal(2, answers.Messages.Count)
+    End Sub
+
+    <Fact>
     Public Sub RasterizerWritesOneImagePerPageAtTheChosenResolution()
         Dim src = MakePdf("ra.pdf", 2)
         Dim f = AppServices.Forms.Dodatkowe_RasteryzatorRGB
