@@ -238,10 +238,10 @@ Partial Public Class Dodatkowe_Renumerator
                 ' applied through the SpotColor.
                 Dim cc1 As New CmykColor(_pmCyan(_pmIndex) / 100, _pmMagenta(_pmIndex) / 100, _pmYellow(_pmIndex) / 100, _pmBlack(_pmIndex) / 100)
                 Dim sci As New SpotColorInk(_pmColorNames(_pmIndex), cc1)
-                Colors(_pmIndex) = New SpotColor(SpotTints(_pmIndex), sci)
+                Colors(_pmIndex) = New SpotColor(SpotTints(_pmIndex) / 100, sci)
                 ' For the registration ink name, ImpositionState.CutMarkInk replaces the ink built
                 ' above, and that name is never written to FontCache.
-                If _pmColorNames(_pmIndex) = My.Resources.ResourceStrings.txtRegistrationColorDeutsch Then Colors(_pmIndex) = New SpotColor(SpotTints(_pmIndex), ImpositionState.CutMarkInk)
+                If _pmColorNames(_pmIndex) = My.Resources.ResourceStrings.txtRegistrationColorDeutsch Then Colors(_pmIndex) = New SpotColor(SpotTints(_pmIndex) / 100, ImpositionState.CutMarkInk)
                 If _pmColorNames(_pmIndex) <> My.Resources.ResourceStrings.txtRegistrationColorDeutsch Then
                     ' Removing first lets the same name be added again with new values, stored as
                     ' "C M Y K", for example "0 100 0 0".
