@@ -125,6 +125,23 @@ Public Class ToolTests
     End Sub
 
     <Fact>
+    Public Sub SplitterNamesTheRestWithoutTheExtractedPages()
+        Dim src = MakePdf("wr.pdf", 4)
+        Dim f = AppServices.Forms.Dodatkowe_Wydzielacz_OK
+        f.Show()
+        Try
+            Opened(src)
+            SetField(f, "Sciezka_do_pliku", src)
+            f.TextBox_Zakres.Text = "2"
+            f.SB_UtworzBezWydzielonych.Value = True
+            f.ButtonX_Wydziel.PerformClick()
+        Finally
+            f.Close()
+        End Try
+        Assert.Equal("200,220,230", Widths(Path.Combine(dir, "wr_bez_Wydzielonych.pdf")))
+    End Sub
+
+    <Fact>
     Public Sub Splitter2WritesFilesOfNPages()
         Dim src = MakePdf("s2.pdf", 5)
         Dim f = AppServices.Forms.Dodatkowe_Wydzielacz2_OK
