@@ -53,4 +53,36 @@ Public Class MainWindowTests
         g.Close()
     End Sub
 
+    ' The correction dialog's odd-pages option, on a list whose first row is another file's page.
+    <Fact>
+    Public Sub CorrectionOfOddPagesTakesTheOddPagesOfTheFile()
+        Dim g = AppServices.Forms.Form_Glowna
+        Dim oldTabela = g.tabela
+        Dim grid As New DevComponents.DotNetBar.Controls.DataGridViewX With {.AllowUserToAddRows = False}
+        For c = 0 To 16 : grid.Columns.Add("c" & c, "c" & c) : Next
+        Dim files = {"o.pdf", "a.pdf", "a.pdf", "a.pdf"}
+        For i = 0 To 3
+            grid.Rows.Add()
+            grid(0, i).Value = i + 1 : grid(1, i).Value = If(i = 0, 1, i) : grid(6, i).Value = files(i)
+            grid(7, i).Value = 100.0 : grid(8, i).Value = 200.0
+        Next
+        Dim host As New Form
+        host.Controls.Add(grid)
+        host.Show()
+        grid.CurrentCell = grid(0, 1)
+        g.tabela = grid
+        Dim k = AppServices.Forms.Form_Koryguj
+        Dim marked As String()
+        Try
+            k.rb_StronyNieparzyste.Checked = True
+            GetType(Control).GetMethod("OnClick", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(k.ButtonX_Koryguj, {EventArgs.Empty})
+            marked = grid.Rows.Cast(Of DataGridViewRow)().Select(Function(r) CStr(r.Cells(16).Value)).ToArray()
+        Finally
+            g.tabela = oldTabela
+            k.Close()
+            host.Close()
+        End Try
+        Assert.Equal({Nothing, "oo4p", Nothing, "oo4p"}, marked)
+    End Sub
+
 End Class
