@@ -85,4 +85,22 @@ Public Class MainWindowTests
         Assert.Equal({Nothing, "oo4p", Nothing, "oo4p"}, marked)
     End Sub
 
+    <Fact>
+    Public Sub RemovingUnavailableKeepsTwentyExistingRecentFiles()
+        SettingsExport.SettingsExporter.BasePath = dir & Path.DirectorySeparatorChar
+        Dim entries = Enumerable.Range(1, 20).Select(Function(i) Path.Combine(dir, "f" & i & ".pdf") & "#1").ToArray()
+        For Each entry In entries
+            File.WriteAllText(entry.Split("#"c)(0), "")
+        Next
+        File.WriteAllLines(Path.Combine(dir, "Prinera_lastfile.txt"), entries)
+        File.WriteAllText(Path.Combine(dir, "p.prn"), "")
+        File.WriteAllText(Path.Combine(dir, "LastPROJEKTfile.dll"), Path.Combine(dir, "p.prn") & "#I")
+        Dim g = AppServices.Forms.Form_Glowna
+        g.Show()
+        g.Aktualizuj_liste_ostatnich_projektow("")
+        g.Button_WczytajPR.SubItems(g.Button_WczytajPR.SubItems.Count - 1).RaiseClick()
+        Assert.Equal(entries, File.ReadAllLines(Path.Combine(dir, "Prinera_lastfile.txt")))
+        g.Close()
+    End Sub
+
 End Class
