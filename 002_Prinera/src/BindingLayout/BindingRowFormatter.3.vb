@@ -15,20 +15,20 @@ Partial Module BindingRowFormatter
         ' already held.
         If Form_Glowna.BI_KlejonaANA.Checked = True Or Form_Glowna.BI_ZeszytowaANA.Checked = True Then
             ' For these bindings the row's eight page numbers come from the book's middle, not
-            ' from d and e. LastRowIndex is added again at every chained step, so it accumulates.
+            ' from d and e. LastRowIndex is added once, to PageWidth; the rest chain from it.
             ' Example: PageCount 32, ByeCount 0, LastRowIndex 0 gives PageWidth 17, PageHeight 18,
             ' LeftMargin 19, RightMargin 20, counting upward, and RowOffset 16, SheetCount 15,
             ' BottomMargin 14, TopMargin 13, counting downward.
             LayoutCalculator.PageWidth = (LayoutCalculator.PageCount / 2) - (LayoutCalculator.ByeCount / 2) + 1 + LayoutCalculator.LastRowIndex
-            LayoutCalculator.RowOffset = LayoutCalculator.PageWidth + LayoutCalculator.ByeCount - 1 + LayoutCalculator.LastRowIndex
+            LayoutCalculator.RowOffset = LayoutCalculator.PageWidth + LayoutCalculator.ByeCount - 1
 
-            LayoutCalculator.PageHeight = LayoutCalculator.PageWidth + 1 + LayoutCalculator.LastRowIndex
-            LayoutCalculator.LeftMargin = LayoutCalculator.PageHeight + 1 + LayoutCalculator.LastRowIndex
-            LayoutCalculator.RightMargin = LayoutCalculator.LeftMargin + 1 + LayoutCalculator.LastRowIndex
+            LayoutCalculator.PageHeight = LayoutCalculator.PageWidth + 1
+            LayoutCalculator.LeftMargin = LayoutCalculator.PageHeight + 1
+            LayoutCalculator.RightMargin = LayoutCalculator.LeftMargin + 1
 
-            LayoutCalculator.SheetCount = LayoutCalculator.RowOffset - 1 + LayoutCalculator.LastRowIndex
-            LayoutCalculator.BottomMargin = LayoutCalculator.SheetCount - 1 + LayoutCalculator.LastRowIndex
-            LayoutCalculator.TopMargin = LayoutCalculator.BottomMargin - 1 + LayoutCalculator.LastRowIndex
+            LayoutCalculator.SheetCount = LayoutCalculator.RowOffset - 1
+            LayoutCalculator.BottomMargin = LayoutCalculator.SheetCount - 1
+            LayoutCalculator.TopMargin = LayoutCalculator.BottomMargin - 1
         End If
 
         ' Eight consecutive pages starting at d, so d 9 gives 9 through 16. e is not used for this
