@@ -17,9 +17,9 @@ Partial Module BindingRowFormatter
             ' LeftMargin must follow RightMargin. With PageCount 16, ByeCount 4 and LastRowIndex 0
             ' this gives PageWidth 7, RightMargin 10, PageHeight 8 and LeftMargin 9.
             LayoutCalculator.PageWidth = ((LayoutCalculator.PageCount / 2) - (LayoutCalculator.ByeCount / 2)) + 1 + LayoutCalculator.LastRowIndex
-            LayoutCalculator.RightMargin = LayoutCalculator.PageWidth + LayoutCalculator.ByeCount - 1 + LayoutCalculator.LastRowIndex
-            LayoutCalculator.PageHeight = LayoutCalculator.PageWidth + 1 + LayoutCalculator.LastRowIndex
-            LayoutCalculator.LeftMargin = LayoutCalculator.RightMargin - 1 + LayoutCalculator.LastRowIndex
+            LayoutCalculator.RightMargin = LayoutCalculator.PageWidth + LayoutCalculator.ByeCount - 1
+            LayoutCalculator.PageHeight = LayoutCalculator.PageWidth + 1
+            LayoutCalculator.LeftMargin = LayoutCalculator.RightMargin - 1
         End If
 
         ' The binding checks are separate Ifs, so when more than one is checked, the later block
