@@ -14,9 +14,9 @@ Partial Module BindingRowFormatter
         'wyrównaj sekwencję
         If Form_Glowna.BI_KlejonaANA.Checked = True Then
             ' Example: PageCount 16, first row gives PageWidth 8 and PageHeight 9; the second row
-            ' gives 9 and 11. If neither binding box is checked, the previous pair stays in use.
+            ' gives 9 and 10. If neither binding box is checked, the previous pair stays in use.
             Imposition.LayoutCalculator.PageWidth = (Imposition.LayoutCalculator.PageCount / 2) + Imposition.LayoutCalculator.LastRowIndex
-            Imposition.LayoutCalculator.PageHeight = Imposition.LayoutCalculator.PageWidth + 1 + Imposition.LayoutCalculator.LastRowIndex
+            Imposition.LayoutCalculator.PageHeight = Imposition.LayoutCalculator.PageWidth + 1
         End If
 
         If Form_Glowna.BI_KlejonaAOA.Checked = True Then
