@@ -22,9 +22,9 @@ Namespace SignatureLayout
                 ' before LeftMargin, because each feeds the next. The / operator is
                 ' floating-point, so odd counts leave a half until the value is stored.
                 LayoutCalculator.PageWidth = LayoutCalculator.PageCount / 2 - LayoutCalculator.ByeCount / 2 + 1 + LayoutCalculator.LastRowIndex
-                LayoutCalculator.RightMargin = LayoutCalculator.PageWidth + LayoutCalculator.ByeCount - 1 + LayoutCalculator.LastRowIndex
-                LayoutCalculator.PageHeight = LayoutCalculator.PageWidth + 1 + LayoutCalculator.LastRowIndex
-                LayoutCalculator.LeftMargin = LayoutCalculator.RightMargin - 1 + LayoutCalculator.LastRowIndex
+                LayoutCalculator.RightMargin = LayoutCalculator.PageWidth + LayoutCalculator.ByeCount - 1
+                LayoutCalculator.PageHeight = LayoutCalculator.PageWidth + 1
+                LayoutCalculator.LeftMargin = LayoutCalculator.RightMargin - 1
             End If
 
             ' These are four consecutive pages from firstPage: firstPage 5 gives 5, 6, 7 and 8.
@@ -192,7 +192,7 @@ Namespace SignatureLayout
                 ' This is the middle pair of the book: PageCount 16 with LastRowIndex 0 gives
                 ' pages 8 and 9.
                 LayoutCalculator.PageWidth = LayoutCalculator.PageCount / 2 + LayoutCalculator.LastRowIndex
-                LayoutCalculator.PageHeight = LayoutCalculator.PageWidth + 1 + LayoutCalculator.LastRowIndex
+                LayoutCalculator.PageHeight = LayoutCalculator.PageWidth + 1
             End If
 
             If Ui.AppServices.Forms.Form_Glowna.BI_KlejonaAOA.Checked Then
@@ -355,12 +355,11 @@ Namespace SignatureLayout
             End If
 
             If Ui.AppServices.Forms.Form_Glowna.BI_SzytoKlejona4.Checked Then
-                ' The table is sized by SettingsExport.SettingsExporter.RowCount, which must be at
-                ' least Ilosc4Powielone, or the row loop reads past it. Pages start at startPage:
+                ' The table is sized by the count that the row loop reads. Pages start at startPage:
                 ' startPage 5 and endPage 12 give 5, 6, 11, 12 and then 7, 8, 9, 10, with a count
                 ' of (12 - 5 + 1) \ 4 = 2.
-                ReDim LayoutCalculator.Layout5(4, SettingsExport.SettingsExporter.RowCount)
-                For Dom = 1 To SettingsExport.SettingsExporter.RowCount
+                ReDim LayoutCalculator.Layout5(4, (endPage - startPage + 1) \ 4)
+                For Dom = 1 To (endPage - startPage + 1) \ 4
                     LayoutCalculator.Layout5(1, Dom) = 2 * Dom - 2 + 0 + startPage
                     LayoutCalculator.Layout5(2, Dom) = 2 * Dom - 2 + 1 + startPage
                     LayoutCalculator.Layout5(3, Dom) = endPage - 2 * Dom + 1
