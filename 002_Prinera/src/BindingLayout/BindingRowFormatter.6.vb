@@ -43,10 +43,10 @@ Partial Module BindingRowFormatter
         ' and no rows are added for firstPage of 1 or more.
         If Form_Glowna.BI_SzytoKlejona4.Checked = True Then
 
-            ReDim LayoutCalculator.Layout5(4, SettingsExporter.RowCount)
+            ReDim LayoutCalculator.Layout5(4, (pageCount - firstPage + 1) \ 4)
 
 
-            For iI = 1 To SettingsExporter.RowCount
+            For iI = 1 To (pageCount - firstPage + 1) \ 4
                 LayoutCalculator.Layout5(1, iI) = 2 * iI - 2 + 0 + firstPage
                 LayoutCalculator.Layout5(2, iI) = 2 * iI - 2 + 1 + firstPage
                 LayoutCalculator.Layout5(3, iI) = pageCount - (2 * iI) + 1
@@ -54,8 +54,8 @@ Partial Module BindingRowFormatter
             Next
 
             ' Example: firstPage 5, pageCount 20 gives (20 - 5 + 1) \ 4 = 4 sheets, from 5,6,19,20
-            ' on sheet 1 to 11,12,13,14 on sheet 4. The loop indexes Layout5 up to this count, so
-            ' SettingsExporter.RowCount must be at least this, or Layout5(…, sn) is out of range.
+            ' on sheet 1 to 11,12,13,14 on sheet 4. The loop indexes Layout5 up to this count, and
+            ' Layout5 is sized by it.
             nPakowP = (pageCount - firstPage + 1) \ 4
 
             ' Layout5 rows here already include firstPage, so the sheet loop must start at 1.
