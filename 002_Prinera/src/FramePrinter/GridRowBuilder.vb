@@ -262,10 +262,9 @@ Module GridRowBuilder
 		End If
 
 		If Form_Glowna.BI_SzytoKlejona4.Checked = True Then
-			' The group count comes from SettingsExporter.RowCount, which must be at least the
-			' lastGroup computed below.
-			LayoutCalculator.Layout5 = New Integer(4, SettingsExporter.RowCount) {}
-			For group = 1 To SettingsExporter.RowCount
+			' The group count is the lastGroup computed below.
+			LayoutCalculator.Layout5 = New Integer(4, (lastPage - firstPage + 1) \ 4) {}
+			For group = 1 To (lastPage - firstPage + 1) \ 4
 				' For firstPage 5 and lastPage 12: group 1 is 5, 6, 11, 12, group 2 is 7, 8, 9,
 				' 10, and lastGroup is 8 \ 4 = 2.
 				LayoutCalculator.Layout5(1, group) = 2 * group - 2 + 0 + firstPage
