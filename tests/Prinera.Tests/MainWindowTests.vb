@@ -103,4 +103,27 @@ Public Class MainWindowTests
         g.Close()
     End Sub
 
+    ' "Kopiuj" with no row selected copies nothing, and the hidden columns stay hidden.
+    <Fact>
+    Public Sub CopyWithNothingSelectedKeepsColumnsHidden()
+        MakeImage("a.png", 300, 200, Imaging.ImageFormat.Png)
+        SettingsExport.SettingsExporter.BasePath = dir & Path.DirectorySeparatorChar
+        File.WriteAllText(Path.Combine(dir, "Prinera_lastfile.txt"), "")
+        Dim marks = {AppServices.Forms.Znaczniki_Opis, AppServices.Forms.Znaczniki_Paski}
+        Dim g = AppServices.Forms.Form_Glowna
+        g.Show()
+        Using New ModalAnswerer()
+            g.RibbonTabItem_PRINERA.RaiseClick()
+            g.RibbonTabItem_MULTI.RaiseClick()
+            g.RibbonTabItem_PRINERA.RaiseClick()
+            g.OpenFileDialog1.InitialDirectory = dir
+            g.OpenFileDialog1.FileName = "a.png"
+            g.Button_WczytajPDF.RaiseClick()
+            g.DGW_ListaPlikowI.ClearSelection()
+            g.Item_Kopiuj.RaiseClick()
+        End Using
+        Assert.False(g.DGW_ListaPlikowI.Columns(6).Visible)
+        g.Close()
+    End Sub
+
 End Class
