@@ -52,12 +52,12 @@ Partial Public Class Form_Glowna
             End If
 
             Dim FileOut As String = SaveFileDialog1.FileName
-            Dim Allert As Boolean = False
-            If Not ImpositionState.RecentFilesList.Contains(FileOut) Then
-                Allert = True
+            Dim Allert As Boolean = True
+            If ImpositionState.RecentFilesList.Contains(FileOut) Then
+                Allert = False
             End If
-            If Not ImpositionState.SkippedFilesList.Contains(FileOut) Then
-                Allert = True
+            If ImpositionState.SkippedFilesList.Contains(FileOut) Then
+                Allert = False
             End If
 
             If Allert Then
@@ -163,11 +163,8 @@ Partial Public Class Form_Glowna
                 Process.Start(Path.GetFullPath(FileOut))
 
 
-                Process.Start(FileOut)
-
-
             Else
-                ' This is reached only when FileOut appears in both RecentFilesList and
+                ' This is reached only when FileOut appears in RecentFilesList or
                 ' SkippedFilesList.
                 SettingsExporter.ShowMessageDialog(My.Resources.ResourceStrings.txtNazwa_zajeta & " " & My.Resources.ResourceStrings.txtPodaj_inna_nazwa_pliku, My.Resources.ResourceStrings.txtOstrzezenie, "0", "", "", "?"c, False)
             End If
@@ -233,12 +230,12 @@ Partial Public Class Form_Glowna
             End If
 
             Dim FileOut As String = SaveFileDialog1.FileName
-            Dim Allert As Boolean = False
-            If Not ImpositionState.RecentFilesList.Contains(FileOut) Then
-                Allert = True
+            Dim Allert As Boolean = True
+            If ImpositionState.RecentFilesList.Contains(FileOut) Then
+                Allert = False
             End If
-            If Not ImpositionState.SkippedFilesList.Contains(FileOut) Then
-                Allert = True
+            If ImpositionState.SkippedFilesList.Contains(FileOut) Then
+                Allert = False
             End If
 
 
@@ -319,9 +316,6 @@ Partial Public Class Form_Glowna
                 SettingsExporter.SaveDocument(doc1, FileOut, False)
 
                 Process.Start(Path.GetFullPath(FileOut))
-
-
-                Process.Start(FileOut)
 
 
             Else
