@@ -51,15 +51,15 @@ Partial Public Class Form_Glowna
 
             Dim file As String = SaveFileDialog1.FileName
 
-            Dim folderZapisuPliku_zajety As Boolean = False
+            Dim folderZapisuPliku_zajety As Boolean = True
 
-            ' The flag stays False only when the path is in both RecentFilesList and
-            ' SkippedFilesList. A path missing from either list goes on to be saved.
-            If Not ImpositionState.RecentFilesList.Contains(file) Then
-                folderZapisuPliku_zajety = True
+            ' The flag turns False when the path is in RecentFilesList or
+            ' SkippedFilesList. A path in neither list goes on to be saved.
+            If ImpositionState.RecentFilesList.Contains(file) Then
+                folderZapisuPliku_zajety = False
             End If
-            If Not ImpositionState.SkippedFilesList.Contains(file) Then
-                folderZapisuPliku_zajety = True
+            If ImpositionState.SkippedFilesList.Contains(file) Then
+                folderZapisuPliku_zajety = False
             End If
 
             If folderZapisuPliku_zajety Then
@@ -147,9 +147,8 @@ Partial Public Class Form_Glowna
                 ' The merged document is written before the saved file is opened.
                 SettingsExporter.SaveDocument(PDFDocument, file, False)
                 Process.Start(IO.Path.GetFullPath(file))
-                Process.Start(file)
             Else
-                ' Reached only when the chosen path is in both lists.
+                ' Reached only when the chosen path is in either list.
                 SettingsExporter.ShowMessageDialog(My.Resources.ResourceStrings.txtNazwa_zajeta & StringTable.StringTable.LookupString(46014) & My.Resources.ResourceStrings.txtPodaj_inna_nazwa_pliku, My.Resources.ResourceStrings.txtOstrzezenie, StringTable.StringTable.LookupString(40466), "", "", "?"c, False)
             End If
 
@@ -221,13 +220,13 @@ Partial Public Class Form_Glowna
 
             Dim file As String = SaveFileDialog1.FileName
 
-            Dim folderZapisuPliku_zajety As Boolean = False
+            Dim folderZapisuPliku_zajety As Boolean = True
 
-            If Not ImpositionState.RecentFilesList.Contains(file) Then
-                folderZapisuPliku_zajety = True
+            If ImpositionState.RecentFilesList.Contains(file) Then
+                folderZapisuPliku_zajety = False
             End If
-            If Not ImpositionState.SkippedFilesList.Contains(file) Then
-                folderZapisuPliku_zajety = True
+            If ImpositionState.SkippedFilesList.Contains(file) Then
+                folderZapisuPliku_zajety = False
             End If
 
             If folderZapisuPliku_zajety Then
@@ -303,7 +302,6 @@ Partial Public Class Form_Glowna
                 Next
                 SettingsExporter.SaveDocument(PDFDocument, file, False)
                 Process.Start(IO.Path.GetFullPath(file))
-                Process.Start(file)
             Else
                 SettingsExporter.ShowMessageDialog(My.Resources.ResourceStrings.txtNazwa_zajeta & StringTable.StringTable.LookupString(46014) & My.Resources.ResourceStrings.txtPodaj_inna_nazwa_pliku, My.Resources.ResourceStrings.txtOstrzezenie, StringTable.StringTable.LookupString(40466), "", "", "?"c, False)
             End If
