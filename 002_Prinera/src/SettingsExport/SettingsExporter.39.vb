@@ -93,9 +93,9 @@ Partial Module SettingsExporter
         If Ui.AppServices.Forms.Znaczniki_Brutto.zbSpot = True Then
             Dim cc As New CmykColor(Ui.AppServices.Forms.Znaczniki_Brutto.zbC / 100, Ui.AppServices.Forms.Znaczniki_Brutto.zbM / 100, Ui.AppServices.Forms.Znaczniki_Brutto.zbY / 100, Ui.AppServices.Forms.Znaczniki_Brutto.zbK / 100)
             Dim spotink As New SpotColorInk(Ui.AppServices.Forms.Znaczniki_Brutto.zbSpotName, cc)
-            Ui.AppServices.Forms.Znaczniki_Brutto.KZB = New SpotColor(Ui.AppServices.Forms.Znaczniki_Brutto.zbSpotTinta, spotink)
+            Ui.AppServices.Forms.Znaczniki_Brutto.KZB = New SpotColor(Ui.AppServices.Forms.Znaczniki_Brutto.zbSpotTinta / 100, spotink)
             ' This reserved spot name reuses the shared CutMarkInk instead of creating a new ink.
-            If Ui.AppServices.Forms.Znaczniki_Brutto.zbSpotName = StringTable.StringTable.LookupString(41502) Then Ui.AppServices.Forms.Znaczniki_Brutto.KZB = New SpotColor(Ui.AppServices.Forms.Znaczniki_Brutto.zbSpotTinta, App.Geometry.ImpositionState.CutMarkInk)
+            If Ui.AppServices.Forms.Znaczniki_Brutto.zbSpotName = StringTable.StringTable.LookupString(41502) Then Ui.AppServices.Forms.Znaczniki_Brutto.KZB = New SpotColor(Ui.AppServices.Forms.Znaczniki_Brutto.zbSpotTinta / 100, App.Geometry.ImpositionState.CutMarkInk)
             If Ui.AppServices.Forms.Znaczniki_Brutto.zbSpotName <> StringTable.StringTable.LookupString(41502) Then
 
                 ' Removing first lets a repeated spot name replace its entry, since Add throws on
