@@ -49,10 +49,10 @@ Public Class Znaczniki_Brutto
 			If Not zbSpot Then KZB = New CmykColor(zbC / 100, zbM / 100, zbY / 100, zbK / 100)
 			If zbSpot Then
 				Dim ink As New SpotColorInk(zbSpotName, New CmykColor(zbC / 100, zbM / 100, zbY / 100, zbK / 100))
-				KZB = New SpotColor(zbSpotTinta, ink)
+				KZB = New SpotColor(zbSpotTinta / 100, ink)
 				' The spot name "None" (set on load for process colour) uses CutMarkInk instead of
 				' the ink built above.
-				If zbSpotName = "None" Then KZB = New SpotColor(zbSpotTinta, ImpositionState.CutMarkInk)
+				If zbSpotName = "None" Then KZB = New SpotColor(zbSpotTinta / 100, ImpositionState.CutMarkInk)
 				If zbSpotName <> "None" Then
 					SettingsExporter.FontCache.Remove(zbSpotName)
 					SettingsExporter.FontCache.Add(zbSpotName, zbC & "." & zbM & "." & zbY & "." & zbK)
