@@ -59,11 +59,11 @@ Namespace Prinera
                         ' ColorNames, then a shade of that ink; the plain CMYK slot stays Nothing
                         ' for spot entries.
                         _spotInks(ImpositionState.OutputPageCount) = New ceTe.DynamicPDF.SpotColorInk(ColorNames(ImpositionState.OutputPageCount), _cmykColors(ImpositionState.OutputPageCount))
-                        _colors(ImpositionState.OutputPageCount) = New ceTe.DynamicPDF.SpotColor(ShadeLevels(ImpositionState.OutputPageCount), _spotInks(ImpositionState.OutputPageCount))
+                        _colors(ImpositionState.OutputPageCount) = New ceTe.DynamicPDF.SpotColor(ShadeLevels(ImpositionState.OutputPageCount) / 100, _spotInks(ImpositionState.OutputPageCount))
                         ' A colour whose name matches string-table entry 41502 drops the ink built
                         ' above and uses the shared ImpositionState.CutMarkInk, so every such slot
                         ' points at one ink object.
-                        If ColorNames(ImpositionState.OutputPageCount) = StringTable.StringTable.LookupString(41502) Then _colors(ImpositionState.OutputPageCount) = New ceTe.DynamicPDF.SpotColor(ShadeLevels(ImpositionState.OutputPageCount), ImpositionState.CutMarkInk)
+                        If ColorNames(ImpositionState.OutputPageCount) = StringTable.StringTable.LookupString(41502) Then _colors(ImpositionState.OutputPageCount) = New ceTe.DynamicPDF.SpotColor(ShadeLevels(ImpositionState.OutputPageCount) / 100, ImpositionState.CutMarkInk)
                         'Konwersja Kolorów naes.
                         If ColorNames(ImpositionState.OutputPageCount) <> StringTable.StringTable.LookupString(41502) Then
                             ' Remove before Add keeps one FontCache entry per colour name when the
