@@ -687,10 +687,12 @@ Public Class DodatkoweEAN13
             ' the pages made above.
             PdfDocument1.Pages(licznik - 1).Annotations.Add(foto_nowy_adnot)
         End While
+        Dim Czy_zapisano As Boolean = False
         Try
             Nazwa_Wynikowego_pliku_PDF = Path.GetDirectoryName(Nazwa_Pliku_rysunku_do_encja) & "\" & Path.GetFileNameWithoutExtension(Nazwa_Pliku_rysunku_do_encja) & "_slE.pdf"
             PdfDocument1.Save(Nazwa_Wynikowego_pliku_PDF)
-            PdfDocument1.Dispose()
+            Czy_zapisano = True
+            PdfDocument1.Close()
             ' After saving, the viewer document goes back to the preview file 3.pdf.
             PdfDocument1.Load(SettingsExporter.BasePath & "3.pdf")
             Viewer.Visible = True
@@ -711,13 +713,15 @@ Public Class DodatkoweEAN13
             MsgBox(ex.ToString)
         End Try
 
-        SettingsExporter.ShowMessageDialog(My.Resources.ResourceStrings.txtEAN_Adnotacje, My.Resources.ResourceStrings.txtOstrzezenie, Application.StartupPath & "\", "", "", "i"c, False)
-        ' Opens the output folder and then the PDF with their default shell handlers.
-        Try
-        System.Diagnostics.Process.Start(Path.GetDirectoryName(Nazwa_Wynikowego_pliku_PDF))
-        System.Diagnostics.Process.Start(Nazwa_Wynikowego_pliku_PDF)
-        Catch ex As Exception
-        End Try
+        If Czy_zapisano Then
+            SettingsExporter.ShowMessageDialog(My.Resources.ResourceStrings.txtEAN_Adnotacje, My.Resources.ResourceStrings.txtOstrzezenie, Application.StartupPath & "\", "", "", "i"c, False)
+            ' Opens the output folder and then the PDF with their default shell handlers.
+            Try
+            System.Diagnostics.Process.Start(Path.GetDirectoryName(Nazwa_Wynikowego_pliku_PDF))
+            System.Diagnostics.Process.Start(Nazwa_Wynikowego_pliku_PDF)
+            Catch ex As Exception
+            End Try
+        End If
 
         Me.Refresh()
         System.Windows.Forms.Cursor.Current = System.Windows.Forms.Cursors.Default
