@@ -75,9 +75,9 @@ Partial Module SettingsExporter
 
         Dim tmpZnacznikiStart2() As String
         tmpZnacznikiStart2 = Tablica(3).Split()
-        My.Forms.Znaczniki_Paski.nud_Paski_SzerokoscKostki.Value = Decimal.Parse(tmpZnacznikiStart2(0).Replace(".", ","), CultureInfo.InvariantCulture)
+        My.Forms.Znaczniki_Paski.nud_Paski_SzerokoscKostki.Value = Decimal.Parse(tmpZnacznikiStart2(0).Replace(",", "."), CultureInfo.InvariantCulture)
 
-        My.Forms.Znaczniki_Paski.nud_Paski_WysokoscKostki.Value = Decimal.Parse(tmpZnacznikiStart2(1).Replace(".", ","), CultureInfo.InvariantCulture)
+        My.Forms.Znaczniki_Paski.nud_Paski_WysokoscKostki.Value = Decimal.Parse(tmpZnacznikiStart2(1).Replace(",", "."), CultureInfo.InvariantCulture)
         My.Forms.Znaczniki_Paski.nud_IloscStref.Value = CDec(tmpZnacznikiStart2(2))
 
 
@@ -94,13 +94,13 @@ Partial Module SettingsExporter
 
         My.Forms.Znaczniki_Paski.SB_PrzytnijPasek.Value = CBool(tmpZnacznikiStart3(1))
 
-        My.Forms.Znaczniki_Paski.nud_OdcieciePaska.Value = Decimal.Parse(tmpZnacznikiStart3(2).Replace(".", ","), CultureInfo.InvariantCulture)
+        My.Forms.Znaczniki_Paski.nud_OdcieciePaska.Value = Decimal.Parse(tmpZnacznikiStart3(2).Replace(",", "."), CultureInfo.InvariantCulture)
         My.Forms.Znaczniki_Paski.SB_Wycentrowany.Value = CBool(tmpZnacznikiStart3(3))
 
 
         Dim tmpZnacznikiStart4() As String
         tmpZnacznikiStart4 = Tablica(5).Split()
-        My.Forms.Znaczniki_Paski.nud_OdsuniecieBrodzikow.Value = Decimal.Parse(tmpZnacznikiStart4(0).Replace(".", ","), CultureInfo.InvariantCulture)
+        My.Forms.Znaczniki_Paski.nud_OdsuniecieBrodzikow.Value = Decimal.Parse(tmpZnacznikiStart4(0).Replace(",", "."), CultureInfo.InvariantCulture)
 
         Dim tmpZnacznikiStart5() As String
         tmpZnacznikiStart5 = Tablica(6).Split()
