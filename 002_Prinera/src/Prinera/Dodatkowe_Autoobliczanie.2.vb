@@ -97,10 +97,7 @@ Partial Public Class Dodatkowe_Autoobliczanie
         Refresh()
         If _cancelRequested = True Then
             Cursor = Cursors.Default
-            LabelStatus.Text = ""
-            TableLayoutPanel1.Enabled = True
-            TableLayoutPanel10.Enabled = True
-            TLP_PokazujRozklad.Enabled = True
+            PrzywrocPanele()
             _cancelRequested = False
             Exit Sub
         End If
@@ -142,10 +139,7 @@ Partial Public Class Dodatkowe_Autoobliczanie
                 ' The flag is cleared on exit so the next run does not stop at once.
                 If _cancelRequested = True Then
                     Cursor = Cursors.Default
-                    LabelStatus.Text = ""
-                    TableLayoutPanel1.Enabled = True
-                    TableLayoutPanel10.Enabled = True
-                    TLP_PokazujRozklad.Enabled = True
+                    PrzywrocPanele()
                     _cancelRequested = False
                     Exit Sub
                 End If
@@ -191,10 +185,7 @@ Partial Public Class Dodatkowe_Autoobliczanie
 
                 If _cancelRequested = True Then
                     Cursor = Cursors.Default
-                    LabelStatus.Text = ""
-                    TableLayoutPanel1.Enabled = True
-                    TableLayoutPanel10.Enabled = True
-                    TLP_PokazujRozklad.Enabled = True
+                    PrzywrocPanele()
                     _cancelRequested = False
                     Exit Sub
                 End If
@@ -208,13 +199,18 @@ Partial Public Class Dodatkowe_Autoobliczanie
         End If
 
         CanUpdate = True
+        PrzywrocPanele()
+
+
+        CanUpdate = True
+    End Sub
+
+    ' Re-enables the panels that Calculate disables and clears its status, when a run ends or is cancelled.
+    Private Sub PrzywrocPanele()
         LabelStatus.Text = ""
         TableLayoutPanel1.Enabled = True
         TableLayoutPanel10.Enabled = True
         TLP_PokazujRozklad.Enabled = True
-
-
-        CanUpdate = True
     End Sub
 
 
