@@ -184,8 +184,8 @@ Public Class Form_NiepelneSkladki
         Label12.ForeColor = Drawing.Color.DimGray
         Label13.ForeColor = Drawing.Color.DimGray
 
-        ' The number of switches shown is LastSheetIndex / 4 for values from 4 to 24, because each
-        ' slider needs at least 4. From 28 upward, all eight are shown. Any other value below 28
+        ' The number of switches shown is LastSheetIndex / 4 for values from 4 to 28, because each
+        ' slider needs at least 4. From 32 upward, all eight are shown. Any other value below 32
         ' matches no branch and leaves all eight visible.
         If LayoutCalculator.LastSheetIndex = 4 Then
             sb2.Visible = False
@@ -232,8 +232,8 @@ Public Class Form_NiepelneSkladki
             sb8.Visible = False
         End If
 
-        If LayoutCalculator.LastSheetIndex >= 28 Then
-            sb8.Visible = True
+        If LayoutCalculator.LastSheetIndex = 28 Then
+            sb8.Visible = False
         End If
 
         'Wyłączanie switchów 
@@ -948,9 +948,9 @@ Public Class Form_NiepelneSkladki
                 ' The Maximum follows the column count, which the switch handlers change.
                 nud(i).Maximum = DGW_RozkladSkladek.ColumnCount
                 ' Positions are kept strictly increasing. Each Minimum is one above the previous
-                ' value, and for i from 2 to 6 the previous Maximum is one below this value.
+                ' value, and for i from 2 to 8 the previous Maximum is one below this value.
                 If i > 1 Then nud(i).Minimum = nud(i - 1).Value + 1
-                If i < 7 And i > 1 Then nud(i - 1).Maximum = nud(i).Value - 1
+                If i > 1 Then nud(i - 1).Maximum = nud(i).Value - 1
 
             Next i
 
@@ -1006,7 +1006,7 @@ Public Class Form_NiepelneSkladki
                 End If
                 nud(i).Maximum = DGW_RozkladSkladek.ColumnCount
                 If i > 1 Then nud(i).Minimum = nud(i - 1).Value + 1
-                If i < 7 And i > 1 Then nud(i - 1).Maximum = nud(i).Value - 1
+                If i > 1 Then nud(i - 1).Maximum = nud(i).Value - 1
             Next i
         End If
         Aktualizuj_tabele()
