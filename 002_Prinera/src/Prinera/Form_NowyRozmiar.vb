@@ -379,7 +379,8 @@ Public Class Form_NowyRozmiar
     Private Sub btn_ZaznaczonaStrona_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btn_ZaznaczonaStrona.Click
 
         ' Columns 3 and 4 of the current row in the main file list supply the sizes. A value
-        ' outside 1 to 1000000, or a missing current row, makes this throw.
+        ' outside 1 to 1000000 makes this throw; with no current row nothing changes.
+        If Form_Glowna.DGW_ListaPlikowI.CurrentRow Is Nothing Then Exit Sub
         II_Kolumna.Value = CType(Form_Glowna.DGW_ListaPlikowI.Item(3, Form_Glowna.DGW_ListaPlikowI.CurrentRow.Index).Value, Decimal)
         II_Wiersz.Value = CType(Form_Glowna.DGW_ListaPlikowI.Item(4, Form_Glowna.DGW_ListaPlikowI.CurrentRow.Index).Value, Decimal)
 
