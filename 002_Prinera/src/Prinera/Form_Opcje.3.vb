@@ -17,7 +17,7 @@ Partial Public Class Form_Opcje
         Try
             Cursor.Current = Cursors.WaitCursor
             Dim x As String
-            Dim stream As New StreamWriter(SettingsExporter.BasePath & "Papiery_rozmiar.txt")
+            Using stream As New StreamWriter(SettingsExporter.BasePath & "Papiery_rozmiar.txt")
             ' The header counts every grid row, including empty rows skipped below, so it can be
             ' larger than the number of data lines written after it.
             stream.WriteLine(DGWX_RozmiaryPapierow.RowCount)
@@ -26,9 +26,9 @@ Partial Public Class Form_Opcje
                 ' checkbox columns are not part of this test.
                 If DGWX_RozmiaryPapierow.Item(1, i).Value = Nothing And DGWX_RozmiaryPapierow.Item(2, i).Value = Nothing And DGWX_RozmiaryPapierow.Item(0, i).Value = Nothing Then
                 Else
-                    x = DGWX_RozmiaryPapierow.Item(0, i).Value.ToString & "|"
-                    x = x & DGWX_RozmiaryPapierow.Item(1, i).Value.ToString & "|"
-                    x = x & DGWX_RozmiaryPapierow.Item(2, i).Value.ToString & "|"
+                    x = Convert.ToString(DGWX_RozmiaryPapierow.Item(0, i).Value) & "|"
+                    x = x & Convert.ToString(DGWX_RozmiaryPapierow.Item(1, i).Value) & "|"
+                    x = x & Convert.ToString(DGWX_RozmiaryPapierow.Item(2, i).Value) & "|"
                     ' The fourth field joins the colour and black-and-white markers with no
                     ' separator, so ticking both boxes writes "Kolor" followed directly by "BW".
                     If DGWX_RozmiaryPapierow.Item(3, i).Value = True Then
@@ -44,7 +44,7 @@ Partial Public Class Form_Opcje
                     stream.WriteLine(x)
                 End If
             Next i
-            stream.Close()
+            End Using
             Cursor.Current = Cursors.Default
         Catch ex As Exception
             ' A failed paper save only shows a message. Plates are still saved and the main window
@@ -54,7 +54,7 @@ Partial Public Class Form_Opcje
 
         Try
             Cursor.Current = Cursors.WaitCursor
-            Dim stream As New StreamWriter(SettingsExporter.BasePath & "Płyty_rozmiar.txt")
+            Using stream As New StreamWriter(SettingsExporter.BasePath & "Płyty_rozmiar.txt")
             stream.WriteLine(DGWX_RozmiaryPlyt.RowCount)
             For i = 0 To DGWX_RozmiaryPlyt.RowCount - 1
                 ' A plate row is skipped only when all five cells are empty. Its line has five
@@ -62,15 +62,15 @@ Partial Public Class Form_Opcje
                 If DGWX_RozmiaryPlyt.Item(1, i).Value = Nothing And DGWX_RozmiaryPlyt.Item(2, i).Value = Nothing And DGWX_RozmiaryPlyt.Item(0, i).Value = Nothing And DGWX_RozmiaryPlyt.Item(3, i).Value = Nothing And DGWX_RozmiaryPlyt.Item(4, i).Value = Nothing Then
                 Else
                     Dim x As String
-                    x = DGWX_RozmiaryPlyt.Item(0, i).Value.ToString & "|"
-                    x = x & DGWX_RozmiaryPlyt.Item(1, i).Value.ToString & "|"
-                    x = x & DGWX_RozmiaryPlyt.Item(2, i).Value.ToString & "|"
-                    x = x & DGWX_RozmiaryPlyt.Item(3, i).Value.ToString & "|"
-                    x = x & DGWX_RozmiaryPlyt.Item(4, i).Value.ToString
+                    x = Convert.ToString(DGWX_RozmiaryPlyt.Item(0, i).Value) & "|"
+                    x = x & Convert.ToString(DGWX_RozmiaryPlyt.Item(1, i).Value) & "|"
+                    x = x & Convert.ToString(DGWX_RozmiaryPlyt.Item(2, i).Value) & "|"
+                    x = x & Convert.ToString(DGWX_RozmiaryPlyt.Item(3, i).Value) & "|"
+                    x = x & Convert.ToString(DGWX_RozmiaryPlyt.Item(4, i).Value)
                     stream.WriteLine(x)
                 End If
             Next i
-            stream.Close()
+            End Using
             Cursor.Current = Cursors.Default
         Catch ex As Exception
             SettingsExporter.ShowMessageDialog(My.Resources.ResourceStrings.txtNie_mozna_zapisac_plyt, My.Resources.ResourceStrings.txtKomunikat, StringTable.StringTable.LookupString(40466), "", "", "!"c, False)
