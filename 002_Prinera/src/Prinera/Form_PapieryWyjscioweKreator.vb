@@ -61,7 +61,7 @@ Public Class Form_PapieryWyjscioweKreator
     Private Sub Nud_A1Szer_ValueChanged(sender As System.Object, e As System.EventArgs) Handles Nud_A1Szer.ValueChanged, Nud_A1Wys.ValueChanged
         ' The first-size width may be at most twice the height. For example, 500 x 200 disables OK
         ' because 500 > 400. The inputs' minimum of 100 keeps the height from being zero.
-        If Nud_A1Szer.Value > (2 * Nud_A1Wys.Value) Then
+        If Nud_A1Szer.Value > (2 * Nud_A1Wys.Value) OrElse Nud_B1Szer.Value > (2 * Nud_B1Wys.Value) Then
             btn_OK.Enabled = False
         Else
             btn_OK.Enabled = True
@@ -272,8 +272,8 @@ Public Class Form_PapieryWyjscioweKreator
     End Sub
 
     Private Sub Nud_B1Szer_ValueChanged(sender As Object, e As EventArgs) Handles Nud_B1Szer.ValueChanged, Nud_B1Wys.ValueChanged
-        ' This handler checks both pairs, while the A handler checks only the A pair. Whichever
-        ' handler runs last decides whether OK is enabled.
+        ' This handler and the A handler both check both pairs, so OK is enabled only when
+        ' both pairs are valid.
         If Nud_A1Szer.Value > (2 * Nud_A1Wys.Value) OrElse Nud_B1Szer.Value > (2 * Nud_B1Wys.Value) Then
             btn_OK.Enabled = False
         Else
