@@ -337,7 +337,6 @@ Partial Public Class Form_PasekWykonaj
                                     Row.Cells.Add(SprawdzanyTekst, ZL_BebasNeue, 5, DefaultTextColor, Nothing, 0)
 
                                     .Border.Width = 0
-                                    Row.Cells.Add(SprawdzanyTekst, ZL_BebasNeue, 5, DefaultTextColor, Nothing, 0)
 
                                     ImpositionState.SourcePage.Elements.Add(Tabela_SzerokoscArkusza)
 
@@ -370,8 +369,6 @@ Partial Public Class Form_PasekWykonaj
                                     Row.Cells.Add(SprawdzanyTekst, ZL_BebasNeue, 5, DefaultTextColor, Nothing, 0)
 
                                     .Border.Width = 0
-
-                                    Row.Cells.Add(SprawdzanyTekst, ZL_BebasNeue, 5, DefaultTextColor, Nothing, 0)
 
                                     ImpositionState.SourcePage.Elements.Add(Tabela_SzerokoscArkusza)
 
