@@ -197,10 +197,10 @@ Partial Public Class Form_PasekWykonaj
             pagearea.Contents.ClipRight = 0
 
             ' When the layout is shorter, the strip is clipped to fit. For example, with 600
-            ' against 800, ClipTop = 100 and ClipBottom = 200.
+            ' against 800, ClipTop = 100 and ClipBottom = 100.
             If dlugibok2 < pagecontent_test.Height Then
                 pagearea.Contents.ClipTop = System.Math.Abs((dlugibok2 - pagecontent_test.Height) / 2)
-                pagearea.Contents.ClipBottom = System.Math.Abs(dlugibok2 - pagecontent_test.Height)
+                pagearea.Contents.ClipBottom = System.Math.Abs((dlugibok2 - pagecontent_test.Height) / 2)
             Else
                 pagearea.Contents.ClipTop = 0
                 pagearea.Contents.ClipBottom = 0
@@ -318,7 +318,7 @@ Partial Public Class Form_PasekWykonaj
 
             If dlugibok2 < pagecontent_test.Height Then
                 pagearea.Contents.ClipTop = System.Math.Abs((dlugibok2 - pagecontent_test.Height) / 2)
-                pagearea.Contents.ClipBottom = System.Math.Abs(dlugibok2 - pagecontent_test.Height)
+                pagearea.Contents.ClipBottom = System.Math.Abs((dlugibok2 - pagecontent_test.Height) / 2)
             Else
                 pagearea.Contents.ClipTop = 0
                 pagearea.Contents.ClipBottom = 0
