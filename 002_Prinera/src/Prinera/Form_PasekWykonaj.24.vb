@@ -570,7 +570,7 @@ Partial Public Class Form_PasekWykonaj
                 BruttoH_A3 = (3 * virt_BruttoH)
                 BruttoV_A3 = (2 * virt_BruttoV)
 
-                BruttoH_A2 = (2 * virt_BruttoH)
+                BruttoH_A2 = (6 * virt_BruttoH)
                 BruttoV_A2 = (2 * virt_BruttoV)
 
             End If
