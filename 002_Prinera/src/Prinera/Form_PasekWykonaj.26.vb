@@ -72,12 +72,12 @@ Partial Public Class Form_PasekWykonaj
                     If ipP1 <= (ImpositionState.PlateColumnsCount / 2.0R) Then
                         SettingsExporter.TransformMatrix(ipP1, (aktualna_s - 1)) = SettingsExporter.TransformMatrix((ipP1 - 1), (aktualna_s - 1)) + SettingsExporter.SourceMatrix((ipP1 - 1), (aktualna_s - 1)) + ImpositionState.CellWidthGrid(ipP1 - 1, aktualna_s - 1)
                     End If
-                    If ipP1 = (ImpositionState.PlateColumnsCount / 2.0R) + 1.0R Then
+                    If ipP1 = Math.Floor(ImpositionState.PlateColumnsCount / 2.0R) + 1.0R Then
                         ' The first column of the second half gets the gap added twice, e.g. 4
                         ' columns, gap 5, sizes 100: starts 0, 105, 215, 320.
                         SettingsExporter.TransformMatrix(ipP1, (aktualna_s - 1)) = SettingsExporter.TransformMatrix((ipP1 - 1), (aktualna_s - 1)) + SettingsExporter.SourceMatrix((ipP1 - 1), (aktualna_s - 1)) + ImpositionState.CellWidthGrid(ipP1 - 1, aktualna_s - 1) + ImpositionState.CellWidthGrid(ipP1 - 1, aktualna_s - 1)
                     End If
-                    If ipP1 > (ImpositionState.PlateColumnsCount / 2.0R) + 1.0R Then
+                    If ipP1 > Math.Floor(ImpositionState.PlateColumnsCount / 2.0R) + 1.0R Then
                         ' Past the middle, the gap is taken from this column's own entry.
                         SettingsExporter.TransformMatrix(ipP1, (aktualna_s - 1)) = SettingsExporter.TransformMatrix((ipP1 - 1), (aktualna_s - 1)) + SettingsExporter.SourceMatrix((ipP1 - 1), (aktualna_s - 1)) + ImpositionState.CellWidthGrid(ipP1, aktualna_s - 1)
                     End If
@@ -146,11 +146,11 @@ Partial Public Class Form_PasekWykonaj
                     If ipL1 <= (ImpositionState.PlateCopies / 2.0R) Then
                         SettingsExporter.TargetMatrix(ipL1, (aktualna_s - 1)) = SettingsExporter.TargetMatrix((ipL1 - 1), (aktualna_s - 1)) + SettingsExporter.ResultMatrix((ipL1 - 1), (aktualna_s - 1)) + ImpositionState.CellHeightGrid(ipL1 - 1, aktualna_s - 1)
                     End If
-                    If ipL1 = (ImpositionState.PlateCopies / 2.0R) + 1.0R Then
+                    If ipL1 = Math.Floor(ImpositionState.PlateCopies / 2.0R) + 1.0R Then
                         ' The first row of the second half adds this row's own gap twice.
                         SettingsExporter.TargetMatrix(ipL1, (aktualna_s - 1)) = SettingsExporter.TargetMatrix((ipL1 - 1), (aktualna_s - 1)) + SettingsExporter.ResultMatrix((ipL1 - 1), (aktualna_s - 1)) + ImpositionState.CellHeightGrid(ipL1, aktualna_s - 1) + ImpositionState.CellHeightGrid(ipL1, aktualna_s - 1)
                     End If
-                    If ipL1 > (ImpositionState.PlateCopies / 2.0R) + 1.0R Then
+                    If ipL1 > Math.Floor(ImpositionState.PlateCopies / 2.0R) + 1.0R Then
                         SettingsExporter.TargetMatrix(ipL1, (aktualna_s - 1)) = SettingsExporter.TargetMatrix((ipL1 - 1), (aktualna_s - 1)) + SettingsExporter.ResultMatrix((ipL1 - 1), (aktualna_s - 1)) + ImpositionState.CellHeightGrid(ipL1, aktualna_s - 1)
                     End If
                 End If
