@@ -29,7 +29,7 @@ Partial Public Class Form_PasekWykonaj
 
         ImpositionState.IsRotated = False
 
-        Dim zabwykozaramliczbeplyt As Integer = 0
+        Dim zabwykozaramliczbeplyt As Integer = 1
         Dim zab As Integer = 1
 
         SettingsExporter.MergeCount = 1
@@ -53,8 +53,7 @@ Partial Public Class Form_PasekWykonaj
 
 
         ' With none of DoubleSided, Mirrored, SwapToPage, ColumnPrinter or HorizontalRollColumn
-        ' set, ile is 0 and this loop body never runs. Only the margin restore and temp-file
-        ' cleanup then happen.
+        ' set, ile stays 1 and this loop body runs a single pass.
         Do While zab <= ile
             ' Each pass starts again from the saved margins. Without this, the second plate's
             ' corrections would stack on top of the first plate's values.
@@ -451,12 +450,16 @@ Partial Public Class Form_PasekWykonaj
 
             WykonajImpozycje_Kreator(zab)
 
-            ' Returns at once. This pass is not saved, later passes do not run, and the steps
-            ' after the loop do not run either.
+            ' Returns after putting back the user's margins. This pass is not saved, later passes
+            ' do not run, and the temp-file cleanup after the loop does not run either.
             If ImpositionState.IsRotated = True Then
 
                 document1 = Nothing
                 ImpositionState.SourcePage = Nothing
+                My.Settings.MarginesLewy = Zmarginesy_L
+                My.Settings.MarginesPrawy = Zmarginesy_P
+                My.Settings.MarginesGorny = Zmarginesy_G
+                My.Settings.MarginesDolny = Zmarginesy_D
                 Exit Sub
 
             End If
@@ -676,8 +679,12 @@ Partial Public Class Form_PasekWykonaj
                 End If
             Catch ex As Exception
                 SettingsExporter.ShowMessageDialog(My.Resources.ResourceStrings.txtNie_mozna_poprawnie_zapisac_pliku & StringTable.StringTable.LookupString(41552) & ImpositionState.OutputDirectory & StringTable.StringTable.LookupString(111672) & My.Resources.ResourceStrings.txtNie_mozna_poprawnie_zapisac_pliku_d & StringTable.StringTable.LookupString(44406) & My.Resources.ResourceStrings.txtOstrzezenieWakat, My.Resources.ResourceStrings.txtKomunikat, StringTable.StringTable.LookupString(40466), "", "", "!"c, False)
-                ' After the message, the method ends. Remaining passes and the steps after the
-                ' loop are not run.
+                ' After the message, the user's margins are put back and the method ends.
+                ' Remaining passes and the temp-file cleanup are not run.
+                My.Settings.MarginesLewy = Zmarginesy_L
+                My.Settings.MarginesPrawy = Zmarginesy_P
+                My.Settings.MarginesGorny = Zmarginesy_G
+                My.Settings.MarginesDolny = Zmarginesy_D
                 Exit Sub
             End Try
 
