@@ -20,6 +20,11 @@ Partial Public Class Form_PasekWykonaj
         Dim StronaWY_m As Single = 0
         Dim obrot2 As Integer = 0
 
+        ' This subtracts only once: 450 becomes 90, but 720 stays out of range. The checks below
+        ' match only 0, 90, 180 and 270. For any other value, _floatOffsetB and _floatOffsetC keep
+        ' whatever they held before.
+        If obrot >= 360 Then obrot = obrot - 360
+
         'poprawiam rozmar strony dla ramki (znacznikow bigowania)
         If obrot = 0 Or obrot = 180 Then
             ' For 0 and 180 the cell takes the guide width G and height H, and a quarter turn
@@ -229,11 +234,6 @@ Partial Public Class Form_PasekWykonaj
                 SettingsExporter.ColumnGap = StronaSZ_m
             End If
         End If
-
-        ' This subtracts only once: 450 becomes 90, but 720 stays out of range. The checks below
-        ' match only 0, 90, 180 and 270. For any other value, _floatOffsetB and _floatOffsetC keep
-        ' whatever they held before.
-        If obrot >= 360 Then obrot = obrot - 360
 
         'odległość marginesu bezpieczeństwa od krawędzi
         Dim odlPiWelg As Integer = 0
