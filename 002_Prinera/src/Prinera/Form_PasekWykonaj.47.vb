@@ -30,6 +30,10 @@ Partial Public Class Form_PasekWykonaj
         Dim Pozycja_Di As Single
         Dim WymuszonyMarginesLewy As Single = 0
         Dim WymuszonyMarginesGorny As Single = 0
+        ' This is a single subtraction, so obrot must be below 720. The same holds for OBR_PDF and
+        ' iap.Angle below.
+        If obrot >= 360 Then obrot -= 360
+
         ' Keeps the passed angle, because obrot is reset to 0 outside IsGripperSingleMode on the
         ' next lines.
         Dim obrot_oryginalny As Integer = obrot
@@ -267,10 +271,6 @@ Partial Public Class Form_PasekWykonaj
 
         End If
 
-        ' This is a single subtraction, so obrot must be below 720. The same holds for OBR_PDF and
-        ' iap.Angle below.
-        If obrot >= 360 Then obrot -= 360
-
         Dim obramowanie_sz_gorne As Integer = 0
         Dim obramowanie_sz_dolne As Integer = 0
         Dim obramowanie_sz_lewe As Integer = 0
@@ -371,7 +371,7 @@ Partial Public Class Form_PasekWykonaj
                     If kolumna = ilosc_ARK_kolumna_Z / 2 And Form_Glowna.NUD_Sg_i.Value = 0 Then obramowanie_sz_gorne = ImpositionState.MarkOffsetMargin
 
                 End If
-                If SettingsExporter.IsDirty = True Then
+                If SettingsExporter.IsDirty = True And Znaczniki_Wycinka.nud_WycinkaPozioma.Value >= (2 * ImpositionState.MarkOffsetMargin) Then
                     If wiersz = ilosc_ARK_wiersz_Z / 2 + 1 And Form_Glowna.NUD_Sl_i.Value = 0 Then obramowanie_sz_lewe = ImpositionState.MarkOffsetMargin
 
                     If wiersz = ilosc_ARK_wiersz_Z / 2 And Form_Glowna.NUD_Sp_i.Value = 0 Then obramowanie_sz_prawe = ImpositionState.MarkOffsetMargin
@@ -648,6 +648,7 @@ Partial Public Class Form_PasekWykonaj
                                     Form_Glowna.DGW_ListaPlikowI.ClearSelection()
                                     Form_Glowna.DGW_ListaPlikowI.Rows(Strona - 1).Selected = True
                                     Me.Close()
+                                    Exit Sub
                                 End If
                             End If
 
