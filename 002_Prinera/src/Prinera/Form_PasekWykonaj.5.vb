@@ -29,7 +29,7 @@ Partial Public Class Form_PasekWykonaj
         ' and only the margin restore executes.
         If SheetData.DoubleSided Or SheetData.Mirrored Then MaxStron = 2
         If SheetData.Perfector Then MaxStron = 1
-        If SheetData.SingleSided Or SheetData.SingleSided Then
+        If SheetData.SingleSided Or SheetData.SingleSidedMirrored Then
             If Form_Glowna.ChB_Cyfra_DodajParzysta.Enabled And Form_Glowna.ChB_Cyfra_DodajParzysta.Value Then
                 MaxStron = 2
             Else
@@ -218,11 +218,14 @@ Partial Public Class Form_PasekWykonaj
             ' Imposition runs after the background elements and before the cut, register and
             ' description marks, so those marks are drawn over the pages.
             WykonajImpozycje_Kreator(i)
-            ' When the imposition turns the sheet, the page is dropped and the sub returns at
-            ' once, before any file for this side is written and before the margins are restored
-            ' at the end.
+            ' When the imposition turns the sheet, the page is dropped, the margins are restored
+            ' and the sub returns before any file for this side is written.
             If ImpositionState.IsRotated = True Then
                 ImpositionState.SourcePage = Nothing
+                My.Settings.MarginesLewy = MarginesLewy
+                My.Settings.MarginesPrawy = MarginesPrawy
+                My.Settings.MarginesGorny = MarginesGorny
+                My.Settings.MarginesDolny = MarginesDolny
                 Exit Sub
             End If
             If Form_Glowna.ButtonX_ZnacznikiWycinka.Checked = True Then RysujPasekPionowy(i)
