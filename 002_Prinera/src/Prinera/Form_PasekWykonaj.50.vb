@@ -363,14 +363,16 @@ przejsccia:
                         Rysuj_ZnacznikLamaniaKrzyzowego(3, Znaczniki_Falcowanie.KZFK)
                     End If
 
-                    If stronaarkusza = "stronaB" Then
-                        Rysuj_ZnacznikLamaniaKrzyzowego(1, Znaczniki_Falcowanie.KZFK)
-                    End If
-                    If stronaarkusza = "stronaB" Then
-                        Rysuj_ZnacznikLamaniaKrzyzowego(2, Znaczniki_Falcowanie.KZFK)
-                    End If
-                    If stronaarkusza = "stronaB" Then
-                        Rysuj_ZnacznikLamaniaKrzyzowego(3, Znaczniki_Falcowanie.KZFK)
+                    If Znaczniki_Falcowanie.sb_ZLKnaObuStronach.Value = True Then
+                        If stronaarkusza = "stronaB" Then
+                            Rysuj_ZnacznikLamaniaKrzyzowego(1, Znaczniki_Falcowanie.KZFK)
+                        End If
+                        If stronaarkusza = "stronaB" Then
+                            Rysuj_ZnacznikLamaniaKrzyzowego(2, Znaczniki_Falcowanie.KZFK)
+                        End If
+                        If stronaarkusza = "stronaB" Then
+                            Rysuj_ZnacznikLamaniaKrzyzowego(3, Znaczniki_Falcowanie.KZFK)
+                        End If
                     End If
 
 
