@@ -42,6 +42,7 @@ Partial Public Class Form_PasekWykonaj
                 AppServices.Forms.Form_Glowna.DGW_ListaPlikowI.Rows(ImpositionState.PagesPerSheet - 1).Selected = True 'Zaznacz żądany wiersz, poniewwaz indexy liczone sa od zera
                 Me.Close()
             End If
+            Return ("")
         End Try
         'Pobierz wymiary strony
         Format_1_W = SettingsExporter.CurrentPage.CropBox.Width 'Szerokosc strony formatu 1
@@ -105,22 +106,22 @@ Partial Public Class Form_PasekWykonaj
 
         'Na podanej stronie zostana wyrysowane znaczniki ciecia
         '####LEWY GORNY RYS
-        page.Elements.Add(New Line(ImpositionState.RegistrationMarkOffset, 0, ImpositionState.RegistrationMarkOffset, ImpositionState.FoldMarkOffset - (CSng(AppServices.Forms.Form_Opcje.ZnacznikiCieciaOdleglosc.Value) * SettingsExporter.UnitScale), CSng(AppServices.Forms.Form_Opcje.ZnacznikiCieciaGrubosc.Value), AppServices.Forms.Form_Opcje.CutMarkColor))
+        page.Elements.Add(New Line(ImpositionState.RegistrationMarkOffset, 0, ImpositionState.RegistrationMarkOffset, ImpositionState.ColorBarWidth - (CSng(AppServices.Forms.Form_Opcje.ZnacznikiCieciaOdleglosc.Value) * SettingsExporter.UnitScale), CSng(AppServices.Forms.Form_Opcje.ZnacznikiCieciaGrubosc.Value), AppServices.Forms.Form_Opcje.CutMarkColor))
         '####LEWY DOLNY RYS
-        page.Elements.Add(New Line(ImpositionState.RegistrationMarkOffset, pd.Edge.Height - ImpositionState.ColorBarWidth + (CSng(AppServices.Forms.Form_Opcje.ZnacznikiCieciaOdleglosc.Value) * SettingsExporter.UnitScale), ImpositionState.RegistrationMarkOffset, pd.Edge.Height, CSng(AppServices.Forms.Form_Opcje.ZnacznikiCieciaGrubosc.Value), AppServices.Forms.Form_Opcje.CutMarkColor))
+        page.Elements.Add(New Line(ImpositionState.RegistrationMarkOffset, pd.Edge.Height - ImpositionState.FoldMarkOffset + (CSng(AppServices.Forms.Form_Opcje.ZnacznikiCieciaOdleglosc.Value) * SettingsExporter.UnitScale), ImpositionState.RegistrationMarkOffset, pd.Edge.Height, CSng(AppServices.Forms.Form_Opcje.ZnacznikiCieciaGrubosc.Value), AppServices.Forms.Form_Opcje.CutMarkColor))
         '####PRAWY GORNY RYS
-        page.Elements.Add(New Line(ImpositionState.RegistrationMarkOffset + SettingsExporter.CurrentPage.TrimBox.Width, 0, ImpositionState.RegistrationMarkOffset + SettingsExporter.CurrentPage.TrimBox.Width, ImpositionState.FoldMarkOffset - (CSng(AppServices.Forms.Form_Opcje.ZnacznikiCieciaOdleglosc.Value) * SettingsExporter.UnitScale), CSng(AppServices.Forms.Form_Opcje.ZnacznikiCieciaGrubosc.Value), AppServices.Forms.Form_Opcje.CutMarkColor))
+        page.Elements.Add(New Line(ImpositionState.RegistrationMarkOffset + SettingsExporter.CurrentPage.TrimBox.Width, 0, ImpositionState.RegistrationMarkOffset + SettingsExporter.CurrentPage.TrimBox.Width, ImpositionState.ColorBarWidth - (CSng(AppServices.Forms.Form_Opcje.ZnacznikiCieciaOdleglosc.Value) * SettingsExporter.UnitScale), CSng(AppServices.Forms.Form_Opcje.ZnacznikiCieciaGrubosc.Value), AppServices.Forms.Form_Opcje.CutMarkColor))
         '####PRAWY DOLNY RYS
-        page.Elements.Add(New Line(ImpositionState.RegistrationMarkOffset + SettingsExporter.CurrentPage.TrimBox.Width, pd.Edge.Height - ImpositionState.ColorBarWidth + (CSng(AppServices.Forms.Form_Opcje.ZnacznikiCieciaOdleglosc.Value) * SettingsExporter.UnitScale), ImpositionState.RegistrationMarkOffset + SettingsExporter.CurrentPage.TrimBox.Width, pd.Edge.Height, CSng(AppServices.Forms.Form_Opcje.ZnacznikiCieciaGrubosc.Value), AppServices.Forms.Form_Opcje.CutMarkColor))
+        page.Elements.Add(New Line(ImpositionState.RegistrationMarkOffset + SettingsExporter.CurrentPage.TrimBox.Width, pd.Edge.Height - ImpositionState.FoldMarkOffset + (CSng(AppServices.Forms.Form_Opcje.ZnacznikiCieciaOdleglosc.Value) * SettingsExporter.UnitScale), ImpositionState.RegistrationMarkOffset + SettingsExporter.CurrentPage.TrimBox.Width, pd.Edge.Height, CSng(AppServices.Forms.Form_Opcje.ZnacznikiCieciaGrubosc.Value), AppServices.Forms.Form_Opcje.CutMarkColor))
 
         '####LEWY GORNY RYS
-        page.Elements.Add(New Line(0, ImpositionState.FoldMarkOffset, ImpositionState.RegistrationMarkOffset - (CSng(AppServices.Forms.Form_Opcje.ZnacznikiCieciaOdleglosc.Value) * SettingsExporter.UnitScale), ImpositionState.FoldMarkOffset, CSng(AppServices.Forms.Form_Opcje.ZnacznikiCieciaGrubosc.Value), AppServices.Forms.Form_Opcje.CutMarkColor))
+        page.Elements.Add(New Line(0, ImpositionState.ColorBarWidth, ImpositionState.RegistrationMarkOffset - (CSng(AppServices.Forms.Form_Opcje.ZnacznikiCieciaOdleglosc.Value) * SettingsExporter.UnitScale), ImpositionState.ColorBarWidth, CSng(AppServices.Forms.Form_Opcje.ZnacznikiCieciaGrubosc.Value), AppServices.Forms.Form_Opcje.CutMarkColor))
         '####PRAWY GORNY RYS
-        page.Elements.Add(New Line(pd.Edge.Width - ImpositionState.FoldMarkLength + (CSng(AppServices.Forms.Form_Opcje.ZnacznikiCieciaOdleglosc.Value) * SettingsExporter.UnitScale), ImpositionState.FoldMarkOffset, pd.Edge.Width, ImpositionState.FoldMarkOffset, CSng(AppServices.Forms.Form_Opcje.ZnacznikiCieciaGrubosc.Value), AppServices.Forms.Form_Opcje.CutMarkColor))
+        page.Elements.Add(New Line(pd.Edge.Width - ImpositionState.FoldMarkLength + (CSng(AppServices.Forms.Form_Opcje.ZnacznikiCieciaOdleglosc.Value) * SettingsExporter.UnitScale), ImpositionState.ColorBarWidth, pd.Edge.Width, ImpositionState.ColorBarWidth, CSng(AppServices.Forms.Form_Opcje.ZnacznikiCieciaGrubosc.Value), AppServices.Forms.Form_Opcje.CutMarkColor))
         '####LEWY DOLNY RYS
-        page.Elements.Add(New Line(0, ImpositionState.FoldMarkOffset + SettingsExporter.CurrentPage.TrimBox.Height, ImpositionState.RegistrationMarkOffset - (CSng(AppServices.Forms.Form_Opcje.ZnacznikiCieciaOdleglosc.Value) * SettingsExporter.UnitScale), ImpositionState.FoldMarkOffset + SettingsExporter.CurrentPage.TrimBox.Height, CSng(AppServices.Forms.Form_Opcje.ZnacznikiCieciaGrubosc.Value), AppServices.Forms.Form_Opcje.CutMarkColor))
+        page.Elements.Add(New Line(0, ImpositionState.ColorBarWidth + SettingsExporter.CurrentPage.TrimBox.Height, ImpositionState.RegistrationMarkOffset - (CSng(AppServices.Forms.Form_Opcje.ZnacznikiCieciaOdleglosc.Value) * SettingsExporter.UnitScale), ImpositionState.ColorBarWidth + SettingsExporter.CurrentPage.TrimBox.Height, CSng(AppServices.Forms.Form_Opcje.ZnacznikiCieciaGrubosc.Value), AppServices.Forms.Form_Opcje.CutMarkColor))
         '####PRAWY DOLNY RYS
-        page.Elements.Add(New Line(pd.Edge.Width - ImpositionState.FoldMarkLength + (CSng(AppServices.Forms.Form_Opcje.ZnacznikiCieciaOdleglosc.Value) * SettingsExporter.UnitScale), ImpositionState.FoldMarkOffset + SettingsExporter.CurrentPage.TrimBox.Height, pd.Edge.Width, ImpositionState.FoldMarkOffset + SettingsExporter.CurrentPage.TrimBox.Height, CSng(AppServices.Forms.Form_Opcje.ZnacznikiCieciaGrubosc.Value), AppServices.Forms.Form_Opcje.CutMarkColor))
+        page.Elements.Add(New Line(pd.Edge.Width - ImpositionState.FoldMarkLength + (CSng(AppServices.Forms.Form_Opcje.ZnacznikiCieciaOdleglosc.Value) * SettingsExporter.UnitScale), ImpositionState.ColorBarWidth + SettingsExporter.CurrentPage.TrimBox.Height, pd.Edge.Width, ImpositionState.ColorBarWidth + SettingsExporter.CurrentPage.TrimBox.Height, CSng(AppServices.Forms.Form_Opcje.ZnacznikiCieciaGrubosc.Value), AppServices.Forms.Form_Opcje.CutMarkColor))
         'Dodaj strone do pliku tymczasowego
         doc.Pages.Add(page)
 
@@ -136,7 +137,7 @@ Partial Public Class Form_PasekWykonaj
 
         ' A False result from SavingDynamicPDF closes this form.
         If BT = False Then Me.Close()
-        ' An empty string is returned only when the page check reports no page. Otherwise this
+        ' An empty string is returned only when the page check reports no page or fails. Otherwise this
         ' path is returned whatever SavingDynamicPDF reported.
         Return sciezka_temp
     End Function
