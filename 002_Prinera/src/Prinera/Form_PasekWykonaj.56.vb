@@ -115,8 +115,8 @@ Partial Public Class Form_PasekWykonaj
             If AppServices.Forms.Form_Glowna.ButtonX_ZnacznikiPaski.Checked = True And AppServices.Forms.Znaczniki_Paski.SB_PasekNaDole.Value = True Then LengthY = LengthY - SettingsExporter.Opacity - AppServices.Forms.Znaczniki_Paski.nud_OdsuniecieBrodzikow.Value
         End If
         If AppServices.Forms.Znaczniki_UCHIDA.UCHIDA_1el_SB_V1_value(SettingsExporter.ConfigRevision) = False Then
-            MarkOriginY = AppServices.Forms.Form_Glowna.NUD_RPapieru_Wys_Cyfra.Value - (My.Settings.MarginesGorny + ImpositionState.SheetOffsetY + Spad - AppServices.Forms.Znaczniki_UCHIDA.UCHIDA_1el_DI_V_value(SettingsExporter.ConfigRevision) - AppServices.Forms.Znaczniki_UCHIDA.UCHIDA_1el_DI_V2_value(SettingsExporter.ConfigRevision) + AppServices.Forms.Znaczniki_UCHIDA.UCHIDA_1el_DI_V_value(SettingsExporter.ConfigRevision))
-            MarkOriginY = MarkOriginY + AppServices.Forms.Form_Glowna.DI_Y_Nieparzysta.Value + AppServices.Forms.Form_Glowna.DI_Y_Nieparzysta.Value
+            MarkOriginY = AppServices.Forms.Form_Glowna.NUD_RPapieru_Wys_Cyfra.Value - (My.Settings.MarginesDolny + ImpositionState.SheetOffsetY + Spad - AppServices.Forms.Znaczniki_UCHIDA.UCHIDA_1el_DI_V_value(SettingsExporter.ConfigRevision) - AppServices.Forms.Znaczniki_UCHIDA.UCHIDA_1el_DI_V2_value(SettingsExporter.ConfigRevision) + AppServices.Forms.Znaczniki_UCHIDA.UCHIDA_1el_DI_V_value(SettingsExporter.ConfigRevision))
+            MarkOriginY = MarkOriginY + AppServices.Forms.Form_Glowna.DI_Y_Nieparzysta.Value
             LengthY = AppServices.Forms.Znaczniki_UCHIDA.UCHIDA_1el_DI_V_value(SettingsExporter.ConfigRevision)
             If AppServices.Forms.Form_Glowna.ButtonX_ZnacznikiMarginesy.Checked = True Then MarkOriginY -= ImpositionState.MarkOffsetMargin
             If AppServices.Forms.Form_Glowna.ButtonX_ZnacznikiPaski.Checked = True And AppServices.Forms.Znaczniki_Paski.SB_PasekNaDole.Value = True Then MarkOriginY = MarkOriginY - SettingsExporter.Opacity - AppServices.Forms.Znaczniki_Paski.nud_OdsuniecieBrodzikow.Value
