@@ -77,7 +77,7 @@ Partial Public Class Form_PasekWykonaj
         If SettingsExporter.IsPreviewMode Then Spad = AppServices.Forms.Form_Glowna.NUD_Sg_i.Value
 
         If Not AppServices.Forms.Znaczniki_UCHIDA.UCHIDA_1el_SB_V_value(SettingsExporter.ConfigRevision) Then
-            MarkOriginX = AppServices.Forms.Form_Glowna.NUD_RPapieru_Szer_Cyfra.Value - My.Settings.MarginesLewy - ImpositionState.SheetOffsetX - Spad + AppServices.Forms.Znaczniki_UCHIDA.UCHIDA_1el_DI_V2_value(SettingsExporter.ConfigRevision)
+            MarkOriginX = AppServices.Forms.Form_Glowna.NUD_RPapieru_Szer_Cyfra.Value - My.Settings.MarginesPrawy - ImpositionState.SheetOffsetX - Spad + AppServices.Forms.Znaczniki_UCHIDA.UCHIDA_1el_DI_V2_value(SettingsExporter.ConfigRevision)
             ' Length reaches from the origin to DI_V1 short of the sheet's right edge. It uses the
             ' origin before the shifts below.
             LengthX = AppServices.Forms.Form_Glowna.NUD_RPapieru_Szer_Cyfra.Value - MarkOriginX - AppServices.Forms.Znaczniki_UCHIDA.UCHIDA_1el_DI_V1_value(SettingsExporter.ConfigRevision)
