@@ -76,8 +76,8 @@ Partial Public Class Form_PasekWykonaj
             If Znaczniki_UCHIDA.UCHIDA_2el_SB_H2_value(SettingsExporter.ConfigRevision) = False Then
                 If Znaczniki_UCHIDA.UCHIDA_2el_DI_H1_ml(SettingsExporter.ConfigRevision) = True Then
                     ' The position is counted back from PaddingLeft, so the mark ends one
-                    ' top-margin block short of that edge. A bottom bar moves it further back.
-                    MarkOriginY = SettingsExporter.PaddingLeft - (My.Settings.MarginesGorny + ImpositionState.SheetOffsetY + Spad) - Znaczniki_UCHIDA.UCHIDA_2el_DI_H_value(SettingsExporter.ConfigRevision)
+                    ' bottom-margin block short of that edge. A bottom bar moves it further back.
+                    MarkOriginY = SettingsExporter.PaddingLeft - (My.Settings.MarginesDolny + ImpositionState.SheetOffsetY + Spad) - Znaczniki_UCHIDA.UCHIDA_2el_DI_H_value(SettingsExporter.ConfigRevision)
                     If Form_Glowna.ButtonX_ZnacznikiMarginesy.Checked = True Then MarkOriginY -= ImpositionState.MarkOffsetMargin
                     If Form_Glowna.ButtonX_ZnacznikiPaski.Checked = True And Znaczniki_Paski.SB_PasekNaDole.Value = True Then MarkOriginY = MarkOriginY - SettingsExporter.Opacity - Znaczniki_Paski.nud_OdsuniecieBrodzikow.Value
                 End If
