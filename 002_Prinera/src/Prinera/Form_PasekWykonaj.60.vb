@@ -162,8 +162,8 @@ Partial Public Class Form_PasekWykonaj
         End If
         If Znaczniki_UCHIDA.UCHIDA_2el_SB_V1_value(SettingsExporter.ConfigRevision) = False Then
 
-            MarkOriginY = CType(Form_Glowna.NUD_RPapieru_Wys_Cyfra.Value - (My.Settings.MarginesGorny + ImpositionState.SheetOffsetY + Spad - Znaczniki_UCHIDA.UCHIDA_2el_DI_V_value(SettingsExporter.ConfigRevision) - Znaczniki_UCHIDA.UCHIDA_2el_DI_V2_value(SettingsExporter.ConfigRevision) + Znaczniki_UCHIDA.UCHIDA_2el_DI_V_value(SettingsExporter.ConfigRevision)), Single)
-            MarkOriginY = MarkOriginY + Form_Glowna.DI_Y_Nieparzysta.Value + Form_Glowna.DI_Y_Nieparzysta.Value
+            MarkOriginY = CType(Form_Glowna.NUD_RPapieru_Wys_Cyfra.Value - (My.Settings.MarginesDolny + ImpositionState.SheetOffsetY + Spad - Znaczniki_UCHIDA.UCHIDA_2el_DI_V_value(SettingsExporter.ConfigRevision) - Znaczniki_UCHIDA.UCHIDA_2el_DI_V2_value(SettingsExporter.ConfigRevision) + Znaczniki_UCHIDA.UCHIDA_2el_DI_V_value(SettingsExporter.ConfigRevision)), Single)
+            MarkOriginY = MarkOriginY + Form_Glowna.DI_Y_Nieparzysta.Value
             LengthY = CType(Znaczniki_UCHIDA.UCHIDA_2el_DI_V_value(SettingsExporter.ConfigRevision), Single)
             'dodanie szerokoœci ramki
 
