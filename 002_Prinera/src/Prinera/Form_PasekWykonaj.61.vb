@@ -95,7 +95,7 @@ Partial Public Class Form_PasekWykonaj
         If SettingsExporter.IsPreviewMode Then Spad = Form_Glowna.NUD_Sg_i.Value
 
         If Not Znaczniki_UCHIDA.UCHIDA_2el_SB_V_value(SettingsExporter.ConfigRevision) Then
-            MarkOriginX = Form_Glowna.NUD_RPapieru_Szer_Cyfra.Value - My.Settings.MarginesLewy - ImpositionState.SheetOffsetX - Spad + Znaczniki_UCHIDA.UCHIDA_2el_DI_V2_value(SettingsExporter.ConfigRevision)
+            MarkOriginX = Form_Glowna.NUD_RPapieru_Szer_Cyfra.Value - My.Settings.MarginesPrawy - ImpositionState.SheetOffsetX - Spad + Znaczniki_UCHIDA.UCHIDA_2el_DI_V2_value(SettingsExporter.ConfigRevision)
             LengthX = Form_Glowna.NUD_RPapieru_Szer_Cyfra.Value - MarkOriginX - Znaczniki_UCHIDA.UCHIDA_2el_DI_V1_value(SettingsExporter.ConfigRevision)
 
             ' Length grows by the same amount the origin moves left, so the right end of the mark
