@@ -40,6 +40,7 @@ Dim parts() As String
 If ImpositionState.IsProcessingCanceled Then
     If ImpositionState.CellLabelGrid(kolumna, wiersz, 0) = Nothing Then ImpositionState.CellLabelGrid(kolumna, wiersz, 0) = "Brak Informacji Wydruku"
     parts = ImpositionState.CellLabelGrid(kolumna, wiersz, 0).Split(":")
+    If parts.Length < 2 Then parts = New String() {"0", "0"}
     ' All terms are summed in sheet units and scaled once. For example, TransformMatrix 10, label
     ' X 2, MarginesLewy 5 and both offsets 0 give 17, so with UnitScale 2 the box starts at X 34.
     B_sym_Rect = New ceTe.DynamicPDF.PageElements.Rectangle(((SettingsExporter.TransformMatrix(kolumna, Strona_arkusza) + CType(parts(0), Single) + My.Settings.MarginesLewy + ImpositionState.CropOffsetLeft + _floatOffsetF) * SettingsExporter.UnitScale), (SettingsExporter.TargetMatrix(wiersz, Strona_arkusza) + CType(parts(1), Single) + My.Settings.MarginesGorny + ImpositionState.ExtraOffsetTop + _floatOffsetG) * SettingsExporter.UnitScale, SettingsExporter.SourceMatrix(kolumna, Strona_arkusza) * SettingsExporter.UnitScale, SettingsExporter.ResultMatrix(wiersz, Strona_arkusza) * SettingsExporter.UnitScale, Form_Opcje.K_sum_b, Nothing, System.Convert.ToSingle(Form_Opcje.Nud_BruttoLineSize.Value), Form_Opcje.BStyle)
@@ -92,8 +93,8 @@ Else
 
     End If
     If Obrot_sym = 180 Then
-        Sl_i = _floatOffsetB + NUD_Sd_i_Value * SettingsExporter.UnitScale
-        Sp_i = _floatOffsetC + NUD_Sl_i_Value * SettingsExporter.UnitScale
+        Sl_i = _floatOffsetB + NUD_Sg_i_Value * SettingsExporter.UnitScale
+        Sp_i = _floatOffsetC + NUD_Sp_i_Value * SettingsExporter.UnitScale
 
     End If
     If Obrot_sym = 90 Then
