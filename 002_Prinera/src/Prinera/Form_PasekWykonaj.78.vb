@@ -95,14 +95,12 @@ Partial Public Class Form_PasekWykonaj
                     ImpositionState.SourcePage.Elements.Add(RectSpadDolny)
                 End If
             End If
-            ' Second-half columns reuse the strona_arkusza = 1 offsets, except at 180 degrees in
-            ' the first branch. There the strip is shifted by both rH and rV, with no sD
-            ' correction.
+            ' Second-half columns reuse the strona_arkusza = 1 offsets in both branches.
             If strona_arkusza = 0 And SettingsExporter.PendingAction = StringTable.StringTable.LookupString(73060) And kolumna >= (ImpositionState.PlateColumnsCount / 2 + 1) Then
                 If ImpositionState.EmptyCellText = ImpositionState.DefaultCellText Then
                     If opis_ramka_Angle = 0 Then RectSpadDolny = New Rectangle(opis_ramka_X, opis_ramka_Y + rV - sD, opis_ramka_Width, sD, FrameColor, FrameColor, 0)
                     If opis_ramka_Angle = 90 Then RectSpadDolny = New Rectangle(opis_ramka_X - rH, opis_ramka_Y, sD, opis_ramka_Width, FrameColor, FrameColor, 0)
-                    If opis_ramka_Angle = 180 Then RectSpadDolny = New Rectangle(opis_ramka_X - rH, opis_ramka_Y - rV, opis_ramka_Width, sD, FrameColor, FrameColor, 0)
+                    If opis_ramka_Angle = 180 Then RectSpadDolny = New Rectangle(opis_ramka_X, opis_ramka_Y - rV + sD, opis_ramka_Width, sD, FrameColor, FrameColor, 0)
                     If opis_ramka_Angle = 270 Then RectSpadDolny = New Rectangle(opis_ramka_X + rH - sD, opis_ramka_Y - rV, sD, opis_ramka_Width, FrameColor, FrameColor, 0)
 
 
