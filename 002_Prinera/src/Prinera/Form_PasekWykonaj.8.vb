@@ -60,12 +60,12 @@ Partial Public Class Form_PasekWykonaj
                 If Ui.AppServices.Forms.Znaczniki_Paski.SB_PasekNaGorze.Value Then
                     y = My.Settings.MarginesGorny + App.Geometry.ImpositionState.ExtraOffsetTop - App.Geometry.ImpositionState.ExtraOffsetLeft
 
-                    ' The top template is placed at the left margin without nud_OdcieciePaska and
-                    ' is clipped by x2 alone, unlike the bottom and cut-line placements. Positions
+                    ' The top template is placed and clipped with nud_OdcieciePaska, like the
+                    ' bottom and cut-line placements. Positions
                     ' are sheet units times UnitScale, and scale 1.0 keeps the template at its own
                     ' size.
-                    Dim iap As New Merger.ImportedPageArea(App.Geometry.ImpositionState.TemplateNamesA(CType(Ui.AppServices.Forms.Znaczniki_Paski.ListBox1, ComboBox).SelectedIndex + 1), 1, My.Settings.MarginesLewy * SettingsExport.SettingsExporter.UnitScale, y * SettingsExport.SettingsExporter.UnitScale, 1.0F)
-                    iap.Contents.ClipLeft = x2
+                    Dim iap As New Merger.ImportedPageArea(App.Geometry.ImpositionState.TemplateNamesA(CType(Ui.AppServices.Forms.Znaczniki_Paski.ListBox1, ComboBox).SelectedIndex + 1), 1, (Convert.ToSingle(Ui.AppServices.Forms.Znaczniki_Paski.nud_OdcieciePaska.Value) + My.Settings.MarginesLewy) * SettingsExport.SettingsExporter.UnitScale, y * SettingsExport.SettingsExporter.UnitScale, 1.0F)
+                    iap.Contents.ClipLeft = x2 + Convert.ToSingle(Ui.AppServices.Forms.Znaczniki_Paski.nud_OdcieciePaska.Value) * SettingsExport.SettingsExporter.UnitScale
                     ' Both sides get the same value, so the clip is symmetric about the template's
                     ' centre.
                     iap.Contents.ClipRight = iap.Contents.ClipLeft
