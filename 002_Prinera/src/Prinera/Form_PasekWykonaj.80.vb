@@ -198,7 +198,7 @@ Partial Public Class Form_PasekWykonaj
         ' 300-wide form gets Left = 1920 - 300 + 1920 = 3540. Adding X keeps the form on the
         ' screen that holds the viewer.
         Me.Left = Screen.FromControl(Form_Glowna.Viewer1I).WorkingArea.Width - Me.Width + Screen.FromControl(Form_Glowna.Viewer1I).WorkingArea.X
-        Me.Top = Screen.FromControl(Form_Glowna.Viewer1I).WorkingArea.Height - Me.Height
+        Me.Top = Screen.FromControl(Form_Glowna.Viewer1I).WorkingArea.Height - Me.Height + Screen.FromControl(Form_Glowna.Viewer1I).WorkingArea.Y
     End Sub
 
     ''' <summary>
