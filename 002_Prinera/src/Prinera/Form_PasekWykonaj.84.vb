@@ -118,6 +118,7 @@ Partial Public Class Form_PasekWykonaj
                 Dodatkowe_Autowypelnianie.RB_All.Checked = True
                 Dodatkowe_Autowypelnianie.Sb_PolozenieParzystychNaKoncu.Value = False
             End With
+            Form_Glowna.Show()
             Form_Glowna.WindowState = Form_Glowna.FormWindowStateCurrent
             Form_Glowna.Refresh()
         Catch ex As Exception
