@@ -42,9 +42,9 @@ Public Class Form_PrzesuniecieLP_na_plycie
         Me.Hide()
         ' Hide first, then restore. Each restored value fires its ValueChanged handler and redraws
         ' the preview with the earlier shifts.
+        sb_ParzystaNiezaleznieOD.Value = sb_ParzystaNiezaleznieOD_value
         nud_PP.Value = CDec(nud_PP_value)
         nud_PNP.Value = CDec(nud_PNP_value)
-        sb_ParzystaNiezaleznieOD.Value = sb_ParzystaNiezaleznieOD_value
         Me.Close()
     End Sub
 
