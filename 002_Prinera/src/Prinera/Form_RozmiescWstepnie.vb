@@ -125,6 +125,7 @@ Public Class Form_RozmiescWstepnie
                     End If
                 Next
             End If
+            DataGridView_RozmiescWstepnie.CurrentCell = DataGridView_RozmiescWstepnie.Item(0, nr_biggest_procent)
             DataGridView_RozmiescWstepnie.Item(0, nr_biggest_procent).Selected = True
         End If
     End Sub
