@@ -217,8 +217,8 @@ Partial Class Form_WyborKreatora
         '
         resources.ApplyResources(Me.TableLayoutPanel2, "TableLayoutPanel2")
         Me.TableLayoutPanel2.Controls.Add(Me.Lbl_Wyjsciowy_A1, 0, 2)
-        Me.TableLayoutPanel2.Controls.Add(Me.Lbl_Wyjsciowy_A2, 0, 2)
-        Me.TableLayoutPanel2.Controls.Add(Me.Lbl_Wyjsciowy_A3, 0, 2)
+        Me.TableLayoutPanel2.Controls.Add(Me.Lbl_Wyjsciowy_A2, 1, 2)
+        Me.TableLayoutPanel2.Controls.Add(Me.Lbl_Wyjsciowy_A3, 2, 2)
         Me.TableLayoutPanel2.Controls.Add(Me.RBA1, 0, 0)
         Me.TableLayoutPanel2.Controls.Add(Me.RBA2, 1, 0)
         Me.TableLayoutPanel2.Controls.Add(Me.RBA3, 2, 0)
