@@ -11,11 +11,12 @@ Partial Public Class Generator_Zmiennej_Tekstowej
 #End Region
 
     Public Sub OdczytajBiezaceUstawienia_Txtpdf(ByVal plik As String)
+        Dim Plik_Ustawien As StreamReader = Nothing
         Try
             ' The flag stays raised for the whole load and is cleared both at the end and in the
             ' outer Catch.
             SettingsExport.SettingsExporter.IsLoading = True
-            Dim Plik_Ustawien As New StreamReader(plik)
+            Plik_Ustawien = New StreamReader(plik)
             Dim Ustawienie As String = ""
             Dim Linia As Integer = 1
 
@@ -48,6 +49,7 @@ Partial Public Class Generator_Zmiennej_Tekstowej
                 Ustawienie = Plik_Ustawien.ReadLine
                 If Plik_Ustawien.EndOfStream = True Then
                     Plik_Ustawien.Close()
+                    SettingsExport.SettingsExporter.IsLoading = False
                     Exit Sub
                 End If
             End If
@@ -202,9 +204,8 @@ Partial Public Class Generator_Zmiennej_Tekstowej
             DI_OdstepNad.Value = Decimal.Parse(Odstep_Dziennik(1).Replace(" ", ""), Globalization.CultureInfo.InvariantCulture)
             DI_OdstepPo.Value = Decimal.Parse(Odstep_Dziennik(2).Replace(" ", ""), Globalization.CultureInfo.InvariantCulture)
             DI_OdstepPod.Value = Decimal.Parse(Odstep_Dziennik(3).Replace(" ", ""), Globalization.CultureInfo.InvariantCulture)
-            ' Font size goes through VB's implicit conversion, which follows the current culture
-            ' rather than InvariantCulture.
-            NUP_FontRozmiar.Value = Odstep_Dziennik(4)
+            ' Font size is parsed with InvariantCulture like the other fields.
+            NUP_FontRozmiar.Value = Decimal.Parse(Odstep_Dziennik(4).Replace(" ", ""), Globalization.CultureInfo.InvariantCulture)
             NUP_PrzesuniecieH.Value = Decimal.Parse(Odstep_Dziennik(5).Replace(" ", ""), Globalization.CultureInfo.InvariantCulture)
             NUP_PrzesuniecieV.Value = Decimal.Parse(Odstep_Dziennik(6).Replace(" ", ""), Globalization.CultureInfo.InvariantCulture)
             NUD_GruboscKontur.Value = Decimal.Parse(Odstep_Dziennik(7).Replace(" ", ""), Globalization.CultureInfo.InvariantCulture)
@@ -232,6 +233,9 @@ Partial Public Class Generator_Zmiennej_Tekstowej
             ' Controls and fields set before the failing line keep their new values. The rest keep
             ' their old ones.
             SettingsExport.SettingsExporter.IsLoading = False
+            If Plik_Ustawien IsNot Nothing Then
+                Plik_Ustawien.Close()
+            End If
         End Try
     End Sub
 
