@@ -185,9 +185,9 @@ Namespace Prinera.SheetFiles
         ''' </summary>
         Sub LoadCreatorTables(ByVal plik As String)
             Dim wersjaPliku As Integer = CInt(SettingsExporter.CurrentStatus + SettingsExporter.ImportFolder)
-            ' This section is gated on FileFormatRevision, not on the joined version used by the
-            ' other loaders.
-            If FileFormatRevision >= 3710 Then
+            ' This section is gated on FileFormatRevision, and also on a joined version above 33,
+            ' since only those files carry a revision line.
+            If wersjaPliku > 33 AndAlso FileFormatRevision >= 3710 Then
                 Dim objReader As New System.IO.StreamReader(plik)
                 Dim zpr As String = ""
                 Dim k As Integer = 1
@@ -640,11 +640,6 @@ Namespace Prinera.SheetFiles
                 Form_Glowna.DGW_Arkusze.Columns(CInt(Form_Glowna.DGW_Arkusze.ColumnCount - 1)).FillWeight = 1
             Next
 
-            ' The mark grids are 1-based in columns, rows and sheets, with index 0 left unused,
-            ' plus a side index of 0 or 1.
-            ReDim ImpositionState.FoldMarkFlagGrid(0 To ImpositionState.PlateColumnsCount, 0 To ImpositionState.PlateCopies, 0 To LiczbaArkuszyWSkladzie, 0 To 1)
-            ReDim ImpositionState.CutMarkFlagGrid(0 To ImpositionState.PlateColumnsCount, 0 To ImpositionState.PlateCopies, 0 To LiczbaArkuszyWSkladzie, 0 To 1)
-            ReDim ImpositionState.MarkLabelGrid(0 To ImpositionState.PlateColumnsCount, 0 To ImpositionState.PlateCopies, 0 To LiczbaArkuszyWSkladzie, 0 To 1)
             ' ArrangementFlags is sized while the grid still holds one extra column, so 4 sheets
             ' give bounds 0 to 5.
             ReDim ImpositionState.ArrangementFlags(Form_Glowna.DGW_Arkusze.ColumnCount)
@@ -666,6 +661,11 @@ Namespace Prinera.SheetFiles
             Form_Glowna.NUD_Sl_i.Value = Decimal.Parse(czyLAtmp(2).Replace(StringTable.StringTable.LookupString(40490), StringTable.StringTable.LookupString(40496)), CultureInfo.InvariantCulture)
             ImpositionState.PlateColumnsCount = CInt(czyLAtmp(3))
             ImpositionState.PlateCopies = CInt(czyLAtmp(4))
+            ' The mark grids are 1-based in columns, rows and sheets, with index 0 left unused,
+            ' plus a side index of 0 or 1.
+            ReDim ImpositionState.FoldMarkFlagGrid(0 To ImpositionState.PlateColumnsCount, 0 To ImpositionState.PlateCopies, 0 To LiczbaArkuszyWSkladzie, 0 To 1)
+            ReDim ImpositionState.CutMarkFlagGrid(0 To ImpositionState.PlateColumnsCount, 0 To ImpositionState.PlateCopies, 0 To LiczbaArkuszyWSkladzie, 0 To 1)
+            ReDim ImpositionState.MarkLabelGrid(0 To ImpositionState.PlateColumnsCount, 0 To ImpositionState.PlateCopies, 0 To LiczbaArkuszyWSkladzie, 0 To 1)
             Form_Glowna.NUD_UzytkiKolumny.Value = czyLAtmp(3)
             Form_Glowna.NUD_UzytkiWiersze.Value = czyLAtmp(4)
 
