@@ -60,9 +60,11 @@ Public Class Znaczniki_Crop
 
     Private Sub nud_CropTrimBox_ValueChanged(sender As Object, e As EventArgs) Handles nud_CropTrimBox.ValueChanged
         ' Blocks input while the main window redraws.
+        Dim hadFocus As Boolean = nud_CropTrimBox.ContainsFocus
         nud_CropTrimBox.Enabled = False
         Form_Glowna.Rysuj_ctp(False)
         nud_CropTrimBox.Enabled = True
+        If hadFocus Then nud_CropTrimBox.Focus()
     End Sub
 End Class
 End Namespace
