@@ -419,8 +419,8 @@ Public Class Znaczniki_Opis
 
     Private Sub Pt7Box_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Pt7Box.CheckedChanged
         SettingsExporter.MarginLeft = 7
-        If Pt7Box.Checked = True Then AppServices.Forms.Form_Glowna.Rysuj_ctp(False)
         If chb_OpisNaBoku.Checked = True Then SettingsExporter.RecalculateLabelLayout()
+        If Pt7Box.Checked = True Then AppServices.Forms.Form_Glowna.Rysuj_ctp(False)
     End Sub
 
     Private Sub Pt12Box_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Pt12Box.CheckedChanged
