@@ -107,9 +107,9 @@ Partial Public Class Znaczniki_Paski
 
 
             If AppState2.ImpositionState.ActiveCellIndex Mod 2 = 0 Then
-                _loadedFileName = My.Resources.ResourceStrings.txtNieparzysta
-            Else
                 _loadedFileName = My.Resources.ResourceStrings.txtParzysta
+            Else
+                _loadedFileName = My.Resources.ResourceStrings.txtNieparzysta
             End If
 
             ' The percentage is rounded before the test, so 94.6 % counts as 95 % and passes.
@@ -120,7 +120,7 @@ Partial Public Class Znaczniki_Paski
             Else
                 AlignGroupPanel.Style.TextColor = Color.Black
             End If
-            OffsetLabel.Text = My.Resources.ResourceStrings.txtIlosc_stref & ":" & My.Resources.ResourceStrings.txtSzerokosc_strefy & ": " & AppState2.ImpositionState.TrimTopMm & " mm"
+            OffsetLabel.Text = My.Resources.ResourceStrings.txtIlosc_stref & ": " & AppState2.ImpositionState.ActiveCellIndex & ", " & My.Resources.ResourceStrings.txtSzerokosc_strefy & ": " & AppState2.ImpositionState.TrimTopMm & " mm"
             AlignGroupPanel.Text = My.Resources.ResourceStrings.txtDlugosc_paska & ": " & AppState2.ImpositionState.TrimBottomMm & " (" & Math.Round(AppState2.ImpositionState.TrimBottomMm / AppState2.ImpositionState.MinimumMarginY * 100, 0) & "%)"
 
             ' Repaints now so the new text and colour show at once.
