@@ -72,6 +72,7 @@ Partial Public Class Znaczniki_Paski
     Private Sub UpdateOffsetColor(ByVal sender As Object, ByVal e As System.EventArgs) Handles nud_OdsuniecieBrodzikow.ValueChanged
         ' The field stays disabled while the layout is recalculated and the preview redrawn, and
         ' is enabled again at the end.
+        Dim hadFocus As Boolean = nud_OdsuniecieBrodzikow.ContainsFocus
         nud_OdsuniecieBrodzikow.Enabled = False
         SettingsExporter.RecalculateLabelLayout()
 
@@ -96,6 +97,7 @@ Partial Public Class Znaczniki_Paski
 
         Form_Glowna.Rysuj_ctp(False)
         nud_OdsuniecieBrodzikow.Enabled = True
+        If hadFocus Then nud_OdsuniecieBrodzikow.Focus()
     End Sub
 
 
@@ -137,7 +139,8 @@ Partial Public Class Znaczniki_Paski
 
     Private Sub OpenSelectedLink(ByVal sender As Object, ByVal e As System.EventArgs) Handles ListBox1.MouseDoubleClick
         ' The template arrays start at element 1, so list index 0 maps to element 1; with no
-        ' selection, SelectedIndex is -1 and element 0 is read.
+        ' selection, SelectedIndex is -1 and nothing is opened.
+        If ListBox1.SelectedIndex < 0 Then Exit Sub
         Process.Start(ImpositionState.TemplateNamesA(ListBox1.SelectedIndex + 1))
     End Sub
 
