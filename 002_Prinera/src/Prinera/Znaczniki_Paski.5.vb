@@ -12,7 +12,7 @@ Partial Public Class Znaczniki_Paski
     ''' </summary>
     Private Sub SaveStripesSettingsToFile(d As Object, e As EventArgs) Handles btn_ZapiszPasek.Click
 
-        Dim SW As StreamWriter
+        Dim SW As StreamWriter = Nothing
         ' Nothing is written unless the user confirms the dialog. Cancelling skips straight to the
         ' refresh.
         If SaveFileDialogPaski.ShowDialog() = DialogResult.OK Then
@@ -152,6 +152,12 @@ Partial Public Class Znaczniki_Paski
             Catch ex As Exception
                 ' Any exception from opening or writing ends up here. The user sees a warning
                 ' naming the chosen file, and nothing is rethrown.
+                If SW IsNot Nothing Then
+                    Try
+                        SW.Close()
+                    Catch
+                    End Try
+                End If
                 SettingsExport.SettingsExporter.ShowMessageDialog(My.Resources.ResourceStrings.txtNie_mozna_zapisac_ustawien_do_pliku & StringTable.StringTable.LookupString(40474) & SaveFileDialogPaski.FileName, My.Resources.ResourceStrings.txtOstrzezenie, StringTable.StringTable.LookupString(40466), "", "", "!"c, False)
             End Try
         End If
