@@ -11,8 +11,9 @@ Partial Public Class Znaczniki_Paski
     Private Sub btn_WczytajPasek_Click(ByVal d As System.Object, ByVal e As System.EventArgs) Handles btn_WczytajPasek.Click
 
         If OpenFileDialogPaski.ShowDialog = System.Windows.Forms.DialogResult.OK Then
+            Dim Nazwa_pliku As System.IO.StreamReader = Nothing
             Try
-                Dim Nazwa_pliku As New System.IO.StreamReader(OpenFileDialogPaski.FileName)
+                Nazwa_pliku = New System.IO.StreamReader(OpenFileDialogPaski.FileName)
 
                 ' An empty file returns Nothing here and is rejected in the same way as a wrong
                 ' header.
@@ -159,6 +160,7 @@ Partial Public Class Znaczniki_Paski
                 SettingsExport.SettingsExporter.RecalculateLabelLayout()
                 Nazwa_pliku.Close()
             Catch ex As Exception
+                If Nazwa_pliku IsNot Nothing Then Nazwa_pliku.Close()
                 SettingsExport.SettingsExporter.ShowMessageDialog(My.Resources.ResourceStrings.txtNie_mozna_odczytac_paska & vbCrLf & OpenFileDialogPaski.FileName, My.Resources.ResourceStrings.txtOstrzezenie, "OK", "", "", "!"c, False)
                 Odswiez_kostki()
                 App.Geometry.ImpositionState.IsWatermarkEnabled = True
@@ -171,10 +173,12 @@ Partial Public Class Znaczniki_Paski
     Private Sub RedrawStrips(ByVal d As System.Object, ByVal e As System.EventArgs) Handles nud_OdcieciePaska.ValueChanged
         ' Disabling the control keeps the user from changing the cut value while the preview and
         ' layout are being rebuilt.
+        Dim hadFocus As Boolean = nud_OdcieciePaska.ContainsFocus
         nud_OdcieciePaska.Enabled = False
         Form_Glowna.Rysuj_ctp(False)
         SettingsExport.SettingsExporter.RecalculateLabelLayout()
         nud_OdcieciePaska.Enabled = True
+        If hadFocus Then nud_OdcieciePaska.Focus()
     End Sub
 
     Private Sub ToggleCropVisibility(ByVal d As System.Object, ByVal e As System.EventArgs) Handles SB_PrzytnijPasek.ValueChanged
