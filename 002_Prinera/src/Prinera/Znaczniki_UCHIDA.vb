@@ -421,6 +421,7 @@ Public Class Znaczniki_UCHIDA
         Form_Glowna.Rysuj_ctp(False)
     End Sub
     Private Sub HorizontalCheck1_CheckedChanged(d As Object, e As EventArgs) Handles HorizontalCheck1.CheckedChanged
+        Dim hadFocus As Boolean = HorizontalCheck1.ContainsFocus
         HorizontalCheck1.Enabled = False
         ' A checked margin box disables its spin value. The checkbox is disabled during the redraw
         ' and enabled again afterwards.
@@ -436,8 +437,10 @@ Public Class Znaczniki_UCHIDA
 
         Form_Glowna.Rysuj_ctp(False)
         HorizontalCheck1.Enabled = True
+        If hadFocus Then HorizontalCheck1.Focus()
     End Sub
     Private Sub HorizontalCheck2_CheckedChanged(d As Object, e As EventArgs) Handles HorizontalCheck2.CheckedChanged
+        Dim hadFocus As Boolean = HorizontalCheck2.ContainsFocus
         HorizontalCheck2.Enabled = False
         nud_H2.Enabled = Not (HorizontalCheck2.Checked)
 
@@ -451,6 +454,7 @@ Public Class Znaczniki_UCHIDA
 
         Form_Glowna.Rysuj_ctp(False)
         HorizontalCheck2.Enabled = True
+        If hadFocus Then HorizontalCheck2.Focus()
     End Sub
     Private Sub SB_RysujElement_ValueChanged(d As Object, e As System.EventArgs) Handles SB_RysujElement.ValueChanged
 
@@ -635,6 +639,7 @@ Public Class Znaczniki_UCHIDA
     End Sub
     Private Sub nud_OdstepKolumny_ValueChanged(d As Object, e As System.EventArgs) Handles nud_OdstepKolumny.ValueChanged
         ImpositionState.IsSplitPages = True
+        Dim hadFocus As Boolean = nud_OdstepKolumny.ContainsFocus
         nud_OdstepKolumny.Enabled = False
         ' Decimal to Integer rounds to the nearest even number, so a fractional spacing such as
         ' 2.5 would be stored as 2 and 3.5 as 4.
@@ -645,11 +650,13 @@ Public Class Znaczniki_UCHIDA
         SettingsExporter.RecalculateLabelLayout()
 
         nud_OdstepKolumny.Enabled = True
+        If hadFocus Then nud_OdstepKolumny.Focus()
         ImpositionState.IsSplitPages = False
         Form_Glowna.Rysuj_ctp(False)
     End Sub
     Private Sub nud_OdstepWiersze_ValueChanged(d As Object, e As System.EventArgs) Handles nud_OdstepWiersze.ValueChanged
         ImpositionState.IsSplitPages = True
+        Dim hadFocus As Boolean = nud_OdstepWiersze.ContainsFocus
         nud_OdstepWiersze.Enabled = False
         UCHIDA_II_OdstepPoprzeczne(SettingsExporter.ConfigRevision) = nud_OdstepWiersze.Value
 
@@ -658,11 +665,13 @@ Public Class Znaczniki_UCHIDA
         SettingsExporter.RecalculateLabelLayout()
 
         nud_OdstepWiersze.Enabled = True
+        If hadFocus Then nud_OdstepWiersze.Focus()
         ImpositionState.IsSplitPages = False
         Form_Glowna.Rysuj_ctp(False)
 
     End Sub
     Private Sub nud_H1_ValueChanged(d As Object, e As System.EventArgs) Handles nud_H1.ValueChanged
+        Dim hadFocus As Boolean = nud_H1.ContainsFocus
         nud_H1.Enabled = False
 
         If SB_ElementNr2.Value = False Then : UCHIDA_1el_DI_H1_value(SettingsExporter.ConfigRevision) = nud_H1.Value : End If
@@ -670,8 +679,10 @@ Public Class Znaczniki_UCHIDA
 
         Form_Glowna.Rysuj_ctp(False)
         nud_H1.Enabled = True
+        If hadFocus Then nud_H1.Focus()
     End Sub
     Private Sub nud_H_ValueChanged(d As Object, e As System.EventArgs) Handles nud_H.ValueChanged
+        Dim hadFocus As Boolean = nud_H.ContainsFocus
         nud_H.Enabled = False
 
         If SB_ElementNr2.Value = False Then : UCHIDA_1el_DI_H_value(SettingsExporter.ConfigRevision) = nud_H.Value : End If
@@ -679,8 +690,10 @@ Public Class Znaczniki_UCHIDA
 
         Form_Glowna.Rysuj_ctp(False)
         nud_H.Enabled = True
+        If hadFocus Then nud_H.Focus()
     End Sub
     Private Sub nud_H2_ValueChanged(d As Object, e As System.EventArgs) Handles nud_H2.ValueChanged
+        Dim hadFocus As Boolean = nud_H2.ContainsFocus
         nud_H2.Enabled = False
 
         If SB_ElementNr2.Value = False Then : UCHIDA_1el_DI_H2_value(SettingsExporter.ConfigRevision) = nud_H2.Value : End If
@@ -688,8 +701,10 @@ Public Class Znaczniki_UCHIDA
 
         Form_Glowna.Rysuj_ctp(False)
         nud_H2.Enabled = True
+        If hadFocus Then nud_H2.Focus()
     End Sub
     Private Sub nud_V1_ValueChanged(d As Object, e As System.EventArgs) Handles nud_V1.ValueChanged
+        Dim hadFocus As Boolean = nud_V1.ContainsFocus
         nud_V1.Enabled = False
 
         If SB_ElementNr2.Value = False Then : UCHIDA_1el_DI_V1_value(SettingsExporter.ConfigRevision) = nud_V1.Value : End If
@@ -698,8 +713,10 @@ Public Class Znaczniki_UCHIDA
 
         Form_Glowna.Rysuj_ctp(False)
         nud_V1.Enabled = True
+        If hadFocus Then nud_V1.Focus()
     End Sub
     Private Sub nud_V_ValueChanged(d As Object, e As System.EventArgs) Handles nud_V.ValueChanged
+        Dim hadFocus As Boolean = nud_V.ContainsFocus
         nud_V.Enabled = False
 
         If SB_ElementNr2.Value = False Then : UCHIDA_1el_DI_V_value(SettingsExporter.ConfigRevision) = nud_V.Value : End If
@@ -708,8 +725,10 @@ Public Class Znaczniki_UCHIDA
 
         Form_Glowna.Rysuj_ctp(False)
         nud_V.Enabled = True
+        If hadFocus Then nud_V.Focus()
     End Sub
     Private Sub nud_V2_ValueChanged(d As Object, e As System.EventArgs) Handles nud_V2.ValueChanged
+        Dim hadFocus As Boolean = nud_V2.ContainsFocus
         nud_V2.Enabled = False
 
         If SB_ElementNr2.Value = False Then : UCHIDA_1el_DI_V2_value(SettingsExporter.ConfigRevision) = nud_V2.Value : End If
@@ -717,6 +736,7 @@ Public Class Znaczniki_UCHIDA
 
         Form_Glowna.Rysuj_ctp(False)
         nud_V2.Enabled = True
+        If hadFocus Then nud_V2.Focus()
     End Sub
     Private Sub MarkNameTextBox_TextChanged(d As Object, e As EventArgs) Handles MarkNameTextBox.TextChanged
         ' Assigning the text in OdrysujInterface fires this too and stores the same name back.
@@ -902,7 +922,7 @@ Public Class Znaczniki_UCHIDA
         Try
             Cursor.Current = Cursors.WaitCursor
             Dim sciezka As String = SettingsExporter.BasePath & "\CutterDefinition.def"
-            Dim sw As StreamWriter = New StreamWriter(sciezka)
+            Using sw As StreamWriter = New StreamWriter(sciezka)
 
             sw.WriteLine("Cutter Definitions - Version " & My.Application.Info.Version.Major & ";" & My.Application.Info.Version.Minor)
             ImpositionState.OutputPageCount = 1
@@ -923,6 +943,7 @@ Public Class Znaczniki_UCHIDA
 
             'close the file
             sw.Close()
+            End Using
 
             ' The button captions change only after the whole file has been written. Any exception
             ' skips this and shows the message instead.
