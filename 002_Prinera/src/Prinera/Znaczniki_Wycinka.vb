@@ -254,6 +254,7 @@ Public Class Znaczniki_Wycinka
     Private Sub NUD_WycinkaPionowa_ValueChanged(sender As Object, e As EventArgs) Handles NUD_WycinkaPionowa.ValueChanged
         ' The spinner stays disabled while the layout and preview are rebuilt and is enabled again
         ' at the end.
+        Dim hadFocus As Boolean = NUD_WycinkaPionowa.ContainsFocus
         NUD_WycinkaPionowa.Enabled = False
 
         ' This must be stored before the strip check below, which reads it.
@@ -266,9 +267,9 @@ Public Class Znaczniki_Wycinka
         End If
 
         If sb_ZnacznikPoleZadruku.Value Then
-            nud_WycinkaZnacznikiDlugosc.Enabled = True
-        Else
             nud_WycinkaZnacznikiDlugosc.Enabled = False
+        Else
+            nud_WycinkaZnacznikiDlugosc.Enabled = True
         End If
 
         If ImpositionState.IsPrintingInProgress = False Then
@@ -283,11 +284,13 @@ Public Class Znaczniki_Wycinka
         Form_Glowna.Rysuj_ctp(False)
 
         NUD_WycinkaPionowa.Enabled = True
+        If hadFocus Then NUD_WycinkaPionowa.Focus()
 
     End Sub
 
     Private Sub nud_WycinkaPozioma_ValueChanged(sender As Object, e As EventArgs) Handles nud_WycinkaPozioma.ValueChanged
 
+        Dim hadFocus As Boolean = nud_WycinkaPozioma.ContainsFocus
         nud_WycinkaPozioma.Enabled = False
 
         Call SettingsExporter.RecalculateLabelLayout()
@@ -295,23 +298,28 @@ Public Class Znaczniki_Wycinka
         Form_Glowna.Rysuj_ctp(False)
 
         nud_WycinkaPozioma.Enabled = True
+        If hadFocus Then nud_WycinkaPozioma.Focus()
 
     End Sub
     Private Sub nud_WycinkaZnacznikiGrubosc_ValueChanged(sender As Object, e As EventArgs) Handles nud_WycinkaZnacznikiGrubosc.ValueChanged
+        Dim hadFocus As Boolean = nud_WycinkaZnacznikiGrubosc.ContainsFocus
         nud_WycinkaZnacznikiGrubosc.Enabled = False
 
         Form_Glowna.Rysuj_ctp(False)
 
         nud_WycinkaZnacznikiGrubosc.Enabled = True
+        If hadFocus Then nud_WycinkaZnacznikiGrubosc.Focus()
 
     End Sub
 
     Private Sub nud_WycinkaZnacznikiDlugosc_ValueChanged(sender As Object, e As EventArgs) Handles nud_WycinkaZnacznikiDlugosc.ValueChanged
+        Dim hadFocus As Boolean = nud_WycinkaZnacznikiDlugosc.ContainsFocus
         nud_WycinkaZnacznikiDlugosc.Enabled = False
 
         Form_Glowna.Rysuj_ctp(False)
 
         nud_WycinkaZnacznikiDlugosc.Enabled = True
+        If hadFocus Then nud_WycinkaZnacznikiDlugosc.Focus()
 
     End Sub
     Private Sub sb_ZaznaczSrodekWycinkiPoziomej_ValueChanged(sender As Object, e As EventArgs) Handles sb_ZaznaczSrodekWycinkiPoziomej.ValueChanged
