@@ -241,7 +241,7 @@ Partial Module StripDrawer
                     End If
 
                     If Microsoft.VisualBasic.Right(SheetData.FormatName, 1) = StringTable.StringTable.LookupString(49088) Then
-                        StripCount = 4
+                        StripCount = 2
                     End If
 
                     If Microsoft.VisualBasic.Right(SheetData.FormatName, 1) = StringTable.StringTable.LookupString(49068) Then
