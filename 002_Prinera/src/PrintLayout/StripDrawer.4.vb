@@ -38,14 +38,14 @@ Partial Module StripDrawer
                               ImpositionState.CellWidthGrid(i, d - 1))
             End If
 
-            ' "/" is floating division here, so for an odd column count (5 / 2 = 2.5) this never
-            ' matches any i and the middle-column extras are skipped.
-            If i = ImpositionState.PlateColumnsCount / 2 And SettingsExporter.XPosition > 0 Then
+            ' "\" is integer division, so for an odd column count (5 \ 2 = 2) the middle-column
+            ' extras follow column 2, where the layout places the XPosition gap.
+            If i = ImpositionState.PlateColumnsCount \ 2 And SettingsExporter.XPosition > 0 Then
                 DrawHorizontalRuler(StringTable.StringTable.LookupString(56918), BaseX, CurrentY,
                              SettingsExporter.XPosition)
             End If
-            If i = ImpositionState.PlateColumnsCount / 2 Then
-                _indentWidth = BaseX - ImpositionState.CellWidthGrid(CInt(ImpositionState.PlateColumnsCount / 2), d - 1) - SettingsExporter.XPosition
+            If i = ImpositionState.PlateColumnsCount \ 2 Then
+                _indentWidth = BaseX - ImpositionState.CellWidthGrid(ImpositionState.PlateColumnsCount \ 2, d - 1) - SettingsExporter.XPosition
             End If
             Temp_A4 = Temp_A4 + SettingsExporter.SourceMatrix(i, d - 1) + ImpositionState.CellWidthGrid(i, d - 1)
         Next i
@@ -57,11 +57,11 @@ Partial Module StripDrawer
         DrawHorizontalRuler(StringTable.StringTable.LookupString(56918),
                       BaseY + ImpositionState.ScaleX + ImpositionState.SheetOffsetX + ImpositionState.SideMarginMarkLength,
                       CurrentY + 6, Temp_A4 + SettingsExporter.XPosition)
-        ' CInt rounds half to even, so a count of 5 checks column 2 and a count of 7 checks column
-        ' 4.
-        If ImpositionState.CellWidthGrid(CInt(ImpositionState.PlateColumnsCount / 2), d - 1) > 0 And SettingsExporter.XPosition > 0 Then
+        ' The middle column is the same one whose extras set _indentWidth above, so 5 columns
+        ' read column 2 and 7 columns read column 3.
+        If ImpositionState.CellWidthGrid(ImpositionState.PlateColumnsCount \ 2, d - 1) > 0 And SettingsExporter.XPosition > 0 Then
             DrawHorizontalRuler(StringTable.StringTable.LookupString(56918), _indentWidth, CurrentY - 12,
-                          ImpositionState.CellWidthGrid(CInt(ImpositionState.PlateColumnsCount / 2), d - 1) + SettingsExporter.XPosition)
+                          ImpositionState.CellWidthGrid(ImpositionState.PlateColumnsCount \ 2, d - 1) + SettingsExporter.XPosition)
         End If
 
         'DOL
@@ -107,7 +107,7 @@ Partial Module StripDrawer
             End If
             DrawHorizontalRuler(StringTable.StringTable.LookupString(56918), BaseX, CurrentY, ImpositionState.ScaleGrid(i, d - 1))
 
-            If i = ImpositionState.PlateColumnsCount / 2 Then
+            If i = ImpositionState.PlateColumnsCount \ 2 Then
                 DrawHorizontalRuler(StringTable.StringTable.LookupString(56918), BaseX, CurrentY,
                               LeftSpacing + RightSpacing + ImpositionState.CellWidthGrid(i, d - 1) + SettingsExporter.XPosition)
             Else
@@ -118,8 +118,19 @@ Partial Module StripDrawer
 
         DrawHorizontalRuler(StringTable.StringTable.LookupString(56918), BaseX, CurrentY,
                       ImpositionState.ScaleGrid(ImpositionState.PlateColumnsCount, d - 1))
-        ' RightSpacing still holds the value set for column PlateColumnsCount - 1. With a single
-        ' column the loop does not run, so it keeps whatever value it already had.
+        If ImpositionState.CutMarkFlagGrid(ImpositionState.PlateColumnsCount, ImpositionState.PlateCopies, ImpositionState.ActiveSheetIndex, d - 1) = 0 Then
+            RightSpacing = Form_PasekWykonaj.NUD_Sp_i_Value
+        End If
+        If ImpositionState.CutMarkFlagGrid(ImpositionState.PlateColumnsCount, ImpositionState.PlateCopies, ImpositionState.ActiveSheetIndex, d - 1) = 180 Then
+            RightSpacing = Form_PasekWykonaj.NUD_Sl_i_Value
+        End If
+        If ImpositionState.CutMarkFlagGrid(ImpositionState.PlateColumnsCount, ImpositionState.PlateCopies, ImpositionState.ActiveSheetIndex, d - 1) = 90 Then
+            RightSpacing = Form_PasekWykonaj.NUD_Sg_i_Value
+        End If
+        If ImpositionState.CutMarkFlagGrid(ImpositionState.PlateColumnsCount, ImpositionState.PlateCopies, ImpositionState.ActiveSheetIndex, d - 1) = 270 Then
+            RightSpacing = Form_PasekWykonaj.NUD_Sd_i_Value
+        End If
+        ' RightSpacing now holds the value set for the rotation of column PlateColumnsCount.
         DrawHorizontalRuler(StringTable.StringTable.LookupString(56918), BaseX, CurrentY,
                       RightSpacing + ImpositionState.CellWidthGrid(ImpositionState.PlateColumnsCount, d - 1) + ExtraWidth _
                       + ImpositionState.ScaleX + ImpositionState.SheetOffsetX + ImpositionState.SideMarginMarkLength)
