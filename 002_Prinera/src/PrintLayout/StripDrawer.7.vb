@@ -20,10 +20,9 @@ Partial Module StripDrawer
         For ilosc_w_rzedzie As Integer = 1 To Imposition.LayoutCalculator.ColumnCount
             DrawVerticalRuler(StringTable.StringTable.LookupString(56918), BaseX, CurrentY, App.Geometry.ImpositionState.StripHeight)
 
-            ' ColumnCount / 2 is floating-point division, so this marker is drawn only for an even
-            ' ColumnCount. With 4 rows it comes after the second row; with 3 the test compares
-            ' against 1.5 and never matches.
-            If ilosc_w_rzedzie = Imposition.LayoutCalculator.ColumnCount / 2 And SettingsExport.SettingsExporter.StripHeightLimit > 0 Then
+            ' ColumnCount \ 2 is integer division, so this marker follows row ColumnCount \ 2.
+            ' With 4 rows it comes after the second row; with 3 it comes after the first.
+            If ilosc_w_rzedzie = Imposition.LayoutCalculator.ColumnCount \ 2 And SettingsExport.SettingsExporter.StripHeightLimit > 0 Then
                 DrawVerticalRuler(StringTable.StringTable.LookupString(56918), BaseX, CurrentY, SettingsExport.SettingsExporter.StripHeightLimit)
             End If
 
@@ -33,9 +32,9 @@ Partial Module StripDrawer
         Next
 
         If Ui.AppServices.Forms.Znaczniki_Paski.SB_PasekNaDole.Value = True And Ui.AppServices.Forms.Znaczniki_Paski.sb_PASKI.Value = True Then
-            DrawVerticalRuler(StringTable.StringTable.LookupString(56918), BaseX, CurrentY, BottomOffset + App.Geometry.ImpositionState.SheetOffsetY + SettingsExport.SettingsExporter.Opacity + Ui.AppServices.Forms.Znaczniki_Paski.nud_OdsuniecieBrodzikow.Value + App.Geometry.ImpositionState.PlateIndexB)
+            DrawVerticalRuler(StringTable.StringTable.LookupString(56918), BaseX, CurrentY, BottomOffset + App.Geometry.ImpositionState.SheetOffsetY + SettingsExport.SettingsExporter.Opacity + Ui.AppServices.Forms.Znaczniki_Paski.nud_OdsuniecieBrodzikow.Value + App.Geometry.ImpositionState.PlateIndexC)
         Else
-            DrawVerticalRuler(StringTable.StringTable.LookupString(56918), BaseX, CurrentY, BottomOffset + App.Geometry.ImpositionState.SheetOffsetY + App.Geometry.ImpositionState.PlateIndexB)
+            DrawVerticalRuler(StringTable.StringTable.LookupString(56918), BaseX, CurrentY, BottomOffset + App.Geometry.ImpositionState.SheetOffsetY + App.Geometry.ImpositionState.PlateIndexC)
         End If
 
         If Ui.AppServices.Forms.Znaczniki_Paski.SB_PasekNaGorze.Value = True And Ui.AppServices.Forms.Znaczniki_Paski.sb_PASKI.Value = True Then
