@@ -35,16 +35,16 @@ Partial Module StripDrawer
                 DrawVerticalRuler(StringTable.StringTable.LookupString(56918), BaseX, CurrentY, ImpositionState.CellHeightGrid(k, d - 1))
             End If
 
-            ' PlateCopies / 2 is a floating-point division, so this test and the next match only
-            ' for an even number of copies. With an odd count, this loop draws no middle ruler.
-            If k = ImpositionState.PlateCopies / 2 And SettingsExporter.StripHeightLimit > 0 Then
+            ' PlateCopies \ 2 is an integer division, so this test and the next also match for an
+            ' odd number of copies: with 5 copies the middle ruler follows copy 2.
+            If k = ImpositionState.PlateCopies \ 2 And SettingsExporter.StripHeightLimit > 0 Then
                 DrawVerticalRuler(StringTable.StringTable.LookupString(56918), BaseX, CurrentY, SettingsExporter.StripHeightLimit)
             End If
 
-            If k = ImpositionState.PlateCopies / 2 Then
+            If k = ImpositionState.PlateCopies \ 2 Then
                 ' Backs up from CurrentY by the middle gap and StripHeightLimit, so the combined
                 ' middle ruler drawn after the loop spans exactly these two lengths.
-                MiddleLabelY = CurrentY - ImpositionState.CellHeightGrid(CInt(ImpositionState.PlateCopies / 2), d - 1) - SettingsExporter.StripHeightLimit
+                MiddleLabelY = CurrentY - ImpositionState.CellHeightGrid(ImpositionState.PlateCopies \ 2, d - 1) - SettingsExporter.StripHeightLimit
             End If
             ' Running height of all copies and gaps. Copies of 100 with gaps of 3 and 0 give 203,
             ' and the overall ruler adds StripHeightLimit, so a limit of 5 gives 208.
@@ -63,9 +63,10 @@ Partial Module StripDrawer
             DrawVerticalRuler(StringTable.StringTable.LookupString(56918), BaseX + 6, BaseOffset + ImpositionState.SheetOffsetY + ImpositionState.PlateIndexB, aktualna_wysokosc + SettingsExporter.StripHeightLimit)
         End If
 
-        ' CInt rounds half to even, so 5 copies read row 2 and 7 copies read row 4.
-        If ImpositionState.CellHeightGrid(CInt(ImpositionState.PlateCopies / 2), d - 1) > 0 And SettingsExporter.StripHeightLimit > 0 Then
-            DrawVerticalRuler(StringTable.StringTable.LookupString(56918), BaseX - 12, MiddleLabelY, ImpositionState.CellHeightGrid(CInt(ImpositionState.PlateCopies / 2), d - 1) + SettingsExporter.StripHeightLimit)
+        ' The same middle row that set MiddleLabelY above: 5 copies read row 2 and 7 copies read
+        ' row 3.
+        If ImpositionState.CellHeightGrid(ImpositionState.PlateCopies \ 2, d - 1) > 0 And SettingsExporter.StripHeightLimit > 0 Then
+            DrawVerticalRuler(StringTable.StringTable.LookupString(56918), BaseX - 12, MiddleLabelY, ImpositionState.CellHeightGrid(ImpositionState.PlateCopies \ 2, d - 1) + SettingsExporter.StripHeightLimit)
         End If
 
         ' Mirrors the first column from the far side: the same terms are subtracted from
@@ -114,9 +115,9 @@ Partial Module StripDrawer
 
             DrawVerticalRuler(StringTable.StringTable.LookupString(56918), BaseX, CurrentY, ImpositionState.OffsetGrid(s, d - 1))
 
-            ' The middle gap also holds StripHeightLimit. As in the first loop, this matches only
-            ' for an even copy count.
-            If s = ImpositionState.PlateCopies / 2 Then
+            ' The middle gap also holds StripHeightLimit. As in the first loop, an odd copy count
+            ' puts it after copy PlateCopies \ 2.
+            If s = ImpositionState.PlateCopies \ 2 Then
                 DrawVerticalRuler(StringTable.StringTable.LookupString(56918), BaseX, CurrentY, NextAngleOffset + CurrentAngleOffset + ImpositionState.CellHeightGrid(s, d - 1) + SettingsExporter.StripHeightLimit)
             Else
                 DrawVerticalRuler(StringTable.StringTable.LookupString(56918), BaseX, CurrentY, CurrentAngleOffset + NextAngleOffset + ImpositionState.CellHeightGrid(s, d - 1))
