@@ -23,7 +23,7 @@ Partial Module SettingsExporter
                 Cursor.Current = Cursors.WaitCursor
                 ' StreamWriter opened this way truncates an existing file, so forced or empty
                 ' files are replaced in full rather than appended to.
-                Dim file1 As New System.IO.StreamWriter(BasePath & StringTable.StringTable.LookupString(150508))
+                Using file1 As New System.IO.StreamWriter(BasePath & StringTable.StringTable.LookupString(150508))
                 file1.WriteLine(StringTable.StringTable.LookupString(150566))
                 file1.WriteLine(StringTable.StringTable.LookupString(150594) & My.Application.Info.Version.Major & StringTable.StringTable.LookupString(40474) & My.Application.Info.Version.Minor)
                 file1.WriteLine(StringTable.StringTable.LookupString(53362))
@@ -44,10 +44,12 @@ Partial Module SettingsExporter
 
 
                 file1.Close()
+                End Using
                 Cursor.Current = Cursors.Default
             Catch ex As Exception
                 ' The failure is reported in a dialog and not rethrown, so the method goes on to
                 ' check the next file.
+                Cursor.Current = Cursors.Default
                 ShowMessageDialog(My.Resources.ResourceStrings.txtNie_mozna_zapisac_ustawien_do_pliku & StringTable.StringTable.LookupString(151410), My.Resources.ResourceStrings.txtKomunikat, StringTable.StringTable.LookupString(40466), "", "", "!"c, False)
             End Try
         End If
@@ -61,7 +63,7 @@ Partial Module SettingsExporter
         If (File.Exists(BasePath & StringTable.StringTable.LookupString(151450)) = False) Or (File.Exists(BasePath & StringTable.StringTable.LookupString(151450)) = True And Czy_wymuszacZapis = True) Or ZapisTak = True Then
             Try
                 Cursor.Current = Cursors.WaitCursor
-                Dim file1 As New System.IO.StreamWriter(BasePath & StringTable.StringTable.LookupString(151450))
+                Using file1 As New System.IO.StreamWriter(BasePath & StringTable.StringTable.LookupString(151450))
                 file1.WriteLine(StringTable.StringTable.LookupString(150566))
                 file1.WriteLine(StringTable.StringTable.LookupString(150594) & My.Application.Info.Version.Major & StringTable.StringTable.LookupString(40474) & My.Application.Info.Version.Minor)
                 file1.WriteLine(StringTable.StringTable.LookupString(53362))
@@ -83,8 +85,10 @@ Partial Module SettingsExporter
                 file1.WriteLine(StringTable.StringTable.LookupString(68022))
 
                 file1.Close()
+                End Using
                 Cursor.Current = Cursors.Default
             Catch ex As Exception
+                Cursor.Current = Cursors.Default
                 ShowMessageDialog(My.Resources.ResourceStrings.txtNie_mozna_zapisac_ustawien_do_pliku & StringTable.StringTable.LookupString(151508), My.Resources.ResourceStrings.txtKomunikat, StringTable.StringTable.LookupString(40466), "", "", "!"c, False)
             End Try
         End If
@@ -126,15 +130,17 @@ Partial Module SettingsExporter
         If (File.Exists(BasePath & StringTable.StringTable.LookupString(147552)) = False) Or (File.Exists(BasePath & StringTable.StringTable.LookupString(147552)) = True And Czy_wymuszacZapis = True) Or ZapisTak = True Then
             Try
                 Cursor.Current = Cursors.WaitCursor
-                Dim file1 As New System.IO.StreamWriter(BasePath & StringTable.StringTable.LookupString(147552))
+                Using file1 As New System.IO.StreamWriter(BasePath & StringTable.StringTable.LookupString(147552))
                 file1.WriteLine(StringTable.StringTable.LookupString(151548))
                 file1.WriteLine(StringTable.StringTable.LookupString(151606))
                 file1.WriteLine(StringTable.StringTable.LookupString(151668))
                 file1.WriteLine(StringTable.StringTable.LookupString(151728))
                 file1.WriteLine(StringTable.StringTable.LookupString(151792))
                 file1.Close()
+                End Using
                 Cursor.Current = Cursors.Default
             Catch ex As Exception
+                Cursor.Current = Cursors.Default
                 ShowMessageDialog(My.Resources.ResourceStrings.txtNie_mozna_zapisac_ustawien_do_pliku & StringTable.StringTable.LookupString(151842), My.Resources.ResourceStrings.txtKomunikat, StringTable.StringTable.LookupString(40466), "", "", "!"c, False)
             End Try
         End If
@@ -154,7 +160,7 @@ Partial Module SettingsExporter
         If (File.Exists(BasePath & StringTable.StringTable.LookupString(100568)) = False) Or (File.Exists(BasePath & StringTable.StringTable.LookupString(100568)) = True And Czy_wymuszacZapis = True) Or ZapisTak = True Then
             Try
                 Cursor.Current = Cursors.WaitCursor
-                Dim file1 As New System.IO.StreamWriter(BasePath & StringTable.StringTable.LookupString(100568))
+                Using file1 As New System.IO.StreamWriter(BasePath & StringTable.StringTable.LookupString(100568))
                 file1.WriteLine(StringTable.StringTable.LookupString(112690))
                 file1.WriteLine(StringTable.StringTable.LookupString(112720) & My.Application.Info.Version.Major & StringTable.StringTable.LookupString(40474) & My.Application.Info.Version.Minor)
                 file1.WriteLine(StringTable.StringTable.LookupString(151878))
@@ -187,8 +193,10 @@ Partial Module SettingsExporter
                 file1.WriteLine(StringTable.StringTable.LookupString(152692))
                 file1.WriteLine(StringTable.StringTable.LookupString(68022))
                 file1.Close()
+                End Using
                 Cursor.Current = Cursors.Default
             Catch ex As Exception
+                Cursor.Current = Cursors.Default
                 ShowMessageDialog(My.Resources.ResourceStrings.txtNie_mozna_zapisac_ustawien_do_pliku & StringTable.StringTable.LookupString(152712), My.Resources.ResourceStrings.txtKomunikat, StringTable.StringTable.LookupString(40466), "", "", "!"c, False)
             End Try
         End If
