@@ -37,6 +37,7 @@ Partial Module SettingsExporter
                 ' That is why a reset (d = True) replaces the whole file rather than appending to
                 ' it.
                 fajl_w = New StreamWriter(BasePath & StringTable.StringTable.LookupString(100476))
+                Using fajl_w
 
                 fajl_w.WriteLine(StringTable.StringTable.LookupString(49088))
 
@@ -50,6 +51,7 @@ Partial Module SettingsExporter
                 fajl_w.WriteLine(begining & StringTable.StringTable.LookupString(156362))
                 fajl_w.WriteLine(begining & StringTable.StringTable.LookupString(156396))
                 fajl_w.Close()
+                End Using
 
                 System.Windows.Forms.Cursor.Current = Windows.Forms.Cursors.Default
 
@@ -87,6 +89,7 @@ Partial Module SettingsExporter
 
                 Dim fajl_w As System.IO.StreamWriter
                 fajl_w = New StreamWriter(BasePath & StringTable.StringTable.LookupString(114010))
+                Using fajl_w
 
                 fajl_w.WriteLine(StringTable.StringTable.LookupString(156454))
                 fajl_w.WriteLine(StringTable.StringTable.LookupString(154524) & My.Application.Info.Version.Major & StringTable.StringTable.LookupString(40474) & My.Application.Info.Version.Minor)
@@ -94,6 +97,7 @@ Partial Module SettingsExporter
                 fajl_w.WriteLine(StringTable.StringTable.LookupString(156478))
 
                 fajl_w.Close()
+                End Using
 
                 System.Windows.Forms.Cursor.Current = Windows.Forms.Cursors.Default
 
@@ -129,6 +133,7 @@ Partial Module SettingsExporter
 
                 Dim fajl_w As System.IO.StreamWriter
                 fajl_w = New StreamWriter(BasePath & StringTable.StringTable.LookupString(114050))
+                Using fajl_w
 
                 fajl_w.WriteLine(StringTable.StringTable.LookupString(156596))
                 fajl_w.WriteLine(StringTable.StringTable.LookupString(154524) & My.Application.Info.Version.Major & StringTable.StringTable.LookupString(40474) & My.Application.Info.Version.Minor)
@@ -136,6 +141,7 @@ Partial Module SettingsExporter
                 fajl_w.WriteLine(StringTable.StringTable.LookupString(156620))
 
                 fajl_w.Close()
+                End Using
 
                 System.Windows.Forms.Cursor.Current = Windows.Forms.Cursors.Default
 
@@ -171,6 +177,7 @@ Partial Module SettingsExporter
 
                 Dim fajl_w As System.IO.StreamWriter
                 fajl_w = New StreamWriter(BasePath & StringTable.StringTable.LookupString(87324))
+                Using fajl_w
                 fajl_w.WriteLine(StringTable.StringTable.LookupString(87410))
                 ' The version line here uses its own prefix instead of the one shared by the other
                 ' version lines. The Major/separator/Minor layout is the same.
@@ -189,6 +196,7 @@ Partial Module SettingsExporter
                 fajl_w.WriteLine(StringTable.StringTable.LookupString(156782))
 
                 fajl_w.Close()
+                End Using
 
                 System.Windows.Forms.Cursor.Current = Windows.Forms.Cursors.Default
 
@@ -223,11 +231,13 @@ Partial Module SettingsExporter
 
                 Dim fajl_w As System.IO.StreamWriter
                 fajl_w = New StreamWriter(BasePath & StringTable.StringTable.LookupString(67938))
+                Using fajl_w
                 fajl_w.WriteLine(StringTable.StringTable.LookupString(67514))
                 fajl_w.WriteLine(StringTable.StringTable.LookupString(154524) & My.Application.Info.Version.Major & StringTable.StringTable.LookupString(40474) & My.Application.Info.Version.Minor)
                 fajl_w.WriteLine(StringTable.StringTable.LookupString(156826))
 
                 fajl_w.Close()
+                End Using
 
                 System.Windows.Forms.Cursor.Current = Windows.Forms.Cursors.Default
 
@@ -263,6 +273,7 @@ Partial Module SettingsExporter
 
                 Dim fajl_w As System.IO.StreamWriter
                 fajl_w = New StreamWriter(BasePath & StringTable.StringTable.LookupString(53200))
+                Using fajl_w
 
                 fajl_w.WriteLine(StringTable.StringTable.LookupString(53046))
                 fajl_w.WriteLine(StringTable.StringTable.LookupString(53328) & My.Application.Info.Version.Major & StringTable.StringTable.LookupString(40474) & My.Application.Info.Version.Minor)
@@ -287,6 +298,7 @@ Partial Module SettingsExporter
                 fajl_w.WriteLine("")
                 fajl_w.WriteLine("")
                 fajl_w.Close()
+                End Using
 
                 System.Windows.Forms.Cursor.Current = Windows.Forms.Cursors.Default
 
