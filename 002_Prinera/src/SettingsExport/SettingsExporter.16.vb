@@ -23,11 +23,12 @@ Partial Module SettingsExporter
         ' This reduces to: the file is missing, or d is True, or the file is empty. An existing
         ' file with content survives only when d is False.
         If System.IO.File.Exists(BasePath & StringTable.StringTable.LookupString(157106)) = False Or (System.IO.File.Exists(BasePath & StringTable.StringTable.LookupString(157106)) = True And d = True) Or bCreate = True Then
+            Dim sw As System.IO.StreamWriter = Nothing
             Try
                 System.Windows.Forms.Cursor.Current = Windows.Forms.Cursors.WaitCursor
                 ' The StreamWriter constructor that takes a path truncates an existing file, so a
                 ' forced rewrite replaces the whole content rather than appending to it.
-                Dim sw As System.IO.StreamWriter = New System.IO.StreamWriter(BasePath & StringTable.StringTable.LookupString(157106))
+                sw = New System.IO.StreamWriter(BasePath & StringTable.StringTable.LookupString(157106))
                 sw.WriteLine(StringTable.StringTable.LookupString(157162))
                 sw.WriteLine(StringTable.StringTable.LookupString(157184) & CStr(My.Application.Info.Version.Major) & StringTable.StringTable.LookupString(40474) & CStr(My.Application.Info.Version.Minor))
 
@@ -67,6 +68,9 @@ Partial Module SettingsExporter
                 ' The per-file suffix identifies which file failed. The exception is not rethrown,
                 ' so the method goes on to the second template list and the set-name file.
                 ShowMessageDialog(My.Resources.ResourceStrings.txtNie_mozna_zapisac_ustawien_do_pliku & StringTable.StringTable.LookupString(157876), My.Resources.ResourceStrings.txtKomunikat, StringTable.StringTable.LookupString(40466), "", "", "!"c, False)
+            Finally
+                If sw IsNot Nothing Then sw.Close()
+                System.Windows.Forms.Cursor.Current = Windows.Forms.Cursors.Default
             End Try
         End If
 
@@ -81,9 +85,10 @@ Partial Module SettingsExporter
         ' Same rule as the first list: write when the file is missing, when d is True, or when the
         ' file is empty.
         If System.IO.File.Exists(BasePath & StringTable.StringTable.LookupString(157914)) = False Or (System.IO.File.Exists(BasePath & StringTable.StringTable.LookupString(157914)) = True And d = True) Or bCreate = True Then
+            Dim sw As System.IO.StreamWriter = Nothing
             Try
                 System.Windows.Forms.Cursor.Current = Windows.Forms.Cursors.WaitCursor
-                Dim sw As System.IO.StreamWriter = New System.IO.StreamWriter(BasePath & StringTable.StringTable.LookupString(157914))
+                sw = New System.IO.StreamWriter(BasePath & StringTable.StringTable.LookupString(157914))
                 sw.WriteLine(StringTable.StringTable.LookupString(157162))
                 sw.WriteLine(StringTable.StringTable.LookupString(157184) & CStr(My.Application.Info.Version.Major) & StringTable.StringTable.LookupString(40474) & CStr(My.Application.Info.Version.Minor))
 
@@ -118,6 +123,9 @@ Partial Module SettingsExporter
                 System.Windows.Forms.Cursor.Current = Windows.Forms.Cursors.Default
             Catch ex As Exception
                 ShowMessageDialog(My.Resources.ResourceStrings.txtNie_mozna_zapisac_ustawien_do_pliku & StringTable.StringTable.LookupString(157994), My.Resources.ResourceStrings.txtKomunikat, StringTable.StringTable.LookupString(40466), "", "", "!"c, False)
+            Finally
+                If sw IsNot Nothing Then sw.Close()
+                System.Windows.Forms.Cursor.Current = Windows.Forms.Cursors.Default
             End Try
         End If
 
@@ -160,9 +168,10 @@ Partial Module SettingsExporter
         End If
         If System.IO.File.Exists(BasePath & StringTable.StringTable.LookupString(56826)) = False Or bCreate = True Then
 
+            Dim sw As System.IO.StreamWriter = Nothing
             Try
                 System.Windows.Forms.Cursor.Current = Windows.Forms.Cursors.WaitCursor
-                Dim sw As System.IO.StreamWriter = New System.IO.StreamWriter(BasePath & StringTable.StringTable.LookupString(56826))
+                sw = New System.IO.StreamWriter(BasePath & StringTable.StringTable.LookupString(56826))
 
                 'wersja pliku
                 sw.WriteLine(StringTable.StringTable.LookupString(56908) & CStr(My.Application.Info.Version.Major) & StringTable.StringTable.LookupString(40474) & CStr(My.Application.Info.Version.Minor))
@@ -226,6 +235,9 @@ Partial Module SettingsExporter
                 ' Shown instead of rethrowing, so the caller continues even when the default
                 ' settings could not be written.
                 ShowMessageDialog(My.Resources.ResourceStrings.txtNie_mozna_zapisac_ustawien_do_pliku & StringTable.StringTable.LookupString(159124), My.Resources.ResourceStrings.txtKomunikat, StringTable.StringTable.LookupString(40466), "", "", "!"c, False)
+            Finally
+                If sw IsNot Nothing Then sw.Close()
+                System.Windows.Forms.Cursor.Current = Windows.Forms.Cursors.Default
             End Try
         End If
 
@@ -244,9 +256,10 @@ Partial Module SettingsExporter
             End If
         End If
         If System.IO.File.Exists(BasePath & StringTable.StringTable.LookupString(64236)) = False Or bCreate = True Then
+            Dim sw As System.IO.StreamWriter = Nothing
             Try
                 System.Windows.Forms.Cursor.Current = Windows.Forms.Cursors.WaitCursor
-                Dim sw As System.IO.StreamWriter = New System.IO.StreamWriter(BasePath & StringTable.StringTable.LookupString(64236))
+                sw = New System.IO.StreamWriter(BasePath & StringTable.StringTable.LookupString(64236))
                 ' Version line built like the others, e.g. version 2.5 writes the 87438 text, then
                 ' "2", then the 40474 text, then "5".
                 sw.WriteLine(StringTable.StringTable.LookupString(87438) & CStr(My.Application.Info.Version.Major) & StringTable.StringTable.LookupString(40474) & CStr(My.Application.Info.Version.Minor))
@@ -268,6 +281,9 @@ Partial Module SettingsExporter
                 ' The suffix names the info file in the message. The error is swallowed here, as
                 ' in the other writers.
                 ShowMessageDialog(My.Resources.ResourceStrings.txtNie_mozna_zapisac_ustawien_do_pliku & StringTable.StringTable.LookupString(159396), My.Resources.ResourceStrings.txtKomunikat, StringTable.StringTable.LookupString(40466), "", "", "!"c, False)
+            Finally
+                If sw IsNot Nothing Then sw.Close()
+                System.Windows.Forms.Cursor.Current = Windows.Forms.Cursors.Default
             End Try
         End If
 
