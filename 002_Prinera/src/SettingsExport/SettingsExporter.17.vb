@@ -20,7 +20,7 @@ Partial Module SettingsExporter
                 Cursor.Current = Cursors.WaitCursor
                 ' This StreamWriter constructor creates the file or truncates an existing one, so
                 ' an overwrite replaces the whole file rather than appending.
-                Dim writer As StreamWriter = New StreamWriter(BasePath & StringTable.StringTable.LookupString(159430))
+                Using writer As StreamWriter = New StreamWriter(BasePath & StringTable.StringTable.LookupString(159430))
                 writer.WriteLine(StringTable.StringTable.LookupString(159490))
                 writer.WriteLine(StringTable.StringTable.LookupString(159520) & CStr(My.Application.Info.Version.Major) & StringTable.StringTable.LookupString(40474) & CStr(My.Application.Info.Version.Minor))
                 writer.WriteLine(StringTable.StringTable.LookupString(159528))
@@ -30,6 +30,7 @@ Partial Module SettingsExporter
                 writer.WriteLine(StringTable.StringTable.LookupString(159652))
                 writer.WriteLine(StringTable.StringTable.LookupString(68022))
                 writer.Close()
+                End Using
                 Cursor.Current = Cursors.Default
             Catch ex As Exception
                 ' The exception is swallowed after the dialog, so a failed write never stops the
@@ -43,7 +44,7 @@ Partial Module SettingsExporter
         If Not System.IO.File.Exists(BasePath & StringTable.StringTable.LookupString(159710)) Or (System.IO.File.Exists(BasePath & StringTable.StringTable.LookupString(159710)) And overwrite) Or a Then
             Try
                 Cursor.Current = Cursors.WaitCursor
-                Dim writer2 As StreamWriter = New StreamWriter(BasePath & StringTable.StringTable.LookupString(159710))
+                Using writer2 As StreamWriter = New StreamWriter(BasePath & StringTable.StringTable.LookupString(159710))
                 writer2.WriteLine(StringTable.StringTable.LookupString(159490))
                 writer2.WriteLine(StringTable.StringTable.LookupString(159770) & CStr(My.Application.Info.Version.Major) & StringTable.StringTable.LookupString(40474) & CStr(My.Application.Info.Version.Minor))
                 writer2.WriteLine(StringTable.StringTable.LookupString(159528))
@@ -57,6 +58,7 @@ Partial Module SettingsExporter
                 writer2.WriteLine(StringTable.StringTable.LookupString(68022))
                 writer2.WriteLine(StringTable.StringTable.LookupString(68022))
                 writer2.Close()
+                End Using
                 Cursor.Current = Cursors.Default
             Catch ex As Exception
                 ShowMessageDialog(My.Resources.ResourceStrings.txtNie_mozna_zapisac_ustawien_do_pliku & StringTable.StringTable.LookupString(159778), My.Resources.ResourceStrings.txtKomunikat, StringTable.StringTable.LookupString(40466), "", "", "!"c, False)
@@ -85,11 +87,12 @@ Partial Module SettingsExporter
         If Not System.IO.File.Exists(BasePath & StringTable.StringTable.LookupString(159818)) Or (System.IO.File.Exists(BasePath & StringTable.StringTable.LookupString(159818)) And overwrite) Or a Then
             Try
                 Cursor.Current = Cursors.WaitCursor
-                Dim writer As StreamWriter = New StreamWriter(BasePath & StringTable.StringTable.LookupString(159818))
+                Using writer As StreamWriter = New StreamWriter(BasePath & StringTable.StringTable.LookupString(159818))
                 writer.WriteLine(StringTable.StringTable.LookupString(159878))
                 writer.WriteLine(StringTable.StringTable.LookupString(154524) & CStr(My.Application.Info.Version.Major) & StringTable.StringTable.LookupString(40474) & CStr(My.Application.Info.Version.Minor))
                 writer.WriteLine(StringTable.StringTable.LookupString(159908))
                 writer.Close()
+                End Using
                 Cursor.Current = Cursors.Default
             Catch ex As Exception
                 ShowMessageDialog(My.Resources.ResourceStrings.txtNie_mozna_zapisac_ustawien_do_pliku & StringTable.StringTable.LookupString(159996), My.Resources.ResourceStrings.txtKomunikat, StringTable.StringTable.LookupString(40466), "", "", "!"c, False)
@@ -102,11 +105,12 @@ Partial Module SettingsExporter
         If Not System.IO.File.Exists(BasePath & StringTable.StringTable.LookupString(160038)) Or (System.IO.File.Exists(BasePath & StringTable.StringTable.LookupString(160038)) And overwrite) Or a Then
             Try
                 Cursor.Current = Cursors.WaitCursor
-                Dim writer2 As StreamWriter = New StreamWriter(BasePath & StringTable.StringTable.LookupString(160038))
+                Using writer2 As StreamWriter = New StreamWriter(BasePath & StringTable.StringTable.LookupString(160038))
                 writer2.WriteLine(StringTable.StringTable.LookupString(159878))
                 writer2.WriteLine(StringTable.StringTable.LookupString(154524) & CStr(My.Application.Info.Version.Major) & StringTable.StringTable.LookupString(40474) & CStr(My.Application.Info.Version.Minor))
                 writer2.WriteLine(StringTable.StringTable.LookupString(159908))
                 writer2.Close()
+                End Using
                 Cursor.Current = Cursors.Default
             Catch ex As Exception
                 ShowMessageDialog(My.Resources.ResourceStrings.txtNie_mozna_zapisac_ustawien_do_pliku & StringTable.StringTable.LookupString(160098), My.Resources.ResourceStrings.txtKomunikat, StringTable.StringTable.LookupString(40466), "", "", "!"c, False)
@@ -129,7 +133,7 @@ Partial Module SettingsExporter
         If Not System.IO.File.Exists(BasePath & StringTable.StringTable.LookupString(160140)) Or (System.IO.File.Exists(BasePath & StringTable.StringTable.LookupString(160140)) And overwrite) Or a Then
             Try
                 Cursor.Current = Cursors.WaitCursor
-                Dim writer As StreamWriter = New StreamWriter(BasePath & StringTable.StringTable.LookupString(160140))
+                Using writer As StreamWriter = New StreamWriter(BasePath & StringTable.StringTable.LookupString(160140))
                 writer.WriteLine(StringTable.StringTable.LookupString(160196))
                 writer.WriteLine(StringTable.StringTable.LookupString(160222) & CStr(My.Application.Info.Version.Major) & StringTable.StringTable.LookupString(40474) & CStr(My.Application.Info.Version.Minor))
                 writer.WriteLine(StringTable.StringTable.LookupString(160230))
@@ -138,6 +142,7 @@ Partial Module SettingsExporter
                 writer.WriteLine(StringTable.StringTable.LookupString(68022))
                 writer.WriteLine(StringTable.StringTable.LookupString(160384))
                 writer.Close()
+                End Using
                 Cursor.Current = Cursors.Default
             Catch ex As Exception
                 ShowMessageDialog(My.Resources.ResourceStrings.txtNie_mozna_zapisac_ustawien_do_pliku & StringTable.StringTable.LookupString(160430), My.Resources.ResourceStrings.txtKomunikat, StringTable.StringTable.LookupString(40466), "", "", "!"c, False)
@@ -150,7 +155,7 @@ Partial Module SettingsExporter
         If Not System.IO.File.Exists(BasePath & StringTable.StringTable.LookupString(160468)) Or (System.IO.File.Exists(BasePath & StringTable.StringTable.LookupString(160468)) And overwrite) Or a Then
             Try
                 Cursor.Current = Cursors.WaitCursor
-                Dim writer2 As StreamWriter = New StreamWriter(BasePath & StringTable.StringTable.LookupString(160468))
+                Using writer2 As StreamWriter = New StreamWriter(BasePath & StringTable.StringTable.LookupString(160468))
                 writer2.WriteLine(StringTable.StringTable.LookupString(160196))
                 writer2.WriteLine(StringTable.StringTable.LookupString(160222) & CStr(My.Application.Info.Version.Major) & StringTable.StringTable.LookupString(40474) & CStr(My.Application.Info.Version.Minor))
                 writer2.WriteLine(StringTable.StringTable.LookupString(160524))
@@ -159,6 +164,7 @@ Partial Module SettingsExporter
                 writer2.WriteLine(StringTable.StringTable.LookupString(68022))
                 writer2.WriteLine(StringTable.StringTable.LookupString(160384))
                 writer2.Close()
+                End Using
                 Cursor.Current = Cursors.Default
             Catch ex As Exception
                 ShowMessageDialog(My.Resources.ResourceStrings.txtNie_mozna_zapisac_ustawien_do_pliku & StringTable.StringTable.LookupString(160622), My.Resources.ResourceStrings.txtKomunikat, StringTable.StringTable.LookupString(40466), "", "", "!"c, False)
