@@ -18,7 +18,7 @@ Partial Module SettingsExporter
                 System.Windows.Forms.Cursor.Current = Cursors.WaitCursor
                 ' This StreamWriter constructor overwrites the file rather than appending, so a
                 ' forced rewrite replaces all old content.
-                Dim fs_st As New IO.StreamWriter(BasePath & StringTable.StringTable.LookupString(160660))
+                Using fs_st As New IO.StreamWriter(BasePath & StringTable.StringTable.LookupString(160660))
                 'zapisuje ustawienia w pliku konfiguracyjnym
                 fs_st.WriteLine(StringTable.StringTable.LookupString(160718))
                 ' Stores the running application's major and minor version numbers, for example 3
@@ -30,6 +30,7 @@ Partial Module SettingsExporter
                 fs_st.WriteLine(StringTable.StringTable.LookupString(68022))
 
                 fs_st.Close()
+                End Using
                 System.Windows.Forms.Cursor.Current = Cursors.Default
             Catch ex As Exception
                 ShowMessageDialog(My.Resources.ResourceStrings.txtNie_mozna_zapisac_ustawien_do_pliku & StringTable.StringTable.LookupString(160848), My.Resources.ResourceStrings.txtKomunikat, StringTable.StringTable.LookupString(40466), "", "", "!"c, False)
@@ -50,7 +51,7 @@ Partial Module SettingsExporter
             Try
                 System.Windows.Forms.Cursor.Current = Cursors.WaitCursor
                 'zapisuje ustawienia  impozycji w pliku konfiguracyjnym
-                Dim fs_st As New IO.StreamWriter(BasePath & StringTable.StringTable.LookupString(160888))
+                Using fs_st As New IO.StreamWriter(BasePath & StringTable.StringTable.LookupString(160888))
 
                 fs_st.WriteLine(StringTable.StringTable.LookupString(160718))
                 fs_st.WriteLine(StringTable.StringTable.LookupString(93878) & My.Application.Info.Version.Major & StringTable.StringTable.LookupString(40474) & My.Application.Info.Version.Minor)
@@ -60,6 +61,7 @@ Partial Module SettingsExporter
                 fs_st.WriteLine(StringTable.StringTable.LookupString(68022))
 
                 fs_st.Close()
+                End Using
                 System.Windows.Forms.Cursor.Current = Cursors.Default
             Catch ex As Exception
                 ShowMessageDialog(My.Resources.ResourceStrings.txtNie_mozna_zapisac_ustawien_do_pliku & StringTable.StringTable.LookupString(160946), My.Resources.ResourceStrings.txtKomunikat, StringTable.StringTable.LookupString(40466), "", "", "!"c, False)
@@ -119,7 +121,7 @@ Partial Module SettingsExporter
     Public Sub LoadLookup()
         ' The file's first line holds the entry count k. Each of the next k lines holds a key and
         ' a value separated by whitespace. Any tokens after the second are ignored.
-        Dim fs_ini As New IO.StreamReader(BasePath & StringTable.StringTable.LookupString(144408))
+        Using fs_ini As New IO.StreamReader(BasePath & StringTable.StringTable.LookupString(144408))
         Dim k As Integer = Val(fs_ini.ReadLine) ' a count written from a hidden string reads as 0
         ' ImportedBookmarks must already exist. It is emptied first, so a reload replaces the old
         ' entries instead of merging with them.
@@ -135,7 +137,7 @@ Partial Module SettingsExporter
 
 
         Next
-        fs_ini.Close()
+        End Using
     End Sub
     Public Sub FillPaperSizes()
         ' The lists are cleared first, so repeated calls do not duplicate entries.
