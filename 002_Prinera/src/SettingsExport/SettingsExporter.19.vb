@@ -70,6 +70,8 @@ Partial Module SettingsExporter
                     ShowMessageDialog(My.Resources.ResourceStrings.txtPlik & " """ & BasePath & """" & " " & My.Resources.ResourceStrings.txt_Plik_uszkodzony1, My.Resources.ResourceStrings.txtOstrzezenie, , "", "", "!"c, False)
                     ImpositionState.IsSingleSided = False
                     Exit Sub
+                Else
+                    ImpositionState.IsSingleSided = False
                 End If
             End Try
         Else
@@ -119,6 +121,8 @@ Partial Module SettingsExporter
                     ShowMessageDialog(My.Resources.ResourceStrings.txtPlik & " """ & BasePath & """" & " " & My.Resources.ResourceStrings.txt_Plik_uszkodzony1, My.Resources.ResourceStrings.txtOstrzezenie, , "", "", "!"c, False)
                     ImpositionState.IsCutBeforeFold = False
                     Exit Sub
+                Else
+                    ImpositionState.IsCutBeforeFold = False
                 End If
             End Try
         Else
@@ -168,6 +172,8 @@ Partial Module SettingsExporter
                     ShowMessageDialog(My.Resources.ResourceStrings.txtPlik & " """ & BasePath & """" & " " & My.Resources.ResourceStrings.txt_Plik_uszkodzony1, My.Resources.ResourceStrings.txtOstrzezenie, , "", "", "!"c, False)
                     ImpositionState.IsRegistrationShown = False
                     Exit Sub
+                Else
+                    ImpositionState.IsRegistrationShown = False
                 End If
             End Try
         Else
@@ -218,6 +224,8 @@ Partial Module SettingsExporter
                     ShowMessageDialog(My.Resources.ResourceStrings.txtPlik & " """ & BasePath & """" & " " & My.Resources.ResourceStrings.txt_Plik_uszkodzony1, My.Resources.ResourceStrings.txtOstrzezenie, , "", "", "!"c, False)
                     ImpositionState.IsCropShown = False
                     Exit Sub
+                Else
+                    ImpositionState.IsCropShown = False
                 End If
             End Try
         Else
