@@ -49,7 +49,7 @@ Namespace SettingsExport
                             End If
                         Next
                         If hasDash = False And segment.Length > 0 Then
-                            If CInt(segment) >= 1 And CInt(segment) <= pageCount And CInt(segment) <= pageCount Then
+                            If IsNumeric(segment) AndAlso (CInt(segment) >= 1 And CInt(segment) <= pageCount And CInt(segment) <= pageCount) Then
                                 pagesSelected(segment) = True
                             Else
                                 ShowMessageDialog(My.Resources.ResourceStrings.txtBledna_wartosc_w_definicji_zakresu_stron & " " & segment, My.Resources.ResourceStrings.txtKomunikat, "Prinera ", "", "", "!"c, False)
@@ -77,7 +77,7 @@ Namespace SettingsExport
                                         Select Case position
                                             Case Is = 1
                                                 'Lewy skraj
-                                                If CInt(Mid(segment, 2, segment.Length - 1)) >= 1 And CInt(Mid(segment, 2, segment.Length - 1)) <= pageCount Then
+                                                If IsNumeric(Mid(segment, 2, segment.Length - 1)) AndAlso (CInt(Mid(segment, 2, segment.Length - 1)) >= 1 And CInt(Mid(segment, 2, segment.Length - 1)) <= pageCount) Then
                                                     ' "-N" runs from page 1: "-4" marks pages 1 to 4.
                                                     For page = 1 To CInt(Mid(segment, 2, segment.Length - 1))
                                                         pagesSelected(page) = True
@@ -89,7 +89,7 @@ Namespace SettingsExport
                                                 End If
                                             Case 2 To segment.Length - 1
                                                 'W srodku
-                                                If CInt(Mid(segment, 1, position - 1)) >= 1 And CInt(Mid(segment, 1, position - 1)) <= pageCount And CInt(Mid(segment, position + 1, segment.Length)) >= 1 And CInt(Mid(segment, position + 1, segment.Length)) <= pageCount Then
+                                                If IsNumeric(Mid(segment, 1, position - 1)) AndAlso IsNumeric(Mid(segment, position + 1, segment.Length)) AndAlso (CInt(Mid(segment, 1, position - 1)) >= 1 And CInt(Mid(segment, 1, position - 1)) <= pageCount And CInt(Mid(segment, position + 1, segment.Length)) >= 1 And CInt(Mid(segment, position + 1, segment.Length)) <= pageCount) Then
                                                     ' A range must rise strictly, so both "3-3" and
                                                     ' "5-3" are rejected; a single page needs the plain
                                                     ' form "3".
@@ -108,7 +108,7 @@ Namespace SettingsExport
                                                 End If
                                             Case Is = segment.Length
                                                 'Prawy skraj
-                                                If CInt(Mid(segment, 1, segment.Length - 1)) >= 1 And CInt(Mid(segment, 1, segment.Length - 1)) <= pageCount Then
+                                                If IsNumeric(Mid(segment, 1, segment.Length - 1)) AndAlso (CInt(Mid(segment, 1, segment.Length - 1)) >= 1 And CInt(Mid(segment, 1, segment.Length - 1)) <= pageCount) Then
                                                     ' "A-" runs to the last page: with pageCount 10,
                                                     ' "8-" marks pages 8, 9 and 10.
                                                     For page = CInt(Mid(segment, 1, segment.Length - 1)) To pageCount
@@ -156,6 +156,9 @@ Finish:
                             Dim isInvalid As Boolean = False
                             Dim field As String
                             Dim fieldCount As Integer = 0
+                            For clearIndex As Integer = 0 To 4
+                                ButtonLabels(0, clearIndex) = ""
+                            Next
                             For Each field In fields
                                 fieldCount = fieldCount + 1
                                 ButtonLabels(0, fieldCount - 1) = field
@@ -229,7 +232,7 @@ Finish:
             Try
                 Dim I As Integer
                 System.Windows.Forms.Cursor.Current = System.Windows.Forms.Cursors.WaitCursor
-                Dim writer As New System.IO.StreamWriter(BasePath & "\MODELE\mk_colors.txt")
+                Using writer As New System.IO.StreamWriter(BasePath & "\MODELE\mk_colors.txt")
                 ' This writes one line per combo box item over the existing file, so the list
                 ' shown is exactly what the file ends up holding.
                 For I = 0 To Ui.AppServices.Forms.Form_Kolor.CBox_ListaSpot.Items.Count - 1
@@ -237,6 +240,7 @@ Finish:
                     writer.WriteLine(ec)
                 Next
                 writer.Close()
+                End Using
                 System.Windows.Forms.Cursor.Current = System.Windows.Forms.Cursors.Default
             Catch ex As Exception
                 ShowMessageDialog(My.Resources.ResourceStrings.txtNie_mozna_zapisac_definicji_kolorow_dodatkowych, My.Resources.ResourceStrings.txtKomunikat, "Prinera ", "", "", "!"c, False)
