@@ -73,7 +73,8 @@ Partial Module SettingsExporter
                 End If
             Catch ex As Exception
                 ' Any message starting with "invalid", in any case, counts as a damaged file;
-                ' other errors are swallowed and leave IsPreviewVisible as it was.
+                ' other errors are swallowed and turn the preview off.
+                ImpositionState.IsPreviewVisible = False
                 If Left(ex.Message, 7).ToLower = "invalid" Then
                     ShowMessageDialog(My.Resources.ResourceStrings.txtPlik & "preview.pdf" & " " & "(" & BasePath & ")" & My.Resources.ResourceStrings.txt_Plik_uszkodzony1, My.Resources.ResourceStrings.txtOstrzezenie, "OK", "", "", "!"c, False)
                     ImpositionState.IsPreviewVisible = False
@@ -101,6 +102,7 @@ Partial Module SettingsExporter
         do_zwiekszenia_plik = False
 
         Dim ReadFile As New StreamReader(pathOpenFile)
+        Try
         strLine = ""
         ' Only an exact whole-line match of the marker stops the scan early.
         Do Until strLine = "~ZnaczMarg"
@@ -122,12 +124,9 @@ Partial Module SettingsExporter
         Loop
 
         If do_zwiekszenia_plik Then
-            ' This reopens the file at its start, and an empty file ends the load here.
-            ReadFile = New StreamReader(pathOpenFile)
-            If ReadFile.EndOfStream Then
-                ReadFile.Close()
-                Exit Sub
-            End If
+            ' A missing marker ends the load here. The default option files are written, and
+            ' the controls keep their values.
+            Exit Sub
         End If
 
         Kartki = CInt(ReadFile.ReadLine.Split()(0))
@@ -190,7 +189,9 @@ Partial Module SettingsExporter
             End If
 
         End If
-        ReadFile.Close()
+        Finally
+            ReadFile.Close()
+        End Try
 
     End Sub
 
