@@ -12,6 +12,7 @@ Namespace SettingsExport
         ''' </summary>
         Public Sub LoadSettings(ByVal filePath As String, ByVal deleteIfInvalid As Boolean)
             Dim reader As StreamReader = New StreamReader(filePath)
+            Try
             Dim line As String = ""
             Dim headerMissing As Boolean = False
 
@@ -28,13 +29,9 @@ Namespace SettingsExport
             End While
 
             If headerMissing = True Then
-                ' Reopens from the start. An empty file ends loading with only the defaults
-                ' applied.
-                reader = New StreamReader(filePath)
-                If reader.EndOfStream = True Then
-                    reader.Close()
-                    Exit Sub
-                End If
+                ' A missing header ends loading. The defaults are written to the file, and the
+                ' controls keep their values.
+                Exit Sub
             End If
 
             ' The first token of the line after the header sets how many lines follow. At least
@@ -127,7 +124,9 @@ Namespace SettingsExport
                 End If
 
             End If
-            reader.Close()
+            Finally
+                reader.Close()
+            End Try
         End Sub
 
         Public Sub SaveSettings2(ByVal slot As Integer, ByVal useSlot As Boolean)
