@@ -5,10 +5,11 @@ Partial Module SettingsExporter
     ''' marker is used, as space-separated fields.
     ''' </summary>
     Public Sub LoadFirstProfile(ByVal d As String)
+        Dim reader As IO.StreamReader = Nothing
         Try
             IsLoading = True
 
-            Dim reader As IO.StreamReader = New IO.StreamReader(d)
+            reader = New IO.StreamReader(d)
             Dim s As String = ""
             Dim k As Integer = 1
             Dim markerMissing As Boolean = False
@@ -101,6 +102,7 @@ Partial Module SettingsExporter
             reader.Close()
         Catch ex As Exception
             IsLoading = False
+            If reader IsNot Nothing Then reader.Close()
         End Try
     End Sub
     ''' <summary>
