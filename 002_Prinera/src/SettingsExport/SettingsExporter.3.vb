@@ -512,6 +512,7 @@ Namespace SettingsExport
                     ImpositionState.GripperClearance = 0
                     ImpositionState.MinimumMarginX = 0
                     ImpositionState.ScaleX = 0
+                    ImpositionState.ScaleY = If(My.Settings.MarginesPrawy > 0, CSng(My.Settings.MarginesPrawy), 0)
                 End If
 
                 ' The offsets are rebuilt from the mark sizes, not from their previous values, so
