@@ -14,7 +14,7 @@ Partial Module SettingsExporter
     ''' </summary>
     Sub LoadSettings(ByVal d As String)
 
-        Dim sr As New StreamReader(d)
+        Using sr As New StreamReader(d)
         Dim t As String = ""
         Dim i As Integer = 1
         Dim li As Integer = 1
@@ -332,7 +332,7 @@ Partial Module SettingsExporter
 
 
                 If Form_Opcje.sum_b_Name = StringTable.StringTable.LookupString(53070) Then
-                    Form_Opcje.zcName = StringTable.StringTable.LookupString(41502)
+                    Form_Opcje.sum_b_Name = StringTable.StringTable.LookupString(41502)
                 End If
 
                 Form_Opcje.sum_b_Tinta = CByte(so_suma_b(6).ToString)
@@ -352,7 +352,7 @@ Partial Module SettingsExporter
                 Form_Opcje.sum_b_Y = 100
                 Form_Opcje.sum_b_Name = StringTable.StringTable.LookupString(61848)
                 If Form_Opcje.sum_b_Name = StringTable.StringTable.LookupString(53070) Then
-                    Form_Opcje.zcName = StringTable.StringTable.LookupString(41502)
+                    Form_Opcje.sum_b_Name = StringTable.StringTable.LookupString(41502)
                 End If
 
                 Form_Opcje.sum_b_Tinta = 100
@@ -398,7 +398,7 @@ Partial Module SettingsExporter
                 Form_Opcje.sum_n_Y = CInt(so_suma_n(4))
                 Form_Opcje.sum_n_Name = so_suma_n(5).Replace(StringTable.StringTable.LookupString(45912), StringTable.StringTable.LookupString(40474))
                 If Form_Opcje.sum_n_Name = StringTable.StringTable.LookupString(53070) Then
-                    Form_Opcje.zcName = StringTable.StringTable.LookupString(41502)
+                    Form_Opcje.sum_n_Name = StringTable.StringTable.LookupString(41502)
                 End If
 
                 Form_Opcje.sum_n_Tinta = CByte(so_suma_n(6))
@@ -415,7 +415,7 @@ Partial Module SettingsExporter
                 Form_Opcje.sum_n_Y = 100
                 Form_Opcje.sum_n_Name = StringTable.StringTable.LookupString(61848)
                 If Form_Opcje.sum_n_Name = StringTable.StringTable.LookupString(53070) Then
-                    Form_Opcje.zcName = StringTable.StringTable.LookupString(41502)
+                    Form_Opcje.sum_n_Name = StringTable.StringTable.LookupString(41502)
                 End If
 
                 Form_Opcje.sum_n_Tinta = 100
@@ -462,7 +462,7 @@ Partial Module SettingsExporter
                 Form_Opcje.sum_m_Y = CInt(so_suma_m(4))
                 Form_Opcje.sum_m_Name = so_suma_m(5).Replace(StringTable.StringTable.LookupString(45912), StringTable.StringTable.LookupString(40474))
                 If Form_Opcje.sum_m_Name = StringTable.StringTable.LookupString(53070) Then
-                    Form_Opcje.zcName = StringTable.StringTable.LookupString(41502)
+                    Form_Opcje.sum_m_Name = StringTable.StringTable.LookupString(41502)
                 End If
 
                 Form_Opcje.sum_m_Tinta = CByte(so_suma_m(6))
@@ -479,7 +479,7 @@ Partial Module SettingsExporter
                 Form_Opcje.sum_m_Y = 0
                 Form_Opcje.sum_m_Name = StringTable.StringTable.LookupString(61848)
                 If Form_Opcje.sum_m_Name = StringTable.StringTable.LookupString(53070) Then
-                    Form_Opcje.zcName = StringTable.StringTable.LookupString(41502)
+                    Form_Opcje.sum_m_Name = StringTable.StringTable.LookupString(41502)
                 End If
 
                 Form_Opcje.sum_m_Tinta = 100
@@ -530,7 +530,7 @@ Partial Module SettingsExporter
                 Form_Opcje.sum_txt_Y = CInt(so_suma_txt(4))
                 Form_Opcje.sum_txt_Name = so_suma_txt(5).Replace(StringTable.StringTable.LookupString(45912), StringTable.StringTable.LookupString(40474))
                 If Form_Opcje.sum_txt_Name = StringTable.StringTable.LookupString(53070) Then
-                    Form_Opcje.zcName = StringTable.StringTable.LookupString(41502)
+                    Form_Opcje.sum_txt_Name = StringTable.StringTable.LookupString(41502)
                 End If
 
                 Form_Opcje.sum_txt_Tinta = CByte(so_suma_txt(6))
@@ -549,7 +549,7 @@ Partial Module SettingsExporter
                 Form_Opcje.sum_txt_Y = 0
                 Form_Opcje.sum_txt_Name = StringTable.StringTable.LookupString(61848)
                 If Form_Opcje.sum_txt_Name = StringTable.StringTable.LookupString(53070) Then
-                    Form_Opcje.zcName = StringTable.StringTable.LookupString(41502)
+                    Form_Opcje.sum_txt_Name = StringTable.StringTable.LookupString(41502)
                 End If
 
                 Form_Opcje.sum_txt_Tinta = 100
@@ -587,7 +587,7 @@ Partial Module SettingsExporter
                 Form_Opcje.sum_cnt_Y = CInt(so_suma_cnt(4))
                 Form_Opcje.sum_cnt_Name = so_suma_cnt(5).Replace(StringTable.StringTable.LookupString(45912), StringTable.StringTable.LookupString(40474))
                 If Form_Opcje.sum_cnt_Name = StringTable.StringTable.LookupString(53070) Then
-                    Form_Opcje.zcName = StringTable.StringTable.LookupString(41502)
+                    Form_Opcje.sum_cnt_Name = StringTable.StringTable.LookupString(41502)
                 End If
 
                 Form_Opcje.sum_cnt_Tinta = CByte(so_suma_cnt(6))
@@ -606,7 +606,7 @@ Partial Module SettingsExporter
                 Form_Opcje.sum_cnt_Y = 0
                 Form_Opcje.sum_cnt_Name = StringTable.StringTable.LookupString(61848)
                 If Form_Opcje.sum_cnt_Name = StringTable.StringTable.LookupString(53070) Then
-                    Form_Opcje.zcName = StringTable.StringTable.LookupString(41502)
+                    Form_Opcje.sum_cnt_Name = StringTable.StringTable.LookupString(41502)
                 End If
 
                 Form_Opcje.sum_cnt_Tinta = 100
@@ -682,6 +682,7 @@ Partial Module SettingsExporter
 
         End If
         sr.Close()
+        End Using
 
 
         Try
