@@ -6,10 +6,11 @@ Partial Module SettingsExporter
     Public Sub LoadSettingsFile(ByVal filePath As String, ByVal deleteFile As Boolean)
 
 
-        ' This flag is held True for the whole load and set back to False only after the last line
-        ' is applied.
+        ' This flag is held True for the whole load and set back to False when the load ends,
+        ' whether or not every line is applied.
         ImpositionState.IsSplitPages = True
         Dim reader As New IO.StreamReader(filePath)
+        Try
         Dim line As String = ""
         Dim lineCount As Integer
         Dim lineIndex As Integer
@@ -36,14 +37,18 @@ Partial Module SettingsExporter
             End If
         Loop
         If reachedEnd = True Then
-            ' The reopened file is not scanned for the marker. Its first line is read as the
-            ' header.
+            ' The reopened file is scanned for the marker again, so the header is the line after
+            ' it.
             reader = New IO.StreamReader(filePath)
             ' If the rewritten file is empty, return before any control is touched.
             If reader.EndOfStream = True Then
                 reader.Close()
                 Return
             End If
+            line = ""
+            Do Until line = StringTable.StringTable.LookupString(157162) OrElse reader.EndOfStream
+                line = reader.ReadLine
+            Loop
 
         End If
         ' The header fields are split on whitespace. Field 0 is the count of body lines. Fields 1
@@ -395,8 +400,8 @@ Partial Module SettingsExporter
             ' Field 4 is both stored in PrinterName and compared against four side values. A
             ' missing field is caught and falls back to left. A value matching none of the four
             ' clicks no side.
-            PrinterName = tmp(4)
             Try
+                PrinterName = tmp(4)
 
                 If tmp(4) = StringTable.StringTable.LookupString(124170) Then Ui.AppServices.Forms.Form_Glowna.itemLeft.RaiseClick()
                 If tmp(4) = StringTable.StringTable.LookupString(124124) Then Ui.AppServices.Forms.Form_Glowna.itemRight.RaiseClick()
@@ -654,10 +659,12 @@ Partial Module SettingsExporter
 
         End Try
 
+        Finally
         ImpositionState.IsSplitPages = False
 
-        ' The reader is closed here only when every unguarded step above has succeeded.
+        ' The reader is closed here on every path, including when a step above fails.
         reader.Close()
+        End Try
 
 
     End Sub
