@@ -13,6 +13,7 @@ Partial Module SettingsExporter
     Public Sub LoadLabelSettings(ByVal sciezka As String, ByVal usunPlik As Boolean)
 
         Dim OpenStream As System.IO.StreamReader = New System.IO.StreamReader(sciezka)
+        Try
         Dim tekst = ""
         Dim ciag%
 
@@ -39,14 +40,18 @@ Partial Module SettingsExporter
         Loop
 
         If FileEnd = True Then
-            ' The reader starts again at the first line of the file, so the count below is taken
-            ' from that line rather than from after a marker.
+            ' The reader starts again at the first line of the file and the marker is searched for
+            ' again, so the count below is taken from the line after it.
             OpenStream = New IO.StreamReader(sciezka)
             ' An empty file ends the load here, and every control keeps its current value.
             If OpenStream.EndOfStream Then
                 OpenStream.Close()
                 Exit Sub
             End If
+            tekst = ""
+            Do Until tekst = StringTable.LookupString(149042) OrElse OpenStream.EndOfStream
+                tekst = OpenStream.ReadLine
+            Loop
         End If
 
         ' Only the first whitespace token of the count line is used. A non-numeric token makes
@@ -386,7 +391,9 @@ Partial Module SettingsExporter
 
         ' This closes whichever reader is open: the original one, or the one opened again after a
         ' missing marker.
-        OpenStream.Close()
+        Finally
+            OpenStream.Close()
+        End Try
     End Sub
 
 End Module
