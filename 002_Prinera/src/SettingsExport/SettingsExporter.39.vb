@@ -5,10 +5,11 @@ Partial Module SettingsExporter
 
     Public Sub LoadTagConfig(filePath As String, deleteIfInvalid As Boolean)
         Dim reader As New StreamReader(filePath)
+        Try
         Dim currentLine As String = ""
         Dim reopened As Boolean = False
         ' If the marker line is never found, the file is optionally deleted and
-        ' EnsureSettingsFiles rebuilds it. It is then read again from the top.
+        ' EnsureSettingsFiles rebuilds it. It is then searched again for the marker.
         While currentLine <> StringTable.StringTable.LookupString(160718)
             currentLine = reader.ReadLine()
             If reader.EndOfStream Then
@@ -29,6 +30,10 @@ Partial Module SettingsExporter
                 reader.Close()
                 Exit Sub
             End If
+            currentLine = ""
+            Do Until currentLine = StringTable.StringTable.LookupString(160718) OrElse reader.EndOfStream
+                currentLine = reader.ReadLine()
+            Loop
         End If
 
         ' The count line is followed by that many lines, stored from index 1 so ss(n) is line n.
@@ -75,6 +80,7 @@ Partial Module SettingsExporter
             Ui.AppServices.Forms.Znaczniki_Brutto.RB_ZBNP.Checked = stt(1)
             Ui.AppServices.Forms.Znaczniki_Brutto.RB_ZBP.Checked = stt(2)
         Catch B2 As Exception
+            Ui.AppServices.Forms.Znaczniki_Brutto.RB_ZBAll.Checked = True
             Ui.AppServices.Forms.Znaczniki_Brutto.RB_ZBNP.Checked = False
             Ui.AppServices.Forms.Znaczniki_Brutto.RB_ZBP.Checked = False
         End Try
@@ -106,7 +112,9 @@ Partial Module SettingsExporter
             End If
         End If
 
-        reader.Close()
+        Finally
+            reader.Close()
+        End Try
     End Sub
 End Module
 End Namespace
