@@ -399,27 +399,27 @@ Partial Module SettingsExporter
             ImpositionState.RegistrationOffsetR = _
             ImpositionState.RegistrationOffsetR + ImpositionState.SpacingBottom - ImpositionState.RegistrationOffsetB
             ImpositionState.RegistrationOffsetS = _
-            ImpositionState.RegistrationOffsetS + ImpositionState.RegistrationOffsetA - ImpositionState.RegistrationOffsetC
+            ImpositionState.RegistrationOffsetS + ImpositionState.SpacingLeft - ImpositionState.RegistrationOffsetC
         End If
         If ImpositionState.SpacingBottom > ImpositionState.RegistrationOffsetD And SheetData.Format4Enabled Then
             ImpositionState.RegistrationOffsetT = ImpositionState.RegistrationOffsetT + ImpositionState.SpacingBottom - ImpositionState.RegistrationOffsetD
-            ImpositionState.RegistrationOffsetU = ImpositionState.RegistrationOffsetU + ImpositionState.RegistrationOffsetA - ImpositionState.RegistrationOffsetE
+            ImpositionState.RegistrationOffsetU = ImpositionState.RegistrationOffsetU + ImpositionState.SpacingLeft - ImpositionState.RegistrationOffsetE
         End If
         If ImpositionState.SpacingBottom > ImpositionState.RegistrationOffsetF And SheetData.Format5Enabled Then
             ImpositionState.RegistrationOffsetV = ImpositionState.RegistrationOffsetV + ImpositionState.SpacingBottom - ImpositionState.RegistrationOffsetF
-            ImpositionState.RegistrationOffsetW = ImpositionState.RegistrationOffsetW + ImpositionState.RegistrationOffsetA - ImpositionState.RegistrationOffsetG
+            ImpositionState.RegistrationOffsetW = ImpositionState.RegistrationOffsetW + ImpositionState.SpacingLeft - ImpositionState.RegistrationOffsetG
         End If
         If ImpositionState.SpacingBottom > ImpositionState.RegistrationOffsetH And SheetData.Format6Enabled Then
             ImpositionState.RegistrationOffsetX = ImpositionState.RegistrationOffsetX + ImpositionState.SpacingBottom - ImpositionState.RegistrationOffsetH
-            ImpositionState.RegistrationOffsetY = ImpositionState.RegistrationOffsetY + ImpositionState.RegistrationOffsetA - ImpositionState.RegistrationOffsetI
+            ImpositionState.RegistrationOffsetY = ImpositionState.RegistrationOffsetY + ImpositionState.SpacingLeft - ImpositionState.RegistrationOffsetI
         End If
         If ImpositionState.SpacingBottom > ImpositionState.RegistrationOffsetJ And SheetData.Format7Enabled Then
             ImpositionState.RegistrationOffsetZ = ImpositionState.RegistrationOffsetZ + ImpositionState.SpacingBottom - ImpositionState.RegistrationOffsetJ
-            ImpositionState.RegistrationOffsetAA = ImpositionState.RegistrationOffsetAA + ImpositionState.RegistrationOffsetA - ImpositionState.RegistrationOffsetK
+            ImpositionState.RegistrationOffsetAA = ImpositionState.RegistrationOffsetAA + ImpositionState.SpacingLeft - ImpositionState.RegistrationOffsetK
         End If
         If ImpositionState.SpacingBottom > ImpositionState.RegistrationOffsetL And SheetData.Format8Enabled Then
             ImpositionState.RegistrationOffsetAB = ImpositionState.RegistrationOffsetAB + ImpositionState.SpacingBottom - ImpositionState.RegistrationOffsetL
-            ImpositionState.RegistrationOffsetAC = ImpositionState.RegistrationOffsetAC + ImpositionState.RegistrationOffsetA - ImpositionState.RegistrationOffsetM
+            ImpositionState.RegistrationOffsetAC = ImpositionState.RegistrationOffsetAC + ImpositionState.SpacingLeft - ImpositionState.RegistrationOffsetM
         End If
 
         ' Same rule, with format 2's horizontal total as the reference. A disabled format 2 holds
