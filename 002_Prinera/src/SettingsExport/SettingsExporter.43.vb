@@ -27,7 +27,7 @@ Partial Module SettingsExporter
         If Ui.AppServices.Forms.Form_Glowna.ButtonX_4.Checked Then iIloscSetekGora = 1
         If Ui.AppServices.Forms.Form_Glowna.ButtonX_8.Checked Then iIloscSetekGora = 2
         If Ui.AppServices.Forms.Form_Glowna.ButtonX_12.Checked Then iIloscSetekGora = 2
-        If Ui.AppServices.Forms.Form_Glowna.ButtonX_16.Checked Then iIloscSetekGora = 1
+        If Ui.AppServices.Forms.Form_Glowna.ButtonX_16.Checked Then iIloscSetekGora = 2
 
         ' Each limit keeps the smallest margin among the pages on that edge, so one tight page
         ' narrows the whole side. A rotation other than 0, 90, 180 or 270 adds nothing.
@@ -51,12 +51,12 @@ Partial Module SettingsExporter
             If Imposition.LayoutCalculator.HalfLayoutA(iRowID, iIloscSetekGora) = 0 Then If CropTop > CSng(Ui.AppServices.Forms.Form_Glowna.NUD_Sd_m.Value) Then CropTop = CSng(Ui.AppServices.Forms.Form_Glowna.NUD_Sd_m.Value)
             If Imposition.LayoutCalculator.HalfLayoutA(iRowID, iIloscSetekGora) = 180 Then If CropTop > CSng(Ui.AppServices.Forms.Form_Glowna.NUD_Sg_m.Value) Then CropTop = CSng(Ui.AppServices.Forms.Form_Glowna.NUD_Sg_m.Value)
             If Imposition.LayoutCalculator.HalfLayoutA(iRowID, iIloscSetekGora) = 90 Then
-                If Imposition.LayoutCalculator.ContributionTable(iRowID, 1) Mod 2 = 0 And CropTop > CSng(Ui.AppServices.Forms.Form_Glowna.NUD_Sz_m.Value) Then CropTop = CSng(Ui.AppServices.Forms.Form_Glowna.NUD_Sz_m.Value)
-                If Imposition.LayoutCalculator.ContributionTable(iRowID, 1) Mod 2 = 1 And CropTop > CSng(Ui.AppServices.Forms.Form_Glowna.NUD_Sw_m.Value) Then CropTop = CSng(Ui.AppServices.Forms.Form_Glowna.NUD_Sw_m.Value)
+                If Imposition.LayoutCalculator.ContributionTable(iRowID, iIloscSetekGora) Mod 2 = 0 And CropTop > CSng(Ui.AppServices.Forms.Form_Glowna.NUD_Sz_m.Value) Then CropTop = CSng(Ui.AppServices.Forms.Form_Glowna.NUD_Sz_m.Value)
+                If Imposition.LayoutCalculator.ContributionTable(iRowID, iIloscSetekGora) Mod 2 = 1 And CropTop > CSng(Ui.AppServices.Forms.Form_Glowna.NUD_Sw_m.Value) Then CropTop = CSng(Ui.AppServices.Forms.Form_Glowna.NUD_Sw_m.Value)
             End If
             If Imposition.LayoutCalculator.HalfLayoutA(iRowID, iIloscSetekGora) = 270 Then
-                If Imposition.LayoutCalculator.ContributionTable(iRowID, 1) Mod 2 = 0 And CropTop > CSng(Ui.AppServices.Forms.Form_Glowna.NUD_Sw_m.Value) Then CropTop = CSng(Ui.AppServices.Forms.Form_Glowna.NUD_Sw_m.Value)
-                If Imposition.LayoutCalculator.ContributionTable(iRowID, 1) Mod 2 = 1 And CropTop > CSng(Ui.AppServices.Forms.Form_Glowna.NUD_Sz_m.Value) Then CropTop = CSng(Ui.AppServices.Forms.Form_Glowna.NUD_Sz_m.Value)
+                If Imposition.LayoutCalculator.ContributionTable(iRowID, iIloscSetekGora) Mod 2 = 0 And CropTop > CSng(Ui.AppServices.Forms.Form_Glowna.NUD_Sw_m.Value) Then CropTop = CSng(Ui.AppServices.Forms.Form_Glowna.NUD_Sw_m.Value)
+                If Imposition.LayoutCalculator.ContributionTable(iRowID, iIloscSetekGora) Mod 2 = 1 And CropTop > CSng(Ui.AppServices.Forms.Form_Glowna.NUD_Sz_m.Value) Then CropTop = CSng(Ui.AppServices.Forms.Form_Glowna.NUD_Sz_m.Value)
             End If
 
         Next
