@@ -107,7 +107,7 @@ Partial Module SettingsExporter
                             doc.Draw(sciezka_zapisu)
                             result = True
                         Catch ex2 As Exception
-                            ShowMessageDialog(My.Resources.ResourceStrings.txtNie_mozna_poprawnie_zapisac_pliku & vbCrLf & sciezka_zapisu & vbCrLf & ex.Message.ToString, My.Resources.ResourceStrings.txtKomunikat, "", "", "", "!"c, False)
+                            ShowMessageDialog(My.Resources.ResourceStrings.txtNie_mozna_poprawnie_zapisac_pliku & vbCrLf & sciezka_zapisu & vbCrLf & ex2.Message.ToString, My.Resources.ResourceStrings.txtKomunikat, "", "", "", "!"c, False)
                             result = False
                         End Try
                     End Try
