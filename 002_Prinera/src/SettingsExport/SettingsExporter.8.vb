@@ -188,6 +188,7 @@ Partial Module SettingsExporter
     Sub LoadPlateSizes()
         Dim ReadFile As String = BasePath & StringTable.LookupString(100476)
         Dim sr As System.IO.StreamReader = New System.IO.StreamReader(ReadFile)
+        Try
         Dim line2 As String = sr.ReadLine()
         ' The first line holds the row count N. The next N lines each need at least five fields,
         ' or the indexing below throws.
@@ -206,12 +207,15 @@ Partial Module SettingsExporter
             Form_Opcje.DGWX_RozmiaryPlyt(3, I - 1).Value = dane(3)
             Form_Opcje.DGWX_RozmiaryPlyt(4, I - 1).Value = dane(4)
         Next
+        Finally
         sr.Close()
+        End Try
     End Sub
 
     Sub LoadDocumentInfo()
         Dim ReadFile As String = BasePath & StringTable.LookupString(147836)
         Dim sr As System.IO.StreamReader = New System.IO.StreamReader(ReadFile)
+        Try
         Dim line2 As String = sr.ReadLine()
         ' The count must be at least 4, or Line(4) below is out of range. Lines after the fourth
         ' are read but ignored.
@@ -220,12 +224,14 @@ Partial Module SettingsExporter
         For I = 1 To N_
             Line(I) = sr.ReadLine()
         Next
-        sr.Close()
         ' The file order is title, author, subject, keywords.
         Form_Opcje.TextBoxX_Tytul.Text = Line(1)
         Form_Opcje.TextBoxX_Autor.Text = Line(2)
         Form_Opcje.TextBoxX_Temat.Text = Line(3)
         Form_Opcje.TextBoxX_Keywords.Text = Line(4)
+        Finally
+        sr.Close()
+        End Try
     End Sub
 
 End Module
