@@ -10,6 +10,7 @@ Partial Module SettingsExporter
     Public Sub LoadPaperSizes()
         If Not File.Exists(BasePath & "Fpr\" & "Zf.p") Then Exit Sub ' nothing writes it: the paper list then stays empty
         Dim reader As New StreamReader(BasePath & "Fpr\" & "Zf.p")
+        Try
         ' A first line that is not a whole number throws here. The grid is sized from this value,
         ' not from the lines actually present.
         Dim count As Integer = reader.ReadLine
@@ -37,13 +38,15 @@ Partial Module SettingsExporter
                 DirectCast(Ui.AppServices.Forms.Form_Opcje.DGWX_RozmiaryPapierow, DataGridView).Item(4, index - 1).Value = False
             End If
         Next
+        Finally
         reader.Close()
+        End Try
 
     End Sub
 
     ''' <summary>
-    ''' Builds Pl.pdf only when the folder holds no PDF at all, so any PDF there, whatever its name,
-    ''' stops the bar being redrawn.
+    ''' Builds Pl.pdf only when that file is not already in the folder; other PDF files there do
+    ''' not stop the bar being drawn.
     ''' </summary>
     Public Sub CreateSwatchPdf()
         'Kod rysujacy pasek kolorow i tworzacy plik PDF
@@ -53,7 +56,7 @@ Partial Module SettingsExporter
                 System.IO.Directory.CreateDirectory(BasePath & "Pro_LIPS_Tmp\")
             End If
             '3.2. Rysowanie Paska Kontrolnego
-            If System.IO.Directory.GetFiles(BasePath & "Pro_LIPS_Tmp\", "*.pdf").Length = 0 Then
+            If Not File.Exists(BasePath & "Pro_LIPS_Tmp\" & "Pl.pdf") Then
                 ' Make a Document object.
                 ' Create the colors.
                 Dim document As New ceTe.DynamicPDF.Document()
@@ -104,8 +107,7 @@ Partial Module SettingsExporter
 
     ''' <summary>
     ''' Makes sure Sklp_LP_Zbs.pdf exists, then stores its first page's width and height.
-    ''' IsPrintingInProgress ends True only if that page has a positive size or an unrecognised
-    ''' error occurs.
+    ''' IsPrintingInProgress ends True only if that page has a positive size.
     ''' </summary>
     Public Sub ValidateFirstTemplate()
         System.Windows.Forms.Cursor.Current = System.Windows.Forms.Cursors.WaitCursor
@@ -181,7 +183,8 @@ Partial Module SettingsExporter
                 End If
             Catch ex As Exception
                 ' Only messages starting with "invalid", in any letter case, count as a damaged
-                ' file. Other errors are dropped and leave the flag True.
+                ' file. Any error clears the flag.
+                App.Geometry.ImpositionState.IsPrintingInProgress = False
                 If Left(ex.Message, 7).ToLower = "invalid" Then
                     ShowMessageDialog(My.Resources.ResourceStrings.txtPlik & " <" & BasePath _
             & "Sklp_LP_Zbs.pdf" & "> " & My.Resources.ResourceStrings.txt_Plik_uszkodzony1,
@@ -255,8 +258,9 @@ Partial Module SettingsExporter
                     End If
                 End If
             Catch ex2 As Exception
-                ' As for the first template, only "invalid" messages clear the flag; other errors
-                ' leave it True.
+                ' As for the first template, only "invalid" messages show the damaged-file
+                ' warning; any error clears the flag.
+                App.Geometry.ImpositionState.HasUnsavedChanges = False
                 If Left(ex2.Message, 7).ToLower = "invalid" Then
                     ShowMessageDialog(My.Resources.ResourceStrings.txtPlik & " <" & BasePath _
                   & "Arch.pdf" & "> " & My.Resources.ResourceStrings.txt_Plik_uszkodzony1,
