@@ -424,7 +424,7 @@ Module SheetRearranger
                     Next wierszX
                     For wierszX = 1 To App.Geometry.ImpositionState.PlateColumnsCount
                         For kolX = (App.Geometry.ImpositionState.PlateCopies / 2 + 1) To App.Geometry.ImpositionState.PlateCopies
-                            App.Geometry.ImpositionState.FoldMarkFlagGrid(wierszX, kolX - App.Geometry.ImpositionState.PlateCopies / 2, strona - 1, 0) = App.Geometry.ImpositionState.SideIndexGrid(wierszX, kolX, strona, 0)
+                            App.Geometry.ImpositionState.FoldMarkFlagGrid(wierszX, kolX, strona - 1, 0) = App.Geometry.ImpositionState.SideIndexGrid(wierszX, kolX - App.Geometry.ImpositionState.PlateCopies / 2, strona, 0)
                         Next kolX
                     Next wierszX
                     tryb_calosc_nowy_stary = True
