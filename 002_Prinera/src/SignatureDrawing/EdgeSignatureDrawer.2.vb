@@ -88,7 +88,7 @@ Partial Module EdgeSignatureDrawer
             If Znaczniki_Sygnatura.sb_NumerowanieSygnatur.Value Then
                 If mirrored Then
                     If angle = 180 Then
-                        Dim NumerSygnaturyDruk As New Label(signatureNumber, (SygnaturyLewa - 1) * SettingsExporter.UnitScale, (SygnaturyGora + offsetY + Grubosc_ramki / 2) * SettingsExporter.UnitScale + 50, 100, 100, Form_Glowna.MyFontNormalH, Grubosc_ramki * SettingsExporter.UnitScale, TextAlign.Center, markColor)
+                        Dim NumerSygnaturyDruk As New Label(signatureNumber, (SygnaturyLewa + offsetX - 1) * SettingsExporter.UnitScale, (SygnaturyGora + offsetY + Grubosc_ramki / 2) * SettingsExporter.UnitScale + 50, 100, 100, Form_Glowna.MyFontNormalH, Grubosc_ramki * SettingsExporter.UnitScale, TextAlign.Center, markColor)
                         NumerSygnaturyDruk.Angle = 180
                         NumerSygnaturyDruk.VAlign = VAlign.Center
                         ImpositionState.SourcePage.Elements.Add(NumerSygnaturyDruk)
@@ -96,7 +96,7 @@ Partial Module EdgeSignatureDrawer
                     If angle = 0 Then
                         ' Offsetting by half the 100-unit box height centres the text on the
                         ' mark's centre line.
-                        Dim NumerSygnaturyDruk As New Label(signatureNumber, (SygnaturyLewa - 1) * SettingsExporter.UnitScale - 100, (SygnaturyGora + offsetY + Grubosc_ramki / 2) * SettingsExporter.UnitScale - 50, 100, 100, Form_Glowna.MyFontNormalH, Grubosc_ramki * SettingsExporter.UnitScale, TextAlign.Right, markColor)
+                        Dim NumerSygnaturyDruk As New Label(signatureNumber, (SygnaturyLewa + offsetX - 1) * SettingsExporter.UnitScale - 100, (SygnaturyGora + offsetY + Grubosc_ramki / 2) * SettingsExporter.UnitScale - 50, 100, 100, Form_Glowna.MyFontNormalH, Grubosc_ramki * SettingsExporter.UnitScale, TextAlign.Right, markColor)
                         NumerSygnaturyDruk.Angle = 0
                         NumerSygnaturyDruk.VAlign = VAlign.Center
                         ImpositionState.SourcePage.Elements.Add(NumerSygnaturyDruk)
@@ -104,13 +104,13 @@ Partial Module EdgeSignatureDrawer
                 End If
                 If Not mirrored Then
                     If angle = 0 Then
-                        Dim NumerSygnaturyDruk As New Label(signatureNumber, (SygnaturyLewa + SygnaturyDlugosc + 1) * SettingsExporter.UnitScale, (SygnaturyGora + offsetY + Grubosc_ramki / 2) * SettingsExporter.UnitScale - 50, 100, 100, Form_Glowna.MyFontNormalH, Grubosc_ramki * SettingsExporter.UnitScale, TextAlign.Center, markColor)
+                        Dim NumerSygnaturyDruk As New Label(signatureNumber, (SygnaturyLewa + offsetX + SygnaturyDlugosc + 1) * SettingsExporter.UnitScale, (SygnaturyGora + offsetY + Grubosc_ramki / 2) * SettingsExporter.UnitScale - 50, 100, 100, Form_Glowna.MyFontNormalH, Grubosc_ramki * SettingsExporter.UnitScale, TextAlign.Center, markColor)
                         NumerSygnaturyDruk.Angle = 0
                         NumerSygnaturyDruk.VAlign = VAlign.Center
                         ImpositionState.SourcePage.Elements.Add(NumerSygnaturyDruk)
                     End If
                     If angle = 180 Then
-                        Dim NumerSygnaturyDruk As New Label(signatureNumber, (SygnaturyLewa + SygnaturyDlugosc + 1) * SettingsExporter.UnitScale + 100, (SygnaturyGora + offsetY + Grubosc_ramki / 2) * SettingsExporter.UnitScale + 50, 100, 100, Form_Glowna.MyFontNormalH, Grubosc_ramki * SettingsExporter.UnitScale, TextAlign.Right, markColor)
+                        Dim NumerSygnaturyDruk As New Label(signatureNumber, (SygnaturyLewa + offsetX + SygnaturyDlugosc + 1) * SettingsExporter.UnitScale + 100, (SygnaturyGora + offsetY + Grubosc_ramki / 2) * SettingsExporter.UnitScale + 50, 100, 100, Form_Glowna.MyFontNormalH, Grubosc_ramki * SettingsExporter.UnitScale, TextAlign.Right, markColor)
                         NumerSygnaturyDruk.Angle = 180
                         NumerSygnaturyDruk.VAlign = VAlign.Center
                         ImpositionState.SourcePage.Elements.Add(NumerSygnaturyDruk)
