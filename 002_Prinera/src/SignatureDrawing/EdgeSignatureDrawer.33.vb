@@ -57,21 +57,22 @@ Partial Module EdgeSignatureDrawer
                     ' marka lewa nie ma Sygnatury
                     DrawSignatureMark((d - 1) * 2 + 2, e * 2 + i, 1, 1, True, Znaczniki_Sygnatura.SignatureSource, 0, 0, 270)
                 End If
-                ' On the last item the rectangle moves left by i, not by ExtraSheets. With d =
-                ' ItemCount = 4 it lands in column 8 when i = 0 and in column 7 when i = 1.
+                ' On the last item the rectangle moves left by ExtraSheets, as the stripes do. With
+                ' d = ItemCount = 4 it lands in column 8 when ExtraSheets = 0 and in column 7 when
+                ' ExtraSheets = 1.
                 If d = LayoutCalculator.ItemCount Then
                     'marka prawa
-                    DrawSignatureMark((d - 1) * 2 + 2 - i, e * 2 + i, 1, 1, True, Znaczniki_Sygnatura.SignatureSource, 0, 0, 270)
+                    DrawSignatureMark((d - 1) * 2 + 2 - LayoutCalculator.ExtraSheets, e * 2 + i, 1, 1, True, Znaczniki_Sygnatura.SignatureSource, 0, 0, 270)
                 End If
             End If
             If Form_Glowna.rm_Marki.Symbol = Form_Glowna.BrandC.Symbol Then
                 If d < LayoutCalculator.ItemCount Then
                     DrawSignatureMark((d - 1) * 2 + 2, e * 2 + i, 3, 2, False, Znaczniki_Sygnatura.SignatureSource, 0, 0, 270)
                 End If
-                ' The shift by i on the last item is the same as for BrandB; only the brand
-                ' arguments change.
+                ' The shift by ExtraSheets on the last item is the same as for BrandB; only the
+                ' brand arguments change.
                 If d = LayoutCalculator.ItemCount Then
-                    DrawSignatureMark((d - 1) * 2 + 2 - i, e * 2 + i, 3, 2, False, Znaczniki_Sygnatura.SignatureSource, 0, 0, 270)
+                    DrawSignatureMark((d - 1) * 2 + 2 - LayoutCalculator.ExtraSheets, e * 2 + i, 3, 2, False, Znaczniki_Sygnatura.SignatureSource, 0, 0, 270)
                 End If
             End If
         End If
@@ -162,7 +163,7 @@ Partial Module EdgeSignatureDrawer
                         End If
                     End If
                     ' For the last item every stripe and notch column moves left by ExtraSheets,
-                    ' not by i as the rectangle mark does. With d = ItemCount = 4 and ExtraSheets
+                    ' as the rectangle mark does. With d = ItemCount = 4 and ExtraSheets
                     ' = 1 the two columns become 6 and 7 instead of 7 and 8. With ExtraSheets = 0
                     ' they stay at 7 and 8.
                     If d = LayoutCalculator.ItemCount Then
