@@ -46,7 +46,7 @@ Partial Module EdgeSignatureDrawer
 
             If RodzajSygnatury = StringTable.StringTable.LookupString(77252) Then
                 'kreski do wyciecia
-                Call AddSignatureMarks(iloscWkladow, iloscArkuszy, 4, 1, True, Ui.AppServices.Forms.Znaczniki_Sygnatura.SignatureSource, 0, 0, 180)
+                Call DrawStripRectangle(4, 1, 0)
                 Call AddSignatureMarks(iloscWkladow, iloscArkuszy, 4, 1, True, Ui.AppServices.Forms.Znaczniki_Sygnatura.SignatureSource, 0, 0, 180)
             End If
 
