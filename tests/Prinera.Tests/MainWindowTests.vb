@@ -126,4 +126,23 @@ Public Class MainWindowTests
         g.Close()
     End Sub
 
+    ' The output paper series dialog: a B first size wider than twice its height keeps OK off,
+    ' also after the A size is then changed to a valid one.
+    <Fact>
+    Public Sub OutputPaperSeriesKeepsOkOffWhileTheBSizeIsTooWide()
+        Dim f = AppServices.Forms.Form_PapieryWyjscioweKreator
+        f.Show()
+        Dim okEnabled As Boolean
+        Try
+            f.Nud_B1Wys.Value = 200
+            f.Nud_B1Szer.Value = 500
+            f.Nud_A1Wys.Value = 300
+            f.Nud_A1Szer.Value = 400
+            okEnabled = f.btn_OK.Enabled
+        Finally
+            f.Close()
+        End Try
+        Assert.False(okEnabled)
+    End Sub
+
 End Class
