@@ -145,4 +145,48 @@ Public Class MainWindowTests
         Assert.False(okEnabled)
     End Sub
 
+    ' The even/odd shift dialog (ButtonX1): opened with the even shift set on its own, then
+    ' cancelled after the switch is turned off and the odd shift changed. The shifts it opened
+    ' with come back.
+    <Fact>
+    Public Sub CancelledShiftDialogRestoresTheIndependentEvenShift()
+        Dim g = AppServices.Forms.Form_Glowna
+        Dim f = AppServices.Forms.Form_PrzesuniecieLP_na_plycie
+        Dim click = Sub() GetType(Control).GetMethod("OnClick", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(g.ButtonX1, {EventArgs.Empty})
+        Dim pending As Action = Nothing
+        Dim shifts As String() = Nothing
+        Dim drive As EventHandler =
+            Sub()
+                If pending IsNot Nothing AndAlso f.Visible Then
+                    Dim act = pending
+                    pending = Nothing
+                    act()
+                End If
+            End Sub
+        AddHandler Application.Idle, drive
+        Try
+            pending = Sub()
+                          f.sb_ParzystaNiezaleznieOD.Value = True
+                          f.nud_PP.Value = 3
+                          f.nud_PNP.Value = 1
+                          f.btn_OK.PerformClick()
+                      End Sub
+            click()
+            pending = Sub()
+                          f.sb_ParzystaNiezaleznieOD.Value = False
+                          f.nud_PNP.Value = 2
+                          f.btn_Anuluj.PerformClick()
+                      End Sub
+            click()
+            shifts = {CStr(f.sb_ParzystaNiezaleznieOD.Value), CStr(f.nud_PP.Value), CStr(f.nud_PNP.Value)}
+        Finally
+            RemoveHandler Application.Idle, drive
+            ' Back to the shifts a new window starts with, for the tests that follow.
+            f.sb_ParzystaNiezaleznieOD.Value = False
+            f.nud_PNP.Value = 0
+            f.nud_PP.Value = 0
+        End Try
+        Assert.Equal({"True", "3", "1"}, shifts)
+    End Sub
+
 End Class
