@@ -369,10 +369,14 @@ Partial Public Class Form_PasekWykonaj
             End If
 
             ' IsRotated is cleared at the start and can only be set by the calls above. When it is
-            ' set, the page is dropped and the method returns at once: no later side, save or
-            ' margin restore runs in this call.
+            ' set, the page is dropped, the margins are restored and the method returns: no later
+            ' side or save runs in this call.
             If ImpositionState.IsRotated Then
                 ImpositionState.SourcePage = Nothing
+                My.Settings.MarginesLewy = MarginesyTMP1
+                My.Settings.MarginesPrawy = MarginesyTMP2
+                My.Settings.MarginesGorny = MarginesyTMP3
+                My.Settings.MarginesDolny = MarginesyTMP4
 
                 Exit Sub
             End If
