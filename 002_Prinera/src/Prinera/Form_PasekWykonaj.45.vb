@@ -33,6 +33,13 @@ Partial Public Class Form_PasekWykonaj
         Dim Strona_y_zapas As Single = 0
         Dim obrot_zapas As Integer = 0
 
+        ' obrot is reduced only once, so 360 to 719 map into 0 to 359. Only 0, 90, 180 and 270
+        ' have margin and placement branches. Any other angle leaves _floatOffsetB and
+        ' _floatOffsetC as the previous call set them.
+        If obrot >= 360 Then
+            obrot -= 360
+        End If
+
         ' Turned cells swap the pitch axes. Any other angle value leaves both pitches at 0.
         If obrot = 0 Or obrot = 180 Then
             Strona_x_zapas = ImpositionState.GuideOffsetG
@@ -273,13 +280,6 @@ Partial Public Class Form_PasekWykonaj
                 SettingsExporter.RowGap = Strona_y_zapas
                 SettingsExporter.ColumnGap = Strona_x_zapas
             End If
-        End If
-
-        ' obrot is reduced only once, so 360 to 719 map into 0 to 359. Only 0, 90, 180 and 270
-        ' have margin and placement branches. Any other angle leaves _floatOffsetB and
-        ' _floatOffsetC as the previous call set them.
-        If obrot >= 360 Then
-            obrot -= 360
         End If
 
         Dim dodatek_gora As Integer = 0
