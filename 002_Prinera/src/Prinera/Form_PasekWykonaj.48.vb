@@ -19,6 +19,12 @@ Namespace Prinera
         Sub Umiesc_Strone_Na_arkuszu_I(wywolanie As String, Strona_arkusza As Integer, ByVal Strona As Integer, plik_pdf As String, wiersz As Integer, kolumna As Integer, ByVal obrot As Integer)
 
 
+            ' Angles are folded below 360 first, so the bleed mapping and clip sizes, which test
+            ' just 0, 90, 180 and 270, see 360 as 0.
+            If obrot >= 360 Then
+                obrot -= 360
+            End If
+
             ' Read once; every placement formula adds these two offsets to the anchor.
             Dim pola_marginesy_przesuniecie_x As Single = ImpositionState.CropOffsetLeft
             Dim pola_marginesy_przesuniecie_y As Single = ImpositionState.ExtraOffsetTop
@@ -552,14 +558,6 @@ Namespace Prinera
                 End If
             End If
 
-
-            ' Angles are folded below 360 only here, after the bleed mapping and clip sizes, which
-            ' test just 0, 90, 180 and 270. An angle of 360 therefore gets zero bleeds and leaves
-            ' the four ImpositionState clip sizes as the previous call set them. From here on it
-            ' is treated as 0.
-            If obrot >= 360 Then
-                obrot -= 360
-            End If
 
             Dim gorny, dolny, lewy, prawy As Integer
 
