@@ -102,7 +102,7 @@ Partial Public Class Form_PasekWykonaj
                 If AppServices.Forms.Znaczniki_UCHIDA.UCHIDA_1el_DI_H1_ml(SettingsExporter.ConfigRevision) Then
                     ' The start is measured back from PaddingLeft, so margins and the bottom bar
                     ' are subtracted here rather than added.
-                    MarkOriginY = SettingsExporter.PaddingLeft - (My.Settings.MarginesGorny + ImpositionState.SheetOffsetY + Spad) - CSng(AppServices.Forms.Znaczniki_UCHIDA.UCHIDA_1el_DI_H_value(SettingsExporter.ConfigRevision))
+                    MarkOriginY = SettingsExporter.PaddingLeft - (My.Settings.MarginesDolny + ImpositionState.SheetOffsetY + Spad) - CSng(AppServices.Forms.Znaczniki_UCHIDA.UCHIDA_1el_DI_H_value(SettingsExporter.ConfigRevision))
                     If AppServices.Forms.Form_Glowna.ButtonX_ZnacznikiMarginesy.Checked = True Then
                         MarkOriginY = MarkOriginY - (ImpositionState.MarkOffsetMargin)
                     End If
