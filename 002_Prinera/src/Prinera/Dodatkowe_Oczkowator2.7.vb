@@ -36,7 +36,7 @@ Partial Public Class Dodatkowe_Oczkowator2
         If _contourShade = True Then
             Dim km As New CmykColor(_contourRed / 100, _contourGreen / 100, _contourBlue / 100, _contourAlpha / 100)
             Dim si As New SpotColorInk(_contourColorName, km)
-            kolorOczekaZielony = New SpotColor(_contourTint, si)
+            kolorOczekaZielony = New SpotColor(_contourTint / 100, si)
             If _contourColorName = "Kolor dodatkowy o zmiennej nazwie" Then kolorOczekaZielony = New SpotColor(100, ImpositionState.CutMarkInk)
         End If
 
