@@ -166,6 +166,7 @@ Public Class Znaczniki_Brutto
 	Private Sub nud_ZnacznikiBruttoDlugoscLP_ValueChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles nud_ZnacznikiBruttoDlugoscLP.ValueChanged
 
 
+		Dim hadFocus As Boolean = nud_ZnacznikiBruttoDlugoscLP.ContainsFocus
 		nud_ZnacznikiBruttoDlugoscLP.Enabled = False
 
 		' When linked, setting GD fires GD's handler, which recalculates and redraws, so this
@@ -183,16 +184,19 @@ Public Class Znaczniki_Brutto
 		If sb_LPrGD.Value Then nud_ZnacznikiBruttoDlugoscGD.Enabled = False
 
 		nud_ZnacznikiBruttoDlugoscLP.Enabled = True
+		If hadFocus Then nud_ZnacznikiBruttoDlugoscLP.Focus()
 
 	End Sub
 
 	Private Sub nud_ZnacznikiBruttoGrubosc_ValueChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles nud_ZnacznikiBruttoGrubosc.ValueChanged
 
+		Dim hadFocus As Boolean = nud_ZnacznikiBruttoGrubosc.ContainsFocus
 		nud_ZnacznikiBruttoGrubosc.Enabled = False
 
 		AppServices.Forms.Form_Glowna.Rysuj_ctp(False)
 
 		nud_ZnacznikiBruttoGrubosc.Enabled = True
+		If hadFocus Then nud_ZnacznikiBruttoGrubosc.Focus()
 
 	End Sub
 
@@ -204,12 +208,14 @@ Public Class Znaczniki_Brutto
 
 	Private Sub nud_ZnacznikiBruttoDlugoscGD_ValueChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles nud_ZnacznikiBruttoDlugoscGD.ValueChanged
 
+		Dim hadFocus As Boolean = nud_ZnacznikiBruttoDlugoscGD.ContainsFocus
 		nud_ZnacznikiBruttoDlugoscGD.Enabled = False
 
 		SettingsExporter.RecalculateLabelLayout()
 		AppServices.Forms.Form_Glowna.Rysuj_ctp(False)
 
 		nud_ZnacznikiBruttoDlugoscGD.Enabled = True
+		If hadFocus Then nud_ZnacznikiBruttoDlugoscGD.Focus()
 
 	End Sub
 
