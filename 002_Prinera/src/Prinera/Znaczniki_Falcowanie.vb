@@ -129,17 +129,21 @@ Public Class Znaczniki_Falcowanie
 
     Private Sub nud_ZnacznikFalcowanie_ValueChanged(sender As Object, e As EventArgs) Handles nud_ZnacznikFalcowanieDlugosc.ValueChanged
 
+        Dim hadFocus As Boolean = nud_ZnacznikFalcowanieDlugosc.ContainsFocus
         nud_ZnacznikFalcowanieDlugosc.Enabled = False
         Form_Glowna.Rysuj_ctp(False)
         nud_ZnacznikFalcowanieDlugosc.Enabled = True
+        If hadFocus Then nud_ZnacznikFalcowanieDlugosc.Focus()
 
     End Sub
 
     Private Sub nud_ZnacznikFalcowanieGrubosc_ValueChanged(sender As Object, e As EventArgs) Handles nud_ZnacznikFalcowanieGrubosc.ValueChanged
 
+        Dim hadFocus As Boolean = nud_ZnacznikFalcowanieGrubosc.ContainsFocus
         nud_ZnacznikFalcowanieGrubosc.Enabled = False
         Form_Glowna.Rysuj_ctp(False)
         nud_ZnacznikFalcowanieGrubosc.Enabled = True
+        If hadFocus Then nud_ZnacznikFalcowanieGrubosc.Focus()
 
     End Sub
 
