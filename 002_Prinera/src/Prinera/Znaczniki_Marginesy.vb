@@ -199,6 +199,7 @@ Partial Public Class Znaczniki_Marginesy
     ''' is the largest bleed on the active tab, or only the first field when bleeds are set equal.
     ''' </summary>
     Private Sub nud_OdstepDodatkowy_nud_ValueChanged(ByVal sender As Object, ByVal e As EventArgs) Handles nud_OdstepDodatkowy_nud.ValueChanged
+        Dim hadFocus As Boolean = Me.nud_OdstepDodatkowy_nud.ContainsFocus
         Me.nud_OdstepDodatkowy_nud.Enabled = False
         Dim wMax As Single = 0
         If SettingsExporter.ActiveSourceTab = StringTable.StringTable.LookupString(71346) Then
@@ -244,6 +245,7 @@ Partial Public Class Znaczniki_Marginesy
         SettingsExporter.RecalculateLabelLayout()
         AppServices.Forms.Form_Glowna.Rysuj_ctp(False)
         Me.nud_OdstepDodatkowy_nud.Enabled = True
+        If hadFocus Then Me.nud_OdstepDodatkowy_nud.Focus()
         Refresh()
     End Sub
 
