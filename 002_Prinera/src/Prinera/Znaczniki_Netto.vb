@@ -169,6 +169,7 @@ Public Class Znaczniki_Netto
     End Sub
 
     Private Sub nud_ZnacznikiNettoDlugoscLP_ValueChanged(sender As Object, e As EventArgs) Handles nud_ZnacznikiNettoDlugoscLP.ValueChanged
+        Dim hadFocus As Boolean = nud_ZnacznikiNettoDlugoscLP.ContainsFocus
         nud_ZnacznikiNettoDlugoscLP.Enabled = False
         ' When linked, the redraw happens in GD's handler. That handler re-enables GD, so it is
         ' disabled again below.
@@ -180,6 +181,7 @@ Public Class Znaczniki_Netto
         End If
         If sb_LPrGD.Value = True Then nud_ZnacznikiNettoDlugoscGD.Enabled = False
         nud_ZnacznikiNettoDlugoscLP.Enabled = True
+        If hadFocus Then nud_ZnacznikiNettoDlugoscLP.Focus()
 
     End Sub
 
@@ -197,16 +199,20 @@ Public Class Znaczniki_Netto
     End Sub
 
     Private Sub nud_ZnacznikiNettoGrubosc_ValueChanged(sender As Object, e As EventArgs) Handles nud_ZnacznikiNettoGrubosc.ValueChanged
+        Dim hadFocus As Boolean = nud_ZnacznikiNettoGrubosc.ContainsFocus
         nud_ZnacznikiNettoGrubosc.Enabled = False
         AppServices.Forms.Form_Glowna.Rysuj_ctp(False)
         nud_ZnacznikiNettoGrubosc.Enabled = True
+        If hadFocus Then nud_ZnacznikiNettoGrubosc.Focus()
     End Sub
 
     Private Sub nud_ZnacznikiNettoDlugoscGD_ValueChanged(sender As Object, e As EventArgs) Handles nud_ZnacznikiNettoDlugoscGD.ValueChanged
+        Dim hadFocus As Boolean = nud_ZnacznikiNettoDlugoscGD.ContainsFocus
         nud_ZnacznikiNettoDlugoscGD.Enabled = False
         SettingsExporter.RecalculateLabelLayout()
         AppServices.Forms.Form_Glowna.Rysuj_ctp(False)
         nud_ZnacznikiNettoDlugoscGD.Enabled = True
+        If hadFocus Then nud_ZnacznikiNettoDlugoscGD.Focus()
     End Sub
 
     Private Sub sb_LPrGD_ValueChanged(sender As Object, e As EventArgs) Handles sb_LPrGD.ValueChanged
@@ -239,9 +245,11 @@ Public Class Znaczniki_Netto
     End Sub
 
     Private Sub nud_NettoDlugoscKreskiNaroznej_ValueChanged(sender As Object, e As EventArgs) Handles nud_NettoDlugoscKreskiNaroznej.ValueChanged
+        Dim hadFocus As Boolean = nud_NettoDlugoscKreskiNaroznej.ContainsFocus
         nud_NettoDlugoscKreskiNaroznej.Enabled = False
         AppServices.Forms.Form_Glowna.Rysuj_ctp(False)
         nud_NettoDlugoscKreskiNaroznej.Enabled = True
+        If hadFocus Then nud_NettoDlugoscKreskiNaroznej.Focus()
     End Sub
 
     Private Sub chb_NettoNaroznikPG_CheckedChanged(sender As Object, e As EventArgs) Handles chb_NettoNaroznikPG.CheckedChanged, chb_NettoNaroznikPD.CheckedChanged, chb_NettoNaroznikLG.CheckedChanged, chb_NettoNaroznikLD.CheckedChanged
