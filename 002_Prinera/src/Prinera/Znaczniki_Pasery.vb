@@ -155,12 +155,15 @@ Public Class Znaczniki_Pasery
     Private Sub nud_PaserySrednica_ValueChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles nud_PaserySrednica.ValueChanged
         ' The control is disabled while the layout and the preview are redrawn, then enabled
         ' again.
+        Dim hadFocus As Boolean = nud_PaserySrednica.ContainsFocus
         nud_PaserySrednica.Enabled = False
         SettingsExporter.RecalculateLabelLayout()
         Form_Glowna.Rysuj_ctp(False)
         nud_PaserySrednica.Enabled = True
+        If hadFocus Then nud_PaserySrednica.Focus()
     End Sub
     Private Sub nud_PaseryBok_ValueChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles nud_PaseryLongBok.ValueChanged, nud_PaseryShortBok.ValueChanged
+        Dim hadFocus As Boolean = CType(sender, Control).ContainsFocus
         nud_PaseryShortBok.Enabled = False
         nud_PaseryLongBok.Enabled = False
         ' When both sides are zero, the corner-and-edge option is forced off and locked, and the
@@ -175,6 +178,7 @@ Public Class Znaczniki_Pasery
         Form_Glowna.Rysuj_ctp(False)
         nud_PaseryShortBok.Enabled = True
         nud_PaseryLongBok.Enabled = True
+        If hadFocus Then CType(sender, Control).Focus()
 
     End Sub
 
@@ -225,14 +229,18 @@ Public Class Znaczniki_Pasery
         End If
     End Sub
     Private Sub nud_OdlegloscPaserowWlasna_ValueChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles nud_OdlegloscPaserowWlasna.ValueChanged
+        Dim hadFocus As Boolean = nud_OdlegloscPaserowWlasna.ContainsFocus
         nud_OdlegloscPaserowWlasna.Enabled = False
         Form_Glowna.Rysuj_ctp(False)
         nud_OdlegloscPaserowWlasna.Enabled = True
+        If hadFocus Then nud_OdlegloscPaserowWlasna.Focus()
     End Sub
     Private Sub nud_PaseryGrubosc_ValueChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles nud_PaseryGrubosc.ValueChanged
+        Dim hadFocus As Boolean = nud_PaseryGrubosc.ContainsFocus
         nud_PaseryGrubosc.Enabled = False
         Form_Glowna.Rysuj_ctp(False)
         nud_PaseryGrubosc.Enabled = True
+        If hadFocus Then nud_PaseryGrubosc.Focus()
     End Sub
 End Class
 End Namespace
