@@ -14,6 +14,7 @@ Partial Class Znaczniki_Paski
 
         ' Both size inputs stay disabled until the layout is recalculated and the preview redrawn,
         ' so the user cannot start another change partway through.
+        Dim hadFocus As Boolean = CType(d, Control).ContainsFocus
         nud_Paski_SzerokoscKostki.Enabled = False
         nud_Paski_WysokoscKostki.Enabled = False
         nud_Paski_SzerokoscKostki.Value = nud_Paski_SzerokoscKostki.Value
@@ -26,10 +27,12 @@ Partial Class Znaczniki_Paski
 
         nud_Paski_SzerokoscKostki.Enabled = True
         nud_Paski_WysokoscKostki.Enabled = True
+        If hadFocus Then CType(d, Control).Focus()
     End Sub
 
     Private Sub OnZoneCountChanged(ByVal d As Object, ByVal e As System.EventArgs) Handles nud_IloscStref.ValueChanged
 
+        Dim hadFocus As Boolean = nud_IloscStref.ContainsFocus
         nud_IloscStref.Enabled = False
 
         SettingsExport.SettingsExporter.RecalculateLabelLayout()
@@ -37,6 +40,7 @@ Partial Class Znaczniki_Paski
         Ui.AppServices.Forms.Form_Glowna.Rysuj_ctp(False)
 
         nud_IloscStref.Enabled = True
+        If hadFocus Then nud_IloscStref.Focus()
     End Sub
 
     Private Sub OnRedrawRequested(d As Object, e As EventArgs) Handles SB_PaseknaWycince.ValueChanged
