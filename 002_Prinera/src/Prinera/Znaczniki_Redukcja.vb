@@ -141,6 +141,7 @@ Public Class Znaczniki_Redukcja
     Private Sub nud_RedukcjaGrubosc_ValueChanged(sender As Object, e As EventArgs) Handles nud_RedukcjaGrubosc.ValueChanged
         ' The control stays disabled while L6 is recalculated and the preview is redrawn, and is
         ' re-enabled at the end.
+        Dim hadFocus As Boolean = nud_RedukcjaGrubosc.ContainsFocus
         nud_RedukcjaGrubosc.Enabled = False
         If CInt(nud_IloscStron.Value) <> 0 And CInt(nud_IloscStron.Value) Mod 2 <> 1 And CInt(nud_IloscStron.Value) Mod 4 = 0 Then
             L6.Text = Math.Round(nud_RedukcjaGrubosc.Value * (CInt(nud_IloscStron.Value) \ 4 - 1) * nud_RedukcjaJakosc.Value, 2)
@@ -149,9 +150,11 @@ Public Class Znaczniki_Redukcja
         End If
         Form_Glowna.Rysuj_ctp(False)
         nud_RedukcjaGrubosc.Enabled = True
+        If hadFocus Then nud_RedukcjaGrubosc.Focus()
     End Sub
 
     Private Sub nud_RedukcjaJakosc_ValueChanged(sender As Object, e As EventArgs) Handles nud_RedukcjaJakosc.ValueChanged
+        Dim hadFocus As Boolean = nud_RedukcjaJakosc.ContainsFocus
         nud_RedukcjaJakosc.Enabled = False
         If CInt(nud_IloscStron.Value) <> 0 And CInt(nud_IloscStron.Value) Mod 2 <> 1 And CInt(nud_IloscStron.Value) Mod 4 = 0 Then
             L6.Text = Math.Round(nud_RedukcjaGrubosc.Value * (CInt(nud_IloscStron.Value) \ 4 - 1) * nud_RedukcjaJakosc.Value, 2)
@@ -160,6 +163,7 @@ Public Class Znaczniki_Redukcja
         End If
         Form_Glowna.Rysuj_ctp(False)
         nud_RedukcjaJakosc.Enabled = True
+        If hadFocus Then nud_RedukcjaJakosc.Focus()
     End Sub
 
     Private Sub sb_REDUKCJA_ValueChanged(sender As Object, e As EventArgs) Handles sb_REDUKCJA.ValueChanged
@@ -184,6 +188,7 @@ Public Class Znaczniki_Redukcja
     End Sub
 
     Private Sub nud_IloscStron_ValueChanged(sender As Object, e As EventArgs) Handles nud_IloscStron.ValueChanged
+        Dim hadFocus As Boolean = nud_IloscStron.ContainsFocus
         nud_IloscStron.Enabled = False
         If CInt(nud_IloscStron.Value) <> 0 And CInt(nud_IloscStron.Value) Mod 2 <> 1 And CInt(nud_IloscStron.Value) Mod 4 = 0 Then
             L6.Text = Math.Round(nud_RedukcjaGrubosc.Value * (CInt(nud_IloscStron.Value) \ 4 - 1) * nud_RedukcjaJakosc.Value, 2)
@@ -208,6 +213,7 @@ Public Class Znaczniki_Redukcja
 
         Form_Glowna.Rysuj_ctp(False)
         nud_IloscStron.Enabled = True
+        If hadFocus Then nud_IloscStron.Focus()
 
     End Sub
 
@@ -216,9 +222,11 @@ Public Class Znaczniki_Redukcja
     End Sub
 
     Private Sub nud_ValueChanged(sender As Object, w As EventArgs) Handles nud_RedukcjaReczna.ValueChanged
+        Dim hadFocus As Boolean = nud_RedukcjaReczna.ContainsFocus
         nud_RedukcjaReczna.Enabled = False
         Form_Glowna.Rysuj_ctp(False)
         nud_RedukcjaReczna.Enabled = True
+        If hadFocus Then nud_RedukcjaReczna.Focus()
     End Sub
 End Class
 End Namespace
