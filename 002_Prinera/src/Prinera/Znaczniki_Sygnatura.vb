@@ -185,27 +185,35 @@ Public Class Znaczniki_Sygnatura
     Private Sub SgUpDown_ValueChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles SgUpDown.ValueChanged
         ' Disabled only for the duration of the redraw; if Rysuj_ctp throws, the control stays
         ' disabled.
+        Dim hadFocus As Boolean = SgUpDown.ContainsFocus
         SgUpDown.Enabled = False
         Form_Glowna.Rysuj_ctp(False)
         SgUpDown.Enabled = True
+        If hadFocus Then SgUpDown.Focus()
     End Sub
 
     Private Sub nud_DlugoscSygnatury_ValueChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles nud_DlugoscSygnatury.ValueChanged
+        Dim hadFocus As Boolean = nud_DlugoscSygnatury.ContainsFocus
         nud_DlugoscSygnatury.Enabled = False
         Form_Glowna.Rysuj_ctp(False)
         nud_DlugoscSygnatury.Enabled = True
+        If hadFocus Then nud_DlugoscSygnatury.Focus()
     End Sub
 
     Private Sub nud_PoczatekSygnatury_ValueChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles nud_PoczatekSygnatury.ValueChanged
+        Dim hadFocus As Boolean = nud_PoczatekSygnatury.ContainsFocus
         nud_PoczatekSygnatury.Enabled = False
         Form_Glowna.Rysuj_ctp(False)
         nud_PoczatekSygnatury.Enabled = True
+        If hadFocus Then nud_PoczatekSygnatury.Focus()
     End Sub
 
     Private Sub nud_PasekKlejowy_ValueChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles nud_PasekKlejowy.ValueChanged
+        Dim hadFocus As Boolean = nud_PasekKlejowy.ContainsFocus
         nud_PasekKlejowy.Enabled = False
         Form_Glowna.Rysuj_ctp(False)
         nud_PasekKlejowy.Enabled = True
+        If hadFocus Then nud_PasekKlejowy.Focus()
     End Sub
 
     Private Sub sb_NumerowanieSygnatur_ValueChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles sb_NumerowanieSygnatur.ValueChanged
