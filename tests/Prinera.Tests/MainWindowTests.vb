@@ -189,4 +189,12 @@ Public Class MainWindowTests
         Assert.Equal({"True", "3", "1"}, shifts)
     End Sub
 
+    ' The strip dialog's template list, double-clicked while none of its templates is picked.
+    <Fact>
+    Public Sub DoubleClickOnTheStripTemplateListWithNothingPickedOpensNothing()
+        Dim p = AppServices.Forms.Znaczniki_Paski
+        p.ListBox1.SelectedIndex = -1
+        GetType(Control).GetMethod("OnMouseDoubleClick", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(p.ListBox1, {New MouseEventArgs(MouseButtons.Left, 2, 5, 5, 0)})
+    End Sub
+
 End Class
