@@ -197,4 +197,16 @@ Public Class MainWindowTests
         GetType(Control).GetMethod("OnMouseDoubleClick", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(p.ListBox1, {New MouseEventArgs(MouseButtons.Left, 2, 5, 5, 0)})
     End Sub
 
+    ' With the print-area marks switched on, a new vertical cut leaves the mark length locked.
+    <Fact>
+    Public Sub VerticalCutLeavesTheMarkLengthAsThePrintAreaSwitchSetIt()
+        Dim w = AppServices.Forms.Znaczniki_Wycinka
+        Dim cut = w.NUD_WycinkaPionowa
+        For Each marksOn In {True, False}
+            w.sb_ZnacznikPoleZadruku.Value = marksOn
+            cut.Value = If(cut.Value < cut.Maximum, cut.Value + 1, cut.Value - 1)
+            Assert.Equal(Not marksOn, w.nud_WycinkaZnacznikiDlugosc.Enabled)
+        Next
+    End Sub
+
 End Class
