@@ -22,10 +22,9 @@ Partial Module StripDrawer
         'paska krojcza
         For i = 1 To StripCount2
             DrawHorizontalRuler("5918", BaseX, CurrentY, Ui.AppServices.Forms.Form_PasekWykonaj.virt_BruttoH)
-            ' VB "/" divides as floating point, so this is true only when StripCount2 is even.
-            ' With 5 strips, i never equals 2.5 and no notch is drawn. The top notch also needs
-            ' XPosition above zero.
-            If i = StripCount2 / 2 And SettingsExport.SettingsExporter.XPosition > 0 Then
+            ' VB "\" divides as integers, so with 5 strips the notch follows strip 2, where the
+            ' layout puts the centre gap. The top notch also needs XPosition above zero.
+            If i = StripCount2 \ 2 And SettingsExport.SettingsExporter.XPosition > 0 Then
                 'GORNY notatnik
                 DrawHorizontalRuler("5918", BaseX, CurrentY, SettingsExport.SettingsExporter.XPosition)
             End If
@@ -50,15 +49,15 @@ Partial Module StripDrawer
     'DOL POD INDEKS
         DrawHorizontalRuler("5918", 0, CurrentY, BaseY + App.Geometry.ImpositionState.ScaleX + App.Geometry.ImpositionState.SheetOffsetX + App.Geometry.ImpositionState.SideMarginMarkLength + BottomMargin3)
         'paska krojcza
+        RightSpacing = CSng(Ui.AppServices.Forms.Form_Glowna.NUD_Sl_i.Value)
+        LeftSpacing = CSng(Ui.AppServices.Forms.Form_Glowna.NUD_Sl_i.Value)
         For i = 1 To StripCount2 - 1
-            RightSpacing = CSng(Ui.AppServices.Forms.Form_Glowna.NUD_Sl_i.Value)
-            LeftSpacing = CSng(Ui.AppServices.Forms.Form_Glowna.NUD_Sl_i.Value)
             ' Each bottom cut segment is the strip width less both gaps, for example 300 − 3 − 3 =
             ' 294. With the gap segment, each strip still spans 300.
             DrawHorizontalRuler("5918", BaseX, CurrentY, Ui.AppServices.Forms.Form_PasekWykonaj.virt_BruttoH - RightSpacing - LeftSpacing)
-            ' This uses the same even-only match as the top loop, but without the XPosition check.
+            ' This uses the same middle match as the top loop, but without the XPosition check.
             ' With XPosition 0, the middle gap is as wide as the others.
-            If i = StripCount2 / 2 Then
+            If i = StripCount2 \ 2 Then
                 'DOLNY notatnik
                 DrawHorizontalRuler("5918", BaseX, CurrentY, LeftSpacing + RightSpacing + SettingsExport.SettingsExporter.XPosition)
             Else
@@ -66,8 +65,7 @@ Partial Module StripDrawer
             End If
         Next
     ' The loop draws StripCount2 − 1 strips, and this draws the last one with no gap after it.
-    ' With StripCount2 of 1 or less, the loop is skipped and the spacings keep their module-level
-    ' values.
+    ' With StripCount2 of 1 or less, the loop is skipped and the spacings set before it are used.
     DrawHorizontalRuler("5918", BaseX, CurrentY, Ui.AppServices.Forms.Form_PasekWykonaj.virt_BruttoH - RightSpacing - LeftSpacing)
     'PASEK BOCZNY PRAWY
     DrawHorizontalRuler("5918", BaseX, CurrentY, RightSpacing + ExtraWidth + App.Geometry.ImpositionState.ScaleX + App.Geometry.ImpositionState.SheetOffsetX + App.Geometry.ImpositionState.SideMarginMarkLength)
