@@ -13,9 +13,9 @@ Partial Module StripDrawer
         DrawHorizontalRuler(StringTable.StringTable.LookupString(56918), 0, CurrentY, My.Settings.MarginesLewy + App.Geometry.ImpositionState.ScaleX + App.Geometry.ImpositionState.SheetOffsetX + App.Geometry.ImpositionState.SideMarginMarkLength)
         For Licznik = 1 To StripCount2
             DrawHorizontalRuler(StringTable.StringTable.LookupString(56918), BaseX, CurrentY, Ui.AppServices.Forms.Form_PasekWykonaj.virt_BruttoH)
-            ' / is floating-point division, so with an odd StripCount2 this never matches and no
-            ' middle mark is drawn. The extra mark also needs a positive XPosition.
-            If Licznik = StripCount2 / 2 And SettingsExport.SettingsExporter.XPosition > 0 Then
+            ' \ is integer division, so with an odd StripCount2 the middle mark follows strip
+            ' StripCount2 \ 2. The extra mark also needs a positive XPosition.
+            If Licznik = StripCount2 \ 2 And SettingsExport.SettingsExporter.XPosition > 0 Then
                 DrawHorizontalRuler(StringTable.StringTable.LookupString(56918), BaseX, CurrentY, SettingsExport.SettingsExporter.XPosition)
             End If
             ' T1 is the total gross height of all strips. For example, 4 strips of 100 give 400.
@@ -29,15 +29,14 @@ Partial Module StripDrawer
         If Ui.AppServices.Forms.Znaczniki_Paski.SB_PasekNaDole.Value = True And Ui.AppServices.Forms.Znaczniki_Paski.sb_PASKI.Value = True Then : CurrentY = CurrentY - SettingsExport.SettingsExporter.Opacity - Convert.ToSingle(Ui.AppServices.Forms.Znaczniki_Paski.nud_OdsuniecieBrodzikow.Value) : End If
         DrawHorizontalRuler(StringTable.StringTable.LookupString(56918), 0, CurrentY, My.Settings.MarginesLewy + App.Geometry.ImpositionState.ScaleX + App.Geometry.ImpositionState.SheetOffsetX + App.Geometry.ImpositionState.SideMarginMarkLength + BottomMargin3)
         ' Only StripCount2 - 1 strips are drawn here. The last one follows the loop, using the
-        ' spacing values left by the final pass. With one strip or fewer, those values stay from
-        ' the previous call.
+        ' spacing values set before it, also with one strip or fewer.
+        RightSpacing = Convert.ToSingle(Ui.AppServices.Forms.Form_Glowna.NUD_Sl_i.Value)
+        LeftSpacing = Convert.ToSingle(Ui.AppServices.Forms.Form_Glowna.NUD_Sl_i.Value)
         For Licznik = 1 To StripCount2 - 1
-            RightSpacing = Convert.ToSingle(Ui.AppServices.Forms.Form_Glowna.NUD_Sl_i.Value)
-            LeftSpacing = Convert.ToSingle(Ui.AppServices.Forms.Form_Glowna.NUD_Sl_i.Value)
             DrawHorizontalRuler(StringTable.StringTable.LookupString(56918), BaseX, CurrentY, Ui.AppServices.Forms.Form_PasekWykonaj.virt_BruttoH - RightSpacing - LeftSpacing)
             ' Unlike the top row, the middle mark here is drawn even when XPosition is zero or
             ' negative.
-            If Licznik = (StripCount2) / 2 Then
+            If Licznik = (StripCount2) \ 2 Then
                 DrawHorizontalRuler(StringTable.StringTable.LookupString(56918), BaseX, CurrentY, LeftSpacing + RightSpacing + SettingsExport.SettingsExporter.XPosition)
             Else
                 DrawHorizontalRuler(StringTable.StringTable.LookupString(56918), BaseX, CurrentY, LeftSpacing + RightSpacing)
