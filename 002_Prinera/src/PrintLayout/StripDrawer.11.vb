@@ -20,10 +20,10 @@ Partial Module StripDrawer
         For i = 1 To ImpositionState.PlateColumnsCount
             DrawHorizontalRuler(StringTable.StringTable.LookupString(56918), BaseX, CurrentY, SettingsExporter.SourceMatrix(i, d - 1))
             If ImpositionState.CellWidthGrid(i, d - 1) > 0 Then DrawHorizontalRuler(StringTable.StringTable.LookupString(56918), BaseX, CurrentY, ImpositionState.CellWidthGrid(i, d - 1))
-            ' PlateColumnsCount / 2 is a Double, so with an odd count (5 gives 2.5) no i matches
-            ' and these middle-column steps are skipped.
-            If i = ImpositionState.PlateColumnsCount / 2 And SettingsExporter.XPosition > 0 Then DrawHorizontalRuler(StringTable.StringTable.LookupString(56918), BaseX, CurrentY, SettingsExporter.XPosition)
-            If i = ImpositionState.PlateColumnsCount / 2 Then _indentWidth = BaseX - ImpositionState.CellWidthGrid(CInt(ImpositionState.PlateColumnsCount / 2), d - 1) - SettingsExporter.XPosition
+            ' PlateColumnsCount \ 2 is an integer division, so with an odd count (5 gives 2) these
+            ' middle-column steps follow column 2, where the layout places the XPosition gap.
+            If i = ImpositionState.PlateColumnsCount \ 2 And SettingsExporter.XPosition > 0 Then DrawHorizontalRuler(StringTable.StringTable.LookupString(56918), BaseX, CurrentY, SettingsExporter.XPosition)
+            If i = ImpositionState.PlateColumnsCount \ 2 Then _indentWidth = BaseX - ImpositionState.CellWidthGrid(ImpositionState.PlateColumnsCount \ 2, d - 1) - SettingsExporter.XPosition
             x0 = x0 + SettingsExporter.SourceMatrix(i, d - 1) + ImpositionState.CellWidthGrid(i, d - 1)
 
         Next
@@ -31,9 +31,9 @@ Partial Module StripDrawer
         DrawHorizontalRuler(StringTable.StringTable.LookupString(56918), BaseX, CurrentY, ExtraWidth + ImpositionState.ScaleX + ImpositionState.SheetOffsetX + ImpositionState.SideMarginMarkLength)
 
         DrawHorizontalRuler(StringTable.StringTable.LookupString(56918), BaseY + ImpositionState.ScaleX + ImpositionState.SheetOffsetX + ImpositionState.SideMarginMarkLength, CurrentY + 6, x0 + SettingsExporter.XPosition)
-        ' CInt rounds halves to even, so with 7 columns this reads column 4, while with 5 it reads
-        ' column 2.
-        If ImpositionState.CellWidthGrid(CInt(ImpositionState.PlateColumnsCount / 2), d - 1) > 0 And SettingsExporter.XPosition > 0 Then DrawHorizontalRuler(StringTable.StringTable.LookupString(56918), _indentWidth, CurrentY - 12, ImpositionState.CellWidthGrid(CInt(ImpositionState.PlateColumnsCount / 2), d - 1) + SettingsExporter.XPosition)
+        ' The same middle column that set _indentWidth above: 7 columns read column 3 and 5
+        ' read column 2.
+        If ImpositionState.CellWidthGrid(ImpositionState.PlateColumnsCount \ 2, d - 1) > 0 And SettingsExporter.XPosition > 0 Then DrawHorizontalRuler(StringTable.StringTable.LookupString(56918), _indentWidth, CurrentY - 12, ImpositionState.CellWidthGrid(ImpositionState.PlateColumnsCount \ 2, d - 1) + SettingsExporter.XPosition)
         ' The bottom strip is measured up from the adjusted paper height; when the bottom bar is
         ' on, it moves further up by the bar and the nudge spacing.
         CurrentY = BaseOffset + ImpositionState.PaperHeightAdjust - ImpositionState.SheetOffsetY - ImpositionState.PlateIndexC - 10 - 13
@@ -58,13 +58,18 @@ Partial Module StripDrawer
             If ImpositionState.CutMarkFlagGrid(i + 1, ImpositionState.PlateCopies, ImpositionState.ActiveSheetIndex, d - 1) = 270 Then LeftSpacing = My.Forms.Form_PasekWykonaj.NUD_Sg_i_Value
 
             DrawHorizontalRuler(StringTable.StringTable.LookupString(56918), BaseX, CurrentY, ImpositionState.ScaleGrid(i, d - 1))
-            If i = ImpositionState.PlateColumnsCount / 2 Then
+            If i = ImpositionState.PlateColumnsCount \ 2 Then
                 DrawHorizontalRuler(StringTable.StringTable.LookupString(56918), BaseX, CurrentY, LeftSpacing + RightSpacing + ImpositionState.CellWidthGrid(i, d - 1) + SettingsExporter.XPosition)
             Else
                 DrawHorizontalRuler(StringTable.StringTable.LookupString(56918), BaseX, CurrentY, LeftSpacing + RightSpacing + ImpositionState.CellWidthGrid(i, d - 1))
             End If
         Next
         DrawHorizontalRuler(StringTable.StringTable.LookupString(56918), BaseX, CurrentY, ImpositionState.ScaleGrid(ImpositionState.PlateColumnsCount, d - 1))
+        ' The last column's own rotation picks the spacing on its right, as in the loop.
+        If ImpositionState.CutMarkFlagGrid(ImpositionState.PlateColumnsCount, ImpositionState.PlateCopies, ImpositionState.ActiveSheetIndex, d - 1) = 0 Then RightSpacing = My.Forms.Form_PasekWykonaj.NUD_Sp_i_Value
+        If ImpositionState.CutMarkFlagGrid(ImpositionState.PlateColumnsCount, ImpositionState.PlateCopies, ImpositionState.ActiveSheetIndex, d - 1) = 180 Then RightSpacing = My.Forms.Form_PasekWykonaj.NUD_Sl_i_Value
+        If ImpositionState.CutMarkFlagGrid(ImpositionState.PlateColumnsCount, ImpositionState.PlateCopies, ImpositionState.ActiveSheetIndex, d - 1) = 90 Then RightSpacing = My.Forms.Form_PasekWykonaj.NUD_Sg_i_Value
+        If ImpositionState.CutMarkFlagGrid(ImpositionState.PlateColumnsCount, ImpositionState.PlateCopies, ImpositionState.ActiveSheetIndex, d - 1) = 270 Then RightSpacing = My.Forms.Form_PasekWykonaj.NUD_Sd_i_Value
         DrawHorizontalRuler(StringTable.StringTable.LookupString(56918), BaseX, CurrentY, RightSpacing + ImpositionState.CellWidthGrid(ImpositionState.PlateColumnsCount, d - 1) + ExtraWidth + ImpositionState.ScaleX + ImpositionState.SheetOffsetX + ImpositionState.SideMarginMarkLength)
 
         DrawHorizontalRuler(StringTable.StringTable.LookupString(56918), BaseY + ImpositionState.ScaleX + ImpositionState.SheetOffsetX + ImpositionState.SideMarginMarkLength + BottomMargin3, CurrentY + 6, x0 - BottomMargin3 - BottomMargin2 + SettingsExporter.XPosition)
