@@ -33,12 +33,12 @@ Namespace PrintLayout
                 End If
 
                 'Linia dziurowania w poziomie 2
-                If col = (ImpositionState.PlateColumnsCount / 2) And SettingsExporter.XPosition > 0 Then
+                If col = (ImpositionState.PlateColumnsCount \ 2) And SettingsExporter.XPosition > 0 Then
                     DrawHorizontalRuler(StringTable.StringTable.LookupString(56918), BaseX, CurrentY, SettingsExporter.XPosition)
                 End If
 
                 'Linie Lovs
-                If col = (ImpositionState.PlateColumnsCount / 2) Then _indentWidth = (BaseX - ImpositionState.CellWidthGrid(CInt(ImpositionState.PlateColumnsCount / 2), d - 1) - SettingsExporter.XPosition)
+                If col = (ImpositionState.PlateColumnsCount \ 2) Then _indentWidth = (BaseX - ImpositionState.CellWidthGrid(ImpositionState.PlateColumnsCount \ 2, d - 1) - SettingsExporter.XPosition)
                 '----Stałe---
                 Y = Y + SettingsExporter.SourceMatrix(col, d - 1) + ImpositionState.CellWidthGrid(col, d - 1)
             Next
@@ -48,8 +48,8 @@ Namespace PrintLayout
             DrawHorizontalRuler(StringTable.StringTable.LookupString(56918), My.Settings.MarginesLewy + ImpositionState.ScaleX + ImpositionState.SheetOffsetX + ImpositionState.SideMarginMarkLength, CurrentY + 6, Y + SettingsExporter.XPosition)
 
 
-            If ImpositionState.CellWidthGrid(CInt(ImpositionState.PlateColumnsCount / 2), d - 1) > 0 And SettingsExporter.XPosition > 0 Then
-                DrawHorizontalRuler(StringTable.StringTable.LookupString(56918), _indentWidth, CurrentY - 12, ImpositionState.CellWidthGrid(CInt(ImpositionState.PlateColumnsCount / 2), d - 1) + SettingsExporter.XPosition)
+            If ImpositionState.CellWidthGrid(ImpositionState.PlateColumnsCount \ 2, d - 1) > 0 And SettingsExporter.XPosition > 0 Then
+                DrawHorizontalRuler(StringTable.StringTable.LookupString(56918), _indentWidth, CurrentY - 12, ImpositionState.CellWidthGrid(ImpositionState.PlateColumnsCount \ 2, d - 1) + SettingsExporter.XPosition)
             End If
 
             ' The bottom line is measured back up from the paper height, so its offsets are
@@ -103,7 +103,7 @@ Namespace PrintLayout
                 End If
 
                 DrawHorizontalRuler(StringTable.StringTable.LookupString(56918), BaseX, CurrentY, ImpositionState.ScaleGrid(row, d - 1))
-                If row = (ImpositionState.PlateColumnsCount / 2) Then
+                If row = (ImpositionState.PlateColumnsCount \ 2) Then
                     DrawHorizontalRuler(StringTable.StringTable.LookupString(56918), BaseX, CurrentY, (LeftSpacing + RightSpacing + ImpositionState.CellWidthGrid(row, d - 1) + SettingsExporter.XPosition))
                 Else
                     DrawHorizontalRuler(StringTable.StringTable.LookupString(56918), BaseX, CurrentY, (LeftSpacing + RightSpacing + ImpositionState.CellWidthGrid(row, d - 1)))
@@ -111,8 +111,22 @@ Namespace PrintLayout
             Next
 
             DrawHorizontalRuler(StringTable.StringTable.LookupString(56918), BaseX, CurrentY, ImpositionState.ScaleGrid((ImpositionState.PlateColumnsCount), d - 1))
-            ' RightSpacing still holds the value from the last loop pass (row = count - 1). With a
-            ' single column the loop never runs, so it comes from an earlier call.
+            If ImpositionState.CutMarkFlagGrid(ImpositionState.PlateColumnsCount, ImpositionState.PlateCopies, ImpositionState.ActiveSheetIndex, d - 1) = 0 Then
+                RightSpacing = Form_PasekWykonaj.NUD_Sp_i_Value
+            End If
+
+            If ImpositionState.CutMarkFlagGrid(ImpositionState.PlateColumnsCount, ImpositionState.PlateCopies, ImpositionState.ActiveSheetIndex, d - 1) = 180 Then
+                RightSpacing = Form_PasekWykonaj.NUD_Sl_i_Value
+            End If
+
+            If ImpositionState.CutMarkFlagGrid(ImpositionState.PlateColumnsCount, ImpositionState.PlateCopies, ImpositionState.ActiveSheetIndex, d - 1) = 90 Then
+                RightSpacing = Form_PasekWykonaj.NUD_Sg_i_Value
+            End If
+
+            If ImpositionState.CutMarkFlagGrid(ImpositionState.PlateColumnsCount, ImpositionState.PlateCopies, ImpositionState.ActiveSheetIndex, d - 1) = 270 Then
+                RightSpacing = Form_PasekWykonaj.NUD_Sd_i_Value
+            End If
+            ' RightSpacing now holds the value set for the rotation of the last column.
             DrawHorizontalRuler(StringTable.StringTable.LookupString(56918), BaseX, CurrentY, RightSpacing + ImpositionState.CellWidthGrid((ImpositionState.PlateColumnsCount), d - 1) + My.Settings.MarginesPrawy + ImpositionState.ScaleX + ImpositionState.SheetOffsetX + ImpositionState.SideMarginMarkLength)
             DrawHorizontalRuler(StringTable.StringTable.LookupString(56918), My.Settings.MarginesLewy + ImpositionState.ScaleX + ImpositionState.SheetOffsetX + ImpositionState.SideMarginMarkLength + BottomMargin3, CurrentY + 6, Y - BottomMargin3 - BottomMargin2 + SettingsExporter.XPosition)
 
