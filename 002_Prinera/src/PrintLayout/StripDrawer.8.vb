@@ -20,9 +20,9 @@ Partial Module StripDrawer
 		End If
 		For D1 = 1 To StripCount
 			DrawVerticalRuler(StringTable.StringTable.LookupString(56918), BaseX, CurrentY, Ui.AppServices.Forms.Form_PasekWykonaj.virt_BruttoV)
-			' In VB, / gives a fractional result, so with an odd PlateCopies no pass matches and
-			' the extra StripHeightLimit ruler is never drawn.
-			If D1 = App.Geometry.ImpositionState.PlateCopies / 2 And SettingsExport.SettingsExporter.StripHeightLimit > 0 Then
+			' In VB, \ gives a whole result, so with an odd PlateCopies the extra StripHeightLimit
+			' ruler follows pass PlateCopies \ 2.
+			If D1 = App.Geometry.ImpositionState.PlateCopies \ 2 And SettingsExport.SettingsExporter.StripHeightLimit > 0 Then
 				DrawVerticalRuler(StringTable.StringTable.LookupString(56918), BaseX, CurrentY, SettingsExport.SettingsExporter.StripHeightLimit)
 			End If
 			Margines_Dolny = Margines_Dolny + Ui.AppServices.Forms.Form_PasekWykonaj.virt_BruttoV
@@ -50,19 +50,19 @@ Partial Module StripDrawer
 		' Each strip is shortened by both angle offsets and followed by a gap of their sum, so
 		' each pair still totals virt_BruttoV. For 100 with NUD_Sl_i at 3, that is 94 + 6. Only
 		' StripCount - 1 gaps are drawn, and the last strip follows the loop.
+		NextAngleOffset = Convert.ToSingle(Ui.AppServices.Forms.Form_Glowna.NUD_Sl_i.Value)
+		CurrentAngleOffset = Convert.ToSingle(Ui.AppServices.Forms.Form_Glowna.NUD_Sl_i.Value)
 		For D1 = 1 To StripCount - 1
-			NextAngleOffset = Convert.ToSingle(Ui.AppServices.Forms.Form_Glowna.NUD_Sl_i.Value)
-			CurrentAngleOffset = Convert.ToSingle(Ui.AppServices.Forms.Form_Glowna.NUD_Sl_i.Value)
 			DrawVerticalRuler(StringTable.StringTable.LookupString(56918), BaseX, CurrentY, Ui.AppServices.Forms.Form_PasekWykonaj.virt_BruttoV - NextAngleOffset - CurrentAngleOffset)
-			' With an odd StripCount no pass matches, so StripHeightLimit is added to no gap.
-			If D1 = StripCount / 2 Then
+			' With an odd StripCount the gap after strip StripCount \ 2 carries StripHeightLimit.
+			If D1 = StripCount \ 2 Then
 				DrawVerticalRuler(StringTable.StringTable.LookupString(56918), BaseX, CurrentY, NextAngleOffset + CurrentAngleOffset + SettingsExport.SettingsExporter.StripHeightLimit)
 			Else
 				DrawVerticalRuler(StringTable.StringTable.LookupString(56918), BaseX, CurrentY, CurrentAngleOffset + NextAngleOffset)
 			End If
 		Next D1
-		' Uses the offsets left by the last loop pass. If StripCount is 1 or less, the loop never
-		' runs and the fields keep whatever values they held before.
+		' Uses the offsets set before the loop, also when StripCount is 1 or less and the loop
+		' never runs.
 		DrawVerticalRuler(StringTable.StringTable.LookupString(56918), BaseX, CurrentY, Ui.AppServices.Forms.Form_PasekWykonaj.virt_BruttoV - NextAngleOffset - CurrentAngleOffset)
 		If Ui.AppServices.Forms.Znaczniki_Paski.SB_PasekNaDole.Value And Ui.AppServices.Forms.Znaczniki_Paski.sb_PASKI.Value Then
 			' The bottom side adds PlateIndexC where the top side adds PlateIndexB.
