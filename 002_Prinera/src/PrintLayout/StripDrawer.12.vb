@@ -24,9 +24,9 @@ Partial Module StripDrawer
 
         For i As Integer = 1 To StripCount
             DrawVerticalRuler(StringTable.StringTable.LookupString(56918), BaseX, CurrentY, AppServices.Forms.Form_PasekWykonaj.virt_BruttoV)
-            ' With an odd StripCount no i equals StripCount / 2, so this section is skipped. It is
-            ' also skipped when StripHeightLimit is zero or negative.
-            If i = StripCount / 2 And SettingsExporter.StripHeightLimit > 0 Then DrawVerticalRuler(StringTable.StringTable.LookupString(56918), BaseX, CurrentY, SettingsExporter.StripHeightLimit)
+            ' With an odd StripCount this section follows strip StripCount \ 2. It is skipped
+            ' when StripHeightLimit is zero or negative.
+            If i = StripCount \ 2 And SettingsExporter.StripHeightLimit > 0 Then DrawVerticalRuler(StringTable.StringTable.LookupString(56918), BaseX, CurrentY, SettingsExporter.StripHeightLimit)
             ' This total is StripCount times virt_BruttoV, for example 3 × 100 = 300. It stays 0
             ' when StripCount is below 1.
             bruttoNaSlupach += AppServices.Forms.Form_PasekWykonaj.virt_BruttoV
@@ -57,16 +57,16 @@ Partial Module StripDrawer
         End If
 
 
+        NextAngleOffset = Convert.ToSingle(AppServices.Forms.Form_Glowna.NUD_Sl_i.Value)
+        CurrentAngleOffset = Convert.ToSingle(AppServices.Forms.Form_Glowna.NUD_Sl_i.Value)
         For i As Integer = 1 To StripCount - 1
-            NextAngleOffset = Convert.ToSingle(AppServices.Forms.Form_Glowna.NUD_Sl_i.Value)
-            CurrentAngleOffset = Convert.ToSingle(AppServices.Forms.Form_Glowna.NUD_Sl_i.Value)
             ' Both offsets read the same control, so each strip is shortened by twice NUD_Sl_i.
             ' With virt_BruttoV 100 and NUD_Sl_i 3, each strip is 94 and each gap is 6.
             DrawVerticalRuler(StringTable.StringTable.LookupString(56918), BaseX, CurrentY, AppServices.Forms.Form_PasekWykonaj.virt_BruttoV - NextAngleOffset - CurrentAngleOffset)
 
-            ' StripCount / 2 is floating division, so with an odd StripCount no i matches and
-            ' StripHeightLimit is never added to a gap. With 4 strips it lands after strip 2.
-            If i = StripCount / 2 Then
+            ' StripCount \ 2 is integer division, so with 4 strips StripHeightLimit lands after
+            ' strip 2 and with 3 strips after strip 1.
+            If i = StripCount \ 2 Then
                 DrawVerticalRuler(StringTable.StringTable.LookupString(56918), BaseX, CurrentY, NextAngleOffset + CurrentAngleOffset + SettingsExporter.StripHeightLimit)
             Else
                 DrawVerticalRuler(StringTable.StringTable.LookupString(56918), BaseX, CurrentY, CurrentAngleOffset + NextAngleOffset)
@@ -74,8 +74,7 @@ Partial Module StripDrawer
         Next
 
         ' This draws the last strip, so StripCount strips are drawn in total. With StripCount of 1
-        ' or less the loop does not run, and both offsets keep whatever values the module fields
-        ' held from earlier.
+        ' or less the loop does not run, and the offsets set before it are used.
         DrawVerticalRuler(StringTable.StringTable.LookupString(56918), BaseX, CurrentY, AppServices.Forms.Form_PasekWykonaj.virt_BruttoV - NextAngleOffset - CurrentAngleOffset)
 
         If AppServices.Forms.Znaczniki_Paski.SB_PasekNaDole.Value = True And AppServices.Forms.Znaczniki_Paski.sb_PASKI.Value = True Then
