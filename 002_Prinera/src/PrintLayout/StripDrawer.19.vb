@@ -34,10 +34,10 @@ Namespace PrintLayout
                 DrawVerticalRuler(StringTable.StringTable.LookupString(56918), BaseX, CurrentY, Form_PasekWykonaj.virt_BruttoV)
 
 
-                ' VB's / divides as floating point, so with an odd StripCount i never equals the
-                ' half and the extra StripHeightLimit segment is skipped. With 4 strips it follows
-                ' strip 2. It is also skipped when StripHeightLimit is 0 or less.
-                If i = StripCount / 2 And SettingsExporter.StripHeightLimit > 0 Then
+                ' VB's \ divides as integers, so with an odd StripCount the extra StripHeightLimit
+                ' segment follows strip StripCount \ 2. With 4 strips it follows strip 2. It is
+                ' skipped when StripHeightLimit is 0 or less.
+                If i = StripCount \ 2 And SettingsExporter.StripHeightLimit > 0 Then
                     DrawVerticalRuler(StringTable.StringTable.LookupString(56918), BaseX, CurrentY, SettingsExporter.StripHeightLimit)
                 End If
 
@@ -77,15 +77,14 @@ Namespace PrintLayout
             ' Runs StripCount - 1 times. Each strip is shortened by both angle offsets, and the
             ' gap is drawn as its own segment. Example: virt_BruttoV 250 and NUD_Sl_i 3 give a 244
             ' strip and a 6 gap. The last strip is drawn after the loop with no gap.
+            NextAngleOffset = Form_Glowna.NUD_Sl_i.Value
+            CurrentAngleOffset = Form_Glowna.NUD_Sl_i.Value
             For i As Integer = 1 To StripCount - 1 Step 1
 
-                NextAngleOffset = Form_Glowna.NUD_Sl_i.Value
-                CurrentAngleOffset = Form_Glowna.NUD_Sl_i.Value
                 DrawVerticalRuler(StringTable.StringTable.LookupString(56918), BaseX, CurrentY, Form_PasekWykonaj.virt_BruttoV - NextAngleOffset - CurrentAngleOffset)
-                ' Same rule on PlateCopies. The gap after the middle strip also carries
-                ' StripHeightLimit, but only when PlateCopies is even. Other gaps get just the two
-                ' angle offsets.
-                If i = ImpositionState.PlateCopies / 2 Then
+                ' Same rule on PlateCopies. The gap after strip PlateCopies \ 2 also carries
+                ' StripHeightLimit. Other gaps get just the two angle offsets.
+                If i = ImpositionState.PlateCopies \ 2 Then
                     DrawVerticalRuler(StringTable.StringTable.LookupString(56918), BaseX, CurrentY, NextAngleOffset + CurrentAngleOffset + SettingsExporter.StripHeightLimit)
                 Else
                     DrawVerticalRuler(StringTable.StringTable.LookupString(56918), BaseX, CurrentY, CurrentAngleOffset + NextAngleOffset)
@@ -95,8 +94,8 @@ Namespace PrintLayout
             Next
 
 
-            ' With StripCount 1 the loop does not run, so the offsets subtracted here are whatever
-            ' NextAngleOffset and CurrentAngleOffset held before this call.
+            ' With StripCount 1 the loop does not run, so the offsets subtracted here are the ones
+            ' set before it.
             DrawVerticalRuler(StringTable.StringTable.LookupString(56918), BaseX, CurrentY, Form_PasekWykonaj.virt_BruttoV - NextAngleOffset - CurrentAngleOffset)
 
             If Znaczniki_Paski.SB_PasekNaDole.Value = True And Znaczniki_Paski.sb_PASKI.Value = True Then
