@@ -31,12 +31,11 @@ Partial Module StripDrawer
 
             If ImpositionState.CellHeightGrid(i, d - 1) > 0 Then DrawVerticalRuler("3", BaseX, CurrentY, ImpositionState.CellHeightGrid(i, d - 1))
 
-            ' The middle mark appears only when PlateCopies is even. / gives a fraction for an odd
-            ' count (5 / 2 = 2.5), which no integer i can equal, and MiddleLabelY then keeps its
-            ' earlier value.
-            If i = ImpositionState.PlateCopies / 2 And SettingsExporter.StripHeightLimit > 0 Then DrawVerticalRuler("3", BaseX, CurrentY, SettingsExporter.StripHeightLimit)
+            ' The middle mark follows copy PlateCopies \ 2, so an odd count (5 \ 2 = 2) gets it
+            ' too, and MiddleLabelY is set in this call.
+            If i = ImpositionState.PlateCopies \ 2 And SettingsExporter.StripHeightLimit > 0 Then DrawVerticalRuler("3", BaseX, CurrentY, SettingsExporter.StripHeightLimit)
 
-            If i = ImpositionState.PlateCopies / 2 Then MiddleLabelY = CurrentY - ImpositionState.CellHeightGrid(ImpositionState.PlateCopies / 2, d - 1) - SettingsExporter.StripHeightLimit
+            If i = ImpositionState.PlateCopies \ 2 Then MiddleLabelY = CurrentY - ImpositionState.CellHeightGrid(ImpositionState.PlateCopies \ 2, d - 1) - SettingsExporter.StripHeightLimit
 
             ' This is the running total of strip heights and gaps. Heights 100 and 100 with gaps 5
             ' and 0 give 205, and with StripHeightLimit 10 the overall ruler measures 215.
@@ -58,11 +57,11 @@ Partial Module StripDrawer
             DrawVerticalRuler("3", BaseX + 6, BaseOffset + ImpositionState.SheetOffsetY + ImpositionState.PlateIndexB, Odsunecie + SettingsExporter.StripHeightLimit)
         End If
 
-        If ImpositionState.CellHeightGrid(ImpositionState.PlateCopies / 2, d - 1) > 0 And SettingsExporter.StripHeightLimit > 0 Then
+        If ImpositionState.CellHeightGrid(ImpositionState.PlateCopies \ 2, d - 1) > 0 And SettingsExporter.StripHeightLimit > 0 Then
             ' This draws a combined ruler for the middle gap plus StripHeightLimit, 12 units left
             ' of the column, starting at MiddleLabelY. It is drawn only when both parts are
             ' positive.
-            DrawVerticalRuler("3", BaseX - 12, MiddleLabelY, ImpositionState.CellHeightGrid(ImpositionState.PlateCopies / 2, d - 1) + SettingsExporter.StripHeightLimit)
+            DrawVerticalRuler("3", BaseX - 12, MiddleLabelY, ImpositionState.CellHeightGrid(ImpositionState.PlateCopies \ 2, d - 1) + SettingsExporter.StripHeightLimit)
         End If
 
         ' The second column is measured back from PaperWidthAdjust, using 10 + 13 where the first
@@ -112,7 +111,7 @@ Partial Module StripDrawer
             End If
 
             DrawVerticalRuler("3", BaseX, CurrentY, ImpositionState.OffsetGrid(i, d - 1))
-            If i = ImpositionState.PlateCopies / 2 Then
+            If i = ImpositionState.PlateCopies \ 2 Then
                 DrawVerticalRuler("3", BaseX, CurrentY, NextAngleOffset + CurrentAngleOffset + ImpositionState.CellHeightGrid(i, d - 1) + SettingsExporter.StripHeightLimit)
             Else
                 DrawVerticalRuler("3", BaseX, CurrentY, CurrentAngleOffset + NextAngleOffset + ImpositionState.CellHeightGrid(i, d - 1))
