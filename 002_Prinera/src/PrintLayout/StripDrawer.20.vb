@@ -39,15 +39,15 @@ Partial Module StripDrawer
             End If
 
 
-            ' y is an Integer compared with a Double, so this matches only when PlateCopies is
-            ' even, e.g. y = 3 for 6 copies. With an odd count no middle ruler is drawn.
-            If y = ImpositionState.PlateCopies / 2.0D And SettingsExporter.StripHeightLimit > 0.0F Then
+            ' y is compared with the whole half of PlateCopies, e.g. y = 3 for 6 copies and y = 2
+            ' for 5, where the layout puts the StripHeightLimit gap.
+            If y = ImpositionState.PlateCopies \ 2 And SettingsExporter.StripHeightLimit > 0.0F Then
                 DrawVerticalRuler(StringTable.StringTable.LookupString(56918), BaseX, CurrentY, SettingsExporter.StripHeightLimit)
             End If
 
-            If y = ImpositionState.PlateCopies / 2.0D Then
+            If y = ImpositionState.PlateCopies \ 2 Then
 
-                MiddleLabelY = CurrentY - ImpositionState.CellHeightGrid(CInt(ImpositionState.PlateCopies / 2.0D), d - 1) - SettingsExporter.StripHeightLimit
+                MiddleLabelY = CurrentY - ImpositionState.CellHeightGrid(ImpositionState.PlateCopies \ 2, d - 1) - SettingsExporter.StripHeightLimit
 
             End If
 
@@ -67,8 +67,8 @@ Partial Module StripDrawer
         End If
 
         Dim Borderzz_Y = CurrentY
-        If ImpositionState.CellHeightGrid(CInt(ImpositionState.PlateCopies / 2.0D), d - 1) > 0.0F And SettingsExporter.StripHeightLimit > 0.0F Then
-            DrawVerticalRuler(StringTable.StringTable.LookupString(56918), BaseX - 12, MiddleLabelY, ImpositionState.CellHeightGrid(CInt(ImpositionState.PlateCopies / 2.0D), d - 1) + SettingsExporter.StripHeightLimit)
+        If ImpositionState.CellHeightGrid(ImpositionState.PlateCopies \ 2, d - 1) > 0.0F And SettingsExporter.StripHeightLimit > 0.0F Then
+            DrawVerticalRuler(StringTable.StringTable.LookupString(56918), BaseX - 12, MiddleLabelY, ImpositionState.CellHeightGrid(ImpositionState.PlateCopies \ 2, d - 1) + SettingsExporter.StripHeightLimit)
         End If
 
 
@@ -96,7 +96,7 @@ Partial Module StripDrawer
             If ImpositionState.CutMarkFlagGrid(ImpositionState.PlateColumnsCount, y + 1, ImpositionState.ActiveSheetIndex, d - 1) = 270 Then NextAngleOffset = Form_PasekWykonaj.NUD_Sp_i_Value
 
             DrawVerticalRuler(StringTable.StringTable.LookupString(56918), BaseX, CurrentY, ImpositionState.OffsetGrid(y, d - 1))
-            If y = ImpositionState.PlateCopies / 2.0D Then
+            If y = ImpositionState.PlateCopies \ 2 Then
                 ' The middle gap also carries StripHeightLimit, matching where the left column
                 ' draws it.
                 DrawVerticalRuler(StringTable.StringTable.LookupString(56918), BaseX, CurrentY, NextAngleOffset + CurrentAngleOffset + ImpositionState.CellHeightGrid(y, d - 1) + SettingsExporter.StripHeightLimit)
