@@ -48,9 +48,9 @@ Partial Module StripDrawer
                     DrawHorizontalRuler(StringTable.StringTable.LookupString(56918), BaseX, CurrentY, Ui.AppServices.Forms.Form_Opcje.NUD_Odstep12.Value)
                 End If
             End If
-            ' CurrentMode / 2 is a floating-point division in VB. With an odd strip count it is
-            ' fractional, so this never matches and no XPosition ruler is drawn.
-            If i1 = Imposition.LayoutCalculator.CurrentMode / 2 And SettingsExport.SettingsExporter.XPosition > 0 Then
+            ' CurrentMode \ 2 is an integer division in VB. With an odd strip count the XPosition
+            ' ruler follows strip CurrentMode \ 2, where the layout puts the centre gap.
+            If i1 = Imposition.LayoutCalculator.CurrentMode \ 2 And SettingsExport.SettingsExporter.XPosition > 0 Then
                 DrawHorizontalRuler(StringTable.StringTable.LookupString(56918), BaseX, CurrentY, SettingsExport.SettingsExporter.XPosition)
             End If
             ' y starts at 0 and grows only here, so after the loop it equals CurrentMode *
