@@ -45,9 +45,9 @@ Partial Module StripDrawer
                     DrawHorizontalRuler(My.Settings.kolor_TLO, BaseX, CurrentY, My.Forms.Form_Opcje.NUD_Odstep12.Value)
                 End If
             End If
-            ' "/" is floating division, so the centre gap is drawn only when CurrentMode is even.
-            ' With 4, ii = 2 matches. With 5, the target is 2.5 and no iteration matches.
-            If ii = Imposition.LayoutCalculator.CurrentMode / 2 And SettingsExport.SettingsExporter.XPosition > 0 Then
+            ' "\" is integer division, so the centre gap follows strip CurrentMode \ 2. With 4,
+            ' ii = 2 matches. With 3, ii = 1 matches.
+            If ii = Imposition.LayoutCalculator.CurrentMode \ 2 And SettingsExport.SettingsExporter.XPosition > 0 Then
                 DrawHorizontalRuler(My.Settings.kolor_TLO, BaseX, CurrentY, SettingsExport.SettingsExporter.XPosition)
             End If
             lf = lf + App.Geometry.ImpositionState.StripWidth
