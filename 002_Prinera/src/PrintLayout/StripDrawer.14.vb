@@ -64,9 +64,9 @@ Partial Module StripDrawer
                 End If
             End If
 
-            ' The "/" division yields a Double, so with an odd CurrentMode (3 gives 1.5) no i
-            ' matches and the centre gap is not drawn. With 4 it follows column 2.
-            If i = LayoutCalculator.CurrentMode / 2 And SettingsExporter.XPosition > 0.0! Then
+            ' The "\" division yields a whole number, so with an odd CurrentMode (3 gives 1) the
+            ' centre gap follows column 1. With 4 it follows column 2.
+            If i = LayoutCalculator.CurrentMode \ 2 And SettingsExporter.XPosition > 0.0! Then
                 DrawHorizontalRuler(StringTable.StringTable.LookupString(56918), BaseX, CurrentY, SettingsExporter.XPosition)
             End If
 
