@@ -19,10 +19,9 @@ Partial Module StripDrawer
         For S = 1 To LayoutCalculator.ColumnCount
             DrawVerticalRuler(StringTable.StringTable.LookupString(56918), BaseX, CurrentY, ImpositionState.StripHeight)
 
-            ' `/` is floating division, so this matches only when ColumnCount is even. For
-            ' example, 4 gives 2, but 3 gives 1.5, so the extra StripHeightLimit segment is never
-            ' drawn for odd counts.
-            If S = LayoutCalculator.ColumnCount / 2 And SettingsExport.SettingsExporter.StripHeightLimit > 0 Then
+            ' `\` is integer division, so 4 gives 2 and 3 gives 1: the extra StripHeightLimit
+            ' segment follows that row, as in the layout.
+            If S = LayoutCalculator.ColumnCount \ 2 And SettingsExport.SettingsExporter.StripHeightLimit > 0 Then
                 DrawVerticalRuler(StringTable.StringTable.LookupString(56918), BaseX, CurrentY, SettingsExport.SettingsExporter.StripHeightLimit)
             End If
 
