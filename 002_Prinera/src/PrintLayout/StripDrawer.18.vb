@@ -34,11 +34,10 @@ Partial Module StripDrawer
 
             DrawVerticalRuler(StringTable.StringTable.LookupString(56918), BaseX, CurrentY, App.Geometry.ImpositionState.StripHeight)
 
-            ' ColumnCount / 2 is floating-point division, so the extra StripHeightLimit segment
-            ' appears only for an even count, after the middle strip (ColumnCount 4 gives it after
-            ' n = 2). For 3 the half is 1.5, which n never equals. A StripHeightLimit of zero or
-            ' less also suppresses it.
-            If n = Imposition.LayoutCalculator.ColumnCount / 2 And SettingsExport.SettingsExporter.StripHeightLimit > 0 Then
+            ' ColumnCount \ 2 is integer division, so the extra StripHeightLimit segment follows
+            ' strip ColumnCount \ 2 (ColumnCount 4 gives it after n = 2, and 3 after n = 1). A
+            ' StripHeightLimit of zero or less suppresses it.
+            If n = Imposition.LayoutCalculator.ColumnCount \ 2 And SettingsExport.SettingsExporter.StripHeightLimit > 0 Then
                 DrawVerticalRuler(StringTable.StringTable.LookupString(56918), BaseX, CurrentY, SettingsExport.SettingsExporter.StripHeightLimit)
             End If
             ' akum_dol sums only the strip heights and never StripHeightLimit, so the full-span
