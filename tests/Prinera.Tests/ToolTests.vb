@@ -141,6 +141,25 @@ Public Class ToolTests
         Assert.Equal("200,220,230", Widths(Path.Combine(dir, "wr_bez_Wydzielonych.pdf")))
     End Sub
 
+    ' A letter the splitter lets through ("a") reaches the range parser, which names the bad
+    ' segment instead of failing on it.
+    <Fact>
+    Public Sub SplitterReportsARangeWithALetter()
+        Dim src = MakePdf("wl.pdf", 4)
+        Dim f = AppServices.Forms.Dodatkowe_Wydzielacz_OK
+        f.Show()
+        Try
+            Opened(src)
+            SetField(f, "Sciezka_do_pliku", src)
+            f.TextBox_Zakres.Text = "2a"
+            f.ButtonX_Wydziel.PerformClick()
+        Finally
+            f.Close()
+        End Try
+        Assert.Equal({Global.My.Resources.ResourceStrings.txtBledna_wartosc_w_definicji_zakresu_stron & " 2a"}, answers.Messages)
+        Assert.Equal({src}, Directory.GetFiles(dir, "*.pdf"))
+    End Sub
+
     <Fact>
     Public Sub Splitter2WritesFilesOfNPages()
         Dim src = MakePdf("s2.pdf", 5)
