@@ -199,7 +199,7 @@ Partial Module SettingsExporter
             Try
                 Cursor.Current = Cursors.WaitCursor
                 ' StreamWriter without an append flag truncates any existing content.
-                Dim objWriter As New System.IO.StreamWriter(BasePath & "\rozkladanie.ini")
+                Using objWriter As New System.IO.StreamWriter(BasePath & "\rozkladanie.ini")
 
                 objWriter.WriteLine("1.0")
                 objWriter.WriteLine("<version=" & CStr(My.Application.Info.Version.Major) & "." & CStr(My.Application.Info.Version.Minor))
@@ -207,6 +207,7 @@ Partial Module SettingsExporter
                 objWriter.WriteLine("</print>")
 
                 objWriter.Close()
+                End Using
                 Cursor.Current = Cursors.Default
             Catch Exc As Exception
                 ShowMessageDialog(My.Resources.ResourceStrings.txtNie_mozna_zapisac_ustawien_do_pliku + vbCrLf + vbCrLf + "'rozkladanie.ini'", My.Resources.ResourceStrings.txtKomunikat, "!", "", "", "!"c, False)
@@ -223,7 +224,7 @@ Partial Module SettingsExporter
         If IO.File.Exists(BasePath & "\drukowanie.ini") = False Or (IO.File.Exists(BasePath & "\drukowanie.ini") And Rewrite = True) Or Korekta1 = True Then
             Try
                 Cursor.Current = Cursors.WaitCursor
-                Dim objWriter As New System.IO.StreamWriter(BasePath & "\drukowanie.ini")
+                Using objWriter As New System.IO.StreamWriter(BasePath & "\drukowanie.ini")
 
                 objWriter.WriteLine("1.0")
                 objWriter.WriteLine("<version=" + CStr(My.Application.Info.Version.Major) + "." + CStr(My.Application.Info.Version.Minor))
@@ -231,6 +232,7 @@ Partial Module SettingsExporter
                 objWriter.WriteLine("</print>")
 
                 objWriter.Close()
+                End Using
                 Cursor.Current = Cursors.Default
             Catch Exc As Exception
                 ShowMessageDialog(My.Resources.ResourceStrings.txtNie_mozna_zapisac_ustawien_do_pliku + vbCrLf + vbCrLf + "'rozkladanie.ini'", My.Resources.ResourceStrings.txtKomunikat, "!", "", "", "!"c, False)
