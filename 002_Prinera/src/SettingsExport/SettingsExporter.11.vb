@@ -22,13 +22,14 @@ Partial Module SettingsExporter
                 Cursor.Current = Cursors.WaitCursor
                 ' This constructor truncates any existing file, so a rewrite always replaces the
                 ' whole content.
-                Dim sw As New StreamWriter(BasePath & LookupString(148692))
+                Using sw As New StreamWriter(BasePath & LookupString(148692))
                 sw.WriteLine(LookupString(148764))
                 sw.WriteLine(LookupString(148806) & My.Application.Info.Version.Major & LookupString(40474) & My.Application.Info.Version.Minor)
                 sw.WriteLine(LookupString(148814))
                 sw.WriteLine(LookupString(148400))
                 sw.WriteLine(LookupString(68022))
                 sw.Close()
+                End Using
                 Cursor.Current = Cursors.Default
             Catch ex As Exception
                 ' The error is only shown, not rethrown, so the following files are still
@@ -50,13 +51,14 @@ Partial Module SettingsExporter
         If Not File.Exists(BasePath & LookupString(148902)) Or (File.Exists(BasePath & LookupString(148902)) And d) Or f Then
             Try
                 Cursor.Current = Cursors.WaitCursor
-                Dim sw As New StreamWriter(BasePath & LookupString(148902))
+                Using sw As New StreamWriter(BasePath & LookupString(148902))
                 sw.WriteLine(LookupString(148764))
                 sw.WriteLine(LookupString(148806) & My.Application.Info.Version.Major & LookupString(40474) & My.Application.Info.Version.Minor)
                 sw.WriteLine(LookupString(148814))
                 sw.WriteLine(LookupString(148400))
                 sw.WriteLine(LookupString(68022))
                 sw.Close()
+                End Using
                 Cursor.Current = Cursors.Default
             Catch ex As Exception
                 ShowMessageDialog(My.Resources.ResourceStrings.txtNie_mozna_zapisac_ustawien_do_pliku & LookupString(148848), My.Resources.ResourceStrings.txtKomunikat, LookupString(40466), "", "", "!"c, False)
@@ -97,7 +99,7 @@ Partial Module SettingsExporter
         If Not File.Exists(BasePath & LookupString(148974)) Or (File.Exists(BasePath & LookupString(148974)) And d) Or f Then
             Try
                 Cursor.Current = Cursors.WaitCursor
-                Dim sw As New StreamWriter(BasePath & LookupString(148974))
+                Using sw As New StreamWriter(BasePath & LookupString(148974))
                 sw.WriteLine(LookupString(149042))
                 sw.WriteLine(LookupString(149080) & My.Application.Info.Version.Major & LookupString(40474) & My.Application.Info.Version.Minor)
                 sw.WriteLine(LookupString(149090))
@@ -122,6 +124,7 @@ Partial Module SettingsExporter
                 sw.WriteLine(LookupString(150316))
                 sw.WriteLine(LookupString(150342))
                 sw.Close()
+                End Using
                 Cursor.Current = Cursors.Default
             Catch ex As Exception
                 ShowMessageDialog(My.Resources.ResourceStrings.txtNie_mozna_zapisac_ustawien_do_pliku & LookupString(150366), My.Resources.ResourceStrings.txtKomunikat, LookupString(40466), "", "", "!"c, False)
@@ -136,7 +139,7 @@ Partial Module SettingsExporter
         If Not File.Exists(BasePath & LookupString(150416)) Or (File.Exists(BasePath & LookupString(150416)) And d) Or f Then
             Try
                 Cursor.Current = Cursors.WaitCursor
-                Dim sw As New StreamWriter(BasePath & LookupString(150416))
+                Using sw As New StreamWriter(BasePath & LookupString(150416))
                 sw.WriteLine(LookupString(149042))
                 sw.WriteLine(LookupString(149080) & My.Application.Info.Version.Major & LookupString(40474) & My.Application.Info.Version.Minor)
                 sw.WriteLine(LookupString(149090))
@@ -162,6 +165,7 @@ Partial Module SettingsExporter
                 sw.WriteLine(LookupString(150316))
                 sw.WriteLine(LookupString(150342))
                 sw.Close()
+                End Using
                 Cursor.Current = Cursors.Default
             Catch ex As Exception
                 ShowMessageDialog(My.Resources.ResourceStrings.txtNie_mozna_zapisac_ustawien_do_pliku & LookupString(150366), My.Resources.ResourceStrings.txtKomunikat, LookupString(40466), "", "", "!"c, False)
@@ -197,10 +201,11 @@ Partial Module SettingsExporter
         If Not File.Exists(BasePath & LookupString(150484) & My.Settings.Version.ToString & LookupString(94782)) Or f Then
             Try
                 Cursor.Current = Cursors.WaitCursor
-                Dim sw As New StreamWriter(BasePath & LookupString(150484) & My.Settings.Version.ToString & LookupString(94782))
+                Using sw As New StreamWriter(BasePath & LookupString(150484) & My.Settings.Version.ToString & LookupString(94782))
                 ' The file holds only the version text, the same value that appears in its name.
                 sw.WriteLine(My.Settings.Version.ToString)
                 sw.Close()
+                End Using
                 Cursor.Current = Cursors.Default
             Catch ex As Exception
                 ShowMessageDialog(My.Resources.ResourceStrings.txtNie_mozna_zapisac_ustawien_do_pliku & LookupString(40474) & My.Settings.Version.ToString & LookupString(94782), My.Resources.ResourceStrings.txtKomunikat, LookupString(40466), "", "", "!"c, False)
