@@ -38,7 +38,7 @@ Partial Module SettingsExporter
             Try
                 Cursor.Current = Cursors.WaitCursor
                 ' Create an instance of StreamWriter to write text to a file.
-                Dim r1 As New IO.StreamWriter(BasePath & StringTable.StringTable.LookupString(144408))
+                Using r1 As New IO.StreamWriter(BasePath & StringTable.StringTable.LookupString(144408))
 
                 ' One looked-up string per line, in this fixed order. Inserting, removing or
                 ' reordering entries changes the file's layout line by line.
@@ -134,6 +134,7 @@ Partial Module SettingsExporter
                 ' Close flushes the buffered text. Until it runs, the file on disk may still be
                 ' empty and would be treated as empty on the next call.
                 r1.Close()
+                End Using
 
                 Cursor.Current = Cursors.Default
             Catch ex As Exception
@@ -167,12 +168,13 @@ Partial Module SettingsExporter
             Try
                 Cursor.Current = Cursors.WaitCursor
                 ' Create an instance of StreamWriter to write text to a file.
-                Dim r1 As New IO.StreamWriter(BasePath & StringTable.StringTable.LookupString(154434))
+                Using r1 As New IO.StreamWriter(BasePath & StringTable.StringTable.LookupString(154434))
 
                 r1.WriteLine(StringTable.StringTable.LookupString(154494))
                 r1.WriteLine(StringTable.StringTable.LookupString(154524) & My.Application.Info.Version.Major & StringTable.StringTable.LookupString(40474) & My.Application.Info.Version.Minor)
                 r1.WriteLine(StringTable.StringTable.LookupString(154532))
                 r1.Close()
+                End Using
                 Cursor.Current = Cursors.Default
             Catch ex As Exception
                 ' Each file's warning appends a different looked-up suffix, so the message shows
@@ -196,7 +198,7 @@ Partial Module SettingsExporter
             Try
                 Cursor.Current = Cursors.WaitCursor
                 ' Create an instance of StreamWriter to write text to a file.
-                Dim r1 As New IO.StreamWriter(BasePath & StringTable.StringTable.LookupString(154662))
+                Using r1 As New IO.StreamWriter(BasePath & StringTable.StringTable.LookupString(154662))
 
                 ' These three lines are the same keys and version text as the first file, so both
                 ' files always get identical content.
@@ -204,6 +206,7 @@ Partial Module SettingsExporter
                 r1.WriteLine(StringTable.StringTable.LookupString(154524) & My.Application.Info.Version.Major & StringTable.StringTable.LookupString(40474) & My.Application.Info.Version.Minor)
                 r1.WriteLine(StringTable.StringTable.LookupString(154532))
                 r1.Close()
+                End Using
 
                 Cursor.Current = Cursors.Default
 
