@@ -33,6 +33,7 @@ Partial Module SettingsExporter
                 ' StreamWriter creates the file or truncates it, so a forced write replaces all
                 ' previous content. The default encoding is UTF-8 without a byte order mark.
                 writer = New StreamWriter(BasePath & StringTable.StringTable.LookupString(154764))
+                Using writer
                 writer.WriteLine(StringTable.StringTable.LookupString(154828))
                 ' The version line carries only major and minor, and build and revision are
                 ' dropped. With version 3.7 it is the prefix, then 3, the separator string, then
@@ -40,6 +41,7 @@ Partial Module SettingsExporter
                 writer.WriteLine(StringTable.StringTable.LookupString(154524) & My.Application.Info.Version.Major & StringTable.StringTable.LookupString(40474) & My.Application.Info.Version.Minor)
                 writer.WriteLine(StringTable.StringTable.LookupString(154862))
                 writer.Close()
+                End Using
                 Cursor.Current = Cursors.Default
             Catch ex As Exception
                 ' The per-file string appended to the message lets the user tell which file
@@ -60,10 +62,12 @@ Partial Module SettingsExporter
                 Cursor.Current = Cursors.WaitCursor
                 Dim secondWriter As StreamWriter
                 secondWriter = New StreamWriter(BasePath & StringTable.StringTable.LookupString(155078))
+                Using secondWriter
                 secondWriter.WriteLine(StringTable.StringTable.LookupString(154828))
                 secondWriter.WriteLine(StringTable.StringTable.LookupString(154524) & My.Application.Info.Version.Major & StringTable.StringTable.LookupString(40474) & My.Application.Info.Version.Minor)
                 secondWriter.WriteLine(StringTable.StringTable.LookupString(154862))
                 secondWriter.Close()
+                End Using
                 Cursor.Current = Cursors.Default
             Catch ex As Exception
                 ShowMessageDialog(My.Resources.ResourceStrings.txtNie_mozna_zapisac_ustawien_do_pliku & StringTable.StringTable.LookupString(155142), My.Resources.ResourceStrings.txtKomunikat, StringTable.StringTable.LookupString(40466), "", "", "!"c, False)
@@ -107,10 +111,12 @@ Partial Module SettingsExporter
                 Cursor.Current = Cursors.WaitCursor
                 Dim writer As StreamWriter
                 writer = New StreamWriter(BasePath & StringTable.StringTable.LookupString(155188))
+                Using writer
                 writer.WriteLine(StringTable.StringTable.LookupString(155242))
                 writer.WriteLine(StringTable.StringTable.LookupString(154524) & My.Application.Info.Version.Major & StringTable.StringTable.LookupString(40474) & My.Application.Info.Version.Minor)
                 writer.WriteLine(StringTable.StringTable.LookupString(155266))
                 writer.Close()
+                End Using
                 Cursor.Current = Cursors.Default
             Catch ex As Exception
                 ShowMessageDialog(My.Resources.ResourceStrings.txtNie_mozna_zapisac_ustawien_do_pliku & StringTable.StringTable.LookupString(155290), My.Resources.ResourceStrings.txtKomunikat, StringTable.StringTable.LookupString(40466), "", "", "!"c, False)
@@ -127,10 +133,12 @@ Partial Module SettingsExporter
                 Cursor.Current = Cursors.WaitCursor
                 Dim secondWriter As StreamWriter
                 secondWriter = New StreamWriter(BasePath & StringTable.StringTable.LookupString(155326))
+                Using secondWriter
                 secondWriter.WriteLine(StringTable.StringTable.LookupString(155242))
                 secondWriter.WriteLine(StringTable.StringTable.LookupString(154524) & My.Application.Info.Version.Major & StringTable.StringTable.LookupString(40474) & My.Application.Info.Version.Minor)
                 secondWriter.WriteLine(StringTable.StringTable.LookupString(155266))
                 secondWriter.Close()
+                End Using
                 Cursor.Current = Cursors.Default
             Catch ex As Exception
                 ShowMessageDialog(My.Resources.ResourceStrings.txtNie_mozna_zapisac_ustawien_do_pliku & StringTable.StringTable.LookupString(155380), My.Resources.ResourceStrings.txtKomunikat, StringTable.StringTable.LookupString(40466), "", "", "!"c, False)
@@ -166,10 +174,12 @@ Partial Module SettingsExporter
                 Cursor.Current = Cursors.WaitCursor
                 Dim writer As StreamWriter
                 writer = New StreamWriter(BasePath & StringTable.StringTable.LookupString(155416))
+                Using writer
                 writer.WriteLine(StringTable.StringTable.LookupString(155472))
                 writer.WriteLine(StringTable.StringTable.LookupString(154524) & My.Application.Info.Version.Major & StringTable.StringTable.LookupString(40474) & My.Application.Info.Version.Minor)
                 writer.WriteLine(StringTable.StringTable.LookupString(155498))
                 writer.Close()
+                End Using
                 Cursor.Current = Cursors.Default
             Catch ex As Exception
                 ShowMessageDialog(My.Resources.ResourceStrings.txtNie_mozna_zapisac_ustawien_do_pliku & StringTable.StringTable.LookupString(155556), My.Resources.ResourceStrings.txtKomunikat, StringTable.StringTable.LookupString(40466), "", "", "!"c, False)
@@ -186,10 +196,12 @@ Partial Module SettingsExporter
                 Cursor.Current = Cursors.WaitCursor
                 Dim secondWriter As StreamWriter
                 secondWriter = New StreamWriter(BasePath & StringTable.StringTable.LookupString(155594))
+                Using secondWriter
                 secondWriter.WriteLine(StringTable.StringTable.LookupString(155472))
                 secondWriter.WriteLine(StringTable.StringTable.LookupString(154524) & My.Application.Info.Version.Major & StringTable.StringTable.LookupString(40474) & My.Application.Info.Version.Minor)
                 secondWriter.WriteLine(StringTable.StringTable.LookupString(155498))
                 secondWriter.Close()
+                End Using
                 Cursor.Current = Cursors.Default
             Catch ex As Exception
                 ShowMessageDialog(My.Resources.ResourceStrings.txtNie_mozna_zapisac_ustawien_do_pliku & StringTable.StringTable.LookupString(155650), My.Resources.ResourceStrings.txtKomunikat, StringTable.StringTable.LookupString(40466), "", "", "!"c, False)
@@ -226,6 +238,7 @@ Partial Module SettingsExporter
                 Cursor.Current = Cursors.WaitCursor
                 Dim layoutWriter As StreamWriter
                 layoutWriter = New StreamWriter(BasePath & StringTable.StringTable.LookupString(100416))
+                Using layoutWriter
                 ' Each WriteLine adds one line, so the file holds these sixteen lines in exactly
                 ' this order.
                 layoutWriter.WriteLine(StringTable.StringTable.LookupString(55494))
@@ -245,6 +258,7 @@ Partial Module SettingsExporter
                 layoutWriter.WriteLine(StringTable.StringTable.LookupString(156144))
                 layoutWriter.WriteLine(StringTable.StringTable.LookupString(156176))
                 layoutWriter.Close()
+                End Using
                 Cursor.Current = Cursors.Default
             Catch ex As Exception
                 ShowMessageDialog(My.Resources.ResourceStrings.txtNie_mozna_zapisac_ustawien_do_pliku & StringTable.StringTable.LookupString(156208), My.Resources.ResourceStrings.txtKomunikat, StringTable.StringTable.LookupString(40466), "", "", "!"c, False)
