@@ -33,7 +33,7 @@ Partial Module SettingsExporter
                 Cursor.Current = Cursors.WaitCursor
                 ' This StreamWriter constructor replaces any existing content rather than
                 ' appending.
-                Dim sw As New IO.StreamWriter(BasePath & StringTable.LookupString(161912))
+                Using sw As New IO.StreamWriter(BasePath & StringTable.LookupString(161912))
 
                 sw.WriteLine(StringTable.LookupString(93886))
 
@@ -44,6 +44,7 @@ Partial Module SettingsExporter
                 sw.WriteLine(StringTable.LookupString(161970))
 
                 sw.Close()
+                End Using
 
                 ' The cursor is restored only after Close has flushed the lines to disk.
                 Cursor.Current = Cursors.Default
@@ -68,7 +69,7 @@ Partial Module SettingsExporter
         If ((IO.File.Exists(BasePath & StringTable.LookupString(162028)) = False) Or ((IO.File.Exists(BasePath & StringTable.LookupString(162028)) = True) And (d = True))) Or (i_plik_istnieje = True) Then
             Try
                 Cursor.Current = Cursors.WaitCursor
-                Dim sw As New IO.StreamWriter(BasePath & StringTable.LookupString(162028))
+                Using sw As New IO.StreamWriter(BasePath & StringTable.LookupString(162028))
 
                 sw.WriteLine(StringTable.LookupString(93886))
 
@@ -77,6 +78,7 @@ Partial Module SettingsExporter
                 sw.WriteLine(StringTable.LookupString(161970))
 
                 sw.Close()
+                End Using
 
                 Cursor.Current = Cursors.Default
 
@@ -126,7 +128,7 @@ Partial Module SettingsExporter
             Try
                 Cursor.Current = Cursors.WaitCursor
 
-                Dim sw As New IO.StreamWriter(BasePath & StringTable.LookupString(93828))
+                Using sw As New IO.StreamWriter(BasePath & StringTable.LookupString(93828))
                 ' Unlike the other files, the version line is the first line, with its own prefix.
                 sw.WriteLine(StringTable.LookupString(93878) & My.Application.Info.Version.Major & StringTable.LookupString(40474) & My.Application.Info.Version.Minor)
                 sw.WriteLine(StringTable.LookupString(162126))
@@ -159,6 +161,7 @@ Partial Module SettingsExporter
                 sw.WriteLine(StringTable.LookupString(162756))
 
                 sw.Close()
+                End Using
                 Cursor.Current = Cursors.Default
 
 
@@ -185,7 +188,7 @@ Partial Module SettingsExporter
         If ((IO.File.Exists(BasePath & StringTable.LookupString(163444)) = False) Or ((IO.File.Exists(BasePath & StringTable.LookupString(163444)) = True) And (d = True))) Or (i_plik_istnieje = True) Then
             Try
                 Cursor.Current = Cursors.WaitCursor
-                Dim sw As New IO.StreamWriter(BasePath & StringTable.LookupString(163444))
+                Using sw As New IO.StreamWriter(BasePath & StringTable.LookupString(163444))
 
                 sw.WriteLine(StringTable.LookupString(161296))
 
@@ -202,6 +205,7 @@ Partial Module SettingsExporter
                 sw.WriteLine(StringTable.LookupString(68022))
 
                 sw.Close()
+                End Using
 
                 Cursor.Current = Cursors.Default
             Catch ex As Exception
@@ -221,7 +225,7 @@ Partial Module SettingsExporter
         If ((IO.File.Exists(BasePath & StringTable.LookupString(163604)) = False) Or ((IO.File.Exists(BasePath & StringTable.LookupString(163604)) = True) And (d = True))) Or (i_plik_istnieje = True) Then
             Try
                 Cursor.Current = Cursors.WaitCursor
-                Dim sw As New IO.StreamWriter(BasePath & StringTable.LookupString(163604))
+                Using sw As New IO.StreamWriter(BasePath & StringTable.LookupString(163604))
 
                 sw.WriteLine(StringTable.LookupString(161296))
 
@@ -238,6 +242,7 @@ Partial Module SettingsExporter
                 sw.WriteLine(StringTable.LookupString(68022))
 
                 sw.Close()
+                End Using
 
                 Cursor.Current = Cursors.Default
             Catch ex As Exception
