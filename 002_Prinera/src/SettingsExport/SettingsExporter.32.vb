@@ -11,6 +11,7 @@ Partial Module SettingsExporter
     Sub LoadStripeSettings(ByVal filePath As String, ByVal deleteFile As Boolean)
 
         Dim kkl As New IO.StreamReader(filePath)
+        Try
 
 
         Dim op As String = ""
@@ -38,8 +39,8 @@ Partial Module SettingsExporter
         Loop
 
         If zmiennaPomocnicza Then
-            ' After the defaults are written, the file is reopened from its first line. The marker
-            ' search is not repeated, so the line count below is taken from line one. An empty
+            ' After the defaults are written, the file is reopened and the marker is searched for
+            ' again, so the line count below is taken from the section. An empty
             ' file leaves the form untouched.
             kkl = New IO.StreamReader(filePath)
             If kkl.EndOfStream Then
@@ -47,6 +48,10 @@ Partial Module SettingsExporter
                 kkl.Close()
                 Exit Sub
             End If
+            op = ""
+            Do Until op = StringTable.StringTable.LookupString(150566) OrElse kkl.EndOfStream
+                op = kkl.ReadLine()
+            Loop
         End If
 
         ' The first whitespace-separated token is the number of section lines that follow. With a
@@ -257,7 +262,9 @@ Partial Module SettingsExporter
         My.Forms.Form_Glowna.ButtonX_ZnacznikiPaski.Checked = My.Forms.Znaczniki_Paski.sb_PASKI.Value
 
 
-        kkl.Close()
+        Finally
+            kkl.Close()
+        End Try
 
 
     End Sub
