@@ -14,6 +14,7 @@ Partial Module SettingsExporter
     ''' </summary>
     Public Sub LoadMarkingSettings(ByVal d As String, ByVal e As Boolean)
         Dim sr As New StreamReader(d)
+        Try
         Dim line As String = ""
         Dim r As Boolean = False
         Do Until line = StringTable.StringTable.LookupString(154494)
@@ -34,6 +35,10 @@ Partial Module SettingsExporter
                 sr.Close()
                 Exit Sub
             End If
+            line = ""
+            Do Until line = StringTable.StringTable.LookupString(154494) OrElse sr.EndOfStream
+                line = sr.ReadLine
+            Loop
         End If
         Dim napis = sr.ReadLine
         Dim t() As String
@@ -91,7 +96,9 @@ Partial Module SettingsExporter
                 FontCache.Add(Ui.AppServices.Forms.Znaczniki_Falcowanie.zFK_SpotName, Ui.AppServices.Forms.Znaczniki_Falcowanie.zFK_C & StringTable.StringTable.LookupString(40490) & Ui.AppServices.Forms.Znaczniki_Falcowanie.zFK_M & StringTable.StringTable.LookupString(40490) & Ui.AppServices.Forms.Znaczniki_Falcowanie.zFK_Y & StringTable.StringTable.LookupString(40490) & Ui.AppServices.Forms.Znaczniki_Falcowanie.zFK_K)
             End If
         End If
-        sr.Close()
+        Finally
+            sr.Close()
+        End Try
     End Sub
 #End Region
 #Region "Preferencje Drukarnia"
