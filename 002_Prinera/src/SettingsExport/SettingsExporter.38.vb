@@ -3,10 +3,11 @@ Namespace SettingsExport
 Partial Module SettingsExporter
     Sub LoadMarkSettings(ByVal sciezka As String, ByVal usunPlik As Boolean)
         Dim OdczytajTXT As New IO.StreamReader(sciezka)
+        Try
         Dim linia As String = ""
         Dim Brak As Boolean = False
         ' Scans for the marker line. Hitting end of stream first counts as missing, so defaults
-        ' are saved and the file is read again from the top.
+        ' are saved and the file is searched again for the marker.
         Do While linia <> StringTable.StringTable.LookupString(160196)
             linia = OdczytajTXT.ReadLine
             If OdczytajTXT.EndOfStream Then
@@ -25,6 +26,10 @@ Partial Module SettingsExporter
                 OdczytajTXT.Close()
                 Exit Sub
             End If
+            linia = ""
+            Do Until linia = StringTable.StringTable.LookupString(160196) OrElse OdczytajTXT.EndOfStream
+                linia = OdczytajTXT.ReadLine
+            Loop
         End If
         ' The first token is the number of lines that follow. ztxt is 1-based, so index 0 stays
         ' empty.
@@ -122,7 +127,9 @@ Partial Module SettingsExporter
                 FontCache.Add(Znaczniki_Netto.znSpotName, CStr(Znaczniki_Netto.znC) & StringTable.StringTable.LookupString(40490) & CStr(Znaczniki_Netto.znM) & StringTable.StringTable.LookupString(40490) & CStr(Znaczniki_Netto.znY) & StringTable.StringTable.LookupString(40490) & CStr(Znaczniki_Netto.znK))
             End If
         End If
-        OdczytajTXT.Close()
+        Finally
+            OdczytajTXT.Close()
+        End Try
 
     End Sub
 End Module
