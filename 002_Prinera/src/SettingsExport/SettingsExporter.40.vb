@@ -17,6 +17,7 @@ Partial Module SettingsExporter
     Public Sub LoadPaserMarks(ByVal d As String, ByVal e As Boolean)
         Dim f As StreamReader
         f = New StreamReader(d)
+        Try
 
         Dim inLine As String = ""
         Dim i As Integer
@@ -133,7 +134,9 @@ Partial Module SettingsExporter
             If Ui.AppServices.Forms.Znaczniki_Pasery.zpSpotName <> StringTable.StringTable.LookupString(41502) Then FontCache.Remove(Ui.AppServices.Forms.Znaczniki_Pasery.zpSpotName) : FontCache.Add(Ui.AppServices.Forms.Znaczniki_Pasery.zpSpotName, Ui.AppServices.Forms.Znaczniki_Pasery.zpC & StringTable.StringTable.LookupString(40490) & Ui.AppServices.Forms.Znaczniki_Pasery.zpM & StringTable.StringTable.LookupString(40490) & Ui.AppServices.Forms.Znaczniki_Pasery.zpY & StringTable.StringTable.LookupString(40490) & Ui.AppServices.Forms.Znaczniki_Pasery.zpK)
         End If
 
-        f.Close()
+        Finally
+            f.Close()
+        End Try
     End Sub
 
 
@@ -145,6 +148,7 @@ Partial Module SettingsExporter
     Public Sub LoadBrutPasMarks(ByVal d As String, ByVal e As Boolean)
         Dim f As StreamReader
         f = New StreamReader(d)
+        Try
 
         Dim inLine As String = ""
         Dim i As Integer
@@ -170,6 +174,10 @@ Partial Module SettingsExporter
                 f.Close()
                 Exit Sub
             End If
+            inLine = ""
+            Do Until inLine = StringTable.StringTable.LookupString(148764) OrElse f.EndOfStream
+                inLine = f.ReadLine
+            Loop
         End If
 
 
@@ -219,7 +227,9 @@ Partial Module SettingsExporter
         End If
 
 
-        f.Close()
+        Finally
+            f.Close()
+        End Try
     End Sub
 
 
