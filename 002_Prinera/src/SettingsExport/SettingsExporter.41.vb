@@ -31,6 +31,7 @@ Partial Module SettingsExporter
     End Function
     Sub LoadUchidaMarkers(fileName As String)
         Dim reader = New System.IO.StreamReader(fileName), line As String = "", setLineCount As Integer, lineIndex As Integer
+        Try
         Dim header As String() = reader.ReadLine.Split()
         setLineCount = header(0)
 #Disable Warning BC42016 ' Konwersja typu "Integer" na typ "String".
@@ -118,10 +119,13 @@ odczytaj_dalej:
             Znaczniki_UCHIDA.UCHIDA_2el_SB_V_value(setIndex) = el2(14)
             Znaczniki_UCHIDA.UCHIDA_2el_SB_V2_value(setIndex) = el2(15)
         Next
-        reader.Close()
+        Finally
+            reader.Close()
+        End Try
     End Sub
     Sub LoadCustomMarkers(fileName As String, deleteIfInvalid As Boolean)
         Dim reader As New StreamReader(fileName), line As String = ""
+        Try
         Dim lineIndex As Integer
         Dim headerMissing As Boolean = False
         ' If the header is never found before the end of the stream, the file is closed,
@@ -143,6 +147,10 @@ odczytaj_dalej:
                 reader.Close()
                 Exit Sub
             End If
+            line = ""
+            Do Until line = StringTable.LookupString(161296) OrElse reader.EndOfStream
+                line = reader.ReadLine
+            Loop
         End If
         Dim lineCount As Integer = reader.ReadLine.Split()(0)
         Dim lines(lineCount) As String
@@ -173,10 +181,13 @@ odczytaj_dalej:
 
         Form_Glowna.ButtonX_ZnacznikiUniversal.Checked = CustomMarksDialog.sb_UNIWERSALNY.Value
 
-        reader.Close()
+        Finally
+            reader.Close()
+        End Try
     End Sub
     Sub LoadUchidaNames(fileName As String, deleteIfInvalid As Boolean)
         Dim reader As New StreamReader(fileName), line As String = ""
+        Try
         Dim lineIndex As Integer
         Dim headerMissing As Boolean = False
         ' This uses the same marker text as the set headers in LoadUchidaMarkers, here with no
@@ -197,6 +208,10 @@ odczytaj_dalej:
                 reader.Close()
                 Exit Sub
             End If
+            line = ""
+            Do Until line = StringTable.LookupString(93886) OrElse reader.EndOfStream
+                line = reader.ReadLine
+            Loop
         End If
         Dim lineCount As Integer = reader.ReadLine.Split()(0)
         Dim lines(lineCount) As String
@@ -214,7 +229,9 @@ odczytaj_dalej:
         Dim values() As String = lines(1).Split()
         ConfigRevision = values(0)
         Znaczniki_UCHIDA.sb_UCHIDA.Value = CType(values(1), Boolean)
-        reader.Close()
+        Finally
+            reader.Close()
+        End Try
     End Sub
     ''' <summary>
     ''' When numbered is set, the index goes into the file name. Otherwise a fixed name is used.
