@@ -10,6 +10,7 @@ Partial Module SettingsExporter
 	''' </summary>
 	Public Sub LoadSignatureMarks(sciezka As String, usunplik As Boolean)
 		Dim sr As New StreamReader(sciezka)
+		Try
 		Dim linia As String = ""
 		Dim pusty As Boolean = False
         ' EndOfStream is checked after each ReadLine, so a marker on the last line of the file
@@ -138,7 +139,9 @@ Partial Module SettingsExporter
 
         End If
 
-        sr.Close()
+        Finally
+            sr.Close()
+        End Try
 
     End Sub
     ''' <summary>
@@ -146,6 +149,7 @@ Partial Module SettingsExporter
     ''' </summary>
     Public Sub LoadCropMarks(sciezka As String, usunplik As Boolean)
         Dim sr As New StreamReader(sciezka)
+        Try
         Dim linia As String = ""
         Dim pusty As Boolean = False
         While linia <> "###twi7JWJ5sHE74eQGmP6###"
@@ -180,7 +184,9 @@ Partial Module SettingsExporter
 
         Ui.AppServices.Forms.Form_Glowna.ButtonX_ZnacznikiCrop.Checked = Ui.AppServices.Forms.Znaczniki_Crop.sb_CROP.Value
 
-        sr.Close()
+        Finally
+            sr.Close()
+        End Try
 
     End Sub
 	''' <summary>
@@ -189,6 +195,7 @@ Partial Module SettingsExporter
 	''' </summary>
 	Public Sub LoadReductionMarks(sciezka As String, usunplik As Boolean)
 		Dim sr As New StreamReader(sciezka)
+		Try
 		Dim linia As String = ""
 		Dim pusty As Boolean = False
         While linia <> "###twi7JWJ5sHE74eQGmP7###"
@@ -231,7 +238,9 @@ Partial Module SettingsExporter
 			Ui.AppServices.Forms.Znaczniki_Redukcja.sb_MetodaKadrowanie.Value = True
 		End Try
 
-        sr.Close()
+        Finally
+            sr.Close()
+        End Try
 
     End Sub
 
