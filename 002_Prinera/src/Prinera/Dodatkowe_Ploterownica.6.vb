@@ -307,7 +307,7 @@ Partial Public Class Dodatkowe_Ploterownica
                         outputFile.Draw(tempFileName)
                     Catch ex As Exception
                         ' Retries once with optimization off. If that also fails, the dialog shows
-                        ' the message of the first, optimized attempt.
+                        ' the message of that second attempt.
                         Dim opts2 As New ceTe.DynamicPDF.DocumentOptimization(False)
                         outputFile.Optimization = opts2
                         Try
@@ -317,7 +317,7 @@ Partial Public Class Dodatkowe_Ploterownica
 
                             outputFile.Draw(tempFileName)
                         Catch ex2 As Exception
-                            SettingsExport.SettingsExporter.ShowMessageDialog(My.Resources.ResourceStrings.txtNie_mozna_poprawnie_zapisac_pliku & StringTable.StringTable.LookupString(41552) & tempFileName & StringTable.StringTable.LookupString(68262) & ex.Message.ToString(), My.Resources.ResourceStrings.txtKomunikat, StringTable.StringTable.LookupString(40466), "", "", "!"c, False)
+                            SettingsExport.SettingsExporter.ShowMessageDialog(My.Resources.ResourceStrings.txtNie_mozna_poprawnie_zapisac_pliku & StringTable.StringTable.LookupString(41552) & tempFileName & StringTable.StringTable.LookupString(68262) & ex2.Message.ToString(), My.Resources.ResourceStrings.txtKomunikat, StringTable.StringTable.LookupString(40466), "", "", "!"c, False)
                         End Try
                     End Try
                 Else
