@@ -107,7 +107,7 @@ Partial Public Class Dodatkowe_Nakladacz
                     _importedPageArea = New ceTe.DynamicPDF.Merger.ImportedPageArea(FilePaths(0), PageMap(0, nr_strony), 0, 0, 1) With {.Width = SettingsExport.SettingsExporter.CurrentPage.CropBox.Width, .Height = SettingsExport.SettingsExporter.CurrentPage.CropBox.Height}
                     CurrentPage.Elements.Add(_importedPageArea)
                     If btn_TB.Checked Then
-                        CurrentPage.Elements.Add(New ceTe.DynamicPDF.PageElements.Rectangle(App.Geometry.ImpositionState.RegistrationMarkOffset, App.Geometry.ImpositionState.FoldMarkOffset, SettingsExport.SettingsExporter.CurrentPage.TrimBox.Width, SettingsExport.SettingsExporter.CurrentPage.TrimBox.Height, RgbColor.LightGreen, Nothing, 1.0!))
+                        CurrentPage.Elements.Add(New ceTe.DynamicPDF.PageElements.Rectangle(App.Geometry.ImpositionState.RegistrationMarkOffset, App.Geometry.ImpositionState.ColorBarWidth, SettingsExport.SettingsExporter.CurrentPage.TrimBox.Width, SettingsExport.SettingsExporter.CurrentPage.TrimBox.Height, RgbColor.LightGreen, Nothing, 1.0!))
                     End If
                 End If
                 If SB_RozmiarStronyDefiniowany.Value = True Then
