@@ -119,9 +119,9 @@ Partial Public Class Dodatkowe_Falcownica_OK
                     If POZ > 0 Then
                         ' Adding RegistrationMarkOffset measures POZ from the trim box left edge.
                         ' For example, POZ 100 with offset 10 gives x = 110.
-                        _currentPage.Elements.Add(New Line(POZ + ImpositionState.RegistrationMarkOffset, 0, POZ + ImpositionState.RegistrationMarkOffset, ImpositionState.FoldMarkOffset + ZY, ZX, _lineColor))
+                        _currentPage.Elements.Add(New Line(POZ + ImpositionState.RegistrationMarkOffset, 0, POZ + ImpositionState.RegistrationMarkOffset, ImpositionState.ColorBarWidth + ZY, ZX, _lineColor))
                         ' PD.Edge is the W×H sheet, so this mark starts at the bottom edge.
-                        _currentPage.Elements.Add(New Line(POZ + ImpositionState.RegistrationMarkOffset, PD.Edge.Height, POZ + ImpositionState.RegistrationMarkOffset, PD.Edge.Height - ImpositionState.ColorBarWidth - ZY, ZX, _lineColor))
+                        _currentPage.Elements.Add(New Line(POZ + ImpositionState.RegistrationMarkOffset, PD.Edge.Height, POZ + ImpositionState.RegistrationMarkOffset, PD.Edge.Height - ImpositionState.FoldMarkOffset - ZY, ZX, _lineColor))
                     End If
                 Next
 
@@ -133,9 +133,9 @@ Partial Public Class Dodatkowe_Falcownica_OK
                     Dim ZY As Single = Single.Parse(ConfigXml.GetElementsByTagName(StringTable.StringTable.LookupString(68836))(ListaSchematow.SelectedIndex).InnerText.Replace(StringTable.StringTable.LookupString(40490), StringTable.StringTable.LookupString(40496)), CultureInfo.InvariantCulture)
                     If POZ > 0 Then
                         ' Horizontal marks run inward from the left and right sheet edges at y =
-                        ' POZ + FoldMarkOffset.
-                        _currentPage.Elements.Add(New Line(0, POZ + ImpositionState.FoldMarkOffset, ImpositionState.RegistrationMarkOffset + ZY, POZ + ImpositionState.FoldMarkOffset, ZX, _lineColor))
-                        _currentPage.Elements.Add(New Line(PD.Edge.Width - ImpositionState.FoldMarkLength - ZY, POZ + ImpositionState.FoldMarkOffset, PD.Edge.Width, POZ + ImpositionState.FoldMarkOffset, ZX, _lineColor))
+                        ' POZ + ColorBarWidth.
+                        _currentPage.Elements.Add(New Line(0, POZ + ImpositionState.ColorBarWidth, ImpositionState.RegistrationMarkOffset + ZY, POZ + ImpositionState.ColorBarWidth, ZX, _lineColor))
+                        _currentPage.Elements.Add(New Line(PD.Edge.Width - ImpositionState.FoldMarkLength - ZY, POZ + ImpositionState.ColorBarWidth, PD.Edge.Width, POZ + ImpositionState.ColorBarWidth, ZX, _lineColor))
                     End If
                 Next
 
