@@ -139,7 +139,7 @@ Partial Public Class Dodatkowe_Falcownica_OK
                     .TrimBox.Height = SettingsExporter.CurrentPage.CropBox.Height
                     ' Moves the trim rectangle inside the crop-sized page, e.g. offset 8.5 and
                     ' trim width 595 give Left 8.5 and Right 603.5.
-                    .TrimBox.Top = ImpositionState.FoldMarkOffset
+                    .TrimBox.Top = ImpositionState.ColorBarWidth
                     .TrimBox.Bottom = .TrimBox.Top + SettingsExporter.CurrentPage.TrimBox.Height
                     .TrimBox.Left = ImpositionState.RegistrationMarkOffset
                     .TrimBox.Right = .TrimBox.Left + SettingsExporter.CurrentPage.TrimBox.Width
@@ -177,14 +177,14 @@ Partial Public Class Dodatkowe_Falcownica_OK
                         Dim Wielkosc_Kreski_Gora As Single = Single.Parse(ConfigXml.GetElementsByTagName("Gora_Wielkosc_M")(ListaSchematow.SelectedIndex).InnerText.Replace(",", "."), Globalization.CultureInfo.InvariantCulture)
                         ' A wing of 0 or less is skipped and does not advance the label offset.
                         If Skrzydelo > 0 Then
-                            If btn_Wymiarowanie.Checked Then RysujWPoziomyD("Szerokosc", ImpositionState.RegistrationMarkOffset, ImpositionState.FoldMarkOffset + (opusk_od_brzegu_dzielenie * SettingsExporter.UnitScale), Skrzydelo, CropPage)
+                            If btn_Wymiarowanie.Checked Then RysujWPoziomyD("Szerokosc", ImpositionState.RegistrationMarkOffset, ImpositionState.ColorBarWidth + (opusk_od_brzegu_dzielenie * SettingsExporter.UnitScale), Skrzydelo, CropPage)
                             ' Each wing value is a distance from the trim's left edge, not from
                             ' the previous wing. The top mark runs from the page edge to
-                            ' FoldMarkOffset plus the Gora length.
-                            CropPage.Elements.Add(New ceTe.DynamicPDF.PageElements.Line(Skrzydelo + ImpositionState.RegistrationMarkOffset, 0, Skrzydelo + ImpositionState.RegistrationMarkOffset, ImpositionState.FoldMarkOffset + Wielkosc_Kreski_Gora, Wielkosc_Kreski, _lineColor))
-                            ' The bottom mark starts at the page edge and stops ColorBarWidth plus
+                            ' ColorBarWidth plus the Gora length.
+                            CropPage.Elements.Add(New ceTe.DynamicPDF.PageElements.Line(Skrzydelo + ImpositionState.RegistrationMarkOffset, 0, Skrzydelo + ImpositionState.RegistrationMarkOffset, ImpositionState.ColorBarWidth + Wielkosc_Kreski_Gora, Wielkosc_Kreski, _lineColor))
+                            ' The bottom mark starts at the page edge and stops FoldMarkOffset plus
                             ' the Gora length short of it.
-                            CropPage.Elements.Add(New ceTe.DynamicPDF.PageElements.Line(Skrzydelo + ImpositionState.RegistrationMarkOffset, pageDimensions.Edge.Height, Skrzydelo + ImpositionState.RegistrationMarkOffset, pageDimensions.Edge.Height - ImpositionState.ColorBarWidth - Wielkosc_Kreski_Gora, Wielkosc_Kreski, _lineColor))
+                            CropPage.Elements.Add(New ceTe.DynamicPDF.PageElements.Line(Skrzydelo + ImpositionState.RegistrationMarkOffset, pageDimensions.Edge.Height, Skrzydelo + ImpositionState.RegistrationMarkOffset, pageDimensions.Edge.Height - ImpositionState.FoldMarkOffset - Wielkosc_Kreski_Gora, Wielkosc_Kreski, _lineColor))
                             opusk_od_brzegu_dzielenie += 10
                         End If
                     Next
@@ -195,11 +195,11 @@ Partial Public Class Dodatkowe_Falcownica_OK
                         Dim Wielkosc_Kreski As Single = Single.Parse(ConfigXml.GetElementsByTagName("Text_falcowania_M_txt")(ListaSchematow.SelectedIndex).InnerText.Replace(",", "."), Globalization.CultureInfo.InvariantCulture)
                         Dim Wielkosc_Kreski_Gora As Single = Single.Parse(ConfigXml.GetElementsByTagName("Gora_Wielkosc_M")(ListaSchematow.SelectedIndex).InnerText.Replace(",", "."), Globalization.CultureInfo.InvariantCulture)
                         If Skrzydelo > 0 Then
-                            If btn_Wymiarowanie.Checked Then RysujWPionowyD("Szerokosc", ImpositionState.RegistrationMarkOffset + (opusk_od_brzegu_dzielenie * SettingsExporter.UnitScale), ImpositionState.FoldMarkOffset, Skrzydelo, CropPage)
-                            CropPage.Elements.Add(New ceTe.DynamicPDF.PageElements.Line(0, Skrzydelo + ImpositionState.FoldMarkOffset, ImpositionState.RegistrationMarkOffset + Wielkosc_Kreski_Gora, Skrzydelo + ImpositionState.FoldMarkOffset, Wielkosc_Kreski, _lineColor))
+                            If btn_Wymiarowanie.Checked Then RysujWPionowyD("Szerokosc", ImpositionState.RegistrationMarkOffset + (opusk_od_brzegu_dzielenie * SettingsExporter.UnitScale), ImpositionState.ColorBarWidth, Skrzydelo, CropPage)
+                            CropPage.Elements.Add(New ceTe.DynamicPDF.PageElements.Line(0, Skrzydelo + ImpositionState.ColorBarWidth, ImpositionState.RegistrationMarkOffset + Wielkosc_Kreski_Gora, Skrzydelo + ImpositionState.ColorBarWidth, Wielkosc_Kreski, _lineColor))
                             ' The right-hand mark is measured back from the page's right edge by
                             ' FoldMarkLength plus the Gora length.
-                            CropPage.Elements.Add(New ceTe.DynamicPDF.PageElements.Line(pageDimensions.Edge.Width - ImpositionState.FoldMarkLength - Wielkosc_Kreski_Gora, Skrzydelo + ImpositionState.FoldMarkOffset, pageDimensions.Edge.Width, Skrzydelo + ImpositionState.FoldMarkOffset, Wielkosc_Kreski, _lineColor))
+                            CropPage.Elements.Add(New ceTe.DynamicPDF.PageElements.Line(pageDimensions.Edge.Width - ImpositionState.FoldMarkLength - Wielkosc_Kreski_Gora, Skrzydelo + ImpositionState.ColorBarWidth, pageDimensions.Edge.Width, Skrzydelo + ImpositionState.ColorBarWidth, Wielkosc_Kreski, _lineColor))
                             opusk_od_brzegu_dzielenie += 10
                         End If
                     Next
