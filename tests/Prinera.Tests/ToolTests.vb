@@ -301,6 +301,37 @@ Public Class ToolTests
     End Sub
 
     <Fact>
+    Public Sub BleedAdderKeepsTheTrimBoxOverThePageWhenTopAndBottomGapsDiffer()
+        ' Trim box 30 below the top and 10 above the bottom of a 200 x 300 page.
+        Dim src = Path.Combine(dir, "gap.pdf")
+        Using doc As New PdfDocument()
+            Dim p = doc.AddPage()
+            p.Width = PdfSharp.Drawing.XUnit.FromPoint(200) : p.Height = PdfSharp.Drawing.XUnit.FromPoint(300)
+            p.TrimBox = New PdfRectangle(New XPoint(10, 10), New XPoint(190, 270))
+            doc.Save(src)
+        End Using
+        Dim f = AppServices.Forms.Dodatkowe_Spadododawacz_OK
+        f.Show()
+        Try
+            Opened(src)
+            f.NazwaPDFprzetwarzany = src
+            f.Button_DodajSpady.Enabled = True
+            For Each n In {f.NUD_SpadL, f.NUD_SpadP, f.NUD_SpadG, f.NUD_SpadD}
+                n.Value = 10
+            Next
+            f.Button_DodajSpady.PerformClick()
+        Finally
+            f.Close()
+        End Try
+        Using out = ReadPdf(Path.Combine(dir, "SPD_gap" & SettingsExport.SettingsExporter.OutputFileSuffix & StringTable.StringTable.LookupString(43468)))
+            ' The page grows by the bleed on the left and at the bottom, so the trim box moves by it.
+            Dim b = 10 * SettingsExport.SettingsExporter.UnitScale
+            Dim t = out.Pages(0).TrimBox
+            Assert.Equal(String.Join(",", {10 + b, 10 + b, 190 + b, 270 + b}.Select(Function(v) Math.Round(v, 1))), String.Join(",", {t.X1, t.Y1, t.X2, t.Y2}.Select(Function(v) Math.Round(v, 1))))
+        End Using
+    End Sub
+
+    <Fact>
     Public Sub FlattenerWritesTheChosenFileFlattened()
         Dim src = MakePdf("fl.pdf", 2)
         Dim f = AppServices.Forms.Dodatkowe_FlattenForm
