@@ -210,14 +210,7 @@ Partial Public Class Form_Autoobliczanie
         End If
 
         Allowed = True
-        Me.LabelStatus.Text = ""
-
-        Me.TableLayoutPanel1.Enabled = True
-        Me.TableLayoutPanel8.Enabled = True
-        Me.TableLayoutPanel4.Enabled = True
-        Me.TableLayoutPanel10.Enabled = True
-
-        Me.TLP_PokazujRozklad.Enabled = True
+        PrzywrocPanele()
         Me.Btn_Wypelnij.Enabled = True
 
         Allowed = True
