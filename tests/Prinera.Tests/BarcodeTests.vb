@@ -3,7 +3,7 @@ Imports PdfSharp.Pdf
 Imports PdfSharp.Pdf.IO
 Imports PdfSharp.Pdf.Content
 
-' The barcode tools as the main window opens them (My.Forms default instances), driven through
+' The barcode tools as the main window opens them (Global.My.Forms default instances), driven through
 ' their own buttons; the save/open dialogs are answered with the name they show.
 Public Class BarcodeTests
 

@@ -1,4 +1,3 @@
-Imports Ui
 
 ' The run calculator as the main window opens it (ButtonItem33 on the tools ribbon): its start
 ' message is answered, the start table it lays out is read, and it is closed.
@@ -16,7 +15,7 @@ Public Class CalculatorTests
                 Dim calc = TryCast(top, Prinera.Dodatkowe_Autoobliczanie)
                 If dialog IsNot Nothing Then
                     message = dialog.LabelX_komunikat.Text
-                    dialog.DialogResult = CType(1, DialogResult)
+                    dialog.DialogResult = DialogResult.OK
                 ElseIf calc IsNot Nothing AndAlso message IsNot Nothing AndAlso runs.Count = 0 Then
                     For row = 0 To 3
                         runs.Add(CStr(calc.DGWX("Column2", row).Value))
@@ -26,7 +25,7 @@ Public Class CalculatorTests
             End Sub
         AddHandler Application.Idle, drive
         Try
-            AppServices.Forms.Form_Glowna.ButtonItem33.RaiseClick()
+            Global.My.Forms.Form_Glowna.ButtonItem33.RaiseClick()
         Finally
             RemoveHandler Application.Idle, drive
         End Try
@@ -48,7 +47,7 @@ Public Class CalculatorTests
                 Dim calc = TryCast(top, Prinera.Dodatkowe_Autoobliczanie)
                 If dialog IsNot Nothing Then
                     shown = True
-                    dialog.DialogResult = CType(1, DialogResult)
+                    dialog.DialogResult = DialogResult.OK
                 ElseIf calc IsNot Nothing AndAlso shown AndAlso run Is Nothing Then
                     Try
                         calc.DGWX.CurrentCell = calc.DGWX("Column2", 0)
@@ -64,11 +63,11 @@ Public Class CalculatorTests
             End Sub
         AddHandler Application.Idle, drive
         Try
-            AppServices.Forms.Form_Glowna.ButtonItem33.RaiseClick()
+            Global.My.Forms.Form_Glowna.ButtonItem33.RaiseClick()
         Finally
             RemoveHandler Application.Idle, drive
             ' A closed dialog is only hidden: the next opening starts on a new one, with its start message.
-            AppServices.Forms.Dodatkowe_Autoobliczanie = Nothing
+            Global.My.Forms.Dodatkowe_Autoobliczanie = Nothing
         End Try
         ' An eleven-digit run does not fit a quantity: the run typed before stays.
         Assert.Null(failure)

@@ -1,5 +1,4 @@
 Imports System.Drawing
-Imports Ui
 
 ''' <summary>
 ''' The main window's MONO page list, driven as a user drives it: the tabs are clicked, two images
@@ -37,8 +36,8 @@ Public Class MainWindowTests
         ' recent-files list, and the mark dialogs read in before the sheet is first recomputed.
         SettingsExport.SettingsExporter.BasePath = dir & Path.DirectorySeparatorChar
         File.WriteAllText(Path.Combine(dir, "Prinera_lastfile.txt"), "")
-        Dim marks = {AppServices.Forms.Znaczniki_Opis, AppServices.Forms.Znaczniki_Paski}
-        Dim g = AppServices.Forms.Form_Glowna
+        Dim marks = {Global.My.Forms.Znaczniki_Opis, Global.My.Forms.Znaczniki_Paski}
+        Dim g = Global.My.Forms.Form_Glowna
         g.Show()
         Using New ModalAnswerer()
             g.RibbonTabItem_PRINERA.RaiseClick()
@@ -56,7 +55,7 @@ Public Class MainWindowTests
     ' The correction dialog's odd-pages option, on a list whose first row is another file's page.
     <Fact>
     Public Sub CorrectionOfOddPagesTakesTheOddPagesOfTheFile()
-        Dim g = AppServices.Forms.Form_Glowna
+        Dim g = Global.My.Forms.Form_Glowna
         Dim oldTabela = g.tabela
         Dim grid As New DevComponents.DotNetBar.Controls.DataGridViewX With {.AllowUserToAddRows = False}
         For c = 0 To 16 : grid.Columns.Add("c" & c, "c" & c) : Next
@@ -71,7 +70,7 @@ Public Class MainWindowTests
         host.Show()
         grid.CurrentCell = grid(0, 1)
         g.tabela = grid
-        Dim k = AppServices.Forms.Form_Koryguj
+        Dim k = Global.My.Forms.Form_Koryguj
         Dim marked As String()
         Try
             k.rb_StronyNieparzyste.Checked = True
@@ -95,7 +94,7 @@ Public Class MainWindowTests
         File.WriteAllLines(Path.Combine(dir, "Prinera_lastfile.txt"), entries)
         File.WriteAllText(Path.Combine(dir, "p.prn"), "")
         File.WriteAllText(Path.Combine(dir, "LastPROJEKTfile.dll"), Path.Combine(dir, "p.prn") & "#I")
-        Dim g = AppServices.Forms.Form_Glowna
+        Dim g = Global.My.Forms.Form_Glowna
         g.Show()
         g.Aktualizuj_liste_ostatnich_projektow("")
         g.Button_WczytajPR.SubItems(g.Button_WczytajPR.SubItems.Count - 1).RaiseClick()
@@ -109,8 +108,8 @@ Public Class MainWindowTests
         MakeImage("a.png", 300, 200, Imaging.ImageFormat.Png)
         SettingsExport.SettingsExporter.BasePath = dir & Path.DirectorySeparatorChar
         File.WriteAllText(Path.Combine(dir, "Prinera_lastfile.txt"), "")
-        Dim marks = {AppServices.Forms.Znaczniki_Opis, AppServices.Forms.Znaczniki_Paski}
-        Dim g = AppServices.Forms.Form_Glowna
+        Dim marks = {Global.My.Forms.Znaczniki_Opis, Global.My.Forms.Znaczniki_Paski}
+        Dim g = Global.My.Forms.Form_Glowna
         g.Show()
         Using New ModalAnswerer()
             g.RibbonTabItem_PRINERA.RaiseClick()
@@ -130,7 +129,7 @@ Public Class MainWindowTests
     ' also after the A size is then changed to a valid one.
     <Fact>
     Public Sub OutputPaperSeriesKeepsOkOffWhileTheBSizeIsTooWide()
-        Dim f = AppServices.Forms.Form_PapieryWyjscioweKreator
+        Dim f = Global.My.Forms.Form_PapieryWyjscioweKreator
         f.Show()
         Dim okEnabled As Boolean
         Try
@@ -150,8 +149,8 @@ Public Class MainWindowTests
     ' with come back.
     <Fact>
     Public Sub CancelledShiftDialogRestoresTheIndependentEvenShift()
-        Dim g = AppServices.Forms.Form_Glowna
-        Dim f = AppServices.Forms.Form_PrzesuniecieLP_na_plycie
+        Dim g = Global.My.Forms.Form_Glowna
+        Dim f = Global.My.Forms.Form_PrzesuniecieLP_na_plycie
         Dim click = Sub() GetType(Control).GetMethod("OnClick", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(g.ButtonX1, {EventArgs.Empty})
         Dim pending As Action = Nothing
         Dim shifts As String() = Nothing
@@ -192,7 +191,7 @@ Public Class MainWindowTests
     ' The strip dialog's template list, double-clicked while none of its templates is picked.
     <Fact>
     Public Sub DoubleClickOnTheStripTemplateListWithNothingPickedOpensNothing()
-        Dim p = AppServices.Forms.Znaczniki_Paski
+        Dim p = Global.My.Forms.Znaczniki_Paski
         p.ListBox1.SelectedIndex = -1
         GetType(Control).GetMethod("OnMouseDoubleClick", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(p.ListBox1, {New MouseEventArgs(MouseButtons.Left, 2, 5, 5, 0)})
     End Sub
@@ -200,7 +199,7 @@ Public Class MainWindowTests
     ' With the print-area marks switched on, a new vertical cut leaves the mark length locked.
     <Fact>
     Public Sub VerticalCutLeavesTheMarkLengthAsThePrintAreaSwitchSetIt()
-        Dim w = AppServices.Forms.Znaczniki_Wycinka
+        Dim w = Global.My.Forms.Znaczniki_Wycinka
         Dim cut = w.NUD_WycinkaPionowa
         For Each marksOn In {True, False}
             w.sb_ZnacznikPoleZadruku.Value = marksOn

@@ -1,4 +1,4 @@
-' WinForms state (Application.OpenForms, My.Forms, SettingsExporter.BasePath) is shared: tests run one at a time.
+' WinForms state (Application.OpenForms, Global.My.Forms, SettingsExporter.BasePath) is shared: tests run one at a time.
 <Assembly: CollectionBehavior(DisableTestParallelization:=True)>
 
 ''' <summary>
@@ -27,7 +27,7 @@ Friend NotInheritable Class ModalAnswerer
                 If f.GetType().DeclaringType Is GetType(CommonDialog) AndAlso f.AcceptButton IsNot Nothing Then
                     f.AcceptButton.PerformClick()
                 Else
-                    f.DialogResult = If(dialog IsNot Nothing, CType(1, DialogResult), Result)
+                    f.DialogResult = If(dialog IsNot Nothing, DialogResult.OK, Result)
                 End If
                 Exit For
             End If

@@ -3,7 +3,6 @@ Imports PdfSharp.Drawing
 Imports PdfSharp.Pdf
 Imports PdfSharp.Pdf.IO
 Imports Prinera
-Imports Ui
 
 ''' <summary>
 ''' The Dodatkowe_* PDF tools, each driven as a user drives it: the form is opened as the main
@@ -72,7 +71,7 @@ Public Class ToolTests
     <Fact>
     Public Sub RotatorTurnsEveryPageAQuarter()
         Dim src = MakePdf("rot.pdf", 2)
-        Dim f = AppServices.Forms.Dodatkowe_Obracacz_OK
+        Dim f = Global.My.Forms.Dodatkowe_Obracacz_OK
         f.Show()
         Try
             Opened(src)
@@ -91,7 +90,7 @@ Public Class ToolTests
     <Fact>
     Public Sub ScalerScalesPagesByPercent()
         Dim src = MakePdf("sc.pdf", 1)
-        Dim f = AppServices.Forms.Dodatkowe_Skalowacz_OK
+        Dim f = Global.My.Forms.Dodatkowe_Skalowacz_OK
         f.Show()
         Try
             Opened(src)
@@ -111,7 +110,7 @@ Public Class ToolTests
     <Fact>
     Public Sub SplitterWritesOddAndEvenPages()
         Dim src = MakePdf("sp.pdf", 5)
-        Dim f = AppServices.Forms.Dodatkowe_Wydzielacz_OK
+        Dim f = Global.My.Forms.Dodatkowe_Wydzielacz_OK
         f.Show()
         Try
             Opened(src)
@@ -127,7 +126,7 @@ Public Class ToolTests
     <Fact>
     Public Sub SplitterNamesTheRestWithoutTheExtractedPages()
         Dim src = MakePdf("wr.pdf", 4)
-        Dim f = AppServices.Forms.Dodatkowe_Wydzielacz_OK
+        Dim f = Global.My.Forms.Dodatkowe_Wydzielacz_OK
         f.Show()
         Try
             Opened(src)
@@ -146,7 +145,7 @@ Public Class ToolTests
     <Fact>
     Public Sub SplitterReportsARangeWithALetter()
         Dim src = MakePdf("wl.pdf", 4)
-        Dim f = AppServices.Forms.Dodatkowe_Wydzielacz_OK
+        Dim f = Global.My.Forms.Dodatkowe_Wydzielacz_OK
         f.Show()
         Try
             Opened(src)
@@ -163,7 +162,7 @@ Public Class ToolTests
     <Fact>
     Public Sub Splitter2WritesFilesOfNPages()
         Dim src = MakePdf("s2.pdf", 5)
-        Dim f = AppServices.Forms.Dodatkowe_Wydzielacz2_OK
+        Dim f = Global.My.Forms.Dodatkowe_Wydzielacz2_OK
         f.Show()
         Try
             Opened(src)
@@ -180,7 +179,7 @@ Public Class ToolTests
     <Fact>
     Public Sub ShufflerReversesThePageOrder()
         Dim src = MakePdf("ta.pdf", 3)
-        Dim f = AppServices.Forms.Dodatkowe_Tasowacz_OK
+        Dim f = Global.My.Forms.Dodatkowe_Tasowacz_OK
         f.Show()
         Try
             Opened(src)
@@ -195,7 +194,7 @@ Public Class ToolTests
     <Fact>
     Public Sub DuplicatorRepeatsEveryPage()
         Dim src = MakePdf("pw.pdf", 2)
-        Dim f = AppServices.Forms.Dodatkowe_Powielacz
+        Dim f = Global.My.Forms.Dodatkowe_Powielacz
         f.Show()
         Try
             Opened(src)
@@ -212,7 +211,7 @@ Public Class ToolTests
     Public Sub InterleaverPutsASeparatorAfterEveryPage()
         Dim a = MakePdf("pa.pdf", 2)
         Dim b = MakePdf("pb.pdf", 2, 100)
-        Dim f = AppServices.Forms.Dodatkowe_Przekladacz
+        Dim f = Global.My.Forms.Dodatkowe_Przekladacz
         f.Show()
         Try
             SetField(f, "plikA", a)
@@ -230,7 +229,7 @@ Public Class ToolTests
     Public Sub MergerJoinsTheDroppedFiles()
         Dim a = MakePdf("ma.pdf", 2)
         Dim b = MakePdf("mb.pdf", 1, 100)
-        Dim f = AppServices.Forms.Dodatkowe_Scalacz_OK
+        Dim f = Global.My.Forms.Dodatkowe_Scalacz_OK
         f.Show()
         Try
             Dim drop As New DataObject(DataFormats.FileDrop, New String() {a, b})
@@ -246,7 +245,7 @@ Public Class ToolTests
     <Fact>
     Public Sub CutterCutsEveryPageIntoColumns()
         Dim src = MakePdf("rc.pdf", 1)
-        Dim f = AppServices.Forms.Dodatkowe_Rozcinacz_OK
+        Dim f = Global.My.Forms.Dodatkowe_Rozcinacz_OK
         f.Show()
         Try
             Opened(src)
@@ -265,7 +264,7 @@ Public Class ToolTests
     <Fact>
     Public Sub SpreadCutterSplitsSpreadsIntoSinglePages()
         Dim src = MakePdf("rw.pdf", 2, 400)
-        Dim f = AppServices.Forms.Dodatkowe_Rozcinacz_RW
+        Dim f = Global.My.Forms.Dodatkowe_Rozcinacz_RW
         f.Show()
         Try
             Opened(src)
@@ -282,7 +281,7 @@ Public Class ToolTests
     <Fact>
     Public Sub BleedAdderGrowsEveryPageByTheBleed()
         Dim src = MakePdf("bl.pdf", 1)
-        Dim f = AppServices.Forms.Dodatkowe_Spadododawacz_OK
+        Dim f = Global.My.Forms.Dodatkowe_Spadododawacz_OK
         f.Show()
         Try
             Opened(src)
@@ -310,7 +309,7 @@ Public Class ToolTests
             p.TrimBox = New PdfRectangle(New XPoint(10, 10), New XPoint(190, 270))
             doc.Save(src)
         End Using
-        Dim f = AppServices.Forms.Dodatkowe_Spadododawacz_OK
+        Dim f = Global.My.Forms.Dodatkowe_Spadododawacz_OK
         f.Show()
         Try
             Opened(src)
@@ -334,7 +333,7 @@ Public Class ToolTests
     <Fact>
     Public Sub FlattenerWritesTheChosenFileFlattened()
         Dim src = MakePdf("fl.pdf", 2)
-        Dim f = AppServices.Forms.Dodatkowe_FlattenForm
+        Dim f = Global.My.Forms.Dodatkowe_FlattenForm
         f.Show()
         Try
             f.OpenFileDialog1.InitialDirectory = dir
@@ -350,7 +349,7 @@ Public Class ToolTests
     Public Sub FlattenerReportsAFileItCannotRead()
         Dim src = Path.Combine(dir, "bad.pdf")
         System.IO.File.WriteAllText(src, "not a pdf")
-        Dim f = AppServices.Forms.Dodatkowe_FlattenForm
+        Dim f = Global.My.Forms.Dodatkowe_FlattenForm
         f.Show()
         Try
             f.OpenFileDialog1.InitialDirectory = dir
@@ -366,7 +365,7 @@ Public Class ToolTests
     <Fact>
     Public Sub RasterizerWritesOneImagePerPageAtTheChosenResolution()
         Dim src = MakePdf("ra.pdf", 2)
-        Dim f = AppServices.Forms.Dodatkowe_RasteryzatorRGB
+        Dim f = Global.My.Forms.Dodatkowe_RasteryzatorRGB
         f.Show()
         Try
             Opened(src)
@@ -389,7 +388,7 @@ Public Class ToolTests
     Public Sub RenamerCopiesTheFolderPdfsUnderNumberedNames()
         Dim a = MakePdf("x.pdf", 1)
         Dim b = MakePdf("y.pdf", 1, 100)
-        Dim f = AppServices.Forms.Dodatkowe_RenameName
+        Dim f = Global.My.Forms.Dodatkowe_RenameName
         SetField(f, "Folder_Zrodlowy", dir)
         f.Show()
         Dim name = "nr"
@@ -411,7 +410,7 @@ Public Class ToolTests
     <Fact>
     Public Sub ToolsRefuseToRunWithoutAFileOrWithABadRange()
         Dim src = MakePdf("g.pdf", 2)
-        Dim f = AppServices.Forms.Dodatkowe_Obracacz_OK
+        Dim f = Global.My.Forms.Dodatkowe_Obracacz_OK
         f.Show()
         Try
             f.Button_Obroc.PerformClick()

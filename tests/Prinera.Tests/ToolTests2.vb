@@ -2,7 +2,6 @@ Imports System.Linq
 Imports PdfSharp.Pdf
 Imports PdfSharp.Pdf.Content
 Imports PdfSharp.Pdf.Content.Objects
-Imports Ui
 
 ' More Dodatkowe_* tools, driven like those in ToolTests.vb: opened as the main window opens
 ' them, inputs set as a user sets them, the action button clicked, the written PDF read back.
@@ -17,7 +16,7 @@ Partial Public Class ToolTests
 
     <Fact>
     Public Sub StripDesignerSavesThePreviewedStrip()
-        Dim f = AppServices.Forms.Dodatkowe_GeneratorPaskow
+        Dim f = Global.My.Forms.Dodatkowe_GeneratorPaskow
         f.Show()
         Try
             f.SaveFileDialogPDF.InitialDirectory = dir
@@ -45,7 +44,7 @@ Partial Public Class ToolTests
             End Using
             files.Add(file)
         Next
-        Dim f = AppServices.Forms.Dodatkowe_KonwersjaBitmap
+        Dim f = Global.My.Forms.Dodatkowe_KonwersjaBitmap
         f.Show()
         Dim joined = Path.Combine(dir, "razem.pdf")
         Dim typeName As EventHandler =

@@ -1,5 +1,4 @@
 Imports Imposition
-Imports Ui
 
 Namespace BindingLayout
 Partial Module BindingRowFormatter
@@ -12,7 +11,7 @@ Partial Module BindingRowFormatter
     Public Sub AddSubscriptionRow(ByVal d As Integer, ByVal e As Integer, ByVal i As String, ByVal k As String, ByVal o As String)
         Dim ii As Integer = 0
 
-        If AppServices.Forms.Form_Glowna.BI_KlejonaANA.Checked Or AppServices.Forms.Form_Glowna.BI_ZeszytowaANA.Checked Then
+        If My.Forms.Form_Glowna.BI_KlejonaANA.Checked Or My.Forms.Form_Glowna.BI_ZeszytowaANA.Checked Then
             ' Each value builds on the one before, so PageHeight must follow PageWidth and
             ' LeftMargin must follow RightMargin. With PageCount 16, ByeCount 4 and LastRowIndex 0
             ' this gives PageWidth 7, RightMargin 10, PageHeight 8 and LeftMargin 9.
@@ -24,7 +23,7 @@ Partial Module BindingRowFormatter
 
         ' The binding checks are separate Ifs, so when more than one is checked, the later block
         ' overwrites the earlier values.
-        If AppServices.Forms.Form_Glowna.BI_KlejonaAOA.Checked Then
+        If My.Forms.Form_Glowna.BI_KlejonaAOA.Checked Then
             ' Four consecutive pages starting at d. With d = 5 this gives 5, 6, 7, 8.
             LayoutCalculator.PageWidth = 1 + d - 1
             LayoutCalculator.PageHeight = 2 + d - 1
@@ -32,7 +31,7 @@ Partial Module BindingRowFormatter
             LayoutCalculator.RightMargin = 4 + d - 1
         End If
 
-        If AppServices.Forms.Form_Glowna.BI_ZeszytowaAWA.Checked Or AppServices.Forms.Form_Glowna.BI_SzytoKlejona.Checked Then   'Zeszytowana, szywo-klejona
+        If My.Forms.Form_Glowna.BI_ZeszytowaAWA.Checked Or My.Forms.Form_Glowna.BI_SzytoKlejona.Checked Then   'Zeszytowana, szywo-klejona
             ' This is a pair from the front (d, d+1) and a pair from the back (e-1, e). With d = 1
             ' and e = 16 this gives 1, 2, 15, 16.
             LayoutCalculator.PageWidth = d
@@ -43,32 +42,32 @@ Partial Module BindingRowFormatter
 
         ' Both grids grow together. Every write below addresses RowCount - 1, so this must come
         ' first.
-        AppServices.Forms.Form_Glowna.DataGridView_Skladka_M.RowCount = AppServices.Forms.Form_Glowna.DataGridView_Skladka_M.RowCount + 1
-        AppServices.Forms.Form_Glowna.DataGridView_Obroty_M.RowCount = AppServices.Forms.Form_Glowna.DataGridView_Obroty_M.RowCount + 1
+        My.Forms.Form_Glowna.DataGridView_Skladka_M.RowCount = My.Forms.Form_Glowna.DataGridView_Skladka_M.RowCount + 1
+        My.Forms.Form_Glowna.DataGridView_Obroty_M.RowCount = My.Forms.Form_Glowna.DataGridView_Obroty_M.RowCount + 1
 
         ' The row number is 1-based: it is the count after the new row was added.
-        AppServices.Forms.Form_Glowna.DataGridView_Skladka_M(StringTable.StringTable.LookupString(103346), AppServices.Forms.Form_Glowna.DataGridView_Skladka_M.RowCount - 1).Value = AppServices.Forms.Form_Glowna.DataGridView_Skladka_M.RowCount
-        AppServices.Forms.Form_Glowna.DataGridView_Skladka_M(StringTable.StringTable.LookupString(101676), AppServices.Forms.Form_Glowna.DataGridView_Skladka_M.RowCount - 1).Value = My.Resources.ResourceStrings.txtTak '"tak"
-        AppServices.Forms.Form_Glowna.DataGridView_Skladka_M(StringTable.StringTable.LookupString(39390), AppServices.Forms.Form_Glowna.DataGridView_Skladka_M.RowCount - 1).Value = i
-        AppServices.Forms.Form_Glowna.DataGridView_Skladka_M(StringTable.StringTable.LookupString(81086), AppServices.Forms.Form_Glowna.DataGridView_Skladka_M.RowCount - 1).Value = k
-        AppServices.Forms.Form_Glowna.DataGridView_Skladka_M(StringTable.StringTable.LookupString(77348), AppServices.Forms.Form_Glowna.DataGridView_Skladka_M.RowCount - 1).Value = StringTable.StringTable.LookupString(77364)
-        AppServices.Forms.Form_Glowna.DataGridView_Skladka_M(StringTable.StringTable.LookupString(76618), AppServices.Forms.Form_Glowna.DataGridView_Skladka_M.RowCount - 1).Value = StringTable.StringTable.LookupString(77262) + My.Resources.ResourceStrings.skrotMB
+        My.Forms.Form_Glowna.DataGridView_Skladka_M(StringTable.StringTable.LookupString(103346), My.Forms.Form_Glowna.DataGridView_Skladka_M.RowCount - 1).Value = My.Forms.Form_Glowna.DataGridView_Skladka_M.RowCount
+        My.Forms.Form_Glowna.DataGridView_Skladka_M(StringTable.StringTable.LookupString(101676), My.Forms.Form_Glowna.DataGridView_Skladka_M.RowCount - 1).Value = My.Resources.ResourceStrings.txtTak '"tak"
+        My.Forms.Form_Glowna.DataGridView_Skladka_M(StringTable.StringTable.LookupString(39390), My.Forms.Form_Glowna.DataGridView_Skladka_M.RowCount - 1).Value = i
+        My.Forms.Form_Glowna.DataGridView_Skladka_M(StringTable.StringTable.LookupString(81086), My.Forms.Form_Glowna.DataGridView_Skladka_M.RowCount - 1).Value = k
+        My.Forms.Form_Glowna.DataGridView_Skladka_M(StringTable.StringTable.LookupString(77348), My.Forms.Form_Glowna.DataGridView_Skladka_M.RowCount - 1).Value = StringTable.StringTable.LookupString(77364)
+        My.Forms.Form_Glowna.DataGridView_Skladka_M(StringTable.StringTable.LookupString(76618), My.Forms.Form_Glowna.DataGridView_Skladka_M.RowCount - 1).Value = StringTable.StringTable.LookupString(77262) + My.Resources.ResourceStrings.skrotMB
         ' For ANA bindings, the value of i written above is replaced by a running counter.
-        If AppServices.Forms.Form_Glowna.BI_KlejonaANA.Checked Or AppServices.Forms.Form_Glowna.BI_ZeszytowaANA.Checked Then
-            If AppServices.Forms.Form_Glowna.DataGridView_Skladka_M.RowCount = 1 Then
-                AppServices.Forms.Form_Glowna.DataGridView_Skladka_M(StringTable.StringTable.LookupString(39390), AppServices.Forms.Form_Glowna.DataGridView_Skladka_M.RowCount - 1).Value = CStr(1) + StringTable.StringTable.LookupString(110096)
+        If My.Forms.Form_Glowna.BI_KlejonaANA.Checked Or My.Forms.Form_Glowna.BI_ZeszytowaANA.Checked Then
+            If My.Forms.Form_Glowna.DataGridView_Skladka_M.RowCount = 1 Then
+                My.Forms.Form_Glowna.DataGridView_Skladka_M(StringTable.StringTable.LookupString(39390), My.Forms.Form_Glowna.DataGridView_Skladka_M.RowCount - 1).Value = CStr(1) + StringTable.StringTable.LookupString(110096)
             Else
                 ' Val reads only the leading number, so the suffix on the previous row is ignored:
                 ' "3" plus the suffix yields 4. A cell with no leading digits counts as 0, so the
                 ' row restarts at 1.
-                AppServices.Forms.Form_Glowna.DataGridView_Skladka_M(StringTable.StringTable.LookupString(39390), AppServices.Forms.Form_Glowna.DataGridView_Skladka_M.RowCount - 1).Value = CStr(CInt(Val(AppServices.Forms.Form_Glowna.DataGridView_Skladka_M(StringTable.StringTable.LookupString(39390), AppServices.Forms.Form_Glowna.DataGridView_Skladka_M.RowCount - 2).Value)) + 1) + StringTable.StringTable.LookupString(110096)
+                My.Forms.Form_Glowna.DataGridView_Skladka_M(StringTable.StringTable.LookupString(39390), My.Forms.Form_Glowna.DataGridView_Skladka_M.RowCount - 1).Value = CStr(CInt(Val(My.Forms.Form_Glowna.DataGridView_Skladka_M(StringTable.StringTable.LookupString(39390), My.Forms.Form_Glowna.DataGridView_Skladka_M.RowCount - 2).Value)) + 1) + StringTable.StringTable.LookupString(110096)
             End If
         End If
 
         ' These are the base colours. The mode blocks below add the page colours on top.
-        AppServices.Forms.Form_Glowna.DataGridView_Skladka_M(0, AppServices.Forms.Form_Glowna.DataGridView_Skladka_M.RowCount - 1).Style.BackColor = Color.SkyBlue
+        My.Forms.Form_Glowna.DataGridView_Skladka_M(0, My.Forms.Form_Glowna.DataGridView_Skladka_M.RowCount - 1).Style.BackColor = Color.SkyBlue
         For ii = 1 To 4
-            AppServices.Forms.Form_Glowna.DataGridView_Skladka_M(ii, AppServices.Forms.Form_Glowna.DataGridView_Skladka_M.RowCount - 1).Style.BackColor = Color.LightGray
+            My.Forms.Form_Glowna.DataGridView_Skladka_M(ii, My.Forms.Form_Glowna.DataGridView_Skladka_M.RowCount - 1).Style.BackColor = Color.LightGray
         Next
 
         '---------------------------Skladka-----------
@@ -107,7 +106,7 @@ Partial Module BindingRowFormatter
                 AppendTurnoverRow(18, 18, 18, 18, 0, 0, 0, 0)
                 ' This overwrites the label set for every row with one that carries the extra
                 ' skrotMC suffix.
-                AppServices.Forms.Form_Glowna.DataGridView_Skladka_M(StringTable.StringTable.LookupString(76618), AppServices.Forms.Form_Glowna.DataGridView_Skladka_M.RowCount - 1).Value = StringTable.StringTable.LookupString(77262) + My.Resources.ResourceStrings.skrotMB + My.Resources.ResourceStrings.skrotMC
+                My.Forms.Form_Glowna.DataGridView_Skladka_M(StringTable.StringTable.LookupString(76618), My.Forms.Form_Glowna.DataGridView_Skladka_M.RowCount - 1).Value = StringTable.StringTable.LookupString(77262) + My.Resources.ResourceStrings.skrotMB + My.Resources.ResourceStrings.skrotMC
             End If
 
             'Drukowanie skrzydel klejowych z zeszytowanych
@@ -117,7 +116,7 @@ Partial Module BindingRowFormatter
                 ApplyRowColors(Color.Gold, Color.Goldenrod, Color.Goldenrod, Color.Gold, Color.Gold, Color.Goldenrod, Color.Goldenrod, Color.Gold)
                 AppendPremiumRow(LayoutCalculator.PageHeight, LayoutCalculator.LeftMargin, LayoutCalculator.RightMargin, LayoutCalculator.PageWidth, LayoutCalculator.PageHeight, LayoutCalculator.LeftMargin, LayoutCalculator.RightMargin, LayoutCalculator.PageWidth)
                 AppendTurnoverRow(0, 0, 0, 0, 0, 0, 0, 0)
-                AppServices.Forms.Form_Glowna.DataGridView_Skladka_M(StringTable.StringTable.LookupString(76618), AppServices.Forms.Form_Glowna.DataGridView_Skladka_M.RowCount - 1).Value = StringTable.StringTable.LookupString(77262) + My.Resources.ResourceStrings.skrotMB
+                My.Forms.Form_Glowna.DataGridView_Skladka_M(StringTable.StringTable.LookupString(76618), My.Forms.Form_Glowna.DataGridView_Skladka_M.RowCount - 1).Value = StringTable.StringTable.LookupString(77262) + My.Resources.ResourceStrings.skrotMB
             End If
         End If
 
@@ -169,12 +168,12 @@ Partial Module BindingRowFormatter
             ' Setting the selection colour to the back colour keeps the Gold and Goldenrod marking
             ' visible when a cell is selected. This must run after the colours above have been
             ' applied.
-            AppServices.Forms.Form_Glowna.DataGridView_Skladka_M(CStr(ii).ToString, AppServices.Forms.Form_Glowna.DataGridView_Skladka_M.RowCount - 1).Style.SelectionBackColor = AppServices.Forms.Form_Glowna.DataGridView_Skladka_M(CStr(ii).ToString, AppServices.Forms.Form_Glowna.DataGridView_Skladka_M.RowCount - 1).Style.BackColor
-            AppServices.Forms.Form_Glowna.DataGridView_Skladka_M(CStr(ii).ToString, AppServices.Forms.Form_Glowna.DataGridView_Skladka_M.RowCount - 1).Style.SelectionForeColor = Color.Black
+            My.Forms.Form_Glowna.DataGridView_Skladka_M(CStr(ii).ToString, My.Forms.Form_Glowna.DataGridView_Skladka_M.RowCount - 1).Style.SelectionBackColor = My.Forms.Form_Glowna.DataGridView_Skladka_M(CStr(ii).ToString, My.Forms.Form_Glowna.DataGridView_Skladka_M.RowCount - 1).Style.BackColor
+            My.Forms.Form_Glowna.DataGridView_Skladka_M(CStr(ii).ToString, My.Forms.Form_Glowna.DataGridView_Skladka_M.RowCount - 1).Style.SelectionForeColor = Color.Black
         Next
         ' Column 0 gets the same treatment so its SkyBlue stays visible when selected.
-        AppServices.Forms.Form_Glowna.DataGridView_Skladka_M(0, AppServices.Forms.Form_Glowna.DataGridView_Skladka_M.RowCount - 1).Style.SelectionBackColor = Color.SkyBlue
-        AppServices.Forms.Form_Glowna.DataGridView_Skladka_M(0, AppServices.Forms.Form_Glowna.DataGridView_Skladka_M.RowCount - 1).Style.SelectionForeColor = Color.Black
+        My.Forms.Form_Glowna.DataGridView_Skladka_M(0, My.Forms.Form_Glowna.DataGridView_Skladka_M.RowCount - 1).Style.SelectionBackColor = Color.SkyBlue
+        My.Forms.Form_Glowna.DataGridView_Skladka_M(0, My.Forms.Form_Glowna.DataGridView_Skladka_M.RowCount - 1).Style.SelectionForeColor = Color.Black
     End Sub
 
 End Module

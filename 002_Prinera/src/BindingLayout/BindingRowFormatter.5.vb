@@ -10,27 +10,27 @@ Namespace BindingLayout
             ' -1, and the first write throws ArgumentOutOfRangeException. A column name from the
             ' string table that matches no column also throws. In both cases GridB is left
             ' unchanged.
-            Ui.AppServices.Forms.Form_Glowna.DataGridView_Skladka_M.Item(StringTable.StringTable.LookupString(49008), Ui.AppServices.Forms.Form_Glowna.DataGridView_Skladka_M.RowCount - 1).Value = d
-            Ui.AppServices.Forms.Form_Glowna.DataGridView_Skladka_M.Item(StringTable.StringTable.LookupString(49028), Ui.AppServices.Forms.Form_Glowna.DataGridView_Skladka_M.RowCount - 1).Value = e
-            Ui.AppServices.Forms.Form_Glowna.DataGridView_Skladka_M.Item(StringTable.StringTable.LookupString(49048), Ui.AppServices.Forms.Form_Glowna.DataGridView_Skladka_M.RowCount - 1).Value = i
-            Ui.AppServices.Forms.Form_Glowna.DataGridView_Skladka_M.Item(StringTable.StringTable.LookupString(49068), Ui.AppServices.Forms.Form_Glowna.DataGridView_Skladka_M.RowCount - 1).Value = k
-            Ui.AppServices.Forms.Form_Glowna.DataGridView_Skladka_M.Item(StringTable.StringTable.LookupString(49088), Ui.AppServices.Forms.Form_Glowna.DataGridView_Skladka_M.RowCount - 1).Value = o
-            Ui.AppServices.Forms.Form_Glowna.DataGridView_Skladka_M.Item(StringTable.StringTable.LookupString(49108), Ui.AppServices.Forms.Form_Glowna.DataGridView_Skladka_M.RowCount - 1).Value = r
-            Ui.AppServices.Forms.Form_Glowna.DataGridView_Skladka_M.Item(StringTable.StringTable.LookupString(49128), Ui.AppServices.Forms.Form_Glowna.DataGridView_Skladka_M.RowCount - 1).Value = s
-            Ui.AppServices.Forms.Form_Glowna.DataGridView_Skladka_M.Item(StringTable.StringTable.LookupString(49148), Ui.AppServices.Forms.Form_Glowna.DataGridView_Skladka_M.RowCount - 1).Value = w
+            My.Forms.Form_Glowna.DataGridView_Skladka_M.Item(StringTable.StringTable.LookupString(49008), My.Forms.Form_Glowna.DataGridView_Skladka_M.RowCount - 1).Value = d
+            My.Forms.Form_Glowna.DataGridView_Skladka_M.Item(StringTable.StringTable.LookupString(49028), My.Forms.Form_Glowna.DataGridView_Skladka_M.RowCount - 1).Value = e
+            My.Forms.Form_Glowna.DataGridView_Skladka_M.Item(StringTable.StringTable.LookupString(49048), My.Forms.Form_Glowna.DataGridView_Skladka_M.RowCount - 1).Value = i
+            My.Forms.Form_Glowna.DataGridView_Skladka_M.Item(StringTable.StringTable.LookupString(49068), My.Forms.Form_Glowna.DataGridView_Skladka_M.RowCount - 1).Value = k
+            My.Forms.Form_Glowna.DataGridView_Skladka_M.Item(StringTable.StringTable.LookupString(49088), My.Forms.Form_Glowna.DataGridView_Skladka_M.RowCount - 1).Value = o
+            My.Forms.Form_Glowna.DataGridView_Skladka_M.Item(StringTable.StringTable.LookupString(49108), My.Forms.Form_Glowna.DataGridView_Skladka_M.RowCount - 1).Value = r
+            My.Forms.Form_Glowna.DataGridView_Skladka_M.Item(StringTable.StringTable.LookupString(49128), My.Forms.Form_Glowna.DataGridView_Skladka_M.RowCount - 1).Value = s
+            My.Forms.Form_Glowna.DataGridView_Skladka_M.Item(StringTable.StringTable.LookupString(49148), My.Forms.Form_Glowna.DataGridView_Skladka_M.RowCount - 1).Value = w
 
             ' GridB is filled from the cells, not from the parameters, so the grid writes above
             ' must run first. Each string ID must stay paired with the same GridB slot as in the
             ' writes: slots 1 to 8 follow the parameter order d, e, i, k, o, r, s, w. Only row 1
             ' of GridB is set. CInt gives 0 for an empty (Nothing) cell.
-            Imposition.LayoutCalculator.GridB(1, 1) = CInt(Ui.AppServices.Forms.Form_Glowna.DataGridView_Skladka_M.Item(StringTable.StringTable.LookupString(49008), Ui.AppServices.Forms.Form_Glowna.DataGridView_Skladka_M.RowCount - 1).Value)
-            Imposition.LayoutCalculator.GridB(1, 2) = CInt(Ui.AppServices.Forms.Form_Glowna.DataGridView_Skladka_M.Item(StringTable.StringTable.LookupString(49028), Ui.AppServices.Forms.Form_Glowna.DataGridView_Skladka_M.RowCount - 1).Value)
-            Imposition.LayoutCalculator.GridB(1, 3) = CInt(Ui.AppServices.Forms.Form_Glowna.DataGridView_Skladka_M.Item(StringTable.StringTable.LookupString(49048), Ui.AppServices.Forms.Form_Glowna.DataGridView_Skladka_M.RowCount - 1).Value)
-            Imposition.LayoutCalculator.GridB(1, 4) = CInt(Ui.AppServices.Forms.Form_Glowna.DataGridView_Skladka_M.Item(StringTable.StringTable.LookupString(49068), Ui.AppServices.Forms.Form_Glowna.DataGridView_Skladka_M.RowCount - 1).Value)
-            Imposition.LayoutCalculator.GridB(1, 5) = CInt(Ui.AppServices.Forms.Form_Glowna.DataGridView_Skladka_M.Item(StringTable.StringTable.LookupString(49088), Ui.AppServices.Forms.Form_Glowna.DataGridView_Skladka_M.RowCount - 1).Value)
-            Imposition.LayoutCalculator.GridB(1, 6) = CInt(Ui.AppServices.Forms.Form_Glowna.DataGridView_Skladka_M.Item(StringTable.StringTable.LookupString(49108), Ui.AppServices.Forms.Form_Glowna.DataGridView_Skladka_M.RowCount - 1).Value)
-            Imposition.LayoutCalculator.GridB(1, 7) = CInt(Ui.AppServices.Forms.Form_Glowna.DataGridView_Skladka_M.Item(StringTable.StringTable.LookupString(49128), Ui.AppServices.Forms.Form_Glowna.DataGridView_Skladka_M.RowCount - 1).Value)
-            Imposition.LayoutCalculator.GridB(1, 8) = CInt(Ui.AppServices.Forms.Form_Glowna.DataGridView_Skladka_M.Item(StringTable.StringTable.LookupString(49148), Ui.AppServices.Forms.Form_Glowna.DataGridView_Skladka_M.RowCount - 1).Value)
+            Imposition.LayoutCalculator.GridB(1, 1) = CInt(My.Forms.Form_Glowna.DataGridView_Skladka_M.Item(StringTable.StringTable.LookupString(49008), My.Forms.Form_Glowna.DataGridView_Skladka_M.RowCount - 1).Value)
+            Imposition.LayoutCalculator.GridB(1, 2) = CInt(My.Forms.Form_Glowna.DataGridView_Skladka_M.Item(StringTable.StringTable.LookupString(49028), My.Forms.Form_Glowna.DataGridView_Skladka_M.RowCount - 1).Value)
+            Imposition.LayoutCalculator.GridB(1, 3) = CInt(My.Forms.Form_Glowna.DataGridView_Skladka_M.Item(StringTable.StringTable.LookupString(49048), My.Forms.Form_Glowna.DataGridView_Skladka_M.RowCount - 1).Value)
+            Imposition.LayoutCalculator.GridB(1, 4) = CInt(My.Forms.Form_Glowna.DataGridView_Skladka_M.Item(StringTable.StringTable.LookupString(49068), My.Forms.Form_Glowna.DataGridView_Skladka_M.RowCount - 1).Value)
+            Imposition.LayoutCalculator.GridB(1, 5) = CInt(My.Forms.Form_Glowna.DataGridView_Skladka_M.Item(StringTable.StringTable.LookupString(49088), My.Forms.Form_Glowna.DataGridView_Skladka_M.RowCount - 1).Value)
+            Imposition.LayoutCalculator.GridB(1, 6) = CInt(My.Forms.Form_Glowna.DataGridView_Skladka_M.Item(StringTable.StringTable.LookupString(49108), My.Forms.Form_Glowna.DataGridView_Skladka_M.RowCount - 1).Value)
+            Imposition.LayoutCalculator.GridB(1, 7) = CInt(My.Forms.Form_Glowna.DataGridView_Skladka_M.Item(StringTable.StringTable.LookupString(49128), My.Forms.Form_Glowna.DataGridView_Skladka_M.RowCount - 1).Value)
+            Imposition.LayoutCalculator.GridB(1, 8) = CInt(My.Forms.Form_Glowna.DataGridView_Skladka_M.Item(StringTable.StringTable.LookupString(49148), My.Forms.Form_Glowna.DataGridView_Skladka_M.RowCount - 1).Value)
         End Sub
 
     End Module

@@ -20,25 +20,25 @@ Partial Module BindingRowFormatter
             For nowaSt As Integer = 1 To 2
 
                 ' Both grids grow together, so a row index means the same sheet side in each.
-                Ui.AppServices.Forms.Form_Glowna.DataGridView_Skladka_M.RowCount = Ui.AppServices.Forms.Form_Glowna.DataGridView_Skladka_M.RowCount + 1
-                Ui.AppServices.Forms.Form_Glowna.DataGridView_Obroty_M.RowCount = Ui.AppServices.Forms.Form_Glowna.DataGridView_Obroty_M.RowCount + 1
+                My.Forms.Form_Glowna.DataGridView_Skladka_M.RowCount = My.Forms.Form_Glowna.DataGridView_Skladka_M.RowCount + 1
+                My.Forms.Form_Glowna.DataGridView_Obroty_M.RowCount = My.Forms.Form_Glowna.DataGridView_Obroty_M.RowCount + 1
                 ' The sheet number starts at 1 on the very first row. After that, a front row
                 ' increments the previous value and a back row copies it. Rows 1 to 4 get 1, 1, 2,
                 ' 2.
-                If Ui.AppServices.Forms.Form_Glowna.DataGridView_Skladka_M.RowCount = 1 Then
+                If My.Forms.Form_Glowna.DataGridView_Skladka_M.RowCount = 1 Then
                     ' The running number equals the 1-based row count.
-                    Ui.AppServices.Forms.Form_Glowna.DataGridView_Skladka_M.Item(StringTable.StringTable.LookupString(103346), Ui.AppServices.Forms.Form_Glowna.DataGridView_Skladka_M.RowCount - 1).Value = Ui.AppServices.Forms.Form_Glowna.DataGridView_Skladka_M.RowCount
-                    Ui.AppServices.Forms.Form_Glowna.DataGridView_Skladka_M.Item(StringTable.StringTable.LookupString(39390), Ui.AppServices.Forms.Form_Glowna.DataGridView_Skladka_M.RowCount - 1).Value = 1
+                    My.Forms.Form_Glowna.DataGridView_Skladka_M.Item(StringTable.StringTable.LookupString(103346), My.Forms.Form_Glowna.DataGridView_Skladka_M.RowCount - 1).Value = My.Forms.Form_Glowna.DataGridView_Skladka_M.RowCount
+                    My.Forms.Form_Glowna.DataGridView_Skladka_M.Item(StringTable.StringTable.LookupString(39390), My.Forms.Form_Glowna.DataGridView_Skladka_M.RowCount - 1).Value = 1
                 Else
-                    Ui.AppServices.Forms.Form_Glowna.DataGridView_Skladka_M.Item(StringTable.StringTable.LookupString(103346),
-                       Ui.AppServices.Forms.Form_Glowna.DataGridView_Skladka_M.RowCount - 1).Value =
-                       Ui.AppServices.Forms.Form_Glowna.DataGridView_Skladka_M.RowCount
-                    If nowaSt = 1 Then Ui.AppServices.Forms.Form_Glowna.DataGridView_Skladka_M.Item(StringTable.StringTable.LookupString(39390), Ui.AppServices.Forms.Form_Glowna.DataGridView_Skladka_M.RowCount - 1).Value = Val(Ui.AppServices.Forms.Form_Glowna.DataGridView_Skladka_M.Item(StringTable.StringTable.LookupString(39390), Ui.AppServices.Forms.Form_Glowna.DataGridView_Skladka_M.RowCount - 2).Value) + 1
-                    If nowaSt = 2 Then Ui.AppServices.Forms.Form_Glowna.DataGridView_Skladka_M.Item(StringTable.StringTable.LookupString(39390), Ui.AppServices.Forms.Form_Glowna.DataGridView_Skladka_M.RowCount - 1).Value = Val(Ui.AppServices.Forms.Form_Glowna.DataGridView_Skladka_M.Item(StringTable.StringTable.LookupString(39390), Ui.AppServices.Forms.Form_Glowna.DataGridView_Skladka_M.RowCount - 2).Value)
+                    My.Forms.Form_Glowna.DataGridView_Skladka_M.Item(StringTable.StringTable.LookupString(103346),
+                       My.Forms.Form_Glowna.DataGridView_Skladka_M.RowCount - 1).Value =
+                       My.Forms.Form_Glowna.DataGridView_Skladka_M.RowCount
+                    If nowaSt = 1 Then My.Forms.Form_Glowna.DataGridView_Skladka_M.Item(StringTable.StringTable.LookupString(39390), My.Forms.Form_Glowna.DataGridView_Skladka_M.RowCount - 1).Value = Val(My.Forms.Form_Glowna.DataGridView_Skladka_M.Item(StringTable.StringTable.LookupString(39390), My.Forms.Form_Glowna.DataGridView_Skladka_M.RowCount - 2).Value) + 1
+                    If nowaSt = 2 Then My.Forms.Form_Glowna.DataGridView_Skladka_M.Item(StringTable.StringTable.LookupString(39390), My.Forms.Form_Glowna.DataGridView_Skladka_M.RowCount - 1).Value = Val(My.Forms.Form_Glowna.DataGridView_Skladka_M.Item(StringTable.StringTable.LookupString(39390), My.Forms.Form_Glowna.DataGridView_Skladka_M.RowCount - 2).Value)
                 End If
-                Ui.AppServices.Forms.Form_Glowna.DataGridView_Skladka_M.Item(StringTable.StringTable.LookupString(101676),
-               Ui.AppServices.Forms.Form_Glowna.DataGridView_Skladka_M.RowCount - 1).Value = My.Resources.ResourceStrings.txtTak
-                Ui.AppServices.Forms.Form_Glowna.DataGridView_Skladka_M.Item(StringTable.StringTable.LookupString(77348), Ui.AppServices.Forms.Form_Glowna.DataGridView_Skladka_M.RowCount - 1).Value = nowaSt
+                My.Forms.Form_Glowna.DataGridView_Skladka_M.Item(StringTable.StringTable.LookupString(101676),
+               My.Forms.Form_Glowna.DataGridView_Skladka_M.RowCount - 1).Value = My.Resources.ResourceStrings.txtTak
+                My.Forms.Form_Glowna.DataGridView_Skladka_M.Item(StringTable.StringTable.LookupString(77348), My.Forms.Form_Glowna.DataGridView_Skladka_M.RowCount - 1).Value = nowaSt
                 ApplyRowColors(Color.Gold, Color.Gold, Color.Gold, Color.Gold, Color.Gold, Color.Gold, Color.Gold, Color.Gold)
                 ' The front shows the odd page and the back the next even one, so nowaStr 3 gives
                 ' 3 and 4.
@@ -53,15 +53,15 @@ Partial Module BindingRowFormatter
                         Case StringTable.StringTable.LookupString(77282)
                             If nowaSt = 1 Then AppendTurnoverRow(18, 0, 18, 0, 18, 0, 18, 0)
                             If nowaSt = 2 Then AppendTurnoverRow(0, 18, 0, 18, 0, 18, 0, 18)
-                            Ui.AppServices.Forms.Form_Glowna.DataGridView_Skladka_M.Item(StringTable.StringTable.LookupString(76618), Ui.AppServices.Forms.Form_Glowna.DataGridView_Skladka_M.RowCount - 1).Value = StringTable.StringTable.LookupString(77272) & My.Resources.ResourceStrings.skrotMB & My.Resources.ResourceStrings.skrotMC
+                            My.Forms.Form_Glowna.DataGridView_Skladka_M.Item(StringTable.StringTable.LookupString(76618), My.Forms.Form_Glowna.DataGridView_Skladka_M.RowCount - 1).Value = StringTable.StringTable.LookupString(77272) & My.Resources.ResourceStrings.skrotMB & My.Resources.ResourceStrings.skrotMC
                         Case StringTable.StringTable.LookupString(77304)
                             If nowaSt = 1 Then AppendTurnoverRow(0, 0, 0, 0, 0, 0, 0, 0)
                             If nowaSt = 2 Then AppendTurnoverRow(0, 0, 0, 0, 0, 0, 0, 0)
-                            Ui.AppServices.Forms.Form_Glowna.DataGridView_Skladka_M.Item(StringTable.StringTable.LookupString(76618), Ui.AppServices.Forms.Form_Glowna.DataGridView_Skladka_M.RowCount - 1).Value = StringTable.StringTable.LookupString(77272) & My.Resources.ResourceStrings.skrotMB
+                            My.Forms.Form_Glowna.DataGridView_Skladka_M.Item(StringTable.StringTable.LookupString(76618), My.Forms.Form_Glowna.DataGridView_Skladka_M.RowCount - 1).Value = StringTable.StringTable.LookupString(77272) & My.Resources.ResourceStrings.skrotMB
                         Case StringTable.StringTable.LookupString(77326)
                             If nowaSt = 1 Then AppendTurnoverRow(0, 18, 0, 18, 0, 18, 0, 18)
                             If nowaSt = 2 Then AppendTurnoverRow(18, 0, 18, 0, 18, 0, 18, 0)
-                            Ui.AppServices.Forms.Form_Glowna.DataGridView_Skladka_M.Item(StringTable.StringTable.LookupString(76618), Ui.AppServices.Forms.Form_Glowna.DataGridView_Skladka_M.RowCount - 1).Value = StringTable.StringTable.LookupString(77272) & My.Resources.ResourceStrings.skrotMB & My.Resources.ResourceStrings.skrotMC
+                            My.Forms.Form_Glowna.DataGridView_Skladka_M.Item(StringTable.StringTable.LookupString(76618), My.Forms.Form_Glowna.DataGridView_Skladka_M.RowCount - 1).Value = StringTable.StringTable.LookupString(77272) & My.Resources.ResourceStrings.skrotMB & My.Resources.ResourceStrings.skrotMC
                     End Select
                 End If
 
@@ -70,15 +70,15 @@ Partial Module BindingRowFormatter
                         Case StringTable.StringTable.LookupString(77282)
                             If nowaSt = 1 Then AppendTurnoverRow(27, 27, 27, 27, 91, 91, 91, 91)
                             If nowaSt = 2 Then AppendTurnoverRow(91, 91, 91, 91, 27, 27, 27, 27)
-                            Ui.AppServices.Forms.Form_Glowna.DataGridView_Skladka_M.Item(StringTable.StringTable.LookupString(76618), Ui.AppServices.Forms.Form_Glowna.DataGridView_Skladka_M.RowCount - 1).Value = StringTable.StringTable.LookupString(77272) & My.Resources.ResourceStrings.skrotMB & My.Resources.ResourceStrings.skrotMC
+                            My.Forms.Form_Glowna.DataGridView_Skladka_M.Item(StringTable.StringTable.LookupString(76618), My.Forms.Form_Glowna.DataGridView_Skladka_M.RowCount - 1).Value = StringTable.StringTable.LookupString(77272) & My.Resources.ResourceStrings.skrotMB & My.Resources.ResourceStrings.skrotMC
                         Case StringTable.StringTable.LookupString(77304)
                             If nowaSt = 1 Then AppendTurnoverRow(27, 27, 27, 27, 27, 27, 27, 27)
                             If nowaSt = 2 Then AppendTurnoverRow(91, 91, 91, 91, 91, 91, 91, 91)
-                            Ui.AppServices.Forms.Form_Glowna.DataGridView_Skladka_M.Item(StringTable.StringTable.LookupString(76618), Ui.AppServices.Forms.Form_Glowna.DataGridView_Skladka_M.RowCount - 1).Value = StringTable.StringTable.LookupString(77272) & My.Resources.ResourceStrings.skrotMB
+                            My.Forms.Form_Glowna.DataGridView_Skladka_M.Item(StringTable.StringTable.LookupString(76618), My.Forms.Form_Glowna.DataGridView_Skladka_M.RowCount - 1).Value = StringTable.StringTable.LookupString(77272) & My.Resources.ResourceStrings.skrotMB
                         Case StringTable.StringTable.LookupString(77326)
                             If nowaSt = 1 Then AppendTurnoverRow(91, 91, 91, 91, 27, 27, 27, 27)
                             If nowaSt = 2 Then AppendTurnoverRow(27, 27, 27, 27, 91, 91, 91, 91)
-                            Ui.AppServices.Forms.Form_Glowna.DataGridView_Skladka_M.Item(StringTable.StringTable.LookupString(76618), Ui.AppServices.Forms.Form_Glowna.DataGridView_Skladka_M.RowCount - 1).Value = StringTable.StringTable.LookupString(77272) & My.Resources.ResourceStrings.skrotMB & My.Resources.ResourceStrings.skrotMC
+                            My.Forms.Form_Glowna.DataGridView_Skladka_M.Item(StringTable.StringTable.LookupString(76618), My.Forms.Form_Glowna.DataGridView_Skladka_M.RowCount - 1).Value = StringTable.StringTable.LookupString(77272) & My.Resources.ResourceStrings.skrotMB & My.Resources.ResourceStrings.skrotMC
                     End Select
                 End If
 
@@ -87,8 +87,8 @@ Partial Module BindingRowFormatter
                 For pc As Integer = 1 To CInt(Imposition.LayoutCalculator.GroupSize / 2)
                     ' Copies whatever back colour the cell has now, so this must follow the
                     ' colouring calls for selected cells to keep their colour.
-                    Ui.AppServices.Forms.Form_Glowna.DataGridView_Skladka_M.Item(CStr(pc), Ui.AppServices.Forms.Form_Glowna.DataGridView_Skladka_M.RowCount - 1).Style.SelectionBackColor = Ui.AppServices.Forms.Form_Glowna.DataGridView_Skladka_M.Item(CStr(pc), Ui.AppServices.Forms.Form_Glowna.DataGridView_Skladka_M.RowCount - 1).Style.BackColor
-                    Ui.AppServices.Forms.Form_Glowna.DataGridView_Skladka_M.Item(CStr(pc), Ui.AppServices.Forms.Form_Glowna.DataGridView_Skladka_M.RowCount - 1).Style.SelectionForeColor = Color.Black
+                    My.Forms.Form_Glowna.DataGridView_Skladka_M.Item(CStr(pc), My.Forms.Form_Glowna.DataGridView_Skladka_M.RowCount - 1).Style.SelectionBackColor = My.Forms.Form_Glowna.DataGridView_Skladka_M.Item(CStr(pc), My.Forms.Form_Glowna.DataGridView_Skladka_M.RowCount - 1).Style.BackColor
+                    My.Forms.Form_Glowna.DataGridView_Skladka_M.Item(CStr(pc), My.Forms.Form_Glowna.DataGridView_Skladka_M.RowCount - 1).Style.SelectionForeColor = Color.Black
                 Next
 
             Next

@@ -14,24 +14,24 @@ Partial Friend Module LayoutCalculator
         If App.Geometry.ImpositionState.IsDoubleSidedOutput AndAlso SettingsExport.SettingsExporter.ActiveSourceTab = StringTable.StringTable.LookupString(71436) Then
             ' The grid is selected and focused before reading its selection, so the row read below
             ' belongs to this grid.
-            Ui.AppServices.Forms.Form_Glowna.DataGridView_Skladka_M.Select()
-            Ui.AppServices.Forms.Form_Glowna.DataGridView_Skladka_M.Focus()
+            My.Forms.Form_Glowna.DataGridView_Skladka_M.Select()
+            My.Forms.Form_Glowna.DataGridView_Skladka_M.Focus()
 
             Try
                 ' SelectedCells(0) throws when no cell is selected. The fallback
                 ' CurrentCellAddress.Y is -1 when there is no current cell.
-                c = Ui.AppServices.Forms.Form_Glowna.DataGridView_Skladka_M.SelectedCells(0).RowIndex
+                c = My.Forms.Form_Glowna.DataGridView_Skladka_M.SelectedCells(0).RowIndex
             Catch ex As Exception
-                c = Ui.AppServices.Forms.Form_Glowna.DataGridView_Skladka_M.CurrentCellAddress.Y
+                c = My.Forms.Form_Glowna.DataGridView_Skladka_M.CurrentCellAddress.Y
             End Try
             ' With no row found, the first cell is selected and the row is read again. On an empty
             ' grid the indexer throws, c stays -1, and nothing below runs.
             If c = -1 Then
                 Try
 
-                    Ui.AppServices.Forms.Form_Glowna.DataGridView_Skladka_M.CurrentCell = Ui.AppServices.Forms.Form_Glowna.DataGridView_Skladka_M(0, 0)
-                    Ui.AppServices.Forms.Form_Glowna.DataGridView_Skladka_M(0, 0).Selected() = True
-                    c = Ui.AppServices.Forms.Form_Glowna.DataGridView_Skladka_M.CurrentCellAddress.Y
+                    My.Forms.Form_Glowna.DataGridView_Skladka_M.CurrentCell = My.Forms.Form_Glowna.DataGridView_Skladka_M(0, 0)
+                    My.Forms.Form_Glowna.DataGridView_Skladka_M(0, 0).Selected() = True
+                    c = My.Forms.Form_Glowna.DataGridView_Skladka_M.CurrentCellAddress.Y
                 Catch ex As Exception
 
                 End Try
@@ -42,39 +42,39 @@ Partial Friend Module LayoutCalculator
                 ' When ForceSecondaryGrid is set, the toolbar and the preview redraw are skipped,
                 ' but the labels are still updated.
                 If ForceSecondaryGrid = False Then
-                    If Ui.AppServices.Forms.Form_Glowna.DataGridView_Skladka_M.Item(StringTable.StringTable.LookupString(101676), c).Value = My.Resources.ResourceStrings.txtNie Then
-                        Ui.AppServices.Forms.Form_Glowna.btn_OnOff.Text = My.Resources.ResourceStrings.txtOnOff
+                    If My.Forms.Form_Glowna.DataGridView_Skladka_M.Item(StringTable.StringTable.LookupString(101676), c).Value = My.Resources.ResourceStrings.txtNie Then
+                        My.Forms.Form_Glowna.btn_OnOff.Text = My.Resources.ResourceStrings.txtOnOff
                     Else
-                        Ui.AppServices.Forms.Form_Glowna.btn_OnOff.Text = My.Resources.ResourceStrings.txtOffOn
+                        My.Forms.Form_Glowna.btn_OnOff.Text = My.Resources.ResourceStrings.txtOffOn
                     End If
 
 
                     ' The incomplete-fold button and the move buttons below use the same
                     ' three-part condition. Keep them in step.
-                    If Ui.AppServices.Forms.Form_Glowna.BI_SzytoKlejona.Checked = True And BaseOffset > 0 And Ui.AppServices.Forms.Form_Glowna.ButtonX_12.Checked = False Then
-                        Ui.AppServices.Forms.Form_Glowna.btn_PolozenieSkladkiNiekompletnej.Visible = True
+                    If My.Forms.Form_Glowna.BI_SzytoKlejona.Checked = True And BaseOffset > 0 And My.Forms.Form_Glowna.ButtonX_12.Checked = False Then
+                        My.Forms.Form_Glowna.btn_PolozenieSkladkiNiekompletnej.Visible = True
                     Else
-                        Ui.AppServices.Forms.Form_Glowna.btn_PolozenieSkladkiNiekompletnej.Visible = False
+                        My.Forms.Form_Glowna.btn_PolozenieSkladkiNiekompletnej.Visible = False
                     End If
 
-                    If Ui.AppServices.Forms.Form_Glowna.BI_SzytoKlejona.Checked = True And BaseOffset > 0 And Ui.AppServices.Forms.Form_Glowna.ButtonX_12.Checked = False Then
+                    If My.Forms.Form_Glowna.BI_SzytoKlejona.Checked = True And BaseOffset > 0 And My.Forms.Form_Glowna.ButtonX_12.Checked = False Then
                         ' Val gives 0 for non-numeric text. j indexes BlockSizes, so the cell must
                         ' hold a valid block index.
-                        Dim j As Integer = CInt(Val(Ui.AppServices.Forms.Form_Glowna.DataGridView_Skladka_M.Item(StringTable.StringTable.LookupString(81086), c).Value))
+                        Dim j As Integer = CInt(Val(My.Forms.Form_Glowna.DataGridView_Skladka_M.Item(StringTable.StringTable.LookupString(81086), c).Value))
                         Dim b As Integer = BlockSizes(j)
                         ' vd is the page count of the fold marked by the row's three-character
                         ' prefix. It stays 0 for any other prefix or group size.
                         Dim vd As Integer = 0
                         If GroupSize = 8 Then
-                            If Left(CStr(Ui.AppServices.Forms.Form_Glowna.DataGridView_Skladka_M.Item(StringTable.StringTable.LookupString(76618), c).Value), 3) = StringTable.StringTable.LookupString(77232) Then
+                            If Left(CStr(My.Forms.Form_Glowna.DataGridView_Skladka_M.Item(StringTable.StringTable.LookupString(76618), c).Value), 3) = StringTable.StringTable.LookupString(77232) Then
                                 vd = 4
                             End If
                         End If
                         If GroupSize = 16 Then
-                            If Left(CStr(Ui.AppServices.Forms.Form_Glowna.DataGridView_Skladka_M.Item(StringTable.StringTable.LookupString(76618), c).Value), 3) = StringTable.StringTable.LookupString(77262) Then
+                            If Left(CStr(My.Forms.Form_Glowna.DataGridView_Skladka_M.Item(StringTable.StringTable.LookupString(76618), c).Value), 3) = StringTable.StringTable.LookupString(77262) Then
                                 vd = 4
                             End If
-                            If Left(CStr(Ui.AppServices.Forms.Form_Glowna.DataGridView_Skladka_M.Item(StringTable.StringTable.LookupString(76618), c).Value), 3) = StringTable.StringTable.LookupString(77252) Then
+                            If Left(CStr(My.Forms.Form_Glowna.DataGridView_Skladka_M.Item(StringTable.StringTable.LookupString(76618), c).Value), 3) = StringTable.StringTable.LookupString(77252) Then
                                 vd = 8
                             End If
 
@@ -88,58 +88,58 @@ Partial Friend Module LayoutCalculator
                         If b = vd Then
                             If j < BlockCount Then
                                 If BlockSizes(j + 1) = BlockSize Then
-                                    Ui.AppServices.Forms.Form_Glowna.btn_PrzerzucDoNastepnej.Visible = True
+                                    My.Forms.Form_Glowna.btn_PrzerzucDoNastepnej.Visible = True
                                 End If
                                 If BlockSizes(j + 1) <> BlockSize Then
-                                    Ui.AppServices.Forms.Form_Glowna.btn_PrzerzucDoNastepnej.Visible = False
+                                    My.Forms.Form_Glowna.btn_PrzerzucDoNastepnej.Visible = False
                                 End If
 
                             Else
-                                Ui.AppServices.Forms.Form_Glowna.btn_PrzerzucDoNastepnej.Visible = False
+                                My.Forms.Form_Glowna.btn_PrzerzucDoNastepnej.Visible = False
                             End If
                             ' Block 1 has no previous block, so j must exceed 1.
                             If j > 1 Then
                                 If BlockSizes(j - 1) = BlockSize Then
-                                    Ui.AppServices.Forms.Form_Glowna.btn_PrzerzucDoPoprzedniej.Visible = True
+                                    My.Forms.Form_Glowna.btn_PrzerzucDoPoprzedniej.Visible = True
                                 End If
                                 If BlockSizes(j - 1) <> BlockSize Then
-                                    Ui.AppServices.Forms.Form_Glowna.btn_PrzerzucDoPoprzedniej.Visible = False
+                                    My.Forms.Form_Glowna.btn_PrzerzucDoPoprzedniej.Visible = False
                                 End If
                             Else
-                                Ui.AppServices.Forms.Form_Glowna.btn_PrzerzucDoPoprzedniej.Visible = False
+                                My.Forms.Form_Glowna.btn_PrzerzucDoPoprzedniej.Visible = False
                             End If
                         Else
-                            Ui.AppServices.Forms.Form_Glowna.btn_PrzerzucDoNastepnej.Visible = False
-                            Ui.AppServices.Forms.Form_Glowna.btn_PrzerzucDoPoprzedniej.Visible = False
+                            My.Forms.Form_Glowna.btn_PrzerzucDoNastepnej.Visible = False
+                            My.Forms.Form_Glowna.btn_PrzerzucDoPoprzedniej.Visible = False
                         End If
 
 
                     Else
-                        Ui.AppServices.Forms.Form_Glowna.btn_PrzerzucDoNastepnej.Visible = False
-                        Ui.AppServices.Forms.Form_Glowna.btn_PrzerzucDoPoprzedniej.Visible = False
+                        My.Forms.Form_Glowna.btn_PrzerzucDoNastepnej.Visible = False
+                        My.Forms.Form_Glowna.btn_PrzerzucDoPoprzedniej.Visible = False
                     End If
 
 
 
                     ' The partial-sheet button applies only to the AOA and AWA bindings, and only
                     ' when ExtraSheets is above zero.
-                    If Ui.AppServices.Forms.Form_Glowna.BI_KlejonaAOA.Checked = True Or Ui.AppServices.Forms.Form_Glowna.BI_ZeszytowaAWA.Checked = True Then
+                    If My.Forms.Form_Glowna.BI_KlejonaAOA.Checked = True Or My.Forms.Form_Glowna.BI_ZeszytowaAWA.Checked = True Then
                         If ExtraSheets > 0 Then
-                            Ui.AppServices.Forms.Form_Glowna.btn_PolozenieArkuszyNiepelnych.Visible = True
+                            My.Forms.Form_Glowna.btn_PolozenieArkuszyNiepelnych.Visible = True
                         Else
-                            Ui.AppServices.Forms.Form_Glowna.btn_PolozenieArkuszyNiepelnych.Visible = False
+                            My.Forms.Form_Glowna.btn_PolozenieArkuszyNiepelnych.Visible = False
                         End If
 
 
                     Else
-                        Ui.AppServices.Forms.Form_Glowna.btn_PolozenieArkuszyNiepelnych.Visible = False
+                        My.Forms.Form_Glowna.btn_PolozenieArkuszyNiepelnych.Visible = False
                     End If
 
 
-                    If Ui.AppServices.Forms.Form_Glowna.BI_SzytoKlejona.Checked = True Or Ui.AppServices.Forms.Form_Glowna.BI_KlejonaAOA.Checked = True Or Ui.AppServices.Forms.Form_Glowna.BI_ZeszytowaAWA.Checked = True Then
-                        Ui.AppServices.Forms.Form_Glowna.btn_KolejnoscDomyslna.Visible = True
+                    If My.Forms.Form_Glowna.BI_SzytoKlejona.Checked = True Or My.Forms.Form_Glowna.BI_KlejonaAOA.Checked = True Or My.Forms.Form_Glowna.BI_ZeszytowaAWA.Checked = True Then
+                        My.Forms.Form_Glowna.btn_KolejnoscDomyslna.Visible = True
                     Else
-                        Ui.AppServices.Forms.Form_Glowna.btn_KolejnoscDomyslna.Visible = False
+                        My.Forms.Form_Glowna.btn_KolejnoscDomyslna.Visible = False
                     End If
 
 
@@ -147,22 +147,22 @@ Partial Friend Module LayoutCalculator
 
                 ' Unless the page cell holds the sentinel text, it must convert to an integer. The
                 ' two labels then show a pair of rows.
-                If CStr(Ui.AppServices.Forms.Form_Glowna.DataGridView_Skladka_M.Item(StringTable.StringTable.LookupString(77348), c).Value) <> StringTable.StringTable.LookupString(77364) Then
-                    If CInt(Ui.AppServices.Forms.Form_Glowna.DataGridView_Skladka_M.Item(StringTable.StringTable.LookupString(77348), c).Value) = 1 Then
-                        i = Ui.AppServices.Forms.Form_Glowna.DataGridView_Skladka_M.CurrentCellAddress.Y
+                If CStr(My.Forms.Form_Glowna.DataGridView_Skladka_M.Item(StringTable.StringTable.LookupString(77348), c).Value) <> StringTable.StringTable.LookupString(77364) Then
+                    If CInt(My.Forms.Form_Glowna.DataGridView_Skladka_M.Item(StringTable.StringTable.LookupString(77348), c).Value) = 1 Then
+                        i = My.Forms.Form_Glowna.DataGridView_Skladka_M.CurrentCellAddress.Y
 
                     Else
                         ' Page 1 starts the pair at the current row; any other page starts it one
                         ' row up. For example, current row 5 with page 2 shows rows 4 and 5.
-                        i = Ui.AppServices.Forms.Form_Glowna.DataGridView_Skladka_M.CurrentCellAddress.Y - 1
+                        i = My.Forms.Form_Glowna.DataGridView_Skladka_M.CurrentCellAddress.Y - 1
 
                     End If
 
                     ' With the current row at 0 and a page other than 1, i is -1 and the labels
                     ' keep their old text.
                     If i >= 0 Then
-                        Ui.AppServices.Forms.Form_Glowna.Label1.Text = My.Resources.ResourceStrings.txtArkusz & StringTable.StringTable.LookupString(41552) & CStr(Ui.AppServices.Forms.Form_Glowna.DataGridView_Skladka_M.Item(StringTable.StringTable.LookupString(39390), i).Value) & StringTable.StringTable.LookupString(43360) & My.Resources.ResourceStrings.txtStrona & StringTable.StringTable.LookupString(41552) & CStr(Ui.AppServices.Forms.Form_Glowna.DataGridView_Skladka_M.Item(StringTable.StringTable.LookupString(77348), i).Value) & StringTable.StringTable.LookupString(43368) & CStr(Ui.AppServices.Forms.Form_Glowna.DataGridView_Skladka_M.Item(StringTable.StringTable.LookupString(76618), i).Value) & StringTable.StringTable.LookupString(39978)
-                        Ui.AppServices.Forms.Form_Glowna.Label2.Text = My.Resources.ResourceStrings.txtArkusz & StringTable.StringTable.LookupString(41552) & CStr(Ui.AppServices.Forms.Form_Glowna.DataGridView_Skladka_M.Item(StringTable.StringTable.LookupString(39390), i + 1).Value) & StringTable.StringTable.LookupString(43360) & My.Resources.ResourceStrings.txtStrona & StringTable.StringTable.LookupString(41552) & CStr(Ui.AppServices.Forms.Form_Glowna.DataGridView_Skladka_M.Item(StringTable.StringTable.LookupString(77348), i + 1).Value) & StringTable.StringTable.LookupString(43368) & CStr(Ui.AppServices.Forms.Form_Glowna.DataGridView_Skladka_M.Item(StringTable.StringTable.LookupString(76618), i + 1).Value) & StringTable.StringTable.LookupString(39978)
+                        My.Forms.Form_Glowna.Label1.Text = My.Resources.ResourceStrings.txtArkusz & StringTable.StringTable.LookupString(41552) & CStr(My.Forms.Form_Glowna.DataGridView_Skladka_M.Item(StringTable.StringTable.LookupString(39390), i).Value) & StringTable.StringTable.LookupString(43360) & My.Resources.ResourceStrings.txtStrona & StringTable.StringTable.LookupString(41552) & CStr(My.Forms.Form_Glowna.DataGridView_Skladka_M.Item(StringTable.StringTable.LookupString(77348), i).Value) & StringTable.StringTable.LookupString(43368) & CStr(My.Forms.Form_Glowna.DataGridView_Skladka_M.Item(StringTable.StringTable.LookupString(76618), i).Value) & StringTable.StringTable.LookupString(39978)
+                        My.Forms.Form_Glowna.Label2.Text = My.Resources.ResourceStrings.txtArkusz & StringTable.StringTable.LookupString(41552) & CStr(My.Forms.Form_Glowna.DataGridView_Skladka_M.Item(StringTable.StringTable.LookupString(39390), i + 1).Value) & StringTable.StringTable.LookupString(43360) & My.Resources.ResourceStrings.txtStrona & StringTable.StringTable.LookupString(41552) & CStr(My.Forms.Form_Glowna.DataGridView_Skladka_M.Item(StringTable.StringTable.LookupString(77348), i + 1).Value) & StringTable.StringTable.LookupString(43368) & CStr(My.Forms.Form_Glowna.DataGridView_Skladka_M.Item(StringTable.StringTable.LookupString(76618), i + 1).Value) & StringTable.StringTable.LookupString(39978)
 
                     End If
                     IsLastPageActive = True
@@ -170,13 +170,13 @@ Partial Friend Module LayoutCalculator
                 Else
                     ' In the sentinel case there is a single label with no page part.
                     ' IsLastPageActive is left unchanged.
-                    Ui.AppServices.Forms.Form_Glowna.Label1.Text = My.Resources.ResourceStrings.txtArkusz & StringTable.StringTable.LookupString(41552) & CStr(Ui.AppServices.Forms.Form_Glowna.DataGridView_Skladka_M.Item(StringTable.StringTable.LookupString(39390), c).Value) & StringTable.StringTable.LookupString(43368) & CStr(Ui.AppServices.Forms.Form_Glowna.DataGridView_Skladka_M.Item(StringTable.StringTable.LookupString(76618), c).Value) & StringTable.StringTable.LookupString(39978)
+                    My.Forms.Form_Glowna.Label1.Text = My.Resources.ResourceStrings.txtArkusz & StringTable.StringTable.LookupString(41552) & CStr(My.Forms.Form_Glowna.DataGridView_Skladka_M.Item(StringTable.StringTable.LookupString(39390), c).Value) & StringTable.StringTable.LookupString(43368) & CStr(My.Forms.Form_Glowna.DataGridView_Skladka_M.Item(StringTable.StringTable.LookupString(76618), c).Value) & StringTable.StringTable.LookupString(39978)
 
                     IsFirstPageActive = False
                 End If
                 If ForceSecondaryGrid = False Then
 
-                    Ui.AppServices.Forms.Form_Glowna.Rysuj_ctp_M(True)
+                    My.Forms.Form_Glowna.Rysuj_ctp_M(True)
 
 
                 End If

@@ -1,5 +1,4 @@
 Imports App.Geometry
-Imports Ui
 
 Namespace Imposition
 Partial Module LayoutCalculator
@@ -120,55 +119,55 @@ Partial Module LayoutCalculator
                                     Next
                                 Next
                                 '
-                                AppServices.Forms.Form_Glowna.DataGridView_Skladka_M.Rows.Add(1)
-                                AppServices.Forms.Form_Glowna.DataGridView_Obroty_M.Rows.Add(1)
-                                rowCount = AppServices.Forms.Form_Glowna.DataGridView_Skladka_M.Rows.Count
+                                My.Forms.Form_Glowna.DataGridView_Skladka_M.Rows.Add(1)
+                                My.Forms.Form_Glowna.DataGridView_Obroty_M.Rows.Add(1)
+                                rowCount = My.Forms.Form_Glowna.DataGridView_Skladka_M.Rows.Count
                                 ' Visible row number, 1-based.
-                                AppServices.Forms.Form_Glowna.DataGridView_Skladka_M.Item(0, rowCount - 1).Value = rowCount ' nr
-                                AppServices.Forms.Form_Glowna.DataGridView_Skladka_M.Item(1, rowCount - 1).Value = My.Resources.ResourceStrings.txtTak ' orientacja
-                                AppServices.Forms.Form_Glowna.DataGridView_Skladka_M.Item(StringTable.StringTable.LookupString(39390), rowCount - 1).Value = groupNo ' przegiecie
-                                AppServices.Forms.Form_Glowna.DataGridView_Skladka_M.Item(StringTable.StringTable.LookupString(77348), rowCount - 1).Value = side ' Interval
-                                AppServices.Forms.Form_Glowna.DataGridView_Skladka_M.Item(StringTable.StringTable.LookupString(81086), rowCount - 1).Value = issueName ' Gazeta
-                                AppServices.Forms.Form_Glowna.DataGridView_Skladka_M.Item(StringTable.StringTable.LookupString(76618), rowCount - 1).Value = ImpositionState.LastMessageText ' Rotacja
+                                My.Forms.Form_Glowna.DataGridView_Skladka_M.Item(0, rowCount - 1).Value = rowCount ' nr
+                                My.Forms.Form_Glowna.DataGridView_Skladka_M.Item(1, rowCount - 1).Value = My.Resources.ResourceStrings.txtTak ' orientacja
+                                My.Forms.Form_Glowna.DataGridView_Skladka_M.Item(StringTable.StringTable.LookupString(39390), rowCount - 1).Value = groupNo ' przegiecie
+                                My.Forms.Form_Glowna.DataGridView_Skladka_M.Item(StringTable.StringTable.LookupString(77348), rowCount - 1).Value = side ' Interval
+                                My.Forms.Form_Glowna.DataGridView_Skladka_M.Item(StringTable.StringTable.LookupString(81086), rowCount - 1).Value = issueName ' Gazeta
+                                My.Forms.Form_Glowna.DataGridView_Skladka_M.Item(StringTable.StringTable.LookupString(76618), rowCount - 1).Value = ImpositionState.LastMessageText ' Rotacja
                                 '
                                 For ImpositionState.PlatePageCount = 1 To CInt(GroupSize / 2.0#)
                                     ' Values are 1-based offsets within the range. Adding
                                     ' firstPage - 1 gives the real page: firstPage 17 and offset 3
                                     ' give page 19.
-                                    AppServices.Forms.Form_Glowna.DataGridView_Skladka_M.Item(CStr(ImpositionState.PlatePageCount).ToString, rowCount - 1).Value = ResultValues(ImpositionState.PlatePageCount) + firstPage - 1
+                                    My.Forms.Form_Glowna.DataGridView_Skladka_M.Item(CStr(ImpositionState.PlatePageCount).ToString, rowCount - 1).Value = ResultValues(ImpositionState.PlatePageCount) + firstPage - 1
                                     ' GroupIndexes picks the palette entry, so every range index
                                     ' used must be a valid ColorPalette index.
-                                    AppServices.Forms.Form_Glowna.DataGridView_Skladka_M.Item(CStr(ImpositionState.PlatePageCount).ToString, rowCount - 1).Style.BackColor = ColorPalette(GroupIndexes(ImpositionState.PlatePageCount))
-                                    AppServices.Forms.Form_Glowna.DataGridView_Skladka_M.Item(CStr(ImpositionState.PlatePageCount).ToString, rowCount - 1).Style.SelectionBackColor = ColorPalette(GroupIndexes(ImpositionState.PlatePageCount))
-                                    AppServices.Forms.Form_Glowna.DataGridView_Skladka_M.Item(CStr(ImpositionState.PlatePageCount).ToString, rowCount - 1).Style.SelectionForeColor = Color.Black
-                                    AppServices.Forms.Form_Glowna.DataGridView_Obroty_M.Item(CStr(ImpositionState.PlatePageCount).ToString, rowCount - 1).Value = TurnoverValues(ImpositionState.PlatePageCount)
+                                    My.Forms.Form_Glowna.DataGridView_Skladka_M.Item(CStr(ImpositionState.PlatePageCount).ToString, rowCount - 1).Style.BackColor = ColorPalette(GroupIndexes(ImpositionState.PlatePageCount))
+                                    My.Forms.Form_Glowna.DataGridView_Skladka_M.Item(CStr(ImpositionState.PlatePageCount).ToString, rowCount - 1).Style.SelectionBackColor = ColorPalette(GroupIndexes(ImpositionState.PlatePageCount))
+                                    My.Forms.Form_Glowna.DataGridView_Skladka_M.Item(CStr(ImpositionState.PlatePageCount).ToString, rowCount - 1).Style.SelectionForeColor = Color.Black
+                                    My.Forms.Form_Glowna.DataGridView_Obroty_M.Item(CStr(ImpositionState.PlatePageCount).ToString, rowCount - 1).Value = TurnoverValues(ImpositionState.PlatePageCount)
                                 Next
                                 '
                             End If
                             '
                             If side = 2 Then
                                 '
-                                AppServices.Forms.Form_Glowna.DataGridView_Skladka_M.Rows.Add(1)
-                                AppServices.Forms.Form_Glowna.DataGridView_Obroty_M.Rows.Add(1)
-                                rowCount = AppServices.Forms.Form_Glowna.DataGridView_Skladka_M.Rows.Count
-                                AppServices.Forms.Form_Glowna.DataGridView_Skladka_M.Item(0, rowCount - 1).Value = rowCount ' nr
-                                AppServices.Forms.Form_Glowna.DataGridView_Skladka_M.Item(1, rowCount - 1).Value = My.Resources.ResourceStrings.txtTak ' orientacja
-                                AppServices.Forms.Form_Glowna.DataGridView_Skladka_M.Item(StringTable.StringTable.LookupString(39390), rowCount - 1).Value = groupNo ' przegiecie
-                                AppServices.Forms.Form_Glowna.DataGridView_Skladka_M.Item(StringTable.StringTable.LookupString(77348), rowCount - 1).Value = side ' Interval
-                                AppServices.Forms.Form_Glowna.DataGridView_Skladka_M.Item(StringTable.StringTable.LookupString(81086), rowCount - 1).Value = issueName ' Gazeta
-                                AppServices.Forms.Form_Glowna.DataGridView_Skladka_M.Item(StringTable.StringTable.LookupString(76618), rowCount - 1).Value = ImpositionState.LastMessageText ' Rotacja
+                                My.Forms.Form_Glowna.DataGridView_Skladka_M.Rows.Add(1)
+                                My.Forms.Form_Glowna.DataGridView_Obroty_M.Rows.Add(1)
+                                rowCount = My.Forms.Form_Glowna.DataGridView_Skladka_M.Rows.Count
+                                My.Forms.Form_Glowna.DataGridView_Skladka_M.Item(0, rowCount - 1).Value = rowCount ' nr
+                                My.Forms.Form_Glowna.DataGridView_Skladka_M.Item(1, rowCount - 1).Value = My.Resources.ResourceStrings.txtTak ' orientacja
+                                My.Forms.Form_Glowna.DataGridView_Skladka_M.Item(StringTable.StringTable.LookupString(39390), rowCount - 1).Value = groupNo ' przegiecie
+                                My.Forms.Form_Glowna.DataGridView_Skladka_M.Item(StringTable.StringTable.LookupString(77348), rowCount - 1).Value = side ' Interval
+                                My.Forms.Form_Glowna.DataGridView_Skladka_M.Item(StringTable.StringTable.LookupString(81086), rowCount - 1).Value = issueName ' Gazeta
+                                My.Forms.Form_Glowna.DataGridView_Skladka_M.Item(StringTable.StringTable.LookupString(76618), rowCount - 1).Value = ImpositionState.LastMessageText ' Rotacja
                                 '
                                 For ImpositionState.PlatePageCount = 1 To GroupSize - CInt(GroupSize / 2.0#)
                                     ' Side 2 reads the second half of ResultValues. With GroupSize
                                     ' 8, column 1 shows ResultValues(5) and column 4 shows
                                     ' ResultValues(8).
-                                    AppServices.Forms.Form_Glowna.DataGridView_Skladka_M.Item(CStr(ImpositionState.PlatePageCount).ToString, rowCount - 1).Value = ResultValues(ImpositionState.PlatePageCount + CInt(GroupSize / 2.0#)) + firstPage - 1
+                                    My.Forms.Form_Glowna.DataGridView_Skladka_M.Item(CStr(ImpositionState.PlatePageCount).ToString, rowCount - 1).Value = ResultValues(ImpositionState.PlatePageCount + CInt(GroupSize / 2.0#)) + firstPage - 1
                                     ' The colour comes from the same shifted slot as the page
                                     ' number, so the colour matches the page in that cell.
-                                    AppServices.Forms.Form_Glowna.DataGridView_Skladka_M.Item(CStr(ImpositionState.PlatePageCount).ToString, rowCount - 1).Style.BackColor = ColorPalette(GroupIndexes(ImpositionState.PlatePageCount + CInt(GroupSize / 2.0#)))
-                                    AppServices.Forms.Form_Glowna.DataGridView_Skladka_M.Item(CStr(ImpositionState.PlatePageCount).ToString, rowCount - 1).Style.SelectionBackColor = ColorPalette(GroupIndexes(ImpositionState.PlatePageCount + CInt(GroupSize / 2.0#)))
-                                    AppServices.Forms.Form_Glowna.DataGridView_Skladka_M.Item(CStr(ImpositionState.PlatePageCount).ToString, rowCount - 1).Style.SelectionForeColor = Color.Black
-                                    AppServices.Forms.Form_Glowna.DataGridView_Obroty_M.Item(CStr(ImpositionState.PlatePageCount).ToString, rowCount - 1).Value = TurnoverValues(ImpositionState.PlatePageCount + CInt(GroupSize / 2.0#))
+                                    My.Forms.Form_Glowna.DataGridView_Skladka_M.Item(CStr(ImpositionState.PlatePageCount).ToString, rowCount - 1).Style.BackColor = ColorPalette(GroupIndexes(ImpositionState.PlatePageCount + CInt(GroupSize / 2.0#)))
+                                    My.Forms.Form_Glowna.DataGridView_Skladka_M.Item(CStr(ImpositionState.PlatePageCount).ToString, rowCount - 1).Style.SelectionBackColor = ColorPalette(GroupIndexes(ImpositionState.PlatePageCount + CInt(GroupSize / 2.0#)))
+                                    My.Forms.Form_Glowna.DataGridView_Skladka_M.Item(CStr(ImpositionState.PlatePageCount).ToString, rowCount - 1).Style.SelectionForeColor = Color.Black
+                                    My.Forms.Form_Glowna.DataGridView_Obroty_M.Item(CStr(ImpositionState.PlatePageCount).ToString, rowCount - 1).Value = TurnoverValues(ImpositionState.PlatePageCount + CInt(GroupSize / 2.0#))
                                 Next
                             End If
                         Next

@@ -13,7 +13,7 @@ Partial Module LayoutCalculator
     Public Sub FillSchemaList(ByVal d As Integer)
 
         ' The list is cleared first so repeated calls do not pile up entries.
-        Ui.AppServices.Forms.Form_Glowna.CBox_SchematFalcowania.Items.Clear()
+        My.Forms.Form_Glowna.CBox_SchematFalcowania.Items.Clear()
 
         If d = 2 Then
 
@@ -21,13 +21,13 @@ Partial Module LayoutCalculator
             ImpositionState.LastMessageText = StringTable.StringTable.LookupString(101736) & My.Resources.ResourceStrings.skrotMB
 
             If ImpositionState.BlankCellText = StringTable.StringTable.LookupString(6392) Then
-                Ui.AppServices.Forms.Form_Glowna.CBox_SchematFalcowania.Items.Add(DuplicateString(StringTable.StringTable.LookupString(76114)))
-                Ui.AppServices.Forms.Form_Glowna.CBox_SchematFalcowania.Items.Add(DuplicateString(StringTable.StringTable.LookupString(76154)))
+                My.Forms.Form_Glowna.CBox_SchematFalcowania.Items.Add(DuplicateString(StringTable.StringTable.LookupString(76114)))
+                My.Forms.Form_Glowna.CBox_SchematFalcowania.Items.Add(DuplicateString(StringTable.StringTable.LookupString(76154)))
             End If
 
             If ImpositionState.BlankCellText = StringTable.StringTable.LookupString(6296) Then
-                Ui.AppServices.Forms.Form_Glowna.CBox_SchematFalcowania.Items.Add(DuplicateString(StringTable.StringTable.LookupString(76114)))
-                Ui.AppServices.Forms.Form_Glowna.CBox_SchematFalcowania.Items.Add(DuplicateString(StringTable.StringTable.LookupString(76154)))
+                My.Forms.Form_Glowna.CBox_SchematFalcowania.Items.Add(DuplicateString(StringTable.StringTable.LookupString(76114)))
+                My.Forms.Form_Glowna.CBox_SchematFalcowania.Items.Add(DuplicateString(StringTable.StringTable.LookupString(76154)))
             End If
 
         End If
@@ -37,46 +37,46 @@ Partial Module LayoutCalculator
             ImpositionState.LastMessageText = StringTable.StringTable.LookupString(79052) & My.Resources.ResourceStrings.skrotMB
 
             If ImpositionState.BlankCellText = StringTable.StringTable.LookupString(6392) Then
-                Ui.AppServices.Forms.Form_Glowna.CBox_SchematFalcowania.Items.Add(DuplicateString(StringTable.StringTable.LookupString(101746)))
-                Ui.AppServices.Forms.Form_Glowna.CBox_SchematFalcowania.Items.Add(DuplicateString(StringTable.StringTable.LookupString(101764)))
+                My.Forms.Form_Glowna.CBox_SchematFalcowania.Items.Add(DuplicateString(StringTable.StringTable.LookupString(101746)))
+                My.Forms.Form_Glowna.CBox_SchematFalcowania.Items.Add(DuplicateString(StringTable.StringTable.LookupString(101764)))
             End If
 
             If ImpositionState.BlankCellText = StringTable.StringTable.LookupString(6296) Then
 
-                Ui.AppServices.Forms.Form_Glowna.CBox_SchematFalcowania.Items.Add(DuplicateString(StringTable.StringTable.LookupString(101746)))
-                Ui.AppServices.Forms.Form_Glowna.CBox_SchematFalcowania.Items.Add(DuplicateString(StringTable.StringTable.LookupString(101764)))
+                My.Forms.Form_Glowna.CBox_SchematFalcowania.Items.Add(DuplicateString(StringTable.StringTable.LookupString(101746)))
+                My.Forms.Form_Glowna.CBox_SchematFalcowania.Items.Add(DuplicateString(StringTable.StringTable.LookupString(101764)))
 
                 ' The two conditions are identical, so 76114 and 76154 are added together, in this
                 ' order, after 101746 and 101764.
-                If Ui.AppServices.Forms.Form_Glowna.BI_KlejonaAOA.Checked Or Ui.AppServices.Forms.Form_Glowna.BI_KlejonaANA.Checked Or Ui.AppServices.Forms.Form_Glowna.BI_KartkiPowieloneK.Checked Then
-                    Ui.AppServices.Forms.Form_Glowna.CBox_SchematFalcowania.Items.Add(DuplicateString(StringTable.StringTable.LookupString(76114)))
+                If My.Forms.Form_Glowna.BI_KlejonaAOA.Checked Or My.Forms.Form_Glowna.BI_KlejonaANA.Checked Or My.Forms.Form_Glowna.BI_KartkiPowieloneK.Checked Then
+                    My.Forms.Form_Glowna.CBox_SchematFalcowania.Items.Add(DuplicateString(StringTable.StringTable.LookupString(76114)))
                 End If
 
-                If Ui.AppServices.Forms.Form_Glowna.BI_KlejonaAOA.Checked Or Ui.AppServices.Forms.Form_Glowna.BI_KlejonaANA.Checked Or Ui.AppServices.Forms.Form_Glowna.BI_KartkiPowieloneK.Checked Then
-                    Ui.AppServices.Forms.Form_Glowna.CBox_SchematFalcowania.Items.Add(DuplicateString(StringTable.StringTable.LookupString(76154)))
+                If My.Forms.Form_Glowna.BI_KlejonaAOA.Checked Or My.Forms.Form_Glowna.BI_KlejonaANA.Checked Or My.Forms.Form_Glowna.BI_KartkiPowieloneK.Checked Then
+                    My.Forms.Form_Glowna.CBox_SchematFalcowania.Items.Add(DuplicateString(StringTable.StringTable.LookupString(76154)))
                 End If
 
             End If
 
             ' This block runs after both side-setting blocks, so its clears discard what they
             ' added.
-            If Ui.AppServices.Forms.Form_Glowna.BI_StronyPowielone.Checked Then
+            If My.Forms.Form_Glowna.BI_StronyPowielone.Checked Then
 
                 If ImpositionState.BlankCellText = StringTable.StringTable.LookupString(6392) Then
                     ' Checking BI_StronyPowielone replaces the schemes added above for this side
                     ' setting rather than adding to them.
-                    Ui.AppServices.Forms.Form_Glowna.CBox_SchematFalcowania.Items.Clear()
-                    Ui.AppServices.Forms.Form_Glowna.CBox_SchematFalcowania.Items.Add(DuplicateString(StringTable.StringTable.LookupString(77282)))
-                    Ui.AppServices.Forms.Form_Glowna.CBox_SchematFalcowania.Items.Add(DuplicateString(StringTable.StringTable.LookupString(77304)))
-                    Ui.AppServices.Forms.Form_Glowna.CBox_SchematFalcowania.Items.Add(DuplicateString(StringTable.StringTable.LookupString(77326)))
+                    My.Forms.Form_Glowna.CBox_SchematFalcowania.Items.Clear()
+                    My.Forms.Form_Glowna.CBox_SchematFalcowania.Items.Add(DuplicateString(StringTable.StringTable.LookupString(77282)))
+                    My.Forms.Form_Glowna.CBox_SchematFalcowania.Items.Add(DuplicateString(StringTable.StringTable.LookupString(77304)))
+                    My.Forms.Form_Glowna.CBox_SchematFalcowania.Items.Add(DuplicateString(StringTable.StringTable.LookupString(77326)))
                 End If
 
                 If ImpositionState.BlankCellText = StringTable.StringTable.LookupString(6296) Then
-                    Ui.AppServices.Forms.Form_Glowna.CBox_SchematFalcowania.Items.Clear()
-                    Ui.AppServices.Forms.Form_Glowna.CBox_SchematFalcowania.Items.Add(DuplicateString(StringTable.StringTable.LookupString(77282)))
-                    Ui.AppServices.Forms.Form_Glowna.CBox_SchematFalcowania.Items.Add(DuplicateString(StringTable.StringTable.LookupString(77304)))
-                    Ui.AppServices.Forms.Form_Glowna.CBox_SchematFalcowania.Items.Add(DuplicateString(StringTable.StringTable.LookupString(77326)))
-                    Ui.AppServices.Forms.Form_Glowna.CBox_SchematFalcowania.Items.Add(DuplicateString(StringTable.StringTable.LookupString(101782)))
+                    My.Forms.Form_Glowna.CBox_SchematFalcowania.Items.Clear()
+                    My.Forms.Form_Glowna.CBox_SchematFalcowania.Items.Add(DuplicateString(StringTable.StringTable.LookupString(77282)))
+                    My.Forms.Form_Glowna.CBox_SchematFalcowania.Items.Add(DuplicateString(StringTable.StringTable.LookupString(77304)))
+                    My.Forms.Form_Glowna.CBox_SchematFalcowania.Items.Add(DuplicateString(StringTable.StringTable.LookupString(77326)))
+                    My.Forms.Form_Glowna.CBox_SchematFalcowania.Items.Add(DuplicateString(StringTable.StringTable.LookupString(101782)))
 
                 End If
 
@@ -90,74 +90,74 @@ Partial Module LayoutCalculator
 
             If ImpositionState.BlankCellText = StringTable.StringTable.LookupString(6392) Then
 
-                Ui.AppServices.Forms.Form_Glowna.CBox_SchematFalcowania.Items.Add(DuplicateString(StringTable.StringTable.LookupString(101804)))
-                Ui.AppServices.Forms.Form_Glowna.CBox_SchematFalcowania.Items.Add(DuplicateString(StringTable.StringTable.LookupString(101830)))
-                Ui.AppServices.Forms.Form_Glowna.CBox_SchematFalcowania.Items.Add(DuplicateString(StringTable.StringTable.LookupString(101856)))
-                Ui.AppServices.Forms.Form_Glowna.CBox_SchematFalcowania.Items.Add(DuplicateString(StringTable.StringTable.LookupString(101882)))
+                My.Forms.Form_Glowna.CBox_SchematFalcowania.Items.Add(DuplicateString(StringTable.StringTable.LookupString(101804)))
+                My.Forms.Form_Glowna.CBox_SchematFalcowania.Items.Add(DuplicateString(StringTable.StringTable.LookupString(101830)))
+                My.Forms.Form_Glowna.CBox_SchematFalcowania.Items.Add(DuplicateString(StringTable.StringTable.LookupString(101856)))
+                My.Forms.Form_Glowna.CBox_SchematFalcowania.Items.Add(DuplicateString(StringTable.StringTable.LookupString(101882)))
 
-                If Ui.AppServices.Forms.Form_Glowna.BI_KlejonaAOA.Checked Or Ui.AppServices.Forms.Form_Glowna.BI_ZeszytowaAWA.Checked Then
+                If My.Forms.Form_Glowna.BI_KlejonaAOA.Checked Or My.Forms.Form_Glowna.BI_ZeszytowaAWA.Checked Then
 
-                    Ui.AppServices.Forms.Form_Glowna.CBox_SchematFalcowania.Items.Add(DuplicateString(StringTable.StringTable.LookupString(101908)))
-                    Ui.AppServices.Forms.Form_Glowna.CBox_SchematFalcowania.Items.Add(DuplicateString(StringTable.StringTable.LookupString(101960)))
-                    Ui.AppServices.Forms.Form_Glowna.CBox_SchematFalcowania.Items.Add(DuplicateString(StringTable.StringTable.LookupString(102012)))
-                    Ui.AppServices.Forms.Form_Glowna.CBox_SchematFalcowania.Items.Add(DuplicateString(StringTable.StringTable.LookupString(102062)))
+                    My.Forms.Form_Glowna.CBox_SchematFalcowania.Items.Add(DuplicateString(StringTable.StringTable.LookupString(101908)))
+                    My.Forms.Form_Glowna.CBox_SchematFalcowania.Items.Add(DuplicateString(StringTable.StringTable.LookupString(101960)))
+                    My.Forms.Form_Glowna.CBox_SchematFalcowania.Items.Add(DuplicateString(StringTable.StringTable.LookupString(102012)))
+                    My.Forms.Form_Glowna.CBox_SchematFalcowania.Items.Add(DuplicateString(StringTable.StringTable.LookupString(102062)))
                 End If
 
             End If
 
             If ImpositionState.BlankCellText = StringTable.StringTable.LookupString(6296) Then
 
-                Ui.AppServices.Forms.Form_Glowna.CBox_SchematFalcowania.Items.Add(DuplicateString(StringTable.StringTable.LookupString(102112)))
-                Ui.AppServices.Forms.Form_Glowna.CBox_SchematFalcowania.Items.Add(DuplicateString(StringTable.StringTable.LookupString(102138)))
-                Ui.AppServices.Forms.Form_Glowna.CBox_SchematFalcowania.Items.Add(DuplicateString(StringTable.StringTable.LookupString(102164)))
-                Ui.AppServices.Forms.Form_Glowna.CBox_SchematFalcowania.Items.Add(DuplicateString(StringTable.StringTable.LookupString(102190)))
+                My.Forms.Form_Glowna.CBox_SchematFalcowania.Items.Add(DuplicateString(StringTable.StringTable.LookupString(102112)))
+                My.Forms.Form_Glowna.CBox_SchematFalcowania.Items.Add(DuplicateString(StringTable.StringTable.LookupString(102138)))
+                My.Forms.Form_Glowna.CBox_SchematFalcowania.Items.Add(DuplicateString(StringTable.StringTable.LookupString(102164)))
+                My.Forms.Form_Glowna.CBox_SchematFalcowania.Items.Add(DuplicateString(StringTable.StringTable.LookupString(102190)))
 
-                If Ui.AppServices.Forms.Form_Glowna.BI_KlejonaAOA.Checked Or Ui.AppServices.Forms.Form_Glowna.BI_ZeszytowaAWA.Checked Then
+                If My.Forms.Form_Glowna.BI_KlejonaAOA.Checked Or My.Forms.Form_Glowna.BI_ZeszytowaAWA.Checked Then
 
-                    Ui.AppServices.Forms.Form_Glowna.CBox_SchematFalcowania.Items.Add(DuplicateString(StringTable.StringTable.LookupString(102216)))
-                    Ui.AppServices.Forms.Form_Glowna.CBox_SchematFalcowania.Items.Add(DuplicateString(StringTable.StringTable.LookupString(102268)))
+                    My.Forms.Form_Glowna.CBox_SchematFalcowania.Items.Add(DuplicateString(StringTable.StringTable.LookupString(102216)))
+                    My.Forms.Form_Glowna.CBox_SchematFalcowania.Items.Add(DuplicateString(StringTable.StringTable.LookupString(102268)))
                 End If
 
                 ' 101882 is the fourth entry for the other side setting but comes last here, so
                 ' saved positions are not interchangeable between side settings.
-                If Ui.AppServices.Forms.Form_Glowna.BI_KlejonaAOA.Checked Then
-                    Ui.AppServices.Forms.Form_Glowna.CBox_SchematFalcowania.Items.Add(DuplicateString(StringTable.StringTable.LookupString(101882)))
+                If My.Forms.Form_Glowna.BI_KlejonaAOA.Checked Then
+                    My.Forms.Form_Glowna.CBox_SchematFalcowania.Items.Add(DuplicateString(StringTable.StringTable.LookupString(101882)))
                 End If
 
             End If
 
-            If Ui.AppServices.Forms.Form_Glowna.BI_StronyPowielone.Checked Then
+            If My.Forms.Form_Glowna.BI_StronyPowielone.Checked Then
 
                 If ImpositionState.BlankCellText = StringTable.StringTable.LookupString(6392) Then
-                    Ui.AppServices.Forms.Form_Glowna.CBox_SchematFalcowania.Items.Clear()
+                    My.Forms.Form_Glowna.CBox_SchematFalcowania.Items.Clear()
 
-                    Ui.AppServices.Forms.Form_Glowna.CBox_SchematFalcowania.Items.Add(DuplicateString(StringTable.StringTable.LookupString(77282)))
-                    Ui.AppServices.Forms.Form_Glowna.CBox_SchematFalcowania.Items.Add(DuplicateString(StringTable.StringTable.LookupString(77304)))
-                    Ui.AppServices.Forms.Form_Glowna.CBox_SchematFalcowania.Items.Add(DuplicateString(StringTable.StringTable.LookupString(77326)))
-                    Ui.AppServices.Forms.Form_Glowna.CBox_SchematFalcowania.Items.Add(DuplicateString(StringTable.StringTable.LookupString(101782)))
-                    Ui.AppServices.Forms.Form_Glowna.CBox_SchematFalcowania.Items.Add(DuplicateString(StringTable.StringTable.LookupString(102320)))
+                    My.Forms.Form_Glowna.CBox_SchematFalcowania.Items.Add(DuplicateString(StringTable.StringTable.LookupString(77282)))
+                    My.Forms.Form_Glowna.CBox_SchematFalcowania.Items.Add(DuplicateString(StringTable.StringTable.LookupString(77304)))
+                    My.Forms.Form_Glowna.CBox_SchematFalcowania.Items.Add(DuplicateString(StringTable.StringTable.LookupString(77326)))
+                    My.Forms.Form_Glowna.CBox_SchematFalcowania.Items.Add(DuplicateString(StringTable.StringTable.LookupString(101782)))
+                    My.Forms.Form_Glowna.CBox_SchematFalcowania.Items.Add(DuplicateString(StringTable.StringTable.LookupString(102320)))
 
                 End If
 
                 If ImpositionState.BlankCellText = StringTable.StringTable.LookupString(6296) Then
-                    Ui.AppServices.Forms.Form_Glowna.CBox_SchematFalcowania.Items.Clear()
+                    My.Forms.Form_Glowna.CBox_SchematFalcowania.Items.Clear()
 
-                    Ui.AppServices.Forms.Form_Glowna.CBox_SchematFalcowania.Items.Add(DuplicateString(StringTable.StringTable.LookupString(77282)))
-                    Ui.AppServices.Forms.Form_Glowna.CBox_SchematFalcowania.Items.Add(DuplicateString(StringTable.StringTable.LookupString(77304)))
-                    Ui.AppServices.Forms.Form_Glowna.CBox_SchematFalcowania.Items.Add(DuplicateString(StringTable.StringTable.LookupString(77326)))
+                    My.Forms.Form_Glowna.CBox_SchematFalcowania.Items.Add(DuplicateString(StringTable.StringTable.LookupString(77282)))
+                    My.Forms.Form_Glowna.CBox_SchematFalcowania.Items.Add(DuplicateString(StringTable.StringTable.LookupString(77304)))
+                    My.Forms.Form_Glowna.CBox_SchematFalcowania.Items.Add(DuplicateString(StringTable.StringTable.LookupString(77326)))
 
                 End If
 
             End If
 
-            If Ui.AppServices.Forms.Form_Glowna.BI_4Powielone.Checked Or Ui.AppServices.Forms.Form_Glowna.BI_KartkiPowieloneK.Checked Or Ui.AppServices.Forms.Form_Glowna.BI_SzytoKlejona4.Checked Then
+            If My.Forms.Form_Glowna.BI_4Powielone.Checked Or My.Forms.Form_Glowna.BI_KartkiPowieloneK.Checked Or My.Forms.Form_Glowna.BI_SzytoKlejona4.Checked Then
 
                 ' This block runs after the BI_StronyPowielone block and clears the list again. If
                 ' options from both blocks are checked, these three schemes are what remain.
-                Ui.AppServices.Forms.Form_Glowna.CBox_SchematFalcowania.Items.Clear()
-                Ui.AppServices.Forms.Form_Glowna.CBox_SchematFalcowania.Items.Add(DuplicateString(StringTable.StringTable.LookupString(77282)))
-                Ui.AppServices.Forms.Form_Glowna.CBox_SchematFalcowania.Items.Add(DuplicateString(StringTable.StringTable.LookupString(77304)))
-                Ui.AppServices.Forms.Form_Glowna.CBox_SchematFalcowania.Items.Add(DuplicateString(StringTable.StringTable.LookupString(77326)))
+                My.Forms.Form_Glowna.CBox_SchematFalcowania.Items.Clear()
+                My.Forms.Form_Glowna.CBox_SchematFalcowania.Items.Add(DuplicateString(StringTable.StringTable.LookupString(77282)))
+                My.Forms.Form_Glowna.CBox_SchematFalcowania.Items.Add(DuplicateString(StringTable.StringTable.LookupString(77304)))
+                My.Forms.Form_Glowna.CBox_SchematFalcowania.Items.Add(DuplicateString(StringTable.StringTable.LookupString(77326)))
 
             End If
 
@@ -168,53 +168,53 @@ Partial Module LayoutCalculator
             ImpositionState.LastMessageText = StringTable.StringTable.LookupString(76638) & My.Resources.ResourceStrings.skrotMB
 
             If ImpositionState.BlankCellText = StringTable.StringTable.LookupString(6392) Then
-                Ui.AppServices.Forms.Form_Glowna.CBox_SchematFalcowania.Items.Add(DuplicateString(StringTable.StringTable.LookupString(102342)))
-                Ui.AppServices.Forms.Form_Glowna.CBox_SchematFalcowania.Items.Add(DuplicateString(StringTable.StringTable.LookupString(102380)))
-                Ui.AppServices.Forms.Form_Glowna.CBox_SchematFalcowania.Items.Add(DuplicateString(StringTable.StringTable.LookupString(102418)))
-                Ui.AppServices.Forms.Form_Glowna.CBox_SchematFalcowania.Items.Add(DuplicateString(StringTable.StringTable.LookupString(102456)))
+                My.Forms.Form_Glowna.CBox_SchematFalcowania.Items.Add(DuplicateString(StringTable.StringTable.LookupString(102342)))
+                My.Forms.Form_Glowna.CBox_SchematFalcowania.Items.Add(DuplicateString(StringTable.StringTable.LookupString(102380)))
+                My.Forms.Form_Glowna.CBox_SchematFalcowania.Items.Add(DuplicateString(StringTable.StringTable.LookupString(102418)))
+                My.Forms.Form_Glowna.CBox_SchematFalcowania.Items.Add(DuplicateString(StringTable.StringTable.LookupString(102456)))
 
-                If Ui.AppServices.Forms.Form_Glowna.BI_KlejonaAOA.Checked Or Ui.AppServices.Forms.Form_Glowna.BI_ZeszytowaAWA.Checked Then
-                    Ui.AppServices.Forms.Form_Glowna.CBox_SchematFalcowania.Items.Add(DuplicateString(StringTable.StringTable.LookupString(101908)))
-                    Ui.AppServices.Forms.Form_Glowna.CBox_SchematFalcowania.Items.Add(DuplicateString(StringTable.StringTable.LookupString(101960)))
+                If My.Forms.Form_Glowna.BI_KlejonaAOA.Checked Or My.Forms.Form_Glowna.BI_ZeszytowaAWA.Checked Then
+                    My.Forms.Form_Glowna.CBox_SchematFalcowania.Items.Add(DuplicateString(StringTable.StringTable.LookupString(101908)))
+                    My.Forms.Form_Glowna.CBox_SchematFalcowania.Items.Add(DuplicateString(StringTable.StringTable.LookupString(101960)))
                 End If
 
                 ' This entry is added whatever the binding, so its position shifts. It lands at
                 ' index 6 when BI_KlejonaAOA or BI_ZeszytowaAWA is checked, and at index 4
                 ' otherwise. A saved position for one binding can point elsewhere for another.
-                Ui.AppServices.Forms.Form_Glowna.CBox_SchematFalcowania.Items.Add(DuplicateString(StringTable.StringTable.LookupString(102494)))
+                My.Forms.Form_Glowna.CBox_SchematFalcowania.Items.Add(DuplicateString(StringTable.StringTable.LookupString(102494)))
 
             End If
 
             If ImpositionState.BlankCellText = StringTable.StringTable.LookupString(6296) Then
-                Ui.AppServices.Forms.Form_Glowna.CBox_SchematFalcowania.Items.Add(DuplicateString(StringTable.StringTable.LookupString(102342)))
-                Ui.AppServices.Forms.Form_Glowna.CBox_SchematFalcowania.Items.Add(DuplicateString(StringTable.StringTable.LookupString(102380)))
-                Ui.AppServices.Forms.Form_Glowna.CBox_SchematFalcowania.Items.Add(DuplicateString(StringTable.StringTable.LookupString(102418)))
-                Ui.AppServices.Forms.Form_Glowna.CBox_SchematFalcowania.Items.Add(DuplicateString(StringTable.StringTable.LookupString(102456)))
+                My.Forms.Form_Glowna.CBox_SchematFalcowania.Items.Add(DuplicateString(StringTable.StringTable.LookupString(102342)))
+                My.Forms.Form_Glowna.CBox_SchematFalcowania.Items.Add(DuplicateString(StringTable.StringTable.LookupString(102380)))
+                My.Forms.Form_Glowna.CBox_SchematFalcowania.Items.Add(DuplicateString(StringTable.StringTable.LookupString(102418)))
+                My.Forms.Form_Glowna.CBox_SchematFalcowania.Items.Add(DuplicateString(StringTable.StringTable.LookupString(102456)))
 
-                If Ui.AppServices.Forms.Form_Glowna.BI_KlejonaAOA.Checked Or Ui.AppServices.Forms.Form_Glowna.BI_ZeszytowaAWA.Checked Then
-                    Ui.AppServices.Forms.Form_Glowna.CBox_SchematFalcowania.Items.Add(DuplicateString(StringTable.StringTable.LookupString(101908)))
-                    Ui.AppServices.Forms.Form_Glowna.CBox_SchematFalcowania.Items.Add(DuplicateString(StringTable.StringTable.LookupString(101960)))
+                If My.Forms.Form_Glowna.BI_KlejonaAOA.Checked Or My.Forms.Form_Glowna.BI_ZeszytowaAWA.Checked Then
+                    My.Forms.Form_Glowna.CBox_SchematFalcowania.Items.Add(DuplicateString(StringTable.StringTable.LookupString(101908)))
+                    My.Forms.Form_Glowna.CBox_SchematFalcowania.Items.Add(DuplicateString(StringTable.StringTable.LookupString(101960)))
                 End If
 
             End If
 
-            If Ui.AppServices.Forms.Form_Glowna.BI_StronyPowielone.Checked Then
+            If My.Forms.Form_Glowna.BI_StronyPowielone.Checked Then
 
                 ' Unlike d = 4 and d = 8, this clear does not depend on BlankCellText, so it also
                 ' empties the list when BlankCellText matches neither value.
-                Ui.AppServices.Forms.Form_Glowna.CBox_SchematFalcowania.Items.Clear()
-                Ui.AppServices.Forms.Form_Glowna.CBox_SchematFalcowania.Items.Add(DuplicateString(StringTable.StringTable.LookupString(77282)))
-                Ui.AppServices.Forms.Form_Glowna.CBox_SchematFalcowania.Items.Add(DuplicateString(StringTable.StringTable.LookupString(77304)))
-                Ui.AppServices.Forms.Form_Glowna.CBox_SchematFalcowania.Items.Add(DuplicateString(StringTable.StringTable.LookupString(77326)))
+                My.Forms.Form_Glowna.CBox_SchematFalcowania.Items.Clear()
+                My.Forms.Form_Glowna.CBox_SchematFalcowania.Items.Add(DuplicateString(StringTable.StringTable.LookupString(77282)))
+                My.Forms.Form_Glowna.CBox_SchematFalcowania.Items.Add(DuplicateString(StringTable.StringTable.LookupString(77304)))
+                My.Forms.Form_Glowna.CBox_SchematFalcowania.Items.Add(DuplicateString(StringTable.StringTable.LookupString(77326)))
 
             End If
 
-            If Ui.AppServices.Forms.Form_Glowna.BI_4Powielone.Checked Or Ui.AppServices.Forms.Form_Glowna.BI_KartkiPowieloneK.Checked Or Ui.AppServices.Forms.Form_Glowna.BI_SzytoKlejona4.Checked Then
+            If My.Forms.Form_Glowna.BI_4Powielone.Checked Or My.Forms.Form_Glowna.BI_KartkiPowieloneK.Checked Or My.Forms.Form_Glowna.BI_SzytoKlejona4.Checked Then
 
                 ' At d = 12 only one scheme remains for these bindings, so any saved position
                 ' above 0 falls back through the catch below.
-                Ui.AppServices.Forms.Form_Glowna.CBox_SchematFalcowania.Items.Clear()
-                Ui.AppServices.Forms.Form_Glowna.CBox_SchematFalcowania.Items.Add(DuplicateString(StringTable.StringTable.LookupString(77282)))
+                My.Forms.Form_Glowna.CBox_SchematFalcowania.Items.Clear()
+                My.Forms.Form_Glowna.CBox_SchematFalcowania.Items.Add(DuplicateString(StringTable.StringTable.LookupString(77282)))
 
             End If
 
@@ -226,59 +226,59 @@ Partial Module LayoutCalculator
 
             If ImpositionState.BlankCellText = StringTable.StringTable.LookupString(6392) Then
 
-                Ui.AppServices.Forms.Form_Glowna.CBox_SchematFalcowania.Items.Add(DuplicateString(StringTable.StringTable.LookupString(102532)))
-                Ui.AppServices.Forms.Form_Glowna.CBox_SchematFalcowania.Items.Add(DuplicateString(StringTable.StringTable.LookupString(102570)))
-                Ui.AppServices.Forms.Form_Glowna.CBox_SchematFalcowania.Items.Add(DuplicateString(StringTable.StringTable.LookupString(102608)))
-                Ui.AppServices.Forms.Form_Glowna.CBox_SchematFalcowania.Items.Add(DuplicateString(StringTable.StringTable.LookupString(102646)))
-                Ui.AppServices.Forms.Form_Glowna.CBox_SchematFalcowania.Items.Add(DuplicateString(StringTable.StringTable.LookupString(102684)))
-                Ui.AppServices.Forms.Form_Glowna.CBox_SchematFalcowania.Items.Add(DuplicateString(StringTable.StringTable.LookupString(102722)))
-                Ui.AppServices.Forms.Form_Glowna.CBox_SchematFalcowania.Items.Add(DuplicateString(StringTable.StringTable.LookupString(102760)))
-                Ui.AppServices.Forms.Form_Glowna.CBox_SchematFalcowania.Items.Add(DuplicateString(StringTable.StringTable.LookupString(102798)))
+                My.Forms.Form_Glowna.CBox_SchematFalcowania.Items.Add(DuplicateString(StringTable.StringTable.LookupString(102532)))
+                My.Forms.Form_Glowna.CBox_SchematFalcowania.Items.Add(DuplicateString(StringTable.StringTable.LookupString(102570)))
+                My.Forms.Form_Glowna.CBox_SchematFalcowania.Items.Add(DuplicateString(StringTable.StringTable.LookupString(102608)))
+                My.Forms.Form_Glowna.CBox_SchematFalcowania.Items.Add(DuplicateString(StringTable.StringTable.LookupString(102646)))
+                My.Forms.Form_Glowna.CBox_SchematFalcowania.Items.Add(DuplicateString(StringTable.StringTable.LookupString(102684)))
+                My.Forms.Form_Glowna.CBox_SchematFalcowania.Items.Add(DuplicateString(StringTable.StringTable.LookupString(102722)))
+                My.Forms.Form_Glowna.CBox_SchematFalcowania.Items.Add(DuplicateString(StringTable.StringTable.LookupString(102760)))
+                My.Forms.Form_Glowna.CBox_SchematFalcowania.Items.Add(DuplicateString(StringTable.StringTable.LookupString(102798)))
 
-                If Ui.AppServices.Forms.Form_Glowna.BI_KlejonaAOA.Checked Or Ui.AppServices.Forms.Form_Glowna.BI_ZeszytowaAWA.Checked Then
-                    Ui.AppServices.Forms.Form_Glowna.CBox_SchematFalcowania.Items.Add(DuplicateString(StringTable.StringTable.LookupString(102836)))
+                If My.Forms.Form_Glowna.BI_KlejonaAOA.Checked Or My.Forms.Form_Glowna.BI_ZeszytowaAWA.Checked Then
+                    My.Forms.Form_Glowna.CBox_SchematFalcowania.Items.Add(DuplicateString(StringTable.StringTable.LookupString(102836)))
                 End If
 
                 ' BI_KlejonaAOA and BI_ZeszytowaAWA each add their own entry after 102836, so
                 ' these two bindings end up with different lists and positions.
-                If Ui.AppServices.Forms.Form_Glowna.BI_KlejonaAOA.Checked Then
-                    Ui.AppServices.Forms.Form_Glowna.CBox_SchematFalcowania.Items.Add(DuplicateString(StringTable.StringTable.LookupString(102910)))
+                If My.Forms.Form_Glowna.BI_KlejonaAOA.Checked Then
+                    My.Forms.Form_Glowna.CBox_SchematFalcowania.Items.Add(DuplicateString(StringTable.StringTable.LookupString(102910)))
                 End If
 
-                If Ui.AppServices.Forms.Form_Glowna.BI_ZeszytowaAWA.Checked Then
-                    Ui.AppServices.Forms.Form_Glowna.CBox_SchematFalcowania.Items.Add(DuplicateString(StringTable.StringTable.LookupString(102952)))
+                If My.Forms.Form_Glowna.BI_ZeszytowaAWA.Checked Then
+                    My.Forms.Form_Glowna.CBox_SchematFalcowania.Items.Add(DuplicateString(StringTable.StringTable.LookupString(102952)))
                 End If
 
                 ' This entry comes last whatever the binding, so its index depends on how many of
                 ' the three binding-specific entries were added before it.
-                Ui.AppServices.Forms.Form_Glowna.CBox_SchematFalcowania.Items.Add(DuplicateString(StringTable.StringTable.LookupString(102998)))
+                My.Forms.Form_Glowna.CBox_SchematFalcowania.Items.Add(DuplicateString(StringTable.StringTable.LookupString(102998)))
 
             End If
 
             If ImpositionState.BlankCellText = StringTable.StringTable.LookupString(6296) Then
-                Ui.AppServices.Forms.Form_Glowna.CBox_SchematFalcowania.Items.Add(DuplicateString(StringTable.StringTable.LookupString(103036)))
-                Ui.AppServices.Forms.Form_Glowna.CBox_SchematFalcowania.Items.Add(DuplicateString(StringTable.StringTable.LookupString(103074)))
-                Ui.AppServices.Forms.Form_Glowna.CBox_SchematFalcowania.Items.Add(DuplicateString(StringTable.StringTable.LookupString(103112)))
-                Ui.AppServices.Forms.Form_Glowna.CBox_SchematFalcowania.Items.Add(DuplicateString(StringTable.StringTable.LookupString(103150)))
-                Ui.AppServices.Forms.Form_Glowna.CBox_SchematFalcowania.Items.Add(DuplicateString(StringTable.StringTable.LookupString(103188)))
-                Ui.AppServices.Forms.Form_Glowna.CBox_SchematFalcowania.Items.Add(DuplicateString(StringTable.StringTable.LookupString(103234)))
+                My.Forms.Form_Glowna.CBox_SchematFalcowania.Items.Add(DuplicateString(StringTable.StringTable.LookupString(103036)))
+                My.Forms.Form_Glowna.CBox_SchematFalcowania.Items.Add(DuplicateString(StringTable.StringTable.LookupString(103074)))
+                My.Forms.Form_Glowna.CBox_SchematFalcowania.Items.Add(DuplicateString(StringTable.StringTable.LookupString(103112)))
+                My.Forms.Form_Glowna.CBox_SchematFalcowania.Items.Add(DuplicateString(StringTable.StringTable.LookupString(103150)))
+                My.Forms.Form_Glowna.CBox_SchematFalcowania.Items.Add(DuplicateString(StringTable.StringTable.LookupString(103188)))
+                My.Forms.Form_Glowna.CBox_SchematFalcowania.Items.Add(DuplicateString(StringTable.StringTable.LookupString(103234)))
             End If
 
-            If Ui.AppServices.Forms.Form_Glowna.BI_StronyPowielone.Checked Then
+            If My.Forms.Form_Glowna.BI_StronyPowielone.Checked Then
 
-                Ui.AppServices.Forms.Form_Glowna.CBox_SchematFalcowania.Items.Clear()
-                Ui.AppServices.Forms.Form_Glowna.CBox_SchematFalcowania.Items.Add(DuplicateString(StringTable.StringTable.LookupString(77282)))
-                Ui.AppServices.Forms.Form_Glowna.CBox_SchematFalcowania.Items.Add(DuplicateString(StringTable.StringTable.LookupString(77304)))
-                Ui.AppServices.Forms.Form_Glowna.CBox_SchematFalcowania.Items.Add(DuplicateString(StringTable.StringTable.LookupString(77326)))
+                My.Forms.Form_Glowna.CBox_SchematFalcowania.Items.Clear()
+                My.Forms.Form_Glowna.CBox_SchematFalcowania.Items.Add(DuplicateString(StringTable.StringTable.LookupString(77282)))
+                My.Forms.Form_Glowna.CBox_SchematFalcowania.Items.Add(DuplicateString(StringTable.StringTable.LookupString(77304)))
+                My.Forms.Form_Glowna.CBox_SchematFalcowania.Items.Add(DuplicateString(StringTable.StringTable.LookupString(77326)))
 
             End If
 
-            If Ui.AppServices.Forms.Form_Glowna.BI_4Powielone.Checked Or Ui.AppServices.Forms.Form_Glowna.BI_KartkiPowieloneK.Checked Or Ui.AppServices.Forms.Form_Glowna.BI_SzytoKlejona4.Checked Then
+            If My.Forms.Form_Glowna.BI_4Powielone.Checked Or My.Forms.Form_Glowna.BI_KartkiPowieloneK.Checked Or My.Forms.Form_Glowna.BI_SzytoKlejona4.Checked Then
 
-                Ui.AppServices.Forms.Form_Glowna.CBox_SchematFalcowania.Items.Clear()
-                Ui.AppServices.Forms.Form_Glowna.CBox_SchematFalcowania.Items.Add(DuplicateString(StringTable.StringTable.LookupString(77282)))
-                Ui.AppServices.Forms.Form_Glowna.CBox_SchematFalcowania.Items.Add(DuplicateString(StringTable.StringTable.LookupString(77304)))
-                Ui.AppServices.Forms.Form_Glowna.CBox_SchematFalcowania.Items.Add(DuplicateString(StringTable.StringTable.LookupString(77326)))
+                My.Forms.Form_Glowna.CBox_SchematFalcowania.Items.Clear()
+                My.Forms.Form_Glowna.CBox_SchematFalcowania.Items.Add(DuplicateString(StringTable.StringTable.LookupString(77282)))
+                My.Forms.Form_Glowna.CBox_SchematFalcowania.Items.Add(DuplicateString(StringTable.StringTable.LookupString(77304)))
+                My.Forms.Form_Glowna.CBox_SchematFalcowania.Items.Add(DuplicateString(StringTable.StringTable.LookupString(77326)))
 
             End If
 
@@ -291,15 +291,15 @@ Partial Module LayoutCalculator
             ' Builds the binding code 1 to 9 used in the key below. If several buttons are
             ' checked, the last matching line wins. If none is checked, the previous
             ' TotalPageCount stays.
-            If Ui.AppServices.Forms.Form_Glowna.BI_KlejonaAOA.Checked Then SettingsExporter.TotalPageCount = 1
-            If Ui.AppServices.Forms.Form_Glowna.BI_ZeszytowaAWA.Checked Then SettingsExporter.TotalPageCount = 2
-            If Ui.AppServices.Forms.Form_Glowna.BI_SzytoKlejona.Checked Then SettingsExporter.TotalPageCount = 3
-            If Ui.AppServices.Forms.Form_Glowna.BI_KlejonaANA.Checked Then SettingsExporter.TotalPageCount = 4
-            If Ui.AppServices.Forms.Form_Glowna.BI_StronyPowielone.Checked Then SettingsExporter.TotalPageCount = 5
-            If Ui.AppServices.Forms.Form_Glowna.BI_ZeszytowaANA.Checked Then SettingsExporter.TotalPageCount = 6
-            If Ui.AppServices.Forms.Form_Glowna.BI_4Powielone.Checked Then SettingsExporter.TotalPageCount = 7
-            If Ui.AppServices.Forms.Form_Glowna.BI_KartkiPowieloneK.Checked Then SettingsExporter.TotalPageCount = 8
-            If Ui.AppServices.Forms.Form_Glowna.BI_SzytoKlejona4.Checked Then SettingsExporter.TotalPageCount = 9
+            If My.Forms.Form_Glowna.BI_KlejonaAOA.Checked Then SettingsExporter.TotalPageCount = 1
+            If My.Forms.Form_Glowna.BI_ZeszytowaAWA.Checked Then SettingsExporter.TotalPageCount = 2
+            If My.Forms.Form_Glowna.BI_SzytoKlejona.Checked Then SettingsExporter.TotalPageCount = 3
+            If My.Forms.Form_Glowna.BI_KlejonaANA.Checked Then SettingsExporter.TotalPageCount = 4
+            If My.Forms.Form_Glowna.BI_StronyPowielone.Checked Then SettingsExporter.TotalPageCount = 5
+            If My.Forms.Form_Glowna.BI_ZeszytowaANA.Checked Then SettingsExporter.TotalPageCount = 6
+            If My.Forms.Form_Glowna.BI_4Powielone.Checked Then SettingsExporter.TotalPageCount = 7
+            If My.Forms.Form_Glowna.BI_KartkiPowieloneK.Checked Then SettingsExporter.TotalPageCount = 8
+            If My.Forms.Form_Glowna.BI_SzytoKlejona4.Checked Then SettingsExporter.TotalPageCount = 9
 
             ImpositionState.LayoutLabel = StringTable.StringTable.LookupString(6392)
             ' IsWatermarkEnabled is False while SelectedIndex changes, so any code that reacts to
@@ -313,12 +313,12 @@ Partial Module LayoutCalculator
                 ' With d = 8 and BI_ZeszytowaAWA checked, the key ends in the separator, "8", the
                 ' separator, "2". Reordering or inserting Items.Add calls above changes which
                 ' scheme a saved setting restores.
-                Ui.AppServices.Forms.Form_Glowna.CBox_SchematFalcowania.SelectedIndex = CInt(SettingsExporter.ImportedBookmarks(ImpositionState.BlankCellText & StringTable.StringTable.LookupString(39972) & CStr(d) & StringTable.StringTable.LookupString(39972) & CStr(SettingsExporter.TotalPageCount)))
+                My.Forms.Form_Glowna.CBox_SchematFalcowania.SelectedIndex = CInt(SettingsExporter.ImportedBookmarks(ImpositionState.BlankCellText & StringTable.StringTable.LookupString(39972) & CStr(d) & StringTable.StringTable.LookupString(39972) & CStr(SettingsExporter.TotalPageCount)))
             Catch e As Exception
                 ' Any exception from the lookup, the CInt conversion or the assignment selects the
                 ' first item instead.
                 ImpositionState.IsWatermarkEnabled = False
-                Ui.AppServices.Forms.Form_Glowna.CBox_SchematFalcowania.SelectedIndex = 0
+                My.Forms.Form_Glowna.CBox_SchematFalcowania.SelectedIndex = 0
             End Try
 
             ImpositionState.IsWatermarkEnabled = True
@@ -328,15 +328,15 @@ Partial Module LayoutCalculator
 
                 ' Mode is the text before the first space of the selected item. An item without a
                 ' space yields its whole text.
-                Mode = CloneText(CStr(Ui.AppServices.Forms.Form_Glowna.CBox_SchematFalcowania.SelectedItem)).Split(" "c)(0)
+                Mode = CloneText(CStr(My.Forms.Form_Glowna.CBox_SchematFalcowania.SelectedItem)).Split(" "c)(0)
                 ComputeSheetLayout(Mode)
 
                 ' With no files in DGW_ListaPlikowM, d is used as the page count. For example, d =
                 ' 16 with an empty list gives RowTotal 16.
-                If Ui.AppServices.Forms.Form_Glowna.DGW_ListaPlikowM.RowCount = 0 Then
+                If My.Forms.Form_Glowna.DGW_ListaPlikowM.RowCount = 0 Then
                     SettingsExporter.RowTotal = d
                 Else
-                    SettingsExporter.RowTotal = Ui.AppServices.Forms.Form_Glowna.DGW_ListaPlikowM.RowCount
+                    SettingsExporter.RowTotal = My.Forms.Form_Glowna.DGW_ListaPlikowM.RowCount
                 End If
 
                 ' Below 4 pages, the bindings tested next renumber the file list through
@@ -344,9 +344,9 @@ Partial Module LayoutCalculator
                 ' through ValidatePageCount as usual.
                 If SettingsExporter.RowTotal < 4 Then
 
-                    If Ui.AppServices.Forms.Form_Glowna.BI_ZeszytowaAWA.Checked Or Ui.AppServices.Forms.Form_Glowna.BI_ZeszytowaANA.Checked Or Ui.AppServices.Forms.Form_Glowna.BI_SzytoKlejona.Checked Or Ui.AppServices.Forms.Form_Glowna.BI_SzytoKlejona4.Checked Or Ui.AppServices.Forms.Form_Glowna.BI_4Powielone.Checked Then
+                    If My.Forms.Form_Glowna.BI_ZeszytowaAWA.Checked Or My.Forms.Form_Glowna.BI_ZeszytowaANA.Checked Or My.Forms.Form_Glowna.BI_SzytoKlejona.Checked Or My.Forms.Form_Glowna.BI_SzytoKlejona4.Checked Or My.Forms.Form_Glowna.BI_4Powielone.Checked Then
 
-                        Ui.AppServices.Forms.Form_Glowna.PrzenumerujM()
+                        My.Forms.Form_Glowna.PrzenumerujM()
 
                     Else
 

@@ -12,7 +12,7 @@ Partial Module LayoutCalculator
     Public Sub CalculateSheets() 'UKLADANIE ZADRUK - DRUK FORMULARZY 
         ' With an empty file list, one full group of GroupSize pages is assumed, so the counts
         ' below still have something to divide.
-        If Ui.AppServices.Forms.Form_Glowna.DGW_ListaPlikowM.RowCount = 0 Then SettingsExporter.RowTotal = GroupSize Else SettingsExporter.RowTotal = Ui.AppServices.Forms.Form_Glowna.DGW_ListaPlikowM.RowCount
+        If My.Forms.Form_Glowna.DGW_ListaPlikowM.RowCount = 0 Then SettingsExporter.RowTotal = GroupSize Else SettingsExporter.RowTotal = My.Forms.Form_Glowna.DGW_ListaPlikowM.RowCount
         PageCount = SettingsExporter.RowTotal
         PageIndex = 0
 
@@ -132,21 +132,21 @@ Partial Module LayoutCalculator
             ExpandedLevel = ErrorCount * 2
 
 
-            If Ui.AppServices.Forms.Form_Glowna.BI_SzytoKlejona.Checked = True Then
+            If My.Forms.Form_Glowna.BI_SzytoKlejona.Checked = True Then
                 'SKLEJONA WA4
                 If SettingsExporter.GridStep = 0 Then
                     ' GridStep is read from the buttons only while it is still 0, so a value set
                     ' earlier is kept. If several buttons are checked, the later one wins. If none
                     ' is checked, GridStep stays 0 and the division below throws
                     ' DivideByZeroException.
-                    If Ui.AppServices.Forms.Form_Glowna.AWS1.Checked = True Then SettingsExporter.GridStep = 1
-                    If Ui.AppServices.Forms.Form_Glowna.AWS2.Checked = True Then SettingsExporter.GridStep = 2
-                    If Ui.AppServices.Forms.Form_Glowna.AWS3.Checked = True Then SettingsExporter.GridStep = 3
-                    If Ui.AppServices.Forms.Form_Glowna.AWS4.Checked = True Then SettingsExporter.GridStep = 4
-                    If Ui.AppServices.Forms.Form_Glowna.AWS5.Checked = True Then SettingsExporter.GridStep = 5
-                    If Ui.AppServices.Forms.Form_Glowna.AWS6.Checked = True Then SettingsExporter.GridStep = 6
-                    If Ui.AppServices.Forms.Form_Glowna.AWS7.Checked = True Then SettingsExporter.GridStep = 7
-                    If Ui.AppServices.Forms.Form_Glowna.AWS8.Checked = True Then SettingsExporter.GridStep = 8
+                    If My.Forms.Form_Glowna.AWS1.Checked = True Then SettingsExporter.GridStep = 1
+                    If My.Forms.Form_Glowna.AWS2.Checked = True Then SettingsExporter.GridStep = 2
+                    If My.Forms.Form_Glowna.AWS3.Checked = True Then SettingsExporter.GridStep = 3
+                    If My.Forms.Form_Glowna.AWS4.Checked = True Then SettingsExporter.GridStep = 4
+                    If My.Forms.Form_Glowna.AWS5.Checked = True Then SettingsExporter.GridStep = 5
+                    If My.Forms.Form_Glowna.AWS6.Checked = True Then SettingsExporter.GridStep = 6
+                    If My.Forms.Form_Glowna.AWS7.Checked = True Then SettingsExporter.GridStep = 7
+                    If My.Forms.Form_Glowna.AWS8.Checked = True Then SettingsExporter.GridStep = 8
                 End If
                 ' This overwrites the FullGroupCount already used above for ItemCount and
                 ' ErrorCount. From here it counts blocks of GroupSize * GridStep pages. Example:
@@ -168,7 +168,7 @@ Partial Module LayoutCalculator
                 End If
             End If
 
-            If Ui.AppServices.Forms.Form_Glowna.BI_SzytoKlejona4.Checked = True Then
+            If My.Forms.Form_Glowna.BI_SzytoKlejona4.Checked = True Then
                 'SKLEJONA A4
                 If SettingsExporter.RowCount = 0 Then
                     ' This works like the BI_SzytoKlejona branch but with 4 pages per step. If no
@@ -176,18 +176,18 @@ Partial Module LayoutCalculator
                     ' both boxes are checked, this branch runs second, so its FullGroupCount and
                     ' ExtraSheets win. Example: 30 pages with RowCount 3 give 12-page blocks, so 2
                     ' full blocks and 6 pages left over, and ExtraSheets becomes 1.
-                    If Ui.AppServices.Forms.Form_Glowna.AWSC1.Checked = True Then SettingsExporter.RowCount = 1
-                    If Ui.AppServices.Forms.Form_Glowna.AWSC2.Checked = True Then SettingsExporter.RowCount = 2
-                    If Ui.AppServices.Forms.Form_Glowna.AWSC3.Checked = True Then SettingsExporter.RowCount = 3
-                    If Ui.AppServices.Forms.Form_Glowna.AWSC4.Checked = True Then SettingsExporter.RowCount = 4
-                    If Ui.AppServices.Forms.Form_Glowna.AWSC5.Checked = True Then SettingsExporter.RowCount = 5
-                    If Ui.AppServices.Forms.Form_Glowna.AWSC6.Checked = True Then SettingsExporter.RowCount = 6
-                    If Ui.AppServices.Forms.Form_Glowna.AWSC7.Checked = True Then SettingsExporter.RowCount = 7
-                    If Ui.AppServices.Forms.Form_Glowna.AWSC8.Checked = True Then SettingsExporter.RowCount = 8
-                    If Ui.AppServices.Forms.Form_Glowna.AWSC9.Checked = True Then SettingsExporter.RowCount = 9
-                    If Ui.AppServices.Forms.Form_Glowna.AWSC10.Checked = True Then SettingsExporter.RowCount = 10
-                    If Ui.AppServices.Forms.Form_Glowna.AWSC11.Checked = True Then SettingsExporter.RowCount = 11
-                    If Ui.AppServices.Forms.Form_Glowna.AWSC12.Checked = True Then SettingsExporter.RowCount = 12
+                    If My.Forms.Form_Glowna.AWSC1.Checked = True Then SettingsExporter.RowCount = 1
+                    If My.Forms.Form_Glowna.AWSC2.Checked = True Then SettingsExporter.RowCount = 2
+                    If My.Forms.Form_Glowna.AWSC3.Checked = True Then SettingsExporter.RowCount = 3
+                    If My.Forms.Form_Glowna.AWSC4.Checked = True Then SettingsExporter.RowCount = 4
+                    If My.Forms.Form_Glowna.AWSC5.Checked = True Then SettingsExporter.RowCount = 5
+                    If My.Forms.Form_Glowna.AWSC6.Checked = True Then SettingsExporter.RowCount = 6
+                    If My.Forms.Form_Glowna.AWSC7.Checked = True Then SettingsExporter.RowCount = 7
+                    If My.Forms.Form_Glowna.AWSC8.Checked = True Then SettingsExporter.RowCount = 8
+                    If My.Forms.Form_Glowna.AWSC9.Checked = True Then SettingsExporter.RowCount = 9
+                    If My.Forms.Form_Glowna.AWSC10.Checked = True Then SettingsExporter.RowCount = 10
+                    If My.Forms.Form_Glowna.AWSC11.Checked = True Then SettingsExporter.RowCount = 11
+                    If My.Forms.Form_Glowna.AWSC12.Checked = True Then SettingsExporter.RowCount = 12
                 End If
                 FullGroupCount = SettingsExporter.RowTotal \ (4 * SettingsExporter.RowCount)
                 If FullGroupCount > 0 Then
@@ -203,19 +203,19 @@ Partial Module LayoutCalculator
             End If
 
 
-            If Ui.AppServices.Forms.Form_Glowna.BI_ZeszytowaAWA.Checked = True Then
+            If My.Forms.Form_Glowna.BI_ZeszytowaAWA.Checked = True Then
                 'ZESZYTOWA WA4 - R_III
                 FullGroupCount = FullGroupCount
             End If
 
-            If Ui.AppServices.Forms.Form_Glowna.BI_KlejonaAOA.Checked = True Then
+            If My.Forms.Form_Glowna.BI_KlejonaAOA.Checked = True Then
                 'KLEJONA A5 - R_IV
                 FullGroupCount = FullGroupCount
             End If
 
             ' This check runs last, so duplicated pages clear ExtraSheets whatever the branches
             ' above set.
-            If Ui.AppServices.Forms.Form_Glowna.BI_StronyPowielone.Checked = True Then
+            If My.Forms.Form_Glowna.BI_StronyPowielone.Checked = True Then
                 ExtraSheets = 0
             End If
 
@@ -228,21 +228,21 @@ Partial Module LayoutCalculator
     ''' be addressed the same way in either table.
     ''' </summary>
     Public Sub RebuildOutputColumns() 'UKLADANIE ZADRUK - DRUK Gorne tabele
-        If Ui.AppServices.Forms.Form_Glowna.DGW_ListaPlikowM.RowCount = 0 Then SettingsExporter.RowTotal = GroupSize Else SettingsExporter.RowTotal = Ui.AppServices.Forms.Form_Glowna.DGW_ListaPlikowM.RowCount
-        Ui.AppServices.Forms.Form_Glowna.DataGridView_Skladka_M.Enabled = False
+        If My.Forms.Form_Glowna.DGW_ListaPlikowM.RowCount = 0 Then SettingsExporter.RowTotal = GroupSize Else SettingsExporter.RowTotal = My.Forms.Form_Glowna.DGW_ListaPlikowM.RowCount
+        My.Forms.Form_Glowna.DataGridView_Skladka_M.Enabled = False
         ' Removing the last column each time empties the table without shifting the index still to
         ' be removed.
-        While Ui.AppServices.Forms.Form_Glowna.DataGridView_Skladka_M.ColumnCount <> 0
-            Ui.AppServices.Forms.Form_Glowna.DataGridView_Skladka_M.Columns.RemoveAt(Ui.AppServices.Forms.Form_Glowna.DataGridView_Skladka_M.ColumnCount - 1)
+        While My.Forms.Form_Glowna.DataGridView_Skladka_M.ColumnCount <> 0
+            My.Forms.Form_Glowna.DataGridView_Skladka_M.Columns.RemoveAt(My.Forms.Form_Glowna.DataGridView_Skladka_M.ColumnCount - 1)
         End While
-        While Ui.AppServices.Forms.Form_Glowna.DataGridView_Obroty_M.ColumnCount <> 0
-            Ui.AppServices.Forms.Form_Glowna.DataGridView_Obroty_M.Columns.RemoveAt(Ui.AppServices.Forms.Form_Glowna.DataGridView_Obroty_M.ColumnCount - 1)
+        While My.Forms.Form_Glowna.DataGridView_Obroty_M.ColumnCount <> 0
+            My.Forms.Form_Glowna.DataGridView_Obroty_M.Columns.RemoveAt(My.Forms.Form_Glowna.DataGridView_Obroty_M.ColumnCount - 1)
         End While
 
         ' Cells can then be changed only from code, not by typing in the grid.
-        Ui.AppServices.Forms.Form_Glowna.DataGridView_Skladka_M.EditMode = DataGridViewEditMode.EditProgrammatically
-        Ui.AppServices.Forms.Form_Glowna.DataGridView_Skladka_M.Enabled = True
-        Ui.AppServices.Forms.Form_Glowna.DataGridView_Skladka_M.ScrollBars = ScrollBars.Vertical
+        My.Forms.Form_Glowna.DataGridView_Skladka_M.EditMode = DataGridViewEditMode.EditProgrammatically
+        My.Forms.Form_Glowna.DataGridView_Skladka_M.Enabled = True
+        My.Forms.Form_Glowna.DataGridView_Skladka_M.ScrollBars = ScrollBars.Vertical
 
         'ustaw kolumny tabeli składki i obrotów
         Dim NowaKolumnaSkladka_Komplety, NowaKolumna_Arkusze, NowaKolumnaSkladka_Strona, NowaKolumnaSkladka_Znk, NowaUzytek As New DataGridViewTextBoxColumn
@@ -260,26 +260,26 @@ Partial Module LayoutCalculator
         NowaKolumnaSkladka_Komplety.ReadOnly = True
         ' The first five columns sit at fixed indexes 0 to 4 in both tables, and the numbered
         ' columns are inserted at 5, so this order has to be kept.
-        Ui.AppServices.Forms.Form_Glowna.DataGridView_Skladka_M.Columns.Insert(0, NowaKolumnaSkladka_Komplety)
+        My.Forms.Form_Glowna.DataGridView_Skladka_M.Columns.Insert(0, NowaKolumnaSkladka_Komplety)
 
         NowaKolumnaObrot_Komplet.HeaderText = My.Resources.ResourceStrings.txtKomplet_Skrot
         NowaKolumnaObrot_Komplet.Name = My.Resources.ResourceStrings.txtDrukOmKomp
         NowaKolumnaObrot_Komplet.SortMode = DataGridViewColumnSortMode.NotSortable
         NowaKolumnaObrot_Komplet.Width = 45
         NowaKolumnaObrot_Komplet.ReadOnly = True
-        Ui.AppServices.Forms.Form_Glowna.DataGridView_Obroty_M.Columns.Insert(0, NowaKolumnaObrot_Komplet)
+        My.Forms.Form_Glowna.DataGridView_Obroty_M.Columns.Insert(0, NowaKolumnaObrot_Komplet)
 
         Uzytek_Skladka.HeaderText = My.Resources.ResourceStrings.txtDruk
         Uzytek_Skladka.Name = My.Resources.ResourceStrings.txtDruk_M
         Uzytek_Skladka.SortMode = DataGridViewColumnSortMode.NotSortable
         Uzytek_Skladka.AutoSizeMode = DataGridViewAutoSizeColumnMode.ColumnHeader
-        Ui.AppServices.Forms.Form_Glowna.DataGridView_Skladka_M.Columns.Insert(1, Uzytek_Skladka)
+        My.Forms.Form_Glowna.DataGridView_Skladka_M.Columns.Insert(1, Uzytek_Skladka)
 
         NowaKolumnaObroty_Arkusz.HeaderText = My.Resources.ResourceStrings.txtDruk
         NowaKolumnaObroty_Arkusz.Name = My.Resources.ResourceStrings.txtDruk_M
         NowaKolumnaObroty_Arkusz.SortMode = DataGridViewColumnSortMode.NotSortable
         NowaKolumnaObroty_Arkusz.Width = 45
-        Ui.AppServices.Forms.Form_Glowna.DataGridView_Obroty_M.Columns.Insert(1, NowaKolumnaObroty_Arkusz)
+        My.Forms.Form_Glowna.DataGridView_Obroty_M.Columns.Insert(1, NowaKolumnaObroty_Arkusz)
 
 
         NowaKolumna_Arkusze.HeaderText = My.Resources.ResourceStrings.txtSkladka
@@ -287,16 +287,16 @@ Partial Module LayoutCalculator
         NowaKolumna_Arkusze.SortMode = DataGridViewColumnSortMode.NotSortable
         NowaKolumna_Arkusze.ReadOnly = True
         NowaKolumna_Arkusze.AutoSizeMode = DataGridViewAutoSizeColumnMode.ColumnHeader
-        Ui.AppServices.Forms.Form_Glowna.DataGridView_Skladka_M.Columns.Insert(2, NowaKolumna_Arkusze)
+        My.Forms.Form_Glowna.DataGridView_Skladka_M.Columns.Insert(2, NowaKolumna_Arkusze)
 
         NowaKolumnaObrot_StronyG.HeaderText = My.Resources.ResourceStrings.txtSkladka
         NowaKolumnaObrot_StronyG.Name = My.Resources.ResourceStrings.txtSkladka_M
         NowaKolumnaObrot_StronyG.SortMode = DataGridViewColumnSortMode.NotSortable
         NowaKolumnaObrot_StronyG.Width = 50
         NowaKolumnaObrot_StronyG.ReadOnly = True
-        Ui.AppServices.Forms.Form_Glowna.DataGridView_Obroty_M.Columns.Insert(2, NowaKolumnaObrot_StronyG)
+        My.Forms.Form_Glowna.DataGridView_Obroty_M.Columns.Insert(2, NowaKolumnaObrot_StronyG)
 
-        If Ui.AppServices.Forms.Form_Glowna.BI_SzytoKlejona.Checked = True Or Ui.AppServices.Forms.Form_Glowna.BI_SzytoKlejona4.Checked = True Then
+        If My.Forms.Form_Glowna.BI_SzytoKlejona.Checked = True Or My.Forms.Form_Glowna.BI_SzytoKlejona4.Checked = True Then
             NowaKolumna_Arkusze.Visible = True
         Else
             NowaKolumna_Arkusze.Visible = False
@@ -309,7 +309,7 @@ Partial Module LayoutCalculator
         NowaKolumnaSkladka_Znk.AutoSizeMode = DataGridViewAutoSizeColumnMode.ColumnHeader
         NowaKolumnaSkladka_Znk.ReadOnly = True
         NowaKolumnaSkladka_Znk.Resizable = DataGridViewTriState.False
-        Ui.AppServices.Forms.Form_Glowna.DataGridView_Skladka_M.Columns.Insert(3, NowaKolumnaSkladka_Znk)
+        My.Forms.Form_Glowna.DataGridView_Skladka_M.Columns.Insert(3, NowaKolumnaSkladka_Znk)
 
         NowaKolumnaObrot_Znk.HeaderText = My.Resources.ResourceStrings.txtArkusz
         NowaKolumnaObrot_Znk.Name = My.Resources.ResourceStrings.txtArkusz_M
@@ -317,7 +317,7 @@ Partial Module LayoutCalculator
         NowaKolumnaObrot_Znk.Width = 50
         NowaKolumnaObrot_Znk.ReadOnly = True
         NowaKolumnaObrot_Znk.Resizable = DataGridViewTriState.False
-        Ui.AppServices.Forms.Form_Glowna.DataGridView_Obroty_M.Columns.Insert(3, NowaKolumnaObrot_Znk)
+        My.Forms.Form_Glowna.DataGridView_Obroty_M.Columns.Insert(3, NowaKolumnaObrot_Znk)
 
         'z ksiazka 
         NowaKolumnaSkladka_Strona.HeaderText = My.Resources.ResourceStrings.txtStrona
@@ -326,7 +326,7 @@ Partial Module LayoutCalculator
         NowaKolumnaSkladka_Strona.AutoSizeMode = DataGridViewAutoSizeColumnMode.ColumnHeader
         NowaKolumnaSkladka_Strona.ReadOnly = True
         NowaKolumnaSkladka_Strona.Visible = True
-        Ui.AppServices.Forms.Form_Glowna.DataGridView_Skladka_M.Columns.Insert(4, NowaKolumnaSkladka_Strona)
+        My.Forms.Form_Glowna.DataGridView_Skladka_M.Columns.Insert(4, NowaKolumnaSkladka_Strona)
 
         NowaKolumnaObrot_EtykietaObrotu.HeaderText = My.Resources.ResourceStrings.txtStrona
         NowaKolumnaObrot_EtykietaObrotu.Name = My.Resources.ResourceStrings.txtStrona_M
@@ -334,7 +334,7 @@ Partial Module LayoutCalculator
         NowaKolumnaObrot_EtykietaObrotu.Width = 50
         NowaKolumnaObrot_EtykietaObrotu.ReadOnly = True
         NowaKolumnaObrot_EtykietaObrotu.Visible = True
-        Ui.AppServices.Forms.Form_Glowna.DataGridView_Obroty_M.Columns.Insert(4, NowaKolumnaObrot_EtykietaObrotu)
+        My.Forms.Form_Glowna.DataGridView_Obroty_M.Columns.Insert(4, NowaKolumnaObrot_EtykietaObrotu)
 
         Dim IleKolumnUzytkow As Integer
         IleKolumnUzytkow = CInt(GroupSize / 2)
@@ -354,7 +354,7 @@ Partial Module LayoutCalculator
                 ' Fill shares the width left over by the other columns among the numbered ones.
                 .AutoSizeMode = DataGridViewAutoSizeColumnMode.Fill
                 'dodaj uzytek do tabeli
-                Ui.AppServices.Forms.Form_Glowna.DataGridView_Skladka_M.Columns.Insert(5, Uzytki(IleKolumnUzytkow))
+                My.Forms.Form_Glowna.DataGridView_Skladka_M.Columns.Insert(5, Uzytki(IleKolumnUzytkow))
             End With
             IleKolumnUzytkow = IleKolumnUzytkow - 1
         End While
@@ -370,7 +370,7 @@ Partial Module LayoutCalculator
                 .ReadOnly = True
                 .AutoSizeMode = DataGridViewAutoSizeColumnMode.Fill
                 'dodaj uzytek do tabeli
-                Ui.AppServices.Forms.Form_Glowna.DataGridView_Obroty_M.Columns.Insert(5, Uzytki_Obroty(IleKolumnUzytkow))
+                My.Forms.Form_Glowna.DataGridView_Obroty_M.Columns.Insert(5, Uzytki_Obroty(IleKolumnUzytkow))
             End With
             IleKolumnUzytkow = IleKolumnUzytkow - 1
         End While
@@ -382,23 +382,23 @@ Partial Module LayoutCalculator
         NowaUzytek.Visible = False
         ' Inserting at ColumnCount appends the column after the last numbered one, at index 13 for
         ' GroupSize 16.
-        Ui.AppServices.Forms.Form_Glowna.DataGridView_Skladka_M.Columns.Insert(Ui.AppServices.Forms.Form_Glowna.DataGridView_Skladka_M.ColumnCount, NowaUzytek)
+        My.Forms.Form_Glowna.DataGridView_Skladka_M.Columns.Insert(My.Forms.Form_Glowna.DataGridView_Skladka_M.ColumnCount, NowaUzytek)
 
         NowaKolumnaObrot_Decyzja.HeaderText = My.Resources.ResourceStrings.txtOdPrzedstawiciela
         NowaKolumnaObrot_Decyzja.Name = My.Resources.ResourceStrings.txtOdPrzedstawiciela
         NowaKolumnaObrot_Decyzja.SortMode = DataGridViewColumnSortMode.NotSortable
         NowaKolumnaObrot_Decyzja.ReadOnly = True
         NowaKolumnaObrot_Decyzja.Visible = False
-        Ui.AppServices.Forms.Form_Glowna.DataGridView_Obroty_M.Columns.Insert(Ui.AppServices.Forms.Form_Glowna.DataGridView_Obroty_M.ColumnCount, NowaKolumnaObrot_Decyzja)
+        My.Forms.Form_Glowna.DataGridView_Obroty_M.Columns.Insert(My.Forms.Form_Glowna.DataGridView_Obroty_M.ColumnCount, NowaKolumnaObrot_Decyzja)
 
         NowaKolumna_Arkusze.Visible = False
-        If Ui.AppServices.Forms.Form_Glowna.BI_SzytoKlejona.Checked = True Or Ui.AppServices.Forms.Form_Glowna.BI_SzytoKlejona4.Checked = True Then
+        If My.Forms.Form_Glowna.BI_SzytoKlejona.Checked = True Or My.Forms.Form_Glowna.BI_SzytoKlejona4.Checked = True Then
             NowaKolumna_Arkusze.Visible = True
         Else
             NowaKolumna_Arkusze.Visible = False
         End If
 
-        Ui.AppServices.Forms.Form_Glowna.DataGridView_Skladka_M.Visible = True
+        My.Forms.Form_Glowna.DataGridView_Skladka_M.Visible = True
     End Sub
 
 #End Region

@@ -63,14 +63,14 @@ Partial Module LayoutCalculator
                     ImpositionState.WatermarkImagePath = StringTable.StringTable.LookupString(105612)
                     ImpositionState.WatermarkColorName = StringTable.StringTable.LookupString(105318)
                 Case StringTable.StringTable.LookupString(76936)
-                    If Ui.AppServices.Forms.Form_Glowna.BI_ZeszytowaAWA.Checked = True Or Ui.AppServices.Forms.Form_Glowna.BI_ZeszytowaANA.Checked = True Then
+                    If My.Forms.Form_Glowna.BI_ZeszytowaAWA.Checked = True Or My.Forms.Form_Glowna.BI_ZeszytowaANA.Checked = True Then
                         ImpositionState.WatermarkImagePath = StringTable.StringTable.LookupString(105710)
                         ImpositionState.WatermarkColorName = StringTable.StringTable.LookupString(104828)
                     End If
                     ' This check is independent of the one above and runs after it. If boxes from
                     ' both groups are checked, this strip replaces the one set above. If no box in
                     ' either group is checked, this product value sets no strip.
-                    If Ui.AppServices.Forms.Form_Glowna.BI_KlejonaAOA.Checked = True Or Ui.AppServices.Forms.Form_Glowna.BI_KlejonaANA.Checked = True Then
+                    If My.Forms.Form_Glowna.BI_KlejonaAOA.Checked = True Or My.Forms.Form_Glowna.BI_KlejonaANA.Checked = True Then
                         ' Glued order: SteelBlue and Goldenrod move up to slots 5 to 8, which
                         ' pushes YellowGreen, Violet, MediumVioletRed and OliveDrab back four
                         ' slots. For example, YellowGreen moves from slots 5-6 to slots 9-10.
@@ -151,7 +151,7 @@ Partial Module LayoutCalculator
 
         ' Runs after both format tables, so for these three product values it replaces the strip
         ' chosen there.
-        If Ui.AppServices.Forms.Form_Glowna.BI_StronyPowielone.Checked = True Then
+        If My.Forms.Form_Glowna.BI_StronyPowielone.Checked = True Then
             If ImpositionState.BlankCellText = StringTable.StringTable.LookupString(6392) Then
                 Select Case d
                     Case StringTable.StringTable.LookupString(77282)
@@ -186,9 +186,9 @@ Partial Module LayoutCalculator
 
         ' Any one of the three options selects this block. It runs after the duplicated-pages
         ' block, so when both apply, the strip and palette set here are the ones that remain.
-        If Ui.AppServices.Forms.Form_Glowna.BI_4Powielone.Checked = True Or
-             Ui.AppServices.Forms.Form_Glowna.BI_KartkiPowieloneK.Checked = True Or
-             Ui.AppServices.Forms.Form_Glowna.BI_SzytoKlejona4.Checked = True Then
+        If My.Forms.Form_Glowna.BI_4Powielone.Checked = True Or
+             My.Forms.Form_Glowna.BI_KartkiPowieloneK.Checked = True Or
+             My.Forms.Form_Glowna.BI_SzytoKlejona4.Checked = True Then
             ' Gold and Goldenrod alternate every two slots (1-2 Gold, 3-4 Goldenrod, 5-6 Gold, and
             ' so on), replacing any palette set earlier, including the glued order.
             ColorPalette(1) = Drawing.Color.Gold

@@ -99,35 +99,35 @@ Partial Friend Module LayoutCalculator
     ''' </summary>
     Public Sub CalculateReductionOffsets()
         ' Liczba kartek, których ma byc wiecej niż druk (w poszczególnych segmentach):
-        If Ui.AppServices.Forms.Form_Glowna.ButtonX_ZnacznikiRedukcja.Checked Then
+        If My.Forms.Form_Glowna.ButtonX_ZnacznikiRedukcja.Checked Then
             Dim segment, upperPage, lowerPage As Integer
             Dim offset, totalReduction, reductionStep As Single
             ' In manual mode the total creep is typed in directly, and the section count is the
             ' file row count divided by 4, since each folded sheet carries four pages.
-            If Ui.AppServices.Forms.Znaczniki_Redukcja.SB_RedukcjaMetodaReczna.Value = True Then
-                totalReduction = Convert.ToSingle(Ui.AppServices.Forms.Znaczniki_Redukcja.nud_RedukcjaReczna.Value)
+            If My.Forms.Znaczniki_Redukcja.SB_RedukcjaMetodaReczna.Value = True Then
+                totalReduction = Convert.ToSingle(My.Forms.Znaczniki_Redukcja.nud_RedukcjaReczna.Value)
                 'Redukcja na poszczególnych papierach
-                SectionCount = Ui.AppServices.Forms.Form_Glowna.DGW_ListaPlikowM.Rows.Count \ 4
+                SectionCount = My.Forms.Form_Glowna.DGW_ListaPlikowM.Rows.Count \ 4
             Else
                 ' An odd page count cannot be folded into sheets, so the page count is forced to
                 ' 0. The section count and total then become 0 and no offsets are written.
-                If Ui.AppServices.Forms.Form_Glowna.DGW_ListaPlikowM.Rows.Count Mod 2 = 0 Then
-                    Ui.AppServices.Forms.Znaczniki_Redukcja.nud_IloscStron.Value = Convert.ToInt32(Ui.AppServices.Forms.Form_Glowna.DGW_ListaPlikowM.Rows.Count)
+                If My.Forms.Form_Glowna.DGW_ListaPlikowM.Rows.Count Mod 2 = 0 Then
+                    My.Forms.Znaczniki_Redukcja.nud_IloscStron.Value = Convert.ToInt32(My.Forms.Form_Glowna.DGW_ListaPlikowM.Rows.Count)
                 Else
-                    Ui.AppServices.Forms.Znaczniki_Redukcja.nud_IloscStron.Value = 0
+                    My.Forms.Znaczniki_Redukcja.nud_IloscStron.Value = 0
                 End If
-                SectionCount = Convert.ToInt32(Ui.AppServices.Forms.Znaczniki_Redukcja.nud_IloscStron.Value) \ 4
-                If Convert.ToInt32(Ui.AppServices.Forms.Znaczniki_Redukcja.nud_IloscStron.Value) <> 0 And Convert.ToInt32(Ui.AppServices.Forms.Znaczniki_Redukcja.nud_IloscStron.Value) Mod 2 = 0 Then
+                SectionCount = Convert.ToInt32(My.Forms.Znaczniki_Redukcja.nud_IloscStron.Value) \ 4
+                If Convert.ToInt32(My.Forms.Znaczniki_Redukcja.nud_IloscStron.Value) <> 0 And Convert.ToInt32(My.Forms.Znaczniki_Redukcja.nud_IloscStron.Value) Mod 2 = 0 Then
                     ' Total creep is thickness times (sheets - 1) times the quality factor,
                     ' rounded to 2 places. For example, 16 pages, 0.1 thickness and factor 1 give
                     ' 0.1 * 3 * 1 = 0.3.
-                    Ui.AppServices.Forms.Znaczniki_Redukcja.L6.Text = Math.Round(Ui.AppServices.Forms.Znaczniki_Redukcja.nud_RedukcjaGrubosc.Value * (System.Convert.ToInt32(Ui.AppServices.Forms.Znaczniki_Redukcja.nud_IloscStron.Value) \ 4 - 1) * Ui.AppServices.Forms.Znaczniki_Redukcja.nud_RedukcjaJakosc.Value, 2)
+                    My.Forms.Znaczniki_Redukcja.L6.Text = Math.Round(My.Forms.Znaczniki_Redukcja.nud_RedukcjaGrubosc.Value * (System.Convert.ToInt32(My.Forms.Znaczniki_Redukcja.nud_IloscStron.Value) \ 4 - 1) * My.Forms.Znaczniki_Redukcja.nud_RedukcjaJakosc.Value, 2)
                     ' The total is read back from the label, so it matches the rounded value shown
                     ' and is parsed with the current culture.
-                    totalReduction = CSng(Ui.AppServices.Forms.Znaczniki_Redukcja.L6.Text)
+                    totalReduction = CSng(My.Forms.Znaczniki_Redukcja.L6.Text)
                 Else
-                    Ui.AppServices.Forms.Znaczniki_Redukcja.L6.Text = 0
-                    totalReduction = CSng(Ui.AppServices.Forms.Znaczniki_Redukcja.L6.Text)
+                    My.Forms.Znaczniki_Redukcja.L6.Text = 0
+                    totalReduction = CSng(My.Forms.Znaczniki_Redukcja.L6.Text)
                 End If
             End If
             ' The outermost sheet gets no shift. The total is spread over the remaining sheets, so
@@ -172,42 +172,42 @@ Partial Friend Module LayoutCalculator
         If GroupSize = 16 Then
             ' Column keys step by 20, and cells are taken in key order. The first half of the keys
             ' fill column 1 and the rest fill column 2.
-            ContributionTable(1, 1) = Ui.AppServices.Forms.Form_Glowna.DataGridView_Skladka_M.Item(StringTable.StringTable.LookupString(49008), rowIndex).Value
-            ContributionTable(2, 1) = Ui.AppServices.Forms.Form_Glowna.DataGridView_Skladka_M.Item(StringTable.StringTable.LookupString(49028), rowIndex).Value
-            ContributionTable(3, 1) = Ui.AppServices.Forms.Form_Glowna.DataGridView_Skladka_M.Item(StringTable.StringTable.LookupString(49048), rowIndex).Value
-            ContributionTable(4, 1) = Ui.AppServices.Forms.Form_Glowna.DataGridView_Skladka_M.Item(StringTable.StringTable.LookupString(49068), rowIndex).Value
-            ContributionTable(1, 2) = Ui.AppServices.Forms.Form_Glowna.DataGridView_Skladka_M.Item(StringTable.StringTable.LookupString(49088), rowIndex).Value
-            ContributionTable(2, 2) = Ui.AppServices.Forms.Form_Glowna.DataGridView_Skladka_M.Item(StringTable.StringTable.LookupString(49108), rowIndex).Value
-            ContributionTable(3, 2) = Ui.AppServices.Forms.Form_Glowna.DataGridView_Skladka_M.Item(StringTable.StringTable.LookupString(49128), rowIndex).Value
-            ContributionTable(4, 2) = Ui.AppServices.Forms.Form_Glowna.DataGridView_Skladka_M.Item(StringTable.StringTable.LookupString(49148), rowIndex).Value
+            ContributionTable(1, 1) = My.Forms.Form_Glowna.DataGridView_Skladka_M.Item(StringTable.StringTable.LookupString(49008), rowIndex).Value
+            ContributionTable(2, 1) = My.Forms.Form_Glowna.DataGridView_Skladka_M.Item(StringTable.StringTable.LookupString(49028), rowIndex).Value
+            ContributionTable(3, 1) = My.Forms.Form_Glowna.DataGridView_Skladka_M.Item(StringTable.StringTable.LookupString(49048), rowIndex).Value
+            ContributionTable(4, 1) = My.Forms.Form_Glowna.DataGridView_Skladka_M.Item(StringTable.StringTable.LookupString(49068), rowIndex).Value
+            ContributionTable(1, 2) = My.Forms.Form_Glowna.DataGridView_Skladka_M.Item(StringTable.StringTable.LookupString(49088), rowIndex).Value
+            ContributionTable(2, 2) = My.Forms.Form_Glowna.DataGridView_Skladka_M.Item(StringTable.StringTable.LookupString(49108), rowIndex).Value
+            ContributionTable(3, 2) = My.Forms.Form_Glowna.DataGridView_Skladka_M.Item(StringTable.StringTable.LookupString(49128), rowIndex).Value
+            ContributionTable(4, 2) = My.Forms.Form_Glowna.DataGridView_Skladka_M.Item(StringTable.StringTable.LookupString(49148), rowIndex).Value
 
         End If
 
         If GroupSize = 12 Then
-            ContributionTable(1, 1) = Ui.AppServices.Forms.Form_Glowna.DataGridView_Skladka_M.Item(StringTable.StringTable.LookupString(49008), rowIndex).Value
-            ContributionTable(2, 1) = Ui.AppServices.Forms.Form_Glowna.DataGridView_Skladka_M.Item(StringTable.StringTable.LookupString(49028), rowIndex).Value
-            ContributionTable(3, 1) = Ui.AppServices.Forms.Form_Glowna.DataGridView_Skladka_M.Item(StringTable.StringTable.LookupString(49048), rowIndex).Value
-            ContributionTable(1, 2) = Ui.AppServices.Forms.Form_Glowna.DataGridView_Skladka_M.Item(StringTable.StringTable.LookupString(49068), rowIndex).Value
-            ContributionTable(2, 2) = Ui.AppServices.Forms.Form_Glowna.DataGridView_Skladka_M.Item(StringTable.StringTable.LookupString(49088), rowIndex).Value
-            ContributionTable(3, 2) = Ui.AppServices.Forms.Form_Glowna.DataGridView_Skladka_M.Item(StringTable.StringTable.LookupString(49108), rowIndex).Value
+            ContributionTable(1, 1) = My.Forms.Form_Glowna.DataGridView_Skladka_M.Item(StringTable.StringTable.LookupString(49008), rowIndex).Value
+            ContributionTable(2, 1) = My.Forms.Form_Glowna.DataGridView_Skladka_M.Item(StringTable.StringTable.LookupString(49028), rowIndex).Value
+            ContributionTable(3, 1) = My.Forms.Form_Glowna.DataGridView_Skladka_M.Item(StringTable.StringTable.LookupString(49048), rowIndex).Value
+            ContributionTable(1, 2) = My.Forms.Form_Glowna.DataGridView_Skladka_M.Item(StringTable.StringTable.LookupString(49068), rowIndex).Value
+            ContributionTable(2, 2) = My.Forms.Form_Glowna.DataGridView_Skladka_M.Item(StringTable.StringTable.LookupString(49088), rowIndex).Value
+            ContributionTable(3, 2) = My.Forms.Form_Glowna.DataGridView_Skladka_M.Item(StringTable.StringTable.LookupString(49108), rowIndex).Value
         End If
 
         If GroupSize = 8 Then
-            ContributionTable(1, 1) = Ui.AppServices.Forms.Form_Glowna.DataGridView_Skladka_M.Item(StringTable.StringTable.LookupString(49008), rowIndex).Value
-            ContributionTable(2, 1) = Ui.AppServices.Forms.Form_Glowna.DataGridView_Skladka_M.Item(StringTable.StringTable.LookupString(49028), rowIndex).Value
-            ContributionTable(1, 2) = Ui.AppServices.Forms.Form_Glowna.DataGridView_Skladka_M.Item(StringTable.StringTable.LookupString(49048), rowIndex).Value
-            ContributionTable(2, 2) = Ui.AppServices.Forms.Form_Glowna.DataGridView_Skladka_M.Item(StringTable.StringTable.LookupString(49068), rowIndex).Value
+            ContributionTable(1, 1) = My.Forms.Form_Glowna.DataGridView_Skladka_M.Item(StringTable.StringTable.LookupString(49008), rowIndex).Value
+            ContributionTable(2, 1) = My.Forms.Form_Glowna.DataGridView_Skladka_M.Item(StringTable.StringTable.LookupString(49028), rowIndex).Value
+            ContributionTable(1, 2) = My.Forms.Form_Glowna.DataGridView_Skladka_M.Item(StringTable.StringTable.LookupString(49048), rowIndex).Value
+            ContributionTable(2, 2) = My.Forms.Form_Glowna.DataGridView_Skladka_M.Item(StringTable.StringTable.LookupString(49068), rowIndex).Value
         End If
 
         If GroupSize = 4 Then
-            ContributionTable(1, 1) = Ui.AppServices.Forms.Form_Glowna.DataGridView_Skladka_M.Item(StringTable.StringTable.LookupString(49008), rowIndex).Value
-            ContributionTable(2, 1) = Ui.AppServices.Forms.Form_Glowna.DataGridView_Skladka_M.Item(StringTable.StringTable.LookupString(49028), rowIndex).Value
+            ContributionTable(1, 1) = My.Forms.Form_Glowna.DataGridView_Skladka_M.Item(StringTable.StringTable.LookupString(49008), rowIndex).Value
+            ContributionTable(2, 1) = My.Forms.Form_Glowna.DataGridView_Skladka_M.Item(StringTable.StringTable.LookupString(49028), rowIndex).Value
 
         End If
 
         If GroupSize = 2 Then
             ' A 2-page group uses only one cell.
-            ContributionTable(1, 1) = Ui.AppServices.Forms.Form_Glowna.DataGridView_Skladka_M.Item(StringTable.StringTable.LookupString(49008), rowIndex).Value
+            ContributionTable(1, 1) = My.Forms.Form_Glowna.DataGridView_Skladka_M.Item(StringTable.StringTable.LookupString(49008), rowIndex).Value
         End If
 
     End Sub

@@ -1000,9 +1000,9 @@ Partial Module SheetData
             ImpositionState.FoldCountHorizontal = 1
             ' Side 0 is always summarised before side 1 within each group and sheet.
             CurrentSide = 0
-            Ui.AppServices.Forms.Form_Glowna.Podsumuj_skladke_I_KreatorTrue()
+            My.Forms.Form_Glowna.Podsumuj_skladke_I_KreatorTrue()
             CurrentSide = 1
-            Ui.AppServices.Forms.Form_Glowna.Podsumuj_skladke_I_KreatorTrue()
+            My.Forms.Form_Glowna.Podsumuj_skladke_I_KreatorTrue()
 
             CurrentColors = ColorsG
             CurrentEnabled = EnabledG
@@ -1015,9 +1015,9 @@ Partial Module SheetData
             CurrentOrientation = OrientationG
             ImpositionState.FoldCountHorizontal = 2
             CurrentSide = 0
-            Ui.AppServices.Forms.Form_Glowna.Podsumuj_skladke_I_KreatorTrue()
+            My.Forms.Form_Glowna.Podsumuj_skladke_I_KreatorTrue()
             CurrentSide = 1
-            Ui.AppServices.Forms.Form_Glowna.Podsumuj_skladke_I_KreatorTrue()
+            My.Forms.Form_Glowna.Podsumuj_skladke_I_KreatorTrue()
 
             CurrentColors = ColorsF
             CurrentEnabled = EnabledF
@@ -1030,9 +1030,9 @@ Partial Module SheetData
             CurrentOrientation = OrientationF
             ImpositionState.FoldCountHorizontal = 3
             CurrentSide = 0
-            Ui.AppServices.Forms.Form_Glowna.Podsumuj_skladke_I_KreatorTrue()
+            My.Forms.Form_Glowna.Podsumuj_skladke_I_KreatorTrue()
             CurrentSide = 1
-            Ui.AppServices.Forms.Form_Glowna.Podsumuj_skladke_I_KreatorTrue()
+            My.Forms.Form_Glowna.Podsumuj_skladke_I_KreatorTrue()
 
 
             CurrentColors = ColorsE
@@ -1046,9 +1046,9 @@ Partial Module SheetData
             CurrentOrientation = OrientationE
             ImpositionState.FoldCountHorizontal = 4
             CurrentSide = 0
-            Ui.AppServices.Forms.Form_Glowna.Podsumuj_skladke_I_KreatorTrue()
+            My.Forms.Form_Glowna.Podsumuj_skladke_I_KreatorTrue()
             CurrentSide = 1
-            Ui.AppServices.Forms.Form_Glowna.Podsumuj_skladke_I_KreatorTrue()
+            My.Forms.Form_Glowna.Podsumuj_skladke_I_KreatorTrue()
 
             CurrentColors = ColorsD
             CurrentEnabled = EnabledD
@@ -1061,9 +1061,9 @@ Partial Module SheetData
             CurrentOrientation = OrientationD
             ImpositionState.FoldCountHorizontal = 5
             CurrentSide = 0
-            Ui.AppServices.Forms.Form_Glowna.Podsumuj_skladke_I_KreatorTrue()
+            My.Forms.Form_Glowna.Podsumuj_skladke_I_KreatorTrue()
             CurrentSide = 1
-            Ui.AppServices.Forms.Form_Glowna.Podsumuj_skladke_I_KreatorTrue()
+            My.Forms.Form_Glowna.Podsumuj_skladke_I_KreatorTrue()
 
             ' B is handled before A here, and C comes last.
             CurrentColors = ColorsB
@@ -1077,9 +1077,9 @@ Partial Module SheetData
             CurrentOrientation = OrientationB
             ImpositionState.FoldCountHorizontal = 6
             CurrentSide = 0
-            Ui.AppServices.Forms.Form_Glowna.Podsumuj_skladke_I_KreatorTrue()
+            My.Forms.Form_Glowna.Podsumuj_skladke_I_KreatorTrue()
             CurrentSide = 1
-            Ui.AppServices.Forms.Form_Glowna.Podsumuj_skladke_I_KreatorTrue()
+            My.Forms.Form_Glowna.Podsumuj_skladke_I_KreatorTrue()
 
             CurrentColors = ColorsA
             CurrentEnabled = EnabledA
@@ -1092,9 +1092,9 @@ Partial Module SheetData
             CurrentOrientation = OrientationA
             ImpositionState.FoldCountHorizontal = 7
             CurrentSide = 0
-            Ui.AppServices.Forms.Form_Glowna.Podsumuj_skladke_I_KreatorTrue()
+            My.Forms.Form_Glowna.Podsumuj_skladke_I_KreatorTrue()
             CurrentSide = 1
-            Ui.AppServices.Forms.Form_Glowna.Podsumuj_skladke_I_KreatorTrue()
+            My.Forms.Form_Glowna.Podsumuj_skladke_I_KreatorTrue()
 
             CurrentColors = ColorsC
             CurrentEnabled = EnabledC
@@ -1107,9 +1107,9 @@ Partial Module SheetData
             CurrentOrientation = OrientationC
             ImpositionState.FoldCountHorizontal = 8
             CurrentSide = 0
-            Ui.AppServices.Forms.Form_Glowna.Podsumuj_skladke_I_KreatorTrue()
+            My.Forms.Form_Glowna.Podsumuj_skladke_I_KreatorTrue()
             CurrentSide = 1
-            Ui.AppServices.Forms.Form_Glowna.Podsumuj_skladke_I_KreatorTrue()
+            My.Forms.Form_Glowna.Podsumuj_skladke_I_KreatorTrue()
 
         Next
 
@@ -1147,7 +1147,7 @@ Partial Module SheetData
                         ' With 5 rows, values 1 to 5 are kept and 6 or more become 0. Values below
                         ' zero pass both checks and keep their angles. The row count is read fresh
                         ' for every slot.
-                        If PlacementsC(e, i, a, ImpositionState.ActiveSheetIndex) > Ui.AppServices.Forms.Form_Glowna.DGW_ListaPlikowI.Rows.Count Then
+                        If PlacementsC(e, i, a, ImpositionState.ActiveSheetIndex) > My.Forms.Form_Glowna.DGW_ListaPlikowI.Rows.Count Then
                             PlacementsC(e, i, a, ImpositionState.ActiveSheetIndex) = 0
                         End If
 
@@ -1169,7 +1169,7 @@ Partial Module SheetData
                         If EnabledA(e, i, a) = False Then
                             PlacementsA(e, i, a, ImpositionState.ActiveSheetIndex) = 0
                         End If
-                        If PlacementsA(e, i, a, ImpositionState.ActiveSheetIndex) > Ui.AppServices.Forms.Form_Glowna.DGW_ListaPlikowI.Rows.Count Then
+                        If PlacementsA(e, i, a, ImpositionState.ActiveSheetIndex) > My.Forms.Form_Glowna.DGW_ListaPlikowI.Rows.Count Then
                             PlacementsA(e, i, a, ImpositionState.ActiveSheetIndex) = 0
                         End If
 
@@ -1184,7 +1184,7 @@ Partial Module SheetData
                         If EnabledB(e, i, a) = False Then
                             PlacementsB(e, i, a, ImpositionState.ActiveSheetIndex) = 0
                         End If
-                        If PlacementsB(e, i, a, ImpositionState.ActiveSheetIndex) > Ui.AppServices.Forms.Form_Glowna.DGW_ListaPlikowI.Rows.Count Then
+                        If PlacementsB(e, i, a, ImpositionState.ActiveSheetIndex) > My.Forms.Form_Glowna.DGW_ListaPlikowI.Rows.Count Then
                             PlacementsB(e, i, a, ImpositionState.ActiveSheetIndex) = 0
                         End If
 
@@ -1199,7 +1199,7 @@ Partial Module SheetData
                         If EnabledD(e, i, a) = False Then
                             PlacementsD(e, i, a, ImpositionState.ActiveSheetIndex) = 0
                         End If
-                        If PlacementsD(e, i, a, ImpositionState.ActiveSheetIndex) > Ui.AppServices.Forms.Form_Glowna.DGW_ListaPlikowI.Rows.Count Then
+                        If PlacementsD(e, i, a, ImpositionState.ActiveSheetIndex) > My.Forms.Form_Glowna.DGW_ListaPlikowI.Rows.Count Then
                             PlacementsD(e, i, a, ImpositionState.ActiveSheetIndex) = 0
                         End If
 
@@ -1214,7 +1214,7 @@ Partial Module SheetData
                         If EnabledE(e, i, a) = False Then
                             PlacementsE(e, i, a, ImpositionState.ActiveSheetIndex) = 0
                         End If
-                        If PlacementsE(e, i, a, ImpositionState.ActiveSheetIndex) > Ui.AppServices.Forms.Form_Glowna.DGW_ListaPlikowI.Rows.Count Then
+                        If PlacementsE(e, i, a, ImpositionState.ActiveSheetIndex) > My.Forms.Form_Glowna.DGW_ListaPlikowI.Rows.Count Then
                             PlacementsE(e, i, a, ImpositionState.ActiveSheetIndex) = 0
                         End If
 
@@ -1229,7 +1229,7 @@ Partial Module SheetData
                         If EnabledF(e, i, a) = False Then
                             PlacementsF(e, i, a, ImpositionState.ActiveSheetIndex) = 0
                         End If
-                        If PlacementsF(e, i, a, ImpositionState.ActiveSheetIndex) > Ui.AppServices.Forms.Form_Glowna.DGW_ListaPlikowI.Rows.Count Then
+                        If PlacementsF(e, i, a, ImpositionState.ActiveSheetIndex) > My.Forms.Form_Glowna.DGW_ListaPlikowI.Rows.Count Then
                             PlacementsF(e, i, a, ImpositionState.ActiveSheetIndex) = 0
                         End If
 
@@ -1244,7 +1244,7 @@ Partial Module SheetData
                         If EnabledG(e, i, a) = False Then
                             PlacementsG(e, i, a, ImpositionState.ActiveSheetIndex) = 0
                         End If
-                        If PlacementsG(e, i, a, ImpositionState.ActiveSheetIndex) > Ui.AppServices.Forms.Form_Glowna.DGW_ListaPlikowI.Rows.Count Then
+                        If PlacementsG(e, i, a, ImpositionState.ActiveSheetIndex) > My.Forms.Form_Glowna.DGW_ListaPlikowI.Rows.Count Then
                             PlacementsG(e, i, a, ImpositionState.ActiveSheetIndex) = 0
                         End If
 
@@ -1259,7 +1259,7 @@ Partial Module SheetData
                         If EnabledH(e, i, a) = False Then
                             PlacementsH(e, i, a, ImpositionState.ActiveSheetIndex) = 0
                         End If
-                        If PlacementsH(e, i, a, ImpositionState.ActiveSheetIndex) > Ui.AppServices.Forms.Form_Glowna.DGW_ListaPlikowI.Rows.Count Then
+                        If PlacementsH(e, i, a, ImpositionState.ActiveSheetIndex) > My.Forms.Form_Glowna.DGW_ListaPlikowI.Rows.Count Then
                             PlacementsH(e, i, a, ImpositionState.ActiveSheetIndex) = 0
                         End If
 

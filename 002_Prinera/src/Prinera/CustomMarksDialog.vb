@@ -1,7 +1,6 @@
 Imports DevComponents.DotNetBar
 Imports SettingsExport
 Imports App.Geometry
-Imports Ui
 
 Namespace Prinera
 ''' <summary>
@@ -27,7 +26,7 @@ Public Class CustomMarksDialog
         SettingsExporter.LoadCustomMarkers(SettingsExporter.BasePath & StringTable.StringTable.LookupString(78294), True)
         ImpositionState.IsSplitPages = False
         If Not zamykaniezakonczone Then
-            AppServices.Forms.Form_Glowna.Rysuj_ctp(False)
+            My.Forms.Form_Glowna.Rysuj_ctp(False)
         End If
 
     End Sub
@@ -64,7 +63,7 @@ Public Class CustomMarksDialog
         ' Places the dialog 68 px inside the main window's right edge and centres it vertically.
         ' Example: main window at X 0, width 1600 and dialog width 400 give X = 1132. Main window
         ' at Y 100, height 800 and dialog height 300 give Y = 350.
-        Me.Location = New Point(AppServices.Forms.Form_Glowna.Location.X + AppServices.Forms.Form_Glowna.Width - Me.Width - 68, AppServices.Forms.Form_Glowna.Location.Y + (AppServices.Forms.Form_Glowna.Height - Me.Height) / 2)
+        Me.Location = New Point(My.Forms.Form_Glowna.Location.X + My.Forms.Form_Glowna.Width - Me.Width - 68, My.Forms.Form_Glowna.Location.Y + (My.Forms.Form_Glowna.Height - Me.Height) / 2)
         ' Reset on every load so a reused instance starts unsaved.
         zamykaniezakonczone = False
     End Sub
@@ -80,10 +79,10 @@ Public Class CustomMarksDialog
     Private Sub sb_UNIWERSALNY_ValueChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles sb_UNIWERSALNY.ValueChanged
         ' Keeps the main window's toggle in step, then recalculates the layout before the preview
         ' is drawn.
-        AppServices.Forms.Form_Glowna.ButtonX_ZnacznikiUniversal.Checked = sb_UNIWERSALNY.Value
+        My.Forms.Form_Glowna.ButtonX_ZnacznikiUniversal.Checked = sb_UNIWERSALNY.Value
         ValuesLayoutPanel.Enabled = sb_UNIWERSALNY.Value
         SettingsExporter.RecalculateLabelLayout()
-        AppServices.Forms.Form_Glowna.Rysuj_ctp(False)
+        My.Forms.Form_Glowna.Rysuj_ctp(False)
         Me.Redraw()
     End Sub
 
@@ -99,57 +98,57 @@ Public Class CustomMarksDialog
     Private Sub OddLeftSwitch_ValueChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles OddLeftSwitch.ValueChanged
         OddLeftHorizontal.Enabled = OddLeftSwitch.Value
         OddLeftVertical.Enabled = OddLeftSwitch.Value
-        AppServices.Forms.Form_Glowna.Rysuj_ctp(False)
+        My.Forms.Form_Glowna.Rysuj_ctp(False)
     End Sub
 
     Private Sub OddRightSwitch_ValueChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles OddRightSwitch.ValueChanged
         OddRightHorizontal.Enabled = OddRightSwitch.Value
         OddRightVertical.Enabled = OddRightSwitch.Value
-        AppServices.Forms.Form_Glowna.Rysuj_ctp(False)
+        My.Forms.Form_Glowna.Rysuj_ctp(False)
     End Sub
 
     Private Sub EvenLeftSwitch_ValueChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles EvenLeftSwitch.ValueChanged
         EvenLeftHorizontal.Enabled = EvenLeftSwitch.Value
         EvenLeftVertical.Enabled = EvenLeftSwitch.Value
-        AppServices.Forms.Form_Glowna.Rysuj_ctp(False)
+        My.Forms.Form_Glowna.Rysuj_ctp(False)
     End Sub
 
     Private Sub EvenRightSwitch_ValueChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles EvenRightSwitch.ValueChanged
         EvenRightHorizontal.Enabled = EvenRightSwitch.Value
         EvenRightVertical.Enabled = EvenRightSwitch.Value
-        AppServices.Forms.Form_Glowna.Rysuj_ctp(False)
+        My.Forms.Form_Glowna.Rysuj_ctp(False)
     End Sub
 
     Private Sub OddLeftHorizontal_ValueChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles OddLeftHorizontal.ValueChanged
-        AppServices.Forms.Form_Glowna.Rysuj_ctp(False)
+        My.Forms.Form_Glowna.Rysuj_ctp(False)
     End Sub
 
     Private Sub OddLeftVertical_ValueChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles OddLeftVertical.ValueChanged
-        AppServices.Forms.Form_Glowna.Rysuj_ctp(False)
+        My.Forms.Form_Glowna.Rysuj_ctp(False)
     End Sub
 
     Private Sub OddRightHorizontal_ValueChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles OddRightHorizontal.ValueChanged
-        AppServices.Forms.Form_Glowna.Rysuj_ctp(False)
+        My.Forms.Form_Glowna.Rysuj_ctp(False)
     End Sub
 
     Private Sub OddRightVertical_ValueChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles OddRightVertical.ValueChanged
-        AppServices.Forms.Form_Glowna.Rysuj_ctp(False)
+        My.Forms.Form_Glowna.Rysuj_ctp(False)
     End Sub
 
     Private Sub EvenLeftVertical_ValueChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles EvenLeftVertical.ValueChanged
-        AppServices.Forms.Form_Glowna.Rysuj_ctp(False)
+        My.Forms.Form_Glowna.Rysuj_ctp(False)
     End Sub
 
     Private Sub EvenRightVertical_ValueChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles EvenRightVertical.ValueChanged
-        AppServices.Forms.Form_Glowna.Rysuj_ctp(False)
+        My.Forms.Form_Glowna.Rysuj_ctp(False)
     End Sub
 
     Private Sub EvenLeftHorizontal_ValueChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles EvenLeftHorizontal.ValueChanged
-        AppServices.Forms.Form_Glowna.Rysuj_ctp(False)
+        My.Forms.Form_Glowna.Rysuj_ctp(False)
     End Sub
 
     Private Sub EvenRightHorizontal_ValueChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles EvenRightHorizontal.ValueChanged
-        AppServices.Forms.Form_Glowna.Rysuj_ctp(False)
+        My.Forms.Form_Glowna.Rysuj_ctp(False)
     End Sub
 
     Private Sub SuwakNieparzystyL_PopupOpen(ByVal sender As Object, ByVal e As DevComponents.DotNetBar.PopupOpenEventArgs) Handles SuwakNieparzystyL.PopupOpen

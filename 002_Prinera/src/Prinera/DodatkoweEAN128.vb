@@ -383,14 +383,14 @@ Public Class DodatkoweEAN128
 
         ' Spot colour is disabled for this dialog only and re-enabled afterwards, since Form_Kolor
         ' is reached through a shared path.
-        Ui.AppServices.Forms.Form_Kolor.ButtonX_ColorSpot.Enabled = False
-        Ui.AppServices.Forms.Form_Kolor.ButtonX_ColorCMYK.Checked = True
+        My.Forms.Form_Kolor.ButtonX_ColorSpot.Enabled = False
+        My.Forms.Form_Kolor.ButtonX_ColorCMYK.Checked = True
 
-        Ui.AppServices.Forms.Form_Kolor.ShowDialog()
+        My.Forms.Form_Kolor.ShowDialog()
 
         ' Values are copied back and the preview redrawn only on OK, so Cancel keeps the old
         ' colour.
-        If Ui.AppServices.Forms.Form_Kolor.DialogResult = DialogResult.OK Then
+        If My.Forms.Form_Kolor.DialogResult = DialogResult.OK Then
             Kod_Kolor_Cyjan = App.Geometry.ImpositionState.GapHeight
             Kod_Kolor_Magenta = App.Geometry.ImpositionState.RowGap
             Kod_Kolor_Yellow = App.Geometry.ImpositionState.PrintCopies
@@ -401,7 +401,7 @@ Public Class DodatkoweEAN128
             DrawBarcode()
         End If
 
-        Ui.AppServices.Forms.Form_Kolor.ButtonX_ColorSpot.Enabled = True
+        My.Forms.Form_Kolor.ButtonX_ColorSpot.Enabled = True
     End Sub
 
     Private Sub ButtonX_Anuluj_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ButtonX_Anuluj.Click
@@ -431,12 +431,12 @@ Public Class DodatkoweEAN128
 
         App.Geometry.ImpositionState.SpotTint = 100
 
-        Ui.AppServices.Forms.Form_Kolor.ButtonX_ColorSpot.Enabled = False
-        Ui.AppServices.Forms.Form_Kolor.ButtonX_ColorCMYK.Checked = True
+        My.Forms.Form_Kolor.ButtonX_ColorSpot.Enabled = False
+        My.Forms.Form_Kolor.ButtonX_ColorCMYK.Checked = True
 
-        Ui.AppServices.Forms.Form_Kolor.ShowDialog()
+        My.Forms.Form_Kolor.ShowDialog()
 
-        If Ui.AppServices.Forms.Form_Kolor.DialogResult = DialogResult.OK Then
+        If My.Forms.Form_Kolor.DialogResult = DialogResult.OK Then
             Kod_Text_Kolor_Cyjan = App.Geometry.ImpositionState.GapHeight
             Kod_Text_Kolor_Magenta = App.Geometry.ImpositionState.RowGap
             Kod_Text_Kolor_Yellow = App.Geometry.ImpositionState.PrintCopies
@@ -447,7 +447,7 @@ Public Class DodatkoweEAN128
             DrawBarcode()
         End If
 
-        Ui.AppServices.Forms.Form_Kolor.ButtonX_ColorSpot.Enabled = True
+        My.Forms.Form_Kolor.ButtonX_ColorSpot.Enabled = True
     End Sub
 
     Private Sub btn_KolorTla_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btn_KolorTla.Click
@@ -462,12 +462,12 @@ Public Class DodatkoweEAN128
 
         App.Geometry.ImpositionState.SpotTint = 100
 
-        Ui.AppServices.Forms.Form_Kolor.ButtonX_ColorSpot.Enabled = False
-        Ui.AppServices.Forms.Form_Kolor.ButtonX_ColorCMYK.Checked = True
+        My.Forms.Form_Kolor.ButtonX_ColorSpot.Enabled = False
+        My.Forms.Form_Kolor.ButtonX_ColorCMYK.Checked = True
 
-        Ui.AppServices.Forms.Form_Kolor.ShowDialog()
+        My.Forms.Form_Kolor.ShowDialog()
 
-        If Ui.AppServices.Forms.Form_Kolor.DialogResult = DialogResult.OK Then
+        If My.Forms.Form_Kolor.DialogResult = DialogResult.OK Then
             Kod_Tlo_Kolor_Cyjan = App.Geometry.ImpositionState.GapHeight
             Kod_Tlo_Kolor_Magenta = App.Geometry.ImpositionState.RowGap
             Kod_Tlo_Kolor_Yellow = App.Geometry.ImpositionState.PrintCopies
@@ -478,7 +478,7 @@ Public Class DodatkoweEAN128
             DrawBarcode()
         End If
 
-        Ui.AppServices.Forms.Form_Kolor.ButtonX_ColorSpot.Enabled = True
+        My.Forms.Form_Kolor.ButtonX_ColorSpot.Enabled = True
 
     End Sub
 

@@ -18,13 +18,13 @@ Partial Public Class Dodatkowe_EAN13_v1
         If My.Settings.Zestaw = 1 Then
             ' On and Off get the same colours, so the colour never shows whether EAN-8 is
             ' selected.
-            Me.SB_EAN8.OffBackColor = Ui.AppServices.Forms.Form_Glowna.ColorBlue
-            Me.SB_EAN8.OnBackColor = Ui.AppServices.Forms.Form_Glowna.ColorBlue
+            Me.SB_EAN8.OffBackColor = My.Forms.Form_Glowna.ColorBlue
+            Me.SB_EAN8.OnBackColor = My.Forms.Form_Glowna.ColorBlue
             Me.SB_EAN8.OffTextColor = Color.White
             Me.SB_EAN8.OnTextColor = Color.White
         Else
-            Me.SB_EAN8.OffBackColor = Ui.AppServices.Forms.Form_Glowna.ColorOrange
-            Me.SB_EAN8.OnBackColor = Ui.AppServices.Forms.Form_Glowna.ColorOrange
+            Me.SB_EAN8.OffBackColor = My.Forms.Form_Glowna.ColorOrange
+            Me.SB_EAN8.OnBackColor = My.Forms.Form_Glowna.ColorOrange
             Me.SB_EAN8.OffTextColor = Color.Black
             Me.SB_EAN8.OnTextColor = Color.Black
         End If

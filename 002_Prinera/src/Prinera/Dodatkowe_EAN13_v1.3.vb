@@ -32,48 +32,48 @@ Partial Public Class Dodatkowe_EAN13_v1
                 Dim symbol = New BarCoding.Ean13(BarcodeText, 0, 0, _nudwar)
                 ' The page is the symbol plus a margin on both sides, converted by UnitScale. A
                 ' 100-wide symbol with a margin of 5 and UnitScale 2 gives 120.
-                prostokat = New PageElements.Rectangle(0, 0, symbol.GetSymbolWidth() + 2 * Nud_MarginesLP.Value * AppState.SettingsExporter.UnitScale, symbol.Height + 2 * Nud_MarginesGD.Value * AppState.SettingsExporter.UnitScale, 0, cmykColor)
+                prostokat = New PageElements.Rectangle(0, 0, symbol.GetSymbolWidth() + 2 * Nud_MarginesLP.Value * SettingsExport.SettingsExporter.UnitScale, symbol.Height + 2 * Nud_MarginesGD.Value * SettingsExport.SettingsExporter.UnitScale, 0, cmykColor)
                 strona = New Page(prostokat.Width, prostokat.Height, 0)
                 strona.Elements.Add(symbol)
             End If
 
             If RB_2cyfry.Checked = True And SB_EAN8.Value = False Then
                 Dim symbol = New BarCoding.Ean13Sup2(BarcodeText, 0, 0, _nudwar)
-                prostokat = New PageElements.Rectangle(0, 0, symbol.GetSymbolWidth() + 2 * Nud_MarginesLP.Value * AppState.SettingsExporter.UnitScale, symbol.Height + 2 * Nud_MarginesGD.Value * AppState.SettingsExporter.UnitScale, 0, cmykColor)
+                prostokat = New PageElements.Rectangle(0, 0, symbol.GetSymbolWidth() + 2 * Nud_MarginesLP.Value * SettingsExport.SettingsExporter.UnitScale, symbol.Height + 2 * Nud_MarginesGD.Value * SettingsExport.SettingsExporter.UnitScale, 0, cmykColor)
                 strona = New Page(prostokat.Width, prostokat.Height, 0)
                 strona.Elements.Add(symbol)
             End If
 
             If RB_5cyfr.Checked = True And SB_EAN8.Value = False Then
                 Dim symbol = New BarCoding.Ean13Sup5(BarcodeText, 0, 0, _nudwar)
-                prostokat = New PageElements.Rectangle(0, 0, symbol.GetSymbolWidth() + 2 * Nud_MarginesLP.Value * AppState.SettingsExporter.UnitScale, symbol.Height + 2 * Nud_MarginesGD.Value * AppState.SettingsExporter.UnitScale, 0, cmykColor)
+                prostokat = New PageElements.Rectangle(0, 0, symbol.GetSymbolWidth() + 2 * Nud_MarginesLP.Value * SettingsExport.SettingsExporter.UnitScale, symbol.Height + 2 * Nud_MarginesGD.Value * SettingsExport.SettingsExporter.UnitScale, 0, cmykColor)
                 strona = New Page(prostokat.Width, prostokat.Height, 0)
                 strona.Elements.Add(symbol)
             End If
 
             If RB_0cyfr.Checked = True And SB_EAN8.Value = True Then
                 Dim symbol = New BarCoding.Ean8(BarcodeText, 0, 0, _nudwar)
-                prostokat = New PageElements.Rectangle(0, 0, symbol.GetSymbolWidth() + 2 * Nud_MarginesLP.Value * AppState.SettingsExporter.UnitScale, symbol.Height + 2 * Nud_MarginesGD.Value * AppState.SettingsExporter.UnitScale, 0, cmykColor)
+                prostokat = New PageElements.Rectangle(0, 0, symbol.GetSymbolWidth() + 2 * Nud_MarginesLP.Value * SettingsExport.SettingsExporter.UnitScale, symbol.Height + 2 * Nud_MarginesGD.Value * SettingsExport.SettingsExporter.UnitScale, 0, cmykColor)
                 strona = New Page(prostokat.Width, prostokat.Height, 0)
                 strona.Elements.Add(symbol)
             End If
 
             If RB_2cyfry.Checked = True And SB_EAN8.Value = True Then
                 Dim symbol = New BarCoding.Ean8Sup2(BarcodeText, 0, 0, _nudwar)
-                prostokat = New PageElements.Rectangle(0, 0, symbol.GetSymbolWidth() + 2 * Nud_MarginesLP.Value * AppState.SettingsExporter.UnitScale, symbol.Height + 2 * Nud_MarginesGD.Value * AppState.SettingsExporter.UnitScale, 0, cmykColor)
+                prostokat = New PageElements.Rectangle(0, 0, symbol.GetSymbolWidth() + 2 * Nud_MarginesLP.Value * SettingsExport.SettingsExporter.UnitScale, symbol.Height + 2 * Nud_MarginesGD.Value * SettingsExport.SettingsExporter.UnitScale, 0, cmykColor)
                 strona = New Page(prostokat.Width, prostokat.Height, 0)
                 strona.Elements.Add(symbol)
             End If
 
             If RB_5cyfr.Checked = True And SB_EAN8.Value = True Then
                 Dim symbol = New BarCoding.Ean8Sup5(BarcodeText, 0, 0, _nudwar)
-                prostokat = New PageElements.Rectangle(0, 0, symbol.GetSymbolWidth() + 2 * Nud_MarginesLP.Value * AppState.SettingsExporter.UnitScale, symbol.Height + 2 * Nud_MarginesGD.Value * AppState.SettingsExporter.UnitScale, 0, cmykColor)
+                prostokat = New PageElements.Rectangle(0, 0, symbol.GetSymbolWidth() + 2 * Nud_MarginesLP.Value * SettingsExport.SettingsExporter.UnitScale, symbol.Height + 2 * Nud_MarginesGD.Value * SettingsExport.SettingsExporter.UnitScale, 0, cmykColor)
                 strona = New Page(prostokat.Width, prostokat.Height, 0)
                 strona.Elements.Add(symbol)
             End If
 
             ' The size label shows the page size times ScaleFactor, rounded to one decimal.
-            Lbl_rozmiar.Text = Math.Round(Math.Abs(strona.Dimensions.Width) * AppState.SettingsExporter.ScaleFactor, 1) & " x " & Math.Round(Math.Abs(strona.Dimensions.Height) * AppState.SettingsExporter.ScaleFactor, 1)
+            Lbl_rozmiar.Text = Math.Round(Math.Abs(strona.Dimensions.Width) * SettingsExport.SettingsExporter.ScaleFactor, 1) & " x " & Math.Round(Math.Abs(strona.Dimensions.Height) * SettingsExport.SettingsExporter.ScaleFactor, 1)
             doc.Pages.Add(strona)
             doc.Draw(_pdfStream)
 

@@ -3,7 +3,6 @@ Imports ceTe.DynamicPDF.PageElements
 Imports ceTe.DynamicPDF.PageElements.BarCoding
 Imports App.Geometry
 Imports SettingsExport
-Imports Ui
 
 Namespace Prinera
 Partial Public Class Dodatkowe_EAN13_v1
@@ -22,10 +21,10 @@ Partial Public Class Dodatkowe_EAN13_v1
         ImpositionState.IsFlipped = kkSpot
         ImpositionState.ProfileName = kkSpotName
         ImpositionState.SpotTint = kkSpotTinta
-        AppServices.Forms.Form_Kolor.ShowDialog()
+        My.Forms.Form_Kolor.ShowDialog()
         ' Values are copied back only on OK, so Cancel leaves the bar colour and the button text
         ' unchanged.
-        If AppServices.Forms.Form_Kolor.DialogResult = Windows.Forms.DialogResult.OK Then
+        If My.Forms.Form_Kolor.DialogResult = Windows.Forms.DialogResult.OK Then
             CodeCyan = ImpositionState.GapHeight
             CodeMagenta = ImpositionState.RowGap
             CodeYellow = ImpositionState.PrintCopies
@@ -54,8 +53,8 @@ Partial Public Class Dodatkowe_EAN13_v1
         ImpositionState.IsFlipped = ktSpot
         ImpositionState.ProfileName = ktSpotName
         ImpositionState.SpotTint = ktSpotTinta
-        AppServices.Forms.Form_Kolor.ShowDialog()
-        If AppServices.Forms.Form_Kolor.DialogResult = Windows.Forms.DialogResult.OK Then
+        My.Forms.Form_Kolor.ShowDialog()
+        If My.Forms.Form_Kolor.DialogResult = Windows.Forms.DialogResult.OK Then
             BackgroundCyan = ImpositionState.GapHeight
             BackgroundMagenta = ImpositionState.RowGap
             BackgroundYellow = ImpositionState.PrintCopies

@@ -24,7 +24,7 @@ Partial Public Class Dodatkowe_KreatorK
             ' The loader reads the first whitespace-delimited token of this line as the count of
             ' lines to read. The line must therefore start with a number of at least 50, because
             ' 50 lines follow it.
-            StrmWr.WriteLine(StringTable.StringTable.LookupString(56908) & Ui.AppServices.Application.Info.Version.Major & StringTable.StringTable.LookupString(40474) & Ui.AppServices.Application.Info.Version.Minor)
+            StrmWr.WriteLine(StringTable.StringTable.LookupString(56908) & My.Application.Info.Version.Major & StringTable.StringTable.LookupString(40474) & My.Application.Info.Version.Minor)
 
             ' These are declared outside the loop. A row whose alignment matches none of the three
             ' cases writes the previous row's text, or an empty string for row 1.

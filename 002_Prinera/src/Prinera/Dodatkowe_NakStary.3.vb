@@ -16,7 +16,7 @@ Partial Public Class Dodatkowe_NakStary
     Private Sub BrowseButton_Click(d As Object, e As EventArgs) Handles Button_O0.Click, Button_O9.Click, Button_O8.Click, Button_O7.Click, Button_O6.Click, Button_O5.Click, Button_O4.Click, Button_O3.Click, Button_O2.Click, Button_O1.Click
         If OpenFileDialog1.ShowDialog() = System.Windows.Forms.DialogResult.OK Then
             _statusText = OpenFileDialog1.FileName
-            _statusText = AppState2.ImpositionState.ConvertSourceToPdf(OpenFileDialog1.FileName, 1)
+            _statusText = App.Geometry.ImpositionState.ConvertSourceToPdf(OpenFileDialog1.FileName, 1)
             If _statusText = "" Then
                 Enabled = True
             Else
@@ -25,10 +25,10 @@ Partial Public Class Dodatkowe_NakStary
                 FirstPageInputs(Microsoft.VisualBasic.Right(CStr(d.Name), 1)).Enabled = True
                 ' MaxValue is set before Value so the page count is not clamped by the old limit.
                 ' For a 12-page file the first page starts at 12 and From starts at 1.
-                FirstPageInputs(Microsoft.VisualBasic.Right(CStr(d.Name), 1)).MaxValue = AppState2.ImpositionState.SourcePageCountText
-                FirstPageInputs(Microsoft.VisualBasic.Right(CStr(d.Name), 1)).Value = AppState2.ImpositionState.SourcePageCountText
+                FirstPageInputs(Microsoft.VisualBasic.Right(CStr(d.Name), 1)).MaxValue = App.Geometry.ImpositionState.SourcePageCountText
+                FirstPageInputs(Microsoft.VisualBasic.Right(CStr(d.Name), 1)).Value = App.Geometry.ImpositionState.SourcePageCountText
                 FromInputs(Microsoft.VisualBasic.Right(CStr(d.Name), 1)).Enabled = True
-                FromInputs(Microsoft.VisualBasic.Right(CStr(d.Name), 1)).MaxValue = AppState2.ImpositionState.SourcePageCountText
+                FromInputs(Microsoft.VisualBasic.Right(CStr(d.Name), 1)).MaxValue = App.Geometry.ImpositionState.SourcePageCountText
                 FromInputs(Microsoft.VisualBasic.Right(CStr(d.Name), 1)).Value = 1
                 FileNameLabels(Microsoft.VisualBasic.Right(CStr(d.Name), 1)).Enabled = True
                 FileNameLabels(Microsoft.VisualBasic.Right(CStr(d.Name), 1)).Text = Path.GetFileName(_statusText)

@@ -166,12 +166,12 @@ Partial Public Class Dodatkowe_Nakladacz
         ' The save dialog is seeded with the name and folder of the first loaded file. It is
         ' cleared first so that, with no file loaded, no earlier name is proposed.
         Dim i As Int32 = 0
-        Ui.AppServices.Forms.Form_Glowna.SaveFileDialog1.FileName = "" ' Trick
+        My.Forms.Form_Glowna.SaveFileDialog1.FileName = "" ' Trick
         For i = 0 To 8
             If (FilePaths(i) <> Nothing) Then
-                Ui.AppServices.Forms.Form_Glowna.SaveFileDialog1.FileName = Path.GetFileName(FilePaths(i))
-                Ui.AppServices.Forms.Form_Glowna.SaveFileDialog1.InitialDirectory = Path.GetDirectoryName(FilePaths(i))
-                Ui.AppServices.Forms.Form_Glowna.SaveFileDialog1.OverwritePrompt = False
+                My.Forms.Form_Glowna.SaveFileDialog1.FileName = Path.GetFileName(FilePaths(i))
+                My.Forms.Form_Glowna.SaveFileDialog1.InitialDirectory = Path.GetDirectoryName(FilePaths(i))
+                My.Forms.Form_Glowna.SaveFileDialog1.OverwritePrompt = False
                 Exit For
             End If
         Next
@@ -206,7 +206,7 @@ Partial Public Class Dodatkowe_Nakladacz
         '--------Sprawdzanie tego samego rozmiaru wszystkich stron------------------------------------------------
 
         ' Define Writer Stream for PDF files
-        If Ui.AppServices.Forms.Form_Glowna.SaveFileDialog1.ShowDialog() = Windows.Forms.DialogResult.OK Then
+        If My.Forms.Form_Glowna.SaveFileDialog1.ShowDialog() = Windows.Forms.DialogResult.OK Then
             ' Each source file is opened once and pages are imported from it for every output
             ' page. Empty slots stay Nothing and are never read, because their PageMap row is all
             ' zero.
@@ -250,7 +250,7 @@ Partial Public Class Dodatkowe_Nakladacz
 
             'sprawdzam nazwę plik
 
-            Dim nazwa_pliku_wyjsciowego As String = Ui.AppServices.Forms.Form_Glowna.SaveFileDialog1.FileName
+            Dim nazwa_pliku_wyjsciowego As String = My.Forms.Form_Glowna.SaveFileDialog1.FileName
             SettingsExport.SettingsExporter.OutputFileSuffix = ".NAKL"
 
 

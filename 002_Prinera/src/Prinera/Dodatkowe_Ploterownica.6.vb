@@ -272,27 +272,27 @@ Partial Public Class Dodatkowe_Ploterownica
             outputFile.Creator = SettingsExport.SettingsExporter.CreatorName
 
             ' Each empty field in the options form falls back to the input file name.
-            If Ui.AppServices.Forms.Form_Opcje.TextBoxX_Autor.Text <> "" Then
-                outputFile.Author = Ui.AppServices.Forms.Form_Opcje.TextBoxX_Autor.Text
+            If My.Forms.Form_Opcje.TextBoxX_Autor.Text <> "" Then
+                outputFile.Author = My.Forms.Form_Opcje.TextBoxX_Autor.Text
 
             Else
                 outputFile.Author = System.IO.Path.GetFileName(Plik)
             End If
 
-            If Ui.AppServices.Forms.Form_Opcje.TextBoxX_Tytul.Text <> "" Then
-                outputFile.Title = Ui.AppServices.Forms.Form_Opcje.TextBoxX_Tytul.Text
+            If My.Forms.Form_Opcje.TextBoxX_Tytul.Text <> "" Then
+                outputFile.Title = My.Forms.Form_Opcje.TextBoxX_Tytul.Text
             Else
                 outputFile.Title = System.IO.Path.GetFileName(Plik)
             End If
 
-            If Ui.AppServices.Forms.Form_Opcje.TextBoxX_Temat.Text <> "" Then
-                outputFile.Subject = Ui.AppServices.Forms.Form_Opcje.TextBoxX_Temat.Text
+            If My.Forms.Form_Opcje.TextBoxX_Temat.Text <> "" Then
+                outputFile.Subject = My.Forms.Form_Opcje.TextBoxX_Temat.Text
             Else
                 outputFile.Subject = System.IO.Path.GetFileName(Plik)
             End If
 
-            If Ui.AppServices.Forms.Form_Opcje.TextBoxX_Keywords.Text <> "" Then
-                outputFile.Keywords = Ui.AppServices.Forms.Form_Opcje.TextBoxX_Keywords.Text
+            If My.Forms.Form_Opcje.TextBoxX_Keywords.Text <> "" Then
+                outputFile.Keywords = My.Forms.Form_Opcje.TextBoxX_Keywords.Text
             Else
                 outputFile.Keywords = System.IO.Path.GetFileName(Plik)
             End If
@@ -300,7 +300,7 @@ Partial Public Class Dodatkowe_Ploterownica
             If Not App.Geometry.ImpositionState.IsOutputFileLocked Then
                 If ReadBool(StringTable.StringTable.LookupString(64580)) = True Then
                     Try
-                        If Ui.AppServices.Forms.Form_Opcje.SB_Linearyzacja.Value = True Then
+                        If My.Forms.Form_Opcje.SB_Linearyzacja.Value = True Then
                             outputFile.PdfFormat = CType(2, PdfFormat)
                         End If
 
@@ -311,7 +311,7 @@ Partial Public Class Dodatkowe_Ploterownica
                         Dim opts2 As New ceTe.DynamicPDF.DocumentOptimization(False)
                         outputFile.Optimization = opts2
                         Try
-                            If Ui.AppServices.Forms.Form_Opcje.SB_Linearyzacja.Value = True Then
+                            If My.Forms.Form_Opcje.SB_Linearyzacja.Value = True Then
                                 outputFile.PdfFormat = CType(2, PdfFormat)
                             End If
 
@@ -322,7 +322,7 @@ Partial Public Class Dodatkowe_Ploterownica
                     End Try
                 Else
                     Try
-                        If Ui.AppServices.Forms.Form_Opcje.SB_Linearyzacja.Value = True Then
+                        If My.Forms.Form_Opcje.SB_Linearyzacja.Value = True Then
                             outputFile.PdfFormat = CType(2, PdfFormat)
                         End If
 

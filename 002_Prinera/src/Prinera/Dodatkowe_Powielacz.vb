@@ -2,7 +2,6 @@ Imports ceTe.DynamicPDF.Merger
 Imports System.Windows
 Imports SettingsExport
 Imports App.Geometry
-Imports Ui
 Namespace Prinera
 Public Class Dodatkowe_Powielacz
     Private N As Integer = 0
@@ -186,17 +185,17 @@ Public Class Dodatkowe_Powielacz
     End Sub
     Private Sub ChB_Optymalizacja_ValueChanged(ByVal d As Object, ByVal e As System.EventArgs) Handles ChB_Optymalizacja.ValueChanged
         If ChB_Optymalizacja.Value Then
-            If AppServices.Forms.Form_Glowna.Komunikat_sb_Optymalizacja Then
+            If My.Forms.Form_Glowna.Komunikat_sb_Optymalizacja Then
                 If SettingsExporter.ShowMessageDialog(My.Resources.ResourceStrings.txtKomunikatOptymalizacjaON, My.Resources.ResourceStrings.txtOstrzezenie, "", "", "", "?"c, True) = 2 Then
                     ' In either answer, ticking the checkbox stops this warning from showing
                     ' again.
-                    If AppServices.Forms.DialogForm.ChB_NiePokazujKomunikatu.Checked Then
-                        AppServices.Forms.Form_Glowna.Komunikat_sb_Optymalizacja = False
+                    If My.Forms.DialogForm.ChB_NiePokazujKomunikatu.Checked Then
+                        My.Forms.Form_Glowna.Komunikat_sb_Optymalizacja = False
                         Exit Sub
                     End If
                 Else
-                    If AppServices.Forms.DialogForm.ChB_NiePokazujKomunikatu.Checked Then
-                        AppServices.Forms.Form_Glowna.Komunikat_sb_Optymalizacja = False
+                    If My.Forms.DialogForm.ChB_NiePokazujKomunikatu.Checked Then
+                        My.Forms.Form_Glowna.Komunikat_sb_Optymalizacja = False
                     End If
                 End If
             End If

@@ -151,11 +151,11 @@ Partial Public Class Dodatkowe_Renumerator
             ' The output goes to the source's folder with the suffix inserted before ".pdf". For
             ' example, C:\jobs\book.pdf becomes C:\jobs\book, then the suffix, then .pdf.
             Dim NazwaPliku_DodatkoweRenumerowanie As String = IO.Path.GetDirectoryName(SourceFilePath) & "\" & IO.Path.GetFileNameWithoutExtension(SourceFilePath) & SettingsExport.SettingsExporter.OutputFileSuffix & ".pdf"
-            Ui.AppServices.Forms.Form_PasekWykonajPloterownica.ProgressBarPlikow.Maximum = CInt(nud_Filepage.Maximum)
-            Ui.AppServices.Forms.Form_PasekWykonajPloterownica.LabelX1.Text = ""
-            Ui.AppServices.Forms.Form_PasekWykonajPloterownica.ProgressBarPlikow.Text = ""
-            Ui.AppServices.Forms.Form_PasekWykonajPloterownica.ProgressBarPlikow.Value = 0
-            Ui.AppServices.Forms.Form_PasekWykonajPloterownica.Show()
+            My.Forms.Form_PasekWykonajPloterownica.ProgressBarPlikow.Maximum = CInt(nud_Filepage.Maximum)
+            My.Forms.Form_PasekWykonajPloterownica.LabelX1.Text = ""
+            My.Forms.Form_PasekWykonajPloterownica.ProgressBarPlikow.Text = ""
+            My.Forms.Form_PasekWykonajPloterownica.ProgressBarPlikow.Value = 0
+            My.Forms.Form_PasekWykonajPloterownica.Show()
             Dim documencik_DodatkowejRenumeracji As New ceTe.DynamicPDF.Document
             Me.Cursor = Cursors.WaitCursor
             Dim CounterPrint As Integer = 0
@@ -169,11 +169,11 @@ Partial Public Class Dodatkowe_Renumerator
             ' LabelEnabledPages directly, so both arrays need at least that many elements plus
             ' index 0.
             For CounterPrint = 1 To CInt(nud_Filepage.Maximum)
-                Ui.AppServices.Forms.Form_PasekWykonajPloterownica.ProgressBarPlikow.Value = CounterPrint
+                My.Forms.Form_PasekWykonajPloterownica.ProgressBarPlikow.Value = CounterPrint
                 ' Percentage of pages done. For example, page 3 of 12 gives 25%.
-                Ui.AppServices.Forms.Form_PasekWykonajPloterownica.LabelX1.Text = CInt(Ui.AppServices.Forms.Form_PasekWykonajPloterownica.ProgressBarPlikow.Value / Ui.AppServices.Forms.Form_PasekWykonajPloterownica.ProgressBarPlikow.Maximum * 100) & "%"
-                Ui.AppServices.Forms.Form_PasekWykonajPloterownica.ProgressBarPlikow.Text = My.Resources.ResourceStrings.txtStrona & " " & CStr(Ui.AppServices.Forms.Form_PasekWykonajPloterownica.ProgressBarPlikow.Value) & " / " & CStr(Ui.AppServices.Forms.Form_PasekWykonajPloterownica.ProgressBarPlikow.Maximum) & ", " + My.Resources.ResourceStrings.txtESC & ""
-                Ui.AppServices.Forms.Form_PasekWykonajPloterownica.Refresh()
+                My.Forms.Form_PasekWykonajPloterownica.LabelX1.Text = CInt(My.Forms.Form_PasekWykonajPloterownica.ProgressBarPlikow.Value / My.Forms.Form_PasekWykonajPloterownica.ProgressBarPlikow.Maximum * 100) & "%"
+                My.Forms.Form_PasekWykonajPloterownica.ProgressBarPlikow.Text = My.Resources.ResourceStrings.txtStrona & " " & CStr(My.Forms.Form_PasekWykonajPloterownica.ProgressBarPlikow.Value) & " / " & CStr(My.Forms.Form_PasekWykonajPloterownica.ProgressBarPlikow.Maximum) & ", " + My.Resources.ResourceStrings.txtESC & ""
+                My.Forms.Form_PasekWykonajPloterownica.Refresh()
 
                 ' Every output page takes its size from the crop box of the last measured page.
                 ' The measure call below uses the page chosen in nud_Filepage, not CounterPrint,
@@ -256,7 +256,7 @@ Partial Public Class Dodatkowe_Renumerator
             Process.Start(IO.Path.GetDirectoryName(NazwaPliku_DodatkoweRenumerowanie))
             Process.Start(NazwaPliku_DodatkoweRenumerowanie)
             Me.Cursor = Cursors.Default
-            Ui.AppServices.Forms.Form_PasekWykonajPloterownica.Close()
+            My.Forms.Form_PasekWykonajPloterownica.Close()
         End If
 
         Me.Refresh()

@@ -5,7 +5,6 @@ Imports System.Drawing
 Imports O2S.Components.PDFView4NET
 Imports App.Geometry
 Imports SettingsExport
-Imports Ui
 
 Namespace Prinera
 Partial Public Class Dodatkowe_Renumerator
@@ -204,14 +203,14 @@ Partial Public Class Dodatkowe_Renumerator
 
         ' The warning appears only when optimisation is switched on and the main form still allows
         ' the message.
-        If ChB_Optymalizacja.Value AndAlso AppServices.Forms.Form_Glowna.Komunikat_sb_Optymalizacja Then
+        If ChB_Optymalizacja.Value AndAlso My.Forms.Form_Glowna.Komunikat_sb_Optymalizacja Then
             ' Whichever button closes the dialog, a ticked "don't show" box turns the warning off
             ' for later.
             Select Case SettingsExporter.ShowMessageDialog(My.Resources.ResourceStrings.txtKomunikatOptymalizacjaON, My.Resources.ResourceStrings.txtOstrzezenie, "", "", "", "?"c, True)
                 Case 2
-                    If AppServices.Forms.DialogForm.ChB_NiePokazujKomunikatu.Checked Then AppServices.Forms.Form_Glowna.Komunikat_sb_Optymalizacja = False
+                    If My.Forms.DialogForm.ChB_NiePokazujKomunikatu.Checked Then My.Forms.Form_Glowna.Komunikat_sb_Optymalizacja = False
                 Case Else
-                    If AppServices.Forms.DialogForm.ChB_NiePokazujKomunikatu.Checked Then AppServices.Forms.Form_Glowna.Komunikat_sb_Optymalizacja = False
+                    If My.Forms.DialogForm.ChB_NiePokazujKomunikatu.Checked Then My.Forms.Form_Glowna.Komunikat_sb_Optymalizacja = False
             End Select
         End If
     End Sub

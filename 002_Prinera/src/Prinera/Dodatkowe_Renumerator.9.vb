@@ -21,7 +21,7 @@ Partial Public Class Dodatkowe_Renumerator
         Try
             Cursor.Current = Cursors.WaitCursor
             writer.WriteLine(StringTable.StringTable.LookupString(53046))
-            writer.WriteLine(StringTable.StringTable.LookupString(53328) & Ui.AppServices.Application.Info.Version.Major & StringTable.StringTable.LookupString(40474) & Ui.AppServices.Application.Info.Version.Minor)
+            writer.WriteLine(StringTable.StringTable.LookupString(53328) & My.Application.Info.Version.Major & StringTable.StringTable.LookupString(40474) & My.Application.Info.Version.Minor)
             writer.WriteLine(StringTable.StringTable.LookupString(53362))
             writer.WriteLine(StringTable.StringTable.LookupString(53374))
             writer.WriteLine(StringTable.StringTable.LookupString(53422))

@@ -410,16 +410,16 @@ Public Class Dodatkowe_Rozcinacz_RW
     Private Sub ChB_Optymalizacja_ValueChanged(sender As Object, e As EventArgs) Handles ChB_Optymalizacja.ValueChanged
 
         If ChB_Optymalizacja.Value = True Then
-            If Ui.AppServices.Forms.Form_Glowna.Komunikat_sb_Optymalizacja = True Then
+            If My.Forms.Form_Glowna.Komunikat_sb_Optymalizacja = True Then
                 ' Either answer turns off later warnings when the dialog's do-not-show box is
                 ' ticked; the switch stays on in both cases.
                 If SettingsExporter.ShowMessageDialog(My.Resources.ResourceStrings.txtKomunikatOptymalizacjaON, My.Resources.ResourceStrings.txtOstrzezenie, "", "", My.Resources.ResourceStrings.txtOK, "?"c, True) = 2 Then
-                    If Ui.AppServices.Forms.DialogForm.ChB_NiePokazujKomunikatu.Checked = True Then
-                        Ui.AppServices.Forms.Form_Glowna.Komunikat_sb_Optymalizacja = False
+                    If My.Forms.DialogForm.ChB_NiePokazujKomunikatu.Checked = True Then
+                        My.Forms.Form_Glowna.Komunikat_sb_Optymalizacja = False
                     End If
                 Else
-                    If Ui.AppServices.Forms.DialogForm.ChB_NiePokazujKomunikatu.Checked = True Then
-                        Ui.AppServices.Forms.Form_Glowna.Komunikat_sb_Optymalizacja = False
+                    If My.Forms.DialogForm.ChB_NiePokazujKomunikatu.Checked = True Then
+                        My.Forms.Form_Glowna.Komunikat_sb_Optymalizacja = False
                     End If
                 End If
             End If

@@ -4,7 +4,6 @@ Imports DevComponents.DotNetBar
 Imports ceTe.DynamicPDF
 Imports SettingsExport
 Imports App.Geometry
-Imports Ui
 
 
 Namespace Prinera
@@ -215,7 +214,7 @@ Partial Public Class Dodatkowe_Spadododawacz_OK
             Exit Sub
         End Try
         ' A failed save returns Cancel, so the caller does not pick up the temporary file.
-        If Not SettingsExporter.SaveDocument(plik2, SettingsExporter.LastError, AppServices.Forms.Form_Glowna.ChB_Optymalizacja.Value) Then
+        If Not SettingsExporter.SaveDocument(plik2, SettingsExporter.LastError, My.Forms.Form_Glowna.ChB_Optymalizacja.Value) Then
             Me.DialogResult = DialogResult.Cancel
 
         Else

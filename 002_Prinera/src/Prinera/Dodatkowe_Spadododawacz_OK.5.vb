@@ -129,19 +129,19 @@ Partial Class Dodatkowe_Spadododawacz_OK
     Private Sub ShowOptimizationWarning(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ChB_Optymalizacja.ValueChanged
         ' The warning appears only when the switch is turned on and the main form still allows
         ' this message.
-        If ChB_Optymalizacja.Value = True AndAlso Ui.AppServices.Forms.Form_Glowna.Komunikat_sb_Optymalizacja = True Then
+        If ChB_Optymalizacja.Value = True AndAlso My.Forms.Form_Glowna.Komunikat_sb_Optymalizacja = True Then
 
             If SettingsExport.SettingsExporter.ShowMessageDialog(My.Resources.ResourceStrings.txtKomunikatOptymalizacjaON, My.Resources.ResourceStrings.txtOstrzezenie, "", "", StringResources.StringTable.LookupString(40466), "?"c, True) = MsgBoxResult.Cancel Then
                 ' If the suppress box is ticked, this warning is turned off for later changes,
                 ' whether the user confirms or cancels.
-                If Ui.AppServices.Forms.DialogForm.ChB_NiePokazujKomunikatu.Checked = True Then
-                    Ui.AppServices.Forms.Form_Glowna.Komunikat_sb_Optymalizacja = False
+                If My.Forms.DialogForm.ChB_NiePokazujKomunikatu.Checked = True Then
+                    My.Forms.Form_Glowna.Komunikat_sb_Optymalizacja = False
                 Else
                     Exit Sub
                 End If
             Else
-                If Ui.AppServices.Forms.DialogForm.ChB_NiePokazujKomunikatu.Checked = True Then
-                    Ui.AppServices.Forms.Form_Glowna.Komunikat_sb_Optymalizacja = False
+                If My.Forms.DialogForm.ChB_NiePokazujKomunikatu.Checked = True Then
+                    My.Forms.Form_Glowna.Komunikat_sb_Optymalizacja = False
                 End If
             End If
         End If

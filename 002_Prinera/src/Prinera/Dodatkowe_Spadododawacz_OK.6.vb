@@ -449,8 +449,8 @@ NUD_SWL.ValueChanged, NUD_SWP.ValueChanged
         If FirstExpandablePanel.Expanded = True Then
             ' An expanded panel's body takes the main form's switch colour. A collapsed one takes
             ' its own title colours.
-            FirstExpandablePanel.Style.BackColor1.Color = Ui.AppServices.Forms.Form_Glowna.SB_PytajONazwe2.OnBackColor
-            FirstExpandablePanel.Style.BackColor2.Color = Ui.AppServices.Forms.Form_Glowna.SB_PytajONazwe2.OnBackColor
+            FirstExpandablePanel.Style.BackColor1.Color = My.Forms.Form_Glowna.SB_PytajONazwe2.OnBackColor
+            FirstExpandablePanel.Style.BackColor2.Color = My.Forms.Form_Glowna.SB_PytajONazwe2.OnBackColor
         Else
             FirstExpandablePanel.Style.BackColor1.Color = FirstExpandablePanel.TitleStyle.BackColor1.Color
             FirstExpandablePanel.Style.BackColor2.Color = FirstExpandablePanel.TitleStyle.BackColor2.Color
@@ -470,8 +470,8 @@ NUD_SWL.ValueChanged, NUD_SWP.ValueChanged
         End If
 
         If SecondExpandablePanel.Expanded = True Then
-            SecondExpandablePanel.Style.BackColor1.Color = Ui.AppServices.Forms.Form_Glowna.SB_PytajONazwe2.OnBackColor
-            SecondExpandablePanel.Style.BackColor2.Color = Ui.AppServices.Forms.Form_Glowna.SB_PytajONazwe2.OnBackColor
+            SecondExpandablePanel.Style.BackColor1.Color = My.Forms.Form_Glowna.SB_PytajONazwe2.OnBackColor
+            SecondExpandablePanel.Style.BackColor2.Color = My.Forms.Form_Glowna.SB_PytajONazwe2.OnBackColor
         Else
             SecondExpandablePanel.Style.BackColor1.Color = SecondExpandablePanel.TitleStyle.BackColor1.Color
             SecondExpandablePanel.Style.BackColor2.Color = SecondExpandablePanel.TitleStyle.BackColor2.Color

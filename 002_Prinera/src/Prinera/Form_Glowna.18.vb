@@ -1,7 +1,6 @@
 Imports System.IO
 Imports App.Geometry
 Imports SettingsExport
-Imports Ui
 
 
 Namespace Prinera
@@ -126,7 +125,7 @@ Partial Public Class Form_Glowna
                             Case 1
                                 ' The checkbox is read after the dialog closes, and the answer is
                                 ' remembered only when it is ticked.
-                                If AppServices.Forms.DialogForm.ChB_NiePokazujKomunikatu.Checked Then Komunikat_ObrotyWPDF = 1
+                                If My.Forms.DialogForm.ChB_NiePokazujKomunikatu.Checked Then Komunikat_ObrotyWPDF = 1
                                 ' A rotated page is taken from PendingFilePath and measured as
                                 ' page 1 of that file. For this reason column 1 is 1 rather than
                                 ' licznik.
@@ -155,7 +154,7 @@ Partial Public Class Form_Glowna
                                 End If
 
                             Case 2
-                                If AppServices.Forms.DialogForm.ChB_NiePokazujKomunikatu.Checked Then Komunikat_ObrotyWPDF = 2
+                                If My.Forms.DialogForm.ChB_NiePokazujKomunikatu.Checked Then Komunikat_ObrotyWPDF = 2
                                 SettingsExporter.TryMeasureDocumentPage(MergedDoc, licznik, False)
                                 tabela.Rows.Insert(od_wiersza + licznik, 1) ' Uzupełniamy pustą liniję      
                                 ' Keep: the page stays in the source file, so column 1 is its page
@@ -166,7 +165,7 @@ Partial Public Class Form_Glowna
                                 tabela.Item(1, od_wiersza + licznik).Value = licznik
 
                             Case 3
-                                If AppServices.Forms.DialogForm.ChB_NiePokazujKomunikatu.Checked Then Komunikat_ObrotyWPDF = 3
+                                If My.Forms.DialogForm.ChB_NiePokazujKomunikatu.Checked Then Komunikat_ObrotyWPDF = 3
                                 ImpositionState.IsBleedEnabled = True
                                 Me.Enabled = True
                                 Label_nazwa.Text = ""

@@ -17,7 +17,6 @@ Imports O2S.Components.PDFView4NET.Security
 Imports DevComponents.DotNetBar.Rendering
 Imports SettingsExport
 Imports App.Geometry
-Imports Ui
 
 Namespace Prinera
 Partial Public Class Form_Glowna
@@ -288,13 +287,13 @@ Partial Public Class Form_Glowna
         ' flag, and the warning is not shown again.
         If Komunikat_ZastepowaniePlikow Then
             SettingsExporter.ShowMessageDialog(My.Resources.ResourceStrings.txtZamianaPliku, My.Resources.ResourceStrings.txtOstrzezenie, StringTable.LookupString(40466), "", "", "i"c, True)
-            Komunikat_ZastepowaniePlikow = Not AppServices.Forms.DialogForm.ChB_NiePokazujKomunikatu.Checked
+            Komunikat_ZastepowaniePlikow = Not My.Forms.DialogForm.ChB_NiePokazujKomunikatu.Checked
         End If
 
-        If AppServices.Forms.Form_DodajPlik.OpenFileDialog2.ShowDialog() = System.Windows.Forms.DialogResult.OK Then
+        If My.Forms.Form_DodajPlik.OpenFileDialog2.ShowDialog() = System.Windows.Forms.DialogResult.OK Then
 
 
-            ImpositionState.ExportFormat = AppServices.Forms.Form_DodajPlik.OpenFileDialog2.FileName
+            ImpositionState.ExportFormat = My.Forms.Form_DodajPlik.OpenFileDialog2.FileName
             ' The old path and page number are taken from the current row. The rows that get
             ' rewritten are the selected ones in Edytuj_wiersz.
             ImpositionState.ExportPath = tabela.Item(6, tabela.CurrentRow.Index).Value
@@ -337,16 +336,16 @@ Partial Public Class Form_Glowna
     Public Sub Edytuj_wiersz()
 
         ' The dialog is modal, and its OK result decides whether any row changes.
-        AppServices.Forms.Form_DodajPlik.ShowDialog()
+        My.Forms.Form_DodajPlik.ShowDialog()
 
         Cursor.Current = System.Windows.Forms.Cursors.Default
 
 
-        If AppServices.Forms.Form_DodajPlik.DialogResult = DialogResult.OK Then
+        If My.Forms.Form_DodajPlik.DialogResult = DialogResult.OK Then
 
             ' This measurement fills CurrentPage, PageRotation and the ImpositionState values that
             ' the loop below copies into each row.
-            SettingsExporter.TryMeasureFilePage(AppServices.Forms.Form_DodajPlik.Button_Open.Text, AppServices.Forms.Form_DodajPlik.NUD_Strona.Value, True)
+            SettingsExporter.TryMeasureFilePage(My.Forms.Form_DodajPlik.Button_Open.Text, My.Forms.Form_DodajPlik.NUD_Strona.Value, True)
 
             ' The new file is written into every selected row, not only the current row, so all of
             ' them get the same file, page and sizes.
@@ -354,8 +353,8 @@ Partial Public Class Form_Glowna
 
                 If tabela.Rows(i).Selected = True Then
 
-                    tabela.Item(1, i).Value = AppServices.Forms.Form_DodajPlik.NUD_Strona.Value
-                    tabela.Item(2, i).Value = System.IO.Path.GetFileName(AppServices.Forms.Form_DodajPlik.Button_Open.Text)
+                    tabela.Item(1, i).Value = My.Forms.Form_DodajPlik.NUD_Strona.Value
+                    tabela.Item(2, i).Value = System.IO.Path.GetFileName(My.Forms.Form_DodajPlik.Button_Open.Text)
 
                     ' At 90 or 270 degrees width and height swap. For example, a 210 x 297 page
                     ' rotated 90 is stored as 297 in column 7 and 210 in column 8.
@@ -379,7 +378,7 @@ Partial Public Class Form_Glowna
                     End If
 
                     tabela.Item(5, i).Value = ImpositionState.SourcePageCountText
-                    tabela.Item(6, i).Value = AppServices.Forms.Form_DodajPlik.Button_Open.Text
+                    tabela.Item(6, i).Value = My.Forms.Form_DodajPlik.Button_Open.Text
 
                     If SettingsExporter.PageRotation = 0 Then
                         tabela.Item(12, i).Value = ImpositionState.CropMarkLength

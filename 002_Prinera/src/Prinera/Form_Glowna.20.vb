@@ -6,7 +6,6 @@ Imports My.Resources
 Imports DevComponents.Editors
 Imports App.Geometry
 Imports SettingsExport
-Imports Ui
 
 Namespace Prinera
 Partial Public Class Form_Glowna
@@ -20,7 +19,7 @@ Partial Public Class Form_Glowna
 			' dialog is confirmed or canceled.
 			ImpositionState.IsDoubleSidedOutput = False
 
-			If AppServices.Forms.Form_Koryguj.ShowDialog <> DialogResult.Cancel Then
+			If My.Forms.Form_Koryguj.ShowDialog <> DialogResult.Cancel Then
 				ImpositionState.IsDoubleSidedOutput = True
 
 				If SettingsExporter.ActiveSourceTab = StringTable.StringTable.LookupString(71346) Then
@@ -38,7 +37,7 @@ Partial Public Class Form_Glowna
 
 	Private Sub OnInitialLayoutClick(d As Object, e As EventArgs) Handles Item_ObliczIloscUzytkow.Click
 
-		AppServices.Forms.Form_RozmiescWstepnie.ShowDialog()
+		My.Forms.Form_RozmiescWstepnie.ShowDialog()
 
 	End Sub
 

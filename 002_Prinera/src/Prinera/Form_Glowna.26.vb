@@ -91,7 +91,7 @@ Namespace Prinera
             ' The file list's scroll position is saved before the run. DockGridAndRestoreScroll
             ' puts it back only when the run finishes without interruption.
             SettingsExporter.SavedScrollIndex = DGW_ListaPlikowI.FirstDisplayedScrollingRowIndex
-            Ui.AppServices.Forms.Form_PasekWykonaj.GenerujSkladkeCzastkowa(0)
+            My.Forms.Form_PasekWykonaj.GenerujSkladkeCzastkowa(0)
             ' IsRotated is what Escape sets in OnMainFormKeyDown. Here it means the run was
             ' interrupted, so the warning is shown and the scroll restore and cursor reset are
             ' skipped.
@@ -111,7 +111,7 @@ Namespace Prinera
             ImpositionState.StartPageOffset = 1
             ImpositionState.IsSplitPages = True
             SettingsExporter.SavedScrollIndex = DGW_ListaPlikowI.FirstDisplayedScrollingRowIndex
-            Ui.AppServices.Forms.Form_PasekWykonaj.GenerujSkladkeCzastkowa(1)
+            My.Forms.Form_PasekWykonaj.GenerujSkladkeCzastkowa(1)
             If ImpositionState.IsRotated Then
                 SettingsExporter.ShowMessageDialog(My.Resources.ResourceStrings.txtPrzerwanie_czastkowej, My.Resources.ResourceStrings.txtOstrzezenie, StringTable.StringTable.LookupString(40466), "", "", "?"c, False)
                 ImpositionState.IsSplitPages = False
@@ -126,7 +126,7 @@ Namespace Prinera
             ImpositionState.StartPageOffset = 2
             ImpositionState.IsSplitPages = True
             SettingsExporter.SavedScrollIndex = DGW_ListaPlikowI.FirstDisplayedScrollingRowIndex
-            Ui.AppServices.Forms.Form_PasekWykonaj.GenerujSkladkeCzastkowa(2)
+            My.Forms.Form_PasekWykonaj.GenerujSkladkeCzastkowa(2)
             If ImpositionState.IsRotated Then
                 SettingsExporter.ShowMessageDialog(My.Resources.ResourceStrings.txtPrzerwanie_czastkowej, My.Resources.ResourceStrings.txtOstrzezenie, StringTable.StringTable.LookupString(40466), "", "", "?"c, False)
                 ImpositionState.IsSplitPages = False
@@ -146,22 +146,22 @@ Namespace Prinera
             If e.Control And e.KeyCode = Keys.D0 Then
                 ImpositionState.StartPageOffset = 0
                 ImpositionState.IsSplitPages = True
-                Ui.AppServices.Forms.Form_PasekWykonaj.GENERUJ_ARKUSZE_IMPOZYCYJNE(False)
-                Ui.AppServices.Forms.Form_PasekWykonaj.Dispose()
+                My.Forms.Form_PasekWykonaj.GENERUJ_ARKUSZE_IMPOZYCYJNE(False)
+                My.Forms.Form_PasekWykonaj.Dispose()
                 Cursor.Current = Cursors.Default
             End If
             If e.Control And e.KeyCode = Keys.D1 Then
                 ImpositionState.StartPageOffset = 1
                 ImpositionState.IsSplitPages = True
-                Ui.AppServices.Forms.Form_PasekWykonaj.GENERUJ_ARKUSZE_IMPOZYCYJNE(False)
-                Ui.AppServices.Forms.Form_PasekWykonaj.Dispose()
+                My.Forms.Form_PasekWykonaj.GENERUJ_ARKUSZE_IMPOZYCYJNE(False)
+                My.Forms.Form_PasekWykonaj.Dispose()
                 Cursor.Current = Cursors.Default
             End If
             If e.Control And e.KeyCode = Keys.D2 Then
                 ImpositionState.StartPageOffset = 2
                 ImpositionState.IsSplitPages = True
-                Ui.AppServices.Forms.Form_PasekWykonaj.GENERUJ_ARKUSZE_IMPOZYCYJNE(False)
-                Ui.AppServices.Forms.Form_PasekWykonaj.Dispose()
+                My.Forms.Form_PasekWykonaj.GENERUJ_ARKUSZE_IMPOZYCYJNE(False)
+                My.Forms.Form_PasekWykonaj.Dispose()
                 Cursor.Current = Cursors.Default
             End If
             ' F2, F3, F4, F9 and Shift only ever set their SheetData flags to True in this

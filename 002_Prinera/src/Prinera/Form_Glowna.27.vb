@@ -1,7 +1,6 @@
 Imports App.Geometry
 Imports Imposition
 Imports SettingsExport
-Imports Ui
 
 Namespace Prinera
 Partial Public Class Form_Glowna
@@ -417,7 +416,7 @@ Partial Public Class Form_Glowna
 
     Private Sub ButtonItem_Koryguj_Click(sender As Object, e As EventArgs) Handles KorygujToolStripMenuItem.Click
 
-        If AppServices.Forms.Form_Koryguj.ShowDialog() = DialogResult.OK Then
+        If My.Forms.Form_Koryguj.ShowDialog() = DialogResult.OK Then
             ' Accepting the correction dialog turns on double-sided output, and the imposition for
             ' the active tab is rebuilt.
             ImpositionState.IsDoubleSidedOutput = True
@@ -449,7 +448,7 @@ Partial Public Class Form_Glowna
 
         ' The "apply to all" switch of the bitmap conversion dialog is cleared, so a choice made
         ' in an earlier load does not carry into this one.
-        AppServices.Forms.Form_KonwersjaBitmap.SB_ZastosujDlaWszystkich.Value = False
+        My.Forms.Form_KonwersjaBitmap.SB_ZastosujDlaWszystkich.Value = False
 
         SettingsExporter.OpenPdfFiles()
         ' The ribbon is enabled once files have been opened.

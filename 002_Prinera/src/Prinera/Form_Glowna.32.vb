@@ -367,10 +367,10 @@ Partial Public Class Form_Glowna
 #End Region
 
     Private Sub StartNewImpositionWizard(ByVal d As Object, ByVal e As System.EventArgs) Handles Kreator_Start.Click
-        Ui.AppServices.Forms.Form_WyborKreatora.ShowDialog()
+        My.Forms.Form_WyborKreatora.ShowDialog()
         ' DialogResult is read from the form after the modal dialog closes. A result other than OK
         ' or Cancel changes nothing.
-        If Ui.AppServices.Forms.Form_WyborKreatora.DialogResult = Windows.Forms.DialogResult.OK Then
+        If My.Forms.Form_WyborKreatora.DialogResult = Windows.Forms.DialogResult.OK Then
             KeyHandling.SheetData.Typ = App.Geometry.ImpositionState.ActiveSheetIndex
             ' The sheet count comes from the grid's columns, not its rows.
             KeyHandling.SheetData.ArkuszyDoWykonania = DGW_Arkusze.ColumnCount
@@ -382,7 +382,7 @@ Partial Public Class Form_Glowna
             ButtonX3_WykonajImpozycje_I.Enabled = False
             Rysuj_ctp(True)
         End If
-        If Ui.AppServices.Forms.Form_WyborKreatora.DialogResult = Windows.Forms.DialogResult.Cancel Then
+        If My.Forms.Form_WyborKreatora.DialogResult = Windows.Forms.DialogResult.Cancel Then
             ' Cancel leaves gripper single mode, so the side spacing handlers react to edits
             ' again. The layout is recalculated before the redraw so the preview matches.
             App.Geometry.ImpositionState.IsGripperSingleMode = False

@@ -340,7 +340,7 @@ Partial Public Class Form_Glowna
     ''' </summary>
     Private Sub SaveSettings(sender As Object, e As EventArgs) Handles ButtonItem_ZapiszUstawienia2.Click, ButtonItem_ZapiszUstawienia3.Click
 
-        Ui.AppServices.Forms.Form_PasekWykonaj.ZAPISZ_USTAWIENIA(ImpositionState.ExportFileSuffix, True)
+        My.Forms.Form_PasekWykonaj.ZAPISZ_USTAWIENIA(ImpositionState.ExportFileSuffix, True)
 
     End Sub
 End Class

@@ -50,27 +50,27 @@ Partial Public Class Form_Glowna
 
         ' Each marker switch is turned off and written to the current set, My.Settings.Zestaw, as
         ' False.
-        Ui.AppServices.Forms.Znaczniki_Netto.sb_NETTO.Value = False
+        My.Forms.Znaczniki_Netto.sb_NETTO.Value = False
         SettingsExport.SettingsExporter.SaveNettoSettingsFile(My.Settings.Zestaw, False)
-        Ui.AppServices.Forms.Znaczniki_Brutto.sb_BRUTTO.Value = False
+        My.Forms.Znaczniki_Brutto.sb_BRUTTO.Value = False
         SettingsExport.SettingsExporter.SaveBruttoSettingsFile(My.Settings.Zestaw, False)
-        Ui.AppServices.Forms.Znaczniki_Falcowanie.sb_FALCOWANIE.Value = False
+        My.Forms.Znaczniki_Falcowanie.sb_FALCOWANIE.Value = False
         SettingsExport.SettingsExporter.SaveFoldingSettings(My.Settings.Zestaw, False)
-        Ui.AppServices.Forms.Znaczniki_Marginesy.sb_MARGINESY.Value = False
+        My.Forms.Znaczniki_Marginesy.sb_MARGINESY.Value = False
         SettingsExport.SettingsExporter.SaveMarginSettingsFile(My.Settings.Zestaw, False)
-        Ui.AppServices.Forms.Znaczniki_Opis.sb_OPIS.Value = False
+        My.Forms.Znaczniki_Opis.sb_OPIS.Value = False
         SettingsExport.SettingsExporter.SaveSettings3(My.Settings.Zestaw, False)
-        Ui.AppServices.Forms.Znaczniki_Pasery.sb_PASERY.Value = False
+        My.Forms.Znaczniki_Pasery.sb_PASERY.Value = False
         SettingsExport.SettingsExporter.SavePaserSettings(My.Settings.Zestaw, False)
-        Ui.AppServices.Forms.Znaczniki_Paski.sb_PASKI.Value = False
+        My.Forms.Znaczniki_Paski.sb_PASKI.Value = False
         SettingsExport.SettingsExporter.SaveReductionSettings(My.Settings.Zestaw, False)
-        Ui.AppServices.Forms.Znaczniki_Redukcja.sb_REDUKCJA.Value = False
+        My.Forms.Znaczniki_Redukcja.sb_REDUKCJA.Value = False
         SettingsExport.SettingsExporter.SaveGeneralSettings(My.Settings.Zestaw, False)
-        Ui.AppServices.Forms.Znaczniki_Sygnatura.sb_SYGNATURA.Value = False
+        My.Forms.Znaczniki_Sygnatura.sb_SYGNATURA.Value = False
         SettingsExport.SettingsExporter.SaveSignatureSettings(My.Settings.Zestaw, False)
-        Ui.AppServices.Forms.Znaczniki_Wycinka.sb_WYCINKA.Value = False
+        My.Forms.Znaczniki_Wycinka.sb_WYCINKA.Value = False
         SettingsExport.SettingsExporter.SaveCutMarkSettings(My.Settings.Zestaw, False)
-        Ui.AppServices.Forms.Znaczniki_Crop.sb_CROP.Value = False
+        My.Forms.Znaczniki_Crop.sb_CROP.Value = False
         SettingsExport.SettingsExporter.SaveCropSettings(My.Settings.Zestaw, False)
 
         SettingsExport.SettingsExporter.RecalculateLabelLayout()
@@ -152,13 +152,13 @@ Partial Public Class Form_Glowna
     Private Sub ShowIncorrectOrderDialog(d As Object, e As EventArgs) Handles btn_PolozenieArkuszyNiepelnych.Click
         ' ShowDialog is modal, so the sheet layout refresh and renumbering run only after the
         ' dialog closes, whatever it returns.
-        Ui.AppServices.Forms.Form_KolejnoscNiepelnych.ShowDialog()
+        My.Forms.Form_KolejnoscNiepelnych.ShowDialog()
         SettingsExport.SettingsExporter.MarkUsedFiles()
 
         Przenumeruj()
     End Sub
     Private Sub ShowIncompleteContributionsDialog(d As Object, e As EventArgs) Handles btn_PolozenieSkladkiNiekompletnej.Click
-        Ui.AppServices.Forms.Form_NiepelneSkladki.ShowDialog()
+        My.Forms.Form_NiepelneSkladki.ShowDialog()
 
         SettingsExport.SettingsExporter.MarkUsedFiles()
 
@@ -170,7 +170,7 @@ Partial Public Class Form_Glowna
         If SettingsExport.SettingsExporter.ActiveSourceTab = My.Resources.ResourceStrings.txtSkladka Then
             ' Row by row: the outer loop walks PlateCopies and the inner loop walks columns.
             ' ZajmijUzytek always takes column first and row second.
-            If Ui.AppServices.Forms.Form_Opcje.SB_Wierszami.Value = True Then
+            If My.Forms.Form_Opcje.SB_Wierszami.Value = True Then
                 Try
                     For i = 1 To App.Geometry.ImpositionState.PlateCopies Step 1
                         For j = 1 To App.Geometry.ImpositionState.PlateColumnsCount Step 1
@@ -199,7 +199,7 @@ Partial Public Class Form_Glowna
             End If
             ' Column by column: the same slots are taken, but the loops are swapped so the order
             ' of placement changes.
-            If Ui.AppServices.Forms.Form_Opcje.SB_Wierszami.Value = False Then
+            If My.Forms.Form_Opcje.SB_Wierszami.Value = False Then
                 Try
                     For i = 1 To App.Geometry.ImpositionState.PlateColumnsCount Step 1
                         For j = 1 To App.Geometry.ImpositionState.PlateCopies Step 1

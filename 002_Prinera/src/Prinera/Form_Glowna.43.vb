@@ -15,7 +15,6 @@ Imports DevComponents.DotNetBar.Layout
 Imports System.util
 Imports App.Geometry
 Imports SettingsExport
-Imports Ui
 
 Namespace Prinera
 Partial Public Class Form_Glowna
@@ -120,16 +119,16 @@ Partial Public Class Form_Glowna
             If DGW_ListaPlikowI.Rows.Count = 1 Then
                 ' With one file RB_Parzyste cannot apply, so it is unchecked in favour of RB_All
                 ' and disabled.
-                If (AppServices.Forms.Dodatkowe_Autowypelnianie.RB_Parzyste.Checked) Then
-                    AppServices.Forms.Dodatkowe_Autowypelnianie.RB_All.Checked = True
+                If (My.Forms.Dodatkowe_Autowypelnianie.RB_Parzyste.Checked) Then
+                    My.Forms.Dodatkowe_Autowypelnianie.RB_All.Checked = True
                 End If
-                AppServices.Forms.Dodatkowe_Autowypelnianie.RB_Parzyste.Enabled = False
+                My.Forms.Dodatkowe_Autowypelnianie.RB_Parzyste.Enabled = False
             End If
             If DGW_ListaPlikowI.Rows.Count > 1 Then
-                AppServices.Forms.Dodatkowe_Autowypelnianie.RB_Parzyste.Enabled = True
+                My.Forms.Dodatkowe_Autowypelnianie.RB_Parzyste.Enabled = True
             End If
 
-            If AppServices.Forms.Dodatkowe_Autowypelnianie.ShowDialog() = System.Windows.Forms.DialogResult.OK Then
+            If My.Forms.Dodatkowe_Autowypelnianie.ShowDialog() = System.Windows.Forms.DialogResult.OK Then
                 Me.Cursor = Cursors.WaitCursor
 
                 zmiana_arkusza = False
@@ -159,10 +158,10 @@ Partial Public Class Form_Glowna
 
                 CzyszczenieArkuszy()
 
-                If AppServices.Forms.Dodatkowe_Autowypelnianie.sb_KierunekStos.Value = False Then
+                If My.Forms.Dodatkowe_Autowypelnianie.sb_KierunekStos.Value = False Then
                     AutowypelnianieArkuszaKolejno()
                 End If
-                If AppServices.Forms.Dodatkowe_Autowypelnianie.sb_KierunekStos.Value = True Then
+                If My.Forms.Dodatkowe_Autowypelnianie.sb_KierunekStos.Value = True Then
                     AutowypelnianieArkuszaStos()
                 End If
 

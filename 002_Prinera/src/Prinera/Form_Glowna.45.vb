@@ -5,7 +5,6 @@ Imports DevComponents.DotNetBar.Controls
 Imports DevComponents.DotNetBar
 Imports App.Geometry
 Imports SettingsExport
-Imports Ui
 
 Namespace Prinera
 Partial Public Class Form_Glowna
@@ -134,63 +133,63 @@ Partial Public Class Form_Glowna
     End Function
 
     Private Sub OpenPlotterTool(sender As Object, e As EventArgs) Handles ButtonItem23.Click
-        AppServices.Forms.Dodatkowe_Ploterownica.ShowDialog()
+        My.Forms.Dodatkowe_Ploterownica.ShowDialog()
     End Sub
 
     Private Sub OpenRgbRasterizer(sender As Object, e As EventArgs) Handles ButtonItem15.Click
-        AppServices.Forms.Dodatkowe_RasteryzatorRGB.ShowDialog()
+        My.Forms.Dodatkowe_RasteryzatorRGB.ShowDialog()
     End Sub
 
     Private Sub OpenFiller(sender As Object, e As EventArgs) Handles btn_StartNakladacz2.Click
-        AppServices.Forms.Dodatkowe_Wypelniacz.ShowDialog()
+        My.Forms.Dodatkowe_Wypelniacz.ShowDialog()
     End Sub
 
     Private Sub ODAV0ZETH8u(sender As Object, e As EventArgs) Handles ButtonItem20.Click
-        AppServices.Forms.Dodatkowe_Przekladacz.ShowDialog()
+        My.Forms.Dodatkowe_Przekladacz.ShowDialog()
     End Sub
 
     Private Sub OpenMergerOk(sender As Object, e As EventArgs) Handles ButtonItem21.Click
-        AppServices.Forms.Dodatkowe_Scalacz_OK.ShowDialog()
+        My.Forms.Dodatkowe_Scalacz_OK.ShowDialog()
     End Sub
 
     Private Sub OpenLegacyNakTool(sender As Object, e As EventArgs) Handles btn_StartNakladacz3.Click
-        AppServices.Forms.Dodatkowe_NakStary.ShowDialog()
+        My.Forms.Dodatkowe_NakStary.ShowDialog()
     End Sub
 
     Private Sub OpenFolderOk(sender As Object, e As EventArgs) Handles ButtonItem12.Click
-        AppServices.Forms.Dodatkowe_Falcownica_OK.ShowDialog()
+        My.Forms.Dodatkowe_Falcownica_OK.ShowDialog()
     End Sub
 
     Private Sub OpenShufflerOk(sender As Object, e As EventArgs) Handles ButtonItem19.Click
-        AppServices.Forms.Dodatkowe_Tasowacz_OK.ShowDialog()
+        My.Forms.Dodatkowe_Tasowacz_OK.ShowDialog()
     End Sub
 
     Private Sub OpenSplitterOk(sender As Object, e As EventArgs) Handles ButtonItem18.Click
-        AppServices.Forms.Dodatkowe_Wydzielacz_OK.ShowDialog()
+        My.Forms.Dodatkowe_Wydzielacz_OK.ShowDialog()
     End Sub
 
     Private Sub OpenCutterOk(sender As Object, e As EventArgs) Handles ButtonItem17.Click
-        AppServices.Forms.Dodatkowe_Rozcinacz_OK.ShowDialog()
+        My.Forms.Dodatkowe_Rozcinacz_OK.ShowDialog()
     End Sub
 
     Private Sub OpenDropAdderOk(sender As Object, e As EventArgs) Handles ButtonItem16.Click
-        AppServices.Forms.Dodatkowe_Spadododawacz_OK.ShowDialog()
+        My.Forms.Dodatkowe_Spadododawacz_OK.ShowDialog()
     End Sub
 
     Private Sub OpenEyeletTool(sender As Object, e As EventArgs) Handles ButtonItem28.Click
-        AppServices.Forms.Dodatkowe_Oczkowator2.ShowDialog()
+        My.Forms.Dodatkowe_Oczkowator2.ShowDialog()
     End Sub
 
     Private Sub OpenRotatorOk(sender As Object, e As EventArgs) Handles ButtonItem7.Click
-        AppServices.Forms.Dodatkowe_Obracacz_OK.ShowDialog()
+        My.Forms.Dodatkowe_Obracacz_OK.ShowDialog()
     End Sub
 
     Private Sub OpenScalerOk(sender As Object, e As EventArgs) Handles ButtonItem8.Click
-        AppServices.Forms.Dodatkowe_Skalowacz_OK.ShowDialog()
+        My.Forms.Dodatkowe_Skalowacz_OK.ShowDialog()
     End Sub
 
     Private Sub OpenWizardK(sender As Object, e As EventArgs) Handles ButtonItem6.Click
-        AppServices.Forms.Dodatkowe_KreatorK.ShowDialog()
+        My.Forms.Dodatkowe_KreatorK.ShowDialog()
     End Sub
 
     Private Sub SelectPreviousSheet(sender As Object, e As EventArgs) Handles btn_KompletLeft.Click
@@ -214,14 +213,14 @@ Partial Public Class Form_Glowna
     End Sub
 
     Private Sub OpenDuplicator(sender As Object, e As EventArgs) Handles ButtonItem9.Click
-        AppServices.Forms.Dodatkowe_Powielacz.ShowDialog()
+        My.Forms.Dodatkowe_Powielacz.ShowDialog()
     End Sub
 
     Private Sub OnMarkersMouseClick(sender As Object, e As MouseEventArgs) Handles ButtonX_ZnacznikiWycinarek.MouseUp
         If e.Button = MouseButtons.Left Then
-            AppServices.Forms.Znaczniki_UCHIDA.ShowDialog()
+            My.Forms.Znaczniki_UCHIDA.ShowDialog()
             ' The button mirrors the switch as the dialog left it. Nothing is saved here.
-            ButtonX_ZnacznikiWycinarek.Checked = AppServices.Forms.Znaczniki_UCHIDA.sb_UCHIDA.Value
+            ButtonX_ZnacznikiWycinarek.Checked = My.Forms.Znaczniki_UCHIDA.sb_UCHIDA.Value
             SettingsExporter.RecalculateLabelLayout()
             ' Focus goes back to the file grid so keyboard work carries on there.
             tabela.Focus()
@@ -229,9 +228,9 @@ Partial Public Class Form_Glowna
         If e.Button = MouseButtons.Right Then
             ' A right click flips the switch without opening the dialog. The settings set is then
             ' saved right away so the change persists.
-            AppServices.Forms.Znaczniki_UCHIDA.sb_UCHIDA.Value = Not AppServices.Forms.Znaczniki_UCHIDA.sb_UCHIDA.Value
+            My.Forms.Znaczniki_UCHIDA.sb_UCHIDA.Value = Not My.Forms.Znaczniki_UCHIDA.sb_UCHIDA.Value
             SettingsExporter.SaveSettings(My.Settings.Zestaw, False)
-            ButtonX_ZnacznikiWycinarek.Checked = AppServices.Forms.Znaczniki_UCHIDA.sb_UCHIDA.Value
+            ButtonX_ZnacznikiWycinarek.Checked = My.Forms.Znaczniki_UCHIDA.sb_UCHIDA.Value
             SettingsExporter.RecalculateLabelLayout()
             tabela.Focus()
         End If

@@ -46,7 +46,7 @@ Partial Public Class Form_Glowna
                 If DataGridView_Skladka_M.CurrentCellAddress.Y = -1 Then Exit Sub
                 ' Strona_M is 1-based and the generator takes a 0-based index, so page 3 is passed
                 ' as 2.
-                Ui.AppServices.Forms.Form_PasekWykonaj.GenerujSkladke_MultiPreview(CInt(DataGridView_Skladka_M.Rows(DataGridView_Skladka_M.CurrentCellAddress.Y).Cells("Strona_M").Value) - 1)
+                My.Forms.Form_PasekWykonaj.GenerujSkladke_MultiPreview(CInt(DataGridView_Skladka_M.Rows(DataGridView_Skladka_M.CurrentCellAddress.Y).Cells("Strona_M").Value) - 1)
                 If Imposition.LayoutCalculator.IsLastPageActive Then
                     Try
                         ' True preview reads the file from BasePath. If that file is missing, the

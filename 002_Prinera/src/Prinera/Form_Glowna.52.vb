@@ -4,7 +4,6 @@ Imports Infralution.Licensing
 Imports DevComponents.DotNetBar
 Imports App.Geometry
 Imports SettingsExport
-Imports Ui
 
 Namespace Prinera
 Partial Public Class Form_Glowna
@@ -59,24 +58,24 @@ Partial Public Class Form_Glowna
             ' sl stay 0, so all four spacings become 0.
             If KeyPoint.Symbol = itemLeft.Symbol Or KeyPoint.Symbol = itemRight.Symbol Then
                 If SettingsExporter.IsPreviewMode = False Then
-                    sg = AppServices.Forms.Znaczniki_UCHIDA.UCHIDA_II_OdstepWzdluzne(SettingsExporter.ConfigRevision)
-                    sl = AppServices.Forms.Znaczniki_UCHIDA.UCHIDA_II_OdstepPoprzeczne(SettingsExporter.ConfigRevision)
+                    sg = My.Forms.Znaczniki_UCHIDA.UCHIDA_II_OdstepWzdluzne(SettingsExporter.ConfigRevision)
+                    sl = My.Forms.Znaczniki_UCHIDA.UCHIDA_II_OdstepPoprzeczne(SettingsExporter.ConfigRevision)
                 End If
                 If SettingsExporter.IsPreviewMode = True Then
-                    sg = AppServices.Forms.Znaczniki_UCHIDA.UCHIDA_II_OdstepPoprzeczne(SettingsExporter.ConfigRevision)
-                    sl = AppServices.Forms.Znaczniki_UCHIDA.UCHIDA_II_OdstepWzdluzne(SettingsExporter.ConfigRevision)
+                    sg = My.Forms.Znaczniki_UCHIDA.UCHIDA_II_OdstepPoprzeczne(SettingsExporter.ConfigRevision)
+                    sl = My.Forms.Znaczniki_UCHIDA.UCHIDA_II_OdstepWzdluzne(SettingsExporter.ConfigRevision)
                 End If
             End If
             ' Top or bottom orientation uses the opposite pairing to left and right, and preview
             ' mode swaps it again.
             If KeyPoint.Symbol = itemTop.Symbol Or KeyPoint.Symbol = itemBottom.Symbol Then
                 If SettingsExporter.IsPreviewMode = False Then
-                    sg = AppServices.Forms.Znaczniki_UCHIDA.UCHIDA_II_OdstepPoprzeczne(SettingsExporter.ConfigRevision)
-                    sl = AppServices.Forms.Znaczniki_UCHIDA.UCHIDA_II_OdstepWzdluzne(SettingsExporter.ConfigRevision)
+                    sg = My.Forms.Znaczniki_UCHIDA.UCHIDA_II_OdstepPoprzeczne(SettingsExporter.ConfigRevision)
+                    sl = My.Forms.Znaczniki_UCHIDA.UCHIDA_II_OdstepWzdluzne(SettingsExporter.ConfigRevision)
                 End If
                 If SettingsExporter.IsPreviewMode = True Then
-                    sg = AppServices.Forms.Znaczniki_UCHIDA.UCHIDA_II_OdstepWzdluzne(SettingsExporter.ConfigRevision)
-                    sl = AppServices.Forms.Znaczniki_UCHIDA.UCHIDA_II_OdstepPoprzeczne(SettingsExporter.ConfigRevision)
+                    sg = My.Forms.Znaczniki_UCHIDA.UCHIDA_II_OdstepWzdluzne(SettingsExporter.ConfigRevision)
+                    sl = My.Forms.Znaczniki_UCHIDA.UCHIDA_II_OdstepPoprzeczne(SettingsExporter.ConfigRevision)
                 End If
             End If
             ' Each edge gets half its table value, e.g. sl = 10 gives left 5 and right 5. Left and

@@ -145,19 +145,19 @@ Partial Public Class Form_Glowna
     Private Sub ShowCode128Dialog(ByVal d As Object, ByVal e As Global.System.EventArgs) Handles ButtonItem11.Click
         ' These dialogs are shown modally and their result is ignored, so control returns here
         ' only after the dialog closes.
-        Ui.AppServices.Forms.Dodatkowe_Code128.ShowDialog()
+        My.Forms.Dodatkowe_Code128.ShowDialog()
     End Sub
 
     Private Sub ShowEan13Dialog(ByVal d As Object, ByVal e As Global.System.EventArgs) Handles Button_EAN13EAN8.Click
-        Ui.AppServices.Forms.Dodatkowe_EAN13_v1.ShowDialog()
+        My.Forms.Dodatkowe_EAN13_v1.ShowDialog()
     End Sub
 
     Private Sub ShowQrDialog(ByVal d As Object, ByVal e As Global.System.EventArgs) Handles ButtonItem32.Click
-        Ui.AppServices.Forms.Dodatkowe_QR.ShowDialog()
+        My.Forms.Dodatkowe_QR.ShowDialog()
     End Sub
 
     Private Sub ShowFlattenFormDialog(ByVal d As Object, ByVal e As Global.System.EventArgs) Handles ButtonItem22.Click
-        Ui.AppServices.Forms.Dodatkowe_FlattenForm.ShowDialog()
+        My.Forms.Dodatkowe_FlattenForm.ShowDialog()
     End Sub
 
 End Class

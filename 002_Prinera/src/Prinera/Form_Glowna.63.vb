@@ -3,7 +3,6 @@ Option Explicit On
 
 Imports System.IO
 Imports DevComponents.DotNetBar
-Imports Ui
 Imports SettingsExport
 Imports Imposition
 Imports App.Geometry
@@ -20,34 +19,34 @@ Partial Public Class Form_Glowna
         ' Copies per sheet. Every division below uses it as the divisor, so it must be nonzero.
         ilosc_uzytkowF5 = ImpositionState.PlateCopies * ImpositionState.PlateColumnsCount
 
-        If AppServices.Forms.Dodatkowe_Autowypelnianie.RB_Nieparzyste.Checked Then
+        If My.Forms.Dodatkowe_Autowypelnianie.RB_Nieparzyste.Checked Then
             ' Odd-page and all-page modes round an odd row count up to even, and even-page mode
             ' rounds it down; the result is then multiplied by the repetitions. Example: 7 rows
             ' and 3 repetitions give 24 pages here and 18 in even mode. If no option is checked,
             ' the value from the previous call stays.
             If DGW_ListaPlikowI.RowCount Mod 2 = 0 Then
-                ilosc_stron_mnoznikF5 = DGW_ListaPlikowI.RowCount * AppServices.Forms.Dodatkowe_Autowypelnianie.NUD_IloscPowtorzen.Value
+                ilosc_stron_mnoznikF5 = DGW_ListaPlikowI.RowCount * My.Forms.Dodatkowe_Autowypelnianie.NUD_IloscPowtorzen.Value
             End If
             If DGW_ListaPlikowI.RowCount Mod 2 = 1 Then
-                ilosc_stron_mnoznikF5 = (DGW_ListaPlikowI.RowCount + 1) * AppServices.Forms.Dodatkowe_Autowypelnianie.NUD_IloscPowtorzen.Value
+                ilosc_stron_mnoznikF5 = (DGW_ListaPlikowI.RowCount + 1) * My.Forms.Dodatkowe_Autowypelnianie.NUD_IloscPowtorzen.Value
             End If
         End If
 
-        If AppServices.Forms.Dodatkowe_Autowypelnianie.RB_Parzyste.Checked Then
+        If My.Forms.Dodatkowe_Autowypelnianie.RB_Parzyste.Checked Then
             If DGW_ListaPlikowI.RowCount Mod 2 = 0 Then
-                ilosc_stron_mnoznikF5 = DGW_ListaPlikowI.RowCount * AppServices.Forms.Dodatkowe_Autowypelnianie.NUD_IloscPowtorzen.Value
+                ilosc_stron_mnoznikF5 = DGW_ListaPlikowI.RowCount * My.Forms.Dodatkowe_Autowypelnianie.NUD_IloscPowtorzen.Value
             End If
             If DGW_ListaPlikowI.RowCount Mod 2 = 1 Then
-                ilosc_stron_mnoznikF5 = (DGW_ListaPlikowI.RowCount - 1) * AppServices.Forms.Dodatkowe_Autowypelnianie.NUD_IloscPowtorzen.Value
+                ilosc_stron_mnoznikF5 = (DGW_ListaPlikowI.RowCount - 1) * My.Forms.Dodatkowe_Autowypelnianie.NUD_IloscPowtorzen.Value
             End If
         End If
 
-        If AppServices.Forms.Dodatkowe_Autowypelnianie.RB_All.Checked Then
+        If My.Forms.Dodatkowe_Autowypelnianie.RB_All.Checked Then
             If DGW_ListaPlikowI.RowCount Mod 2 = 0 Then
-                ilosc_stron_mnoznikF5 = DGW_ListaPlikowI.RowCount * AppServices.Forms.Dodatkowe_Autowypelnianie.NUD_IloscPowtorzen.Value
+                ilosc_stron_mnoznikF5 = DGW_ListaPlikowI.RowCount * My.Forms.Dodatkowe_Autowypelnianie.NUD_IloscPowtorzen.Value
             End If
             If DGW_ListaPlikowI.RowCount Mod 2 = 1 Then
-                ilosc_stron_mnoznikF5 = (DGW_ListaPlikowI.RowCount + 1) * AppServices.Forms.Dodatkowe_Autowypelnianie.NUD_IloscPowtorzen.Value
+                ilosc_stron_mnoznikF5 = (DGW_ListaPlikowI.RowCount + 1) * My.Forms.Dodatkowe_Autowypelnianie.NUD_IloscPowtorzen.Value
             End If
         End If
 
@@ -68,7 +67,7 @@ Partial Public Class Form_Glowna
 
         ' Single-sided with only odd or only even pages overrides the result above and halves the
         ' pages the same way duplex does.
-        If ButtonX_Jednostronny.Checked And (AppServices.Forms.Dodatkowe_Autowypelnianie.RB_Nieparzyste.Checked Or AppServices.Forms.Dodatkowe_Autowypelnianie.RB_Parzyste.Checked) Then
+        If ButtonX_Jednostronny.Checked And (My.Forms.Dodatkowe_Autowypelnianie.RB_Nieparzyste.Checked Or My.Forms.Dodatkowe_Autowypelnianie.RB_Parzyste.Checked) Then
             nowa_ilosc_arkuszyF5 = ilosc_stron_mnoznikF5 \ 2 \ ilosc_uzytkowF5
             If (ilosc_stron_mnoznikF5 \ 2 Mod ilosc_uzytkowF5) > 0 Then
                 nowa_ilosc_arkuszyF5 += 1
@@ -77,8 +76,8 @@ Partial Public Class Form_Glowna
 
         ' Single-sided with all pages recomputes the count without rounding to even. Example: 7
         ' rows, 1 repetition and 4 copies per sheet give 7 \ 4 = 1 with remainder 3, so 2 sheets.
-        If ButtonX_Jednostronny.Checked And AppServices.Forms.Dodatkowe_Autowypelnianie.RB_All.Checked Then
-            ilosc_stron_mnoznikF5 = DGW_ListaPlikowI.RowCount * AppServices.Forms.Dodatkowe_Autowypelnianie.NUD_IloscPowtorzen.Value
+        If ButtonX_Jednostronny.Checked And My.Forms.Dodatkowe_Autowypelnianie.RB_All.Checked Then
+            ilosc_stron_mnoznikF5 = DGW_ListaPlikowI.RowCount * My.Forms.Dodatkowe_Autowypelnianie.NUD_IloscPowtorzen.Value
             nowa_ilosc_arkuszyF5 = ilosc_stron_mnoznikF5 \ ilosc_uzytkowF5
             If (ilosc_stron_mnoznikF5 Mod ilosc_uzytkowF5) > 0 Then
                 nowa_ilosc_arkuszyF5 += 1
@@ -297,7 +296,7 @@ Partial Public Class Form_Glowna
     End Sub
 
     Private Sub ShowCutterDialog(ByVal d As Object, ByVal e As System.EventArgs) Handles ButtonItem3.Click
-        AppServices.Forms.Dodatkowe_Rozcinacz_RW.ShowDialog()
+        My.Forms.Dodatkowe_Rozcinacz_RW.ShowDialog()
     End Sub
 
     Private Sub ShowOptimizationWarning(ByVal d As Object, ByVal e As System.EventArgs) Handles ChB_Optymalizacja.ValueChanged
@@ -306,12 +305,12 @@ Partial Public Class Form_Glowna
         ' silent.
         If ChB_Optymalizacja.Value = True AndAlso Komunikat_sb_Optymalizacja Then
             If SettingsExporter.ShowMessageDialog(My.Resources.ResourceStrings.txtKomunikatOptymalizacjaON, My.Resources.ResourceStrings.txtOstrzezenie, "", "", "", "?"c, True) = 2 Then
-                If AppServices.Forms.DialogForm.ChB_NiePokazujKomunikatu.Checked Then
+                If My.Forms.DialogForm.ChB_NiePokazujKomunikatu.Checked Then
                     Komunikat_sb_Optymalizacja = False
                     Exit Sub
                 End If
             Else
-                If AppServices.Forms.DialogForm.ChB_NiePokazujKomunikatu.Checked Then
+                If My.Forms.DialogForm.ChB_NiePokazujKomunikatu.Checked Then
                     Komunikat_sb_Optymalizacja = False
                 End If
             End If
@@ -319,7 +318,7 @@ Partial Public Class Form_Glowna
     End Sub
 
     Private Sub ShowBitmapConversionDialog(ByVal d As Object, ByVal e As System.EventArgs) Handles ButtonItem25.Click
-        AppServices.Forms.Dodatkowe_KonwersjaBitmap.ShowDialog()
+        My.Forms.Dodatkowe_KonwersjaBitmap.ShowDialog()
     End Sub
 
     ''' <summary>

@@ -4,7 +4,6 @@ Imports SettingsExport
 Imports Imposition
 Imports App.Geometry
 Imports KeyHandling
-Imports Ui
 
 Namespace Prinera
 Partial Public Class Form_Glowna
@@ -235,7 +234,7 @@ Partial Public Class Form_Glowna
 
 
     Private Sub ShowEan13Options(sender As Object, e As EventArgs) Handles Button_EAN13_v2.Click
-        AppServices.Forms.DodatkoweEAN13.ShowDialog()
+        My.Forms.DodatkoweEAN13.ShowDialog()
     End Sub
 
 #Region "Ribbon Sklejka"

@@ -1,6 +1,5 @@
 Imports SettingsExport
 Imports App.Geometry
-Imports Ui
 Imports Imposition
 
 Imports System.IO
@@ -104,7 +103,7 @@ Partial Public Class Form_Glowna
                      d As Object, e As DragEventArgs _
                     ) Handles Me.DragDrop
 
-        AppServices.Forms.Form_KonwersjaBitmap.SB_ZastosujDlaWszystkich.Value = False
+        My.Forms.Form_KonwersjaBitmap.SB_ZastosujDlaWszystkich.Value = False
 
         ' The ribbon stays disabled for the whole reload so no command runs against a half-rebuilt
         ' list.

@@ -47,7 +47,7 @@ Partial Public Class Form_Glowna
             ' The fields are separated by "•": variant, then language, then an optional user. At
             ' least two fields must be present. Only a missing third field is handled, and it
             ' leaves Lic_User empty.
-            Dim splLicense As String() = Ui.AppServices.Application.CurrentLicense.AuthenticationData.Split("•"c)
+            Dim splLicense As String() = My.Application.CurrentLicense.AuthenticationData.Split("•"c)
             EvaluationMonitor.Lic_Wariant = splLicense(0)
             EvaluationMonitor.Lic_Language = splLicense(1)
             Try
@@ -56,9 +56,9 @@ Partial Public Class Form_Glowna
                 EvaluationMonitor.Lic_User = ""
             End Try
             Lbl_StatusLicencji.Text = EvaluationMonitor.LicencseStatus
-            If Ui.AppServices.Forms.SplashScreen1.Visible Then
-                Ui.AppServices.Forms.SplashScreen1.Lbl_user.Text = My.Resources.ResourceStrings.txtLicencjadla & StringTable.StringTable.LookupString(46014) & EvaluationMonitor.Lic_User
-                Ui.AppServices.Forms.SplashScreen1.Refresh()
+            If My.Forms.SplashScreen1.Visible Then
+                My.Forms.SplashScreen1.Lbl_user.Text = My.Resources.ResourceStrings.txtLicencjadla & StringTable.StringTable.LookupString(46014) & EvaluationMonitor.Lic_User
+                My.Forms.SplashScreen1.Refresh()
             End If
         End If
         ' Each marker found in the variant is appended. A variant holding several markers yields
@@ -187,7 +187,7 @@ Partial Public Class Form_Glowna
             ButtonX_ZnacznikiRedukcja.Visible = True
             ButtonX_ZnacznikiSygnaturaG.Visible = True
             ButtonX_ZnacznikiCrop.Visible = True
-            Ui.AppServices.Forms.Znaczniki_Netto.TLP_NaroznikiNetto.Enabled = False
+            My.Forms.Znaczniki_Netto.TLP_NaroznikiNetto.Enabled = False
             ' These three checks run in order, so when buttons from several groups are checked,
             ' the last matching block decides. When none is checked, both marker buttons keep
             ' their previous Enabled state.
@@ -263,7 +263,7 @@ Partial Public Class Form_Glowna
             ButtonX_ZnacznikiCrop.Visible = False
             ButtonX_ZnacznikiWycinarek.Visible = True
 
-            Ui.AppServices.Forms.Znaczniki_Netto.TLP_NaroznikiNetto.Enabled = True
+            My.Forms.Znaczniki_Netto.TLP_NaroznikiNetto.Enabled = True
             ' Parity flags. For example, 4 plate columns sets IsLoadComplete to True and 3 sets it
             ' to False. PlateCopies sets IsDirty the same way.
             If App.Geometry.ImpositionState.PlateColumnsCount Mod 2 = 0 Then SettingsExport.SettingsExporter.IsLoadComplete = True Else SettingsExport.SettingsExporter.IsLoadComplete = False
@@ -294,7 +294,7 @@ Partial Public Class Form_Glowna
 
             ' With sb_UCHIDA on, digital paper mode is forced and both switches are locked. The
             ' MULTI handler enables them again.
-            If Ui.AppServices.Forms.Znaczniki_UCHIDA.sb_UCHIDA.Value Then
+            If My.Forms.Znaczniki_UCHIDA.sb_UCHIDA.Value Then
                 RB_TrybOffsetowy.Value = False
                 SB_PZ_CyfraPapier.Value = True
                 SB_PZ_CyfraPapier.Enabled = False

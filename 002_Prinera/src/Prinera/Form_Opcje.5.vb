@@ -9,17 +9,17 @@ Partial Public Class Form_Opcje
 
         ' Reads columns 0-4 of the current row, so a current cell must exist; this button is
         ' disabled whenever the grid is empty.
-        Ui.AppServices.Forms.Form_DodajPlyte.TB_Nazwa.Text = DGWX_RozmiaryPlyt.Item(0, DGWX_RozmiaryPlyt.CurrentCell.RowIndex).Value
-        Ui.AppServices.Forms.Form_DodajPlyte.II_WymiarDluzszy.Value = DGWX_RozmiaryPlyt.Item(1, DGWX_RozmiaryPlyt.CurrentCell.RowIndex).Value
-        Ui.AppServices.Forms.Form_DodajPlyte.II_WymiarKrotszy.Value = DGWX_RozmiaryPlyt.Item(2, DGWX_RozmiaryPlyt.CurrentCell.RowIndex).Value
+        My.Forms.Form_DodajPlyte.TB_Nazwa.Text = DGWX_RozmiaryPlyt.Item(0, DGWX_RozmiaryPlyt.CurrentCell.RowIndex).Value
+        My.Forms.Form_DodajPlyte.II_WymiarDluzszy.Value = DGWX_RozmiaryPlyt.Item(1, DGWX_RozmiaryPlyt.CurrentCell.RowIndex).Value
+        My.Forms.Form_DodajPlyte.II_WymiarKrotszy.Value = DGWX_RozmiaryPlyt.Item(2, DGWX_RozmiaryPlyt.CurrentCell.RowIndex).Value
         ' Columns 3 and 4 are passed through CallByName and then parsed with the invariant
         ' culture, so the result must use invariant decimal format whatever the user's locale.
-        Ui.AppServices.Forms.Form_DodajPlyte.II_Punch.Value = Decimal.Parse(CallByName(DGWX_RozmiaryPlyt.Item(3, DGWX_RozmiaryPlyt.CurrentCell.RowIndex).Value, StringTable.StringTable.LookupString(100618), CallType.Get, ",", StringTable.StringTable.LookupString(40496)), CultureInfo.InvariantCulture)
-        Ui.AppServices.Forms.Form_DodajPlyte.II_Chwyt.Value = Decimal.Parse(CallByName(DGWX_RozmiaryPlyt.Item(4, DGWX_RozmiaryPlyt.CurrentCell.RowIndex).Value, StringTable.StringTable.LookupString(100618), CallType.Get, ",", StringTable.StringTable.LookupString(40496)), CultureInfo.InvariantCulture)
+        My.Forms.Form_DodajPlyte.II_Punch.Value = Decimal.Parse(CallByName(DGWX_RozmiaryPlyt.Item(3, DGWX_RozmiaryPlyt.CurrentCell.RowIndex).Value, StringTable.StringTable.LookupString(100618), CallType.Get, ",", StringTable.StringTable.LookupString(40496)), CultureInfo.InvariantCulture)
+        My.Forms.Form_DodajPlyte.II_Chwyt.Value = Decimal.Parse(CallByName(DGWX_RozmiaryPlyt.Item(4, DGWX_RozmiaryPlyt.CurrentCell.RowIndex).Value, StringTable.StringTable.LookupString(100618), CallType.Get, ",", StringTable.StringTable.LookupString(40496)), CultureInfo.InvariantCulture)
         ' The dialog tells edit from add by tryb_plyty: "0" here, "1" in AddPlate.
-        Ui.AppServices.Forms.Form_DodajPlyte.tryb_plyty = "0"
-        Ui.AppServices.Forms.Form_DodajPlyte.Text = My.Resources.ResourceStrings.txtEdycja_definicji_plyty
-        Ui.AppServices.Forms.Form_DodajPlyte.ShowDialog()
+        My.Forms.Form_DodajPlyte.tryb_plyty = "0"
+        My.Forms.Form_DodajPlyte.Text = My.Resources.ResourceStrings.txtEdycja_definicji_plyty
+        My.Forms.Form_DodajPlyte.ShowDialog()
 
     End Sub
     Private Sub RemoveSelectedPlate(ByVal d As System.Object, ByVal e As System.EventArgs) Handles ButtonX_UsunPlyty.Click
@@ -36,14 +36,14 @@ Partial Public Class Form_Opcje
 
         ' Form_DodajPlyte is a shared instance that keeps the last edited values, so every field
         ' is reset to the defaults: a 100 x 100 plate with 10 for punch and grip.
-        Ui.AppServices.Forms.Form_DodajPlyte.TB_Nazwa.Text = ""
-        Ui.AppServices.Forms.Form_DodajPlyte.II_WymiarDluzszy.Value = 100
-        Ui.AppServices.Forms.Form_DodajPlyte.II_WymiarKrotszy.Value = 100
-        Ui.AppServices.Forms.Form_DodajPlyte.II_Punch.Value = 10
-        Ui.AppServices.Forms.Form_DodajPlyte.II_Chwyt.Value = 10
-        Ui.AppServices.Forms.Form_DodajPlyte.tryb_plyty = "1"
-        Ui.AppServices.Forms.Form_DodajPlyte.Text = My.Resources.ResourceStrings.txtDodaj_nowa_definicje_plyty
-        Ui.AppServices.Forms.Form_DodajPlyte.ShowDialog()
+        My.Forms.Form_DodajPlyte.TB_Nazwa.Text = ""
+        My.Forms.Form_DodajPlyte.II_WymiarDluzszy.Value = 100
+        My.Forms.Form_DodajPlyte.II_WymiarKrotszy.Value = 100
+        My.Forms.Form_DodajPlyte.II_Punch.Value = 10
+        My.Forms.Form_DodajPlyte.II_Chwyt.Value = 10
+        My.Forms.Form_DodajPlyte.tryb_plyty = "1"
+        My.Forms.Form_DodajPlyte.Text = My.Resources.ResourceStrings.txtDodaj_nowa_definicje_plyty
+        My.Forms.Form_DodajPlyte.ShowDialog()
 
         ' The dialog may have added a row, so both buttons are re-enabled or disabled from the new
         ' row count.
@@ -59,15 +59,15 @@ Partial Public Class Form_Opcje
     ''' </summary>
     Private Sub ReselectSkladkaRowWithWarning(ByVal d As System.Object, ByVal e As System.EventArgs)
 
-        If Ui.AppServices.Forms.Form_Glowna.ButtonX_16.Checked = True AndAlso (Ui.AppServices.Forms.Form_Glowna.BI_ZeszytowaAWA.Checked = True Or Ui.AppServices.Forms.Form_Glowna.BI_SzytoKlejona.Checked = True) AndAlso Ui.AppServices.Forms.Form_Glowna.DataGridView_Skladka_M.Rows.Count > 0 Then
+        If My.Forms.Form_Glowna.ButtonX_16.Checked = True AndAlso (My.Forms.Form_Glowna.BI_ZeszytowaAWA.Checked = True Or My.Forms.Form_Glowna.BI_SzytoKlejona.Checked = True) AndAlso My.Forms.Form_Glowna.DataGridView_Skladka_M.Rows.Count > 0 Then
 
             ' The row index is saved before PerformClick so that row can be selected again after
             ' the click.
-            Dim rowindex_start As Integer = Ui.AppServices.Forms.Form_Glowna.DataGridView_Skladka_M.CurrentCellAddress.Y
-            Ui.AppServices.Forms.Form_Glowna.ButtonX_16.PerformClick()
-            Ui.AppServices.Forms.Form_Glowna.DataGridView_Skladka_M.Focus()
-            Ui.AppServices.Forms.Form_Glowna.DataGridView_Skladka_M.Select()
-            Ui.AppServices.Forms.Form_Glowna.DataGridView_Skladka_M(0, rowindex_start).Selected = True
+            Dim rowindex_start As Integer = My.Forms.Form_Glowna.DataGridView_Skladka_M.CurrentCellAddress.Y
+            My.Forms.Form_Glowna.ButtonX_16.PerformClick()
+            My.Forms.Form_Glowna.DataGridView_Skladka_M.Focus()
+            My.Forms.Form_Glowna.DataGridView_Skladka_M.Select()
+            My.Forms.Form_Glowna.DataGridView_Skladka_M(0, rowindex_start).Selected = True
 
             Imposition.LayoutCalculator.RefreshLayoutButtons(True)
 
@@ -77,7 +77,7 @@ Partial Public Class Form_Opcje
         End If
     End Sub
     Private Sub ShowDefaultOrderDialog(ByVal d As System.Object, ByVal e As System.EventArgs) Handles ButtonOK2.Click
-        Ui.AppServices.Forms.Form_DomyslnaKolejnoscNiepelnych.ShowDialog()
+        My.Forms.Form_DomyslnaKolejnoscNiepelnych.ShowDialog()
     End Sub
     Private Sub CancelAndClose(ByVal d As System.Object, ByVal e As System.EventArgs) Handles btn_Anuluj.Click
 
@@ -91,14 +91,14 @@ Partial Public Class Form_Opcje
         ' Redraws only on tab "I", in single gripper mode and with cut marks switched on; And
         ' evaluates all three conditions.
         If SettingsExport.SettingsExporter.ActiveSourceTab = "I" And App.Geometry.ImpositionState.IsGripperSingleMode And SB_KreatorDodajZnacznikiCiecia.Value = True Then
-            Ui.AppServices.Forms.Form_Glowna.Rysuj_ctp(False)
+            My.Forms.Form_Glowna.Rysuj_ctp(False)
         End If
 
     End Sub
     Private Sub RedrawCutMarksOnToggle(ByVal d As System.Object, ByVal e As System.EventArgs) Handles ZnacznikiCieciaGrubosc.ValueChanged
 
         If SettingsExport.SettingsExporter.ActiveSourceTab = "I" And App.Geometry.ImpositionState.IsGripperSingleMode And SB_KreatorDodajZnacznikiCiecia.Value = True Then
-            Ui.AppServices.Forms.Form_Glowna.Rysuj_ctp(False)
+            My.Forms.Form_Glowna.Rysuj_ctp(False)
         End If
 
     End Sub
@@ -106,11 +106,11 @@ Partial Public Class Form_Opcje
 
         ' One switch hides or shows the impose buttons of both tabs together.
         If SB_Ukryj.Value = True Then
-            Ui.AppServices.Forms.Form_Glowna.ButtonX3_WykonajImpozycje_I.Visible = False
-            Ui.AppServices.Forms.Form_Glowna.ButtonX3_WykonajImpozycje_M.Visible = False
+            My.Forms.Form_Glowna.ButtonX3_WykonajImpozycje_I.Visible = False
+            My.Forms.Form_Glowna.ButtonX3_WykonajImpozycje_M.Visible = False
         Else
-            Ui.AppServices.Forms.Form_Glowna.ButtonX3_WykonajImpozycje_I.Visible = True
-            Ui.AppServices.Forms.Form_Glowna.ButtonX3_WykonajImpozycje_M.Visible = True
+            My.Forms.Form_Glowna.ButtonX3_WykonajImpozycje_I.Visible = True
+            My.Forms.Form_Glowna.ButtonX3_WykonajImpozycje_M.Visible = True
         End If
 
     End Sub
@@ -118,23 +118,23 @@ Partial Public Class Form_Opcje
 
         ' The spinner is usable only while its switch is on; the preview is redrawn either way.
         ValueSpinnerSecondary.Enabled = sb_ZMB_N_13.Value
-        Ui.AppServices.Forms.Form_Glowna.Rysuj_ctp(False)
+        My.Forms.Form_Glowna.Rysuj_ctp(False)
 
     End Sub
     Private Sub TogglePairZmbEnabled(ByVal d As System.Object, ByVal e As System.EventArgs) Handles sb_ZMB_P_SYM.ValueChanged
 
         ValueSpinnerPrimary.Enabled = sb_ZMB_P_SYM.Value
-        Ui.AppServices.Forms.Form_Glowna.Rysuj_ctp(False)
+        My.Forms.Form_Glowna.Rysuj_ctp(False)
 
     End Sub
     Private Sub RequestPreviewRedraw(ByVal d As System.Object, ByVal e As System.EventArgs) Handles ValueSpinnerSecondary.ValueChanged
 
-        Ui.AppServices.Forms.Form_Glowna.Rysuj_ctp(False)
+        My.Forms.Form_Glowna.Rysuj_ctp(False)
 
     End Sub
     Private Sub RequestPreviewRedrawNow(ByVal d As System.Object, ByVal e As System.EventArgs) Handles ValueSpinnerPrimary.ValueChanged
 
-        Ui.AppServices.Forms.Form_Glowna.Rysuj_ctp(False)
+        My.Forms.Form_Glowna.Rysuj_ctp(False)
 
     End Sub
     Private Sub SyncOddSliderFromSpinner(ByVal d As System.Object, ByVal e As DevComponents.DotNetBar.PopupOpenEventArgs) Handles SuwakNieparzysty.PopupOpen
@@ -167,53 +167,53 @@ Partial Public Class Form_Opcje
     Private Sub RedrawOnNormalLrChanged(ByVal d As System.Object, ByVal e As System.EventArgs) Handles chb_ZMP_N_LR.CheckedChanged
 
         ' Redraws only when a box becomes checked; unchecking alone does not redraw.
-        If chb_ZMP_N_LR.Checked = True Then Ui.AppServices.Forms.Form_Glowna.Rysuj_ctp(False)
+        If chb_ZMP_N_LR.Checked = True Then My.Forms.Form_Glowna.Rysuj_ctp(False)
 
     End Sub
     Private Sub chb_ZMP_N_L_CheckedChanged(ByVal d As System.Object, ByVal e As System.EventArgs) Handles chb_ZMP_N_L.CheckedChanged
 
-        If chb_ZMP_N_L.Checked = True Then Ui.AppServices.Forms.Form_Glowna.Rysuj_ctp(False)
+        If chb_ZMP_N_L.Checked = True Then My.Forms.Form_Glowna.Rysuj_ctp(False)
 
     End Sub
     Private Sub RedrawOnNormalRightChanged(ByVal d As System.Object, ByVal e As System.EventArgs) Handles chb_ZMP_N_R.CheckedChanged
 
-        If chb_ZMP_N_R.Checked = True Then Ui.AppServices.Forms.Form_Glowna.Rysuj_ctp(False)
+        If chb_ZMP_N_R.Checked = True Then My.Forms.Form_Glowna.Rysuj_ctp(False)
 
     End Sub
     Private Sub chb_ZMP_N_X_CheckedChanged(ByVal d As System.Object, ByVal e As System.EventArgs) Handles chb_ZMP_N_X.CheckedChanged
 
-        If chb_ZMP_N_X.Checked = True Then Ui.AppServices.Forms.Form_Glowna.Rysuj_ctp(False)
+        If chb_ZMP_N_X.Checked = True Then My.Forms.Form_Glowna.Rysuj_ctp(False)
 
     End Sub
     Private Sub RedrawOnPairedLrChanged(ByVal d As System.Object, ByVal e As System.EventArgs) Handles chb_ZMP_P_LR.CheckedChanged
 
-        If chb_ZMP_P_LR.Checked = True Then Ui.AppServices.Forms.Form_Glowna.Rysuj_ctp(False)
+        If chb_ZMP_P_LR.Checked = True Then My.Forms.Form_Glowna.Rysuj_ctp(False)
 
     End Sub
     Private Sub RedrawOnPairedLeftChanged(ByVal d As System.Object, ByVal e As System.EventArgs) Handles chb_ZMP_P_L.CheckedChanged
 
-        If chb_ZMP_P_L.Checked = True Then Ui.AppServices.Forms.Form_Glowna.Rysuj_ctp(False)
+        If chb_ZMP_P_L.Checked = True Then My.Forms.Form_Glowna.Rysuj_ctp(False)
 
     End Sub
     Private Sub chb_ZMP_P_R_CheckedChanged(ByVal d As System.Object, ByVal e As System.EventArgs) Handles chb_ZMP_P_R.CheckedChanged
 
-        If chb_ZMP_P_R.Checked = True Then Ui.AppServices.Forms.Form_Glowna.Rysuj_ctp(False)
+        If chb_ZMP_P_R.Checked = True Then My.Forms.Form_Glowna.Rysuj_ctp(False)
 
     End Sub
     Private Sub RedrawOnNormalLrChangedAgain(ByVal d As System.Object, ByVal e As System.EventArgs) Handles chb_ZMP_P_X.CheckedChanged
 
-        If chb_ZMP_P_X.Checked = True Then Ui.AppServices.Forms.Form_Glowna.Rysuj_ctp(False)
+        If chb_ZMP_P_X.Checked = True Then My.Forms.Form_Glowna.Rysuj_ctp(False)
 
     End Sub
     Private Sub RedrawOnPreviewMChecked(ByVal d As System.Object, ByVal e As System.EventArgs) Handles sb_RysujSrodek12.ValueChanged
 
         ' Redraws only on tab "M" and only when the page count is valid.
-        If SettingsExport.SettingsExporter.ActiveSourceTab = "M" And Imposition.LayoutCalculator.ValidatePageCount() Then Ui.AppServices.Forms.Form_Glowna.Rysuj_ctp(False)
+        If SettingsExport.SettingsExporter.ActiveSourceTab = "M" And Imposition.LayoutCalculator.ValidatePageCount() Then My.Forms.Form_Glowna.Rysuj_ctp(False)
 
     End Sub
     Private Sub ShowPaperCreator(ByVal d As System.Object, ByVal e As System.EventArgs) Handles ButtonX_RozmiaryPodstawoweKreator.Click
 
-        Ui.AppServices.Forms.Form_PapieryWyjscioweKreator.ShowDialog()
+        My.Forms.Form_PapieryWyjscioweKreator.ShowDialog()
 
     End Sub
     Private Sub ApplyLineStyles(ByVal d As System.Object, ByVal e As System.EventArgs) Handles SB_BruttoLineStyle.ValueChanged, SB_NettoLineStyle.ValueChanged, SB_MargLineStyle.ValueChanged, SB_RysujBruttoLine.ValueChanged, SB_RysujNr.ValueChanged, SB_RysujKod.ValueChanged, SB_RysujMargLine.ValueChanged, SB_RysujNettoLine.ValueChanged
@@ -239,15 +239,15 @@ Partial Public Class Form_Opcje
         End If
 
         ' Redraws only when the live preview is on for the active tab.
-        If SettingsExport.SettingsExporter.ActiveSourceTab = "M" And Ui.AppServices.Forms.Form_Glowna.btn_PreviewTrueM.Checked = True Then Ui.AppServices.Forms.Form_Glowna.Rysuj_ctp(False)
-        If SettingsExport.SettingsExporter.ActiveSourceTab = "I" And Ui.AppServices.Forms.Form_Glowna.btn_PreviewTrueI.Checked = True Then Ui.AppServices.Forms.Form_Glowna.Rysuj_ctp(False)
+        If SettingsExport.SettingsExporter.ActiveSourceTab = "M" And My.Forms.Form_Glowna.btn_PreviewTrueM.Checked = True Then My.Forms.Form_Glowna.Rysuj_ctp(False)
+        If SettingsExport.SettingsExporter.ActiveSourceTab = "I" And My.Forms.Form_Glowna.btn_PreviewTrueI.Checked = True Then My.Forms.Form_Glowna.Rysuj_ctp(False)
 
     End Sub
     Private Sub RedrawPreviewIfChecked(ByVal d As System.Object, ByVal e As System.EventArgs) Handles Nud_BruttoLineSize.ValueChanged, Nud_NettoLineSize.ValueChanged, Nud_MargLineSize.ValueChanged, Nud_TekstSize.ValueChanged, Nud_KonturLineSize.ValueChanged, Nud_Margines.ValueChanged
 
         ' Size and margin changes redraw only when the live preview is on for the active tab.
-        If SettingsExport.SettingsExporter.ActiveSourceTab = "M" And Ui.AppServices.Forms.Form_Glowna.btn_PreviewTrueM.Checked = True Then Ui.AppServices.Forms.Form_Glowna.Rysuj_ctp(False)
-        If SettingsExport.SettingsExporter.ActiveSourceTab = "I" And Ui.AppServices.Forms.Form_Glowna.btn_PreviewTrueI.Checked = True Then Ui.AppServices.Forms.Form_Glowna.Rysuj_ctp(False)
+        If SettingsExport.SettingsExporter.ActiveSourceTab = "M" And My.Forms.Form_Glowna.btn_PreviewTrueM.Checked = True Then My.Forms.Form_Glowna.Rysuj_ctp(False)
+        If SettingsExport.SettingsExporter.ActiveSourceTab = "I" And My.Forms.Form_Glowna.btn_PreviewTrueI.Checked = True Then My.Forms.Form_Glowna.Rysuj_ctp(False)
 
     End Sub
     Private Sub ShowColorDialog(ByVal d As System.Object, ByVal e As System.EventArgs) Handles Btn_KolorBruttoLine.Click
@@ -262,9 +262,9 @@ Partial Public Class Form_Opcje
         App.Geometry.ImpositionState.ProfileName = Me.sum_b_Name
         App.Geometry.ImpositionState.SpotTint = Me.sum_b_Tinta
 
-        Ui.AppServices.Forms.Form_Kolor.ShowDialog()
+        My.Forms.Form_Kolor.ShowDialog()
 
-        If Ui.AppServices.Forms.Form_Kolor.DialogResult = Windows.Forms.DialogResult.OK Then
+        If My.Forms.Form_Kolor.DialogResult = Windows.Forms.DialogResult.OK Then
 
             Me.sum_b_C = App.Geometry.ImpositionState.GapHeight
             Me.sum_b_M = App.Geometry.ImpositionState.RowGap
@@ -303,8 +303,8 @@ Partial Public Class Form_Opcje
             End If
 
             ' Redraws only when the live preview is on for the active tab.
-            If SettingsExport.SettingsExporter.ActiveSourceTab = "M" And Ui.AppServices.Forms.Form_Glowna.btn_PreviewTrueM.Checked = True Then Ui.AppServices.Forms.Form_Glowna.Rysuj_ctp(False)
-            If SettingsExport.SettingsExporter.ActiveSourceTab = "I" And Ui.AppServices.Forms.Form_Glowna.btn_PreviewTrueI.Checked = True Then Ui.AppServices.Forms.Form_Glowna.Rysuj_ctp(False)
+            If SettingsExport.SettingsExporter.ActiveSourceTab = "M" And My.Forms.Form_Glowna.btn_PreviewTrueM.Checked = True Then My.Forms.Form_Glowna.Rysuj_ctp(False)
+            If SettingsExport.SettingsExporter.ActiveSourceTab = "I" And My.Forms.Form_Glowna.btn_PreviewTrueI.Checked = True Then My.Forms.Form_Glowna.Rysuj_ctp(False)
 
         End If
 

@@ -2,7 +2,6 @@ Imports App.Geometry
 Imports Imposition
 Imports KeyHandling
 Imports SettingsExport
-Imports Ui
 
 Namespace Prinera
 Partial Public Class Form_PasekWykonaj
@@ -12,7 +11,7 @@ Partial Public Class Form_PasekWykonaj
     Sub RysujPapier()
         ' Nothing is drawn unless the background switch is on. Every count and size below feeds
         ' only the rectangle added at the end.
-        If AppServices.Forms.Znaczniki_Marginesy.sb_DodajAple.Value = True Then
+        If My.Forms.Znaczniki_Marginesy.sb_DodajAple.Value = True Then
             Dim Pole_bbbbb As Integer = 0
 
             If SettingsExporter.ActiveSourceTab = "Arkusz ręczny" Then
@@ -59,7 +58,7 @@ Partial Public Class Form_PasekWykonaj
                     If LayoutCalculator.Mode = "CD-Box" Then Pole_bbbbb = 6
                     If LayoutCalculator.Mode = "CD-Box Cienki" Then Pole_bbbbb = 6
                     If LayoutCalculator.Mode <> "CD-Box Cienki" And LayoutCalculator.Mode <> "CD-Box" Then Pole_bbbbb = 0
-                    If AppServices.Forms.Form_Glowna.BI_4Powielone.Checked = True Or AppServices.Forms.Form_Glowna.BI_KartkiPowieloneK.Checked = True Or AppServices.Forms.Form_Glowna.BI_StronyPowielone.Checked = True Or AppServices.Forms.Form_Glowna.BI_KlejonaANA.Checked = True Or AppServices.Forms.Form_Glowna.BI_ZeszytowaANA.Checked = True Then Pole_bbbbb = 0
+                    If My.Forms.Form_Glowna.BI_4Powielone.Checked = True Or My.Forms.Form_Glowna.BI_KartkiPowieloneK.Checked = True Or My.Forms.Form_Glowna.BI_StronyPowielone.Checked = True Or My.Forms.Form_Glowna.BI_KlejonaANA.Checked = True Or My.Forms.Form_Glowna.BI_ZeszytowaANA.Checked = True Then Pole_bbbbb = 0
 
                 Else
                     Pole_bbbbb = CInt(SettingsExporter.XPosition)
@@ -79,8 +78,8 @@ Partial Public Class Form_PasekWykonaj
                     ImpositionState.GuideOffsetA = ImpositionState.ScaleGrid(gg, 0)
                     ' Width adds NUD_Sl_i and NUD_Sp_i outside preview and NUD_Sd_i and NUD_Sg_i
                     ' in preview. Height uses the opposite pair.
-                    If SettingsExporter.IsPreviewMode = False Then ImpositionState.GuideOffsetG = ImpositionState.GuideOffsetA + Convert.ToSingle(AppServices.Forms.Form_Glowna.NUD_Sl_i.Value) + Convert.ToSingle(AppServices.Forms.Form_Glowna.NUD_Sp_i.Value) + ImpositionState.CellWidthGrid(gg, 0)
-                    If SettingsExporter.IsPreviewMode = True Then ImpositionState.GuideOffsetG = ImpositionState.GuideOffsetA + Convert.ToSingle(AppServices.Forms.Form_Glowna.NUD_Sd_i.Value) + Convert.ToSingle(AppServices.Forms.Form_Glowna.NUD_Sg_i.Value) + ImpositionState.CellWidthGrid(gg, 0)
+                    If SettingsExporter.IsPreviewMode = False Then ImpositionState.GuideOffsetG = ImpositionState.GuideOffsetA + Convert.ToSingle(My.Forms.Form_Glowna.NUD_Sl_i.Value) + Convert.ToSingle(My.Forms.Form_Glowna.NUD_Sp_i.Value) + ImpositionState.CellWidthGrid(gg, 0)
+                    If SettingsExporter.IsPreviewMode = True Then ImpositionState.GuideOffsetG = ImpositionState.GuideOffsetA + Convert.ToSingle(My.Forms.Form_Glowna.NUD_Sd_i.Value) + Convert.ToSingle(My.Forms.Form_Glowna.NUD_Sg_i.Value) + ImpositionState.CellWidthGrid(gg, 0)
                     wysokosc = wysokosc + ImpositionState.GuideOffsetG
                 Next
                 ' For example, two 100-wide columns with 3 and 3 added give 212, plus Pole_bbbbb
@@ -88,8 +87,8 @@ Partial Public Class Form_PasekWykonaj
                 wysokosc = wysokosc + Pole_bbbbb + (2 * ImpositionState.MarkOffsetMargin)
                 For hh = 1 To ImpositionState.PlateCopies
                     ImpositionState.GuideOffsetB = ImpositionState.OffsetGrid(hh, 0)
-                    If SettingsExporter.IsPreviewMode = False Then ImpositionState.GuideOffsetH = ImpositionState.GuideOffsetB + Convert.ToSingle(AppServices.Forms.Form_Glowna.NUD_Sd_i.Value) + Convert.ToSingle(AppServices.Forms.Form_Glowna.NUD_Sg_i.Value) + ImpositionState.CellHeightGrid(hh, 0)
-                    If SettingsExporter.IsPreviewMode = True Then ImpositionState.GuideOffsetH = ImpositionState.GuideOffsetB + Convert.ToSingle(AppServices.Forms.Form_Glowna.NUD_Sl_i.Value) + Convert.ToSingle(AppServices.Forms.Form_Glowna.NUD_Sp_i.Value) + ImpositionState.CellHeightGrid(hh, 0)
+                    If SettingsExporter.IsPreviewMode = False Then ImpositionState.GuideOffsetH = ImpositionState.GuideOffsetB + Convert.ToSingle(My.Forms.Form_Glowna.NUD_Sd_i.Value) + Convert.ToSingle(My.Forms.Form_Glowna.NUD_Sg_i.Value) + ImpositionState.CellHeightGrid(hh, 0)
+                    If SettingsExporter.IsPreviewMode = True Then ImpositionState.GuideOffsetH = ImpositionState.GuideOffsetB + Convert.ToSingle(My.Forms.Form_Glowna.NUD_Sl_i.Value) + Convert.ToSingle(My.Forms.Form_Glowna.NUD_Sp_i.Value) + ImpositionState.CellHeightGrid(hh, 0)
                     dlugosc += ImpositionState.GuideOffsetH
                 Next
                 ' Height adds StripHeightLimit where width adds Pole_bbbbb.
@@ -103,7 +102,7 @@ Partial Public Class Form_PasekWykonaj
 
             ' The origin moves back by MarkOffsetMargin so the fill covers the mark band on both
             ' sides. wysokosc is passed as the width and dlugosc as the height.
-            If AppServices.Forms.Znaczniki_Marginesy.sb_DodajAple.Value = True Then ImpositionState.SourcePage.Elements.Add(New ceTe.DynamicPDF.PageElements.Rectangle((My.Settings.MarginesLewy + ImpositionState.CropOffsetLeft - ImpositionState.MarkOffsetMargin) * SettingsExporter.UnitScale, (My.Settings.MarginesGorny + ImpositionState.ExtraOffsetTop - ImpositionState.MarkOffsetMargin) * SettingsExporter.UnitScale, wysokosc * SettingsExporter.UnitScale, dlugosc * SettingsExporter.UnitScale, 0, AppServices.Forms.Znaczniki_Marginesy.KAPLA))
+            If My.Forms.Znaczniki_Marginesy.sb_DodajAple.Value = True Then ImpositionState.SourcePage.Elements.Add(New ceTe.DynamicPDF.PageElements.Rectangle((My.Settings.MarginesLewy + ImpositionState.CropOffsetLeft - ImpositionState.MarkOffsetMargin) * SettingsExporter.UnitScale, (My.Settings.MarginesGorny + ImpositionState.ExtraOffsetTop - ImpositionState.MarkOffsetMargin) * SettingsExporter.UnitScale, wysokosc * SettingsExporter.UnitScale, dlugosc * SettingsExporter.UnitScale, 0, My.Forms.Znaczniki_Marginesy.KAPLA))
         End If
     End Sub
 End Class

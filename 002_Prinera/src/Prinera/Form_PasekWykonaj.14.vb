@@ -20,19 +20,19 @@ Partial Public Class Form_PasekWykonaj
     Public Sub RysujPasekPoziomy(ByVal doc As Page)
         ' Only in offset mode, with one of the four size references selected and the plate control
         ' bar option both ticked and enabled.
-        If (Ui.AppServices.Forms.Form_Glowna.RB_TrybOffsetowy.Value = True) Then
-            If (Ui.AppServices.Forms.Form_Glowna.sb_RozmiarPapieruChwyt.Checked _
-Or Ui.AppServices.Forms.Form_Glowna.sb_PoleZadrukuChwyt.Checked Or
-Ui.AppServices.Forms.Form_Glowna.sb_RozmiarPlyty.Checked Or
-Ui.AppServices.Forms.Form_Glowna.sb_RozmiarMakiety.Checked) Then
+        If (My.Forms.Form_Glowna.RB_TrybOffsetowy.Value = True) Then
+            If (My.Forms.Form_Glowna.sb_RozmiarPapieruChwyt.Checked _
+Or My.Forms.Form_Glowna.sb_PoleZadrukuChwyt.Checked Or
+My.Forms.Form_Glowna.sb_RozmiarPlyty.Checked Or
+My.Forms.Form_Glowna.sb_RozmiarMakiety.Checked) Then
 
                 If _
-Ui.AppServices.Forms.Form_Glowna.ChB_PasekKontrolnyPlyty_I.Value And _
-Ui.AppServices.Forms.Form_Glowna.ChB_PasekKontrolnyPlyty_I.Enabled Then
+My.Forms.Form_Glowna.ChB_PasekKontrolnyPlyty_I.Value And _
+My.Forms.Form_Glowna.ChB_PasekKontrolnyPlyty_I.Enabled Then
 
                     ' Half the plate width, scaled to page units, so the control bar is centred
                     ' across the plate.
-                    Dim x As Single = (Convert.ToSingle(Ui.AppServices.Forms.Form_Glowna.NUD_RPlyty_Szer_I.Value / 2) * SettingsExporter.UnitScale)
+                    Dim x As Single = (Convert.ToSingle(My.Forms.Form_Glowna.NUD_RPlyty_Szer_I.Value / 2) * SettingsExporter.UnitScale)
 
                     SettingsExporter.CurrentImportedArea.X = x - ImpositionState.TopOuterMargin / 2
                     SettingsExporter.CurrentImportedArea.Y = (SettingsExporter.PaddingLeft * SettingsExporter.UnitScale) - ImpositionState.BottomOuterMargin
@@ -107,14 +107,14 @@ Ui.AppServices.Forms.Form_Glowna.ChB_PasekKontrolnyPlyty_I.Enabled Then
 
                 End If
 
-                ImpositionState.SourcePage.Elements.Add(New ceTe.DynamicPDF.PageElements.Rectangle(Poczatek_X * SettingsExporter.UnitScale, Poczatek_Y * SettingsExporter.UnitScale, Convert.ToSingle(Ui.AppServices.Forms.Znaczniki_Paski.nud_Paski_SzerokoscKostki.Value) * SettingsExporter.UnitScale, Convert.ToSingle(Ui.AppServices.Forms.Znaczniki_Paski.nud_Paski_WysokoscKostki.Value) * SettingsExporter.UnitScale, 0, NowyKolor))
+                ImpositionState.SourcePage.Elements.Add(New ceTe.DynamicPDF.PageElements.Rectangle(Poczatek_X * SettingsExporter.UnitScale, Poczatek_Y * SettingsExporter.UnitScale, Convert.ToSingle(My.Forms.Znaczniki_Paski.nud_Paski_SzerokoscKostki.Value) * SettingsExporter.UnitScale, Convert.ToSingle(My.Forms.Znaczniki_Paski.nud_Paski_WysokoscKostki.Value) * SettingsExporter.UnitScale, 0, NowyKolor))
 
                 m += 1
             End If
 
 
             ' Advances in unscaled units, matching Poczatek_X before scaling.
-            Poczatek_X += Convert.ToSingle(Ui.AppServices.Forms.Znaczniki_Paski.nud_Paski_SzerokoscKostki.Value)
+            Poczatek_X += Convert.ToSingle(My.Forms.Znaczniki_Paski.nud_Paski_SzerokoscKostki.Value)
 
         Next
 
@@ -160,24 +160,24 @@ Ui.AppServices.Forms.Form_Glowna.ChB_PasekKontrolnyPlyty_I.Enabled Then
     Public Sub RysujBrodziki()
         Dim xpos As Single = 0.0
 
-        If (Ui.AppServices.Forms.Znaczniki_Paski.SB_PasekNaGorze.Value = True) Then
+        If (My.Forms.Znaczniki_Paski.SB_PasekNaGorze.Value = True) Then
             xpos = My.Settings.MarginesGorny + ImpositionState.ExtraOffsetTop - ImpositionState.ExtraOffsetLeft
             RysujPasekPelneSekwencje(xpos)
         End If
 
-        If (Ui.AppServices.Forms.Znaczniki_Paski.SB_PasekNaDole.Value = True) Then
+        If (My.Forms.Znaczniki_Paski.SB_PasekNaDole.Value = True) Then
             ' The patch height is subtracted so the strip ends at the bottom edge instead of
             ' starting there.
-            xpos = My.Settings.MarginesGorny + ImpositionState.PaperHeightAdjust - (ImpositionState.ExtraOffsetTop - ImpositionState.ExtraOffsetLeft) - Convert.ToSingle(Ui.AppServices.Forms.Znaczniki_Paski.nud_Paski_WysokoscKostki.Value)
+            xpos = My.Settings.MarginesGorny + ImpositionState.PaperHeightAdjust - (ImpositionState.ExtraOffsetTop - ImpositionState.ExtraOffsetLeft) - Convert.ToSingle(My.Forms.Znaczniki_Paski.nud_Paski_WysokoscKostki.Value)
             RysujPasekPelneSekwencje(xpos)
         End If
 
-        If (Ui.AppServices.Forms.Znaczniki_Paski.SB_PaseknaWycince.Value = True And
-Ui.AppServices.Forms.Znaczniki_Paski.SB_PaseknaWycince.Enabled = True) Then
+        If (My.Forms.Znaczniki_Paski.SB_PaseknaWycince.Value = True And
+My.Forms.Znaczniki_Paski.SB_PaseknaWycince.Enabled = True) Then
 
             ' Centred between the gripper clearance and the far margin, less half a patch height
             ' so the patch sits on the midline.
-            xpos = My.Settings.MarginesGorny + ImpositionState.GripperClearance + ((ImpositionState.PaperHeightAdjust - ImpositionState.MinimumMarginX - ImpositionState.GripperClearance) / 2) - Convert.ToSingle(Ui.AppServices.Forms.Znaczniki_Paski.nud_Paski_WysokoscKostki.Value / 2)
+            xpos = My.Settings.MarginesGorny + ImpositionState.GripperClearance + ((ImpositionState.PaperHeightAdjust - ImpositionState.MinimumMarginX - ImpositionState.GripperClearance) / 2) - Convert.ToSingle(My.Forms.Znaczniki_Paski.nud_Paski_WysokoscKostki.Value / 2)
             RysujPasekPelneSekwencje(xpos)
         End If
 
@@ -213,14 +213,14 @@ Ui.AppServices.Forms.Znaczniki_Paski.SB_PaseknaWycince.Enabled = True) Then
         odsuniecie_pasera = 0
 
         Dim ocMar As Single = 0.0
-        If Ui.AppServices.Forms.Znaczniki_Marginesy.sb_MARGINESY.Value Then
+        If My.Forms.Znaczniki_Marginesy.sb_MARGINESY.Value Then
             ' The mark offset margin is only included when margins are switched on.
             ocMar = ImpositionState.MarkOffsetMargin
         Else
             ocMar = 0.0
         End If
 
-        If (Ui.AppServices.Forms.Form_Glowna.ButtonX_ZnacznikiPasery2.Checked = True) Then 'NIE DZIAA PASK KONTROLNY NA EKRANIE
+        If (My.Forms.Form_Glowna.ButtonX_ZnacznikiPasery2.Checked = True) Then 'NIE DZIAA PASK KONTROLNY NA EKRANIE
             'Pasek kontrolny poziomy
             If _
 ((SettingsExporter.ActiveSourceTab = StringTable.StringTable.LookupString(71346)) And

@@ -20,19 +20,19 @@ Partial Public Class Form_PasekWykonaj
         odsuniecie_pasera = 0
 
         'Pasery 
-        If Settings_Globalne.Znaczniki_Pasery.sb_PaseryPRZYRogach.Value = True Then
+        If My.Forms.Znaczniki_Pasery.sb_PaseryPRZYRogach.Value = True Then
             ' The offset is set only for these two source tabs. For any other tab it stays 0.
             If SettingsExporter.ActiveSourceTab = StringTable.StringTable.LookupString(71346) Then
-                If Settings_Globalne.Znaczniki_Pasery.sb_OdlegloscPaserowWlasna.Value = False Then
+                If My.Forms.Znaczniki_Pasery.sb_OdlegloscPaserowWlasna.Value = False Then
                     ' Automatic distance: label offset + longest mark + mark diameter, e.g. 2 + 5
                     ' + 3 = 10.
-                    odsuniecie_pasera = LeftLabelOffset + najdluzszy_znacznik + Settings_Globalne.Znaczniki_Pasery.nud_PaserySrednica.Value
+                    odsuniecie_pasera = LeftLabelOffset + najdluzszy_znacznik + My.Forms.Znaczniki_Pasery.nud_PaserySrednica.Value
                 End If
 
-                If Settings_Globalne.Znaczniki_Pasery.sb_OdlegloscPaserowWlasna.Value = True Then
+                If My.Forms.Znaczniki_Pasery.sb_OdlegloscPaserowWlasna.Value = True Then
                     ' A custom distance replaces both the label offset and the diameter, e.g. 4 +
                     ' 5 = 9.
-                    odsuniecie_pasera = Settings_Globalne.Znaczniki_Pasery.nud_OdlegloscPaserowWlasna.Value + najdluzszy_znacznik
+                    odsuniecie_pasera = My.Forms.Znaczniki_Pasery.nud_OdlegloscPaserowWlasna.Value + najdluzszy_znacznik
                 End If
 
                 ' The margin is added after either distance rule, so it stacks on top of both.
@@ -40,12 +40,12 @@ Partial Public Class Form_PasekWykonaj
             End If
 
             If SettingsExporter.ActiveSourceTab = StringTable.StringTable.LookupString(71436) Then
-                If Settings_Globalne.Znaczniki_Pasery.sb_OdlegloscPaserowWlasna.Value = False Then
-                    odsuniecie_pasera = LeftLabelOffset + najdluzszy_znacznik + Settings_Globalne.Znaczniki_Pasery.nud_PaserySrednica.Value
+                If My.Forms.Znaczniki_Pasery.sb_OdlegloscPaserowWlasna.Value = False Then
+                    odsuniecie_pasera = LeftLabelOffset + najdluzszy_znacznik + My.Forms.Znaczniki_Pasery.nud_PaserySrednica.Value
                 End If
 
-                If Settings_Globalne.Znaczniki_Pasery.sb_OdlegloscPaserowWlasna.Value = True Then
-                    odsuniecie_pasera = Settings_Globalne.Znaczniki_Pasery.nud_OdlegloscPaserowWlasna.Value + najdluzszy_znacznik
+                If My.Forms.Znaczniki_Pasery.sb_OdlegloscPaserowWlasna.Value = True Then
+                    odsuniecie_pasera = My.Forms.Znaczniki_Pasery.nud_OdlegloscPaserowWlasna.Value + najdluzszy_znacznik
                 End If
 
                 If Form_Glowna.ButtonX_ZnacznikiMarginesy.Checked = True Then odsuniecie_pasera += ImpositionState.MarkOffsetMargin
@@ -57,7 +57,7 @@ Partial Public Class Form_PasekWykonaj
 
             ' Two marks per corner, eight in all. One is moved by the offset along the first
             ' coordinate and the other along the second. Each kind uses its own label.
-            If Settings_Globalne.Znaczniki_Pasery.sb_PaseryPRZYRogach.Value = True AndAlso Settings_Globalne.Znaczniki_Pasery.sb_PaseryNarozneIKrawedziowe.Value = False Then
+            If My.Forms.Znaczniki_Pasery.sb_PaseryPRZYRogach.Value = True AndAlso My.Forms.Znaczniki_Pasery.sb_PaseryNarozneIKrawedziowe.Value = False Then
 
                 RysujPaseryZnacznik(My.Settings.MarginesGorny + ImpositionState.GripperClearance + odsuniecie_pasera, My.Settings.MarginesLewy + ImpositionState.ScaleX, StringTable.StringTable.LookupString(90390))
 
@@ -79,7 +79,7 @@ Partial Public Class Form_PasekWykonaj
 
             ' With neither corner option set, one mark sits exactly on each of the four corners
             ' and no offset is applied.
-            If Settings_Globalne.Znaczniki_Pasery.sb_PaseryPRZYRogach.Value = False And Settings_Globalne.Znaczniki_Pasery.sb_PaseryNarozneIKrawedziowe.Value = False Then
+            If My.Forms.Znaczniki_Pasery.sb_PaseryPRZYRogach.Value = False And My.Forms.Znaczniki_Pasery.sb_PaseryNarozneIKrawedziowe.Value = False Then
 
                 RysujPaseryZnacznik(My.Settings.MarginesGorny + ImpositionState.GripperClearance, My.Settings.MarginesLewy + ImpositionState.ScaleX, StringTable.StringTable.LookupString(56918))
 
@@ -94,9 +94,9 @@ Partial Public Class Form_PasekWykonaj
             ' For n marks, mark i sits at i * span / (n + 1), so the span splits into n + 1 equal
             ' gaps and no mark lands on an end. For example, n = 3 and a span of 300 give 75, 150
             ' and 225, each then moved back by half of RowIndexA.
-            If Settings_Globalne.Znaczniki_Pasery.nud_PaseryLongBok.Value > 0 Then
-                Zmienna_j_tekst = Settings_Globalne.Znaczniki_Pasery.nud_PaseryLongBok.Value
-                For Zmienna_i_tekst = 1 To Settings_Globalne.Znaczniki_Pasery.nud_PaseryLongBok.Value
+            If My.Forms.Znaczniki_Pasery.nud_PaseryLongBok.Value > 0 Then
+                Zmienna_j_tekst = My.Forms.Znaczniki_Pasery.nud_PaseryLongBok.Value
+                For Zmienna_i_tekst = 1 To My.Forms.Znaczniki_Pasery.nud_PaseryLongBok.Value
                     ' Top edge.
                     RysujPaseryZnacznik _
                     (My.Settings.MarginesGorny + ImpositionState.GripperClearance, My.Settings.MarginesLewy + ImpositionState.ScaleX + (Zmienna_i_tekst * (ImpositionState.MinimumMarginY / (Zmienna_j_tekst + 1))) - (ImpositionState.RowIndexA / 2),
@@ -112,9 +112,9 @@ Partial Public Class Form_PasekWykonaj
 
             ' Same n + 1 spacing as the long edges, but it runs down the left and right edges over
             ' SpacingTop.
-            If Settings_Globalne.Znaczniki_Pasery.nud_PaseryShortBok.Value > 0 Then
-                Zmienna_j_tekst = Settings_Globalne.Znaczniki_Pasery.nud_PaseryShortBok.Value
-                For Zmienna_i_tekst = 1 To Settings_Globalne.Znaczniki_Pasery.nud_PaseryShortBok.Value
+            If My.Forms.Znaczniki_Pasery.nud_PaseryShortBok.Value > 0 Then
+                Zmienna_j_tekst = My.Forms.Znaczniki_Pasery.nud_PaseryShortBok.Value
+                For Zmienna_i_tekst = 1 To My.Forms.Znaczniki_Pasery.nud_PaseryShortBok.Value
                     RysujPaseryZnacznik _
                     (My.Settings.MarginesGorny + ImpositionState.GripperClearance + (Zmienna_i_tekst * (ImpositionState.SpacingTop / (Zmienna_j_tekst + 1))) - (ImpositionState.SheetIndexA / 2), My.Settings.MarginesLewy + ImpositionState.ScaleX, StringTable.StringTable.LookupString(90390))
 

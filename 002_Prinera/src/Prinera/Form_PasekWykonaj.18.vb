@@ -90,25 +90,25 @@ Partial Public Class Form_PasekWykonaj
         Dim Rozmiar As Single = SettingsExport.SettingsExporter.PaddingTop * SettingsExport.SettingsExporter.UnitScale - (2 * LeftPosition)
 
         ' formatka do listy kolorów  wybrania nazwy koloru ma byc po PARSOWANIU KOLORU PLIK
-        Ui.AppServices.Forms.Form_Kolor.ComboBoxEx2.DataSource = New BindingSource(SettingsExport.SettingsExporter.FontCache, Nothing)
-        Ui.AppServices.Forms.Form_Kolor.ComboBoxEx2.DisplayMember = StringTable.StringTable.LookupString(41542)
+        My.Forms.Form_Kolor.ComboBoxEx2.DataSource = New BindingSource(SettingsExport.SettingsExporter.FontCache, Nothing)
+        My.Forms.Form_Kolor.ComboBoxEx2.DisplayMember = StringTable.StringTable.LookupString(41542)
 
         ' wszystkie opisy maja te sama wysokosc takze dlugosc ramki dla wszystkich opisow moze byc taka sama
         Dim Znaczniki_Knt As Integer = 0
         Dim Spot_Knt As Integer = 0
         'zliczanie znaczników
         If SettingsExport.SettingsExporter.FontCache.Count > 0 Then
-            For Spot_Knt = 0 To Ui.AppServices.Forms.Form_Kolor.ComboBoxEx2.Items.Count - 1
-                Ui.AppServices.Forms.Form_Kolor.ComboBoxEx2.SelectedIndex = Spot_Knt
+            For Spot_Knt = 0 To My.Forms.Form_Kolor.ComboBoxEx2.Items.Count - 1
+                My.Forms.Form_Kolor.ComboBoxEx2.SelectedIndex = Spot_Knt
                 ' The text before the first comma is treated as the colour name; below, it is the
                 ' FontCache key.
-                If Ui.AppServices.Forms.Form_Kolor.ComboBoxEx2.SelectedItem.ToString.Split(",")(0) <> StringTable.StringTable.LookupString(112056) Then Znaczniki_Knt += 1
+                If My.Forms.Form_Kolor.ComboBoxEx2.SelectedItem.ToString.Split(",")(0) <> StringTable.StringTable.LookupString(112056) Then Znaczniki_Knt += 1
             Next
         End If
         ' Ustawienia ramek na ktorych są opisy CMYK 
         Dim wysokoscKostki As Single = Rozmiar
         Dim tabela = New ceTe.DynamicPDF.PageElements.Table2(LeftPosition, TableHeight, wysokoscKostki, wysokoscKostki)
-        Dim Wiersz_tab = tabela.Rows.Add(0, Ui.AppServices.Forms.Form_Glowna.MyFontB, rozmiar_liter, DefaultTextColor, Nothing)
+        Dim Wiersz_tab = tabela.Rows.Add(0, My.Forms.Form_Glowna.MyFontB, rozmiar_liter, DefaultTextColor, Nothing)
         Wiersz_tab.CellDefault.Align = ceTe.DynamicPDF.TextAlign.Left
         Wiersz_tab.CellDefault.VAlign = ceTe.DynamicPDF.VAlign.Bottom
         Wiersz_tab.CellDefault.Border.Color = Nothing
@@ -116,34 +116,34 @@ Partial Public Class Form_PasekWykonaj
         Wiersz_tab.CellDefault.Border.LineStyle = ceTe.DynamicPDF.LineStyle.None
 
         ' CMYK Opis Plikow
-        If Ui.AppServices.Forms.Znaczniki_Opis.InkSwitch1.Value = True Then
+        If My.Forms.Znaczniki_Opis.InkSwitch1.Value = True Then
             ' Every enabled label adds one column sized to its text and one cell, always as a
             ' pair, so cells line up with columns in this order.
-            tabela.Columns.Add(Ui.AppServices.Forms.Form_Glowna.MyFontB.GetTextWidth(Label1Text, rozmiar_liter))
-            Wiersz_tab.Cells.Add(Label1Text, Ui.AppServices.Forms.Form_Glowna.MyFontB, rozmiar_liter, Category1Color, Nothing, 0)
+            tabela.Columns.Add(My.Forms.Form_Glowna.MyFontB.GetTextWidth(Label1Text, rozmiar_liter))
+            Wiersz_tab.Cells.Add(Label1Text, My.Forms.Form_Glowna.MyFontB, rozmiar_liter, Category1Color, Nothing, 0)
         End If
-        If Ui.AppServices.Forms.Znaczniki_Opis.InkSwitch2.Value = True Then
-            tabela.Columns.Add(Ui.AppServices.Forms.Form_Glowna.MyFontB.GetTextWidth(Label2Text, rozmiar_liter))
-            Wiersz_tab.Cells.Add(Label2Text, Ui.AppServices.Forms.Form_Glowna.MyFontB, rozmiar_liter, Category2Color, Nothing, 0)
+        If My.Forms.Znaczniki_Opis.InkSwitch2.Value = True Then
+            tabela.Columns.Add(My.Forms.Form_Glowna.MyFontB.GetTextWidth(Label2Text, rozmiar_liter))
+            Wiersz_tab.Cells.Add(Label2Text, My.Forms.Form_Glowna.MyFontB, rozmiar_liter, Category2Color, Nothing, 0)
         End If
-        If Ui.AppServices.Forms.Znaczniki_Opis.InkSwitch3.Value = True Then
-            tabela.Columns.Add(Ui.AppServices.Forms.Form_Glowna.MyFontB.GetTextWidth(Label3Text, rozmiar_liter))
-            Wiersz_tab.Cells.Add(Label3Text, Ui.AppServices.Forms.Form_Glowna.MyFontB, rozmiar_liter, Category3Color, Nothing, 0)
+        If My.Forms.Znaczniki_Opis.InkSwitch3.Value = True Then
+            tabela.Columns.Add(My.Forms.Form_Glowna.MyFontB.GetTextWidth(Label3Text, rozmiar_liter))
+            Wiersz_tab.Cells.Add(Label3Text, My.Forms.Form_Glowna.MyFontB, rozmiar_liter, Category3Color, Nothing, 0)
         End If
-        If Ui.AppServices.Forms.Znaczniki_Opis.InkSwitch4.Value = True Then
-            tabela.Columns.Add(Ui.AppServices.Forms.Form_Glowna.MyFontB.GetTextWidth(Label4Text, rozmiar_liter))
-            Wiersz_tab.Cells.Add(Label4Text, Ui.AppServices.Forms.Form_Glowna.MyFontB, rozmiar_liter, DefaultTextColor, Nothing, 0)
+        If My.Forms.Znaczniki_Opis.InkSwitch4.Value = True Then
+            tabela.Columns.Add(My.Forms.Form_Glowna.MyFontB.GetTextWidth(Label4Text, rozmiar_liter))
+            Wiersz_tab.Cells.Add(Label4Text, My.Forms.Form_Glowna.MyFontB, rozmiar_liter, DefaultTextColor, Nothing, 0)
         End If
 
         ' Opis Kolorow Spotowych
-        Dim Label_Spot(Ui.AppServices.Forms.Form_Kolor.ComboBoxEx2.Items.Count) As ceTe.DynamicPDF.PageElements.Label
+        Dim Label_Spot(My.Forms.Form_Kolor.ComboBoxEx2.Items.Count) As ceTe.DynamicPDF.PageElements.Label
 
         If SettingsExport.SettingsExporter.FontCache.Count > 0 Then
-            For Spot_Counter = 1 To Ui.AppServices.Forms.Form_Kolor.ComboBoxEx2.Items.Count
+            For Spot_Counter = 1 To My.Forms.Form_Kolor.ComboBoxEx2.Items.Count
                 ' Selecting each item in turn leaves the last spot colour selected on Form_Kolor
                 ' afterwards.
-                Ui.AppServices.Forms.Form_Kolor.ComboBoxEx2.SelectedIndex = Spot_Counter - 1
-                Dim Nazwa_koloru = Ui.AppServices.Forms.Form_Kolor.ComboBoxEx2.SelectedItem.ToString.Split(",")
+                My.Forms.Form_Kolor.ComboBoxEx2.SelectedIndex = Spot_Counter - 1
+                Dim Nazwa_koloru = My.Forms.Form_Kolor.ComboBoxEx2.SelectedItem.ToString.Split(",")
                 Nazwa_koloru(0) = Nazwa_koloru(0).Replace(StringTable.StringTable.LookupString(112098), "")
                 ' Entries equal to this looked-up name get no column.
                 If Nazwa_koloru(0) <> StringTable.StringTable.LookupString(41502) Then
@@ -168,43 +168,43 @@ Partial Public Class Form_PasekWykonaj
                     ' The column is sized from the upper-cased name plus a looked-up suffix, but
                     ' the cell prints the name as is, so the column is measured on different text
                     ' than it holds.
-                    tabela.Columns.Add(Ui.AppServices.Forms.Form_Glowna.MyFontB.GetTextWidth((spot.Name & StringTable.StringTable.LookupString(40474)).ToUpper(), rozmiar_liter))
-                    Wiersz_tab.Cells.Add(spot.Name, Ui.AppServices.Forms.Form_Glowna.MyFontB, rozmiar_liter, colorSpot, Nothing, 0)
+                    tabela.Columns.Add(My.Forms.Form_Glowna.MyFontB.GetTextWidth((spot.Name & StringTable.StringTable.LookupString(40474)).ToUpper(), rozmiar_liter))
+                    Wiersz_tab.Cells.Add(spot.Name, My.Forms.Form_Glowna.MyFontB, rozmiar_liter, colorSpot, Nothing, 0)
                 End If
             Next
         End If
 
         ' Plik opis
-        If Ui.AppServices.Forms.Znaczniki_Opis.sb_OpisPlik.Value = True Then
-            tabela.Columns.Add(Ui.AppServices.Forms.Form_Glowna.MyFontB.GetTextWidth(FileDescriptionText, rozmiar_liter))
-            Wiersz_tab.Cells.Add(FileDescriptionText, Ui.AppServices.Forms.Form_Glowna.MyFontB, rozmiar_liter, Ui.AppServices.Forms.Znaczniki_Opis.KIPlik, Nothing, 0)
+        If My.Forms.Znaczniki_Opis.sb_OpisPlik.Value = True Then
+            tabela.Columns.Add(My.Forms.Form_Glowna.MyFontB.GetTextWidth(FileDescriptionText, rozmiar_liter))
+            Wiersz_tab.Cells.Add(FileDescriptionText, My.Forms.Form_Glowna.MyFontB, rozmiar_liter, My.Forms.Znaczniki_Opis.KIPlik, Nothing, 0)
         End If
 
         ' Dodatkowe informacje OD1,OD2, OD3, OD4, OD5, OD6
-        If Ui.AppServices.Forms.Znaczniki_Opis.sb_OpisDod.Value = True Then
-            If Ui.AppServices.Forms.Form_InfoDodatkoweDefinicja.OpisD1_OK.Checked = True Then
-                tabela.Columns.Add(Ui.AppServices.Forms.Form_Glowna.MyFontB.GetTextWidth(ExtraDefinition1Text, rozmiar_liter))
-                Wiersz_tab.Cells.Add(ExtraDefinition1Text, Ui.AppServices.Forms.Form_Glowna.MyFontN, rozmiar_liter, Ui.AppServices.Forms.Znaczniki_Opis.KID, Nothing, 0)
+        If My.Forms.Znaczniki_Opis.sb_OpisDod.Value = True Then
+            If My.Forms.Form_InfoDodatkoweDefinicja.OpisD1_OK.Checked = True Then
+                tabela.Columns.Add(My.Forms.Form_Glowna.MyFontB.GetTextWidth(ExtraDefinition1Text, rozmiar_liter))
+                Wiersz_tab.Cells.Add(ExtraDefinition1Text, My.Forms.Form_Glowna.MyFontN, rozmiar_liter, My.Forms.Znaczniki_Opis.KID, Nothing, 0)
             End If
-            If Ui.AppServices.Forms.Form_InfoDodatkoweDefinicja.OpisD2_OK.Checked = True Then
-                tabela.Columns.Add(Ui.AppServices.Forms.Form_Glowna.MyFontB.GetTextWidth(ExtraDefinition2Text, rozmiar_liter))
-                Wiersz_tab.Cells.Add(ExtraDefinition2Text, Ui.AppServices.Forms.Form_Glowna.MyFontN, rozmiar_liter, Ui.AppServices.Forms.Znaczniki_Opis.KID, Nothing, 0)
+            If My.Forms.Form_InfoDodatkoweDefinicja.OpisD2_OK.Checked = True Then
+                tabela.Columns.Add(My.Forms.Form_Glowna.MyFontB.GetTextWidth(ExtraDefinition2Text, rozmiar_liter))
+                Wiersz_tab.Cells.Add(ExtraDefinition2Text, My.Forms.Form_Glowna.MyFontN, rozmiar_liter, My.Forms.Znaczniki_Opis.KID, Nothing, 0)
             End If
-            If Ui.AppServices.Forms.Form_InfoDodatkoweDefinicja.OpisD3_OK.Checked = True Then
-                tabela.Columns.Add(Ui.AppServices.Forms.Form_Glowna.MyFontB.GetTextWidth(ExtraDefinition3Text, rozmiar_liter))
-                Wiersz_tab.Cells.Add(ExtraDefinition3Text, Ui.AppServices.Forms.Form_Glowna.MyFontN, rozmiar_liter, Ui.AppServices.Forms.Znaczniki_Opis.KID, Nothing, 0)
+            If My.Forms.Form_InfoDodatkoweDefinicja.OpisD3_OK.Checked = True Then
+                tabela.Columns.Add(My.Forms.Form_Glowna.MyFontB.GetTextWidth(ExtraDefinition3Text, rozmiar_liter))
+                Wiersz_tab.Cells.Add(ExtraDefinition3Text, My.Forms.Form_Glowna.MyFontN, rozmiar_liter, My.Forms.Znaczniki_Opis.KID, Nothing, 0)
             End If
-            If Ui.AppServices.Forms.Form_InfoDodatkoweDefinicja.OpisD4_OK.Checked = True Then
-                tabela.Columns.Add(Ui.AppServices.Forms.Form_Glowna.MyFontB.GetTextWidth(ExtraDefinition4Text, rozmiar_liter))
-                Wiersz_tab.Cells.Add(ExtraDefinition4Text, Ui.AppServices.Forms.Form_Glowna.MyFontN, rozmiar_liter, Ui.AppServices.Forms.Znaczniki_Opis.KID, Nothing, 0)
+            If My.Forms.Form_InfoDodatkoweDefinicja.OpisD4_OK.Checked = True Then
+                tabela.Columns.Add(My.Forms.Form_Glowna.MyFontB.GetTextWidth(ExtraDefinition4Text, rozmiar_liter))
+                Wiersz_tab.Cells.Add(ExtraDefinition4Text, My.Forms.Form_Glowna.MyFontN, rozmiar_liter, My.Forms.Znaczniki_Opis.KID, Nothing, 0)
             End If
-            If Ui.AppServices.Forms.Form_InfoDodatkoweDefinicja.OpisD5_OK.Checked = True Then
-                tabela.Columns.Add(Ui.AppServices.Forms.Form_Glowna.MyFontB.GetTextWidth(ExtraDefinition5Text, rozmiar_liter))
-                Wiersz_tab.Cells.Add(ExtraDefinition5Text, Ui.AppServices.Forms.Form_Glowna.MyFontN, rozmiar_liter, Ui.AppServices.Forms.Znaczniki_Opis.KID, Nothing, 0)
+            If My.Forms.Form_InfoDodatkoweDefinicja.OpisD5_OK.Checked = True Then
+                tabela.Columns.Add(My.Forms.Form_Glowna.MyFontB.GetTextWidth(ExtraDefinition5Text, rozmiar_liter))
+                Wiersz_tab.Cells.Add(ExtraDefinition5Text, My.Forms.Form_Glowna.MyFontN, rozmiar_liter, My.Forms.Znaczniki_Opis.KID, Nothing, 0)
             End If
-            If Ui.AppServices.Forms.Form_InfoDodatkoweDefinicja.OpisD6_OK.Checked = True Then
-                tabela.Columns.Add(Ui.AppServices.Forms.Form_Glowna.MyFontB.GetTextWidth(ExtraDefinition6Text, rozmiar_liter))
-                Wiersz_tab.Cells.Add(ExtraDefinition6Text, Ui.AppServices.Forms.Form_Glowna.MyFontN, rozmiar_liter, Ui.AppServices.Forms.Znaczniki_Opis.KID, Nothing, 0)
+            If My.Forms.Form_InfoDodatkoweDefinicja.OpisD6_OK.Checked = True Then
+                tabela.Columns.Add(My.Forms.Form_Glowna.MyFontB.GetTextWidth(ExtraDefinition6Text, rozmiar_liter))
+                Wiersz_tab.Cells.Add(ExtraDefinition6Text, My.Forms.Form_Glowna.MyFontN, rozmiar_liter, My.Forms.Znaczniki_Opis.KID, Nothing, 0)
             End If
         End If
 
@@ -221,18 +221,18 @@ Partial Public Class Form_PasekWykonaj
 
         ' Opis Numer Planszy
         Dim tabelaP = New ceTe.DynamicPDF.PageElements.Table2(LeftPosition, TableHeight, wysokoscKostki, wysokoscKostki)
-        Dim Wiersz_tabP = tabelaP.Rows.Add(0, Ui.AppServices.Forms.Form_Glowna.MyFontB, rozmiar_liter, Ui.AppServices.Forms.Znaczniki_Opis.KID, Nothing)
+        Dim Wiersz_tabP = tabelaP.Rows.Add(0, My.Forms.Form_Glowna.MyFontB, rozmiar_liter, My.Forms.Znaczniki_Opis.KID, Nothing)
         Wiersz_tabP.CellDefault.Align = ceTe.DynamicPDF.TextAlign.Right
         Wiersz_tabP.CellDefault.VAlign = ceTe.DynamicPDF.VAlign.Bottom
         Wiersz_tabP.CellDefault.Border.Color = Nothing
         Wiersz_tabP.CellDefault.Border.Left.Width = 0
         Wiersz_tabP.CellDefault.Border.LineStyle = ceTe.DynamicPDF.LineStyle.None
 
-        If Ui.AppServices.Forms.Znaczniki_Opis.sb_OpisP_ArkuszStrona.Value = True Then
+        If My.Forms.Znaczniki_Opis.sb_OpisP_ArkuszStrona.Value = True Then
             ' One column spanning the whole strip makes right alignment put the number at the
             ' strip's right end. When disabled, the table has a row but no columns.
             tabelaP.Columns.Add(wysokoscKostki)
-            Wiersz_tabP.Cells.Add(SheetPageText, Ui.AppServices.Forms.Form_Glowna.MyFontN, rozmiar_liter, Ui.AppServices.Forms.Znaczniki_Opis.KIP, Nothing, 0)
+            Wiersz_tabP.Cells.Add(SheetPageText, My.Forms.Form_Glowna.MyFontN, rozmiar_liter, My.Forms.Znaczniki_Opis.KIP, Nothing, 0)
         End If
         tabelaP.CellDefault.Padding.Value = 0
         tabelaP.CellSpacing = 0

@@ -33,17 +33,17 @@ Partial Public Class Form_PasekWykonaj
         ' LeftPosition is set only for these two source tabs. Any other tab leaves the value from
         ' an earlier call.
         If SettingsExport.SettingsExporter.ActiveSourceTab = StringTable.StringTable.LookupString(71346) Then
-            If Ui.AppServices.Forms.Znaczniki_Pasery.sb_PASERY.Value Then
+            If My.Forms.Znaczniki_Pasery.sb_PASERY.Value Then
                 ' Corner-and-edge registers take precedence over the corner-only setting. With
                 ' both off, only ColumnIndexA is added. Every case adds ScaleX and 3 before
                 ' scaling.
-                If Ui.AppServices.Forms.Znaczniki_Pasery.sb_PaseryPRZYRogach.Value And Not Ui.AppServices.Forms.Znaczniki_Pasery.sb_PaseryNarozneIKrawedziowe.Value Then
+                If My.Forms.Znaczniki_Pasery.sb_PaseryPRZYRogach.Value And Not My.Forms.Znaczniki_Pasery.sb_PaseryNarozneIKrawedziowe.Value Then
                     LeftPosition = (My.Settings.MarginesLewy + LeftLabelOffset + App.Geometry.ImpositionState.ColumnIndexA + odsuniecie_pasera + App.Geometry.ImpositionState.ScaleX + 3) * SettingsExport.SettingsExporter.UnitScale
                 End If
-                If Not Ui.AppServices.Forms.Znaczniki_Pasery.sb_PaseryPRZYRogach.Value And Not Ui.AppServices.Forms.Znaczniki_Pasery.sb_PaseryNarozneIKrawedziowe.Value Then
+                If Not My.Forms.Znaczniki_Pasery.sb_PaseryPRZYRogach.Value And Not My.Forms.Znaczniki_Pasery.sb_PaseryNarozneIKrawedziowe.Value Then
                     LeftPosition = (My.Settings.MarginesLewy + LeftLabelOffset + App.Geometry.ImpositionState.ColumnIndexA + App.Geometry.ImpositionState.ScaleX + 3) * SettingsExport.SettingsExporter.UnitScale
                 End If
-                If Ui.AppServices.Forms.Znaczniki_Pasery.sb_PaseryNarozneIKrawedziowe.Value Then
+                If My.Forms.Znaczniki_Pasery.sb_PaseryNarozneIKrawedziowe.Value Then
                     LeftPosition = (My.Settings.MarginesLewy + LeftLabelOffset + najdluzszy_znacznik + App.Geometry.ImpositionState.ScaleX + 3) * SettingsExport.SettingsExporter.UnitScale
                 End If
             Else
@@ -52,14 +52,14 @@ Partial Public Class Form_PasekWykonaj
         End If
 
         If SettingsExport.SettingsExporter.ActiveSourceTab = StringTable.StringTable.LookupString(71436) Then
-            If Ui.AppServices.Forms.Znaczniki_Pasery.sb_PASERY.Value Then
-                If Ui.AppServices.Forms.Znaczniki_Pasery.sb_PaseryPRZYRogach.Value And Not Ui.AppServices.Forms.Znaczniki_Pasery.sb_PaseryNarozneIKrawedziowe.Value Then
+            If My.Forms.Znaczniki_Pasery.sb_PASERY.Value Then
+                If My.Forms.Znaczniki_Pasery.sb_PaseryPRZYRogach.Value And Not My.Forms.Znaczniki_Pasery.sb_PaseryNarozneIKrawedziowe.Value Then
                     LeftPosition = (My.Settings.MarginesLewy + LeftLabelOffset + App.Geometry.ImpositionState.ColumnIndexA + odsuniecie_pasera + App.Geometry.ImpositionState.ScaleX + 3) * SettingsExport.SettingsExporter.UnitScale
                 End If
-                If Not Ui.AppServices.Forms.Znaczniki_Pasery.sb_PaseryPRZYRogach.Value And Not Ui.AppServices.Forms.Znaczniki_Pasery.sb_PaseryNarozneIKrawedziowe.Value Then
+                If Not My.Forms.Znaczniki_Pasery.sb_PaseryPRZYRogach.Value And Not My.Forms.Znaczniki_Pasery.sb_PaseryNarozneIKrawedziowe.Value Then
                     LeftPosition = (My.Settings.MarginesLewy + LeftLabelOffset + App.Geometry.ImpositionState.ColumnIndexA + App.Geometry.ImpositionState.ScaleX + 3) * SettingsExport.SettingsExporter.UnitScale
                 End If
-                If Ui.AppServices.Forms.Znaczniki_Pasery.sb_PaseryNarozneIKrawedziowe.Value Then
+                If My.Forms.Znaczniki_Pasery.sb_PaseryNarozneIKrawedziowe.Value Then
                     LeftPosition = (My.Settings.MarginesLewy + LeftLabelOffset + najdluzszy_znacznik + App.Geometry.ImpositionState.ScaleX + 3) * SettingsExport.SettingsExporter.UnitScale
                 End If
             Else
@@ -74,20 +74,20 @@ Partial Public Class Form_PasekWykonaj
 
         ' The combo is rebound to FontCache on every call. The loops below walk its items by
         ' moving SelectedIndex, which changes the visible selection in Form_Kolor.
-        Ui.AppServices.Forms.Form_Kolor.ComboBoxEx2.DataSource = New BindingSource(SettingsExport.SettingsExporter.FontCache, Nothing)
-        Ui.AppServices.Forms.Form_Kolor.ComboBoxEx2.DisplayMember = "Kolor"
+        My.Forms.Form_Kolor.ComboBoxEx2.DataSource = New BindingSource(SettingsExport.SettingsExporter.FontCache, Nothing)
+        My.Forms.Form_Kolor.ComboBoxEx2.DisplayMember = "Kolor"
 
         Dim ile_kolorow As Integer = 0
         Dim j As Integer = 0
         ' An empty cache skips the loop.
         If SettingsExport.SettingsExporter.FontCache.Count > 0 Then
-            For j = 0 To (Ui.AppServices.Forms.Form_Kolor.ComboBoxEx2.Items.Count - 1)
+            For j = 0 To (My.Forms.Form_Kolor.ComboBoxEx2.Items.Count - 1)
 
-                Ui.AppServices.Forms.Form_Kolor.ComboBoxEx2.SelectedIndex = j
+                My.Forms.Form_Kolor.ComboBoxEx2.SelectedIndex = j
 
                 ' Only the text before the first comma of the item's string is compared with
                 ' "Nazwa".
-                Dim pozycja_kolor As String = Ui.AppServices.Forms.Form_Kolor.ComboBoxEx2.SelectedItem.ToString().Split(",")(0)
+                Dim pozycja_kolor As String = My.Forms.Form_Kolor.ComboBoxEx2.SelectedItem.ToString().Split(",")(0)
 
                 If pozycja_kolor <> "Nazwa" Then ile_kolorow = ile_kolorow + 1
 
@@ -95,7 +95,7 @@ Partial Public Class Form_PasekWykonaj
         End If
 
         Dim tabelka As PageElements.Table2 = New PageElements.Table2(LeftPosition, TableHeight, dlugosc_paska, dlugosc_paska)
-        Dim wiersz_opis_na_gorze As Row2 = tabelka.Rows.Add(0.0, Ui.AppServices.Forms.Form_Glowna.MyFontB, rozmiar_liter, DefaultTextColor)
+        Dim wiersz_opis_na_gorze As Row2 = tabelka.Rows.Add(0.0, My.Forms.Form_Glowna.MyFontB, rozmiar_liter, DefaultTextColor)
         wiersz_opis_na_gorze.CellDefault.Align = TextAlign.Center
         ' Bottom alignment keeps every label on the table's lower edge, whatever the font size.
         wiersz_opis_na_gorze.CellDefault.VAlign = VAlign.Bottom
@@ -103,35 +103,35 @@ Partial Public Class Form_PasekWykonaj
         wiersz_opis_na_gorze.CellDefault.Border.Left.Width = 0.0
         wiersz_opis_na_gorze.CellDefault.Border.LineStyle = LineStyle.None
 
-        If Ui.AppServices.Forms.Znaczniki_Opis.InkSwitch1.Value = True Then
+        If My.Forms.Znaczniki_Opis.InkSwitch1.Value = True Then
             ' Each Columns.Add is paired with one Cells.Add in the same order, so column i holds
             ' cell i. The order of these blocks is the left-to-right order on the strip.
-            tabelka.Columns.Add(Ui.AppServices.Forms.Form_Glowna.MyFontB.GetTextWidth(Label1Text, rozmiar_liter))
-            wiersz_opis_na_gorze.Cells.Add(Label1Text, Ui.AppServices.Forms.Form_Glowna.MyFontB, rozmiar_liter, Category1Color)
+            tabelka.Columns.Add(My.Forms.Form_Glowna.MyFontB.GetTextWidth(Label1Text, rozmiar_liter))
+            wiersz_opis_na_gorze.Cells.Add(Label1Text, My.Forms.Form_Glowna.MyFontB, rozmiar_liter, Category1Color)
         End If
 
-        If Ui.AppServices.Forms.Znaczniki_Opis.InkSwitch2.Value = True Then
-            tabelka.Columns.Add(Ui.AppServices.Forms.Form_Glowna.MyFontB.GetTextWidth(Label2Text, rozmiar_liter))
-            wiersz_opis_na_gorze.Cells.Add(Label2Text, Ui.AppServices.Forms.Form_Glowna.MyFontB, rozmiar_liter, Category2Color)
+        If My.Forms.Znaczniki_Opis.InkSwitch2.Value = True Then
+            tabelka.Columns.Add(My.Forms.Form_Glowna.MyFontB.GetTextWidth(Label2Text, rozmiar_liter))
+            wiersz_opis_na_gorze.Cells.Add(Label2Text, My.Forms.Form_Glowna.MyFontB, rozmiar_liter, Category2Color)
         End If
 
-        If Ui.AppServices.Forms.Znaczniki_Opis.InkSwitch3.Value = True Then
-            tabelka.Columns.Add(Ui.AppServices.Forms.Form_Glowna.MyFontB.GetTextWidth(Label3Text, rozmiar_liter))
-            wiersz_opis_na_gorze.Cells.Add(Label3Text, Ui.AppServices.Forms.Form_Glowna.MyFontB, rozmiar_liter, Category3Color)
+        If My.Forms.Znaczniki_Opis.InkSwitch3.Value = True Then
+            tabelka.Columns.Add(My.Forms.Form_Glowna.MyFontB.GetTextWidth(Label3Text, rozmiar_liter))
+            wiersz_opis_na_gorze.Cells.Add(Label3Text, My.Forms.Form_Glowna.MyFontB, rozmiar_liter, Category3Color)
         End If
 
 
-        If Ui.AppServices.Forms.Znaczniki_Opis.InkSwitch4.Value = True Then
-            tabelka.Columns.Add(Ui.AppServices.Forms.Form_Glowna.MyFontB.GetTextWidth(Label4Text, rozmiar_liter))
-            wiersz_opis_na_gorze.Cells.Add(Label4Text, Ui.AppServices.Forms.Form_Glowna.MyFontB, rozmiar_liter, DefaultTextColor)
+        If My.Forms.Znaczniki_Opis.InkSwitch4.Value = True Then
+            tabelka.Columns.Add(My.Forms.Form_Glowna.MyFontB.GetTextWidth(Label4Text, rozmiar_liter))
+            wiersz_opis_na_gorze.Cells.Add(Label4Text, My.Forms.Form_Glowna.MyFontB, rozmiar_liter, DefaultTextColor)
         End If
         If SettingsExport.SettingsExporter.FontCache.Count > 0 Then
             ' The loop is 1-based here, so the index is shifted back by one.
-            For j = 1 To (Ui.AppServices.Forms.Form_Kolor.ComboBoxEx2.Items.Count)
+            For j = 1 To (My.Forms.Form_Kolor.ComboBoxEx2.Items.Count)
 
-                Ui.AppServices.Forms.Form_Kolor.ComboBoxEx2.SelectedIndex = j - 1
+                My.Forms.Form_Kolor.ComboBoxEx2.SelectedIndex = j - 1
 
-                Dim pozycja_kolor() As String = Ui.AppServices.Forms.Form_Kolor.ComboBoxEx2.SelectedItem.ToString().Split(",")
+                Dim pozycja_kolor() As String = My.Forms.Form_Kolor.ComboBoxEx2.SelectedItem.ToString().Split(",")
                 pozycja_kolor(0) = pozycja_kolor(0).Replace(StringTable.StringTable.LookupString(112098), "")
                 ' Entries named "Nazwa" get neither a column nor a cell.
                 If pozycja_kolor(0) <> "Nazwa" Then
@@ -156,47 +156,47 @@ Partial Public Class Form_PasekWykonaj
                     ' The width is measured on the uppercased name plus a looked-up suffix, while
                     ' the cell shows the name unchanged. The column therefore need not match the
                     ' drawn text exactly.
-                    tabelka.Columns.Add(Ui.AppServices.Forms.Form_Glowna.MyFontB.GetTextWidth((KI_kolor_angielskie.Name + StringTable.StringTable.LookupString(40474)).ToUpper(), rozmiar_liter))
+                    tabelka.Columns.Add(My.Forms.Form_Glowna.MyFontB.GetTextWidth((KI_kolor_angielskie.Name + StringTable.StringTable.LookupString(40474)).ToUpper(), rozmiar_liter))
 
-                    wiersz_opis_na_gorze.Cells.Add(KI_kolor_angielskie.Name, Ui.AppServices.Forms.Form_Glowna.MyFontB, rozmiar_liter, KI_kolor_angielskie_KOLOR)
+                    wiersz_opis_na_gorze.Cells.Add(KI_kolor_angielskie.Name, My.Forms.Form_Glowna.MyFontB, rozmiar_liter, KI_kolor_angielskie_KOLOR)
 
                 End If
             Next
         End If
 
-        If Ui.AppServices.Forms.Znaczniki_Opis.sb_OpisPlik.Value = True Then
+        If My.Forms.Znaczniki_Opis.sb_OpisPlik.Value = True Then
 
-            tabelka.Columns.Add(Ui.AppServices.Forms.Form_Glowna.MyFontB.GetTextWidth(FileDescriptionText, rozmiar_liter))
-            wiersz_opis_na_gorze.Cells.Add(FileDescriptionText, Ui.AppServices.Forms.Form_Glowna.MyFontB, rozmiar_liter, Ui.AppServices.Forms.Znaczniki_Opis.KIPlik)
+            tabelka.Columns.Add(My.Forms.Form_Glowna.MyFontB.GetTextWidth(FileDescriptionText, rozmiar_liter))
+            wiersz_opis_na_gorze.Cells.Add(FileDescriptionText, My.Forms.Form_Glowna.MyFontB, rozmiar_liter, My.Forms.Znaczniki_Opis.KIPlik)
 
         End If
 
-        If Ui.AppServices.Forms.Znaczniki_Opis.sb_OpisDod.Value = True Then
+        If My.Forms.Znaczniki_Opis.sb_OpisDod.Value = True Then
 
-            If Ui.AppServices.Forms.Form_InfoDodatkoweDefinicja.OpisD1_OK.Checked = True Then
-                tabelka.Columns.Add(Ui.AppServices.Forms.Form_Glowna.MyFontB.GetTextWidth(ExtraDefinition1Text, rozmiar_liter))
+            If My.Forms.Form_InfoDodatkoweDefinicja.OpisD1_OK.Checked = True Then
+                tabelka.Columns.Add(My.Forms.Form_Glowna.MyFontB.GetTextWidth(ExtraDefinition1Text, rozmiar_liter))
                 ' The width is measured with MyFontB, but the text is drawn with MyFontN.
-                wiersz_opis_na_gorze.Cells.Add(ExtraDefinition1Text, Ui.AppServices.Forms.Form_Glowna.MyFontN, rozmiar_liter, Ui.AppServices.Forms.Znaczniki_Opis.KID)
+                wiersz_opis_na_gorze.Cells.Add(ExtraDefinition1Text, My.Forms.Form_Glowna.MyFontN, rozmiar_liter, My.Forms.Znaczniki_Opis.KID)
             End If
-            If Ui.AppServices.Forms.Form_InfoDodatkoweDefinicja.OpisD2_OK.Checked = True Then
-                tabelka.Columns.Add(Ui.AppServices.Forms.Form_Glowna.MyFontB.GetTextWidth(ExtraDefinition2Text, rozmiar_liter))
-                wiersz_opis_na_gorze.Cells.Add(ExtraDefinition2Text, Ui.AppServices.Forms.Form_Glowna.MyFontN, rozmiar_liter, Ui.AppServices.Forms.Znaczniki_Opis.KID)
+            If My.Forms.Form_InfoDodatkoweDefinicja.OpisD2_OK.Checked = True Then
+                tabelka.Columns.Add(My.Forms.Form_Glowna.MyFontB.GetTextWidth(ExtraDefinition2Text, rozmiar_liter))
+                wiersz_opis_na_gorze.Cells.Add(ExtraDefinition2Text, My.Forms.Form_Glowna.MyFontN, rozmiar_liter, My.Forms.Znaczniki_Opis.KID)
             End If
-            If Ui.AppServices.Forms.Form_InfoDodatkoweDefinicja.OpisD3_OK.Checked = True Then
-                tabelka.Columns.Add(Ui.AppServices.Forms.Form_Glowna.MyFontB.GetTextWidth(ExtraDefinition3Text, rozmiar_liter))
-                wiersz_opis_na_gorze.Cells.Add(ExtraDefinition3Text, Ui.AppServices.Forms.Form_Glowna.MyFontN, rozmiar_liter, Ui.AppServices.Forms.Znaczniki_Opis.KID)
+            If My.Forms.Form_InfoDodatkoweDefinicja.OpisD3_OK.Checked = True Then
+                tabelka.Columns.Add(My.Forms.Form_Glowna.MyFontB.GetTextWidth(ExtraDefinition3Text, rozmiar_liter))
+                wiersz_opis_na_gorze.Cells.Add(ExtraDefinition3Text, My.Forms.Form_Glowna.MyFontN, rozmiar_liter, My.Forms.Znaczniki_Opis.KID)
             End If
-            If Ui.AppServices.Forms.Form_InfoDodatkoweDefinicja.OpisD4_OK.Checked = True Then
-                tabelka.Columns.Add(Ui.AppServices.Forms.Form_Glowna.MyFontB.GetTextWidth(ExtraDefinition4Text, rozmiar_liter))
-                wiersz_opis_na_gorze.Cells.Add(ExtraDefinition4Text, Ui.AppServices.Forms.Form_Glowna.MyFontN, rozmiar_liter, Ui.AppServices.Forms.Znaczniki_Opis.KID)
+            If My.Forms.Form_InfoDodatkoweDefinicja.OpisD4_OK.Checked = True Then
+                tabelka.Columns.Add(My.Forms.Form_Glowna.MyFontB.GetTextWidth(ExtraDefinition4Text, rozmiar_liter))
+                wiersz_opis_na_gorze.Cells.Add(ExtraDefinition4Text, My.Forms.Form_Glowna.MyFontN, rozmiar_liter, My.Forms.Znaczniki_Opis.KID)
             End If
-            If Ui.AppServices.Forms.Form_InfoDodatkoweDefinicja.OpisD5_OK.Checked = True Then
-                tabelka.Columns.Add(Ui.AppServices.Forms.Form_Glowna.MyFontB.GetTextWidth(ExtraDefinition5Text, rozmiar_liter))
-                wiersz_opis_na_gorze.Cells.Add(ExtraDefinition5Text, Ui.AppServices.Forms.Form_Glowna.MyFontN, rozmiar_liter, Ui.AppServices.Forms.Znaczniki_Opis.KID)
+            If My.Forms.Form_InfoDodatkoweDefinicja.OpisD5_OK.Checked = True Then
+                tabelka.Columns.Add(My.Forms.Form_Glowna.MyFontB.GetTextWidth(ExtraDefinition5Text, rozmiar_liter))
+                wiersz_opis_na_gorze.Cells.Add(ExtraDefinition5Text, My.Forms.Form_Glowna.MyFontN, rozmiar_liter, My.Forms.Znaczniki_Opis.KID)
             End If
-            If Ui.AppServices.Forms.Form_InfoDodatkoweDefinicja.OpisD6_OK.Checked = True Then
-                tabelka.Columns.Add(Ui.AppServices.Forms.Form_Glowna.MyFontB.GetTextWidth(ExtraDefinition6Text, rozmiar_liter))
-                wiersz_opis_na_gorze.Cells.Add(ExtraDefinition6Text, Ui.AppServices.Forms.Form_Glowna.MyFontN, rozmiar_liter, Ui.AppServices.Forms.Znaczniki_Opis.KID)
+            If My.Forms.Form_InfoDodatkoweDefinicja.OpisD6_OK.Checked = True Then
+                tabelka.Columns.Add(My.Forms.Form_Glowna.MyFontB.GetTextWidth(ExtraDefinition6Text, rozmiar_liter))
+                wiersz_opis_na_gorze.Cells.Add(ExtraDefinition6Text, My.Forms.Form_Glowna.MyFontN, rozmiar_liter, My.Forms.Znaczniki_Opis.KID)
             End If
 
 
@@ -217,7 +217,7 @@ Partial Public Class Form_PasekWykonaj
         Dim tabelka_na_srodku As PageElements.Table2 = New PageElements.Table2(LeftPosition, TableHeight, dlugosc_paska, dlugosc_paska)
         ' This second table shares position and width with the first, so it is drawn over the same
         ' strip.
-        Dim wiersz_opis_na_srodku As Row2 = tabelka_na_srodku.Rows.Add(0.0, Ui.AppServices.Forms.Form_Glowna.MyFontB, rozmiar_liter, Ui.AppServices.Forms.Znaczniki_Opis.KID)
+        Dim wiersz_opis_na_srodku As Row2 = tabelka_na_srodku.Rows.Add(0.0, My.Forms.Form_Glowna.MyFontB, rozmiar_liter, My.Forms.Znaczniki_Opis.KID)
         wiersz_opis_na_srodku.CellDefault.Align = TextAlign.Justify
         wiersz_opis_na_srodku.CellDefault.VAlign = VAlign.Bottom
         wiersz_opis_na_srodku.CellDefault.Border.Color = Nothing
@@ -225,11 +225,11 @@ Partial Public Class Form_PasekWykonaj
         wiersz_opis_na_srodku.CellDefault.Border.LineStyle = LineStyle.None
         ' When the sheet/page text is off, this table has no columns but is still added to the
         ' page.
-        If Ui.AppServices.Forms.Znaczniki_Opis.sb_OpisP_ArkuszStrona.Value = True Then
+        If My.Forms.Znaczniki_Opis.sb_OpisP_ArkuszStrona.Value = True Then
             tabelka_na_srodku.Columns.Add(dlugosc_paska)
 
             ' This single cell spans the whole strip width and is justified.
-            wiersz_opis_na_srodku.Cells.Add(SheetPageText, Ui.AppServices.Forms.Form_Glowna.MyFontN, rozmiar_liter, Ui.AppServices.Forms.Znaczniki_Opis.KIP)
+            wiersz_opis_na_srodku.Cells.Add(SheetPageText, My.Forms.Form_Glowna.MyFontN, rozmiar_liter, My.Forms.Znaczniki_Opis.KIP)
         End If
         tabelka_na_srodku.CellDefault.Padding.Value = 0.0
         tabelka_na_srodku.CellSpacing = 0.0

@@ -1,6 +1,5 @@
 Imports App.Geometry
 Imports SettingsExport
-Imports Ui
 
 Namespace Prinera
 Partial Public Class Form_PasekWykonaj
@@ -43,21 +42,21 @@ Partial Public Class Form_PasekWykonaj
         ' This block and the next one for the other tab are identical. If the tab matches neither
         ' name, TableHeight is not set here and keeps its earlier value.
         If SettingsExporter.ActiveSourceTab = "доΣт_ άⅮ56" Then
-            If AppServices.Forms.Znaczniki_Pasery.sb_PASERY.Value Then
+            If My.Forms.Znaczniki_Pasery.sb_PASERY.Value Then
 
                 ' With corner-only marks, the clearance uses ColumnIndexA and odsuniecie_pasera
                 ' instead of najdluzszy_znacznik.
-                If AppServices.Forms.Znaczniki_Pasery.sb_PaseryPRZYRogach.Value And Not AppServices.Forms.Znaczniki_Pasery.sb_PaseryNarozneIKrawedziowe.Value Then
+                If My.Forms.Znaczniki_Pasery.sb_PaseryPRZYRogach.Value And Not My.Forms.Znaczniki_Pasery.sb_PaseryNarozneIKrawedziowe.Value Then
                     TableHeight = My.Settings.MarginesGorny + ImpositionState.PaperHeightAdjust - ImpositionState.MinimumMarginX - LeftLabelOffset - ImpositionState.ColumnIndexA - odsuniecie_pasera - 3
                 End If
 
                 ' With neither corner nor edge marks, MinimumMarginX is not subtracted.
-                If AppServices.Forms.Znaczniki_Pasery.sb_PaseryPRZYRogach.Value = False And AppServices.Forms.Znaczniki_Pasery.sb_PaseryNarozneIKrawedziowe.Value = False Then
+                If My.Forms.Znaczniki_Pasery.sb_PaseryPRZYRogach.Value = False And My.Forms.Znaczniki_Pasery.sb_PaseryNarozneIKrawedziowe.Value = False Then
                     TableHeight = My.Settings.MarginesGorny + ImpositionState.PaperHeightAdjust - LeftLabelOffset - najdluzszy_znacznik - 3
                 End If
 
                 'Pasery na rogi i krawedzie
-                If AppServices.Forms.Znaczniki_Pasery.sb_PaseryNarozneIKrawedziowe.Value Then
+                If My.Forms.Znaczniki_Pasery.sb_PaseryNarozneIKrawedziowe.Value Then
                     ' This check comes last, so when both the corner and the edge switches are on,
                     ' this formula wins over the corner-only one.
                     TableHeight = My.Settings.MarginesGorny + ImpositionState.PaperHeightAdjust - ImpositionState.MinimumMarginX - LeftLabelOffset - najdluzszy_znacznik - 3
@@ -65,11 +64,11 @@ Partial Public Class Form_PasekWykonaj
 
             Else ' marginesy
 
-                If AppServices.Forms.Znaczniki_Marginesy.sb_MARGINESY.Value Then
+                If My.Forms.Znaczniki_Marginesy.sb_MARGINESY.Value Then
                     TableHeight = My.Settings.MarginesGorny + ImpositionState.PaperHeightAdjust - ImpositionState.MinimumMarginX - LeftLabelOffset - najdluzszy_znacznik - 3 - ImpositionState.MarkOffsetMargin
                 End If
 
-                If AppServices.Forms.Znaczniki_Marginesy.sb_MARGINESY.Value = False Then
+                If My.Forms.Znaczniki_Marginesy.sb_MARGINESY.Value = False Then
                     TableHeight = My.Settings.MarginesGorny + ImpositionState.PaperHeightAdjust - ImpositionState.MinimumMarginX - LeftLabelOffset - najdluzszy_znacznik - 3
 
                 End If
@@ -79,28 +78,28 @@ Partial Public Class Form_PasekWykonaj
         End If
 
         If SettingsExporter.ActiveSourceTab = "кΦ75" Then
-            If AppServices.Forms.Znaczniki_Pasery.sb_PASERY.Value Then
+            If My.Forms.Znaczniki_Pasery.sb_PASERY.Value Then
 
-                If AppServices.Forms.Znaczniki_Pasery.sb_PaseryPRZYRogach.Value And Not AppServices.Forms.Znaczniki_Pasery.sb_PaseryNarozneIKrawedziowe.Value Then
+                If My.Forms.Znaczniki_Pasery.sb_PaseryPRZYRogach.Value And Not My.Forms.Znaczniki_Pasery.sb_PaseryNarozneIKrawedziowe.Value Then
                     TableHeight = My.Settings.MarginesGorny + ImpositionState.PaperHeightAdjust - ImpositionState.MinimumMarginX - LeftLabelOffset - ImpositionState.ColumnIndexA - odsuniecie_pasera - 3
                 End If
 
-                If AppServices.Forms.Znaczniki_Pasery.sb_PaseryPRZYRogach.Value = False And AppServices.Forms.Znaczniki_Pasery.sb_PaseryNarozneIKrawedziowe.Value = False Then
+                If My.Forms.Znaczniki_Pasery.sb_PaseryPRZYRogach.Value = False And My.Forms.Znaczniki_Pasery.sb_PaseryNarozneIKrawedziowe.Value = False Then
                     TableHeight = My.Settings.MarginesGorny + ImpositionState.PaperHeightAdjust - LeftLabelOffset - najdluzszy_znacznik - 3
                 End If
 
                 'Pasery na rogi i krawedzie
-                If AppServices.Forms.Znaczniki_Pasery.sb_PaseryNarozneIKrawedziowe.Value Then
+                If My.Forms.Znaczniki_Pasery.sb_PaseryNarozneIKrawedziowe.Value Then
                     TableHeight = My.Settings.MarginesGorny + ImpositionState.PaperHeightAdjust - ImpositionState.MinimumMarginX - LeftLabelOffset - najdluzszy_znacznik - 3
                 End If
 
             Else ' marginesy
 
-                If AppServices.Forms.Znaczniki_Marginesy.sb_MARGINESY.Value Then
+                If My.Forms.Znaczniki_Marginesy.sb_MARGINESY.Value Then
                     TableHeight = My.Settings.MarginesGorny + ImpositionState.PaperHeightAdjust - ImpositionState.MinimumMarginX - LeftLabelOffset - najdluzszy_znacznik - 3 - ImpositionState.MarkOffsetMargin
                 End If
 
-                If AppServices.Forms.Znaczniki_Marginesy.sb_MARGINESY.Value = False Then
+                If My.Forms.Znaczniki_Marginesy.sb_MARGINESY.Value = False Then
                     TableHeight = My.Settings.MarginesGorny + ImpositionState.PaperHeightAdjust - ImpositionState.MinimumMarginX - LeftLabelOffset - najdluzszy_znacznik - 3
 
                 End If
@@ -116,19 +115,19 @@ Partial Public Class Form_PasekWykonaj
         Dim wysokosc_prostokata_opis As Single = (ImpositionState.SpacingTop - (LeftLabelOffset + najdluzszy_znacznik + 3) * 2) * SettingsExporter.UnitScale
 
         If SettingsExporter.FontCache.Count > 0 Then
-            AppServices.Forms.Form_Kolor.ComboBoxEx2.DisplayMember = "Text"
-            AppServices.Forms.Form_Kolor.ComboBoxEx2.DataSource = New BindingSource(SettingsExporter.FontCache, Nothing)
+            My.Forms.Form_Kolor.ComboBoxEx2.DisplayMember = "Text"
+            My.Forms.Form_Kolor.ComboBoxEx2.DataSource = New BindingSource(SettingsExporter.FontCache, Nothing)
         End If
 
         Dim jest_kolor As Integer = 0
         Dim i As Integer = 0
         If SettingsExporter.FontCache.Count > 0 Then
 
-            For i = 0 To AppServices.Forms.Form_Kolor.ComboBoxEx2.Items.Count - 1
-                AppServices.Forms.Form_Kolor.ComboBoxEx2.SelectedIndex = i
+            For i = 0 To My.Forms.Form_Kolor.ComboBoxEx2.Items.Count - 1
+                My.Forms.Form_Kolor.ComboBoxEx2.SelectedIndex = i
                 ' Split with a String argument splits on its first character. The colour name is
                 ' taken from the first field.
-                Dim tablica() As String = AppServices.Forms.Form_Kolor.ComboBoxEx2.SelectedItem.ToString.Split(",")
+                Dim tablica() As String = My.Forms.Form_Kolor.ComboBoxEx2.SelectedItem.ToString.Split(",")
 
 
                 'Zlicz dodaktowe kolory
@@ -140,7 +139,7 @@ Partial Public Class Form_PasekWykonaj
         End If
 
         Dim tabelaA As New ceTe.DynamicPDF.PageElements.Table2(LeftPosition, TableHeight, wysokosc_prostokata_opis, wysokosc_prostokata_opis)
-        Dim TabelaAW1 As ceTe.DynamicPDF.PageElements.Row2 = tabelaA.Rows.Add(0, AppServices.Forms.Form_Glowna.MyFontB, rozmiar_liter, DefaultTextColor, Nothing)
+        Dim TabelaAW1 As ceTe.DynamicPDF.PageElements.Row2 = tabelaA.Rows.Add(0, My.Forms.Form_Glowna.MyFontB, rozmiar_liter, DefaultTextColor, Nothing)
 
         TabelaAW1.CellDefault.Align = ceTe.DynamicPDF.TextAlign.Center
         TabelaAW1.CellDefault.VAlign = ceTe.DynamicPDF.VAlign.Bottom
@@ -155,21 +154,21 @@ Partial Public Class Form_PasekWykonaj
         ' Each enabled label adds one column sized to its own text and one cell. Columns and cells
         ' must be added in pairs and in the same order, or texts fall into columns of the wrong
         ' width.
-        If AppServices.Forms.Znaczniki_Opis.InkSwitch1.Value Then tabelaA.Columns.Add(AppServices.Forms.Form_Glowna.MyFontB.GetTextWidth(Label1Text, rozmiar_liter)) : TabelaAW1.Cells.Add(Label1Text, AppServices.Forms.Form_Glowna.MyFontB, rozmiar_liter, Category1Color, Nothing, 0)
-        If AppServices.Forms.Znaczniki_Opis.InkSwitch2.Value Then tabelaA.Columns.Add(AppServices.Forms.Form_Glowna.MyFontB.GetTextWidth(Label2Text, rozmiar_liter)) : TabelaAW1.Cells.Add(Label2Text, AppServices.Forms.Form_Glowna.MyFontB, rozmiar_liter, Category2Color, Nothing, 0)
-        If AppServices.Forms.Znaczniki_Opis.InkSwitch3.Value Then tabelaA.Columns.Add(AppServices.Forms.Form_Glowna.MyFontB.GetTextWidth(Label3Text, rozmiar_liter)) : TabelaAW1.Cells.Add(Label3Text, AppServices.Forms.Form_Glowna.MyFontB, rozmiar_liter, Category3Color, Nothing, 0)
-        If AppServices.Forms.Znaczniki_Opis.InkSwitch4.Value Then tabelaA.Columns.Add(AppServices.Forms.Form_Glowna.MyFontB.GetTextWidth(Label4Text, rozmiar_liter)) : TabelaAW1.Cells.Add(Label4Text, AppServices.Forms.Form_Glowna.MyFontB, rozmiar_liter, DefaultTextColor, Nothing, 0)
+        If My.Forms.Znaczniki_Opis.InkSwitch1.Value Then tabelaA.Columns.Add(My.Forms.Form_Glowna.MyFontB.GetTextWidth(Label1Text, rozmiar_liter)) : TabelaAW1.Cells.Add(Label1Text, My.Forms.Form_Glowna.MyFontB, rozmiar_liter, Category1Color, Nothing, 0)
+        If My.Forms.Znaczniki_Opis.InkSwitch2.Value Then tabelaA.Columns.Add(My.Forms.Form_Glowna.MyFontB.GetTextWidth(Label2Text, rozmiar_liter)) : TabelaAW1.Cells.Add(Label2Text, My.Forms.Form_Glowna.MyFontB, rozmiar_liter, Category2Color, Nothing, 0)
+        If My.Forms.Znaczniki_Opis.InkSwitch3.Value Then tabelaA.Columns.Add(My.Forms.Form_Glowna.MyFontB.GetTextWidth(Label3Text, rozmiar_liter)) : TabelaAW1.Cells.Add(Label3Text, My.Forms.Form_Glowna.MyFontB, rozmiar_liter, Category3Color, Nothing, 0)
+        If My.Forms.Znaczniki_Opis.InkSwitch4.Value Then tabelaA.Columns.Add(My.Forms.Form_Glowna.MyFontB.GetTextWidth(Label4Text, rozmiar_liter)) : TabelaAW1.Cells.Add(Label4Text, My.Forms.Form_Glowna.MyFontB, rozmiar_liter, DefaultTextColor, Nothing, 0)
 
-        Dim obraz(AppServices.Forms.Form_Kolor.ComboBoxEx2.Items.Count) As ceTe.DynamicPDF.PageElements.Label
+        Dim obraz(My.Forms.Form_Kolor.ComboBoxEx2.Items.Count) As ceTe.DynamicPDF.PageElements.Label
 
         If SettingsExporter.FontCache.Count > 0 Then
             ' The loop runs from 1 to Count, so the index into the list is i − 1.
-            For i = 1 To AppServices.Forms.Form_Kolor.ComboBoxEx2.Items.Count
+            For i = 1 To My.Forms.Form_Kolor.ComboBoxEx2.Items.Count
 
-                AppServices.Forms.Form_Kolor.ComboBoxEx2.SelectedIndex = i - 1
+                My.Forms.Form_Kolor.ComboBoxEx2.SelectedIndex = i - 1
 
                 'Utworz nazwe koloru
-                Dim tablica() As String = AppServices.Forms.Form_Kolor.ComboBoxEx2.SelectedItem.ToString.Split(",")
+                Dim tablica() As String = My.Forms.Form_Kolor.ComboBoxEx2.SelectedItem.ToString.Split(",")
                 ' The prefix is removed so the name matches the FontCache key and becomes the spot
                 ' ink name.
                 tablica(0) = tablica(0).Replace("Kolor Dodatkowy: ", "")
@@ -195,9 +194,9 @@ Partial Public Class Form_PasekWykonaj
                     ' The width is measured on the upper-cased name plus a space, while the cell
                     ' prints the name as written. This leaves some slack so the ink name is not
                     ' clipped.
-                    tabelaA.Columns.Add(AppServices.Forms.Form_Glowna.MyFontB.GetTextWidth(zvs.Name.ToUpper & " ", rozmiar_liter))
+                    tabelaA.Columns.Add(My.Forms.Form_Glowna.MyFontB.GetTextWidth(zvs.Name.ToUpper & " ", rozmiar_liter))
 
-                    TabelaAW1.Cells.Add(zvs.Name, AppServices.Forms.Form_Glowna.MyFontB, rozmiar_liter, red, Nothing, 0)
+                    TabelaAW1.Cells.Add(zvs.Name, My.Forms.Form_Glowna.MyFontB, rozmiar_liter, red, Nothing, 0)
 
                 End If
 
@@ -205,48 +204,48 @@ Partial Public Class Form_PasekWykonaj
         End If
 
         'Opisy dodatkowe Plik
-        If AppServices.Forms.Znaczniki_Opis.sb_OpisPlik.Value Then
-            tabelaA.Columns.Add(AppServices.Forms.Form_Glowna.MyFontB.GetTextWidth(FileDescriptionText, rozmiar_liter))
-            TabelaAW1.Cells.Add(FileDescriptionText, AppServices.Forms.Form_Glowna.MyFontB, rozmiar_liter, AppServices.Forms.Znaczniki_Opis.KIPlik, Nothing, 0)
+        If My.Forms.Znaczniki_Opis.sb_OpisPlik.Value Then
+            tabelaA.Columns.Add(My.Forms.Form_Glowna.MyFontB.GetTextWidth(FileDescriptionText, rozmiar_liter))
+            TabelaAW1.Cells.Add(FileDescriptionText, My.Forms.Form_Glowna.MyFontB, rozmiar_liter, My.Forms.Znaczniki_Opis.KIPlik, Nothing, 0)
         End If
 
-        If AppServices.Forms.Znaczniki_Opis.sb_OpisDod.Value Then
+        If My.Forms.Znaczniki_Opis.sb_OpisDod.Value Then
 
             'OpisD1_OK
-            If AppServices.Forms.Form_InfoDodatkoweDefinicja.OpisD1_OK.Checked Then
+            If My.Forms.Form_InfoDodatkoweDefinicja.OpisD1_OK.Checked Then
                 ' The width is measured in MyFontB, while the cell text is drawn in MyFontN.
-                tabelaA.Columns.Add(AppServices.Forms.Form_Glowna.MyFontB.GetTextWidth(ExtraDefinition1Text, rozmiar_liter))
-                TabelaAW1.Cells.Add(ExtraDefinition1Text, AppServices.Forms.Form_Glowna.MyFontN, rozmiar_liter, AppServices.Forms.Znaczniki_Opis.KID, Nothing, 0)
+                tabelaA.Columns.Add(My.Forms.Form_Glowna.MyFontB.GetTextWidth(ExtraDefinition1Text, rozmiar_liter))
+                TabelaAW1.Cells.Add(ExtraDefinition1Text, My.Forms.Form_Glowna.MyFontN, rozmiar_liter, My.Forms.Znaczniki_Opis.KID, Nothing, 0)
             End If
 
             'OpisD2_OK
-            If AppServices.Forms.Form_InfoDodatkoweDefinicja.OpisD2_OK.Checked Then
-                tabelaA.Columns.Add(AppServices.Forms.Form_Glowna.MyFontB.GetTextWidth(ExtraDefinition2Text, rozmiar_liter))
-                TabelaAW1.Cells.Add(ExtraDefinition2Text, AppServices.Forms.Form_Glowna.MyFontN, rozmiar_liter, AppServices.Forms.Znaczniki_Opis.KID, Nothing, 0)
+            If My.Forms.Form_InfoDodatkoweDefinicja.OpisD2_OK.Checked Then
+                tabelaA.Columns.Add(My.Forms.Form_Glowna.MyFontB.GetTextWidth(ExtraDefinition2Text, rozmiar_liter))
+                TabelaAW1.Cells.Add(ExtraDefinition2Text, My.Forms.Form_Glowna.MyFontN, rozmiar_liter, My.Forms.Znaczniki_Opis.KID, Nothing, 0)
             End If
 
             'OpisD3_OK
-            If AppServices.Forms.Form_InfoDodatkoweDefinicja.OpisD3_OK.Checked Then
-                tabelaA.Columns.Add(AppServices.Forms.Form_Glowna.MyFontB.GetTextWidth(ExtraDefinition3Text, rozmiar_liter))
-                TabelaAW1.Cells.Add(ExtraDefinition3Text, AppServices.Forms.Form_Glowna.MyFontN, rozmiar_liter, AppServices.Forms.Znaczniki_Opis.KID, Nothing, 0)
+            If My.Forms.Form_InfoDodatkoweDefinicja.OpisD3_OK.Checked Then
+                tabelaA.Columns.Add(My.Forms.Form_Glowna.MyFontB.GetTextWidth(ExtraDefinition3Text, rozmiar_liter))
+                TabelaAW1.Cells.Add(ExtraDefinition3Text, My.Forms.Form_Glowna.MyFontN, rozmiar_liter, My.Forms.Znaczniki_Opis.KID, Nothing, 0)
             End If
 
             'OpisD4_OK
-            If AppServices.Forms.Form_InfoDodatkoweDefinicja.OpisD4_OK.Checked Then
-                tabelaA.Columns.Add(AppServices.Forms.Form_Glowna.MyFontB.GetTextWidth(ExtraDefinition4Text, rozmiar_liter))
-                TabelaAW1.Cells.Add(ExtraDefinition4Text, AppServices.Forms.Form_Glowna.MyFontN, rozmiar_liter, AppServices.Forms.Znaczniki_Opis.KID, Nothing, 0)
+            If My.Forms.Form_InfoDodatkoweDefinicja.OpisD4_OK.Checked Then
+                tabelaA.Columns.Add(My.Forms.Form_Glowna.MyFontB.GetTextWidth(ExtraDefinition4Text, rozmiar_liter))
+                TabelaAW1.Cells.Add(ExtraDefinition4Text, My.Forms.Form_Glowna.MyFontN, rozmiar_liter, My.Forms.Znaczniki_Opis.KID, Nothing, 0)
             End If
 
             'OpisD5_OK
-            If AppServices.Forms.Form_InfoDodatkoweDefinicja.OpisD5_OK.Checked Then
-                tabelaA.Columns.Add(AppServices.Forms.Form_Glowna.MyFontB.GetTextWidth(ExtraDefinition5Text, rozmiar_liter))
-                TabelaAW1.Cells.Add(ExtraDefinition5Text, AppServices.Forms.Form_Glowna.MyFontN, rozmiar_liter, AppServices.Forms.Znaczniki_Opis.KID, Nothing, 0)
+            If My.Forms.Form_InfoDodatkoweDefinicja.OpisD5_OK.Checked Then
+                tabelaA.Columns.Add(My.Forms.Form_Glowna.MyFontB.GetTextWidth(ExtraDefinition5Text, rozmiar_liter))
+                TabelaAW1.Cells.Add(ExtraDefinition5Text, My.Forms.Form_Glowna.MyFontN, rozmiar_liter, My.Forms.Znaczniki_Opis.KID, Nothing, 0)
             End If
 
             'OpisD6_OK
-            If AppServices.Forms.Form_InfoDodatkoweDefinicja.OpisD6_OK.Checked Then
-                tabelaA.Columns.Add(AppServices.Forms.Form_Glowna.MyFontB.GetTextWidth(ExtraDefinition6Text, rozmiar_liter))
-                TabelaAW1.Cells.Add(ExtraDefinition6Text, AppServices.Forms.Form_Glowna.MyFontN, rozmiar_liter, AppServices.Forms.Znaczniki_Opis.KID, Nothing, 0)
+            If My.Forms.Form_InfoDodatkoweDefinicja.OpisD6_OK.Checked Then
+                tabelaA.Columns.Add(My.Forms.Form_Glowna.MyFontB.GetTextWidth(ExtraDefinition6Text, rozmiar_liter))
+                TabelaAW1.Cells.Add(ExtraDefinition6Text, My.Forms.Form_Glowna.MyFontN, rozmiar_liter, My.Forms.Znaczniki_Opis.KID, Nothing, 0)
             End If
 
         End If
@@ -264,7 +263,7 @@ Partial Public Class Form_PasekWykonaj
 
         ' The second strip uses the same TableHeight and size but starts at _storedOffsetB.
         Dim tabelaA_BOKI As New ceTe.DynamicPDF.PageElements.Table2(_storedOffsetB, TableHeight, wysokosc_prostokata_opis, wysokosc_prostokata_opis)
-        Dim TabelaBOKW1 As ceTe.DynamicPDF.PageElements.Row2 = tabelaA_BOKI.Rows.Add(0, AppServices.Forms.Form_Glowna.MyFontB, rozmiar_liter, AppServices.Forms.Znaczniki_Opis.KID, Nothing)
+        Dim TabelaBOKW1 As ceTe.DynamicPDF.PageElements.Row2 = tabelaA_BOKI.Rows.Add(0, My.Forms.Form_Glowna.MyFontB, rozmiar_liter, My.Forms.Znaczniki_Opis.KID, Nothing)
 
         TabelaBOKW1.CellDefault.Align = ceTe.DynamicPDF.TextAlign.Center
         TabelaBOKW1.CellDefault.VAlign = ceTe.DynamicPDF.VAlign.Bottom
@@ -276,11 +275,11 @@ Partial Public Class Form_PasekWykonaj
         tabelaA_BOKI.Angle = 270
 
 
-        If AppServices.Forms.Znaczniki_Opis.sb_OpisP_ArkuszStrona.Value Then
+        If My.Forms.Znaczniki_Opis.sb_OpisP_ArkuszStrona.Value Then
             ' A single column as long as the whole strip, so the sheet/page label is centred
             ' across it.
             tabelaA_BOKI.Columns.Add(wysokosc_prostokata_opis)
-            TabelaBOKW1.Cells.Add(SheetPageText, AppServices.Forms.Form_Glowna.MyFontN, rozmiar_liter, AppServices.Forms.Znaczniki_Opis.KIP, Nothing, 0)
+            TabelaBOKW1.Cells.Add(SheetPageText, My.Forms.Form_Glowna.MyFontN, rozmiar_liter, My.Forms.Znaczniki_Opis.KIP, Nothing, 0)
         End If
 
         tabelaA_BOKI.CellDefault.Padding.Value = 0

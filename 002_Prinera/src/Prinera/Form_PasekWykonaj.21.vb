@@ -71,14 +71,14 @@ Partial Public Class Form_PasekWykonaj
         ' gives 300 - (4+8+3)*2 = 270 before scaling.
         Dim tableSize As Single = App.Geometry.ImpositionState.SpacingTop - (LeftLabelOffset + najdluzszy_znacznik + 3) * 2
         tableSize = tableSize * SettingsExport.SettingsExporter.UnitScale
-        Ui.AppServices.Forms.Form_Kolor.ComboBoxEx2.DataSource = New System.Windows.Forms.BindingSource(SettingsExport.SettingsExporter.FontCache, Nothing)
-        Ui.AppServices.Forms.Form_Kolor.ComboBoxEx2.DisplayMember = "NAZWA_KOLORU"
+        My.Forms.Form_Kolor.ComboBoxEx2.DataSource = New System.Windows.Forms.BindingSource(SettingsExport.SettingsExporter.FontCache, Nothing)
+        My.Forms.Form_Kolor.ComboBoxEx2.DisplayMember = "NAZWA_KOLORU"
         Dim index As Integer = 0
         Dim j As Integer = 0
         If SettingsExport.SettingsExporter.FontCache.Count > 0 Then
-            For j = 0 To Ui.AppServices.Forms.Form_Kolor.ComboBoxEx2.Items.Count - 1
-                Ui.AppServices.Forms.Form_Kolor.ComboBoxEx2.SelectedIndex = j
-                If Ui.AppServices.Forms.Form_Kolor.ComboBoxEx2.SelectedItem.ToString.Split(CChar(","))(0) <> "ALL" Then
+            For j = 0 To My.Forms.Form_Kolor.ComboBoxEx2.Items.Count - 1
+                My.Forms.Form_Kolor.ComboBoxEx2.SelectedIndex = j
+                If My.Forms.Form_Kolor.ComboBoxEx2.SelectedItem.ToString.Split(CChar(","))(0) <> "ALL" Then
                     index = index + 1
                 End If
             Next
@@ -87,7 +87,7 @@ Partial Public Class Form_PasekWykonaj
         ' Both tables use this origin and size, so the sheet/page text lies along the same line as
         ' the labels.
         Dim table_pasekwykonaj As New Table2(LeftPosition, TableHeight, tableSize, tableSize)
-        Dim tableRow_pasekwykonaj As Row2 = table_pasekwykonaj.Rows.Add(0, Ui.AppServices.Forms.Form_Glowna.MyFontB, rozmiar_liter, DefaultTextColor, Nothing)
+        Dim tableRow_pasekwykonaj As Row2 = table_pasekwykonaj.Rows.Add(0, My.Forms.Form_Glowna.MyFontB, rozmiar_liter, DefaultTextColor, Nothing)
         tableRow_pasekwykonaj.CellDefault.Align = TextAlign.Center
         tableRow_pasekwykonaj.CellDefault.VAlign = VAlign.Bottom
         tableRow_pasekwykonaj.CellDefault.Border.Color = Nothing
@@ -96,35 +96,35 @@ Partial Public Class Form_PasekWykonaj
         ' Rotating by 270 makes the row run along the vertical die-cut line.
         table_pasekwykonaj.Angle = 270
 
-        If Ui.AppServices.Forms.Znaczniki_Opis.InkSwitch1.Value = True Then
+        If My.Forms.Znaczniki_Opis.InkSwitch1.Value = True Then
             ' Each column is exactly as wide as its text. With zero padding and spacing below, the
             ' cells sit end to end in the order they are added.
-            table_pasekwykonaj.Columns.Add(Ui.AppServices.Forms.Form_Glowna.MyFontB.GetTextWidth(Label1Text, rozmiar_liter))
-            tableRow_pasekwykonaj.Cells.Add(Label1Text, Ui.AppServices.Forms.Form_Glowna.MyFontB, rozmiar_liter, Category1Color, Nothing, 0)
+            table_pasekwykonaj.Columns.Add(My.Forms.Form_Glowna.MyFontB.GetTextWidth(Label1Text, rozmiar_liter))
+            tableRow_pasekwykonaj.Cells.Add(Label1Text, My.Forms.Form_Glowna.MyFontB, rozmiar_liter, Category1Color, Nothing, 0)
         End If
 
-        If Ui.AppServices.Forms.Znaczniki_Opis.InkSwitch2.Value = True Then
-            table_pasekwykonaj.Columns.Add(Ui.AppServices.Forms.Form_Glowna.MyFontB.GetTextWidth(Label2Text, rozmiar_liter))
-            tableRow_pasekwykonaj.Cells.Add(Label2Text, Ui.AppServices.Forms.Form_Glowna.MyFontB, rozmiar_liter, Category2Color, Nothing, 0)
+        If My.Forms.Znaczniki_Opis.InkSwitch2.Value = True Then
+            table_pasekwykonaj.Columns.Add(My.Forms.Form_Glowna.MyFontB.GetTextWidth(Label2Text, rozmiar_liter))
+            tableRow_pasekwykonaj.Cells.Add(Label2Text, My.Forms.Form_Glowna.MyFontB, rozmiar_liter, Category2Color, Nothing, 0)
         End If
 
-        If Ui.AppServices.Forms.Znaczniki_Opis.InkSwitch3.Value = True Then
-            table_pasekwykonaj.Columns.Add(Ui.AppServices.Forms.Form_Glowna.MyFontB.GetTextWidth(Label3Text, rozmiar_liter))
-            tableRow_pasekwykonaj.Cells.Add(Label3Text, Ui.AppServices.Forms.Form_Glowna.MyFontB, rozmiar_liter, Category3Color, Nothing, 0)
+        If My.Forms.Znaczniki_Opis.InkSwitch3.Value = True Then
+            table_pasekwykonaj.Columns.Add(My.Forms.Form_Glowna.MyFontB.GetTextWidth(Label3Text, rozmiar_liter))
+            tableRow_pasekwykonaj.Cells.Add(Label3Text, My.Forms.Form_Glowna.MyFontB, rozmiar_liter, Category3Color, Nothing, 0)
         End If
 
-        If Ui.AppServices.Forms.Znaczniki_Opis.InkSwitch4.Value = True Then
-            table_pasekwykonaj.Columns.Add(Ui.AppServices.Forms.Form_Glowna.MyFontB.GetTextWidth(Label4Text, rozmiar_liter))
-            tableRow_pasekwykonaj.Cells.Add(Label4Text, Ui.AppServices.Forms.Form_Glowna.MyFontB, rozmiar_liter, DefaultTextColor, Nothing, 0)
+        If My.Forms.Znaczniki_Opis.InkSwitch4.Value = True Then
+            table_pasekwykonaj.Columns.Add(My.Forms.Form_Glowna.MyFontB.GetTextWidth(Label4Text, rozmiar_liter))
+            tableRow_pasekwykonaj.Cells.Add(Label4Text, My.Forms.Form_Glowna.MyFontB, rozmiar_liter, DefaultTextColor, Nothing, 0)
         End If
 
         If SettingsExport.SettingsExporter.FontCache.Count > 0 Then
             ' Each pass sets SelectedIndex, so the combo box is left on its last item. The first
             ' comma-separated field of an item is the ink name, and ":Copies" is removed before it
             ' is used as the FontCache key.
-            For j = 1 To Ui.AppServices.Forms.Form_Kolor.ComboBoxEx2.Items.Count
-                Ui.AppServices.Forms.Form_Kolor.ComboBoxEx2.SelectedIndex = j - 1
-                Dim SplitCENZA As String() = Ui.AppServices.Forms.Form_Kolor.ComboBoxEx2.SelectedItem.ToString.Split(CChar(","))
+            For j = 1 To My.Forms.Form_Kolor.ComboBoxEx2.Items.Count
+                My.Forms.Form_Kolor.ComboBoxEx2.SelectedIndex = j - 1
+                Dim SplitCENZA As String() = My.Forms.Form_Kolor.ComboBoxEx2.SelectedItem.ToString.Split(CChar(","))
                 SplitCENZA(0) = SplitCENZA(0).Replace(":Copies", "")
 
                 ' Entries named "ALL" get no spot cell, the same rule the count above uses.
@@ -148,44 +148,44 @@ Partial Public Class Form_PasekWykonaj
                     Dim ColorSpot As Color = New SpotColor(1, SpotInk)
                     ' The column width is measured on the upper-case name plus a colon, not on the
                     ' cell text itself.
-                    table_pasekwykonaj.Columns.Add(Ui.AppServices.Forms.Form_Glowna.MyFontB.GetTextWidth(SpotInk.Name.ToUpper & ":", rozmiar_liter))
-                    tableRow_pasekwykonaj.Cells.Add(SpotInk.Name, Ui.AppServices.Forms.Form_Glowna.MyFontB, rozmiar_liter, ColorSpot, Nothing, 0)
+                    table_pasekwykonaj.Columns.Add(My.Forms.Form_Glowna.MyFontB.GetTextWidth(SpotInk.Name.ToUpper & ":", rozmiar_liter))
+                    tableRow_pasekwykonaj.Cells.Add(SpotInk.Name, My.Forms.Form_Glowna.MyFontB, rozmiar_liter, ColorSpot, Nothing, 0)
                 End If
             Next
         End If
 
 
-        If Ui.AppServices.Forms.Znaczniki_Opis.sb_OpisPlik.Value = True Then
-            table_pasekwykonaj.Columns.Add(Ui.AppServices.Forms.Form_Glowna.MyFontB.GetTextWidth(FileDescriptionText, rozmiar_liter))
-            tableRow_pasekwykonaj.Cells.Add(FileDescriptionText, Ui.AppServices.Forms.Form_Glowna.MyFontB, rozmiar_liter, Ui.AppServices.Forms.Znaczniki_Opis.KIPlik, Nothing, 0)
+        If My.Forms.Znaczniki_Opis.sb_OpisPlik.Value = True Then
+            table_pasekwykonaj.Columns.Add(My.Forms.Form_Glowna.MyFontB.GetTextWidth(FileDescriptionText, rozmiar_liter))
+            tableRow_pasekwykonaj.Cells.Add(FileDescriptionText, My.Forms.Form_Glowna.MyFontB, rozmiar_liter, My.Forms.Znaczniki_Opis.KIPlik, Nothing, 0)
         End If
 
-        If Ui.AppServices.Forms.Znaczniki_Opis.sb_OpisDod.Value = True Then
-            If Ui.AppServices.Forms.Form_InfoDodatkoweDefinicja.OpisD1_OK.Checked = True Then
-                table_pasekwykonaj.Columns.Add(Ui.AppServices.Forms.Form_Glowna.MyFontB.GetTextWidth(ExtraDefinition1Text, rozmiar_liter))
+        If My.Forms.Znaczniki_Opis.sb_OpisDod.Value = True Then
+            If My.Forms.Form_InfoDodatkoweDefinicja.OpisD1_OK.Checked = True Then
+                table_pasekwykonaj.Columns.Add(My.Forms.Form_Glowna.MyFontB.GetTextWidth(ExtraDefinition1Text, rozmiar_liter))
                 ' Extra-definition columns are measured with MyFontB, but the text is drawn with
                 ' MyFontN.
-                tableRow_pasekwykonaj.Cells.Add(ExtraDefinition1Text, Ui.AppServices.Forms.Form_Glowna.MyFontN, rozmiar_liter, Ui.AppServices.Forms.Znaczniki_Opis.KID, Nothing, 0)
+                tableRow_pasekwykonaj.Cells.Add(ExtraDefinition1Text, My.Forms.Form_Glowna.MyFontN, rozmiar_liter, My.Forms.Znaczniki_Opis.KID, Nothing, 0)
             End If
-            If Ui.AppServices.Forms.Form_InfoDodatkoweDefinicja.OpisD2_OK.Checked = True Then
-                table_pasekwykonaj.Columns.Add(Ui.AppServices.Forms.Form_Glowna.MyFontB.GetTextWidth(ExtraDefinition2Text, rozmiar_liter))
-                tableRow_pasekwykonaj.Cells.Add(ExtraDefinition2Text, Ui.AppServices.Forms.Form_Glowna.MyFontN, rozmiar_liter, Ui.AppServices.Forms.Znaczniki_Opis.KID, Nothing, 0)
+            If My.Forms.Form_InfoDodatkoweDefinicja.OpisD2_OK.Checked = True Then
+                table_pasekwykonaj.Columns.Add(My.Forms.Form_Glowna.MyFontB.GetTextWidth(ExtraDefinition2Text, rozmiar_liter))
+                tableRow_pasekwykonaj.Cells.Add(ExtraDefinition2Text, My.Forms.Form_Glowna.MyFontN, rozmiar_liter, My.Forms.Znaczniki_Opis.KID, Nothing, 0)
             End If
-            If Ui.AppServices.Forms.Form_InfoDodatkoweDefinicja.OpisD3_OK.Checked = True Then
-                table_pasekwykonaj.Columns.Add(Ui.AppServices.Forms.Form_Glowna.MyFontB.GetTextWidth(ExtraDefinition3Text, rozmiar_liter))
-                tableRow_pasekwykonaj.Cells.Add(ExtraDefinition3Text, Ui.AppServices.Forms.Form_Glowna.MyFontN, rozmiar_liter, Ui.AppServices.Forms.Znaczniki_Opis.KID, Nothing, 0)
+            If My.Forms.Form_InfoDodatkoweDefinicja.OpisD3_OK.Checked = True Then
+                table_pasekwykonaj.Columns.Add(My.Forms.Form_Glowna.MyFontB.GetTextWidth(ExtraDefinition3Text, rozmiar_liter))
+                tableRow_pasekwykonaj.Cells.Add(ExtraDefinition3Text, My.Forms.Form_Glowna.MyFontN, rozmiar_liter, My.Forms.Znaczniki_Opis.KID, Nothing, 0)
             End If
-            If Ui.AppServices.Forms.Form_InfoDodatkoweDefinicja.OpisD4_OK.Checked = True Then
-                table_pasekwykonaj.Columns.Add(Ui.AppServices.Forms.Form_Glowna.MyFontB.GetTextWidth(ExtraDefinition4Text, rozmiar_liter))
-                tableRow_pasekwykonaj.Cells.Add(ExtraDefinition4Text, Ui.AppServices.Forms.Form_Glowna.MyFontN, rozmiar_liter, Ui.AppServices.Forms.Znaczniki_Opis.KID, Nothing, 0)
+            If My.Forms.Form_InfoDodatkoweDefinicja.OpisD4_OK.Checked = True Then
+                table_pasekwykonaj.Columns.Add(My.Forms.Form_Glowna.MyFontB.GetTextWidth(ExtraDefinition4Text, rozmiar_liter))
+                tableRow_pasekwykonaj.Cells.Add(ExtraDefinition4Text, My.Forms.Form_Glowna.MyFontN, rozmiar_liter, My.Forms.Znaczniki_Opis.KID, Nothing, 0)
             End If
-            If Ui.AppServices.Forms.Form_InfoDodatkoweDefinicja.OpisD5_OK.Checked = True Then
-                table_pasekwykonaj.Columns.Add(Ui.AppServices.Forms.Form_Glowna.MyFontB.GetTextWidth(ExtraDefinition5Text, rozmiar_liter))
-                tableRow_pasekwykonaj.Cells.Add(ExtraDefinition5Text, Ui.AppServices.Forms.Form_Glowna.MyFontN, rozmiar_liter, Ui.AppServices.Forms.Znaczniki_Opis.KID, Nothing, 0)
+            If My.Forms.Form_InfoDodatkoweDefinicja.OpisD5_OK.Checked = True Then
+                table_pasekwykonaj.Columns.Add(My.Forms.Form_Glowna.MyFontB.GetTextWidth(ExtraDefinition5Text, rozmiar_liter))
+                tableRow_pasekwykonaj.Cells.Add(ExtraDefinition5Text, My.Forms.Form_Glowna.MyFontN, rozmiar_liter, My.Forms.Znaczniki_Opis.KID, Nothing, 0)
             End If
-            If Ui.AppServices.Forms.Form_InfoDodatkoweDefinicja.OpisD6_OK.Checked = True Then
-                table_pasekwykonaj.Columns.Add(Ui.AppServices.Forms.Form_Glowna.MyFontB.GetTextWidth(ExtraDefinition6Text, rozmiar_liter))
-                tableRow_pasekwykonaj.Cells.Add(ExtraDefinition6Text, Ui.AppServices.Forms.Form_Glowna.MyFontN, rozmiar_liter, Ui.AppServices.Forms.Znaczniki_Opis.KID, Nothing, 0)
+            If My.Forms.Form_InfoDodatkoweDefinicja.OpisD6_OK.Checked = True Then
+                table_pasekwykonaj.Columns.Add(My.Forms.Form_Glowna.MyFontB.GetTextWidth(ExtraDefinition6Text, rozmiar_liter))
+                tableRow_pasekwykonaj.Cells.Add(ExtraDefinition6Text, My.Forms.Form_Glowna.MyFontN, rozmiar_liter, My.Forms.Znaczniki_Opis.KID, Nothing, 0)
             End If
         End If
 
@@ -206,7 +206,7 @@ Partial Public Class Form_PasekWykonaj
         ' The table is always added even when the switch is off. It then has no columns and
         ' nothing shows.
         Dim table_OpisP_Arkusz As New Table2(LeftPosition, TableHeight, tableSize, tableSize)
-        Dim tableRow_OpisP_Arkusz As Row2 = table_OpisP_Arkusz.Rows.Add(0, Ui.AppServices.Forms.Form_Glowna.MyFontB, rozmiar_liter, Ui.AppServices.Forms.Znaczniki_Opis.KID, Nothing)
+        Dim tableRow_OpisP_Arkusz As Row2 = table_OpisP_Arkusz.Rows.Add(0, My.Forms.Form_Glowna.MyFontB, rozmiar_liter, My.Forms.Znaczniki_Opis.KID, Nothing)
         tableRow_OpisP_Arkusz.CellDefault.Align = TextAlign.Justify
         tableRow_OpisP_Arkusz.CellDefault.VAlign = VAlign.Bottom
         tableRow_OpisP_Arkusz.CellDefault.Border.Color = Nothing
@@ -214,11 +214,11 @@ Partial Public Class Form_PasekWykonaj
         tableRow_OpisP_Arkusz.CellDefault.Border.LineStyle = LineStyle.None
         table_OpisP_Arkusz.Angle = 270
 
-        If Ui.AppServices.Forms.Znaczniki_Opis.sb_OpisP_ArkuszStrona.Value = True Then
+        If My.Forms.Znaczniki_Opis.sb_OpisP_ArkuszStrona.Value = True Then
             ' A single column spans the whole strip length, so justified text fills it instead of
             ' being sized to the text.
             table_OpisP_Arkusz.Columns.Add(tableSize)
-            tableRow_OpisP_Arkusz.Cells.Add(SheetPageText, Ui.AppServices.Forms.Form_Glowna.MyFontN, rozmiar_liter, Ui.AppServices.Forms.Znaczniki_Opis.KIP, Nothing, 0)
+            tableRow_OpisP_Arkusz.Cells.Add(SheetPageText, My.Forms.Form_Glowna.MyFontN, rozmiar_liter, My.Forms.Znaczniki_Opis.KIP, Nothing, 0)
         End If
 
         table_OpisP_Arkusz.CellDefault.Padding.Value = 0

@@ -2,7 +2,6 @@ Imports ceTe.DynamicPDF
 Imports App.Geometry
 Imports Imposition
 Imports SettingsExport
-Imports Ui
 
 Namespace Prinera
 Partial Public Class Form_PasekWykonaj
@@ -19,11 +18,11 @@ Partial Public Class Form_PasekWykonaj
             ImpositionState.StripWidth = ImpositionState.GuideOffsetG
             ImpositionState.StripHeight = ImpositionState.GuideOffsetH
 
-            Dim NN_Cale_H As Single = Convert.ToSingle(AppServices.Forms.Form_Glowna.NUD_HNetto_i.Value)
-            Dim NN_Cale_V As Single = Convert.ToSingle(AppServices.Forms.Form_Glowna.NUD_VNetto_i.Value)
+            Dim NN_Cale_H As Single = Convert.ToSingle(My.Forms.Form_Glowna.NUD_HNetto_i.Value)
+            Dim NN_Cale_V As Single = Convert.ToSingle(My.Forms.Form_Glowna.NUD_VNetto_i.Value)
             If SettingsExporter.IsPreviewMode Then
-                NN_Cale_H = Convert.ToSingle(AppServices.Forms.Form_Glowna.NUD_VNetto_i.Value)
-                NN_Cale_V = Convert.ToSingle(AppServices.Forms.Form_Glowna.NUD_HNetto_i.Value)
+                NN_Cale_H = Convert.ToSingle(My.Forms.Form_Glowna.NUD_VNetto_i.Value)
+                NN_Cale_V = Convert.ToSingle(My.Forms.Form_Glowna.NUD_HNetto_i.Value)
             End If
             ' In this tab the loop counts are overwritten. The j loops (columns) run
             ' PlateColumnsCount times and the i loops (rows) run PlateCopies times. These values
@@ -42,7 +41,7 @@ Partial Public Class Form_PasekWykonaj
 
 
         ' Nothing is drawn, not even corners, unless the net marks button is checked.
-        If AppServices.Forms.Form_Glowna.ButtonX_ZnacznikiNetto.Checked Then
+        If My.Forms.Form_Glowna.ButtonX_ZnacznikiNetto.Checked Then
 
             k = 0
 
@@ -52,23 +51,23 @@ Partial Public Class Form_PasekWykonaj
             Dim Margines_D As Single = 0
 
             If SettingsExporter.ActiveSourceTab = StringTable.StringTable.LookupString(71346) Then
-                If AppServices.Forms.Form_Glowna.sb_PrzesuniecieOnOff.Value = True Then
-                    If AppServices.Forms.Form_Glowna.sb_PrzesuniecieWierszy.Value = False Then
+                If My.Forms.Form_Glowna.sb_PrzesuniecieOnOff.Value = True Then
+                    If My.Forms.Form_Glowna.sb_PrzesuniecieWierszy.Value = False Then
                         ' A positive shift moves the top marks. A negative shift moves the bottom
                         ' marks by its absolute value, but only when the row count is even. A
                         ' positive shift also moves the bottom marks when the count is odd. For
                         ' example, -4 with 6 rows gives Margines_P = 4 and Margines_L = 0. The
                         ' same -4 with 5 rows leaves both at 0.
-                        If AppServices.Forms.Form_Glowna.PageHeightNumeric.Value > 0 Then Margines_L = AppServices.Forms.Form_Glowna.PageHeightNumeric.Value
-                        If AppServices.Forms.Form_Glowna.PageHeightNumeric.Value < 0 And ImpositionState.RemainingPageCount Mod 2 = 0 Then Margines_P = -AppServices.Forms.Form_Glowna.PageHeightNumeric.Value
-                        If AppServices.Forms.Form_Glowna.PageHeightNumeric.Value > 0 And ImpositionState.RemainingPageCount Mod 2 = 1 Then Margines_P = AppServices.Forms.Form_Glowna.PageHeightNumeric.Value
+                        If My.Forms.Form_Glowna.PageHeightNumeric.Value > 0 Then Margines_L = My.Forms.Form_Glowna.PageHeightNumeric.Value
+                        If My.Forms.Form_Glowna.PageHeightNumeric.Value < 0 And ImpositionState.RemainingPageCount Mod 2 = 0 Then Margines_P = -My.Forms.Form_Glowna.PageHeightNumeric.Value
+                        If My.Forms.Form_Glowna.PageHeightNumeric.Value > 0 And ImpositionState.RemainingPageCount Mod 2 = 1 Then Margines_P = My.Forms.Form_Glowna.PageHeightNumeric.Value
                     End If
-                    If AppServices.Forms.Form_Glowna.sb_PrzesuniecieWierszy.Value = True Then
+                    If My.Forms.Form_Glowna.sb_PrzesuniecieWierszy.Value = True Then
                         ' This is the same rule for the left (Margines_G) and right (Margines_D)
                         ' marks. It uses PageWidthNumeric and the parity of the column count.
-                        If AppServices.Forms.Form_Glowna.PageWidthNumeric.Value > 0 Then Margines_G = AppServices.Forms.Form_Glowna.PageWidthNumeric.Value
-                        If AppServices.Forms.Form_Glowna.PageWidthNumeric.Value < 0 And ImpositionState.ProcessedPageCount Mod 2 = 0 Then Margines_D = -AppServices.Forms.Form_Glowna.PageWidthNumeric.Value
-                        If AppServices.Forms.Form_Glowna.PageWidthNumeric.Value > 0 And ImpositionState.ProcessedPageCount Mod 2 = 1 Then Margines_D = AppServices.Forms.Form_Glowna.PageWidthNumeric.Value
+                        If My.Forms.Form_Glowna.PageWidthNumeric.Value > 0 Then Margines_G = My.Forms.Form_Glowna.PageWidthNumeric.Value
+                        If My.Forms.Form_Glowna.PageWidthNumeric.Value < 0 And ImpositionState.ProcessedPageCount Mod 2 = 0 Then Margines_D = -My.Forms.Form_Glowna.PageWidthNumeric.Value
+                        If My.Forms.Form_Glowna.PageWidthNumeric.Value > 0 And ImpositionState.ProcessedPageCount Mod 2 = 1 Then Margines_D = My.Forms.Form_Glowna.PageWidthNumeric.Value
                     End If
                 End If
             End If
@@ -78,7 +77,7 @@ Partial Public Class Form_PasekWykonaj
 
             ' A length of zero or less skips the edge marks along this axis. Corner marks are
             ' still drawn, because they use their own length control.
-            If AppServices.Forms.Znaczniki_Netto.nud_ZnacznikiNettoDlugoscGD.Value > 0 Then
+            If My.Forms.Znaczniki_Netto.nud_ZnacznikiNettoDlugoscGD.Value > 0 Then
 
                 For j = 1 To ImpositionState.ProcessedPageCount
                     If SettingsExporter.ActiveSourceTab = StringTable.StringTable.LookupString(71436) Then
@@ -87,44 +86,44 @@ Partial Public Class Form_PasekWykonaj
                                 ' The grid is read at row Strona_p_n, while every matrix below is
                                 ' indexed at Strona_p_n - 1. The two differ by one on purpose of
                                 ' the indexing, so they must change together.
-                                If CStr(AppServices.Forms.Form_Glowna.DataGridView_Skladka_M.Item(StringTable.StringTable.LookupString(77348), Strona_p_n).Value) = StringTable.StringTable.LookupString(49008) Or CStr(AppServices.Forms.Form_Glowna.DataGridView_Skladka_M.Item(StringTable.StringTable.LookupString(77348), Strona_p_n).Value) = StringTable.StringTable.LookupString(77364) Then
+                                If CStr(My.Forms.Form_Glowna.DataGridView_Skladka_M.Item(StringTable.StringTable.LookupString(77348), Strona_p_n).Value) = StringTable.StringTable.LookupString(49008) Or CStr(My.Forms.Form_Glowna.DataGridView_Skladka_M.Item(StringTable.StringTable.LookupString(77348), Strona_p_n).Value) = StringTable.StringTable.LookupString(77364) Then
                                     ' Wysokosc_Wiersza is not reset between columns. If no branch
                                     ' here assigns it, the previous column's value carries over.
                                     ' It starts at 0 only for j = 1.
-                                    If j > 2 Then Wysokosc_Wiersza = AppServices.Forms.Form_Opcje.NUD_Odstep12.Value
+                                    If j > 2 Then Wysokosc_Wiersza = My.Forms.Form_Opcje.NUD_Odstep12.Value
                                     If j <= 2 Then Wysokosc_Wiersza = 0
                                 End If
-                                If CStr(AppServices.Forms.Form_Glowna.DataGridView_Skladka_M.Item(StringTable.StringTable.LookupString(77348), Strona_p_n).Value) = StringTable.StringTable.LookupString(49028) Then
-                                    If AppServices.Forms.Form_Glowna.rm_Marki.Symbol = AppServices.Forms.Form_Glowna.BrandB.Symbol Then
+                                If CStr(My.Forms.Form_Glowna.DataGridView_Skladka_M.Item(StringTable.StringTable.LookupString(77348), Strona_p_n).Value) = StringTable.StringTable.LookupString(49028) Then
+                                    If My.Forms.Form_Glowna.rm_Marki.Symbol = My.Forms.Form_Glowna.BrandB.Symbol Then
                                         If j = 1 Then Wysokosc_Wiersza = 0
-                                        If j > 1 Then Wysokosc_Wiersza = AppServices.Forms.Form_Opcje.NUD_Odstep12.Value
+                                        If j > 1 Then Wysokosc_Wiersza = My.Forms.Form_Opcje.NUD_Odstep12.Value
                                     End If
-                                    If AppServices.Forms.Form_Glowna.rm_Marki.Symbol = AppServices.Forms.Form_Glowna.BrandC.Symbol Then
-                                        If j > 2 Then Wysokosc_Wiersza = AppServices.Forms.Form_Opcje.NUD_Odstep12.Value
+                                    If My.Forms.Form_Glowna.rm_Marki.Symbol = My.Forms.Form_Glowna.BrandC.Symbol Then
+                                        If j > 2 Then Wysokosc_Wiersza = My.Forms.Form_Opcje.NUD_Odstep12.Value
                                         If j <= 2 Then Wysokosc_Wiersza = 0
                                     End If
                                 End If
                             End If
                             If LayoutCalculator.Mode = StringTable.StringTable.LookupString(76088) Then
-                                If CStr(AppServices.Forms.Form_Glowna.DataGridView_Skladka_M.Item(StringTable.StringTable.LookupString(77348), Strona_p_n).Value) = StringTable.StringTable.LookupString(49028) Then
-                                    If j > 2 Then Wysokosc_Wiersza = AppServices.Forms.Form_Opcje.NUD_Odstep12.Value
+                                If CStr(My.Forms.Form_Glowna.DataGridView_Skladka_M.Item(StringTable.StringTable.LookupString(77348), Strona_p_n).Value) = StringTable.StringTable.LookupString(49028) Then
+                                    If j > 2 Then Wysokosc_Wiersza = My.Forms.Form_Opcje.NUD_Odstep12.Value
                                     If j <= 2 Then Wysokosc_Wiersza = 0
                                 End If
 
-                                If CStr(AppServices.Forms.Form_Glowna.DataGridView_Skladka_M.Item(StringTable.StringTable.LookupString(77348), Strona_p_n).Value) = StringTable.StringTable.LookupString(49008) Or CStr(AppServices.Forms.Form_Glowna.DataGridView_Skladka_M.Item(StringTable.StringTable.LookupString(77348), Strona_p_n).Value) = StringTable.StringTable.LookupString(77364) Then
+                                If CStr(My.Forms.Form_Glowna.DataGridView_Skladka_M.Item(StringTable.StringTable.LookupString(77348), Strona_p_n).Value) = StringTable.StringTable.LookupString(49008) Or CStr(My.Forms.Form_Glowna.DataGridView_Skladka_M.Item(StringTable.StringTable.LookupString(77348), Strona_p_n).Value) = StringTable.StringTable.LookupString(77364) Then
                                     If j = 1 Then Wysokosc_Wiersza = 0
-                                    If j > 1 Then Wysokosc_Wiersza = AppServices.Forms.Form_Opcje.NUD_Odstep12.Value
+                                    If j > 1 Then Wysokosc_Wiersza = My.Forms.Form_Opcje.NUD_Odstep12.Value
                                 End If
                             End If
 
                             ' For modes other than the two named above, the gap is always zero,
                             ' but only when the grid value matches one of the three listed.
                             If LayoutCalculator.Mode <> StringTable.StringTable.LookupString(76088) And LayoutCalculator.Mode <> StringTable.StringTable.LookupString(76062) Then
-                                If CStr(AppServices.Forms.Form_Glowna.DataGridView_Skladka_M.Item(StringTable.StringTable.LookupString(77348), Strona_p_n).Value) = StringTable.StringTable.LookupString(49028) Then
+                                If CStr(My.Forms.Form_Glowna.DataGridView_Skladka_M.Item(StringTable.StringTable.LookupString(77348), Strona_p_n).Value) = StringTable.StringTable.LookupString(49028) Then
                                     If j > 2 Then Wysokosc_Wiersza = 0
                                     If j <= 2 Then Wysokosc_Wiersza = 0
                                 End If
-                                If CStr(AppServices.Forms.Form_Glowna.DataGridView_Skladka_M.Item(StringTable.StringTable.LookupString(77348), Strona_p_n).Value) = StringTable.StringTable.LookupString(49008) Or CStr(AppServices.Forms.Form_Glowna.DataGridView_Skladka_M.Item(StringTable.StringTable.LookupString(77348), Strona_p_n).Value) = StringTable.StringTable.LookupString(77364) Then
+                                If CStr(My.Forms.Form_Glowna.DataGridView_Skladka_M.Item(StringTable.StringTable.LookupString(77348), Strona_p_n).Value) = StringTable.StringTable.LookupString(49008) Or CStr(My.Forms.Form_Glowna.DataGridView_Skladka_M.Item(StringTable.StringTable.LookupString(77348), Strona_p_n).Value) = StringTable.StringTable.LookupString(77364) Then
                                     If j = 1 Then Wysokosc_Wiersza = 0
                                     If j > 1 Then Wysokosc_Wiersza = 0
                                 End If
@@ -133,7 +132,7 @@ Partial Public Class Form_PasekWykonaj
 
                             ' Any one of these five options forces the gap to zero, overriding the
                             ' mode and brand choice made above.
-                            If AppServices.Forms.Form_Glowna.BI_4Powielone.Checked = True Or AppServices.Forms.Form_Glowna.BI_KartkiPowieloneK.Checked = True Or AppServices.Forms.Form_Glowna.BI_StronyPowielone.Checked = True Or AppServices.Forms.Form_Glowna.BI_KlejonaANA.Checked = True Or AppServices.Forms.Form_Glowna.BI_ZeszytowaANA.Checked Then Wysokosc_Wiersza = 0
+                            If My.Forms.Form_Glowna.BI_4Powielone.Checked = True Or My.Forms.Form_Glowna.BI_KartkiPowieloneK.Checked = True Or My.Forms.Form_Glowna.BI_StronyPowielone.Checked = True Or My.Forms.Form_Glowna.BI_KlejonaANA.Checked = True Or My.Forms.Form_Glowna.BI_ZeszytowaANA.Checked Then Wysokosc_Wiersza = 0
                         Else
                             ' The second half of the columns moves by XPosition. The / operator is
                             ' floating-point division, so for 5 columns the split point is 2.5:
@@ -166,37 +165,37 @@ Partial Public Class Form_PasekWykonaj
                     ' Xtmp is where the top marks start. Ytmp is placed so that each bottom mark
                     ' ends MinimumMarginX inside the paper height, whatever its length.
                     Xtmp = My.Settings.MarginesGorny + ImpositionState.GripperClearance
-                    Ytmp = My.Settings.MarginesGorny + ImpositionState.PaperHeightAdjust - ImpositionState.MinimumMarginX - Convert.ToSingle(AppServices.Forms.Znaczniki_Netto.nud_ZnacznikiNettoDlugoscGD.Value)
+                    Ytmp = My.Settings.MarginesGorny + ImpositionState.PaperHeightAdjust - ImpositionState.MinimumMarginX - Convert.ToSingle(My.Forms.Znaczniki_Netto.nud_ZnacznikiNettoDlugoscGD.Value)
                     ' Yn is passed as the x coordinate of the vertical mark. All coordinates are
                     ' built in layout units and multiplied by UnitScale only when the element is
                     ' created.
                     Yn = My.Settings.MarginesLewy + ImpositionState.CropOffsetLeft + SettingsExporter.TransformMatrix(j, Strona_p_n - 1) + ImpositionState.NineCellSpacingA(k) + Wysokosc_Wiersza
                     ' With row shift on, each column moves further than the one before. With
                     ' PageHeightNumeric at 5, column 3 is moved by (3 - 1) * 5 = 10.
-                    If AppServices.Forms.Form_Glowna.sb_PrzesuniecieOnOff.Value = True And AppServices.Forms.Form_Glowna.sb_PrzesuniecieWierszy.Value = True Then Yn += (j - 1) * AppServices.Forms.Form_Glowna.PageHeightNumeric.Value
-                    ImpositionState.SourcePage.Elements.Add(New ceTe.DynamicPDF.PageElements.Line((Yn + Margines_L) * SettingsExporter.UnitScale, Xtmp * SettingsExporter.UnitScale, (Yn + Margines_L) * SettingsExporter.UnitScale, (Xtmp + Convert.ToSingle(AppServices.Forms.Znaczniki_Netto.nud_ZnacznikiNettoDlugoscGD.Value)) * SettingsExporter.UnitScale, Convert.ToSingle(AppServices.Forms.Znaczniki_Netto.nud_ZnacznikiNettoGrubosc.Value), AppServices.Forms.Znaczniki_Netto.LineColor))
+                    If My.Forms.Form_Glowna.sb_PrzesuniecieOnOff.Value = True And My.Forms.Form_Glowna.sb_PrzesuniecieWierszy.Value = True Then Yn += (j - 1) * My.Forms.Form_Glowna.PageHeightNumeric.Value
+                    ImpositionState.SourcePage.Elements.Add(New ceTe.DynamicPDF.PageElements.Line((Yn + Margines_L) * SettingsExporter.UnitScale, Xtmp * SettingsExporter.UnitScale, (Yn + Margines_L) * SettingsExporter.UnitScale, (Xtmp + Convert.ToSingle(My.Forms.Znaczniki_Netto.nud_ZnacznikiNettoDlugoscGD.Value)) * SettingsExporter.UnitScale, Convert.ToSingle(My.Forms.Znaczniki_Netto.nud_ZnacznikiNettoGrubosc.Value), My.Forms.Znaczniki_Netto.LineColor))
                     ' The centre mark sits midway between this column's leading and trailing net
                     ' edges. With SourceMatrix 210, leading spacing 3 at index k and trailing
                     ' spacing 5 at index k+1, the edges fall at 3 and 205, and the centre at 3 +
                     ' (210 - 5 - 3) / 2 = 104.
-                    If AppServices.Forms.Znaczniki_Netto.SwitchNettoCenter.Value = True Then ImpositionState.SourcePage.Elements.Add(New ceTe.DynamicPDF.PageElements.Line((Yn + Margines_L + ((SettingsExporter.SourceMatrix(j, Strona_p_n - 1) - ImpositionState.NineCellSpacingA(k + 1) - ImpositionState.NineCellSpacingA(k)) / 2)) * SettingsExporter.UnitScale, Xtmp * SettingsExporter.UnitScale, (Yn + Margines_L + ((SettingsExporter.SourceMatrix(j, Strona_p_n - 1) - ImpositionState.NineCellSpacingA(k + 1) - ImpositionState.NineCellSpacingA(k)) / 2)) * SettingsExporter.UnitScale, (Xtmp + Convert.ToSingle(AppServices.Forms.Znaczniki_Netto.nud_ZnacznikiNettoDlugoscGD.Value)) * SettingsExporter.UnitScale, Convert.ToSingle(AppServices.Forms.Znaczniki_Netto.nud_ZnacznikiNettoGrubosc.Value), AppServices.Forms.Znaczniki_Netto.LineColor))
+                    If My.Forms.Znaczniki_Netto.SwitchNettoCenter.Value = True Then ImpositionState.SourcePage.Elements.Add(New ceTe.DynamicPDF.PageElements.Line((Yn + Margines_L + ((SettingsExporter.SourceMatrix(j, Strona_p_n - 1) - ImpositionState.NineCellSpacingA(k + 1) - ImpositionState.NineCellSpacingA(k)) / 2)) * SettingsExporter.UnitScale, Xtmp * SettingsExporter.UnitScale, (Yn + Margines_L + ((SettingsExporter.SourceMatrix(j, Strona_p_n - 1) - ImpositionState.NineCellSpacingA(k + 1) - ImpositionState.NineCellSpacingA(k)) / 2)) * SettingsExporter.UnitScale, (Xtmp + Convert.ToSingle(My.Forms.Znaczniki_Netto.nud_ZnacznikiNettoDlugoscGD.Value)) * SettingsExporter.UnitScale, Convert.ToSingle(My.Forms.Znaczniki_Netto.nud_ZnacznikiNettoGrubosc.Value), My.Forms.Znaczniki_Netto.LineColor))
 
                     Yn = My.Settings.MarginesLewy + ImpositionState.CropOffsetLeft + SettingsExporter.TransformMatrix(j, Strona_p_n - 1) + ImpositionState.NineCellSpacingB(k) + Wysokosc_Wiersza
-                    If AppServices.Forms.Form_Glowna.sb_PrzesuniecieOnOff.Value = True And AppServices.Forms.Form_Glowna.sb_PrzesuniecieWierszy.Value = True Then Yn += (j - 1) * AppServices.Forms.Form_Glowna.PageHeightNumeric.Value
+                    If My.Forms.Form_Glowna.sb_PrzesuniecieOnOff.Value = True And My.Forms.Form_Glowna.sb_PrzesuniecieWierszy.Value = True Then Yn += (j - 1) * My.Forms.Form_Glowna.PageHeightNumeric.Value
                     ' The bottom marks take their spacing from NineCellSpacingB, and the top marks
                     ' from NineCellSpacingA, at the same index k.
-                    ImpositionState.SourcePage.Elements.Add(New ceTe.DynamicPDF.PageElements.Line((Yn + Margines_P) * SettingsExporter.UnitScale, Ytmp * SettingsExporter.UnitScale, (Yn + Margines_P) * SettingsExporter.UnitScale, (Ytmp + Convert.ToSingle(AppServices.Forms.Znaczniki_Netto.nud_ZnacznikiNettoDlugoscGD.Value)) * SettingsExporter.UnitScale, Convert.ToSingle(AppServices.Forms.Znaczniki_Netto.nud_ZnacznikiNettoGrubosc.Value), AppServices.Forms.Znaczniki_Netto.LineColor))
-                    If AppServices.Forms.Znaczniki_Netto.SwitchNettoCenter.Value = True Then ImpositionState.SourcePage.Elements.Add(New ceTe.DynamicPDF.PageElements.Line((Yn + Margines_P + ((SettingsExporter.SourceMatrix(j, Strona_p_n - 1) - ImpositionState.NineCellSpacingB(k + 1) - ImpositionState.NineCellSpacingB(k)) / 2)) * SettingsExporter.UnitScale, Ytmp * SettingsExporter.UnitScale, (Yn + Margines_P + ((SettingsExporter.SourceMatrix(j, Strona_p_n - 1) - ImpositionState.NineCellSpacingB(k + 1) - ImpositionState.NineCellSpacingB(k)) / 2)) * SettingsExporter.UnitScale, (Ytmp + Convert.ToSingle(AppServices.Forms.Znaczniki_Netto.nud_ZnacznikiNettoDlugoscGD.Value)) * SettingsExporter.UnitScale, Convert.ToSingle(AppServices.Forms.Znaczniki_Netto.nud_ZnacznikiNettoGrubosc.Value), AppServices.Forms.Znaczniki_Netto.LineColor))
+                    ImpositionState.SourcePage.Elements.Add(New ceTe.DynamicPDF.PageElements.Line((Yn + Margines_P) * SettingsExporter.UnitScale, Ytmp * SettingsExporter.UnitScale, (Yn + Margines_P) * SettingsExporter.UnitScale, (Ytmp + Convert.ToSingle(My.Forms.Znaczniki_Netto.nud_ZnacznikiNettoDlugoscGD.Value)) * SettingsExporter.UnitScale, Convert.ToSingle(My.Forms.Znaczniki_Netto.nud_ZnacznikiNettoGrubosc.Value), My.Forms.Znaczniki_Netto.LineColor))
+                    If My.Forms.Znaczniki_Netto.SwitchNettoCenter.Value = True Then ImpositionState.SourcePage.Elements.Add(New ceTe.DynamicPDF.PageElements.Line((Yn + Margines_P + ((SettingsExporter.SourceMatrix(j, Strona_p_n - 1) - ImpositionState.NineCellSpacingB(k + 1) - ImpositionState.NineCellSpacingB(k)) / 2)) * SettingsExporter.UnitScale, Ytmp * SettingsExporter.UnitScale, (Yn + Margines_P + ((SettingsExporter.SourceMatrix(j, Strona_p_n - 1) - ImpositionState.NineCellSpacingB(k + 1) - ImpositionState.NineCellSpacingB(k)) / 2)) * SettingsExporter.UnitScale, (Ytmp + Convert.ToSingle(My.Forms.Znaczniki_Netto.nud_ZnacznikiNettoDlugoscGD.Value)) * SettingsExporter.UnitScale, Convert.ToSingle(My.Forms.Znaczniki_Netto.nud_ZnacznikiNettoGrubosc.Value), My.Forms.Znaczniki_Netto.LineColor))
 
                     k += 1
 
                     Yn = My.Settings.MarginesLewy + ImpositionState.CropOffsetLeft + SettingsExporter.TransformMatrix(j, Strona_p_n - 1) + SettingsExporter.SourceMatrix(j, Strona_p_n - 1) - ImpositionState.NineCellSpacingA(k) + Wysokosc_Wiersza
-                    If AppServices.Forms.Form_Glowna.sb_PrzesuniecieOnOff.Value = True And AppServices.Forms.Form_Glowna.sb_PrzesuniecieWierszy.Value = True Then Yn += (j - 1) * AppServices.Forms.Form_Glowna.PageHeightNumeric.Value
-                    ImpositionState.SourcePage.Elements.Add(New ceTe.DynamicPDF.PageElements.Line((Yn + Margines_L) * SettingsExporter.UnitScale, Xtmp * SettingsExporter.UnitScale, (Yn + Margines_L) * SettingsExporter.UnitScale, (Xtmp + Convert.ToSingle(AppServices.Forms.Znaczniki_Netto.nud_ZnacznikiNettoDlugoscGD.Value)) * SettingsExporter.UnitScale, Convert.ToSingle(AppServices.Forms.Znaczniki_Netto.nud_ZnacznikiNettoGrubosc.Value), AppServices.Forms.Znaczniki_Netto.LineColor))
+                    If My.Forms.Form_Glowna.sb_PrzesuniecieOnOff.Value = True And My.Forms.Form_Glowna.sb_PrzesuniecieWierszy.Value = True Then Yn += (j - 1) * My.Forms.Form_Glowna.PageHeightNumeric.Value
+                    ImpositionState.SourcePage.Elements.Add(New ceTe.DynamicPDF.PageElements.Line((Yn + Margines_L) * SettingsExporter.UnitScale, Xtmp * SettingsExporter.UnitScale, (Yn + Margines_L) * SettingsExporter.UnitScale, (Xtmp + Convert.ToSingle(My.Forms.Znaczniki_Netto.nud_ZnacznikiNettoDlugoscGD.Value)) * SettingsExporter.UnitScale, Convert.ToSingle(My.Forms.Znaczniki_Netto.nud_ZnacznikiNettoGrubosc.Value), My.Forms.Znaczniki_Netto.LineColor))
 
                     Yn = My.Settings.MarginesLewy + ImpositionState.CropOffsetLeft + SettingsExporter.TransformMatrix(j, Strona_p_n - 1) + SettingsExporter.SourceMatrix(j, Strona_p_n - 1) - ImpositionState.NineCellSpacingB(k) + Wysokosc_Wiersza
-                    If AppServices.Forms.Form_Glowna.sb_PrzesuniecieOnOff.Value = True And AppServices.Forms.Form_Glowna.sb_PrzesuniecieWierszy.Value = True Then Yn += (j - 1) * AppServices.Forms.Form_Glowna.PageHeightNumeric.Value
-                    ImpositionState.SourcePage.Elements.Add(New ceTe.DynamicPDF.PageElements.Line((Yn + Margines_P) * SettingsExporter.UnitScale, Ytmp * SettingsExporter.UnitScale, (Yn + Margines_P) * SettingsExporter.UnitScale, (Ytmp + Convert.ToSingle(AppServices.Forms.Znaczniki_Netto.nud_ZnacznikiNettoDlugoscGD.Value)) * SettingsExporter.UnitScale, Convert.ToSingle(AppServices.Forms.Znaczniki_Netto.nud_ZnacznikiNettoGrubosc.Value), AppServices.Forms.Znaczniki_Netto.LineColor))
+                    If My.Forms.Form_Glowna.sb_PrzesuniecieOnOff.Value = True And My.Forms.Form_Glowna.sb_PrzesuniecieWierszy.Value = True Then Yn += (j - 1) * My.Forms.Form_Glowna.PageHeightNumeric.Value
+                    ImpositionState.SourcePage.Elements.Add(New ceTe.DynamicPDF.PageElements.Line((Yn + Margines_P) * SettingsExporter.UnitScale, Ytmp * SettingsExporter.UnitScale, (Yn + Margines_P) * SettingsExporter.UnitScale, (Ytmp + Convert.ToSingle(My.Forms.Znaczniki_Netto.nud_ZnacznikiNettoDlugoscGD.Value)) * SettingsExporter.UnitScale, Convert.ToSingle(My.Forms.Znaczniki_Netto.nud_ZnacznikiNettoGrubosc.Value), My.Forms.Znaczniki_Netto.LineColor))
 
                 Next
             End If
@@ -206,10 +205,10 @@ Partial Public Class Form_PasekWykonaj
             ' inside the paper width. Xn is reused later as a vertical coordinate for the corner
             ' marks.
             Dim Xn As Single = My.Settings.MarginesLewy + ImpositionState.ScaleX
-            Dim Xp As Single = My.Settings.MarginesLewy + ImpositionState.PaperWidthAdjust - ImpositionState.ScaleX - Convert.ToSingle(AppServices.Forms.Znaczniki_Netto.nud_ZnacznikiNettoDlugoscLP.Value)
+            Dim Xp As Single = My.Settings.MarginesLewy + ImpositionState.PaperWidthAdjust - ImpositionState.ScaleX - Convert.ToSingle(My.Forms.Znaczniki_Netto.nud_ZnacznikiNettoDlugoscLP.Value)
             k = 0
 
-            If AppServices.Forms.Znaczniki_Netto.nud_ZnacznikiNettoDlugoscLP.Value > 0 Then
+            If My.Forms.Znaczniki_Netto.nud_ZnacznikiNettoDlugoscLP.Value > 0 Then
                 For i = 1 To ImpositionState.RemainingPageCount
                     If SettingsExporter.ActiveSourceTab = StringTable.StringTable.LookupString(71346) Then
 
@@ -229,25 +228,25 @@ Partial Public Class Form_PasekWykonaj
                     Yn = My.Settings.MarginesGorny + ImpositionState.ExtraOffsetTop + SettingsExporter.TargetMatrix(i, Strona_p_n - 1) + ImpositionState.FiveCellSpacing(k) + Szerokosc_Wiersza
                     ' In column-shift mode each row moves by (i - 1) * PageWidthNumeric. Row 1
                     ' never moves.
-                    If AppServices.Forms.Form_Glowna.sb_PrzesuniecieOnOff.Value = True And AppServices.Forms.Form_Glowna.sb_PrzesuniecieWierszy.Value = False Then Yn += (i - 1) * AppServices.Forms.Form_Glowna.PageWidthNumeric.Value
-                    ImpositionState.SourcePage.Elements.Add(New ceTe.DynamicPDF.PageElements.Line(Xn * SettingsExporter.UnitScale, (Yn + Margines_G) * SettingsExporter.UnitScale, (Xn + Convert.ToSingle(AppServices.Forms.Znaczniki_Netto.nud_ZnacznikiNettoDlugoscLP.Value)) * SettingsExporter.UnitScale, (Yn + Margines_G) * SettingsExporter.UnitScale, Convert.ToSingle(AppServices.Forms.Znaczniki_Netto.nud_ZnacznikiNettoGrubosc.Value), AppServices.Forms.Znaczniki_Netto.LineColor))
-                    If AppServices.Forms.Znaczniki_Netto.SwitchNettoCenter.Value = True Then ImpositionState.SourcePage.Elements.Add(New ceTe.DynamicPDF.PageElements.Line(Xn * SettingsExporter.UnitScale, (Yn + Margines_G + ((SettingsExporter.ResultMatrix(i, Strona_p_n - 1) - ImpositionState.FiveCellSpacing(k + 1) - ImpositionState.FiveCellSpacing(k)) / 2)) * SettingsExporter.UnitScale, (Xn + Convert.ToSingle(AppServices.Forms.Znaczniki_Netto.nud_ZnacznikiNettoDlugoscLP.Value)) * SettingsExporter.UnitScale, (Yn + Margines_G + ((SettingsExporter.ResultMatrix(i, Strona_p_n - 1) - ImpositionState.FiveCellSpacing(k + 1) - ImpositionState.FiveCellSpacing(k)) / 2)) * SettingsExporter.UnitScale, Convert.ToSingle(AppServices.Forms.Znaczniki_Netto.nud_ZnacznikiNettoGrubosc.Value), AppServices.Forms.Znaczniki_Netto.LineColor))
+                    If My.Forms.Form_Glowna.sb_PrzesuniecieOnOff.Value = True And My.Forms.Form_Glowna.sb_PrzesuniecieWierszy.Value = False Then Yn += (i - 1) * My.Forms.Form_Glowna.PageWidthNumeric.Value
+                    ImpositionState.SourcePage.Elements.Add(New ceTe.DynamicPDF.PageElements.Line(Xn * SettingsExporter.UnitScale, (Yn + Margines_G) * SettingsExporter.UnitScale, (Xn + Convert.ToSingle(My.Forms.Znaczniki_Netto.nud_ZnacznikiNettoDlugoscLP.Value)) * SettingsExporter.UnitScale, (Yn + Margines_G) * SettingsExporter.UnitScale, Convert.ToSingle(My.Forms.Znaczniki_Netto.nud_ZnacznikiNettoGrubosc.Value), My.Forms.Znaczniki_Netto.LineColor))
+                    If My.Forms.Znaczniki_Netto.SwitchNettoCenter.Value = True Then ImpositionState.SourcePage.Elements.Add(New ceTe.DynamicPDF.PageElements.Line(Xn * SettingsExporter.UnitScale, (Yn + Margines_G + ((SettingsExporter.ResultMatrix(i, Strona_p_n - 1) - ImpositionState.FiveCellSpacing(k + 1) - ImpositionState.FiveCellSpacing(k)) / 2)) * SettingsExporter.UnitScale, (Xn + Convert.ToSingle(My.Forms.Znaczniki_Netto.nud_ZnacznikiNettoDlugoscLP.Value)) * SettingsExporter.UnitScale, (Yn + Margines_G + ((SettingsExporter.ResultMatrix(i, Strona_p_n - 1) - ImpositionState.FiveCellSpacing(k + 1) - ImpositionState.FiveCellSpacing(k)) / 2)) * SettingsExporter.UnitScale, Convert.ToSingle(My.Forms.Znaczniki_Netto.nud_ZnacznikiNettoGrubosc.Value), My.Forms.Znaczniki_Netto.LineColor))
 
                     ' The right-side marks take their inset from NineCellSpacingC, while the
                     ' left-side marks use FiveCellSpacing at the same k.
                     Yn = My.Settings.MarginesGorny + ImpositionState.ExtraOffsetTop + SettingsExporter.TargetMatrix(i, Strona_p_n - 1) + ImpositionState.NineCellSpacingC(k) + Szerokosc_Wiersza
-                    If AppServices.Forms.Form_Glowna.sb_PrzesuniecieOnOff.Value = True And AppServices.Forms.Form_Glowna.sb_PrzesuniecieWierszy.Value = False Then Yn += (i - 1) * AppServices.Forms.Form_Glowna.PageWidthNumeric.Value
-                    ImpositionState.SourcePage.Elements.Add(New ceTe.DynamicPDF.PageElements.Line(Xp * SettingsExporter.UnitScale, (Yn + Margines_D) * SettingsExporter.UnitScale, (Xp + Convert.ToSingle(AppServices.Forms.Znaczniki_Netto.nud_ZnacznikiNettoDlugoscLP.Value)) * SettingsExporter.UnitScale, (Yn + Margines_D) * SettingsExporter.UnitScale, Convert.ToSingle(AppServices.Forms.Znaczniki_Netto.nud_ZnacznikiNettoGrubosc.Value), AppServices.Forms.Znaczniki_Netto.LineColor))
-                    If AppServices.Forms.Znaczniki_Netto.SwitchNettoCenter.Value = True Then ImpositionState.SourcePage.Elements.Add(New ceTe.DynamicPDF.PageElements.Line(Xp * SettingsExporter.UnitScale, (Yn + Margines_D + ((SettingsExporter.ResultMatrix(i, Strona_p_n - 1) - ImpositionState.NineCellSpacingC(k + 1) - ImpositionState.NineCellSpacingC(k)) / 2)) * SettingsExporter.UnitScale, (Xp + Convert.ToSingle(AppServices.Forms.Znaczniki_Netto.nud_ZnacznikiNettoDlugoscLP.Value)) * SettingsExporter.UnitScale, (Yn + Margines_D + ((SettingsExporter.ResultMatrix(i, Strona_p_n - 1) - ImpositionState.NineCellSpacingC(k + 1) - ImpositionState.NineCellSpacingC(k)) / 2)) * SettingsExporter.UnitScale, Convert.ToSingle(AppServices.Forms.Znaczniki_Netto.nud_ZnacznikiNettoGrubosc.Value), AppServices.Forms.Znaczniki_Netto.LineColor))
+                    If My.Forms.Form_Glowna.sb_PrzesuniecieOnOff.Value = True And My.Forms.Form_Glowna.sb_PrzesuniecieWierszy.Value = False Then Yn += (i - 1) * My.Forms.Form_Glowna.PageWidthNumeric.Value
+                    ImpositionState.SourcePage.Elements.Add(New ceTe.DynamicPDF.PageElements.Line(Xp * SettingsExporter.UnitScale, (Yn + Margines_D) * SettingsExporter.UnitScale, (Xp + Convert.ToSingle(My.Forms.Znaczniki_Netto.nud_ZnacznikiNettoDlugoscLP.Value)) * SettingsExporter.UnitScale, (Yn + Margines_D) * SettingsExporter.UnitScale, Convert.ToSingle(My.Forms.Znaczniki_Netto.nud_ZnacznikiNettoGrubosc.Value), My.Forms.Znaczniki_Netto.LineColor))
+                    If My.Forms.Znaczniki_Netto.SwitchNettoCenter.Value = True Then ImpositionState.SourcePage.Elements.Add(New ceTe.DynamicPDF.PageElements.Line(Xp * SettingsExporter.UnitScale, (Yn + Margines_D + ((SettingsExporter.ResultMatrix(i, Strona_p_n - 1) - ImpositionState.NineCellSpacingC(k + 1) - ImpositionState.NineCellSpacingC(k)) / 2)) * SettingsExporter.UnitScale, (Xp + Convert.ToSingle(My.Forms.Znaczniki_Netto.nud_ZnacznikiNettoDlugoscLP.Value)) * SettingsExporter.UnitScale, (Yn + Margines_D + ((SettingsExporter.ResultMatrix(i, Strona_p_n - 1) - ImpositionState.NineCellSpacingC(k + 1) - ImpositionState.NineCellSpacingC(k)) / 2)) * SettingsExporter.UnitScale, Convert.ToSingle(My.Forms.Znaczniki_Netto.nud_ZnacznikiNettoGrubosc.Value), My.Forms.Znaczniki_Netto.LineColor))
 
                     k += 1
                     Yn = My.Settings.MarginesGorny + ImpositionState.ExtraOffsetTop + SettingsExporter.TargetMatrix(i, Strona_p_n - 1) + SettingsExporter.ResultMatrix(i, Strona_p_n - 1) - ImpositionState.FiveCellSpacing(k) + Szerokosc_Wiersza
-                    If AppServices.Forms.Form_Glowna.sb_PrzesuniecieOnOff.Value = True And AppServices.Forms.Form_Glowna.sb_PrzesuniecieWierszy.Value = False Then Yn += (i - 1) * AppServices.Forms.Form_Glowna.PageWidthNumeric.Value
-                    ImpositionState.SourcePage.Elements.Add(New ceTe.DynamicPDF.PageElements.Line(Xn * SettingsExporter.UnitScale, (Yn + Margines_G) * SettingsExporter.UnitScale, (Xn + Convert.ToSingle(AppServices.Forms.Znaczniki_Netto.nud_ZnacznikiNettoDlugoscLP.Value)) * SettingsExporter.UnitScale, (Yn + Margines_G) * SettingsExporter.UnitScale, Convert.ToSingle(AppServices.Forms.Znaczniki_Netto.nud_ZnacznikiNettoGrubosc.Value), AppServices.Forms.Znaczniki_Netto.LineColor))
+                    If My.Forms.Form_Glowna.sb_PrzesuniecieOnOff.Value = True And My.Forms.Form_Glowna.sb_PrzesuniecieWierszy.Value = False Then Yn += (i - 1) * My.Forms.Form_Glowna.PageWidthNumeric.Value
+                    ImpositionState.SourcePage.Elements.Add(New ceTe.DynamicPDF.PageElements.Line(Xn * SettingsExporter.UnitScale, (Yn + Margines_G) * SettingsExporter.UnitScale, (Xn + Convert.ToSingle(My.Forms.Znaczniki_Netto.nud_ZnacznikiNettoDlugoscLP.Value)) * SettingsExporter.UnitScale, (Yn + Margines_G) * SettingsExporter.UnitScale, Convert.ToSingle(My.Forms.Znaczniki_Netto.nud_ZnacznikiNettoGrubosc.Value), My.Forms.Znaczniki_Netto.LineColor))
 
                     Yn = My.Settings.MarginesGorny + ImpositionState.ExtraOffsetTop + SettingsExporter.TargetMatrix(i, Strona_p_n - 1) + SettingsExporter.ResultMatrix(i, Strona_p_n - 1) - ImpositionState.NineCellSpacingC(k) + Szerokosc_Wiersza
-                    If AppServices.Forms.Form_Glowna.sb_PrzesuniecieOnOff.Value = True And AppServices.Forms.Form_Glowna.sb_PrzesuniecieWierszy.Value = False Then Yn += (i - 1) * AppServices.Forms.Form_Glowna.PageWidthNumeric.Value
-                    ImpositionState.SourcePage.Elements.Add(New ceTe.DynamicPDF.PageElements.Line(Xp * SettingsExporter.UnitScale, (Yn + Margines_D) * SettingsExporter.UnitScale, (Xp + Convert.ToSingle(AppServices.Forms.Znaczniki_Netto.nud_ZnacznikiNettoDlugoscLP.Value)) * SettingsExporter.UnitScale, (Yn + Margines_D) * SettingsExporter.UnitScale, Convert.ToSingle(AppServices.Forms.Znaczniki_Netto.nud_ZnacznikiNettoGrubosc.Value), AppServices.Forms.Znaczniki_Netto.LineColor))
+                    If My.Forms.Form_Glowna.sb_PrzesuniecieOnOff.Value = True And My.Forms.Form_Glowna.sb_PrzesuniecieWierszy.Value = False Then Yn += (i - 1) * My.Forms.Form_Glowna.PageWidthNumeric.Value
+                    ImpositionState.SourcePage.Elements.Add(New ceTe.DynamicPDF.PageElements.Line(Xp * SettingsExporter.UnitScale, (Yn + Margines_D) * SettingsExporter.UnitScale, (Xp + Convert.ToSingle(My.Forms.Znaczniki_Netto.nud_ZnacznikiNettoDlugoscLP.Value)) * SettingsExporter.UnitScale, (Yn + Margines_D) * SettingsExporter.UnitScale, Convert.ToSingle(My.Forms.Znaczniki_Netto.nud_ZnacznikiNettoGrubosc.Value), My.Forms.Znaczniki_Netto.LineColor))
 
                 Next
             End If
@@ -260,12 +259,12 @@ Partial Public Class Form_PasekWykonaj
             ' set only when it is on, so every Margines_ value is 0 in this block. That is why
             ' using Margines_L for all four corners changes nothing. One corner set is drawn for
             ' every column and row pair, so a 3 by 4 layout gets up to 12 sets.
-            If AppServices.Forms.Znaczniki_Netto.SwitchNettoCorners.Value = True And AppServices.Forms.Form_Glowna.sb_PrzesuniecieOnOff.Value = False Then
+            If My.Forms.Znaczniki_Netto.SwitchNettoCorners.Value = True And My.Forms.Form_Glowna.sb_PrzesuniecieOnOff.Value = False Then
 
                 For j = 1 To ImpositionState.ProcessedPageCount
                     For i = 1 To ImpositionState.RemainingPageCount
 
-                        Dim Nkrecki As Single = Convert.ToSingle(AppServices.Forms.Znaczniki_Netto.nud_NettoDlugoscKreskiNaroznej.Value)
+                        Dim Nkrecki As Single = Convert.ToSingle(My.Forms.Znaczniki_Netto.nud_NettoDlugoscKreskiNaroznej.Value)
                         ' The horizontal arm is capped at half of ScaleGrid for this column, so
                         ' marks from opposite corners cannot cross. For example, a length of 8
                         ' with a ScaleGrid of 10 is cut to 5.
@@ -273,7 +272,7 @@ Partial Public Class Form_PasekWykonaj
                         ' Ngrubosc holds the vertical arm length, not a thickness. It comes from
                         ' the same control as Nkrecki but is capped by half of OffsetGrid for this
                         ' row instead.
-                        Dim Ngrubosc As Single = Convert.ToSingle(AppServices.Forms.Znaczniki_Netto.nud_NettoDlugoscKreskiNaroznej.Value)
+                        Dim Ngrubosc As Single = Convert.ToSingle(My.Forms.Znaczniki_Netto.nud_NettoDlugoscKreskiNaroznej.Value)
                         If Ngrubosc > ImpositionState.OffsetGrid(i, Strona_p_n - 1) / 2 Then Ngrubosc = ImpositionState.OffsetGrid(i, Strona_p_n - 1) / 2
 
                         If SettingsExporter.ActiveSourceTab = StringTable.StringTable.LookupString(71346) Then
@@ -306,13 +305,13 @@ Partial Public Class Form_PasekWykonaj
                         Yn += ImpositionState.NineGridWidths(j * 2 - 1, i)
                         Xn += ImpositionState.NineGridHeights(i * 2 - 1, j)
 
-                        If AppServices.Forms.Znaczniki_Netto.chb_NettoNaroznikLG.Checked = True Then
+                        If My.Forms.Znaczniki_Netto.chb_NettoNaroznikLG.Checked = True Then
                             ' Each corner is added twice: first in cmykWhite at double thickness,
                             ' then in LineColor at normal thickness. Later page elements paint
                             ' over earlier ones, so the white path must go first. If the order
                             ' were swapped, the coloured mark would be covered, leaving only a
                             ' white stroke.
-                            Dim Krecka As New ceTe.DynamicPDF.PageElements.Path((Yn + Margines_L + Nkrecki) * SettingsExporter.UnitScale, Xn * SettingsExporter.UnitScale, cmykWhite, Convert.ToSingle(AppServices.Forms.Znaczniki_Netto.nud_ZnacznikiNettoGrubosc.Value * 2), ceTe.DynamicPDF.LineStyle.Solid, False)
+                            Dim Krecka As New ceTe.DynamicPDF.PageElements.Path((Yn + Margines_L + Nkrecki) * SettingsExporter.UnitScale, Xn * SettingsExporter.UnitScale, cmykWhite, Convert.ToSingle(My.Forms.Znaczniki_Netto.nud_ZnacznikiNettoGrubosc.Value * 2), ceTe.DynamicPDF.LineStyle.Solid, False)
                             ' The open path runs from the end of the horizontal arm to the corner,
                             ' then along the vertical arm. This gives an L shape with its angle on
                             ' the net corner.
@@ -320,7 +319,7 @@ Partial Public Class Form_PasekWykonaj
                             Krecka.SubPaths.Add(New ceTe.DynamicPDF.PageElements.LineSubPath((Yn + Margines_L) * SettingsExporter.UnitScale, (Xn + Ngrubosc) * SettingsExporter.UnitScale))
                             ImpositionState.SourcePage.Elements.Add(Krecka)
 
-                            Krecka = New ceTe.DynamicPDF.PageElements.Path((Yn + Margines_L + Nkrecki) * SettingsExporter.UnitScale, Xn * SettingsExporter.UnitScale, AppServices.Forms.Znaczniki_Netto.LineColor, Convert.ToSingle(AppServices.Forms.Znaczniki_Netto.nud_ZnacznikiNettoGrubosc.Value), ceTe.DynamicPDF.LineStyle.Solid, False)
+                            Krecka = New ceTe.DynamicPDF.PageElements.Path((Yn + Margines_L + Nkrecki) * SettingsExporter.UnitScale, Xn * SettingsExporter.UnitScale, My.Forms.Znaczniki_Netto.LineColor, Convert.ToSingle(My.Forms.Znaczniki_Netto.nud_ZnacznikiNettoGrubosc.Value), ceTe.DynamicPDF.LineStyle.Solid, False)
                             Krecka.SubPaths.Add(New ceTe.DynamicPDF.PageElements.LineSubPath((Yn + Margines_L) * SettingsExporter.UnitScale, Xn * SettingsExporter.UnitScale))
                             Krecka.SubPaths.Add(New ceTe.DynamicPDF.PageElements.LineSubPath((Yn + Margines_L) * SettingsExporter.UnitScale, (Xn + Ngrubosc) * SettingsExporter.UnitScale))
                             ImpositionState.SourcePage.Elements.Add(Krecka)
@@ -331,15 +330,15 @@ Partial Public Class Form_PasekWykonaj
                         Yn -= ImpositionState.NineGridWidths(j * 2, i)
                         Xn += ImpositionState.NineGridHeights(i * 2 - 1, j)
 
-                        If AppServices.Forms.Znaczniki_Netto.chb_NettoNaroznikPG.Checked = True Then
+                        If My.Forms.Znaczniki_Netto.chb_NettoNaroznikPG.Checked = True Then
                             ' On the right corners the horizontal arm points left, back into the
                             ' page, so its start point is Nkrecki before the corner.
-                            Dim Krecka As New ceTe.DynamicPDF.PageElements.Path((Yn + Margines_L - Nkrecki) * SettingsExporter.UnitScale, Xn * SettingsExporter.UnitScale, cmykWhite, Convert.ToSingle(AppServices.Forms.Znaczniki_Netto.nud_ZnacznikiNettoGrubosc.Value * 2), ceTe.DynamicPDF.LineStyle.Solid, False)
+                            Dim Krecka As New ceTe.DynamicPDF.PageElements.Path((Yn + Margines_L - Nkrecki) * SettingsExporter.UnitScale, Xn * SettingsExporter.UnitScale, cmykWhite, Convert.ToSingle(My.Forms.Znaczniki_Netto.nud_ZnacznikiNettoGrubosc.Value * 2), ceTe.DynamicPDF.LineStyle.Solid, False)
                             Krecka.SubPaths.Add(New ceTe.DynamicPDF.PageElements.LineSubPath((Yn + Margines_L) * SettingsExporter.UnitScale, Xn * SettingsExporter.UnitScale))
                             Krecka.SubPaths.Add(New ceTe.DynamicPDF.PageElements.LineSubPath((Yn + Margines_L) * SettingsExporter.UnitScale, (Xn + Ngrubosc) * SettingsExporter.UnitScale))
                             ImpositionState.SourcePage.Elements.Add(Krecka)
 
-                            Krecka = New ceTe.DynamicPDF.PageElements.Path((Yn + Margines_L - Nkrecki) * SettingsExporter.UnitScale, Xn * SettingsExporter.UnitScale, AppServices.Forms.Znaczniki_Netto.LineColor, Convert.ToSingle(AppServices.Forms.Znaczniki_Netto.nud_ZnacznikiNettoGrubosc.Value), ceTe.DynamicPDF.LineStyle.Solid, False)
+                            Krecka = New ceTe.DynamicPDF.PageElements.Path((Yn + Margines_L - Nkrecki) * SettingsExporter.UnitScale, Xn * SettingsExporter.UnitScale, My.Forms.Znaczniki_Netto.LineColor, Convert.ToSingle(My.Forms.Znaczniki_Netto.nud_ZnacznikiNettoGrubosc.Value), ceTe.DynamicPDF.LineStyle.Solid, False)
                             Krecka.SubPaths.Add(New ceTe.DynamicPDF.PageElements.LineSubPath((Yn + Margines_L) * SettingsExporter.UnitScale, Xn * SettingsExporter.UnitScale))
                             Krecka.SubPaths.Add(New ceTe.DynamicPDF.PageElements.LineSubPath((Yn + Margines_L) * SettingsExporter.UnitScale, (Xn + Ngrubosc) * SettingsExporter.UnitScale))
                             ImpositionState.SourcePage.Elements.Add(Krecka)
@@ -350,15 +349,15 @@ Partial Public Class Form_PasekWykonaj
                         Yn += ImpositionState.NineGridWidths(j * 2 - 1, i)
                         Xn -= ImpositionState.NineGridHeights(i * 2, j)
 
-                        If AppServices.Forms.Znaczniki_Netto.chb_NettoNaroznikLD.Checked = True Then
+                        If My.Forms.Znaczniki_Netto.chb_NettoNaroznikLD.Checked = True Then
                             ' On the bottom corners the vertical arm rises from the edge, so the
                             ' path starts Ngrubosc above the corner.
-                            Dim Krecka As New ceTe.DynamicPDF.PageElements.Path((Yn + Margines_L) * SettingsExporter.UnitScale, (Xn - Ngrubosc) * SettingsExporter.UnitScale, cmykWhite, Convert.ToSingle(AppServices.Forms.Znaczniki_Netto.nud_ZnacznikiNettoGrubosc.Value * 2), ceTe.DynamicPDF.LineStyle.Solid, False)
+                            Dim Krecka As New ceTe.DynamicPDF.PageElements.Path((Yn + Margines_L) * SettingsExporter.UnitScale, (Xn - Ngrubosc) * SettingsExporter.UnitScale, cmykWhite, Convert.ToSingle(My.Forms.Znaczniki_Netto.nud_ZnacznikiNettoGrubosc.Value * 2), ceTe.DynamicPDF.LineStyle.Solid, False)
                             Krecka.SubPaths.Add(New ceTe.DynamicPDF.PageElements.LineSubPath((Yn + Margines_L) * SettingsExporter.UnitScale, Xn * SettingsExporter.UnitScale))
                             Krecka.SubPaths.Add(New ceTe.DynamicPDF.PageElements.LineSubPath((Yn + Margines_L + Nkrecki) * SettingsExporter.UnitScale, Xn * SettingsExporter.UnitScale))
                             ImpositionState.SourcePage.Elements.Add(Krecka)
 
-                            Krecka = New ceTe.DynamicPDF.PageElements.Path((Yn + Margines_L) * SettingsExporter.UnitScale, (Xn - Ngrubosc) * SettingsExporter.UnitScale, AppServices.Forms.Znaczniki_Netto.LineColor, Convert.ToSingle(AppServices.Forms.Znaczniki_Netto.nud_ZnacznikiNettoGrubosc.Value), ceTe.DynamicPDF.LineStyle.Solid, False)
+                            Krecka = New ceTe.DynamicPDF.PageElements.Path((Yn + Margines_L) * SettingsExporter.UnitScale, (Xn - Ngrubosc) * SettingsExporter.UnitScale, My.Forms.Znaczniki_Netto.LineColor, Convert.ToSingle(My.Forms.Znaczniki_Netto.nud_ZnacznikiNettoGrubosc.Value), ceTe.DynamicPDF.LineStyle.Solid, False)
                             Krecka.SubPaths.Add(New ceTe.DynamicPDF.PageElements.LineSubPath((Yn + Margines_L) * SettingsExporter.UnitScale, Xn * SettingsExporter.UnitScale))
                             Krecka.SubPaths.Add(New ceTe.DynamicPDF.PageElements.LineSubPath((Yn + Margines_L + Nkrecki) * SettingsExporter.UnitScale, Xn * SettingsExporter.UnitScale))
                             ImpositionState.SourcePage.Elements.Add(Krecka)
@@ -369,13 +368,13 @@ Partial Public Class Form_PasekWykonaj
                         Yn -= ImpositionState.NineGridWidths(j * 2, i)
                         Xn -= ImpositionState.NineGridHeights(i * 2, j)
 
-                        If AppServices.Forms.Znaczniki_Netto.chb_NettoNaroznikPD.Checked = True Then
-                            Dim Krecka As New ceTe.DynamicPDF.PageElements.Path((Yn + Margines_L - Nkrecki) * SettingsExporter.UnitScale, Xn * SettingsExporter.UnitScale, cmykWhite, Convert.ToSingle(AppServices.Forms.Znaczniki_Netto.nud_ZnacznikiNettoGrubosc.Value * 2), ceTe.DynamicPDF.LineStyle.Solid, False)
+                        If My.Forms.Znaczniki_Netto.chb_NettoNaroznikPD.Checked = True Then
+                            Dim Krecka As New ceTe.DynamicPDF.PageElements.Path((Yn + Margines_L - Nkrecki) * SettingsExporter.UnitScale, Xn * SettingsExporter.UnitScale, cmykWhite, Convert.ToSingle(My.Forms.Znaczniki_Netto.nud_ZnacznikiNettoGrubosc.Value * 2), ceTe.DynamicPDF.LineStyle.Solid, False)
                             Krecka.SubPaths.Add(New ceTe.DynamicPDF.PageElements.LineSubPath((Yn + Margines_L) * SettingsExporter.UnitScale, Xn * SettingsExporter.UnitScale))
                             Krecka.SubPaths.Add(New ceTe.DynamicPDF.PageElements.LineSubPath((Yn + Margines_L) * SettingsExporter.UnitScale, (Xn - Ngrubosc) * SettingsExporter.UnitScale))
                             ImpositionState.SourcePage.Elements.Add(Krecka)
 
-                            Krecka = New ceTe.DynamicPDF.PageElements.Path((Yn + Margines_L - Nkrecki) * SettingsExporter.UnitScale, Xn * SettingsExporter.UnitScale, AppServices.Forms.Znaczniki_Netto.LineColor, Convert.ToSingle(AppServices.Forms.Znaczniki_Netto.nud_ZnacznikiNettoGrubosc.Value), ceTe.DynamicPDF.LineStyle.Solid, False)
+                            Krecka = New ceTe.DynamicPDF.PageElements.Path((Yn + Margines_L - Nkrecki) * SettingsExporter.UnitScale, Xn * SettingsExporter.UnitScale, My.Forms.Znaczniki_Netto.LineColor, Convert.ToSingle(My.Forms.Znaczniki_Netto.nud_ZnacznikiNettoGrubosc.Value), ceTe.DynamicPDF.LineStyle.Solid, False)
                             Krecka.SubPaths.Add(New ceTe.DynamicPDF.PageElements.LineSubPath((Yn + Margines_L) * SettingsExporter.UnitScale, Xn * SettingsExporter.UnitScale))
                             Krecka.SubPaths.Add(New ceTe.DynamicPDF.PageElements.LineSubPath((Yn + Margines_L) * SettingsExporter.UnitScale, (Xn - Ngrubosc) * SettingsExporter.UnitScale))
                             ImpositionState.SourcePage.Elements.Add(Krecka)

@@ -40,7 +40,7 @@ Partial Public Class Form_PasekWykonaj
                     ' row gap. Otherwise NUD_Odstep12 is added after row 1 or row 2, depending on
                     ' Mode, the binding in column 77348 and the selected brand.
                     If Imposition.LayoutCalculator.GroupSize = 12 Then
-                        If Ui.AppServices.Forms.Form_Glowna.BI_4Powielone.Checked = True Or Ui.AppServices.Forms.Form_Glowna.BI_KartkiPowieloneK.Checked = True Or Ui.AppServices.Forms.Form_Glowna.BI_StronyPowielone.Checked = True Or Ui.AppServices.Forms.Form_Glowna.BI_KlejonaANA.Checked = True Or Ui.AppServices.Forms.Form_Glowna.BI_ZeszytowaANA.Checked = True Then
+                        If My.Forms.Form_Glowna.BI_4Powielone.Checked = True Or My.Forms.Form_Glowna.BI_KartkiPowieloneK.Checked = True Or My.Forms.Form_Glowna.BI_StronyPowielone.Checked = True Or My.Forms.Form_Glowna.BI_KlejonaANA.Checked = True Or My.Forms.Form_Glowna.BI_ZeszytowaANA.Checked = True Then
                             _floatOffsetF = 0
                             _floatOffsetF = 0
                         Else
@@ -48,26 +48,26 @@ Partial Public Class Form_PasekWykonaj
                                 ' If the binding matches none of the values tested here,
                                 ' _floatOffsetF is not assigned and keeps its value from the
                                 ' previous cell.
-                                If CStr(Ui.AppServices.Forms.Form_Glowna.DataGridView_Skladka_M.Item(StringTable.StringTable.LookupString(77348), KompletM).Value) = StringTable.StringTable.LookupString(49008) Or CStr(Ui.AppServices.Forms.Form_Glowna.DataGridView_Skladka_M.Item(StringTable.StringTable.LookupString(77348), KompletM).Value) = StringTable.StringTable.LookupString(77364) Then
+                                If CStr(My.Forms.Form_Glowna.DataGridView_Skladka_M.Item(StringTable.StringTable.LookupString(77348), KompletM).Value) = StringTable.StringTable.LookupString(49008) Or CStr(My.Forms.Form_Glowna.DataGridView_Skladka_M.Item(StringTable.StringTable.LookupString(77348), KompletM).Value) = StringTable.StringTable.LookupString(77364) Then
                                     If LiczbaWierszy > 2 Then
-                                        _floatOffsetF = Ui.AppServices.Forms.Form_Opcje.NUD_Odstep12.Value
+                                        _floatOffsetF = My.Forms.Form_Opcje.NUD_Odstep12.Value
                                     End If
                                     If LiczbaWierszy <= 2 Then
                                         _floatOffsetF = 0
                                     End If
                                 End If
-                                If CStr(Ui.AppServices.Forms.Form_Glowna.DataGridView_Skladka_M.Item(StringTable.StringTable.LookupString(77348), KompletM).Value) = StringTable.StringTable.LookupString(49028) Then
-                                    If Ui.AppServices.Forms.Form_Glowna.rm_Marki.Symbol = Ui.AppServices.Forms.Form_Glowna.BrandB.Symbol Then
+                                If CStr(My.Forms.Form_Glowna.DataGridView_Skladka_M.Item(StringTable.StringTable.LookupString(77348), KompletM).Value) = StringTable.StringTable.LookupString(49028) Then
+                                    If My.Forms.Form_Glowna.rm_Marki.Symbol = My.Forms.Form_Glowna.BrandB.Symbol Then
                                         If LiczbaWierszy = 1 Then
                                             _floatOffsetF = 0
                                         End If
                                         If LiczbaWierszy > 1 Then
-                                            _floatOffsetF = Ui.AppServices.Forms.Form_Opcje.NUD_Odstep12.Value
+                                            _floatOffsetF = My.Forms.Form_Opcje.NUD_Odstep12.Value
                                         End If
                                     End If
-                                    If Ui.AppServices.Forms.Form_Glowna.rm_Marki.Symbol = Ui.AppServices.Forms.Form_Glowna.BrandC.Symbol Then
+                                    If My.Forms.Form_Glowna.rm_Marki.Symbol = My.Forms.Form_Glowna.BrandC.Symbol Then
                                         If LiczbaWierszy > 2 Then
-                                            _floatOffsetF = Ui.AppServices.Forms.Form_Opcje.NUD_Odstep12.Value
+                                            _floatOffsetF = My.Forms.Form_Opcje.NUD_Odstep12.Value
                                         End If
                                         If LiczbaWierszy <= 2 Then
                                             _floatOffsetF = 0
@@ -76,26 +76,26 @@ Partial Public Class Form_PasekWykonaj
                                 End If
                             End If
                             If Imposition.LayoutCalculator.Mode = StringTable.StringTable.LookupString(76088) Then
-                                If CStr(Ui.AppServices.Forms.Form_Glowna.DataGridView_Skladka_M.Item(StringTable.StringTable.LookupString(77348), KompletM).Value) = StringTable.StringTable.LookupString(49008) Or CStr(Ui.AppServices.Forms.Form_Glowna.DataGridView_Skladka_M.Item(StringTable.StringTable.LookupString(77348), KompletM).Value) = StringTable.StringTable.LookupString(77364) Then
+                                If CStr(My.Forms.Form_Glowna.DataGridView_Skladka_M.Item(StringTable.StringTable.LookupString(77348), KompletM).Value) = StringTable.StringTable.LookupString(49008) Or CStr(My.Forms.Form_Glowna.DataGridView_Skladka_M.Item(StringTable.StringTable.LookupString(77348), KompletM).Value) = StringTable.StringTable.LookupString(77364) Then
                                     If LiczbaWierszy = 1 Then
                                         _floatOffsetF = 0
                                     End If
                                     If LiczbaWierszy > 1 Then
-                                        _floatOffsetF = Ui.AppServices.Forms.Form_Opcje.NUD_Odstep12.Value
+                                        _floatOffsetF = My.Forms.Form_Opcje.NUD_Odstep12.Value
                                     End If
                                 End If
-                                If CStr(Ui.AppServices.Forms.Form_Glowna.DataGridView_Skladka_M.Item(StringTable.StringTable.LookupString(77348), KompletM).Value) = StringTable.StringTable.LookupString(49028) Then
-                                    If Ui.AppServices.Forms.Form_Glowna.rm_Marki.Symbol = Ui.AppServices.Forms.Form_Glowna.BrandB.Symbol Then
+                                If CStr(My.Forms.Form_Glowna.DataGridView_Skladka_M.Item(StringTable.StringTable.LookupString(77348), KompletM).Value) = StringTable.StringTable.LookupString(49028) Then
+                                    If My.Forms.Form_Glowna.rm_Marki.Symbol = My.Forms.Form_Glowna.BrandB.Symbol Then
                                         If LiczbaWierszy > 2 Then
-                                            _floatOffsetF = Ui.AppServices.Forms.Form_Opcje.NUD_Odstep12.Value
+                                            _floatOffsetF = My.Forms.Form_Opcje.NUD_Odstep12.Value
                                         End If
                                         If LiczbaWierszy <= 2 Then
                                             _floatOffsetF = 0
                                         End If
                                     End If
-                                    If Ui.AppServices.Forms.Form_Glowna.rm_Marki.Symbol = Ui.AppServices.Forms.Form_Glowna.BrandC.Symbol Then
+                                    If My.Forms.Form_Glowna.rm_Marki.Symbol = My.Forms.Form_Glowna.BrandC.Symbol Then
                                         If LiczbaWierszy > 1 Then
-                                            _floatOffsetF = Ui.AppServices.Forms.Form_Opcje.NUD_Odstep12.Value
+                                            _floatOffsetF = My.Forms.Form_Opcje.NUD_Odstep12.Value
                                         End If
                                         If LiczbaWierszy = 1 Then
                                             _floatOffsetF = 0
@@ -104,7 +104,7 @@ Partial Public Class Form_PasekWykonaj
                                 End If
                             End If
                             If Imposition.LayoutCalculator.Mode <> StringTable.StringTable.LookupString(76088) And Imposition.LayoutCalculator.Mode <> StringTable.StringTable.LookupString(76062) Then
-                                If CStr(Ui.AppServices.Forms.Form_Glowna.DataGridView_Skladka_M.Item(StringTable.StringTable.LookupString(77348), KompletM).Value) = StringTable.StringTable.LookupString(49028) Then
+                                If CStr(My.Forms.Form_Glowna.DataGridView_Skladka_M.Item(StringTable.StringTable.LookupString(77348), KompletM).Value) = StringTable.StringTable.LookupString(49028) Then
                                     If LiczbaWierszy > 2 Then
                                         _floatOffsetF = 0
                                     End If
@@ -112,7 +112,7 @@ Partial Public Class Form_PasekWykonaj
                                         _floatOffsetF = 0
                                     End If
                                 End If
-                                If CStr(Ui.AppServices.Forms.Form_Glowna.DataGridView_Skladka_M.Item(StringTable.StringTable.LookupString(77348), KompletM).Value) = StringTable.StringTable.LookupString(49008) Or CStr(Ui.AppServices.Forms.Form_Glowna.DataGridView_Skladka_M.Item(StringTable.StringTable.LookupString(77348), KompletM).Value) = StringTable.StringTable.LookupString(77364) Then
+                                If CStr(My.Forms.Form_Glowna.DataGridView_Skladka_M.Item(StringTable.StringTable.LookupString(77348), KompletM).Value) = StringTable.StringTable.LookupString(49008) Or CStr(My.Forms.Form_Glowna.DataGridView_Skladka_M.Item(StringTable.StringTable.LookupString(77348), KompletM).Value) = StringTable.StringTable.LookupString(77364) Then
                                     If LiczbaWierszy = 1 Then
                                         _floatOffsetF = 0
                                     End If
@@ -150,12 +150,12 @@ Partial Public Class Form_PasekWykonaj
                     ' With more than one file row, PagesPerSheet - 1 is used as the row index into
                     ' DGW_ListaPlikowM. PagesPerSheet must therefore not exceed RowCount. With one
                     ' row or none, the virtual placement is used instead.
-                    If Ui.AppServices.Forms.Form_Glowna.DGW_ListaPlikowM.RowCount > 1 Then
+                    If My.Forms.Form_Glowna.DGW_ListaPlikowM.RowCount > 1 Then
                         ' A file is placed only when column 6 holds a path and column 17 is 0.
                         ' Otherwise a blank page goes into the cell. Because And does not
                         ' short-circuit, column 17 is read even when column 6 is empty.
-                        If Ui.AppServices.Forms.Form_Glowna.DGW_ListaPlikowM.Item(6, App.Geometry.ImpositionState.PagesPerSheet - 1).Value <> "" And Ui.AppServices.Forms.Form_Glowna.DGW_ListaPlikowM.Item(6, App.Geometry.ImpositionState.PagesPerSheet - 1).Value <> Nothing And Ui.AppServices.Forms.Form_Glowna.DGW_ListaPlikowM.Item(17, App.Geometry.ImpositionState.PagesPerSheet - 1).Value = 0 Then
-                            Umiesc_Strone_Na_arkuszu_M(App.Geometry.ImpositionState.PagesPerSheet, Ui.AppServices.Forms.Form_Glowna.DGW_ListaPlikowM.Item(6, App.Geometry.ImpositionState.PagesPerSheet - 1).Value.ToString, LiczbaKolumn, LiczbaWierszy, minindex, KompletM)
+                        If My.Forms.Form_Glowna.DGW_ListaPlikowM.Item(6, App.Geometry.ImpositionState.PagesPerSheet - 1).Value <> "" And My.Forms.Form_Glowna.DGW_ListaPlikowM.Item(6, App.Geometry.ImpositionState.PagesPerSheet - 1).Value <> Nothing And My.Forms.Form_Glowna.DGW_ListaPlikowM.Item(17, App.Geometry.ImpositionState.PagesPerSheet - 1).Value = 0 Then
+                            Umiesc_Strone_Na_arkuszu_M(App.Geometry.ImpositionState.PagesPerSheet, My.Forms.Form_Glowna.DGW_ListaPlikowM.Item(6, App.Geometry.ImpositionState.PagesPerSheet - 1).Value.ToString, LiczbaKolumn, LiczbaWierszy, minindex, KompletM)
                         Else
                             Umiesc_Strone_Na_arkuszu_M(App.Geometry.ImpositionState.PagesPerSheet, "", LiczbaKolumn, LiczbaWierszy, minindex, KompletM)
                         End If

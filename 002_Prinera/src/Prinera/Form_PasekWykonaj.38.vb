@@ -3,7 +3,6 @@ Imports SettingsExport
 Imports App.Geometry
 Imports Imposition
 Imports KeyHandling
-Imports Ui
 
 Namespace Prinera
 Partial Public Class Form_PasekWykonaj
@@ -70,40 +69,40 @@ Partial Public Class Form_PasekWykonaj
         '##########################################################
         If SettingsExporter.IsLoadComplete Then
             ' Zaznaczenie znacznikiem środka wycinka pionowego
-            If AppServices.Forms.Znaczniki_Wycinka.sb_ZaznaczSrodekWycinkiPionowej.Value And AppServices.Forms.Znaczniki_Wycinka.sb_ZaznaczSrodekWycinkiPionowej.Enabled Then
-                If Not AppServices.Forms.Znaczniki_Wycinka.sb_ZnacznikPoleZadruku.Value Then
+            If My.Forms.Znaczniki_Wycinka.sb_ZaznaczSrodekWycinkiPionowej.Value And My.Forms.Znaczniki_Wycinka.sb_ZaznaczSrodekWycinkiPionowej.Enabled Then
+                If Not My.Forms.Znaczniki_Wycinka.sb_ZnacznikPoleZadruku.Value Then
                     ' / is floating division, so an odd count centres on half a page. Example:
                     ' margin 10, crop 5, 3 pages of 50, XPosition 20 gives 10 + 5 + 75 + 10 = 100.
                     x = My.Settings.MarginesLewy + ImpositionState.CropOffsetLeft + (ImpositionState.ProcessedPageCount / 2 * PW) + (SettingsExporter.XPosition / 2)
                     y = My.Settings.MarginesGorny + ImpositionState.ExtraOffsetTop + (ImpositionState.RemainingPageCount / 2 * PH) + (SettingsExporter.StripHeightLimit / 2)
                     ' Coordinates are scaled by UnitScale but the thickness is passed unscaled.
                     ' The mark is centred on y with the chosen length.
-                    ImpositionState.SourcePage.Elements.Add(New Line((x) * SettingsExporter.UnitScale, (y - (CSng(AppServices.Forms.Znaczniki_Wycinka.nud_WycinkaZnacznikiDlugosc.Value / 2))) * SettingsExporter.UnitScale, (x) * SettingsExporter.UnitScale, (y + (CSng(AppServices.Forms.Znaczniki_Wycinka.nud_WycinkaZnacznikiDlugosc.Value / 2))) * SettingsExporter.UnitScale, CSng(AppServices.Forms.Znaczniki_Wycinka.nud_WycinkaZnacznikiGrubosc.Value), AppServices.Forms.Znaczniki_Wycinka.KZW))
+                    ImpositionState.SourcePage.Elements.Add(New Line((x) * SettingsExporter.UnitScale, (y - (CSng(My.Forms.Znaczniki_Wycinka.nud_WycinkaZnacznikiDlugosc.Value / 2))) * SettingsExporter.UnitScale, (x) * SettingsExporter.UnitScale, (y + (CSng(My.Forms.Znaczniki_Wycinka.nud_WycinkaZnacznikiDlugosc.Value / 2))) * SettingsExporter.UnitScale, CSng(My.Forms.Znaczniki_Wycinka.nud_WycinkaZnacznikiGrubosc.Value), My.Forms.Znaczniki_Wycinka.KZW))
                 End If
-                If AppServices.Forms.Znaczniki_Wycinka.sb_ZnacznikPoleZadruku.Value Then
+                If My.Forms.Znaczniki_Wycinka.sb_ZnacznikPoleZadruku.Value Then
                     x = My.Settings.MarginesLewy + ImpositionState.CropOffsetLeft + (ImpositionState.ProcessedPageCount / 2 * PW) + (SettingsExporter.XPosition / 2)
                     ' In print-area mode the mark starts under the gripper clearance and spans
                     ' SpacingTop, so the length setting is not used.
                     y = My.Settings.MarginesGorny + ImpositionState.GripperClearance
-                    ImpositionState.SourcePage.Elements.Add(New Line((x) * SettingsExporter.UnitScale, (y) * SettingsExporter.UnitScale, (x) * SettingsExporter.UnitScale, (y + ImpositionState.SpacingTop) * SettingsExporter.UnitScale, CSng(AppServices.Forms.Znaczniki_Wycinka.nud_WycinkaZnacznikiGrubosc.Value), AppServices.Forms.Znaczniki_Wycinka.KZW))
+                    ImpositionState.SourcePage.Elements.Add(New Line((x) * SettingsExporter.UnitScale, (y) * SettingsExporter.UnitScale, (x) * SettingsExporter.UnitScale, (y + ImpositionState.SpacingTop) * SettingsExporter.UnitScale, CSng(My.Forms.Znaczniki_Wycinka.nud_WycinkaZnacznikiGrubosc.Value), My.Forms.Znaczniki_Wycinka.KZW))
                 End If
             End If
         End If
         ' Horizontal marks depend on IsDirty, not on IsLoadComplete like the vertical ones.
         If SettingsExporter.IsDirty Then
             ' Zaznaczenie znacznikiem środka wycinka poziomego
-            If AppServices.Forms.Znaczniki_Wycinka.sb_ZaznaczSrodekWycinkiPoziomej.Value And AppServices.Forms.Znaczniki_Wycinka.sb_ZaznaczSrodekWycinkiPoziomej.Enabled Then
-                If Not AppServices.Forms.Znaczniki_Wycinka.sb_ZnacznikPoleZadruku.Value Then
+            If My.Forms.Znaczniki_Wycinka.sb_ZaznaczSrodekWycinkiPoziomej.Value And My.Forms.Znaczniki_Wycinka.sb_ZaznaczSrodekWycinkiPoziomej.Enabled Then
+                If Not My.Forms.Znaczniki_Wycinka.sb_ZnacznikPoleZadruku.Value Then
                     x = My.Settings.MarginesLewy + ImpositionState.CropOffsetLeft + (ImpositionState.ProcessedPageCount / 2 * PW) + (SettingsExporter.XPosition / 2)
                     y = My.Settings.MarginesGorny + ImpositionState.ExtraOffsetTop + (ImpositionState.RemainingPageCount / 2 * PH) + (SettingsExporter.StripHeightLimit / 2)
-                    ImpositionState.SourcePage.Elements.Add(New Line((x - CSng(AppServices.Forms.Znaczniki_Wycinka.nud_WycinkaZnacznikiDlugosc.Value / 2)) * SettingsExporter.UnitScale, (y) * SettingsExporter.UnitScale, (x + CSng(AppServices.Forms.Znaczniki_Wycinka.nud_WycinkaZnacznikiDlugosc.Value / 2)) * SettingsExporter.UnitScale, y * SettingsExporter.UnitScale, CSng(AppServices.Forms.Znaczniki_Wycinka.nud_WycinkaZnacznikiGrubosc.Value), AppServices.Forms.Znaczniki_Wycinka.KZW))
+                    ImpositionState.SourcePage.Elements.Add(New Line((x - CSng(My.Forms.Znaczniki_Wycinka.nud_WycinkaZnacznikiDlugosc.Value / 2)) * SettingsExporter.UnitScale, (y) * SettingsExporter.UnitScale, (x + CSng(My.Forms.Znaczniki_Wycinka.nud_WycinkaZnacznikiDlugosc.Value / 2)) * SettingsExporter.UnitScale, y * SettingsExporter.UnitScale, CSng(My.Forms.Znaczniki_Wycinka.nud_WycinkaZnacznikiGrubosc.Value), My.Forms.Znaczniki_Wycinka.KZW))
                 End If
-                If AppServices.Forms.Znaczniki_Wycinka.sb_ZnacznikPoleZadruku.Value Then
+                If My.Forms.Znaczniki_Wycinka.sb_ZnacznikPoleZadruku.Value Then
                     ' The print-area horizontal mark starts at ScaleX and spans MinimumMarginY, so
                     ' the length setting is not used.
                     x = My.Settings.MarginesLewy + ImpositionState.ScaleX
                     y = My.Settings.MarginesGorny + ImpositionState.ExtraOffsetTop + (ImpositionState.RemainingPageCount / 2 * PH) + (SettingsExporter.StripHeightLimit / 2)
-                    ImpositionState.SourcePage.Elements.Add(New Line((x) * SettingsExporter.UnitScale, (y) * SettingsExporter.UnitScale, (x + ImpositionState.MinimumMarginY) * SettingsExporter.UnitScale, (y) * SettingsExporter.UnitScale, CSng(AppServices.Forms.Znaczniki_Wycinka.nud_WycinkaZnacznikiGrubosc.Value), AppServices.Forms.Znaczniki_Wycinka.KZW))
+                    ImpositionState.SourcePage.Elements.Add(New Line((x) * SettingsExporter.UnitScale, (y) * SettingsExporter.UnitScale, (x + ImpositionState.MinimumMarginY) * SettingsExporter.UnitScale, (y) * SettingsExporter.UnitScale, CSng(My.Forms.Znaczniki_Wycinka.nud_WycinkaZnacznikiGrubosc.Value), My.Forms.Znaczniki_Wycinka.KZW))
                 End If
             End If
         End If

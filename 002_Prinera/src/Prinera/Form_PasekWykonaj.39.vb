@@ -5,7 +5,6 @@ Imports System.Security.Cryptography
 Imports ceTe.DynamicPDF.Forms
 Imports SettingsExport
 Imports App.Geometry
-Imports Ui
 
 Namespace Prinera
 Partial Public Class Form_PasekWykonaj
@@ -37,8 +36,8 @@ Partial Public Class Form_PasekWykonaj
         If SettingsExporter.IsLoadComplete Then
             ' A switch must be both on and enabled. A disabled switch suppresses the mark even if
             ' it is still set.
-            If AppServices.Forms.Znaczniki_Wycinka.sb_ZaznaczSrodekWycinkiPionowej.Value And AppServices.Forms.Znaczniki_Wycinka.sb_ZaznaczSrodekWycinkiPionowej.Enabled = True Then
-                If AppServices.Forms.Znaczniki_Wycinka.sb_ZnacznikPoleZadruku.Value = False Then
+            If My.Forms.Znaczniki_Wycinka.sb_ZaznaczSrodekWycinkiPionowej.Value And My.Forms.Znaczniki_Wycinka.sb_ZaznaczSrodekWycinkiPionowej.Enabled = True Then
+                If My.Forms.Znaczniki_Wycinka.sb_ZnacznikPoleZadruku.Value = False Then
                     'Zapisywanie 1 polowa lewy dolny
                     If ImpositionState.RemainingPageCount Mod 2 = 0 Then
                         ' CInt(count / 2) rounds half to even: 1 gives 0, 3 gives 2 and 5 gives 2.
@@ -52,7 +51,7 @@ Partial Public Class Form_PasekWykonaj
                         ' The mark is centred on the point, with half its length on each side.
                         ' With a length of 10, it runs 5 above and 5 below before scaling.
                         ' Decimal.Divide is used because the control value is Decimal.
-                        ImpositionState.SourcePage.Elements.Add(New Line(WspX, WspY - Decimal.Divide(AppServices.Forms.Znaczniki_Wycinka.nud_WycinkaZnacznikiDlugosc.Value, 2) * SettingsExporter.UnitScale, WspX, WspY + Decimal.Divide(AppServices.Forms.Znaczniki_Wycinka.nud_WycinkaZnacznikiDlugosc.Value, 2) * SettingsExporter.UnitScale, AppServices.Forms.Znaczniki_Wycinka.nud_WycinkaZnacznikiGrubosc.Value, AppServices.Forms.Znaczniki_Wycinka.KZW))
+                        ImpositionState.SourcePage.Elements.Add(New Line(WspX, WspY - Decimal.Divide(My.Forms.Znaczniki_Wycinka.nud_WycinkaZnacznikiDlugosc.Value, 2) * SettingsExporter.UnitScale, WspX, WspY + Decimal.Divide(My.Forms.Znaczniki_Wycinka.nud_WycinkaZnacznikiDlugosc.Value, 2) * SettingsExporter.UnitScale, My.Forms.Znaczniki_Wycinka.nud_WycinkaZnacznikiGrubosc.Value, My.Forms.Znaczniki_Wycinka.KZW))
                     End If
                     'Zapisywanie 1 polowa lewy gorny
                     If ImpositionState.RemainingPageCount Mod 2 = 1 Then
@@ -61,11 +60,11 @@ Partial Public Class Form_PasekWykonaj
                         ' An odd remaining count puts the mark halfway down SpacingTop, below the
                         ' top margin and gripper clearance.
                         WspY = (My.Settings.MarginesGorny + ImpositionState.GripperClearance + ImpositionState.SpacingTop / 2) * SettingsExporter.UnitScale
-                        ImpositionState.SourcePage.Elements.Add(New Line(WspX, WspY - Decimal.Divide(AppServices.Forms.Znaczniki_Wycinka.nud_WycinkaZnacznikiDlugosc.Value, 2) * SettingsExporter.UnitScale, WspX, WspY + Decimal.Divide(AppServices.Forms.Znaczniki_Wycinka.nud_WycinkaZnacznikiDlugosc.Value, 2) * SettingsExporter.UnitScale, AppServices.Forms.Znaczniki_Wycinka.nud_WycinkaZnacznikiGrubosc.Value, AppServices.Forms.Znaczniki_Wycinka.KZW))
+                        ImpositionState.SourcePage.Elements.Add(New Line(WspX, WspY - Decimal.Divide(My.Forms.Znaczniki_Wycinka.nud_WycinkaZnacznikiDlugosc.Value, 2) * SettingsExporter.UnitScale, WspX, WspY + Decimal.Divide(My.Forms.Znaczniki_Wycinka.nud_WycinkaZnacznikiDlugosc.Value, 2) * SettingsExporter.UnitScale, My.Forms.Znaczniki_Wycinka.nud_WycinkaZnacznikiGrubosc.Value, My.Forms.Znaczniki_Wycinka.KZW))
                     End If
                 End If
 
-                If AppServices.Forms.Znaczniki_Wycinka.sb_ZnacznikPoleZadruku.Value Then
+                If My.Forms.Znaczniki_Wycinka.sb_ZnacznikPoleZadruku.Value Then
                     WspX = (My.Settings.MarginesLewy + ImpositionState.CropOffsetLeft + (SettingsExporter.TransformMatrix(CInt(ImpositionState.ProcessedPageCount / 2), Strona_p_n - 1) + SettingsExporter.SourceMatrix(CInt(ImpositionState.ProcessedPageCount / 2), Strona_p_n - 1))) * SettingsExporter.UnitScale
                     WspX = WspX + CSng((ImpositionState.CellWidthGrid(CInt(ImpositionState.ProcessedPageCount / 2), Strona_p_n - 1) + SettingsExporter.XPosition / 2) * SettingsExporter.UnitScale)
                     ' In print-area mode, Y is kept unscaled here and scaled when the line is
@@ -73,7 +72,7 @@ Partial Public Class Form_PasekWykonaj
                     WspY = My.Settings.MarginesGorny + ImpositionState.GripperClearance
                     ' This line spans the whole SpacingTop band. Only the thickness setting
                     ' applies, not the length.
-                    ImpositionState.SourcePage.Elements.Add(New Line(WspX, WspY * SettingsExporter.UnitScale, WspX, (WspY + ImpositionState.SpacingTop) * SettingsExporter.UnitScale, AppServices.Forms.Znaczniki_Wycinka.nud_WycinkaZnacznikiGrubosc.Value, AppServices.Forms.Znaczniki_Wycinka.KZW))
+                    ImpositionState.SourcePage.Elements.Add(New Line(WspX, WspY * SettingsExporter.UnitScale, WspX, (WspY + ImpositionState.SpacingTop) * SettingsExporter.UnitScale, My.Forms.Znaczniki_Wycinka.nud_WycinkaZnacznikiGrubosc.Value, My.Forms.Znaczniki_Wycinka.KZW))
 
                 End If
             End If
@@ -81,8 +80,8 @@ Partial Public Class Form_PasekWykonaj
 
         'Jeżeli jest właczone zaznaczanie wycinki obszaru w poziomie to;
         If SettingsExporter.IsDirty Then
-            If AppServices.Forms.Znaczniki_Wycinka.sb_ZaznaczSrodekWycinkiPoziomej.Value And AppServices.Forms.Znaczniki_Wycinka.sb_ZaznaczSrodekWycinkiPoziomej.Enabled = True Then
-                If AppServices.Forms.Znaczniki_Wycinka.sb_ZnacznikPoleZadruku.Value = False Then
+            If My.Forms.Znaczniki_Wycinka.sb_ZaznaczSrodekWycinkiPoziomej.Value And My.Forms.Znaczniki_Wycinka.sb_ZaznaczSrodekWycinkiPoziomej.Enabled = True Then
+                If My.Forms.Znaczniki_Wycinka.sb_ZnacznikPoleZadruku.Value = False Then
                     If ImpositionState.ProcessedPageCount Mod 2 = 0 Then
                         'Zapisywanie 1 polowa lewy dolny
                         WspX = (My.Settings.MarginesLewy + ImpositionState.CropOffsetLeft + (SettingsExporter.TransformMatrix(CInt(ImpositionState.ProcessedPageCount / 2), Strona_p_n - 1) + SettingsExporter.SourceMatrix(CInt(ImpositionState.ProcessedPageCount / 2), Strona_p_n - 1))) * SettingsExporter.UnitScale
@@ -96,16 +95,16 @@ Partial Public Class Form_PasekWykonaj
                     ' on it.
                     WspY = (My.Settings.MarginesGorny + ImpositionState.ExtraOffsetTop + (SettingsExporter.TargetMatrix(CInt(ImpositionState.RemainingPageCount / 2), Strona_p_n - 1) + SettingsExporter.ResultMatrix(CInt(ImpositionState.RemainingPageCount / 2), Strona_p_n - 1))) * SettingsExporter.UnitScale
                     WspY = WspY + CSng((ImpositionState.CellHeightGrid(CInt(ImpositionState.RemainingPageCount / 2), Strona_p_n - 1) + SettingsExporter.StripHeightLimit / 2) * SettingsExporter.UnitScale)
-                    ImpositionState.SourcePage.Elements.Add(New Line(WspX - Decimal.Divide(AppServices.Forms.Znaczniki_Wycinka.nud_WycinkaZnacznikiDlugosc.Value, 2) * SettingsExporter.UnitScale, WspY, WspX + Decimal.Divide(AppServices.Forms.Znaczniki_Wycinka.nud_WycinkaZnacznikiDlugosc.Value, 2) * SettingsExporter.UnitScale, WspY, AppServices.Forms.Znaczniki_Wycinka.nud_WycinkaZnacznikiGrubosc.Value, AppServices.Forms.Znaczniki_Wycinka.KZW))
+                    ImpositionState.SourcePage.Elements.Add(New Line(WspX - Decimal.Divide(My.Forms.Znaczniki_Wycinka.nud_WycinkaZnacznikiDlugosc.Value, 2) * SettingsExporter.UnitScale, WspY, WspX + Decimal.Divide(My.Forms.Znaczniki_Wycinka.nud_WycinkaZnacznikiDlugosc.Value, 2) * SettingsExporter.UnitScale, WspY, My.Forms.Znaczniki_Wycinka.nud_WycinkaZnacznikiGrubosc.Value, My.Forms.Znaczniki_Wycinka.KZW))
                 End If
 
-                If AppServices.Forms.Znaczniki_Wycinka.sb_ZnacznikPoleZadruku.Value Then
+                If My.Forms.Znaczniki_Wycinka.sb_ZnacznikPoleZadruku.Value Then
                     ' X stays unscaled here and is scaled inside the Line call, while Y is already
                     ' scaled.
                     WspX = My.Settings.MarginesLewy + ImpositionState.ScaleX
                     WspY = (My.Settings.MarginesGorny + ImpositionState.ExtraOffsetTop + (SettingsExporter.TargetMatrix(CInt(ImpositionState.RemainingPageCount / 2), Strona_p_n - 1) + SettingsExporter.ResultMatrix(CInt(ImpositionState.RemainingPageCount / 2), Strona_p_n - 1))) * SettingsExporter.UnitScale
                     WspY = WspY + CSng((ImpositionState.CellHeightGrid(CInt(ImpositionState.RemainingPageCount / 2), Strona_p_n - 1) + SettingsExporter.StripHeightLimit / 2) * SettingsExporter.UnitScale)
-                    ImpositionState.SourcePage.Elements.Add(New Line(WspX * SettingsExporter.UnitScale, WspY, (WspX + ImpositionState.MinimumMarginY) * SettingsExporter.UnitScale, WspY, AppServices.Forms.Znaczniki_Wycinka.nud_WycinkaZnacznikiGrubosc.Value, AppServices.Forms.Znaczniki_Wycinka.KZW))
+                    ImpositionState.SourcePage.Elements.Add(New Line(WspX * SettingsExporter.UnitScale, WspY, (WspX + ImpositionState.MinimumMarginY) * SettingsExporter.UnitScale, WspY, My.Forms.Znaczniki_Wycinka.nud_WycinkaZnacznikiGrubosc.Value, My.Forms.Znaczniki_Wycinka.KZW))
                 End If
 
             End If

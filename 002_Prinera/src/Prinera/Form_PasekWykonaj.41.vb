@@ -26,11 +26,11 @@ Partial Public Class Form_PasekWykonaj
 
         ' On pass 2 of a job with more than one pass, the summary suffix is used and the SB_fraza
         ' option is not consulted.
-        If Ui.AppServices.Forms.Form_Glowna.przebieg = 2 And Ui.AppServices.Forms.Form_Glowna.ilosc_przebiegow > 1 Then
+        If My.Forms.Form_Glowna.przebieg = 2 And My.Forms.Form_Glowna.ilosc_przebiegow > 1 Then
 
             SettingsExport.SettingsExporter.LanguageCode = StringTable.StringTable.LookupString(64308) + My.Resources.ResourceStrings.txtFraza_podsumowanie
         Else
-            If Ui.AppServices.Forms.Form_Opcje.SB_fraza.Value = True Then
+            If My.Forms.Form_Opcje.SB_fraza.Value = True Then
                 SettingsExport.SettingsExporter.LanguageCode = StringTable.StringTable.LookupString(64308) + My.Resources.ResourceStrings.txtFraza_impozycja
             Else
 
@@ -59,24 +59,24 @@ Partial Public Class Form_PasekWykonaj
 
             If Not App.Geometry.ImpositionState.IsGripperSingleMode Then
 
-                If Ui.AppServices.Forms.Form_Glowna.ButtonX_DwustronnyPelnyB.Checked = True Then
+                If My.Forms.Form_Glowna.ButtonX_DwustronnyPelnyB.Checked = True Then
                     fraza_rodzaj_arkusza = My.Resources.ResourceStrings.txtPB
                 End If
-                If Ui.AppServices.Forms.Form_Glowna.ButtonX_DwustronnyPelnyC.Checked = True Then
+                If My.Forms.Form_Glowna.ButtonX_DwustronnyPelnyC.Checked = True Then
                     fraza_rodzaj_arkusza = My.Resources.ResourceStrings.txtPC
                 End If
-                If Ui.AppServices.Forms.Form_Glowna.ButtonX_Jednostronny.Checked = True Then
+                If My.Forms.Form_Glowna.ButtonX_Jednostronny.Checked = True Then
                     fraza_rodzaj_arkusza = My.Resources.ResourceStrings.txtJ
                 End If
-                If Ui.AppServices.Forms.Form_Glowna.ButtonX_DwustronnyNiepelnyB.Checked = True Then
+                If My.Forms.Form_Glowna.ButtonX_DwustronnyNiepelnyB.Checked = True Then
                     fraza_rodzaj_arkusza = My.Resources.ResourceStrings.txtNB
                 End If
-                If Ui.AppServices.Forms.Form_Glowna.ButtonX_DwustronnyNiepelnyC.Checked = True Then
+                If My.Forms.Form_Glowna.ButtonX_DwustronnyNiepelnyC.Checked = True Then
                     fraza_rodzaj_arkusza = My.Resources.ResourceStrings.txtNC
                 End If
 
 
-                If Ui.AppServices.Forms.Form_Opcje.SB_fraza2.Value = True Then
+                If My.Forms.Form_Opcje.SB_fraza2.Value = True Then
 
                     ' For example, with PlateCopies 3 and PlateColumnsCount 2, "3" follows the row
                     ' abbreviation and "2" follows the column abbreviation, and the sheet side
@@ -110,7 +110,7 @@ Partial Public Class Form_PasekWykonaj
                     fraza_rodzaj_arkusza = My.Resources.ResourceStrings.txtNC
                 End If
 
-                If Ui.AppServices.Forms.Form_Opcje.SB_fraza2.Value = True Then
+                If My.Forms.Form_Opcje.SB_fraza2.Value = True Then
 
                     fraza2 = StringTable.StringTable.LookupString(64308) + My.Resources.ResourceStrings.txtKreator.ToUpper() + StringTable.StringTable.LookupString(44418) + KeyHandling.SheetData.LayoutLabel + CStr(KeyHandling.SheetData.LayoutCount) + fraza_rodzaj_arkusza
 
@@ -128,9 +128,9 @@ Partial Public Class Form_PasekWykonaj
 
             ' Each binding check overwrites fraza2, so the last checked binding wins. If none is
             ' checked, fraza2 keeps the value from an earlier call.
-            If Ui.AppServices.Forms.Form_Glowna.BI_KlejonaAOA.Checked = True Then
+            If My.Forms.Form_Glowna.BI_KlejonaAOA.Checked = True Then
 
-                If Ui.AppServices.Forms.Form_Opcje.SB_fraza2.Value = True Then
+                If My.Forms.Form_Opcje.SB_fraza2.Value = True Then
 
                     fraza2 = StringTable.StringTable.LookupString(64308) + CStr(Imposition.LayoutCalculator.GroupSize) + StringTable.StringTable.LookupString(44386) + My.Resources.ResourceStrings.txtK_AOA + StringTable.StringTable.LookupString(39978)
 
@@ -140,9 +140,9 @@ Partial Public Class Form_PasekWykonaj
 
 
             End If
-            If Ui.AppServices.Forms.Form_Glowna.BI_KlejonaANA.Checked = True Then
+            If My.Forms.Form_Glowna.BI_KlejonaANA.Checked = True Then
 
-                If Ui.AppServices.Forms.Form_Opcje.SB_fraza2.Value = True Then
+                If My.Forms.Form_Opcje.SB_fraza2.Value = True Then
 
                     fraza2 = StringTable.StringTable.LookupString(64308) + CStr(Imposition.LayoutCalculator.GroupSize) + StringTable.StringTable.LookupString(44386) + My.Resources.ResourceStrings.txtK_ANA + StringTable.StringTable.LookupString(39978)
 
@@ -154,9 +154,9 @@ Partial Public Class Form_PasekWykonaj
 
             End If
 
-            If Ui.AppServices.Forms.Form_Glowna.BI_ZeszytowaAWA.Checked = True Then
+            If My.Forms.Form_Glowna.BI_ZeszytowaAWA.Checked = True Then
 
-                If Ui.AppServices.Forms.Form_Opcje.SB_fraza2.Value = True Then
+                If My.Forms.Form_Opcje.SB_fraza2.Value = True Then
                     fraza2 = StringTable.StringTable.LookupString(64308) + CStr(Imposition.LayoutCalculator.GroupSize) + StringTable.StringTable.LookupString(44386) + My.Resources.ResourceStrings.txtZ_AWA + StringTable.StringTable.LookupString(39978)
 
                 Else
@@ -165,9 +165,9 @@ Partial Public Class Form_PasekWykonaj
 
 
             End If
-            If Ui.AppServices.Forms.Form_Glowna.BI_ZeszytowaANA.Checked = True Then
+            If My.Forms.Form_Glowna.BI_ZeszytowaANA.Checked = True Then
 
-                If Ui.AppServices.Forms.Form_Opcje.SB_fraza2.Value = True Then
+                If My.Forms.Form_Opcje.SB_fraza2.Value = True Then
                     fraza2 = StringTable.StringTable.LookupString(64308) + CStr(Imposition.LayoutCalculator.GroupSize) + StringTable.StringTable.LookupString(44386) + My.Resources.ResourceStrings.txtZ_ANA + StringTable.StringTable.LookupString(39978)
 
                 Else
@@ -177,9 +177,9 @@ Partial Public Class Form_PasekWykonaj
 
             End If
 
-            If Ui.AppServices.Forms.Form_Glowna.BI_SzytoKlejona.Checked = True Then
+            If My.Forms.Form_Glowna.BI_SzytoKlejona.Checked = True Then
 
-                If Ui.AppServices.Forms.Form_Opcje.SB_fraza2.Value = True Then
+                If My.Forms.Form_Opcje.SB_fraza2.Value = True Then
                     ' This variant appends GridStep after the extra lookup string, while the
                     ' BI_SzytoKlejona4 variant appends RowCount.
                     fraza2 = StringTable.StringTable.LookupString(64308) + CStr(Imposition.LayoutCalculator.GroupSize) + StringTable.StringTable.LookupString(44386) + My.Resources.ResourceStrings.txtSK + StringTable.StringTable.LookupString(39170) + CStr(SettingsExport.SettingsExporter.GridStep) + StringTable.StringTable.LookupString(39978)
@@ -190,9 +190,9 @@ Partial Public Class Form_PasekWykonaj
 
 
             End If
-            If Ui.AppServices.Forms.Form_Glowna.BI_StronyPowielone.Checked = True Then
+            If My.Forms.Form_Glowna.BI_StronyPowielone.Checked = True Then
 
-                If Ui.AppServices.Forms.Form_Opcje.SB_fraza2.Value = True Then
+                If My.Forms.Form_Opcje.SB_fraza2.Value = True Then
                     fraza2 = StringTable.StringTable.LookupString(64308) + CStr(Imposition.LayoutCalculator.GroupSize) + StringTable.StringTable.LookupString(44386) + My.Resources.ResourceStrings.txtK_SP + StringTable.StringTable.LookupString(39978)
 
                 Else
@@ -201,9 +201,9 @@ Partial Public Class Form_PasekWykonaj
 
 
             End If
-            If Ui.AppServices.Forms.Form_Glowna.BI_KartkiPowieloneK.Checked = True Then
+            If My.Forms.Form_Glowna.BI_KartkiPowieloneK.Checked = True Then
 
-                If Ui.AppServices.Forms.Form_Opcje.SB_fraza2.Value = True Then
+                If My.Forms.Form_Opcje.SB_fraza2.Value = True Then
                     fraza2 = StringTable.StringTable.LookupString(64308) + CStr(Imposition.LayoutCalculator.GroupSize) + StringTable.StringTable.LookupString(44386) + My.Resources.ResourceStrings.txtK_KP + StringTable.StringTable.LookupString(39978)
 
                 Else
@@ -212,9 +212,9 @@ Partial Public Class Form_PasekWykonaj
 
 
             End If
-            If Ui.AppServices.Forms.Form_Glowna.BI_4Powielone.Checked = True Then
+            If My.Forms.Form_Glowna.BI_4Powielone.Checked = True Then
 
-                If Ui.AppServices.Forms.Form_Opcje.SB_fraza2.Value = True Then
+                If My.Forms.Form_Opcje.SB_fraza2.Value = True Then
                     fraza2 = StringTable.StringTable.LookupString(64308) + CStr(Imposition.LayoutCalculator.GroupSize) + StringTable.StringTable.LookupString(44386) + My.Resources.ResourceStrings.txtZ_4P + StringTable.StringTable.LookupString(39978)
 
                 Else
@@ -223,9 +223,9 @@ Partial Public Class Form_PasekWykonaj
 
 
             End If
-            If Ui.AppServices.Forms.Form_Glowna.BI_SzytoKlejona4.Checked = True Then
+            If My.Forms.Form_Glowna.BI_SzytoKlejona4.Checked = True Then
 
-                If Ui.AppServices.Forms.Form_Opcje.SB_fraza2.Value = True Then
+                If My.Forms.Form_Opcje.SB_fraza2.Value = True Then
                     fraza2 = StringTable.StringTable.LookupString(64308) + CStr(Imposition.LayoutCalculator.GroupSize) + StringTable.StringTable.LookupString(44386) + My.Resources.ResourceStrings.txtSK4 + StringTable.StringTable.LookupString(39170) + CStr(SettingsExport.SettingsExporter.RowCount) + StringTable.StringTable.LookupString(39978)
 
                 Else
@@ -239,11 +239,11 @@ Partial Public Class Form_PasekWykonaj
 
         ' Settings are saved only on the first pass, and they are skipped when the error level
         ' equals the excluded value.
-        If Ui.AppServices.Forms.Form_Glowna.przebieg = 1 Then
+        If My.Forms.Form_Glowna.przebieg = 1 Then
             ' nazwa_uklad and _outputPath share the directory, base name and suffixes, and differ
             ' only in the last appended string.
             nazwa_uklad = IO.Path.GetDirectoryName(App.Geometry.ImpositionState.LastErrorCode) + StringTable.StringTable.LookupString(43462) + IO.Path.GetFileNameWithoutExtension(App.Geometry.ImpositionState.LastErrorCode) + fraza2 + SettingsExport.SettingsExporter.LanguageCode + StringTable.StringTable.LookupString(112374)
-            If Ui.AppServices.Forms.Form_Opcje.SB_ZapisujUstawienia.Value = True And SettingsExport.SettingsExporter.ErrorLevelSetting <> StringTable.StringTable.LookupString(111862) Then
+            If My.Forms.Form_Opcje.SB_ZapisujUstawienia.Value = True And SettingsExport.SettingsExporter.ErrorLevelSetting <> StringTable.StringTable.LookupString(111862) Then
                 ZAPISZ_USTAWIENIA(nazwa_uklad, False) 'Zapisuje ustawianai bez wyswietlania informacji o zapisie
             End If
         End If
@@ -258,24 +258,24 @@ Partial Public Class Form_PasekWykonaj
         MyDocumentMerge.Creator = SettingsExport.SettingsExporter.CreatorName
         ' Each empty metadata box falls back to the output file name, keeping its extension and
         ' dropping the directory.
-        If Ui.AppServices.Forms.Form_Opcje.TextBoxX_Autor.Text <> "" Then
-            MyDocumentMerge.Author = Ui.AppServices.Forms.Form_Opcje.TextBoxX_Autor.Text
+        If My.Forms.Form_Opcje.TextBoxX_Autor.Text <> "" Then
+            MyDocumentMerge.Author = My.Forms.Form_Opcje.TextBoxX_Autor.Text
         Else
             MyDocumentMerge.Author = IO.Path.GetFileName(_outputPath)
         End If
 
-        If Ui.AppServices.Forms.Form_Opcje.TextBoxX_Tytul.Text <> "" Then
-            MyDocumentMerge.Title = Ui.AppServices.Forms.Form_Opcje.TextBoxX_Tytul.Text
+        If My.Forms.Form_Opcje.TextBoxX_Tytul.Text <> "" Then
+            MyDocumentMerge.Title = My.Forms.Form_Opcje.TextBoxX_Tytul.Text
         Else
             MyDocumentMerge.Title = IO.Path.GetFileName(_outputPath)
         End If
-        If Ui.AppServices.Forms.Form_Opcje.TextBoxX_Temat.Text <> "" Then
-            MyDocumentMerge.Subject = Ui.AppServices.Forms.Form_Opcje.TextBoxX_Temat.Text
+        If My.Forms.Form_Opcje.TextBoxX_Temat.Text <> "" Then
+            MyDocumentMerge.Subject = My.Forms.Form_Opcje.TextBoxX_Temat.Text
         Else
             MyDocumentMerge.Subject = IO.Path.GetFileName(_outputPath)
         End If
-        If Ui.AppServices.Forms.Form_Opcje.TextBoxX_Keywords.Text <> "" Then
-            MyDocumentMerge.Keywords = Ui.AppServices.Forms.Form_Opcje.TextBoxX_Keywords.Text
+        If My.Forms.Form_Opcje.TextBoxX_Keywords.Text <> "" Then
+            MyDocumentMerge.Keywords = My.Forms.Form_Opcje.TextBoxX_Keywords.Text
         Else
             MyDocumentMerge.Keywords = IO.Path.GetFileName(_outputPath)
         End If

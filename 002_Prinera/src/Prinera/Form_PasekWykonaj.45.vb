@@ -5,7 +5,6 @@ Imports DevComponents.DotNetBar.SuperGrid
 Imports App.Geometry
 Imports Imposition
 Imports SettingsExport
-Imports Ui
 
 Namespace Prinera
 Partial Public Class Form_PasekWykonaj
@@ -23,10 +22,10 @@ Partial Public Class Form_PasekWykonaj
 
         ' These four values are read once. They feed the clip sizes and also serve as the "is
         ' zero" tests for outer bleed.
-        Dim Netto_x As Single = CSng(AppServices.Forms.Form_Glowna.NUD_Sw_m.Value)
-        Dim Netto_y As Single = CSng(AppServices.Forms.Form_Glowna.NUD_Sz_m.Value)
-        Dim Spad_z As Single = CSng(AppServices.Forms.Form_Glowna.NUD_Sg_m.Value)
-        Dim Spad_v As Single = CSng(AppServices.Forms.Form_Glowna.NUD_Sd_m.Value)
+        Dim Netto_x As Single = CSng(My.Forms.Form_Glowna.NUD_Sw_m.Value)
+        Dim Netto_y As Single = CSng(My.Forms.Form_Glowna.NUD_Sz_m.Value)
+        Dim Spad_z As Single = CSng(My.Forms.Form_Glowna.NUD_Sg_m.Value)
+        Dim Spad_v As Single = CSng(My.Forms.Form_Glowna.NUD_Sd_m.Value)
 
 
         Dim Strona_x_zapas As Single = 0
@@ -59,29 +58,29 @@ Partial Public Class Form_PasekWykonaj
         ' import, columns 12 to 15 the four clip bases, and columns 3 and 4 the base gaps. Val
         ' gives 0 for text that does not start with a number.
         If plik_pdf <> "" And plik_pdf <> StringTable.StringTable.LookupString(112418) Then
-            Ilosc_stron = Val(AppServices.Forms.Form_Glowna.DGW_ListaPlikowM.Item(1, Strona - 1).Value)
+            Ilosc_stron = Val(My.Forms.Form_Glowna.DGW_ListaPlikowM.Item(1, Strona - 1).Value)
 
-            SettingsExporter.WidthMm = AppServices.Forms.Form_Glowna.DGW_ListaPlikowM.Item(12, Strona - 1).Value
-            SettingsExporter.HeightMm = AppServices.Forms.Form_Glowna.DGW_ListaPlikowM.Item(13, Strona - 1).Value
-            SettingsExporter.MarginBottom = AppServices.Forms.Form_Glowna.DGW_ListaPlikowM.Item(14, Strona - 1).Value
-            SettingsExporter.MarginRight = AppServices.Forms.Form_Glowna.DGW_ListaPlikowM.Item(15, Strona - 1).Value
+            SettingsExporter.WidthMm = My.Forms.Form_Glowna.DGW_ListaPlikowM.Item(12, Strona - 1).Value
+            SettingsExporter.HeightMm = My.Forms.Form_Glowna.DGW_ListaPlikowM.Item(13, Strona - 1).Value
+            SettingsExporter.MarginBottom = My.Forms.Form_Glowna.DGW_ListaPlikowM.Item(14, Strona - 1).Value
+            SettingsExporter.MarginRight = My.Forms.Form_Glowna.DGW_ListaPlikowM.Item(15, Strona - 1).Value
 
 
             ' ColumnGap adds both Netto values and RowGap adds both Spad values. The gaps
             ' therefore measure the whole footprint that is compared with the cell pitch below.
-            SettingsExporter.ColumnGap = AppServices.Forms.Form_Glowna.DGW_ListaPlikowM.Item(3, Strona - 1).Value + Netto_x + Netto_y
-            SettingsExporter.RowGap = AppServices.Forms.Form_Glowna.DGW_ListaPlikowM.Item(4, Strona - 1).Value + Spad_z + Spad_v
+            SettingsExporter.ColumnGap = My.Forms.Form_Glowna.DGW_ListaPlikowM.Item(3, Strona - 1).Value + Netto_x + Netto_y
+            SettingsExporter.RowGap = My.Forms.Form_Glowna.DGW_ListaPlikowM.Item(4, Strona - 1).Value + Spad_z + Spad_v
 
         Else
             ' Only here does obrot_zapas become non-zero. The base sizes are zeroed and the gaps
             ' come from the global netto and spad fields, swapped for turned cells.
             obrot_zapas = obrot
             If obrot = 90 Or obrot = 270 Then
-                SettingsExporter.RowGap = CSng(AppServices.Forms.Form_Glowna.NUD_HNetto_m.Value + AppServices.Forms.Form_Glowna.NUD_Sz_m.Value + AppServices.Forms.Form_Glowna.NUD_Sw_m.Value)
-                SettingsExporter.ColumnGap = CSng(AppServices.Forms.Form_Glowna.NUD_VNetto_m.Value + AppServices.Forms.Form_Glowna.NUD_Sg_m.Value + AppServices.Forms.Form_Glowna.NUD_Sd_m.Value)
+                SettingsExporter.RowGap = CSng(My.Forms.Form_Glowna.NUD_HNetto_m.Value + My.Forms.Form_Glowna.NUD_Sz_m.Value + My.Forms.Form_Glowna.NUD_Sw_m.Value)
+                SettingsExporter.ColumnGap = CSng(My.Forms.Form_Glowna.NUD_VNetto_m.Value + My.Forms.Form_Glowna.NUD_Sg_m.Value + My.Forms.Form_Glowna.NUD_Sd_m.Value)
             Else
-                SettingsExporter.RowGap = CSng(AppServices.Forms.Form_Glowna.NUD_VNetto_m.Value + AppServices.Forms.Form_Glowna.NUD_Sg_m.Value + AppServices.Forms.Form_Glowna.NUD_Sd_m.Value)
-                SettingsExporter.ColumnGap = CSng(AppServices.Forms.Form_Glowna.NUD_HNetto_m.Value + AppServices.Forms.Form_Glowna.NUD_Sz_m.Value + AppServices.Forms.Form_Glowna.NUD_Sw_m.Value)
+                SettingsExporter.RowGap = CSng(My.Forms.Form_Glowna.NUD_VNetto_m.Value + My.Forms.Form_Glowna.NUD_Sg_m.Value + My.Forms.Form_Glowna.NUD_Sd_m.Value)
+                SettingsExporter.ColumnGap = CSng(My.Forms.Form_Glowna.NUD_HNetto_m.Value + My.Forms.Form_Glowna.NUD_Sz_m.Value + My.Forms.Form_Glowna.NUD_Sw_m.Value)
             End If
 
 
@@ -99,8 +98,8 @@ Partial Public Class Form_PasekWykonaj
 
         ' Reduction applies only in the three booklet layouts with reduction marks on. Otherwise
         ' both values stay 0.
-        If AppServices.Forms.Form_Glowna.BI_ZeszytowaAWA.Checked Or AppServices.Forms.Form_Glowna.BI_ZeszytowaANA.Checked Or AppServices.Forms.Form_Glowna.BI_4Powielone.Checked Then
-            If AppServices.Forms.Form_Glowna.ButtonX_ZnacznikiRedukcja.Checked Then
+        If My.Forms.Form_Glowna.BI_ZeszytowaAWA.Checked Or My.Forms.Form_Glowna.BI_ZeszytowaANA.Checked Or My.Forms.Form_Glowna.BI_4Powielone.Checked Then
+            If My.Forms.Form_Glowna.ButtonX_ZnacznikiRedukcja.Checked Then
                 Naddatek = LayoutCalculator.ReductionOffsets(Strona)
                 przesun_x_strona = Naddatek
             Else
@@ -115,11 +114,11 @@ Partial Public Class Form_PasekWykonaj
         ' After these two checks at most one of Naddatek and przesun_x_strona is non-zero. With
         ' sb_MetodaKadrowanie on, Naddatek moves the clip edges. With it off, przesun_x_strona
         ' narrows the imported area further down.
-        If AppServices.Forms.Znaczniki_Redukcja.sb_MetodaKadrowanie.Value = True Then
+        If My.Forms.Znaczniki_Redukcja.sb_MetodaKadrowanie.Value = True Then
             przesun_x_strona = 0.0
         End If
 
-        If AppServices.Forms.Znaczniki_Redukcja.sb_MetodaKadrowanie.Value = False Then
+        If My.Forms.Znaczniki_Redukcja.sb_MetodaKadrowanie.Value = False Then
             Naddatek = 0.0
         End If
 
@@ -296,13 +295,13 @@ Partial Public Class Form_PasekWykonaj
             spad_aktywny = False
         End If
 
-        If spad_aktywny And AppServices.Forms.Znaczniki_Marginesy.sb_Spad_Zewnetrzne.Value Then
+        If spad_aktywny And My.Forms.Znaczniki_Marginesy.sb_Spad_Zewnetrzne.Value Then
             spad_aktywny = True
         Else
             spad_aktywny = False
         End If
 
-        If spad_aktywny And AppServices.Forms.Znaczniki_Marginesy.sb_Spad_Zewnetrzne.Enabled Then
+        If spad_aktywny And My.Forms.Znaczniki_Marginesy.sb_Spad_Zewnetrzne.Enabled Then
             spad_aktywny = True
         Else
             spad_aktywny = False
@@ -341,7 +340,7 @@ Partial Public Class Form_PasekWykonaj
                 ' cut is at least two margins wide, room for both neighbours. '/' is floating
                 ' division, so with CurrentMode 4, column 2 gets the right margin and column 3 the
                 ' left. An odd count such as 5 gives 2.5 and 3.5, and no column matches.
-                If SettingsExporter.IsLoadComplete And AppServices.Forms.Znaczniki_Wycinka.NUD_WycinkaPionowa.Value >= 2 * ImpositionState.MarkOffsetMargin Then
+                If SettingsExporter.IsLoadComplete And My.Forms.Znaczniki_Wycinka.NUD_WycinkaPionowa.Value >= 2 * ImpositionState.MarkOffsetMargin Then
                     If kolumna = LayoutCalculator.CurrentMode / 2 + 1 And Netto_y = 0 Then
                         dodatek_lewy = ImpositionState.MarkOffsetMargin
                     End If
@@ -352,7 +351,7 @@ Partial Public Class Form_PasekWykonaj
                     ' In these ButtonX_8/ButtonX_4 layouts, whose BlankCellText matches the
                     ' looked-up text, the centre columns are also tested against Netto_x. Either
                     ' test is enough to set the margin.
-                    If AppServices.Forms.Form_Glowna.ButtonX_8.Checked And ImpositionState.BlankCellText = StringTable.StringTable.LookupString(6296) Then
+                    If My.Forms.Form_Glowna.ButtonX_8.Checked And ImpositionState.BlankCellText = StringTable.StringTable.LookupString(6296) Then
                         If kolumna = LayoutCalculator.CurrentMode / 2 + 1 And Netto_x = 0 Then
                             dodatek_lewy = ImpositionState.MarkOffsetMargin
                         End If
@@ -361,7 +360,7 @@ Partial Public Class Form_PasekWykonaj
                         End If
                     End If
 
-                    If AppServices.Forms.Form_Glowna.ButtonX_4.Checked And ImpositionState.BlankCellText = StringTable.StringTable.LookupString(6392) Then
+                    If My.Forms.Form_Glowna.ButtonX_4.Checked And ImpositionState.BlankCellText = StringTable.StringTable.LookupString(6392) Then
                         If kolumna = LayoutCalculator.CurrentMode / 2 + 1 And Netto_x = 0 Then
                             dodatek_lewy = ImpositionState.MarkOffsetMargin
                         End If
@@ -370,7 +369,7 @@ Partial Public Class Form_PasekWykonaj
                         End If
                     End If
 
-                    If AppServices.Forms.Form_Glowna.ButtonX_4.Checked And ImpositionState.BlankCellText = StringTable.StringTable.LookupString(6296) Then
+                    If My.Forms.Form_Glowna.ButtonX_4.Checked And ImpositionState.BlankCellText = StringTable.StringTable.LookupString(6296) Then
                         If kolumna = LayoutCalculator.CurrentMode / 2 + 1 And Netto_x = 0 Then
                             dodatek_lewy = ImpositionState.MarkOffsetMargin
                         End If
@@ -382,7 +381,7 @@ Partial Public Class Form_PasekWykonaj
 
                 ' The same rule applies across the horizontal cut, for rows ColumnCount / 2 and
                 ' ColumnCount / 2 + 1, when IsDirty is set.
-                If SettingsExporter.IsDirty And AppServices.Forms.Znaczniki_Wycinka.nud_WycinkaPozioma.Value >= 2 * ImpositionState.MarkOffsetMargin Then
+                If SettingsExporter.IsDirty And My.Forms.Znaczniki_Wycinka.nud_WycinkaPozioma.Value >= 2 * ImpositionState.MarkOffsetMargin Then
                     If wiersz = LayoutCalculator.ColumnCount / 2 + 1 And Spad_z = 0 Then
                         dodatek_gora = ImpositionState.MarkOffsetMargin
                     End If
@@ -408,7 +407,7 @@ Partial Public Class Form_PasekWykonaj
                     dodatek_lewy = ImpositionState.MarkOffsetMargin
                 End If
 
-                If SettingsExporter.IsLoadComplete And AppServices.Forms.Znaczniki_Wycinka.NUD_WycinkaPionowa.Value >= 2 * ImpositionState.MarkOffsetMargin Then
+                If SettingsExporter.IsLoadComplete And My.Forms.Znaczniki_Wycinka.NUD_WycinkaPionowa.Value >= 2 * ImpositionState.MarkOffsetMargin Then
                     If kolumna = LayoutCalculator.CurrentMode / 2 + 1 And Netto_y = 0 Then
                         dodatek_prawy = ImpositionState.MarkOffsetMargin
                     End If
@@ -416,7 +415,7 @@ Partial Public Class Form_PasekWykonaj
                         dodatek_lewy = ImpositionState.MarkOffsetMargin
                     End If
 
-                    If AppServices.Forms.Form_Glowna.ButtonX_8.Checked And ImpositionState.BlankCellText = StringTable.StringTable.LookupString(6296) Then
+                    If My.Forms.Form_Glowna.ButtonX_8.Checked And ImpositionState.BlankCellText = StringTable.StringTable.LookupString(6296) Then
                         If kolumna = LayoutCalculator.CurrentMode / 2 + 1 And Netto_x = 0 Then
                             dodatek_prawy = ImpositionState.MarkOffsetMargin
                         End If
@@ -425,7 +424,7 @@ Partial Public Class Form_PasekWykonaj
                         End If
                     End If
 
-                    If AppServices.Forms.Form_Glowna.ButtonX_4.Checked And ImpositionState.BlankCellText = StringTable.StringTable.LookupString(6392) Then
+                    If My.Forms.Form_Glowna.ButtonX_4.Checked And ImpositionState.BlankCellText = StringTable.StringTable.LookupString(6392) Then
                         If kolumna = LayoutCalculator.CurrentMode / 2 + 1 And Netto_x = 0 Then
                             dodatek_prawy = ImpositionState.MarkOffsetMargin
                         End If
@@ -434,7 +433,7 @@ Partial Public Class Form_PasekWykonaj
                         End If
                     End If
 
-                    If AppServices.Forms.Form_Glowna.ButtonX_4.Checked And ImpositionState.BlankCellText = StringTable.StringTable.LookupString(6296) Then
+                    If My.Forms.Form_Glowna.ButtonX_4.Checked And ImpositionState.BlankCellText = StringTable.StringTable.LookupString(6296) Then
                         If kolumna = LayoutCalculator.CurrentMode / 2 + 1 And Netto_x = 0 Then
                             dodatek_prawy = ImpositionState.MarkOffsetMargin
                         End If
@@ -444,7 +443,7 @@ Partial Public Class Form_PasekWykonaj
                     End If
                 End If
 
-                If SettingsExporter.IsDirty And AppServices.Forms.Znaczniki_Wycinka.nud_WycinkaPozioma.Value >= 2 * ImpositionState.MarkOffsetMargin Then
+                If SettingsExporter.IsDirty And My.Forms.Znaczniki_Wycinka.nud_WycinkaPozioma.Value >= 2 * ImpositionState.MarkOffsetMargin Then
                     If wiersz = LayoutCalculator.ColumnCount / 2 + 1 And Spad_v = 0 Then
                         dodatek_dol = ImpositionState.MarkOffsetMargin
                     End If
@@ -471,11 +470,11 @@ Partial Public Class Form_PasekWykonaj
 
                 ' In this layout a first-row cell also gets the right margin when Netto_x is 0,
                 ' alongside any left margin from Netto_y.
-                If (AppServices.Forms.Form_Glowna.ButtonX_4.Checked And ImpositionState.BlankCellText = StringTable.StringTable.LookupString(6296)) AndAlso (wiersz = 1 And Netto_x = 0) Then
+                If (My.Forms.Form_Glowna.ButtonX_4.Checked And ImpositionState.BlankCellText = StringTable.StringTable.LookupString(6296)) AndAlso (wiersz = 1 And Netto_x = 0) Then
                     dodatek_prawy = ImpositionState.MarkOffsetMargin
                 End If
 
-                If SettingsExporter.IsLoadComplete And AppServices.Forms.Znaczniki_Wycinka.NUD_WycinkaPionowa.Value >= 2 * ImpositionState.MarkOffsetMargin Then
+                If SettingsExporter.IsLoadComplete And My.Forms.Znaczniki_Wycinka.NUD_WycinkaPionowa.Value >= 2 * ImpositionState.MarkOffsetMargin Then
                     If kolumna = LayoutCalculator.CurrentMode / 2 + 1 And Spad_v = 0 Then
                         dodatek_dol = ImpositionState.MarkOffsetMargin
                     End If
@@ -484,7 +483,7 @@ Partial Public Class Form_PasekWykonaj
                     End If
                 End If
 
-                If SettingsExporter.IsDirty And AppServices.Forms.Znaczniki_Wycinka.nud_WycinkaPozioma.Value >= 2 * ImpositionState.MarkOffsetMargin Then
+                If SettingsExporter.IsDirty And My.Forms.Znaczniki_Wycinka.nud_WycinkaPozioma.Value >= 2 * ImpositionState.MarkOffsetMargin Then
                     If wiersz = LayoutCalculator.ColumnCount / 2 + 1 And Netto_x = 0 Then
                         dodatek_lewy = ImpositionState.MarkOffsetMargin
                     End If
@@ -510,11 +509,11 @@ Partial Public Class Form_PasekWykonaj
                     dodatek_dol = ImpositionState.MarkOffsetMargin
                 End If
 
-                If (AppServices.Forms.Form_Glowna.ButtonX_4.Checked And ImpositionState.BlankCellText = StringTable.StringTable.LookupString(6296)) AndAlso (wiersz = 1 And Netto_x = 0) Then
+                If (My.Forms.Form_Glowna.ButtonX_4.Checked And ImpositionState.BlankCellText = StringTable.StringTable.LookupString(6296)) AndAlso (wiersz = 1 And Netto_x = 0) Then
                     dodatek_lewy = ImpositionState.MarkOffsetMargin
                 End If
 
-                If SettingsExporter.IsLoadComplete And AppServices.Forms.Znaczniki_Wycinka.NUD_WycinkaPionowa.Value >= 2 * ImpositionState.MarkOffsetMargin Then
+                If SettingsExporter.IsLoadComplete And My.Forms.Znaczniki_Wycinka.NUD_WycinkaPionowa.Value >= 2 * ImpositionState.MarkOffsetMargin Then
                     If kolumna = LayoutCalculator.CurrentMode / 2 + 1 And Spad_z = 0 Then
                         dodatek_gora = ImpositionState.MarkOffsetMargin
                     End If
@@ -523,7 +522,7 @@ Partial Public Class Form_PasekWykonaj
                     End If
                 End If
 
-                If SettingsExporter.IsDirty And AppServices.Forms.Znaczniki_Wycinka.nud_WycinkaPozioma.Value >= 2 * ImpositionState.MarkOffsetMargin Then
+                If SettingsExporter.IsDirty And My.Forms.Znaczniki_Wycinka.nud_WycinkaPozioma.Value >= 2 * ImpositionState.MarkOffsetMargin Then
                     If wiersz = LayoutCalculator.ColumnCount / 2 + 1 And Netto_x = 0 Then
                         dodatek_prawy = ImpositionState.MarkOffsetMargin
                     End If
@@ -587,8 +586,8 @@ Partial Public Class Form_PasekWykonaj
         ' units.
         Dim MarginesClip As Single = 0
 
-        If AppServices.Forms.Form_Glowna.ButtonX_ZnacznikiCrop.Checked Then
-            MarginesClip = AppServices.Forms.Znaczniki_Crop.nud_CropTrimBox.Value
+        If My.Forms.Form_Glowna.ButtonX_ZnacznikiCrop.Checked Then
+            MarginesClip = My.Forms.Znaczniki_Crop.nud_CropTrimBox.Value
         End If
 
         If LayoutCalculator.ForceSecondaryGrid = False Then
@@ -601,9 +600,9 @@ Partial Public Class Form_PasekWykonaj
                         ' pdfzbiorczy is reopened only when the path in tabela column 6 changes,
                         ' so consecutive cells from one file share one PdfDocument. File.Exists
                         ' above checks plik_pdf, not this path.
-                        If CStr(AppServices.Forms.Form_Glowna.tabela.Item(6, Strona - 1).Value) <> aktualna_nazwa Then
-                            pdfzbiorczy = New ceTe.DynamicPDF.Merger.PdfDocument(CStr(AppServices.Forms.Form_Glowna.tabela.Item(6, Strona - 1).Value))
-                            aktualna_nazwa = CStr(AppServices.Forms.Form_Glowna.tabela.Item(6, Strona - 1).Value)
+                        If CStr(My.Forms.Form_Glowna.tabela.Item(6, Strona - 1).Value) <> aktualna_nazwa Then
+                            pdfzbiorczy = New ceTe.DynamicPDF.Merger.PdfDocument(CStr(My.Forms.Form_Glowna.tabela.Item(6, Strona - 1).Value))
+                            aktualna_nazwa = CStr(My.Forms.Form_Glowna.tabela.Item(6, Strona - 1).Value)
                         End If
 
                         ' Ilosc_stron selects the page to import from the cached document.
@@ -629,9 +628,9 @@ Partial Public Class Form_PasekWykonaj
                             I.Contents.ClipBottom = (ImpositionState.PdfPageHeightPt - dodatek_dol) * SettingsExporter.UnitScale
                         End If
 
-                        If (AppServices.Forms.Form_Glowna.BI_ZeszytowaAWA.Checked Or AppServices.Forms.Form_Glowna.BI_ZeszytowaANA.Checked Or AppServices.Forms.Form_Glowna.BI_4Powielone.Checked) And SettingsExporter.ActiveSourceTab = StringTable.StringTable.LookupString(71436) Then
-                            If AppServices.Forms.Form_Glowna.ButtonX_ZnacznikiRedukcja.Checked Then
-                                If AppServices.Forms.Znaczniki_Redukcja.sb_MetodaKadrowanie.Value = False Then
+                        If (My.Forms.Form_Glowna.BI_ZeszytowaAWA.Checked Or My.Forms.Form_Glowna.BI_ZeszytowaANA.Checked Or My.Forms.Form_Glowna.BI_4Powielone.Checked) And SettingsExporter.ActiveSourceTab = StringTable.StringTable.LookupString(71436) Then
+                            If My.Forms.Form_Glowna.ButtonX_ZnacznikiRedukcja.Checked Then
+                                If My.Forms.Znaczniki_Redukcja.sb_MetodaKadrowanie.Value = False Then
                                     Dim Oryginalna_szerokosc As Single = I.Width
                                     ' The new width is rounded to whole units, and Math.Round
                                     ' rounds halves to even. The shift uses the width actually
@@ -702,7 +701,7 @@ Partial Public Class Form_PasekWykonaj
                         Oblicz_polozenie_symylacjiM(I, wiersz, kolumna, obrot, aktualna)
 
                         ' On this path the summary is drawn only on przebieg 2.
-                        If AppServices.Forms.Form_Glowna.sb_DodajSummary.Value = True And AppServices.Forms.Form_Glowna.przebieg = 2 Then
+                        If My.Forms.Form_Glowna.sb_DodajSummary.Value = True And My.Forms.Form_Glowna.przebieg = 2 Then
 
                             NarysujSymulacje_summaryM(CInt(I.Angle))
 
@@ -730,7 +729,7 @@ Partial Public Class Form_PasekWykonaj
 
                 Dim pdfGranulat_z As ceTe.DynamicPDF.Merger.ImportedPageArea = Nothing
 
-                If AppServices.Forms.Form_Glowna.btn_PreviewTrueM.Checked = True Then
+                If My.Forms.Form_Glowna.btn_PreviewTrueM.Checked = True Then
 
                     If Strona <> 0 And plik_pdf <> "" And System.IO.File.Exists(plik_pdf) Then
                         Try
@@ -751,9 +750,9 @@ Partial Public Class Form_PasekWykonaj
                             End If
 
 
-                            If (AppServices.Forms.Form_Glowna.BI_ZeszytowaAWA.Checked Or AppServices.Forms.Form_Glowna.BI_ZeszytowaANA.Checked Or AppServices.Forms.Form_Glowna.BI_4Powielone.Checked) And SettingsExporter.ActiveSourceTab = StringTable.StringTable.LookupString(71436) Then
-                                If AppServices.Forms.Form_Glowna.ButtonX_ZnacznikiRedukcja.Checked Then
-                                    If AppServices.Forms.Znaczniki_Redukcja.sb_MetodaKadrowanie.Value = False Then
+                            If (My.Forms.Form_Glowna.BI_ZeszytowaAWA.Checked Or My.Forms.Form_Glowna.BI_ZeszytowaANA.Checked Or My.Forms.Form_Glowna.BI_4Powielone.Checked) And SettingsExporter.ActiveSourceTab = StringTable.StringTable.LookupString(71436) Then
+                                If My.Forms.Form_Glowna.ButtonX_ZnacznikiRedukcja.Checked Then
+                                    If My.Forms.Znaczniki_Redukcja.sb_MetodaKadrowanie.Value = False Then
                                         Dim Oryginalna_szerokosc As Single = pdfGranulat_z.Width
                                         pdfGranulat_z.Width = System.Math.Round(pdfGranulat_z.Width - przesun_x_strona * SettingsExporter.UnitScale, 0)
                                         Dim przesuniecie_redukcja As Single = Oryginalna_szerokosc - pdfGranulat_z.Width
@@ -809,7 +808,7 @@ Partial Public Class Form_PasekWykonaj
                             _pageDescription = _pageDescription & Strona & StringTable.StringTable.LookupString(40490)
 
                             ' Here the summary needs only sb_DodajSummary, not przebieg.
-                            If AppServices.Forms.Form_Glowna.sb_DodajSummary.Value = True Then
+                            If My.Forms.Form_Glowna.sb_DodajSummary.Value = True Then
 
                                 NarysujSymulacje_summaryM(CInt(pdfGranulat_z.Angle))
                             End If
@@ -831,15 +830,15 @@ Partial Public Class Form_PasekWykonaj
                 ' Column 18 of DGW_ListaPlikowM picks the page: 0 imports Ilosc_stron, and any
                 ' other value imports page 1. There is no Try here, so an import error propagates
                 ' to the caller.
-                If AppServices.Forms.Form_Glowna.btn_PreviewTrueM.Checked = False Then
+                If My.Forms.Form_Glowna.btn_PreviewTrueM.Checked = False Then
 
                     If Strona <> 0 And plik_pdf <> "" And System.IO.File.Exists(plik_pdf) Then
 
-                        If CInt(AppServices.Forms.Form_Glowna.DGW_ListaPlikowM.Item(18, Strona - 1).Value) = 0 Then
+                        If CInt(My.Forms.Form_Glowna.DGW_ListaPlikowM.Item(18, Strona - 1).Value) = 0 Then
                             pdfGranulat_z = New ceTe.DynamicPDF.Merger.ImportedPageArea(plik_pdf, Ilosc_stron, _floatOffsetB, _floatOffsetC, 1)
                         End If
 
-                        If CInt(AppServices.Forms.Form_Glowna.DGW_ListaPlikowM.Item(18, Strona - 1).Value) <> 0 Then
+                        If CInt(My.Forms.Form_Glowna.DGW_ListaPlikowM.Item(18, Strona - 1).Value) <> 0 Then
                             pdfGranulat_z = New ceTe.DynamicPDF.Merger.ImportedPageArea(plik_pdf, 1, _floatOffsetB, _floatOffsetC, 1)
                         End If
 
@@ -856,9 +855,9 @@ Partial Public Class Form_PasekWykonaj
                             pdfGranulat_z.Contents.ClipBottom = (ImpositionState.PdfPageHeightPt - dodatek_dol) * SettingsExporter.UnitScale
                         End If
 
-                        If (AppServices.Forms.Form_Glowna.BI_ZeszytowaAWA.Checked Or AppServices.Forms.Form_Glowna.BI_ZeszytowaANA.Checked Or AppServices.Forms.Form_Glowna.BI_4Powielone.Checked) And SettingsExporter.ActiveSourceTab = StringTable.StringTable.LookupString(71436) Then
-                            If AppServices.Forms.Form_Glowna.ButtonX_ZnacznikiRedukcja.Checked Then
-                                If AppServices.Forms.Znaczniki_Redukcja.sb_MetodaKadrowanie.Value = False Then
+                        If (My.Forms.Form_Glowna.BI_ZeszytowaAWA.Checked Or My.Forms.Form_Glowna.BI_ZeszytowaANA.Checked Or My.Forms.Form_Glowna.BI_4Powielone.Checked) And SettingsExporter.ActiveSourceTab = StringTable.StringTable.LookupString(71436) Then
+                            If My.Forms.Form_Glowna.ButtonX_ZnacznikiRedukcja.Checked Then
+                                If My.Forms.Znaczniki_Redukcja.sb_MetodaKadrowanie.Value = False Then
                                     Dim Oryginalna_szerokosc As Single = pdfGranulat_z.Width
                                     pdfGranulat_z.Width = System.Math.Round(pdfGranulat_z.Width - przesun_x_strona * SettingsExporter.UnitScale, 0)
                                     Dim przesuniecie_redukcja As Single = Oryginalna_szerokosc - pdfGranulat_z.Width
@@ -939,8 +938,8 @@ Partial Public Class Form_PasekWykonaj
 
             Dim pdfGranulat_z As ceTe.DynamicPDF.Merger.ImportedPageArea = Nothing
 
-            If AppServices.Forms.Form_Glowna.ButtonX_ZnacznikiCrop.Checked Then
-                MarginesClip = AppServices.Forms.Znaczniki_Crop.nud_CropTrimBox.Value
+            If My.Forms.Form_Glowna.ButtonX_ZnacznikiCrop.Checked Then
+                MarginesClip = My.Forms.Znaczniki_Crop.nud_CropTrimBox.Value
             End If
 
             If Strona <> 0 And plik_pdf <> "" And System.IO.File.Exists(plik_pdf) Then
@@ -952,9 +951,9 @@ Partial Public Class Form_PasekWykonaj
                     pdfGranulat_z.Contents.ClipRight = (ImpositionState.DocumentHeightPt - dodatek_prawy) * SettingsExporter.UnitScale + MarginesClip
                     pdfGranulat_z.Contents.ClipBottom = (ImpositionState.PdfPageHeightPt - dodatek_dol) * SettingsExporter.UnitScale
 
-                    If (AppServices.Forms.Form_Glowna.BI_ZeszytowaAWA.Checked Or AppServices.Forms.Form_Glowna.BI_ZeszytowaANA.Checked Or AppServices.Forms.Form_Glowna.BI_4Powielone.Checked) And SettingsExporter.ActiveSourceTab = StringTable.StringTable.LookupString(71436) Then
-                        If AppServices.Forms.Form_Glowna.ButtonX_ZnacznikiRedukcja.Checked Then
-                            If AppServices.Forms.Znaczniki_Redukcja.sb_MetodaKadrowanie.Value = False Then
+                    If (My.Forms.Form_Glowna.BI_ZeszytowaAWA.Checked Or My.Forms.Form_Glowna.BI_ZeszytowaANA.Checked Or My.Forms.Form_Glowna.BI_4Powielone.Checked) And SettingsExporter.ActiveSourceTab = StringTable.StringTable.LookupString(71436) Then
+                        If My.Forms.Form_Glowna.ButtonX_ZnacznikiRedukcja.Checked Then
+                            If My.Forms.Znaczniki_Redukcja.sb_MetodaKadrowanie.Value = False Then
                                 pdfGranulat_z.Width -= przesun_x_strona * SettingsExporter.UnitScale
                             End If
 
@@ -967,9 +966,9 @@ Partial Public Class Form_PasekWykonaj
                     pdfGranulat_z.Contents.ClipRight = (ImpositionState.DocumentHeightPt - dodatek_prawy) * SettingsExporter.UnitScale - MarginesClip
                     pdfGranulat_z.Contents.ClipBottom = (ImpositionState.PdfPageHeightPt - dodatek_dol) * SettingsExporter.UnitScale
 
-                    If (AppServices.Forms.Form_Glowna.BI_ZeszytowaAWA.Checked Or AppServices.Forms.Form_Glowna.BI_ZeszytowaANA.Checked Or AppServices.Forms.Form_Glowna.BI_4Powielone.Checked) And SettingsExporter.ActiveSourceTab = StringTable.StringTable.LookupString(71436) Then
-                        If AppServices.Forms.Form_Glowna.ButtonX_ZnacznikiRedukcja.Checked Then
-                            If AppServices.Forms.Znaczniki_Redukcja.sb_MetodaKadrowanie.Value = False Then
+                    If (My.Forms.Form_Glowna.BI_ZeszytowaAWA.Checked Or My.Forms.Form_Glowna.BI_ZeszytowaANA.Checked Or My.Forms.Form_Glowna.BI_4Powielone.Checked) And SettingsExporter.ActiveSourceTab = StringTable.StringTable.LookupString(71436) Then
+                        If My.Forms.Form_Glowna.ButtonX_ZnacznikiRedukcja.Checked Then
+                            If My.Forms.Znaczniki_Redukcja.sb_MetodaKadrowanie.Value = False Then
                                 pdfGranulat_z.Width -= przesun_x_strona * SettingsExporter.UnitScale
                             End If
                         End If

@@ -1,7 +1,6 @@
 Imports ceTe.DynamicPDF
 Imports ceTe.DynamicPDF.PageElements
 Imports SettingsExport
-Imports Ui
 Imports App.Geometry
 
 Namespace Prinera
@@ -36,10 +35,10 @@ Partial Public Class Form_PasekWykonaj
                 'Przerwij wykonywanie instrukcji
                 ImpositionState.IsRotated = True
                 'Odznacz wszystkie pozycje
-                AppServices.Forms.Form_Glowna.DGW_ListaPlikowI.ClearSelection()
+                My.Forms.Form_Glowna.DGW_ListaPlikowI.ClearSelection()
                 ' Only the failing row is left selected in the main list, so the user can see
                 ' which row stopped the run.
-                AppServices.Forms.Form_Glowna.DGW_ListaPlikowI.Rows(ImpositionState.PagesPerSheet - 1).Selected = True 'Zaznacz żądany wiersz, poniewwaz indexy liczone sa od zera
+                My.Forms.Form_Glowna.DGW_ListaPlikowI.Rows(ImpositionState.PagesPerSheet - 1).Selected = True 'Zaznacz żądany wiersz, poniewwaz indexy liczone sa od zera
                 Me.Close()
             End If
             Return ("")
@@ -106,22 +105,22 @@ Partial Public Class Form_PasekWykonaj
 
         'Na podanej stronie zostana wyrysowane znaczniki ciecia
         '####LEWY GORNY RYS
-        page.Elements.Add(New Line(ImpositionState.RegistrationMarkOffset, 0, ImpositionState.RegistrationMarkOffset, ImpositionState.ColorBarWidth - (CSng(AppServices.Forms.Form_Opcje.ZnacznikiCieciaOdleglosc.Value) * SettingsExporter.UnitScale), CSng(AppServices.Forms.Form_Opcje.ZnacznikiCieciaGrubosc.Value), AppServices.Forms.Form_Opcje.CutMarkColor))
+        page.Elements.Add(New Line(ImpositionState.RegistrationMarkOffset, 0, ImpositionState.RegistrationMarkOffset, ImpositionState.ColorBarWidth - (CSng(My.Forms.Form_Opcje.ZnacznikiCieciaOdleglosc.Value) * SettingsExporter.UnitScale), CSng(My.Forms.Form_Opcje.ZnacznikiCieciaGrubosc.Value), My.Forms.Form_Opcje.CutMarkColor))
         '####LEWY DOLNY RYS
-        page.Elements.Add(New Line(ImpositionState.RegistrationMarkOffset, pd.Edge.Height - ImpositionState.FoldMarkOffset + (CSng(AppServices.Forms.Form_Opcje.ZnacznikiCieciaOdleglosc.Value) * SettingsExporter.UnitScale), ImpositionState.RegistrationMarkOffset, pd.Edge.Height, CSng(AppServices.Forms.Form_Opcje.ZnacznikiCieciaGrubosc.Value), AppServices.Forms.Form_Opcje.CutMarkColor))
+        page.Elements.Add(New Line(ImpositionState.RegistrationMarkOffset, pd.Edge.Height - ImpositionState.FoldMarkOffset + (CSng(My.Forms.Form_Opcje.ZnacznikiCieciaOdleglosc.Value) * SettingsExporter.UnitScale), ImpositionState.RegistrationMarkOffset, pd.Edge.Height, CSng(My.Forms.Form_Opcje.ZnacznikiCieciaGrubosc.Value), My.Forms.Form_Opcje.CutMarkColor))
         '####PRAWY GORNY RYS
-        page.Elements.Add(New Line(ImpositionState.RegistrationMarkOffset + SettingsExporter.CurrentPage.TrimBox.Width, 0, ImpositionState.RegistrationMarkOffset + SettingsExporter.CurrentPage.TrimBox.Width, ImpositionState.ColorBarWidth - (CSng(AppServices.Forms.Form_Opcje.ZnacznikiCieciaOdleglosc.Value) * SettingsExporter.UnitScale), CSng(AppServices.Forms.Form_Opcje.ZnacznikiCieciaGrubosc.Value), AppServices.Forms.Form_Opcje.CutMarkColor))
+        page.Elements.Add(New Line(ImpositionState.RegistrationMarkOffset + SettingsExporter.CurrentPage.TrimBox.Width, 0, ImpositionState.RegistrationMarkOffset + SettingsExporter.CurrentPage.TrimBox.Width, ImpositionState.ColorBarWidth - (CSng(My.Forms.Form_Opcje.ZnacznikiCieciaOdleglosc.Value) * SettingsExporter.UnitScale), CSng(My.Forms.Form_Opcje.ZnacznikiCieciaGrubosc.Value), My.Forms.Form_Opcje.CutMarkColor))
         '####PRAWY DOLNY RYS
-        page.Elements.Add(New Line(ImpositionState.RegistrationMarkOffset + SettingsExporter.CurrentPage.TrimBox.Width, pd.Edge.Height - ImpositionState.FoldMarkOffset + (CSng(AppServices.Forms.Form_Opcje.ZnacznikiCieciaOdleglosc.Value) * SettingsExporter.UnitScale), ImpositionState.RegistrationMarkOffset + SettingsExporter.CurrentPage.TrimBox.Width, pd.Edge.Height, CSng(AppServices.Forms.Form_Opcje.ZnacznikiCieciaGrubosc.Value), AppServices.Forms.Form_Opcje.CutMarkColor))
+        page.Elements.Add(New Line(ImpositionState.RegistrationMarkOffset + SettingsExporter.CurrentPage.TrimBox.Width, pd.Edge.Height - ImpositionState.FoldMarkOffset + (CSng(My.Forms.Form_Opcje.ZnacznikiCieciaOdleglosc.Value) * SettingsExporter.UnitScale), ImpositionState.RegistrationMarkOffset + SettingsExporter.CurrentPage.TrimBox.Width, pd.Edge.Height, CSng(My.Forms.Form_Opcje.ZnacznikiCieciaGrubosc.Value), My.Forms.Form_Opcje.CutMarkColor))
 
         '####LEWY GORNY RYS
-        page.Elements.Add(New Line(0, ImpositionState.ColorBarWidth, ImpositionState.RegistrationMarkOffset - (CSng(AppServices.Forms.Form_Opcje.ZnacznikiCieciaOdleglosc.Value) * SettingsExporter.UnitScale), ImpositionState.ColorBarWidth, CSng(AppServices.Forms.Form_Opcje.ZnacznikiCieciaGrubosc.Value), AppServices.Forms.Form_Opcje.CutMarkColor))
+        page.Elements.Add(New Line(0, ImpositionState.ColorBarWidth, ImpositionState.RegistrationMarkOffset - (CSng(My.Forms.Form_Opcje.ZnacznikiCieciaOdleglosc.Value) * SettingsExporter.UnitScale), ImpositionState.ColorBarWidth, CSng(My.Forms.Form_Opcje.ZnacznikiCieciaGrubosc.Value), My.Forms.Form_Opcje.CutMarkColor))
         '####PRAWY GORNY RYS
-        page.Elements.Add(New Line(pd.Edge.Width - ImpositionState.FoldMarkLength + (CSng(AppServices.Forms.Form_Opcje.ZnacznikiCieciaOdleglosc.Value) * SettingsExporter.UnitScale), ImpositionState.ColorBarWidth, pd.Edge.Width, ImpositionState.ColorBarWidth, CSng(AppServices.Forms.Form_Opcje.ZnacznikiCieciaGrubosc.Value), AppServices.Forms.Form_Opcje.CutMarkColor))
+        page.Elements.Add(New Line(pd.Edge.Width - ImpositionState.FoldMarkLength + (CSng(My.Forms.Form_Opcje.ZnacznikiCieciaOdleglosc.Value) * SettingsExporter.UnitScale), ImpositionState.ColorBarWidth, pd.Edge.Width, ImpositionState.ColorBarWidth, CSng(My.Forms.Form_Opcje.ZnacznikiCieciaGrubosc.Value), My.Forms.Form_Opcje.CutMarkColor))
         '####LEWY DOLNY RYS
-        page.Elements.Add(New Line(0, ImpositionState.ColorBarWidth + SettingsExporter.CurrentPage.TrimBox.Height, ImpositionState.RegistrationMarkOffset - (CSng(AppServices.Forms.Form_Opcje.ZnacznikiCieciaOdleglosc.Value) * SettingsExporter.UnitScale), ImpositionState.ColorBarWidth + SettingsExporter.CurrentPage.TrimBox.Height, CSng(AppServices.Forms.Form_Opcje.ZnacznikiCieciaGrubosc.Value), AppServices.Forms.Form_Opcje.CutMarkColor))
+        page.Elements.Add(New Line(0, ImpositionState.ColorBarWidth + SettingsExporter.CurrentPage.TrimBox.Height, ImpositionState.RegistrationMarkOffset - (CSng(My.Forms.Form_Opcje.ZnacznikiCieciaOdleglosc.Value) * SettingsExporter.UnitScale), ImpositionState.ColorBarWidth + SettingsExporter.CurrentPage.TrimBox.Height, CSng(My.Forms.Form_Opcje.ZnacznikiCieciaGrubosc.Value), My.Forms.Form_Opcje.CutMarkColor))
         '####PRAWY DOLNY RYS
-        page.Elements.Add(New Line(pd.Edge.Width - ImpositionState.FoldMarkLength + (CSng(AppServices.Forms.Form_Opcje.ZnacznikiCieciaOdleglosc.Value) * SettingsExporter.UnitScale), ImpositionState.ColorBarWidth + SettingsExporter.CurrentPage.TrimBox.Height, pd.Edge.Width, ImpositionState.ColorBarWidth + SettingsExporter.CurrentPage.TrimBox.Height, CSng(AppServices.Forms.Form_Opcje.ZnacznikiCieciaGrubosc.Value), AppServices.Forms.Form_Opcje.CutMarkColor))
+        page.Elements.Add(New Line(pd.Edge.Width - ImpositionState.FoldMarkLength + (CSng(My.Forms.Form_Opcje.ZnacznikiCieciaOdleglosc.Value) * SettingsExporter.UnitScale), ImpositionState.ColorBarWidth + SettingsExporter.CurrentPage.TrimBox.Height, pd.Edge.Width, ImpositionState.ColorBarWidth + SettingsExporter.CurrentPage.TrimBox.Height, CSng(My.Forms.Form_Opcje.ZnacznikiCieciaGrubosc.Value), My.Forms.Form_Opcje.CutMarkColor))
         'Dodaj strone do pliku tymczasowego
         doc.Pages.Add(page)
 
@@ -133,7 +132,7 @@ Partial Public Class Form_PasekWykonaj
         Dim BT As Boolean
         ' The temporary file goes to a path built from the table row number. Each row therefore
         ' gets its own file, and rerunning the same row reuses the same path.
-        BT = SettingsExporter.SaveDocument(doc, sciezka_temp, AppServices.Forms.Form_Glowna.ChB_Optymalizacja.Value)
+        BT = SettingsExporter.SaveDocument(doc, sciezka_temp, My.Forms.Form_Glowna.ChB_Optymalizacja.Value)
 
         ' A False result from SavingDynamicPDF closes this form.
         If BT = False Then Me.Close()

@@ -253,7 +253,7 @@ Partial Public Class Form_PasekWykonaj
     ''' </summary>
     Sub RysujZnacznikUchida(Gdzie As String)
 
-        If Ui.AppServices.Forms.Znaczniki_UCHIDA.UCHIDA_1el_rysuj(SettingsExport.SettingsExporter.ConfigRevision) = True Then
+        If My.Forms.Znaczniki_UCHIDA.UCHIDA_1el_rysuj(SettingsExport.SettingsExporter.ConfigRevision) = True Then
 
             If Gdzie = "Top" Then RysujZnacznikWycinarkiTop_el1()
             If Gdzie = "Left" Then RysujZnacznikWycinarkiLeft_el1()
@@ -269,7 +269,7 @@ Partial Public Class Form_PasekWykonaj
 
         ' Not an Else branch: when both elements are enabled, two backgrounds and two marks are
         ' added.
-        If Ui.AppServices.Forms.Znaczniki_UCHIDA.UCHIDA_2el_rysuj(SettingsExport.SettingsExporter.ConfigRevision) = True Then
+        If My.Forms.Znaczniki_UCHIDA.UCHIDA_2el_rysuj(SettingsExport.SettingsExporter.ConfigRevision) = True Then
 
             If Gdzie = "Top" Then RysujZnacznikWycinarkiTop_el2()
             If Gdzie = "Left" Then RysujZnacznikWycinarkiLeft_el2()
@@ -295,7 +295,7 @@ Partial Public Class Form_PasekWykonaj
 
         ' Only the first space-separated word of the combo text is used: "300 ppi" gives 300. CInt
         ' throws when that word is not a number.
-        Dim ppi As String() = Ui.AppServices.Forms.Form_Glowna.cb_GenerujPrevPpi.Text.Split()
+        Dim ppi As String() = My.Forms.Form_Glowna.cb_GenerujPrevPpi.Text.Split()
 
         ' Index 0 is the first page, the only one rendered.
         Dim image As Bitmap = file.GetPageImage(0, CInt(ppi(0)))

@@ -5,7 +5,6 @@ Imports ceTe.DynamicPDF.Merger
 Imports ceTe.DynamicPDF.PageElements
 Imports App.Geometry
 Imports SettingsExport
-Imports Ui
 
 Namespace Prinera
 Partial Public Class Form_PasekWykonaj
@@ -178,13 +177,13 @@ Partial Public Class Form_PasekWykonaj
             ' Only 0, 90, 180 and 270 build a label. Obrot_sym must be one of these values; any
             ' other leaves ObliczenieWielkosciTekstu as Nothing when its VAlign is set just below.
             If Obrot_sym = 0 Or Obrot_sym = 180 Then
-                ObliczenieWielkosciTekstu = New PageElements.Label(opis, DirectCast(wspolrzedneI, PageElements.RotatingPageElement).X + roznica_x, DirectCast(wspolrzedneI, PageElements.RotatingPageElement).Y + roznica_y, wspolrzedneI.Width, DirectCast(wspolrzedneI, PageElements.RotatingPageElement).Height, AppServices.Forms.Form_Glowna.MyFontBoldH, modyfikator_rozmiaru_opisu, TextAlign.Center, DefaultTextColor)
+                ObliczenieWielkosciTekstu = New PageElements.Label(opis, DirectCast(wspolrzedneI, PageElements.RotatingPageElement).X + roznica_x, DirectCast(wspolrzedneI, PageElements.RotatingPageElement).Y + roznica_y, wspolrzedneI.Width, DirectCast(wspolrzedneI, PageElements.RotatingPageElement).Height, My.Forms.Form_Glowna.MyFontBoldH, modyfikator_rozmiaru_opisu, TextAlign.Center, DefaultTextColor)
             End If
 
             If Obrot_sym = 90 Or Obrot_sym = 270 Then
                 ' A quarter turn swaps the label's axes: its width is the frame height and its
                 ' height the frame width, so after turning it spans the whole frame.
-                ObliczenieWielkosciTekstu = New PageElements.Label(opis, DirectCast(wspolrzedneI, PageElements.RotatingPageElement).X + roznica_x, DirectCast(wspolrzedneI, PageElements.RotatingPageElement).Y + roznica_y, DirectCast(wspolrzedneI, PageElements.RotatingPageElement).Height, wspolrzedneI.Width, AppServices.Forms.Form_Glowna.MyFontBoldH, modyfikator_rozmiaru_opisu, TextAlign.Center, DefaultTextColor)
+                ObliczenieWielkosciTekstu = New PageElements.Label(opis, DirectCast(wspolrzedneI, PageElements.RotatingPageElement).X + roznica_x, DirectCast(wspolrzedneI, PageElements.RotatingPageElement).Y + roznica_y, DirectCast(wspolrzedneI, PageElements.RotatingPageElement).Height, wspolrzedneI.Width, My.Forms.Form_Glowna.MyFontBoldH, modyfikator_rozmiaru_opisu, TextAlign.Center, DefaultTextColor)
             End If
 
             ObliczenieWielkosciTekstu.VAlign = VAlign.Center
@@ -196,11 +195,11 @@ Partial Public Class Form_PasekWykonaj
             ' The bleed routines receive the label's angle and box rather than the frame's,
             ' because in this branch only the label carries the rotation. Bleed amounts are passed
             ' already scaled by UnitScale.
-            If AppServices.Forms.Form_Glowna.btn_PokazSpadyI.Checked = True Then
-                NarysujSymulacjeSpadLewy(Strona_arkusza, kolumna, wiersz, DirectCast(ObliczenieWielkosciTekstu, PageElements.RotatingPageElement).Angle, DirectCast(ObliczenieWielkosciTekstu, PageElements.RotatingPageElement).X, DirectCast(ObliczenieWielkosciTekstu, PageElements.RotatingPageElement).Y, ObliczenieWielkosciTekstu.Width, ObliczenieWielkosciTekstu.Height, SettingsExporter.SourceMatrix(kolumna, Strona_arkusza) * SettingsExporter.UnitScale, SettingsExporter.ResultMatrix(wiersz, Strona_arkusza) * SettingsExporter.UnitScale, AppServices.Forms.Form_Glowna.NUD_Sl_i.Value * SettingsExporter.UnitScale)
-                NarysujSymulacjeSpadPrawy(Strona_arkusza, kolumna, wiersz, DirectCast(ObliczenieWielkosciTekstu, PageElements.RotatingPageElement).Angle, DirectCast(ObliczenieWielkosciTekstu, PageElements.RotatingPageElement).X, DirectCast(ObliczenieWielkosciTekstu, PageElements.RotatingPageElement).Y, ObliczenieWielkosciTekstu.Width, ObliczenieWielkosciTekstu.Height, SettingsExporter.SourceMatrix(kolumna, Strona_arkusza) * SettingsExporter.UnitScale, SettingsExporter.ResultMatrix(wiersz, Strona_arkusza) * SettingsExporter.UnitScale, AppServices.Forms.Form_Glowna.NUD_Sp_i.Value * SettingsExporter.UnitScale)
-                NarysujSymulacjeSpadGorny(Strona_arkusza, kolumna, wiersz, DirectCast(ObliczenieWielkosciTekstu, PageElements.RotatingPageElement).Angle, DirectCast(ObliczenieWielkosciTekstu, PageElements.RotatingPageElement).X, DirectCast(ObliczenieWielkosciTekstu, PageElements.RotatingPageElement).Y, ObliczenieWielkosciTekstu.Width, ObliczenieWielkosciTekstu.Height, SettingsExporter.SourceMatrix(kolumna, Strona_arkusza) * SettingsExporter.UnitScale, SettingsExporter.ResultMatrix(wiersz, Strona_arkusza) * SettingsExporter.UnitScale, AppServices.Forms.Form_Glowna.NUD_Sg_i.Value * SettingsExporter.UnitScale)
-                NarysujSymulacjeSpadDolny(Strona_arkusza, kolumna, wiersz, DirectCast(ObliczenieWielkosciTekstu, PageElements.RotatingPageElement).Angle, DirectCast(ObliczenieWielkosciTekstu, PageElements.RotatingPageElement).X, DirectCast(ObliczenieWielkosciTekstu, PageElements.RotatingPageElement).Y, ObliczenieWielkosciTekstu.Width, ObliczenieWielkosciTekstu.Height, SettingsExporter.SourceMatrix(kolumna, Strona_arkusza) * SettingsExporter.UnitScale, SettingsExporter.ResultMatrix(wiersz, Strona_arkusza) * SettingsExporter.UnitScale, AppServices.Forms.Form_Glowna.NUD_Sd_i.Value * SettingsExporter.UnitScale)
+            If My.Forms.Form_Glowna.btn_PokazSpadyI.Checked = True Then
+                NarysujSymulacjeSpadLewy(Strona_arkusza, kolumna, wiersz, DirectCast(ObliczenieWielkosciTekstu, PageElements.RotatingPageElement).Angle, DirectCast(ObliczenieWielkosciTekstu, PageElements.RotatingPageElement).X, DirectCast(ObliczenieWielkosciTekstu, PageElements.RotatingPageElement).Y, ObliczenieWielkosciTekstu.Width, ObliczenieWielkosciTekstu.Height, SettingsExporter.SourceMatrix(kolumna, Strona_arkusza) * SettingsExporter.UnitScale, SettingsExporter.ResultMatrix(wiersz, Strona_arkusza) * SettingsExporter.UnitScale, My.Forms.Form_Glowna.NUD_Sl_i.Value * SettingsExporter.UnitScale)
+                NarysujSymulacjeSpadPrawy(Strona_arkusza, kolumna, wiersz, DirectCast(ObliczenieWielkosciTekstu, PageElements.RotatingPageElement).Angle, DirectCast(ObliczenieWielkosciTekstu, PageElements.RotatingPageElement).X, DirectCast(ObliczenieWielkosciTekstu, PageElements.RotatingPageElement).Y, ObliczenieWielkosciTekstu.Width, ObliczenieWielkosciTekstu.Height, SettingsExporter.SourceMatrix(kolumna, Strona_arkusza) * SettingsExporter.UnitScale, SettingsExporter.ResultMatrix(wiersz, Strona_arkusza) * SettingsExporter.UnitScale, My.Forms.Form_Glowna.NUD_Sp_i.Value * SettingsExporter.UnitScale)
+                NarysujSymulacjeSpadGorny(Strona_arkusza, kolumna, wiersz, DirectCast(ObliczenieWielkosciTekstu, PageElements.RotatingPageElement).Angle, DirectCast(ObliczenieWielkosciTekstu, PageElements.RotatingPageElement).X, DirectCast(ObliczenieWielkosciTekstu, PageElements.RotatingPageElement).Y, ObliczenieWielkosciTekstu.Width, ObliczenieWielkosciTekstu.Height, SettingsExporter.SourceMatrix(kolumna, Strona_arkusza) * SettingsExporter.UnitScale, SettingsExporter.ResultMatrix(wiersz, Strona_arkusza) * SettingsExporter.UnitScale, My.Forms.Form_Glowna.NUD_Sg_i.Value * SettingsExporter.UnitScale)
+                NarysujSymulacjeSpadDolny(Strona_arkusza, kolumna, wiersz, DirectCast(ObliczenieWielkosciTekstu, PageElements.RotatingPageElement).Angle, DirectCast(ObliczenieWielkosciTekstu, PageElements.RotatingPageElement).X, DirectCast(ObliczenieWielkosciTekstu, PageElements.RotatingPageElement).Y, ObliczenieWielkosciTekstu.Width, ObliczenieWielkosciTekstu.Height, SettingsExporter.SourceMatrix(kolumna, Strona_arkusza) * SettingsExporter.UnitScale, SettingsExporter.ResultMatrix(wiersz, Strona_arkusza) * SettingsExporter.UnitScale, My.Forms.Form_Glowna.NUD_Sd_i.Value * SettingsExporter.UnitScale)
             End If
 
         Else
@@ -276,7 +275,7 @@ Partial Public Class Form_PasekWykonaj
                 End If
             End If
 
-            If Strona_arkusza = 1 And AppServices.Forms.Form_Glowna.ButtonX_DwustronnyPelnyB.Checked = True Then
+            If Strona_arkusza = 1 And My.Forms.Form_Glowna.ButtonX_DwustronnyPelnyB.Checked = True Then
                 If ImpositionState.EmptyCellText = ImpositionState.DefaultCellText Then
                     If Obrot_sym = 0 Then
                         PrZSl_x = (_floatOffsetB + NUD_Sl_i_Value * SettingsExporter.UnitScale)
@@ -314,7 +313,7 @@ Partial Public Class Form_PasekWykonaj
                 End If
             End If
 
-            If Strona_arkusza = 1 And AppServices.Forms.Form_Glowna.ButtonX_DwustronnyPelnyC.Checked = True Then
+            If Strona_arkusza = 1 And My.Forms.Form_Glowna.ButtonX_DwustronnyPelnyC.Checked = True Then
                 If ImpositionState.EmptyCellText = ImpositionState.DefaultCellText Then
                     If Obrot_sym = 0 Then
                         PrZSl_x = (_floatOffsetB + NUD_Sl_i_Value * SettingsExporter.UnitScale)
@@ -355,7 +354,7 @@ Partial Public Class Form_PasekWykonaj
             ' Visual Basic "/" divides as floating point, so the threshold can be fractional.
             ' ProcessedPageCount 8 gives 5, so columns 5 and up; 7 gives 4.5, which also means
             ' columns 5 and up. "And" evaluates all three operands.
-            If Strona_arkusza = 0 And AppServices.Forms.Form_Glowna.ButtonX_DwustronnyNiepelnyB.Checked = True And kolumna >= ImpositionState.ProcessedPageCount / 2 + 1 Then
+            If Strona_arkusza = 0 And My.Forms.Form_Glowna.ButtonX_DwustronnyNiepelnyB.Checked = True And kolumna >= ImpositionState.ProcessedPageCount / 2 + 1 Then
                 If ImpositionState.EmptyCellText = ImpositionState.DefaultCellText Then
                     If Obrot_sym = 0 Then
                         PrZSl_x = (_floatOffsetB + NUD_Sl_i_Value * SettingsExporter.UnitScale)
@@ -395,7 +394,7 @@ Partial Public Class Form_PasekWykonaj
 
             ' The same half-plus-one rule applies to rows using RemainingPageCount: 6 gives rows 4
             ' and up, and 5 gives 3.5, so rows 4 and up.
-            If Strona_arkusza = 0 And AppServices.Forms.Form_Glowna.ButtonX_DwustronnyNiepelnyC.Checked = True And wiersz >= ImpositionState.RemainingPageCount / 2 + 1 Then
+            If Strona_arkusza = 0 And My.Forms.Form_Glowna.ButtonX_DwustronnyNiepelnyC.Checked = True And wiersz >= ImpositionState.RemainingPageCount / 2 + 1 Then
                 If ImpositionState.EmptyCellText = ImpositionState.DefaultCellText Then
                     If Obrot_sym = 0 Then
                         PrZSl_x = (_floatOffsetB + NUD_Sl_i_Value * SettingsExporter.UnitScale)
@@ -460,16 +459,16 @@ Partial Public Class Form_PasekWykonaj
             ' With UnitScale 1, a width of 216, margins 0 and 3 mm left and right bleed gives 210.
             If ImpositionState.EmptyCellText = ImpositionState.DefaultCellText Then
                 kreska_na_przyciecie = New PageElements.Rectangle(PrZSl_x, PrZSl_y, _
-                (ipa.Width - ((SZ_lewy_prev + SZ_prawy_prev) * SettingsExporter.UnitScale) - (AppServices.Forms.Form_Glowna.NUD_Sl_i.Value * SettingsExporter.UnitScale) - (AppServices.Forms.Form_Glowna.NUD_Sp_i.Value * SettingsExporter.UnitScale)), _
-                (ipa.Height - ((SZ_gorny_prev + SZ_dolny_prev) * SettingsExporter.UnitScale) - (AppServices.Forms.Form_Glowna.NUD_Sg_i.Value * SettingsExporter.UnitScale) - (AppServices.Forms.Form_Glowna.NUD_Sd_i.Value * SettingsExporter.UnitScale)), _
+                (ipa.Width - ((SZ_lewy_prev + SZ_prawy_prev) * SettingsExporter.UnitScale) - (My.Forms.Form_Glowna.NUD_Sl_i.Value * SettingsExporter.UnitScale) - (My.Forms.Form_Glowna.NUD_Sp_i.Value * SettingsExporter.UnitScale)), _
+                (ipa.Height - ((SZ_gorny_prev + SZ_dolny_prev) * SettingsExporter.UnitScale) - (My.Forms.Form_Glowna.NUD_Sg_i.Value * SettingsExporter.UnitScale) - (My.Forms.Form_Glowna.NUD_Sd_i.Value * SettingsExporter.UnitScale)), _
                 0.0F, _
                 KolorParametryczny)
             Else
                 ' With turned content the bleed pairs swap axes: the width loses the top and
                 ' bottom bleed, and the height loses the right and left bleed.
                 kreska_na_przyciecie = New PageElements.Rectangle(PrZSl_x, PrZSl_y, _
-                (ipa.Width - ((SZ_lewy_prev + SZ_prawy_prev) * SettingsExporter.UnitScale) - (AppServices.Forms.Form_Glowna.NUD_Sg_i.Value * SettingsExporter.UnitScale) - (AppServices.Forms.Form_Glowna.NUD_Sd_i.Value * SettingsExporter.UnitScale)), _
-                (ipa.Height - ((SZ_gorny_prev + SZ_dolny_prev) * SettingsExporter.UnitScale) - (AppServices.Forms.Form_Glowna.NUD_Sp_i.Value * SettingsExporter.UnitScale) - (AppServices.Forms.Form_Glowna.NUD_Sl_i.Value * SettingsExporter.UnitScale)), _
+                (ipa.Width - ((SZ_lewy_prev + SZ_prawy_prev) * SettingsExporter.UnitScale) - (My.Forms.Form_Glowna.NUD_Sg_i.Value * SettingsExporter.UnitScale) - (My.Forms.Form_Glowna.NUD_Sd_i.Value * SettingsExporter.UnitScale)), _
+                (ipa.Height - ((SZ_gorny_prev + SZ_dolny_prev) * SettingsExporter.UnitScale) - (My.Forms.Form_Glowna.NUD_Sp_i.Value * SettingsExporter.UnitScale) - (My.Forms.Form_Glowna.NUD_Sl_i.Value * SettingsExporter.UnitScale)), _
                 0.0F, _
                 KolorParametryczny)
             End If
@@ -498,11 +497,11 @@ Partial Public Class Form_PasekWykonaj
             ' 1-based row number and must be at least 1. When column 16 matches, the units come
             ' from the trim rectangle and j = trim height / 9. That places the ticks at 3j..4j and
             ' 5j..6j, inside the middle third.
-            If AppServices.Forms.Form_Glowna.DGW_ListaPlikowI(16, ImpositionState.FoldMarkFlagGrid(kolumna, wiersz, ImpositionState.ActiveSheetIndex, Strona_arkusza) - 1).Value = StringTable.StringTable.LookupString(6392) Then
+            If My.Forms.Form_Glowna.DGW_ListaPlikowI(16, ImpositionState.FoldMarkFlagGrid(kolumna, wiersz, ImpositionState.ActiveSheetIndex, Strona_arkusza) - 1).Value = StringTable.StringTable.LookupString(6392) Then
                 i = kreska_na_przyciecie.Width / 15.0F
                 j = DirectCast(kreska_na_przyciecie, PageElements.RotatingPageElement).Height / 9.0F
             End If
-            If AppServices.Forms.Form_Glowna.DGW_ListaPlikowI(16, ImpositionState.FoldMarkFlagGrid(kolumna, wiersz, ImpositionState.ActiveSheetIndex, Strona_arkusza) - 1).Value = StringTable.StringTable.LookupString(6296) Then
+            If My.Forms.Form_Glowna.DGW_ListaPlikowI(16, ImpositionState.FoldMarkFlagGrid(kolumna, wiersz, ImpositionState.ActiveSheetIndex, Strona_arkusza) - 1).Value = StringTable.StringTable.LookupString(6296) Then
                 i = DirectCast(kreska_na_przyciecie, PageElements.RotatingPageElement).Height / 15.0F
                 j = DirectCast(kreska_na_przyciecie, PageElements.RotatingPageElement).Height / 9.0F
             End If
@@ -516,7 +515,7 @@ Partial Public Class Form_PasekWykonaj
                 CmykKolor_oczka = DefaultTextColor
             Else
 
-                If AppServices.Forms.Form_Glowna.DGW_ListaPlikowI(16, ImpositionState.FoldMarkFlagGrid(kolumna, wiersz, ImpositionState.ActiveSheetIndex, Strona_arkusza) - 1).Value = ImpositionState.DefaultCellText Then
+                If My.Forms.Form_Glowna.DGW_ListaPlikowI(16, ImpositionState.FoldMarkFlagGrid(kolumna, wiersz, ImpositionState.ActiveSheetIndex, Strona_arkusza) - 1).Value = ImpositionState.DefaultCellText Then
 
                     If ImpositionState.SideFlagGrid(kolumna, wiersz, 1, Strona_arkusza) <> ImpositionState.CutMarkFlagGrid(kolumna, wiersz, ImpositionState.ActiveSheetIndex, Strona_arkusza) Then
                         CmykKolor_oczka = DefaultTextColor
@@ -528,7 +527,7 @@ Partial Public Class Form_PasekWykonaj
 
                 End If
 
-                If AppServices.Forms.Form_Glowna.DGW_ListaPlikowI(16, ImpositionState.FoldMarkFlagGrid(kolumna, wiersz, ImpositionState.ActiveSheetIndex, Strona_arkusza) - 1).Value <> ImpositionState.DefaultCellText Then
+                If My.Forms.Form_Glowna.DGW_ListaPlikowI(16, ImpositionState.FoldMarkFlagGrid(kolumna, wiersz, ImpositionState.ActiveSheetIndex, Strona_arkusza) - 1).Value <> ImpositionState.DefaultCellText Then
 
                     If ImpositionState.SideOrderGrid(kolumna, wiersz, 1, Strona_arkusza) <> ImpositionState.CutMarkFlagGrid(kolumna, wiersz, ImpositionState.ActiveSheetIndex, Strona_arkusza) Then
                         CmykKolor_oczka = DefaultTextColor
@@ -747,7 +746,7 @@ Partial Public Class Form_PasekWykonaj
             ' needs none of the corner offsets used for empty cells.
             Dim ObliczenieWielkosciTekstu As PageElements.Label = _
              New PageElements.Label(opis, _floatOffsetB, _floatOffsetC, _
-             wspolrzedneI.Width, DirectCast(wspolrzedneI, PageElements.RotatingPageElement).Height, AppServices.Forms.Form_Glowna.MyFontBoldH, modyfikator_rozmiaru_opisu, TextAlign.Center, DefaultTextColor)
+             wspolrzedneI.Width, DirectCast(wspolrzedneI, PageElements.RotatingPageElement).Height, My.Forms.Form_Glowna.MyFontBoldH, modyfikator_rozmiaru_opisu, TextAlign.Center, DefaultTextColor)
             ObliczenieWielkosciTekstu.VAlign = VAlign.Center
 
             DirectCast(ObliczenieWielkosciTekstu, PageElements.RotatingPageElement).Angle = DirectCast(wspolrzedneI, PageElements.RotatingPageElement).Angle
@@ -756,11 +755,11 @@ Partial Public Class Form_PasekWykonaj
             ImpositionState.SourcePage.Elements.Add(ObliczenieWielkosciTekstu)
 
 
-            If AppServices.Forms.Form_Glowna.btn_PokazSpadyI.Checked = True Then
-                NarysujSymulacjeSpadLewy(Strona_arkusza, kolumna, wiersz, DirectCast(ObliczenieWielkosciTekstu, PageElements.RotatingPageElement).Angle, DirectCast(ObliczenieWielkosciTekstu, PageElements.RotatingPageElement).X, DirectCast(ObliczenieWielkosciTekstu, PageElements.RotatingPageElement).Y, ObliczenieWielkosciTekstu.Width, ObliczenieWielkosciTekstu.Height, SettingsExporter.SourceMatrix(kolumna, Strona_arkusza) * SettingsExporter.UnitScale, SettingsExporter.ResultMatrix(wiersz, Strona_arkusza) * SettingsExporter.UnitScale, AppServices.Forms.Form_Glowna.NUD_Sl_i.Value * SettingsExporter.UnitScale)
-                NarysujSymulacjeSpadPrawy(Strona_arkusza, kolumna, wiersz, DirectCast(ObliczenieWielkosciTekstu, PageElements.RotatingPageElement).Angle, DirectCast(ObliczenieWielkosciTekstu, PageElements.RotatingPageElement).X, DirectCast(ObliczenieWielkosciTekstu, PageElements.RotatingPageElement).Y, ObliczenieWielkosciTekstu.Width, ObliczenieWielkosciTekstu.Height, SettingsExporter.SourceMatrix(kolumna, Strona_arkusza) * SettingsExporter.UnitScale, SettingsExporter.ResultMatrix(wiersz, Strona_arkusza) * SettingsExporter.UnitScale, AppServices.Forms.Form_Glowna.NUD_Sp_i.Value * SettingsExporter.UnitScale)
-                NarysujSymulacjeSpadGorny(Strona_arkusza, kolumna, wiersz, DirectCast(ObliczenieWielkosciTekstu, PageElements.RotatingPageElement).Angle, DirectCast(ObliczenieWielkosciTekstu, PageElements.RotatingPageElement).X, DirectCast(ObliczenieWielkosciTekstu, PageElements.RotatingPageElement).Y, ObliczenieWielkosciTekstu.Width, ObliczenieWielkosciTekstu.Height, SettingsExporter.SourceMatrix(kolumna, Strona_arkusza) * SettingsExporter.UnitScale, SettingsExporter.ResultMatrix(wiersz, Strona_arkusza) * SettingsExporter.UnitScale, AppServices.Forms.Form_Glowna.NUD_Sg_i.Value * SettingsExporter.UnitScale)
-                NarysujSymulacjeSpadDolny(Strona_arkusza, kolumna, wiersz, DirectCast(ObliczenieWielkosciTekstu, PageElements.RotatingPageElement).Angle, DirectCast(ObliczenieWielkosciTekstu, PageElements.RotatingPageElement).X, DirectCast(ObliczenieWielkosciTekstu, PageElements.RotatingPageElement).Y, ObliczenieWielkosciTekstu.Width, ObliczenieWielkosciTekstu.Height, SettingsExporter.SourceMatrix(kolumna, Strona_arkusza) * SettingsExporter.UnitScale, SettingsExporter.ResultMatrix(wiersz, Strona_arkusza) * SettingsExporter.UnitScale, AppServices.Forms.Form_Glowna.NUD_Sd_i.Value * SettingsExporter.UnitScale)
+            If My.Forms.Form_Glowna.btn_PokazSpadyI.Checked = True Then
+                NarysujSymulacjeSpadLewy(Strona_arkusza, kolumna, wiersz, DirectCast(ObliczenieWielkosciTekstu, PageElements.RotatingPageElement).Angle, DirectCast(ObliczenieWielkosciTekstu, PageElements.RotatingPageElement).X, DirectCast(ObliczenieWielkosciTekstu, PageElements.RotatingPageElement).Y, ObliczenieWielkosciTekstu.Width, ObliczenieWielkosciTekstu.Height, SettingsExporter.SourceMatrix(kolumna, Strona_arkusza) * SettingsExporter.UnitScale, SettingsExporter.ResultMatrix(wiersz, Strona_arkusza) * SettingsExporter.UnitScale, My.Forms.Form_Glowna.NUD_Sl_i.Value * SettingsExporter.UnitScale)
+                NarysujSymulacjeSpadPrawy(Strona_arkusza, kolumna, wiersz, DirectCast(ObliczenieWielkosciTekstu, PageElements.RotatingPageElement).Angle, DirectCast(ObliczenieWielkosciTekstu, PageElements.RotatingPageElement).X, DirectCast(ObliczenieWielkosciTekstu, PageElements.RotatingPageElement).Y, ObliczenieWielkosciTekstu.Width, ObliczenieWielkosciTekstu.Height, SettingsExporter.SourceMatrix(kolumna, Strona_arkusza) * SettingsExporter.UnitScale, SettingsExporter.ResultMatrix(wiersz, Strona_arkusza) * SettingsExporter.UnitScale, My.Forms.Form_Glowna.NUD_Sp_i.Value * SettingsExporter.UnitScale)
+                NarysujSymulacjeSpadGorny(Strona_arkusza, kolumna, wiersz, DirectCast(ObliczenieWielkosciTekstu, PageElements.RotatingPageElement).Angle, DirectCast(ObliczenieWielkosciTekstu, PageElements.RotatingPageElement).X, DirectCast(ObliczenieWielkosciTekstu, PageElements.RotatingPageElement).Y, ObliczenieWielkosciTekstu.Width, ObliczenieWielkosciTekstu.Height, SettingsExporter.SourceMatrix(kolumna, Strona_arkusza) * SettingsExporter.UnitScale, SettingsExporter.ResultMatrix(wiersz, Strona_arkusza) * SettingsExporter.UnitScale, My.Forms.Form_Glowna.NUD_Sg_i.Value * SettingsExporter.UnitScale)
+                NarysujSymulacjeSpadDolny(Strona_arkusza, kolumna, wiersz, DirectCast(ObliczenieWielkosciTekstu, PageElements.RotatingPageElement).Angle, DirectCast(ObliczenieWielkosciTekstu, PageElements.RotatingPageElement).X, DirectCast(ObliczenieWielkosciTekstu, PageElements.RotatingPageElement).Y, ObliczenieWielkosciTekstu.Width, ObliczenieWielkosciTekstu.Height, SettingsExporter.SourceMatrix(kolumna, Strona_arkusza) * SettingsExporter.UnitScale, SettingsExporter.ResultMatrix(wiersz, Strona_arkusza) * SettingsExporter.UnitScale, My.Forms.Form_Glowna.NUD_Sd_i.Value * SettingsExporter.UnitScale)
             End If
 
             ' Only the local reference is cleared; the rectangle stays in the page's element list.
@@ -769,7 +768,7 @@ Partial Public Class Form_PasekWykonaj
         End If
 
         ' Edge size bars and labels are drawn only while btn_PreviewTrueI is unchecked.
-        If AppServices.Forms.Form_Glowna.btn_PreviewTrueI.Checked = False Then
+        If My.Forms.Form_Glowna.btn_PreviewTrueI.Checked = False Then
 
 
             ' The first row of a locked column gets an 8-unit bar along the top margin. The bar
@@ -777,7 +776,7 @@ Partial Public Class Form_PasekWykonaj
             If wiersz = 1 And ImpositionState.ColumnLockedGrid(kolumna, Strona_arkusza) = True Then
                 ImpositionState.SourcePage.Elements.Add( _
                              New PageElements.Rectangle( _
-                            (SettingsExporter.TransformMatrix(kolumna, Strona_arkusza) + My.Settings.MarginesLewy + ImpositionState.CropOffsetLeft + _floatOffsetF + AppServices.Forms.Form_Glowna.NUD_Sl_i.Value) * SettingsExporter.UnitScale, _
+                            (SettingsExporter.TransformMatrix(kolumna, Strona_arkusza) + My.Settings.MarginesLewy + ImpositionState.CropOffsetLeft + _floatOffsetF + My.Forms.Form_Glowna.NUD_Sl_i.Value) * SettingsExporter.UnitScale, _
                             (My.Settings.MarginesGorny + ImpositionState.ExtraOffsetTop) * SettingsExporter.UnitScale, _
                             ImpositionState.ScaleGrid(kolumna, Strona_arkusza) * SettingsExporter.UnitScale, _
                             8.0F * SettingsExporter.UnitScale, _
@@ -786,12 +785,12 @@ Partial Public Class Form_PasekWykonaj
                 ' text and so turned into a string under the current culture: 216 with 3 + 3 bleed
                 ' shows "210". It sits 1 unit below the bar's top and is 6 units tall.
                 ImpositionState.SourcePage.Elements.Add( _
-                New PageElements.Label(SettingsExporter.SourceMatrix(kolumna, Strona_arkusza) - AppServices.Forms.Form_Glowna.NUD_Sl_i.Value - AppServices.Forms.Form_Glowna.NUD_Sp_i.Value, _
+                New PageElements.Label(SettingsExporter.SourceMatrix(kolumna, Strona_arkusza) - My.Forms.Form_Glowna.NUD_Sl_i.Value - My.Forms.Form_Glowna.NUD_Sp_i.Value, _
                 (SettingsExporter.TransformMatrix(kolumna, Strona_arkusza) + My.Settings.MarginesLewy + ImpositionState.CropOffsetLeft + _floatOffsetF) * SettingsExporter.UnitScale, _
                 (My.Settings.MarginesGorny + ImpositionState.ExtraOffsetTop + 1) * SettingsExporter.UnitScale, _
                 SettingsExporter.SourceMatrix(kolumna, Strona_arkusza) * SettingsExporter.UnitScale, _
                 6.0F * SettingsExporter.UnitScale, _
-                AppServices.Forms.Form_Glowna.MyFontBoldH, 16.0F, TextAlign.Center, cmykWhite))
+                My.Forms.Form_Glowna.MyFontBoldH, 16.0F, TextAlign.Center, cmykWhite))
 
             End If
 
@@ -801,34 +800,34 @@ Partial Public Class Form_PasekWykonaj
             If wiersz = ImpositionState.PlateCopies And ImpositionState.ColumnLockedGrid(kolumna, Strona_arkusza) = True Then
                 ImpositionState.SourcePage.Elements.Add( _
                              New PageElements.Rectangle( _
-                            (SettingsExporter.TransformMatrix(kolumna, Strona_arkusza) + My.Settings.MarginesLewy + ImpositionState.CropOffsetLeft + _floatOffsetF + AppServices.Forms.Form_Glowna.NUD_Sl_i.Value) * SettingsExporter.UnitScale, _
+                            (SettingsExporter.TransformMatrix(kolumna, Strona_arkusza) + My.Settings.MarginesLewy + ImpositionState.CropOffsetLeft + _floatOffsetF + My.Forms.Form_Glowna.NUD_Sl_i.Value) * SettingsExporter.UnitScale, _
                             (My.Settings.MarginesGorny + ImpositionState.PaperHeightAdjust - ImpositionState.ComputedBaseOffset - 8.0F) * SettingsExporter.UnitScale, _
                             ImpositionState.ScaleGrid(kolumna, Strona_arkusza) * SettingsExporter.UnitScale, _
                             8.0F * SettingsExporter.UnitScale, _
                             Category1Color, Category1Color, 0.0F))
                 ImpositionState.SourcePage.Elements.Add( _
                 New PageElements.Label( _
-                SettingsExporter.SourceMatrix(kolumna, Strona_arkusza) - AppServices.Forms.Form_Glowna.NUD_Sl_i.Value - AppServices.Forms.Form_Glowna.NUD_Sp_i.Value, _
+                SettingsExporter.SourceMatrix(kolumna, Strona_arkusza) - My.Forms.Form_Glowna.NUD_Sl_i.Value - My.Forms.Form_Glowna.NUD_Sp_i.Value, _
                 (SettingsExporter.TransformMatrix(kolumna, Strona_arkusza) + My.Settings.MarginesLewy + ImpositionState.CropOffsetLeft + _floatOffsetF) * SettingsExporter.UnitScale, _
                 (My.Settings.MarginesGorny + ImpositionState.PaperHeightAdjust - ImpositionState.ComputedBaseOffset - 7.0F) * SettingsExporter.UnitScale, _
                 SettingsExporter.SourceMatrix(kolumna, Strona_arkusza) * SettingsExporter.UnitScale, _
                 6.0F * SettingsExporter.UnitScale, _
-                AppServices.Forms.Form_Glowna.MyFontBoldH, 16.0F, TextAlign.Center, cmykWhite))
+                My.Forms.Form_Glowna.MyFontBoldH, 16.0F, TextAlign.Center, cmykWhite))
             End If
 
             ' The first column of a locked row gets a vertical bar 8 units wide at the left
             ' margin, with its height taken from OffsetGrid.
             If kolumna = 1 And ImpositionState.CellLockedGrid(wiersz, Strona_arkusza) = True Then
-                ImpositionState.SourcePage.Elements.Add(New PageElements.Rectangle((My.Settings.MarginesLewy + ImpositionState.CropOffsetLeft) * SettingsExporter.UnitScale, (SettingsExporter.TargetMatrix(wiersz, Strona_arkusza) + My.Settings.MarginesGorny + ImpositionState.ExtraOffsetTop + AppServices.Forms.Form_Glowna.NUD_Sg_i.Value) * SettingsExporter.UnitScale, 8.0F * SettingsExporter.UnitScale, ImpositionState.OffsetGrid(wiersz, Strona_arkusza) * SettingsExporter.UnitScale, Category1Color, Category1Color, 0.0F))
+                ImpositionState.SourcePage.Elements.Add(New PageElements.Rectangle((My.Settings.MarginesLewy + ImpositionState.CropOffsetLeft) * SettingsExporter.UnitScale, (SettingsExporter.TargetMatrix(wiersz, Strona_arkusza) + My.Settings.MarginesGorny + ImpositionState.ExtraOffsetTop + My.Forms.Form_Glowna.NUD_Sg_i.Value) * SettingsExporter.UnitScale, 8.0F * SettingsExporter.UnitScale, ImpositionState.OffsetGrid(wiersz, Strona_arkusza) * SettingsExporter.UnitScale, Category1Color, Category1Color, 0.0F))
 
                 ' The row's trim height is ResultMatrix minus the top and bottom bleed. It is
                 ' anchored at the bottom of the cell, TargetMatrix + ResultMatrix, and turned 270,
                 ' so it reads bottom to top across the full row height inside the 8-wide bar.
-                Dim ObliczenieWielkosciTekstu As PageElements.Label = New PageElements.Label(SettingsExporter.ResultMatrix(wiersz, Strona_arkusza) - AppServices.Forms.Form_Glowna.NUD_Sg_i.Value - AppServices.Forms.Form_Glowna.NUD_Sd_i.Value, _
+                Dim ObliczenieWielkosciTekstu As PageElements.Label = New PageElements.Label(SettingsExporter.ResultMatrix(wiersz, Strona_arkusza) - My.Forms.Form_Glowna.NUD_Sg_i.Value - My.Forms.Form_Glowna.NUD_Sd_i.Value, _
                 (My.Settings.MarginesLewy + ImpositionState.CropOffsetLeft + 1) * SettingsExporter.UnitScale, _
                 (SettingsExporter.TargetMatrix(wiersz, Strona_arkusza) + My.Settings.MarginesGorny + ImpositionState.ExtraOffsetTop + SettingsExporter.ResultMatrix(wiersz, Strona_arkusza)) * SettingsExporter.UnitScale, _
                  SettingsExporter.ResultMatrix(wiersz, Strona_arkusza) * SettingsExporter.UnitScale, 8.0F * SettingsExporter.UnitScale, _
-                AppServices.Forms.Form_Glowna.MyFontBoldH, 16.0F, TextAlign.Center, cmykWhite)
+                My.Forms.Form_Glowna.MyFontBoldH, 16.0F, TextAlign.Center, cmykWhite)
 
                 DirectCast(ObliczenieWielkosciTekstu, PageElements.RotatingPageElement).Angle = 270
 
@@ -841,8 +840,8 @@ Partial Public Class Form_PasekWykonaj
             ' The last column mirrors this at the right, 8 units in from PaperWidthAdjust −
             ' CropOffsetLeft, with the label starting 1 unit right of the bar.
             If kolumna = ImpositionState.PlateColumnsCount And ImpositionState.CellLockedGrid(wiersz, Strona_arkusza) = True Then
-                ImpositionState.SourcePage.Elements.Add(New PageElements.Rectangle((ImpositionState.PaperWidthAdjust - ImpositionState.CropOffsetLeft - 8.0F + My.Settings.MarginesLewy) * SettingsExporter.UnitScale, (SettingsExporter.TargetMatrix(wiersz, Strona_arkusza) + My.Settings.MarginesGorny + ImpositionState.ExtraOffsetTop + AppServices.Forms.Form_Glowna.NUD_Sg_i.Value) * SettingsExporter.UnitScale, 8.0F * SettingsExporter.UnitScale, ImpositionState.OffsetGrid(wiersz, Strona_arkusza) * SettingsExporter.UnitScale, Category1Color, Category1Color, 0.0F))
-                Dim ObliczenieWielkosciTekstu As PageElements.Label = New PageElements.Label(SettingsExporter.ResultMatrix(wiersz, Strona_arkusza) - AppServices.Forms.Form_Glowna.NUD_Sg_i.Value - AppServices.Forms.Form_Glowna.NUD_Sd_i.Value, (ImpositionState.PaperWidthAdjust - ImpositionState.CropOffsetLeft - 7.0F + My.Settings.MarginesLewy) * SettingsExporter.UnitScale, (SettingsExporter.TargetMatrix(wiersz, Strona_arkusza) + My.Settings.MarginesGorny + ImpositionState.ExtraOffsetTop + SettingsExporter.ResultMatrix(wiersz, Strona_arkusza)) * SettingsExporter.UnitScale, SettingsExporter.ResultMatrix(wiersz, Strona_arkusza) * SettingsExporter.UnitScale, 8.0F * SettingsExporter.UnitScale, AppServices.Forms.Form_Glowna.MyFontBoldH, 16.0F, TextAlign.Center, cmykWhite)
+                ImpositionState.SourcePage.Elements.Add(New PageElements.Rectangle((ImpositionState.PaperWidthAdjust - ImpositionState.CropOffsetLeft - 8.0F + My.Settings.MarginesLewy) * SettingsExporter.UnitScale, (SettingsExporter.TargetMatrix(wiersz, Strona_arkusza) + My.Settings.MarginesGorny + ImpositionState.ExtraOffsetTop + My.Forms.Form_Glowna.NUD_Sg_i.Value) * SettingsExporter.UnitScale, 8.0F * SettingsExporter.UnitScale, ImpositionState.OffsetGrid(wiersz, Strona_arkusza) * SettingsExporter.UnitScale, Category1Color, Category1Color, 0.0F))
+                Dim ObliczenieWielkosciTekstu As PageElements.Label = New PageElements.Label(SettingsExporter.ResultMatrix(wiersz, Strona_arkusza) - My.Forms.Form_Glowna.NUD_Sg_i.Value - My.Forms.Form_Glowna.NUD_Sd_i.Value, (ImpositionState.PaperWidthAdjust - ImpositionState.CropOffsetLeft - 7.0F + My.Settings.MarginesLewy) * SettingsExporter.UnitScale, (SettingsExporter.TargetMatrix(wiersz, Strona_arkusza) + My.Settings.MarginesGorny + ImpositionState.ExtraOffsetTop + SettingsExporter.ResultMatrix(wiersz, Strona_arkusza)) * SettingsExporter.UnitScale, SettingsExporter.ResultMatrix(wiersz, Strona_arkusza) * SettingsExporter.UnitScale, 8.0F * SettingsExporter.UnitScale, My.Forms.Form_Glowna.MyFontBoldH, 16.0F, TextAlign.Center, cmykWhite)
 
                 DirectCast(ObliczenieWielkosciTekstu, PageElements.RotatingPageElement).Angle = 270
                 ImpositionState.SourcePage.Elements.Add(ObliczenieWielkosciTekstu)

@@ -33,20 +33,20 @@ Partial Public Class Form_PasekWykonaj
 
         ' Colour channels 0..255 are divided by 256, so full intensity becomes 255/256 ≈ 0.996 and
         ' never exactly 1.
-        kolor1 = Ui.AppServices.Forms.Form_Glowna.DataGridView_Skladka_M.Item(_kolumna + 4, arkusz).Style.BackColor.R / 256
-        kolor2 = Ui.AppServices.Forms.Form_Glowna.DataGridView_Skladka_M.Item(_kolumna + 4, arkusz).Style.BackColor.G / 256
-        kolor3 = Ui.AppServices.Forms.Form_Glowna.DataGridView_Skladka_M.Item(_kolumna + 4, arkusz).Style.BackColor.B / 256
+        kolor1 = My.Forms.Form_Glowna.DataGridView_Skladka_M.Item(_kolumna + 4, arkusz).Style.BackColor.R / 256
+        kolor2 = My.Forms.Form_Glowna.DataGridView_Skladka_M.Item(_kolumna + 4, arkusz).Style.BackColor.G / 256
+        kolor3 = My.Forms.Form_Glowna.DataGridView_Skladka_M.Item(_kolumna + 4, arkusz).Style.BackColor.B / 256
 
         Dim rgbOuterColor As New ceTe.DynamicPDF.RgbColor(kolor1, kolor2, kolor3)
 
 
         ' The inner colour is each channel darkened by 35. For example, R = 200 gives 165/256 ≈
         ' 0.645. A channel below 35 goes negative, so it is clamped to 0 below.
-        kolor1 = (Ui.AppServices.Forms.Form_Glowna.DataGridView_Skladka_M.Item(_kolumna + 4, arkusz).Style.BackColor.R - 35) / 256
+        kolor1 = (My.Forms.Form_Glowna.DataGridView_Skladka_M.Item(_kolumna + 4, arkusz).Style.BackColor.R - 35) / 256
 
 
-        kolor2 = (Ui.AppServices.Forms.Form_Glowna.DataGridView_Skladka_M.Item(_kolumna + 4, arkusz).Style.BackColor.G - 35) / 256
-        kolor3 = (Ui.AppServices.Forms.Form_Glowna.DataGridView_Skladka_M.Item(_kolumna + 4, arkusz).Style.BackColor.B - 35) / 256
+        kolor2 = (My.Forms.Form_Glowna.DataGridView_Skladka_M.Item(_kolumna + 4, arkusz).Style.BackColor.G - 35) / 256
+        kolor3 = (My.Forms.Form_Glowna.DataGridView_Skladka_M.Item(_kolumna + 4, arkusz).Style.BackColor.B - 35) / 256
 
         If kolor1 < 0 Then kolor1 = 0
         If kolor2 < 0 Then kolor2 = 0
@@ -70,7 +70,7 @@ Partial Public Class Form_PasekWykonaj
             ' Width is net width plus both side bleeds, and height is net height plus top and
             ' bottom bleeds, both scaled by UnitScale. For example, 210 + 3 + 3 = 216 units before
             ' scaling.
-            rec = New ceTe.DynamicPDF.PageElements.Rectangle(_floatOffsetB, _floatOffsetC, (Ui.AppServices.Forms.Form_Glowna.NUD_HNetto_m.Value + Ui.AppServices.Forms.Form_Glowna.NUD_Sw_m.Value + Ui.AppServices.Forms.Form_Glowna.NUD_Sz_m.Value) * SettingsExport.SettingsExporter.UnitScale, (Ui.AppServices.Forms.Form_Glowna.NUD_Sg_m.Value + Ui.AppServices.Forms.Form_Glowna.NUD_Sd_m.Value + Ui.AppServices.Forms.Form_Glowna.NUD_VNetto_m.Value) * SettingsExport.SettingsExporter.UnitScale, rgbOuterColor, rgbOuterColor, 0)
+            rec = New ceTe.DynamicPDF.PageElements.Rectangle(_floatOffsetB, _floatOffsetC, (My.Forms.Form_Glowna.NUD_HNetto_m.Value + My.Forms.Form_Glowna.NUD_Sw_m.Value + My.Forms.Form_Glowna.NUD_Sz_m.Value) * SettingsExport.SettingsExporter.UnitScale, (My.Forms.Form_Glowna.NUD_Sg_m.Value + My.Forms.Form_Glowna.NUD_Sd_m.Value + My.Forms.Form_Glowna.NUD_VNetto_m.Value) * SettingsExport.SettingsExporter.UnitScale, rgbOuterColor, rgbOuterColor, 0)
 
 
             rec.Angle = Obrot_sym
@@ -89,20 +89,20 @@ Partial Public Class Form_PasekWykonaj
             Dim _label As String = ""
             ' Only these four cell values select a rotation suffix. Any other value leaves _label
             ' empty, so the label shows only the number.
-            If Ui.AppServices.Forms.Form_Glowna.DataGridView_Obroty_M.Item(_kolumna + 4, arkusz).Value = 0 Then _label = StringResources.StringTable.LookupString(112488)
-            If Ui.AppServices.Forms.Form_Glowna.DataGridView_Obroty_M.Item(_kolumna + 4, arkusz).Value = 18 Then _label = StringResources.StringTable.LookupString(112498)
-            If Ui.AppServices.Forms.Form_Glowna.DataGridView_Obroty_M.Item(_kolumna + 4, arkusz).Value = 91 Then _label = StringResources.StringTable.LookupString(112512)
-            If Ui.AppServices.Forms.Form_Glowna.DataGridView_Obroty_M.Item(_kolumna + 4, arkusz).Value = 27 Then _label = StringResources.StringTable.LookupString(112524)
+            If My.Forms.Form_Glowna.DataGridView_Obroty_M.Item(_kolumna + 4, arkusz).Value = 0 Then _label = StringResources.StringTable.LookupString(112488)
+            If My.Forms.Form_Glowna.DataGridView_Obroty_M.Item(_kolumna + 4, arkusz).Value = 18 Then _label = StringResources.StringTable.LookupString(112498)
+            If My.Forms.Form_Glowna.DataGridView_Obroty_M.Item(_kolumna + 4, arkusz).Value = 91 Then _label = StringResources.StringTable.LookupString(112512)
+            If My.Forms.Form_Glowna.DataGridView_Obroty_M.Item(_kolumna + 4, arkusz).Value = 27 Then _label = StringResources.StringTable.LookupString(112524)
 
             'LABEL
-            If Ui.AppServices.Forms.Form_Glowna.DataGridView_Skladka_M.Item(_kolumna + 4, arkusz).Value > 0 Then
-                _opis = Ui.AppServices.Forms.Form_Glowna.DataGridView_Skladka_M.Item(_kolumna + 4, arkusz).Value & _label
+            If My.Forms.Form_Glowna.DataGridView_Skladka_M.Item(_kolumna + 4, arkusz).Value > 0 Then
+                _opis = My.Forms.Form_Glowna.DataGridView_Skladka_M.Item(_kolumna + 4, arkusz).Value & _label
             Else
                 ' A signature cell of zero or less gives an empty label, but the label element is
                 ' still added.
                 _opis = ""
             End If
-            lbl = New ceTe.DynamicPDF.PageElements.Label(_opis, _floatOffsetB, _floatOffsetC, rec.Width, rec.Height, Ui.AppServices.Forms.Form_Glowna.MyFontBoldH, wielkosc_cz, ceTe.DynamicPDF.TextAlign.Center, DefaultTextColor)
+            lbl = New ceTe.DynamicPDF.PageElements.Label(_opis, _floatOffsetB, _floatOffsetC, rec.Width, rec.Height, My.Forms.Form_Glowna.MyFontBoldH, wielkosc_cz, ceTe.DynamicPDF.TextAlign.Center, DefaultTextColor)
 
             lbl.VAlign = ceTe.DynamicPDF.VAlign.Center
             lbl.Angle = Obrot_sym
@@ -180,23 +180,23 @@ Partial Public Class Form_PasekWykonaj
             ' along X.
             If App.Geometry.ImpositionState.PagesPerSheet Mod 2 = 0 Then
                 If ipa.Angle = 0 Then
-                    pX = _floatOffsetB + Ui.AppServices.Forms.Form_Glowna.NUD_Sz_m.Value * SettingsExport.SettingsExporter.UnitScale
-                    pY = _floatOffsetC + Ui.AppServices.Forms.Form_Glowna.NUD_Sg_m.Value * SettingsExport.SettingsExporter.UnitScale
+                    pX = _floatOffsetB + My.Forms.Form_Glowna.NUD_Sz_m.Value * SettingsExport.SettingsExporter.UnitScale
+                    pY = _floatOffsetC + My.Forms.Form_Glowna.NUD_Sg_m.Value * SettingsExport.SettingsExporter.UnitScale
                 End If
 
                 If ipa.Angle = 180 Then
-                    pX = _floatOffsetB - Ui.AppServices.Forms.Form_Glowna.NUD_Sz_m.Value * SettingsExport.SettingsExporter.UnitScale
-                    pY = _floatOffsetC - Ui.AppServices.Forms.Form_Glowna.NUD_Sg_m.Value * SettingsExport.SettingsExporter.UnitScale
+                    pX = _floatOffsetB - My.Forms.Form_Glowna.NUD_Sz_m.Value * SettingsExport.SettingsExporter.UnitScale
+                    pY = _floatOffsetC - My.Forms.Form_Glowna.NUD_Sg_m.Value * SettingsExport.SettingsExporter.UnitScale
                 End If
 
                 If ipa.Angle = 90 Then
-                    pX = _floatOffsetB - Ui.AppServices.Forms.Form_Glowna.NUD_Sg_m.Value * SettingsExport.SettingsExporter.UnitScale
-                    pY = _floatOffsetC + Ui.AppServices.Forms.Form_Glowna.NUD_Sz_m.Value * SettingsExport.SettingsExporter.UnitScale
+                    pX = _floatOffsetB - My.Forms.Form_Glowna.NUD_Sg_m.Value * SettingsExport.SettingsExporter.UnitScale
+                    pY = _floatOffsetC + My.Forms.Form_Glowna.NUD_Sz_m.Value * SettingsExport.SettingsExporter.UnitScale
                 End If
 
                 If ipa.Angle = 270 Then
-                    pX = _floatOffsetB + Ui.AppServices.Forms.Form_Glowna.NUD_Sg_m.Value * SettingsExport.SettingsExporter.UnitScale
-                    pY = _floatOffsetC - Ui.AppServices.Forms.Form_Glowna.NUD_Sz_m.Value * SettingsExport.SettingsExporter.UnitScale
+                    pX = _floatOffsetB + My.Forms.Form_Glowna.NUD_Sg_m.Value * SettingsExport.SettingsExporter.UnitScale
+                    pY = _floatOffsetC - My.Forms.Form_Glowna.NUD_Sz_m.Value * SettingsExport.SettingsExporter.UnitScale
                 End If
             End If
 
@@ -204,30 +204,30 @@ Partial Public Class Form_PasekWykonaj
             ' other than the four handled here, pX and pY stay 0.
             If App.Geometry.ImpositionState.PagesPerSheet Mod 2 = 1 Then
                 If ipa.Angle = 0 Then
-                    pX = _floatOffsetB + Ui.AppServices.Forms.Form_Glowna.NUD_Sw_m.Value * SettingsExport.SettingsExporter.UnitScale
-                    pY = _floatOffsetC + Ui.AppServices.Forms.Form_Glowna.NUD_Sg_m.Value * SettingsExport.SettingsExporter.UnitScale
+                    pX = _floatOffsetB + My.Forms.Form_Glowna.NUD_Sw_m.Value * SettingsExport.SettingsExporter.UnitScale
+                    pY = _floatOffsetC + My.Forms.Form_Glowna.NUD_Sg_m.Value * SettingsExport.SettingsExporter.UnitScale
                 End If
 
                 If ipa.Angle = 180 Then
-                    pX = _floatOffsetB - Ui.AppServices.Forms.Form_Glowna.NUD_Sw_m.Value * SettingsExport.SettingsExporter.UnitScale
-                    pY = _floatOffsetC - Ui.AppServices.Forms.Form_Glowna.NUD_Sg_m.Value * SettingsExport.SettingsExporter.UnitScale
+                    pX = _floatOffsetB - My.Forms.Form_Glowna.NUD_Sw_m.Value * SettingsExport.SettingsExporter.UnitScale
+                    pY = _floatOffsetC - My.Forms.Form_Glowna.NUD_Sg_m.Value * SettingsExport.SettingsExporter.UnitScale
                 End If
 
                 If ipa.Angle = 90 Then
-                    pX = _floatOffsetB - Ui.AppServices.Forms.Form_Glowna.NUD_Sg_m.Value * SettingsExport.SettingsExporter.UnitScale
-                    pY = _floatOffsetC + Ui.AppServices.Forms.Form_Glowna.NUD_Sw_m.Value * SettingsExport.SettingsExporter.UnitScale
+                    pX = _floatOffsetB - My.Forms.Form_Glowna.NUD_Sg_m.Value * SettingsExport.SettingsExporter.UnitScale
+                    pY = _floatOffsetC + My.Forms.Form_Glowna.NUD_Sw_m.Value * SettingsExport.SettingsExporter.UnitScale
                 End If
 
                 If ipa.Angle = 270 Then
-                    pX = _floatOffsetB + Ui.AppServices.Forms.Form_Glowna.NUD_Sg_m.Value * SettingsExport.SettingsExporter.UnitScale
-                    pY = _floatOffsetC - Ui.AppServices.Forms.Form_Glowna.NUD_Sw_m.Value * SettingsExport.SettingsExporter.UnitScale
+                    pX = _floatOffsetB + My.Forms.Form_Glowna.NUD_Sg_m.Value * SettingsExport.SettingsExporter.UnitScale
+                    pY = _floatOffsetC - My.Forms.Form_Glowna.NUD_Sw_m.Value * SettingsExport.SettingsExporter.UnitScale
                 End If
             End If
 
             ' The trimmed box is the imported area minus both side bleeds and both top and bottom
             ' bleeds. For example, 216 x 303 with 3 on every side gives 210 x 297, before
             ' UnitScale is applied.
-            Dim rec_obroty As ceTe.DynamicPDF.PageElements.Rectangle = New ceTe.DynamicPDF.PageElements.Rectangle(pX, pY, ipa.Width - Ui.AppServices.Forms.Form_Glowna.NUD_Sw_m.Value * SettingsExport.SettingsExporter.UnitScale - Ui.AppServices.Forms.Form_Glowna.NUD_Sz_m.Value * SettingsExport.SettingsExporter.UnitScale, ipa.Height - Ui.AppServices.Forms.Form_Glowna.NUD_Sg_m.Value * SettingsExport.SettingsExporter.UnitScale - Ui.AppServices.Forms.Form_Glowna.NUD_Sd_m.Value * SettingsExport.SettingsExporter.UnitScale, 0, rgbOuterColor)
+            Dim rec_obroty As ceTe.DynamicPDF.PageElements.Rectangle = New ceTe.DynamicPDF.PageElements.Rectangle(pX, pY, ipa.Width - My.Forms.Form_Glowna.NUD_Sw_m.Value * SettingsExport.SettingsExporter.UnitScale - My.Forms.Form_Glowna.NUD_Sz_m.Value * SettingsExport.SettingsExporter.UnitScale, ipa.Height - My.Forms.Form_Glowna.NUD_Sg_m.Value * SettingsExport.SettingsExporter.UnitScale - My.Forms.Form_Glowna.NUD_Sd_m.Value * SettingsExport.SettingsExporter.UnitScale, 0, rgbOuterColor)
             rec_obroty.Angle = ipa.Angle
             App.Geometry.ImpositionState.SourcePage.Elements.Add(rec)
             App.Geometry.ImpositionState.SourcePage.Elements.Add(rec_obroty)
@@ -395,20 +395,20 @@ Partial Public Class Form_PasekWykonaj
 
             Dim _opis As String
             Dim _label As String = ""
-            If Ui.AppServices.Forms.Form_Glowna.DataGridView_Obroty_M.Item(_kolumna + 4, arkusz).Value = 0 Then _label = StringResources.StringTable.LookupString(112488)
-            If Ui.AppServices.Forms.Form_Glowna.DataGridView_Obroty_M.Item(_kolumna + 4, arkusz).Value = 18 Then _label = StringResources.StringTable.LookupString(112498)
-            If Ui.AppServices.Forms.Form_Glowna.DataGridView_Obroty_M.Item(_kolumna + 4, arkusz).Value = 91 Then _label = StringResources.StringTable.LookupString(112512)
-            If Ui.AppServices.Forms.Form_Glowna.DataGridView_Obroty_M.Item(_kolumna + 4, arkusz).Value = 27 Then _label = StringResources.StringTable.LookupString(112524)
+            If My.Forms.Form_Glowna.DataGridView_Obroty_M.Item(_kolumna + 4, arkusz).Value = 0 Then _label = StringResources.StringTable.LookupString(112488)
+            If My.Forms.Form_Glowna.DataGridView_Obroty_M.Item(_kolumna + 4, arkusz).Value = 18 Then _label = StringResources.StringTable.LookupString(112498)
+            If My.Forms.Form_Glowna.DataGridView_Obroty_M.Item(_kolumna + 4, arkusz).Value = 91 Then _label = StringResources.StringTable.LookupString(112512)
+            If My.Forms.Form_Glowna.DataGridView_Obroty_M.Item(_kolumna + 4, arkusz).Value = 27 Then _label = StringResources.StringTable.LookupString(112524)
 
             'LABEL
-            If Ui.AppServices.Forms.Form_Glowna.DataGridView_Skladka_M.Item(_kolumna + 4, arkusz).Value > 0 Then
-                _opis = Ui.AppServices.Forms.Form_Glowna.DataGridView_Skladka_M.Item(_kolumna + 4, arkusz).Value & _label
+            If My.Forms.Form_Glowna.DataGridView_Skladka_M.Item(_kolumna + 4, arkusz).Value > 0 Then
+                _opis = My.Forms.Form_Glowna.DataGridView_Skladka_M.Item(_kolumna + 4, arkusz).Value & _label
             Else
                 _opis = ""
             End If
             ' The label covers the whole outer box and turns with Obrot_sym, not with ipa.Angle,
             ' so the text follows the slot rotation.
-            lbl = New ceTe.DynamicPDF.PageElements.Label(_opis, _floatOffsetB, _floatOffsetC, rec.Width, rec.Height, Ui.AppServices.Forms.Form_Glowna.MyFontBoldH, wielkosc_cz, ceTe.DynamicPDF.TextAlign.Center, DefaultTextColor)
+            lbl = New ceTe.DynamicPDF.PageElements.Label(_opis, _floatOffsetB, _floatOffsetC, rec.Width, rec.Height, My.Forms.Form_Glowna.MyFontBoldH, wielkosc_cz, ceTe.DynamicPDF.TextAlign.Center, DefaultTextColor)
 
             lbl.VAlign = ceTe.DynamicPDF.VAlign.Center
             lbl.Angle = Obrot_sym
@@ -425,11 +425,11 @@ Partial Public Class Form_PasekWykonaj
 
             ' Bleed overlays are drawn only when the show-bleeds toggle is checked. Each side gets
             ' its own bleed value scaled by UnitScale: inner Sw, outer Sz, top Sg, bottom Sd.
-            If Ui.AppServices.Forms.Form_Glowna.btn_PokazSpadyM.Checked = True Then
-                NarysujSymulacjeSpadWewnetrznyM(_opis, lbl.Angle, lbl.X, lbl.Y, lbl.Width, lbl.Height, wl, hl, Ui.AppServices.Forms.Form_Glowna.NUD_Sw_m.Value * SettingsExport.SettingsExporter.UnitScale)
-                NarysujSymulacjeSpadZewnetrznyM(_fixedCount, kolumna, wiersz, _opis, lbl.Angle, lbl.X, lbl.Y, lbl.Width, lbl.Height, wl, hl, Ui.AppServices.Forms.Form_Glowna.NUD_Sz_m.Value * SettingsExport.SettingsExporter.UnitScale)
-                NarysujSymulacjeSpadGornyM(_fixedCount, kolumna, wiersz, _opis, lbl.Angle, lbl.X, lbl.Y, lbl.Width, lbl.Height, wl, hl, Ui.AppServices.Forms.Form_Glowna.NUD_Sg_m.Value * SettingsExport.SettingsExporter.UnitScale)
-                NarysujSymulacjeSpadDolnyM(_fixedCount, kolumna, wiersz, _opis, lbl.Angle, lbl.X, lbl.Y, lbl.Width, lbl.Height, wl, hl, Ui.AppServices.Forms.Form_Glowna.NUD_Sd_m.Value * SettingsExport.SettingsExporter.UnitScale)
+            If My.Forms.Form_Glowna.btn_PokazSpadyM.Checked = True Then
+                NarysujSymulacjeSpadWewnetrznyM(_opis, lbl.Angle, lbl.X, lbl.Y, lbl.Width, lbl.Height, wl, hl, My.Forms.Form_Glowna.NUD_Sw_m.Value * SettingsExport.SettingsExporter.UnitScale)
+                NarysujSymulacjeSpadZewnetrznyM(_fixedCount, kolumna, wiersz, _opis, lbl.Angle, lbl.X, lbl.Y, lbl.Width, lbl.Height, wl, hl, My.Forms.Form_Glowna.NUD_Sz_m.Value * SettingsExport.SettingsExporter.UnitScale)
+                NarysujSymulacjeSpadGornyM(_fixedCount, kolumna, wiersz, _opis, lbl.Angle, lbl.X, lbl.Y, lbl.Width, lbl.Height, wl, hl, My.Forms.Form_Glowna.NUD_Sg_m.Value * SettingsExport.SettingsExporter.UnitScale)
+                NarysujSymulacjeSpadDolnyM(_fixedCount, kolumna, wiersz, _opis, lbl.Angle, lbl.X, lbl.Y, lbl.Width, lbl.Height, wl, hl, My.Forms.Form_Glowna.NUD_Sd_m.Value * SettingsExport.SettingsExporter.UnitScale)
 
             End If
 

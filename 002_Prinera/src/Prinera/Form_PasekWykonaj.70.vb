@@ -40,9 +40,9 @@ Partial Public Class Form_PasekWykonaj
             ' Each byte channel is divided by 256, so 255 maps to about 0.996 and 200 maps to
             ' 0.78125. If the cell cannot be read, the exception is swallowed and the channels
             ' stay 0, which gives a black fill.
-            r_ = Ui.AppServices.Forms.Form_Glowna.DataGridView_Skladka_M.Item(WTemp + 4, Kompletm).Style.BackColor.R / 256
-            g_ = Ui.AppServices.Forms.Form_Glowna.DataGridView_Skladka_M.Item(WTemp + 4, Kompletm).Style.BackColor.G / 256
-            b_ = Ui.AppServices.Forms.Form_Glowna.DataGridView_Skladka_M.Item(WTemp + 4, Kompletm).Style.BackColor.B / 256
+            r_ = My.Forms.Form_Glowna.DataGridView_Skladka_M.Item(WTemp + 4, Kompletm).Style.BackColor.R / 256
+            g_ = My.Forms.Form_Glowna.DataGridView_Skladka_M.Item(WTemp + 4, Kompletm).Style.BackColor.G / 256
+            b_ = My.Forms.Form_Glowna.DataGridView_Skladka_M.Item(WTemp + 4, Kompletm).Style.BackColor.B / 256
 
         Catch ex As Exception
 
@@ -58,9 +58,9 @@ Partial Public Class Form_PasekWykonaj
 
             ' The preview shade is 35 steps darker per channel. For example, 200 gives 165/256 =
             ' 0.6445. A channel below 35 goes negative here, and the clamps below raise it to 0.
-            r_R = (Ui.AppServices.Forms.Form_Glowna.DataGridView_Skladka_M.Item(WTemp + 4, Kompletm).Style.BackColor.R - 35) / 256
-            g_G = (Ui.AppServices.Forms.Form_Glowna.DataGridView_Skladka_M.Item(WTemp + 4, Kompletm).Style.BackColor.G - 35) / 256
-            b_B = (Ui.AppServices.Forms.Form_Glowna.DataGridView_Skladka_M.Item(WTemp + 4, Kompletm).Style.BackColor.B - 35) / 256
+            r_R = (My.Forms.Form_Glowna.DataGridView_Skladka_M.Item(WTemp + 4, Kompletm).Style.BackColor.R - 35) / 256
+            g_G = (My.Forms.Form_Glowna.DataGridView_Skladka_M.Item(WTemp + 4, Kompletm).Style.BackColor.G - 35) / 256
+            b_B = (My.Forms.Form_Glowna.DataGridView_Skladka_M.Item(WTemp + 4, Kompletm).Style.BackColor.B - 35) / 256
 
         Catch ex As Exception
 
@@ -89,7 +89,7 @@ Partial Public Class Form_PasekWykonaj
         If ipa Is Nothing Then
             ' The placeholder covers the net page plus both bleeds on each axis. For example,
             ' HNetto 100, Sw 3, Sz 3 and UnitScale 2 give a width of 212.
-            Dim rectangle As New Rectangle(_floatOffsetB, _floatOffsetC, CSng(Ui.AppServices.Forms.Form_Glowna.NUD_HNetto_m.Value + Ui.AppServices.Forms.Form_Glowna.NUD_Sw_m.Value + Ui.AppServices.Forms.Form_Glowna.NUD_Sz_m.Value) * SettingsExport.SettingsExporter.UnitScale, CSng(Ui.AppServices.Forms.Form_Glowna.NUD_Sg_m.Value + Ui.AppServices.Forms.Form_Glowna.NUD_Sd_m.Value + Ui.AppServices.Forms.Form_Glowna.NUD_VNetto_m.Value) * SettingsExport.SettingsExporter.UnitScale, shadeColor_, shadeColor_, 0)
+            Dim rectangle As New Rectangle(_floatOffsetB, _floatOffsetC, CSng(My.Forms.Form_Glowna.NUD_HNetto_m.Value + My.Forms.Form_Glowna.NUD_Sw_m.Value + My.Forms.Form_Glowna.NUD_Sz_m.Value) * SettingsExport.SettingsExporter.UnitScale, CSng(My.Forms.Form_Glowna.NUD_Sg_m.Value + My.Forms.Form_Glowna.NUD_Sd_m.Value + My.Forms.Form_Glowna.NUD_VNetto_m.Value) * SettingsExport.SettingsExporter.UnitScale, shadeColor_, shadeColor_, 0)
             rectangle.Angle = Obrot_sym
 
             ' RotRect refers to the same object as rectangle, so it already carries the angle. Its
@@ -109,16 +109,16 @@ Partial Public Class Form_PasekWykonaj
             Dim tt5 As String = ""
             ' The suffix depends on the rotation cell for this sheet side (Strona_arkusza is
             ' 1-based). A value not listed below gives no suffix.
-            If Ui.AppServices.Forms.Form_Glowna.DataGridView_Obroty_M.Item(WTemp + 4, Strona_arkusza - 1).Value = 0 Then
+            If My.Forms.Form_Glowna.DataGridView_Obroty_M.Item(WTemp + 4, Strona_arkusza - 1).Value = 0 Then
                 tt5 = "°"
             End If
-            If Ui.AppServices.Forms.Form_Glowna.DataGridView_Obroty_M.Item(WTemp + 4, Strona_arkusza - 1).Value = 18 Then
+            If My.Forms.Form_Glowna.DataGridView_Obroty_M.Item(WTemp + 4, Strona_arkusza - 1).Value = 18 Then
                 tt5 = "£"
             End If
-            If Ui.AppServices.Forms.Form_Glowna.DataGridView_Obroty_M.Item(WTemp + 4, Strona_arkusza - 1).Value = 91 Then
+            If My.Forms.Form_Glowna.DataGridView_Obroty_M.Item(WTemp + 4, Strona_arkusza - 1).Value = 91 Then
                 tt5 = "©"
             End If
-            If Ui.AppServices.Forms.Form_Glowna.DataGridView_Obroty_M.Item(WTemp + 4, Strona_arkusza - 1).Value = 27 Then
+            If My.Forms.Form_Glowna.DataGridView_Obroty_M.Item(WTemp + 4, Strona_arkusza - 1).Value = 27 Then
                 tt5 = "ş"
             End If
 
@@ -128,13 +128,13 @@ Partial Public Class Form_PasekWykonaj
             Dim t5 As String
             ' The label is empty unless the cell in row _countC of this column is greater than
             ' zero. The text itself comes from row Kompletm.
-            If Ui.AppServices.Forms.Form_Glowna.DataGridView_Skladka_M.Item(WTemp + 4, _countC).Value > 0 Then
-                t5 = Ui.AppServices.Forms.Form_Glowna.DataGridView_Skladka_M.Item(WTemp + 4, Kompletm).Value & tt5
+            If My.Forms.Form_Glowna.DataGridView_Skladka_M.Item(WTemp + 4, _countC).Value > 0 Then
+                t5 = My.Forms.Form_Glowna.DataGridView_Skladka_M.Item(WTemp + 4, Kompletm).Value & tt5
             Else
                 t5 = ""
             End If
 
-            Dim RotLabel As Label = New Label(t5, _floatOffsetB, _floatOffsetC, RotRect.Width, RotRect.Height, Ui.AppServices.Forms.Form_Glowna.MyFontBoldH, wsp_fontsize, TextAlign.Center, DefaultTextColor) With {.VAlign = VAlign.Center}
+            Dim RotLabel As Label = New Label(t5, _floatOffsetB, _floatOffsetC, RotRect.Width, RotRect.Height, My.Forms.Form_Glowna.MyFontBoldH, wsp_fontsize, TextAlign.Center, DefaultTextColor) With {.VAlign = VAlign.Center}
             RotLabel.Angle = Obrot_sym
 
             App.Geometry.ImpositionState.SourcePage.Elements.Add(RotLabel)
@@ -204,46 +204,46 @@ Partial Public Class Form_PasekWykonaj
             ' Sw.
             If (App.Geometry.ImpositionState.PagesPerSheet Mod 2) = 0 Then
                 If ipa.Angle = 0 Then
-                    tmp_x_ = _floatOffsetB + Ui.AppServices.Forms.Form_Glowna.NUD_Sz_m.Value * SettingsExport.SettingsExporter.UnitScale
-                    tmp_y_ = _floatOffsetC + Ui.AppServices.Forms.Form_Glowna.NUD_Sg_m.Value * SettingsExport.SettingsExporter.UnitScale
+                    tmp_x_ = _floatOffsetB + My.Forms.Form_Glowna.NUD_Sz_m.Value * SettingsExport.SettingsExporter.UnitScale
+                    tmp_y_ = _floatOffsetC + My.Forms.Form_Glowna.NUD_Sg_m.Value * SettingsExport.SettingsExporter.UnitScale
                 End If
                 If ipa.Angle = 180 Then
-                    tmp_x_ = _floatOffsetB - Ui.AppServices.Forms.Form_Glowna.NUD_Sz_m.Value * SettingsExport.SettingsExporter.UnitScale
-                    tmp_y_ = _floatOffsetC - Ui.AppServices.Forms.Form_Glowna.NUD_Sg_m.Value * SettingsExport.SettingsExporter.UnitScale
+                    tmp_x_ = _floatOffsetB - My.Forms.Form_Glowna.NUD_Sz_m.Value * SettingsExport.SettingsExporter.UnitScale
+                    tmp_y_ = _floatOffsetC - My.Forms.Form_Glowna.NUD_Sg_m.Value * SettingsExport.SettingsExporter.UnitScale
                 End If
                 If ipa.Angle = 90 Then
-                    tmp_x_ = _floatOffsetB - Ui.AppServices.Forms.Form_Glowna.NUD_Sg_m.Value * SettingsExport.SettingsExporter.UnitScale
-                    tmp_y_ = _floatOffsetC + Ui.AppServices.Forms.Form_Glowna.NUD_Sz_m.Value * SettingsExport.SettingsExporter.UnitScale
+                    tmp_x_ = _floatOffsetB - My.Forms.Form_Glowna.NUD_Sg_m.Value * SettingsExport.SettingsExporter.UnitScale
+                    tmp_y_ = _floatOffsetC + My.Forms.Form_Glowna.NUD_Sz_m.Value * SettingsExport.SettingsExporter.UnitScale
                 End If
                 If ipa.Angle = 270 Then
-                    tmp_x_ = _floatOffsetB + Ui.AppServices.Forms.Form_Glowna.NUD_Sg_m.Value * SettingsExport.SettingsExporter.UnitScale
-                    tmp_y_ = _floatOffsetC - Ui.AppServices.Forms.Form_Glowna.NUD_Sz_m.Value * SettingsExport.SettingsExporter.UnitScale
+                    tmp_x_ = _floatOffsetB + My.Forms.Form_Glowna.NUD_Sg_m.Value * SettingsExport.SettingsExporter.UnitScale
+                    tmp_y_ = _floatOffsetC - My.Forms.Form_Glowna.NUD_Sz_m.Value * SettingsExport.SettingsExporter.UnitScale
                 End If
             End If
             ' For an angle not listed, or a PagesPerSheet with neither remainder, tmp_x_ and
             ' tmp_y_ stay 0. In that case the trim box starts at the page origin.
             If (App.Geometry.ImpositionState.PagesPerSheet Mod 2) = 1 Then
                 If ipa.Angle = 0 Then
-                    tmp_x_ = _floatOffsetB + Ui.AppServices.Forms.Form_Glowna.NUD_Sw_m.Value * SettingsExport.SettingsExporter.UnitScale
-                    tmp_y_ = _floatOffsetC + Ui.AppServices.Forms.Form_Glowna.NUD_Sg_m.Value * SettingsExport.SettingsExporter.UnitScale
+                    tmp_x_ = _floatOffsetB + My.Forms.Form_Glowna.NUD_Sw_m.Value * SettingsExport.SettingsExporter.UnitScale
+                    tmp_y_ = _floatOffsetC + My.Forms.Form_Glowna.NUD_Sg_m.Value * SettingsExport.SettingsExporter.UnitScale
                 End If
                 If ipa.Angle = 180 Then
-                    tmp_x_ = _floatOffsetB - Ui.AppServices.Forms.Form_Glowna.NUD_Sw_m.Value * SettingsExport.SettingsExporter.UnitScale
-                    tmp_y_ = _floatOffsetC - Ui.AppServices.Forms.Form_Glowna.NUD_Sg_m.Value * SettingsExport.SettingsExporter.UnitScale
+                    tmp_x_ = _floatOffsetB - My.Forms.Form_Glowna.NUD_Sw_m.Value * SettingsExport.SettingsExporter.UnitScale
+                    tmp_y_ = _floatOffsetC - My.Forms.Form_Glowna.NUD_Sg_m.Value * SettingsExport.SettingsExporter.UnitScale
                 End If
                 If ipa.Angle = 90 Then
-                    tmp_x_ = _floatOffsetB - Ui.AppServices.Forms.Form_Glowna.NUD_Sg_m.Value * SettingsExport.SettingsExporter.UnitScale
-                    tmp_y_ = _floatOffsetC + Ui.AppServices.Forms.Form_Glowna.NUD_Sw_m.Value * SettingsExport.SettingsExporter.UnitScale
+                    tmp_x_ = _floatOffsetB - My.Forms.Form_Glowna.NUD_Sg_m.Value * SettingsExport.SettingsExporter.UnitScale
+                    tmp_y_ = _floatOffsetC + My.Forms.Form_Glowna.NUD_Sw_m.Value * SettingsExport.SettingsExporter.UnitScale
                 End If
                 If ipa.Angle = 270 Then
-                    tmp_x_ = _floatOffsetB + Ui.AppServices.Forms.Form_Glowna.NUD_Sg_m.Value * SettingsExport.SettingsExporter.UnitScale
-                    tmp_y_ = _floatOffsetC - Ui.AppServices.Forms.Form_Glowna.NUD_Sw_m.Value * SettingsExport.SettingsExporter.UnitScale
+                    tmp_x_ = _floatOffsetB + My.Forms.Form_Glowna.NUD_Sg_m.Value * SettingsExport.SettingsExporter.UnitScale
+                    tmp_y_ = _floatOffsetC - My.Forms.Form_Glowna.NUD_Sw_m.Value * SettingsExport.SettingsExporter.UnitScale
                 End If
             End If
 
             ' The trim box is ipa minus all four bleeds. For example, ipa 212 × 300 with bleeds of
             ' 3 at UnitScale 2 gives 200 × 288.
-            Dim rectangle_preview1 As New Rectangle(tmp_x_, tmp_y_, ipa.Width - Ui.AppServices.Forms.Form_Glowna.NUD_Sw_m.Value * SettingsExport.SettingsExporter.UnitScale - Ui.AppServices.Forms.Form_Glowna.NUD_Sz_m.Value * SettingsExport.SettingsExporter.UnitScale, ipa.Height - Ui.AppServices.Forms.Form_Glowna.NUD_Sg_m.Value * SettingsExport.SettingsExporter.UnitScale - Ui.AppServices.Forms.Form_Glowna.NUD_Sd_m.Value * SettingsExport.SettingsExporter.UnitScale, 0, shadeColor_)
+            Dim rectangle_preview1 As New Rectangle(tmp_x_, tmp_y_, ipa.Width - My.Forms.Form_Glowna.NUD_Sw_m.Value * SettingsExport.SettingsExporter.UnitScale - My.Forms.Form_Glowna.NUD_Sz_m.Value * SettingsExport.SettingsExporter.UnitScale, ipa.Height - My.Forms.Form_Glowna.NUD_Sg_m.Value * SettingsExport.SettingsExporter.UnitScale - My.Forms.Form_Glowna.NUD_Sd_m.Value * SettingsExport.SettingsExporter.UnitScale, 0, shadeColor_)
             rectangle_preview1.Angle = ipa.Angle
             ' RotRect_preview1 and rectangle_preview1 are the same object. Mixing them below reads
             ' the same Width and Height.
@@ -463,16 +463,16 @@ Partial Public Class Form_PasekWykonaj
             End If
 
             Dim tt5 As String = ""
-            If Ui.AppServices.Forms.Form_Glowna.DataGridView_Obroty_M.Item(WTemp + 4, Strona_arkusza - 1).Value = 0 Then
+            If My.Forms.Form_Glowna.DataGridView_Obroty_M.Item(WTemp + 4, Strona_arkusza - 1).Value = 0 Then
                 tt5 = "°"
             End If
-            If Ui.AppServices.Forms.Form_Glowna.DataGridView_Obroty_M.Item(WTemp + 4, Strona_arkusza - 1).Value = 18 Then
+            If My.Forms.Form_Glowna.DataGridView_Obroty_M.Item(WTemp + 4, Strona_arkusza - 1).Value = 18 Then
                 tt5 = "£"
             End If
-            If Ui.AppServices.Forms.Form_Glowna.DataGridView_Obroty_M.Item(WTemp + 4, Strona_arkusza - 1).Value = 91 Then
+            If My.Forms.Form_Glowna.DataGridView_Obroty_M.Item(WTemp + 4, Strona_arkusza - 1).Value = 91 Then
                 tt5 = "©"
             End If
-            If Ui.AppServices.Forms.Form_Glowna.DataGridView_Obroty_M.Item(WTemp + 4, Strona_arkusza - 1).Value = 27 Then
+            If My.Forms.Form_Glowna.DataGridView_Obroty_M.Item(WTemp + 4, Strona_arkusza - 1).Value = 27 Then
                 tt5 = "ş"
             End If
 
@@ -486,7 +486,7 @@ Partial Public Class Form_PasekWykonaj
                 t5 = ""
             End If
 
-            Dim RotLabel As Label = New Label(t5, _floatOffsetB, _floatOffsetC, RotRect.Width, RotRect.Height, Ui.AppServices.Forms.Form_Glowna.MyFontBoldH, wsp_fontsize, TextAlign.Center, DefaultTextColor) With {.VAlign = VAlign.Center}
+            Dim RotLabel As Label = New Label(t5, _floatOffsetB, _floatOffsetC, RotRect.Width, RotRect.Height, My.Forms.Form_Glowna.MyFontBoldH, wsp_fontsize, TextAlign.Center, DefaultTextColor) With {.VAlign = VAlign.Center}
             RotLabel.Angle = Obrot_sym
             App.Geometry.ImpositionState.SourcePage.Elements.Add(RotLabel)
 
@@ -496,11 +496,11 @@ Partial Public Class Form_PasekWykonaj
 
             ' Each bleed guide receives its own bleed scaled by UnitScale: Sw for the inner guide,
             ' Sz for the outer, Sg for the top and Sd for the bottom.
-            If Ui.AppServices.Forms.Form_Glowna.btn_PokazSpadyM.Checked = True Then
-                NarysujSymulacjeSpadWewnetrznyM(t5, RotLabel.Angle, RotLabel.X, RotLabel.Y, RotLabel.Width, RotLabel.Height, szerokosc, wysokosc, Ui.AppServices.Forms.Form_Glowna.NUD_Sw_m.Value * SettingsExport.SettingsExporter.UnitScale)
-                NarysujSymulacjeSpadZewnetrznyM(Strona_arkusza, kolumna, wiersz, t5, RotLabel.Angle, RotLabel.X, RotLabel.Y, RotLabel.Width, RotLabel.Height, szerokosc, wysokosc, Ui.AppServices.Forms.Form_Glowna.NUD_Sz_m.Value * SettingsExport.SettingsExporter.UnitScale)
-                NarysujSymulacjeSpadGornyM(Strona_arkusza, kolumna, wiersz, t5, RotLabel.Angle, RotLabel.X, RotLabel.Y, RotLabel.Width, RotLabel.Height, szerokosc, wysokosc, Ui.AppServices.Forms.Form_Glowna.NUD_Sg_m.Value * SettingsExport.SettingsExporter.UnitScale)
-                NarysujSymulacjeSpadDolnyM(Strona_arkusza, kolumna, wiersz, t5, RotLabel.Angle, RotLabel.X, RotLabel.Y, RotLabel.Width, RotLabel.Height, szerokosc, wysokosc, Ui.AppServices.Forms.Form_Glowna.NUD_Sd_m.Value * SettingsExport.SettingsExporter.UnitScale)
+            If My.Forms.Form_Glowna.btn_PokazSpadyM.Checked = True Then
+                NarysujSymulacjeSpadWewnetrznyM(t5, RotLabel.Angle, RotLabel.X, RotLabel.Y, RotLabel.Width, RotLabel.Height, szerokosc, wysokosc, My.Forms.Form_Glowna.NUD_Sw_m.Value * SettingsExport.SettingsExporter.UnitScale)
+                NarysujSymulacjeSpadZewnetrznyM(Strona_arkusza, kolumna, wiersz, t5, RotLabel.Angle, RotLabel.X, RotLabel.Y, RotLabel.Width, RotLabel.Height, szerokosc, wysokosc, My.Forms.Form_Glowna.NUD_Sz_m.Value * SettingsExport.SettingsExporter.UnitScale)
+                NarysujSymulacjeSpadGornyM(Strona_arkusza, kolumna, wiersz, t5, RotLabel.Angle, RotLabel.X, RotLabel.Y, RotLabel.Width, RotLabel.Height, szerokosc, wysokosc, My.Forms.Form_Glowna.NUD_Sg_m.Value * SettingsExport.SettingsExporter.UnitScale)
+                NarysujSymulacjeSpadDolnyM(Strona_arkusza, kolumna, wiersz, t5, RotLabel.Angle, RotLabel.X, RotLabel.Y, RotLabel.Width, RotLabel.Height, szerokosc, wysokosc, My.Forms.Form_Glowna.NUD_Sd_m.Value * SettingsExport.SettingsExporter.UnitScale)
             End If
 
         End If

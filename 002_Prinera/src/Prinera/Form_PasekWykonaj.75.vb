@@ -13,7 +13,7 @@ Namespace Prinera
                                             opis_ramka_Width As Single, opis_ramka_Height As Single, rH As Single, rV As Single, sL As Single)
             ' Strips are drawn only while the bleed field has focus. Without focus the highlight
             ' reset below runs instead and no element is added.
-            If Ui.AppServices.Forms.Form_Glowna.NUD_Sl_i.Focused Then
+            If My.Forms.Form_Glowna.NUD_Sl_i.Focused Then
                 Dim metkaElemt As ceTe.DynamicPDF.PageElements.Rectangle = Nothing
                 ' VB And and Or do not short-circuit, so all three lookups run even when
                 ' strona_arkusza is not 0. The first action id draws only on side 0, because the
@@ -273,11 +273,11 @@ Namespace Prinera
             Else
                 ' Copying the neighbouring field's background makes the bleed field lose its
                 ' highlight. fokusaIL is cleared at the same time.
-                Ui.AppServices.Forms.Form_Glowna.NUD_Sl_i.BackColor = Ui.AppServices.Forms.Form_Glowna.NUD_HNetto_i.BackColor
-                Ui.AppServices.Forms.Form_Glowna.fokusaIL = False
+                My.Forms.Form_Glowna.NUD_Sl_i.BackColor = My.Forms.Form_Glowna.NUD_HNetto_i.BackColor
+                My.Forms.Form_Glowna.fokusaIL = False
                 ' Refresh repaints the control immediately instead of waiting for the next paint
                 ' cycle.
-                Ui.AppServices.Forms.Form_Glowna.NUD_Sl_i.Refresh()
+                My.Forms.Form_Glowna.NUD_Sl_i.Refresh()
                 Return
             End If
         End Sub

@@ -1,6 +1,5 @@
 Imports ceTe.DynamicPDF
 Imports ceTe.DynamicPDF.PageElements
-Imports Ui
 Imports App.Geometry
 
 Namespace Prinera
@@ -13,7 +12,7 @@ Partial Public Class Form_PasekWykonaj
     ''' uses the same two placements with the parities swapped.
     ''' </summary>
     Public Sub NarysujSymulacjeSpadWewnetrznyM(ByVal opis_ramka_txt As String, ByVal opis_ramka_Angle As Integer, ByVal opis_ramka_X As Single, ByVal opis_ramka_Y As Single, ByVal opis_ramka_Width As Single, ByVal opis_ramka_Height As Single, ByVal rH As Single, ByVal rV As Single, sL As Single)
-        If AppServices.Forms.Form_Glowna.NUD_Sw_m.Focused = True Then
+        If My.Forms.Form_Glowna.NUD_Sw_m.Focused = True Then
 
             Dim Rectangle As Rectangle = Nothing
             ' The text before the first colon must parse as an integer, or CInt throws. Only its
@@ -48,10 +47,10 @@ Partial Public Class Form_PasekWykonaj
         Else
             ' When the field is not focused, its highlight is reset to NUD_HNetto_m's colour. This
             ' runs on every call without focus, so it must stay harmless to repeat.
-            AppServices.Forms.Form_Glowna.NUD_Sw_m.BackColor = AppServices.Forms.Form_Glowna.NUD_HNetto_m.BackColor
-            AppServices.Forms.Form_Glowna.fokusaIWm = False
+            My.Forms.Form_Glowna.NUD_Sw_m.BackColor = My.Forms.Form_Glowna.NUD_HNetto_m.BackColor
+            My.Forms.Form_Glowna.fokusaIWm = False
             ' Refresh repaints the field immediately instead of waiting for the next paint cycle.
-            AppServices.Forms.Form_Glowna.NUD_Sw_m.Refresh()
+            My.Forms.Form_Glowna.NUD_Sw_m.Refresh()
         End If
     End Sub
 
@@ -60,7 +59,7 @@ Partial Public Class Form_PasekWykonaj
     ''' width and even pages at the origin, mirroring the inner bleed.
     ''' </summary>
     Public Sub NarysujSymulacjeSpadZewnetrznyM(ByVal strona_arkusza As Integer, ByVal kolumna As Integer, ByVal wiersz As Integer, ByVal opis_ramka_txt As String, ByVal opis_ramka_Angle As Integer, ByVal opis_ramka_X As Single, ByVal opis_ramka_Y As Single, ByVal opis_ramka_Width As Single, ByVal opis_ramka_Height As Single, ByVal rH As Single, ByVal rV As Single, ByVal sW As Single)
-        If AppServices.Forms.Form_Glowna.NUD_Sz_m.Focused = True Then
+        If My.Forms.Form_Glowna.NUD_Sz_m.Focused = True Then
             Dim Rectangle As Rectangle = Nothing
             Dim Podzial() As String = opis_ramka_txt.Split(":")
 
@@ -83,9 +82,9 @@ Partial Public Class Form_PasekWykonaj
                 ImpositionState.SourcePage.Elements.Add(Rectangle)
             End If
         Else
-            AppServices.Forms.Form_Glowna.NUD_Sz_m.BackColor = AppServices.Forms.Form_Glowna.NUD_HNetto_m.BackColor
-            AppServices.Forms.Form_Glowna.fokusaIZm = False
-            AppServices.Forms.Form_Glowna.NUD_Sz_m.Refresh()
+            My.Forms.Form_Glowna.NUD_Sz_m.BackColor = My.Forms.Form_Glowna.NUD_HNetto_m.BackColor
+            My.Forms.Form_Glowna.fokusaIZm = False
+            My.Forms.Form_Glowna.NUD_Sz_m.Refresh()
         End If
     End Sub
 
@@ -98,8 +97,8 @@ Partial Public Class Form_PasekWykonaj
 
         ' Or does not short-circuit, so both sides are always evaluated. Both sides only read
         ' control state.
-        If AppServices.Forms.Form_Glowna.NUD_Sg_m.Focused = True Or
-        (AppServices.Forms.Form_Glowna.ChB_SpadyRowne_m.Checked = True And AppServices.Forms.Form_Glowna.NUD_Sz_m.Focused = True) Then
+        If My.Forms.Form_Glowna.NUD_Sg_m.Focused = True Or
+        (My.Forms.Form_Glowna.ChB_SpadyRowne_m.Checked = True And My.Forms.Form_Glowna.NUD_Sz_m.Focused = True) Then
             Dim Rectangle As Rectangle = Nothing
             Dim Podzial() As String = opis_ramka_txt.Split(":")
 
@@ -123,9 +122,9 @@ Partial Public Class Form_PasekWykonaj
                 ImpositionState.SourcePage.Elements.Add(Rectangle)
             End If
         Else
-            AppServices.Forms.Form_Glowna.NUD_Sg_m.BackColor = AppServices.Forms.Form_Glowna.NUD_HNetto_m.BackColor
-            AppServices.Forms.Form_Glowna.fokusaIGm = False
-            AppServices.Forms.Form_Glowna.NUD_Sg_m.Refresh()
+            My.Forms.Form_Glowna.NUD_Sg_m.BackColor = My.Forms.Form_Glowna.NUD_HNetto_m.BackColor
+            My.Forms.Form_Glowna.fokusaIGm = False
+            My.Forms.Form_Glowna.NUD_Sg_m.Refresh()
         End If
     End Sub
 
@@ -134,7 +133,7 @@ Partial Public Class Form_PasekWykonaj
     ''' rule as the top strip, so equal bleeds also preview the bottom.
     ''' </summary>
     Public Sub NarysujSymulacjeSpadDolnyM(ByVal strona_arkusza As Integer, ByVal kolumna As Integer, ByVal wiersz As Integer, ByVal opis_ramka_txt As String, ByVal opis_ramka_Angle As Integer, ByVal opis_ramka_X As Single, ByVal opis_ramka_Y As Single, ByVal opis_ramka_Width As Single, ByVal opis_ramka_Height As Single, ByVal rH As Single, ByVal rV As Single, ByVal sD As Single)
-        If AppServices.Forms.Form_Glowna.NUD_Sd_m.Focused = True Or (AppServices.Forms.Form_Glowna.ChB_SpadyRowne_m.Checked = True And AppServices.Forms.Form_Glowna.NUD_Sz_m.Focused = True) Then
+        If My.Forms.Form_Glowna.NUD_Sd_m.Focused = True Or (My.Forms.Form_Glowna.ChB_SpadyRowne_m.Checked = True And My.Forms.Form_Glowna.NUD_Sz_m.Focused = True) Then
             Dim Rectangle As Rectangle = Nothing
             Dim Podzial() As String = opis_ramka_txt.Split(":")
 
@@ -159,9 +158,9 @@ Partial Public Class Form_PasekWykonaj
                 ImpositionState.SourcePage.Elements.Add(Rectangle)
             End If
         Else
-            AppServices.Forms.Form_Glowna.NUD_Sd_m.BackColor = AppServices.Forms.Form_Glowna.NUD_HNetto_m.BackColor
-            AppServices.Forms.Form_Glowna.fokusaIDm = False
-            AppServices.Forms.Form_Glowna.NUD_Sd_m.Refresh()
+            My.Forms.Form_Glowna.NUD_Sd_m.BackColor = My.Forms.Form_Glowna.NUD_HNetto_m.BackColor
+            My.Forms.Form_Glowna.fokusaIDm = False
+            My.Forms.Form_Glowna.NUD_Sd_m.Refresh()
         End If
     End Sub
 
@@ -170,7 +169,7 @@ Partial Public Class Form_PasekWykonaj
     ''' is not used, since every side gets the same width.
     ''' </summary>
     Public Sub NarysujSymulacjeSpadK(ByVal strona_arkusza As Integer, ByVal kolumna As Integer, ByVal wiersz As Integer, ByVal opis_ramka_txt As String, ByVal opis_ramka_Angle As Integer, ByVal opis_ramka_X As Single, ByVal opis_ramka_Y As Single, ByVal opis_ramka_Width As Single, ByVal opis_ramka_Height As Single, ByVal rH As Single, ByVal rV As Single, ByVal sL As Single)
-        If AppServices.Forms.Form_Glowna.NUD_Sl_i.Focused = True Then
+        If My.Forms.Form_Glowna.NUD_Sl_i.Focused = True Then
             Dim Rectangle As Rectangle
 
             ' The first strip is the origin side along the width. The second is the opposite side,
@@ -201,21 +200,21 @@ Partial Public Class Form_PasekWykonaj
             ImpositionState.SourcePage.Elements.Add(Rectangle)
 
         Else
-            AppServices.Forms.Form_Glowna.NUD_Sl_i.BackColor = AppServices.Forms.Form_Glowna.NUD_HNetto_i.BackColor
-            AppServices.Forms.Form_Glowna.fokusaIL = False
-            AppServices.Forms.Form_Glowna.NUD_Sl_i.Refresh()
+            My.Forms.Form_Glowna.NUD_Sl_i.BackColor = My.Forms.Form_Glowna.NUD_HNetto_i.BackColor
+            My.Forms.Form_Glowna.fokusaIL = False
+            My.Forms.Form_Glowna.NUD_Sl_i.Refresh()
 
-            AppServices.Forms.Form_Glowna.NUD_Sp_i.BackColor = AppServices.Forms.Form_Glowna.NUD_HNetto_i.BackColor
-            AppServices.Forms.Form_Glowna.fokusaIP = False
-            AppServices.Forms.Form_Glowna.NUD_Sp_i.Refresh()
+            My.Forms.Form_Glowna.NUD_Sp_i.BackColor = My.Forms.Form_Glowna.NUD_HNetto_i.BackColor
+            My.Forms.Form_Glowna.fokusaIP = False
+            My.Forms.Form_Glowna.NUD_Sp_i.Refresh()
 
-            AppServices.Forms.Form_Glowna.NUD_Sg_i.BackColor = AppServices.Forms.Form_Glowna.NUD_HNetto_i.BackColor
-            AppServices.Forms.Form_Glowna.fokusaIG = False
-            AppServices.Forms.Form_Glowna.NUD_Sg_i.Refresh()
+            My.Forms.Form_Glowna.NUD_Sg_i.BackColor = My.Forms.Form_Glowna.NUD_HNetto_i.BackColor
+            My.Forms.Form_Glowna.fokusaIG = False
+            My.Forms.Form_Glowna.NUD_Sg_i.Refresh()
 
-            AppServices.Forms.Form_Glowna.NUD_Sd_i.BackColor = AppServices.Forms.Form_Glowna.NUD_HNetto_i.BackColor
-            AppServices.Forms.Form_Glowna.fokusaID = False
-            AppServices.Forms.Form_Glowna.NUD_Sd_i.Refresh()
+            My.Forms.Form_Glowna.NUD_Sd_i.BackColor = My.Forms.Form_Glowna.NUD_HNetto_i.BackColor
+            My.Forms.Form_Glowna.fokusaID = False
+            My.Forms.Form_Glowna.NUD_Sd_i.Refresh()
         End If
 
     End Sub

@@ -67,7 +67,7 @@ Partial Public Class Form_PasekWykonaj
                     Wielokartka = 0
                 End If
 
-                If Ui.AppServices.Forms.Form_Glowna.BI_4Powielone.Checked Or Ui.AppServices.Forms.Form_Glowna.BI_KartkiPowieloneK.Checked Or Ui.AppServices.Forms.Form_Glowna.BI_StronyPowielone.Checked Or Ui.AppServices.Forms.Form_Glowna.BI_KlejonaANA.Checked Or Ui.AppServices.Forms.Form_Glowna.BI_ZeszytowaANA.Checked Then
+                If My.Forms.Form_Glowna.BI_4Powielone.Checked Or My.Forms.Form_Glowna.BI_KartkiPowieloneK.Checked Or My.Forms.Form_Glowna.BI_StronyPowielone.Checked Or My.Forms.Form_Glowna.BI_KlejonaANA.Checked Or My.Forms.Form_Glowna.BI_ZeszytowaANA.Checked Then
                     Wielokartka = 0
                 End If
             Else
@@ -89,12 +89,12 @@ Partial Public Class Form_PasekWykonaj
                 ImpositionState.GuideOffsetA = ImpositionState.ScaleGrid(elementyH, 0)
 
                 If SettingsExporter.IsPreviewMode = False Then
-                    ImpositionState.GuideOffsetG = ImpositionState.GuideOffsetA + CType(Ui.AppServices.Forms.Form_Glowna.NUD_Sl_i.Value, Single) + CType(Ui.AppServices.Forms.Form_Glowna.NUD_Sp_i.Value, Single) + ImpositionState.CellWidthGrid(elementyH, 0)
+                    ImpositionState.GuideOffsetG = ImpositionState.GuideOffsetA + CType(My.Forms.Form_Glowna.NUD_Sl_i.Value, Single) + CType(My.Forms.Form_Glowna.NUD_Sp_i.Value, Single) + ImpositionState.CellWidthGrid(elementyH, 0)
                 End If
                 ' In preview the bleed pairs trade axes: widths take Sd + Sg here, heights take Sl
                 ' + Sp below.
                 If SettingsExporter.IsPreviewMode = True Then
-                    ImpositionState.GuideOffsetG = ImpositionState.GuideOffsetA + CType(Ui.AppServices.Forms.Form_Glowna.NUD_Sd_i.Value, Single) + CType(Ui.AppServices.Forms.Form_Glowna.NUD_Sg_i.Value, Single) + ImpositionState.CellWidthGrid(elementyH, 0)
+                    ImpositionState.GuideOffsetG = ImpositionState.GuideOffsetA + CType(My.Forms.Form_Glowna.NUD_Sd_i.Value, Single) + CType(My.Forms.Form_Glowna.NUD_Sg_i.Value, Single) + ImpositionState.CellWidthGrid(elementyH, 0)
                 End If
                 szer += ImpositionState.GuideOffsetG
             Next elementyH
@@ -105,10 +105,10 @@ Partial Public Class Form_PasekWykonaj
                 ImpositionState.GuideOffsetB = ImpositionState.OffsetGrid(elementyV, 0)
 
                 If SettingsExporter.IsPreviewMode = False Then
-                    ImpositionState.GuideOffsetH = ImpositionState.GuideOffsetB + CType(Ui.AppServices.Forms.Form_Glowna.NUD_Sd_i.Value, Single) + CType(Ui.AppServices.Forms.Form_Glowna.NUD_Sg_i.Value, Single) + ImpositionState.CellHeightGrid(elementyV, 0)
+                    ImpositionState.GuideOffsetH = ImpositionState.GuideOffsetB + CType(My.Forms.Form_Glowna.NUD_Sd_i.Value, Single) + CType(My.Forms.Form_Glowna.NUD_Sg_i.Value, Single) + ImpositionState.CellHeightGrid(elementyV, 0)
                 End If
                 If SettingsExporter.IsPreviewMode = True Then
-                    ImpositionState.GuideOffsetH = ImpositionState.GuideOffsetB + CType(Ui.AppServices.Forms.Form_Glowna.NUD_Sl_i.Value, Single) + CType(Ui.AppServices.Forms.Form_Glowna.NUD_Sp_i.Value, Single) + ImpositionState.CellHeightGrid(elementyV, 0)
+                    ImpositionState.GuideOffsetH = ImpositionState.GuideOffsetB + CType(My.Forms.Form_Glowna.NUD_Sl_i.Value, Single) + CType(My.Forms.Form_Glowna.NUD_Sp_i.Value, Single) + ImpositionState.CellHeightGrid(elementyV, 0)
                 End If
                 wys += ImpositionState.GuideOffsetH
             Next elementyV

@@ -264,7 +264,7 @@ Partial Public Class Form_PasekWykonaj
         For i As Integer = 0 To licznik_niepelnych_F_po_rozcięciu_D2P_aktualnykomplet - 1
             ' InStr returns 0 when the text is absent, and CompareMethod.Text makes the match
             ' case-insensitive. Any position, not just the start of the cell, counts as a hit.
-            If InStr(CStr(Ui.AppServices.Forms.Form_Glowna.DataGridView_Skladka_M(StringTable.StringTable.LookupString(39390), i).Value), My.Resources.ResourceStrings.LocalizedTextAN, CompareMethod.Text) <> 0 Then
+            If InStr(CStr(My.Forms.Form_Glowna.DataGridView_Skladka_M(StringTable.StringTable.LookupString(39390), i).Value), My.Resources.ResourceStrings.LocalizedTextAN, CompareMethod.Text) <> 0 Then
                 licznik += 1
             End If
         Next
@@ -281,7 +281,7 @@ Partial Public Class Form_PasekWykonaj
         Dim strony As Integer = 0
         ' Only the two full-duplex modes add side 1 to the scan. In every other mode only side 0
         ' is searched.
-        If Ui.AppServices.Forms.Form_Glowna.ButtonX_DwustronnyPelnyB.Checked Or Ui.AppServices.Forms.Form_Glowna.ButtonX_DwustronnyPelnyC.Checked Then
+        If My.Forms.Form_Glowna.ButtonX_DwustronnyPelnyB.Checked Or My.Forms.Form_Glowna.ButtonX_DwustronnyPelnyC.Checked Then
             strony = 1
         End If
         strona = ""
@@ -290,12 +290,12 @@ Partial Public Class Form_PasekWykonaj
         For k = 0 To strony
             ' Columns form the outer loop, so every row of column 1 is checked before column 2.
             ' For example, slot (1,3) is found before slot (2,1).
-            For kolumna = 1 To CInt(Ui.AppServices.Forms.Form_Glowna.NUD_UzytkiKolumny.Value)
-                For wiersz = 1 To CInt(Ui.AppServices.Forms.Form_Glowna.NUD_UzytkiWiersze.Value)
+            For kolumna = 1 To CInt(My.Forms.Form_Glowna.NUD_UzytkiKolumny.Value)
+                For wiersz = 1 To CInt(My.Forms.Form_Glowna.NUD_UzytkiWiersze.Value)
                     ' A nonzero grid value marks an occupied slot and holds a 1-based row of
                     ' DGW_ListaPlikowI. For example, a value of 3 reads list row 2.
                     If App.Geometry.ImpositionState.FoldMarkFlagGrid(kolumna, wiersz, ar, k) <> 0 Then
-                        strona = CStr(Ui.AppServices.Forms.Form_Glowna.DGW_ListaPlikowI(6, App.Geometry.ImpositionState.FoldMarkFlagGrid(kolumna, wiersz, ar, k) - 1).Value)
+                        strona = CStr(My.Forms.Form_Glowna.DGW_ListaPlikowI(6, App.Geometry.ImpositionState.FoldMarkFlagGrid(kolumna, wiersz, ar, k) - 1).Value)
                         Return strona
                     End If
                 Next

@@ -1,6 +1,5 @@
 Imports SettingsExport
 Imports App.Geometry
-Imports Ui
 Namespace Prinera
 Public Class Form_RozmiescWstepnie
 
@@ -24,8 +23,8 @@ Public Class Form_RozmiescWstepnie
         ' before any rows exist. This flag holds calculation back until Shown has filled the grid.
         If start_initialised Then
             Dim W As Integer
-            Dim bruttoH As Single = AppServices.Forms.Form_Glowna.NUD_HNetto_i.Value + AppServices.Forms.Form_Glowna.NUD_Sl_i.Value + AppServices.Forms.Form_Glowna.NUD_Sp_i.Value
-            Dim bruttoV As Single = AppServices.Forms.Form_Glowna.NUD_VNetto_i.Value + AppServices.Forms.Form_Glowna.NUD_Sg_i.Value + AppServices.Forms.Form_Glowna.NUD_Sd_i.Value
+            Dim bruttoH As Single = My.Forms.Form_Glowna.NUD_HNetto_i.Value + My.Forms.Form_Glowna.NUD_Sl_i.Value + My.Forms.Form_Glowna.NUD_Sp_i.Value
+            Dim bruttoV As Single = My.Forms.Form_Glowna.NUD_VNetto_i.Value + My.Forms.Form_Glowna.NUD_Sg_i.Value + My.Forms.Form_Glowna.NUD_Sd_i.Value
             Dim n As Integer
             ' Rows.Count is always even because Shown doubles it. The first half holds the
             ' landscape rows and the second half the rotated copies of the same sheets.
@@ -169,22 +168,22 @@ Public Class Form_RozmiescWstepnie
         GripInput.Enabled = Not IgnoreSwitch.Value
     End Sub
     Private Sub Form_RozmiescWstepnie_Shown(sender As Object, e As EventArgs) Handles Me.Shown
-        DataGridView_RozmiescWstepnie.RowCount = AppServices.Forms.Form_Opcje.DGWX_RozmiaryPapierow.RowCount
+        DataGridView_RozmiescWstepnie.RowCount = My.Forms.Form_Opcje.DGWX_RozmiaryPapierow.RowCount
         Dim W As Integer
-        For W = 0 To AppServices.Forms.Form_Opcje.DGWX_RozmiaryPapierow.RowCount - 1
-            DataGridView_RozmiescWstepnie.Item("Nazwa", W).Value = AppServices.Forms.Form_Opcje.DGWX_RozmiaryPapierow.Item("Nazwa", W).Value & " " & AppServices.Forms.Form_Opcje.DGWX_RozmiaryPapierow.Item("Szerokosc", W).Value & "x" & AppServices.Forms.Form_Opcje.DGWX_RozmiaryPapierow.Item("Wysokosc", W).Value & StringTable.StringTable.LookupString(111298)
-            DataGridView_RozmiescWstepnie.Item("Szerokosc", W).Value = AppServices.Forms.Form_Opcje.DGWX_RozmiaryPapierow.Item("Szerokosc", W).Value
-            DataGridView_RozmiescWstepnie.Item("Wysokosc", W).Value = AppServices.Forms.Form_Opcje.DGWX_RozmiaryPapierow.Item("Wysokosc", W).Value
+        For W = 0 To My.Forms.Form_Opcje.DGWX_RozmiaryPapierow.RowCount - 1
+            DataGridView_RozmiescWstepnie.Item("Nazwa", W).Value = My.Forms.Form_Opcje.DGWX_RozmiaryPapierow.Item("Nazwa", W).Value & " " & My.Forms.Form_Opcje.DGWX_RozmiaryPapierow.Item("Szerokosc", W).Value & "x" & My.Forms.Form_Opcje.DGWX_RozmiaryPapierow.Item("Wysokosc", W).Value & StringTable.StringTable.LookupString(111298)
+            DataGridView_RozmiescWstepnie.Item("Szerokosc", W).Value = My.Forms.Form_Opcje.DGWX_RozmiaryPapierow.Item("Szerokosc", W).Value
+            DataGridView_RozmiescWstepnie.Item("Wysokosc", W).Value = My.Forms.Form_Opcje.DGWX_RozmiaryPapierow.Item("Wysokosc", W).Value
             DataGridView_RozmiescWstepnie.Item("Orientacja", W).Value = "poziomo"
         Next
         ' Doubling keeps the first half's values and adds empty rows, which the next loop fills as
         ' rotated entries.
         DataGridView_RozmiescWstepnie.RowCount = DataGridView_RozmiescWstepnie.RowCount * 2
-        For W = 0 To AppServices.Forms.Form_Opcje.DGWX_RozmiaryPapierow.RowCount - 1
+        For W = 0 To My.Forms.Form_Opcje.DGWX_RozmiaryPapierow.RowCount - 1
             Dim r As Integer = CInt(DataGridView_RozmiescWstepnie.RowCount / 2 + W)
-            DataGridView_RozmiescWstepnie.Item("Nazwa", r).Value = AppServices.Forms.Form_Opcje.DGWX_RozmiaryPapierow.Item("Nazwa", W).Value & " " & AppServices.Forms.Form_Opcje.DGWX_RozmiaryPapierow.Item("Szerokosc", W).Value & "x" & AppServices.Forms.Form_Opcje.DGWX_RozmiaryPapierow.Item("Wysokosc", W).Value & StringTable.StringTable.LookupString(111298)
-            DataGridView_RozmiescWstepnie.Item("Szerokosc", r).Value = AppServices.Forms.Form_Opcje.DGWX_RozmiaryPapierow.Item("Szerokosc", W).Value
-            DataGridView_RozmiescWstepnie.Item("Wysokosc", r).Value = AppServices.Forms.Form_Opcje.DGWX_RozmiaryPapierow.Item("Wysokosc", W).Value
+            DataGridView_RozmiescWstepnie.Item("Nazwa", r).Value = My.Forms.Form_Opcje.DGWX_RozmiaryPapierow.Item("Nazwa", W).Value & " " & My.Forms.Form_Opcje.DGWX_RozmiaryPapierow.Item("Szerokosc", W).Value & "x" & My.Forms.Form_Opcje.DGWX_RozmiaryPapierow.Item("Wysokosc", W).Value & StringTable.StringTable.LookupString(111298)
+            DataGridView_RozmiescWstepnie.Item("Szerokosc", r).Value = My.Forms.Form_Opcje.DGWX_RozmiaryPapierow.Item("Szerokosc", W).Value
+            DataGridView_RozmiescWstepnie.Item("Wysokosc", r).Value = My.Forms.Form_Opcje.DGWX_RozmiaryPapierow.Item("Wysokosc", W).Value
             DataGridView_RozmiescWstepnie.Item("Orientacja", r).Value = "pionowo"
             DataGridView_RozmiescWstepnie.Item("Nazwa", r).Style.BackColor = Color.LightGray
             DataGridView_RozmiescWstepnie.Item("Szerokosc", r).Style.BackColor = Color.LightGray
@@ -213,7 +212,7 @@ Public Class Form_RozmiescWstepnie
             SettingsExporter.ShowMessageDialog(My.Resources.ResourceStrings.txtKolumnyWiersze_not_0, My.Resources.ResourceStrings.txtOstrzezenie, StringTable.StringTable.LookupString(40466), "", "", "!"c, False)
         ElseIf DataGridView_RozmiescWstepnie.Item(6, row_nr_temp).Value > 0 And DataGridView_RozmiescWstepnie.Item(7, row_nr_temp).Value > 0 Then
             Dim x As Integer
-            x = Convert.ToInt32(AppServices.Forms.Form_Glowna.NUD_UzytkiKolumny.Value)
+            x = Convert.ToInt32(My.Forms.Form_Glowna.NUD_UzytkiKolumny.Value)
             ImpositionState.OutputPageCount = 1
             ' This clears the per-column guides and locks for the column count still in the main
             ' window. It must run before that count is overwritten below.
@@ -225,7 +224,7 @@ Public Class Form_RozmiescWstepnie
                 ImpositionState.OutputPageCount += 1
             Loop
             Dim y As Integer
-            y = Convert.ToInt32(AppServices.Forms.Form_Glowna.NUD_UzytkiWiersze.Value)
+            y = Convert.ToInt32(My.Forms.Form_Glowna.NUD_UzytkiWiersze.Value)
             ImpositionState.OutputPageCount = 1
             ' The per-row guides and locks are cleared the same way, using the old row count.
             Do While ImpositionState.OutputPageCount <= y
@@ -238,19 +237,19 @@ Public Class Form_RozmiescWstepnie
             ' These strings must match the orientation values written in Shown, or neither branch
             ' applies and the dialog closes without a result.
             If DataGridView_RozmiescWstepnie.Item(5, row_nr_temp).Value = "poziomo" Then
-                AppServices.Forms.Form_Glowna.Btn_Obrot_Uzytka90.Checked = False
-                AppServices.Forms.Form_Glowna.NUD_UzytkiKolumny.Value = DataGridView_RozmiescWstepnie.Item(6, row_nr_temp).Value
-                AppServices.Forms.Form_Glowna.NUD_UzytkiWiersze.Value = DataGridView_RozmiescWstepnie.Item(7, row_nr_temp).Value
+                My.Forms.Form_Glowna.Btn_Obrot_Uzytka90.Checked = False
+                My.Forms.Form_Glowna.NUD_UzytkiKolumny.Value = DataGridView_RozmiescWstepnie.Item(6, row_nr_temp).Value
+                My.Forms.Form_Glowna.NUD_UzytkiWiersze.Value = DataGridView_RozmiescWstepnie.Item(7, row_nr_temp).Value
                 Me.DialogResult = DialogResult.OK
             End If
             If DataGridView_RozmiescWstepnie.Item(5, row_nr_temp).Value = "pionowo" Then
-                AppServices.Forms.Form_Glowna.Btn_Obrot_Uzytka90.Checked = True
-                AppServices.Forms.Form_Glowna.NUD_UzytkiKolumny.Value = DataGridView_RozmiescWstepnie.Item(6, row_nr_temp).Value
-                AppServices.Forms.Form_Glowna.NUD_UzytkiWiersze.Value = DataGridView_RozmiescWstepnie.Item(7, row_nr_temp).Value
+                My.Forms.Form_Glowna.Btn_Obrot_Uzytka90.Checked = True
+                My.Forms.Form_Glowna.NUD_UzytkiKolumny.Value = DataGridView_RozmiescWstepnie.Item(6, row_nr_temp).Value
+                My.Forms.Form_Glowna.NUD_UzytkiWiersze.Value = DataGridView_RozmiescWstepnie.Item(7, row_nr_temp).Value
                 Me.DialogResult = DialogResult.OK
             End If
             ' Recalculates the main window's summary once the new rotation and counts are set.
-            AppServices.Forms.Form_Glowna.Podsumuj_skladke_I()
+            My.Forms.Form_Glowna.Podsumuj_skladke_I()
             Me.Close()
         End If
     End Sub

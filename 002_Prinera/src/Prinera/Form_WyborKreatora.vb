@@ -64,7 +64,7 @@ Public Class Form_WyborKreatora
 
         ' This call receives the series stored just above, so the FormatSeries assignments must
         ' stay before it.
-        Ui.AppServices.Forms.Form_PapieryWyjscioweKreator.
+        My.Forms.Form_PapieryWyjscioweKreator.
             WyliczSzereg(SheetData.FormatSeries)
 
         ' Which tables are built depends only on FormatIndex, so B1 runs InicjacjaTabelA1 just as
@@ -142,23 +142,23 @@ Public Class Form_WyborKreatora
 
         ' ButtonX1_Click builds the same six label texts. A change to this format has to be made
         ' there as well. Example: values 210 and 297 give "210 x 297 mm".
-        Lbl_Wyjsciowy_A1.Text = Ui.AppServices.Forms.Form_PapieryWyjscioweKreator.PaperA1Width &
-                                " x " & Ui.AppServices.Forms.Form_PapieryWyjscioweKreator.PaperA1Height & " mm"
+        Lbl_Wyjsciowy_A1.Text = My.Forms.Form_PapieryWyjscioweKreator.PaperA1Width &
+                                " x " & My.Forms.Form_PapieryWyjscioweKreator.PaperA1Height & " mm"
 
-        Lbl_Wyjsciowy_A2.Text = Ui.AppServices.Forms.Form_PapieryWyjscioweKreator.PaperA2Width &
-                                " x " & Ui.AppServices.Forms.Form_PapieryWyjscioweKreator.PaperA2Height & " mm"
+        Lbl_Wyjsciowy_A2.Text = My.Forms.Form_PapieryWyjscioweKreator.PaperA2Width &
+                                " x " & My.Forms.Form_PapieryWyjscioweKreator.PaperA2Height & " mm"
 
-        Lbl_Wyjsciowy_A3.Text = Ui.AppServices.Forms.Form_PapieryWyjscioweKreator.PaperA3Width &
-                                " x " & Ui.AppServices.Forms.Form_PapieryWyjscioweKreator.PaperA3Height & " mm"
+        Lbl_Wyjsciowy_A3.Text = My.Forms.Form_PapieryWyjscioweKreator.PaperA3Width &
+                                " x " & My.Forms.Form_PapieryWyjscioweKreator.PaperA3Height & " mm"
 
-        Lbl_Wyjsciowy_B1.Text = Ui.AppServices.Forms.Form_PapieryWyjscioweKreator.PaperB1Width &
-                                " x " & Ui.AppServices.Forms.Form_PapieryWyjscioweKreator.PaperB1Height & " mm"
+        Lbl_Wyjsciowy_B1.Text = My.Forms.Form_PapieryWyjscioweKreator.PaperB1Width &
+                                " x " & My.Forms.Form_PapieryWyjscioweKreator.PaperB1Height & " mm"
 
-        Lbl_Wyjsciowy_B2.Text = Ui.AppServices.Forms.Form_PapieryWyjscioweKreator.PaperB2Width &
-                                " x " & Ui.AppServices.Forms.Form_PapieryWyjscioweKreator.PaperB2Height & " mm"
+        Lbl_Wyjsciowy_B2.Text = My.Forms.Form_PapieryWyjscioweKreator.PaperB2Width &
+                                " x " & My.Forms.Form_PapieryWyjscioweKreator.PaperB2Height & " mm"
 
-        Lbl_Wyjsciowy_B3.Text = Ui.AppServices.Forms.Form_PapieryWyjscioweKreator.PaperB3Width &
-                                " x " & Ui.AppServices.Forms.Form_PapieryWyjscioweKreator.PaperB3Height & " mm"
+        Lbl_Wyjsciowy_B3.Text = My.Forms.Form_PapieryWyjscioweKreator.PaperB3Width &
+                                " x " & My.Forms.Form_PapieryWyjscioweKreator.PaperB3Height & " mm"
 
 
     End Sub
@@ -330,32 +330,32 @@ Public Class Form_WyborKreatora
     Private Sub ButtonX1_Click(sender As Object, e As EventArgs) Handles ButtonX1.Click
 
 
-        Ui.AppServices.Forms.Form_PapieryWyjscioweKreator.ShowDialog()
+        My.Forms.Form_PapieryWyjscioweKreator.ShowDialog()
 
-        If (Ui.AppServices.Forms.Form_PapieryWyjscioweKreator.DialogResult = Windows.Forms.DialogResult.OK) Then
+        If (My.Forms.Form_PapieryWyjscioweKreator.DialogResult = Windows.Forms.DialogResult.OK) Then
 
 
             ' This persists the edited formats. The labels below read the kpa fields of the editor
             ' form itself, not the exported settings.
             SettingsExport.SettingsExporter.ExportSettings()
 
-            Lbl_Wyjsciowy_A1.Text = Ui.AppServices.Forms.Form_PapieryWyjscioweKreator.PaperA1Width &
-                                    " x " & Ui.AppServices.Forms.Form_PapieryWyjscioweKreator.PaperA1Height & " mm"
+            Lbl_Wyjsciowy_A1.Text = My.Forms.Form_PapieryWyjscioweKreator.PaperA1Width &
+                                    " x " & My.Forms.Form_PapieryWyjscioweKreator.PaperA1Height & " mm"
 
-            Lbl_Wyjsciowy_A2.Text = Ui.AppServices.Forms.Form_PapieryWyjscioweKreator.PaperA2Width &
-                                    " x " & Ui.AppServices.Forms.Form_PapieryWyjscioweKreator.PaperA2Height & " mm"
+            Lbl_Wyjsciowy_A2.Text = My.Forms.Form_PapieryWyjscioweKreator.PaperA2Width &
+                                    " x " & My.Forms.Form_PapieryWyjscioweKreator.PaperA2Height & " mm"
 
-            Lbl_Wyjsciowy_A3.Text = Ui.AppServices.Forms.Form_PapieryWyjscioweKreator.PaperA3Width &
-                                    " x " & Ui.AppServices.Forms.Form_PapieryWyjscioweKreator.PaperA3Height & " mm"
+            Lbl_Wyjsciowy_A3.Text = My.Forms.Form_PapieryWyjscioweKreator.PaperA3Width &
+                                    " x " & My.Forms.Form_PapieryWyjscioweKreator.PaperA3Height & " mm"
 
-            Lbl_Wyjsciowy_B1.Text = Ui.AppServices.Forms.Form_PapieryWyjscioweKreator.PaperB1Width &
-                                    " x " & Ui.AppServices.Forms.Form_PapieryWyjscioweKreator.PaperB1Height & " mm"
+            Lbl_Wyjsciowy_B1.Text = My.Forms.Form_PapieryWyjscioweKreator.PaperB1Width &
+                                    " x " & My.Forms.Form_PapieryWyjscioweKreator.PaperB1Height & " mm"
 
-            Lbl_Wyjsciowy_B2.Text = Ui.AppServices.Forms.Form_PapieryWyjscioweKreator.PaperB2Width &
-                                    " x " & Ui.AppServices.Forms.Form_PapieryWyjscioweKreator.PaperB2Height & " mm"
+            Lbl_Wyjsciowy_B2.Text = My.Forms.Form_PapieryWyjscioweKreator.PaperB2Width &
+                                    " x " & My.Forms.Form_PapieryWyjscioweKreator.PaperB2Height & " mm"
 
-            Lbl_Wyjsciowy_B3.Text = Ui.AppServices.Forms.Form_PapieryWyjscioweKreator.PaperB3Width &
-                                    " x " & Ui.AppServices.Forms.Form_PapieryWyjscioweKreator.PaperB3Height & " mm"
+            Lbl_Wyjsciowy_B3.Text = My.Forms.Form_PapieryWyjscioweKreator.PaperB3Width &
+                                    " x " & My.Forms.Form_PapieryWyjscioweKreator.PaperB3Height & " mm"
 
             Me.Refresh()
         End If

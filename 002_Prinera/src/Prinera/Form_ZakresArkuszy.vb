@@ -1,7 +1,6 @@
 Imports SettingsExport
 Imports App.Geometry
 Imports KeyHandling
-Imports Ui
 
 Namespace Prinera
 Public Class Form_ZakresArkuszy
@@ -14,10 +13,10 @@ Public Class Form_ZakresArkuszy
         If SettingsExporter.ActiveSourceTab = "M" Then
             ' On "M" the items are the columns of DGW_Arkusze; on "D" they are the rows of
             ' DataGridView_Skladka_M. Any other tab leaves the count at 0.
-            liczba_rekordow = AppServices.Forms.Form_Glowna.DGW_Arkusze.ColumnCount
+            liczba_rekordow = My.Forms.Form_Glowna.DGW_Arkusze.ColumnCount
         End If
         If SettingsExporter.ActiveSourceTab = "D" Then
-            liczba_rekordow = AppServices.Forms.Form_Glowna.DataGridView_Skladka_M.Rows.Count
+            liczba_rekordow = My.Forms.Form_Glowna.DataGridView_Skladka_M.Rows.Count
         End If
 
 
@@ -43,7 +42,7 @@ Public Class Form_ZakresArkuszy
         If SettingsExporter.ActiveSourceTab = "D" Then
             ' CurrentCellAddress.Y is zero-based, so adding 1 gives the 1-based row number. With
             ' no current cell it is -1, which gives 0.
-            TextBox_Zakres.Text = AppServices.Forms.Form_Glowna.DataGridView_Skladka_M.CurrentCellAddress.Y + 1
+            TextBox_Zakres.Text = My.Forms.Form_Glowna.DataGridView_Skladka_M.CurrentCellAddress.Y + 1
         End If
 
         ReDim SettingsExporter.PageSelectionFlags(0)
@@ -86,7 +85,7 @@ Public Class Form_ZakresArkuszy
                 If SettingsExporter.ParsePageRange(TextBox_Zakres.Text, SettingsExporter.PageSelectionFlags, liczba_rekordow) Then
                     ' This runs with the new flags already filled in, before the count checks
                     ' below.
-                    AppServices.Forms.Form_Glowna.ObliczIloscGenerowanychPlikow(True)
+                    My.Forms.Form_Glowna.ObliczIloscGenerowanychPlikow(True)
                     Dim Czy_zajete As Boolean = True
                     If SettingsExporter.ActiveSourceTab = "M" Then
                         ' In gripper single mode the emptiness test reads Global_PDF_Skladka;

@@ -56,14 +56,14 @@ Public Class LicenseSelectFormEDU
         ' The wait cursor covers only the entitlement read below.
         Cursor = Cursors.WaitCursor
 
-        Ui.AppServices.AppInfo.ActivateFloatingLicense(serverAddressText.Text, CInt(serverPortUpDown.Value))
+        My.Application.ActivateFloatingLicense(serverAddressText.Text, CInt(serverPortUpDown.Value))
 
         Cursor = Cursors.Default
 
     End Sub
 
     Private Sub formCancelButton_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
-        Ui.AppServices.Forms.Form_Glowna.UpdateLicense()
+        My.Forms.Form_Glowna.UpdateLicense()
         Me.Close()
     End Sub
 
@@ -72,7 +72,7 @@ Public Class LicenseSelectFormEDU
     End Sub
 
     Private Sub ButtonX1_Click(sender As Object, e As EventArgs) Handles ButtonX1.Click
-        Ui.AppServices.Forms.Form_Glowna.UpdateLicense()
+        My.Forms.Form_Glowna.UpdateLicense()
         Me.Close()
     End Sub
 End Class

@@ -30,18 +30,18 @@ Public Class Znaczniki_BrutPas
         App.Geometry.ImpositionState.IsSplitPages = False
         ' Only OK and save-as-default set the flag, so Cancel and the title-bar close still redraw
         ' the main preview.
-        If AnulujLadowanieStrony = False Then Ui.AppServices.Forms.Form_Glowna.Rysuj_ctp(False)
+        If AnulujLadowanieStrony = False Then My.Forms.Form_Glowna.Rysuj_ctp(False)
     End Sub
 
     Private Sub Forma_Load(sender As Object, e As EventArgs) Handles Me.Load
         SettingsExport.SettingsExporter.ApplyColorScheme(Me)
         SettingsExport.SettingsExporter.LoadBrutPasMarks(SettingsExport.SettingsExporter.BasePath & "Znaczniki_BrutPas.json", True)
-        Ui.AppServices.Forms.Form_Glowna.ButtonX_ZnacznikiPasery2.Checked = sb_PASERY2.Value
+        My.Forms.Form_Glowna.ButtonX_ZnacznikiPasery2.Checked = sb_PASERY2.Value
         ' Colour and offset controls stay disabled while the marks are off.
         tlp12.Enabled = sb_PASERY2.Value
         ' Right edge sits 68 px inside the main form's, vertically centred, e.g. X 100, width
         ' 1200, dialog 300 gives 932.
-        Me.Location = New Point((Ui.AppServices.Forms.Form_Glowna.Location.X + Ui.AppServices.Forms.Form_Glowna.Width) - Me.Width - 68, CInt((Ui.AppServices.Forms.Form_Glowna.Location.Y) + ((Ui.AppServices.Forms.Form_Glowna.Height - Me.Height) / 2)))
+        Me.Location = New Point((My.Forms.Form_Glowna.Location.X + My.Forms.Form_Glowna.Width) - Me.Width - 68, CInt((My.Forms.Form_Glowna.Location.Y) + ((My.Forms.Form_Glowna.Height - Me.Height) / 2)))
         ' Cleared on each load so an earlier OK cannot suppress the redraw after a later cancel.
         AnulujLadowanieStrony = False
         Me.btn_OK.Focus()
@@ -52,11 +52,11 @@ Public Class Znaczniki_BrutPas
     End Sub
 
     Private Sub sb_PASERY2_ValueChanged(sender As Object, e As EventArgs) Handles sb_PASERY2.ValueChanged
-        Ui.AppServices.Forms.Form_Glowna.ButtonX_ZnacznikiPasery2.Checked = sb_PASERY2.Value
+        My.Forms.Form_Glowna.ButtonX_ZnacznikiPasery2.Checked = sb_PASERY2.Value
         tlp12.Enabled = sb_PASERY2.Value
         Me.btn_OK.Focus()
         Me.Redraw()
-        Ui.AppServices.Forms.Form_Glowna.Rysuj_ctp(False)
+        My.Forms.Form_Glowna.Rysuj_ctp(False)
     End Sub
 
     Private Sub btn_ZapiszDomyslne_Click(sender As Object, e As EventArgs) Handles btn_ZapiszDomyslne.Click
@@ -79,8 +79,8 @@ Public Class Znaczniki_BrutPas
         App.Geometry.ImpositionState.SpotTint = zp2SpotTinta
 
 
-        Ui.AppServices.Forms.Form_Kolor.ShowDialog()
-        If Ui.AppServices.Forms.Form_Kolor.DialogResult = Windows.Forms.DialogResult.OK Then
+        My.Forms.Form_Kolor.ShowDialog()
+        If My.Forms.Form_Kolor.DialogResult = Windows.Forms.DialogResult.OK Then
 
             zp2C = App.Geometry.ImpositionState.GapHeight
             zp2M = App.Geometry.ImpositionState.RowGap
@@ -105,28 +105,28 @@ Public Class Znaczniki_BrutPas
                     SettingsExport.SettingsExporter.FontCache.Add(zp2SpotName, zp2C & "," & zp2M & "," & zp2Y & "," & zp2K)
                 End If
             End If
-            Ui.AppServices.Forms.Form_Glowna.Rysuj_ctp(False)
+            My.Forms.Form_Glowna.Rysuj_ctp(False)
         End If
     End Sub
 
     Private Sub V1_ValueChanged(sender As Object, e As EventArgs) Handles V1.ValueChanged
-        Ui.AppServices.Forms.Form_Glowna.Rysuj_ctp(False)
+        My.Forms.Form_Glowna.Rysuj_ctp(False)
     End Sub
 
     Private Sub V2_ValueChanged(sender As Object, e As EventArgs) Handles V2.ValueChanged
-        Ui.AppServices.Forms.Form_Glowna.Rysuj_ctp(False)
+        My.Forms.Form_Glowna.Rysuj_ctp(False)
     End Sub
 
     Private Sub H1_ValueChanged(sender As Object, e As EventArgs) Handles H1.ValueChanged
-        Ui.AppServices.Forms.Form_Glowna.Rysuj_ctp(False)
+        My.Forms.Form_Glowna.Rysuj_ctp(False)
     End Sub
 
     Private Sub H2_ValueChanged(sender As Object, e As EventArgs) Handles H2.ValueChanged
-        Ui.AppServices.Forms.Form_Glowna.Rysuj_ctp(False)
+        My.Forms.Form_Glowna.Rysuj_ctp(False)
     End Sub
 
     Private Sub nud_PaseryGrubosc2_ValueChanged_1(sender As Object, e As EventArgs) Handles nud_PaseryGrubosc2.ValueChanged
-        Ui.AppServices.Forms.Form_Glowna.Rysuj_ctp(False)
+        My.Forms.Form_Glowna.Rysuj_ctp(False)
     End Sub
 End Class
 End Namespace

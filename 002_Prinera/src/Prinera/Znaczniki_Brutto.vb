@@ -3,7 +3,6 @@ Imports DevComponents.DotNetBar
 Imports ceTe.DynamicPDF
 Imports App.Geometry
 Imports SettingsExport
-Imports Ui
 
 Namespace Prinera
 Public Class Znaczniki_Brutto
@@ -31,9 +30,9 @@ Public Class Znaczniki_Brutto
 		ImpositionState.ProfileName = zbSpotName
 		ImpositionState.SpotTint = zbSpotTinta
 
-		AppServices.Forms.Form_Kolor.ShowDialog()
+		My.Forms.Form_Kolor.ShowDialog()
 
-		If AppServices.Forms.Form_Kolor.DialogResult = System.Windows.Forms.DialogResult.OK Then
+		If My.Forms.Form_Kolor.DialogResult = System.Windows.Forms.DialogResult.OK Then
 			zbC = ImpositionState.GapHeight
 			zbM = ImpositionState.RowGap
 			zbY = ImpositionState.PrintCopies
@@ -59,7 +58,7 @@ Public Class Znaczniki_Brutto
 				End If
 			End If
 
-			AppServices.Forms.Form_Glowna.Rysuj_ctp(False)
+			My.Forms.Form_Glowna.Rysuj_ctp(False)
 		End If
 	End Sub
 
@@ -83,7 +82,7 @@ Public Class Znaczniki_Brutto
 		ImpositionState.IsSplitPages = False
 		' fc is True only after OK or saving defaults, so only Cancel or the close box redraws the
 		' preview here.
-		If Not fc Then AppServices.Forms.Form_Glowna.Rysuj_ctp(False)
+		If Not fc Then My.Forms.Form_Glowna.Rysuj_ctp(False)
 
 	End Sub
 
@@ -105,9 +104,9 @@ Public Class Znaczniki_Brutto
 
 		' Right edge 68 px in from the main window's right edge, centred vertically. E.g. main X
 		' 100, width 1200, dialog width 300 gives X = 932.
-		Me.Location = New Point(AppServices.Forms.Form_Glowna.Location.X + AppServices.Forms.Form_Glowna.Width - Me.Width - 68, AppServices.Forms.Form_Glowna.Location.Y + (AppServices.Forms.Form_Glowna.Height - Me.Height) / 2)
+		Me.Location = New Point(My.Forms.Form_Glowna.Location.X + My.Forms.Form_Glowna.Width - Me.Width - 68, My.Forms.Form_Glowna.Location.Y + (My.Forms.Form_Glowna.Height - Me.Height) / 2)
 
-		AppServices.Forms.Form_Glowna.ButtonX_ZnacznikiBrutto.Checked = sb_BRUTTO.Value
+		My.Forms.Form_Glowna.ButtonX_ZnacznikiBrutto.Checked = sb_BRUTTO.Value
 
 		tlp2.Enabled = sb_BRUTTO.Value
 		tlp_strony.Enabled = sb_BRUTTO.Value
@@ -141,7 +140,7 @@ Public Class Znaczniki_Brutto
 
 	Private Sub sb_BRUTTO_ValueChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles sb_BRUTTO.ValueChanged
 
-		AppServices.Forms.Form_Glowna.ButtonX_ZnacznikiBrutto.Checked = sb_BRUTTO.Value
+		My.Forms.Form_Glowna.ButtonX_ZnacznikiBrutto.Checked = sb_BRUTTO.Value
 
 		tlp2.Enabled = sb_BRUTTO.Value
 		tlp_strony.Enabled = sb_BRUTTO.Value
@@ -149,7 +148,7 @@ Public Class Znaczniki_Brutto
 
 		SettingsExporter.RecalculateLabelLayout()
 		Me.Redraw()
-		AppServices.Forms.Form_Glowna.Rysuj_ctp(False)
+		My.Forms.Form_Glowna.Rysuj_ctp(False)
 
 	End Sub
 
@@ -176,7 +175,7 @@ Public Class Znaczniki_Brutto
 			nud_ZnacznikiBruttoDlugoscGD.Value = nud_ZnacznikiBruttoDlugoscLP.Value
 		Else
 			SettingsExporter.RecalculateLabelLayout()
-			AppServices.Forms.Form_Glowna.Rysuj_ctp(False)
+			My.Forms.Form_Glowna.Rysuj_ctp(False)
 		End If
 
 		' GD's own ValueChanged handler re-enables GD when it ends, so lock it again here while
@@ -193,7 +192,7 @@ Public Class Znaczniki_Brutto
 		Dim hadFocus As Boolean = nud_ZnacznikiBruttoGrubosc.ContainsFocus
 		nud_ZnacznikiBruttoGrubosc.Enabled = False
 
-		AppServices.Forms.Form_Glowna.Rysuj_ctp(False)
+		My.Forms.Form_Glowna.Rysuj_ctp(False)
 
 		nud_ZnacznikiBruttoGrubosc.Enabled = True
 		If hadFocus Then nud_ZnacznikiBruttoGrubosc.Focus()
@@ -202,7 +201,7 @@ Public Class Znaczniki_Brutto
 
 	Private Sub sb_ZaznaczNaroznikiB_ValueChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles sb_ZaznaczNaroznikiB.ValueChanged
 
-		AppServices.Forms.Form_Glowna.Rysuj_ctp(False)
+		My.Forms.Form_Glowna.Rysuj_ctp(False)
 
 	End Sub
 
@@ -212,7 +211,7 @@ Public Class Znaczniki_Brutto
 		nud_ZnacznikiBruttoDlugoscGD.Enabled = False
 
 		SettingsExporter.RecalculateLabelLayout()
-		AppServices.Forms.Form_Glowna.Rysuj_ctp(False)
+		My.Forms.Form_Glowna.Rysuj_ctp(False)
 
 		nud_ZnacznikiBruttoDlugoscGD.Enabled = True
 		If hadFocus Then nud_ZnacznikiBruttoDlugoscGD.Focus()
@@ -235,24 +234,24 @@ Public Class Znaczniki_Brutto
 	Private Sub RB_ZBAll_CheckedChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles RB_ZBAll.CheckedChanged
 
 		' Only the newly checked button redraws, so one switch gives one redraw.
-		If RB_ZBAll.Checked Then AppServices.Forms.Form_Glowna.Rysuj_ctp(False)
+		If RB_ZBAll.Checked Then My.Forms.Form_Glowna.Rysuj_ctp(False)
 
 	End Sub
 
 	Private Sub RB_ZBNP_CheckedChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles RB_ZBNP.CheckedChanged
 
-		If RB_ZBNP.Checked Then AppServices.Forms.Form_Glowna.Rysuj_ctp(False)
+		If RB_ZBNP.Checked Then My.Forms.Form_Glowna.Rysuj_ctp(False)
 
 	End Sub
 
 	Private Sub RB_ZBP_CheckedChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles RB_ZBP.CheckedChanged
 
-		If RB_ZBP.Checked Then AppServices.Forms.Form_Glowna.Rysuj_ctp(False)
+		If RB_ZBP.Checked Then My.Forms.Form_Glowna.Rysuj_ctp(False)
 
 	End Sub
 
 	Private Sub Sb_NaArkuszuPierwszymB_ValueChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Sb_NaArkuszuPierwszymB.ValueChanged
-		AppServices.Forms.Form_Glowna.Rysuj_ctp(False)
+		My.Forms.Form_Glowna.Rysuj_ctp(False)
 	End Sub
 
 	Private Sub Znaczniki_Brutto_Shown(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Shown

@@ -1,7 +1,6 @@
 Imports DevComponents
 Imports App.Geometry
 Imports SettingsExport
-Imports Ui
 
 Namespace Prinera
 Partial Public Class Znaczniki_Marginesy
@@ -35,7 +34,7 @@ Partial Public Class Znaczniki_Marginesy
         ImpositionState.IsSplitPages = True
         SettingsExporter.LoadMarginSettings(SettingsExporter.BasePath + "Znaczniki_Marginesy.xml", True)
         ImpositionState.IsSplitPages = False
-        If Not Anuluj Then AppServices.Forms.Form_Glowna.Rysuj_ctp(False)
+        If Not Anuluj Then My.Forms.Form_Glowna.Rysuj_ctp(False)
 
     End Sub
 
@@ -55,10 +54,10 @@ Partial Public Class Znaczniki_Marginesy
 
         ' The dialog sits 68 px in from the main form's right edge and is centred vertically. With
         ' the main form at X=100 and width 1200, and the dialog 400 wide, X is 832.
-        Me.Location = New Point(AppServices.Forms.Form_Glowna.Location.X + AppServices.Forms.Form_Glowna.Width - Me.Width - 68, AppServices.Forms.Form_Glowna.Location.Y + (AppServices.Forms.Form_Glowna.Height - Me.Height) / 2)
+        Me.Location = New Point(My.Forms.Form_Glowna.Location.X + My.Forms.Form_Glowna.Width - Me.Width - 68, My.Forms.Form_Glowna.Location.Y + (My.Forms.Form_Glowna.Height - Me.Height) / 2)
 
 
-        AppServices.Forms.Form_Glowna.ButtonX_ZnacznikiMarginesy.Checked = sb_MARGINESY.Value
+        My.Forms.Form_Glowna.ButtonX_ZnacznikiMarginesy.Checked = sb_MARGINESY.Value
         MarginLayout.Enabled = sb_MARGINESY.Value
         Anuluj = False
 
@@ -79,9 +78,9 @@ Partial Public Class Znaczniki_Marginesy
         ImpositionState.ProfileName = kaSpotName
         ImpositionState.SpotTint = kaSpotTinta
 
-        AppServices.Forms.Form_Kolor.ShowDialog()
+        My.Forms.Form_Kolor.ShowDialog()
 
-        If AppServices.Forms.Form_Kolor.DialogResult = DialogResult.OK Then
+        If My.Forms.Form_Kolor.DialogResult = DialogResult.OK Then
 
             kaC = ImpositionState.GapHeight
             kaM = ImpositionState.RowGap
@@ -115,7 +114,7 @@ Partial Public Class Znaczniki_Marginesy
                 End If
             End If
 
-            AppServices.Forms.Form_Glowna.Rysuj_ctp(False)
+            My.Forms.Form_Glowna.Rysuj_ctp(False)
 
         End If
     End Sub
@@ -146,20 +145,20 @@ Partial Public Class Znaczniki_Marginesy
                                        ByVal e As System.EventArgs) _
                                        Handles btn_WyzerujSpady.Click
         If SettingsExporter.ActiveSourceTab = StringTable.StringTable.LookupString(71436) Then
-            AppServices.Forms.Form_Glowna.NUD_Sz_m.Value = 0
-            AppServices.Forms.Form_Glowna.NUD_Sw_m.Value = 0
-            AppServices.Forms.Form_Glowna.NUD_Sg_m.Value = 0
-            AppServices.Forms.Form_Glowna.NUD_Sd_m.Value = 0
+            My.Forms.Form_Glowna.NUD_Sz_m.Value = 0
+            My.Forms.Form_Glowna.NUD_Sw_m.Value = 0
+            My.Forms.Form_Glowna.NUD_Sg_m.Value = 0
+            My.Forms.Form_Glowna.NUD_Sd_m.Value = 0
         End If
 
         If SettingsExporter.ActiveSourceTab = StringTable.StringTable.LookupString(71346) Then
-            AppServices.Forms.Form_Glowna.NUD_Sl_i.Value = 0
-            AppServices.Forms.Form_Glowna.NUD_Sp_i.Value = 0
-            AppServices.Forms.Form_Glowna.NUD_Sd_i.Value = 0
-            AppServices.Forms.Form_Glowna.NUD_Sg_i.Value = 0
+            My.Forms.Form_Glowna.NUD_Sl_i.Value = 0
+            My.Forms.Form_Glowna.NUD_Sp_i.Value = 0
+            My.Forms.Form_Glowna.NUD_Sd_i.Value = 0
+            My.Forms.Form_Glowna.NUD_Sg_i.Value = 0
         End If
 
-        AppServices.Forms.Form_Glowna.Rysuj_ctp(False)
+        My.Forms.Form_Glowna.Rysuj_ctp(False)
     End Sub
 
     Private Sub Form5_Shown(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Me.Shown
@@ -174,10 +173,10 @@ Partial Public Class Znaczniki_Marginesy
     ''' The layout is recalculated before the main preview is redrawn.
     ''' </summary>
     Private Sub sb_MARGINESY_ValueChanged(ByVal sender As Object, ByVal e As EventArgs) Handles sb_MARGINESY.ValueChanged
-        AppServices.Forms.Form_Glowna.ButtonX_ZnacznikiMarginesy.Checked = sb_MARGINESY.Value
+        My.Forms.Form_Glowna.ButtonX_ZnacznikiMarginesy.Checked = sb_MARGINESY.Value
         MarginLayout.Enabled = sb_MARGINESY.Value
         SettingsExporter.RecalculateLabelLayout()
-        AppServices.Forms.Form_Glowna.Rysuj_ctp(False)
+        My.Forms.Form_Glowna.Rysuj_ctp(False)
         Redraw()
 
     End Sub
@@ -203,21 +202,21 @@ Partial Public Class Znaczniki_Marginesy
         Me.nud_OdstepDodatkowy_nud.Enabled = False
         Dim wMax As Single = 0
         If SettingsExporter.ActiveSourceTab = StringTable.StringTable.LookupString(71346) Then
-            wMax = AppServices.Forms.Form_Glowna.NUD_Sl_i.Value
-            If AppServices.Forms.Form_Glowna.ChB_SpadyRowne_i.Checked = False Then
+            wMax = My.Forms.Form_Glowna.NUD_Sl_i.Value
+            If My.Forms.Form_Glowna.ChB_SpadyRowne_i.Checked = False Then
 
-                If AppServices.Forms.Form_Glowna.NUD_Sg_i.Value > wMax Then wMax = AppServices.Forms.Form_Glowna.NUD_Sg_i.Value
-                If AppServices.Forms.Form_Glowna.NUD_Sd_i.Value > wMax Then wMax = AppServices.Forms.Form_Glowna.NUD_Sd_i.Value
-                If AppServices.Forms.Form_Glowna.NUD_Sp_i.Value > wMax Then wMax = AppServices.Forms.Form_Glowna.NUD_Sp_i.Value
+                If My.Forms.Form_Glowna.NUD_Sg_i.Value > wMax Then wMax = My.Forms.Form_Glowna.NUD_Sg_i.Value
+                If My.Forms.Form_Glowna.NUD_Sd_i.Value > wMax Then wMax = My.Forms.Form_Glowna.NUD_Sd_i.Value
+                If My.Forms.Form_Glowna.NUD_Sp_i.Value > wMax Then wMax = My.Forms.Form_Glowna.NUD_Sp_i.Value
             End If
 
         End If
         If SettingsExporter.ActiveSourceTab = StringTable.StringTable.LookupString(71436) Then
-            wMax = AppServices.Forms.Form_Glowna.NUD_Sw_m.Value
-            If AppServices.Forms.Form_Glowna.ChB_SpadyRowne_i.Checked = False Then
-                If AppServices.Forms.Form_Glowna.NUD_Sg_m.Value > wMax Then wMax = AppServices.Forms.Form_Glowna.NUD_Sg_m.Value
-                If AppServices.Forms.Form_Glowna.NUD_Sd_m.Value > wMax Then wMax = AppServices.Forms.Form_Glowna.NUD_Sd_m.Value
-                If AppServices.Forms.Form_Glowna.NUD_Sz_m.Value > wMax Then wMax = AppServices.Forms.Form_Glowna.NUD_Sz_m.Value
+            wMax = My.Forms.Form_Glowna.NUD_Sw_m.Value
+            If My.Forms.Form_Glowna.ChB_SpadyRowne_i.Checked = False Then
+                If My.Forms.Form_Glowna.NUD_Sg_m.Value > wMax Then wMax = My.Forms.Form_Glowna.NUD_Sg_m.Value
+                If My.Forms.Form_Glowna.NUD_Sd_m.Value > wMax Then wMax = My.Forms.Form_Glowna.NUD_Sd_m.Value
+                If My.Forms.Form_Glowna.NUD_Sz_m.Value > wMax Then wMax = My.Forms.Form_Glowna.NUD_Sz_m.Value
             End If
         End If
 
@@ -243,18 +242,18 @@ Partial Public Class Znaczniki_Marginesy
             Me.sb_Spad_Zewnetrzne.Enabled = True
         End If
         SettingsExporter.RecalculateLabelLayout()
-        AppServices.Forms.Form_Glowna.Rysuj_ctp(False)
+        My.Forms.Form_Glowna.Rysuj_ctp(False)
         Me.nud_OdstepDodatkowy_nud.Enabled = True
         If hadFocus Then Me.nud_OdstepDodatkowy_nud.Focus()
         Refresh()
     End Sub
 
     Private Sub sb_DodajAple_ValueChanged(ByVal sender As Object, ByVal e As EventArgs) Handles sb_DodajAple.ValueChanged
-        AppServices.Forms.Form_Glowna.Rysuj_ctp(False)
+        My.Forms.Form_Glowna.Rysuj_ctp(False)
     End Sub
 
     Private Sub sb_Spad_Zewnetrzne_ValueChanged(ByVal sender As Object, ByVal e As EventArgs) Handles sb_Spad_Zewnetrzne.ValueChanged
-        AppServices.Forms.Form_Glowna.Rysuj_ctp(False)
+        My.Forms.Form_Glowna.Rysuj_ctp(False)
     End Sub
 End Class
 End Namespace

@@ -1,6 +1,5 @@
 Imports App.Geometry
 Imports SettingsExport
-Imports Ui
 
 Namespace Prinera
 Public Class Znaczniki_Netto
@@ -25,11 +24,11 @@ Public Class Znaczniki_Netto
         ImpositionState.IsFlipped = znSpot
         ImpositionState.ProfileName = znSpotName
         ImpositionState.SpotTint = znSpotTinta
-        AppServices.Forms.Form_Kolor.ShowDialog()
+        My.Forms.Form_Kolor.ShowDialog()
 
 
         ' On Cancel the fields are not read back, and this form keeps its previous colour.
-        If AppServices.Forms.Form_Kolor.DialogResult = Windows.Forms.DialogResult.OK Then
+        If My.Forms.Form_Kolor.DialogResult = Windows.Forms.DialogResult.OK Then
 
             znC = ImpositionState.GapHeight
             znM = ImpositionState.RowGap
@@ -71,7 +70,7 @@ Public Class Znaczniki_Netto
                     SettingsExporter.FontCache.Add(znSpotName, CStr(znC) & "|" & CStr(znM) & "|" & CStr(znY) & "|" & CStr(znK))
                 End If
             End If
-            AppServices.Forms.Form_Glowna.Rysuj_ctp(False)
+            My.Forms.Form_Glowna.Rysuj_ctp(False)
         End If
 
     End Sub
@@ -81,7 +80,7 @@ Public Class Znaczniki_Netto
         SettingsExporter.LoadMarkSettings(SettingsExporter.BasePath & "", True)
         ImpositionState.IsSplitPages = False
         ' After a save, edycja is True and the extra redraw is skipped.
-        If edycja = False Then AppServices.Forms.Form_Glowna.Rysuj_ctp(False)
+        If edycja = False Then My.Forms.Form_Glowna.Rysuj_ctp(False)
     End Sub
 
 
@@ -102,7 +101,7 @@ Public Class Znaczniki_Netto
             btn_KolorZnacznikaNetto.Text = My.Resources.ResourceStrings.txtKolor + ": " + znSpotName + " - " + My.Resources.ResourceStrings.txtOdcien + ": " + CStr(znSpotTinta) + "%"
         End If
 
-        AppServices.Forms.Form_Glowna.ButtonX_ZnacznikiNetto.Checked = sb_NETTO.Value
+        My.Forms.Form_Glowna.ButtonX_ZnacznikiNetto.Checked = sb_NETTO.Value
         tlp3.Enabled = sb_NETTO.Value
 
         nud_ZnacznikiNettoDlugoscLP.Select()
@@ -130,7 +129,7 @@ Public Class Znaczniki_Netto
         ' Places the dialog 68 px inside the main form's right edge, centred vertically. For
         ' example, main X=0 and width 1200 with a dialog width of 400 gives X = 1200 - 400 - 68 =
         ' 732.
-        Me.Location = New Point(AppServices.Forms.Form_Glowna.Location.X + AppServices.Forms.Form_Glowna.Width - Me.Width - 68, CInt(AppServices.Forms.Form_Glowna.Location.Y + (AppServices.Forms.Form_Glowna.Height - Me.Height) / 2))
+        Me.Location = New Point(My.Forms.Form_Glowna.Location.X + My.Forms.Form_Glowna.Width - Me.Width - 68, CInt(My.Forms.Form_Glowna.Location.Y + (My.Forms.Form_Glowna.Height - Me.Height) / 2))
         ' Reset on each load, so a reopened dialog redraws on close unless it is saved again.
         edycja = False
     End Sub
@@ -141,7 +140,7 @@ Public Class Znaczniki_Netto
     End Sub
 
     Private Sub sb_NETTO_ValueChanged(sender As Object, e As EventArgs) Handles sb_NETTO.ValueChanged
-        AppServices.Forms.Form_Glowna.ButtonX_ZnacznikiNetto.Checked = sb_NETTO.Value
+        My.Forms.Form_Glowna.ButtonX_ZnacznikiNetto.Checked = sb_NETTO.Value
         tlp3.Enabled = sb_NETTO.Value
         tlp_strony.Enabled = sb_NETTO.Value
         Sb_NaArkuszuPierwszymN.Enabled = sb_NETTO.Value
@@ -149,7 +148,7 @@ Public Class Znaczniki_Netto
         ' The layout is recalculated before the preview is redrawn.
         SettingsExporter.RecalculateLabelLayout()
         Me.Redraw()
-        AppServices.Forms.Form_Glowna.Rysuj_ctp(False)
+        My.Forms.Form_Glowna.Rysuj_ctp(False)
 
     End Sub
 
@@ -177,7 +176,7 @@ Public Class Znaczniki_Netto
             nud_ZnacznikiNettoDlugoscGD.Value = nud_ZnacznikiNettoDlugoscLP.Value
         Else
             SettingsExporter.RecalculateLabelLayout()
-            AppServices.Forms.Form_Glowna.Rysuj_ctp(False)
+            My.Forms.Form_Glowna.Rysuj_ctp(False)
         End If
         If sb_LPrGD.Value = True Then nud_ZnacznikiNettoDlugoscGD.Enabled = False
         nud_ZnacznikiNettoDlugoscLP.Enabled = True
@@ -186,7 +185,7 @@ Public Class Znaczniki_Netto
     End Sub
 
     Private Sub sb_ZaznaczSrodekNetto_ValueChanged(sender As Object, e As EventArgs) Handles SwitchNettoCenter.ValueChanged
-        AppServices.Forms.Form_Glowna.Rysuj_ctp(False)
+        My.Forms.Form_Glowna.Rysuj_ctp(False)
 
     End Sub
 
@@ -194,14 +193,14 @@ Public Class Znaczniki_Netto
     Private Sub sb_ZaznaczNaroznikiN_ValueChanged(sender As Object, e As EventArgs) Handles SwitchNettoCorners.ValueChanged
         tlp_ZaznaczNarozniki.Enabled = SwitchNettoCorners.Value
         Tlp_Narozniki.Enabled = SwitchNettoCorners.Value
-        AppServices.Forms.Form_Glowna.Rysuj_ctp(False)
+        My.Forms.Form_Glowna.Rysuj_ctp(False)
 
     End Sub
 
     Private Sub nud_ZnacznikiNettoGrubosc_ValueChanged(sender As Object, e As EventArgs) Handles nud_ZnacznikiNettoGrubosc.ValueChanged
         Dim hadFocus As Boolean = nud_ZnacznikiNettoGrubosc.ContainsFocus
         nud_ZnacznikiNettoGrubosc.Enabled = False
-        AppServices.Forms.Form_Glowna.Rysuj_ctp(False)
+        My.Forms.Form_Glowna.Rysuj_ctp(False)
         nud_ZnacznikiNettoGrubosc.Enabled = True
         If hadFocus Then nud_ZnacznikiNettoGrubosc.Focus()
     End Sub
@@ -210,7 +209,7 @@ Public Class Znaczniki_Netto
         Dim hadFocus As Boolean = nud_ZnacznikiNettoDlugoscGD.ContainsFocus
         nud_ZnacznikiNettoDlugoscGD.Enabled = False
         SettingsExporter.RecalculateLabelLayout()
-        AppServices.Forms.Form_Glowna.Rysuj_ctp(False)
+        My.Forms.Form_Glowna.Rysuj_ctp(False)
         nud_ZnacznikiNettoDlugoscGD.Enabled = True
         If hadFocus Then nud_ZnacznikiNettoDlugoscGD.Focus()
     End Sub
@@ -228,32 +227,32 @@ Public Class Znaczniki_Netto
     Private Sub RB_ZNAll_CheckedChanged(sender As Object, e As EventArgs) Handles RB_ZNAll.CheckedChanged
         ' CheckedChanged fires for both the unchecked and the checked button. Acting only on the
         ' checked one gives one redraw per switch.
-        If RB_ZNAll.Checked = True Then AppServices.Forms.Form_Glowna.Rysuj_ctp(False)
+        If RB_ZNAll.Checked = True Then My.Forms.Form_Glowna.Rysuj_ctp(False)
     End Sub
 
     Private Sub RB_ZNNP_CheckedChanged(sender As Object, e As EventArgs) Handles RB_ZNNP.CheckedChanged
-        If RB_ZNNP.Checked = True Then AppServices.Forms.Form_Glowna.Rysuj_ctp(False)
+        If RB_ZNNP.Checked = True Then My.Forms.Form_Glowna.Rysuj_ctp(False)
     End Sub
 
     Private Sub RB_ZNP_CheckedChanged(sender As Object, e As EventArgs) Handles RB_ZNP.CheckedChanged
-        If RB_ZNP.Checked = True Then AppServices.Forms.Form_Glowna.Rysuj_ctp(False)
+        If RB_ZNP.Checked = True Then My.Forms.Form_Glowna.Rysuj_ctp(False)
     End Sub
 
     Private Sub Sb_NaArkuszuPierwszymN_ValueChanged(sender As Object, e As EventArgs) Handles Sb_NaArkuszuPierwszymN.ValueChanged
-        AppServices.Forms.Form_Glowna.Rysuj_ctp(False)
+        My.Forms.Form_Glowna.Rysuj_ctp(False)
 
     End Sub
 
     Private Sub nud_NettoDlugoscKreskiNaroznej_ValueChanged(sender As Object, e As EventArgs) Handles nud_NettoDlugoscKreskiNaroznej.ValueChanged
         Dim hadFocus As Boolean = nud_NettoDlugoscKreskiNaroznej.ContainsFocus
         nud_NettoDlugoscKreskiNaroznej.Enabled = False
-        AppServices.Forms.Form_Glowna.Rysuj_ctp(False)
+        My.Forms.Form_Glowna.Rysuj_ctp(False)
         nud_NettoDlugoscKreskiNaroznej.Enabled = True
         If hadFocus Then nud_NettoDlugoscKreskiNaroznej.Focus()
     End Sub
 
     Private Sub chb_NettoNaroznikPG_CheckedChanged(sender As Object, e As EventArgs) Handles chb_NettoNaroznikPG.CheckedChanged, chb_NettoNaroznikPD.CheckedChanged, chb_NettoNaroznikLG.CheckedChanged, chb_NettoNaroznikLD.CheckedChanged
-        AppServices.Forms.Form_Glowna.Rysuj_ctp(False)
+        My.Forms.Form_Glowna.Rysuj_ctp(False)
     End Sub
 
     Private Sub Znaczniki_Netto_Shown(sender As Object, e As EventArgs) Handles Me.Shown

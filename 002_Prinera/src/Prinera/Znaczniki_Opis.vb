@@ -1,7 +1,6 @@
 Imports DevComponents.DotNetBar
 Imports App.Geometry
 Imports SettingsExport
-Imports Ui
 
 Namespace Prinera
 Public Class Znaczniki_Opis
@@ -113,7 +112,7 @@ Public Class Znaczniki_Opis
         ImpositionState.IsSplitPages = True
         SettingsExporter.LoadLabelSettings(SettingsExporter.BasePath + "", True)
         ImpositionState.IsSplitPages = False
-        If nieOK = False Then AppServices.Forms.Form_Glowna.Rysuj_ctp(False)
+        If nieOK = False Then My.Forms.Form_Glowna.Rysuj_ctp(False)
     End Sub
 
     ''' <summary>
@@ -131,11 +130,11 @@ Public Class Znaczniki_Opis
         ' Aligns the dialog's right edge 68 px inside the main window and centres it vertically.
         ' For example, a main window at X=100 with width 1200 and a 400-wide dialog gives X = 832.
         ' A height of 900 against 500 gives a Y offset of 200.
-        Me.Location = New Point(AppServices.Forms.Form_Glowna.Location.X + AppServices.Forms.Form_Glowna.Width - Me.Width - 68, AppServices.Forms.Form_Glowna.Location.Y + (AppServices.Forms.Form_Glowna.Height - Me.Height) / 2)
+        Me.Location = New Point(My.Forms.Form_Glowna.Location.X + My.Forms.Form_Glowna.Width - Me.Width - 68, My.Forms.Form_Glowna.Location.Y + (My.Forms.Form_Glowna.Height - Me.Height) / 2)
 
         ' Applies the master switch exactly as sb_OPIS_ValueChanged does, but without the layout
         ' recalculation and redraw.
-        AppServices.Forms.Form_Glowna.ButtonX_ZnacznikiOpis.Checked = sb_OPIS.Value
+        My.Forms.Form_Glowna.ButtonX_ZnacznikiOpis.Checked = sb_OPIS.Value
         PositionLayout.Enabled = sb_OPIS.Value
         ModeLayout.Enabled = sb_OPIS.Value
         FontLayout.Enabled = sb_OPIS.Value
@@ -179,8 +178,8 @@ Public Class Znaczniki_Opis
         ImpositionState.IsFlipped = idSpot
         ImpositionState.ProfileName = idSpotName
         ImpositionState.SpotTint = idSpotTinta
-        AppServices.Forms.Form_Kolor.ShowDialog()
-        If AppServices.Forms.Form_Kolor.DialogResult = Windows.Forms.DialogResult.OK Then
+        My.Forms.Form_Kolor.ShowDialog()
+        If My.Forms.Form_Kolor.DialogResult = Windows.Forms.DialogResult.OK Then
             idC = ImpositionState.GapHeight
             idM = ImpositionState.RowGap
             idY = ImpositionState.PrintCopies
@@ -200,7 +199,7 @@ Public Class Znaczniki_Opis
                 ' The chosen tint still applies, and the CMYK values entered for it are dropped.
                 If (idSpotName = "Regi" Or idSpotName = "Registration") Then KID = New ceTe.DynamicPDF.SpotColor(idSpotTinta / 100, ImpositionState.CutMarkInk)
             End If
-            AppServices.Forms.Form_Glowna.Rysuj_ctp(False)
+            My.Forms.Form_Glowna.Rysuj_ctp(False)
         End If
     End Sub '--------procedura btn_KolorInfDodatkowych_Click()
 
@@ -218,8 +217,8 @@ Public Class Znaczniki_Opis
     ''' Redraws after the definition dialog whatever its result.
     ''' </summary>
     Private Sub btn_Definiuj_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btn_Definiuj.Click
-        AppServices.Forms.Form_ArkuszStronaDefinicja.ShowDialog()
-        AppServices.Forms.Form_Glowna.Rysuj_ctp(False)
+        My.Forms.Form_ArkuszStronaDefinicja.ShowDialog()
+        My.Forms.Form_Glowna.Rysuj_ctp(False)
     End Sub '-------procedura btn_Definiuj_Click()
 
     Private Sub btn_KolorInfPodstawowych_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btn_KolorInfPodstawowych.Click
@@ -230,8 +229,8 @@ Public Class Znaczniki_Opis
         ImpositionState.IsFlipped = ipSpot
         ImpositionState.ProfileName = ipSpotName
         ImpositionState.SpotTint = ipSpotTinta
-        AppServices.Forms.Form_Kolor.ShowDialog()
-        If AppServices.Forms.Form_Kolor.DialogResult = Windows.Forms.DialogResult.OK Then
+        My.Forms.Form_Kolor.ShowDialog()
+        If My.Forms.Form_Kolor.DialogResult = Windows.Forms.DialogResult.OK Then
             ipC = ImpositionState.GapHeight
             ipM = ImpositionState.RowGap
             ipY = ImpositionState.PrintCopies
@@ -246,7 +245,7 @@ Public Class Znaczniki_Opis
                 KIP = New ceTe.DynamicPDF.SpotColor(ipSpotTinta / 100, ink)
                 If (ipSpotName = "Regi" Or ipSpotName = "Registration") Then KIP = New ceTe.DynamicPDF.SpotColor(ipSpotTinta / 100, ImpositionState.CutMarkInk)
             End If
-            AppServices.Forms.Form_Glowna.Rysuj_ctp(False)
+            My.Forms.Form_Glowna.Rysuj_ctp(False)
         End If
     End Sub '--------procedura btn_KolorInfPodstawowych_Click()
 
@@ -256,7 +255,7 @@ Public Class Znaczniki_Opis
     ''' </summary>
     Private Sub InkSwitch4_ValueChanged1(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles InkSwitch4.ValueChanged, InkSwitch3.ValueChanged, InkSwitch2.ValueChanged, InkSwitch1.ValueChanged, InkSwitch8.ValueChanged, InkSwitch7.ValueChanged, InkSwitch6.ValueChanged, InkSwitch5.ValueChanged
         Pokaz_Kolory_Opisu()
-        AppServices.Forms.Form_Glowna.Rysuj_ctp(False)
+        My.Forms.Form_Glowna.Rysuj_ctp(False)
     End Sub '-------procedura InkSwitch4_ValueChanged1()
 
     ''' <summary>
@@ -277,12 +276,12 @@ Public Class Znaczniki_Opis
         ' CMYK mode is blocked and spot mode is forced before the dialog opens, so slots 5–8 can
         ' only receive spot inks. The CMYK button is re-enabled afterwards because the same dialog
         ' instance serves the CMYK-capable colour buttons on this form.
-        AppServices.Forms.Form_Kolor.ButtonX_ColorCMYK.Enabled = False
-        AppServices.Forms.Form_Kolor.ButtonX_ColorSpot.PerformClick()
-        AppServices.Forms.Form_Kolor.ShowDialog()
-        AppServices.Forms.Form_Kolor.ButtonX_ColorCMYK.Enabled = True
+        My.Forms.Form_Kolor.ButtonX_ColorCMYK.Enabled = False
+        My.Forms.Form_Kolor.ButtonX_ColorSpot.PerformClick()
+        My.Forms.Form_Kolor.ShowDialog()
+        My.Forms.Form_Kolor.ButtonX_ColorCMYK.Enabled = True
 
-        If AppServices.Forms.Form_Kolor.DialogResult = Windows.Forms.DialogResult.OK Then
+        If My.Forms.Form_Kolor.DialogResult = Windows.Forms.DialogResult.OK Then
             Tablica_C_Opis(5) = ImpositionState.GapHeight
             Tablica_M_Opis(5) = ImpositionState.RowGap
             Tablica_Y_Opis(5) = ImpositionState.PrintCopies
@@ -299,7 +298,7 @@ Public Class Znaczniki_Opis
 
         ' Runs on cancel as well, so the preview is always refreshed after the dialog closes.
         Pokaz_Kolory_Opisu()
-        AppServices.Forms.Form_Glowna.Rysuj_ctp(False)
+        My.Forms.Form_Glowna.Rysuj_ctp(False)
     End Sub '-------procedura btn_K5_Click()
 
     Private Sub btn_K6_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btn_K6.Click
@@ -311,12 +310,12 @@ Public Class Znaczniki_Opis
         ImpositionState.ProfileName = K6_text.Text
         ImpositionState.SpotTint = Tablica_Tinta_Opis(6)
 
-        AppServices.Forms.Form_Kolor.ButtonX_ColorCMYK.Enabled = False
-        AppServices.Forms.Form_Kolor.ButtonX_ColorSpot.PerformClick()
-        AppServices.Forms.Form_Kolor.ShowDialog()
-        AppServices.Forms.Form_Kolor.ButtonX_ColorCMYK.Enabled = True
+        My.Forms.Form_Kolor.ButtonX_ColorCMYK.Enabled = False
+        My.Forms.Form_Kolor.ButtonX_ColorSpot.PerformClick()
+        My.Forms.Form_Kolor.ShowDialog()
+        My.Forms.Form_Kolor.ButtonX_ColorCMYK.Enabled = True
 
-        If AppServices.Forms.Form_Kolor.DialogResult = Windows.Forms.DialogResult.OK Then
+        If My.Forms.Form_Kolor.DialogResult = Windows.Forms.DialogResult.OK Then
             Tablica_C_Opis(6) = ImpositionState.GapHeight
             Tablica_M_Opis(6) = ImpositionState.RowGap
             Tablica_Y_Opis(6) = ImpositionState.PrintCopies
@@ -329,7 +328,7 @@ Public Class Znaczniki_Opis
         End If
 
         Pokaz_Kolory_Opisu()
-        AppServices.Forms.Form_Glowna.Rysuj_ctp(False)
+        My.Forms.Form_Glowna.Rysuj_ctp(False)
     End Sub '-------procedura btn_K6_Click()
 
     Private Sub btn_K7_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btn_K7.Click
@@ -341,12 +340,12 @@ Public Class Znaczniki_Opis
         ImpositionState.ProfileName = K7_text.Text
         ImpositionState.SpotTint = Tablica_Tinta_Opis(7)
 
-        AppServices.Forms.Form_Kolor.ButtonX_ColorCMYK.Enabled = False
-        AppServices.Forms.Form_Kolor.ButtonX_ColorSpot.PerformClick()
-        AppServices.Forms.Form_Kolor.ShowDialog()
-        AppServices.Forms.Form_Kolor.ButtonX_ColorCMYK.Enabled = True
+        My.Forms.Form_Kolor.ButtonX_ColorCMYK.Enabled = False
+        My.Forms.Form_Kolor.ButtonX_ColorSpot.PerformClick()
+        My.Forms.Form_Kolor.ShowDialog()
+        My.Forms.Form_Kolor.ButtonX_ColorCMYK.Enabled = True
 
-        If AppServices.Forms.Form_Kolor.DialogResult = Windows.Forms.DialogResult.OK Then
+        If My.Forms.Form_Kolor.DialogResult = Windows.Forms.DialogResult.OK Then
             Tablica_C_Opis(7) = ImpositionState.GapHeight
             Tablica_M_Opis(7) = ImpositionState.RowGap
             Tablica_Y_Opis(7) = ImpositionState.PrintCopies
@@ -359,7 +358,7 @@ Public Class Znaczniki_Opis
         End If
 
         Pokaz_Kolory_Opisu()
-        AppServices.Forms.Form_Glowna.Rysuj_ctp(False)
+        My.Forms.Form_Glowna.Rysuj_ctp(False)
     End Sub '-------procedura btn_K7_Click()
 
     Private Sub btn_K8_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btn_K8.Click
@@ -371,12 +370,12 @@ Public Class Znaczniki_Opis
         ImpositionState.ProfileName = K8_text.Text
         ImpositionState.SpotTint = Tablica_Tinta_Opis(8)
 
-        AppServices.Forms.Form_Kolor.ButtonX_ColorCMYK.Enabled = False
-        AppServices.Forms.Form_Kolor.ButtonX_ColorSpot.PerformClick()
-        AppServices.Forms.Form_Kolor.ShowDialog()
-        AppServices.Forms.Form_Kolor.ButtonX_ColorCMYK.Enabled = True
+        My.Forms.Form_Kolor.ButtonX_ColorCMYK.Enabled = False
+        My.Forms.Form_Kolor.ButtonX_ColorSpot.PerformClick()
+        My.Forms.Form_Kolor.ShowDialog()
+        My.Forms.Form_Kolor.ButtonX_ColorCMYK.Enabled = True
 
-        If AppServices.Forms.Form_Kolor.DialogResult = Windows.Forms.DialogResult.OK Then
+        If My.Forms.Form_Kolor.DialogResult = Windows.Forms.DialogResult.OK Then
             Tablica_C_Opis(8) = ImpositionState.GapHeight
             Tablica_M_Opis(8) = ImpositionState.RowGap
             Tablica_Y_Opis(8) = ImpositionState.PrintCopies
@@ -389,15 +388,15 @@ Public Class Znaczniki_Opis
         End If
 
         Pokaz_Kolory_Opisu()
-        AppServices.Forms.Form_Glowna.Rysuj_ctp(False)
+        My.Forms.Form_Glowna.Rysuj_ctp(False)
     End Sub '-------procedura btn_K8_Click()
 
     ''' <summary>
     ''' Redraws after the additional-info dialog whatever its result.
     ''' </summary>
     Private Sub RB_Wsio_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btn_Wybierz.Click
-        AppServices.Forms.Form_InfoDodatkoweDefinicja.ShowDialog()
-        AppServices.Forms.Form_Glowna.Rysuj_ctp(False)
+        My.Forms.Form_InfoDodatkoweDefinicja.ShowDialog()
+        My.Forms.Form_Glowna.Rysuj_ctp(False)
     End Sub
 
     ''' <summary>
@@ -408,31 +407,31 @@ Public Class Znaczniki_Opis
         SettingsExporter.MarginLeft = 5
         ' The layout is recalculated only when the description is placed at the side.
         If chb_OpisNaBoku.Checked = True Then SettingsExporter.RecalculateLabelLayout()
-        If Pt5Box.Checked = True Then AppServices.Forms.Form_Glowna.Rysuj_ctp(False)
+        If Pt5Box.Checked = True Then My.Forms.Form_Glowna.Rysuj_ctp(False)
     End Sub
 
     Private Sub Pt10Box_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Pt10Box.CheckedChanged
         SettingsExporter.MarginLeft = 10
         If chb_OpisNaBoku.Checked = True Then SettingsExporter.RecalculateLabelLayout()
-        If Pt10Box.Checked = True Then AppServices.Forms.Form_Glowna.Rysuj_ctp(False)
+        If Pt10Box.Checked = True Then My.Forms.Form_Glowna.Rysuj_ctp(False)
     End Sub
 
     Private Sub Pt7Box_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Pt7Box.CheckedChanged
         SettingsExporter.MarginLeft = 7
         If chb_OpisNaBoku.Checked = True Then SettingsExporter.RecalculateLabelLayout()
-        If Pt7Box.Checked = True Then AppServices.Forms.Form_Glowna.Rysuj_ctp(False)
+        If Pt7Box.Checked = True Then My.Forms.Form_Glowna.Rysuj_ctp(False)
     End Sub
 
     Private Sub Pt12Box_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Pt12Box.CheckedChanged
         SettingsExporter.MarginLeft = 12
         If chb_OpisNaBoku.Checked = True Then SettingsExporter.RecalculateLabelLayout()
-        If Pt12Box.Checked = True Then AppServices.Forms.Form_Glowna.Rysuj_ctp(False)
+        If Pt12Box.Checked = True Then My.Forms.Form_Glowna.Rysuj_ctp(False)
     End Sub
 
     Private Sub Pt14Box_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Pt14Box.CheckedChanged
         SettingsExporter.MarginLeft = 14
         If chb_OpisNaBoku.Checked = True Then SettingsExporter.RecalculateLabelLayout()
-        If Pt14Box.Checked = True Then AppServices.Forms.Form_Glowna.Rysuj_ctp(False)
+        If Pt14Box.Checked = True Then My.Forms.Form_Glowna.Rysuj_ctp(False)
     End Sub
 
     ''' <summary>
@@ -454,8 +453,8 @@ Public Class Znaczniki_Opis
         ImpositionState.IsFlipped = iplikSpot
         ImpositionState.ProfileName = iplikSpotName
         ImpositionState.SpotTint = iplikSpotTinta
-        AppServices.Forms.Form_Kolor.ShowDialog()
-        If AppServices.Forms.Form_Kolor.DialogResult = Windows.Forms.DialogResult.OK Then
+        My.Forms.Form_Kolor.ShowDialog()
+        If My.Forms.Form_Kolor.DialogResult = Windows.Forms.DialogResult.OK Then
             iplikC = ImpositionState.GapHeight
             iplikM = ImpositionState.RowGap
             iplikY = ImpositionState.PrintCopies
@@ -470,7 +469,7 @@ Public Class Znaczniki_Opis
                 KIPlik = New ceTe.DynamicPDF.SpotColor(iplikSpotTinta / 100, ink)
                 If (iplikSpotName = "Regi" Or iplikSpotName = "Registration") Then KIPlik = New ceTe.DynamicPDF.SpotColor(iplikSpotTinta / 100, ImpositionState.CutMarkInk)
             End If
-            AppServices.Forms.Form_Glowna.Rysuj_ctp(False)
+            My.Forms.Form_Glowna.Rysuj_ctp(False)
         End If
     End Sub
 
@@ -481,21 +480,21 @@ Public Class Znaczniki_Opis
     Private Sub sb_OpisPlik_ValueChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles sb_OpisPlik.ValueChanged
         btn_KolorNazwyPliku.Visible = sb_OpisPlik.Value
         FileNameLabel.Enabled = sb_OpisPlik.Value
-        AppServices.Forms.Form_Glowna.Rysuj_ctp(False)
+        My.Forms.Form_Glowna.Rysuj_ctp(False)
     End Sub
 
     Private Sub sb_OpisP_ArkuszStrona_ValueChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles sb_OpisP_ArkuszStrona.ValueChanged
         btn_Definiuj.Visible = sb_OpisP_ArkuszStrona.Value
         btn_KolorInfPodstawowych.Visible = sb_OpisP_ArkuszStrona.Value
         BasicColorLabel.Enabled = sb_OpisP_ArkuszStrona.Value
-        AppServices.Forms.Form_Glowna.Rysuj_ctp(False)
+        My.Forms.Form_Glowna.Rysuj_ctp(False)
     End Sub
 
     Private Sub sb_OpisDod_ValueChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles sb_OpisDod.ValueChanged
         btn_Wybierz.Visible = sb_OpisDod.Value
         btn_KolorInfDodatkowych.Visible = sb_OpisDod.Value
         AdditionalInfoLabel.Enabled = sb_OpisDod.Value
-        AppServices.Forms.Form_Glowna.Rysuj_ctp(False)
+        My.Forms.Form_Glowna.Rysuj_ctp(False)
     End Sub
 
     ''' <summary>
@@ -504,7 +503,7 @@ Public Class Znaczniki_Opis
     ''' is never left open.
     ''' </summary>
     Private Sub sb_OPIS_ValueChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles sb_OPIS.ValueChanged
-        AppServices.Forms.Form_Glowna.ButtonX_ZnacznikiOpis.Checked = sb_OPIS.Value
+        My.Forms.Form_Glowna.ButtonX_ZnacznikiOpis.Checked = sb_OPIS.Value
         PositionLayout.Enabled = sb_OPIS.Value
         ModeLayout.Enabled = sb_OPIS.Value
         FontLayout.Enabled = sb_OPIS.Value
@@ -515,7 +514,7 @@ Public Class Znaczniki_Opis
         TextExpander.Enabled = sb_OPIS.Value
         ' The text layout is recalculated before the redraw so the preview uses the new state.
         SettingsExporter.RecalculateLabelLayout()
-        AppServices.Forms.Form_Glowna.Rysuj_ctp(False)
+        My.Forms.Form_Glowna.Rysuj_ctp(False)
         Me.Redraw()
     End Sub
 
@@ -537,17 +536,17 @@ Public Class Znaczniki_Opis
     ''' </summary>
     Private Sub RB_Arial_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles RB_Arial.CheckedChanged
         If RB_Arial.Checked = True Then
-            AppServices.Forms.Form_Glowna.MyFontB = AppServices.Forms.Form_Glowna.MyFontBoldH
-            AppServices.Forms.Form_Glowna.MyFontN = AppServices.Forms.Form_Glowna.MyFontNormalH
+            My.Forms.Form_Glowna.MyFontB = My.Forms.Form_Glowna.MyFontBoldH
+            My.Forms.Form_Glowna.MyFontN = My.Forms.Form_Glowna.MyFontNormalH
         End If
         If RB_Courier.Checked = True Then
-            AppServices.Forms.Form_Glowna.MyFontB = AppServices.Forms.Form_Glowna.MyFontBoldC
-            AppServices.Forms.Form_Glowna.MyFontN = AppServices.Forms.Form_Glowna.MyFontNormalC
+            My.Forms.Form_Glowna.MyFontB = My.Forms.Form_Glowna.MyFontBoldC
+            My.Forms.Form_Glowna.MyFontN = My.Forms.Form_Glowna.MyFontNormalC
         End If
 
         SettingsExporter.RecalculateLabelLayout()
 
-        If RB_Arial.Checked = True Then AppServices.Forms.Form_Glowna.Rysuj_ctp(False)
+        If RB_Arial.Checked = True Then My.Forms.Form_Glowna.Rysuj_ctp(False)
     End Sub
 
     ''' <summary>
@@ -555,15 +554,15 @@ Public Class Znaczniki_Opis
     ''' </summary>
     Private Sub RB_Courier_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles RB_Courier.CheckedChanged
         If RB_Arial.Checked = True Then
-            AppServices.Forms.Form_Glowna.MyFontB = AppServices.Forms.Form_Glowna.MyFontBoldH
-            AppServices.Forms.Form_Glowna.MyFontN = AppServices.Forms.Form_Glowna.MyFontNormalH
+            My.Forms.Form_Glowna.MyFontB = My.Forms.Form_Glowna.MyFontBoldH
+            My.Forms.Form_Glowna.MyFontN = My.Forms.Form_Glowna.MyFontNormalH
         End If
         If RB_Courier.Checked = True Then
-            AppServices.Forms.Form_Glowna.MyFontB = AppServices.Forms.Form_Glowna.MyFontBoldC
-            AppServices.Forms.Form_Glowna.MyFontN = AppServices.Forms.Form_Glowna.MyFontNormalC
+            My.Forms.Form_Glowna.MyFontB = My.Forms.Form_Glowna.MyFontBoldC
+            My.Forms.Form_Glowna.MyFontN = My.Forms.Form_Glowna.MyFontNormalC
         End If
         SettingsExporter.RecalculateLabelLayout()
-        If RB_Courier.Checked = True Then AppServices.Forms.Form_Glowna.Rysuj_ctp(False)
+        If RB_Courier.Checked = True Then My.Forms.Form_Glowna.Rysuj_ctp(False)
     End Sub
 
     ''' <summary>
@@ -571,19 +570,19 @@ Public Class Znaczniki_Opis
     ''' never set, so focus always moves on.
     ''' </summary>
     Private Sub K1_text_Validating(ByVal sender As Object, ByVal e As System.ComponentModel.CancelEventArgs) Handles K1_text.Validating
-        AppServices.Forms.Form_Glowna.Rysuj_ctp(False)
+        My.Forms.Form_Glowna.Rysuj_ctp(False)
     End Sub
 
     Private Sub K2_text_Validating(ByVal sender As Object, ByVal e As System.ComponentModel.CancelEventArgs) Handles K2_text.Validating
-        AppServices.Forms.Form_Glowna.Rysuj_ctp(False)
+        My.Forms.Form_Glowna.Rysuj_ctp(False)
     End Sub
 
     Private Sub K3_text_Validating(ByVal sender As Object, ByVal e As System.ComponentModel.CancelEventArgs) Handles K3_text.Validating
-        AppServices.Forms.Form_Glowna.Rysuj_ctp(False)
+        My.Forms.Form_Glowna.Rysuj_ctp(False)
     End Sub
 
     Private Sub K4_text_Validating(ByVal sender As Object, ByVal e As System.ComponentModel.CancelEventArgs) Handles K4_text.Validating
-        AppServices.Forms.Form_Glowna.Rysuj_ctp(False)
+        My.Forms.Form_Glowna.Rysuj_ctp(False)
     End Sub
 
     ''' <summary>
@@ -592,22 +591,22 @@ Public Class Znaczniki_Opis
     ''' </summary>
     Private Sub chb_OpisNaBoku_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles chb_OpisNaBoku.CheckedChanged
         SettingsExporter.RecalculateLabelLayout()
-        AppServices.Forms.Form_Glowna.Rysuj_ctp(False)
+        My.Forms.Form_Glowna.Rysuj_ctp(False)
     End Sub
 
     Private Sub chb_OpisNaGorze_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles chb_OpisNaGorze.CheckedChanged
         SettingsExporter.RecalculateLabelLayout()
-        AppServices.Forms.Form_Glowna.Rysuj_ctp(False)
+        My.Forms.Form_Glowna.Rysuj_ctp(False)
     End Sub
 
     Private Sub chb_OpisNaWPoziomej_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles chb_OpisNaWPoziomej.CheckedChanged
         SettingsExporter.RecalculateLabelLayout()
-        AppServices.Forms.Form_Glowna.Rysuj_ctp(False)
+        My.Forms.Form_Glowna.Rysuj_ctp(False)
     End Sub
 
     Private Sub chb_OpisNaWPionowej_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles chb_OpisNaWPionowej.CheckedChanged
         SettingsExporter.RecalculateLabelLayout()
-        AppServices.Forms.Form_Glowna.Rysuj_ctp(False)
+        My.Forms.Form_Glowna.Rysuj_ctp(False)
     End Sub
 
     ''' <summary>

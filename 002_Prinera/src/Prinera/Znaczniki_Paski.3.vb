@@ -20,93 +20,93 @@ Partial Public Class Znaczniki_Paski
             ValidateCheckedCubes()
 
             ' Both accumulators are reset, or repeated calls would add onto the previous result.
-            AppState2.ImpositionState.TrimTopMm = 0
-            AppState2.ImpositionState.SpreadIndex = 0
+            App.Geometry.ImpositionState.TrimTopMm = 0
+            App.Geometry.ImpositionState.SpreadIndex = 0
             ' Every ticked cube adds the same width, so this is count × width, e.g. 5 ticked × 6
             ' mm = 30 mm per zone.
-            If OptionCheckBox1.Checked Then AppState2.ImpositionState.TrimTopMm += nud_Paski_SzerokoscKostki.Value
-            If OptionCheckBox2.Checked Then AppState2.ImpositionState.TrimTopMm += nud_Paski_SzerokoscKostki.Value
-            If OptionCheckBox3.Checked Then AppState2.ImpositionState.TrimTopMm += nud_Paski_SzerokoscKostki.Value
-            If OptionCheckBox4.Checked Then AppState2.ImpositionState.TrimTopMm += nud_Paski_SzerokoscKostki.Value
-            If OptionCheckBox5.Checked Then AppState2.ImpositionState.TrimTopMm += nud_Paski_SzerokoscKostki.Value
-            If OptionCheckBox6.Checked Then AppState2.ImpositionState.TrimTopMm += nud_Paski_SzerokoscKostki.Value
-            If OptionCheckBox7.Checked Then AppState2.ImpositionState.TrimTopMm += nud_Paski_SzerokoscKostki.Value
-            If OptionCheckBox8.Checked Then AppState2.ImpositionState.TrimTopMm += nud_Paski_SzerokoscKostki.Value
-            If OptionCheckBox9.Checked Then AppState2.ImpositionState.TrimTopMm += nud_Paski_SzerokoscKostki.Value
-            If OptionCheckBox10.Checked Then AppState2.ImpositionState.TrimTopMm += nud_Paski_SzerokoscKostki.Value
-            If OptionCheckBox11.Checked Then AppState2.ImpositionState.TrimTopMm += nud_Paski_SzerokoscKostki.Value
-            If OptionCheckBox12.Checked Then AppState2.ImpositionState.TrimTopMm += nud_Paski_SzerokoscKostki.Value
+            If OptionCheckBox1.Checked Then App.Geometry.ImpositionState.TrimTopMm += nud_Paski_SzerokoscKostki.Value
+            If OptionCheckBox2.Checked Then App.Geometry.ImpositionState.TrimTopMm += nud_Paski_SzerokoscKostki.Value
+            If OptionCheckBox3.Checked Then App.Geometry.ImpositionState.TrimTopMm += nud_Paski_SzerokoscKostki.Value
+            If OptionCheckBox4.Checked Then App.Geometry.ImpositionState.TrimTopMm += nud_Paski_SzerokoscKostki.Value
+            If OptionCheckBox5.Checked Then App.Geometry.ImpositionState.TrimTopMm += nud_Paski_SzerokoscKostki.Value
+            If OptionCheckBox6.Checked Then App.Geometry.ImpositionState.TrimTopMm += nud_Paski_SzerokoscKostki.Value
+            If OptionCheckBox7.Checked Then App.Geometry.ImpositionState.TrimTopMm += nud_Paski_SzerokoscKostki.Value
+            If OptionCheckBox8.Checked Then App.Geometry.ImpositionState.TrimTopMm += nud_Paski_SzerokoscKostki.Value
+            If OptionCheckBox9.Checked Then App.Geometry.ImpositionState.TrimTopMm += nud_Paski_SzerokoscKostki.Value
+            If OptionCheckBox10.Checked Then App.Geometry.ImpositionState.TrimTopMm += nud_Paski_SzerokoscKostki.Value
+            If OptionCheckBox11.Checked Then App.Geometry.ImpositionState.TrimTopMm += nud_Paski_SzerokoscKostki.Value
+            If OptionCheckBox12.Checked Then App.Geometry.ImpositionState.TrimTopMm += nud_Paski_SzerokoscKostki.Value
 
-            If OptionCheckBox1.Checked Then AppState2.ImpositionState.SpreadIndex += 1
-            If OptionCheckBox2.Checked Then AppState2.ImpositionState.SpreadIndex += 1
-            If OptionCheckBox3.Checked Then AppState2.ImpositionState.SpreadIndex += 1
-            If OptionCheckBox4.Checked Then AppState2.ImpositionState.SpreadIndex += 1
-            If OptionCheckBox5.Checked Then AppState2.ImpositionState.SpreadIndex += 1
-            If OptionCheckBox6.Checked Then AppState2.ImpositionState.SpreadIndex += 1
-            If OptionCheckBox7.Checked Then AppState2.ImpositionState.SpreadIndex += 1
-            If OptionCheckBox8.Checked Then AppState2.ImpositionState.SpreadIndex += 1
-            If OptionCheckBox9.Checked Then AppState2.ImpositionState.SpreadIndex += 1
-            If OptionCheckBox10.Checked Then AppState2.ImpositionState.SpreadIndex += 1
-            If OptionCheckBox11.Checked Then AppState2.ImpositionState.SpreadIndex += 1
-            If OptionCheckBox12.Checked Then AppState2.ImpositionState.SpreadIndex += 1
+            If OptionCheckBox1.Checked Then App.Geometry.ImpositionState.SpreadIndex += 1
+            If OptionCheckBox2.Checked Then App.Geometry.ImpositionState.SpreadIndex += 1
+            If OptionCheckBox3.Checked Then App.Geometry.ImpositionState.SpreadIndex += 1
+            If OptionCheckBox4.Checked Then App.Geometry.ImpositionState.SpreadIndex += 1
+            If OptionCheckBox5.Checked Then App.Geometry.ImpositionState.SpreadIndex += 1
+            If OptionCheckBox6.Checked Then App.Geometry.ImpositionState.SpreadIndex += 1
+            If OptionCheckBox7.Checked Then App.Geometry.ImpositionState.SpreadIndex += 1
+            If OptionCheckBox8.Checked Then App.Geometry.ImpositionState.SpreadIndex += 1
+            If OptionCheckBox9.Checked Then App.Geometry.ImpositionState.SpreadIndex += 1
+            If OptionCheckBox10.Checked Then App.Geometry.ImpositionState.SpreadIndex += 1
+            If OptionCheckBox11.Checked Then App.Geometry.ImpositionState.SpreadIndex += 1
+            If OptionCheckBox12.Checked Then App.Geometry.ImpositionState.SpreadIndex += 1
 
 
             ' The array is sized to the ticked count; with none ticked, an upper bound of -1 gives
             ' an empty array.
-            ReDim AppState2.ImpositionState.RowHeightsPx(AppState2.ImpositionState.SpreadIndex - 1)
+            ReDim App.Geometry.ImpositionState.RowHeightsPx(App.Geometry.ImpositionState.SpreadIndex - 1)
             ' Starts at -1 so the first increment writes index 0; it ends at count - 1.
-            AppState2.ImpositionState.SpreadIndex = -1
+            App.Geometry.ImpositionState.SpreadIndex = -1
 
             ' The checks must follow the same boxes as the count above, or the writes would run
             ' past the array. Ticking cubes 2, 5 and 9 stores {2, 5, 9}.
             If OptionCheckBox1.Checked Then
-                AppState2.ImpositionState.SpreadIndex += 1 : AppState2.ImpositionState.RowHeightsPx(AppState2.ImpositionState.SpreadIndex) = 1
+                App.Geometry.ImpositionState.SpreadIndex += 1 : App.Geometry.ImpositionState.RowHeightsPx(App.Geometry.ImpositionState.SpreadIndex) = 1
             End If
             If OptionCheckBox2.Checked Then
-                AppState2.ImpositionState.SpreadIndex += 1 : AppState2.ImpositionState.RowHeightsPx(AppState2.ImpositionState.SpreadIndex) = 2
+                App.Geometry.ImpositionState.SpreadIndex += 1 : App.Geometry.ImpositionState.RowHeightsPx(App.Geometry.ImpositionState.SpreadIndex) = 2
             End If
             If OptionCheckBox3.Checked Then
-                AppState2.ImpositionState.SpreadIndex += 1 : AppState2.ImpositionState.RowHeightsPx(AppState2.ImpositionState.SpreadIndex) = 3
+                App.Geometry.ImpositionState.SpreadIndex += 1 : App.Geometry.ImpositionState.RowHeightsPx(App.Geometry.ImpositionState.SpreadIndex) = 3
             End If
             If OptionCheckBox4.Checked Then
-                AppState2.ImpositionState.SpreadIndex += 1 : AppState2.ImpositionState.RowHeightsPx(AppState2.ImpositionState.SpreadIndex) = 4
+                App.Geometry.ImpositionState.SpreadIndex += 1 : App.Geometry.ImpositionState.RowHeightsPx(App.Geometry.ImpositionState.SpreadIndex) = 4
             End If
             If OptionCheckBox5.Checked Then
-                AppState2.ImpositionState.SpreadIndex += 1 : AppState2.ImpositionState.RowHeightsPx(AppState2.ImpositionState.SpreadIndex) = 5
+                App.Geometry.ImpositionState.SpreadIndex += 1 : App.Geometry.ImpositionState.RowHeightsPx(App.Geometry.ImpositionState.SpreadIndex) = 5
             End If
             If OptionCheckBox6.Checked Then
-                AppState2.ImpositionState.SpreadIndex += 1 : AppState2.ImpositionState.RowHeightsPx(AppState2.ImpositionState.SpreadIndex) = 6
+                App.Geometry.ImpositionState.SpreadIndex += 1 : App.Geometry.ImpositionState.RowHeightsPx(App.Geometry.ImpositionState.SpreadIndex) = 6
             End If
             If OptionCheckBox7.Checked Then
-                AppState2.ImpositionState.SpreadIndex += 1 : AppState2.ImpositionState.RowHeightsPx(AppState2.ImpositionState.SpreadIndex) = 7
+                App.Geometry.ImpositionState.SpreadIndex += 1 : App.Geometry.ImpositionState.RowHeightsPx(App.Geometry.ImpositionState.SpreadIndex) = 7
             End If
             If OptionCheckBox8.Checked Then
-                AppState2.ImpositionState.SpreadIndex += 1 : AppState2.ImpositionState.RowHeightsPx(AppState2.ImpositionState.SpreadIndex) = 8
+                App.Geometry.ImpositionState.SpreadIndex += 1 : App.Geometry.ImpositionState.RowHeightsPx(App.Geometry.ImpositionState.SpreadIndex) = 8
             End If
             If OptionCheckBox9.Checked Then
-                AppState2.ImpositionState.SpreadIndex += 1 : AppState2.ImpositionState.RowHeightsPx(AppState2.ImpositionState.SpreadIndex) = 9
+                App.Geometry.ImpositionState.SpreadIndex += 1 : App.Geometry.ImpositionState.RowHeightsPx(App.Geometry.ImpositionState.SpreadIndex) = 9
             End If
             If OptionCheckBox10.Checked Then
-                AppState2.ImpositionState.SpreadIndex += 1 : AppState2.ImpositionState.RowHeightsPx(AppState2.ImpositionState.SpreadIndex) = 10
+                App.Geometry.ImpositionState.SpreadIndex += 1 : App.Geometry.ImpositionState.RowHeightsPx(App.Geometry.ImpositionState.SpreadIndex) = 10
             End If
             If OptionCheckBox11.Checked Then
-                AppState2.ImpositionState.SpreadIndex += 1 : AppState2.ImpositionState.RowHeightsPx(AppState2.ImpositionState.SpreadIndex) = 11
+                App.Geometry.ImpositionState.SpreadIndex += 1 : App.Geometry.ImpositionState.RowHeightsPx(App.Geometry.ImpositionState.SpreadIndex) = 11
             End If
             If OptionCheckBox12.Checked Then
-                AppState2.ImpositionState.SpreadIndex += 1 : AppState2.ImpositionState.RowHeightsPx(AppState2.ImpositionState.SpreadIndex) = 12
+                App.Geometry.ImpositionState.SpreadIndex += 1 : App.Geometry.ImpositionState.RowHeightsPx(App.Geometry.ImpositionState.SpreadIndex) = 12
             End If
 
 
-            AppState2.ImpositionState.SafeAreaMargin = AppState2.ImpositionState.MinimumMarginY
-            AppState2.ImpositionState.TrimBottomMm = AppState2.ImpositionState.TrimTopMm
+            App.Geometry.ImpositionState.SafeAreaMargin = App.Geometry.ImpositionState.MinimumMarginY
+            App.Geometry.ImpositionState.TrimBottomMm = App.Geometry.ImpositionState.TrimTopMm
             ' Convert.ToInt32 rounds a fractional value to the nearest integer, with halves going
             ' to the even one.
-            AppState2.ImpositionState.ActiveCellIndex = Convert.ToInt32(nud_IloscStref.Value)
+            App.Geometry.ImpositionState.ActiveCellIndex = Convert.ToInt32(nud_IloscStref.Value)
             ' Strip length is zones × per-zone width, e.g. 10 × 30 mm = 300 mm.
-            AppState2.ImpositionState.TrimBottomMm = AppState2.ImpositionState.ActiveCellIndex * AppState2.ImpositionState.TrimTopMm
+            App.Geometry.ImpositionState.TrimBottomMm = App.Geometry.ImpositionState.ActiveCellIndex * App.Geometry.ImpositionState.TrimTopMm
 
 
-            If AppState2.ImpositionState.ActiveCellIndex Mod 2 = 0 Then
+            If App.Geometry.ImpositionState.ActiveCellIndex Mod 2 = 0 Then
                 _loadedFileName = My.Resources.ResourceStrings.txtParzysta
             Else
                 _loadedFileName = My.Resources.ResourceStrings.txtNieparzysta
@@ -115,18 +115,18 @@ Partial Public Class Znaczniki_Paski
             ' The percentage is rounded before the test, so 94.6 % counts as 95 % and passes.
             ' Math.Round takes halves to even, so 94.5 % becomes 94 % and fails. For example, 300
             ' mm against 310 mm gives 96.77 %, which rounds to 97 % and shows in black.
-            If Math.Round(AppState2.ImpositionState.TrimBottomMm / AppState2.ImpositionState.MinimumMarginY * 100) > 105 Or Math.Round(AppState2.ImpositionState.TrimBottomMm / AppState2.ImpositionState.MinimumMarginY * 100) < 95 Then
+            If Math.Round(App.Geometry.ImpositionState.TrimBottomMm / App.Geometry.ImpositionState.MinimumMarginY * 100) > 105 Or Math.Round(App.Geometry.ImpositionState.TrimBottomMm / App.Geometry.ImpositionState.MinimumMarginY * 100) < 95 Then
                 AlignGroupPanel.Style.TextColor = Color.Red
             Else
                 AlignGroupPanel.Style.TextColor = Color.Black
             End If
-            OffsetLabel.Text = My.Resources.ResourceStrings.txtIlosc_stref & ": " & AppState2.ImpositionState.ActiveCellIndex & ", " & My.Resources.ResourceStrings.txtSzerokosc_strefy & ": " & AppState2.ImpositionState.TrimTopMm & " mm"
-            AlignGroupPanel.Text = My.Resources.ResourceStrings.txtDlugosc_paska & ": " & AppState2.ImpositionState.TrimBottomMm & " (" & Math.Round(AppState2.ImpositionState.TrimBottomMm / AppState2.ImpositionState.MinimumMarginY * 100, 0) & "%)"
+            OffsetLabel.Text = My.Resources.ResourceStrings.txtIlosc_stref & ": " & App.Geometry.ImpositionState.ActiveCellIndex & ", " & My.Resources.ResourceStrings.txtSzerokosc_strefy & ": " & App.Geometry.ImpositionState.TrimTopMm & " mm"
+            AlignGroupPanel.Text = My.Resources.ResourceStrings.txtDlugosc_paska & ": " & App.Geometry.ImpositionState.TrimBottomMm & " (" & Math.Round(App.Geometry.ImpositionState.TrimBottomMm / App.Geometry.ImpositionState.MinimumMarginY * 100, 0) & "%)"
 
             ' Repaints now so the new text and colour show at once.
             Refresh()
 
-        Else : AppState2.ImpositionState.TrimBottomMm = 0
+        Else : App.Geometry.ImpositionState.TrimBottomMm = 0
         End If
 
     End Sub

@@ -6,7 +6,7 @@ Partial Class Znaczniki_Paski
     Private Sub OnRefreshClicked(ByVal d As Object, ByVal e As System.EventArgs) Handles SB_PasekNaDole.ValueChanged
 
         SettingsExport.SettingsExporter.RecalculateLabelLayout()
-        Ui.AppServices.Forms.Form_Glowna.Rysuj_ctp(False)
+        My.Forms.Form_Glowna.Rysuj_ctp(False)
 
     End Sub
 
@@ -23,7 +23,7 @@ Partial Class Znaczniki_Paski
         ' sizes.
         SettingsExport.SettingsExporter.RecalculateLabelLayout()
 
-        Ui.AppServices.Forms.Form_Glowna.Rysuj_ctp(False)
+        My.Forms.Form_Glowna.Rysuj_ctp(False)
 
         nud_Paski_SzerokoscKostki.Enabled = True
         nud_Paski_WysokoscKostki.Enabled = True
@@ -37,7 +37,7 @@ Partial Class Znaczniki_Paski
 
         SettingsExport.SettingsExporter.RecalculateLabelLayout()
 
-        Ui.AppServices.Forms.Form_Glowna.Rysuj_ctp(False)
+        My.Forms.Form_Glowna.Rysuj_ctp(False)
 
         nud_IloscStref.Enabled = True
         If hadFocus Then nud_IloscStref.Focus()
@@ -46,7 +46,7 @@ Partial Class Znaczniki_Paski
     Private Sub OnRedrawRequested(d As Object, e As EventArgs) Handles SB_PaseknaWycince.ValueChanged
 
         ' Only redraws; the layout is not recalculated for this control.
-        Ui.AppServices.Forms.Form_Glowna.Rysuj_ctp(False)
+        My.Forms.Form_Glowna.Rysuj_ctp(False)
     End Sub
 End Class
 End Namespace

@@ -6,10 +6,10 @@ Partial Module StripDrawer
     '*** ROWEROWE
 
     'GORNA KRAWEDZ Papieru
-    If Ui.AppServices.Forms.Znaczniki_Paski.SB_PasekNaGorze.Value And Ui.AppServices.Forms.Znaczniki_Paski.sb_PASKI.Value = True Then
+    If My.Forms.Znaczniki_Paski.SB_PasekNaGorze.Value And My.Forms.Znaczniki_Paski.sb_PASKI.Value = True Then
         ' The offset and spacing are added only when the top strip and strips are both switched
         ' on.
-        CurrentY = BaseOffset + SettingsExport.SettingsExporter.Opacity + CSng(Ui.AppServices.Forms.Znaczniki_Paski.nud_OdsuniecieBrodzikow.Value) + App.Geometry.ImpositionState.SheetOffsetY + App.Geometry.ImpositionState.PlateIndexB + TopMargin + 7
+        CurrentY = BaseOffset + SettingsExport.SettingsExporter.Opacity + CSng(My.Forms.Znaczniki_Paski.nud_OdsuniecieBrodzikow.Value) + App.Geometry.ImpositionState.SheetOffsetY + App.Geometry.ImpositionState.PlateIndexB + TopMargin + 7
     Else
         CurrentY = BaseOffset + App.Geometry.ImpositionState.SheetOffsetY + App.Geometry.ImpositionState.PlateIndexB + TopMargin + 7
     End If
@@ -21,7 +21,7 @@ Partial Module StripDrawer
         DrawHorizontalRuler("5918", 0, CurrentY, BaseY + App.Geometry.ImpositionState.ScaleX + App.Geometry.ImpositionState.SheetOffsetX + App.Geometry.ImpositionState.SideMarginMarkLength)
         'paska krojcza
         For i = 1 To StripCount2
-            DrawHorizontalRuler("5918", BaseX, CurrentY, Ui.AppServices.Forms.Form_PasekWykonaj.virt_BruttoH)
+            DrawHorizontalRuler("5918", BaseX, CurrentY, My.Forms.Form_PasekWykonaj.virt_BruttoH)
             ' VB "\" divides as integers, so with 5 strips the notch follows strip 2, where the
             ' layout puts the centre gap. The top notch also needs XPosition above zero.
             If i = StripCount2 \ 2 And SettingsExport.SettingsExporter.XPosition > 0 Then
@@ -30,7 +30,7 @@ Partial Module StripDrawer
             End If
             ' This sums the top strip widths, for example 4 strips × 300 = 1200. Both left side
             ' strips use the total for their length.
-            pozycjaY += Ui.AppServices.Forms.Form_PasekWykonaj.virt_BruttoH
+            pozycjaY += My.Forms.Form_PasekWykonaj.virt_BruttoH
         Next
     'PASEK BOCZNY PRAWY
     DrawHorizontalRuler("5918", BaseX, CurrentY, ExtraWidth + App.Geometry.ImpositionState.ScaleX + App.Geometry.ImpositionState.SheetOffsetX + App.Geometry.ImpositionState.SideMarginMarkLength)
@@ -39,22 +39,22 @@ Partial Module StripDrawer
 
     'DOLNA KRAWEDZ Papieru
     CurrentY = BaseOffset + App.Geometry.ImpositionState.PaperHeightAdjust - App.Geometry.ImpositionState.SheetOffsetY - App.Geometry.ImpositionState.PlateIndexC - 10 - 13
-    If Ui.AppServices.Forms.Znaczniki_Paski.SB_PasekNaDole.Value And Ui.AppServices.Forms.Znaczniki_Paski.sb_PASKI.Value Then
+    If My.Forms.Znaczniki_Paski.SB_PasekNaDole.Value And My.Forms.Znaczniki_Paski.sb_PASKI.Value Then
         ' This moves the bottom strip up by the same amount the top strip moves down when strips
         ' are enabled.
-        CurrentY = CurrentY - SettingsExport.SettingsExporter.Opacity - CSng(Ui.AppServices.Forms.Znaczniki_Paski.nud_OdsuniecieBrodzikow.Value)
+        CurrentY = CurrentY - SettingsExport.SettingsExporter.Opacity - CSng(My.Forms.Znaczniki_Paski.nud_OdsuniecieBrodzikow.Value)
     End If
 
     '***************DOLNE PASKI
     'DOL POD INDEKS
         DrawHorizontalRuler("5918", 0, CurrentY, BaseY + App.Geometry.ImpositionState.ScaleX + App.Geometry.ImpositionState.SheetOffsetX + App.Geometry.ImpositionState.SideMarginMarkLength + BottomMargin3)
         'paska krojcza
-        RightSpacing = CSng(Ui.AppServices.Forms.Form_Glowna.NUD_Sl_i.Value)
-        LeftSpacing = CSng(Ui.AppServices.Forms.Form_Glowna.NUD_Sl_i.Value)
+        RightSpacing = CSng(My.Forms.Form_Glowna.NUD_Sl_i.Value)
+        LeftSpacing = CSng(My.Forms.Form_Glowna.NUD_Sl_i.Value)
         For i = 1 To StripCount2 - 1
             ' Each bottom cut segment is the strip width less both gaps, for example 300 − 3 − 3 =
             ' 294. With the gap segment, each strip still spans 300.
-            DrawHorizontalRuler("5918", BaseX, CurrentY, Ui.AppServices.Forms.Form_PasekWykonaj.virt_BruttoH - RightSpacing - LeftSpacing)
+            DrawHorizontalRuler("5918", BaseX, CurrentY, My.Forms.Form_PasekWykonaj.virt_BruttoH - RightSpacing - LeftSpacing)
             ' This uses the same middle match as the top loop, but without the XPosition check.
             ' With XPosition 0, the middle gap is as wide as the others.
             If i = StripCount2 \ 2 Then
@@ -66,7 +66,7 @@ Partial Module StripDrawer
         Next
     ' The loop draws StripCount2 − 1 strips, and this draws the last one with no gap after it.
     ' With StripCount2 of 1 or less, the loop is skipped and the spacings set before it are used.
-    DrawHorizontalRuler("5918", BaseX, CurrentY, Ui.AppServices.Forms.Form_PasekWykonaj.virt_BruttoH - RightSpacing - LeftSpacing)
+    DrawHorizontalRuler("5918", BaseX, CurrentY, My.Forms.Form_PasekWykonaj.virt_BruttoH - RightSpacing - LeftSpacing)
     'PASEK BOCZNY PRAWY
     DrawHorizontalRuler("5918", BaseX, CurrentY, RightSpacing + ExtraWidth + App.Geometry.ImpositionState.ScaleX + App.Geometry.ImpositionState.SheetOffsetX + App.Geometry.ImpositionState.SideMarginMarkLength)
     'PASEK BOCZNY LEWY
@@ -74,7 +74,7 @@ Partial Module StripDrawer
 
 
     '***************NASTEPNY KRAWEDZ BRZEGU-----------------------
-    CurrentY = BaseOffset + SettingsExport.SettingsExporter.Opacity + CSng(Ui.AppServices.Forms.Znaczniki_Paski.nud_OdsuniecieBrodzikow.Value) + App.Geometry.ImpositionState.SheetOffsetY + App.Geometry.ImpositionState.PlateIndexB + 10 + 25
+    CurrentY = BaseOffset + SettingsExport.SettingsExporter.Opacity + CSng(My.Forms.Znaczniki_Paski.nud_OdsuniecieBrodzikow.Value) + App.Geometry.ImpositionState.SheetOffsetY + App.Geometry.ImpositionState.PlateIndexB + 10 + 25
     'notatnik na brzegu
     If App.Geometry.ImpositionState.ScaleX > 0 Then DrawHorizontalRuler("5918", 0, CurrentY, App.Geometry.ImpositionState.ScaleX)
     'pasek lewy

@@ -1,6 +1,5 @@
 Imports App.Geometry
 Imports SettingsExport
-Imports Ui
 
 Namespace PrintLayout
 Partial Module StripDrawer
@@ -16,32 +15,32 @@ Partial Module StripDrawer
 
         ' Opacity and the nud_OdsuniecieBrodzikow gap count only when both the top strip and
         ' sb_PASKI are on. Every top branch below repeats this test.
-        If AppServices.Forms.Znaczniki_Paski.SB_PasekNaGorze.Value = True And AppServices.Forms.Znaczniki_Paski.sb_PASKI.Value = True Then
-            DrawVerticalRuler(StringTable.StringTable.LookupString(56918), BaseX, 0, BaseOffset + SettingsExporter.Opacity + Convert.ToSingle(AppServices.Forms.Znaczniki_Paski.nud_OdsuniecieBrodzikow.Value) + ImpositionState.SheetOffsetY + ImpositionState.PlateIndexB)
+        If My.Forms.Znaczniki_Paski.SB_PasekNaGorze.Value = True And My.Forms.Znaczniki_Paski.sb_PASKI.Value = True Then
+            DrawVerticalRuler(StringTable.StringTable.LookupString(56918), BaseX, 0, BaseOffset + SettingsExporter.Opacity + Convert.ToSingle(My.Forms.Znaczniki_Paski.nud_OdsuniecieBrodzikow.Value) + ImpositionState.SheetOffsetY + ImpositionState.PlateIndexB)
         Else
             DrawVerticalRuler(StringTable.StringTable.LookupString(56918), BaseX, 0, BaseOffset + ImpositionState.SheetOffsetY + ImpositionState.PlateIndexB)
         End If
 
         For i As Integer = 1 To StripCount
-            DrawVerticalRuler(StringTable.StringTable.LookupString(56918), BaseX, CurrentY, AppServices.Forms.Form_PasekWykonaj.virt_BruttoV)
+            DrawVerticalRuler(StringTable.StringTable.LookupString(56918), BaseX, CurrentY, My.Forms.Form_PasekWykonaj.virt_BruttoV)
             ' With an odd StripCount this section follows strip StripCount \ 2. It is skipped
             ' when StripHeightLimit is zero or negative.
             If i = StripCount \ 2 And SettingsExporter.StripHeightLimit > 0 Then DrawVerticalRuler(StringTable.StringTable.LookupString(56918), BaseX, CurrentY, SettingsExporter.StripHeightLimit)
             ' This total is StripCount times virt_BruttoV, for example 3 × 100 = 300. It stays 0
             ' when StripCount is below 1.
-            bruttoNaSlupach += AppServices.Forms.Form_PasekWykonaj.virt_BruttoV
+            bruttoNaSlupach += My.Forms.Form_PasekWykonaj.virt_BruttoV
         Next
 
-        If AppServices.Forms.Znaczniki_Paski.SB_PasekNaDole.Value = True And AppServices.Forms.Znaczniki_Paski.sb_PASKI.Value = True Then
-            DrawVerticalRuler(StringTable.StringTable.LookupString(56918), BaseX, CurrentY, BottomOffset + ImpositionState.SheetOffsetY + SettingsExporter.Opacity + Convert.ToSingle(AppServices.Forms.Znaczniki_Paski.nud_OdsuniecieBrodzikow.Value) + ImpositionState.PlateIndexB)
+        If My.Forms.Znaczniki_Paski.SB_PasekNaDole.Value = True And My.Forms.Znaczniki_Paski.sb_PASKI.Value = True Then
+            DrawVerticalRuler(StringTable.StringTable.LookupString(56918), BaseX, CurrentY, BottomOffset + ImpositionState.SheetOffsetY + SettingsExporter.Opacity + Convert.ToSingle(My.Forms.Znaczniki_Paski.nud_OdsuniecieBrodzikow.Value) + ImpositionState.PlateIndexB)
         Else
             DrawVerticalRuler(StringTable.StringTable.LookupString(56918), BaseX, CurrentY, BottomOffset + ImpositionState.SheetOffsetY + ImpositionState.PlateIndexB)
         End If
 
-        If AppServices.Forms.Znaczniki_Paski.SB_PasekNaGorze.Value = True And AppServices.Forms.Znaczniki_Paski.sb_PASKI.Value = True Then
+        If My.Forms.Znaczniki_Paski.SB_PasekNaGorze.Value = True And My.Forms.Znaczniki_Paski.sb_PASKI.Value = True Then
             ' The total ruler sits 6 units to the right of the section column. It includes
             ' StripHeightLimit even when the middle section above was not drawn.
-            DrawVerticalRuler(StringTable.StringTable.LookupString(56918), BaseX + 6, BaseOffset + SettingsExporter.Opacity + Convert.ToSingle(AppServices.Forms.Znaczniki_Paski.nud_OdsuniecieBrodzikow.Value) + ImpositionState.SheetOffsetY + ImpositionState.PlateIndexB, bruttoNaSlupach + SettingsExporter.StripHeightLimit)
+            DrawVerticalRuler(StringTable.StringTable.LookupString(56918), BaseX + 6, BaseOffset + SettingsExporter.Opacity + Convert.ToSingle(My.Forms.Znaczniki_Paski.nud_OdsuniecieBrodzikow.Value) + ImpositionState.SheetOffsetY + ImpositionState.PlateIndexB, bruttoNaSlupach + SettingsExporter.StripHeightLimit)
         Else
             DrawVerticalRuler(StringTable.StringTable.LookupString(56918), BaseX + 6, BaseOffset + ImpositionState.SheetOffsetY + ImpositionState.PlateIndexB, bruttoNaSlupach + SettingsExporter.StripHeightLimit)
         End If
@@ -50,19 +49,19 @@ Partial Module StripDrawer
         ' from PaperWidthAdjust.
         BaseX = BaseY + ImpositionState.PaperWidthAdjust - ImpositionState.ScaleX - ImpositionState.SheetOffsetX - ImpositionState.SideMarginMarkLength - 10 - 13
 
-        If AppServices.Forms.Znaczniki_Paski.SB_PasekNaGorze.Value = True And AppServices.Forms.Znaczniki_Paski.sb_PASKI.Value = True Then
-            DrawVerticalRuler(StringTable.StringTable.LookupString(56918), BaseX, 0, BaseOffset + SettingsExporter.Opacity + Convert.ToSingle(AppServices.Forms.Znaczniki_Paski.nud_OdsuniecieBrodzikow.Value) + ImpositionState.SheetOffsetY + ImpositionState.PlateIndexB + TopMargin)
+        If My.Forms.Znaczniki_Paski.SB_PasekNaGorze.Value = True And My.Forms.Znaczniki_Paski.sb_PASKI.Value = True Then
+            DrawVerticalRuler(StringTable.StringTable.LookupString(56918), BaseX, 0, BaseOffset + SettingsExporter.Opacity + Convert.ToSingle(My.Forms.Znaczniki_Paski.nud_OdsuniecieBrodzikow.Value) + ImpositionState.SheetOffsetY + ImpositionState.PlateIndexB + TopMargin)
         Else
             DrawVerticalRuler(StringTable.StringTable.LookupString(56918), BaseX, 0, BaseOffset + ImpositionState.SheetOffsetY + ImpositionState.PlateIndexB + TopMargin)
         End If
 
 
-        NextAngleOffset = Convert.ToSingle(AppServices.Forms.Form_Glowna.NUD_Sl_i.Value)
-        CurrentAngleOffset = Convert.ToSingle(AppServices.Forms.Form_Glowna.NUD_Sl_i.Value)
+        NextAngleOffset = Convert.ToSingle(My.Forms.Form_Glowna.NUD_Sl_i.Value)
+        CurrentAngleOffset = Convert.ToSingle(My.Forms.Form_Glowna.NUD_Sl_i.Value)
         For i As Integer = 1 To StripCount - 1
             ' Both offsets read the same control, so each strip is shortened by twice NUD_Sl_i.
             ' With virt_BruttoV 100 and NUD_Sl_i 3, each strip is 94 and each gap is 6.
-            DrawVerticalRuler(StringTable.StringTable.LookupString(56918), BaseX, CurrentY, AppServices.Forms.Form_PasekWykonaj.virt_BruttoV - NextAngleOffset - CurrentAngleOffset)
+            DrawVerticalRuler(StringTable.StringTable.LookupString(56918), BaseX, CurrentY, My.Forms.Form_PasekWykonaj.virt_BruttoV - NextAngleOffset - CurrentAngleOffset)
 
             ' StripCount \ 2 is integer division, so with 4 strips StripHeightLimit lands after
             ' strip 2 and with 3 strips after strip 1.
@@ -75,18 +74,18 @@ Partial Module StripDrawer
 
         ' This draws the last strip, so StripCount strips are drawn in total. With StripCount of 1
         ' or less the loop does not run, and the offsets set before it are used.
-        DrawVerticalRuler(StringTable.StringTable.LookupString(56918), BaseX, CurrentY, AppServices.Forms.Form_PasekWykonaj.virt_BruttoV - NextAngleOffset - CurrentAngleOffset)
+        DrawVerticalRuler(StringTable.StringTable.LookupString(56918), BaseX, CurrentY, My.Forms.Form_PasekWykonaj.virt_BruttoV - NextAngleOffset - CurrentAngleOffset)
 
-        If AppServices.Forms.Znaczniki_Paski.SB_PasekNaDole.Value = True And AppServices.Forms.Znaczniki_Paski.sb_PASKI.Value = True Then
-            DrawVerticalRuler(StringTable.StringTable.LookupString(56918), BaseX, CurrentY, BottomMargin + BottomOffset + SettingsExporter.Opacity + Convert.ToSingle(AppServices.Forms.Znaczniki_Paski.nud_OdsuniecieBrodzikow.Value) + ImpositionState.SheetOffsetY + ImpositionState.PlateIndexC)
+        If My.Forms.Znaczniki_Paski.SB_PasekNaDole.Value = True And My.Forms.Znaczniki_Paski.sb_PASKI.Value = True Then
+            DrawVerticalRuler(StringTable.StringTable.LookupString(56918), BaseX, CurrentY, BottomMargin + BottomOffset + SettingsExporter.Opacity + Convert.ToSingle(My.Forms.Znaczniki_Paski.nud_OdsuniecieBrodzikow.Value) + ImpositionState.SheetOffsetY + ImpositionState.PlateIndexC)
         Else
             DrawVerticalRuler(StringTable.StringTable.LookupString(56918), BaseX, CurrentY, BottomMargin + BottomOffset + ImpositionState.SheetOffsetY + ImpositionState.PlateIndexC)
         End If
 
-        If AppServices.Forms.Znaczniki_Paski.SB_PasekNaGorze.Value = True And AppServices.Forms.Znaczniki_Paski.sb_PASKI.Value = True Then
+        If My.Forms.Znaczniki_Paski.SB_PasekNaGorze.Value = True And My.Forms.Znaczniki_Paski.sb_PASKI.Value = True Then
             ' The inner total starts TopMargin lower and loses both margins. It matches the top
             ' and bottom sections of this column, which add TopMargin and BottomMargin.
-            DrawVerticalRuler(StringTable.StringTable.LookupString(56918), BaseX + 6, BaseOffset + SettingsExporter.Opacity + Convert.ToSingle(AppServices.Forms.Znaczniki_Paski.nud_OdsuniecieBrodzikow.Value) + ImpositionState.SheetOffsetY + ImpositionState.PlateIndexB + TopMargin, bruttoNaSlupach + SettingsExporter.StripHeightLimit - TopMargin - BottomMargin)
+            DrawVerticalRuler(StringTable.StringTable.LookupString(56918), BaseX + 6, BaseOffset + SettingsExporter.Opacity + Convert.ToSingle(My.Forms.Znaczniki_Paski.nud_OdsuniecieBrodzikow.Value) + ImpositionState.SheetOffsetY + ImpositionState.PlateIndexB + TopMargin, bruttoNaSlupach + SettingsExporter.StripHeightLimit - TopMargin - BottomMargin)
         Else
             DrawVerticalRuler(StringTable.StringTable.LookupString(56918), BaseX + 6, BaseOffset + ImpositionState.SheetOffsetY + ImpositionState.PlateIndexB + TopMargin, bruttoNaSlupach + SettingsExporter.StripHeightLimit - TopMargin - BottomMargin)
         End If
@@ -95,16 +94,16 @@ Partial Module StripDrawer
 
         ' Each component gets its own section only when it is positive, so zero-length sections
         ' are not drawn.
-        If AppServices.Forms.Znaczniki_Paski.SB_PasekNaGorze.Value = True And AppServices.Forms.Znaczniki_Paski.sb_PASKI.Value = True And SettingsExporter.Opacity > 0 Then DrawVerticalRuler(StringTable.StringTable.LookupString(56918), BaseX, 0, SettingsExporter.Opacity)
-        If AppServices.Forms.Znaczniki_Paski.SB_PasekNaGorze.Value = True And AppServices.Forms.Znaczniki_Paski.sb_PASKI.Value = True And AppServices.Forms.Znaczniki_Paski.nud_OdsuniecieBrodzikow.Value > 0 Then DrawVerticalRuler(StringTable.StringTable.LookupString(56918), BaseX, CurrentY, Convert.ToSingle(AppServices.Forms.Znaczniki_Paski.nud_OdsuniecieBrodzikow.Value))
+        If My.Forms.Znaczniki_Paski.SB_PasekNaGorze.Value = True And My.Forms.Znaczniki_Paski.sb_PASKI.Value = True And SettingsExporter.Opacity > 0 Then DrawVerticalRuler(StringTable.StringTable.LookupString(56918), BaseX, 0, SettingsExporter.Opacity)
+        If My.Forms.Znaczniki_Paski.SB_PasekNaGorze.Value = True And My.Forms.Znaczniki_Paski.sb_PASKI.Value = True And My.Forms.Znaczniki_Paski.nud_OdsuniecieBrodzikow.Value > 0 Then DrawVerticalRuler(StringTable.StringTable.LookupString(56918), BaseX, CurrentY, Convert.ToSingle(My.Forms.Znaczniki_Paski.nud_OdsuniecieBrodzikow.Value))
         If ImpositionState.SheetOffsetY > 0 Then DrawVerticalRuler(StringTable.StringTable.LookupString(56918), BaseX, CurrentY, ImpositionState.SheetOffsetY)
         If ImpositionState.PlateIndexB > 0 Then DrawVerticalRuler(StringTable.StringTable.LookupString(56918), BaseX, CurrentY, ImpositionState.PlateIndexB)
 
-        If AppServices.Forms.Znaczniki_Paski.SB_PasekNaDole.Value = True And AppServices.Forms.Znaczniki_Paski.sb_PASKI.Value = True Then
+        If My.Forms.Znaczniki_Paski.SB_PasekNaDole.Value = True And My.Forms.Znaczniki_Paski.sb_PASKI.Value = True Then
             ' The subtracted sum equals the lengths of the bottom sections drawn below. With
             ' PaperHeightAdjust 1000, BottomOffset 20, SheetOffsetY 5 and PlateIndexC 3, CurrentY
             ' becomes 972.
-            CurrentY = ImpositionState.PaperHeightAdjust - (BottomOffset + ImpositionState.SheetOffsetY + ImpositionState.PlateIndexC + SettingsExporter.Opacity + Convert.ToSingle(AppServices.Forms.Znaczniki_Paski.nud_OdsuniecieBrodzikow.Value))
+            CurrentY = ImpositionState.PaperHeightAdjust - (BottomOffset + ImpositionState.SheetOffsetY + ImpositionState.PlateIndexC + SettingsExporter.Opacity + Convert.ToSingle(My.Forms.Znaczniki_Paski.nud_OdsuniecieBrodzikow.Value))
         Else
             CurrentY = ImpositionState.PaperHeightAdjust - (BottomOffset + ImpositionState.SheetOffsetY + ImpositionState.PlateIndexC)
         End If
@@ -112,8 +111,8 @@ Partial Module StripDrawer
         If ImpositionState.PlateIndexC > 0 Then DrawVerticalRuler(StringTable.StringTable.LookupString(56918), BaseX, CurrentY, ImpositionState.PlateIndexC)
         If ImpositionState.SheetOffsetY > 0 Then DrawVerticalRuler(StringTable.StringTable.LookupString(56918), BaseX, CurrentY, ImpositionState.SheetOffsetY)
 
-        If AppServices.Forms.Znaczniki_Paski.SB_PasekNaDole.Value = True And AppServices.Forms.Znaczniki_Paski.sb_PASKI.Value = True And AppServices.Forms.Znaczniki_Paski.nud_OdsuniecieBrodzikow.Value > 0 Then DrawVerticalRuler(StringTable.StringTable.LookupString(56918), BaseX, CurrentY, Convert.ToSingle(AppServices.Forms.Znaczniki_Paski.nud_OdsuniecieBrodzikow.Value))
-        If AppServices.Forms.Znaczniki_Paski.SB_PasekNaDole.Value = True And AppServices.Forms.Znaczniki_Paski.sb_PASKI.Value = True And SettingsExporter.Opacity > 0 Then DrawVerticalRuler(StringTable.StringTable.LookupString(56918), BaseX, CurrentY, SettingsExporter.Opacity)
+        If My.Forms.Znaczniki_Paski.SB_PasekNaDole.Value = True And My.Forms.Znaczniki_Paski.sb_PASKI.Value = True And My.Forms.Znaczniki_Paski.nud_OdsuniecieBrodzikow.Value > 0 Then DrawVerticalRuler(StringTable.StringTable.LookupString(56918), BaseX, CurrentY, Convert.ToSingle(My.Forms.Znaczniki_Paski.nud_OdsuniecieBrodzikow.Value))
+        If My.Forms.Znaczniki_Paski.SB_PasekNaDole.Value = True And My.Forms.Znaczniki_Paski.sb_PASKI.Value = True And SettingsExporter.Opacity > 0 Then DrawVerticalRuler(StringTable.StringTable.LookupString(56918), BaseX, CurrentY, SettingsExporter.Opacity)
 
         ' BottomOffset is drawn with no positive check, unlike the sections above.
         DrawVerticalRuler(StringTable.StringTable.LookupString(56918), BaseX, CurrentY, BottomOffset)

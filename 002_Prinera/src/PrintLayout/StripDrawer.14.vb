@@ -1,7 +1,6 @@
 Imports App.Geometry
 Imports Imposition
 Imports SettingsExport
-Imports Ui
 
 Namespace PrintLayout
 Partial Module StripDrawer
@@ -15,18 +14,18 @@ Partial Module StripDrawer
         ' The top row sits below the strip block only when both the top-strip and strips switches
         ' are on; otherwise Opacity and the strip offset are left out. Example: margin 10, Opacity
         ' 5, offset 2, SheetOffsetY 0 and PlateIndexB 3 give 10 + 5 + 2 + 0 + 3 + 17 = 37.
-        If AppServices.Forms.Znaczniki_Paski.SB_PasekNaGorze.Value = True And AppServices.Forms.Znaczniki_Paski.sb_PASKI.Value = True Then
-            CurrentY = My.Settings.MarginesGorny + SettingsExporter.Opacity + Convert.ToSingle(AppServices.Forms.Znaczniki_Paski.nud_OdsuniecieBrodzikow.Value) + ImpositionState.SheetOffsetY + ImpositionState.PlateIndexB + 10 + 7.0!
+        If My.Forms.Znaczniki_Paski.SB_PasekNaGorze.Value = True And My.Forms.Znaczniki_Paski.sb_PASKI.Value = True Then
+            CurrentY = My.Settings.MarginesGorny + SettingsExporter.Opacity + Convert.ToSingle(My.Forms.Znaczniki_Paski.nud_OdsuniecieBrodzikow.Value) + ImpositionState.SheetOffsetY + ImpositionState.PlateIndexB + 10 + 7.0!
         Else
             CurrentY = My.Settings.MarginesGorny + ImpositionState.SheetOffsetY + ImpositionState.PlateIndexB + 10 + 7.0!
         End If
 
         Dim ZapasNaObciecie = 0.0!
-        If AppServices.Forms.Form_Glowna.ButtonX_12.Checked = True And LayoutCalculator.Mode = StringTable.StringTable.LookupString(76062) Then
-            ZapasNaObciecie = Convert.ToSingle(AppServices.Forms.Form_Opcje.NUD_Odstep12.Value)
+        If My.Forms.Form_Glowna.ButtonX_12.Checked = True And LayoutCalculator.Mode = StringTable.StringTable.LookupString(76062) Then
+            ZapasNaObciecie = Convert.ToSingle(My.Forms.Form_Opcje.NUD_Odstep12.Value)
         End If
-        If AppServices.Forms.Form_Glowna.ButtonX_12.Checked = True And LayoutCalculator.Mode = StringTable.StringTable.LookupString(76088) Then
-            ZapasNaObciecie = Convert.ToSingle(AppServices.Forms.Form_Opcje.NUD_Odstep12.Value)
+        If My.Forms.Form_Glowna.ButtonX_12.Checked = True And LayoutCalculator.Mode = StringTable.StringTable.LookupString(76088) Then
+            ZapasNaObciecie = Convert.ToSingle(My.Forms.Form_Opcje.NUD_Odstep12.Value)
         End If
 
         Dim Sadd = 0.0!
@@ -40,27 +39,27 @@ Partial Module StripDrawer
         For i = 1 To LayoutCalculator.CurrentMode
             DrawHorizontalRuler(StringTable.StringTable.LookupString(56918), BaseX, CurrentY, ImpositionState.StripWidth)
 
-            If AppServices.Forms.Form_Glowna.ButtonX_12.Checked = True Then
+            If My.Forms.Form_Glowna.ButtonX_12.Checked = True Then
                 ' The trim gap follows one specific column, chosen by side, mode and, on side 2,
                 ' the brand symbol. Mode 76062 uses column 2 on side 1, and on side 2 column 1
                 ' with BrandB or column 2 with BrandC. Mode 76088 uses the opposite columns.
-                If d = 1 And AppServices.Forms.Form_Glowna.ButtonX_12.Checked = True And LayoutCalculator.Mode = StringTable.StringTable.LookupString(76062) And i = 2 Then
-                    DrawHorizontalRuler(StringTable.StringTable.LookupString(56918), BaseX, CurrentY, Convert.ToSingle(AppServices.Forms.Form_Opcje.NUD_Odstep12.Value))
+                If d = 1 And My.Forms.Form_Glowna.ButtonX_12.Checked = True And LayoutCalculator.Mode = StringTable.StringTable.LookupString(76062) And i = 2 Then
+                    DrawHorizontalRuler(StringTable.StringTable.LookupString(56918), BaseX, CurrentY, Convert.ToSingle(My.Forms.Form_Opcje.NUD_Odstep12.Value))
                 End If
-                If d = 2 And AppServices.Forms.Form_Glowna.ButtonX_12.Checked = True And LayoutCalculator.Mode = StringTable.StringTable.LookupString(76062) And i = 1 And AppServices.Forms.Form_Glowna.rm_Marki.Symbol = AppServices.Forms.Form_Glowna.BrandB.Symbol Then
-                    DrawHorizontalRuler(StringTable.StringTable.LookupString(56918), BaseX, CurrentY, Convert.ToSingle(AppServices.Forms.Form_Opcje.NUD_Odstep12.Value))
+                If d = 2 And My.Forms.Form_Glowna.ButtonX_12.Checked = True And LayoutCalculator.Mode = StringTable.StringTable.LookupString(76062) And i = 1 And My.Forms.Form_Glowna.rm_Marki.Symbol = My.Forms.Form_Glowna.BrandB.Symbol Then
+                    DrawHorizontalRuler(StringTable.StringTable.LookupString(56918), BaseX, CurrentY, Convert.ToSingle(My.Forms.Form_Opcje.NUD_Odstep12.Value))
                 End If
-                If d = 2 And AppServices.Forms.Form_Glowna.ButtonX_12.Checked = True And LayoutCalculator.Mode = StringTable.StringTable.LookupString(76062) And i = 2 And AppServices.Forms.Form_Glowna.rm_Marki.Symbol = AppServices.Forms.Form_Glowna.BrandC.Symbol Then
-                    DrawHorizontalRuler(StringTable.StringTable.LookupString(56918), BaseX, CurrentY, Convert.ToSingle(AppServices.Forms.Form_Opcje.NUD_Odstep12.Value))
+                If d = 2 And My.Forms.Form_Glowna.ButtonX_12.Checked = True And LayoutCalculator.Mode = StringTable.StringTable.LookupString(76062) And i = 2 And My.Forms.Form_Glowna.rm_Marki.Symbol = My.Forms.Form_Glowna.BrandC.Symbol Then
+                    DrawHorizontalRuler(StringTable.StringTable.LookupString(56918), BaseX, CurrentY, Convert.ToSingle(My.Forms.Form_Opcje.NUD_Odstep12.Value))
                 End If
-                If d = 1 And AppServices.Forms.Form_Glowna.ButtonX_12.Checked = True And LayoutCalculator.Mode = StringTable.StringTable.LookupString(76088) And i = 1 Then
-                    DrawHorizontalRuler(StringTable.StringTable.LookupString(56918), BaseX, CurrentY, Convert.ToSingle(AppServices.Forms.Form_Opcje.NUD_Odstep12.Value))
+                If d = 1 And My.Forms.Form_Glowna.ButtonX_12.Checked = True And LayoutCalculator.Mode = StringTable.StringTable.LookupString(76088) And i = 1 Then
+                    DrawHorizontalRuler(StringTable.StringTable.LookupString(56918), BaseX, CurrentY, Convert.ToSingle(My.Forms.Form_Opcje.NUD_Odstep12.Value))
                 End If
-                If d = 2 And AppServices.Forms.Form_Glowna.ButtonX_12.Checked = True And LayoutCalculator.Mode = StringTable.StringTable.LookupString(76088) And i = 2 And AppServices.Forms.Form_Glowna.rm_Marki.Symbol = AppServices.Forms.Form_Glowna.BrandB.Symbol Then
-                    DrawHorizontalRuler(StringTable.StringTable.LookupString(56918), BaseX, CurrentY, Convert.ToSingle(AppServices.Forms.Form_Opcje.NUD_Odstep12.Value))
+                If d = 2 And My.Forms.Form_Glowna.ButtonX_12.Checked = True And LayoutCalculator.Mode = StringTable.StringTable.LookupString(76088) And i = 2 And My.Forms.Form_Glowna.rm_Marki.Symbol = My.Forms.Form_Glowna.BrandB.Symbol Then
+                    DrawHorizontalRuler(StringTable.StringTable.LookupString(56918), BaseX, CurrentY, Convert.ToSingle(My.Forms.Form_Opcje.NUD_Odstep12.Value))
                 End If
-                If d = 2 And AppServices.Forms.Form_Glowna.ButtonX_12.Checked = True And LayoutCalculator.Mode = StringTable.StringTable.LookupString(76088) And i = 1 And AppServices.Forms.Form_Glowna.rm_Marki.Symbol = AppServices.Forms.Form_Glowna.BrandC.Symbol Then
-                    DrawHorizontalRuler(StringTable.StringTable.LookupString(56918), BaseX, CurrentY, Convert.ToSingle(AppServices.Forms.Form_Opcje.NUD_Odstep12.Value))
+                If d = 2 And My.Forms.Form_Glowna.ButtonX_12.Checked = True And LayoutCalculator.Mode = StringTable.StringTable.LookupString(76088) And i = 1 And My.Forms.Form_Glowna.rm_Marki.Symbol = My.Forms.Form_Glowna.BrandC.Symbol Then
+                    DrawHorizontalRuler(StringTable.StringTable.LookupString(56918), BaseX, CurrentY, Convert.ToSingle(My.Forms.Form_Opcje.NUD_Odstep12.Value))
                 End If
             End If
 
@@ -77,8 +76,8 @@ Partial Module StripDrawer
         DrawHorizontalRuler(StringTable.StringTable.LookupString(56918), BaseX, CurrentY, My.Settings.MarginesPrawy + ImpositionState.ScaleX + ImpositionState.SheetOffsetX + ImpositionState.SideMarginMarkLength)
         ' The trim gap enters the overall length whenever the 12-up layout runs in either mode,
         ' not only at the column where it was drawn.
-        If AppServices.Forms.Form_Glowna.ButtonX_12.Checked = True And (LayoutCalculator.Mode = StringTable.StringTable.LookupString(76062) Or LayoutCalculator.Mode = StringTable.StringTable.LookupString(76088)) Then
-            ZapasNaObciecie = Convert.ToSingle(AppServices.Forms.Form_Opcje.NUD_Odstep12.Value)
+        If My.Forms.Form_Glowna.ButtonX_12.Checked = True And (LayoutCalculator.Mode = StringTable.StringTable.LookupString(76062) Or LayoutCalculator.Mode = StringTable.StringTable.LookupString(76088)) Then
+            ZapasNaObciecie = Convert.ToSingle(My.Forms.Form_Opcje.NUD_Odstep12.Value)
         Else
             ZapasNaObciecie = 0
         End If
@@ -95,8 +94,8 @@ Partial Module StripDrawer
         ' The bottom row is measured up from the paper height, so the strip block is subtracted
         ' here where the top row adds it.
         CurrentY = My.Settings.MarginesGorny + ImpositionState.PaperHeightAdjust - ImpositionState.SheetOffsetY - ImpositionState.PlateIndexC - 10.0! - 13.0!
-        If AppServices.Forms.Znaczniki_Paski.SB_PasekNaDole.Value = True And AppServices.Forms.Znaczniki_Paski.sb_PASKI.Value = True Then
-            CurrentY = CurrentY - (SettingsExporter.Opacity) - (Convert.ToSingle(AppServices.Forms.Znaczniki_Paski.nud_OdsuniecieBrodzikow.Value))
+        If My.Forms.Znaczniki_Paski.SB_PasekNaDole.Value = True And My.Forms.Znaczniki_Paski.sb_PASKI.Value = True Then
+            CurrentY = CurrentY - (SettingsExporter.Opacity) - (Convert.ToSingle(My.Forms.Znaczniki_Paski.nud_OdsuniecieBrodzikow.Value))
         End If
         DrawHorizontalRuler(StringTable.StringTable.LookupString(56918), 0.0!, CurrentY, My.Settings.MarginesLewy + ImpositionState.ScaleX + ImpositionState.SheetOffsetX + ImpositionState.SideMarginMarkLength + BottomMargin3)
 
@@ -105,23 +104,23 @@ Partial Module StripDrawer
         ' none checked the loop runs once with a = 0.
         Dim Repeater_X = 0
         Dim RepeaterStartFrom_X = 0
-        If AppServices.Forms.Form_Glowna.ButtonX_2.Checked = True Then
+        If My.Forms.Form_Glowna.ButtonX_2.Checked = True Then
             RepeaterStartFrom_X = 1
             Repeater_X = 1
         End If
-        If AppServices.Forms.Form_Glowna.ButtonX_4.Checked = True Then
+        If My.Forms.Form_Glowna.ButtonX_4.Checked = True Then
             RepeaterStartFrom_X = 1
             Repeater_X = 1
         End If
-        If AppServices.Forms.Form_Glowna.ButtonX_8.Checked = True Then
+        If My.Forms.Form_Glowna.ButtonX_8.Checked = True Then
             RepeaterStartFrom_X = 3
             Repeater_X = 3
         End If
-        If AppServices.Forms.Form_Glowna.ButtonX_12.Checked Then
+        If My.Forms.Form_Glowna.ButtonX_12.Checked Then
             RepeaterStartFrom_X = 4
             Repeater_X = 5
         End If
-        If AppServices.Forms.Form_Glowna.ButtonX_16.Checked Then
+        If My.Forms.Form_Glowna.ButtonX_16.Checked Then
             RepeaterStartFrom_X = 5
             Repeater_X = 7
         End If
@@ -132,69 +131,69 @@ Partial Module StripDrawer
             ' Fold parity swaps the Sw and Sz spacings for rotations 0 and 18, while 91 and 27 map
             ' the same either way. A rotation outside these four leaves RightSpacing at its
             ' previous value, which may come from an earlier column or call.
-            If AppServices.Forms.Form_Glowna.DataGridView_Skladka_M.Item(a + 4, PageIndex).Value Mod 2 = 0 Then
-                If AppServices.Forms.Form_Glowna.DataGridView_Obroty_M(CStr(a), PageIndex).Value = 0 Then
-                    RightSpacing = Convert.ToSingle(AppServices.Forms.Form_Glowna.NUD_Sw_m.Value)
+            If My.Forms.Form_Glowna.DataGridView_Skladka_M.Item(a + 4, PageIndex).Value Mod 2 = 0 Then
+                If My.Forms.Form_Glowna.DataGridView_Obroty_M(CStr(a), PageIndex).Value = 0 Then
+                    RightSpacing = Convert.ToSingle(My.Forms.Form_Glowna.NUD_Sw_m.Value)
                 End If
-                If AppServices.Forms.Form_Glowna.DataGridView_Obroty_M(CStr(a), PageIndex).Value = 18 Then
-                    RightSpacing = Convert.ToSingle(AppServices.Forms.Form_Glowna.NUD_Sz_m.Value)
+                If My.Forms.Form_Glowna.DataGridView_Obroty_M(CStr(a), PageIndex).Value = 18 Then
+                    RightSpacing = Convert.ToSingle(My.Forms.Form_Glowna.NUD_Sz_m.Value)
                 End If
-                If AppServices.Forms.Form_Glowna.DataGridView_Obroty_M(CStr(a), PageIndex).Value = 91 Then
-                    RightSpacing = Convert.ToSingle(AppServices.Forms.Form_Glowna.NUD_Sg_m.Value)
+                If My.Forms.Form_Glowna.DataGridView_Obroty_M(CStr(a), PageIndex).Value = 91 Then
+                    RightSpacing = Convert.ToSingle(My.Forms.Form_Glowna.NUD_Sg_m.Value)
                 End If
-                If AppServices.Forms.Form_Glowna.DataGridView_Obroty_M(CStr(a), PageIndex).Value = 27 Then
-                    RightSpacing = Convert.ToSingle(AppServices.Forms.Form_Glowna.NUD_Sd_m.Value)
+                If My.Forms.Form_Glowna.DataGridView_Obroty_M(CStr(a), PageIndex).Value = 27 Then
+                    RightSpacing = Convert.ToSingle(My.Forms.Form_Glowna.NUD_Sd_m.Value)
                 End If
             Else
-                If AppServices.Forms.Form_Glowna.DataGridView_Obroty_M(CStr(a), PageIndex).Value = 0 Then
-                    RightSpacing = Convert.ToSingle(AppServices.Forms.Form_Glowna.NUD_Sz_m.Value)
+                If My.Forms.Form_Glowna.DataGridView_Obroty_M(CStr(a), PageIndex).Value = 0 Then
+                    RightSpacing = Convert.ToSingle(My.Forms.Form_Glowna.NUD_Sz_m.Value)
                 End If
-                If AppServices.Forms.Form_Glowna.DataGridView_Obroty_M(CStr(a), PageIndex).Value = 18 Then
-                    RightSpacing = Convert.ToSingle(AppServices.Forms.Form_Glowna.NUD_Sw_m.Value)
+                If My.Forms.Form_Glowna.DataGridView_Obroty_M(CStr(a), PageIndex).Value = 18 Then
+                    RightSpacing = Convert.ToSingle(My.Forms.Form_Glowna.NUD_Sw_m.Value)
                 End If
-                If AppServices.Forms.Form_Glowna.DataGridView_Obroty_M(CStr(a), PageIndex).Value = 91 Then
-                    RightSpacing = Convert.ToSingle(AppServices.Forms.Form_Glowna.NUD_Sg_m.Value)
+                If My.Forms.Form_Glowna.DataGridView_Obroty_M(CStr(a), PageIndex).Value = 91 Then
+                    RightSpacing = Convert.ToSingle(My.Forms.Form_Glowna.NUD_Sg_m.Value)
                 End If
-                If AppServices.Forms.Form_Glowna.DataGridView_Obroty_M(CStr(a), PageIndex).Value = 27 Then
-                    RightSpacing = Convert.ToSingle(AppServices.Forms.Form_Glowna.NUD_Sd_m.Value)
+                If My.Forms.Form_Glowna.DataGridView_Obroty_M(CStr(a), PageIndex).Value = 27 Then
+                    RightSpacing = Convert.ToSingle(My.Forms.Form_Glowna.NUD_Sd_m.Value)
                 End If
             End If
             ' The 2-up layout has no neighbour column a + 1, so LeftSpacing is not read and no gap
             ' segments are drawn.
-            If AppServices.Forms.Form_Glowna.ButtonX_2.Checked = False Then
+            If My.Forms.Form_Glowna.ButtonX_2.Checked = False Then
                 ' For the neighbour, 91 takes Sd and 27 takes Sg, the reverse of the right-hand
                 ' mapping.
-                If AppServices.Forms.Form_Glowna.DataGridView_Skladka_M.Item(a + 1 + 4, PageIndex).Value Mod 2 = 0 Then
-                    If AppServices.Forms.Form_Glowna.DataGridView_Obroty_M(CStr(a + 1), PageIndex).Value = 0 Then
-                        LeftSpacing = Convert.ToSingle(AppServices.Forms.Form_Glowna.NUD_Sz_m.Value)
+                If My.Forms.Form_Glowna.DataGridView_Skladka_M.Item(a + 1 + 4, PageIndex).Value Mod 2 = 0 Then
+                    If My.Forms.Form_Glowna.DataGridView_Obroty_M(CStr(a + 1), PageIndex).Value = 0 Then
+                        LeftSpacing = Convert.ToSingle(My.Forms.Form_Glowna.NUD_Sz_m.Value)
                     End If
-                    If AppServices.Forms.Form_Glowna.DataGridView_Obroty_M(CStr(a + 1), PageIndex).Value = 18 Then
-                        LeftSpacing = Convert.ToSingle(AppServices.Forms.Form_Glowna.NUD_Sw_m.Value)
+                    If My.Forms.Form_Glowna.DataGridView_Obroty_M(CStr(a + 1), PageIndex).Value = 18 Then
+                        LeftSpacing = Convert.ToSingle(My.Forms.Form_Glowna.NUD_Sw_m.Value)
                     End If
-                    If AppServices.Forms.Form_Glowna.DataGridView_Obroty_M(CStr(a + 1), PageIndex).Value = 91 Then
-                        LeftSpacing = Convert.ToSingle(AppServices.Forms.Form_Glowna.NUD_Sd_m.Value)
+                    If My.Forms.Form_Glowna.DataGridView_Obroty_M(CStr(a + 1), PageIndex).Value = 91 Then
+                        LeftSpacing = Convert.ToSingle(My.Forms.Form_Glowna.NUD_Sd_m.Value)
                     End If
-                    If AppServices.Forms.Form_Glowna.DataGridView_Obroty_M(CStr(a + 1), PageIndex).Value = 27 Then
-                        LeftSpacing = Convert.ToSingle(AppServices.Forms.Form_Glowna.NUD_Sg_m.Value)
+                    If My.Forms.Form_Glowna.DataGridView_Obroty_M(CStr(a + 1), PageIndex).Value = 27 Then
+                        LeftSpacing = Convert.ToSingle(My.Forms.Form_Glowna.NUD_Sg_m.Value)
                     End If
                 Else
-                    If AppServices.Forms.Form_Glowna.DataGridView_Obroty_M(CStr(a + 1), PageIndex).Value = 0 Then
-                        LeftSpacing = Convert.ToSingle(AppServices.Forms.Form_Glowna.NUD_Sw_m.Value)
+                    If My.Forms.Form_Glowna.DataGridView_Obroty_M(CStr(a + 1), PageIndex).Value = 0 Then
+                        LeftSpacing = Convert.ToSingle(My.Forms.Form_Glowna.NUD_Sw_m.Value)
                     End If
-                    If AppServices.Forms.Form_Glowna.DataGridView_Obroty_M(CStr(a + 1), PageIndex).Value = 18 Then
-                        LeftSpacing = Convert.ToSingle(AppServices.Forms.Form_Glowna.NUD_Sz_m.Value)
+                    If My.Forms.Form_Glowna.DataGridView_Obroty_M(CStr(a + 1), PageIndex).Value = 18 Then
+                        LeftSpacing = Convert.ToSingle(My.Forms.Form_Glowna.NUD_Sz_m.Value)
                     End If
-                    If AppServices.Forms.Form_Glowna.DataGridView_Obroty_M(CStr(a + 1), PageIndex).Value = 91 Then
-                        LeftSpacing = Convert.ToSingle(AppServices.Forms.Form_Glowna.NUD_Sd_m.Value)
+                    If My.Forms.Form_Glowna.DataGridView_Obroty_M(CStr(a + 1), PageIndex).Value = 91 Then
+                        LeftSpacing = Convert.ToSingle(My.Forms.Form_Glowna.NUD_Sd_m.Value)
                     End If
-                    If AppServices.Forms.Form_Glowna.DataGridView_Obroty_M(CStr(a + 1), PageIndex).Value = 27 Then
-                        LeftSpacing = Convert.ToSingle(AppServices.Forms.Form_Glowna.NUD_Sg_m.Value)
+                    If My.Forms.Form_Glowna.DataGridView_Obroty_M(CStr(a + 1), PageIndex).Value = 27 Then
+                        LeftSpacing = Convert.ToSingle(My.Forms.Form_Glowna.NUD_Sg_m.Value)
                     End If
                 End If
             End If
             ' Rotations 0 and 18 use GuideOffsetE; every other value, including 91 and 27, uses
             ' GuideOffsetF.
-            If AppServices.Forms.Form_Glowna.DataGridView_Obroty_M(CStr(a), PageIndex).Value = 0 Or AppServices.Forms.Form_Glowna.DataGridView_Obroty_M(CStr(a), PageIndex).Value = 18 Then
+            If My.Forms.Form_Glowna.DataGridView_Obroty_M(CStr(a), PageIndex).Value = 0 Or My.Forms.Form_Glowna.DataGridView_Obroty_M(CStr(a), PageIndex).Value = 18 Then
                 _pageWidth = ImpositionState.GuideOffsetE
             Else
                 _pageWidth = ImpositionState.GuideOffsetF
@@ -202,11 +201,11 @@ Partial Module StripDrawer
 
             DrawHorizontalRuler(StringTable.StringTable.LookupString(56918), BaseX, CurrentY, _pageWidth)
 
-            If AppServices.Forms.Form_Glowna.ButtonX_2.Checked = False Then
+            If My.Forms.Form_Glowna.ButtonX_2.Checked = False Then
 
                 ' The gap after the middle column (a = 1, 3, 4 or 6 for 4-, 8-, 12- and 16-up)
                 ' also carries the centre gap XPosition.
-                If AppServices.Forms.Form_Glowna.ButtonX_4.Checked = True Then
+                If My.Forms.Form_Glowna.ButtonX_4.Checked = True Then
                     If a = 1 Then
                         DrawHorizontalRuler(StringTable.StringTable.LookupString(56918), BaseX, CurrentY, RightSpacing + LeftSpacing + SettingsExporter.XPosition)
                     Else
@@ -214,7 +213,7 @@ Partial Module StripDrawer
                     End If
                 End If
 
-                If AppServices.Forms.Form_Glowna.ButtonX_8.Checked = True Then
+                If My.Forms.Form_Glowna.ButtonX_8.Checked = True Then
                     If a = 3 Then
                         DrawHorizontalRuler(StringTable.StringTable.LookupString(56918), BaseX, CurrentY, RightSpacing + LeftSpacing + SettingsExporter.XPosition)
                     Else
@@ -222,31 +221,31 @@ Partial Module StripDrawer
                     End If
                 End If
 
-                If AppServices.Forms.Form_Glowna.ButtonX_12.Checked = True Then
+                If My.Forms.Form_Glowna.ButtonX_12.Checked = True Then
                     ' Reset for each column so a trim gap set for one column is not added to the
                     ' next.
                     ZapasNaObciecie = 0.0!
                     ' These are the same side, mode and brand rules as the top row, with top-row
                     ' column 1 mapped to a = 4 and column 2 to a = 5.
                     If d = 1 And LayoutCalculator.Mode = StringTable.StringTable.LookupString(76062) And a = 5 Then
-                        ZapasNaObciecie = Convert.ToSingle(AppServices.Forms.Form_Opcje.NUD_Odstep12.Value)
+                        ZapasNaObciecie = Convert.ToSingle(My.Forms.Form_Opcje.NUD_Odstep12.Value)
                     End If
-                    If d = 2 And LayoutCalculator.Mode = StringTable.StringTable.LookupString(76062) And a = 4 And AppServices.Forms.Form_Glowna.rm_Marki.Symbol = AppServices.Forms.Form_Glowna.BrandB.Symbol Then
-                        ZapasNaObciecie = Convert.ToSingle(AppServices.Forms.Form_Opcje.NUD_Odstep12.Value)
+                    If d = 2 And LayoutCalculator.Mode = StringTable.StringTable.LookupString(76062) And a = 4 And My.Forms.Form_Glowna.rm_Marki.Symbol = My.Forms.Form_Glowna.BrandB.Symbol Then
+                        ZapasNaObciecie = Convert.ToSingle(My.Forms.Form_Opcje.NUD_Odstep12.Value)
                     End If
-                    If d = 2 And LayoutCalculator.Mode = StringTable.StringTable.LookupString(76062) And a = 5 And AppServices.Forms.Form_Glowna.rm_Marki.Symbol = AppServices.Forms.Form_Glowna.BrandC.Symbol Then
-                        ZapasNaObciecie = Convert.ToSingle(AppServices.Forms.Form_Opcje.NUD_Odstep12.Value)
+                    If d = 2 And LayoutCalculator.Mode = StringTable.StringTable.LookupString(76062) And a = 5 And My.Forms.Form_Glowna.rm_Marki.Symbol = My.Forms.Form_Glowna.BrandC.Symbol Then
+                        ZapasNaObciecie = Convert.ToSingle(My.Forms.Form_Opcje.NUD_Odstep12.Value)
                     End If
 
                     If d = 1 And LayoutCalculator.Mode = StringTable.StringTable.LookupString(76088) And a = 4 Then
-                        ZapasNaObciecie = Convert.ToSingle(AppServices.Forms.Form_Opcje.NUD_Odstep12.Value)
+                        ZapasNaObciecie = Convert.ToSingle(My.Forms.Form_Opcje.NUD_Odstep12.Value)
                     End If
 
-                    If d = 2 And LayoutCalculator.Mode = StringTable.StringTable.LookupString(76088) And a = 5 And AppServices.Forms.Form_Glowna.rm_Marki.Symbol = AppServices.Forms.Form_Glowna.BrandB.Symbol Then
-                        ZapasNaObciecie = Convert.ToSingle(AppServices.Forms.Form_Opcje.NUD_Odstep12.Value)
+                    If d = 2 And LayoutCalculator.Mode = StringTable.StringTable.LookupString(76088) And a = 5 And My.Forms.Form_Glowna.rm_Marki.Symbol = My.Forms.Form_Glowna.BrandB.Symbol Then
+                        ZapasNaObciecie = Convert.ToSingle(My.Forms.Form_Opcje.NUD_Odstep12.Value)
                     End If
-                    If d = 2 And LayoutCalculator.Mode = StringTable.StringTable.LookupString(76088) And a = 4 And AppServices.Forms.Form_Glowna.rm_Marki.Symbol = AppServices.Forms.Form_Glowna.BrandC.Symbol Then
-                        ZapasNaObciecie = Convert.ToSingle(AppServices.Forms.Form_Opcje.NUD_Odstep12.Value)
+                    If d = 2 And LayoutCalculator.Mode = StringTable.StringTable.LookupString(76088) And a = 4 And My.Forms.Form_Glowna.rm_Marki.Symbol = My.Forms.Form_Glowna.BrandC.Symbol Then
+                        ZapasNaObciecie = Convert.ToSingle(My.Forms.Form_Opcje.NUD_Odstep12.Value)
                     End If
                     If a = 4 Then
                         DrawHorizontalRuler(StringTable.StringTable.LookupString(56918), BaseX, CurrentY, RightSpacing + LeftSpacing + SettingsExporter.XPosition + ZapasNaObciecie)
@@ -254,7 +253,7 @@ Partial Module StripDrawer
                         DrawHorizontalRuler(StringTable.StringTable.LookupString(56918), BaseX, CurrentY, RightSpacing + LeftSpacing + ZapasNaObciecie)
                     End If
                 End If
-                If AppServices.Forms.Form_Glowna.ButtonX_16.Checked = True Then
+                If My.Forms.Form_Glowna.ButtonX_16.Checked = True Then
                     If a = 6 Then
                         DrawHorizontalRuler(StringTable.StringTable.LookupString(56918), BaseX, CurrentY, RightSpacing + LeftSpacing + SettingsExporter.XPosition)
                     Else
@@ -266,13 +265,13 @@ Partial Module StripDrawer
 
         ' The loop left only the last column's value, so the overall length takes the layout-wide
         ' trim gap again.
-        If AppServices.Forms.Form_Glowna.ButtonX_12.Checked And (LayoutCalculator.Mode = StringTable.StringTable.LookupString(76062) Or LayoutCalculator.Mode = StringTable.StringTable.LookupString(76088)) Then
-            ZapasNaObciecie = Convert.ToSingle(AppServices.Forms.Form_Opcje.NUD_Odstep12.Value)
+        If My.Forms.Form_Glowna.ButtonX_12.Checked And (LayoutCalculator.Mode = StringTable.StringTable.LookupString(76062) Or LayoutCalculator.Mode = StringTable.StringTable.LookupString(76088)) Then
+            ZapasNaObciecie = Convert.ToSingle(My.Forms.Form_Opcje.NUD_Odstep12.Value)
         Else
             ZapasNaObciecie = 0.0!
         End If
 
-        If AppServices.Forms.Form_Glowna.ButtonX_2.Checked = False Then
+        If My.Forms.Form_Glowna.ButtonX_2.Checked = False Then
             ' Repeats the page width last computed in the loop, which comes from the rotation of
             ' the final a, for the closing neighbour column.
             DrawHorizontalRuler(StringTable.StringTable.LookupString(56918), BaseX, CurrentY, _pageWidth)
@@ -291,16 +290,16 @@ Partial Module StripDrawer
         End If
         ' Info-block row. Unlike the top row, Opacity and the strip offset are added regardless of
         ' the strip switches; together with the 12 added below, the fixed part is 25 + 12 = 37.
-        CurrentY = BaseOffset + SettingsExporter.Opacity + Convert.ToSingle(AppServices.Forms.Znaczniki_Paski.nud_OdsuniecieBrodzikow.Value) + ImpositionState.SheetOffsetY + ImpositionState.PlateIndexB + 10 + 15.0!
+        CurrentY = BaseOffset + SettingsExporter.Opacity + Convert.ToSingle(My.Forms.Znaczniki_Paski.nud_OdsuniecieBrodzikow.Value) + ImpositionState.SheetOffsetY + ImpositionState.PlateIndexB + 10 + 15.0!
 
         BaseX = 0.0!
         CurrentY += 12.0!
 
         ' Half the difference between Final_HPZ and the plate width, e.g. (1100 - 1030) / 2 = 35.
         ' It is forced to 0 when sb_RozmiarMakiety is off.
-        Dim Xprim As Single = (AppServices.Forms.Form_Glowna.Final_HPZ - Convert.ToSingle(AppServices.Forms.Form_Glowna.NUD_RPlyty_Szer_I.Value)) / 2.0!
+        Dim Xprim As Single = (My.Forms.Form_Glowna.Final_HPZ - Convert.ToSingle(My.Forms.Form_Glowna.NUD_RPlyty_Szer_I.Value)) / 2.0!
 
-        If AppServices.Forms.Form_Glowna.sb_RozmiarMakiety.Checked = False Then
+        If My.Forms.Form_Glowna.sb_RozmiarMakiety.Checked = False Then
             Xprim = 0.0!
         End If
 
@@ -311,9 +310,9 @@ Partial Module StripDrawer
         End If
 
         ' Plate overhang on each side, e.g. (1030 - 1000) / 2 = 15.
-        DrawHorizontalRuler(StringTable.StringTable.LookupString(56918), BaseX, CurrentY, Convert.ToSingle((AppServices.Forms.Form_Glowna.NUD_RPlyty_Szer_I.Value - AppServices.Forms.Form_Glowna.NUD_RPapieru_Szer_I.Value) / 2))
+        DrawHorizontalRuler(StringTable.StringTable.LookupString(56918), BaseX, CurrentY, Convert.ToSingle((My.Forms.Form_Glowna.NUD_RPlyty_Szer_I.Value - My.Forms.Form_Glowna.NUD_RPapieru_Szer_I.Value) / 2))
 
-        DrawHorizontalRuler(StringTable.StringTable.LookupString(56918), BaseX, CurrentY, BaseY - Convert.ToSingle((AppServices.Forms.Form_Glowna.NUD_RPlyty_Szer_I.Value - AppServices.Forms.Form_Glowna.NUD_RPapieru_Szer_I.Value) / 2) - Xprim)
+        DrawHorizontalRuler(StringTable.StringTable.LookupString(56918), BaseX, CurrentY, BaseY - Convert.ToSingle((My.Forms.Form_Glowna.NUD_RPlyty_Szer_I.Value - My.Forms.Form_Glowna.NUD_RPapieru_Szer_I.Value) / 2) - Xprim)
 
         ' Zero or negative edge parts are skipped.
         If ImpositionState.ScaleX > 0.0! Then
@@ -332,10 +331,10 @@ Partial Module StripDrawer
         ' Right-hand start is the full width minus the four edge parts, e.g. 1100 - (20 + 5 + 3 +
         ' 4) = 1068. The full width is Final_HPZ when sb_RozmiarMakiety is on, otherwise the plate
         ' width.
-        If AppServices.Forms.Form_Glowna.sb_RozmiarMakiety.Checked = True Then
-            BaseX = AppServices.Forms.Form_Glowna.Final_HPZ - (ExtraWidth + ImpositionState.SheetOffsetX + ImpositionState.SideMarginMarkLength + ImpositionState.ScaleX)
+        If My.Forms.Form_Glowna.sb_RozmiarMakiety.Checked = True Then
+            BaseX = My.Forms.Form_Glowna.Final_HPZ - (ExtraWidth + ImpositionState.SheetOffsetX + ImpositionState.SideMarginMarkLength + ImpositionState.ScaleX)
         End If
-        If AppServices.Forms.Form_Glowna.sb_RozmiarMakiety.Checked = False Then BaseX = Convert.ToSingle(AppServices.Forms.Form_Glowna.NUD_RPlyty_Szer_I.Value) - (ExtraWidth + ImpositionState.SheetOffsetX + ImpositionState.SideMarginMarkLength + ImpositionState.ScaleX)
+        If My.Forms.Form_Glowna.sb_RozmiarMakiety.Checked = False Then BaseX = Convert.ToSingle(My.Forms.Form_Glowna.NUD_RPlyty_Szer_I.Value) - (ExtraWidth + ImpositionState.SheetOffsetX + ImpositionState.SideMarginMarkLength + ImpositionState.ScaleX)
 
         ' The right side mirrors the left: the same parts in reverse order, ending with Xprim.
         If ImpositionState.SideMarginMarkLength > 0 Then
@@ -351,8 +350,8 @@ Partial Module StripDrawer
             DrawHorizontalRuler(StringTable.StringTable.LookupString(56918), BaseX, CurrentY, ImpositionState.ScaleX)
         End If
 
-        DrawHorizontalRuler(StringTable.StringTable.LookupString(56918), BaseX, CurrentY, BaseY - Convert.ToSingle((AppServices.Forms.Form_Glowna.NUD_RPlyty_Szer_I.Value - AppServices.Forms.Form_Glowna.NUD_RPapieru_Szer_I.Value) / 2) - Xprim)
-        DrawHorizontalRuler(StringTable.StringTable.LookupString(56918), BaseX, CurrentY, Convert.ToSingle((AppServices.Forms.Form_Glowna.NUD_RPlyty_Szer_I.Value - AppServices.Forms.Form_Glowna.NUD_RPapieru_Szer_I.Value) / 2))
+        DrawHorizontalRuler(StringTable.StringTable.LookupString(56918), BaseX, CurrentY, BaseY - Convert.ToSingle((My.Forms.Form_Glowna.NUD_RPlyty_Szer_I.Value - My.Forms.Form_Glowna.NUD_RPapieru_Szer_I.Value) / 2) - Xprim)
+        DrawHorizontalRuler(StringTable.StringTable.LookupString(56918), BaseX, CurrentY, Convert.ToSingle((My.Forms.Form_Glowna.NUD_RPlyty_Szer_I.Value - My.Forms.Form_Glowna.NUD_RPapieru_Szer_I.Value) / 2))
 
         If Xprim > 0.0! Then
             DrawHorizontalRuler(StringTable.StringTable.LookupString(56918), BaseX, CurrentY, Xprim)

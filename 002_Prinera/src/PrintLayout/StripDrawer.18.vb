@@ -10,7 +10,7 @@ Partial Module StripDrawer
         Dim dolny_marg As Single = My.Settings.MarginesDolny
         ' sb_PoleZadruku replaces the saved bottom margin with the form's NUD_MarginesDolny_I.
         ' Every later use of dolny_marg follows that choice.
-        If Ui.AppServices.Forms.Form_Glowna.sb_PoleZadruku.Checked Then dolny_marg = Ui.AppServices.Forms.Form_Glowna.NUD_MarginesDolny_I.Value
+        If My.Forms.Form_Glowna.sb_PoleZadruku.Checked Then dolny_marg = My.Forms.Form_Glowna.NUD_MarginesDolny_I.Value
 
 
         ' Each ruler column is this base sum plus a fixed step: 7 here, 27 for the third column
@@ -22,8 +22,8 @@ Partial Module StripDrawer
         ' When both SB_PasekNaGorze and sb_PASKI are on, the top segment also covers
         ' SettingsExporter.Opacity and nud_OdsuniecieBrodzikow, so the strip segments begin after
         ' them. The same pair of tests guards every top-strip term below.
-        If Ui.AppServices.Forms.Znaczniki_Paski.SB_PasekNaGorze.Value = True And Ui.AppServices.Forms.Znaczniki_Paski.sb_PASKI.Value = True Then
-            DrawVerticalRuler(StringTable.StringTable.LookupString(56918), BaseX, 0, My.Settings.MarginesGorny + SettingsExport.SettingsExporter.Opacity + System.Convert.ToSingle(Ui.AppServices.Forms.Znaczniki_Paski.nud_OdsuniecieBrodzikow.Value) + App.Geometry.ImpositionState.SheetOffsetY + App.Geometry.ImpositionState.PlateIndexB)
+        If My.Forms.Znaczniki_Paski.SB_PasekNaGorze.Value = True And My.Forms.Znaczniki_Paski.sb_PASKI.Value = True Then
+            DrawVerticalRuler(StringTable.StringTable.LookupString(56918), BaseX, 0, My.Settings.MarginesGorny + SettingsExport.SettingsExporter.Opacity + System.Convert.ToSingle(My.Forms.Znaczniki_Paski.nud_OdsuniecieBrodzikow.Value) + App.Geometry.ImpositionState.SheetOffsetY + App.Geometry.ImpositionState.PlateIndexB)
 
         Else
             DrawVerticalRuler(StringTable.StringTable.LookupString(56918), BaseX, 0, My.Settings.MarginesGorny + App.Geometry.ImpositionState.SheetOffsetY + App.Geometry.ImpositionState.PlateIndexB)
@@ -46,14 +46,14 @@ Partial Module StripDrawer
             akum_dol += App.Geometry.ImpositionState.StripHeight
         Next
 
-        If Ui.AppServices.Forms.Znaczniki_Paski.SB_PasekNaDole.Value = True And Ui.AppServices.Forms.Znaczniki_Paski.sb_PASKI.Value = True Then
-            DrawVerticalRuler(StringTable.StringTable.LookupString(56918), BaseX, CurrentY, dolny_marg + App.Geometry.ImpositionState.SheetOffsetY + SettingsExport.SettingsExporter.Opacity + System.Convert.ToSingle(Ui.AppServices.Forms.Znaczniki_Paski.nud_OdsuniecieBrodzikow.Value) + App.Geometry.ImpositionState.PlateIndexB)
+        If My.Forms.Znaczniki_Paski.SB_PasekNaDole.Value = True And My.Forms.Znaczniki_Paski.sb_PASKI.Value = True Then
+            DrawVerticalRuler(StringTable.StringTable.LookupString(56918), BaseX, CurrentY, dolny_marg + App.Geometry.ImpositionState.SheetOffsetY + SettingsExport.SettingsExporter.Opacity + System.Convert.ToSingle(My.Forms.Znaczniki_Paski.nud_OdsuniecieBrodzikow.Value) + App.Geometry.ImpositionState.PlateIndexB)
         Else
             DrawVerticalRuler(StringTable.StringTable.LookupString(56918), BaseX, CurrentY, dolny_marg + App.Geometry.ImpositionState.SheetOffsetY + App.Geometry.ImpositionState.PlateIndexB)
         End If
 
-        If Ui.AppServices.Forms.Znaczniki_Paski.SB_PasekNaGorze.Value = True And Ui.AppServices.Forms.Znaczniki_Paski.sb_PASKI.Value = True Then
-            DrawVerticalRuler(StringTable.StringTable.LookupString(56918), BaseX + 6, My.Settings.MarginesGorny + SettingsExport.SettingsExporter.Opacity + System.Convert.ToSingle(Ui.AppServices.Forms.Znaczniki_Paski.nud_OdsuniecieBrodzikow.Value) + App.Geometry.ImpositionState.SheetOffsetY + App.Geometry.ImpositionState.PlateIndexB, akum_dol + SettingsExport.SettingsExporter.StripHeightLimit)
+        If My.Forms.Znaczniki_Paski.SB_PasekNaGorze.Value = True And My.Forms.Znaczniki_Paski.sb_PASKI.Value = True Then
+            DrawVerticalRuler(StringTable.StringTable.LookupString(56918), BaseX + 6, My.Settings.MarginesGorny + SettingsExport.SettingsExporter.Opacity + System.Convert.ToSingle(My.Forms.Znaczniki_Paski.nud_OdsuniecieBrodzikow.Value) + App.Geometry.ImpositionState.SheetOffsetY + App.Geometry.ImpositionState.PlateIndexB, akum_dol + SettingsExport.SettingsExporter.StripHeightLimit)
         Else
             DrawVerticalRuler(StringTable.StringTable.LookupString(56918), BaseX + 6, My.Settings.MarginesGorny + App.Geometry.ImpositionState.SheetOffsetY + App.Geometry.ImpositionState.PlateIndexB, akum_dol + SettingsExport.SettingsExporter.StripHeightLimit)
         End If
@@ -67,8 +67,8 @@ Partial Module StripDrawer
         ' BaseY + PaperWidthAdjust instead of added, with 13 in place of 7.
         BaseX = BaseY + App.Geometry.ImpositionState.PaperWidthAdjust - App.Geometry.ImpositionState.ScaleX - App.Geometry.ImpositionState.SheetOffsetX - App.Geometry.ImpositionState.SideMarginMarkLength - 10 - 13
 
-        If Ui.AppServices.Forms.Znaczniki_Paski.SB_PasekNaGorze.Value = True And Ui.AppServices.Forms.Znaczniki_Paski.sb_PASKI.Value = True Then
-            DrawVerticalRuler(StringTable.StringTable.LookupString(56918), BaseX, 0, BaseOffset + SettingsExport.SettingsExporter.Opacity + System.Convert.ToSingle(Ui.AppServices.Forms.Znaczniki_Paski.nud_OdsuniecieBrodzikow.Value) + App.Geometry.ImpositionState.SheetOffsetY + App.Geometry.ImpositionState.PlateIndexB + TopMargin)
+        If My.Forms.Znaczniki_Paski.SB_PasekNaGorze.Value = True And My.Forms.Znaczniki_Paski.sb_PASKI.Value = True Then
+            DrawVerticalRuler(StringTable.StringTable.LookupString(56918), BaseX, 0, BaseOffset + SettingsExport.SettingsExporter.Opacity + System.Convert.ToSingle(My.Forms.Znaczniki_Paski.nud_OdsuniecieBrodzikow.Value) + App.Geometry.ImpositionState.SheetOffsetY + App.Geometry.ImpositionState.PlateIndexB + TopMargin)
         Else
             DrawVerticalRuler(StringTable.StringTable.LookupString(56918), BaseX, 0, BaseOffset + App.Geometry.ImpositionState.SheetOffsetY + App.Geometry.ImpositionState.PlateIndexB + TopMargin)
         End If
@@ -79,27 +79,27 @@ Partial Module StripDrawer
         ' ones, and with none checked both stay 0.
         Dim n_kurs As Integer = 0
         Dim n_jedzie As Integer = 0
-        If Ui.AppServices.Forms.Form_Glowna.ButtonX_2.Checked = True Then
+        If My.Forms.Form_Glowna.ButtonX_2.Checked = True Then
             n_jedzie = 1
             n_kurs = 1
         End If
 
-        If Ui.AppServices.Forms.Form_Glowna.ButtonX_4.Checked = True Then
+        If My.Forms.Form_Glowna.ButtonX_4.Checked = True Then
             n_jedzie = 1
             n_kurs = 1
         End If
 
-        If Ui.AppServices.Forms.Form_Glowna.ButtonX_8.Checked = True Then
+        If My.Forms.Form_Glowna.ButtonX_8.Checked = True Then
             n_jedzie = 2
             n_kurs = 4
         End If
 
-        If Ui.AppServices.Forms.Form_Glowna.ButtonX_12.Checked = True Then
+        If My.Forms.Form_Glowna.ButtonX_12.Checked = True Then
             n_jedzie = 3
             n_kurs = 6
         End If
 
-        If Ui.AppServices.Forms.Form_Glowna.ButtonX_16.Checked = True Then
+        If My.Forms.Form_Glowna.ButtonX_16.Checked = True Then
             n_jedzie = 4
             n_kurs = 8
         End If
@@ -109,31 +109,31 @@ Partial Module StripDrawer
         ' control the codes 91 and 27 read. Even sends 91 to NUD_Sw_m and 27 to NUD_Sz_m, and odd
         ' does the reverse. The codes 0 and 18 map the same way in both branches. A code other
         ' than these four leaves CurrentAngleOffset at whatever it held before this call.
-        If Ui.AppServices.Forms.Form_Glowna.DataGridView_Skladka_M.Item(n_jedzie + 4, PageIndex).Value Mod 2 = 0 Then
-            If Ui.AppServices.Forms.Form_Glowna.DataGridView_Obroty_M.Item(n_jedzie.ToString, PageIndex).Value = 0 Then
-                CurrentAngleOffset = System.Convert.ToSingle(Ui.AppServices.Forms.Form_Glowna.NUD_Sd_m.Value)
+        If My.Forms.Form_Glowna.DataGridView_Skladka_M.Item(n_jedzie + 4, PageIndex).Value Mod 2 = 0 Then
+            If My.Forms.Form_Glowna.DataGridView_Obroty_M.Item(n_jedzie.ToString, PageIndex).Value = 0 Then
+                CurrentAngleOffset = System.Convert.ToSingle(My.Forms.Form_Glowna.NUD_Sd_m.Value)
             End If
-            If Ui.AppServices.Forms.Form_Glowna.DataGridView_Obroty_M.Item(n_jedzie.ToString, PageIndex).Value = 18 Then
-                CurrentAngleOffset = System.Convert.ToSingle(Ui.AppServices.Forms.Form_Glowna.NUD_Sg_m.Value)
+            If My.Forms.Form_Glowna.DataGridView_Obroty_M.Item(n_jedzie.ToString, PageIndex).Value = 18 Then
+                CurrentAngleOffset = System.Convert.ToSingle(My.Forms.Form_Glowna.NUD_Sg_m.Value)
             End If
-            If Ui.AppServices.Forms.Form_Glowna.DataGridView_Obroty_M.Item(n_jedzie.ToString, PageIndex).Value = 91 Then
-                CurrentAngleOffset = System.Convert.ToSingle(Ui.AppServices.Forms.Form_Glowna.NUD_Sw_m.Value)
+            If My.Forms.Form_Glowna.DataGridView_Obroty_M.Item(n_jedzie.ToString, PageIndex).Value = 91 Then
+                CurrentAngleOffset = System.Convert.ToSingle(My.Forms.Form_Glowna.NUD_Sw_m.Value)
             End If
-            If Ui.AppServices.Forms.Form_Glowna.DataGridView_Obroty_M.Item(n_jedzie.ToString, PageIndex).Value = 27 Then
-                CurrentAngleOffset = System.Convert.ToSingle(Ui.AppServices.Forms.Form_Glowna.NUD_Sz_m.Value)
+            If My.Forms.Form_Glowna.DataGridView_Obroty_M.Item(n_jedzie.ToString, PageIndex).Value = 27 Then
+                CurrentAngleOffset = System.Convert.ToSingle(My.Forms.Form_Glowna.NUD_Sz_m.Value)
             End If
         Else
-            If Ui.AppServices.Forms.Form_Glowna.DataGridView_Obroty_M.Item(n_jedzie.ToString, PageIndex).Value = 0 Then
-                CurrentAngleOffset = System.Convert.ToSingle(Ui.AppServices.Forms.Form_Glowna.NUD_Sd_m.Value)
+            If My.Forms.Form_Glowna.DataGridView_Obroty_M.Item(n_jedzie.ToString, PageIndex).Value = 0 Then
+                CurrentAngleOffset = System.Convert.ToSingle(My.Forms.Form_Glowna.NUD_Sd_m.Value)
             End If
-            If Ui.AppServices.Forms.Form_Glowna.DataGridView_Obroty_M.Item(n_jedzie.ToString, PageIndex).Value = 18 Then
-                CurrentAngleOffset = System.Convert.ToSingle(Ui.AppServices.Forms.Form_Glowna.NUD_Sg_m.Value)
+            If My.Forms.Form_Glowna.DataGridView_Obroty_M.Item(n_jedzie.ToString, PageIndex).Value = 18 Then
+                CurrentAngleOffset = System.Convert.ToSingle(My.Forms.Form_Glowna.NUD_Sg_m.Value)
             End If
-            If Ui.AppServices.Forms.Form_Glowna.DataGridView_Obroty_M.Item(n_jedzie.ToString, PageIndex).Value = 91 Then
-                CurrentAngleOffset = System.Convert.ToSingle(Ui.AppServices.Forms.Form_Glowna.NUD_Sz_m.Value)
+            If My.Forms.Form_Glowna.DataGridView_Obroty_M.Item(n_jedzie.ToString, PageIndex).Value = 91 Then
+                CurrentAngleOffset = System.Convert.ToSingle(My.Forms.Form_Glowna.NUD_Sz_m.Value)
             End If
-            If Ui.AppServices.Forms.Form_Glowna.DataGridView_Obroty_M.Item(n_jedzie.ToString, PageIndex).Value = 27 Then
-                CurrentAngleOffset = System.Convert.ToSingle(Ui.AppServices.Forms.Form_Glowna.NUD_Sw_m.Value)
+            If My.Forms.Form_Glowna.DataGridView_Obroty_M.Item(n_jedzie.ToString, PageIndex).Value = 27 Then
+                CurrentAngleOffset = System.Convert.ToSingle(My.Forms.Form_Glowna.NUD_Sw_m.Value)
             End If
         End If
 
@@ -141,32 +141,32 @@ Partial Module StripDrawer
         ' 91 and 27 the parity mapping is the opposite of the one used for CurrentAngleOffset.
         ' With ButtonX_2 checked it keeps its previous value, and the segments that read it are
         ' drawn only when ButtonX_2 is unchecked.
-        If Ui.AppServices.Forms.Form_Glowna.ButtonX_2.Checked = False Then
-            If Ui.AppServices.Forms.Form_Glowna.DataGridView_Skladka_M.Item(n_kurs + 4, PageIndex).Value Mod 2 = 0 Then
-                If Ui.AppServices.Forms.Form_Glowna.DataGridView_Obroty_M.Item(n_kurs.ToString, PageIndex).Value = 0 Then
-                    NextAngleOffset = System.Convert.ToSingle(Ui.AppServices.Forms.Form_Glowna.NUD_Sg_m.Value)
+        If My.Forms.Form_Glowna.ButtonX_2.Checked = False Then
+            If My.Forms.Form_Glowna.DataGridView_Skladka_M.Item(n_kurs + 4, PageIndex).Value Mod 2 = 0 Then
+                If My.Forms.Form_Glowna.DataGridView_Obroty_M.Item(n_kurs.ToString, PageIndex).Value = 0 Then
+                    NextAngleOffset = System.Convert.ToSingle(My.Forms.Form_Glowna.NUD_Sg_m.Value)
                 End If
-                If Ui.AppServices.Forms.Form_Glowna.DataGridView_Obroty_M.Item(n_kurs.ToString, PageIndex).Value = 18 Then
-                    NextAngleOffset = System.Convert.ToSingle(Ui.AppServices.Forms.Form_Glowna.NUD_Sd_m.Value)
+                If My.Forms.Form_Glowna.DataGridView_Obroty_M.Item(n_kurs.ToString, PageIndex).Value = 18 Then
+                    NextAngleOffset = System.Convert.ToSingle(My.Forms.Form_Glowna.NUD_Sd_m.Value)
                 End If
-                If Ui.AppServices.Forms.Form_Glowna.DataGridView_Obroty_M.Item(n_kurs.ToString, PageIndex).Value = 91 Then
-                    NextAngleOffset = System.Convert.ToSingle(Ui.AppServices.Forms.Form_Glowna.NUD_Sz_m.Value)
+                If My.Forms.Form_Glowna.DataGridView_Obroty_M.Item(n_kurs.ToString, PageIndex).Value = 91 Then
+                    NextAngleOffset = System.Convert.ToSingle(My.Forms.Form_Glowna.NUD_Sz_m.Value)
                 End If
-                If Ui.AppServices.Forms.Form_Glowna.DataGridView_Obroty_M.Item(n_kurs.ToString, PageIndex).Value = 27 Then
-                    NextAngleOffset = System.Convert.ToSingle(Ui.AppServices.Forms.Form_Glowna.NUD_Sw_m.Value)
+                If My.Forms.Form_Glowna.DataGridView_Obroty_M.Item(n_kurs.ToString, PageIndex).Value = 27 Then
+                    NextAngleOffset = System.Convert.ToSingle(My.Forms.Form_Glowna.NUD_Sw_m.Value)
                 End If
             Else
-                If Ui.AppServices.Forms.Form_Glowna.DataGridView_Obroty_M.Item(n_kurs.ToString, PageIndex).Value = 0 Then
-                    NextAngleOffset = System.Convert.ToSingle(Ui.AppServices.Forms.Form_Glowna.NUD_Sg_m.Value)
+                If My.Forms.Form_Glowna.DataGridView_Obroty_M.Item(n_kurs.ToString, PageIndex).Value = 0 Then
+                    NextAngleOffset = System.Convert.ToSingle(My.Forms.Form_Glowna.NUD_Sg_m.Value)
                 End If
-                If Ui.AppServices.Forms.Form_Glowna.DataGridView_Obroty_M.Item(n_kurs.ToString, PageIndex).Value = 18 Then
-                    NextAngleOffset = System.Convert.ToSingle(Ui.AppServices.Forms.Form_Glowna.NUD_Sd_m.Value)
+                If My.Forms.Form_Glowna.DataGridView_Obroty_M.Item(n_kurs.ToString, PageIndex).Value = 18 Then
+                    NextAngleOffset = System.Convert.ToSingle(My.Forms.Form_Glowna.NUD_Sd_m.Value)
                 End If
-                If Ui.AppServices.Forms.Form_Glowna.DataGridView_Obroty_M.Item(n_kurs.ToString, PageIndex).Value = 91 Then
-                    NextAngleOffset = System.Convert.ToSingle(Ui.AppServices.Forms.Form_Glowna.NUD_Sw_m.Value)
+                If My.Forms.Form_Glowna.DataGridView_Obroty_M.Item(n_kurs.ToString, PageIndex).Value = 91 Then
+                    NextAngleOffset = System.Convert.ToSingle(My.Forms.Form_Glowna.NUD_Sw_m.Value)
                 End If
-                If Ui.AppServices.Forms.Form_Glowna.DataGridView_Obroty_M.Item(n_kurs.ToString, PageIndex).Value = 27 Then
-                    NextAngleOffset = System.Convert.ToSingle(Ui.AppServices.Forms.Form_Glowna.NUD_Sz_m.Value)
+                If My.Forms.Form_Glowna.DataGridView_Obroty_M.Item(n_kurs.ToString, PageIndex).Value = 27 Then
+                    NextAngleOffset = System.Convert.ToSingle(My.Forms.Form_Glowna.NUD_Sz_m.Value)
                 End If
             End If
 
@@ -174,7 +174,7 @@ Partial Module StripDrawer
 
         ' The guide offset depends only on the code in the column named after ColumnCount. A code
         ' of 0 or 18 selects GuideOffsetF, and any other value selects GuideOffsetE.
-        If Ui.AppServices.Forms.Form_Glowna.DataGridView_Obroty_M.Item(CInt(Imposition.LayoutCalculator.ColumnCount).ToString, PageIndex).Value = 0 Or Ui.AppServices.Forms.Form_Glowna.DataGridView_Obroty_M.Item(CInt(Imposition.LayoutCalculator.ColumnCount).ToString, PageIndex).Value = 18 Then
+        If My.Forms.Form_Glowna.DataGridView_Obroty_M.Item(CInt(Imposition.LayoutCalculator.ColumnCount).ToString, PageIndex).Value = 0 Or My.Forms.Form_Glowna.DataGridView_Obroty_M.Item(CInt(Imposition.LayoutCalculator.ColumnCount).ToString, PageIndex).Value = 18 Then
             _pageHeight = App.Geometry.ImpositionState.GuideOffsetF
         Else
             _pageHeight = App.Geometry.ImpositionState.GuideOffsetE
@@ -184,35 +184,35 @@ Partial Module StripDrawer
         ' The guide segment is drawn first. For ButtonX_8, 12 and 16 the two angle offsets and
         ' StripHeightLimit follow as one combined segment, while ButtonX_2 and ButtonX_4 get none.
         DrawVerticalRuler(StringTable.StringTable.LookupString(56918), BaseX, CurrentY, _pageHeight)
-        If Ui.AppServices.Forms.Form_Glowna.ButtonX_2.Checked = False Then
+        If My.Forms.Form_Glowna.ButtonX_2.Checked = False Then
 
-            If Ui.AppServices.Forms.Form_Glowna.ButtonX_8.Checked = True Then DrawVerticalRuler(StringTable.StringTable.LookupString(56918), BaseX, CurrentY, NextAngleOffset + CurrentAngleOffset + SettingsExport.SettingsExporter.StripHeightLimit)
-            If Ui.AppServices.Forms.Form_Glowna.ButtonX_12.Checked = True Then DrawVerticalRuler(StringTable.StringTable.LookupString(56918), BaseX, CurrentY, NextAngleOffset + CurrentAngleOffset + SettingsExport.SettingsExporter.StripHeightLimit)
-            If Ui.AppServices.Forms.Form_Glowna.ButtonX_16.Checked = True Then DrawVerticalRuler(StringTable.StringTable.LookupString(56918), BaseX, CurrentY, NextAngleOffset + CurrentAngleOffset + SettingsExport.SettingsExporter.StripHeightLimit)
+            If My.Forms.Form_Glowna.ButtonX_8.Checked = True Then DrawVerticalRuler(StringTable.StringTable.LookupString(56918), BaseX, CurrentY, NextAngleOffset + CurrentAngleOffset + SettingsExport.SettingsExporter.StripHeightLimit)
+            If My.Forms.Form_Glowna.ButtonX_12.Checked = True Then DrawVerticalRuler(StringTable.StringTable.LookupString(56918), BaseX, CurrentY, NextAngleOffset + CurrentAngleOffset + SettingsExport.SettingsExporter.StripHeightLimit)
+            If My.Forms.Form_Glowna.ButtonX_16.Checked = True Then DrawVerticalRuler(StringTable.StringTable.LookupString(56918), BaseX, CurrentY, NextAngleOffset + CurrentAngleOffset + SettingsExport.SettingsExporter.StripHeightLimit)
         End If
 
         If Imposition.LayoutCalculator.ColumnCount = 2 Then
             DrawVerticalRuler(StringTable.StringTable.LookupString(56918), BaseX, CurrentY, _pageHeight)
-            If Ui.AppServices.Forms.Znaczniki_Paski.SB_PasekNaDole.Value = True And Ui.AppServices.Forms.Znaczniki_Paski.sb_PASKI.Value = True Then
+            If My.Forms.Znaczniki_Paski.SB_PasekNaDole.Value = True And My.Forms.Znaczniki_Paski.sb_PASKI.Value = True Then
                 ' This bottom segment adds BottomMargin and uses PlateIndexC, where the first
                 ' column used PlateIndexB.
-                DrawVerticalRuler(StringTable.StringTable.LookupString(56918), BaseX, CurrentY, BottomMargin + dolny_marg + SettingsExport.SettingsExporter.Opacity + System.Convert.ToSingle(Ui.AppServices.Forms.Znaczniki_Paski.nud_OdsuniecieBrodzikow.Value) + App.Geometry.ImpositionState.SheetOffsetY + App.Geometry.ImpositionState.PlateIndexC)
+                DrawVerticalRuler(StringTable.StringTable.LookupString(56918), BaseX, CurrentY, BottomMargin + dolny_marg + SettingsExport.SettingsExporter.Opacity + System.Convert.ToSingle(My.Forms.Znaczniki_Paski.nud_OdsuniecieBrodzikow.Value) + App.Geometry.ImpositionState.SheetOffsetY + App.Geometry.ImpositionState.PlateIndexC)
             Else
                 DrawVerticalRuler(StringTable.StringTable.LookupString(56918), BaseX, CurrentY, BottomMargin + dolny_marg + App.Geometry.ImpositionState.SheetOffsetY + App.Geometry.ImpositionState.PlateIndexC)
             End If
         Else
-            If Ui.AppServices.Forms.Znaczniki_Paski.SB_PasekNaDole.Value = True And Ui.AppServices.Forms.Znaczniki_Paski.sb_PASKI.Value = True Then
-                DrawVerticalRuler(StringTable.StringTable.LookupString(56918), BaseX, CurrentY, BottomMargin + dolny_marg + SettingsExport.SettingsExporter.Opacity + System.Convert.ToSingle(Ui.AppServices.Forms.Znaczniki_Paski.nud_OdsuniecieBrodzikow.Value) + App.Geometry.ImpositionState.SheetOffsetY + App.Geometry.ImpositionState.PlateIndexC)
+            If My.Forms.Znaczniki_Paski.SB_PasekNaDole.Value = True And My.Forms.Znaczniki_Paski.sb_PASKI.Value = True Then
+                DrawVerticalRuler(StringTable.StringTable.LookupString(56918), BaseX, CurrentY, BottomMargin + dolny_marg + SettingsExport.SettingsExporter.Opacity + System.Convert.ToSingle(My.Forms.Znaczniki_Paski.nud_OdsuniecieBrodzikow.Value) + App.Geometry.ImpositionState.SheetOffsetY + App.Geometry.ImpositionState.PlateIndexC)
             Else
                 DrawVerticalRuler(StringTable.StringTable.LookupString(56918), BaseX, CurrentY, BottomMargin + dolny_marg + App.Geometry.ImpositionState.SheetOffsetY + App.Geometry.ImpositionState.PlateIndexC)
             End If
         End If
 
 
-        If Ui.AppServices.Forms.Znaczniki_Paski.SB_PasekNaGorze.Value = True And Ui.AppServices.Forms.Znaczniki_Paski.sb_PASKI.Value = True Then
+        If My.Forms.Znaczniki_Paski.SB_PasekNaGorze.Value = True And My.Forms.Znaczniki_Paski.sb_PASKI.Value = True Then
             ' This span starts after TopMargin and is shortened by TopMargin and BottomMargin. For
             ' example, akum_dol 400, limit 10 and margins of 15 and 5 give 390.
-            DrawVerticalRuler(StringTable.StringTable.LookupString(56918), BaseX + 6, BaseOffset + SettingsExport.SettingsExporter.Opacity + System.Convert.ToSingle(Ui.AppServices.Forms.Znaczniki_Paski.nud_OdsuniecieBrodzikow.Value) + App.Geometry.ImpositionState.SheetOffsetY + App.Geometry.ImpositionState.PlateIndexB + TopMargin, akum_dol + SettingsExport.SettingsExporter.StripHeightLimit - TopMargin - BottomMargin)
+            DrawVerticalRuler(StringTable.StringTable.LookupString(56918), BaseX + 6, BaseOffset + SettingsExport.SettingsExporter.Opacity + System.Convert.ToSingle(My.Forms.Znaczniki_Paski.nud_OdsuniecieBrodzikow.Value) + App.Geometry.ImpositionState.SheetOffsetY + App.Geometry.ImpositionState.PlateIndexB + TopMargin, akum_dol + SettingsExport.SettingsExporter.StripHeightLimit - TopMargin - BottomMargin)
         Else
             DrawVerticalRuler(StringTable.StringTable.LookupString(56918), BaseX + 6, BaseOffset + App.Geometry.ImpositionState.SheetOffsetY + App.Geometry.ImpositionState.PlateIndexB + TopMargin, akum_dol + SettingsExport.SettingsExporter.StripHeightLimit - TopMargin - BottomMargin)
         End If
@@ -225,12 +225,12 @@ Partial Module StripDrawer
 
         '-----------------------------------------------------------------------------------------------------------------------------
 
-        If Ui.AppServices.Forms.Znaczniki_Paski.SB_PasekNaGorze.Value = True And Ui.AppServices.Forms.Znaczniki_Paski.sb_PASKI.Value = True Then
+        If My.Forms.Znaczniki_Paski.SB_PasekNaGorze.Value = True And My.Forms.Znaczniki_Paski.sb_PASKI.Value = True Then
 
             If SettingsExport.SettingsExporter.Opacity > 0 Then DrawVerticalRuler(StringTable.StringTable.LookupString(56918), BaseX, CurrentY, SettingsExport.SettingsExporter.Opacity)
         End If
-        If Ui.AppServices.Forms.Znaczniki_Paski.SB_PasekNaGorze.Value = True And Ui.AppServices.Forms.Znaczniki_Paski.sb_PASKI.Value = True And Ui.AppServices.Forms.Znaczniki_Paski.nud_OdsuniecieBrodzikow.Value > 0 Then
-            DrawVerticalRuler(StringTable.StringTable.LookupString(56918), BaseX, CurrentY, Ui.AppServices.Forms.Znaczniki_Paski.nud_OdsuniecieBrodzikow.Value)
+        If My.Forms.Znaczniki_Paski.SB_PasekNaGorze.Value = True And My.Forms.Znaczniki_Paski.sb_PASKI.Value = True And My.Forms.Znaczniki_Paski.nud_OdsuniecieBrodzikow.Value > 0 Then
+            DrawVerticalRuler(StringTable.StringTable.LookupString(56918), BaseX, CurrentY, My.Forms.Znaczniki_Paski.nud_OdsuniecieBrodzikow.Value)
         End If
 
         If App.Geometry.ImpositionState.SheetOffsetY > 0 Then DrawVerticalRuler(StringTable.StringTable.LookupString(56918), BaseX, CurrentY, App.Geometry.ImpositionState.SheetOffsetY)
@@ -245,11 +245,11 @@ Partial Module StripDrawer
         ' segment.
         If App.Geometry.ImpositionState.SheetOffsetY > 0 Then DrawVerticalRuler(StringTable.StringTable.LookupString(56918), BaseX, CurrentY, App.Geometry.ImpositionState.SheetOffsetY)
 
-        If Ui.AppServices.Forms.Znaczniki_Paski.SB_PasekNaDole.Value = True And Ui.AppServices.Forms.Znaczniki_Paski.sb_PASKI.Value = True And Ui.AppServices.Forms.Znaczniki_Paski.nud_OdsuniecieBrodzikow.Value > 0 Then
-            DrawVerticalRuler(StringTable.StringTable.LookupString(56918), BaseX, CurrentY, Ui.AppServices.Forms.Znaczniki_Paski.nud_OdsuniecieBrodzikow.Value)
+        If My.Forms.Znaczniki_Paski.SB_PasekNaDole.Value = True And My.Forms.Znaczniki_Paski.sb_PASKI.Value = True And My.Forms.Znaczniki_Paski.nud_OdsuniecieBrodzikow.Value > 0 Then
+            DrawVerticalRuler(StringTable.StringTable.LookupString(56918), BaseX, CurrentY, My.Forms.Znaczniki_Paski.nud_OdsuniecieBrodzikow.Value)
         End If
 
-        If Ui.AppServices.Forms.Znaczniki_Paski.SB_PasekNaDole.Value = True And Ui.AppServices.Forms.Znaczniki_Paski.sb_PASKI.Value = True And SettingsExport.SettingsExporter.Opacity > 0 Then
+        If My.Forms.Znaczniki_Paski.SB_PasekNaDole.Value = True And My.Forms.Znaczniki_Paski.sb_PASKI.Value = True And SettingsExport.SettingsExporter.Opacity > 0 Then
             DrawVerticalRuler(StringTable.StringTable.LookupString(56918), BaseX, CurrentY, SettingsExport.SettingsExporter.Opacity)
         End If
 
@@ -261,40 +261,40 @@ Partial Module StripDrawer
         CurrentY = 0
         ' The excess of Final_VPZ over the plate height is measured only when sb_RozmiarMakiety is
         ' checked. A zero or negative difference draws no segment.
-        Dim V_lengthA As Single = Ui.AppServices.Forms.Form_Glowna.Final_VPZ - Ui.AppServices.Forms.Form_Glowna.NUD_RPlyty_Wys_I.Value
-        If Ui.AppServices.Forms.Form_Glowna.sb_RozmiarMakiety.Checked = False Then V_lengthA = 0
+        Dim V_lengthA As Single = My.Forms.Form_Glowna.Final_VPZ - My.Forms.Form_Glowna.NUD_RPlyty_Wys_I.Value
+        If My.Forms.Form_Glowna.sb_RozmiarMakiety.Checked = False Then V_lengthA = 0
         If V_lengthA > 0 Then DrawVerticalRuler(StringTable.StringTable.LookupString(56918), BaseX, CurrentY, V_lengthA)
 
         ' This is plate height minus paper height minus the part of the bottom margin beyond
         ' NUD_Lapki_I. For example, a plate of 1030, paper of 1000, margin of 20 and Lapki of 10
         ' give 1030 - 1000 - (20 - 10) = 20.
-        DrawVerticalRuler(StringTable.StringTable.LookupString(56918), BaseX, CurrentY, CSng(Ui.AppServices.Forms.Form_Glowna.NUD_RPlyty_Wys_I.Value - Ui.AppServices.Forms.Form_Glowna.NUD_RPapieru_Wys_I.Value - (Ui.AppServices.Forms.Form_Glowna.NUD_MarginesDolny_I.Value - Ui.AppServices.Forms.Form_Glowna.NUD_Lapki_I.Value)))
+        DrawVerticalRuler(StringTable.StringTable.LookupString(56918), BaseX, CurrentY, CSng(My.Forms.Form_Glowna.NUD_RPlyty_Wys_I.Value - My.Forms.Form_Glowna.NUD_RPapieru_Wys_I.Value - (My.Forms.Form_Glowna.NUD_MarginesDolny_I.Value - My.Forms.Form_Glowna.NUD_Lapki_I.Value)))
 
-        DrawVerticalRuler(StringTable.StringTable.LookupString(56918), BaseX, CurrentY, CSng(Ui.AppServices.Forms.Form_Glowna.NUD_Lapki_I.Value))
+        DrawVerticalRuler(StringTable.StringTable.LookupString(56918), BaseX, CurrentY, CSng(My.Forms.Form_Glowna.NUD_Lapki_I.Value))
 
-        If Ui.AppServices.Forms.Znaczniki_Paski.SB_PasekNaGorze.Value = True And Ui.AppServices.Forms.Znaczniki_Paski.sb_PASKI.Value = True Then
+        If My.Forms.Znaczniki_Paski.SB_PasekNaGorze.Value = True And My.Forms.Znaczniki_Paski.sb_PASKI.Value = True Then
             ' The remaining height is BaseOffset less V_lengthA, Lapki, the bottom margin and the
             ' plate-minus-paper term, with the top-strip amounts added back when that strip is on.
             ' These terms read NUD_MarginesDolny_I directly, not dolny_marg, so sb_PoleZadruku
             ' does not change them.
-            DrawVerticalRuler(StringTable.StringTable.LookupString(56918), BaseX, CurrentY, BaseOffset - V_lengthA + SettingsExport.SettingsExporter.Opacity + System.Convert.ToSingle(Ui.AppServices.Forms.Znaczniki_Paski.nud_OdsuniecieBrodzikow.Value) - CSng(Ui.AppServices.Forms.Form_Glowna.NUD_Lapki_I.Value) - CSng(Ui.AppServices.Forms.Form_Glowna.NUD_MarginesDolny_I.Value) - CSng(Ui.AppServices.Forms.Form_Glowna.NUD_RPlyty_Wys_I.Value - Ui.AppServices.Forms.Form_Glowna.NUD_RPapieru_Wys_I.Value - Ui.AppServices.Forms.Form_Glowna.NUD_MarginesDolny_I.Value - (Ui.AppServices.Forms.Form_Glowna.NUD_MarginesDolny_I.Value - Ui.AppServices.Forms.Form_Glowna.NUD_Lapki_I.Value)))
+            DrawVerticalRuler(StringTable.StringTable.LookupString(56918), BaseX, CurrentY, BaseOffset - V_lengthA + SettingsExport.SettingsExporter.Opacity + System.Convert.ToSingle(My.Forms.Znaczniki_Paski.nud_OdsuniecieBrodzikow.Value) - CSng(My.Forms.Form_Glowna.NUD_Lapki_I.Value) - CSng(My.Forms.Form_Glowna.NUD_MarginesDolny_I.Value) - CSng(My.Forms.Form_Glowna.NUD_RPlyty_Wys_I.Value - My.Forms.Form_Glowna.NUD_RPapieru_Wys_I.Value - My.Forms.Form_Glowna.NUD_MarginesDolny_I.Value - (My.Forms.Form_Glowna.NUD_MarginesDolny_I.Value - My.Forms.Form_Glowna.NUD_Lapki_I.Value)))
         Else
-            DrawVerticalRuler(StringTable.StringTable.LookupString(56918), BaseX, CurrentY, BaseOffset - V_lengthA - CSng(Ui.AppServices.Forms.Form_Glowna.NUD_Lapki_I.Value) - CSng(Ui.AppServices.Forms.Form_Glowna.NUD_MarginesDolny_I.Value) - CSng(Ui.AppServices.Forms.Form_Glowna.NUD_RPlyty_Wys_I.Value - Ui.AppServices.Forms.Form_Glowna.NUD_RPapieru_Wys_I.Value - Ui.AppServices.Forms.Form_Glowna.NUD_MarginesDolny_I.Value - (Ui.AppServices.Forms.Form_Glowna.NUD_MarginesDolny_I.Value - Ui.AppServices.Forms.Form_Glowna.NUD_Lapki_I.Value)))
+            DrawVerticalRuler(StringTable.StringTable.LookupString(56918), BaseX, CurrentY, BaseOffset - V_lengthA - CSng(My.Forms.Form_Glowna.NUD_Lapki_I.Value) - CSng(My.Forms.Form_Glowna.NUD_MarginesDolny_I.Value) - CSng(My.Forms.Form_Glowna.NUD_RPlyty_Wys_I.Value - My.Forms.Form_Glowna.NUD_RPapieru_Wys_I.Value - My.Forms.Form_Glowna.NUD_MarginesDolny_I.Value - (My.Forms.Form_Glowna.NUD_MarginesDolny_I.Value - My.Forms.Form_Glowna.NUD_Lapki_I.Value)))
         End If
 
         Dim V_lengthB As Single = 0
         ' V_lengthB is the full height the bottom rulers are placed against: Final_VPZ when
         ' sb_RozmiarMakiety is checked, otherwise the plate height.
-        If Ui.AppServices.Forms.Form_Glowna.sb_RozmiarMakiety.Checked = True Then
-            V_lengthB = Ui.AppServices.Forms.Form_Glowna.Final_VPZ
+        If My.Forms.Form_Glowna.sb_RozmiarMakiety.Checked = True Then
+            V_lengthB = My.Forms.Form_Glowna.Final_VPZ
         Else
-            V_lengthB = Ui.AppServices.Forms.Form_Glowna.NUD_RPlyty_Wys_I.Value
+            V_lengthB = My.Forms.Form_Glowna.NUD_RPlyty_Wys_I.Value
         End If
 
-        If Ui.AppServices.Forms.Znaczniki_Paski.SB_PasekNaDole.Value = True And Ui.AppServices.Forms.Znaczniki_Paski.sb_PASKI.Value = True Then
+        If My.Forms.Znaczniki_Paski.SB_PasekNaDole.Value = True And My.Forms.Znaczniki_Paski.sb_PASKI.Value = True Then
             ' Puts CurrentY at the start of the bottom margin, moved further by the bottom strip
             ' amounts when that strip is on. For example, 1030 - 20 = 1010 without the strip.
-            CurrentY = V_lengthB - dolny_marg - SettingsExport.SettingsExporter.Opacity - CSng(Ui.AppServices.Forms.Znaczniki_Paski.nud_OdsuniecieBrodzikow.Value)
+            CurrentY = V_lengthB - dolny_marg - SettingsExport.SettingsExporter.Opacity - CSng(My.Forms.Znaczniki_Paski.nud_OdsuniecieBrodzikow.Value)
         Else
             CurrentY = V_lengthB - dolny_marg
         End If
@@ -302,61 +302,61 @@ Partial Module StripDrawer
         ' The Lapki segment is positioned from NUD_MarginesDolny_I rather than from CurrentY, so
         ' the bottom strip amounts do not move it. With a height of 1030, a margin of 20 and Lapki
         ' of 10 it runs from 1010 to 1020.
-        DrawVerticalRuler(StringTable.StringTable.LookupString(56918), BaseX, V_lengthB - CSng(Ui.AppServices.Forms.Form_Glowna.NUD_MarginesDolny_I.Value), CSng(Ui.AppServices.Forms.Form_Glowna.NUD_Lapki_I.Value))
-        DrawVerticalRuler(StringTable.StringTable.LookupString(56918), BaseX, CurrentY, CSng(Ui.AppServices.Forms.Form_Glowna.NUD_MarginesDolny_I.Value - Ui.AppServices.Forms.Form_Glowna.NUD_Lapki_I.Value))
+        DrawVerticalRuler(StringTable.StringTable.LookupString(56918), BaseX, V_lengthB - CSng(My.Forms.Form_Glowna.NUD_MarginesDolny_I.Value), CSng(My.Forms.Form_Glowna.NUD_Lapki_I.Value))
+        DrawVerticalRuler(StringTable.StringTable.LookupString(56918), BaseX, CurrentY, CSng(My.Forms.Form_Glowna.NUD_MarginesDolny_I.Value - My.Forms.Form_Glowna.NUD_Lapki_I.Value))
         BaseX = My.Settings.MarginesLewy + App.Geometry.ImpositionState.ScaleX + App.Geometry.ImpositionState.SheetOffsetX + App.Geometry.ImpositionState.SideMarginMarkLength + 10 + 45
         ' The column at +45 shows the whole bottom margin from the same start, so the Lapki
         ' segment and the margin remainder can be read against it.
-        DrawVerticalRuler(StringTable.StringTable.LookupString(56918), BaseX, V_lengthB - CSng(Ui.AppServices.Forms.Form_Glowna.NUD_MarginesDolny_I.Value), CSng(Ui.AppServices.Forms.Form_Glowna.NUD_MarginesDolny_I.Value))
+        DrawVerticalRuler(StringTable.StringTable.LookupString(56918), BaseX, V_lengthB - CSng(My.Forms.Form_Glowna.NUD_MarginesDolny_I.Value), CSng(My.Forms.Form_Glowna.NUD_MarginesDolny_I.Value))
 
 
         '----------------------------------------------------
-        If Ui.AppServices.Forms.Form_PasekWykonaj.rysowanie_ZMB Then
+        If My.Forms.Form_PasekWykonaj.rysowanie_ZMB Then
 
             Dim lapki_dolne As Single = 0
             ' The marks move by the same SettingsExporter.Opacity plus nud_OdsuniecieBrodzikow
             ' that the bottom rulers include. Without the bottom strip this adds nothing.
-            If Ui.AppServices.Forms.Znaczniki_Paski.SB_PasekNaDole.Value = True And Ui.AppServices.Forms.Znaczniki_Paski.sb_PASKI.Value = True Then lapki_dolne = SettingsExport.SettingsExporter.Opacity + System.Convert.ToSingle(Ui.AppServices.Forms.Znaczniki_Paski.nud_OdsuniecieBrodzikow.Value)
+            If My.Forms.Znaczniki_Paski.SB_PasekNaDole.Value = True And My.Forms.Znaczniki_Paski.sb_PASKI.Value = True Then lapki_dolne = SettingsExport.SettingsExporter.Opacity + System.Convert.ToSingle(My.Forms.Znaczniki_Paski.nud_OdsuniecieBrodzikow.Value)
 
             ' d = 1 reads the chb_ZMP_N_ options and d = 2 reads the chb_ZMP_P_ options. The LR
             ' box draws both marks, while L or R draws one.
             If d = 1 Then
-                If Ui.AppServices.Forms.Form_Glowna.sb_RozmiarMakiety.Checked = True Then
-                    If Ui.AppServices.Forms.Form_Opcje.chb_ZMP_N_LR.Checked = True Or Ui.AppServices.Forms.Form_Opcje.chb_ZMP_N_L.Checked = True Then
+                If My.Forms.Form_Glowna.sb_RozmiarMakiety.Checked = True Then
+                    If My.Forms.Form_Opcje.chb_ZMP_N_LR.Checked = True Or My.Forms.Form_Opcje.chb_ZMP_N_L.Checked = True Then
                         ' The paper is centred on the layout width. With a width of 1050 and a
                         ' paper width of 1000, the left mark sits at 25 and the right one at 1050
                         ' - 25 = 1025. Each mark is wuz_wymiar long and ends at hor_N +
                         ' lapki_dolne + PlateIndexC + SheetOffsetY.
-                        DrawVerticalRuler(StringTable.StringTable.LookupString(56918), (Ui.AppServices.Forms.Form_Glowna.Final_HPZ - Ui.AppServices.Forms.Form_Glowna.NUD_RPapieru_Szer_I.Value) / 2, hor_N + lapki_dolne + App.Geometry.ImpositionState.PlateIndexC + App.Geometry.ImpositionState.SheetOffsetY - Ui.AppServices.Forms.Form_PasekWykonaj.wuz_wymiar, Ui.AppServices.Forms.Form_PasekWykonaj.wuz_wymiar)
+                        DrawVerticalRuler(StringTable.StringTable.LookupString(56918), (My.Forms.Form_Glowna.Final_HPZ - My.Forms.Form_Glowna.NUD_RPapieru_Szer_I.Value) / 2, hor_N + lapki_dolne + App.Geometry.ImpositionState.PlateIndexC + App.Geometry.ImpositionState.SheetOffsetY - My.Forms.Form_PasekWykonaj.wuz_wymiar, My.Forms.Form_PasekWykonaj.wuz_wymiar)
                     End If
-                    If Ui.AppServices.Forms.Form_Opcje.chb_ZMP_N_LR.Checked = True Or Ui.AppServices.Forms.Form_Opcje.chb_ZMP_N_R.Checked = True Then
-                        DrawVerticalRuler(StringTable.StringTable.LookupString(56918), Ui.AppServices.Forms.Form_Glowna.Final_HPZ - (Ui.AppServices.Forms.Form_Glowna.Final_HPZ - Ui.AppServices.Forms.Form_Glowna.NUD_RPapieru_Szer_I.Value) / 2, hor_N + lapki_dolne + App.Geometry.ImpositionState.PlateIndexC + App.Geometry.ImpositionState.SheetOffsetY - Ui.AppServices.Forms.Form_PasekWykonaj.wuz_wymiar, Ui.AppServices.Forms.Form_PasekWykonaj.wuz_wymiar)
+                    If My.Forms.Form_Opcje.chb_ZMP_N_LR.Checked = True Or My.Forms.Form_Opcje.chb_ZMP_N_R.Checked = True Then
+                        DrawVerticalRuler(StringTable.StringTable.LookupString(56918), My.Forms.Form_Glowna.Final_HPZ - (My.Forms.Form_Glowna.Final_HPZ - My.Forms.Form_Glowna.NUD_RPapieru_Szer_I.Value) / 2, hor_N + lapki_dolne + App.Geometry.ImpositionState.PlateIndexC + App.Geometry.ImpositionState.SheetOffsetY - My.Forms.Form_PasekWykonaj.wuz_wymiar, My.Forms.Form_PasekWykonaj.wuz_wymiar)
                     End If
                 Else
                     ' Without sb_RozmiarMakiety the width is NUD_RPlyty_Szer_I instead of
                     ' Final_HPZ.
-                    If Ui.AppServices.Forms.Form_Opcje.chb_ZMP_N_LR.Checked = True Or Ui.AppServices.Forms.Form_Opcje.chb_ZMP_N_L.Checked = True Then
-                        DrawVerticalRuler(StringTable.StringTable.LookupString(56918), CSng((Ui.AppServices.Forms.Form_Glowna.NUD_RPlyty_Szer_I.Value - Ui.AppServices.Forms.Form_Glowna.NUD_RPapieru_Szer_I.Value) / 2), hor_N + lapki_dolne + App.Geometry.ImpositionState.PlateIndexC + App.Geometry.ImpositionState.SheetOffsetY - Ui.AppServices.Forms.Form_PasekWykonaj.wuz_wymiar, Ui.AppServices.Forms.Form_PasekWykonaj.wuz_wymiar)
+                    If My.Forms.Form_Opcje.chb_ZMP_N_LR.Checked = True Or My.Forms.Form_Opcje.chb_ZMP_N_L.Checked = True Then
+                        DrawVerticalRuler(StringTable.StringTable.LookupString(56918), CSng((My.Forms.Form_Glowna.NUD_RPlyty_Szer_I.Value - My.Forms.Form_Glowna.NUD_RPapieru_Szer_I.Value) / 2), hor_N + lapki_dolne + App.Geometry.ImpositionState.PlateIndexC + App.Geometry.ImpositionState.SheetOffsetY - My.Forms.Form_PasekWykonaj.wuz_wymiar, My.Forms.Form_PasekWykonaj.wuz_wymiar)
                     End If
-                    If Ui.AppServices.Forms.Form_Opcje.chb_ZMP_N_LR.Checked = True Or Ui.AppServices.Forms.Form_Opcje.chb_ZMP_N_R.Checked = True Then
-                        DrawVerticalRuler(StringTable.StringTable.LookupString(56918), CSng(Ui.AppServices.Forms.Form_Glowna.NUD_RPlyty_Szer_I.Value - ((Ui.AppServices.Forms.Form_Glowna.NUD_RPlyty_Szer_I.Value - Ui.AppServices.Forms.Form_Glowna.NUD_RPapieru_Szer_I.Value) / 2)), hor_N + lapki_dolne + App.Geometry.ImpositionState.PlateIndexC + App.Geometry.ImpositionState.SheetOffsetY - Ui.AppServices.Forms.Form_PasekWykonaj.wuz_wymiar, Ui.AppServices.Forms.Form_PasekWykonaj.wuz_wymiar)
+                    If My.Forms.Form_Opcje.chb_ZMP_N_LR.Checked = True Or My.Forms.Form_Opcje.chb_ZMP_N_R.Checked = True Then
+                        DrawVerticalRuler(StringTable.StringTable.LookupString(56918), CSng(My.Forms.Form_Glowna.NUD_RPlyty_Szer_I.Value - ((My.Forms.Form_Glowna.NUD_RPlyty_Szer_I.Value - My.Forms.Form_Glowna.NUD_RPapieru_Szer_I.Value) / 2)), hor_N + lapki_dolne + App.Geometry.ImpositionState.PlateIndexC + App.Geometry.ImpositionState.SheetOffsetY - My.Forms.Form_PasekWykonaj.wuz_wymiar, My.Forms.Form_PasekWykonaj.wuz_wymiar)
                     End If
                 End If
             End If
 
 
             If d = 2 Then
-                If Ui.AppServices.Forms.Form_Glowna.sb_RozmiarMakiety.Checked = True Then
-                    If Ui.AppServices.Forms.Form_Opcje.chb_ZMP_P_LR.Checked = True Or Ui.AppServices.Forms.Form_Opcje.chb_ZMP_P_L.Checked = True Then
-                        DrawVerticalRuler(StringTable.StringTable.LookupString(56918), (Ui.AppServices.Forms.Form_Glowna.Final_HPZ - Ui.AppServices.Forms.Form_Glowna.NUD_RPapieru_Szer_I.Value) / 2, hor_N + lapki_dolne + App.Geometry.ImpositionState.PlateIndexC + App.Geometry.ImpositionState.SheetOffsetY - Ui.AppServices.Forms.Form_PasekWykonaj.wuz_wymiar, Ui.AppServices.Forms.Form_PasekWykonaj.wuz_wymiar)
+                If My.Forms.Form_Glowna.sb_RozmiarMakiety.Checked = True Then
+                    If My.Forms.Form_Opcje.chb_ZMP_P_LR.Checked = True Or My.Forms.Form_Opcje.chb_ZMP_P_L.Checked = True Then
+                        DrawVerticalRuler(StringTable.StringTable.LookupString(56918), (My.Forms.Form_Glowna.Final_HPZ - My.Forms.Form_Glowna.NUD_RPapieru_Szer_I.Value) / 2, hor_N + lapki_dolne + App.Geometry.ImpositionState.PlateIndexC + App.Geometry.ImpositionState.SheetOffsetY - My.Forms.Form_PasekWykonaj.wuz_wymiar, My.Forms.Form_PasekWykonaj.wuz_wymiar)
                     End If
-                    If Ui.AppServices.Forms.Form_Opcje.chb_ZMP_P_LR.Checked = True Or Ui.AppServices.Forms.Form_Opcje.chb_ZMP_P_R.Checked = True Then DrawVerticalRuler(StringTable.StringTable.LookupString(56918), Ui.AppServices.Forms.Form_Glowna.Final_HPZ - (Ui.AppServices.Forms.Form_Glowna.Final_HPZ - Ui.AppServices.Forms.Form_Glowna.NUD_RPapieru_Szer_I.Value) / 2, hor_N + lapki_dolne + App.Geometry.ImpositionState.PlateIndexC + App.Geometry.ImpositionState.SheetOffsetY - Ui.AppServices.Forms.Form_PasekWykonaj.wuz_wymiar, Ui.AppServices.Forms.Form_PasekWykonaj.wuz_wymiar)
+                    If My.Forms.Form_Opcje.chb_ZMP_P_LR.Checked = True Or My.Forms.Form_Opcje.chb_ZMP_P_R.Checked = True Then DrawVerticalRuler(StringTable.StringTable.LookupString(56918), My.Forms.Form_Glowna.Final_HPZ - (My.Forms.Form_Glowna.Final_HPZ - My.Forms.Form_Glowna.NUD_RPapieru_Szer_I.Value) / 2, hor_N + lapki_dolne + App.Geometry.ImpositionState.PlateIndexC + App.Geometry.ImpositionState.SheetOffsetY - My.Forms.Form_PasekWykonaj.wuz_wymiar, My.Forms.Form_PasekWykonaj.wuz_wymiar)
                 Else
-                    If Ui.AppServices.Forms.Form_Opcje.chb_ZMP_P_LR.Checked = True Or Ui.AppServices.Forms.Form_Opcje.chb_ZMP_P_L.Checked = True Then
-                        DrawVerticalRuler(StringTable.StringTable.LookupString(56918), CSng((Ui.AppServices.Forms.Form_Glowna.NUD_RPlyty_Szer_I.Value - Ui.AppServices.Forms.Form_Glowna.NUD_RPapieru_Szer_I.Value) / 2), hor_N + lapki_dolne + App.Geometry.ImpositionState.PlateIndexC + App.Geometry.ImpositionState.SheetOffsetY - Ui.AppServices.Forms.Form_PasekWykonaj.wuz_wymiar, Ui.AppServices.Forms.Form_PasekWykonaj.wuz_wymiar)
+                    If My.Forms.Form_Opcje.chb_ZMP_P_LR.Checked = True Or My.Forms.Form_Opcje.chb_ZMP_P_L.Checked = True Then
+                        DrawVerticalRuler(StringTable.StringTable.LookupString(56918), CSng((My.Forms.Form_Glowna.NUD_RPlyty_Szer_I.Value - My.Forms.Form_Glowna.NUD_RPapieru_Szer_I.Value) / 2), hor_N + lapki_dolne + App.Geometry.ImpositionState.PlateIndexC + App.Geometry.ImpositionState.SheetOffsetY - My.Forms.Form_PasekWykonaj.wuz_wymiar, My.Forms.Form_PasekWykonaj.wuz_wymiar)
                     End If
 
-                    If Ui.AppServices.Forms.Form_Opcje.chb_ZMP_P_LR.Checked = True Or Ui.AppServices.Forms.Form_Opcje.chb_ZMP_P_R.Checked = True Then DrawVerticalRuler(StringTable.StringTable.LookupString(56918), CSng(Ui.AppServices.Forms.Form_Glowna.NUD_RPlyty_Szer_I.Value - ((Ui.AppServices.Forms.Form_Glowna.NUD_RPlyty_Szer_I.Value - Ui.AppServices.Forms.Form_Glowna.NUD_RPapieru_Szer_I.Value) / 2)), hor_N + lapki_dolne + App.Geometry.ImpositionState.PlateIndexC + App.Geometry.ImpositionState.SheetOffsetY - Ui.AppServices.Forms.Form_PasekWykonaj.wuz_wymiar, Ui.AppServices.Forms.Form_PasekWykonaj.wuz_wymiar)
+                    If My.Forms.Form_Opcje.chb_ZMP_P_LR.Checked = True Or My.Forms.Form_Opcje.chb_ZMP_P_R.Checked = True Then DrawVerticalRuler(StringTable.StringTable.LookupString(56918), CSng(My.Forms.Form_Glowna.NUD_RPlyty_Szer_I.Value - ((My.Forms.Form_Glowna.NUD_RPlyty_Szer_I.Value - My.Forms.Form_Glowna.NUD_RPapieru_Szer_I.Value) / 2)), hor_N + lapki_dolne + App.Geometry.ImpositionState.PlateIndexC + App.Geometry.ImpositionState.SheetOffsetY - My.Forms.Form_PasekWykonaj.wuz_wymiar, My.Forms.Form_PasekWykonaj.wuz_wymiar)
                 End If
             End If
 

@@ -13,10 +13,10 @@ Partial Module StripDrawer
         Dim c As Integer
         Dim l As Integer
 
-        If Ui.AppServices.Forms.Znaczniki_Paski.SB_PasekNaGorze.Value And Ui.AppServices.Forms.Znaczniki_Paski.sb_PASKI.Value Then
+        If My.Forms.Znaczniki_Paski.SB_PasekNaGorze.Value And My.Forms.Znaczniki_Paski.sb_PASKI.Value Then
             ' The top row moves down by the bar height and the bar offset only when the top bar
             ' and the bars are both switched on. The constant 10 + 7 is added in both branches.
-            CurrentY = BaseOffset + SettingsExport.SettingsExporter.Opacity + Ui.AppServices.Forms.Znaczniki_Paski.nud_OdsuniecieBrodzikow.Value + App.Geometry.ImpositionState.SheetOffsetY + App.Geometry.ImpositionState.PlateIndexB + 10 + 7
+            CurrentY = BaseOffset + SettingsExport.SettingsExporter.Opacity + My.Forms.Znaczniki_Paski.nud_OdsuniecieBrodzikow.Value + App.Geometry.ImpositionState.SheetOffsetY + App.Geometry.ImpositionState.PlateIndexB + 10 + 7
         Else
             CurrentY = BaseOffset + App.Geometry.ImpositionState.SheetOffsetY + App.Geometry.ImpositionState.PlateIndexB + 10 + 7
         End If
@@ -26,26 +26,26 @@ Partial Module StripDrawer
 
         For i1 As Integer = 1 To Imposition.LayoutCalculator.CurrentMode
             DrawHorizontalRuler(StringTable.StringTable.LookupString(56918), BaseX, CurrentY, App.Geometry.ImpositionState.StripWidth)
-            If Ui.AppServices.Forms.Form_Glowna.ButtonX_12.Checked Then
+            If My.Forms.Form_Glowna.ButtonX_12.Checked Then
                 ' The gap ruler for the 12-page layout goes on one strip only, chosen by d, the
                 ' mode and the brand. The 76062 and 76088 modes pick opposite strips.
-                If d = 1 And Ui.AppServices.Forms.Form_Glowna.ButtonX_12.Checked And Imposition.LayoutCalculator.Mode = StringTable.StringTable.LookupString(76062) And i1 = 2 Then
-                    DrawHorizontalRuler(StringTable.StringTable.LookupString(56918), BaseX, CurrentY, Ui.AppServices.Forms.Form_Opcje.NUD_Odstep12.Value)
+                If d = 1 And My.Forms.Form_Glowna.ButtonX_12.Checked And Imposition.LayoutCalculator.Mode = StringTable.StringTable.LookupString(76062) And i1 = 2 Then
+                    DrawHorizontalRuler(StringTable.StringTable.LookupString(56918), BaseX, CurrentY, My.Forms.Form_Opcje.NUD_Odstep12.Value)
                 End If
-                If d = 2 And Ui.AppServices.Forms.Form_Glowna.ButtonX_12.Checked And Imposition.LayoutCalculator.Mode = StringTable.StringTable.LookupString(76062) And i1 = 1 And Ui.AppServices.Forms.Form_Glowna.rm_Marki.Symbol = Ui.AppServices.Forms.Form_Glowna.BrandB.Symbol Then
-                    DrawHorizontalRuler(StringTable.StringTable.LookupString(56918), BaseX, CurrentY, Ui.AppServices.Forms.Form_Opcje.NUD_Odstep12.Value)
+                If d = 2 And My.Forms.Form_Glowna.ButtonX_12.Checked And Imposition.LayoutCalculator.Mode = StringTable.StringTable.LookupString(76062) And i1 = 1 And My.Forms.Form_Glowna.rm_Marki.Symbol = My.Forms.Form_Glowna.BrandB.Symbol Then
+                    DrawHorizontalRuler(StringTable.StringTable.LookupString(56918), BaseX, CurrentY, My.Forms.Form_Opcje.NUD_Odstep12.Value)
                 End If
-                If d = 2 And Ui.AppServices.Forms.Form_Glowna.ButtonX_12.Checked And Imposition.LayoutCalculator.Mode = StringTable.StringTable.LookupString(76062) And i1 = 2 And Ui.AppServices.Forms.Form_Glowna.rm_Marki.Symbol = Ui.AppServices.Forms.Form_Glowna.BrandC.Symbol Then
-                    DrawHorizontalRuler(StringTable.StringTable.LookupString(56918), BaseX, CurrentY, Ui.AppServices.Forms.Form_Opcje.NUD_Odstep12.Value)
+                If d = 2 And My.Forms.Form_Glowna.ButtonX_12.Checked And Imposition.LayoutCalculator.Mode = StringTable.StringTable.LookupString(76062) And i1 = 2 And My.Forms.Form_Glowna.rm_Marki.Symbol = My.Forms.Form_Glowna.BrandC.Symbol Then
+                    DrawHorizontalRuler(StringTable.StringTable.LookupString(56918), BaseX, CurrentY, My.Forms.Form_Opcje.NUD_Odstep12.Value)
                 End If
-                If d = 1 And Ui.AppServices.Forms.Form_Glowna.ButtonX_12.Checked And Imposition.LayoutCalculator.Mode = StringTable.StringTable.LookupString(76088) And i1 = 1 Then
-                    DrawHorizontalRuler(StringTable.StringTable.LookupString(56918), BaseX, CurrentY, Ui.AppServices.Forms.Form_Opcje.NUD_Odstep12.Value)
+                If d = 1 And My.Forms.Form_Glowna.ButtonX_12.Checked And Imposition.LayoutCalculator.Mode = StringTable.StringTable.LookupString(76088) And i1 = 1 Then
+                    DrawHorizontalRuler(StringTable.StringTable.LookupString(56918), BaseX, CurrentY, My.Forms.Form_Opcje.NUD_Odstep12.Value)
                 End If
-                If d = 2 And Ui.AppServices.Forms.Form_Glowna.ButtonX_12.Checked And Imposition.LayoutCalculator.Mode = StringTable.StringTable.LookupString(76088) And i1 = 2 And Ui.AppServices.Forms.Form_Glowna.rm_Marki.Symbol = Ui.AppServices.Forms.Form_Glowna.BrandB.Symbol Then
-                    DrawHorizontalRuler(StringTable.StringTable.LookupString(56918), BaseX, CurrentY, Ui.AppServices.Forms.Form_Opcje.NUD_Odstep12.Value)
+                If d = 2 And My.Forms.Form_Glowna.ButtonX_12.Checked And Imposition.LayoutCalculator.Mode = StringTable.StringTable.LookupString(76088) And i1 = 2 And My.Forms.Form_Glowna.rm_Marki.Symbol = My.Forms.Form_Glowna.BrandB.Symbol Then
+                    DrawHorizontalRuler(StringTable.StringTable.LookupString(56918), BaseX, CurrentY, My.Forms.Form_Opcje.NUD_Odstep12.Value)
                 End If
-                If d = 2 And Ui.AppServices.Forms.Form_Glowna.ButtonX_12.Checked And Imposition.LayoutCalculator.Mode = StringTable.StringTable.LookupString(76088) And i1 = 1 And Ui.AppServices.Forms.Form_Glowna.rm_Marki.Symbol = Ui.AppServices.Forms.Form_Glowna.BrandC.Symbol Then
-                    DrawHorizontalRuler(StringTable.StringTable.LookupString(56918), BaseX, CurrentY, Ui.AppServices.Forms.Form_Opcje.NUD_Odstep12.Value)
+                If d = 2 And My.Forms.Form_Glowna.ButtonX_12.Checked And Imposition.LayoutCalculator.Mode = StringTable.StringTable.LookupString(76088) And i1 = 1 And My.Forms.Form_Glowna.rm_Marki.Symbol = My.Forms.Form_Glowna.BrandC.Symbol Then
+                    DrawHorizontalRuler(StringTable.StringTable.LookupString(56918), BaseX, CurrentY, My.Forms.Form_Opcje.NUD_Odstep12.Value)
                 End If
             End If
             ' CurrentMode \ 2 is an integer division in VB. With an odd strip count the XPosition
@@ -61,12 +61,12 @@ Partial Module StripDrawer
         DrawHorizontalRuler(StringTable.StringTable.LookupString(56918), BaseX, CurrentY, ExtraWidth + App.Geometry.ImpositionState.ScaleX + App.Geometry.ImpositionState.SheetOffsetX + App.Geometry.ImpositionState.SideMarginMarkLength)
 
         'Granice składek w marginesach APS dla NI
-        If Ui.AppServices.Forms.Form_Glowna.ButtonX_12.Checked _
+        If My.Forms.Form_Glowna.ButtonX_12.Checked _
             And (Imposition.LayoutCalculator.Mode = StringTable.StringTable.LookupString(76062) _
                   Or Imposition.LayoutCalculator.Mode = StringTable.StringTable.LookupString(76088)) Then
             ' This w is added to the overall span whenever the 12-page layout is in either mode,
             ' whatever d and the brand are.
-            w = Ui.AppServices.Forms.Form_Opcje.NUD_Odstep12.Value
+            w = My.Forms.Form_Opcje.NUD_Odstep12.Value
         Else
             w = 0
         End If
@@ -78,8 +78,8 @@ Partial Module StripDrawer
         ' The bottom row mirrors the top one, measured up from PaperHeightAdjust. Its bar offset
         ' is subtracted only when the bottom bar and the bars are both on.
         CurrentY = BaseOffset + App.Geometry.ImpositionState.PaperHeightAdjust - App.Geometry.ImpositionState.SheetOffsetY - App.Geometry.ImpositionState.PlateIndexC - 10 - 13
-        If Ui.AppServices.Forms.Znaczniki_Paski.SB_PasekNaDole.Value And Ui.AppServices.Forms.Znaczniki_Paski.sb_PASKI.Value Then
-            CurrentY = CurrentY - SettingsExport.SettingsExporter.Opacity - Ui.AppServices.Forms.Znaczniki_Paski.nud_OdsuniecieBrodzikow.Value
+        If My.Forms.Znaczniki_Paski.SB_PasekNaDole.Value And My.Forms.Znaczniki_Paski.sb_PASKI.Value Then
+            CurrentY = CurrentY - SettingsExport.SettingsExporter.Opacity - My.Forms.Znaczniki_Paski.nud_OdsuniecieBrodzikow.Value
         End If
         DrawHorizontalRuler(StringTable.StringTable.LookupString(56918), 0, CurrentY, BaseY + App.Geometry.ImpositionState.ScaleX + App.Geometry.ImpositionState.SheetOffsetX + App.Geometry.ImpositionState.SideMarginMarkLength + BottomMargin3)
 
@@ -87,88 +87,88 @@ Partial Module StripDrawer
         ' give 1..1, 8 gives 3..3, 12 gives 4..5 and 16 gives 5..7. With none checked, c = s = 0
         ' and the loop still runs once for l = 0.
         s = 0 : c = 0
-        If Ui.AppServices.Forms.Form_Glowna.ButtonX_2.Checked Then c = 1 : s = 1
-        If Ui.AppServices.Forms.Form_Glowna.ButtonX_4.Checked Then c = 1 : s = 1
-        If Ui.AppServices.Forms.Form_Glowna.ButtonX_8.Checked Then c = 3 : s = 3
-        If Ui.AppServices.Forms.Form_Glowna.ButtonX_12.Checked Then c = 4 : s = 5
-        If Ui.AppServices.Forms.Form_Glowna.ButtonX_16.Checked Then c = 5 : s = 7
+        If My.Forms.Form_Glowna.ButtonX_2.Checked Then c = 1 : s = 1
+        If My.Forms.Form_Glowna.ButtonX_4.Checked Then c = 1 : s = 1
+        If My.Forms.Form_Glowna.ButtonX_8.Checked Then c = 3 : s = 3
+        If My.Forms.Form_Glowna.ButtonX_12.Checked Then c = 4 : s = 5
+        If My.Forms.Form_Glowna.ButtonX_16.Checked Then c = 5 : s = 7
         For l = c To s
 
             ' The parity of the signature in column l + 4 only swaps Sw and Sz for rotations 0 and
             ' 18. Rotations 91 and 27 map the same way in both branches. Any other rotation value
             ' leaves RightSpacing at its earlier value, which can come from a previous signature
             ' or call.
-            If Ui.AppServices.Forms.Form_Glowna.DataGridView_Skladka_M(l + 4, PageIndex).Value Mod 2 = 0 Then
+            If My.Forms.Form_Glowna.DataGridView_Skladka_M(l + 4, PageIndex).Value Mod 2 = 0 Then
                 'rysowanie zacisku średniego DOT HI 
-                If Ui.AppServices.Forms.Form_Glowna.DataGridView_Obroty_M(CStr(l).ToString, PageIndex).Value = 0 Then
-                    RightSpacing = Ui.AppServices.Forms.Form_Glowna.NUD_Sw_m.Value
+                If My.Forms.Form_Glowna.DataGridView_Obroty_M(CStr(l).ToString, PageIndex).Value = 0 Then
+                    RightSpacing = My.Forms.Form_Glowna.NUD_Sw_m.Value
                 End If
-                If Ui.AppServices.Forms.Form_Glowna.DataGridView_Obroty_M(CStr(l).ToString, PageIndex).Value = 18 Then
-                    RightSpacing = Ui.AppServices.Forms.Form_Glowna.NUD_Sz_m.Value
+                If My.Forms.Form_Glowna.DataGridView_Obroty_M(CStr(l).ToString, PageIndex).Value = 18 Then
+                    RightSpacing = My.Forms.Form_Glowna.NUD_Sz_m.Value
                 End If
-                If Ui.AppServices.Forms.Form_Glowna.DataGridView_Obroty_M(CStr(l).ToString, PageIndex).Value = 91 Then
-                    RightSpacing = Ui.AppServices.Forms.Form_Glowna.NUD_Sg_m.Value
+                If My.Forms.Form_Glowna.DataGridView_Obroty_M(CStr(l).ToString, PageIndex).Value = 91 Then
+                    RightSpacing = My.Forms.Form_Glowna.NUD_Sg_m.Value
                 End If
-                If Ui.AppServices.Forms.Form_Glowna.DataGridView_Obroty_M(CStr(l).ToString, PageIndex).Value = 27 Then
-                    RightSpacing = Ui.AppServices.Forms.Form_Glowna.NUD_Sd_m.Value
+                If My.Forms.Form_Glowna.DataGridView_Obroty_M(CStr(l).ToString, PageIndex).Value = 27 Then
+                    RightSpacing = My.Forms.Form_Glowna.NUD_Sd_m.Value
                 End If
             Else
                 'rysowanie zacisku średniego NI HD dla skladek nie podzielnych przez 2
-                If Ui.AppServices.Forms.Form_Glowna.DataGridView_Obroty_M(CStr(l).ToString, PageIndex).Value = 0 Then
-                    RightSpacing = Ui.AppServices.Forms.Form_Glowna.NUD_Sz_m.Value
+                If My.Forms.Form_Glowna.DataGridView_Obroty_M(CStr(l).ToString, PageIndex).Value = 0 Then
+                    RightSpacing = My.Forms.Form_Glowna.NUD_Sz_m.Value
                 End If
-                If Ui.AppServices.Forms.Form_Glowna.DataGridView_Obroty_M(CStr(l).ToString, PageIndex).Value = 18 Then
-                    RightSpacing = Ui.AppServices.Forms.Form_Glowna.NUD_Sw_m.Value
+                If My.Forms.Form_Glowna.DataGridView_Obroty_M(CStr(l).ToString, PageIndex).Value = 18 Then
+                    RightSpacing = My.Forms.Form_Glowna.NUD_Sw_m.Value
                 End If
-                If Ui.AppServices.Forms.Form_Glowna.DataGridView_Obroty_M(CStr(l).ToString, PageIndex).Value = 91 Then
-                    RightSpacing = Ui.AppServices.Forms.Form_Glowna.NUD_Sg_m.Value
+                If My.Forms.Form_Glowna.DataGridView_Obroty_M(CStr(l).ToString, PageIndex).Value = 91 Then
+                    RightSpacing = My.Forms.Form_Glowna.NUD_Sg_m.Value
                 End If
-                If Ui.AppServices.Forms.Form_Glowna.DataGridView_Obroty_M(CStr(l).ToString, PageIndex).Value = 27 Then
-                    RightSpacing = Ui.AppServices.Forms.Form_Glowna.NUD_Sd_m.Value
+                If My.Forms.Form_Glowna.DataGridView_Obroty_M(CStr(l).ToString, PageIndex).Value = 27 Then
+                    RightSpacing = My.Forms.Form_Glowna.NUD_Sd_m.Value
                 End If
             End If
 
             'rysowanie zacisku dolnego
-            If Not Ui.AppServices.Forms.Form_Glowna.ButtonX_2.Checked Then
+            If Not My.Forms.Form_Glowna.ButtonX_2.Checked Then
 
                 ' The lower spacing reads the next signature, l + 1 (grid column l + 5), so the
                 ' grids need a column beyond s. For 16 pages that means Skladka column 12 and
                 ' Obroty column "8". Compared with the upper spacing, the 0/18 choice is inverted
                 ' and 91/27 take Sd/Sg in place of Sg/Sd.
-                If Ui.AppServices.Forms.Form_Glowna.DataGridView_Skladka_M(l + 1 + 4, PageIndex).Value Mod 2 = 0 Then
-                    If Ui.AppServices.Forms.Form_Glowna.DataGridView_Obroty_M(CStr(l + 1).ToString, PageIndex).Value = 0 Then
-                        LeftSpacing = Ui.AppServices.Forms.Form_Glowna.NUD_Sz_m.Value
+                If My.Forms.Form_Glowna.DataGridView_Skladka_M(l + 1 + 4, PageIndex).Value Mod 2 = 0 Then
+                    If My.Forms.Form_Glowna.DataGridView_Obroty_M(CStr(l + 1).ToString, PageIndex).Value = 0 Then
+                        LeftSpacing = My.Forms.Form_Glowna.NUD_Sz_m.Value
                     End If
-                    If Ui.AppServices.Forms.Form_Glowna.DataGridView_Obroty_M(CStr(l + 1).ToString, PageIndex).Value = 18 Then
-                        LeftSpacing = Ui.AppServices.Forms.Form_Glowna.NUD_Sw_m.Value
+                    If My.Forms.Form_Glowna.DataGridView_Obroty_M(CStr(l + 1).ToString, PageIndex).Value = 18 Then
+                        LeftSpacing = My.Forms.Form_Glowna.NUD_Sw_m.Value
                     End If
-                    If Ui.AppServices.Forms.Form_Glowna.DataGridView_Obroty_M(CStr(l + 1).ToString, PageIndex).Value = 91 Then
-                        LeftSpacing = Ui.AppServices.Forms.Form_Glowna.NUD_Sd_m.Value
+                    If My.Forms.Form_Glowna.DataGridView_Obroty_M(CStr(l + 1).ToString, PageIndex).Value = 91 Then
+                        LeftSpacing = My.Forms.Form_Glowna.NUD_Sd_m.Value
                     End If
-                    If Ui.AppServices.Forms.Form_Glowna.DataGridView_Obroty_M(CStr(l + 1).ToString, PageIndex).Value = 27 Then
-                        LeftSpacing = Ui.AppServices.Forms.Form_Glowna.NUD_Sg_m.Value
+                    If My.Forms.Form_Glowna.DataGridView_Obroty_M(CStr(l + 1).ToString, PageIndex).Value = 27 Then
+                        LeftSpacing = My.Forms.Form_Glowna.NUD_Sg_m.Value
                     End If
                 Else
                     'rysowanie zacisku śr dolnego NI dla skladek nie podzielnych przez 2
-                    If Ui.AppServices.Forms.Form_Glowna.DataGridView_Obroty_M(CStr(l + 1).ToString, PageIndex).Value = 0 Then
-                        LeftSpacing = Ui.AppServices.Forms.Form_Glowna.NUD_Sw_m.Value
+                    If My.Forms.Form_Glowna.DataGridView_Obroty_M(CStr(l + 1).ToString, PageIndex).Value = 0 Then
+                        LeftSpacing = My.Forms.Form_Glowna.NUD_Sw_m.Value
                     End If
-                    If Ui.AppServices.Forms.Form_Glowna.DataGridView_Obroty_M(CStr(l + 1).ToString, PageIndex).Value = 18 Then
-                        LeftSpacing = Ui.AppServices.Forms.Form_Glowna.NUD_Sz_m.Value
+                    If My.Forms.Form_Glowna.DataGridView_Obroty_M(CStr(l + 1).ToString, PageIndex).Value = 18 Then
+                        LeftSpacing = My.Forms.Form_Glowna.NUD_Sz_m.Value
                     End If
-                    If Ui.AppServices.Forms.Form_Glowna.DataGridView_Obroty_M(CStr(l + 1).ToString, PageIndex).Value = 91 Then
-                        LeftSpacing = Ui.AppServices.Forms.Form_Glowna.NUD_Sd_m.Value
+                    If My.Forms.Form_Glowna.DataGridView_Obroty_M(CStr(l + 1).ToString, PageIndex).Value = 91 Then
+                        LeftSpacing = My.Forms.Form_Glowna.NUD_Sd_m.Value
                     End If
-                    If Ui.AppServices.Forms.Form_Glowna.DataGridView_Obroty_M(CStr(l + 1).ToString, PageIndex).Value = 27 Then
-                        LeftSpacing = Ui.AppServices.Forms.Form_Glowna.NUD_Sg_m.Value
+                    If My.Forms.Form_Glowna.DataGridView_Obroty_M(CStr(l + 1).ToString, PageIndex).Value = 27 Then
+                        LeftSpacing = My.Forms.Form_Glowna.NUD_Sg_m.Value
                     End If
                 End If
             End If
 
 
             'rysowanie zacisków poziomych
-            If Ui.AppServices.Forms.Form_Glowna.DataGridView_Obroty_M(CStr(l).ToString, PageIndex).Value = 0 _
-                Or Ui.AppServices.Forms.Form_Glowna.DataGridView_Obroty_M(CStr(l).ToString, PageIndex).Value = 18 Then
+            If My.Forms.Form_Glowna.DataGridView_Obroty_M(CStr(l).ToString, PageIndex).Value = 0 _
+                Or My.Forms.Form_Glowna.DataGridView_Obroty_M(CStr(l).ToString, PageIndex).Value = 18 Then
                 ' The last signature's width is kept in _pageWidth and drawn again after the loop.
                 _pageWidth = App.Geometry.ImpositionState.GuideOffsetE
             Else
@@ -177,16 +177,16 @@ Partial Module StripDrawer
 
             DrawHorizontalRuler(StringTable.StringTable.LookupString(56918), BaseX, CurrentY, _pageWidth)
             'rysowanie zacisków pionowych
-            If Not Ui.AppServices.Forms.Form_Glowna.ButtonX_2.Checked Then
+            If Not My.Forms.Form_Glowna.ButtonX_2.Checked Then
                 'pierwszy zacisk
-                If Ui.AppServices.Forms.Form_Glowna.ButtonX_4.Checked Then
+                If My.Forms.Form_Glowna.ButtonX_4.Checked Then
                     If l = 1 Then
                         DrawHorizontalRuler(StringTable.StringTable.LookupString(56918), BaseX, CurrentY, RightSpacing + LeftSpacing + SettingsExport.SettingsExporter.XPosition)
                     Else
                         DrawHorizontalRuler(StringTable.StringTable.LookupString(56918), BaseX, CurrentY, RightSpacing + LeftSpacing)
                     End If
                 End If
-                If Ui.AppServices.Forms.Form_Glowna.ButtonX_8.Checked Then
+                If My.Forms.Form_Glowna.ButtonX_8.Checked Then
                     'pierwszy zacisk
                     If l = 3 Then
                         DrawHorizontalRuler(StringTable.StringTable.LookupString(56918), BaseX, CurrentY, RightSpacing + LeftSpacing + SettingsExport.SettingsExporter.XPosition)
@@ -194,7 +194,7 @@ Partial Module StripDrawer
                         DrawHorizontalRuler(StringTable.StringTable.LookupString(56918), BaseX, CurrentY, RightSpacing + LeftSpacing)
                     End If
                 End If
-                If Ui.AppServices.Forms.Form_Glowna.ButtonX_12.Checked Then
+                If My.Forms.Form_Glowna.ButtonX_12.Checked Then
 
                     ' This table must stay in step with the one in the strip loop, where strip 1
                     ' pairs with l = 4 and strip 2 with l = 5. Brand B with d = 2 takes the
@@ -202,31 +202,31 @@ Partial Module StripDrawer
                     ' For d = 2 with any other brand, w stays 0.
                     w = 0
                     If d = 1 And Imposition.LayoutCalculator.Mode = StringTable.StringTable.LookupString(76062) And l = 5 Then
-                        w = Ui.AppServices.Forms.Form_Opcje.NUD_Odstep12.Value
+                        w = My.Forms.Form_Opcje.NUD_Odstep12.Value
                     End If
-                    If d = 2 And Imposition.LayoutCalculator.Mode = StringTable.StringTable.LookupString(76062) And l = 4 And Ui.AppServices.Forms.Form_Glowna.rm_Marki.Symbol = Ui.AppServices.Forms.Form_Glowna.BrandB.Symbol Then
-                        w = Ui.AppServices.Forms.Form_Opcje.NUD_Odstep12.Value
+                    If d = 2 And Imposition.LayoutCalculator.Mode = StringTable.StringTable.LookupString(76062) And l = 4 And My.Forms.Form_Glowna.rm_Marki.Symbol = My.Forms.Form_Glowna.BrandB.Symbol Then
+                        w = My.Forms.Form_Opcje.NUD_Odstep12.Value
                     End If
-                    If d = 2 And Imposition.LayoutCalculator.Mode = StringTable.StringTable.LookupString(76062) And l = 5 And Ui.AppServices.Forms.Form_Glowna.rm_Marki.Symbol = Ui.AppServices.Forms.Form_Glowna.BrandC.Symbol Then
-                        w = Ui.AppServices.Forms.Form_Opcje.NUD_Odstep12.Value
+                    If d = 2 And Imposition.LayoutCalculator.Mode = StringTable.StringTable.LookupString(76062) And l = 5 And My.Forms.Form_Glowna.rm_Marki.Symbol = My.Forms.Form_Glowna.BrandC.Symbol Then
+                        w = My.Forms.Form_Opcje.NUD_Odstep12.Value
                     End If
 
                     If d = 1 And Imposition.LayoutCalculator.Mode = StringTable.StringTable.LookupString(76088) And l = 4 Then
-                        w = Ui.AppServices.Forms.Form_Opcje.NUD_Odstep12.Value
+                        w = My.Forms.Form_Opcje.NUD_Odstep12.Value
                     End If
-                    If d = 2 And Imposition.LayoutCalculator.Mode = StringTable.StringTable.LookupString(76088) And l = 5 And Ui.AppServices.Forms.Form_Glowna.rm_Marki.Symbol = Ui.AppServices.Forms.Form_Glowna.BrandB.Symbol Then
-                        w = Ui.AppServices.Forms.Form_Opcje.NUD_Odstep12.Value
+                    If d = 2 And Imposition.LayoutCalculator.Mode = StringTable.StringTable.LookupString(76088) And l = 5 And My.Forms.Form_Glowna.rm_Marki.Symbol = My.Forms.Form_Glowna.BrandB.Symbol Then
+                        w = My.Forms.Form_Opcje.NUD_Odstep12.Value
                     End If
 
-                    If d = 2 And Imposition.LayoutCalculator.Mode = StringTable.StringTable.LookupString(76088) And l = 4 And Ui.AppServices.Forms.Form_Glowna.rm_Marki.Symbol = Ui.AppServices.Forms.Form_Glowna.BrandC.Symbol Then
-                        w = Ui.AppServices.Forms.Form_Opcje.NUD_Odstep12.Value
+                    If d = 2 And Imposition.LayoutCalculator.Mode = StringTable.StringTable.LookupString(76088) And l = 4 And My.Forms.Form_Glowna.rm_Marki.Symbol = My.Forms.Form_Glowna.BrandC.Symbol Then
+                        w = My.Forms.Form_Opcje.NUD_Odstep12.Value
                     End If
 
                     ' In the 12-page layout XPosition is added for every signature. The other
                     ' layouts add it for one signature only.
                     DrawHorizontalRuler(StringTable.StringTable.LookupString(56918), BaseX, CurrentY, RightSpacing + LeftSpacing + SettingsExport.SettingsExporter.XPosition + w)
                 End If
-                If Ui.AppServices.Forms.Form_Glowna.ButtonX_16.Checked Then
+                If My.Forms.Form_Glowna.ButtonX_16.Checked Then
                     ' Of signatures 5..7, only signature 6 carries the extra XPosition span.
                     If l = 6 Then
                         DrawHorizontalRuler(StringTable.StringTable.LookupString(56918), BaseX, CurrentY, RightSpacing + LeftSpacing + SettingsExport.SettingsExporter.XPosition)
@@ -238,17 +238,17 @@ Partial Module StripDrawer
         Next
 
         'Granice składek w marginesach APS dla NI opisy
-        If Ui.AppServices.Forms.Form_Glowna.ButtonX_12.Checked _
+        If My.Forms.Form_Glowna.ButtonX_12.Checked _
             And (Imposition.LayoutCalculator.Mode = StringTable.StringTable.LookupString(76062) _
                  Or Imposition.LayoutCalculator.Mode = StringTable.StringTable.LookupString(76088)) Then
             ' The loop above leaves w holding whatever its last signature set, so the gap width is
             ' worked out again here before the closing rulers use it.
-            w = Ui.AppServices.Forms.Form_Opcje.NUD_Odstep12.Value
+            w = My.Forms.Form_Opcje.NUD_Odstep12.Value
         Else
             w = 0
         End If
 
-        If Not Ui.AppServices.Forms.Form_Glowna.ButtonX_2.Checked Then
+        If Not My.Forms.Form_Glowna.ButtonX_2.Checked Then
 
             DrawHorizontalRuler(StringTable.StringTable.LookupString(56918), BaseX, CurrentY, _pageWidth)
             DrawHorizontalRuler(StringTable.StringTable.LookupString(56918), BaseX, CurrentY, BottomMargin2 + ExtraWidth + App.Geometry.ImpositionState.ScaleX + App.Geometry.ImpositionState.SheetOffsetX + App.Geometry.ImpositionState.SideMarginMarkLength)
@@ -265,7 +265,7 @@ Partial Module StripDrawer
 
         ' Unlike the first row, this row always includes the bar height and offset, whatever the
         ' switches. With 10 + 15 + 12 it lies 20 below the top labels.
-        CurrentY = BaseOffset + SettingsExport.SettingsExporter.Opacity + Ui.AppServices.Forms.Znaczniki_Paski.nud_OdsuniecieBrodzikow.Value + App.Geometry.ImpositionState.SheetOffsetY + App.Geometry.ImpositionState.PlateIndexB + 10 + 15
+        CurrentY = BaseOffset + SettingsExport.SettingsExporter.Opacity + My.Forms.Znaczniki_Paski.nud_OdsuniecieBrodzikow.Value + App.Geometry.ImpositionState.SheetOffsetY + App.Geometry.ImpositionState.PlateIndexB + 10 + 15
         CurrentY = CurrentY + 12
 
 

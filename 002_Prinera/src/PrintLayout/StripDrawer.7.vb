@@ -11,8 +11,8 @@ Partial Module StripDrawer
         ' Strip, Opacity and nud_OdsuniecieBrodzikow only count toward the edge gap when both the
         ' top-strip switch and the master strip switch are on. The same pair of tests gates every
         ' strip term below.
-        If Ui.AppServices.Forms.Znaczniki_Paski.SB_PasekNaGorze.Value = True And Ui.AppServices.Forms.Znaczniki_Paski.sb_PASKI.Value = True Then
-            DrawVerticalRuler(StringTable.StringTable.LookupString(56918), BaseX, 0, BaseOffset + SettingsExport.SettingsExporter.Opacity + Ui.AppServices.Forms.Znaczniki_Paski.nud_OdsuniecieBrodzikow.Value + App.Geometry.ImpositionState.SheetOffsetY + App.Geometry.ImpositionState.PlateIndexB)
+        If My.Forms.Znaczniki_Paski.SB_PasekNaGorze.Value = True And My.Forms.Znaczniki_Paski.sb_PASKI.Value = True Then
+            DrawVerticalRuler(StringTable.StringTable.LookupString(56918), BaseX, 0, BaseOffset + SettingsExport.SettingsExporter.Opacity + My.Forms.Znaczniki_Paski.nud_OdsuniecieBrodzikow.Value + App.Geometry.ImpositionState.SheetOffsetY + App.Geometry.ImpositionState.PlateIndexB)
         Else
             DrawVerticalRuler(StringTable.StringTable.LookupString(56918), BaseX, 0, BaseOffset + App.Geometry.ImpositionState.SheetOffsetY + App.Geometry.ImpositionState.PlateIndexB)
         End If
@@ -31,16 +31,16 @@ Partial Module StripDrawer
             WysTabChartL = WysTabChartL + App.Geometry.ImpositionState.StripHeight
         Next
 
-        If Ui.AppServices.Forms.Znaczniki_Paski.SB_PasekNaDole.Value = True And Ui.AppServices.Forms.Znaczniki_Paski.sb_PASKI.Value = True Then
-            DrawVerticalRuler(StringTable.StringTable.LookupString(56918), BaseX, CurrentY, BottomOffset + App.Geometry.ImpositionState.SheetOffsetY + SettingsExport.SettingsExporter.Opacity + Ui.AppServices.Forms.Znaczniki_Paski.nud_OdsuniecieBrodzikow.Value + App.Geometry.ImpositionState.PlateIndexC)
+        If My.Forms.Znaczniki_Paski.SB_PasekNaDole.Value = True And My.Forms.Znaczniki_Paski.sb_PASKI.Value = True Then
+            DrawVerticalRuler(StringTable.StringTable.LookupString(56918), BaseX, CurrentY, BottomOffset + App.Geometry.ImpositionState.SheetOffsetY + SettingsExport.SettingsExporter.Opacity + My.Forms.Znaczniki_Paski.nud_OdsuniecieBrodzikow.Value + App.Geometry.ImpositionState.PlateIndexC)
         Else
             DrawVerticalRuler(StringTable.StringTable.LookupString(56918), BaseX, CurrentY, BottomOffset + App.Geometry.ImpositionState.SheetOffsetY + App.Geometry.ImpositionState.PlateIndexC)
         End If
 
-        If Ui.AppServices.Forms.Znaczniki_Paski.SB_PasekNaGorze.Value = True And Ui.AppServices.Forms.Znaczniki_Paski.sb_PASKI.Value = True Then
+        If My.Forms.Znaczniki_Paski.SB_PasekNaGorze.Value = True And My.Forms.Znaczniki_Paski.sb_PASKI.Value = True Then
             ' This is the overall marker, 6 units to the right. It starts below the top gap and
             ' spans all rows plus StripHeightLimit.
-            DrawVerticalRuler(StringTable.StringTable.LookupString(56918), BaseX + 6, BaseOffset + SettingsExport.SettingsExporter.Opacity + Ui.AppServices.Forms.Znaczniki_Paski.nud_OdsuniecieBrodzikow.Value + App.Geometry.ImpositionState.SheetOffsetY + App.Geometry.ImpositionState.PlateIndexB, WysTabChartL + SettingsExport.SettingsExporter.StripHeightLimit)
+            DrawVerticalRuler(StringTable.StringTable.LookupString(56918), BaseX + 6, BaseOffset + SettingsExport.SettingsExporter.Opacity + My.Forms.Znaczniki_Paski.nud_OdsuniecieBrodzikow.Value + App.Geometry.ImpositionState.SheetOffsetY + App.Geometry.ImpositionState.PlateIndexB, WysTabChartL + SettingsExport.SettingsExporter.StripHeightLimit)
         Else
             DrawVerticalRuler(StringTable.StringTable.LookupString(56918), BaseX + 6, BaseOffset + App.Geometry.ImpositionState.SheetOffsetY + App.Geometry.ImpositionState.PlateIndexB, WysTabChartL + SettingsExport.SettingsExporter.StripHeightLimit)
         End If
@@ -48,9 +48,9 @@ Partial Module StripDrawer
         ' The right-hand ruler mirrors the left one from PaperWidthAdjust, using 13 instead of the
         ' 7 used on the left.
         BaseX = BaseY + App.Geometry.ImpositionState.PaperWidthAdjust - App.Geometry.ImpositionState.ScaleX - App.Geometry.ImpositionState.SheetOffsetX - App.Geometry.ImpositionState.SideMarginMarkLength - 10 - 13
-        If Ui.AppServices.Forms.Znaczniki_Paski.SB_PasekNaGorze.Value = True And Ui.AppServices.Forms.Znaczniki_Paski.sb_PASKI.Value = True Then
+        If My.Forms.Znaczniki_Paski.SB_PasekNaGorze.Value = True And My.Forms.Znaczniki_Paski.sb_PASKI.Value = True Then
             ' On this side the top segment also includes TopMargin.
-            DrawVerticalRuler(StringTable.StringTable.LookupString(56918), BaseX, 0, BaseOffset + SettingsExport.SettingsExporter.Opacity + Ui.AppServices.Forms.Znaczniki_Paski.nud_OdsuniecieBrodzikow.Value + App.Geometry.ImpositionState.SheetOffsetY + App.Geometry.ImpositionState.PlateIndexB + TopMargin)
+            DrawVerticalRuler(StringTable.StringTable.LookupString(56918), BaseX, 0, BaseOffset + SettingsExport.SettingsExporter.Opacity + My.Forms.Znaczniki_Paski.nud_OdsuniecieBrodzikow.Value + App.Geometry.ImpositionState.SheetOffsetY + App.Geometry.ImpositionState.PlateIndexB + TopMargin)
         Else
             DrawVerticalRuler(StringTable.StringTable.LookupString(56918), BaseX, 0, BaseOffset + App.Geometry.ImpositionState.SheetOffsetY + App.Geometry.ImpositionState.PlateIndexB + TopMargin)
         End If
@@ -60,27 +60,27 @@ Partial Module StripDrawer
         r = 0
         ' These checks run in order, so the last checked button wins. With none checked, r and
         ' L_w_r both stay 0 and the grids below are read at fold column 4 and rotation column "0".
-        If Ui.AppServices.Forms.Form_Glowna.ButtonX_2.Checked = True Then
+        If My.Forms.Form_Glowna.ButtonX_2.Checked = True Then
             r = 1
             L_w_r = 1
         End If
 
-        If Ui.AppServices.Forms.Form_Glowna.ButtonX_4.Checked = True Then
+        If My.Forms.Form_Glowna.ButtonX_4.Checked = True Then
             r = 1
             L_w_r = 1
         End If
 
-        If Ui.AppServices.Forms.Form_Glowna.ButtonX_8.Checked = True Then
+        If My.Forms.Form_Glowna.ButtonX_8.Checked = True Then
             r = 2
             L_w_r = 4
         End If
 
-        If Ui.AppServices.Forms.Form_Glowna.ButtonX_12.Checked = True Then
+        If My.Forms.Form_Glowna.ButtonX_12.Checked = True Then
             r = 3
             L_w_r = 6
         End If
 
-        If Ui.AppServices.Forms.Form_Glowna.ButtonX_16.Checked = True Then
+        If My.Forms.Form_Glowna.ButtonX_16.Checked = True Then
             r = 4
             L_w_r = 8
         End If
@@ -88,86 +88,86 @@ Partial Module StripDrawer
         ' The parity of the fold cell swaps which inputs rotations 91 and 27 select: even maps 91
         ' to NUD_Sw_m and 27 to NUD_Sz_m, odd the other way round. If the rotation is none of 0,
         ' 18, 91 or 27, CurrentAngleOffset keeps the value from the previous call.
-        If Ui.AppServices.Forms.Form_Glowna.DataGridView_Skladka_M(r + 4, PageIndex).Value Mod 2 = 0 Then
+        If My.Forms.Form_Glowna.DataGridView_Skladka_M(r + 4, PageIndex).Value Mod 2 = 0 Then
             ' The string overload of the DataGridView indexer looks the column up by name, so the
             ' rotation grid needs columns named "0", "1" and so on; PageIndex is the row.
-            If Ui.AppServices.Forms.Form_Glowna.DataGridView_Obroty_M(r.ToString, PageIndex).Value = 0 Then
-                CurrentAngleOffset = Ui.AppServices.Forms.Form_Glowna.NUD_Sd_m.Value
+            If My.Forms.Form_Glowna.DataGridView_Obroty_M(r.ToString, PageIndex).Value = 0 Then
+                CurrentAngleOffset = My.Forms.Form_Glowna.NUD_Sd_m.Value
             End If
 
-            If Ui.AppServices.Forms.Form_Glowna.DataGridView_Obroty_M(r.ToString, PageIndex).Value = 18 Then
-                CurrentAngleOffset = Ui.AppServices.Forms.Form_Glowna.NUD_Sg_m.Value
+            If My.Forms.Form_Glowna.DataGridView_Obroty_M(r.ToString, PageIndex).Value = 18 Then
+                CurrentAngleOffset = My.Forms.Form_Glowna.NUD_Sg_m.Value
             End If
 
-            If Ui.AppServices.Forms.Form_Glowna.DataGridView_Obroty_M(r.ToString, PageIndex).Value = 91 Then
-                CurrentAngleOffset = Ui.AppServices.Forms.Form_Glowna.NUD_Sw_m.Value
+            If My.Forms.Form_Glowna.DataGridView_Obroty_M(r.ToString, PageIndex).Value = 91 Then
+                CurrentAngleOffset = My.Forms.Form_Glowna.NUD_Sw_m.Value
             End If
 
-            If Ui.AppServices.Forms.Form_Glowna.DataGridView_Obroty_M(r.ToString, PageIndex).Value = 27 Then
-                CurrentAngleOffset = Ui.AppServices.Forms.Form_Glowna.NUD_Sz_m.Value
+            If My.Forms.Form_Glowna.DataGridView_Obroty_M(r.ToString, PageIndex).Value = 27 Then
+                CurrentAngleOffset = My.Forms.Form_Glowna.NUD_Sz_m.Value
             End If
         Else
-            If Ui.AppServices.Forms.Form_Glowna.DataGridView_Obroty_M(r.ToString, PageIndex).Value = 0 Then
-                CurrentAngleOffset = Ui.AppServices.Forms.Form_Glowna.NUD_Sd_m.Value
+            If My.Forms.Form_Glowna.DataGridView_Obroty_M(r.ToString, PageIndex).Value = 0 Then
+                CurrentAngleOffset = My.Forms.Form_Glowna.NUD_Sd_m.Value
             End If
 
-            If Ui.AppServices.Forms.Form_Glowna.DataGridView_Obroty_M(r.ToString, PageIndex).Value = 18 Then
-                CurrentAngleOffset = Ui.AppServices.Forms.Form_Glowna.NUD_Sg_m.Value
+            If My.Forms.Form_Glowna.DataGridView_Obroty_M(r.ToString, PageIndex).Value = 18 Then
+                CurrentAngleOffset = My.Forms.Form_Glowna.NUD_Sg_m.Value
             End If
 
-            If Ui.AppServices.Forms.Form_Glowna.DataGridView_Obroty_M(r.ToString, PageIndex).Value = 91 Then
-                CurrentAngleOffset = Ui.AppServices.Forms.Form_Glowna.NUD_Sz_m.Value
+            If My.Forms.Form_Glowna.DataGridView_Obroty_M(r.ToString, PageIndex).Value = 91 Then
+                CurrentAngleOffset = My.Forms.Form_Glowna.NUD_Sz_m.Value
             End If
 
-            If Ui.AppServices.Forms.Form_Glowna.DataGridView_Obroty_M(r.ToString, PageIndex).Value = 27 Then
-                CurrentAngleOffset = Ui.AppServices.Forms.Form_Glowna.NUD_Sw_m.Value
+            If My.Forms.Form_Glowna.DataGridView_Obroty_M(r.ToString, PageIndex).Value = 27 Then
+                CurrentAngleOffset = My.Forms.Form_Glowna.NUD_Sw_m.Value
             End If
         End If
 
         ' NextAngleOffset is only refreshed when ButtonX_2 is unchecked. Otherwise it keeps its
         ' earlier value, and it is also only read under the same condition below.
-        If Ui.AppServices.Forms.Form_Glowna.ButtonX_2.Checked = False Then
+        If My.Forms.Form_Glowna.ButtonX_2.Checked = False Then
             ' This is the mirror of the current-row mapping: rotation 0 picks NUD_Sg_m and 18
             ' picks NUD_Sd_m. The 91/27 swap by parity is also reversed relative to the block
             ' above.
-            If Ui.AppServices.Forms.Form_Glowna.DataGridView_Skladka_M(L_w_r + 4, PageIndex).Value Mod 2 = 0 Then
-                If Ui.AppServices.Forms.Form_Glowna.DataGridView_Obroty_M(L_w_r.ToString, PageIndex).Value = 0 Then
-                    NextAngleOffset = Ui.AppServices.Forms.Form_Glowna.NUD_Sg_m.Value
+            If My.Forms.Form_Glowna.DataGridView_Skladka_M(L_w_r + 4, PageIndex).Value Mod 2 = 0 Then
+                If My.Forms.Form_Glowna.DataGridView_Obroty_M(L_w_r.ToString, PageIndex).Value = 0 Then
+                    NextAngleOffset = My.Forms.Form_Glowna.NUD_Sg_m.Value
                 End If
 
-                If Ui.AppServices.Forms.Form_Glowna.DataGridView_Obroty_M(L_w_r.ToString, PageIndex).Value = 18 Then
-                    NextAngleOffset = Ui.AppServices.Forms.Form_Glowna.NUD_Sd_m.Value
+                If My.Forms.Form_Glowna.DataGridView_Obroty_M(L_w_r.ToString, PageIndex).Value = 18 Then
+                    NextAngleOffset = My.Forms.Form_Glowna.NUD_Sd_m.Value
                 End If
 
-                If Ui.AppServices.Forms.Form_Glowna.DataGridView_Obroty_M(L_w_r.ToString, PageIndex).Value = 91 Then
-                    NextAngleOffset = Ui.AppServices.Forms.Form_Glowna.NUD_Sz_m.Value
+                If My.Forms.Form_Glowna.DataGridView_Obroty_M(L_w_r.ToString, PageIndex).Value = 91 Then
+                    NextAngleOffset = My.Forms.Form_Glowna.NUD_Sz_m.Value
                 End If
 
-                If Ui.AppServices.Forms.Form_Glowna.DataGridView_Obroty_M(L_w_r.ToString, PageIndex).Value = 27 Then
-                    NextAngleOffset = Ui.AppServices.Forms.Form_Glowna.NUD_Sw_m.Value
+                If My.Forms.Form_Glowna.DataGridView_Obroty_M(L_w_r.ToString, PageIndex).Value = 27 Then
+                    NextAngleOffset = My.Forms.Form_Glowna.NUD_Sw_m.Value
                 End If
             Else
-                If Ui.AppServices.Forms.Form_Glowna.DataGridView_Obroty_M(L_w_r.ToString, PageIndex).Value = 0 Then
-                    NextAngleOffset = Ui.AppServices.Forms.Form_Glowna.NUD_Sg_m.Value
+                If My.Forms.Form_Glowna.DataGridView_Obroty_M(L_w_r.ToString, PageIndex).Value = 0 Then
+                    NextAngleOffset = My.Forms.Form_Glowna.NUD_Sg_m.Value
                 End If
 
-                If Ui.AppServices.Forms.Form_Glowna.DataGridView_Obroty_M(L_w_r.ToString, PageIndex).Value = 18 Then
-                    NextAngleOffset = Ui.AppServices.Forms.Form_Glowna.NUD_Sd_m.Value
+                If My.Forms.Form_Glowna.DataGridView_Obroty_M(L_w_r.ToString, PageIndex).Value = 18 Then
+                    NextAngleOffset = My.Forms.Form_Glowna.NUD_Sd_m.Value
                 End If
 
-                If Ui.AppServices.Forms.Form_Glowna.DataGridView_Obroty_M(L_w_r.ToString, PageIndex).Value = 91 Then
-                    NextAngleOffset = Ui.AppServices.Forms.Form_Glowna.NUD_Sw_m.Value
+                If My.Forms.Form_Glowna.DataGridView_Obroty_M(L_w_r.ToString, PageIndex).Value = 91 Then
+                    NextAngleOffset = My.Forms.Form_Glowna.NUD_Sw_m.Value
                 End If
 
-                If Ui.AppServices.Forms.Form_Glowna.DataGridView_Obroty_M(L_w_r.ToString, PageIndex).Value = 27 Then
-                    NextAngleOffset = Ui.AppServices.Forms.Form_Glowna.NUD_Sz_m.Value
+                If My.Forms.Form_Glowna.DataGridView_Obroty_M(L_w_r.ToString, PageIndex).Value = 27 Then
+                    NextAngleOffset = My.Forms.Form_Glowna.NUD_Sz_m.Value
                 End If
             End If
         End If
 
         ' The rotation of the last row, read from the column named after ColumnCount, chooses the
         ' guide: 0 or 18 use GuideOffsetF, any other value GuideOffsetE.
-        If Ui.AppServices.Forms.Form_Glowna.DataGridView_Obroty_M(Imposition.LayoutCalculator.ColumnCount.ToString, PageIndex).Value = 0 Or Ui.AppServices.Forms.Form_Glowna.DataGridView_Obroty_M(Imposition.LayoutCalculator.ColumnCount.ToString, PageIndex).Value = 18 Then
+        If My.Forms.Form_Glowna.DataGridView_Obroty_M(Imposition.LayoutCalculator.ColumnCount.ToString, PageIndex).Value = 0 Or My.Forms.Form_Glowna.DataGridView_Obroty_M(Imposition.LayoutCalculator.ColumnCount.ToString, PageIndex).Value = 18 Then
             _pageHeight = App.Geometry.ImpositionState.GuideOffsetF
         Else
             _pageHeight = App.Geometry.ImpositionState.GuideOffsetE
@@ -177,16 +177,16 @@ Partial Module StripDrawer
 
         ' ButtonX_4 sets r and L_w_r but draws no combined marker here; only the 8, 12 and 16
         ' layouts do. Example: 3 + 3 + 2 = 8 for the two angle offsets plus StripHeightLimit.
-        If Ui.AppServices.Forms.Form_Glowna.ButtonX_2.Checked = False Then
-            If Ui.AppServices.Forms.Form_Glowna.ButtonX_8.Checked = True Then
+        If My.Forms.Form_Glowna.ButtonX_2.Checked = False Then
+            If My.Forms.Form_Glowna.ButtonX_8.Checked = True Then
                 DrawVerticalRuler(StringTable.StringTable.LookupString(56918), BaseX, CurrentY, NextAngleOffset + CurrentAngleOffset + SettingsExport.SettingsExporter.StripHeightLimit) 'dla 8  wierszy
             End If
 
-            If Ui.AppServices.Forms.Form_Glowna.ButtonX_12.Checked = True Then
+            If My.Forms.Form_Glowna.ButtonX_12.Checked = True Then
                 DrawVerticalRuler(StringTable.StringTable.LookupString(56918), BaseX, CurrentY, NextAngleOffset + CurrentAngleOffset + SettingsExport.SettingsExporter.StripHeightLimit) 'dla 12 wierszy
             End If
 
-            If Ui.AppServices.Forms.Form_Glowna.ButtonX_16.Checked = True Then
+            If My.Forms.Form_Glowna.ButtonX_16.Checked = True Then
                 DrawVerticalRuler(StringTable.StringTable.LookupString(56918), BaseX, CurrentY, NextAngleOffset + CurrentAngleOffset + SettingsExport.SettingsExporter.StripHeightLimit) 'dla 16 wierszy
             End If
         End If
@@ -196,23 +196,23 @@ Partial Module StripDrawer
         If Imposition.LayoutCalculator.ColumnCount = 2 Then
             DrawVerticalRuler(StringTable.StringTable.LookupString(56918), BaseX, CurrentY, _pageHeight)
 
-            If Ui.AppServices.Forms.Znaczniki_Paski.SB_PasekNaDole.Value = True And Ui.AppServices.Forms.Znaczniki_Paski.sb_PASKI.Value = True Then
-                DrawVerticalRuler(StringTable.StringTable.LookupString(56918), BaseX, CurrentY, BottomMargin + BottomOffset + SettingsExport.SettingsExporter.Opacity + Ui.AppServices.Forms.Znaczniki_Paski.nud_OdsuniecieBrodzikow.Value + App.Geometry.ImpositionState.SheetOffsetY + App.Geometry.ImpositionState.PlateIndexC)
+            If My.Forms.Znaczniki_Paski.SB_PasekNaDole.Value = True And My.Forms.Znaczniki_Paski.sb_PASKI.Value = True Then
+                DrawVerticalRuler(StringTable.StringTable.LookupString(56918), BaseX, CurrentY, BottomMargin + BottomOffset + SettingsExport.SettingsExporter.Opacity + My.Forms.Znaczniki_Paski.nud_OdsuniecieBrodzikow.Value + App.Geometry.ImpositionState.SheetOffsetY + App.Geometry.ImpositionState.PlateIndexC)
             Else
                 DrawVerticalRuler(StringTable.StringTable.LookupString(56918), BaseX, CurrentY, BottomMargin + BottomOffset + App.Geometry.ImpositionState.SheetOffsetY + App.Geometry.ImpositionState.PlateIndexC)
             End If
         Else
-            If Ui.AppServices.Forms.Znaczniki_Paski.SB_PasekNaDole.Value = True And Ui.AppServices.Forms.Znaczniki_Paski.sb_PASKI.Value = True Then
-                DrawVerticalRuler(StringTable.StringTable.LookupString(56918), BaseX, CurrentY, BottomMargin + BottomOffset + SettingsExport.SettingsExporter.Opacity + Ui.AppServices.Forms.Znaczniki_Paski.nud_OdsuniecieBrodzikow.Value + App.Geometry.ImpositionState.SheetOffsetY + App.Geometry.ImpositionState.PlateIndexC)
+            If My.Forms.Znaczniki_Paski.SB_PasekNaDole.Value = True And My.Forms.Znaczniki_Paski.sb_PASKI.Value = True Then
+                DrawVerticalRuler(StringTable.StringTable.LookupString(56918), BaseX, CurrentY, BottomMargin + BottomOffset + SettingsExport.SettingsExporter.Opacity + My.Forms.Znaczniki_Paski.nud_OdsuniecieBrodzikow.Value + App.Geometry.ImpositionState.SheetOffsetY + App.Geometry.ImpositionState.PlateIndexC)
             Else
                 DrawVerticalRuler(StringTable.StringTable.LookupString(56918), BaseX, CurrentY, BottomMargin + BottomOffset + App.Geometry.ImpositionState.SheetOffsetY + App.Geometry.ImpositionState.PlateIndexC)
             End If
         End If
 
-        If Ui.AppServices.Forms.Znaczniki_Paski.SB_PasekNaGorze.Value = True And Ui.AppServices.Forms.Znaczniki_Paski.sb_PASKI.Value = True Then
+        If My.Forms.Znaczniki_Paski.SB_PasekNaGorze.Value = True And My.Forms.Znaczniki_Paski.sb_PASKI.Value = True Then
             ' The start is shifted by TopMargin, so both margins come off the height to keep the
             ' end at the same place as the left-hand overall marker.
-            DrawVerticalRuler(StringTable.StringTable.LookupString(56918), BaseX + 6, BaseOffset + SettingsExport.SettingsExporter.Opacity + Ui.AppServices.Forms.Znaczniki_Paski.nud_OdsuniecieBrodzikow.Value + App.Geometry.ImpositionState.SheetOffsetY + App.Geometry.ImpositionState.PlateIndexB + TopMargin, WysTabChartL + SettingsExport.SettingsExporter.StripHeightLimit - TopMargin - BottomMargin)
+            DrawVerticalRuler(StringTable.StringTable.LookupString(56918), BaseX + 6, BaseOffset + SettingsExport.SettingsExporter.Opacity + My.Forms.Znaczniki_Paski.nud_OdsuniecieBrodzikow.Value + App.Geometry.ImpositionState.SheetOffsetY + App.Geometry.ImpositionState.PlateIndexB + TopMargin, WysTabChartL + SettingsExport.SettingsExporter.StripHeightLimit - TopMargin - BottomMargin)
         Else
             DrawVerticalRuler(StringTable.StringTable.LookupString(56918), BaseX + 6, BaseOffset + App.Geometry.ImpositionState.SheetOffsetY + App.Geometry.ImpositionState.PlateIndexB + TopMargin, WysTabChartL + SettingsExport.SettingsExporter.StripHeightLimit - TopMargin - BottomMargin)
         End If
@@ -221,17 +221,17 @@ Partial Module StripDrawer
         BaseX = BaseY + App.Geometry.ImpositionState.ScaleX + App.Geometry.ImpositionState.SheetOffsetX + App.Geometry.ImpositionState.SideMarginMarkLength + 10 + 27
 
         ' Zero-width pieces are skipped so no empty marker is drawn.
-        If Ui.AppServices.Forms.Znaczniki_Paski.SB_PasekNaGorze.Value = True And Ui.AppServices.Forms.Znaczniki_Paski.sb_PASKI.Value = True And SettingsExport.SettingsExporter.Opacity > 0 Then
+        If My.Forms.Znaczniki_Paski.SB_PasekNaGorze.Value = True And My.Forms.Znaczniki_Paski.sb_PASKI.Value = True And SettingsExport.SettingsExporter.Opacity > 0 Then
             DrawVerticalRuler(StringTable.StringTable.LookupString(56918), BaseX, 0, SettingsExport.SettingsExporter.Opacity)
         End If
 
-        If Ui.AppServices.Forms.Znaczniki_Paski.SB_PasekNaGorze.Value = True And Ui.AppServices.Forms.Znaczniki_Paski.sb_PASKI.Value = True And Ui.AppServices.Forms.Znaczniki_Paski.nud_OdsuniecieBrodzikow.Value > 0 Then
-            DrawVerticalRuler(StringTable.StringTable.LookupString(56918), BaseX, CurrentY, Ui.AppServices.Forms.Znaczniki_Paski.nud_OdsuniecieBrodzikow.Value)
+        If My.Forms.Znaczniki_Paski.SB_PasekNaGorze.Value = True And My.Forms.Znaczniki_Paski.sb_PASKI.Value = True And My.Forms.Znaczniki_Paski.nud_OdsuniecieBrodzikow.Value > 0 Then
+            DrawVerticalRuler(StringTable.StringTable.LookupString(56918), BaseX, CurrentY, My.Forms.Znaczniki_Paski.nud_OdsuniecieBrodzikow.Value)
         End If
 
         ' With the top strip on, the sheet offset continues below the strip pieces. Without it, it
         ' starts at the top edge.
-        If Ui.AppServices.Forms.Znaczniki_Paski.SB_PasekNaGorze.Value = True And Ui.AppServices.Forms.Znaczniki_Paski.sb_PASKI.Value = True Then
+        If My.Forms.Znaczniki_Paski.SB_PasekNaGorze.Value = True And My.Forms.Znaczniki_Paski.sb_PASKI.Value = True Then
             If App.Geometry.ImpositionState.SheetOffsetY > 0 Then
                 DrawVerticalRuler(StringTable.StringTable.LookupString(56918), BaseX, CurrentY, App.Geometry.ImpositionState.SheetOffsetY)
             End If
@@ -245,11 +245,11 @@ Partial Module StripDrawer
             DrawVerticalRuler(StringTable.StringTable.LookupString(56918), BaseX, CurrentY, App.Geometry.ImpositionState.PlateIndexB)
         End If
 
-        If Ui.AppServices.Forms.Znaczniki_Paski.SB_PasekNaDole.Value = True And Ui.AppServices.Forms.Znaczniki_Paski.sb_PASKI.Value = True Then
+        If My.Forms.Znaczniki_Paski.SB_PasekNaDole.Value = True And My.Forms.Znaczniki_Paski.sb_PASKI.Value = True Then
             ' CurrentY jumps to where the bottom stack starts: paper height minus every bottom
             ' segment. Example: 1000 - (20 + 5 + 10) = 965 without the strip. The markers below
             ' then fill that span outward to the edge.
-            CurrentY = App.Geometry.ImpositionState.PaperHeightAdjust - (BottomOffset + App.Geometry.ImpositionState.SheetOffsetY + App.Geometry.ImpositionState.PlateIndexC + SettingsExport.SettingsExporter.Opacity + Ui.AppServices.Forms.Znaczniki_Paski.nud_OdsuniecieBrodzikow.Value)
+            CurrentY = App.Geometry.ImpositionState.PaperHeightAdjust - (BottomOffset + App.Geometry.ImpositionState.SheetOffsetY + App.Geometry.ImpositionState.PlateIndexC + SettingsExport.SettingsExporter.Opacity + My.Forms.Znaczniki_Paski.nud_OdsuniecieBrodzikow.Value)
         Else
             CurrentY = App.Geometry.ImpositionState.PaperHeightAdjust - (BottomOffset + App.Geometry.ImpositionState.SheetOffsetY + App.Geometry.ImpositionState.PlateIndexC)
         End If
@@ -262,11 +262,11 @@ Partial Module StripDrawer
             DrawVerticalRuler(StringTable.StringTable.LookupString(56918), BaseX, CurrentY, App.Geometry.ImpositionState.SheetOffsetY)
         End If
 
-        If Ui.AppServices.Forms.Znaczniki_Paski.SB_PasekNaDole.Value = True And Ui.AppServices.Forms.Znaczniki_Paski.sb_PASKI.Value = True Then
-            DrawVerticalRuler(StringTable.StringTable.LookupString(56918), BaseX, CurrentY, Ui.AppServices.Forms.Znaczniki_Paski.nud_OdsuniecieBrodzikow.Value)
+        If My.Forms.Znaczniki_Paski.SB_PasekNaDole.Value = True And My.Forms.Znaczniki_Paski.sb_PASKI.Value = True Then
+            DrawVerticalRuler(StringTable.StringTable.LookupString(56918), BaseX, CurrentY, My.Forms.Znaczniki_Paski.nud_OdsuniecieBrodzikow.Value)
         End If
 
-        If Ui.AppServices.Forms.Znaczniki_Paski.SB_PasekNaDole.Value = True And Ui.AppServices.Forms.Znaczniki_Paski.sb_PASKI.Value = True Then
+        If My.Forms.Znaczniki_Paski.SB_PasekNaDole.Value = True And My.Forms.Znaczniki_Paski.sb_PASKI.Value = True Then
             DrawVerticalRuler(StringTable.StringTable.LookupString(56918), BaseX, CurrentY, SettingsExport.SettingsExporter.Opacity)
         End If
     End Sub

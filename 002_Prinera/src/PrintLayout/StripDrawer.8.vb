@@ -13,47 +13,47 @@ Partial Module StripDrawer
 		' Opacity and nud_OdsuniecieBrodzikow count only when both the top-strip and strips
 		' switches are on. The same test repeats for every top-side ruler, and all copies must
 		' stay in step.
-		If Ui.AppServices.Forms.Znaczniki_Paski.SB_PasekNaGorze.Value And Ui.AppServices.Forms.Znaczniki_Paski.sb_PASKI.Value Then
-			DrawVerticalRuler(StringTable.StringTable.LookupString(56918), BaseX, 0, BaseOffset + SettingsExport.SettingsExporter.Opacity + Convert.ToSingle(Ui.AppServices.Forms.Znaczniki_Paski.nud_OdsuniecieBrodzikow.Value) + App.Geometry.ImpositionState.SheetOffsetY + App.Geometry.ImpositionState.PlateIndexB)
+		If My.Forms.Znaczniki_Paski.SB_PasekNaGorze.Value And My.Forms.Znaczniki_Paski.sb_PASKI.Value Then
+			DrawVerticalRuler(StringTable.StringTable.LookupString(56918), BaseX, 0, BaseOffset + SettingsExport.SettingsExporter.Opacity + Convert.ToSingle(My.Forms.Znaczniki_Paski.nud_OdsuniecieBrodzikow.Value) + App.Geometry.ImpositionState.SheetOffsetY + App.Geometry.ImpositionState.PlateIndexB)
 		Else
 			DrawVerticalRuler(StringTable.StringTable.LookupString(56918), BaseX, 0, BaseOffset + App.Geometry.ImpositionState.SheetOffsetY + App.Geometry.ImpositionState.PlateIndexB)
 		End If
 		For D1 = 1 To StripCount
-			DrawVerticalRuler(StringTable.StringTable.LookupString(56918), BaseX, CurrentY, Ui.AppServices.Forms.Form_PasekWykonaj.virt_BruttoV)
+			DrawVerticalRuler(StringTable.StringTable.LookupString(56918), BaseX, CurrentY, My.Forms.Form_PasekWykonaj.virt_BruttoV)
 			' In VB, \ gives a whole result, so with an odd PlateCopies the extra StripHeightLimit
 			' ruler follows pass PlateCopies \ 2.
 			If D1 = App.Geometry.ImpositionState.PlateCopies \ 2 And SettingsExport.SettingsExporter.StripHeightLimit > 0 Then
 				DrawVerticalRuler(StringTable.StringTable.LookupString(56918), BaseX, CurrentY, SettingsExport.SettingsExporter.StripHeightLimit)
 			End If
-			Margines_Dolny = Margines_Dolny + Ui.AppServices.Forms.Form_PasekWykonaj.virt_BruttoV
+			Margines_Dolny = Margines_Dolny + My.Forms.Form_PasekWykonaj.virt_BruttoV
 		Next D1
-		If Ui.AppServices.Forms.Znaczniki_Paski.SB_PasekNaDole.Value And Ui.AppServices.Forms.Znaczniki_Paski.sb_PASKI.Value Then
-			DrawVerticalRuler(StringTable.StringTable.LookupString(56918), BaseX, CurrentY, BottomOffset + App.Geometry.ImpositionState.SheetOffsetY + SettingsExport.SettingsExporter.Opacity + Convert.ToSingle(Ui.AppServices.Forms.Znaczniki_Paski.nud_OdsuniecieBrodzikow.Value) + App.Geometry.ImpositionState.PlateIndexB)
+		If My.Forms.Znaczniki_Paski.SB_PasekNaDole.Value And My.Forms.Znaczniki_Paski.sb_PASKI.Value Then
+			DrawVerticalRuler(StringTable.StringTable.LookupString(56918), BaseX, CurrentY, BottomOffset + App.Geometry.ImpositionState.SheetOffsetY + SettingsExport.SettingsExporter.Opacity + Convert.ToSingle(My.Forms.Znaczniki_Paski.nud_OdsuniecieBrodzikow.Value) + App.Geometry.ImpositionState.PlateIndexB)
 		Else
 			DrawVerticalRuler(StringTable.StringTable.LookupString(56918), BaseX, CurrentY, BottomOffset + App.Geometry.ImpositionState.SheetOffsetY + App.Geometry.ImpositionState.PlateIndexB)
 		End If
 		' The inner ruler, 6 to the right, starts at the length of the top segment above, so its
 		' start must track that length. It spans all strips plus StripHeightLimit.
-		If Ui.AppServices.Forms.Znaczniki_Paski.SB_PasekNaGorze.Value And Ui.AppServices.Forms.Znaczniki_Paski.sb_PASKI.Value Then
-			DrawVerticalRuler(StringTable.StringTable.LookupString(56918), BaseX + 6, BaseOffset + SettingsExport.SettingsExporter.Opacity + Convert.ToSingle(Ui.AppServices.Forms.Znaczniki_Paski.nud_OdsuniecieBrodzikow.Value) + App.Geometry.ImpositionState.SheetOffsetY + App.Geometry.ImpositionState.PlateIndexB, Margines_Dolny + SettingsExport.SettingsExporter.StripHeightLimit)
+		If My.Forms.Znaczniki_Paski.SB_PasekNaGorze.Value And My.Forms.Znaczniki_Paski.sb_PASKI.Value Then
+			DrawVerticalRuler(StringTable.StringTable.LookupString(56918), BaseX + 6, BaseOffset + SettingsExport.SettingsExporter.Opacity + Convert.ToSingle(My.Forms.Znaczniki_Paski.nud_OdsuniecieBrodzikow.Value) + App.Geometry.ImpositionState.SheetOffsetY + App.Geometry.ImpositionState.PlateIndexB, Margines_Dolny + SettingsExport.SettingsExporter.StripHeightLimit)
 		Else
 			DrawVerticalRuler(StringTable.StringTable.LookupString(56918), BaseX + 6, BaseOffset + App.Geometry.ImpositionState.SheetOffsetY + App.Geometry.ImpositionState.PlateIndexB, Margines_Dolny + SettingsExport.SettingsExporter.StripHeightLimit)
 		End If
 		' Mirrors the left column, measured back from PaperWidthAdjust with the same offsets, but
 		' with 13 instead of 7.
 		BaseX = BaseY + App.Geometry.ImpositionState.PaperWidthAdjust - App.Geometry.ImpositionState.ScaleX - App.Geometry.ImpositionState.SheetOffsetX - App.Geometry.ImpositionState.SideMarginMarkLength - 10 - 13
-		If Ui.AppServices.Forms.Znaczniki_Paski.SB_PasekNaGorze.Value And Ui.AppServices.Forms.Znaczniki_Paski.sb_PASKI.Value Then
-			DrawVerticalRuler(StringTable.StringTable.LookupString(56918), BaseX, 0, BaseOffset + SettingsExport.SettingsExporter.Opacity + Convert.ToSingle(Ui.AppServices.Forms.Znaczniki_Paski.nud_OdsuniecieBrodzikow.Value) + App.Geometry.ImpositionState.SheetOffsetY + App.Geometry.ImpositionState.PlateIndexB + TopMargin)
+		If My.Forms.Znaczniki_Paski.SB_PasekNaGorze.Value And My.Forms.Znaczniki_Paski.sb_PASKI.Value Then
+			DrawVerticalRuler(StringTable.StringTable.LookupString(56918), BaseX, 0, BaseOffset + SettingsExport.SettingsExporter.Opacity + Convert.ToSingle(My.Forms.Znaczniki_Paski.nud_OdsuniecieBrodzikow.Value) + App.Geometry.ImpositionState.SheetOffsetY + App.Geometry.ImpositionState.PlateIndexB + TopMargin)
 		Else
 			DrawVerticalRuler(StringTable.StringTable.LookupString(56918), BaseX, 0, BaseOffset + App.Geometry.ImpositionState.SheetOffsetY + App.Geometry.ImpositionState.PlateIndexB + TopMargin)
 		End If
 		' Each strip is shortened by both angle offsets and followed by a gap of their sum, so
 		' each pair still totals virt_BruttoV. For 100 with NUD_Sl_i at 3, that is 94 + 6. Only
 		' StripCount - 1 gaps are drawn, and the last strip follows the loop.
-		NextAngleOffset = Convert.ToSingle(Ui.AppServices.Forms.Form_Glowna.NUD_Sl_i.Value)
-		CurrentAngleOffset = Convert.ToSingle(Ui.AppServices.Forms.Form_Glowna.NUD_Sl_i.Value)
+		NextAngleOffset = Convert.ToSingle(My.Forms.Form_Glowna.NUD_Sl_i.Value)
+		CurrentAngleOffset = Convert.ToSingle(My.Forms.Form_Glowna.NUD_Sl_i.Value)
 		For D1 = 1 To StripCount - 1
-			DrawVerticalRuler(StringTable.StringTable.LookupString(56918), BaseX, CurrentY, Ui.AppServices.Forms.Form_PasekWykonaj.virt_BruttoV - NextAngleOffset - CurrentAngleOffset)
+			DrawVerticalRuler(StringTable.StringTable.LookupString(56918), BaseX, CurrentY, My.Forms.Form_PasekWykonaj.virt_BruttoV - NextAngleOffset - CurrentAngleOffset)
 			' With an odd StripCount the gap after strip StripCount \ 2 carries StripHeightLimit.
 			If D1 = StripCount \ 2 Then
 				DrawVerticalRuler(StringTable.StringTable.LookupString(56918), BaseX, CurrentY, NextAngleOffset + CurrentAngleOffset + SettingsExport.SettingsExporter.StripHeightLimit)
@@ -63,17 +63,17 @@ Partial Module StripDrawer
 		Next D1
 		' Uses the offsets set before the loop, also when StripCount is 1 or less and the loop
 		' never runs.
-		DrawVerticalRuler(StringTable.StringTable.LookupString(56918), BaseX, CurrentY, Ui.AppServices.Forms.Form_PasekWykonaj.virt_BruttoV - NextAngleOffset - CurrentAngleOffset)
-		If Ui.AppServices.Forms.Znaczniki_Paski.SB_PasekNaDole.Value And Ui.AppServices.Forms.Znaczniki_Paski.sb_PASKI.Value Then
+		DrawVerticalRuler(StringTable.StringTable.LookupString(56918), BaseX, CurrentY, My.Forms.Form_PasekWykonaj.virt_BruttoV - NextAngleOffset - CurrentAngleOffset)
+		If My.Forms.Znaczniki_Paski.SB_PasekNaDole.Value And My.Forms.Znaczniki_Paski.sb_PASKI.Value Then
 			' The bottom side adds PlateIndexC where the top side adds PlateIndexB.
-			DrawVerticalRuler(StringTable.StringTable.LookupString(56918), BaseX, CurrentY, BottomMargin + BottomOffset + SettingsExport.SettingsExporter.Opacity + Convert.ToSingle(Ui.AppServices.Forms.Znaczniki_Paski.nud_OdsuniecieBrodzikow.Value) + App.Geometry.ImpositionState.SheetOffsetY + App.Geometry.ImpositionState.PlateIndexC)
+			DrawVerticalRuler(StringTable.StringTable.LookupString(56918), BaseX, CurrentY, BottomMargin + BottomOffset + SettingsExport.SettingsExporter.Opacity + Convert.ToSingle(My.Forms.Znaczniki_Paski.nud_OdsuniecieBrodzikow.Value) + App.Geometry.ImpositionState.SheetOffsetY + App.Geometry.ImpositionState.PlateIndexC)
 		Else
 			DrawVerticalRuler(StringTable.StringTable.LookupString(56918), BaseX, CurrentY, BottomMargin + BottomOffset + App.Geometry.ImpositionState.SheetOffsetY + App.Geometry.ImpositionState.PlateIndexC)
 		End If
-		If Ui.AppServices.Forms.Znaczniki_Paski.SB_PasekNaGorze.Value And Ui.AppServices.Forms.Znaczniki_Paski.sb_PASKI.Value Then
+		If My.Forms.Znaczniki_Paski.SB_PasekNaGorze.Value And My.Forms.Znaczniki_Paski.sb_PASKI.Value Then
 			' Shifted down by TopMargin and shortened by both margins to match the inset strips of
 			' this column.
-			DrawVerticalRuler(StringTable.StringTable.LookupString(56918), BaseX + 6, BaseOffset + SettingsExport.SettingsExporter.Opacity + Convert.ToSingle(Ui.AppServices.Forms.Znaczniki_Paski.nud_OdsuniecieBrodzikow.Value) + App.Geometry.ImpositionState.SheetOffsetY + App.Geometry.ImpositionState.PlateIndexB + TopMargin, Margines_Dolny + SettingsExport.SettingsExporter.StripHeightLimit - TopMargin - BottomMargin)
+			DrawVerticalRuler(StringTable.StringTable.LookupString(56918), BaseX + 6, BaseOffset + SettingsExport.SettingsExporter.Opacity + Convert.ToSingle(My.Forms.Znaczniki_Paski.nud_OdsuniecieBrodzikow.Value) + App.Geometry.ImpositionState.SheetOffsetY + App.Geometry.ImpositionState.PlateIndexB + TopMargin, Margines_Dolny + SettingsExport.SettingsExporter.StripHeightLimit - TopMargin - BottomMargin)
 		Else
 			DrawVerticalRuler(StringTable.StringTable.LookupString(56918), BaseX + 6, BaseOffset + App.Geometry.ImpositionState.SheetOffsetY + App.Geometry.ImpositionState.PlateIndexB + TopMargin, Margines_Dolny + SettingsExport.SettingsExporter.StripHeightLimit - TopMargin - BottomMargin)
 		End If
@@ -81,11 +81,11 @@ Partial Module StripDrawer
 		' Draws the top stack piece by piece, in the order the other columns sum it. The optional
 		' pieces are skipped when zero or less.
 		DrawVerticalRuler(StringTable.StringTable.LookupString(56918), BaseX, 0, BaseOffset)
-		If Ui.AppServices.Forms.Znaczniki_Paski.SB_PasekNaGorze.Value And Ui.AppServices.Forms.Znaczniki_Paski.sb_PASKI.Value And SettingsExport.SettingsExporter.Opacity > 0 Then
+		If My.Forms.Znaczniki_Paski.SB_PasekNaGorze.Value And My.Forms.Znaczniki_Paski.sb_PASKI.Value And SettingsExport.SettingsExporter.Opacity > 0 Then
 			DrawVerticalRuler(StringTable.StringTable.LookupString(56918), BaseX, CurrentY, SettingsExport.SettingsExporter.Opacity)
 		End If
-		If Ui.AppServices.Forms.Znaczniki_Paski.SB_PasekNaGorze.Value And Ui.AppServices.Forms.Znaczniki_Paski.sb_PASKI.Value And Ui.AppServices.Forms.Znaczniki_Paski.nud_OdsuniecieBrodzikow.Value > 0 Then
-			DrawVerticalRuler(StringTable.StringTable.LookupString(56918), BaseX, CurrentY, Convert.ToSingle(Ui.AppServices.Forms.Znaczniki_Paski.nud_OdsuniecieBrodzikow.Value))
+		If My.Forms.Znaczniki_Paski.SB_PasekNaGorze.Value And My.Forms.Znaczniki_Paski.sb_PASKI.Value And My.Forms.Znaczniki_Paski.nud_OdsuniecieBrodzikow.Value > 0 Then
+			DrawVerticalRuler(StringTable.StringTable.LookupString(56918), BaseX, CurrentY, Convert.ToSingle(My.Forms.Znaczniki_Paski.nud_OdsuniecieBrodzikow.Value))
 		End If
 		If App.Geometry.ImpositionState.SheetOffsetY > 0 Then
 			DrawVerticalRuler(StringTable.StringTable.LookupString(56918), BaseX, CurrentY, App.Geometry.ImpositionState.SheetOffsetY)
@@ -93,13 +93,13 @@ Partial Module StripDrawer
 		If App.Geometry.ImpositionState.PlateIndexB > 0 Then
 			DrawVerticalRuler(StringTable.StringTable.LookupString(56918), BaseX, CurrentY, App.Geometry.ImpositionState.PlateIndexB)
 		End If
-		If Ui.AppServices.Forms.Znaczniki_Paski.SB_PasekNaDole.Value And Ui.AppServices.Forms.Znaczniki_Paski.sb_PASKI.Value Then
+		If My.Forms.Znaczniki_Paski.SB_PasekNaDole.Value And My.Forms.Znaczniki_Paski.sb_PASKI.Value Then
 			' The pieces drawn below add up to exactly this subtracted amount, in reverse order of
 			' the top stack. A height of 700 with BottomOffset 10, SheetOffsetY 5 and PlateIndexC
 			' 3 gives 682.
-			CurrentY = Convert.ToSingle(Ui.AppServices.Forms.Form_Glowna.NUD_RPapieru_Wys_Cyfra.Value) - (BottomOffset + App.Geometry.ImpositionState.SheetOffsetY + App.Geometry.ImpositionState.PlateIndexC + SettingsExport.SettingsExporter.Opacity + Convert.ToSingle(Ui.AppServices.Forms.Znaczniki_Paski.nud_OdsuniecieBrodzikow.Value))
+			CurrentY = Convert.ToSingle(My.Forms.Form_Glowna.NUD_RPapieru_Wys_Cyfra.Value) - (BottomOffset + App.Geometry.ImpositionState.SheetOffsetY + App.Geometry.ImpositionState.PlateIndexC + SettingsExport.SettingsExporter.Opacity + Convert.ToSingle(My.Forms.Znaczniki_Paski.nud_OdsuniecieBrodzikow.Value))
 		Else
-			CurrentY = Convert.ToSingle(Ui.AppServices.Forms.Form_Glowna.NUD_RPapieru_Wys_Cyfra.Value) - (BottomOffset + App.Geometry.ImpositionState.SheetOffsetY + App.Geometry.ImpositionState.PlateIndexC)
+			CurrentY = Convert.ToSingle(My.Forms.Form_Glowna.NUD_RPapieru_Wys_Cyfra.Value) - (BottomOffset + App.Geometry.ImpositionState.SheetOffsetY + App.Geometry.ImpositionState.PlateIndexC)
 		End If
 		If App.Geometry.ImpositionState.PlateIndexC > 0 Then
 			DrawVerticalRuler(StringTable.StringTable.LookupString(56918), BaseX, CurrentY, App.Geometry.ImpositionState.PlateIndexC)
@@ -107,10 +107,10 @@ Partial Module StripDrawer
 		If App.Geometry.ImpositionState.SheetOffsetY > 0 Then
 			DrawVerticalRuler(StringTable.StringTable.LookupString(56918), BaseX, CurrentY, App.Geometry.ImpositionState.SheetOffsetY)
 		End If
-		If Ui.AppServices.Forms.Znaczniki_Paski.SB_PasekNaDole.Value And Ui.AppServices.Forms.Znaczniki_Paski.sb_PASKI.Value And Ui.AppServices.Forms.Znaczniki_Paski.nud_OdsuniecieBrodzikow.Value > 0 Then
-			DrawVerticalRuler(StringTable.StringTable.LookupString(56918), BaseX, CurrentY, Convert.ToSingle(Ui.AppServices.Forms.Znaczniki_Paski.nud_OdsuniecieBrodzikow.Value))
+		If My.Forms.Znaczniki_Paski.SB_PasekNaDole.Value And My.Forms.Znaczniki_Paski.sb_PASKI.Value And My.Forms.Znaczniki_Paski.nud_OdsuniecieBrodzikow.Value > 0 Then
+			DrawVerticalRuler(StringTable.StringTable.LookupString(56918), BaseX, CurrentY, Convert.ToSingle(My.Forms.Znaczniki_Paski.nud_OdsuniecieBrodzikow.Value))
 		End If
-		If Ui.AppServices.Forms.Znaczniki_Paski.SB_PasekNaDole.Value And Ui.AppServices.Forms.Znaczniki_Paski.sb_PASKI.Value And SettingsExport.SettingsExporter.Opacity > 0 Then
+		If My.Forms.Znaczniki_Paski.SB_PasekNaDole.Value And My.Forms.Znaczniki_Paski.sb_PASKI.Value And SettingsExport.SettingsExporter.Opacity > 0 Then
 			DrawVerticalRuler(StringTable.StringTable.LookupString(56918), BaseX, CurrentY, SettingsExport.SettingsExporter.Opacity)
 		End If
 		DrawVerticalRuler(StringTable.StringTable.LookupString(56918), BaseX, CurrentY, BottomOffset)

@@ -1,6 +1,5 @@
 Imports App.Geometry
 Imports SettingsExport
-Imports Ui
 
 Namespace PrintLayout
 Partial Module StripDrawer
@@ -21,8 +20,8 @@ Partial Module StripDrawer
         ' The top strip counts only when both switches are on. It then adds
         ' SettingsExporter.Opacity and the nud_OdsuniecieBrodzikow spacing to the top segment,
         ' which starts at y = 0.
-        If AppServices.Forms.Znaczniki_Paski.SB_PasekNaGorze.Value And AppServices.Forms.Znaczniki_Paski.sb_PASKI.Value Then
-            DrawVerticalRuler(StringTable.StringTable.LookupString(56918), BaseX, 0, BaseOffset + SettingsExporter.Opacity + System.Convert.ToSingle(AppServices.Forms.Znaczniki_Paski.nud_OdsuniecieBrodzikow.Value) + ImpositionState.SheetOffsetY + ImpositionState.PlateIndexB)
+        If My.Forms.Znaczniki_Paski.SB_PasekNaGorze.Value And My.Forms.Znaczniki_Paski.sb_PASKI.Value Then
+            DrawVerticalRuler(StringTable.StringTable.LookupString(56918), BaseX, 0, BaseOffset + SettingsExporter.Opacity + System.Convert.ToSingle(My.Forms.Znaczniki_Paski.nud_OdsuniecieBrodzikow.Value) + ImpositionState.SheetOffsetY + ImpositionState.PlateIndexB)
         Else
             DrawVerticalRuler(StringTable.StringTable.LookupString(56918), BaseX, 0, BaseOffset + ImpositionState.SheetOffsetY + ImpositionState.PlateIndexB)
         End If
@@ -51,14 +50,14 @@ Partial Module StripDrawer
             aktualna_wysokosc = aktualna_wysokosc + SettingsExporter.ResultMatrix(k, d - 1) + ImpositionState.CellHeightGrid(k, d - 1)
         Next
 
-        If AppServices.Forms.Znaczniki_Paski.SB_PasekNaDole.Value And AppServices.Forms.Znaczniki_Paski.sb_PASKI.Value Then
-            DrawVerticalRuler(StringTable.StringTable.LookupString(56918), BaseX, CurrentY, BottomOffset + ImpositionState.SheetOffsetY + SettingsExporter.Opacity + System.Convert.ToSingle(AppServices.Forms.Znaczniki_Paski.nud_OdsuniecieBrodzikow.Value) + ImpositionState.PlateIndexB)
+        If My.Forms.Znaczniki_Paski.SB_PasekNaDole.Value And My.Forms.Znaczniki_Paski.sb_PASKI.Value Then
+            DrawVerticalRuler(StringTable.StringTable.LookupString(56918), BaseX, CurrentY, BottomOffset + ImpositionState.SheetOffsetY + SettingsExporter.Opacity + System.Convert.ToSingle(My.Forms.Znaczniki_Paski.nud_OdsuniecieBrodzikow.Value) + ImpositionState.PlateIndexB)
         Else
             DrawVerticalRuler(StringTable.StringTable.LookupString(56918), BaseX, CurrentY, BottomOffset + ImpositionState.SheetOffsetY + ImpositionState.PlateIndexB)
         End If
 
-        If AppServices.Forms.Znaczniki_Paski.SB_PasekNaGorze.Value And AppServices.Forms.Znaczniki_Paski.sb_PASKI.Value Then
-            DrawVerticalRuler(StringTable.StringTable.LookupString(56918), BaseX + 6, BaseOffset + SettingsExporter.Opacity + System.Convert.ToSingle(AppServices.Forms.Znaczniki_Paski.nud_OdsuniecieBrodzikow.Value) + ImpositionState.SheetOffsetY + ImpositionState.PlateIndexB, aktualna_wysokosc + SettingsExporter.StripHeightLimit)
+        If My.Forms.Znaczniki_Paski.SB_PasekNaGorze.Value And My.Forms.Znaczniki_Paski.sb_PASKI.Value Then
+            DrawVerticalRuler(StringTable.StringTable.LookupString(56918), BaseX + 6, BaseOffset + SettingsExporter.Opacity + System.Convert.ToSingle(My.Forms.Znaczniki_Paski.nud_OdsuniecieBrodzikow.Value) + ImpositionState.SheetOffsetY + ImpositionState.PlateIndexB, aktualna_wysokosc + SettingsExporter.StripHeightLimit)
         Else
             DrawVerticalRuler(StringTable.StringTable.LookupString(56918), BaseX + 6, BaseOffset + ImpositionState.SheetOffsetY + ImpositionState.PlateIndexB, aktualna_wysokosc + SettingsExporter.StripHeightLimit)
         End If
@@ -73,8 +72,8 @@ Partial Module StripDrawer
         ' PaperWidthAdjust, 23 units in.
         BaseX = BaseY + ImpositionState.PaperWidthAdjust - ImpositionState.ScaleX - ImpositionState.SheetOffsetX - ImpositionState.SideMarginMarkLength - 10 - 13
 
-        If AppServices.Forms.Znaczniki_Paski.SB_PasekNaGorze.Value And AppServices.Forms.Znaczniki_Paski.sb_PASKI.Value Then
-            DrawVerticalRuler(StringTable.StringTable.LookupString(56918), BaseX, 0, BaseOffset + SettingsExporter.Opacity + System.Convert.ToSingle(AppServices.Forms.Znaczniki_Paski.nud_OdsuniecieBrodzikow.Value) + ImpositionState.SheetOffsetY + ImpositionState.PlateIndexB + TopMargin)
+        If My.Forms.Znaczniki_Paski.SB_PasekNaGorze.Value And My.Forms.Znaczniki_Paski.sb_PASKI.Value Then
+            DrawVerticalRuler(StringTable.StringTable.LookupString(56918), BaseX, 0, BaseOffset + SettingsExporter.Opacity + System.Convert.ToSingle(My.Forms.Znaczniki_Paski.nud_OdsuniecieBrodzikow.Value) + ImpositionState.SheetOffsetY + ImpositionState.PlateIndexB + TopMargin)
         Else
             DrawVerticalRuler(StringTable.StringTable.LookupString(56918), BaseX, 0, BaseOffset + ImpositionState.SheetOffsetY + ImpositionState.PlateIndexB + TopMargin)
         End If
@@ -87,30 +86,30 @@ Partial Module StripDrawer
             ' than 0, 90, 180 or 270 keeps the value from the previous pair or the previous call,
             ' because these are module fields.
             If ImpositionState.CutMarkFlagGrid(ImpositionState.PlateColumnsCount, s, ImpositionState.ActiveSheetIndex, d - 1) = 0 Then
-                CurrentAngleOffset = AppServices.Forms.Form_PasekWykonaj.NUD_Sd_i_Value
+                CurrentAngleOffset = My.Forms.Form_PasekWykonaj.NUD_Sd_i_Value
             End If
             If ImpositionState.CutMarkFlagGrid(ImpositionState.PlateColumnsCount, s, ImpositionState.ActiveSheetIndex, d - 1) = 180 Then
-                CurrentAngleOffset = AppServices.Forms.Form_PasekWykonaj.NUD_Sg_i_Value
+                CurrentAngleOffset = My.Forms.Form_PasekWykonaj.NUD_Sg_i_Value
             End If
             If ImpositionState.CutMarkFlagGrid(ImpositionState.PlateColumnsCount, s, ImpositionState.ActiveSheetIndex, d - 1) = 90 Then
-                CurrentAngleOffset = AppServices.Forms.Form_PasekWykonaj.NUD_Sp_i_Value
+                CurrentAngleOffset = My.Forms.Form_PasekWykonaj.NUD_Sp_i_Value
             End If
             If ImpositionState.CutMarkFlagGrid(ImpositionState.PlateColumnsCount, s, ImpositionState.ActiveSheetIndex, d - 1) = 270 Then
-                CurrentAngleOffset = AppServices.Forms.Form_PasekWykonaj.NUD_Sl_i_Value
+                CurrentAngleOffset = My.Forms.Form_PasekWykonaj.NUD_Sl_i_Value
             End If
             ' For the next copy the mapping is swapped: 0 and 180 exchange fields, as do 90 and
             ' 270.
             If ImpositionState.CutMarkFlagGrid(ImpositionState.PlateColumnsCount, s + 1, ImpositionState.ActiveSheetIndex, d - 1) = 0 Then
-                NextAngleOffset = AppServices.Forms.Form_PasekWykonaj.NUD_Sg_i_Value
+                NextAngleOffset = My.Forms.Form_PasekWykonaj.NUD_Sg_i_Value
             End If
             If ImpositionState.CutMarkFlagGrid(ImpositionState.PlateColumnsCount, s + 1, ImpositionState.ActiveSheetIndex, d - 1) = 180 Then
-                NextAngleOffset = AppServices.Forms.Form_PasekWykonaj.NUD_Sd_i_Value
+                NextAngleOffset = My.Forms.Form_PasekWykonaj.NUD_Sd_i_Value
             End If
             If ImpositionState.CutMarkFlagGrid(ImpositionState.PlateColumnsCount, s + 1, ImpositionState.ActiveSheetIndex, d - 1) = 90 Then
-                NextAngleOffset = AppServices.Forms.Form_PasekWykonaj.NUD_Sl_i_Value
+                NextAngleOffset = My.Forms.Form_PasekWykonaj.NUD_Sl_i_Value
             End If
             If ImpositionState.CutMarkFlagGrid(ImpositionState.PlateColumnsCount, s + 1, ImpositionState.ActiveSheetIndex, d - 1) = 270 Then
-                NextAngleOffset = AppServices.Forms.Form_PasekWykonaj.NUD_Sp_i_Value
+                NextAngleOffset = My.Forms.Form_PasekWykonaj.NUD_Sp_i_Value
             End If
 
             DrawVerticalRuler(StringTable.StringTable.LookupString(56918), BaseX, CurrentY, ImpositionState.OffsetGrid(s, d - 1))
@@ -126,18 +125,18 @@ Partial Module StripDrawer
 
         DrawVerticalRuler(StringTable.StringTable.LookupString(56918), BaseX, CurrentY, ImpositionState.OffsetGrid(ImpositionState.PlateCopies, d - 1))
 
-        If AppServices.Forms.Znaczniki_Paski.SB_PasekNaDole.Value And AppServices.Forms.Znaczniki_Paski.sb_PASKI.Value Then
+        If My.Forms.Znaczniki_Paski.SB_PasekNaDole.Value And My.Forms.Znaczniki_Paski.sb_PASKI.Value Then
             ' This bottom segment also takes BottomMargin and the last copy's cell height, and
             ' ends with PlateIndexC rather than PlateIndexB.
-            DrawVerticalRuler(StringTable.StringTable.LookupString(56918), BaseX, CurrentY, BottomMargin + ImpositionState.CellHeightGrid(ImpositionState.PlateCopies, d - 1) + BottomOffset + SettingsExporter.Opacity + System.Convert.ToSingle(AppServices.Forms.Znaczniki_Paski.nud_OdsuniecieBrodzikow.Value) + ImpositionState.SheetOffsetY + ImpositionState.PlateIndexC)
+            DrawVerticalRuler(StringTable.StringTable.LookupString(56918), BaseX, CurrentY, BottomMargin + ImpositionState.CellHeightGrid(ImpositionState.PlateCopies, d - 1) + BottomOffset + SettingsExporter.Opacity + System.Convert.ToSingle(My.Forms.Znaczniki_Paski.nud_OdsuniecieBrodzikow.Value) + ImpositionState.SheetOffsetY + ImpositionState.PlateIndexC)
         Else
             DrawVerticalRuler(StringTable.StringTable.LookupString(56918), BaseX, CurrentY, BottomMargin + ImpositionState.CellHeightGrid(ImpositionState.PlateCopies, d - 1) + BottomOffset + ImpositionState.SheetOffsetY + ImpositionState.PlateIndexC)
         End If
 
-        If AppServices.Forms.Znaczniki_Paski.SB_PasekNaGorze.Value And AppServices.Forms.Znaczniki_Paski.sb_PASKI.Value Then
+        If My.Forms.Znaczniki_Paski.SB_PasekNaGorze.Value And My.Forms.Znaczniki_Paski.sb_PASKI.Value Then
             ' Overall height between the margins: the first column's total less TopMargin and
             ' BottomMargin.
-            DrawVerticalRuler(StringTable.StringTable.LookupString(56918), BaseX + 6, BaseOffset + SettingsExporter.Opacity + System.Convert.ToSingle(AppServices.Forms.Znaczniki_Paski.nud_OdsuniecieBrodzikow.Value) + ImpositionState.SheetOffsetY + ImpositionState.PlateIndexB + TopMargin, aktualna_wysokosc + SettingsExporter.StripHeightLimit - TopMargin - BottomMargin)
+            DrawVerticalRuler(StringTable.StringTable.LookupString(56918), BaseX + 6, BaseOffset + SettingsExporter.Opacity + System.Convert.ToSingle(My.Forms.Znaczniki_Paski.nud_OdsuniecieBrodzikow.Value) + ImpositionState.SheetOffsetY + ImpositionState.PlateIndexB + TopMargin, aktualna_wysokosc + SettingsExporter.StripHeightLimit - TopMargin - BottomMargin)
         Else
             DrawVerticalRuler(StringTable.StringTable.LookupString(56918), BaseX + 6, BaseOffset + ImpositionState.SheetOffsetY + ImpositionState.PlateIndexB + TopMargin, aktualna_wysokosc + SettingsExporter.StripHeightLimit - TopMargin - BottomMargin)
         End If
@@ -148,12 +147,12 @@ Partial Module StripDrawer
 
         DrawVerticalRuler(StringTable.StringTable.LookupString(56918), BaseX, 0, BaseOffset)
 
-        If AppServices.Forms.Znaczniki_Paski.SB_PasekNaGorze.Value And AppServices.Forms.Znaczniki_Paski.sb_PASKI.Value And SettingsExporter.Opacity > 0 Then
+        If My.Forms.Znaczniki_Paski.SB_PasekNaGorze.Value And My.Forms.Znaczniki_Paski.sb_PASKI.Value And SettingsExporter.Opacity > 0 Then
             DrawVerticalRuler(StringTable.StringTable.LookupString(56918), BaseX, CurrentY, SettingsExporter.Opacity)
         End If
 
-        If AppServices.Forms.Znaczniki_Paski.SB_PasekNaGorze.Value And AppServices.Forms.Znaczniki_Paski.sb_PASKI.Value And AppServices.Forms.Znaczniki_Paski.nud_OdsuniecieBrodzikow.Value > 0 Then
-            DrawVerticalRuler(StringTable.StringTable.LookupString(56918), BaseX, CurrentY, System.Convert.ToSingle(AppServices.Forms.Znaczniki_Paski.nud_OdsuniecieBrodzikow.Value))
+        If My.Forms.Znaczniki_Paski.SB_PasekNaGorze.Value And My.Forms.Znaczniki_Paski.sb_PASKI.Value And My.Forms.Znaczniki_Paski.nud_OdsuniecieBrodzikow.Value > 0 Then
+            DrawVerticalRuler(StringTable.StringTable.LookupString(56918), BaseX, CurrentY, System.Convert.ToSingle(My.Forms.Znaczniki_Paski.nud_OdsuniecieBrodzikow.Value))
         End If
 
         If ImpositionState.SheetOffsetY > 0 Then
@@ -164,13 +163,13 @@ Partial Module StripDrawer
             DrawVerticalRuler(StringTable.StringTable.LookupString(56918), BaseX, CurrentY, ImpositionState.PlateIndexB)
         End If
 
-        If AppServices.Forms.Znaczniki_Paski.SB_PasekNaDole.Value And AppServices.Forms.Znaczniki_Paski.sb_PASKI.Value Then
+        If My.Forms.Znaczniki_Paski.SB_PasekNaDole.Value And My.Forms.Znaczniki_Paski.sb_PASKI.Value Then
             ' Restarts at the paper height minus the whole bottom stack, so the parts drawn below
             ' end at the paper edge. A height of 700 with BottomOffset 10, SheetOffsetY 5 and
             ' PlateIndexC 3 gives 682, and 682 + 3 + 5 + 10 = 700.
-            CurrentY = System.Convert.ToSingle(AppServices.Forms.Form_Glowna.NUD_RPapieru_Wys_Cyfra.Value) - (BottomOffset + ImpositionState.SheetOffsetY + ImpositionState.PlateIndexC + SettingsExporter.Opacity + System.Convert.ToSingle(AppServices.Forms.Znaczniki_Paski.nud_OdsuniecieBrodzikow.Value))
+            CurrentY = System.Convert.ToSingle(My.Forms.Form_Glowna.NUD_RPapieru_Wys_Cyfra.Value) - (BottomOffset + ImpositionState.SheetOffsetY + ImpositionState.PlateIndexC + SettingsExporter.Opacity + System.Convert.ToSingle(My.Forms.Znaczniki_Paski.nud_OdsuniecieBrodzikow.Value))
         Else
-            CurrentY = System.Convert.ToSingle(AppServices.Forms.Form_Glowna.NUD_RPapieru_Wys_Cyfra.Value) - (BottomOffset + ImpositionState.SheetOffsetY + ImpositionState.PlateIndexC)
+            CurrentY = System.Convert.ToSingle(My.Forms.Form_Glowna.NUD_RPapieru_Wys_Cyfra.Value) - (BottomOffset + ImpositionState.SheetOffsetY + ImpositionState.PlateIndexC)
         End If
 
         ' Bottom parts are drawn in the reverse order of the top ones, ending with BottomOffset.
@@ -182,11 +181,11 @@ Partial Module StripDrawer
             DrawVerticalRuler(StringTable.StringTable.LookupString(56918), BaseX, CurrentY, ImpositionState.SheetOffsetY)
         End If
 
-        If AppServices.Forms.Znaczniki_Paski.SB_PasekNaDole.Value And AppServices.Forms.Znaczniki_Paski.sb_PASKI.Value And AppServices.Forms.Znaczniki_Paski.nud_OdsuniecieBrodzikow.Value > 0 Then
-            DrawVerticalRuler(StringTable.StringTable.LookupString(56918), BaseX, CurrentY, System.Convert.ToSingle(AppServices.Forms.Znaczniki_Paski.nud_OdsuniecieBrodzikow.Value))
+        If My.Forms.Znaczniki_Paski.SB_PasekNaDole.Value And My.Forms.Znaczniki_Paski.sb_PASKI.Value And My.Forms.Znaczniki_Paski.nud_OdsuniecieBrodzikow.Value > 0 Then
+            DrawVerticalRuler(StringTable.StringTable.LookupString(56918), BaseX, CurrentY, System.Convert.ToSingle(My.Forms.Znaczniki_Paski.nud_OdsuniecieBrodzikow.Value))
         End If
 
-        If AppServices.Forms.Znaczniki_Paski.SB_PasekNaDole.Value And AppServices.Forms.Znaczniki_Paski.sb_PASKI.Value And SettingsExporter.Opacity > 0 Then
+        If My.Forms.Znaczniki_Paski.SB_PasekNaDole.Value And My.Forms.Znaczniki_Paski.sb_PASKI.Value And SettingsExporter.Opacity > 0 Then
             DrawVerticalRuler(StringTable.StringTable.LookupString(56918), BaseX, CurrentY, SettingsExporter.Opacity)
         End If
 

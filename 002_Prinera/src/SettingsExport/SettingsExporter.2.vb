@@ -220,8 +220,8 @@ Finish:
             DocumentMetadata.Add("Registration", "0;0;0;100")
 
             'Aktualizuj klocki
-            Ui.AppServices.Forms.Form_Kolor.CBox_ListaSpot.DisplayMember = "Key"
-            Ui.AppServices.Forms.Form_Kolor.CBox_ListaSpot.DataSource = New BindingSource(DocumentMetadata, Nothing)
+            My.Forms.Form_Kolor.CBox_ListaSpot.DisplayMember = "Key"
+            My.Forms.Form_Kolor.CBox_ListaSpot.DataSource = New BindingSource(DocumentMetadata, Nothing)
             ' Saving reads the combo box items, so it must follow the binding. The file is thus
             ' rewritten in key order with rejected lines gone.
             SaveSpotColors()
@@ -235,8 +235,8 @@ Finish:
                 Using writer As New System.IO.StreamWriter(BasePath & "\MODELE\mk_colors.txt")
                 ' This writes one line per combo box item over the existing file, so the list
                 ' shown is exactly what the file ends up holding.
-                For I = 0 To Ui.AppServices.Forms.Form_Kolor.CBox_ListaSpot.Items.Count - 1
-                    Dim ec As String = Ui.AppServices.Forms.Form_Kolor.CBox_ListaSpot.Items(I).ToString.Replace("{", "").ToString.Replace("}", "")
+                For I = 0 To My.Forms.Form_Kolor.CBox_ListaSpot.Items.Count - 1
+                    Dim ec As String = My.Forms.Form_Kolor.CBox_ListaSpot.Items(I).ToString.Replace("{", "").ToString.Replace("}", "")
                     writer.WriteLine(ec)
                 Next
                 writer.Close()
@@ -263,21 +263,21 @@ Finish:
             If rowCount Mod 2 = 0 Then
                 ' With external strips on but nothing selected in the list, the result stays
                 ' False.
-                If Ui.AppServices.Forms.Znaczniki_Paski.sb_PaskiZewnetrzne.Value = True And (Ui.AppServices.Forms.Znaczniki_Paski.ListBox1.SelectedIndex >= 0) Then
+                If My.Forms.Znaczniki_Paski.sb_PaskiZewnetrzne.Value = True And (My.Forms.Znaczniki_Paski.ListBox1.SelectedIndex >= 0) Then
                     ' TemplateNamesC is read at the list index plus one. The scaled height is
                     ' rounded to five decimals so float noise cannot push a value that equals the
                     ' limit past it.
-                    If Math.Round(CSng(App.Geometry.ImpositionState.TemplateNamesC(Ui.AppServices.Forms.Znaczniki_Paski.ListBox1.SelectedIndex + 1) * ScaleFactor), 5) <= StripHeightLimit Then
+                    If Math.Round(CSng(App.Geometry.ImpositionState.TemplateNamesC(My.Forms.Znaczniki_Paski.ListBox1.SelectedIndex + 1) * ScaleFactor), 5) <= StripHeightLimit Then
                         IsStripLayoutNeeded = True
                     Else
                         IsStripLayoutNeeded = False
                     End If
                 End If
 
-                If Ui.AppServices.Forms.Znaczniki_Paski.sb_PaskiZewnetrzne.Value = False Then
+                If My.Forms.Znaczniki_Paski.sb_PaskiZewnetrzne.Value = False Then
                     ' Without external strips, the spinner height is compared as is, with no
                     ' ScaleFactor.
-                    If Convert.ToSingle(Ui.AppServices.Forms.Znaczniki_Paski.nud_Paski_WysokoscKostki.Value) <= StripHeightLimit Then
+                    If Convert.ToSingle(My.Forms.Znaczniki_Paski.nud_Paski_WysokoscKostki.Value) <= StripHeightLimit Then
                         IsStripLayoutNeeded = True
                     Else
                         IsStripLayoutNeeded = False
@@ -294,28 +294,28 @@ Finish:
             Dim sheet As Integer = 0
 
             If ActiveSourceTab = "M700Prime" Then
-                For fileRow = 0 To Ui.AppServices.Forms.Form_Glowna.DGW_ListaPlikowI.Rows.Count - 1
+                For fileRow = 0 To My.Forms.Form_Glowna.DGW_ListaPlikowI.Rows.Count - 1
                     ' Every file starts as "Nie", so only files found in the current layout end up
                     ' "Tak".
-                    Ui.AppServices.Forms.Form_Glowna.DGW_ListaPlikowI.Item(9, fileRow).Value = "Nie"
+                    My.Forms.Form_Glowna.DGW_ListaPlikowI.Item(9, fileRow).Value = "Nie"
                 Next
                 ' In gripper single mode, all files stay "Nie".
                 If App.Geometry.ImpositionState.IsGripperSingleMode = False Then
-                    For sheet = 1 To Ui.AppServices.Forms.Form_Glowna.DGW_Arkusze.ColumnCount
+                    For sheet = 1 To My.Forms.Form_Glowna.DGW_Arkusze.ColumnCount
                         For plateRow = 1 To App.Geometry.ImpositionState.PlateCopies
                             For column = 1 To App.Geometry.ImpositionState.PlateColumnsCount
-                                If Ui.AppServices.Forms.Form_Glowna.DGW_ListaPlikowI.RowCount > 0 Then
+                                If My.Forms.Form_Glowna.DGW_ListaPlikowI.RowCount > 0 Then
                                     ' A grid value is a file row number plus one, and 0 means an
                                     ' empty slot. Indexes 0 and 1 of the last dimension are two
                                     ' slots per cell, and both are checked.
                                     If App.Geometry.ImpositionState.FoldMarkFlagGrid(column, plateRow, sheet, 0) <> 0 Then
-                                        Ui.AppServices.Forms.Form_Glowna.DGW_ListaPlikowI.Item(9, App.Geometry.ImpositionState.FoldMarkFlagGrid(column, plateRow, sheet, 0) - 1).Value = "Tak"
+                                        My.Forms.Form_Glowna.DGW_ListaPlikowI.Item(9, App.Geometry.ImpositionState.FoldMarkFlagGrid(column, plateRow, sheet, 0) - 1).Value = "Tak"
                                         ' Flags are only ever set True here, so a sheet that stops
                                         ' using files keeps its earlier True.
                                         App.Geometry.ImpositionState.ArrangementFlags(sheet) = True
                                     End If
                                     If App.Geometry.ImpositionState.FoldMarkFlagGrid(column, plateRow, sheet, 1) <> 0 Then
-                                        Ui.AppServices.Forms.Form_Glowna.DGW_ListaPlikowI.Item(9, App.Geometry.ImpositionState.FoldMarkFlagGrid(column, plateRow, sheet, 1) - 1).Value = "Tak"
+                                        My.Forms.Form_Glowna.DGW_ListaPlikowI.Item(9, App.Geometry.ImpositionState.FoldMarkFlagGrid(column, plateRow, sheet, 1) - 1).Value = "Tak"
                                         App.Geometry.ImpositionState.ArrangementFlags(sheet) = True
                                     End If
                                 End If
@@ -325,33 +325,33 @@ Finish:
                 End If
             End If
             If ActiveSourceTab = "VP210" Then
-                For fileRow = 0 To Ui.AppServices.Forms.Form_Glowna.DGW_ListaPlikowM.Rows.Count - 1
-                    Ui.AppServices.Forms.Form_Glowna.DGW_ListaPlikowM.Item(9, fileRow).Value = "Nie"
+                For fileRow = 0 To My.Forms.Form_Glowna.DGW_ListaPlikowM.Rows.Count - 1
+                    My.Forms.Form_Glowna.DGW_ListaPlikowM.Item(9, fileRow).Value = "Nie"
                 Next
                 ' With no files, the impose button is disabled and nothing is marked.
-                If Ui.AppServices.Forms.Form_Glowna.DGW_ListaPlikowM.RowCount = 0 Then
-                    Ui.AppServices.Forms.Form_Glowna.ButtonX3_WykonajImpozycje_M.Enabled = False
+                If My.Forms.Form_Glowna.DGW_ListaPlikowM.RowCount = 0 Then
+                    My.Forms.Form_Glowna.ButtonX3_WykonajImpozycje_M.Enabled = False
                     Exit Sub
                 Else
-                    Ui.AppServices.Forms.Form_Glowna.ButtonX3_WykonajImpozycje_M.Enabled = True
+                    My.Forms.Form_Glowna.ButtonX3_WykonajImpozycje_M.Enabled = True
                 End If
 
                 If Imposition.LayoutCalculator.ValidatePageCount() = True Then
-                    For fileRow = 0 To Ui.AppServices.Forms.Form_Glowna.DataGridView_Skladka_M.RowCount - 1
+                    For fileRow = 0 To My.Forms.Form_Glowna.DataGridView_Skladka_M.RowCount - 1
                         ' Columns from 5 upward hold file numbers. CInt rounds half to even, so a
                         ' GroupSize of 6 gives 3 columns and 5 gives 2.
                         For C = 1 To CInt(Imposition.LayoutCalculator.GroupSize / 2)
-                            If Ui.AppServices.Forms.Form_Glowna.DGW_ListaPlikowM.RowCount > 0 Then
-                                If Ui.AppServices.Forms.Form_Glowna.DataGridView_Skladka_M("KolumnaParzysta", fileRow).Value = My.Resources.ResourceStrings.txtTak Then
-                                    If Ui.AppServices.Forms.Form_Glowna.DataGridView_Skladka_M(C + 4, fileRow).Value <> 0 Then
-                                        Ui.AppServices.Forms.Form_Glowna.DGW_ListaPlikowM.Item(9, Ui.AppServices.Forms.Form_Glowna.DataGridView_Skladka_M(C + 4, fileRow).Value - 1).Value = "Tak"
+                            If My.Forms.Form_Glowna.DGW_ListaPlikowM.RowCount > 0 Then
+                                If My.Forms.Form_Glowna.DataGridView_Skladka_M("KolumnaParzysta", fileRow).Value = My.Resources.ResourceStrings.txtTak Then
+                                    If My.Forms.Form_Glowna.DataGridView_Skladka_M(C + 4, fileRow).Value <> 0 Then
+                                        My.Forms.Form_Glowna.DGW_ListaPlikowM.Item(9, My.Forms.Form_Glowna.DataGridView_Skladka_M(C + 4, fileRow).Value - 1).Value = "Tak"
                                     End If
                                 Else
-                                    If Ui.AppServices.Forms.Form_Glowna.DataGridView_Skladka_M(C + 4, fileRow).Value <> 0 Then
+                                    If My.Forms.Form_Glowna.DataGridView_Skladka_M(C + 4, fileRow).Value <> 0 Then
                                         ' Rows are handled in order, so a file named in a later
                                         ' row not marked txtTak is set back to "Nie" even if an
                                         ' earlier row set it to "Tak".
-                                        Ui.AppServices.Forms.Form_Glowna.DGW_ListaPlikowM.Item(9, Ui.AppServices.Forms.Form_Glowna.DataGridView_Skladka_M(C + 4, fileRow).Value - 1).Value = "Nie"
+                                        My.Forms.Form_Glowna.DGW_ListaPlikowM.Item(9, My.Forms.Form_Glowna.DataGridView_Skladka_M(C + 4, fileRow).Value - 1).Value = "Nie"
                                     End If
                                 End If
                             End If

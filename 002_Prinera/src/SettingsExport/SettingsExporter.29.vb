@@ -7,26 +7,26 @@ Partial Module SettingsExporter
         d.WriteLine("[Znaczniki - Brutto Pasowe]")
         ' The version line holds the major and minor numbers of the running program. For example,
         ' version 4.2 gives "Wersja Programu;4;2".
-        d.WriteLine("Wersja Programu;" & Ui.AppServices.Application.Info.Version.Major & ";" & Ui.AppServices.Application.Info.Version.Minor)
+        d.WriteLine("Wersja Programu;" & My.Application.Info.Version.Major & ";" & My.Application.Info.Version.Minor)
         ' Fields carry no names, so position alone identifies each value. Keep the existing order
         ' and separate fields with ';'.
-        d.WriteLine(Ui.AppServices.Forms.Znaczniki_BrutPas.V1.Value & ";" & _
-                    Ui.AppServices.Forms.Znaczniki_BrutPas.V2.Value & ";" & _
-                    Ui.AppServices.Forms.Znaczniki_BrutPas.H1.Value & ";" & _
-                    Ui.AppServices.Forms.Znaczniki_BrutPas.H2.Value & ";" & _
-                    Ui.AppServices.Forms.Znaczniki_BrutPas.nud_PaseryGrubosc2.Value.ToString(System.Globalization.CultureInfo.InvariantCulture))
+        d.WriteLine(My.Forms.Znaczniki_BrutPas.V1.Value & ";" & _
+                    My.Forms.Znaczniki_BrutPas.V2.Value & ";" & _
+                    My.Forms.Znaczniki_BrutPas.H1.Value & ";" & _
+                    My.Forms.Znaczniki_BrutPas.H2.Value & ";" & _
+                    My.Forms.Znaczniki_BrutPas.nud_PaseryGrubosc2.Value.ToString(System.Globalization.CultureInfo.InvariantCulture))
 
-        d.WriteLine(Ui.AppServices.Forms.Znaczniki_BrutPas.zp2Spot & ";" & _
-                    Ui.AppServices.Forms.Znaczniki_BrutPas.zp2C & ";" & _
-                    Ui.AppServices.Forms.Znaczniki_BrutPas.zp2K & ";" & _
-                    Ui.AppServices.Forms.Znaczniki_BrutPas.zp2M & ";" & _
-                    Ui.AppServices.Forms.Znaczniki_BrutPas.zp2Y & ";" & _
-                    Ui.AppServices.Forms.Znaczniki_BrutPas.zp2SpotName.Replace(";", "..") & _
-                    ";" & Ui.AppServices.Forms.Znaczniki_BrutPas.zp2SpotTinta)
+        d.WriteLine(My.Forms.Znaczniki_BrutPas.zp2Spot & ";" & _
+                    My.Forms.Znaczniki_BrutPas.zp2C & ";" & _
+                    My.Forms.Znaczniki_BrutPas.zp2K & ";" & _
+                    My.Forms.Znaczniki_BrutPas.zp2M & ";" & _
+                    My.Forms.Znaczniki_BrutPas.zp2Y & ";" & _
+                    My.Forms.Znaczniki_BrutPas.zp2SpotName.Replace(";", "..") & _
+                    ";" & My.Forms.Znaczniki_BrutPas.zp2SpotTinta)
 
         ' The toggle state of the main-window button gets its own final line and is written as
         ' "True" or "False".
-        d.WriteLine(Ui.AppServices.Forms.Form_Glowna.ButtonX_ZnacznikiPasery2.Checked)
+        d.WriteLine(My.Forms.Form_Glowna.ButtonX_ZnacznikiPasery2.Checked)
     End Sub
     Public Sub SaveMarkSettings(ByVal d As Int32, ByVal e As Boolean)
         Dim i As String
@@ -67,27 +67,27 @@ Partial Module SettingsExporter
     End Sub
     Public Sub WritePaserSettings(ByVal d As System.IO.StreamWriter)
         d.WriteLine("[Znaczniki - PASERY]")
-        d.WriteLine("Wersja Programu;" & Ui.AppServices.Application.Info.Version.Major & ";" & Ui.AppServices.Application.Info.Version.Minor)
+        d.WriteLine("Wersja Programu;" & My.Application.Info.Version.Major & ";" & My.Application.Info.Version.Minor)
         ' ExportIndex is a module-level value. It is written as it stands, as the first field of
         ' the line.
         d.WriteLine(ExportIndex & ";" & _
-                    Ui.AppServices.Forms.Znaczniki_Pasery.nud_PaserySrednica.Value & ";" & _
-                    Ui.AppServices.Forms.Znaczniki_Pasery.nud_PaseryGrubosc.Value.ToString(System.Globalization.CultureInfo.InvariantCulture) & ";" & _
-                    Ui.AppServices.Forms.Znaczniki_Pasery.nud_PaseryLongBok.Value & ";" & _
-                    Ui.AppServices.Forms.Znaczniki_Pasery.nud_PaseryShortBok.Value & ";" & _
-                    Ui.AppServices.Forms.Znaczniki_Pasery.sb_PaseryPRZYRogach.Value & ";" & _
-                    Ui.AppServices.Forms.Znaczniki_Pasery.sb_OdlegloscPaserowWlasna.Value & ";" & _
-                    Ui.AppServices.Forms.Znaczniki_Pasery.nud_OdlegloscPaserowWlasna.Value & ";" & _
-                    Ui.AppServices.Forms.Form_Glowna.ButtonX_ZnacznikiPasery.Checked & ";" & _
-                    Ui.AppServices.Forms.Znaczniki_Pasery.sb_PaseryNarozneIKrawedziowe.Value)
+                    My.Forms.Znaczniki_Pasery.nud_PaserySrednica.Value & ";" & _
+                    My.Forms.Znaczniki_Pasery.nud_PaseryGrubosc.Value.ToString(System.Globalization.CultureInfo.InvariantCulture) & ";" & _
+                    My.Forms.Znaczniki_Pasery.nud_PaseryLongBok.Value & ";" & _
+                    My.Forms.Znaczniki_Pasery.nud_PaseryShortBok.Value & ";" & _
+                    My.Forms.Znaczniki_Pasery.sb_PaseryPRZYRogach.Value & ";" & _
+                    My.Forms.Znaczniki_Pasery.sb_OdlegloscPaserowWlasna.Value & ";" & _
+                    My.Forms.Znaczniki_Pasery.nud_OdlegloscPaserowWlasna.Value & ";" & _
+                    My.Forms.Form_Glowna.ButtonX_ZnacznikiPasery.Checked & ";" & _
+                    My.Forms.Znaczniki_Pasery.sb_PaseryNarozneIKrawedziowe.Value)
 
-        d.WriteLine(Ui.AppServices.Forms.Znaczniki_Pasery.zpSpot & ";" & _
-                    Ui.AppServices.Forms.Znaczniki_Pasery.zpC & ";" & _
-                    Ui.AppServices.Forms.Znaczniki_Pasery.zpK & ";" & _
-                    Ui.AppServices.Forms.Znaczniki_Pasery.zpM & ";" & _
-                    Ui.AppServices.Forms.Znaczniki_Pasery.zpY & ";" & _
-                    Ui.AppServices.Forms.Znaczniki_Pasery.zpSpotName.Replace(";", "..") & _
-                    ";" & Ui.AppServices.Forms.Znaczniki_Pasery.zpSpotTinta)
+        d.WriteLine(My.Forms.Znaczniki_Pasery.zpSpot & ";" & _
+                    My.Forms.Znaczniki_Pasery.zpC & ";" & _
+                    My.Forms.Znaczniki_Pasery.zpK & ";" & _
+                    My.Forms.Znaczniki_Pasery.zpM & ";" & _
+                    My.Forms.Znaczniki_Pasery.zpY & ";" & _
+                    My.Forms.Znaczniki_Pasery.zpSpotName.Replace(";", "..") & _
+                    ";" & My.Forms.Znaczniki_Pasery.zpSpotTinta)
 
     End Sub
     Public Sub SaveSignatureSettings(ByVal d As Int32, ByVal e As Boolean)
@@ -107,25 +107,25 @@ Partial Module SettingsExporter
     End Sub
     Public Sub WriteSignatureSettings(ByVal d As System.IO.StreamWriter)
         d.WriteLine("[Znaczniki - Sygnatura]")
-        d.WriteLine("Wersja Programu;" & Ui.AppServices.Application.Info.Version.Major & ";" & Ui.AppServices.Application.Info.Version.Minor)
-        d.WriteLine(Ui.AppServices.Forms.Znaczniki_Sygnatura.SgUpDown.Value.ToString(System.Globalization.CultureInfo.InvariantCulture) & ";" & _
-                    Ui.AppServices.Forms.Znaczniki_Sygnatura.zSG_Spot & ";" & _
-                    Ui.AppServices.Forms.Znaczniki_Sygnatura.zSG_C & ";" & _
-                    Ui.AppServices.Forms.Znaczniki_Sygnatura.zSG_K & ";" & _
-                    Ui.AppServices.Forms.Znaczniki_Sygnatura.zSG_M & ";" & _
-                    Ui.AppServices.Forms.Znaczniki_Sygnatura.zSG_Y & ";" & _
-                    Ui.AppServices.Forms.Znaczniki_Sygnatura.zSG_SpotName.Replace(";", "..") & _
-                    ";" & Ui.AppServices.Forms.Znaczniki_Sygnatura.zSG_SpotTinta & ";" & _
-                    Ui.AppServices.Forms.Znaczniki_Sygnatura.nud_PasekKlejowy.Value.ToString(System.Globalization.CultureInfo.InvariantCulture) & ";" & _
-                    Ui.AppServices.Forms.Form_Glowna.ButtonX_ZnacznikiSygnaturaG.Checked & ";" & _
-                    Ui.AppServices.Forms.Znaczniki_Sygnatura.SB_SygnaturaPolozenieStale.Value & ";" & _
-                    Ui.AppServices.Forms.Znaczniki_Sygnatura.nud_DlugoscSygnatury.Value.ToString(System.Globalization.CultureInfo.InvariantCulture) & ";" & _
-                    Ui.AppServices.Forms.Znaczniki_Sygnatura.nud_PoczatekSygnatury.Value.ToString(System.Globalization.CultureInfo.InvariantCulture) & ";" & _
-                    Ui.AppServices.Forms.Znaczniki_Sygnatura.sb_NumerowanieSygnatur.Value & ";" & _
-                    Ui.AppServices.Forms.Znaczniki_Sygnatura.sb_SygnaturaNaKrawedzi.Value & ";" & _
-                    Ui.AppServices.Forms.Znaczniki_Sygnatura.RadioSg.Checked & ";" & _
-                    Ui.AppServices.Forms.Znaczniki_Sygnatura.RadioSd.Checked & ";" & _
-                    Ui.AppServices.Forms.Znaczniki_Sygnatura.RadioSgd.Checked)
+        d.WriteLine("Wersja Programu;" & My.Application.Info.Version.Major & ";" & My.Application.Info.Version.Minor)
+        d.WriteLine(My.Forms.Znaczniki_Sygnatura.SgUpDown.Value.ToString(System.Globalization.CultureInfo.InvariantCulture) & ";" & _
+                    My.Forms.Znaczniki_Sygnatura.zSG_Spot & ";" & _
+                    My.Forms.Znaczniki_Sygnatura.zSG_C & ";" & _
+                    My.Forms.Znaczniki_Sygnatura.zSG_K & ";" & _
+                    My.Forms.Znaczniki_Sygnatura.zSG_M & ";" & _
+                    My.Forms.Znaczniki_Sygnatura.zSG_Y & ";" & _
+                    My.Forms.Znaczniki_Sygnatura.zSG_SpotName.Replace(";", "..") & _
+                    ";" & My.Forms.Znaczniki_Sygnatura.zSG_SpotTinta & ";" & _
+                    My.Forms.Znaczniki_Sygnatura.nud_PasekKlejowy.Value.ToString(System.Globalization.CultureInfo.InvariantCulture) & ";" & _
+                    My.Forms.Form_Glowna.ButtonX_ZnacznikiSygnaturaG.Checked & ";" & _
+                    My.Forms.Znaczniki_Sygnatura.SB_SygnaturaPolozenieStale.Value & ";" & _
+                    My.Forms.Znaczniki_Sygnatura.nud_DlugoscSygnatury.Value.ToString(System.Globalization.CultureInfo.InvariantCulture) & ";" & _
+                    My.Forms.Znaczniki_Sygnatura.nud_PoczatekSygnatury.Value.ToString(System.Globalization.CultureInfo.InvariantCulture) & ";" & _
+                    My.Forms.Znaczniki_Sygnatura.sb_NumerowanieSygnatur.Value & ";" & _
+                    My.Forms.Znaczniki_Sygnatura.sb_SygnaturaNaKrawedzi.Value & ";" & _
+                    My.Forms.Znaczniki_Sygnatura.RadioSg.Checked & ";" & _
+                    My.Forms.Znaczniki_Sygnatura.RadioSd.Checked & ";" & _
+                    My.Forms.Znaczniki_Sygnatura.RadioSgd.Checked)
     End Sub
     Public Sub SaveCropSettings(ByVal d As Int32, ByVal e As Boolean)
         Dim i As String
@@ -144,9 +144,9 @@ Partial Module SettingsExporter
     End Sub
     Public Sub WriteCropSettings(ByVal d As System.IO.StreamWriter)
         d.WriteLine("[Znaczniki - CROP]")
-        d.WriteLine("Wersja Programu;" & Ui.AppServices.Application.Info.Version.Major & ";" & Ui.AppServices.Application.Info.Version.Minor)
-        d.WriteLine(Ui.AppServices.Forms.Znaczniki_Crop.nud_CropTrimBox.Value.ToString(System.Globalization.CultureInfo.InvariantCulture) & ";" & _
-                    Ui.AppServices.Forms.Form_Glowna.ButtonX_ZnacznikiCrop.Checked)
+        d.WriteLine("Wersja Programu;" & My.Application.Info.Version.Major & ";" & My.Application.Info.Version.Minor)
+        d.WriteLine(My.Forms.Znaczniki_Crop.nud_CropTrimBox.Value.ToString(System.Globalization.CultureInfo.InvariantCulture) & ";" & _
+                    My.Forms.Form_Glowna.ButtonX_ZnacznikiCrop.Checked)
     End Sub
     Public Sub SaveGeneralSettings(ByVal d As Int32, ByVal e As Boolean)
         Dim i As String

@@ -54,46 +54,46 @@ Partial Module SettingsExporter
         ' Fields are separated by whitespace: length, thickness, spot flag, C, K, M, Y, spot name,
         ' tint, fold on, both sides. Note the file order is C, K, M, Y.
         t1 = l(1).Split
-        Ui.AppServices.Forms.Znaczniki_Falcowanie.nud_ZnacznikFalcowanieDlugosc.Value = Decimal.Parse(t1(0).Replace(StringTable.StringTable.LookupString(40490), StringTable.StringTable.LookupString(40496)), System.Globalization.CultureInfo.InvariantCulture)
-        Ui.AppServices.Forms.Znaczniki_Falcowanie.nud_ZnacznikFalcowanieGrubosc.Value = Decimal.Parse(t1(1).Replace(StringTable.StringTable.LookupString(40490), StringTable.StringTable.LookupString(40496)), System.Globalization.CultureInfo.InvariantCulture)
-        Ui.AppServices.Forms.Znaczniki_Falcowanie.zFK_Spot = CBool(t1(2))
-        Ui.AppServices.Forms.Znaczniki_Falcowanie.zFK_C = CInt(t1(3))
-        Ui.AppServices.Forms.Znaczniki_Falcowanie.zFK_K = CInt(t1(4))
-        Ui.AppServices.Forms.Znaczniki_Falcowanie.zFK_M = CInt(t1(5))
-        Ui.AppServices.Forms.Znaczniki_Falcowanie.zFK_Y = CInt(t1(6))
-        Ui.AppServices.Forms.Znaczniki_Falcowanie.zFK_SpotName = t1(7).Replace(StringTable.StringTable.LookupString(45912), StringTable.StringTable.LookupString(40474))
-        If Ui.AppServices.Forms.Znaczniki_Falcowanie.zFK_SpotName = StringTable.StringTable.LookupString(53070) Then
-            Ui.AppServices.Forms.Znaczniki_Falcowanie.zFK_SpotName = StringTable.StringTable.LookupString(41502)
+        My.Forms.Znaczniki_Falcowanie.nud_ZnacznikFalcowanieDlugosc.Value = Decimal.Parse(t1(0).Replace(StringTable.StringTable.LookupString(40490), StringTable.StringTable.LookupString(40496)), System.Globalization.CultureInfo.InvariantCulture)
+        My.Forms.Znaczniki_Falcowanie.nud_ZnacznikFalcowanieGrubosc.Value = Decimal.Parse(t1(1).Replace(StringTable.StringTable.LookupString(40490), StringTable.StringTable.LookupString(40496)), System.Globalization.CultureInfo.InvariantCulture)
+        My.Forms.Znaczniki_Falcowanie.zFK_Spot = CBool(t1(2))
+        My.Forms.Znaczniki_Falcowanie.zFK_C = CInt(t1(3))
+        My.Forms.Znaczniki_Falcowanie.zFK_K = CInt(t1(4))
+        My.Forms.Znaczniki_Falcowanie.zFK_M = CInt(t1(5))
+        My.Forms.Znaczniki_Falcowanie.zFK_Y = CInt(t1(6))
+        My.Forms.Znaczniki_Falcowanie.zFK_SpotName = t1(7).Replace(StringTable.StringTable.LookupString(45912), StringTable.StringTable.LookupString(40474))
+        If My.Forms.Znaczniki_Falcowanie.zFK_SpotName = StringTable.StringTable.LookupString(53070) Then
+            My.Forms.Znaczniki_Falcowanie.zFK_SpotName = StringTable.StringTable.LookupString(41502)
         End If
-        Ui.AppServices.Forms.Znaczniki_Falcowanie.zFK_SpotTinta = CByte(t1(8))
+        My.Forms.Znaczniki_Falcowanie.zFK_SpotTinta = CByte(t1(8))
         Try
             ' Field 10 is optional. If it is missing or unparsable, the exception is caught and
             ' the value falls back to False.
-            Ui.AppServices.Forms.Znaczniki_Falcowanie.sb_ZLKnaObuStronach.Value = CBool(t1(10))
+            My.Forms.Znaczniki_Falcowanie.sb_ZLKnaObuStronach.Value = CBool(t1(10))
         Catch ex As Exception
-            Ui.AppServices.Forms.Znaczniki_Falcowanie.sb_ZLKnaObuStronach.Value = False
+            My.Forms.Znaczniki_Falcowanie.sb_ZLKnaObuStronach.Value = False
         End Try
-        Ui.AppServices.Forms.Znaczniki_Falcowanie.sb_FALCOWANIE.Value = CBool(t1(9))
-        Ui.AppServices.Forms.Form_Glowna.ButtonX_ZnacznikiFalcowanie.Checked = Ui.AppServices.Forms.Znaczniki_Falcowanie.sb_FALCOWANIE.Value
-        If Ui.AppServices.Forms.Znaczniki_Falcowanie.zFK_Spot = False Then
+        My.Forms.Znaczniki_Falcowanie.sb_FALCOWANIE.Value = CBool(t1(9))
+        My.Forms.Form_Glowna.ButtonX_ZnacznikiFalcowanie.Checked = My.Forms.Znaczniki_Falcowanie.sb_FALCOWANIE.Value
+        If My.Forms.Znaczniki_Falcowanie.zFK_Spot = False Then
             ' Percentages become fractions, e.g. C=40 gives 0.4f.
-            Ui.AppServices.Forms.Znaczniki_Falcowanie.KZFK = New ceTe.DynamicPDF.CmykColor(CSng(Ui.AppServices.Forms.Znaczniki_Falcowanie.zFK_C / 100), CSng(Ui.AppServices.Forms.Znaczniki_Falcowanie.zFK_M / 100), CSng(Ui.AppServices.Forms.Znaczniki_Falcowanie.zFK_Y / 100), CSng(Ui.AppServices.Forms.Znaczniki_Falcowanie.zFK_K / 100))
+            My.Forms.Znaczniki_Falcowanie.KZFK = New ceTe.DynamicPDF.CmykColor(CSng(My.Forms.Znaczniki_Falcowanie.zFK_C / 100), CSng(My.Forms.Znaczniki_Falcowanie.zFK_M / 100), CSng(My.Forms.Znaczniki_Falcowanie.zFK_Y / 100), CSng(My.Forms.Znaczniki_Falcowanie.zFK_K / 100))
         End If
 
-        If Ui.AppServices.Forms.Znaczniki_Falcowanie.zFK_Spot = True Then
+        If My.Forms.Znaczniki_Falcowanie.zFK_Spot = True Then
 
-            Dim dfgh As New ceTe.DynamicPDF.CmykColor(CSng(Ui.AppServices.Forms.Znaczniki_Falcowanie.zFK_C / 100), CSng(Ui.AppServices.Forms.Znaczniki_Falcowanie.zFK_M / 100), CSng(Ui.AppServices.Forms.Znaczniki_Falcowanie.zFK_Y / 100), CSng(Ui.AppServices.Forms.Znaczniki_Falcowanie.zFK_K / 100))
-            Dim zx As New ceTe.DynamicPDF.SpotColorInk(Ui.AppServices.Forms.Znaczniki_Falcowanie.zFK_SpotName, dfgh)
-            Ui.AppServices.Forms.Znaczniki_Falcowanie.KZFK = New ceTe.DynamicPDF.SpotColor(CSng(Ui.AppServices.Forms.Znaczniki_Falcowanie.zFK_SpotTinta / 100), zx)
-            If Ui.AppServices.Forms.Znaczniki_Falcowanie.zFK_SpotName = StringTable.StringTable.LookupString(41502) Then
+            Dim dfgh As New ceTe.DynamicPDF.CmykColor(CSng(My.Forms.Znaczniki_Falcowanie.zFK_C / 100), CSng(My.Forms.Znaczniki_Falcowanie.zFK_M / 100), CSng(My.Forms.Znaczniki_Falcowanie.zFK_Y / 100), CSng(My.Forms.Znaczniki_Falcowanie.zFK_K / 100))
+            Dim zx As New ceTe.DynamicPDF.SpotColorInk(My.Forms.Znaczniki_Falcowanie.zFK_SpotName, dfgh)
+            My.Forms.Znaczniki_Falcowanie.KZFK = New ceTe.DynamicPDF.SpotColor(CSng(My.Forms.Znaczniki_Falcowanie.zFK_SpotTinta / 100), zx)
+            If My.Forms.Znaczniki_Falcowanie.zFK_SpotName = StringTable.StringTable.LookupString(41502) Then
                 ' This name reuses the shared cut-mark ink instead of creating a new ink.
-                Ui.AppServices.Forms.Znaczniki_Falcowanie.KZFK = New ceTe.DynamicPDF.SpotColor(CSng(Ui.AppServices.Forms.Znaczniki_Falcowanie.zFK_SpotTinta / 100), App.Geometry.ImpositionState.CutMarkInk)
+                My.Forms.Znaczniki_Falcowanie.KZFK = New ceTe.DynamicPDF.SpotColor(CSng(My.Forms.Znaczniki_Falcowanie.zFK_SpotTinta / 100), App.Geometry.ImpositionState.CutMarkInk)
             End If
-            If Ui.AppServices.Forms.Znaczniki_Falcowanie.zFK_SpotName <> StringTable.StringTable.LookupString(41502) Then
+            If My.Forms.Znaczniki_Falcowanie.zFK_SpotName <> StringTable.StringTable.LookupString(41502) Then
                 ' Removing first lets a name seen again replace its entry, since Add throws on a
                 ' duplicate key. The stored value is in C, M, Y, K order.
-                FontCache.Remove(Ui.AppServices.Forms.Znaczniki_Falcowanie.zFK_SpotName)
-                FontCache.Add(Ui.AppServices.Forms.Znaczniki_Falcowanie.zFK_SpotName, Ui.AppServices.Forms.Znaczniki_Falcowanie.zFK_C & StringTable.StringTable.LookupString(40490) & Ui.AppServices.Forms.Znaczniki_Falcowanie.zFK_M & StringTable.StringTable.LookupString(40490) & Ui.AppServices.Forms.Znaczniki_Falcowanie.zFK_Y & StringTable.StringTable.LookupString(40490) & Ui.AppServices.Forms.Znaczniki_Falcowanie.zFK_K)
+                FontCache.Remove(My.Forms.Znaczniki_Falcowanie.zFK_SpotName)
+                FontCache.Add(My.Forms.Znaczniki_Falcowanie.zFK_SpotName, My.Forms.Znaczniki_Falcowanie.zFK_C & StringTable.StringTable.LookupString(40490) & My.Forms.Znaczniki_Falcowanie.zFK_M & StringTable.StringTable.LookupString(40490) & My.Forms.Znaczniki_Falcowanie.zFK_Y & StringTable.StringTable.LookupString(40490) & My.Forms.Znaczniki_Falcowanie.zFK_K)
             End If
         End If
         Finally

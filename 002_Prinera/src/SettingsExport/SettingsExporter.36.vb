@@ -80,7 +80,7 @@ Partial Module SettingsExporter
         tmp = lines(1).Split
 
         'FORMULARZ GLÓWNY
-        Ui.AppServices.Forms.Form_Glowna.RB_TrybOffsetowy.Value = CBool(tmp(0))
+        My.Forms.Form_Glowna.RB_TrybOffsetowy.Value = CBool(tmp(0))
         If version < 36 Then
 
             tmp = lines(2).Split
@@ -92,14 +92,14 @@ Partial Module SettingsExporter
             ' Decimal text is normalised by one string replacement, then parsed with the invariant
             ' culture. Convert.ToInt32 rounds a midpoint to even, so 2.5 selects index 2 and 3.5
             ' selects index 4.
-            Ui.AppServices.Forms.Form_Glowna.NUD_KorektaRozmiaruPlyty.SelectedIndex = Convert.ToInt32(Decimal.Parse(tmp(5).Replace(StringTable.StringTable.LookupString(40490), StringTable.StringTable.LookupString(40496)), System.Globalization.CultureInfo.InvariantCulture))
+            My.Forms.Form_Glowna.NUD_KorektaRozmiaruPlyty.SelectedIndex = Convert.ToInt32(Decimal.Parse(tmp(5).Replace(StringTable.StringTable.LookupString(40490), StringTable.StringTable.LookupString(40496)), System.Globalization.CultureInfo.InvariantCulture))
             If CBool(tmp(6)) = True Then PageHeightIndex = 11
             ' A saved template index past the end of the list falls back to 0. With 3 items, a
             ' saved index of 3 gives 3 < 4, so index 0 is selected.
-            If Ui.AppServices.Forms.Form_Glowna.CB_template_I.Items.Count < CInt(tmp(7)) + 1 Then
-                Ui.AppServices.Forms.Form_Glowna.CB_template_I.SelectedIndex = 0
+            If My.Forms.Form_Glowna.CB_template_I.Items.Count < CInt(tmp(7)) + 1 Then
+                My.Forms.Form_Glowna.CB_template_I.SelectedIndex = 0
             Else
-                Ui.AppServices.Forms.Form_Glowna.CB_template_I.SelectedIndex = CInt(tmp(7))
+                My.Forms.Form_Glowna.CB_template_I.SelectedIndex = CInt(tmp(7))
             End If
 
         End If
@@ -110,13 +110,13 @@ Partial Module SettingsExporter
             tmp = lines(2).Split
             PageHeightIndex = CInt(tmp(0))
 
-            Ui.AppServices.Forms.Form_Glowna.NUD_KorektaRozmiaruPlyty.SelectedIndex = Convert.ToInt32(Decimal.Parse(tmp(1).Replace(StringTable.StringTable.LookupString(40490), StringTable.StringTable.LookupString(40496)), System.Globalization.CultureInfo.InvariantCulture))
+            My.Forms.Form_Glowna.NUD_KorektaRozmiaruPlyty.SelectedIndex = Convert.ToInt32(Decimal.Parse(tmp(1).Replace(StringTable.StringTable.LookupString(40490), StringTable.StringTable.LookupString(40496)), System.Globalization.CultureInfo.InvariantCulture))
 
-            If Ui.AppServices.Forms.Form_Glowna.CB_template_I.Items.Count < CInt(tmp(2)) + 1 Then
-                Ui.AppServices.Forms.Form_Glowna.CB_template_I.SelectedIndex = 0
+            If My.Forms.Form_Glowna.CB_template_I.Items.Count < CInt(tmp(2)) + 1 Then
+                My.Forms.Form_Glowna.CB_template_I.SelectedIndex = 0
 
             Else
-                Ui.AppServices.Forms.Form_Glowna.CB_template_I.SelectedIndex = CInt(tmp(2))
+                My.Forms.Form_Glowna.CB_template_I.SelectedIndex = CInt(tmp(2))
             End If
         End If
 
@@ -124,41 +124,41 @@ Partial Module SettingsExporter
 
         Select Case PageHeightIndex
             Case 1
-                Ui.AppServices.Forms.Form_Glowna.sb_PoleZadruku.PerformClick()
-                Ui.AppServices.Forms.Form_Glowna.sb_PoleZadruku_ZMB.Value = False
+                My.Forms.Form_Glowna.sb_PoleZadruku.PerformClick()
+                My.Forms.Form_Glowna.sb_PoleZadruku_ZMB.Value = False
             Case 2
-                Ui.AppServices.Forms.Form_Glowna.sb_PoleZadruku.PerformClick()
-                Ui.AppServices.Forms.Form_Glowna.sb_PoleZadruku_ZMB.Value = True
+                My.Forms.Form_Glowna.sb_PoleZadruku.PerformClick()
+                My.Forms.Form_Glowna.sb_PoleZadruku_ZMB.Value = True
             Case 3
-                Ui.AppServices.Forms.Form_Glowna.sb_PoleZadrukuChwyt.PerformClick()
-                Ui.AppServices.Forms.Form_Glowna.sb_PoleZadrukuChwyt_ZMB.Value = False
+                My.Forms.Form_Glowna.sb_PoleZadrukuChwyt.PerformClick()
+                My.Forms.Form_Glowna.sb_PoleZadrukuChwyt_ZMB.Value = False
             Case 4
-                Ui.AppServices.Forms.Form_Glowna.sb_PoleZadrukuChwyt.PerformClick()
-                Ui.AppServices.Forms.Form_Glowna.sb_PoleZadrukuChwyt_ZMB.Value = True
+                My.Forms.Form_Glowna.sb_PoleZadrukuChwyt.PerformClick()
+                My.Forms.Form_Glowna.sb_PoleZadrukuChwyt_ZMB.Value = True
             Case 5
-                Ui.AppServices.Forms.Form_Glowna.sb_RozmiarPapieru.PerformClick()
-                Ui.AppServices.Forms.Form_Glowna.sb_RozmiarPapieru_ZMB.Value = False
+                My.Forms.Form_Glowna.sb_RozmiarPapieru.PerformClick()
+                My.Forms.Form_Glowna.sb_RozmiarPapieru_ZMB.Value = False
             Case 6
-                Ui.AppServices.Forms.Form_Glowna.sb_RozmiarPapieru.PerformClick()
-                Ui.AppServices.Forms.Form_Glowna.sb_RozmiarPapieru_ZMB.Value = True
+                My.Forms.Form_Glowna.sb_RozmiarPapieru.PerformClick()
+                My.Forms.Form_Glowna.sb_RozmiarPapieru_ZMB.Value = True
             Case 7
-                Ui.AppServices.Forms.Form_Glowna.sb_RozmiarPapieruChwyt.PerformClick()
-                Ui.AppServices.Forms.Form_Glowna.sb_RozmiarPapieruChwyt_ZMB.Value = False
+                My.Forms.Form_Glowna.sb_RozmiarPapieruChwyt.PerformClick()
+                My.Forms.Form_Glowna.sb_RozmiarPapieruChwyt_ZMB.Value = False
             Case 8
-                Ui.AppServices.Forms.Form_Glowna.sb_RozmiarPapieruChwyt.PerformClick()
-                Ui.AppServices.Forms.Form_Glowna.sb_RozmiarPapieruChwyt_ZMB.Value = True
+                My.Forms.Form_Glowna.sb_RozmiarPapieruChwyt.PerformClick()
+                My.Forms.Form_Glowna.sb_RozmiarPapieruChwyt_ZMB.Value = True
             Case 9
-                Ui.AppServices.Forms.Form_Glowna.sb_RozmiarPlyty.PerformClick()
-                Ui.AppServices.Forms.Form_Glowna.sb_RozmiarPlyty_ZMB.Value = False
+                My.Forms.Form_Glowna.sb_RozmiarPlyty.PerformClick()
+                My.Forms.Form_Glowna.sb_RozmiarPlyty_ZMB.Value = False
             Case 10
-                Ui.AppServices.Forms.Form_Glowna.sb_RozmiarPlyty.PerformClick()
-                Ui.AppServices.Forms.Form_Glowna.sb_RozmiarPlyty_ZMB.Value = True
+                My.Forms.Form_Glowna.sb_RozmiarPlyty.PerformClick()
+                My.Forms.Form_Glowna.sb_RozmiarPlyty_ZMB.Value = True
             Case 11
-                Ui.AppServices.Forms.Form_Glowna.sb_RozmiarMakiety.PerformClick()
-                Ui.AppServices.Forms.Form_Glowna.sb_RozmiarMakiety_ZMB.Value = False
+                My.Forms.Form_Glowna.sb_RozmiarMakiety.PerformClick()
+                My.Forms.Form_Glowna.sb_RozmiarMakiety_ZMB.Value = False
             Case 12
-                Ui.AppServices.Forms.Form_Glowna.sb_RozmiarMakiety.PerformClick()
-                Ui.AppServices.Forms.Form_Glowna.sb_RozmiarMakiety_ZMB.Value = True
+                My.Forms.Form_Glowna.sb_RozmiarMakiety.PerformClick()
+                My.Forms.Form_Glowna.sb_RozmiarMakiety_ZMB.Value = True
         End Select
 
 
@@ -184,19 +184,19 @@ Partial Module SettingsExporter
         ' True column 3. On a match, the combo item is rebuilt as width, separator, height,
         ' separator, name.
         If Paper = My.Resources.ResourceStrings.txtTymczasowy Then
-            Ui.AppServices.Forms.Form_Glowna.CB_papier_I.SelectedItem = Paper
-            Ui.AppServices.Forms.Form_Glowna.NUD_RPapieru_Szer_I.Value = WidthP
-            Ui.AppServices.Forms.Form_Glowna.NUD_RPapieru_Wys_I.Value = HeightP
+            My.Forms.Form_Glowna.CB_papier_I.SelectedItem = Paper
+            My.Forms.Form_Glowna.NUD_RPapieru_Szer_I.Value = WidthP
+            My.Forms.Form_Glowna.NUD_RPapieru_Wys_I.Value = HeightP
             correct = True
 
         End If
         If Paper <> My.Resources.ResourceStrings.txtTymczasowy Then
-            For n = 0 To Ui.AppServices.Forms.Form_Opcje.DGWX_RozmiaryPapierow.RowCount - 1
-                If Ui.AppServices.Forms.Form_Opcje.DGWX_RozmiaryPapierow.Item(0, n).Value.ToString = Paper And Ui.AppServices.Forms.Form_Opcje.DGWX_RozmiaryPapierow.Item(1, n).Value = CInt(WidthP) And Ui.AppServices.Forms.Form_Opcje.DGWX_RozmiaryPapierow.Item(2, n).Value = CInt(HeightP) And Ui.AppServices.Forms.Form_Opcje.DGWX_RozmiaryPapierow.Item(3, n).Value = True Then
+            For n = 0 To My.Forms.Form_Opcje.DGWX_RozmiaryPapierow.RowCount - 1
+                If My.Forms.Form_Opcje.DGWX_RozmiaryPapierow.Item(0, n).Value.ToString = Paper And My.Forms.Form_Opcje.DGWX_RozmiaryPapierow.Item(1, n).Value = CInt(WidthP) And My.Forms.Form_Opcje.DGWX_RozmiaryPapierow.Item(2, n).Value = CInt(HeightP) And My.Forms.Form_Opcje.DGWX_RozmiaryPapierow.Item(3, n).Value = True Then
                     correct = True
-                    Ui.AppServices.Forms.Form_Glowna.CB_papier_I.SelectedItem = WidthP & StringTable.StringTable.LookupString(43408) & HeightP & StringTable.StringTable.LookupString(81314) & Paper
-                    Ui.AppServices.Forms.Form_Glowna.NUD_RPapieru_Szer_I.Value = WidthP
-                    Ui.AppServices.Forms.Form_Glowna.NUD_RPapieru_Wys_I.Value = HeightP
+                    My.Forms.Form_Glowna.CB_papier_I.SelectedItem = WidthP & StringTable.StringTable.LookupString(43408) & HeightP & StringTable.StringTable.LookupString(81314) & Paper
+                    My.Forms.Form_Glowna.NUD_RPapieru_Szer_I.Value = WidthP
+                    My.Forms.Form_Glowna.NUD_RPapieru_Wys_I.Value = HeightP
                     Exit For
                 Else
                     ' This is reset on every non-matching row, so only the row that triggers Exit
@@ -211,9 +211,9 @@ Partial Module SettingsExporter
         If correct = False Then Paper = My.Resources.ResourceStrings.txtTymczasowy
         If Paper = My.Resources.ResourceStrings.txtTymczasowy Then
 
-            Ui.AppServices.Forms.Form_Glowna.CB_papier_I.SelectedItem = Paper
-            Ui.AppServices.Forms.Form_Glowna.NUD_RPapieru_Szer_I.Value = WidthP
-            Ui.AppServices.Forms.Form_Glowna.NUD_RPapieru_Wys_I.Value = HeightP
+            My.Forms.Form_Glowna.CB_papier_I.SelectedItem = Paper
+            My.Forms.Form_Glowna.NUD_RPapieru_Szer_I.Value = WidthP
+            My.Forms.Form_Glowna.NUD_RPapieru_Wys_I.Value = HeightP
 
         End If
 
@@ -231,38 +231,38 @@ Partial Module SettingsExporter
         StrLapki = tmp(4)
         correct_Plate = False
         If StrNazwaPlyty = My.Resources.ResourceStrings.txtTymczasowy Then
-            Ui.AppServices.Forms.Form_Glowna.CB_plyty_I.SelectedItem = StrNazwaPlyty
-            Ui.AppServices.Forms.Form_Glowna.NUD_RPlyty_Szer_I.Value = StrPlytaSzerokosc
-            Ui.AppServices.Forms.Form_Glowna.NUD_RPlyty_Wys_I.Value = StrPlytaWysokosc
+            My.Forms.Form_Glowna.CB_plyty_I.SelectedItem = StrNazwaPlyty
+            My.Forms.Form_Glowna.NUD_RPlyty_Szer_I.Value = StrPlytaSzerokosc
+            My.Forms.Form_Glowna.NUD_RPlyty_Wys_I.Value = StrPlytaWysokosc
 
-            Ui.AppServices.Forms.Form_Glowna.NUD_MarginesDolny_I.Value = Decimal.Parse(StrMarginesDolny.Replace(StringTable.StringTable.LookupString(40490), StringTable.StringTable.LookupString(40496)),
+            My.Forms.Form_Glowna.NUD_MarginesDolny_I.Value = Decimal.Parse(StrMarginesDolny.Replace(StringTable.StringTable.LookupString(40490), StringTable.StringTable.LookupString(40496)),
          System.Globalization.CultureInfo.InvariantCulture)
 
-            Ui.AppServices.Forms.Form_Glowna.NUD_MarginesDolny_I.Value = Decimal.Parse(StrMarginesDolny.Replace(StringTable.StringTable.LookupString(40490), StringTable.StringTable.LookupString(40496)),
+            My.Forms.Form_Glowna.NUD_MarginesDolny_I.Value = Decimal.Parse(StrMarginesDolny.Replace(StringTable.StringTable.LookupString(40490), StringTable.StringTable.LookupString(40496)),
          System.Globalization.CultureInfo.InvariantCulture)
 
-            Ui.AppServices.Forms.Form_Glowna.NUD_Lapki_I.Value = Decimal.Parse(StrLapki.Replace(StringTable.StringTable.LookupString(40490), StringTable.StringTable.LookupString(40496)),
+            My.Forms.Form_Glowna.NUD_Lapki_I.Value = Decimal.Parse(StrLapki.Replace(StringTable.StringTable.LookupString(40490), StringTable.StringTable.LookupString(40496)),
          System.Globalization.CultureInfo.InvariantCulture)
             correct_Plate = True
 
 
         End If
         If StrNazwaPlyty <> My.Resources.ResourceStrings.txtTymczasowy Then
-            For n = 0 To Ui.AppServices.Forms.Form_Opcje.DGWX_RozmiaryPlyt.RowCount - 1
+            For n = 0 To My.Forms.Form_Opcje.DGWX_RozmiaryPlyt.RowCount - 1
                 ' Plate rows must also match the bottom margin and lapki in columns 3 and 4. These
                 ' are compared as normalised text, not as numbers, so the grid text must be
                 ' identical.
-                If Ui.AppServices.Forms.Form_Opcje.DGWX_RozmiaryPlyt.Item(0, n).Value.ToString = StrNazwaPlyty And Ui.AppServices.Forms.Form_Opcje.DGWX_RozmiaryPlyt.Item(1, n).Value = CInt(StrPlytaSzerokosc) And Ui.AppServices.Forms.Form_Opcje.DGWX_RozmiaryPlyt.Item(2, n).Value = CInt(StrPlytaWysokosc) And Ui.AppServices.Forms.Form_Opcje.DGWX_RozmiaryPlyt.Item(3, n).Value = StrMarginesDolny.Replace(StringTable.StringTable.LookupString(40490), StringTable.StringTable.LookupString(40496)) And Ui.AppServices.Forms.Form_Opcje.DGWX_RozmiaryPlyt.Item(4, n).Value = StrLapki.Replace(StringTable.StringTable.LookupString(40490), StringTable.StringTable.LookupString(40496)) Then
+                If My.Forms.Form_Opcje.DGWX_RozmiaryPlyt.Item(0, n).Value.ToString = StrNazwaPlyty And My.Forms.Form_Opcje.DGWX_RozmiaryPlyt.Item(1, n).Value = CInt(StrPlytaSzerokosc) And My.Forms.Form_Opcje.DGWX_RozmiaryPlyt.Item(2, n).Value = CInt(StrPlytaWysokosc) And My.Forms.Form_Opcje.DGWX_RozmiaryPlyt.Item(3, n).Value = StrMarginesDolny.Replace(StringTable.StringTable.LookupString(40490), StringTable.StringTable.LookupString(40496)) And My.Forms.Form_Opcje.DGWX_RozmiaryPlyt.Item(4, n).Value = StrLapki.Replace(StringTable.StringTable.LookupString(40490), StringTable.StringTable.LookupString(40496)) Then
                     correct_Plate = True
                     ' Width and height pass through CInt and back to text, so "0510" becomes "510"
                     ' in the item text.
-                    Ui.AppServices.Forms.Form_Glowna.CB_plyty_I.SelectedItem = CStr(CInt(StrPlytaSzerokosc)) & StringTable.StringTable.LookupString(43408) & CStr(CInt(StrPlytaWysokosc)) & StringTable.StringTable.LookupString(81314) & StrNazwaPlyty & StringTable.StringTable.LookupString(81314) & StrMarginesDolny.Replace(StringTable.StringTable.LookupString(40490), StringTable.StringTable.LookupString(40496)) & StringTable.StringTable.LookupString(81314) & StrLapki.Replace(StringTable.StringTable.LookupString(40490), StringTable.StringTable.LookupString(40496))
-                    Ui.AppServices.Forms.Form_Glowna.NUD_RPlyty_Szer_I.Value = StrPlytaSzerokosc
-                    Ui.AppServices.Forms.Form_Glowna.NUD_RPlyty_Wys_I.Value = StrPlytaWysokosc
+                    My.Forms.Form_Glowna.CB_plyty_I.SelectedItem = CStr(CInt(StrPlytaSzerokosc)) & StringTable.StringTable.LookupString(43408) & CStr(CInt(StrPlytaWysokosc)) & StringTable.StringTable.LookupString(81314) & StrNazwaPlyty & StringTable.StringTable.LookupString(81314) & StrMarginesDolny.Replace(StringTable.StringTable.LookupString(40490), StringTable.StringTable.LookupString(40496)) & StringTable.StringTable.LookupString(81314) & StrLapki.Replace(StringTable.StringTable.LookupString(40490), StringTable.StringTable.LookupString(40496))
+                    My.Forms.Form_Glowna.NUD_RPlyty_Szer_I.Value = StrPlytaSzerokosc
+                    My.Forms.Form_Glowna.NUD_RPlyty_Wys_I.Value = StrPlytaWysokosc
 
-                    Ui.AppServices.Forms.Form_Glowna.NUD_MarginesDolny_I.Value = Decimal.Parse(StrMarginesDolny.Replace(StringTable.StringTable.LookupString(40490), StringTable.StringTable.LookupString(40496)), System.Globalization.CultureInfo.InvariantCulture)
+                    My.Forms.Form_Glowna.NUD_MarginesDolny_I.Value = Decimal.Parse(StrMarginesDolny.Replace(StringTable.StringTable.LookupString(40490), StringTable.StringTable.LookupString(40496)), System.Globalization.CultureInfo.InvariantCulture)
 
-                    Ui.AppServices.Forms.Form_Glowna.NUD_Lapki_I.Value = Decimal.Parse(StrLapki.Replace(StringTable.StringTable.LookupString(40490), StringTable.StringTable.LookupString(40496)), System.Globalization.CultureInfo.InvariantCulture)
+                    My.Forms.Form_Glowna.NUD_Lapki_I.Value = Decimal.Parse(StrLapki.Replace(StringTable.StringTable.LookupString(40490), StringTable.StringTable.LookupString(40496)), System.Globalization.CultureInfo.InvariantCulture)
 
                     Exit For
                 Else
@@ -272,33 +272,33 @@ Partial Module SettingsExporter
         End If
         If correct_Plate = False Then StrNazwaPlyty = My.Resources.ResourceStrings.txtTymczasowy
         If StrNazwaPlyty = My.Resources.ResourceStrings.txtTymczasowy Then
-            Ui.AppServices.Forms.Form_Glowna.CB_plyty_I.SelectedItem = StrNazwaPlyty
-            Ui.AppServices.Forms.Form_Glowna.NUD_RPlyty_Szer_I.Value = StrPlytaSzerokosc
-            Ui.AppServices.Forms.Form_Glowna.NUD_RPlyty_Wys_I.Value = StrPlytaWysokosc
-            Ui.AppServices.Forms.Form_Glowna.NUD_MarginesDolny_I.Value = Decimal.Parse(StrMarginesDolny.Replace(StringTable.StringTable.LookupString(40490), StringTable.StringTable.LookupString(40496)), System.Globalization.CultureInfo.InvariantCulture)
+            My.Forms.Form_Glowna.CB_plyty_I.SelectedItem = StrNazwaPlyty
+            My.Forms.Form_Glowna.NUD_RPlyty_Szer_I.Value = StrPlytaSzerokosc
+            My.Forms.Form_Glowna.NUD_RPlyty_Wys_I.Value = StrPlytaWysokosc
+            My.Forms.Form_Glowna.NUD_MarginesDolny_I.Value = Decimal.Parse(StrMarginesDolny.Replace(StringTable.StringTable.LookupString(40490), StringTable.StringTable.LookupString(40496)), System.Globalization.CultureInfo.InvariantCulture)
 
-            Ui.AppServices.Forms.Form_Glowna.NUD_Lapki_I.Value = Decimal.Parse(StrLapki.Replace(StringTable.StringTable.LookupString(40490), StringTable.StringTable.LookupString(40496)), System.Globalization.CultureInfo.InvariantCulture)
+            My.Forms.Form_Glowna.NUD_Lapki_I.Value = Decimal.Parse(StrLapki.Replace(StringTable.StringTable.LookupString(40490), StringTable.StringTable.LookupString(40496)), System.Globalization.CultureInfo.InvariantCulture)
 
         End If
         tmp = lines(5).Split
-        Ui.AppServices.Forms.Form_Glowna.ChB_CentrujOsPozioma_I.Value = CBool(tmp(0))
-        Ui.AppServices.Forms.Form_Glowna.ChB_PasekKontrolnyPlyty_I.Value = CBool(tmp(1))
+        My.Forms.Form_Glowna.ChB_CentrujOsPozioma_I.Value = CBool(tmp(0))
+        My.Forms.Form_Glowna.ChB_PasekKontrolnyPlyty_I.Value = CBool(tmp(1))
         If ImpositionState.HasUnsavedChanges = False Then
-            Ui.AppServices.Forms.Form_Glowna.ChB_PasekKontrolnyPlyty_I.Text = My.Resources.ResourceStrings.txtDodaj_poziomy_pasek_kontrolny_brak
+            My.Forms.Form_Glowna.ChB_PasekKontrolnyPlyty_I.Text = My.Resources.ResourceStrings.txtDodaj_poziomy_pasek_kontrolny_brak
         Else
             ' Margins are scaled by ScaleFactor and rounded to one decimal, so 12.34 shows as
             ' 12.3.
-            Ui.AppServices.Forms.Form_Glowna.ChB_PasekKontrolnyPlyty_I.Text = My.Resources.ResourceStrings.txtDodaj_poziomy_pasek_kontrolny & StringTable.StringTable.LookupString(41552) & Math.Round(ImpositionState.TopOuterMargin * ScaleFactor, 1) & StringTable.StringTable.LookupString(43408) & Math.Round(ImpositionState.BottomOuterMargin * ScaleFactor, 1) & StringTable.StringTable.LookupString(43414)
+            My.Forms.Form_Glowna.ChB_PasekKontrolnyPlyty_I.Text = My.Resources.ResourceStrings.txtDodaj_poziomy_pasek_kontrolny & StringTable.StringTable.LookupString(41552) & Math.Round(ImpositionState.TopOuterMargin * ScaleFactor, 1) & StringTable.StringTable.LookupString(43408) & Math.Round(ImpositionState.BottomOuterMargin * ScaleFactor, 1) & StringTable.StringTable.LookupString(43414)
         End If
         tmp = lines(6).Split
-        Ui.AppServices.Forms.Form_Glowna.SB_PZ_CyfraPapier.Value = CBool(tmp(0))
-        Ui.AppServices.Forms.Form_Glowna.ChB_Cyfra_DodajParzysta.Value = CBool(tmp(1))
+        My.Forms.Form_Glowna.SB_PZ_CyfraPapier.Value = CBool(tmp(0))
+        My.Forms.Form_Glowna.ChB_Cyfra_DodajParzysta.Value = CBool(tmp(1))
         Try
             ' The third field was added later. Lines without it load the summary option as False.
-            Ui.AppServices.Forms.Form_Glowna.sb_DodajSummary.Value = CBool(tmp(2))
+            My.Forms.Form_Glowna.sb_DodajSummary.Value = CBool(tmp(2))
 
         Catch ex As Exception
-            Ui.AppServices.Forms.Form_Glowna.sb_DodajSummary.Value = False
+            My.Forms.Form_Glowna.sb_DodajSummary.Value = False
 
         End Try
         Dim NazwaPlytyC As String
@@ -312,32 +312,32 @@ Partial Module SettingsExporter
         Dim correct_CP As Boolean = False
 
         If NazwaPlytyC = My.Resources.ResourceStrings.txtTymczasowy Then
-            Ui.AppServices.Forms.Form_Glowna.CB_papier_cyfra.SelectedItem = NazwaPlytyC
-            Ui.AppServices.Forms.Form_Glowna.NUD_RPapieru_Szer_Cyfra.Value = PapierSzerokoscC
-            Ui.AppServices.Forms.Form_Glowna.NUD_RPapieru_Wys_Cyfra.Value = PapierWysokoscC
+            My.Forms.Form_Glowna.CB_papier_cyfra.SelectedItem = NazwaPlytyC
+            My.Forms.Form_Glowna.NUD_RPapieru_Szer_Cyfra.Value = PapierSzerokoscC
+            My.Forms.Form_Glowna.NUD_RPapieru_Wys_Cyfra.Value = PapierWysokoscC
             correct_CP = True
         End If
         If NazwaPlytyC <> My.Resources.ResourceStrings.txtTymczasowy Then
-            For n = 0 To Ui.AppServices.Forms.Form_Opcje.DGWX_RozmiaryPapierow.RowCount - 1
+            For n = 0 To My.Forms.Form_Opcje.DGWX_RozmiaryPapierow.RowCount - 1
                 ' Digital paper requires a True column 4, where offset paper requires column 3.
                 ' The size is accepted in either orientation. Val yields 0 for non-numeric text
                 ' instead of throwing.
-                If Ui.AppServices.Forms.Form_Opcje.DGWX_RozmiaryPapierow.Item(0, n).Value.ToString = NazwaPlytyC And Ui.AppServices.Forms.Form_Opcje.DGWX_RozmiaryPapierow.Item(4, n).Value = True Then
-                    If Ui.AppServices.Forms.Form_Opcje.DGWX_RozmiaryPapierow.Item(1, n).Value = Val(PapierSzerokoscC) And
-              Ui.AppServices.Forms.Form_Opcje.DGWX_RozmiaryPapierow.Item(2, n).Value = Val(PapierWysokoscC) Then
-                        Ui.AppServices.Forms.Form_Glowna.CB_papier_cyfra.SelectedItem = PapierSzerokoscC & StringTable.StringTable.LookupString(43408) & PapierWysokoscC & StringTable.StringTable.LookupString(81314) & NazwaPlytyC
-                        Ui.AppServices.Forms.Form_Glowna.NUD_RPapieru_Szer_Cyfra.Value = PapierSzerokoscC
-                        Ui.AppServices.Forms.Form_Glowna.NUD_RPapieru_Wys_Cyfra.Value = PapierWysokoscC
+                If My.Forms.Form_Opcje.DGWX_RozmiaryPapierow.Item(0, n).Value.ToString = NazwaPlytyC And My.Forms.Form_Opcje.DGWX_RozmiaryPapierow.Item(4, n).Value = True Then
+                    If My.Forms.Form_Opcje.DGWX_RozmiaryPapierow.Item(1, n).Value = Val(PapierSzerokoscC) And
+              My.Forms.Form_Opcje.DGWX_RozmiaryPapierow.Item(2, n).Value = Val(PapierWysokoscC) Then
+                        My.Forms.Form_Glowna.CB_papier_cyfra.SelectedItem = PapierSzerokoscC & StringTable.StringTable.LookupString(43408) & PapierWysokoscC & StringTable.StringTable.LookupString(81314) & NazwaPlytyC
+                        My.Forms.Form_Glowna.NUD_RPapieru_Szer_Cyfra.Value = PapierSzerokoscC
+                        My.Forms.Form_Glowna.NUD_RPapieru_Wys_Cyfra.Value = PapierWysokoscC
                         correct_CP = True
                         Exit For
                     End If
-                    If Ui.AppServices.Forms.Form_Opcje.DGWX_RozmiaryPapierow.Item(1, n).Value = Val(PapierWysokoscC) And
-             Ui.AppServices.Forms.Form_Opcje.DGWX_RozmiaryPapierow.Item(2, n).Value = Val(PapierSzerokoscC) Then
+                    If My.Forms.Form_Opcje.DGWX_RozmiaryPapierow.Item(1, n).Value = Val(PapierWysokoscC) And
+             My.Forms.Form_Opcje.DGWX_RozmiaryPapierow.Item(2, n).Value = Val(PapierSzerokoscC) Then
                         ' For a rotated match, the item text uses the grid's order (height first).
                         ' The numeric boxes still keep the saved width and height.
-                        Ui.AppServices.Forms.Form_Glowna.CB_papier_cyfra.SelectedItem = PapierWysokoscC & StringTable.StringTable.LookupString(43408) & PapierSzerokoscC & StringTable.StringTable.LookupString(81314) & NazwaPlytyC
-                        Ui.AppServices.Forms.Form_Glowna.NUD_RPapieru_Szer_Cyfra.Value = PapierSzerokoscC
-                        Ui.AppServices.Forms.Form_Glowna.NUD_RPapieru_Wys_Cyfra.Value = PapierWysokoscC
+                        My.Forms.Form_Glowna.CB_papier_cyfra.SelectedItem = PapierWysokoscC & StringTable.StringTable.LookupString(43408) & PapierSzerokoscC & StringTable.StringTable.LookupString(81314) & NazwaPlytyC
+                        My.Forms.Form_Glowna.NUD_RPapieru_Szer_Cyfra.Value = PapierSzerokoscC
+                        My.Forms.Form_Glowna.NUD_RPapieru_Wys_Cyfra.Value = PapierWysokoscC
                         correct_CP = True
                         Exit For
                     End If
@@ -352,49 +352,49 @@ Partial Module SettingsExporter
             Try
                 ' If selecting the temporary entry throws, the first item is used instead, and the
                 ' saved dimensions are still restored.
-                Ui.AppServices.Forms.Form_Glowna.CB_papier_cyfra.SelectedItem = NazwaPlytyC
+                My.Forms.Form_Glowna.CB_papier_cyfra.SelectedItem = NazwaPlytyC
 
             Catch ex As Exception
-                Ui.AppServices.Forms.Form_Glowna.CB_papier_cyfra.SelectedIndex = 0
+                My.Forms.Form_Glowna.CB_papier_cyfra.SelectedIndex = 0
 
             End Try
-            Ui.AppServices.Forms.Form_Glowna.NUD_RPapieru_Szer_Cyfra.Value = PapierSzerokoscC
-            Ui.AppServices.Forms.Form_Glowna.NUD_RPapieru_Wys_Cyfra.Value = PapierWysokoscC
+            My.Forms.Form_Glowna.NUD_RPapieru_Szer_Cyfra.Value = PapierSzerokoscC
+            My.Forms.Form_Glowna.NUD_RPapieru_Wys_Cyfra.Value = PapierWysokoscC
 
         End If
 
         tmp = lines(8).Split
         If version < 35 Then
-            Ui.AppServices.Forms.Form_Glowna.DI_X_Nieparzysta.Value = Decimal.Parse(tmp(1).Replace(StringTable.StringTable.LookupString(40490), StringTable.StringTable.LookupString(40496)), System.Globalization.CultureInfo.InvariantCulture)
-            Ui.AppServices.Forms.Form_Glowna.DI_Y_Nieparzysta.Value = Decimal.Parse(tmp(2).Replace(StringTable.StringTable.LookupString(40490), StringTable.StringTable.LookupString(40496)), System.Globalization.CultureInfo.InvariantCulture)
+            My.Forms.Form_Glowna.DI_X_Nieparzysta.Value = Decimal.Parse(tmp(1).Replace(StringTable.StringTable.LookupString(40490), StringTable.StringTable.LookupString(40496)), System.Globalization.CultureInfo.InvariantCulture)
+            My.Forms.Form_Glowna.DI_Y_Nieparzysta.Value = Decimal.Parse(tmp(2).Replace(StringTable.StringTable.LookupString(40490), StringTable.StringTable.LookupString(40496)), System.Globalization.CultureInfo.InvariantCulture)
 
         End If
         If version >= 35 Then
-            Ui.AppServices.Forms.Form_Glowna.sb_OstatniaScinka.Value = CBool(tmp(0))
-            Ui.AppServices.Forms.Form_Glowna.DI_X_Nieparzysta.Value = Decimal.Parse(tmp(1).Replace(StringTable.StringTable.LookupString(40490), StringTable.StringTable.LookupString(40496)), System.Globalization.CultureInfo.InvariantCulture)
-            Ui.AppServices.Forms.Form_Glowna.DI_Y_Nieparzysta.Value = Decimal.Parse(tmp(2).Replace(StringTable.StringTable.LookupString(40490), StringTable.StringTable.LookupString(40496)), System.Globalization.CultureInfo.InvariantCulture)
+            My.Forms.Form_Glowna.sb_OstatniaScinka.Value = CBool(tmp(0))
+            My.Forms.Form_Glowna.DI_X_Nieparzysta.Value = Decimal.Parse(tmp(1).Replace(StringTable.StringTable.LookupString(40490), StringTable.StringTable.LookupString(40496)), System.Globalization.CultureInfo.InvariantCulture)
+            My.Forms.Form_Glowna.DI_Y_Nieparzysta.Value = Decimal.Parse(tmp(2).Replace(StringTable.StringTable.LookupString(40490), StringTable.StringTable.LookupString(40496)), System.Globalization.CultureInfo.InvariantCulture)
         End If
         tmp = lines(9).Split
         ' The older line-9 layout keeps its values in fields 2 to 4. The paper-axes switch is
         ' forced off and the left side is selected. Any non-zero even-page offset triggers a
         ' warning.
         If version < 35 Then
-            Ui.AppServices.Forms.Form_Glowna.sb_ParzystaNiezaleznie.Value = CBool(tmp(2))
-            Ui.AppServices.Forms.Form_Glowna.DI_X_Parzysta.Value = Decimal.Parse(tmp(3).Replace(StringTable.StringTable.LookupString(40490), StringTable.StringTable.LookupString(40496)), System.Globalization.CultureInfo.InvariantCulture)
-            Ui.AppServices.Forms.Form_Glowna.DI_Y_Parzysta.Value = Decimal.Parse(tmp(4).Replace(StringTable.StringTable.LookupString(40490), StringTable.StringTable.LookupString(40496)), System.Globalization.CultureInfo.InvariantCulture)
-            Ui.AppServices.Forms.Form_Glowna.sb_OsiePapieru.Value = False
-            Ui.AppServices.Forms.Form_Glowna.itemLeft.RaiseClick()
+            My.Forms.Form_Glowna.sb_ParzystaNiezaleznie.Value = CBool(tmp(2))
+            My.Forms.Form_Glowna.DI_X_Parzysta.Value = Decimal.Parse(tmp(3).Replace(StringTable.StringTable.LookupString(40490), StringTable.StringTable.LookupString(40496)), System.Globalization.CultureInfo.InvariantCulture)
+            My.Forms.Form_Glowna.DI_Y_Parzysta.Value = Decimal.Parse(tmp(4).Replace(StringTable.StringTable.LookupString(40490), StringTable.StringTable.LookupString(40496)), System.Globalization.CultureInfo.InvariantCulture)
+            My.Forms.Form_Glowna.sb_OsiePapieru.Value = False
+            My.Forms.Form_Glowna.itemLeft.RaiseClick()
 
-            If Ui.AppServices.Forms.Form_Glowna.DI_X_Parzysta.Value <> 0 Or Ui.AppServices.Forms.Form_Glowna.DI_Y_Parzysta.Value <> 0 Then
+            If My.Forms.Form_Glowna.DI_X_Parzysta.Value <> 0 Or My.Forms.Form_Glowna.DI_Y_Parzysta.Value <> 0 Then
                 ShowMessageDialog(My.Resources.ResourceStrings.txtKomunikatParzysta, My.Resources.ResourceStrings.txtOstrzezenie, StringTable.StringTable.LookupString(40466), "", "", "!"c, False)
             End If
 
         Else
 
-            Ui.AppServices.Forms.Form_Glowna.sb_ParzystaNiezaleznie.Value = CBool(tmp(0))
-            Ui.AppServices.Forms.Form_Glowna.sb_OsiePapieru.Value = CBool(tmp(1))
-            Ui.AppServices.Forms.Form_Glowna.DI_X_Parzysta.Value = Decimal.Parse(tmp(2).Replace(StringTable.StringTable.LookupString(40490), StringTable.StringTable.LookupString(40496)), System.Globalization.CultureInfo.InvariantCulture)
-            Ui.AppServices.Forms.Form_Glowna.DI_Y_Parzysta.Value = Decimal.Parse(tmp(3).Replace(StringTable.StringTable.LookupString(40490), StringTable.StringTable.LookupString(40496)), System.Globalization.CultureInfo.InvariantCulture)
+            My.Forms.Form_Glowna.sb_ParzystaNiezaleznie.Value = CBool(tmp(0))
+            My.Forms.Form_Glowna.sb_OsiePapieru.Value = CBool(tmp(1))
+            My.Forms.Form_Glowna.DI_X_Parzysta.Value = Decimal.Parse(tmp(2).Replace(StringTable.StringTable.LookupString(40490), StringTable.StringTable.LookupString(40496)), System.Globalization.CultureInfo.InvariantCulture)
+            My.Forms.Form_Glowna.DI_Y_Parzysta.Value = Decimal.Parse(tmp(3).Replace(StringTable.StringTable.LookupString(40490), StringTable.StringTable.LookupString(40496)), System.Globalization.CultureInfo.InvariantCulture)
 
 
             ' Field 4 is both stored in PrinterName and compared against four side values. A
@@ -403,15 +403,15 @@ Partial Module SettingsExporter
             Try
                 PrinterName = tmp(4)
 
-                If tmp(4) = StringTable.StringTable.LookupString(124170) Then Ui.AppServices.Forms.Form_Glowna.itemLeft.RaiseClick()
-                If tmp(4) = StringTable.StringTable.LookupString(124124) Then Ui.AppServices.Forms.Form_Glowna.itemRight.RaiseClick()
-                If tmp(4) = StringTable.StringTable.LookupString(124106) Then Ui.AppServices.Forms.Form_Glowna.itemTop.RaiseClick()
-                If tmp(4) = StringTable.StringTable.LookupString(124146) Then Ui.AppServices.Forms.Form_Glowna.itemBottom.RaiseClick()
+                If tmp(4) = StringTable.StringTable.LookupString(124170) Then My.Forms.Form_Glowna.itemLeft.RaiseClick()
+                If tmp(4) = StringTable.StringTable.LookupString(124124) Then My.Forms.Form_Glowna.itemRight.RaiseClick()
+                If tmp(4) = StringTable.StringTable.LookupString(124106) Then My.Forms.Form_Glowna.itemTop.RaiseClick()
+                If tmp(4) = StringTable.StringTable.LookupString(124146) Then My.Forms.Form_Glowna.itemBottom.RaiseClick()
 
 
             Catch ex As Exception
 
-                Ui.AppServices.Forms.Form_Glowna.itemLeft.RaiseClick()
+                My.Forms.Form_Glowna.itemLeft.RaiseClick()
             End Try
 
 
@@ -419,68 +419,68 @@ Partial Module SettingsExporter
         tmp = lines(10).Split
 
         tmp = lines(11).Split
-        Ui.AppServices.Forms.Form_Glowna.SB_Perfector.Value = CBool(tmp(0))
-        Ui.AppServices.Forms.Form_LaczeniePlikow.ChB_1.Checked = CBool(tmp(1))
+        My.Forms.Form_Glowna.SB_Perfector.Value = CBool(tmp(0))
+        My.Forms.Form_LaczeniePlikow.ChB_1.Checked = CBool(tmp(1))
         ' Field 2 of this line is not read, and the optimisation option always loads as off.
-        Ui.AppServices.Forms.Form_Glowna.ChB_Optymalizacja.Value = False
-        Ui.AppServices.Forms.Form_Glowna.ChB_OtworzOstatniPlik.Value = CBool(tmp(3))
+        My.Forms.Form_Glowna.ChB_Optymalizacja.Value = False
+        My.Forms.Form_Glowna.ChB_OtworzOstatniPlik.Value = CBool(tmp(3))
         Try
-            Ui.AppServices.Forms.Form_Glowna.ChB_OtworzOstatniFolder.Value = CBool(tmp(4))
+            My.Forms.Form_Glowna.ChB_OtworzOstatniFolder.Value = CBool(tmp(4))
 
         Catch ex As Exception
             ' A line without field 4 copies the open-last-file choice into the open-last-folder
             ' option.
-            Ui.AppServices.Forms.Form_Glowna.ChB_OtworzOstatniFolder.Value = Ui.AppServices.Forms.Form_Glowna.ChB_OtworzOstatniPlik.Value
+            My.Forms.Form_Glowna.ChB_OtworzOstatniFolder.Value = My.Forms.Form_Glowna.ChB_OtworzOstatniPlik.Value
 
         End Try
 
         tmp = lines(12).Split
-        Ui.AppServices.Forms.Form_Glowna.sb_RozmiarPlyty_ZMB.Value = CBool(tmp(0))
+        My.Forms.Form_Glowna.sb_RozmiarPlyty_ZMB.Value = CBool(tmp(0))
 
         tmp = lines(13).Split
-        Ui.AppServices.Forms.Form_Glowna.RB_MakietaNajwyzej.Value = CBool(tmp(0))
-        Ui.AppServices.Forms.Form_Glowna.RB_MakietaCyfraNajwyzej.Value = CBool(tmp(1))
+        My.Forms.Form_Glowna.RB_MakietaNajwyzej.Value = CBool(tmp(0))
+        My.Forms.Form_Glowna.RB_MakietaCyfraNajwyzej.Value = CBool(tmp(1))
 
         tmp = lines(14).Split
-        Ui.AppServices.Forms.Form_Glowna.SB_DodajMakieteCyfra.Value = CBool(tmp(0))
-        If Ui.AppServices.Forms.Form_Glowna.CB_template_cyfra.Items.Count < CInt(tmp(1)) + 1 Then
-            Ui.AppServices.Forms.Form_Glowna.CB_template_cyfra.SelectedIndex = 0
+        My.Forms.Form_Glowna.SB_DodajMakieteCyfra.Value = CBool(tmp(0))
+        If My.Forms.Form_Glowna.CB_template_cyfra.Items.Count < CInt(tmp(1)) + 1 Then
+            My.Forms.Form_Glowna.CB_template_cyfra.SelectedIndex = 0
 
         Else
-            Ui.AppServices.Forms.Form_Glowna.CB_template_cyfra.SelectedIndex = CInt(tmp(1))
+            My.Forms.Form_Glowna.CB_template_cyfra.SelectedIndex = CInt(tmp(1))
 
         End If
         '===========================================
         Try
-            Ui.AppServices.Forms.Form_Glowna.ChB_GenerujPrevJpg.Value = CBool(tmp(2))
+            My.Forms.Form_Glowna.ChB_GenerujPrevJpg.Value = CBool(tmp(2))
 
         Catch ex As Exception
-            Ui.AppServices.Forms.Form_Glowna.ChB_GenerujPrevJpg.Value = False
+            My.Forms.Form_Glowna.ChB_GenerujPrevJpg.Value = False
 
         End Try
         '===========================================
         If version >= 35 Then
             Dim tmp13 As String
             tmp13 = lines(15)
-            Ui.AppServices.Forms.Form_Glowna.SB_DodajTrimBox.Value = CBool(tmp13)
+            My.Forms.Form_Glowna.SB_DodajTrimBox.Value = CBool(tmp13)
 
             Dim tmp14 As String
             tmp14 = lines(16)
-            Ui.AppServices.Forms.Form_Glowna.sb_PokazujArkusz.Value = CBool(tmp14)
+            My.Forms.Form_Glowna.sb_PokazujArkusz.Value = CBool(tmp14)
         End If
 
         If version > 33 And version < 35 Then
             Try
                 Dim tmp15 As String
                 tmp15 = lines(18)
-                Ui.AppServices.Forms.Form_Glowna.SB_DodajTrimBox.Value = CBool(tmp15)
+                My.Forms.Form_Glowna.SB_DodajTrimBox.Value = CBool(tmp15)
 
             Catch ex As Exception
-                Ui.AppServices.Forms.Form_Glowna.SB_DodajTrimBox.Value = False
+                My.Forms.Form_Glowna.SB_DodajTrimBox.Value = False
 
             End Try
 
-            Ui.AppServices.Forms.Form_Glowna.sb_PokazujArkusz.Value = False
+            My.Forms.Form_Glowna.sb_PokazujArkusz.Value = False
         End If
 
 
@@ -488,9 +488,9 @@ Partial Module SettingsExporter
             Try
                 Dim tmp19 As String
                 tmp19 = lines(19)
-                Ui.AppServices.Forms.Form_Glowna.sb_PrzetworzPloterownica.Value = CBool(tmp19)
+                My.Forms.Form_Glowna.sb_PrzetworzPloterownica.Value = CBool(tmp19)
             Catch ex As Exception
-                Ui.AppServices.Forms.Form_Glowna.sb_PrzetworzPloterownica.Value = False
+                My.Forms.Form_Glowna.sb_PrzetworzPloterownica.Value = False
             End Try
 
         End If
@@ -505,55 +505,55 @@ Partial Module SettingsExporter
 
         ' The three combo texts are captured only after all sizes are restored. Each combo must
         ' have a selected item at this point, or ToString fails.
-        Ui.AppServices.Forms.Form_Glowna.CB_papier_cyfra_text = Ui.AppServices.Forms.Form_Glowna.CB_papier_cyfra.SelectedItem.ToString
-        Ui.AppServices.Forms.Form_Glowna.CB_papier_offset_text = Ui.AppServices.Forms.Form_Glowna.CB_papier_I.SelectedItem.ToString
-        Ui.AppServices.Forms.Form_Glowna.CB_plates_text = Ui.AppServices.Forms.Form_Glowna.CB_plyty_I.SelectedItem.ToString
+        My.Forms.Form_Glowna.CB_papier_cyfra_text = My.Forms.Form_Glowna.CB_papier_cyfra.SelectedItem.ToString
+        My.Forms.Form_Glowna.CB_papier_offset_text = My.Forms.Form_Glowna.CB_papier_I.SelectedItem.ToString
+        My.Forms.Form_Glowna.CB_plates_text = My.Forms.Form_Glowna.CB_plyty_I.SelectedItem.ToString
 
         If version >= 35 Then
             Try
                 Dim tmp16 As String
                 tmp16 = lines(16)
-                Ui.AppServices.Forms.Form_Glowna.sb_PokazujArkusz.Value = CBool(tmp16)
+                My.Forms.Form_Glowna.sb_PokazujArkusz.Value = CBool(tmp16)
 
             Catch ex As Exception
-                Ui.AppServices.Forms.Form_Glowna.sb_PokazujArkusz.Value = False
+                My.Forms.Form_Glowna.sb_PokazujArkusz.Value = False
 
             End Try
 
             Try
                 tmp = lines(17).Split
 
-                Ui.AppServices.Forms.Form_Glowna.ChB_SpadyRowne_i.Checked = CBool(tmp(0))
-                Ui.AppServices.Forms.Form_Glowna.NUD_Sl_i.Value = Decimal.Parse(tmp(1).Replace(StringTable.StringTable.LookupString(40490), StringTable.StringTable.LookupString(40496)), System.Globalization.CultureInfo.InvariantCulture)
-                Ui.AppServices.Forms.Form_Glowna.NUD_Sp_i.Value = Decimal.Parse(tmp(2).Replace(StringTable.StringTable.LookupString(40490), StringTable.StringTable.LookupString(40496)), System.Globalization.CultureInfo.InvariantCulture)
-                Ui.AppServices.Forms.Form_Glowna.NUD_Sg_i.Value = Decimal.Parse(tmp(3).Replace(StringTable.StringTable.LookupString(40490), StringTable.StringTable.LookupString(40496)), System.Globalization.CultureInfo.InvariantCulture)
-                Ui.AppServices.Forms.Form_Glowna.NUD_Sd_i.Value = Decimal.Parse(tmp(4).Replace(StringTable.StringTable.LookupString(40490), StringTable.StringTable.LookupString(40496)), System.Globalization.CultureInfo.InvariantCulture)
+                My.Forms.Form_Glowna.ChB_SpadyRowne_i.Checked = CBool(tmp(0))
+                My.Forms.Form_Glowna.NUD_Sl_i.Value = Decimal.Parse(tmp(1).Replace(StringTable.StringTable.LookupString(40490), StringTable.StringTable.LookupString(40496)), System.Globalization.CultureInfo.InvariantCulture)
+                My.Forms.Form_Glowna.NUD_Sp_i.Value = Decimal.Parse(tmp(2).Replace(StringTable.StringTable.LookupString(40490), StringTable.StringTable.LookupString(40496)), System.Globalization.CultureInfo.InvariantCulture)
+                My.Forms.Form_Glowna.NUD_Sg_i.Value = Decimal.Parse(tmp(3).Replace(StringTable.StringTable.LookupString(40490), StringTable.StringTable.LookupString(40496)), System.Globalization.CultureInfo.InvariantCulture)
+                My.Forms.Form_Glowna.NUD_Sd_i.Value = Decimal.Parse(tmp(4).Replace(StringTable.StringTable.LookupString(40490), StringTable.StringTable.LookupString(40496)), System.Globalization.CultureInfo.InvariantCulture)
 
             Catch ex As Exception
                 ' If the line is missing or unreadable, all four bleeds default to 2 and the
                 ' equal-bleeds box is checked.
-                Ui.AppServices.Forms.Form_Glowna.ChB_SpadyRowne_i.Checked = True
-                Ui.AppServices.Forms.Form_Glowna.NUD_Sl_i.Value = 2
-                Ui.AppServices.Forms.Form_Glowna.NUD_Sp_i.Value = 2
-                Ui.AppServices.Forms.Form_Glowna.NUD_Sg_i.Value = 2
-                Ui.AppServices.Forms.Form_Glowna.NUD_Sd_i.Value = 2
+                My.Forms.Form_Glowna.ChB_SpadyRowne_i.Checked = True
+                My.Forms.Form_Glowna.NUD_Sl_i.Value = 2
+                My.Forms.Form_Glowna.NUD_Sp_i.Value = 2
+                My.Forms.Form_Glowna.NUD_Sg_i.Value = 2
+                My.Forms.Form_Glowna.NUD_Sd_i.Value = 2
 
             End Try
 
             Try
                 tmp = lines(18).Split
-                Ui.AppServices.Forms.Form_Glowna.ChB_SpadyRowne_m.Checked = CBool(tmp(0))
-                Ui.AppServices.Forms.Form_Glowna.NUD_Sz_m.Value = Decimal.Parse(tmp(1).Replace(StringTable.StringTable.LookupString(40490), StringTable.StringTable.LookupString(40496)), System.Globalization.CultureInfo.InvariantCulture)
-                Ui.AppServices.Forms.Form_Glowna.NUD_Sw_m.Value = Decimal.Parse(tmp(2).Replace(StringTable.StringTable.LookupString(40490), StringTable.StringTable.LookupString(40496)), System.Globalization.CultureInfo.InvariantCulture)
-                Ui.AppServices.Forms.Form_Glowna.NUD_Sg_m.Value = Decimal.Parse(tmp(3).Replace(StringTable.StringTable.LookupString(40490), StringTable.StringTable.LookupString(40496)), System.Globalization.CultureInfo.InvariantCulture)
-                Ui.AppServices.Forms.Form_Glowna.NUD_Sd_m.Value = Decimal.Parse(tmp(4).Replace(StringTable.StringTable.LookupString(40490), StringTable.StringTable.LookupString(40496)), System.Globalization.CultureInfo.InvariantCulture)
+                My.Forms.Form_Glowna.ChB_SpadyRowne_m.Checked = CBool(tmp(0))
+                My.Forms.Form_Glowna.NUD_Sz_m.Value = Decimal.Parse(tmp(1).Replace(StringTable.StringTable.LookupString(40490), StringTable.StringTable.LookupString(40496)), System.Globalization.CultureInfo.InvariantCulture)
+                My.Forms.Form_Glowna.NUD_Sw_m.Value = Decimal.Parse(tmp(2).Replace(StringTable.StringTable.LookupString(40490), StringTable.StringTable.LookupString(40496)), System.Globalization.CultureInfo.InvariantCulture)
+                My.Forms.Form_Glowna.NUD_Sg_m.Value = Decimal.Parse(tmp(3).Replace(StringTable.StringTable.LookupString(40490), StringTable.StringTable.LookupString(40496)), System.Globalization.CultureInfo.InvariantCulture)
+                My.Forms.Form_Glowna.NUD_Sd_m.Value = Decimal.Parse(tmp(4).Replace(StringTable.StringTable.LookupString(40490), StringTable.StringTable.LookupString(40496)), System.Globalization.CultureInfo.InvariantCulture)
             Catch ex As Exception
                 ' The fallback for the _m group is the same except that NUD_Sw_m defaults to 0.
-                Ui.AppServices.Forms.Form_Glowna.ChB_SpadyRowne_m.Checked = True
-                Ui.AppServices.Forms.Form_Glowna.NUD_Sz_m.Value = 2
-                Ui.AppServices.Forms.Form_Glowna.NUD_Sw_m.Value = 0
-                Ui.AppServices.Forms.Form_Glowna.NUD_Sg_m.Value = 2
-                Ui.AppServices.Forms.Form_Glowna.NUD_Sd_m.Value = 2
+                My.Forms.Form_Glowna.ChB_SpadyRowne_m.Checked = True
+                My.Forms.Form_Glowna.NUD_Sz_m.Value = 2
+                My.Forms.Form_Glowna.NUD_Sw_m.Value = 0
+                My.Forms.Form_Glowna.NUD_Sg_m.Value = 2
+                My.Forms.Form_Glowna.NUD_Sd_m.Value = 2
 
             End Try
         End If
@@ -561,25 +561,25 @@ Partial Module SettingsExporter
         If version >= 37 Then
             Try
                 tmp = lines(20).Split
-                Ui.AppServices.Forms.Form_Glowna.PageWidthNumeric.Value = CDec(Decimal.Parse(tmp(0).Replace(StringTable.StringTable.LookupString(40490), StringTable.StringTable.LookupString(40496)), System.Globalization.CultureInfo.InvariantCulture))
-                Ui.AppServices.Forms.Form_Glowna.PageHeightNumeric.Value = CDec(Decimal.Parse(tmp(1).Replace(StringTable.StringTable.LookupString(40490), StringTable.StringTable.LookupString(40496)), System.Globalization.CultureInfo.InvariantCulture))
-                Ui.AppServices.Forms.Form_Glowna.sb_PrzesuniecieWierszy.Value = CBool(tmp(2))
-                Ui.AppServices.Forms.Form_Glowna.sb_PrzesuniecieOnOff.Value = CBool(tmp(3))
-                Ui.AppServices.Forms.Form_Glowna.sb_PominKrancowe.Value = CBool(tmp(4))
+                My.Forms.Form_Glowna.PageWidthNumeric.Value = CDec(Decimal.Parse(tmp(0).Replace(StringTable.StringTable.LookupString(40490), StringTable.StringTable.LookupString(40496)), System.Globalization.CultureInfo.InvariantCulture))
+                My.Forms.Form_Glowna.PageHeightNumeric.Value = CDec(Decimal.Parse(tmp(1).Replace(StringTable.StringTable.LookupString(40490), StringTable.StringTable.LookupString(40496)), System.Globalization.CultureInfo.InvariantCulture))
+                My.Forms.Form_Glowna.sb_PrzesuniecieWierszy.Value = CBool(tmp(2))
+                My.Forms.Form_Glowna.sb_PrzesuniecieOnOff.Value = CBool(tmp(3))
+                My.Forms.Form_Glowna.sb_PominKrancowe.Value = CBool(tmp(4))
                 Dim tmp20 As String
                 tmp20 = lines(21)
                 If IO.File.Exists(tmp20) Then
-                    Ui.AppServices.Forms.Form_Glowna.DieCutText.Text = tmp20
+                    My.Forms.Form_Glowna.DieCutText.Text = tmp20
                 Else
-                    Ui.AppServices.Forms.Form_Glowna.DieCutText.Text = ""
+                    My.Forms.Form_Glowna.DieCutText.Text = ""
                 End If
             Catch ex As Exception
-                Ui.AppServices.Forms.Form_Glowna.PageWidthNumeric.Value = 0
-                Ui.AppServices.Forms.Form_Glowna.PageHeightNumeric.Value = 0
-                Ui.AppServices.Forms.Form_Glowna.sb_PrzesuniecieWierszy.Value = False
-                Ui.AppServices.Forms.Form_Glowna.sb_PrzesuniecieOnOff.Value = False
-                Ui.AppServices.Forms.Form_Glowna.sb_PominKrancowe.Value = False
-                Ui.AppServices.Forms.Form_Glowna.DieCutText.Text = ""
+                My.Forms.Form_Glowna.PageWidthNumeric.Value = 0
+                My.Forms.Form_Glowna.PageHeightNumeric.Value = 0
+                My.Forms.Form_Glowna.sb_PrzesuniecieWierszy.Value = False
+                My.Forms.Form_Glowna.sb_PrzesuniecieOnOff.Value = False
+                My.Forms.Form_Glowna.sb_PominKrancowe.Value = False
+                My.Forms.Form_Glowna.DieCutText.Text = ""
 
             End Try
 
@@ -588,74 +588,74 @@ Partial Module SettingsExporter
         Try
             Dim tmp22 As String
             tmp22 = lines(22)
-            Ui.AppServices.Forms.Form_Glowna.cb_GenerujPrevPpi.Text = tmp22
+            My.Forms.Form_Glowna.cb_GenerujPrevPpi.Text = tmp22
 
         Catch ex As Exception
-            Ui.AppServices.Forms.Form_Glowna.cb_GenerujPrevPpi.Text = StringTable.StringTable.LookupString(157722)
+            My.Forms.Form_Glowna.cb_GenerujPrevPpi.Text = StringTable.StringTable.LookupString(157722)
 
         End Try
 
         Try
             tmp = lines(23).Split
 
-            Ui.AppServices.Forms.Form_Glowna.rb_Centruj.Checked = CBool(tmp(0))
-            Ui.AppServices.Forms.Form_Glowna.rb_Przesun.Checked = CBool(tmp(1))
-            Ui.AppServices.Forms.Form_Glowna.nud_Centrowanie.Value = Decimal.Parse(tmp(2).Replace(StringTable.StringTable.LookupString(40490), StringTable.StringTable.LookupString(40496)), System.Globalization.CultureInfo.InvariantCulture)
+            My.Forms.Form_Glowna.rb_Centruj.Checked = CBool(tmp(0))
+            My.Forms.Form_Glowna.rb_Przesun.Checked = CBool(tmp(1))
+            My.Forms.Form_Glowna.nud_Centrowanie.Value = Decimal.Parse(tmp(2).Replace(StringTable.StringTable.LookupString(40490), StringTable.StringTable.LookupString(40496)), System.Globalization.CultureInfo.InvariantCulture)
 
         Catch ex As Exception
-            Ui.AppServices.Forms.Form_Glowna.rb_Centruj.Checked = True
-            Ui.AppServices.Forms.Form_Glowna.rb_Przesun.Checked = False
-            Ui.AppServices.Forms.Form_Glowna.nud_Centrowanie.Value = 0
+            My.Forms.Form_Glowna.rb_Centruj.Checked = True
+            My.Forms.Form_Glowna.rb_Przesun.Checked = False
+            My.Forms.Form_Glowna.nud_Centrowanie.Value = 0
 
         End Try
         '----------------------------------------------------
         Try
             tmp = lines(24).Split
-            Ui.AppServices.Forms.Form_PrzesuniecieLP_na_plycie.nud_PNP.Value = CDec(Decimal.Parse(tmp(0).Replace(StringTable.StringTable.LookupString(40490), StringTable.StringTable.LookupString(40496)), System.Globalization.CultureInfo.InvariantCulture))
-            Ui.AppServices.Forms.Form_PrzesuniecieLP_na_plycie.nud_PP.Value = CDec(Decimal.Parse(tmp(1).Replace(StringTable.StringTable.LookupString(40490), StringTable.StringTable.LookupString(40496)), System.Globalization.CultureInfo.InvariantCulture))
-            Ui.AppServices.Forms.Form_PrzesuniecieLP_na_plycie.sb_ParzystaNiezaleznieOD.Value = CBool(tmp(2))
+            My.Forms.Form_PrzesuniecieLP_na_plycie.nud_PNP.Value = CDec(Decimal.Parse(tmp(0).Replace(StringTable.StringTable.LookupString(40490), StringTable.StringTable.LookupString(40496)), System.Globalization.CultureInfo.InvariantCulture))
+            My.Forms.Form_PrzesuniecieLP_na_plycie.nud_PP.Value = CDec(Decimal.Parse(tmp(1).Replace(StringTable.StringTable.LookupString(40490), StringTable.StringTable.LookupString(40496)), System.Globalization.CultureInfo.InvariantCulture))
+            My.Forms.Form_PrzesuniecieLP_na_plycie.sb_ParzystaNiezaleznieOD.Value = CBool(tmp(2))
 
         Catch ex As Exception
-            Ui.AppServices.Forms.Form_PrzesuniecieLP_na_plycie.nud_PNP.Value = 0
-            Ui.AppServices.Forms.Form_PrzesuniecieLP_na_plycie.nud_PP.Value = 0
-            Ui.AppServices.Forms.Form_PrzesuniecieLP_na_plycie.sb_ParzystaNiezaleznieOD.Value = False
+            My.Forms.Form_PrzesuniecieLP_na_plycie.nud_PNP.Value = 0
+            My.Forms.Form_PrzesuniecieLP_na_plycie.nud_PP.Value = 0
+            My.Forms.Form_PrzesuniecieLP_na_plycie.sb_ParzystaNiezaleznieOD.Value = False
 
         End Try
 
         Try
             tmp = lines(25).Split
-            Ui.AppServices.Forms.Form_LaczeniePlikow.ChB_1.Checked = CBool(tmp(0))
-            Ui.AppServices.Forms.Form_LaczeniePlikow.ChB_1O.Checked = CBool(tmp(1))
-            Ui.AppServices.Forms.Form_LaczeniePlikow.ChB_1A.Checked = CBool(tmp(2))
-            Ui.AppServices.Forms.Form_LaczeniePlikow.ChB_A.Checked = CBool(tmp(3))
-            Ui.AppServices.Forms.Form_LaczeniePlikow.ChB_AO.Checked = CBool(tmp(4))
-            Ui.AppServices.Forms.Form_LaczeniePlikow.ChB_1AO.Checked = CBool(tmp(5))
-            Ui.AppServices.Forms.Form_LaczeniePlikow.ChB_O.Checked = CBool(tmp(6))
+            My.Forms.Form_LaczeniePlikow.ChB_1.Checked = CBool(tmp(0))
+            My.Forms.Form_LaczeniePlikow.ChB_1O.Checked = CBool(tmp(1))
+            My.Forms.Form_LaczeniePlikow.ChB_1A.Checked = CBool(tmp(2))
+            My.Forms.Form_LaczeniePlikow.ChB_A.Checked = CBool(tmp(3))
+            My.Forms.Form_LaczeniePlikow.ChB_AO.Checked = CBool(tmp(4))
+            My.Forms.Form_LaczeniePlikow.ChB_1AO.Checked = CBool(tmp(5))
+            My.Forms.Form_LaczeniePlikow.ChB_O.Checked = CBool(tmp(6))
 
         Catch ex As Exception
-            Ui.AppServices.Forms.Form_LaczeniePlikow.ChB_1.Checked = True
-            Ui.AppServices.Forms.Form_LaczeniePlikow.ChB_1O.Checked = False
-            Ui.AppServices.Forms.Form_LaczeniePlikow.ChB_1A.Checked = False
-            Ui.AppServices.Forms.Form_LaczeniePlikow.ChB_A.Checked = False
-            Ui.AppServices.Forms.Form_LaczeniePlikow.ChB_AO.Checked = False
-            Ui.AppServices.Forms.Form_LaczeniePlikow.ChB_1AO.Checked = False
-            Ui.AppServices.Forms.Form_LaczeniePlikow.ChB_O.Checked = False
+            My.Forms.Form_LaczeniePlikow.ChB_1.Checked = True
+            My.Forms.Form_LaczeniePlikow.ChB_1O.Checked = False
+            My.Forms.Form_LaczeniePlikow.ChB_1A.Checked = False
+            My.Forms.Form_LaczeniePlikow.ChB_A.Checked = False
+            My.Forms.Form_LaczeniePlikow.ChB_AO.Checked = False
+            My.Forms.Form_LaczeniePlikow.ChB_1AO.Checked = False
+            My.Forms.Form_LaczeniePlikow.ChB_O.Checked = False
 
         End Try
 
         ' At least one join option always ends up checked. ChB_1 is the fallback.
-        If Ui.AppServices.Forms.Form_LaczeniePlikow.ChB_1.Checked = False And Ui.AppServices.Forms.Form_LaczeniePlikow.ChB_1O.Checked = False And Ui.AppServices.Forms.Form_LaczeniePlikow.ChB_1A.Checked = False And Ui.AppServices.Forms.Form_LaczeniePlikow.ChB_A.Checked = False And Ui.AppServices.Forms.Form_LaczeniePlikow.ChB_AO.Checked = False And Ui.AppServices.Forms.Form_LaczeniePlikow.ChB_1AO.Checked = False And Ui.AppServices.Forms.Form_LaczeniePlikow.ChB_O.Checked = False Then
-            Ui.AppServices.Forms.Form_LaczeniePlikow.ChB_1.Checked = True
+        If My.Forms.Form_LaczeniePlikow.ChB_1.Checked = False And My.Forms.Form_LaczeniePlikow.ChB_1O.Checked = False And My.Forms.Form_LaczeniePlikow.ChB_1A.Checked = False And My.Forms.Form_LaczeniePlikow.ChB_A.Checked = False And My.Forms.Form_LaczeniePlikow.ChB_AO.Checked = False And My.Forms.Form_LaczeniePlikow.ChB_1AO.Checked = False And My.Forms.Form_LaczeniePlikow.ChB_O.Checked = False Then
+            My.Forms.Form_LaczeniePlikow.ChB_1.Checked = True
         End If
 
         Try
             tmp = lines(26).Split
-            Ui.AppServices.Forms.Form_Glowna.SB_PytajONazwe2.Value = CBool(tmp(0))
-            Ui.AppServices.Forms.Form_Glowna.SB_PytajZakres2.Value = CBool(tmp(1))
+            My.Forms.Form_Glowna.SB_PytajONazwe2.Value = CBool(tmp(0))
+            My.Forms.Form_Glowna.SB_PytajZakres2.Value = CBool(tmp(1))
 
         Catch ex As Exception
-            Ui.AppServices.Forms.Form_Glowna.SB_PytajONazwe2.Value = True
-            Ui.AppServices.Forms.Form_Glowna.SB_PytajZakres2.Value = False
+            My.Forms.Form_Glowna.SB_PytajONazwe2.Value = True
+            My.Forms.Form_Glowna.SB_PytajZakres2.Value = False
 
         End Try
 

@@ -47,68 +47,68 @@ Partial Module SettingsExporter
         Dim st As String = ss(1)
         Dim st0 As String() = st.Split()
         ' Parsing uses the invariant culture, so the result does not depend on regional settings.
-        Ui.AppServices.Forms.Znaczniki_Brutto.nud_ZnacznikiBruttoDlugoscLP.Value = Decimal.Parse(st0(0).Replace(StringTable.StringTable.LookupString(40490), StringTable.StringTable.LookupString(40496)), System.Globalization.CultureInfo.InvariantCulture)
-        Ui.AppServices.Forms.Znaczniki_Brutto.nud_ZnacznikiBruttoGrubosc.Value = Decimal.Parse(st0(1).Replace(StringTable.StringTable.LookupString(40490), StringTable.StringTable.LookupString(40496)), System.Globalization.CultureInfo.InvariantCulture)
-        Ui.AppServices.Forms.Znaczniki_Brutto.zbSpot = st0(2)
+        My.Forms.Znaczniki_Brutto.nud_ZnacznikiBruttoDlugoscLP.Value = Decimal.Parse(st0(0).Replace(StringTable.StringTable.LookupString(40490), StringTable.StringTable.LookupString(40496)), System.Globalization.CultureInfo.InvariantCulture)
+        My.Forms.Znaczniki_Brutto.nud_ZnacznikiBruttoGrubosc.Value = Decimal.Parse(st0(1).Replace(StringTable.StringTable.LookupString(40490), StringTable.StringTable.LookupString(40496)), System.Globalization.CultureInfo.InvariantCulture)
+        My.Forms.Znaczniki_Brutto.zbSpot = st0(2)
         ' File order is C, K, M, Y. The colour constructors below take C, M, Y, K.
-        Ui.AppServices.Forms.Znaczniki_Brutto.zbC = st0(3)
-        Ui.AppServices.Forms.Znaczniki_Brutto.zbK = st0(4)
-        Ui.AppServices.Forms.Znaczniki_Brutto.zbM = st0(5)
-        Ui.AppServices.Forms.Znaczniki_Brutto.zbY = st0(6)
-        Ui.AppServices.Forms.Znaczniki_Brutto.zbSpotName = st0(7).Replace(StringTable.StringTable.LookupString(45912), StringTable.StringTable.LookupString(40474))
-        If Ui.AppServices.Forms.Znaczniki_Brutto.zbSpotName = StringTable.StringTable.LookupString(53070) Then Ui.AppServices.Forms.Znaczniki_Brutto.zbSpotName = StringTable.StringTable.LookupString(41502)
+        My.Forms.Znaczniki_Brutto.zbC = st0(3)
+        My.Forms.Znaczniki_Brutto.zbK = st0(4)
+        My.Forms.Znaczniki_Brutto.zbM = st0(5)
+        My.Forms.Znaczniki_Brutto.zbY = st0(6)
+        My.Forms.Znaczniki_Brutto.zbSpotName = st0(7).Replace(StringTable.StringTable.LookupString(45912), StringTable.StringTable.LookupString(40474))
+        If My.Forms.Znaczniki_Brutto.zbSpotName = StringTable.StringTable.LookupString(53070) Then My.Forms.Znaczniki_Brutto.zbSpotName = StringTable.StringTable.LookupString(41502)
 
-        Ui.AppServices.Forms.Znaczniki_Brutto.zbSpotTinta = st0(8)
-        Ui.AppServices.Forms.Znaczniki_Brutto.sb_BRUTTO.Value = st0(9)
+        My.Forms.Znaczniki_Brutto.zbSpotTinta = st0(8)
+        My.Forms.Znaczniki_Brutto.sb_BRUTTO.Value = st0(9)
         ' Keeps the main window button in step with the marks switch.
-        Ui.AppServices.Forms.Form_Glowna.ButtonX_ZnacznikiBrutto.Checked = Ui.AppServices.Forms.Znaczniki_Brutto.sb_BRUTTO.Value
+        My.Forms.Form_Glowna.ButtonX_ZnacznikiBrutto.Checked = My.Forms.Znaczniki_Brutto.sb_BRUTTO.Value
         Try
-            Ui.AppServices.Forms.Znaczniki_Brutto.sb_ZaznaczNaroznikiB.Value = st0(10)
-        Catch B1 As Exception : Ui.AppServices.Forms.Znaczniki_Brutto.sb_ZaznaczNaroznikiB.Value = False
+            My.Forms.Znaczniki_Brutto.sb_ZaznaczNaroznikiB.Value = st0(10)
+        Catch B1 As Exception : My.Forms.Znaczniki_Brutto.sb_ZaznaczNaroznikiB.Value = False
         End Try
         Try
             Dim stt() As String = ss(2).Split()
-            Ui.AppServices.Forms.Znaczniki_Brutto.sb_LPrGD.Value = stt(1)
-            Ui.AppServices.Forms.Znaczniki_Brutto.nud_ZnacznikiBruttoDlugoscGD.Value = Decimal.Parse(stt(0).Replace(StringTable.StringTable.LookupString(40490), StringTable.StringTable.LookupString(40496)), System.Globalization.CultureInfo.InvariantCulture)
+            My.Forms.Znaczniki_Brutto.sb_LPrGD.Value = stt(1)
+            My.Forms.Znaczniki_Brutto.nud_ZnacznikiBruttoDlugoscGD.Value = Decimal.Parse(stt(0).Replace(StringTable.StringTable.LookupString(40490), StringTable.StringTable.LookupString(40496)), System.Globalization.CultureInfo.InvariantCulture)
         Catch B As Exception
-            Ui.AppServices.Forms.Znaczniki_Brutto.sb_LPrGD.Value = True
-            Ui.AppServices.Forms.Znaczniki_Brutto.nud_ZnacznikiBruttoDlugoscGD.Value = Ui.AppServices.Forms.Znaczniki_Brutto.nud_ZnacznikiBruttoDlugoscLP.Value
+            My.Forms.Znaczniki_Brutto.sb_LPrGD.Value = True
+            My.Forms.Znaczniki_Brutto.nud_ZnacznikiBruttoDlugoscGD.Value = My.Forms.Znaczniki_Brutto.nud_ZnacznikiBruttoDlugoscLP.Value
         End Try
         Try
             Dim stt() As String = ss(3).Split()
-            Ui.AppServices.Forms.Znaczniki_Brutto.RB_ZBAll.Checked = stt(0)
-            Ui.AppServices.Forms.Znaczniki_Brutto.RB_ZBNP.Checked = stt(1)
-            Ui.AppServices.Forms.Znaczniki_Brutto.RB_ZBP.Checked = stt(2)
+            My.Forms.Znaczniki_Brutto.RB_ZBAll.Checked = stt(0)
+            My.Forms.Znaczniki_Brutto.RB_ZBNP.Checked = stt(1)
+            My.Forms.Znaczniki_Brutto.RB_ZBP.Checked = stt(2)
         Catch B2 As Exception
-            Ui.AppServices.Forms.Znaczniki_Brutto.RB_ZBAll.Checked = True
-            Ui.AppServices.Forms.Znaczniki_Brutto.RB_ZBNP.Checked = False
-            Ui.AppServices.Forms.Znaczniki_Brutto.RB_ZBP.Checked = False
+            My.Forms.Znaczniki_Brutto.RB_ZBAll.Checked = True
+            My.Forms.Znaczniki_Brutto.RB_ZBNP.Checked = False
+            My.Forms.Znaczniki_Brutto.RB_ZBP.Checked = False
         End Try
         Try
             Dim stt As String = ss(4)
-            Ui.AppServices.Forms.Znaczniki_Brutto.Sb_NaArkuszuPierwszymB.Value = stt
+            My.Forms.Znaczniki_Brutto.Sb_NaArkuszuPierwszymB.Value = stt
         Catch B2 As Exception
-            Ui.AppServices.Forms.Znaczniki_Brutto.Sb_NaArkuszuPierwszymB.Value = False
+            My.Forms.Znaczniki_Brutto.Sb_NaArkuszuPierwszymB.Value = False
         End Try
 
-        If Ui.AppServices.Forms.Znaczniki_Brutto.zbSpot = False Then
+        If My.Forms.Znaczniki_Brutto.zbSpot = False Then
             ' The inks are stored as percentages. For example, 50 becomes 0.5 and 100 becomes 1.0.
-            Ui.AppServices.Forms.Znaczniki_Brutto.KZB = New CmykColor(Ui.AppServices.Forms.Znaczniki_Brutto.zbC / 100, Ui.AppServices.Forms.Znaczniki_Brutto.zbM / 100, Ui.AppServices.Forms.Znaczniki_Brutto.zbY / 100, Ui.AppServices.Forms.Znaczniki_Brutto.zbK / 100)
+            My.Forms.Znaczniki_Brutto.KZB = New CmykColor(My.Forms.Znaczniki_Brutto.zbC / 100, My.Forms.Znaczniki_Brutto.zbM / 100, My.Forms.Znaczniki_Brutto.zbY / 100, My.Forms.Znaczniki_Brutto.zbK / 100)
         End If
 
-        If Ui.AppServices.Forms.Znaczniki_Brutto.zbSpot = True Then
-            Dim cc As New CmykColor(Ui.AppServices.Forms.Znaczniki_Brutto.zbC / 100, Ui.AppServices.Forms.Znaczniki_Brutto.zbM / 100, Ui.AppServices.Forms.Znaczniki_Brutto.zbY / 100, Ui.AppServices.Forms.Znaczniki_Brutto.zbK / 100)
-            Dim spotink As New SpotColorInk(Ui.AppServices.Forms.Znaczniki_Brutto.zbSpotName, cc)
-            Ui.AppServices.Forms.Znaczniki_Brutto.KZB = New SpotColor(Ui.AppServices.Forms.Znaczniki_Brutto.zbSpotTinta / 100, spotink)
+        If My.Forms.Znaczniki_Brutto.zbSpot = True Then
+            Dim cc As New CmykColor(My.Forms.Znaczniki_Brutto.zbC / 100, My.Forms.Znaczniki_Brutto.zbM / 100, My.Forms.Znaczniki_Brutto.zbY / 100, My.Forms.Znaczniki_Brutto.zbK / 100)
+            Dim spotink As New SpotColorInk(My.Forms.Znaczniki_Brutto.zbSpotName, cc)
+            My.Forms.Znaczniki_Brutto.KZB = New SpotColor(My.Forms.Znaczniki_Brutto.zbSpotTinta / 100, spotink)
             ' This reserved spot name reuses the shared CutMarkInk instead of creating a new ink.
-            If Ui.AppServices.Forms.Znaczniki_Brutto.zbSpotName = StringTable.StringTable.LookupString(41502) Then Ui.AppServices.Forms.Znaczniki_Brutto.KZB = New SpotColor(Ui.AppServices.Forms.Znaczniki_Brutto.zbSpotTinta / 100, App.Geometry.ImpositionState.CutMarkInk)
-            If Ui.AppServices.Forms.Znaczniki_Brutto.zbSpotName <> StringTable.StringTable.LookupString(41502) Then
+            If My.Forms.Znaczniki_Brutto.zbSpotName = StringTable.StringTable.LookupString(41502) Then My.Forms.Znaczniki_Brutto.KZB = New SpotColor(My.Forms.Znaczniki_Brutto.zbSpotTinta / 100, App.Geometry.ImpositionState.CutMarkInk)
+            If My.Forms.Znaczniki_Brutto.zbSpotName <> StringTable.StringTable.LookupString(41502) Then
 
                 ' Removing first lets a repeated spot name replace its entry, since Add throws on
                 ' a duplicate key. FontCache must already exist. Its value is C, M, Y and K joined
                 ' by one separator.
-                FontCache.Remove(Ui.AppServices.Forms.Znaczniki_Brutto.zbSpotName)
-                FontCache.Add(Ui.AppServices.Forms.Znaczniki_Brutto.zbSpotName, Ui.AppServices.Forms.Znaczniki_Brutto.zbC & StringTable.StringTable.LookupString(40490) & Ui.AppServices.Forms.Znaczniki_Brutto.zbM & StringTable.StringTable.LookupString(40490) & Ui.AppServices.Forms.Znaczniki_Brutto.zbY & StringTable.StringTable.LookupString(40490) & Ui.AppServices.Forms.Znaczniki_Brutto.zbK)
+                FontCache.Remove(My.Forms.Znaczniki_Brutto.zbSpotName)
+                FontCache.Add(My.Forms.Znaczniki_Brutto.zbSpotName, My.Forms.Znaczniki_Brutto.zbC & StringTable.StringTable.LookupString(40490) & My.Forms.Znaczniki_Brutto.zbM & StringTable.StringTable.LookupString(40490) & My.Forms.Znaczniki_Brutto.zbY & StringTable.StringTable.LookupString(40490) & My.Forms.Znaczniki_Brutto.zbK)
             End If
         End If
 

@@ -63,35 +63,35 @@ Partial Module SettingsExporter
 
         ExportIndex = CInt(info(0))
 
-        Ui.AppServices.Forms.Znaczniki_Pasery.nud_PaserySrednica.Value = CDec(info(1))
+        My.Forms.Znaczniki_Pasery.nud_PaserySrednica.Value = CDec(info(1))
         ' Only the line width is parsed with the invariant culture, after a character
         ' substitution, so it reads the same under any regional decimal separator.
-        Ui.AppServices.Forms.Znaczniki_Pasery.nud_PaseryGrubosc.Value = Decimal.Parse(info(2).Replace(StringTable.StringTable.LookupString(40490), StringTable.StringTable.LookupString(40496)), Globalization.CultureInfo.InvariantCulture)
-        Ui.AppServices.Forms.Znaczniki_Pasery.nud_PaseryLongBok.Value = CDec(info(3))
-        Ui.AppServices.Forms.Znaczniki_Pasery.nud_PaseryShortBok.Value = CDec(info(4))
-        Ui.AppServices.Forms.Znaczniki_Pasery.sb_PaseryPRZYRogach.Value = CBool(info(5))
-        Ui.AppServices.Forms.Znaczniki_Pasery.sb_OdlegloscPaserowWlasna.Value = CBool(info(6))
-        Ui.AppServices.Forms.Znaczniki_Pasery.nud_OdlegloscPaserowWlasna.Value = CInt(info(7))
-        Ui.AppServices.Forms.Znaczniki_Pasery.sb_PASERY.Value = CBool(info(8))
+        My.Forms.Znaczniki_Pasery.nud_PaseryGrubosc.Value = Decimal.Parse(info(2).Replace(StringTable.StringTable.LookupString(40490), StringTable.StringTable.LookupString(40496)), Globalization.CultureInfo.InvariantCulture)
+        My.Forms.Znaczniki_Pasery.nud_PaseryLongBok.Value = CDec(info(3))
+        My.Forms.Znaczniki_Pasery.nud_PaseryShortBok.Value = CDec(info(4))
+        My.Forms.Znaczniki_Pasery.sb_PaseryPRZYRogach.Value = CBool(info(5))
+        My.Forms.Znaczniki_Pasery.sb_OdlegloscPaserowWlasna.Value = CBool(info(6))
+        My.Forms.Znaczniki_Pasery.nud_OdlegloscPaserowWlasna.Value = CInt(info(7))
+        My.Forms.Znaczniki_Pasery.sb_PASERY.Value = CBool(info(8))
 
         ' A missing or unreadable tenth field leaves the corner-and-edge switch off.
         Try
-            Ui.AppServices.Forms.Znaczniki_Pasery.sb_PaseryNarozneIKrawedziowe.Value = CBool(info(9))
+            My.Forms.Znaczniki_Pasery.sb_PaseryNarozneIKrawedziowe.Value = CBool(info(9))
         Catch ex As Exception
-            Ui.AppServices.Forms.Znaczniki_Pasery.sb_PaseryNarozneIKrawedziowe.Value = False
+            My.Forms.Znaczniki_Pasery.sb_PaseryNarozneIKrawedziowe.Value = False
         End Try
 
-        Ui.AppServices.Forms.Form_Glowna.ButtonX_ZnacznikiPasery.Checked = Ui.AppServices.Forms.Znaczniki_Pasery.sb_PASERY.Value
-        Dim cSprawdzPaserPrzyrogach = Ui.AppServices.Forms.Znaczniki_Pasery.sb_PaseryPRZYRogach.Value
-        Ui.AppServices.Forms.Znaczniki_Pasery.CornerGrid.Visible = Not Ui.AppServices.Forms.Znaczniki_Pasery.sb_PaseryNarozneIKrawedziowe.Value
+        My.Forms.Form_Glowna.ButtonX_ZnacznikiPasery.Checked = My.Forms.Znaczniki_Pasery.sb_PASERY.Value
+        Dim cSprawdzPaserPrzyrogach = My.Forms.Znaczniki_Pasery.sb_PaseryPRZYRogach.Value
+        My.Forms.Znaczniki_Pasery.CornerGrid.Visible = Not My.Forms.Znaczniki_Pasery.sb_PaseryNarozneIKrawedziowe.Value
         ' With both side lengths zero, the corner-and-edge option is disabled and forced off, and
         ' tlp12 is shown, overriding the visibility set above.
-        If Ui.AppServices.Forms.Znaczniki_Pasery.nud_PaseryShortBok.Value = 0 And Ui.AppServices.Forms.Znaczniki_Pasery.nud_PaseryLongBok.Value = 0 Then
-            Ui.AppServices.Forms.Znaczniki_Pasery.sb_PaseryNarozneIKrawedziowe.Enabled = False
-            Ui.AppServices.Forms.Znaczniki_Pasery.sb_PaseryNarozneIKrawedziowe.Value = False
-            Ui.AppServices.Forms.Znaczniki_Pasery.CornerGrid.Visible = True
+        If My.Forms.Znaczniki_Pasery.nud_PaseryShortBok.Value = 0 And My.Forms.Znaczniki_Pasery.nud_PaseryLongBok.Value = 0 Then
+            My.Forms.Znaczniki_Pasery.sb_PaseryNarozneIKrawedziowe.Enabled = False
+            My.Forms.Znaczniki_Pasery.sb_PaseryNarozneIKrawedziowe.Value = False
+            My.Forms.Znaczniki_Pasery.CornerGrid.Visible = True
         Else
-            Ui.AppServices.Forms.Znaczniki_Pasery.sb_PaseryNarozneIKrawedziowe.Enabled = True
+            My.Forms.Znaczniki_Pasery.sb_PaseryNarozneIKrawedziowe.Enabled = True
         End If
 
         Dim kolor() As String
@@ -105,33 +105,33 @@ Partial Module SettingsExporter
 
         ' Colour fields are stored as spot flag, C, K, M, Y, spot name, tint, while CmykColor
         ' takes C, M, Y, K. Percentages are divided by 100, so C=40 gives 0.4.
-        Ui.AppServices.Forms.Znaczniki_Pasery.zpSpot = CBool(kolor(0))
-        Ui.AppServices.Forms.Znaczniki_Pasery.zpC = CInt(kolor(1))
-        Ui.AppServices.Forms.Znaczniki_Pasery.zpK = CInt(kolor(2))
-        Ui.AppServices.Forms.Znaczniki_Pasery.zpM = CInt(kolor(3))
-        Ui.AppServices.Forms.Znaczniki_Pasery.zpY = CInt(kolor(4))
-        Ui.AppServices.Forms.Znaczniki_Pasery.zpSpotName = kolor(5).Replace(StringTable.StringTable.LookupString(45912), StringTable.StringTable.LookupString(40474))
-        If Ui.AppServices.Forms.Znaczniki_Pasery.zpSpotName = StringTable.StringTable.LookupString(53070) Then
-            Ui.AppServices.Forms.Znaczniki_Pasery.zpSpotName = StringTable.StringTable.LookupString(41502)
+        My.Forms.Znaczniki_Pasery.zpSpot = CBool(kolor(0))
+        My.Forms.Znaczniki_Pasery.zpC = CInt(kolor(1))
+        My.Forms.Znaczniki_Pasery.zpK = CInt(kolor(2))
+        My.Forms.Znaczniki_Pasery.zpM = CInt(kolor(3))
+        My.Forms.Znaczniki_Pasery.zpY = CInt(kolor(4))
+        My.Forms.Znaczniki_Pasery.zpSpotName = kolor(5).Replace(StringTable.StringTable.LookupString(45912), StringTable.StringTable.LookupString(40474))
+        If My.Forms.Znaczniki_Pasery.zpSpotName = StringTable.StringTable.LookupString(53070) Then
+            My.Forms.Znaczniki_Pasery.zpSpotName = StringTable.StringTable.LookupString(41502)
         End If
         ' CByte throws on a tint outside 0 to 255.
-        Ui.AppServices.Forms.Znaczniki_Pasery.zpSpotTinta = CByte(kolor(6))
+        My.Forms.Znaczniki_Pasery.zpSpotTinta = CByte(kolor(6))
 
-        If Ui.AppServices.Forms.Znaczniki_Pasery.zpSpot = False Then
-            Ui.AppServices.Forms.Znaczniki_Pasery.KZP = New CmykColor(Ui.AppServices.Forms.Znaczniki_Pasery.zpC / 100, Ui.AppServices.Forms.Znaczniki_Pasery.zpM / 100, Ui.AppServices.Forms.Znaczniki_Pasery.zpY / 100, Ui.AppServices.Forms.Znaczniki_Pasery.zpK / 100)
+        If My.Forms.Znaczniki_Pasery.zpSpot = False Then
+            My.Forms.Znaczniki_Pasery.KZP = New CmykColor(My.Forms.Znaczniki_Pasery.zpC / 100, My.Forms.Znaczniki_Pasery.zpM / 100, My.Forms.Znaczniki_Pasery.zpY / 100, My.Forms.Znaczniki_Pasery.zpK / 100)
         End If
-        If Ui.AppServices.Forms.Znaczniki_Pasery.zpSpot = True Then
-            Dim zpKff As New CmykColor(Ui.AppServices.Forms.Znaczniki_Pasery.zpC / 100, Ui.AppServices.Forms.Znaczniki_Pasery.zpM / 100, Ui.AppServices.Forms.Znaczniki_Pasery.zpY / 100, Ui.AppServices.Forms.Znaczniki_Pasery.zpK / 100)
+        If My.Forms.Znaczniki_Pasery.zpSpot = True Then
+            Dim zpKff As New CmykColor(My.Forms.Znaczniki_Pasery.zpC / 100, My.Forms.Znaczniki_Pasery.zpM / 100, My.Forms.Znaczniki_Pasery.zpY / 100, My.Forms.Znaczniki_Pasery.zpK / 100)
 
-            Dim zpSpotInk As New SpotColorInk(Ui.AppServices.Forms.Znaczniki_Pasery.zpSpotName, zpKff)
-            Ui.AppServices.Forms.Znaczniki_Pasery.KZP = New SpotColor(Ui.AppServices.Forms.Znaczniki_Pasery.zpSpotTinta / 100, zpSpotInk)
+            Dim zpSpotInk As New SpotColorInk(My.Forms.Znaczniki_Pasery.zpSpotName, zpKff)
+            My.Forms.Znaczniki_Pasery.KZP = New SpotColor(My.Forms.Znaczniki_Pasery.zpSpotTinta / 100, zpSpotInk)
             ' This one name maps to the shared cut-mark ink, replacing the ink built above, and
             ' gets no FontCache entry.
-            If Ui.AppServices.Forms.Znaczniki_Pasery.zpSpotName = StringTable.StringTable.LookupString(41502) Then Ui.AppServices.Forms.Znaczniki_Pasery.KZP = New SpotColor(Ui.AppServices.Forms.Znaczniki_Pasery.zpSpotTinta / 100, App.Geometry.ImpositionState.CutMarkInk)
+            If My.Forms.Znaczniki_Pasery.zpSpotName = StringTable.StringTable.LookupString(41502) Then My.Forms.Znaczniki_Pasery.KZP = New SpotColor(My.Forms.Znaczniki_Pasery.zpSpotTinta / 100, App.Geometry.ImpositionState.CutMarkInk)
             ' Remove before Add keeps the entry current, since SortedDictionary.Add throws on a
             ' duplicate key. FontCache must already exist. The value is C, M, Y, K joined by the
             ' separator.
-            If Ui.AppServices.Forms.Znaczniki_Pasery.zpSpotName <> StringTable.StringTable.LookupString(41502) Then FontCache.Remove(Ui.AppServices.Forms.Znaczniki_Pasery.zpSpotName) : FontCache.Add(Ui.AppServices.Forms.Znaczniki_Pasery.zpSpotName, Ui.AppServices.Forms.Znaczniki_Pasery.zpC & StringTable.StringTable.LookupString(40490) & Ui.AppServices.Forms.Znaczniki_Pasery.zpM & StringTable.StringTable.LookupString(40490) & Ui.AppServices.Forms.Znaczniki_Pasery.zpY & StringTable.StringTable.LookupString(40490) & Ui.AppServices.Forms.Znaczniki_Pasery.zpK)
+            If My.Forms.Znaczniki_Pasery.zpSpotName <> StringTable.StringTable.LookupString(41502) Then FontCache.Remove(My.Forms.Znaczniki_Pasery.zpSpotName) : FontCache.Add(My.Forms.Znaczniki_Pasery.zpSpotName, My.Forms.Znaczniki_Pasery.zpC & StringTable.StringTable.LookupString(40490) & My.Forms.Znaczniki_Pasery.zpM & StringTable.StringTable.LookupString(40490) & My.Forms.Znaczniki_Pasery.zpY & StringTable.StringTable.LookupString(40490) & My.Forms.Znaczniki_Pasery.zpK)
         End If
 
         Finally
@@ -189,11 +189,11 @@ Partial Module SettingsExporter
         Next
         Dim info As String() = txt(0).Split()
 
-        Ui.AppServices.Forms.Znaczniki_BrutPas.V1.Value = CDec(info(0))
-        Ui.AppServices.Forms.Znaczniki_BrutPas.V2.Value = CDec(info(1))
-        Ui.AppServices.Forms.Znaczniki_BrutPas.H1.Value = CDec(info(2))
-        Ui.AppServices.Forms.Znaczniki_BrutPas.H2.Value = CDec(info(3))
-        Ui.AppServices.Forms.Znaczniki_BrutPas.nud_PaseryGrubosc2.Value = Decimal.Parse(info(4).Replace(StringTable.StringTable.LookupString(40490), StringTable.StringTable.LookupString(40496)), Globalization.CultureInfo.InvariantCulture)
+        My.Forms.Znaczniki_BrutPas.V1.Value = CDec(info(0))
+        My.Forms.Znaczniki_BrutPas.V2.Value = CDec(info(1))
+        My.Forms.Znaczniki_BrutPas.H1.Value = CDec(info(2))
+        My.Forms.Znaczniki_BrutPas.H2.Value = CDec(info(3))
+        My.Forms.Znaczniki_BrutPas.nud_PaseryGrubosc2.Value = Decimal.Parse(info(4).Replace(StringTable.StringTable.LookupString(40490), StringTable.StringTable.LookupString(40496)), Globalization.CultureInfo.InvariantCulture)
 
         Dim kolor() As String
         Try
@@ -202,28 +202,28 @@ Partial Module SettingsExporter
             kolor = StringTable.StringTable.LookupString(148400).Split()
         End Try
 
-        Ui.AppServices.Forms.Znaczniki_BrutPas.zp2Spot = CBool(kolor(0))
-        Ui.AppServices.Forms.Znaczniki_BrutPas.zp2C = CInt(kolor(1))
-        Ui.AppServices.Forms.Znaczniki_BrutPas.zp2K = CInt(kolor(2))
-        Ui.AppServices.Forms.Znaczniki_BrutPas.zp2M = CInt(kolor(3))
-        Ui.AppServices.Forms.Znaczniki_BrutPas.zp2Y = CInt(kolor(4))
-        Ui.AppServices.Forms.Znaczniki_BrutPas.zp2SpotName = kolor(5).Replace(StringTable.StringTable.LookupString(45912), StringTable.StringTable.LookupString(40474))
-        If Ui.AppServices.Forms.Znaczniki_BrutPas.zp2SpotName = StringTable.StringTable.LookupString(53070) Then Ui.AppServices.Forms.Znaczniki_BrutPas.zp2SpotName = StringTable.StringTable.LookupString(41502)
-        Ui.AppServices.Forms.Znaczniki_BrutPas.zp2SpotTinta = CByte(kolor(6))
+        My.Forms.Znaczniki_BrutPas.zp2Spot = CBool(kolor(0))
+        My.Forms.Znaczniki_BrutPas.zp2C = CInt(kolor(1))
+        My.Forms.Znaczniki_BrutPas.zp2K = CInt(kolor(2))
+        My.Forms.Znaczniki_BrutPas.zp2M = CInt(kolor(3))
+        My.Forms.Znaczniki_BrutPas.zp2Y = CInt(kolor(4))
+        My.Forms.Znaczniki_BrutPas.zp2SpotName = kolor(5).Replace(StringTable.StringTable.LookupString(45912), StringTable.StringTable.LookupString(40474))
+        If My.Forms.Znaczniki_BrutPas.zp2SpotName = StringTable.StringTable.LookupString(53070) Then My.Forms.Znaczniki_BrutPas.zp2SpotName = StringTable.StringTable.LookupString(41502)
+        My.Forms.Znaczniki_BrutPas.zp2SpotTinta = CByte(kolor(6))
 
-        Ui.AppServices.Forms.Znaczniki_BrutPas.sb_PASERY2.Value = CBool(txt(2))
-        Ui.AppServices.Forms.Form_Glowna.ButtonX_ZnacznikiPasery2.Checked = Ui.AppServices.Forms.Znaczniki_BrutPas.sb_PASERY2.Value
+        My.Forms.Znaczniki_BrutPas.sb_PASERY2.Value = CBool(txt(2))
+        My.Forms.Form_Glowna.ButtonX_ZnacznikiPasery2.Checked = My.Forms.Znaczniki_BrutPas.sb_PASERY2.Value
 
 
-        If Ui.AppServices.Forms.Znaczniki_BrutPas.zp2Spot = False Then
-            Ui.AppServices.Forms.Znaczniki_BrutPas.KZP2 = New CmykColor(Ui.AppServices.Forms.Znaczniki_BrutPas.zp2C / 100, Ui.AppServices.Forms.Znaczniki_BrutPas.zp2M / 100, Ui.AppServices.Forms.Znaczniki_BrutPas.zp2Y / 100, Ui.AppServices.Forms.Znaczniki_BrutPas.zp2K / 100)
+        If My.Forms.Znaczniki_BrutPas.zp2Spot = False Then
+            My.Forms.Znaczniki_BrutPas.KZP2 = New CmykColor(My.Forms.Znaczniki_BrutPas.zp2C / 100, My.Forms.Znaczniki_BrutPas.zp2M / 100, My.Forms.Znaczniki_BrutPas.zp2Y / 100, My.Forms.Znaczniki_BrutPas.zp2K / 100)
         End If
-        If Ui.AppServices.Forms.Znaczniki_BrutPas.zp2Spot = True Then
-            Dim zp2Kff As New CmykColor(Ui.AppServices.Forms.Znaczniki_BrutPas.zp2C / 100, Ui.AppServices.Forms.Znaczniki_BrutPas.zp2M / 100, Ui.AppServices.Forms.Znaczniki_BrutPas.zp2Y / 100, Ui.AppServices.Forms.Znaczniki_BrutPas.zp2K / 100)
-            Dim zp2SpotInk As New SpotColorInk(Ui.AppServices.Forms.Znaczniki_BrutPas.zp2SpotName, zp2Kff)
-            Ui.AppServices.Forms.Znaczniki_BrutPas.KZP2 = New SpotColor(Ui.AppServices.Forms.Znaczniki_BrutPas.zp2SpotTinta / 100, zp2SpotInk)
-            If Ui.AppServices.Forms.Znaczniki_BrutPas.zp2SpotName = StringTable.StringTable.LookupString(41502) Then Ui.AppServices.Forms.Znaczniki_BrutPas.KZP2 = New SpotColor(Ui.AppServices.Forms.Znaczniki_BrutPas.zp2SpotTinta / 100, App.Geometry.ImpositionState.CutMarkInk)
-            If Ui.AppServices.Forms.Znaczniki_BrutPas.zp2SpotName <> StringTable.StringTable.LookupString(41502) Then FontCache.Remove(Ui.AppServices.Forms.Znaczniki_BrutPas.zp2SpotName) : FontCache.Add(Ui.AppServices.Forms.Znaczniki_BrutPas.zp2SpotName, Ui.AppServices.Forms.Znaczniki_BrutPas.zp2C & StringTable.StringTable.LookupString(40490) & Ui.AppServices.Forms.Znaczniki_BrutPas.zp2M & StringTable.StringTable.LookupString(40490) & Ui.AppServices.Forms.Znaczniki_BrutPas.zp2Y & StringTable.StringTable.LookupString(40490) & Ui.AppServices.Forms.Znaczniki_BrutPas.zp2K)
+        If My.Forms.Znaczniki_BrutPas.zp2Spot = True Then
+            Dim zp2Kff As New CmykColor(My.Forms.Znaczniki_BrutPas.zp2C / 100, My.Forms.Znaczniki_BrutPas.zp2M / 100, My.Forms.Znaczniki_BrutPas.zp2Y / 100, My.Forms.Znaczniki_BrutPas.zp2K / 100)
+            Dim zp2SpotInk As New SpotColorInk(My.Forms.Znaczniki_BrutPas.zp2SpotName, zp2Kff)
+            My.Forms.Znaczniki_BrutPas.KZP2 = New SpotColor(My.Forms.Znaczniki_BrutPas.zp2SpotTinta / 100, zp2SpotInk)
+            If My.Forms.Znaczniki_BrutPas.zp2SpotName = StringTable.StringTable.LookupString(41502) Then My.Forms.Znaczniki_BrutPas.KZP2 = New SpotColor(My.Forms.Znaczniki_BrutPas.zp2SpotTinta / 100, App.Geometry.ImpositionState.CutMarkInk)
+            If My.Forms.Znaczniki_BrutPas.zp2SpotName <> StringTable.StringTable.LookupString(41502) Then FontCache.Remove(My.Forms.Znaczniki_BrutPas.zp2SpotName) : FontCache.Add(My.Forms.Znaczniki_BrutPas.zp2SpotName, My.Forms.Znaczniki_BrutPas.zp2C & StringTable.StringTable.LookupString(40490) & My.Forms.Znaczniki_BrutPas.zp2M & StringTable.StringTable.LookupString(40490) & My.Forms.Znaczniki_BrutPas.zp2Y & StringTable.StringTable.LookupString(40490) & My.Forms.Znaczniki_BrutPas.zp2K)
         End If
 
 

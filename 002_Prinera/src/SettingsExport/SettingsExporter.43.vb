@@ -18,60 +18,60 @@ Partial Module SettingsExporter
 
         ' Each later check overwrites the earlier one, so if several buttons are checked, the last
         ' one in this order wins. For example, ButtonX_12 gives 3 rows and 2 columns.
-        If Ui.AppServices.Forms.Form_Glowna.ButtonX_2.Checked Then iIloscSetekLewa = 1
-        If Ui.AppServices.Forms.Form_Glowna.ButtonX_4.Checked Then iIloscSetekLewa = 2
-        If Ui.AppServices.Forms.Form_Glowna.ButtonX_8.Checked Then iIloscSetekLewa = 2
-        If Ui.AppServices.Forms.Form_Glowna.ButtonX_12.Checked Then iIloscSetekLewa = 3
-        If Ui.AppServices.Forms.Form_Glowna.ButtonX_16.Checked Then iIloscSetekLewa = 4
-        If Ui.AppServices.Forms.Form_Glowna.ButtonX_2.Checked Then iIloscSetekGora = 1
-        If Ui.AppServices.Forms.Form_Glowna.ButtonX_4.Checked Then iIloscSetekGora = 1
-        If Ui.AppServices.Forms.Form_Glowna.ButtonX_8.Checked Then iIloscSetekGora = 2
-        If Ui.AppServices.Forms.Form_Glowna.ButtonX_12.Checked Then iIloscSetekGora = 2
-        If Ui.AppServices.Forms.Form_Glowna.ButtonX_16.Checked Then iIloscSetekGora = 2
+        If My.Forms.Form_Glowna.ButtonX_2.Checked Then iIloscSetekLewa = 1
+        If My.Forms.Form_Glowna.ButtonX_4.Checked Then iIloscSetekLewa = 2
+        If My.Forms.Form_Glowna.ButtonX_8.Checked Then iIloscSetekLewa = 2
+        If My.Forms.Form_Glowna.ButtonX_12.Checked Then iIloscSetekLewa = 3
+        If My.Forms.Form_Glowna.ButtonX_16.Checked Then iIloscSetekLewa = 4
+        If My.Forms.Form_Glowna.ButtonX_2.Checked Then iIloscSetekGora = 1
+        If My.Forms.Form_Glowna.ButtonX_4.Checked Then iIloscSetekGora = 1
+        If My.Forms.Form_Glowna.ButtonX_8.Checked Then iIloscSetekGora = 2
+        If My.Forms.Form_Glowna.ButtonX_12.Checked Then iIloscSetekGora = 2
+        If My.Forms.Form_Glowna.ButtonX_16.Checked Then iIloscSetekGora = 2
 
         ' Each limit keeps the smallest margin among the pages on that edge, so one tight page
         ' narrows the whole side. A rotation other than 0, 90, 180 or 270 adds nothing.
         For iRowID As Integer = 1 To iIloscSetekLewa
             ' CropLeft reads column 1 of each row, and CropTop reads the last column of the same
             ' row.
-            If Imposition.LayoutCalculator.HalfLayoutA(iRowID, 1) = 0 Then If CropLeft > CSng(Ui.AppServices.Forms.Form_Glowna.NUD_Sg_m.Value) Then CropLeft = CSng(Ui.AppServices.Forms.Form_Glowna.NUD_Sg_m.Value)
-            If Imposition.LayoutCalculator.HalfLayoutA(iRowID, 1) = 180 Then If CropLeft > CSng(Ui.AppServices.Forms.Form_Glowna.NUD_Sd_m.Value) Then CropLeft = CSng(Ui.AppServices.Forms.Form_Glowna.NUD_Sd_m.Value)
+            If Imposition.LayoutCalculator.HalfLayoutA(iRowID, 1) = 0 Then If CropLeft > CSng(My.Forms.Form_Glowna.NUD_Sg_m.Value) Then CropLeft = CSng(My.Forms.Form_Glowna.NUD_Sg_m.Value)
+            If Imposition.LayoutCalculator.HalfLayoutA(iRowID, 1) = 180 Then If CropLeft > CSng(My.Forms.Form_Glowna.NUD_Sd_m.Value) Then CropLeft = CSng(My.Forms.Form_Glowna.NUD_Sd_m.Value)
             ' For 90 and 270 the page's parity in ContributionTable decides between the Sz and Sw
             ' settings, and 270 swaps the pair used by 90. A negative entry gives Mod 2 = -1,
             ' which matches neither branch.
             If Imposition.LayoutCalculator.HalfLayoutA(iRowID, 1) = 90 Then
-                If Imposition.LayoutCalculator.ContributionTable(iRowID, 1) Mod 2 = 0 And CropLeft > CSng(Ui.AppServices.Forms.Form_Glowna.NUD_Sz_m.Value) Then CropLeft = CSng(Ui.AppServices.Forms.Form_Glowna.NUD_Sz_m.Value)
-                If Imposition.LayoutCalculator.ContributionTable(iRowID, 1) Mod 2 = 1 And CropLeft > CSng(Ui.AppServices.Forms.Form_Glowna.NUD_Sw_m.Value) Then CropLeft = CSng(Ui.AppServices.Forms.Form_Glowna.NUD_Sw_m.Value)
+                If Imposition.LayoutCalculator.ContributionTable(iRowID, 1) Mod 2 = 0 And CropLeft > CSng(My.Forms.Form_Glowna.NUD_Sz_m.Value) Then CropLeft = CSng(My.Forms.Form_Glowna.NUD_Sz_m.Value)
+                If Imposition.LayoutCalculator.ContributionTable(iRowID, 1) Mod 2 = 1 And CropLeft > CSng(My.Forms.Form_Glowna.NUD_Sw_m.Value) Then CropLeft = CSng(My.Forms.Form_Glowna.NUD_Sw_m.Value)
             End If
             If Imposition.LayoutCalculator.HalfLayoutA(iRowID, 1) = 270 Then
-                If Imposition.LayoutCalculator.ContributionTable(iRowID, 1) Mod 2 = 0 And CropLeft > CSng(Ui.AppServices.Forms.Form_Glowna.NUD_Sw_m.Value) Then CropLeft = CSng(Ui.AppServices.Forms.Form_Glowna.NUD_Sw_m.Value)
-                If Imposition.LayoutCalculator.ContributionTable(iRowID, 1) Mod 2 = 1 And CropLeft > CSng(Ui.AppServices.Forms.Form_Glowna.NUD_Sz_m.Value) Then CropLeft = CSng(Ui.AppServices.Forms.Form_Glowna.NUD_Sz_m.Value)
+                If Imposition.LayoutCalculator.ContributionTable(iRowID, 1) Mod 2 = 0 And CropLeft > CSng(My.Forms.Form_Glowna.NUD_Sw_m.Value) Then CropLeft = CSng(My.Forms.Form_Glowna.NUD_Sw_m.Value)
+                If Imposition.LayoutCalculator.ContributionTable(iRowID, 1) Mod 2 = 1 And CropLeft > CSng(My.Forms.Form_Glowna.NUD_Sz_m.Value) Then CropLeft = CSng(My.Forms.Form_Glowna.NUD_Sz_m.Value)
             End If
 
-            If Imposition.LayoutCalculator.HalfLayoutA(iRowID, iIloscSetekGora) = 0 Then If CropTop > CSng(Ui.AppServices.Forms.Form_Glowna.NUD_Sd_m.Value) Then CropTop = CSng(Ui.AppServices.Forms.Form_Glowna.NUD_Sd_m.Value)
-            If Imposition.LayoutCalculator.HalfLayoutA(iRowID, iIloscSetekGora) = 180 Then If CropTop > CSng(Ui.AppServices.Forms.Form_Glowna.NUD_Sg_m.Value) Then CropTop = CSng(Ui.AppServices.Forms.Form_Glowna.NUD_Sg_m.Value)
+            If Imposition.LayoutCalculator.HalfLayoutA(iRowID, iIloscSetekGora) = 0 Then If CropTop > CSng(My.Forms.Form_Glowna.NUD_Sd_m.Value) Then CropTop = CSng(My.Forms.Form_Glowna.NUD_Sd_m.Value)
+            If Imposition.LayoutCalculator.HalfLayoutA(iRowID, iIloscSetekGora) = 180 Then If CropTop > CSng(My.Forms.Form_Glowna.NUD_Sg_m.Value) Then CropTop = CSng(My.Forms.Form_Glowna.NUD_Sg_m.Value)
             If Imposition.LayoutCalculator.HalfLayoutA(iRowID, iIloscSetekGora) = 90 Then
-                If Imposition.LayoutCalculator.ContributionTable(iRowID, iIloscSetekGora) Mod 2 = 0 And CropTop > CSng(Ui.AppServices.Forms.Form_Glowna.NUD_Sz_m.Value) Then CropTop = CSng(Ui.AppServices.Forms.Form_Glowna.NUD_Sz_m.Value)
-                If Imposition.LayoutCalculator.ContributionTable(iRowID, iIloscSetekGora) Mod 2 = 1 And CropTop > CSng(Ui.AppServices.Forms.Form_Glowna.NUD_Sw_m.Value) Then CropTop = CSng(Ui.AppServices.Forms.Form_Glowna.NUD_Sw_m.Value)
+                If Imposition.LayoutCalculator.ContributionTable(iRowID, iIloscSetekGora) Mod 2 = 0 And CropTop > CSng(My.Forms.Form_Glowna.NUD_Sz_m.Value) Then CropTop = CSng(My.Forms.Form_Glowna.NUD_Sz_m.Value)
+                If Imposition.LayoutCalculator.ContributionTable(iRowID, iIloscSetekGora) Mod 2 = 1 And CropTop > CSng(My.Forms.Form_Glowna.NUD_Sw_m.Value) Then CropTop = CSng(My.Forms.Form_Glowna.NUD_Sw_m.Value)
             End If
             If Imposition.LayoutCalculator.HalfLayoutA(iRowID, iIloscSetekGora) = 270 Then
-                If Imposition.LayoutCalculator.ContributionTable(iRowID, iIloscSetekGora) Mod 2 = 0 And CropTop > CSng(Ui.AppServices.Forms.Form_Glowna.NUD_Sw_m.Value) Then CropTop = CSng(Ui.AppServices.Forms.Form_Glowna.NUD_Sw_m.Value)
-                If Imposition.LayoutCalculator.ContributionTable(iRowID, iIloscSetekGora) Mod 2 = 1 And CropTop > CSng(Ui.AppServices.Forms.Form_Glowna.NUD_Sz_m.Value) Then CropTop = CSng(Ui.AppServices.Forms.Form_Glowna.NUD_Sz_m.Value)
+                If Imposition.LayoutCalculator.ContributionTable(iRowID, iIloscSetekGora) Mod 2 = 0 And CropTop > CSng(My.Forms.Form_Glowna.NUD_Sw_m.Value) Then CropTop = CSng(My.Forms.Form_Glowna.NUD_Sw_m.Value)
+                If Imposition.LayoutCalculator.ContributionTable(iRowID, iIloscSetekGora) Mod 2 = 1 And CropTop > CSng(My.Forms.Form_Glowna.NUD_Sz_m.Value) Then CropTop = CSng(My.Forms.Form_Glowna.NUD_Sz_m.Value)
             End If
 
         Next
 
         ' MinFrontLimit reads row 1 of each column, and MinSideLimit reads the last row.
         For iColID As Integer = 1 To iIloscSetekGora
-            If Imposition.LayoutCalculator.HalfLayoutA(1, iColID) = 0 Then If MinFrontLimit > CSng(Ui.AppServices.Forms.Form_Glowna.NUD_Sw_m.Value) Then MinFrontLimit = CSng(Ui.AppServices.Forms.Form_Glowna.NUD_Sw_m.Value)
-            If Imposition.LayoutCalculator.HalfLayoutA(1, iColID) = 180 Then If MinFrontLimit > CSng(Ui.AppServices.Forms.Form_Glowna.NUD_Sz_m.Value) Then MinFrontLimit = CSng(Ui.AppServices.Forms.Form_Glowna.NUD_Sz_m.Value)
-            If Imposition.LayoutCalculator.HalfLayoutA(1, iColID) = 90 Then If MinFrontLimit > CSng(Ui.AppServices.Forms.Form_Glowna.NUD_Sd_m.Value) Then MinFrontLimit = CSng(Ui.AppServices.Forms.Form_Glowna.NUD_Sd_m.Value)
-            If Imposition.LayoutCalculator.HalfLayoutA(1, iColID) = 270 Then If MinFrontLimit > CSng(Ui.AppServices.Forms.Form_Glowna.NUD_Sg_m.Value) Then MinFrontLimit = CSng(Ui.AppServices.Forms.Form_Glowna.NUD_Sg_m.Value)
+            If Imposition.LayoutCalculator.HalfLayoutA(1, iColID) = 0 Then If MinFrontLimit > CSng(My.Forms.Form_Glowna.NUD_Sw_m.Value) Then MinFrontLimit = CSng(My.Forms.Form_Glowna.NUD_Sw_m.Value)
+            If Imposition.LayoutCalculator.HalfLayoutA(1, iColID) = 180 Then If MinFrontLimit > CSng(My.Forms.Form_Glowna.NUD_Sz_m.Value) Then MinFrontLimit = CSng(My.Forms.Form_Glowna.NUD_Sz_m.Value)
+            If Imposition.LayoutCalculator.HalfLayoutA(1, iColID) = 90 Then If MinFrontLimit > CSng(My.Forms.Form_Glowna.NUD_Sd_m.Value) Then MinFrontLimit = CSng(My.Forms.Form_Glowna.NUD_Sd_m.Value)
+            If Imposition.LayoutCalculator.HalfLayoutA(1, iColID) = 270 Then If MinFrontLimit > CSng(My.Forms.Form_Glowna.NUD_Sg_m.Value) Then MinFrontLimit = CSng(My.Forms.Form_Glowna.NUD_Sg_m.Value)
 
-            If Imposition.LayoutCalculator.HalfLayoutA(iIloscSetekLewa, iColID) = 0 Then If MinSideLimit > CSng(Ui.AppServices.Forms.Form_Glowna.NUD_Sz_m.Value) Then MinSideLimit = CSng(Ui.AppServices.Forms.Form_Glowna.NUD_Sz_m.Value)
-            If Imposition.LayoutCalculator.HalfLayoutA(iIloscSetekLewa, iColID) = 180 Then If MinSideLimit > CSng(Ui.AppServices.Forms.Form_Glowna.NUD_Sw_m.Value) Then MinSideLimit = CSng(Ui.AppServices.Forms.Form_Glowna.NUD_Sw_m.Value)
-            If Imposition.LayoutCalculator.HalfLayoutA(iIloscSetekLewa, iColID) = 90 Then If MinSideLimit > CSng(Ui.AppServices.Forms.Form_Glowna.NUD_Sg_m.Value) Then MinSideLimit = CSng(Ui.AppServices.Forms.Form_Glowna.NUD_Sg_m.Value)
-            If Imposition.LayoutCalculator.HalfLayoutA(iIloscSetekLewa, iColID) = 270 Then If MinSideLimit > CSng(Ui.AppServices.Forms.Form_Glowna.NUD_Sd_m.Value) Then MinSideLimit = CSng(Ui.AppServices.Forms.Form_Glowna.NUD_Sd_m.Value)
+            If Imposition.LayoutCalculator.HalfLayoutA(iIloscSetekLewa, iColID) = 0 Then If MinSideLimit > CSng(My.Forms.Form_Glowna.NUD_Sz_m.Value) Then MinSideLimit = CSng(My.Forms.Form_Glowna.NUD_Sz_m.Value)
+            If Imposition.LayoutCalculator.HalfLayoutA(iIloscSetekLewa, iColID) = 180 Then If MinSideLimit > CSng(My.Forms.Form_Glowna.NUD_Sw_m.Value) Then MinSideLimit = CSng(My.Forms.Form_Glowna.NUD_Sw_m.Value)
+            If Imposition.LayoutCalculator.HalfLayoutA(iIloscSetekLewa, iColID) = 90 Then If MinSideLimit > CSng(My.Forms.Form_Glowna.NUD_Sg_m.Value) Then MinSideLimit = CSng(My.Forms.Form_Glowna.NUD_Sg_m.Value)
+            If Imposition.LayoutCalculator.HalfLayoutA(iIloscSetekLewa, iColID) = 270 Then If MinSideLimit > CSng(My.Forms.Form_Glowna.NUD_Sd_m.Value) Then MinSideLimit = CSng(My.Forms.Form_Glowna.NUD_Sd_m.Value)
         Next
 
     End Sub
@@ -84,33 +84,33 @@ Partial Module SettingsExporter
 
         ' The counts come from the form's Decimal values through CInt, which rounds halves to
         ' even. A count of 0 skips both loops and leaves the 1000 sentinels.
-        For iColID As Integer = 1 To CInt(Ui.AppServices.Forms.Form_Glowna.NUD_UzytkiKolumny.Value)
+        For iColID As Integer = 1 To CInt(My.Forms.Form_Glowna.NUD_UzytkiKolumny.Value)
             ' CutMarkFlagGrid is indexed as column, row, active sheet, then zero-based sheet.
             ' Compared with the method above, the scans run along the other axis: CropLeft and
             ' CropTop walk the columns of the first and last row.
-            If App.Geometry.ImpositionState.CutMarkFlagGrid(iColID, 1, App.Geometry.ImpositionState.ActiveSheetIndex, iSheetNo - 1) = 0 Then If CropLeft > Ui.AppServices.Forms.Form_PasekWykonaj.NUD_Sg_i_Value Then CropLeft = Ui.AppServices.Forms.Form_PasekWykonaj.NUD_Sg_i_Value
-            If App.Geometry.ImpositionState.CutMarkFlagGrid(iColID, 1, App.Geometry.ImpositionState.ActiveSheetIndex, iSheetNo - 1) = 180 Then If CropLeft > Ui.AppServices.Forms.Form_PasekWykonaj.NUD_Sd_i_Value Then CropLeft = Ui.AppServices.Forms.Form_PasekWykonaj.NUD_Sd_i_Value
-            If App.Geometry.ImpositionState.CutMarkFlagGrid(iColID, 1, App.Geometry.ImpositionState.ActiveSheetIndex, iSheetNo - 1) = 90 Then If CropLeft > Ui.AppServices.Forms.Form_PasekWykonaj.NUD_Sl_i_Value Then CropLeft = Ui.AppServices.Forms.Form_PasekWykonaj.NUD_Sl_i_Value
-            If App.Geometry.ImpositionState.CutMarkFlagGrid(iColID, 1, App.Geometry.ImpositionState.ActiveSheetIndex, iSheetNo - 1) = 270 Then If CropLeft > Ui.AppServices.Forms.Form_PasekWykonaj.NUD_Sp_i_Value Then CropLeft = Ui.AppServices.Forms.Form_PasekWykonaj.NUD_Sp_i_Value
+            If App.Geometry.ImpositionState.CutMarkFlagGrid(iColID, 1, App.Geometry.ImpositionState.ActiveSheetIndex, iSheetNo - 1) = 0 Then If CropLeft > My.Forms.Form_PasekWykonaj.NUD_Sg_i_Value Then CropLeft = My.Forms.Form_PasekWykonaj.NUD_Sg_i_Value
+            If App.Geometry.ImpositionState.CutMarkFlagGrid(iColID, 1, App.Geometry.ImpositionState.ActiveSheetIndex, iSheetNo - 1) = 180 Then If CropLeft > My.Forms.Form_PasekWykonaj.NUD_Sd_i_Value Then CropLeft = My.Forms.Form_PasekWykonaj.NUD_Sd_i_Value
+            If App.Geometry.ImpositionState.CutMarkFlagGrid(iColID, 1, App.Geometry.ImpositionState.ActiveSheetIndex, iSheetNo - 1) = 90 Then If CropLeft > My.Forms.Form_PasekWykonaj.NUD_Sl_i_Value Then CropLeft = My.Forms.Form_PasekWykonaj.NUD_Sl_i_Value
+            If App.Geometry.ImpositionState.CutMarkFlagGrid(iColID, 1, App.Geometry.ImpositionState.ActiveSheetIndex, iSheetNo - 1) = 270 Then If CropLeft > My.Forms.Form_PasekWykonaj.NUD_Sp_i_Value Then CropLeft = My.Forms.Form_PasekWykonaj.NUD_Sp_i_Value
 
-            If App.Geometry.ImpositionState.CutMarkFlagGrid(iColID, CInt(Ui.AppServices.Forms.Form_Glowna.NUD_UzytkiWiersze.Value), App.Geometry.ImpositionState.ActiveSheetIndex, iSheetNo - 1) = 0 Then If CropTop > Ui.AppServices.Forms.Form_PasekWykonaj.NUD_Sd_i_Value Then CropTop = Ui.AppServices.Forms.Form_PasekWykonaj.NUD_Sd_i_Value
-            If App.Geometry.ImpositionState.CutMarkFlagGrid(iColID, CInt(Ui.AppServices.Forms.Form_Glowna.NUD_UzytkiWiersze.Value), App.Geometry.ImpositionState.ActiveSheetIndex, iSheetNo - 1) = 180 Then If CropTop > Ui.AppServices.Forms.Form_PasekWykonaj.NUD_Sg_i_Value Then CropTop = Ui.AppServices.Forms.Form_PasekWykonaj.NUD_Sg_i_Value
-            If App.Geometry.ImpositionState.CutMarkFlagGrid(iColID, CInt(Ui.AppServices.Forms.Form_Glowna.NUD_UzytkiWiersze.Value), App.Geometry.ImpositionState.ActiveSheetIndex, iSheetNo - 1) = 90 Then If CropTop > Ui.AppServices.Forms.Form_PasekWykonaj.NUD_Sl_i_Value Then CropTop = Ui.AppServices.Forms.Form_PasekWykonaj.NUD_Sl_i_Value
-            If App.Geometry.ImpositionState.CutMarkFlagGrid(iColID, CInt(Ui.AppServices.Forms.Form_Glowna.NUD_UzytkiWiersze.Value), App.Geometry.ImpositionState.ActiveSheetIndex, iSheetNo - 1) = 270 Then If CropTop > Ui.AppServices.Forms.Form_PasekWykonaj.NUD_Sp_i_Value Then CropTop = Ui.AppServices.Forms.Form_PasekWykonaj.NUD_Sp_i_Value
+            If App.Geometry.ImpositionState.CutMarkFlagGrid(iColID, CInt(My.Forms.Form_Glowna.NUD_UzytkiWiersze.Value), App.Geometry.ImpositionState.ActiveSheetIndex, iSheetNo - 1) = 0 Then If CropTop > My.Forms.Form_PasekWykonaj.NUD_Sd_i_Value Then CropTop = My.Forms.Form_PasekWykonaj.NUD_Sd_i_Value
+            If App.Geometry.ImpositionState.CutMarkFlagGrid(iColID, CInt(My.Forms.Form_Glowna.NUD_UzytkiWiersze.Value), App.Geometry.ImpositionState.ActiveSheetIndex, iSheetNo - 1) = 180 Then If CropTop > My.Forms.Form_PasekWykonaj.NUD_Sg_i_Value Then CropTop = My.Forms.Form_PasekWykonaj.NUD_Sg_i_Value
+            If App.Geometry.ImpositionState.CutMarkFlagGrid(iColID, CInt(My.Forms.Form_Glowna.NUD_UzytkiWiersze.Value), App.Geometry.ImpositionState.ActiveSheetIndex, iSheetNo - 1) = 90 Then If CropTop > My.Forms.Form_PasekWykonaj.NUD_Sl_i_Value Then CropTop = My.Forms.Form_PasekWykonaj.NUD_Sl_i_Value
+            If App.Geometry.ImpositionState.CutMarkFlagGrid(iColID, CInt(My.Forms.Form_Glowna.NUD_UzytkiWiersze.Value), App.Geometry.ImpositionState.ActiveSheetIndex, iSheetNo - 1) = 270 Then If CropTop > My.Forms.Form_PasekWykonaj.NUD_Sp_i_Value Then CropTop = My.Forms.Form_PasekWykonaj.NUD_Sp_i_Value
         Next
 
         ' MinFrontLimit walks the rows of column 1, and MinSideLimit walks the rows of the last
         ' column.
-        For iRowID As Integer = 1 To CInt(Ui.AppServices.Forms.Form_Glowna.NUD_UzytkiWiersze.Value)
-            If App.Geometry.ImpositionState.CutMarkFlagGrid(1, iRowID, App.Geometry.ImpositionState.ActiveSheetIndex, iSheetNo - 1) = 0 Then If MinFrontLimit > Ui.AppServices.Forms.Form_PasekWykonaj.NUD_Sl_i_Value Then MinFrontLimit = Ui.AppServices.Forms.Form_PasekWykonaj.NUD_Sl_i_Value
-            If App.Geometry.ImpositionState.CutMarkFlagGrid(1, iRowID, App.Geometry.ImpositionState.ActiveSheetIndex, iSheetNo - 1) = 180 Then If MinFrontLimit > Ui.AppServices.Forms.Form_PasekWykonaj.NUD_Sp_i_Value Then MinFrontLimit = Ui.AppServices.Forms.Form_PasekWykonaj.NUD_Sp_i_Value
-            If App.Geometry.ImpositionState.CutMarkFlagGrid(1, iRowID, App.Geometry.ImpositionState.ActiveSheetIndex, iSheetNo - 1) = 90 Then If MinFrontLimit > Ui.AppServices.Forms.Form_PasekWykonaj.NUD_Sd_i_Value Then MinFrontLimit = Ui.AppServices.Forms.Form_PasekWykonaj.NUD_Sd_i_Value
-            If App.Geometry.ImpositionState.CutMarkFlagGrid(1, iRowID, App.Geometry.ImpositionState.ActiveSheetIndex, iSheetNo - 1) = 270 Then If MinFrontLimit > Ui.AppServices.Forms.Form_PasekWykonaj.NUD_Sg_i_Value Then MinFrontLimit = Ui.AppServices.Forms.Form_PasekWykonaj.NUD_Sg_i_Value
+        For iRowID As Integer = 1 To CInt(My.Forms.Form_Glowna.NUD_UzytkiWiersze.Value)
+            If App.Geometry.ImpositionState.CutMarkFlagGrid(1, iRowID, App.Geometry.ImpositionState.ActiveSheetIndex, iSheetNo - 1) = 0 Then If MinFrontLimit > My.Forms.Form_PasekWykonaj.NUD_Sl_i_Value Then MinFrontLimit = My.Forms.Form_PasekWykonaj.NUD_Sl_i_Value
+            If App.Geometry.ImpositionState.CutMarkFlagGrid(1, iRowID, App.Geometry.ImpositionState.ActiveSheetIndex, iSheetNo - 1) = 180 Then If MinFrontLimit > My.Forms.Form_PasekWykonaj.NUD_Sp_i_Value Then MinFrontLimit = My.Forms.Form_PasekWykonaj.NUD_Sp_i_Value
+            If App.Geometry.ImpositionState.CutMarkFlagGrid(1, iRowID, App.Geometry.ImpositionState.ActiveSheetIndex, iSheetNo - 1) = 90 Then If MinFrontLimit > My.Forms.Form_PasekWykonaj.NUD_Sd_i_Value Then MinFrontLimit = My.Forms.Form_PasekWykonaj.NUD_Sd_i_Value
+            If App.Geometry.ImpositionState.CutMarkFlagGrid(1, iRowID, App.Geometry.ImpositionState.ActiveSheetIndex, iSheetNo - 1) = 270 Then If MinFrontLimit > My.Forms.Form_PasekWykonaj.NUD_Sg_i_Value Then MinFrontLimit = My.Forms.Form_PasekWykonaj.NUD_Sg_i_Value
 
-            If App.Geometry.ImpositionState.CutMarkFlagGrid(CInt(Ui.AppServices.Forms.Form_Glowna.NUD_UzytkiKolumny.Value), iRowID, App.Geometry.ImpositionState.ActiveSheetIndex, iSheetNo - 1) = 0 Then If MinSideLimit > Ui.AppServices.Forms.Form_PasekWykonaj.NUD_Sp_i_Value Then MinSideLimit = Ui.AppServices.Forms.Form_PasekWykonaj.NUD_Sp_i_Value
-            If App.Geometry.ImpositionState.CutMarkFlagGrid(CInt(Ui.AppServices.Forms.Form_Glowna.NUD_UzytkiKolumny.Value), iRowID, App.Geometry.ImpositionState.ActiveSheetIndex, iSheetNo - 1) = 180 Then If MinSideLimit > Ui.AppServices.Forms.Form_PasekWykonaj.NUD_Sl_i_Value Then MinSideLimit = Ui.AppServices.Forms.Form_PasekWykonaj.NUD_Sl_i_Value
-            If App.Geometry.ImpositionState.CutMarkFlagGrid(CInt(Ui.AppServices.Forms.Form_Glowna.NUD_UzytkiKolumny.Value), iRowID, App.Geometry.ImpositionState.ActiveSheetIndex, iSheetNo - 1) = 90 Then If MinSideLimit > Ui.AppServices.Forms.Form_PasekWykonaj.NUD_Sg_i_Value Then MinSideLimit = Ui.AppServices.Forms.Form_PasekWykonaj.NUD_Sg_i_Value
-            If App.Geometry.ImpositionState.CutMarkFlagGrid(CInt(Ui.AppServices.Forms.Form_Glowna.NUD_UzytkiKolumny.Value), iRowID, App.Geometry.ImpositionState.ActiveSheetIndex, iSheetNo - 1) = 270 Then If MinSideLimit > Ui.AppServices.Forms.Form_PasekWykonaj.NUD_Sd_i_Value Then MinSideLimit = Ui.AppServices.Forms.Form_PasekWykonaj.NUD_Sd_i_Value
+            If App.Geometry.ImpositionState.CutMarkFlagGrid(CInt(My.Forms.Form_Glowna.NUD_UzytkiKolumny.Value), iRowID, App.Geometry.ImpositionState.ActiveSheetIndex, iSheetNo - 1) = 0 Then If MinSideLimit > My.Forms.Form_PasekWykonaj.NUD_Sp_i_Value Then MinSideLimit = My.Forms.Form_PasekWykonaj.NUD_Sp_i_Value
+            If App.Geometry.ImpositionState.CutMarkFlagGrid(CInt(My.Forms.Form_Glowna.NUD_UzytkiKolumny.Value), iRowID, App.Geometry.ImpositionState.ActiveSheetIndex, iSheetNo - 1) = 180 Then If MinSideLimit > My.Forms.Form_PasekWykonaj.NUD_Sl_i_Value Then MinSideLimit = My.Forms.Form_PasekWykonaj.NUD_Sl_i_Value
+            If App.Geometry.ImpositionState.CutMarkFlagGrid(CInt(My.Forms.Form_Glowna.NUD_UzytkiKolumny.Value), iRowID, App.Geometry.ImpositionState.ActiveSheetIndex, iSheetNo - 1) = 90 Then If MinSideLimit > My.Forms.Form_PasekWykonaj.NUD_Sg_i_Value Then MinSideLimit = My.Forms.Form_PasekWykonaj.NUD_Sg_i_Value
+            If App.Geometry.ImpositionState.CutMarkFlagGrid(CInt(My.Forms.Form_Glowna.NUD_UzytkiKolumny.Value), iRowID, App.Geometry.ImpositionState.ActiveSheetIndex, iSheetNo - 1) = 270 Then If MinSideLimit > My.Forms.Form_PasekWykonaj.NUD_Sd_i_Value Then MinSideLimit = My.Forms.Form_PasekWykonaj.NUD_Sd_i_Value
         Next
 
     End Sub

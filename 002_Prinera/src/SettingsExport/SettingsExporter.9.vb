@@ -17,25 +17,25 @@ Partial Module SettingsExporter
         ' The array gets count + 1 slots. Slot 0 stays empty so rows 1 to count map to grid rows 0
         ' to count - 1.
         Dim lines(count) As String
-        DirectCast(Ui.AppServices.Forms.Form_Opcje.DGWX_RozmiaryPapierow, DataGridView).RowCount = count
+        DirectCast(My.Forms.Form_Opcje.DGWX_RozmiaryPapierow, DataGridView).RowCount = count
         For index As Integer = 1 To count
             lines(index) = reader.ReadLine
             ' Split with no arguments breaks on every whitespace character, so a name with a
             ' space, or a doubled space, shifts the fields. Fewer than five fields throws.
             Dim parts As String() = lines(index).Split()
-            DirectCast(Ui.AppServices.Forms.Form_Opcje.DGWX_RozmiaryPapierow, DataGridView).Item(0, index - 1).Value = parts(0)
-            DirectCast(Ui.AppServices.Forms.Form_Opcje.DGWX_RozmiaryPapierow, DataGridView).Item(1, index - 1).Value = parts(1)
-            DirectCast(Ui.AppServices.Forms.Form_Opcje.DGWX_RozmiaryPapierow, DataGridView).Item(2, index - 1).Value = parts(2)
+            DirectCast(My.Forms.Form_Opcje.DGWX_RozmiaryPapierow, DataGridView).Item(0, index - 1).Value = parts(0)
+            DirectCast(My.Forms.Form_Opcje.DGWX_RozmiaryPapierow, DataGridView).Item(1, index - 1).Value = parts(1)
+            DirectCast(My.Forms.Form_Opcje.DGWX_RozmiaryPapierow, DataGridView).Item(2, index - 1).Value = parts(2)
             ' Only an exact upper-case "T" gives a ticked box; any other text gives False.
             If parts(3) = "T" Then
-                DirectCast(Ui.AppServices.Forms.Form_Opcje.DGWX_RozmiaryPapierow, DataGridView).Item(3, index - 1).Value = True
+                DirectCast(My.Forms.Form_Opcje.DGWX_RozmiaryPapierow, DataGridView).Item(3, index - 1).Value = True
             Else
-                DirectCast(Ui.AppServices.Forms.Form_Opcje.DGWX_RozmiaryPapierow, DataGridView).Item(3, index - 1).Value = False
+                DirectCast(My.Forms.Form_Opcje.DGWX_RozmiaryPapierow, DataGridView).Item(3, index - 1).Value = False
             End If
             If parts(4) = "T" Then
-                DirectCast(Ui.AppServices.Forms.Form_Opcje.DGWX_RozmiaryPapierow, DataGridView).Item(4, index - 1).Value = True
+                DirectCast(My.Forms.Form_Opcje.DGWX_RozmiaryPapierow, DataGridView).Item(4, index - 1).Value = True
             Else
-                DirectCast(Ui.AppServices.Forms.Form_Opcje.DGWX_RozmiaryPapierow, DataGridView).Item(4, index - 1).Value = False
+                DirectCast(My.Forms.Form_Opcje.DGWX_RozmiaryPapierow, DataGridView).Item(4, index - 1).Value = False
             End If
         Next
         Finally
@@ -86,10 +86,10 @@ Partial Module SettingsExporter
                 page1.Elements.Add(linie1)
                 document.Pages.Add(page1)
 
-                document.Author = Ui.AppServices.Forms.Form_Opcje.TextBoxX_Autor.Text
+                document.Author = My.Forms.Form_Opcje.TextBoxX_Autor.Text
 
-                document.Title = Ui.AppServices.Forms.Form_Opcje.TextBoxX_Tytul.Text
-                document.Subject = Ui.AppServices.Forms.Form_Opcje.TextBoxX_Temat.Text
+                document.Title = My.Forms.Form_Opcje.TextBoxX_Tytul.Text
+                document.Subject = My.Forms.Form_Opcje.TextBoxX_Temat.Text
                 document.Keywords = "Prinera(R) Copyright © AlneRa Group Sybedor Ralrarix(R)"
                 document.Producer = ProducerName
                 document.Creator = CreatorName

@@ -228,20 +228,20 @@ Partial Module SettingsExporter
     ''' </summary>
     Public Sub ApplyColorScheme(ByVal d As Control)
         If My.Settings.KolorInterfejsu = 1 Then
-            d.BackColor = Ui.AppServices.Forms.Form_Glowna.ColorBlack
-            d.ForeColor = Ui.AppServices.Forms.Form_Glowna.ColorWhite
+            d.BackColor = My.Forms.Form_Glowna.ColorBlack
+            d.ForeColor = My.Forms.Form_Glowna.ColorWhite
         End If
         If My.Settings.KolorInterfejsu = 2 Then
-            d.BackColor = Ui.AppServices.Forms.Form_Glowna.ColorWhite
-            d.ForeColor = Ui.AppServices.Forms.Form_Glowna.ColorBlack
+            d.BackColor = My.Forms.Form_Glowna.ColorWhite
+            d.ForeColor = My.Forms.Form_Glowna.ColorBlack
         End If
         If My.Settings.KolorInterfejsu = 3 Then
-            d.BackColor = Ui.AppServices.Forms.Form_Glowna.ColorSilver
-            d.ForeColor = Ui.AppServices.Forms.Form_Glowna.ColorBlack
+            d.BackColor = My.Forms.Form_Glowna.ColorSilver
+            d.ForeColor = My.Forms.Form_Glowna.ColorBlack
         End If
         If My.Settings.KolorInterfejsu = 4 Then
-            d.BackColor = Ui.AppServices.Forms.Form_Glowna.ColorWhite
-            d.ForeColor = Ui.AppServices.Forms.Form_Glowna.ColorBlack
+            d.BackColor = My.Forms.Form_Glowna.ColorWhite
+            d.ForeColor = My.Forms.Form_Glowna.ColorBlack
         End If
 
         ' The test compares the full type name as text, so it matches only that exact type and not
@@ -249,7 +249,7 @@ Partial Module SettingsExporter
         If d.GetType().ToString() = StringTable.LookupString(147098) Then
             Dim cop As DevComponents.DotNetBar.Controls.SwitchButton = d
             ' Switch text is black on the orange accent and white on any other accent.
-            If Ui.AppServices.Forms.Form_Glowna.CP_FilePDF_i.ChunkColor = Ui.AppServices.Forms.Form_Glowna.ColorOrange Then
+            If My.Forms.Form_Glowna.CP_FilePDF_i.ChunkColor = My.Forms.Form_Glowna.ColorOrange Then
                 cop.OnTextColor = Color.Black
             Else
                 cop.OnTextColor = Color.White
@@ -293,7 +293,7 @@ Partial Module SettingsExporter
 
                 If c.GetType().ToString() = StringTable.LookupString(147098) Then
                     Dim cop As DevComponents.DotNetBar.Controls.SwitchButton = c
-                    If Ui.AppServices.Forms.Form_Glowna.CP_FilePDF_i.ChunkColor = Ui.AppServices.Forms.Form_Glowna.ColorOrange Then
+                    If My.Forms.Form_Glowna.CP_FilePDF_i.ChunkColor = My.Forms.Form_Glowna.ColorOrange Then
                         cop.OnTextColor = Color.Black
                     Else
                         cop.OnTextColor = Color.White
@@ -302,11 +302,11 @@ Partial Module SettingsExporter
 
                 If c.GetType().ToString() = StringTable.LookupString(147392) Then
                     Dim cop As DoubleInput = c
-                    If Ui.AppServices.Forms.Form_Glowna.CP_FilePDF_i.ChunkColor = Ui.AppServices.Forms.Form_Glowna.ColorOrange Then
-                        cop.Colors.Highlight = Ui.AppServices.Forms.Form_Glowna.ColorOrange
+                    If My.Forms.Form_Glowna.CP_FilePDF_i.ChunkColor = My.Forms.Form_Glowna.ColorOrange Then
+                        cop.Colors.Highlight = My.Forms.Form_Glowna.ColorOrange
                         cop.Colors.HighlightText = Color.Black
                     Else
-                        cop.Colors.Highlight = Ui.AppServices.Forms.Form_Glowna.ColorBlue
+                        cop.Colors.Highlight = My.Forms.Form_Glowna.ColorBlue
                         cop.Colors.HighlightText = Color.White
                     End If
                 End If
@@ -327,21 +327,21 @@ Partial Module SettingsExporter
     ''' </summary>
     Public Sub ApplyButtonTheme(ByVal d As Control)
         If My.Settings.KolorInterfejsu = 1 Then
-            d.BackColor = Ui.AppServices.Forms.Form_Glowna.ColorBlack
-            d.ForeColor = Ui.AppServices.Forms.Form_Glowna.ColorWhite
+            d.BackColor = My.Forms.Form_Glowna.ColorBlack
+            d.ForeColor = My.Forms.Form_Glowna.ColorWhite
         End If
         If My.Settings.KolorInterfejsu = 2 Then
-            d.BackColor = Ui.AppServices.Forms.Form_Glowna.ColorWhite
-            d.ForeColor = Ui.AppServices.Forms.Form_Glowna.ColorBlack
+            d.BackColor = My.Forms.Form_Glowna.ColorWhite
+            d.ForeColor = My.Forms.Form_Glowna.ColorBlack
         End If
         If My.Settings.KolorInterfejsu = 3 Then
-            d.BackColor = Ui.AppServices.Forms.Form_Glowna.ColorSilver
-            d.ForeColor = Ui.AppServices.Forms.Form_Glowna.ColorBlack
+            d.BackColor = My.Forms.Form_Glowna.ColorSilver
+            d.ForeColor = My.Forms.Form_Glowna.ColorBlack
         End If
 
         If d.GetType().ToString() = StringTable.LookupString(147098) Then
             Dim cop As DevComponents.DotNetBar.Controls.SwitchButton = d
-            If Ui.AppServices.Forms.Form_Glowna.CP_FilePDF_i.ChunkColor = Ui.AppServices.Forms.Form_Glowna.ColorOrange Then
+            If My.Forms.Form_Glowna.CP_FilePDF_i.ChunkColor = My.Forms.Form_Glowna.ColorOrange Then
                 cop.OnTextColor = Color.Black
             Else
                 cop.OnTextColor = Color.White
@@ -364,7 +364,7 @@ Partial Module SettingsExporter
                 End If
                 If c.GetType().ToString() = StringTable.LookupString(147098) Then
                     Dim cop As DevComponents.DotNetBar.Controls.SwitchButton = c
-                    If Ui.AppServices.Forms.Form_Glowna.CP_FilePDF_i.ChunkColor = Ui.AppServices.Forms.Form_Glowna.ColorOrange Then
+                    If My.Forms.Form_Glowna.CP_FilePDF_i.ChunkColor = My.Forms.Form_Glowna.ColorOrange Then
                         cop.OnTextColor = Color.Black
                     Else
                         cop.OnTextColor = Color.White
@@ -374,7 +374,7 @@ Partial Module SettingsExporter
         End If
         ' This runs on every call, including recursive ones, and changes the main form's combo box
         ' whatever control was passed. A new Font is created each time.
-        Ui.AppServices.Forms.Form_Glowna.CBox_SchematFalcowania.Font = New Font(StringTable.LookupString(37532), 9.0F)
+        My.Forms.Form_Glowna.CBox_SchematFalcowania.Font = New Font(StringTable.LookupString(37532), 9.0F)
     End Sub
 
     ''' <summary>

@@ -7,7 +7,7 @@ Module SheetRearranger
     ''' </summary>
     Public Sub CopyMirroredSideToBack()
         Dim kolX, wierszX, strona As Integer
-        For strona = 1 To Ui.AppServices.Forms.Form_Glowna.DGW_Arkusze.ColumnCount
+        For strona = 1 To My.Forms.Form_Glowna.DGW_Arkusze.ColumnCount
             If App.Geometry.ImpositionState.ArrangementFlags(strona) = True Then
                 For wierszX = 1 To App.Geometry.ImpositionState.PlateCopies
                     For kolX = 1 To App.Geometry.ImpositionState.PlateColumnsCount
@@ -21,31 +21,31 @@ Module SheetRearranger
             End If
         Next strona
         ' This runs after the grid has been rewritten and before unflagged sheets are removed.
-        Ui.AppServices.Forms.Form_Glowna.Podsumuj_skladke_I_KreatorFalse()
+        My.Forms.Form_Glowna.Podsumuj_skladke_I_KreatorFalse()
         Dim strona_do_del As Integer = 0
-        Ui.AppServices.Forms.Form_Glowna.zmiana_arkusza = False
+        My.Forms.Form_Glowna.zmiana_arkusza = False
         ' The sheets are walked from the last one down. Removing a grid column shifts only the
         ' columns after it, which have already been visited, so the lower indices still to come
         ' keep pointing at the same sheets. The For bound is read once at the start, while
         ' ColumnCount in the tests below is read again on every pass.
-        For strona_do_del = Ui.AppServices.Forms.Form_Glowna.DGW_Arkusze.ColumnCount To 1 Step -1
+        For strona_do_del = My.Forms.Form_Glowna.DGW_Arkusze.ColumnCount To 1 Step -1
             ' Sheets are removed only while more than one remains, so the grid never ends up
             ' empty. Both sides of And are always evaluated.
-            If App.Geometry.ImpositionState.ArrangementFlags(strona_do_del) = False And Ui.AppServices.Forms.Form_Glowna.DGW_Arkusze.ColumnCount > 1 Then
-                Ui.AppServices.Forms.Form_Glowna.UsunArkusz(strona_do_del)
+            If App.Geometry.ImpositionState.ArrangementFlags(strona_do_del) = False And My.Forms.Form_Glowna.DGW_Arkusze.ColumnCount > 1 Then
+                My.Forms.Form_Glowna.UsunArkusz(strona_do_del)
             End If
             ' If removals have left the current index past the end, the last remaining column is
             ' selected. Grid columns are 0-based, hence ColumnCount - 1.
-            If strona_do_del > Ui.AppServices.Forms.Form_Glowna.DGW_Arkusze.ColumnCount Then
-                Ui.AppServices.Forms.Form_Glowna.DGW_Arkusze.Item(Ui.AppServices.Forms.Form_Glowna.DGW_Arkusze.ColumnCount - 1, 0).Selected = True
+            If strona_do_del > My.Forms.Form_Glowna.DGW_Arkusze.ColumnCount Then
+                My.Forms.Form_Glowna.DGW_Arkusze.Item(My.Forms.Form_Glowna.DGW_Arkusze.ColumnCount - 1, 0).Selected = True
             End If
         Next strona_do_del
         ' The selections inside the loop happen with zmiana_arkusza False. The final selection of
         ' the first column happens with it True.
-        Ui.AppServices.Forms.Form_Glowna.zmiana_arkusza = True
-        Ui.AppServices.Forms.Form_Glowna.DGW_Arkusze.Item(0, 0).Selected = True
+        My.Forms.Form_Glowna.zmiana_arkusza = True
+        My.Forms.Form_Glowna.DGW_Arkusze.Item(0, 0).Selected = True
         ' Val reads the leading number of the cell text and gives 0 when there is none.
-        App.Geometry.ImpositionState.ActiveSheetIndex = Val(Ui.AppServices.Forms.Form_Glowna.DGW_Arkusze.CurrentCell.Value)
+        App.Geometry.ImpositionState.ActiveSheetIndex = Val(My.Forms.Form_Glowna.DGW_Arkusze.CurrentCell.Value)
 
     End Sub
 
@@ -56,7 +56,7 @@ Module SheetRearranger
     ''' </summary>
     Public Sub FoldSheetHalvesLeft()
         Dim kolX, wierszX, strona, kolejny_slot As Integer
-        For strona = 1 To Ui.AppServices.Forms.Form_Glowna.DGW_Arkusze.ColumnCount
+        For strona = 1 To My.Forms.Form_Glowna.DGW_Arkusze.ColumnCount
             If App.Geometry.ImpositionState.ArrangementFlags(strona) = True Then
                 Dim kolejny_rzad As Integer = App.Geometry.ImpositionState.PlateCopies
                 ' Halving with / gives a Double, which VB rounds to the nearest even integer when
@@ -98,20 +98,20 @@ Module SheetRearranger
             End If
         Next strona
         ' The cleanup and reselection work as in CopyMirroredSideToBack.
-        Ui.AppServices.Forms.Form_Glowna.Podsumuj_skladke_I_KreatorFalse()
+        My.Forms.Form_Glowna.Podsumuj_skladke_I_KreatorFalse()
         Dim strona_do_del As Integer = 0
-        Ui.AppServices.Forms.Form_Glowna.zmiana_arkusza = False
-        For strona_do_del = Ui.AppServices.Forms.Form_Glowna.DGW_Arkusze.ColumnCount To 1 Step -1
-            If App.Geometry.ImpositionState.ArrangementFlags(strona_do_del) = False And Ui.AppServices.Forms.Form_Glowna.DGW_Arkusze.ColumnCount > 1 Then
-                Ui.AppServices.Forms.Form_Glowna.UsunArkusz(strona_do_del)
+        My.Forms.Form_Glowna.zmiana_arkusza = False
+        For strona_do_del = My.Forms.Form_Glowna.DGW_Arkusze.ColumnCount To 1 Step -1
+            If App.Geometry.ImpositionState.ArrangementFlags(strona_do_del) = False And My.Forms.Form_Glowna.DGW_Arkusze.ColumnCount > 1 Then
+                My.Forms.Form_Glowna.UsunArkusz(strona_do_del)
             End If
-            If strona_do_del > Ui.AppServices.Forms.Form_Glowna.DGW_Arkusze.ColumnCount Then
-                Ui.AppServices.Forms.Form_Glowna.DGW_Arkusze.Item(Ui.AppServices.Forms.Form_Glowna.DGW_Arkusze.ColumnCount - 1, 0).Selected = True
+            If strona_do_del > My.Forms.Form_Glowna.DGW_Arkusze.ColumnCount Then
+                My.Forms.Form_Glowna.DGW_Arkusze.Item(My.Forms.Form_Glowna.DGW_Arkusze.ColumnCount - 1, 0).Selected = True
             End If
         Next strona_do_del
-        Ui.AppServices.Forms.Form_Glowna.zmiana_arkusza = True
-        Ui.AppServices.Forms.Form_Glowna.DGW_Arkusze.Item(0, 0).Selected = True
-        App.Geometry.ImpositionState.ActiveSheetIndex = Val(Ui.AppServices.Forms.Form_Glowna.DGW_Arkusze.CurrentCell.Value)
+        My.Forms.Form_Glowna.zmiana_arkusza = True
+        My.Forms.Form_Glowna.DGW_Arkusze.Item(0, 0).Selected = True
+        App.Geometry.ImpositionState.ActiveSheetIndex = Val(My.Forms.Form_Glowna.DGW_Arkusze.CurrentCell.Value)
 
     End Sub
 
@@ -121,7 +121,7 @@ Module SheetRearranger
     ''' </summary>
     Public Sub FoldSheetHalvesRight()
         Dim kolX, wierszX, strona, kolejny_slot As Integer
-        For strona = 1 To Ui.AppServices.Forms.Form_Glowna.DGW_Arkusze.ColumnCount
+        For strona = 1 To My.Forms.Form_Glowna.DGW_Arkusze.ColumnCount
             If App.Geometry.ImpositionState.ArrangementFlags(strona) = True Then
                 Dim kolejny_rzad As Integer = (App.Geometry.ImpositionState.PlateCopies / 2)
                 ' Step -2 writes rows wierszX and wierszX - 1, so PlateCopies must be even or row
@@ -158,20 +158,20 @@ Module SheetRearranger
                 Next wierszX
             End If
         Next strona
-        Ui.AppServices.Forms.Form_Glowna.Podsumuj_skladke_I_KreatorFalse()
+        My.Forms.Form_Glowna.Podsumuj_skladke_I_KreatorFalse()
         Dim strona_do_del As Integer = 0
-        Ui.AppServices.Forms.Form_Glowna.zmiana_arkusza = False
-        For strona_do_del = Ui.AppServices.Forms.Form_Glowna.DGW_Arkusze.ColumnCount To 1 Step -1
-            If App.Geometry.ImpositionState.ArrangementFlags(strona_do_del) = False And Ui.AppServices.Forms.Form_Glowna.DGW_Arkusze.ColumnCount > 1 Then
-                Ui.AppServices.Forms.Form_Glowna.UsunArkusz(strona_do_del)
+        My.Forms.Form_Glowna.zmiana_arkusza = False
+        For strona_do_del = My.Forms.Form_Glowna.DGW_Arkusze.ColumnCount To 1 Step -1
+            If App.Geometry.ImpositionState.ArrangementFlags(strona_do_del) = False And My.Forms.Form_Glowna.DGW_Arkusze.ColumnCount > 1 Then
+                My.Forms.Form_Glowna.UsunArkusz(strona_do_del)
             End If
-            If strona_do_del > Ui.AppServices.Forms.Form_Glowna.DGW_Arkusze.ColumnCount Then
-                Ui.AppServices.Forms.Form_Glowna.DGW_Arkusze.Item(Ui.AppServices.Forms.Form_Glowna.DGW_Arkusze.ColumnCount - 1, 0).Selected = True
+            If strona_do_del > My.Forms.Form_Glowna.DGW_Arkusze.ColumnCount Then
+                My.Forms.Form_Glowna.DGW_Arkusze.Item(My.Forms.Form_Glowna.DGW_Arkusze.ColumnCount - 1, 0).Selected = True
             End If
         Next strona_do_del
-        Ui.AppServices.Forms.Form_Glowna.zmiana_arkusza = True
-        Ui.AppServices.Forms.Form_Glowna.DGW_Arkusze.Item(0, 0).Selected = True
-        App.Geometry.ImpositionState.ActiveSheetIndex = Val(Ui.AppServices.Forms.Form_Glowna.DGW_Arkusze.CurrentCell.Value)
+        My.Forms.Form_Glowna.zmiana_arkusza = True
+        My.Forms.Form_Glowna.DGW_Arkusze.Item(0, 0).Selected = True
+        App.Geometry.ImpositionState.ActiveSheetIndex = Val(My.Forms.Form_Glowna.DGW_Arkusze.CurrentCell.Value)
 
     End Sub
 
@@ -182,18 +182,18 @@ Module SheetRearranger
     Public Sub ExpandAndFoldColumns()
         Dim kolX, wierszX, strona As Integer
         Dim strona_do_dod As Integer = 0
-        Dim liczba_stron_tyl As Integer = Ui.AppServices.Forms.Form_Glowna.DGW_Arkusze.ColumnCount
+        Dim liczba_stron_tyl As Integer = My.Forms.Form_Glowna.DGW_Arkusze.ColumnCount
         ' MergeCount sheets are appended. If MergeCount is zero or negative, the loop adds none.
         Dim ile_dodac As Integer = liczba_stron_tyl + SettingsExport.SettingsExporter.MergeCount
         For strona_do_dod = liczba_stron_tyl + 1 To ile_dodac
-            Ui.AppServices.Forms.Form_Glowna.DodajArkusz()
+            My.Forms.Form_Glowna.DodajArkusz()
         Next strona_do_dod
 
         ' Pairs are filled from the last sheet down, so later sources land on higher sheet pairs.
         ' The lowest pair reached is ColumnCount - 2×(flagged sheets) + 1, which must stay at
         ' least 1. FoldMarkFlagGrid must have room for the new ColumnCount. Reads come only from
         ' SideIndexGrid and writes go to FoldMarkFlagGrid.
-        Dim kolejny_rzad As Integer = Ui.AppServices.Forms.Form_Glowna.DGW_Arkusze.ColumnCount
+        Dim kolejny_rzad As Integer = My.Forms.Form_Glowna.DGW_Arkusze.ColumnCount
         For strona = liczba_stron_tyl To 1 Step -1
             If App.Geometry.ImpositionState.ArrangementFlags(strona) = True Then
                 For wierszX = 1 To App.Geometry.ImpositionState.PlateCopies
@@ -216,20 +216,20 @@ Module SheetRearranger
                 kolejny_rzad -= 2
             End If
         Next strona
-        Ui.AppServices.Forms.Form_Glowna.Podsumuj_skladke_I_KreatorFalse()
+        My.Forms.Form_Glowna.Podsumuj_skladke_I_KreatorFalse()
         Dim strona_do_del As Integer = 0
-        Ui.AppServices.Forms.Form_Glowna.zmiana_arkusza = False
-        For strona_do_del = Ui.AppServices.Forms.Form_Glowna.DGW_Arkusze.ColumnCount To 1 Step -1
-            If App.Geometry.ImpositionState.ArrangementFlags(strona_do_del) = False And Ui.AppServices.Forms.Form_Glowna.DGW_Arkusze.ColumnCount > 1 Then
-                Ui.AppServices.Forms.Form_Glowna.UsunArkusz(strona_do_del)
+        My.Forms.Form_Glowna.zmiana_arkusza = False
+        For strona_do_del = My.Forms.Form_Glowna.DGW_Arkusze.ColumnCount To 1 Step -1
+            If App.Geometry.ImpositionState.ArrangementFlags(strona_do_del) = False And My.Forms.Form_Glowna.DGW_Arkusze.ColumnCount > 1 Then
+                My.Forms.Form_Glowna.UsunArkusz(strona_do_del)
             End If
-            If strona_do_del > Ui.AppServices.Forms.Form_Glowna.DGW_Arkusze.ColumnCount Then
-                Ui.AppServices.Forms.Form_Glowna.DGW_Arkusze.Item(Ui.AppServices.Forms.Form_Glowna.DGW_Arkusze.ColumnCount - 1, 0).Selected = True
+            If strona_do_del > My.Forms.Form_Glowna.DGW_Arkusze.ColumnCount Then
+                My.Forms.Form_Glowna.DGW_Arkusze.Item(My.Forms.Form_Glowna.DGW_Arkusze.ColumnCount - 1, 0).Selected = True
             End If
         Next strona_do_del
-        Ui.AppServices.Forms.Form_Glowna.zmiana_arkusza = True
-        Ui.AppServices.Forms.Form_Glowna.DGW_Arkusze.Item(0, 0).Selected = True
-        App.Geometry.ImpositionState.ActiveSheetIndex = Val(Ui.AppServices.Forms.Form_Glowna.DGW_Arkusze.CurrentCell.Value)
+        My.Forms.Form_Glowna.zmiana_arkusza = True
+        My.Forms.Form_Glowna.DGW_Arkusze.Item(0, 0).Selected = True
+        App.Geometry.ImpositionState.ActiveSheetIndex = Val(My.Forms.Form_Glowna.DGW_Arkusze.CurrentCell.Value)
 
     End Sub
 
@@ -243,7 +243,7 @@ Module SheetRearranger
         Dim kolX, wierszX As Integer
         Dim strona As Integer = 1
         Dim tryb_calosc_nowy_stary As Boolean = True
-        Do While strona <= Ui.AppServices.Forms.Form_Glowna.DGW_Arkusze.ColumnCount
+        Do While strona <= My.Forms.Form_Glowna.DGW_Arkusze.ColumnCount
             If App.Geometry.ImpositionState.ArrangementFlags(strona) = True Then
                 If tryb_calosc_nowy_stary = True Then
                     For wierszX = 1 To App.Geometry.ImpositionState.PlateCopies
@@ -277,20 +277,20 @@ Module SheetRearranger
             strona += 1
         Loop
 
-        Ui.AppServices.Forms.Form_Glowna.Podsumuj_skladke_I_KreatorFalse()
+        My.Forms.Form_Glowna.Podsumuj_skladke_I_KreatorFalse()
         Dim strona_do_del As Integer = 0
-        Ui.AppServices.Forms.Form_Glowna.zmiana_arkusza = False
-        For strona_do_del = Ui.AppServices.Forms.Form_Glowna.DGW_Arkusze.ColumnCount To 1 Step -1
-            If App.Geometry.ImpositionState.ArrangementFlags(strona_do_del) = False And Ui.AppServices.Forms.Form_Glowna.DGW_Arkusze.ColumnCount > 1 Then
-                Ui.AppServices.Forms.Form_Glowna.UsunArkusz(strona_do_del)
+        My.Forms.Form_Glowna.zmiana_arkusza = False
+        For strona_do_del = My.Forms.Form_Glowna.DGW_Arkusze.ColumnCount To 1 Step -1
+            If App.Geometry.ImpositionState.ArrangementFlags(strona_do_del) = False And My.Forms.Form_Glowna.DGW_Arkusze.ColumnCount > 1 Then
+                My.Forms.Form_Glowna.UsunArkusz(strona_do_del)
             End If
-            If strona_do_del > Ui.AppServices.Forms.Form_Glowna.DGW_Arkusze.ColumnCount Then
-                Ui.AppServices.Forms.Form_Glowna.DGW_Arkusze.Item(Ui.AppServices.Forms.Form_Glowna.DGW_Arkusze.ColumnCount - 1, 0).Selected = True
+            If strona_do_del > My.Forms.Form_Glowna.DGW_Arkusze.ColumnCount Then
+                My.Forms.Form_Glowna.DGW_Arkusze.Item(My.Forms.Form_Glowna.DGW_Arkusze.ColumnCount - 1, 0).Selected = True
             End If
         Next strona_do_del
-        Ui.AppServices.Forms.Form_Glowna.zmiana_arkusza = True
-        Ui.AppServices.Forms.Form_Glowna.DGW_Arkusze.Item(0, 0).Selected = True
-        App.Geometry.ImpositionState.ActiveSheetIndex = Val(Ui.AppServices.Forms.Form_Glowna.DGW_Arkusze.CurrentCell.Value)
+        My.Forms.Form_Glowna.zmiana_arkusza = True
+        My.Forms.Form_Glowna.DGW_Arkusze.Item(0, 0).Selected = True
+        App.Geometry.ImpositionState.ActiveSheetIndex = Val(My.Forms.Form_Glowna.DGW_Arkusze.CurrentCell.Value)
 
     End Sub
 
@@ -302,13 +302,13 @@ Module SheetRearranger
     Public Sub ExpandAndFoldRows()
         Dim kolX, wierszX, strona As Integer
         Dim strona_do_dod As Integer = 0
-        Dim liczba_stron_tyl As Integer = Ui.AppServices.Forms.Form_Glowna.DGW_Arkusze.ColumnCount
+        Dim liczba_stron_tyl As Integer = My.Forms.Form_Glowna.DGW_Arkusze.ColumnCount
         Dim ile_dodac As Integer = liczba_stron_tyl + SettingsExport.SettingsExporter.MergeCount
         For strona_do_dod = liczba_stron_tyl + 1 To ile_dodac
-            Ui.AppServices.Forms.Form_Glowna.DodajArkusz()
+            My.Forms.Form_Glowna.DodajArkusz()
         Next strona_do_dod
 
-        Dim kolejny_rzad As Integer = Ui.AppServices.Forms.Form_Glowna.DGW_Arkusze.ColumnCount
+        Dim kolejny_rzad As Integer = My.Forms.Form_Glowna.DGW_Arkusze.ColumnCount
         For strona = liczba_stron_tyl To 1 Step -1
             If App.Geometry.ImpositionState.ArrangementFlags(strona) = True Then
                 For wierszX = 1 To App.Geometry.ImpositionState.PlateColumnsCount
@@ -330,20 +330,20 @@ Module SheetRearranger
                 kolejny_rzad -= 2
             End If
         Next strona
-        Ui.AppServices.Forms.Form_Glowna.Podsumuj_skladke_I_KreatorFalse()
+        My.Forms.Form_Glowna.Podsumuj_skladke_I_KreatorFalse()
         Dim strona_do_del As Integer = 0
-        Ui.AppServices.Forms.Form_Glowna.zmiana_arkusza = False
-        For strona_do_del = Ui.AppServices.Forms.Form_Glowna.DGW_Arkusze.ColumnCount To 1 Step -1
-            If App.Geometry.ImpositionState.ArrangementFlags(strona_do_del) = False And Ui.AppServices.Forms.Form_Glowna.DGW_Arkusze.ColumnCount > 1 Then
-                Ui.AppServices.Forms.Form_Glowna.UsunArkusz(strona_do_del)
+        My.Forms.Form_Glowna.zmiana_arkusza = False
+        For strona_do_del = My.Forms.Form_Glowna.DGW_Arkusze.ColumnCount To 1 Step -1
+            If App.Geometry.ImpositionState.ArrangementFlags(strona_do_del) = False And My.Forms.Form_Glowna.DGW_Arkusze.ColumnCount > 1 Then
+                My.Forms.Form_Glowna.UsunArkusz(strona_do_del)
             End If
-            If strona_do_del > Ui.AppServices.Forms.Form_Glowna.DGW_Arkusze.ColumnCount Then
-                Ui.AppServices.Forms.Form_Glowna.DGW_Arkusze.Item(Ui.AppServices.Forms.Form_Glowna.DGW_Arkusze.ColumnCount - 1, 0).Selected = True
+            If strona_do_del > My.Forms.Form_Glowna.DGW_Arkusze.ColumnCount Then
+                My.Forms.Form_Glowna.DGW_Arkusze.Item(My.Forms.Form_Glowna.DGW_Arkusze.ColumnCount - 1, 0).Selected = True
             End If
         Next strona_do_del
-        Ui.AppServices.Forms.Form_Glowna.zmiana_arkusza = True
-        Ui.AppServices.Forms.Form_Glowna.DGW_Arkusze.Item(0, 0).Selected = True
-        App.Geometry.ImpositionState.ActiveSheetIndex = Val(Ui.AppServices.Forms.Form_Glowna.DGW_Arkusze.CurrentCell.Value)
+        My.Forms.Form_Glowna.zmiana_arkusza = True
+        My.Forms.Form_Glowna.DGW_Arkusze.Item(0, 0).Selected = True
+        App.Geometry.ImpositionState.ActiveSheetIndex = Val(My.Forms.Form_Glowna.DGW_Arkusze.CurrentCell.Value)
 
     End Sub
 
@@ -353,13 +353,13 @@ Module SheetRearranger
     Public Sub ExpandAndFoldRowsAgain()
         Dim kolX, wierszX, strona As Integer
         Dim strona_do_dod As Integer = 0
-        Dim liczba_stron_tyl As Integer = Ui.AppServices.Forms.Form_Glowna.DGW_Arkusze.ColumnCount
+        Dim liczba_stron_tyl As Integer = My.Forms.Form_Glowna.DGW_Arkusze.ColumnCount
         Dim ile_dodac As Integer = liczba_stron_tyl + SettingsExport.SettingsExporter.MergeCount
         For strona_do_dod = liczba_stron_tyl + 1 To ile_dodac
-            Ui.AppServices.Forms.Form_Glowna.DodajArkusz()
+            My.Forms.Form_Glowna.DodajArkusz()
         Next strona_do_dod
 
-        Dim kolejny_rzad As Integer = Ui.AppServices.Forms.Form_Glowna.DGW_Arkusze.ColumnCount
+        Dim kolejny_rzad As Integer = My.Forms.Form_Glowna.DGW_Arkusze.ColumnCount
         For strona = liczba_stron_tyl To 1 Step -1
             If App.Geometry.ImpositionState.ArrangementFlags(strona) = True Then
                 For wierszX = 1 To App.Geometry.ImpositionState.PlateColumnsCount
@@ -377,20 +377,20 @@ Module SheetRearranger
                 kolejny_rzad -= 2
             End If
         Next strona
-        Ui.AppServices.Forms.Form_Glowna.Podsumuj_skladke_I_KreatorFalse()
+        My.Forms.Form_Glowna.Podsumuj_skladke_I_KreatorFalse()
         Dim strona_do_del As Integer = 0
-        Ui.AppServices.Forms.Form_Glowna.zmiana_arkusza = False
-        For strona_do_del = Ui.AppServices.Forms.Form_Glowna.DGW_Arkusze.ColumnCount To 1 Step -1
-            If App.Geometry.ImpositionState.ArrangementFlags(strona_do_del) = False And Ui.AppServices.Forms.Form_Glowna.DGW_Arkusze.ColumnCount > 1 Then
-                Ui.AppServices.Forms.Form_Glowna.UsunArkusz(strona_do_del)
+        My.Forms.Form_Glowna.zmiana_arkusza = False
+        For strona_do_del = My.Forms.Form_Glowna.DGW_Arkusze.ColumnCount To 1 Step -1
+            If App.Geometry.ImpositionState.ArrangementFlags(strona_do_del) = False And My.Forms.Form_Glowna.DGW_Arkusze.ColumnCount > 1 Then
+                My.Forms.Form_Glowna.UsunArkusz(strona_do_del)
             End If
-            If strona_do_del > Ui.AppServices.Forms.Form_Glowna.DGW_Arkusze.ColumnCount Then
-                Ui.AppServices.Forms.Form_Glowna.DGW_Arkusze.Item(Ui.AppServices.Forms.Form_Glowna.DGW_Arkusze.ColumnCount - 1, 0).Selected = True
+            If strona_do_del > My.Forms.Form_Glowna.DGW_Arkusze.ColumnCount Then
+                My.Forms.Form_Glowna.DGW_Arkusze.Item(My.Forms.Form_Glowna.DGW_Arkusze.ColumnCount - 1, 0).Selected = True
             End If
         Next strona_do_del
-        Ui.AppServices.Forms.Form_Glowna.zmiana_arkusza = True
-        Ui.AppServices.Forms.Form_Glowna.DGW_Arkusze.Item(0, 0).Selected = True
-        App.Geometry.ImpositionState.ActiveSheetIndex = Val(Ui.AppServices.Forms.Form_Glowna.DGW_Arkusze.CurrentCell.Value)
+        My.Forms.Form_Glowna.zmiana_arkusza = True
+        My.Forms.Form_Glowna.DGW_Arkusze.Item(0, 0).Selected = True
+        App.Geometry.ImpositionState.ActiveSheetIndex = Val(My.Forms.Form_Glowna.DGW_Arkusze.CurrentCell.Value)
 
     End Sub
 
@@ -402,7 +402,7 @@ Module SheetRearranger
         Dim kolX, wierszX As Integer
         Dim strona As Integer = 1
         Dim tryb_calosc_nowy_stary As Boolean = True
-        Do While strona <= Ui.AppServices.Forms.Form_Glowna.DGW_Arkusze.ColumnCount
+        Do While strona <= My.Forms.Form_Glowna.DGW_Arkusze.ColumnCount
             If App.Geometry.ImpositionState.ArrangementFlags(strona) = True Then
                 If tryb_calosc_nowy_stary = True Then
                     For wierszX = 1 To App.Geometry.ImpositionState.PlateColumnsCount
@@ -432,20 +432,20 @@ Module SheetRearranger
             End If
             strona += 1
         Loop
-        Ui.AppServices.Forms.Form_Glowna.Podsumuj_skladke_I_KreatorFalse()
+        My.Forms.Form_Glowna.Podsumuj_skladke_I_KreatorFalse()
         Dim strona_do_del As Integer = 0
-        Ui.AppServices.Forms.Form_Glowna.zmiana_arkusza = False
-        For strona_do_del = Ui.AppServices.Forms.Form_Glowna.DGW_Arkusze.ColumnCount To 1 Step -1
-            If App.Geometry.ImpositionState.ArrangementFlags(strona_do_del) = False And Ui.AppServices.Forms.Form_Glowna.DGW_Arkusze.ColumnCount > 1 Then
-                Ui.AppServices.Forms.Form_Glowna.UsunArkusz(strona_do_del)
+        My.Forms.Form_Glowna.zmiana_arkusza = False
+        For strona_do_del = My.Forms.Form_Glowna.DGW_Arkusze.ColumnCount To 1 Step -1
+            If App.Geometry.ImpositionState.ArrangementFlags(strona_do_del) = False And My.Forms.Form_Glowna.DGW_Arkusze.ColumnCount > 1 Then
+                My.Forms.Form_Glowna.UsunArkusz(strona_do_del)
             End If
-            If strona_do_del > Ui.AppServices.Forms.Form_Glowna.DGW_Arkusze.ColumnCount Then
-                Ui.AppServices.Forms.Form_Glowna.DGW_Arkusze.Item(Ui.AppServices.Forms.Form_Glowna.DGW_Arkusze.ColumnCount - 1, 0).Selected = True
+            If strona_do_del > My.Forms.Form_Glowna.DGW_Arkusze.ColumnCount Then
+                My.Forms.Form_Glowna.DGW_Arkusze.Item(My.Forms.Form_Glowna.DGW_Arkusze.ColumnCount - 1, 0).Selected = True
             End If
         Next strona_do_del
-        Ui.AppServices.Forms.Form_Glowna.zmiana_arkusza = True
-        Ui.AppServices.Forms.Form_Glowna.DGW_Arkusze.Item(0, 0).Selected = True
-        App.Geometry.ImpositionState.ActiveSheetIndex = Val(Ui.AppServices.Forms.Form_Glowna.DGW_Arkusze.CurrentCell.Value)
+        My.Forms.Form_Glowna.zmiana_arkusza = True
+        My.Forms.Form_Glowna.DGW_Arkusze.Item(0, 0).Selected = True
+        App.Geometry.ImpositionState.ActiveSheetIndex = Val(My.Forms.Form_Glowna.DGW_Arkusze.CurrentCell.Value)
 
     End Sub
 
@@ -513,7 +513,7 @@ Module SheetRearranger
                 App.Geometry.ImpositionState.SideIndexGrid = New Integer(
                             App.Geometry.ImpositionState.PlateColumnsCount,
                             App.Geometry.ImpositionState.PlateCopies,
-                            Ui.AppServices.Forms.Form_Glowna.DGW_Arkusze.ColumnCount,
+                            My.Forms.Form_Glowna.DGW_Arkusze.ColumnCount,
                             1) {}
                 ' Array.Copy treats both multidimensional arrays as flat sequences. Elements only
                 ' land on the same (column, copy, sheet, side) positions when FoldMarkFlagGrid has
@@ -536,7 +536,7 @@ Module SheetRearranger
                 App.Geometry.ImpositionState.SideIndexGrid = New Integer(
                             App.Geometry.ImpositionState.PlateColumnsCount,
                             App.Geometry.ImpositionState.PlateCopies,
-                            Ui.AppServices.Forms.Form_Glowna.DGW_Arkusze.ColumnCount,
+                            My.Forms.Form_Glowna.DGW_Arkusze.ColumnCount,
                             1) {}
                 Array.Copy(App.Geometry.ImpositionState.FoldMarkFlagGrid, App.Geometry.ImpositionState.SideIndexGrid, App.Geometry.ImpositionState.FoldMarkFlagGrid.Length)
                 Array.Clear(App.Geometry.ImpositionState.FoldMarkFlagGrid, 0, App.Geometry.ImpositionState.FoldMarkFlagGrid.Length)
@@ -553,7 +553,7 @@ Module SheetRearranger
                 App.Geometry.ImpositionState.SideIndexGrid = New Integer(
                             App.Geometry.ImpositionState.PlateColumnsCount,
                             App.Geometry.ImpositionState.PlateCopies,
-                            Ui.AppServices.Forms.Form_Glowna.DGW_Arkusze.ColumnCount,
+                            My.Forms.Form_Glowna.DGW_Arkusze.ColumnCount,
                             1) {}
                 Array.Copy(App.Geometry.ImpositionState.FoldMarkFlagGrid, App.Geometry.ImpositionState.SideIndexGrid, App.Geometry.ImpositionState.FoldMarkFlagGrid.Length)
                 Array.Clear(App.Geometry.ImpositionState.FoldMarkFlagGrid, 0, App.Geometry.ImpositionState.FoldMarkFlagGrid.Length)
@@ -571,7 +571,7 @@ Module SheetRearranger
                 App.Geometry.ImpositionState.SideIndexGrid = New Integer(
                             App.Geometry.ImpositionState.PlateColumnsCount,
                             App.Geometry.ImpositionState.PlateCopies,
-                            Ui.AppServices.Forms.Form_Glowna.DGW_Arkusze.ColumnCount,
+                            My.Forms.Form_Glowna.DGW_Arkusze.ColumnCount,
                             1) {}
                 Array.Copy(App.Geometry.ImpositionState.FoldMarkFlagGrid, App.Geometry.ImpositionState.SideIndexGrid, App.Geometry.ImpositionState.FoldMarkFlagGrid.Length)
                 Array.Clear(App.Geometry.ImpositionState.FoldMarkFlagGrid, 0, App.Geometry.ImpositionState.FoldMarkFlagGrid.Length)

@@ -17,31 +17,31 @@ Partial Module EdgeSignatureDrawer
         DrawGlueStrip(1, 2, 0)
         ' This test and the one below read the same value and are exact opposites, so only one
         ' branch runs.
-        If Not Ui.AppServices.Forms.Znaczniki_Sygnatura.sb_SygnaturaNaKrawedzi.Value Then
+        If Not My.Forms.Znaczniki_Sygnatura.sb_SygnaturaNaKrawedzi.Value Then
             ' The last argument is 270 here and 90 on the second edge. Keep the two in step if one
             ' changes.
-            DrawSignatureMark(d, e, 1, 2, True, Ui.AppServices.Forms.Znaczniki_Sygnatura.SignatureSource, 0, 0, 270)
+            DrawSignatureMark(d, e, 1, 2, True, My.Forms.Znaczniki_Sygnatura.SignatureSource, 0, 0, 270)
         End If
 
-        If Ui.AppServices.Forms.Znaczniki_Sygnatura.sb_SygnaturaNaKrawedzi.Value Then
+        If My.Forms.Znaczniki_Sygnatura.sb_SygnaturaNaKrawedzi.Value Then
             ' RadioSd or RadioSgd turns on this group of four calls, which passes 1 as the fourth
             ' argument. RadioSgd also turns on both later groups, so with it all twelve calls run.
-            If Ui.AppServices.Forms.Znaczniki_Sygnatura.RadioSd.Checked = True Or Ui.AppServices.Forms.Znaczniki_Sygnatura.RadioSgd.Checked = True Then AddSignatureMarks(d, e, 1, 1, True, Ui.AppServices.Forms.Znaczniki_Sygnatura.SignatureSource, 0, 0, 180)
-            If Ui.AppServices.Forms.Znaczniki_Sygnatura.RadioSd.Checked = True Or Ui.AppServices.Forms.Znaczniki_Sygnatura.RadioSgd.Checked = True Then AddSignatureMarks(d, e, 2, 1, False, Ui.AppServices.Forms.Znaczniki_Sygnatura.SignatureSource, 0, 0, 180)
-            If Ui.AppServices.Forms.Znaczniki_Sygnatura.RadioSd.Checked = True Or Ui.AppServices.Forms.Znaczniki_Sygnatura.RadioSgd.Checked = True Then AddSignatureMarks(d, e, 3, 1, True, Ui.AppServices.Forms.Znaczniki_Sygnatura.SignatureSource, 0, 0, 180)
-            If Ui.AppServices.Forms.Znaczniki_Sygnatura.RadioSd.Checked = True Or Ui.AppServices.Forms.Znaczniki_Sygnatura.RadioSgd.Checked = True Then AddSignatureMarks(d, e, 4, 1, False, Ui.AppServices.Forms.Znaczniki_Sygnatura.SignatureSource, 0, 0, 180)
+            If My.Forms.Znaczniki_Sygnatura.RadioSd.Checked = True Or My.Forms.Znaczniki_Sygnatura.RadioSgd.Checked = True Then AddSignatureMarks(d, e, 1, 1, True, My.Forms.Znaczniki_Sygnatura.SignatureSource, 0, 0, 180)
+            If My.Forms.Znaczniki_Sygnatura.RadioSd.Checked = True Or My.Forms.Znaczniki_Sygnatura.RadioSgd.Checked = True Then AddSignatureMarks(d, e, 2, 1, False, My.Forms.Znaczniki_Sygnatura.SignatureSource, 0, 0, 180)
+            If My.Forms.Znaczniki_Sygnatura.RadioSd.Checked = True Or My.Forms.Znaczniki_Sygnatura.RadioSgd.Checked = True Then AddSignatureMarks(d, e, 3, 1, True, My.Forms.Znaczniki_Sygnatura.SignatureSource, 0, 0, 180)
+            If My.Forms.Znaczniki_Sygnatura.RadioSd.Checked = True Or My.Forms.Znaczniki_Sygnatura.RadioSgd.Checked = True Then AddSignatureMarks(d, e, 4, 1, False, My.Forms.Znaczniki_Sygnatura.SignatureSource, 0, 0, 180)
             ' RadioSg or RadioSgd turns on this group and the next one, whose fourth arguments are
             ' 0 and 2. In every group the third argument runs 1 to 4, with True for odd values and
             ' False for even ones.
-            If Ui.AppServices.Forms.Znaczniki_Sygnatura.RadioSg.Checked = True Or Ui.AppServices.Forms.Znaczniki_Sygnatura.RadioSgd.Checked = True Then AddSignatureMarks(d, e, 1, 0, True, Ui.AppServices.Forms.Znaczniki_Sygnatura.SignatureSource, 0, 0, 0)
-            If Ui.AppServices.Forms.Znaczniki_Sygnatura.RadioSg.Checked = True Or Ui.AppServices.Forms.Znaczniki_Sygnatura.RadioSgd.Checked = True Then AddSignatureMarks(d, e, 2, 0, False, Ui.AppServices.Forms.Znaczniki_Sygnatura.SignatureSource, 0, 0, 0)
-            If Ui.AppServices.Forms.Znaczniki_Sygnatura.RadioSg.Checked = True Or Ui.AppServices.Forms.Znaczniki_Sygnatura.RadioSgd.Checked = True Then AddSignatureMarks(d, e, 3, 0, True, Ui.AppServices.Forms.Znaczniki_Sygnatura.SignatureSource, 0, 0, 0)
-            If Ui.AppServices.Forms.Znaczniki_Sygnatura.RadioSg.Checked = True Or Ui.AppServices.Forms.Znaczniki_Sygnatura.RadioSgd.Checked = True Then AddSignatureMarks(d, e, 4, 0, False, Ui.AppServices.Forms.Znaczniki_Sygnatura.SignatureSource, 0, 0, 0)
+            If My.Forms.Znaczniki_Sygnatura.RadioSg.Checked = True Or My.Forms.Znaczniki_Sygnatura.RadioSgd.Checked = True Then AddSignatureMarks(d, e, 1, 0, True, My.Forms.Znaczniki_Sygnatura.SignatureSource, 0, 0, 0)
+            If My.Forms.Znaczniki_Sygnatura.RadioSg.Checked = True Or My.Forms.Znaczniki_Sygnatura.RadioSgd.Checked = True Then AddSignatureMarks(d, e, 2, 0, False, My.Forms.Znaczniki_Sygnatura.SignatureSource, 0, 0, 0)
+            If My.Forms.Znaczniki_Sygnatura.RadioSg.Checked = True Or My.Forms.Znaczniki_Sygnatura.RadioSgd.Checked = True Then AddSignatureMarks(d, e, 3, 0, True, My.Forms.Znaczniki_Sygnatura.SignatureSource, 0, 0, 0)
+            If My.Forms.Znaczniki_Sygnatura.RadioSg.Checked = True Or My.Forms.Znaczniki_Sygnatura.RadioSgd.Checked = True Then AddSignatureMarks(d, e, 4, 0, False, My.Forms.Znaczniki_Sygnatura.SignatureSource, 0, 0, 0)
 
-            If Ui.AppServices.Forms.Znaczniki_Sygnatura.RadioSg.Checked = True Or Ui.AppServices.Forms.Znaczniki_Sygnatura.RadioSgd.Checked = True Then AddSignatureMarks(d, e, 1, 2, True, Ui.AppServices.Forms.Znaczniki_Sygnatura.SignatureSource, 0, 0, 180)
-            If Ui.AppServices.Forms.Znaczniki_Sygnatura.RadioSg.Checked = True Or Ui.AppServices.Forms.Znaczniki_Sygnatura.RadioSgd.Checked = True Then AddSignatureMarks(d, e, 2, 2, False, Ui.AppServices.Forms.Znaczniki_Sygnatura.SignatureSource, 0, 0, 180)
-            If Ui.AppServices.Forms.Znaczniki_Sygnatura.RadioSg.Checked = True Or Ui.AppServices.Forms.Znaczniki_Sygnatura.RadioSgd.Checked = True Then AddSignatureMarks(d, e, 3, 2, True, Ui.AppServices.Forms.Znaczniki_Sygnatura.SignatureSource, 0, 0, 180)
-            If Ui.AppServices.Forms.Znaczniki_Sygnatura.RadioSg.Checked = True Or Ui.AppServices.Forms.Znaczniki_Sygnatura.RadioSgd.Checked = True Then AddSignatureMarks(d, e, 4, 2, False, Ui.AppServices.Forms.Znaczniki_Sygnatura.SignatureSource, 0, 0, 180)
+            If My.Forms.Znaczniki_Sygnatura.RadioSg.Checked = True Or My.Forms.Znaczniki_Sygnatura.RadioSgd.Checked = True Then AddSignatureMarks(d, e, 1, 2, True, My.Forms.Znaczniki_Sygnatura.SignatureSource, 0, 0, 180)
+            If My.Forms.Znaczniki_Sygnatura.RadioSg.Checked = True Or My.Forms.Znaczniki_Sygnatura.RadioSgd.Checked = True Then AddSignatureMarks(d, e, 2, 2, False, My.Forms.Znaczniki_Sygnatura.SignatureSource, 0, 0, 180)
+            If My.Forms.Znaczniki_Sygnatura.RadioSg.Checked = True Or My.Forms.Znaczniki_Sygnatura.RadioSgd.Checked = True Then AddSignatureMarks(d, e, 3, 2, True, My.Forms.Znaczniki_Sygnatura.SignatureSource, 0, 0, 180)
+            If My.Forms.Znaczniki_Sygnatura.RadioSg.Checked = True Or My.Forms.Znaczniki_Sygnatura.RadioSgd.Checked = True Then AddSignatureMarks(d, e, 4, 2, False, My.Forms.Znaczniki_Sygnatura.SignatureSource, 0, 0, 180)
         End If
   
     End Sub
@@ -52,24 +52,24 @@ Partial Module EdgeSignatureDrawer
     Public Sub DrawSignatureOnSecondEdge(ByVal d As Integer, ByVal e As Integer)
 
         DrawGlueStrip(1, 1, 0)
-        If Not Ui.AppServices.Forms.Znaczniki_Sygnatura.sb_SygnaturaNaKrawedzi.Value Then
-            DrawSignatureMark(d, e, 1, 1, False, Ui.AppServices.Forms.Znaczniki_Sygnatura.SignatureSource, 0, 0, 90)
+        If Not My.Forms.Znaczniki_Sygnatura.sb_SygnaturaNaKrawedzi.Value Then
+            DrawSignatureMark(d, e, 1, 1, False, My.Forms.Znaczniki_Sygnatura.SignatureSource, 0, 0, 90)
         End If
 
-        If Ui.AppServices.Forms.Znaczniki_Sygnatura.sb_SygnaturaNaKrawedzi.Value Then
-            If Ui.AppServices.Forms.Znaczniki_Sygnatura.RadioSd.Checked = True Or Ui.AppServices.Forms.Znaczniki_Sygnatura.RadioSgd.Checked = True Then AddSignatureMarks(d, e, 1, 1, True, Ui.AppServices.Forms.Znaczniki_Sygnatura.SignatureSource, 0, 0, 0)
-            If Ui.AppServices.Forms.Znaczniki_Sygnatura.RadioSd.Checked = True Or Ui.AppServices.Forms.Znaczniki_Sygnatura.RadioSgd.Checked = True Then AddSignatureMarks(d, e, 2, 1, False, Ui.AppServices.Forms.Znaczniki_Sygnatura.SignatureSource, 0, 0, 0)
-            If Ui.AppServices.Forms.Znaczniki_Sygnatura.RadioSd.Checked = True Or Ui.AppServices.Forms.Znaczniki_Sygnatura.RadioSgd.Checked = True Then AddSignatureMarks(d, e, 3, 1, True, Ui.AppServices.Forms.Znaczniki_Sygnatura.SignatureSource, 0, 0, 0)
-            If Ui.AppServices.Forms.Znaczniki_Sygnatura.RadioSd.Checked = True Or Ui.AppServices.Forms.Znaczniki_Sygnatura.RadioSgd.Checked = True Then AddSignatureMarks(d, e, 4, 1, False, Ui.AppServices.Forms.Znaczniki_Sygnatura.SignatureSource, 0, 0, 0)
-            If Ui.AppServices.Forms.Znaczniki_Sygnatura.RadioSg.Checked = True Or Ui.AppServices.Forms.Znaczniki_Sygnatura.RadioSgd.Checked = True Then AddSignatureMarks(d, e, 1, 0, True, Ui.AppServices.Forms.Znaczniki_Sygnatura.SignatureSource, 0, 0, 0)
-            If Ui.AppServices.Forms.Znaczniki_Sygnatura.RadioSg.Checked = True Or Ui.AppServices.Forms.Znaczniki_Sygnatura.RadioSgd.Checked = True Then AddSignatureMarks(d, e, 2, 0, False, Ui.AppServices.Forms.Znaczniki_Sygnatura.SignatureSource, 0, 0, 0)
-            If Ui.AppServices.Forms.Znaczniki_Sygnatura.RadioSg.Checked = True Or Ui.AppServices.Forms.Znaczniki_Sygnatura.RadioSgd.Checked = True Then AddSignatureMarks(d, e, 3, 0, True, Ui.AppServices.Forms.Znaczniki_Sygnatura.SignatureSource, 0, 0, 0)
-            If Ui.AppServices.Forms.Znaczniki_Sygnatura.RadioSg.Checked = True Or Ui.AppServices.Forms.Znaczniki_Sygnatura.RadioSgd.Checked = True Then AddSignatureMarks(d, e, 4, 0, False, Ui.AppServices.Forms.Znaczniki_Sygnatura.SignatureSource, 0, 0, 0)
+        If My.Forms.Znaczniki_Sygnatura.sb_SygnaturaNaKrawedzi.Value Then
+            If My.Forms.Znaczniki_Sygnatura.RadioSd.Checked = True Or My.Forms.Znaczniki_Sygnatura.RadioSgd.Checked = True Then AddSignatureMarks(d, e, 1, 1, True, My.Forms.Znaczniki_Sygnatura.SignatureSource, 0, 0, 0)
+            If My.Forms.Znaczniki_Sygnatura.RadioSd.Checked = True Or My.Forms.Znaczniki_Sygnatura.RadioSgd.Checked = True Then AddSignatureMarks(d, e, 2, 1, False, My.Forms.Znaczniki_Sygnatura.SignatureSource, 0, 0, 0)
+            If My.Forms.Znaczniki_Sygnatura.RadioSd.Checked = True Or My.Forms.Znaczniki_Sygnatura.RadioSgd.Checked = True Then AddSignatureMarks(d, e, 3, 1, True, My.Forms.Znaczniki_Sygnatura.SignatureSource, 0, 0, 0)
+            If My.Forms.Znaczniki_Sygnatura.RadioSd.Checked = True Or My.Forms.Znaczniki_Sygnatura.RadioSgd.Checked = True Then AddSignatureMarks(d, e, 4, 1, False, My.Forms.Znaczniki_Sygnatura.SignatureSource, 0, 0, 0)
+            If My.Forms.Znaczniki_Sygnatura.RadioSg.Checked = True Or My.Forms.Znaczniki_Sygnatura.RadioSgd.Checked = True Then AddSignatureMarks(d, e, 1, 0, True, My.Forms.Znaczniki_Sygnatura.SignatureSource, 0, 0, 0)
+            If My.Forms.Znaczniki_Sygnatura.RadioSg.Checked = True Or My.Forms.Znaczniki_Sygnatura.RadioSgd.Checked = True Then AddSignatureMarks(d, e, 2, 0, False, My.Forms.Znaczniki_Sygnatura.SignatureSource, 0, 0, 0)
+            If My.Forms.Znaczniki_Sygnatura.RadioSg.Checked = True Or My.Forms.Znaczniki_Sygnatura.RadioSgd.Checked = True Then AddSignatureMarks(d, e, 3, 0, True, My.Forms.Znaczniki_Sygnatura.SignatureSource, 0, 0, 0)
+            If My.Forms.Znaczniki_Sygnatura.RadioSg.Checked = True Or My.Forms.Znaczniki_Sygnatura.RadioSgd.Checked = True Then AddSignatureMarks(d, e, 4, 0, False, My.Forms.Znaczniki_Sygnatura.SignatureSource, 0, 0, 0)
 
-            If Ui.AppServices.Forms.Znaczniki_Sygnatura.RadioSg.Checked = True Or Ui.AppServices.Forms.Znaczniki_Sygnatura.RadioSgd.Checked = True Then AddSignatureMarks(d, e, 1, 2, True, Ui.AppServices.Forms.Znaczniki_Sygnatura.SignatureSource, 0, 0, 180)
-            If Ui.AppServices.Forms.Znaczniki_Sygnatura.RadioSg.Checked = True Or Ui.AppServices.Forms.Znaczniki_Sygnatura.RadioSgd.Checked = True Then AddSignatureMarks(d, e, 2, 2, False, Ui.AppServices.Forms.Znaczniki_Sygnatura.SignatureSource, 0, 0, 180)
-            If Ui.AppServices.Forms.Znaczniki_Sygnatura.RadioSg.Checked = True Or Ui.AppServices.Forms.Znaczniki_Sygnatura.RadioSgd.Checked = True Then AddSignatureMarks(d, e, 3, 2, True, Ui.AppServices.Forms.Znaczniki_Sygnatura.SignatureSource, 0, 0, 180)
-            If Ui.AppServices.Forms.Znaczniki_Sygnatura.RadioSg.Checked = True Or Ui.AppServices.Forms.Znaczniki_Sygnatura.RadioSgd.Checked = True Then AddSignatureMarks(d, e, 4, 2, False, Ui.AppServices.Forms.Znaczniki_Sygnatura.SignatureSource, 0, 0, 180)
+            If My.Forms.Znaczniki_Sygnatura.RadioSg.Checked = True Or My.Forms.Znaczniki_Sygnatura.RadioSgd.Checked = True Then AddSignatureMarks(d, e, 1, 2, True, My.Forms.Znaczniki_Sygnatura.SignatureSource, 0, 0, 180)
+            If My.Forms.Znaczniki_Sygnatura.RadioSg.Checked = True Or My.Forms.Znaczniki_Sygnatura.RadioSgd.Checked = True Then AddSignatureMarks(d, e, 2, 2, False, My.Forms.Znaczniki_Sygnatura.SignatureSource, 0, 0, 180)
+            If My.Forms.Znaczniki_Sygnatura.RadioSg.Checked = True Or My.Forms.Znaczniki_Sygnatura.RadioSgd.Checked = True Then AddSignatureMarks(d, e, 3, 2, True, My.Forms.Znaczniki_Sygnatura.SignatureSource, 0, 0, 180)
+            If My.Forms.Znaczniki_Sygnatura.RadioSg.Checked = True Or My.Forms.Znaczniki_Sygnatura.RadioSgd.Checked = True Then AddSignatureMarks(d, e, 4, 2, False, My.Forms.Znaczniki_Sygnatura.SignatureSource, 0, 0, 180)
         End If
   
     End Sub

@@ -12,24 +12,24 @@ Partial Module EdgeSignatureDrawer
         DrawStripRectangle(4, 1, SettingsExport.SettingsExporter.StripHeightLimit / 2.0F)
         ' With edge mode off, this single AddSignatureMarks call at 180 degrees replaces all the
         ' separate marks below.
-        If Not Ui.AppServices.Forms.Znaczniki_Sygnatura.sb_SygnaturaNaKrawedzi.Value Then
-            AddSignatureMarks(d, e, 4, 1, True, Ui.AppServices.Forms.Znaczniki_Sygnatura.SignatureSource, 0.0F, 0.0F, 180)
+        If Not My.Forms.Znaczniki_Sygnatura.sb_SygnaturaNaKrawedzi.Value Then
+            AddSignatureMarks(d, e, 4, 1, True, My.Forms.Znaczniki_Sygnatura.SignatureSource, 0.0F, 0.0F, 180)
         End If
-        If Ui.AppServices.Forms.Znaczniki_Sygnatura.sb_SygnaturaNaKrawedzi.Value Then
+        If My.Forms.Znaczniki_Sygnatura.sb_SygnaturaNaKrawedzi.Value Then
             ' RadioSgd turns on both groups. RadioSd alone draws indices 0 and 4, and RadioSg
             ' alone draws 1 and 3. If none of the three is checked, edge mode draws no marks, only
             ' the strips.
-            If Ui.AppServices.Forms.Znaczniki_Sygnatura.RadioSd.Checked Or Ui.AppServices.Forms.Znaczniki_Sygnatura.RadioSgd.Checked Then DrawSignatureMark(d, e, 0, 2, True, Ui.AppServices.Forms.Znaczniki_Sygnatura.SignatureSource, 0.0F, 0.0F, 270)
-            If Ui.AppServices.Forms.Znaczniki_Sygnatura.RadioSg.Checked Or Ui.AppServices.Forms.Znaczniki_Sygnatura.RadioSgd.Checked Then DrawSignatureMark(d, e, 1, 2, True, Ui.AppServices.Forms.Znaczniki_Sygnatura.SignatureSource, 0.0F, 0.0F, 270)
-            If Ui.AppServices.Forms.Znaczniki_Sygnatura.RadioSg.Checked Or Ui.AppServices.Forms.Znaczniki_Sygnatura.RadioSgd.Checked Then DrawSignatureMark(d, e, 3, 2, True, Ui.AppServices.Forms.Znaczniki_Sygnatura.SignatureSource, 0.0F, 0.0F, 270)
-            If Ui.AppServices.Forms.Znaczniki_Sygnatura.RadioSd.Checked Or Ui.AppServices.Forms.Znaczniki_Sygnatura.RadioSgd.Checked Then DrawSignatureMark(d, e, 4, 2, True, Ui.AppServices.Forms.Znaczniki_Sygnatura.SignatureSource, 0.0F, 0.0F, 90)
+            If My.Forms.Znaczniki_Sygnatura.RadioSd.Checked Or My.Forms.Znaczniki_Sygnatura.RadioSgd.Checked Then DrawSignatureMark(d, e, 0, 2, True, My.Forms.Znaczniki_Sygnatura.SignatureSource, 0.0F, 0.0F, 270)
+            If My.Forms.Znaczniki_Sygnatura.RadioSg.Checked Or My.Forms.Znaczniki_Sygnatura.RadioSgd.Checked Then DrawSignatureMark(d, e, 1, 2, True, My.Forms.Znaczniki_Sygnatura.SignatureSource, 0.0F, 0.0F, 270)
+            If My.Forms.Znaczniki_Sygnatura.RadioSg.Checked Or My.Forms.Znaczniki_Sygnatura.RadioSgd.Checked Then DrawSignatureMark(d, e, 3, 2, True, My.Forms.Znaczniki_Sygnatura.SignatureSource, 0.0F, 0.0F, 270)
+            If My.Forms.Znaczniki_Sygnatura.RadioSd.Checked Or My.Forms.Znaczniki_Sygnatura.RadioSgd.Checked Then DrawSignatureMark(d, e, 4, 2, True, My.Forms.Znaczniki_Sygnatura.SignatureSource, 0.0F, 0.0F, 90)
 
             ' The same four marks are drawn again with 1 and False in place of 2 and True. Each
             ' index keeps the same radio condition in both passes.
-            If Ui.AppServices.Forms.Znaczniki_Sygnatura.RadioSd.Checked Or Ui.AppServices.Forms.Znaczniki_Sygnatura.RadioSgd.Checked Then DrawSignatureMark(d, e, 0, 1, False, Ui.AppServices.Forms.Znaczniki_Sygnatura.SignatureSource, 0.0F, 0.0F, 270)
-            If Ui.AppServices.Forms.Znaczniki_Sygnatura.RadioSg.Checked Or Ui.AppServices.Forms.Znaczniki_Sygnatura.RadioSgd.Checked Then DrawSignatureMark(d, e, 1, 1, False, Ui.AppServices.Forms.Znaczniki_Sygnatura.SignatureSource, 0.0F, 0.0F, 270)
-            If Ui.AppServices.Forms.Znaczniki_Sygnatura.RadioSg.Checked Or Ui.AppServices.Forms.Znaczniki_Sygnatura.RadioSgd.Checked Then DrawSignatureMark(d, e, 3, 1, False, Ui.AppServices.Forms.Znaczniki_Sygnatura.SignatureSource, 0.0F, 0.0F, 270)
-            If Ui.AppServices.Forms.Znaczniki_Sygnatura.RadioSd.Checked Or Ui.AppServices.Forms.Znaczniki_Sygnatura.RadioSgd.Checked Then DrawSignatureMark(d, e, 4, 1, False, Ui.AppServices.Forms.Znaczniki_Sygnatura.SignatureSource, 0.0F, 0.0F, 90)
+            If My.Forms.Znaczniki_Sygnatura.RadioSd.Checked Or My.Forms.Znaczniki_Sygnatura.RadioSgd.Checked Then DrawSignatureMark(d, e, 0, 1, False, My.Forms.Znaczniki_Sygnatura.SignatureSource, 0.0F, 0.0F, 270)
+            If My.Forms.Znaczniki_Sygnatura.RadioSg.Checked Or My.Forms.Znaczniki_Sygnatura.RadioSgd.Checked Then DrawSignatureMark(d, e, 1, 1, False, My.Forms.Znaczniki_Sygnatura.SignatureSource, 0.0F, 0.0F, 270)
+            If My.Forms.Znaczniki_Sygnatura.RadioSg.Checked Or My.Forms.Znaczniki_Sygnatura.RadioSgd.Checked Then DrawSignatureMark(d, e, 3, 1, False, My.Forms.Znaczniki_Sygnatura.SignatureSource, 0.0F, 0.0F, 270)
+            If My.Forms.Znaczniki_Sygnatura.RadioSd.Checked Or My.Forms.Znaczniki_Sygnatura.RadioSgd.Checked Then DrawSignatureMark(d, e, 4, 1, False, My.Forms.Znaczniki_Sygnatura.SignatureSource, 0.0F, 0.0F, 90)
         End If
     End Sub
     ''' <summary>
@@ -39,20 +39,20 @@ Partial Module EdgeSignatureDrawer
     Public Sub DrawRightSignatureMarks(ByVal d As Integer, ByVal e As Integer)
         DrawStripRectangle(1, 1, -SettingsExport.SettingsExporter.StripHeightLimit / 2.0F)
         DrawStripRectangle(1, 1, SettingsExport.SettingsExporter.StripHeightLimit / 2.0F)
-        If Not Ui.AppServices.Forms.Znaczniki_Sygnatura.sb_SygnaturaNaKrawedzi.Value Then
-            AddSignatureMarks(d, e, 1, 1, False, Ui.AppServices.Forms.Znaczniki_Sygnatura.SignatureSource, 0.0F, 0.0F, 180)
+        If Not My.Forms.Znaczniki_Sygnatura.sb_SygnaturaNaKrawedzi.Value Then
+            AddSignatureMarks(d, e, 1, 1, False, My.Forms.Znaczniki_Sygnatura.SignatureSource, 0.0F, 0.0F, 180)
         End If
         ' These calls match the left side's exactly, so a change here must be made there as well.
-        If Ui.AppServices.Forms.Znaczniki_Sygnatura.sb_SygnaturaNaKrawedzi.Value Then
-            If Ui.AppServices.Forms.Znaczniki_Sygnatura.RadioSd.Checked Or Ui.AppServices.Forms.Znaczniki_Sygnatura.RadioSgd.Checked Then DrawSignatureMark(d, e, 0, 2, True, Ui.AppServices.Forms.Znaczniki_Sygnatura.SignatureSource, 0.0F, 0.0F, 270)
-            If Ui.AppServices.Forms.Znaczniki_Sygnatura.RadioSg.Checked Or Ui.AppServices.Forms.Znaczniki_Sygnatura.RadioSgd.Checked Then DrawSignatureMark(d, e, 1, 2, True, Ui.AppServices.Forms.Znaczniki_Sygnatura.SignatureSource, 0.0F, 0.0F, 270)
-            If Ui.AppServices.Forms.Znaczniki_Sygnatura.RadioSg.Checked Or Ui.AppServices.Forms.Znaczniki_Sygnatura.RadioSgd.Checked Then DrawSignatureMark(d, e, 3, 2, True, Ui.AppServices.Forms.Znaczniki_Sygnatura.SignatureSource, 0.0F, 0.0F, 270)
-            If Ui.AppServices.Forms.Znaczniki_Sygnatura.RadioSd.Checked Or Ui.AppServices.Forms.Znaczniki_Sygnatura.RadioSgd.Checked Then DrawSignatureMark(d, e, 4, 2, True, Ui.AppServices.Forms.Znaczniki_Sygnatura.SignatureSource, 0.0F, 0.0F, 90)
+        If My.Forms.Znaczniki_Sygnatura.sb_SygnaturaNaKrawedzi.Value Then
+            If My.Forms.Znaczniki_Sygnatura.RadioSd.Checked Or My.Forms.Znaczniki_Sygnatura.RadioSgd.Checked Then DrawSignatureMark(d, e, 0, 2, True, My.Forms.Znaczniki_Sygnatura.SignatureSource, 0.0F, 0.0F, 270)
+            If My.Forms.Znaczniki_Sygnatura.RadioSg.Checked Or My.Forms.Znaczniki_Sygnatura.RadioSgd.Checked Then DrawSignatureMark(d, e, 1, 2, True, My.Forms.Znaczniki_Sygnatura.SignatureSource, 0.0F, 0.0F, 270)
+            If My.Forms.Znaczniki_Sygnatura.RadioSg.Checked Or My.Forms.Znaczniki_Sygnatura.RadioSgd.Checked Then DrawSignatureMark(d, e, 3, 2, True, My.Forms.Znaczniki_Sygnatura.SignatureSource, 0.0F, 0.0F, 270)
+            If My.Forms.Znaczniki_Sygnatura.RadioSd.Checked Or My.Forms.Znaczniki_Sygnatura.RadioSgd.Checked Then DrawSignatureMark(d, e, 4, 2, True, My.Forms.Znaczniki_Sygnatura.SignatureSource, 0.0F, 0.0F, 90)
 
-            If Ui.AppServices.Forms.Znaczniki_Sygnatura.RadioSd.Checked Or Ui.AppServices.Forms.Znaczniki_Sygnatura.RadioSgd.Checked Then DrawSignatureMark(d, e, 0, 1, False, Ui.AppServices.Forms.Znaczniki_Sygnatura.SignatureSource, 0.0F, 0.0F, 270)
-            If Ui.AppServices.Forms.Znaczniki_Sygnatura.RadioSg.Checked Or Ui.AppServices.Forms.Znaczniki_Sygnatura.RadioSgd.Checked Then DrawSignatureMark(d, e, 1, 1, False, Ui.AppServices.Forms.Znaczniki_Sygnatura.SignatureSource, 0.0F, 0.0F, 270)
-            If Ui.AppServices.Forms.Znaczniki_Sygnatura.RadioSg.Checked Or Ui.AppServices.Forms.Znaczniki_Sygnatura.RadioSgd.Checked Then DrawSignatureMark(d, e, 3, 1, False, Ui.AppServices.Forms.Znaczniki_Sygnatura.SignatureSource, 0.0F, 0.0F, 270)
-            If Ui.AppServices.Forms.Znaczniki_Sygnatura.RadioSd.Checked Or Ui.AppServices.Forms.Znaczniki_Sygnatura.RadioSgd.Checked Then DrawSignatureMark(d, e, 4, 1, False, Ui.AppServices.Forms.Znaczniki_Sygnatura.SignatureSource, 0.0F, 0.0F, 90)
+            If My.Forms.Znaczniki_Sygnatura.RadioSd.Checked Or My.Forms.Znaczniki_Sygnatura.RadioSgd.Checked Then DrawSignatureMark(d, e, 0, 1, False, My.Forms.Znaczniki_Sygnatura.SignatureSource, 0.0F, 0.0F, 270)
+            If My.Forms.Znaczniki_Sygnatura.RadioSg.Checked Or My.Forms.Znaczniki_Sygnatura.RadioSgd.Checked Then DrawSignatureMark(d, e, 1, 1, False, My.Forms.Znaczniki_Sygnatura.SignatureSource, 0.0F, 0.0F, 270)
+            If My.Forms.Znaczniki_Sygnatura.RadioSg.Checked Or My.Forms.Znaczniki_Sygnatura.RadioSgd.Checked Then DrawSignatureMark(d, e, 3, 1, False, My.Forms.Znaczniki_Sygnatura.SignatureSource, 0.0F, 0.0F, 270)
+            If My.Forms.Znaczniki_Sygnatura.RadioSd.Checked Or My.Forms.Znaczniki_Sygnatura.RadioSgd.Checked Then DrawSignatureMark(d, e, 4, 1, False, My.Forms.Znaczniki_Sygnatura.SignatureSource, 0.0F, 0.0F, 90)
         End If
     End Sub
 End Module

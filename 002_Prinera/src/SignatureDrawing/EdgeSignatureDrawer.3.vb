@@ -1,4 +1,3 @@
-Imports Ui
 Imports App.Geometry
 Imports SettingsExport
 Imports Imposition
@@ -16,13 +15,13 @@ Partial Module EdgeSignatureDrawer
         Dim xTemp As Single
         Dim yTemp As Single
         Dim xx3 As Single
-        If Not AppServices.Forms.Znaczniki_Paski.SB_PasekNaGorze.Value And Not AppServices.Forms.Znaczniki_Paski.SB_PasekNaDole.Value Then xx3 = 0
-        If AppServices.Forms.Znaczniki_Paski.SB_PasekNaGorze.Value And Not AppServices.Forms.Znaczniki_Paski.SB_PasekNaDole.Value Then xx3 = SettingsExporter.Opacity + CSng(AppServices.Forms.Znaczniki_Paski.nud_OdsuniecieBrodzikow.Value)
-        If Not AppServices.Forms.Znaczniki_Paski.SB_PasekNaGorze.Value And AppServices.Forms.Znaczniki_Paski.SB_PasekNaDole.Value Then xx3 = -(SettingsExporter.Opacity + CSng(AppServices.Forms.Znaczniki_Paski.nud_OdsuniecieBrodzikow.Value))
+        If Not My.Forms.Znaczniki_Paski.SB_PasekNaGorze.Value And Not My.Forms.Znaczniki_Paski.SB_PasekNaDole.Value Then xx3 = 0
+        If My.Forms.Znaczniki_Paski.SB_PasekNaGorze.Value And Not My.Forms.Znaczniki_Paski.SB_PasekNaDole.Value Then xx3 = SettingsExporter.Opacity + CSng(My.Forms.Znaczniki_Paski.nud_OdsuniecieBrodzikow.Value)
+        If Not My.Forms.Znaczniki_Paski.SB_PasekNaGorze.Value And My.Forms.Znaczniki_Paski.SB_PasekNaDole.Value Then xx3 = -(SettingsExporter.Opacity + CSng(My.Forms.Znaczniki_Paski.nud_OdsuniecieBrodzikow.Value))
         ' A negative shift is never used, so the offset stays at zero or above.
         If xx3 < 0 Then xx3 = 0
         ' With strip marks switched off, the stripe is not moved.
-        If Not AppServices.Forms.Form_Glowna.ButtonX_ZnacznikiPaski.Checked Then xx3 = 0
+        If Not My.Forms.Form_Glowna.ButtonX_ZnacznikiPaski.Checked Then xx3 = 0
 
         ' This writes the shared StripWidth and StripHeight. Quarter turns swap the guide offsets,
         ' and any other StackIndex keeps the earlier values.
@@ -39,21 +38,21 @@ Partial Module EdgeSignatureDrawer
 
         Dim ex12 As Single
         ' The extra gap applies only to 12-page groups in mode "Z".
-        If LayoutCalculator.GroupSize = 12 And LayoutCalculator.Mode = "Z" Then ex12 = AppServices.Forms.Form_Opcje.NUD_Odstep12.Value Else ex12 = 0
+        If LayoutCalculator.GroupSize = 12 And LayoutCalculator.Mode = "Z" Then ex12 = My.Forms.Form_Opcje.NUD_Odstep12.Value Else ex12 = 0
 
-        xTemp = CSng(AppServices.Forms.Znaczniki_Sygnatura.SgUpDown.Value)
+        xTemp = CSng(My.Forms.Znaczniki_Sygnatura.SgUpDown.Value)
         ' A thickness of zero or less draws nothing.
         If xTemp > 0 Then
 
-            If Not AppServices.Forms.Znaczniki_Sygnatura.SB_SygnaturaPolozenieStale.Value Then
+            If Not My.Forms.Znaczniki_Sygnatura.SB_SygnaturaPolozenieStale.Value Then
                 ' With automatic placement, the column width is split into c + 2 equal steps, so
                 ' the stripe length depends on the column count.
                 yTemp = ImpositionState.StripWidth / (c + 2)
             Else
-                yTemp = CSng(AppServices.Forms.Znaczniki_Sygnatura.nud_DlugoscSygnatury.Value)
+                yTemp = CSng(My.Forms.Znaczniki_Sygnatura.nud_DlugoscSygnatury.Value)
             End If
 
-            If Not AppServices.Forms.Znaczniki_Sygnatura.SB_SygnaturaPolozenieStale.Value Then
+            If Not My.Forms.Znaczniki_Sygnatura.SB_SygnaturaPolozenieStale.Value Then
                 If Not o Then
                     'strona parzysta
                     If i > ImpositionState.ProcessedPageCount / 2 Then
@@ -80,25 +79,25 @@ Partial Module EdgeSignatureDrawer
             End If
 
 
-            If AppServices.Forms.Znaczniki_Sygnatura.SB_SygnaturaPolozenieStale.Value Then
+            If My.Forms.Znaczniki_Sygnatura.SB_SygnaturaPolozenieStale.Value Then
                 If Not o Then
                     'strona parzysta
                     If i > ImpositionState.ProcessedPageCount / 2 Then
                         ' With fixed placement, even pages measure the start from the column's
                         ' left edge, and odd pages measure back from the right edge.
-                        xRect = My.Settings.MarginesLewy + ImpositionState.CropOffsetLeft + (i - 1) * ImpositionState.StripWidth + CSng(AppServices.Forms.Znaczniki_Sygnatura.nud_PoczatekSygnatury.Value) + SettingsExporter.XPosition + ex12
+                        xRect = My.Settings.MarginesLewy + ImpositionState.CropOffsetLeft + (i - 1) * ImpositionState.StripWidth + CSng(My.Forms.Znaczniki_Sygnatura.nud_PoczatekSygnatury.Value) + SettingsExporter.XPosition + ex12
                     End If
                     If i <= ImpositionState.ProcessedPageCount / 2 Then
-                        xRect = My.Settings.MarginesLewy + ImpositionState.CropOffsetLeft + (i - 1) * ImpositionState.StripWidth + CSng(AppServices.Forms.Znaczniki_Sygnatura.nud_PoczatekSygnatury.Value) + ex12
+                        xRect = My.Settings.MarginesLewy + ImpositionState.CropOffsetLeft + (i - 1) * ImpositionState.StripWidth + CSng(My.Forms.Znaczniki_Sygnatura.nud_PoczatekSygnatury.Value) + ex12
                     End If
                 End If
                 If o Then
                     'strona nieparzysta
                     If i > ImpositionState.ProcessedPageCount / 2 Then
-                        xRect = My.Settings.MarginesLewy + ImpositionState.CropOffsetLeft + i * ImpositionState.StripWidth - CSng(AppServices.Forms.Znaczniki_Sygnatura.nud_PoczatekSygnatury.Value) - yTemp + SettingsExporter.XPosition + ex12
+                        xRect = My.Settings.MarginesLewy + ImpositionState.CropOffsetLeft + i * ImpositionState.StripWidth - CSng(My.Forms.Znaczniki_Sygnatura.nud_PoczatekSygnatury.Value) - yTemp + SettingsExporter.XPosition + ex12
                     End If
                     If i <= ImpositionState.ProcessedPageCount / 2 Then
-                        xRect = My.Settings.MarginesLewy + ImpositionState.CropOffsetLeft + i * ImpositionState.StripWidth - CSng(AppServices.Forms.Znaczniki_Sygnatura.nud_PoczatekSygnatury.Value) - yTemp + ex12
+                        xRect = My.Settings.MarginesLewy + ImpositionState.CropOffsetLeft + i * ImpositionState.StripWidth - CSng(My.Forms.Znaczniki_Sygnatura.nud_PoczatekSygnatury.Value) - yTemp + ex12
                     End If
                 End If
             End If
@@ -122,7 +121,7 @@ Partial Module EdgeSignatureDrawer
         'i - ktore ciecie na arkuszu, r - ktory pasek, c - przesuniecie o ile GG
 
         Dim PasekKlejowy As Single
-        PasekKlejowy = CSng(AppServices.Forms.Znaczniki_Sygnatura.nud_PasekKlejowy.Value)
+        PasekKlejowy = CSng(My.Forms.Znaczniki_Sygnatura.nud_PasekKlejowy.Value)
 
         If PasekKlejowy > 0 Then
 
@@ -131,11 +130,11 @@ Partial Module EdgeSignatureDrawer
             Dim xx3 As Single
             ' This must stay in step with the offset in DrawSignatureStripe, or the glue strip and
             ' stripe drift apart.
-            If Not AppServices.Forms.Znaczniki_Paski.SB_PasekNaGorze.Value And Not AppServices.Forms.Znaczniki_Paski.SB_PasekNaDole.Value Then xx3 = 0
-            If AppServices.Forms.Znaczniki_Paski.SB_PasekNaGorze.Value And Not AppServices.Forms.Znaczniki_Paski.SB_PasekNaDole.Value Then xx3 = SettingsExporter.Opacity + CSng(AppServices.Forms.Znaczniki_Paski.nud_OdsuniecieBrodzikow.Value)
-            If Not AppServices.Forms.Znaczniki_Paski.SB_PasekNaGorze.Value And AppServices.Forms.Znaczniki_Paski.SB_PasekNaDole.Value Then xx3 = -(SettingsExporter.Opacity + CSng(AppServices.Forms.Znaczniki_Paski.nud_OdsuniecieBrodzikow.Value))
+            If Not My.Forms.Znaczniki_Paski.SB_PasekNaGorze.Value And Not My.Forms.Znaczniki_Paski.SB_PasekNaDole.Value Then xx3 = 0
+            If My.Forms.Znaczniki_Paski.SB_PasekNaGorze.Value And Not My.Forms.Znaczniki_Paski.SB_PasekNaDole.Value Then xx3 = SettingsExporter.Opacity + CSng(My.Forms.Znaczniki_Paski.nud_OdsuniecieBrodzikow.Value)
+            If Not My.Forms.Znaczniki_Paski.SB_PasekNaGorze.Value And My.Forms.Znaczniki_Paski.SB_PasekNaDole.Value Then xx3 = -(SettingsExporter.Opacity + CSng(My.Forms.Znaczniki_Paski.nud_OdsuniecieBrodzikow.Value))
             If xx3 < 0 Then xx3 = 0
-            If Not AppServices.Forms.Form_Glowna.ButtonX_ZnacznikiPaski.Checked Then xx3 = 0
+            If Not My.Forms.Form_Glowna.ButtonX_ZnacznikiPaski.Checked Then xx3 = 0
             If ImpositionState.StackIndex = 0 Or ImpositionState.StackIndex = 180 Then
                 ImpositionState.StripWidth = ImpositionState.GuideOffsetG
                 ImpositionState.StripHeight = ImpositionState.GuideOffsetH
@@ -164,7 +163,7 @@ Partial Module EdgeSignatureDrawer
             If r = 1 Then yTemp = ImpositionState.PaperHeightAdjust - SettingsExporter.StripHeightLimit + My.Settings.MarginesGorny - GD * r - ImpositionState.ExtraOffsetTop + xx3 + SettingsExporter.StripHeightLimit
             If r = 2 Then yTemp = ImpositionState.PaperHeightAdjust - SettingsExporter.StripHeightLimit + My.Settings.MarginesGorny - GD * r - ImpositionState.ExtraOffsetTop + xx3
 
-            ImpositionState.SourcePage.Elements.Add(New ceTe.DynamicPDF.PageElements.Rectangle((xTemp + c) * SettingsExporter.UnitScale, yTemp * SettingsExporter.UnitScale, PasekKlejowy * SettingsExporter.UnitScale, GD * SettingsExporter.UnitScale, 0, AppServices.Forms.Form_PasekWykonaj.cmykWhite))
+            ImpositionState.SourcePage.Elements.Add(New ceTe.DynamicPDF.PageElements.Rectangle((xTemp + c) * SettingsExporter.UnitScale, yTemp * SettingsExporter.UnitScale, PasekKlejowy * SettingsExporter.UnitScale, GD * SettingsExporter.UnitScale, 0, My.Forms.Form_PasekWykonaj.cmykWhite))
 
         End If
 

@@ -1,7 +1,6 @@
 Imports App.Geometry
 Imports Imposition
 Imports SettingsExport
-Imports Ui
 
 Namespace SignatureDrawing
 Partial Module EdgeSignatureDrawer
@@ -30,28 +29,28 @@ Partial Module EdgeSignatureDrawer
             DrawGlueStrip(1, 1, (SettingsExporter.XPosition / 2))
 
             ' With edge placement off, one fixed mark is drawn and the edge radios are ignored.
-            If Not AppServices.Forms.Znaczniki_Sygnatura.sb_SygnaturaNaKrawedzi.Value Then
-                DrawSignatureMark(d, e, 1, 1, True, AppServices.Forms.Znaczniki_Sygnatura.SignatureSource, 0, 0, 270)
+            If Not My.Forms.Znaczniki_Sygnatura.sb_SygnaturaNaKrawedzi.Value Then
+                DrawSignatureMark(d, e, 1, 1, True, My.Forms.Znaczniki_Sygnatura.SignatureSource, 0, 0, 270)
             End If
 
             ' RadioSgd satisfies both this condition and the RadioSg one below, so it draws both
             ' edge pairs. With edge placement on and no radio checked, only the glue strips are
             ' drawn. Each edge gets two calls: position 1 with True and position 2 with False.
-            If AppServices.Forms.Znaczniki_Sygnatura.sb_SygnaturaNaKrawedzi.Value = True And (AppServices.Forms.Znaczniki_Sygnatura.RadioSd.Checked = True Or AppServices.Forms.Znaczniki_Sygnatura.RadioSgd.Checked = True) Then
-                AddSignatureMarks(d, e, 1, 1, True, AppServices.Forms.Znaczniki_Sygnatura.SignatureSource, 0, 0, 180)
+            If My.Forms.Znaczniki_Sygnatura.sb_SygnaturaNaKrawedzi.Value = True And (My.Forms.Znaczniki_Sygnatura.RadioSd.Checked = True Or My.Forms.Znaczniki_Sygnatura.RadioSgd.Checked = True) Then
+                AddSignatureMarks(d, e, 1, 1, True, My.Forms.Znaczniki_Sygnatura.SignatureSource, 0, 0, 180)
             End If
 
-            If AppServices.Forms.Znaczniki_Sygnatura.sb_SygnaturaNaKrawedzi.Value = True And (AppServices.Forms.Znaczniki_Sygnatura.RadioSd.Checked = True Or AppServices.Forms.Znaczniki_Sygnatura.RadioSgd.Checked = True) Then
-                AddSignatureMarks(d, e, 2, 1, False, AppServices.Forms.Znaczniki_Sygnatura.SignatureSource, 0, 0, 180)
+            If My.Forms.Znaczniki_Sygnatura.sb_SygnaturaNaKrawedzi.Value = True And (My.Forms.Znaczniki_Sygnatura.RadioSd.Checked = True Or My.Forms.Znaczniki_Sygnatura.RadioSgd.Checked = True) Then
+                AddSignatureMarks(d, e, 2, 1, False, My.Forms.Znaczniki_Sygnatura.SignatureSource, 0, 0, 180)
             End If
 
             ' Row 0 takes angle 0 here, while row 1 above takes 180.
-            If AppServices.Forms.Znaczniki_Sygnatura.sb_SygnaturaNaKrawedzi.Value = True And (AppServices.Forms.Znaczniki_Sygnatura.RadioSg.Checked = True Or AppServices.Forms.Znaczniki_Sygnatura.RadioSgd.Checked = True) Then
-                AddSignatureMarks(d, e, 1, 0, True, AppServices.Forms.Znaczniki_Sygnatura.SignatureSource, 0, 0, 0)
+            If My.Forms.Znaczniki_Sygnatura.sb_SygnaturaNaKrawedzi.Value = True And (My.Forms.Znaczniki_Sygnatura.RadioSg.Checked = True Or My.Forms.Znaczniki_Sygnatura.RadioSgd.Checked = True) Then
+                AddSignatureMarks(d, e, 1, 0, True, My.Forms.Znaczniki_Sygnatura.SignatureSource, 0, 0, 0)
             End If
 
-            If AppServices.Forms.Znaczniki_Sygnatura.sb_SygnaturaNaKrawedzi.Value = True And (AppServices.Forms.Znaczniki_Sygnatura.RadioSg.Checked = True Or AppServices.Forms.Znaczniki_Sygnatura.RadioSgd.Checked = True) Then
-                AddSignatureMarks(d, e, 2, 0, False, AppServices.Forms.Znaczniki_Sygnatura.SignatureSource, 0, 0, 0)
+            If My.Forms.Znaczniki_Sygnatura.sb_SygnaturaNaKrawedzi.Value = True And (My.Forms.Znaczniki_Sygnatura.RadioSg.Checked = True Or My.Forms.Znaczniki_Sygnatura.RadioSgd.Checked = True) Then
+                AddSignatureMarks(d, e, 2, 0, False, My.Forms.Znaczniki_Sygnatura.SignatureSource, 0, 0, 0)
             End If
 
         End If
@@ -63,24 +62,24 @@ Partial Module EdgeSignatureDrawer
             DrawGlueStrip(1, 1, -(SettingsExporter.XPosition / 2))
             DrawGlueStrip(1, 1, (SettingsExporter.XPosition / 2))
 
-            If Not AppServices.Forms.Znaczniki_Sygnatura.sb_SygnaturaNaKrawedzi.Value Then
-                DrawSignatureMark(d, e, 1, 1, False, AppServices.Forms.Znaczniki_Sygnatura.SignatureSource, 0, 0, 90)
+            If Not My.Forms.Znaczniki_Sygnatura.sb_SygnaturaNaKrawedzi.Value Then
+                DrawSignatureMark(d, e, 1, 1, False, My.Forms.Znaczniki_Sygnatura.SignatureSource, 0, 0, 90)
             End If
 
-            If AppServices.Forms.Znaczniki_Sygnatura.sb_SygnaturaNaKrawedzi.Value = True And (AppServices.Forms.Znaczniki_Sygnatura.RadioSg.Checked = True Or AppServices.Forms.Znaczniki_Sygnatura.RadioSgd.Checked = True) Then
-                AddSignatureMarks(d, e, 1, 1, True, AppServices.Forms.Znaczniki_Sygnatura.SignatureSource, 0, 0, 180)
+            If My.Forms.Znaczniki_Sygnatura.sb_SygnaturaNaKrawedzi.Value = True And (My.Forms.Znaczniki_Sygnatura.RadioSg.Checked = True Or My.Forms.Znaczniki_Sygnatura.RadioSgd.Checked = True) Then
+                AddSignatureMarks(d, e, 1, 1, True, My.Forms.Znaczniki_Sygnatura.SignatureSource, 0, 0, 180)
             End If
 
-            If AppServices.Forms.Znaczniki_Sygnatura.sb_SygnaturaNaKrawedzi.Value = True And (AppServices.Forms.Znaczniki_Sygnatura.RadioSg.Checked = True Or AppServices.Forms.Znaczniki_Sygnatura.RadioSgd.Checked = True) Then
-                AddSignatureMarks(d, e, 2, 1, False, AppServices.Forms.Znaczniki_Sygnatura.SignatureSource, 0, 0, 180)
+            If My.Forms.Znaczniki_Sygnatura.sb_SygnaturaNaKrawedzi.Value = True And (My.Forms.Znaczniki_Sygnatura.RadioSg.Checked = True Or My.Forms.Znaczniki_Sygnatura.RadioSgd.Checked = True) Then
+                AddSignatureMarks(d, e, 2, 1, False, My.Forms.Znaczniki_Sygnatura.SignatureSource, 0, 0, 180)
             End If
 
-            If AppServices.Forms.Znaczniki_Sygnatura.sb_SygnaturaNaKrawedzi.Value = True And (AppServices.Forms.Znaczniki_Sygnatura.RadioSd.Checked = True Or AppServices.Forms.Znaczniki_Sygnatura.RadioSgd.Checked = True) Then
-                AddSignatureMarks(d, e, 1, 0, True, AppServices.Forms.Znaczniki_Sygnatura.SignatureSource, 0, 0, 0)
+            If My.Forms.Znaczniki_Sygnatura.sb_SygnaturaNaKrawedzi.Value = True And (My.Forms.Znaczniki_Sygnatura.RadioSd.Checked = True Or My.Forms.Znaczniki_Sygnatura.RadioSgd.Checked = True) Then
+                AddSignatureMarks(d, e, 1, 0, True, My.Forms.Znaczniki_Sygnatura.SignatureSource, 0, 0, 0)
             End If
 
-            If AppServices.Forms.Znaczniki_Sygnatura.sb_SygnaturaNaKrawedzi.Value = True And (AppServices.Forms.Znaczniki_Sygnatura.RadioSd.Checked = True Or AppServices.Forms.Znaczniki_Sygnatura.RadioSgd.Checked = True) Then
-                AddSignatureMarks(d, e, 2, 0, False, AppServices.Forms.Znaczniki_Sygnatura.SignatureSource, 0, 0, 0)
+            If My.Forms.Znaczniki_Sygnatura.sb_SygnaturaNaKrawedzi.Value = True And (My.Forms.Znaczniki_Sygnatura.RadioSd.Checked = True Or My.Forms.Znaczniki_Sygnatura.RadioSgd.Checked = True) Then
+                AddSignatureMarks(d, e, 2, 0, False, My.Forms.Znaczniki_Sygnatura.SignatureSource, 0, 0, 0)
             End If
 
         End If
@@ -94,26 +93,26 @@ Partial Module EdgeSignatureDrawer
             DrawGlueStrip(1, 1, -(SettingsExporter.XPosition / 2))
             DrawGlueStrip(1, 1, (SettingsExporter.XPosition / 2))
 
-            If Not AppServices.Forms.Znaczniki_Sygnatura.sb_SygnaturaNaKrawedzi.Value Then
-                DrawSignatureMark(d, e, 1, 1, True, AppServices.Forms.Znaczniki_Sygnatura.SignatureSource, 0, 0, 270)
+            If Not My.Forms.Znaczniki_Sygnatura.sb_SygnaturaNaKrawedzi.Value Then
+                DrawSignatureMark(d, e, 1, 1, True, My.Forms.Znaczniki_Sygnatura.SignatureSource, 0, 0, 270)
             End If
 
             ' Unlike the matching LookupString(6392) block, row 1 uses angle 0 here, so all four
             ' edge marks share angle 0.
-            If AppServices.Forms.Znaczniki_Sygnatura.sb_SygnaturaNaKrawedzi.Value = True And (AppServices.Forms.Znaczniki_Sygnatura.RadioSd.Checked = True Or AppServices.Forms.Znaczniki_Sygnatura.RadioSgd.Checked = True) Then
-                AddSignatureMarks(d, e, 1, 1, True, AppServices.Forms.Znaczniki_Sygnatura.SignatureSource, 0, 0, 0)
+            If My.Forms.Znaczniki_Sygnatura.sb_SygnaturaNaKrawedzi.Value = True And (My.Forms.Znaczniki_Sygnatura.RadioSd.Checked = True Or My.Forms.Znaczniki_Sygnatura.RadioSgd.Checked = True) Then
+                AddSignatureMarks(d, e, 1, 1, True, My.Forms.Znaczniki_Sygnatura.SignatureSource, 0, 0, 0)
             End If
 
-            If AppServices.Forms.Znaczniki_Sygnatura.sb_SygnaturaNaKrawedzi.Value = True And (AppServices.Forms.Znaczniki_Sygnatura.RadioSd.Checked = True Or AppServices.Forms.Znaczniki_Sygnatura.RadioSgd.Checked = True) Then
-                AddSignatureMarks(d, e, 2, 1, False, AppServices.Forms.Znaczniki_Sygnatura.SignatureSource, 0, 0, 0)
+            If My.Forms.Znaczniki_Sygnatura.sb_SygnaturaNaKrawedzi.Value = True And (My.Forms.Znaczniki_Sygnatura.RadioSd.Checked = True Or My.Forms.Znaczniki_Sygnatura.RadioSgd.Checked = True) Then
+                AddSignatureMarks(d, e, 2, 1, False, My.Forms.Znaczniki_Sygnatura.SignatureSource, 0, 0, 0)
             End If
 
-            If AppServices.Forms.Znaczniki_Sygnatura.sb_SygnaturaNaKrawedzi.Value = True And (AppServices.Forms.Znaczniki_Sygnatura.RadioSg.Checked = True Or AppServices.Forms.Znaczniki_Sygnatura.RadioSgd.Checked = True) Then
-                AddSignatureMarks(d, e, 1, 0, True, AppServices.Forms.Znaczniki_Sygnatura.SignatureSource, 0, 0, 0)
+            If My.Forms.Znaczniki_Sygnatura.sb_SygnaturaNaKrawedzi.Value = True And (My.Forms.Znaczniki_Sygnatura.RadioSg.Checked = True Or My.Forms.Znaczniki_Sygnatura.RadioSgd.Checked = True) Then
+                AddSignatureMarks(d, e, 1, 0, True, My.Forms.Znaczniki_Sygnatura.SignatureSource, 0, 0, 0)
             End If
 
-            If AppServices.Forms.Znaczniki_Sygnatura.sb_SygnaturaNaKrawedzi.Value = True And (AppServices.Forms.Znaczniki_Sygnatura.RadioSg.Checked = True Or AppServices.Forms.Znaczniki_Sygnatura.RadioSgd.Checked = True) Then
-                AddSignatureMarks(d, e, 2, 0, False, AppServices.Forms.Znaczniki_Sygnatura.SignatureSource, 0, 0, 0)
+            If My.Forms.Znaczniki_Sygnatura.sb_SygnaturaNaKrawedzi.Value = True And (My.Forms.Znaczniki_Sygnatura.RadioSg.Checked = True Or My.Forms.Znaczniki_Sygnatura.RadioSgd.Checked = True) Then
+                AddSignatureMarks(d, e, 2, 0, False, My.Forms.Znaczniki_Sygnatura.SignatureSource, 0, 0, 0)
             End If
 
         End If
@@ -125,24 +124,24 @@ Partial Module EdgeSignatureDrawer
             DrawGlueStrip(1, 1, -(SettingsExporter.XPosition / 2))
             DrawGlueStrip(1, 1, (SettingsExporter.XPosition / 2))
 
-            If Not AppServices.Forms.Znaczniki_Sygnatura.sb_SygnaturaNaKrawedzi.Value Then
-                DrawSignatureMark(d, e, 1, 1, False, AppServices.Forms.Znaczniki_Sygnatura.SignatureSource, 0, 0, 90)
+            If Not My.Forms.Znaczniki_Sygnatura.sb_SygnaturaNaKrawedzi.Value Then
+                DrawSignatureMark(d, e, 1, 1, False, My.Forms.Znaczniki_Sygnatura.SignatureSource, 0, 0, 90)
             End If
 
-            If AppServices.Forms.Znaczniki_Sygnatura.sb_SygnaturaNaKrawedzi.Value = True And (AppServices.Forms.Znaczniki_Sygnatura.RadioSg.Checked = True Or AppServices.Forms.Znaczniki_Sygnatura.RadioSgd.Checked = True) Then
-                AddSignatureMarks(d, e, 1, 1, True, AppServices.Forms.Znaczniki_Sygnatura.SignatureSource, 0, 0, 180)
+            If My.Forms.Znaczniki_Sygnatura.sb_SygnaturaNaKrawedzi.Value = True And (My.Forms.Znaczniki_Sygnatura.RadioSg.Checked = True Or My.Forms.Znaczniki_Sygnatura.RadioSgd.Checked = True) Then
+                AddSignatureMarks(d, e, 1, 1, True, My.Forms.Znaczniki_Sygnatura.SignatureSource, 0, 0, 180)
             End If
 
-            If AppServices.Forms.Znaczniki_Sygnatura.sb_SygnaturaNaKrawedzi.Value = True And (AppServices.Forms.Znaczniki_Sygnatura.RadioSg.Checked = True Or AppServices.Forms.Znaczniki_Sygnatura.RadioSgd.Checked = True) Then
-                AddSignatureMarks(d, e, 2, 1, False, AppServices.Forms.Znaczniki_Sygnatura.SignatureSource, 0, 0, 180)
+            If My.Forms.Znaczniki_Sygnatura.sb_SygnaturaNaKrawedzi.Value = True And (My.Forms.Znaczniki_Sygnatura.RadioSg.Checked = True Or My.Forms.Znaczniki_Sygnatura.RadioSgd.Checked = True) Then
+                AddSignatureMarks(d, e, 2, 1, False, My.Forms.Znaczniki_Sygnatura.SignatureSource, 0, 0, 180)
             End If
 
-            If AppServices.Forms.Znaczniki_Sygnatura.sb_SygnaturaNaKrawedzi.Value = True And (AppServices.Forms.Znaczniki_Sygnatura.RadioSd.Checked = True Or AppServices.Forms.Znaczniki_Sygnatura.RadioSgd.Checked = True) Then
-                AddSignatureMarks(d, e, 1, 0, True, AppServices.Forms.Znaczniki_Sygnatura.SignatureSource, 0, 0, 180)
+            If My.Forms.Znaczniki_Sygnatura.sb_SygnaturaNaKrawedzi.Value = True And (My.Forms.Znaczniki_Sygnatura.RadioSd.Checked = True Or My.Forms.Znaczniki_Sygnatura.RadioSgd.Checked = True) Then
+                AddSignatureMarks(d, e, 1, 0, True, My.Forms.Znaczniki_Sygnatura.SignatureSource, 0, 0, 180)
             End If
 
-            If AppServices.Forms.Znaczniki_Sygnatura.sb_SygnaturaNaKrawedzi.Value = True And (AppServices.Forms.Znaczniki_Sygnatura.RadioSd.Checked = True Or AppServices.Forms.Znaczniki_Sygnatura.RadioSgd.Checked = True) Then
-                AddSignatureMarks(d, e, 2, 0, False, AppServices.Forms.Znaczniki_Sygnatura.SignatureSource, 0, 0, 180)
+            If My.Forms.Znaczniki_Sygnatura.sb_SygnaturaNaKrawedzi.Value = True And (My.Forms.Znaczniki_Sygnatura.RadioSd.Checked = True Or My.Forms.Znaczniki_Sygnatura.RadioSgd.Checked = True) Then
+                AddSignatureMarks(d, e, 2, 0, False, My.Forms.Znaczniki_Sygnatura.SignatureSource, 0, 0, 180)
             End If
 
         End If
@@ -159,34 +158,34 @@ Partial Module EdgeSignatureDrawer
             DrawStripRectangle(1, 1, 0)
 
             'Strona1
-            If AppServices.Forms.Znaczniki_Sygnatura.sb_SygnaturaNaKrawedzi.Value = False Then
+            If My.Forms.Znaczniki_Sygnatura.sb_SygnaturaNaKrawedzi.Value = False Then
                 ' Here the two calls swap roles compared with the blocks above: AddSignatureMarks
                 ' draws the off-edge marks and DrawSignatureMark draws the edge marks. (d - 1) * 2
                 ' + 1 maps d to the odd positions 1, 3, 5…, so d = 3 gives 5. (i * 2) + k with i =
                 ' 2 and k = 1 also gives 5.
-                AddSignatureMarks((d - 1) * 2 + 1, (i * 2) + k, 2, 1, True, AppServices.Forms.Znaczniki_Sygnatura.SignatureSource, 0, 0, 180)
+                AddSignatureMarks((d - 1) * 2 + 1, (i * 2) + k, 2, 1, True, My.Forms.Znaczniki_Sygnatura.SignatureSource, 0, 0, 180)
             End If
 
-            If AppServices.Forms.Znaczniki_Sygnatura.sb_SygnaturaNaKrawedzi.Value = False Then
-                AddSignatureMarks((d - 1) * 2 + 1, (i * 2) + k, 1, 1, False, AppServices.Forms.Znaczniki_Sygnatura.SignatureSource, 0, 0, 180)
+            If My.Forms.Znaczniki_Sygnatura.sb_SygnaturaNaKrawedzi.Value = False Then
+                AddSignatureMarks((d - 1) * 2 + 1, (i * 2) + k, 1, 1, False, My.Forms.Znaczniki_Sygnatura.SignatureSource, 0, 0, 180)
             End If
 
             ' RadioSd draws at positions 2 and 0 with opposite angles. RadioSg draws at position
             ' 1, shifted by +XPosition/2 at 270 and by -XPosition/2 at 90.
-            If AppServices.Forms.Znaczniki_Sygnatura.sb_SygnaturaNaKrawedzi.Value = True And (AppServices.Forms.Znaczniki_Sygnatura.RadioSd.Checked = True Or AppServices.Forms.Znaczniki_Sygnatura.RadioSgd.Checked = True) Then
-                DrawSignatureMark((d - 1) * 2 + 1, (i * 2) + k, 2, 1, True, AppServices.Forms.Znaczniki_Sygnatura.SignatureSource, 0, 0, 270)
+            If My.Forms.Znaczniki_Sygnatura.sb_SygnaturaNaKrawedzi.Value = True And (My.Forms.Znaczniki_Sygnatura.RadioSd.Checked = True Or My.Forms.Znaczniki_Sygnatura.RadioSgd.Checked = True) Then
+                DrawSignatureMark((d - 1) * 2 + 1, (i * 2) + k, 2, 1, True, My.Forms.Znaczniki_Sygnatura.SignatureSource, 0, 0, 270)
             End If
 
-            If AppServices.Forms.Znaczniki_Sygnatura.sb_SygnaturaNaKrawedzi.Value = True And (AppServices.Forms.Znaczniki_Sygnatura.RadioSg.Checked = True Or AppServices.Forms.Znaczniki_Sygnatura.RadioSgd.Checked = True) Then
-                DrawSignatureMark((d - 1) * 2 + 1, (i * 2) + k, 1, 1, True, AppServices.Forms.Znaczniki_Sygnatura.SignatureSource, (SettingsExporter.XPosition / 2), 0, 270)
+            If My.Forms.Znaczniki_Sygnatura.sb_SygnaturaNaKrawedzi.Value = True And (My.Forms.Znaczniki_Sygnatura.RadioSg.Checked = True Or My.Forms.Znaczniki_Sygnatura.RadioSgd.Checked = True) Then
+                DrawSignatureMark((d - 1) * 2 + 1, (i * 2) + k, 1, 1, True, My.Forms.Znaczniki_Sygnatura.SignatureSource, (SettingsExporter.XPosition / 2), 0, 270)
             End If
 
-            If AppServices.Forms.Znaczniki_Sygnatura.sb_SygnaturaNaKrawedzi.Value = True And (AppServices.Forms.Znaczniki_Sygnatura.RadioSd.Checked = True Or AppServices.Forms.Znaczniki_Sygnatura.RadioSgd.Checked = True) Then
-                DrawSignatureMark((d - 1) * 2 + 1, (i * 2) + k, 0, 1, True, AppServices.Forms.Znaczniki_Sygnatura.SignatureSource, 0, 0, 90)
+            If My.Forms.Znaczniki_Sygnatura.sb_SygnaturaNaKrawedzi.Value = True And (My.Forms.Znaczniki_Sygnatura.RadioSd.Checked = True Or My.Forms.Znaczniki_Sygnatura.RadioSgd.Checked = True) Then
+                DrawSignatureMark((d - 1) * 2 + 1, (i * 2) + k, 0, 1, True, My.Forms.Znaczniki_Sygnatura.SignatureSource, 0, 0, 90)
             End If
 
-            If AppServices.Forms.Znaczniki_Sygnatura.sb_SygnaturaNaKrawedzi.Value = True And (AppServices.Forms.Znaczniki_Sygnatura.RadioSg.Checked = True Or AppServices.Forms.Znaczniki_Sygnatura.RadioSgd.Checked = True) Then
-                DrawSignatureMark((d - 1) * 2 + 1, (i * 2) + k, 1, 1, True, AppServices.Forms.Znaczniki_Sygnatura.SignatureSource, -(SettingsExporter.XPosition / 2), 0, 90)
+            If My.Forms.Znaczniki_Sygnatura.sb_SygnaturaNaKrawedzi.Value = True And (My.Forms.Znaczniki_Sygnatura.RadioSg.Checked = True Or My.Forms.Znaczniki_Sygnatura.RadioSgd.Checked = True) Then
+                DrawSignatureMark((d - 1) * 2 + 1, (i * 2) + k, 1, 1, True, My.Forms.Znaczniki_Sygnatura.SignatureSource, -(SettingsExporter.XPosition / 2), 0, 90)
             End If
 
         End If
@@ -200,28 +199,28 @@ Partial Module EdgeSignatureDrawer
             DrawStripRectangle(1, 1, 0)
 
             'Strona1
-            If AppServices.Forms.Znaczniki_Sygnatura.sb_SygnaturaNaKrawedzi.Value = False Then
-                AddSignatureMarks((d - 1) * 2 + 1, (i * 2) + k, 2, 1, False, AppServices.Forms.Znaczniki_Sygnatura.SignatureSource, 0, 0, 180)
+            If My.Forms.Znaczniki_Sygnatura.sb_SygnaturaNaKrawedzi.Value = False Then
+                AddSignatureMarks((d - 1) * 2 + 1, (i * 2) + k, 2, 1, False, My.Forms.Znaczniki_Sygnatura.SignatureSource, 0, 0, 180)
             End If
 
-            If AppServices.Forms.Znaczniki_Sygnatura.sb_SygnaturaNaKrawedzi.Value = False Then
-                AddSignatureMarks((d - 1) * 2 + 1, (i * 2) + k, 1, 1, True, AppServices.Forms.Znaczniki_Sygnatura.SignatureSource, 0, 0, 180)
+            If My.Forms.Znaczniki_Sygnatura.sb_SygnaturaNaKrawedzi.Value = False Then
+                AddSignatureMarks((d - 1) * 2 + 1, (i * 2) + k, 1, 1, True, My.Forms.Znaczniki_Sygnatura.SignatureSource, 0, 0, 180)
             End If
 
-            If AppServices.Forms.Znaczniki_Sygnatura.sb_SygnaturaNaKrawedzi.Value = True And (AppServices.Forms.Znaczniki_Sygnatura.RadioSd.Checked = True Or AppServices.Forms.Znaczniki_Sygnatura.RadioSgd.Checked = True) Then
-                DrawSignatureMark((d - 1) * 2 + 1, (i * 2) + k, 2, 1, True, AppServices.Forms.Znaczniki_Sygnatura.SignatureSource, 0, 0, 90)
+            If My.Forms.Znaczniki_Sygnatura.sb_SygnaturaNaKrawedzi.Value = True And (My.Forms.Znaczniki_Sygnatura.RadioSd.Checked = True Or My.Forms.Znaczniki_Sygnatura.RadioSgd.Checked = True) Then
+                DrawSignatureMark((d - 1) * 2 + 1, (i * 2) + k, 2, 1, True, My.Forms.Znaczniki_Sygnatura.SignatureSource, 0, 0, 90)
             End If
 
-            If AppServices.Forms.Znaczniki_Sygnatura.sb_SygnaturaNaKrawedzi.Value = True And (AppServices.Forms.Znaczniki_Sygnatura.RadioSg.Checked = True Or AppServices.Forms.Znaczniki_Sygnatura.RadioSgd.Checked = True) Then
-                DrawSignatureMark((d - 1) * 2 + 1, (i * 2) + k, 1, 1, True, AppServices.Forms.Znaczniki_Sygnatura.SignatureSource, (SettingsExporter.XPosition / 2), 0, 270)
+            If My.Forms.Znaczniki_Sygnatura.sb_SygnaturaNaKrawedzi.Value = True And (My.Forms.Znaczniki_Sygnatura.RadioSg.Checked = True Or My.Forms.Znaczniki_Sygnatura.RadioSgd.Checked = True) Then
+                DrawSignatureMark((d - 1) * 2 + 1, (i * 2) + k, 1, 1, True, My.Forms.Znaczniki_Sygnatura.SignatureSource, (SettingsExporter.XPosition / 2), 0, 270)
             End If
 
-            If AppServices.Forms.Znaczniki_Sygnatura.sb_SygnaturaNaKrawedzi.Value = True And (AppServices.Forms.Znaczniki_Sygnatura.RadioSd.Checked = True Or AppServices.Forms.Znaczniki_Sygnatura.RadioSgd.Checked = True) Then
-                DrawSignatureMark((d - 1) * 2 + 1, (i * 2) + k, 0, 1, True, AppServices.Forms.Znaczniki_Sygnatura.SignatureSource, 0, 0, 270)
+            If My.Forms.Znaczniki_Sygnatura.sb_SygnaturaNaKrawedzi.Value = True And (My.Forms.Znaczniki_Sygnatura.RadioSd.Checked = True Or My.Forms.Znaczniki_Sygnatura.RadioSgd.Checked = True) Then
+                DrawSignatureMark((d - 1) * 2 + 1, (i * 2) + k, 0, 1, True, My.Forms.Znaczniki_Sygnatura.SignatureSource, 0, 0, 270)
             End If
 
-            If AppServices.Forms.Znaczniki_Sygnatura.sb_SygnaturaNaKrawedzi.Value = True And (AppServices.Forms.Znaczniki_Sygnatura.RadioSg.Checked = True Or AppServices.Forms.Znaczniki_Sygnatura.RadioSgd.Checked = True) Then
-                DrawSignatureMark((d - 1) * 2 + 1, (i * 2) + k, 1, 1, True, AppServices.Forms.Znaczniki_Sygnatura.SignatureSource, -(SettingsExporter.XPosition / 2), 0, 90)
+            If My.Forms.Znaczniki_Sygnatura.sb_SygnaturaNaKrawedzi.Value = True And (My.Forms.Znaczniki_Sygnatura.RadioSg.Checked = True Or My.Forms.Znaczniki_Sygnatura.RadioSgd.Checked = True) Then
+                DrawSignatureMark((d - 1) * 2 + 1, (i * 2) + k, 1, 1, True, My.Forms.Znaczniki_Sygnatura.SignatureSource, -(SettingsExporter.XPosition / 2), 0, 90)
             End If
 
         End If

@@ -1,4 +1,3 @@
-Imports Ui
 
 Namespace SignatureDrawing
 Partial Module EdgeSignatureDrawer
@@ -23,25 +22,25 @@ Partial Module EdgeSignatureDrawer
             DrawStripRectangle(2, 1, (SettingsExport.SettingsExporter.StripHeightLimit / 2))
             ' The edge toggle picks between two mark styles. This test and the one below are exact
             ' opposites, so exactly one style runs. The strips above are drawn either way.
-            If Not (AppServices.Forms.Znaczniki_Sygnatura.sb_SygnaturaNaKrawedzi.Value = True) Then
-                AddSignatureMarks(d, e, 2, 1, False, AppServices.Forms.Znaczniki_Sygnatura.SignatureSource, 0, 0, 0)
+            If Not (My.Forms.Znaczniki_Sygnatura.sb_SygnaturaNaKrawedzi.Value = True) Then
+                AddSignatureMarks(d, e, 2, 1, False, My.Forms.Znaczniki_Sygnatura.SignatureSource, 0, 0, 0)
             End If
 
             ' RadioSgd satisfies both the position-1 checks and the position-0 and position-2
             ' checks, so it draws every mark below. If no radio is checked, only the strips
             ' remain.
-            If AppServices.Forms.Znaczniki_Sygnatura.sb_SygnaturaNaKrawedzi.Value = True Then
+            If My.Forms.Znaczniki_Sygnatura.sb_SygnaturaNaKrawedzi.Value = True Then
 
                 ' Position-1 marks follow RadioSd. The second argument, 1 or 2, is passed as a
                 ' pair for each position.
-                If AppServices.Forms.Znaczniki_Sygnatura.RadioSd.Checked Or AppServices.Forms.Znaczniki_Sygnatura.RadioSgd.Checked Then DrawSignatureMark(d, e, 1, 1, Nothing, AppServices.Forms.Znaczniki_Sygnatura.SignatureSource, 0, 0, 270)
-                If AppServices.Forms.Znaczniki_Sygnatura.RadioSd.Checked Or AppServices.Forms.Znaczniki_Sygnatura.RadioSgd.Checked Then DrawSignatureMark(d, e, 1, 2, True, AppServices.Forms.Znaczniki_Sygnatura.SignatureSource, 0, 0, 270)
+                If My.Forms.Znaczniki_Sygnatura.RadioSd.Checked Or My.Forms.Znaczniki_Sygnatura.RadioSgd.Checked Then DrawSignatureMark(d, e, 1, 1, Nothing, My.Forms.Znaczniki_Sygnatura.SignatureSource, 0, 0, 270)
+                If My.Forms.Znaczniki_Sygnatura.RadioSd.Checked Or My.Forms.Znaczniki_Sygnatura.RadioSgd.Checked Then DrawSignatureMark(d, e, 1, 2, True, My.Forms.Znaczniki_Sygnatura.SignatureSource, 0, 0, 270)
                 ' Positions 0 and 2 both follow RadioSg. Position 2 is rotated 90 degrees where
                 ' position 0 uses 270.
-                If AppServices.Forms.Znaczniki_Sygnatura.RadioSg.Checked Or AppServices.Forms.Znaczniki_Sygnatura.RadioSgd.Checked Then DrawSignatureMark(d, e, 0, 1, False, AppServices.Forms.Znaczniki_Sygnatura.SignatureSource, 0, 0, 270)
-                If AppServices.Forms.Znaczniki_Sygnatura.RadioSg.Checked Or AppServices.Forms.Znaczniki_Sygnatura.RadioSgd.Checked Then DrawSignatureMark(d, e, 0, 2, True, AppServices.Forms.Znaczniki_Sygnatura.SignatureSource, 0, 0, 270)
-                If AppServices.Forms.Znaczniki_Sygnatura.RadioSg.Checked Or AppServices.Forms.Znaczniki_Sygnatura.RadioSgd.Checked Then DrawSignatureMark(d, e, 2, 1, Nothing, AppServices.Forms.Znaczniki_Sygnatura.SignatureSource, 0, 0, 90)
-                If AppServices.Forms.Znaczniki_Sygnatura.RadioSg.Checked Or AppServices.Forms.Znaczniki_Sygnatura.RadioSgd.Checked Then DrawSignatureMark(d, e, 2, 2, True, AppServices.Forms.Znaczniki_Sygnatura.SignatureSource, 0, 0, 90)
+                If My.Forms.Znaczniki_Sygnatura.RadioSg.Checked Or My.Forms.Znaczniki_Sygnatura.RadioSgd.Checked Then DrawSignatureMark(d, e, 0, 1, False, My.Forms.Znaczniki_Sygnatura.SignatureSource, 0, 0, 270)
+                If My.Forms.Znaczniki_Sygnatura.RadioSg.Checked Or My.Forms.Znaczniki_Sygnatura.RadioSgd.Checked Then DrawSignatureMark(d, e, 0, 2, True, My.Forms.Znaczniki_Sygnatura.SignatureSource, 0, 0, 270)
+                If My.Forms.Znaczniki_Sygnatura.RadioSg.Checked Or My.Forms.Znaczniki_Sygnatura.RadioSgd.Checked Then DrawSignatureMark(d, e, 2, 1, Nothing, My.Forms.Znaczniki_Sygnatura.SignatureSource, 0, 0, 90)
+                If My.Forms.Znaczniki_Sygnatura.RadioSg.Checked Or My.Forms.Znaczniki_Sygnatura.RadioSgd.Checked Then DrawSignatureMark(d, e, 2, 2, True, My.Forms.Znaczniki_Sygnatura.SignatureSource, 0, 0, 90)
 
             End If
         End If
@@ -56,19 +55,19 @@ Partial Module EdgeSignatureDrawer
             DrawStripRectangle(1, 1, (SettingsExport.SettingsExporter.StripHeightLimit / 2))
             ' Position 1 is added rotated 180 degrees with True, opposite to position 2 at 0
             ' degrees with False.
-            If Not (AppServices.Forms.Znaczniki_Sygnatura.sb_SygnaturaNaKrawedzi.Value = True) Then
-                AddSignatureMarks(d, e, 2, 1, False, AppServices.Forms.Znaczniki_Sygnatura.SignatureSource, 0, 0, 0)
-                AddSignatureMarks(d, e, 1, 1, True, AppServices.Forms.Znaczniki_Sygnatura.SignatureSource, 0, 0, 180)
+            If Not (My.Forms.Znaczniki_Sygnatura.sb_SygnaturaNaKrawedzi.Value = True) Then
+                AddSignatureMarks(d, e, 2, 1, False, My.Forms.Znaczniki_Sygnatura.SignatureSource, 0, 0, 0)
+                AddSignatureMarks(d, e, 1, 1, True, My.Forms.Znaczniki_Sygnatura.SignatureSource, 0, 0, 180)
             End If
-            If AppServices.Forms.Znaczniki_Sygnatura.sb_SygnaturaNaKrawedzi.Value = True Then
+            If My.Forms.Znaczniki_Sygnatura.sb_SygnaturaNaKrawedzi.Value = True Then
 
                 ' The two position-1 marks get different angles here, 270 and then 90.
-                If AppServices.Forms.Znaczniki_Sygnatura.RadioSd.Checked Or AppServices.Forms.Znaczniki_Sygnatura.RadioSgd.Checked Then DrawSignatureMark(d, e, 1, 1, False, AppServices.Forms.Znaczniki_Sygnatura.SignatureSource, 0, 0, 270)
-                If AppServices.Forms.Znaczniki_Sygnatura.RadioSd.Checked Or AppServices.Forms.Znaczniki_Sygnatura.RadioSgd.Checked Then DrawSignatureMark(d, e, 1, 2, True, AppServices.Forms.Znaczniki_Sygnatura.SignatureSource, 0, 0, 90)
-                If AppServices.Forms.Znaczniki_Sygnatura.RadioSg.Checked Or AppServices.Forms.Znaczniki_Sygnatura.RadioSgd.Checked Then DrawSignatureMark(d, e, 0, 1, False, AppServices.Forms.Znaczniki_Sygnatura.SignatureSource, 0, 0, 270)
-                If AppServices.Forms.Znaczniki_Sygnatura.RadioSg.Checked Or AppServices.Forms.Znaczniki_Sygnatura.RadioSgd.Checked Then DrawSignatureMark(d, e, 0, 2, True, AppServices.Forms.Znaczniki_Sygnatura.SignatureSource, 0, 0, 270)
-                If AppServices.Forms.Znaczniki_Sygnatura.RadioSg.Checked Or AppServices.Forms.Znaczniki_Sygnatura.RadioSgd.Checked Then DrawSignatureMark(d, e, 2, 1, Nothing, AppServices.Forms.Znaczniki_Sygnatura.SignatureSource, 0, 0, 90)
-                If AppServices.Forms.Znaczniki_Sygnatura.RadioSg.Checked Or AppServices.Forms.Znaczniki_Sygnatura.RadioSgd.Checked Then DrawSignatureMark(d, e, 2, 2, True, AppServices.Forms.Znaczniki_Sygnatura.SignatureSource, 0, 0, 90)
+                If My.Forms.Znaczniki_Sygnatura.RadioSd.Checked Or My.Forms.Znaczniki_Sygnatura.RadioSgd.Checked Then DrawSignatureMark(d, e, 1, 1, False, My.Forms.Znaczniki_Sygnatura.SignatureSource, 0, 0, 270)
+                If My.Forms.Znaczniki_Sygnatura.RadioSd.Checked Or My.Forms.Znaczniki_Sygnatura.RadioSgd.Checked Then DrawSignatureMark(d, e, 1, 2, True, My.Forms.Znaczniki_Sygnatura.SignatureSource, 0, 0, 90)
+                If My.Forms.Znaczniki_Sygnatura.RadioSg.Checked Or My.Forms.Znaczniki_Sygnatura.RadioSgd.Checked Then DrawSignatureMark(d, e, 0, 1, False, My.Forms.Znaczniki_Sygnatura.SignatureSource, 0, 0, 270)
+                If My.Forms.Znaczniki_Sygnatura.RadioSg.Checked Or My.Forms.Znaczniki_Sygnatura.RadioSgd.Checked Then DrawSignatureMark(d, e, 0, 2, True, My.Forms.Znaczniki_Sygnatura.SignatureSource, 0, 0, 270)
+                If My.Forms.Znaczniki_Sygnatura.RadioSg.Checked Or My.Forms.Znaczniki_Sygnatura.RadioSgd.Checked Then DrawSignatureMark(d, e, 2, 1, Nothing, My.Forms.Znaczniki_Sygnatura.SignatureSource, 0, 0, 90)
+                If My.Forms.Znaczniki_Sygnatura.RadioSg.Checked Or My.Forms.Znaczniki_Sygnatura.RadioSgd.Checked Then DrawSignatureMark(d, e, 2, 2, True, My.Forms.Znaczniki_Sygnatura.SignatureSource, 0, 0, 90)
 
             End If
         End If
@@ -91,18 +90,18 @@ Partial Module EdgeSignatureDrawer
 
             ' Exactly one of this block and the next runs. The strips are drawn regardless of the
             ' toggle.
-            If Not (AppServices.Forms.Znaczniki_Sygnatura.sb_SygnaturaNaKrawedzi.Value = True) Then
-                AddSignatureMarks(d, e, 1, 1, True, AppServices.Forms.Znaczniki_Sygnatura.SignatureSource, 0, 0, 180)
+            If Not (My.Forms.Znaczniki_Sygnatura.sb_SygnaturaNaKrawedzi.Value = True) Then
+                AddSignatureMarks(d, e, 1, 1, True, My.Forms.Znaczniki_Sygnatura.SignatureSource, 0, 0, 180)
             End If
-            If AppServices.Forms.Znaczniki_Sygnatura.sb_SygnaturaNaKrawedzi.Value = True Then
+            If My.Forms.Znaczniki_Sygnatura.sb_SygnaturaNaKrawedzi.Value = True Then
 
                 ' Both position-1 marks use 90 degrees here, where the other routine uses 270.
-                If AppServices.Forms.Znaczniki_Sygnatura.RadioSd.Checked Or AppServices.Forms.Znaczniki_Sygnatura.RadioSgd.Checked Then DrawSignatureMark(d, e, 1, 1, False, AppServices.Forms.Znaczniki_Sygnatura.SignatureSource, 0, 0, 90)
-                If AppServices.Forms.Znaczniki_Sygnatura.RadioSd.Checked Or AppServices.Forms.Znaczniki_Sygnatura.RadioSgd.Checked Then DrawSignatureMark(d, e, 1, 2, True, AppServices.Forms.Znaczniki_Sygnatura.SignatureSource, 0, 0, 90)
-                If AppServices.Forms.Znaczniki_Sygnatura.RadioSg.Checked Or AppServices.Forms.Znaczniki_Sygnatura.RadioSgd.Checked Then DrawSignatureMark(d, e, 0, 1, False, AppServices.Forms.Znaczniki_Sygnatura.SignatureSource, 0, 0, 270)
-                If AppServices.Forms.Znaczniki_Sygnatura.RadioSg.Checked Or AppServices.Forms.Znaczniki_Sygnatura.RadioSgd.Checked Then DrawSignatureMark(d, e, 0, 2, True, AppServices.Forms.Znaczniki_Sygnatura.SignatureSource, 0, 0, 270)
-                If AppServices.Forms.Znaczniki_Sygnatura.RadioSg.Checked Or AppServices.Forms.Znaczniki_Sygnatura.RadioSgd.Checked Then DrawSignatureMark(d, e, 2, 1, False, AppServices.Forms.Znaczniki_Sygnatura.SignatureSource, 0, 0, 90)
-                If AppServices.Forms.Znaczniki_Sygnatura.RadioSg.Checked Or AppServices.Forms.Znaczniki_Sygnatura.RadioSgd.Checked Then DrawSignatureMark(d, e, 2, 2, True, AppServices.Forms.Znaczniki_Sygnatura.SignatureSource, 0, 0, 90)
+                If My.Forms.Znaczniki_Sygnatura.RadioSd.Checked Or My.Forms.Znaczniki_Sygnatura.RadioSgd.Checked Then DrawSignatureMark(d, e, 1, 1, False, My.Forms.Znaczniki_Sygnatura.SignatureSource, 0, 0, 90)
+                If My.Forms.Znaczniki_Sygnatura.RadioSd.Checked Or My.Forms.Znaczniki_Sygnatura.RadioSgd.Checked Then DrawSignatureMark(d, e, 1, 2, True, My.Forms.Znaczniki_Sygnatura.SignatureSource, 0, 0, 90)
+                If My.Forms.Znaczniki_Sygnatura.RadioSg.Checked Or My.Forms.Znaczniki_Sygnatura.RadioSgd.Checked Then DrawSignatureMark(d, e, 0, 1, False, My.Forms.Znaczniki_Sygnatura.SignatureSource, 0, 0, 270)
+                If My.Forms.Znaczniki_Sygnatura.RadioSg.Checked Or My.Forms.Znaczniki_Sygnatura.RadioSgd.Checked Then DrawSignatureMark(d, e, 0, 2, True, My.Forms.Znaczniki_Sygnatura.SignatureSource, 0, 0, 270)
+                If My.Forms.Znaczniki_Sygnatura.RadioSg.Checked Or My.Forms.Znaczniki_Sygnatura.RadioSgd.Checked Then DrawSignatureMark(d, e, 2, 1, False, My.Forms.Znaczniki_Sygnatura.SignatureSource, 0, 0, 90)
+                If My.Forms.Znaczniki_Sygnatura.RadioSg.Checked Or My.Forms.Znaczniki_Sygnatura.RadioSgd.Checked Then DrawSignatureMark(d, e, 2, 2, True, My.Forms.Znaczniki_Sygnatura.SignatureSource, 0, 0, 90)
 
 
             End If
@@ -116,20 +115,20 @@ Partial Module EdgeSignatureDrawer
             DrawStripRectangle(1, 1, -(SettingsExport.SettingsExporter.StripHeightLimit / 2))
             DrawStripRectangle(2, 1, (SettingsExport.SettingsExporter.StripHeightLimit / 2))
             DrawStripRectangle(1, 1, (SettingsExport.SettingsExporter.StripHeightLimit / 2))
-            If Not (AppServices.Forms.Znaczniki_Sygnatura.sb_SygnaturaNaKrawedzi.Value = True) Then
-                AddSignatureMarks(d, e, 2, 1, False, AppServices.Forms.Znaczniki_Sygnatura.SignatureSource, 0, 0, 0)
-                AddSignatureMarks(d, e, 1, 1, True, AppServices.Forms.Znaczniki_Sygnatura.SignatureSource, 0, 0, 180)
+            If Not (My.Forms.Znaczniki_Sygnatura.sb_SygnaturaNaKrawedzi.Value = True) Then
+                AddSignatureMarks(d, e, 2, 1, False, My.Forms.Znaczniki_Sygnatura.SignatureSource, 0, 0, 0)
+                AddSignatureMarks(d, e, 1, 1, True, My.Forms.Znaczniki_Sygnatura.SignatureSource, 0, 0, 180)
             End If
-            If AppServices.Forms.Znaczniki_Sygnatura.sb_SygnaturaNaKrawedzi.Value = True Then
+            If My.Forms.Znaczniki_Sygnatura.sb_SygnaturaNaKrawedzi.Value = True Then
 
                 ' Position-1 marks here run 90 then 270, the reverse of the order in the other
                 ' routine.
-                If AppServices.Forms.Znaczniki_Sygnatura.RadioSd.Checked Or AppServices.Forms.Znaczniki_Sygnatura.RadioSgd.Checked Then DrawSignatureMark(d, e, 1, 1, Nothing, AppServices.Forms.Znaczniki_Sygnatura.SignatureSource, 0, 0, 90)
-                If AppServices.Forms.Znaczniki_Sygnatura.RadioSd.Checked Or AppServices.Forms.Znaczniki_Sygnatura.RadioSgd.Checked Then DrawSignatureMark(d, e, 1, 2, True, AppServices.Forms.Znaczniki_Sygnatura.SignatureSource, 0, 0, 270)
-                If AppServices.Forms.Znaczniki_Sygnatura.RadioSg.Checked Or AppServices.Forms.Znaczniki_Sygnatura.RadioSgd.Checked Then DrawSignatureMark(d, e, 0, 1, False, AppServices.Forms.Znaczniki_Sygnatura.SignatureSource, 0, 0, 270)
-                If AppServices.Forms.Znaczniki_Sygnatura.RadioSg.Checked Or AppServices.Forms.Znaczniki_Sygnatura.RadioSgd.Checked Then DrawSignatureMark(d, e, 0, 2, True, AppServices.Forms.Znaczniki_Sygnatura.SignatureSource, 0, 0, 270)
-                If AppServices.Forms.Znaczniki_Sygnatura.RadioSg.Checked Or AppServices.Forms.Znaczniki_Sygnatura.RadioSgd.Checked Then DrawSignatureMark(d, e, 2, 1, False, AppServices.Forms.Znaczniki_Sygnatura.SignatureSource, 0, 0, 90)
-                If AppServices.Forms.Znaczniki_Sygnatura.RadioSg.Checked Or AppServices.Forms.Znaczniki_Sygnatura.RadioSgd.Checked Then DrawSignatureMark(d, e, 2, 2, True, AppServices.Forms.Znaczniki_Sygnatura.SignatureSource, 0, 0, 90)
+                If My.Forms.Znaczniki_Sygnatura.RadioSd.Checked Or My.Forms.Znaczniki_Sygnatura.RadioSgd.Checked Then DrawSignatureMark(d, e, 1, 1, Nothing, My.Forms.Znaczniki_Sygnatura.SignatureSource, 0, 0, 90)
+                If My.Forms.Znaczniki_Sygnatura.RadioSd.Checked Or My.Forms.Znaczniki_Sygnatura.RadioSgd.Checked Then DrawSignatureMark(d, e, 1, 2, True, My.Forms.Znaczniki_Sygnatura.SignatureSource, 0, 0, 270)
+                If My.Forms.Znaczniki_Sygnatura.RadioSg.Checked Or My.Forms.Znaczniki_Sygnatura.RadioSgd.Checked Then DrawSignatureMark(d, e, 0, 1, False, My.Forms.Znaczniki_Sygnatura.SignatureSource, 0, 0, 270)
+                If My.Forms.Znaczniki_Sygnatura.RadioSg.Checked Or My.Forms.Znaczniki_Sygnatura.RadioSgd.Checked Then DrawSignatureMark(d, e, 0, 2, True, My.Forms.Znaczniki_Sygnatura.SignatureSource, 0, 0, 270)
+                If My.Forms.Znaczniki_Sygnatura.RadioSg.Checked Or My.Forms.Znaczniki_Sygnatura.RadioSgd.Checked Then DrawSignatureMark(d, e, 2, 1, False, My.Forms.Znaczniki_Sygnatura.SignatureSource, 0, 0, 90)
+                If My.Forms.Znaczniki_Sygnatura.RadioSg.Checked Or My.Forms.Znaczniki_Sygnatura.RadioSgd.Checked Then DrawSignatureMark(d, e, 2, 2, True, My.Forms.Znaczniki_Sygnatura.SignatureSource, 0, 0, 90)
 
 
             End If

@@ -9,7 +9,7 @@ Partial Module EdgeSignatureDrawer
     Sub DrawSignatureMark(ByVal d As Integer, ByVal e As Integer, ByVal i As Integer, ByVal k As Integer, ByVal o As Boolean, ByVal r As ceTe.DynamicPDF.Color, ByVal s As Single, ByVal w As Single, ByVal x As Integer)
 
         ' A width of zero or less turns off both the mark and its number.
-        Dim sg As Single = Convert.ToSingle(Ui.AppServices.Forms.Znaczniki_Sygnatura.SgUpDown.Value)
+        Dim sg As Single = Convert.ToSingle(My.Forms.Znaczniki_Sygnatura.SgUpDown.Value)
 
         If sg > 0 Then
 
@@ -17,7 +17,7 @@ Partial Module EdgeSignatureDrawer
             Dim PozycjaYk As Single
             Dim OffsetSygnatura As Single
 
-            If Ui.AppServices.Forms.Form_Glowna.rm_Marki.Symbol = Ui.AppServices.Forms.Form_Glowna.BrandC.Symbol And Ui.AppServices.Forms.Form_PasekWykonaj.aktualna = 2 Then
+            If My.Forms.Form_Glowna.rm_Marki.Symbol = My.Forms.Form_Glowna.BrandC.Symbol And My.Forms.Form_PasekWykonaj.aktualna = 2 Then
 
                 ' Adds a half turn and wraps once into 0..359, so 270 becomes 90. Numbers are
                 ' drawn only for 90 and 270, so this swaps which label form is used.
@@ -32,16 +32,16 @@ Partial Module EdgeSignatureDrawer
 
             ' With both bars on or both off, the offset stays at its initial 0. Only a single bar
             ' moves the mark, by the bar distance plus Opacity.
-            If Ui.AppServices.Forms.Znaczniki_Paski.SB_PasekNaGorze.Value = False And Ui.AppServices.Forms.Znaczniki_Paski.SB_PasekNaDole.Value = False Then
+            If My.Forms.Znaczniki_Paski.SB_PasekNaGorze.Value = False And My.Forms.Znaczniki_Paski.SB_PasekNaDole.Value = False Then
                 OffsetSygnatura = 0
             End If
 
-            If Ui.AppServices.Forms.Znaczniki_Paski.SB_PasekNaGorze.Value = True And Ui.AppServices.Forms.Znaczniki_Paski.SB_PasekNaDole.Value = False Then
-                OffsetSygnatura = SettingsExport.SettingsExporter.Opacity + CType(Ui.AppServices.Forms.Znaczniki_Paski.nud_OdsuniecieBrodzikow.Value, Single)
+            If My.Forms.Znaczniki_Paski.SB_PasekNaGorze.Value = True And My.Forms.Znaczniki_Paski.SB_PasekNaDole.Value = False Then
+                OffsetSygnatura = SettingsExport.SettingsExporter.Opacity + CType(My.Forms.Znaczniki_Paski.nud_OdsuniecieBrodzikow.Value, Single)
             End If
 
-            If Ui.AppServices.Forms.Znaczniki_Paski.SB_PasekNaGorze.Value = False And Ui.AppServices.Forms.Znaczniki_Paski.SB_PasekNaDole.Value = True Then
-                OffsetSygnatura = -(SettingsExport.SettingsExporter.Opacity + CType(Ui.AppServices.Forms.Znaczniki_Paski.nud_OdsuniecieBrodzikow.Value, Single))
+            If My.Forms.Znaczniki_Paski.SB_PasekNaGorze.Value = False And My.Forms.Znaczniki_Paski.SB_PasekNaDole.Value = True Then
+                OffsetSygnatura = -(SettingsExport.SettingsExporter.Opacity + CType(My.Forms.Znaczniki_Paski.nud_OdsuniecieBrodzikow.Value, Single))
             End If
 
             ' From here on the offset is never negative, whichever bar setting produced it.
@@ -50,7 +50,7 @@ Partial Module EdgeSignatureDrawer
             End If
 
             ' Turning bar marks off cancels the offset regardless of the settings above.
-            If Ui.AppServices.Forms.Form_Glowna.ButtonX_ZnacznikiPaski.Checked = False Then
+            If My.Forms.Form_Glowna.ButtonX_ZnacznikiPaski.Checked = False Then
                 OffsetSygnatura = 0
             End If
 
@@ -72,70 +72,70 @@ Partial Module EdgeSignatureDrawer
             ' the shift stays 0.
             Dim OffsetPodzial12wPodzialke As Single = 0
 
-            If Ui.AppServices.Forms.Form_PasekWykonaj.aktualna = 1 Then
+            If My.Forms.Form_PasekWykonaj.aktualna = 1 Then
 
                 If Imposition.LayoutCalculator.GroupSize = 12 And Imposition.LayoutCalculator.Mode = "J12" And i = 2 Then
-                    OffsetPodzial12wPodzialke = CType(Ui.AppServices.Forms.Form_Opcje.NUD_Odstep12.Value / 2, Single)
+                    OffsetPodzial12wPodzialke = CType(My.Forms.Form_Opcje.NUD_Odstep12.Value / 2, Single)
                 End If
 
                 If Imposition.LayoutCalculator.GroupSize = 12 And Imposition.LayoutCalculator.Mode = "J12" And i > 2 Then
-                    OffsetPodzial12wPodzialke = CType(Ui.AppServices.Forms.Form_Opcje.NUD_Odstep12.Value, Single)
+                    OffsetPodzial12wPodzialke = CType(My.Forms.Form_Opcje.NUD_Odstep12.Value, Single)
                 End If
 
                 If Imposition.LayoutCalculator.GroupSize = 12 And Imposition.LayoutCalculator.Mode = "G12" And i = 1 Then
-                    OffsetPodzial12wPodzialke = CType(Ui.AppServices.Forms.Form_Opcje.NUD_Odstep12.Value / 2, Single)
+                    OffsetPodzial12wPodzialke = CType(My.Forms.Form_Opcje.NUD_Odstep12.Value / 2, Single)
                 End If
 
                 If Imposition.LayoutCalculator.GroupSize = 12 And Imposition.LayoutCalculator.Mode = "G12" And i > 1 Then
-                    OffsetPodzial12wPodzialke = CType(Ui.AppServices.Forms.Form_Opcje.NUD_Odstep12.Value, Single)
+                    OffsetPodzial12wPodzialke = CType(My.Forms.Form_Opcje.NUD_Odstep12.Value, Single)
                 End If
 
             End If
 
             ' For this brand in phase 2, J12 and G12 take the opposite starting column from phase
             ' 1.
-            If Ui.AppServices.Forms.Form_PasekWykonaj.aktualna = 2 And Ui.AppServices.Forms.Form_Glowna.rm_Marki.Symbol = Ui.AppServices.Forms.Form_Glowna.BrandB.Symbol Then
+            If My.Forms.Form_PasekWykonaj.aktualna = 2 And My.Forms.Form_Glowna.rm_Marki.Symbol = My.Forms.Form_Glowna.BrandB.Symbol Then
 
                 If Imposition.LayoutCalculator.GroupSize = 12 And Imposition.LayoutCalculator.Mode = "J12" And i = 1 Then
-                    OffsetPodzial12wPodzialke = CType(Ui.AppServices.Forms.Form_Opcje.NUD_Odstep12.Value / 2, Single)
+                    OffsetPodzial12wPodzialke = CType(My.Forms.Form_Opcje.NUD_Odstep12.Value / 2, Single)
                 End If
 
                 If Imposition.LayoutCalculator.GroupSize = 12 And Imposition.LayoutCalculator.Mode = "J12" And i > 1 Then
-                    OffsetPodzial12wPodzialke = CType(Ui.AppServices.Forms.Form_Opcje.NUD_Odstep12.Value, Single)
+                    OffsetPodzial12wPodzialke = CType(My.Forms.Form_Opcje.NUD_Odstep12.Value, Single)
                 End If
 
                 If Imposition.LayoutCalculator.GroupSize = 12 And Imposition.LayoutCalculator.Mode = "G12" And i = 2 Then
-                    OffsetPodzial12wPodzialke = CType(Ui.AppServices.Forms.Form_Opcje.NUD_Odstep12.Value / 2, Single)
+                    OffsetPodzial12wPodzialke = CType(My.Forms.Form_Opcje.NUD_Odstep12.Value / 2, Single)
                 End If
 
                 If Imposition.LayoutCalculator.GroupSize = 12 And Imposition.LayoutCalculator.Mode = "G12" And i > 2 Then
-                    OffsetPodzial12wPodzialke = CType(Ui.AppServices.Forms.Form_Opcje.NUD_Odstep12.Value, Single)
+                    OffsetPodzial12wPodzialke = CType(My.Forms.Form_Opcje.NUD_Odstep12.Value, Single)
                 End If
 
             End If
 
             ' For this brand in phase 2, the column rules match phase 1.
-            If Ui.AppServices.Forms.Form_PasekWykonaj.aktualna = 2 And Ui.AppServices.Forms.Form_Glowna.rm_Marki.Symbol = Ui.AppServices.Forms.Form_Glowna.BrandC.Symbol Then
+            If My.Forms.Form_PasekWykonaj.aktualna = 2 And My.Forms.Form_Glowna.rm_Marki.Symbol = My.Forms.Form_Glowna.BrandC.Symbol Then
 
                 If Imposition.LayoutCalculator.GroupSize = 12 And Imposition.LayoutCalculator.Mode = "J12" And i = 2 Then
-                    OffsetPodzial12wPodzialke = CType(Ui.AppServices.Forms.Form_Opcje.NUD_Odstep12.Value / 2, Single)
+                    OffsetPodzial12wPodzialke = CType(My.Forms.Form_Opcje.NUD_Odstep12.Value / 2, Single)
                 End If
 
                 If Imposition.LayoutCalculator.GroupSize = 12 And Imposition.LayoutCalculator.Mode = "J12" And i > 2 Then
-                    OffsetPodzial12wPodzialke = CType(Ui.AppServices.Forms.Form_Opcje.NUD_Odstep12.Value, Single)
+                    OffsetPodzial12wPodzialke = CType(My.Forms.Form_Opcje.NUD_Odstep12.Value, Single)
                 End If
 
                 If Imposition.LayoutCalculator.GroupSize = 12 And Imposition.LayoutCalculator.Mode = "G12" And i = 1 Then
-                    OffsetPodzial12wPodzialke = CType(Ui.AppServices.Forms.Form_Opcje.NUD_Odstep12.Value / 2, Single)
+                    OffsetPodzial12wPodzialke = CType(My.Forms.Form_Opcje.NUD_Odstep12.Value / 2, Single)
                 End If
 
                 If Imposition.LayoutCalculator.GroupSize = 12 And Imposition.LayoutCalculator.Mode = "G12" And i > 1 Then
-                    OffsetPodzial12wPodzialke = CType(Ui.AppServices.Forms.Form_Opcje.NUD_Odstep12.Value, Single)
+                    OffsetPodzial12wPodzialke = CType(My.Forms.Form_Opcje.NUD_Odstep12.Value, Single)
                 End If
 
             End If
 
-            If Ui.AppServices.Forms.Znaczniki_Sygnatura.SB_SygnaturaPolozenieStale.Value = False Then
+            If My.Forms.Znaczniki_Sygnatura.SB_SygnaturaPolozenieStale.Value = False Then
 
                 ' Splits the strip height into e + 2 equal steps, so 300 / (4 + 2) = 50. The step
                 ' is also the mark length.
@@ -143,7 +143,7 @@ Partial Module EdgeSignatureDrawer
 
             Else
 
-                Yk = CType(Ui.AppServices.Forms.Znaczniki_Sygnatura.nud_DlugoscSygnatury.Value, Single)
+                Yk = CType(My.Forms.Znaczniki_Sygnatura.nud_DlugoscSygnatury.Value, Single)
 
             End If
 
@@ -169,7 +169,7 @@ Partial Module EdgeSignatureDrawer
             Xk = Xk + OffsetPodzial12wPodzialke
 
 
-            If Ui.AppServices.Forms.Znaczniki_Sygnatura.SB_SygnaturaPolozenieStale.Value = False Then
+            If My.Forms.Znaczniki_Sygnatura.SB_SygnaturaPolozenieStale.Value = False Then
                 ' Marks step down by d * Yk. With o = False the index is mirrored as e + 1 - d, so
                 ' d = 1 and d = e trade places. Strips in the upper half by k also subtract
                 ' StripHeightLimit.
@@ -195,23 +195,23 @@ Partial Module EdgeSignatureDrawer
 
             ' In fixed mode the position starts from nud_PoczatekSygnatury and does not depend on
             ' d; d appears only as the label text.
-            If Ui.AppServices.Forms.Znaczniki_Sygnatura.SB_SygnaturaPolozenieStale.Value = True Then
+            If My.Forms.Znaczniki_Sygnatura.SB_SygnaturaPolozenieStale.Value = True Then
 
                 If o = True Then
                     If k > ImpositionState.RemainingPageCount / 2 Then
-                        PozycjaYk = ImpositionState.PaperHeightAdjust - SettingsExport.SettingsExporter.StripHeightLimit - ImpositionState.StripHeight * (k - 1) - Convert.ToSingle(Ui.AppServices.Forms.Znaczniki_Sygnatura.nud_PoczatekSygnatury.Value) + My.Settings.MarginesGorny - Yk - ImpositionState.ExtraOffsetTop + OffsetSygnatura
+                        PozycjaYk = ImpositionState.PaperHeightAdjust - SettingsExport.SettingsExporter.StripHeightLimit - ImpositionState.StripHeight * (k - 1) - Convert.ToSingle(My.Forms.Znaczniki_Sygnatura.nud_PoczatekSygnatury.Value) + My.Settings.MarginesGorny - Yk - ImpositionState.ExtraOffsetTop + OffsetSygnatura
                     End If
                     If k <= ImpositionState.RemainingPageCount / 2 Then
-                        PozycjaYk = ImpositionState.PaperHeightAdjust - Convert.ToSingle(Ui.AppServices.Forms.Znaczniki_Sygnatura.nud_PoczatekSygnatury.Value) + My.Settings.MarginesGorny - Yk - ImpositionState.ExtraOffsetTop + OffsetSygnatura
+                        PozycjaYk = ImpositionState.PaperHeightAdjust - Convert.ToSingle(My.Forms.Znaczniki_Sygnatura.nud_PoczatekSygnatury.Value) + My.Settings.MarginesGorny - Yk - ImpositionState.ExtraOffsetTop + OffsetSygnatura
                     End If
                 End If
 
                 If o = False Then
                     If k > ImpositionState.RemainingPageCount / 2 Then
-                        PozycjaYk = ImpositionState.PaperHeightAdjust - ImpositionState.StripHeight * k + Convert.ToSingle(Ui.AppServices.Forms.Znaczniki_Sygnatura.nud_PoczatekSygnatury.Value) - SettingsExport.SettingsExporter.StripHeightLimit + My.Settings.MarginesGorny - ImpositionState.ExtraOffsetTop + OffsetSygnatura
+                        PozycjaYk = ImpositionState.PaperHeightAdjust - ImpositionState.StripHeight * k + Convert.ToSingle(My.Forms.Znaczniki_Sygnatura.nud_PoczatekSygnatury.Value) - SettingsExport.SettingsExporter.StripHeightLimit + My.Settings.MarginesGorny - ImpositionState.ExtraOffsetTop + OffsetSygnatura
                     End If
                     If k <= ImpositionState.RemainingPageCount / 2 Then
-                        PozycjaYk = ImpositionState.PaperHeightAdjust - (ImpositionState.StripHeight + Yk) + Convert.ToSingle(Ui.AppServices.Forms.Znaczniki_Sygnatura.nud_PoczatekSygnatury.Value) + My.Settings.MarginesGorny + Yk - ImpositionState.ExtraOffsetTop + OffsetSygnatura
+                        PozycjaYk = ImpositionState.PaperHeightAdjust - (ImpositionState.StripHeight + Yk) + Convert.ToSingle(My.Forms.Znaczniki_Sygnatura.nud_PoczatekSygnatury.Value) + My.Settings.MarginesGorny + Yk - ImpositionState.ExtraOffsetTop + OffsetSygnatura
                     End If
                 End If
 
@@ -224,25 +224,25 @@ Partial Module EdgeSignatureDrawer
             ' Numbers are drawn only when x is exactly 90 or 270; other angles get the mark alone.
             ' The 100 by 100 label box and the ±50 shifts are in scaled units, and the font size
             ' equals the scaled mark width.
-            If Ui.AppServices.Forms.Znaczniki_Sygnatura.sb_NumerowanieSygnatur.Value Then
+            If My.Forms.Znaczniki_Sygnatura.sb_NumerowanieSygnatur.Value Then
                 If o = True Then
                     If x = 270 Then
                         ' With o = True the number sits just past the mark's start edge (PozycjaYk
                         ' - 1). With o = False it sits past the far edge (PozycjaYk + Yk + 1).
-                        ImpositionState.SourcePage.Elements.Add(New ceTe.DynamicPDF.PageElements.Label(CStr(d), (s + Xk + sg / 2) * SettingsExport.SettingsExporter.UnitScale - 50, (PozycjaYk - 1) * SettingsExport.SettingsExporter.UnitScale, 100, 100, Ui.AppServices.Forms.Form_Glowna.MyFontNormalH, sg * SettingsExport.SettingsExporter.UnitScale, ceTe.DynamicPDF.TextAlign.Center, r) With {.Angle = 270, .VAlign = ceTe.DynamicPDF.VAlign.Center})
+                        ImpositionState.SourcePage.Elements.Add(New ceTe.DynamicPDF.PageElements.Label(CStr(d), (s + Xk + sg / 2) * SettingsExport.SettingsExporter.UnitScale - 50, (PozycjaYk - 1) * SettingsExport.SettingsExporter.UnitScale, 100, 100, My.Forms.Form_Glowna.MyFontNormalH, sg * SettingsExport.SettingsExporter.UnitScale, ceTe.DynamicPDF.TextAlign.Center, r) With {.Angle = 270, .VAlign = ceTe.DynamicPDF.VAlign.Center})
                     End If
                     If x = 90 Then
 
-                        ImpositionState.SourcePage.Elements.Add(New ceTe.DynamicPDF.PageElements.Label(CStr(d), (s + Xk + sg / 2) * SettingsExport.SettingsExporter.UnitScale + 50, (PozycjaYk - 1) * SettingsExport.SettingsExporter.UnitScale - 100, 100, 100, Ui.AppServices.Forms.Form_Glowna.MyFontNormalH, sg * SettingsExport.SettingsExporter.UnitScale, ceTe.DynamicPDF.TextAlign.Right, r) With {.Angle = 90, .VAlign = ceTe.DynamicPDF.VAlign.Center})
+                        ImpositionState.SourcePage.Elements.Add(New ceTe.DynamicPDF.PageElements.Label(CStr(d), (s + Xk + sg / 2) * SettingsExport.SettingsExporter.UnitScale + 50, (PozycjaYk - 1) * SettingsExport.SettingsExporter.UnitScale - 100, 100, 100, My.Forms.Form_Glowna.MyFontNormalH, sg * SettingsExport.SettingsExporter.UnitScale, ceTe.DynamicPDF.TextAlign.Right, r) With {.Angle = 90, .VAlign = ceTe.DynamicPDF.VAlign.Center})
 
                     End If
                 End If
                 If o = False Then
                     If x = 90 Then
-                        ImpositionState.SourcePage.Elements.Add(New ceTe.DynamicPDF.PageElements.Label(CStr(d), (s + Xk + sg / 2) * SettingsExport.SettingsExporter.UnitScale - 50 + 100, (PozycjaYk + Yk + 1) * SettingsExport.SettingsExporter.UnitScale, 100, 100, Ui.AppServices.Forms.Form_Glowna.MyFontNormalH, sg * SettingsExport.SettingsExporter.UnitScale, ceTe.DynamicPDF.TextAlign.Center, r) With {.Angle = 90, .VAlign = ceTe.DynamicPDF.VAlign.Center})
+                        ImpositionState.SourcePage.Elements.Add(New ceTe.DynamicPDF.PageElements.Label(CStr(d), (s + Xk + sg / 2) * SettingsExport.SettingsExporter.UnitScale - 50 + 100, (PozycjaYk + Yk + 1) * SettingsExport.SettingsExporter.UnitScale, 100, 100, My.Forms.Form_Glowna.MyFontNormalH, sg * SettingsExport.SettingsExporter.UnitScale, ceTe.DynamicPDF.TextAlign.Center, r) With {.Angle = 90, .VAlign = ceTe.DynamicPDF.VAlign.Center})
                     End If
                     If x = 270 Then
-                        ImpositionState.SourcePage.Elements.Add(New ceTe.DynamicPDF.PageElements.Label(CStr(d), (s + Xk + sg / 2) * SettingsExport.SettingsExporter.UnitScale - 50, (PozycjaYk + Yk + 1) * SettingsExport.SettingsExporter.UnitScale + 100, 100, 100, Ui.AppServices.Forms.Form_Glowna.MyFontNormalH, sg * SettingsExport.SettingsExporter.UnitScale, ceTe.DynamicPDF.TextAlign.Right, r) With {.Angle = 270, .VAlign = ceTe.DynamicPDF.VAlign.Center})
+                        ImpositionState.SourcePage.Elements.Add(New ceTe.DynamicPDF.PageElements.Label(CStr(d), (s + Xk + sg / 2) * SettingsExport.SettingsExporter.UnitScale - 50, (PozycjaYk + Yk + 1) * SettingsExport.SettingsExporter.UnitScale + 100, 100, 100, My.Forms.Form_Glowna.MyFontNormalH, sg * SettingsExport.SettingsExporter.UnitScale, ceTe.DynamicPDF.TextAlign.Right, r) With {.Angle = 270, .VAlign = ceTe.DynamicPDF.VAlign.Center})
                     End If
                 End If
             End If

@@ -18,32 +18,32 @@ Partial Module EdgeSignatureDrawer
             DrawGlueStrip(1, 1, -SettingsExport.SettingsExporter.XPosition / 2)
             DrawGlueStrip(1, 1, SettingsExport.SettingsExporter.XPosition / 2)
 
-            If Not Ui.AppServices.Forms.Znaczniki_Sygnatura.sb_SygnaturaNaKrawedzi.Value Then
+            If Not My.Forms.Znaczniki_Sygnatura.sb_SygnaturaNaKrawedzi.Value Then
 
                 ' Together with the next block, this places two marks on cell (1,1), offset by
                 ' -StripHeightLimit/2 and +StripHeightLimit/2. With a limit of 40 that is -20 and
                 ' 20.
-                DrawSignatureMark(d, e, 1, 1, True, Ui.AppServices.Forms.Znaczniki_Sygnatura.SignatureSource, 0, -SettingsExport.SettingsExporter.StripHeightLimit / 2, 270)
+                DrawSignatureMark(d, e, 1, 1, True, My.Forms.Znaczniki_Sygnatura.SignatureSource, 0, -SettingsExport.SettingsExporter.StripHeightLimit / 2, 270)
 
             End If
-            If Not Ui.AppServices.Forms.Znaczniki_Sygnatura.sb_SygnaturaNaKrawedzi.Value Then
+            If Not My.Forms.Znaczniki_Sygnatura.sb_SygnaturaNaKrawedzi.Value Then
 
-                DrawSignatureMark(d, e, 1, 1, True, Ui.AppServices.Forms.Znaczniki_Sygnatura.SignatureSource, 0, SettingsExport.SettingsExporter.StripHeightLimit / 2, 270)
+                DrawSignatureMark(d, e, 1, 1, True, My.Forms.Znaczniki_Sygnatura.SignatureSource, 0, SettingsExport.SettingsExporter.StripHeightLimit / 2, 270)
 
             End If
             ' The blocks above test the same switch with the opposite sense. For a steady setting,
             ' either the rotated marks or these edge marks are placed, not both.
-            If Ui.AppServices.Forms.Znaczniki_Sygnatura.sb_SygnaturaNaKrawedzi.Value Then
+            If My.Forms.Znaczniki_Sygnatura.sb_SygnaturaNaKrawedzi.Value Then
 
                 ' RadioSgd enables both this pair and the four RadioSd calls below, and with no
                 ' radio checked no signature mark is placed. In every AddSignatureMarks call,
                 ' first index 1 goes with True and 2 with False.
-                If Ui.AppServices.Forms.Znaczniki_Sygnatura.RadioSg.Checked Or Ui.AppServices.Forms.Znaczniki_Sygnatura.RadioSgd.Checked Then AddSignatureMarks(d, e, 1, 1, True, Ui.AppServices.Forms.Znaczniki_Sygnatura.SignatureSource, 0, 0, 0)
-                If Ui.AppServices.Forms.Znaczniki_Sygnatura.RadioSg.Checked Or Ui.AppServices.Forms.Znaczniki_Sygnatura.RadioSgd.Checked Then AddSignatureMarks(d, e, 2, 1, False, Ui.AppServices.Forms.Znaczniki_Sygnatura.SignatureSource, 0, 0, 0)
-                If Ui.AppServices.Forms.Znaczniki_Sygnatura.RadioSd.Checked Or Ui.AppServices.Forms.Znaczniki_Sygnatura.RadioSgd.Checked Then AddSignatureMarks(d, e, 2, 2, False, Ui.AppServices.Forms.Znaczniki_Sygnatura.SignatureSource, 0, 0, 180)
-                If Ui.AppServices.Forms.Znaczniki_Sygnatura.RadioSd.Checked Or Ui.AppServices.Forms.Znaczniki_Sygnatura.RadioSgd.Checked Then AddSignatureMarks(d, e, 1, 2, True, Ui.AppServices.Forms.Znaczniki_Sygnatura.SignatureSource, 0, 0, 180)
-                If Ui.AppServices.Forms.Znaczniki_Sygnatura.RadioSd.Checked Or Ui.AppServices.Forms.Znaczniki_Sygnatura.RadioSgd.Checked Then AddSignatureMarks(d, e, 1, 0, True, Ui.AppServices.Forms.Znaczniki_Sygnatura.SignatureSource, 0, 0, 0)
-                If Ui.AppServices.Forms.Znaczniki_Sygnatura.RadioSd.Checked Or Ui.AppServices.Forms.Znaczniki_Sygnatura.RadioSgd.Checked Then AddSignatureMarks(d, e, 2, 0, False, Ui.AppServices.Forms.Znaczniki_Sygnatura.SignatureSource, 0, 0, 0)
+                If My.Forms.Znaczniki_Sygnatura.RadioSg.Checked Or My.Forms.Znaczniki_Sygnatura.RadioSgd.Checked Then AddSignatureMarks(d, e, 1, 1, True, My.Forms.Znaczniki_Sygnatura.SignatureSource, 0, 0, 0)
+                If My.Forms.Znaczniki_Sygnatura.RadioSg.Checked Or My.Forms.Znaczniki_Sygnatura.RadioSgd.Checked Then AddSignatureMarks(d, e, 2, 1, False, My.Forms.Znaczniki_Sygnatura.SignatureSource, 0, 0, 0)
+                If My.Forms.Znaczniki_Sygnatura.RadioSd.Checked Or My.Forms.Znaczniki_Sygnatura.RadioSgd.Checked Then AddSignatureMarks(d, e, 2, 2, False, My.Forms.Znaczniki_Sygnatura.SignatureSource, 0, 0, 180)
+                If My.Forms.Znaczniki_Sygnatura.RadioSd.Checked Or My.Forms.Znaczniki_Sygnatura.RadioSgd.Checked Then AddSignatureMarks(d, e, 1, 2, True, My.Forms.Znaczniki_Sygnatura.SignatureSource, 0, 0, 180)
+                If My.Forms.Znaczniki_Sygnatura.RadioSd.Checked Or My.Forms.Znaczniki_Sygnatura.RadioSgd.Checked Then AddSignatureMarks(d, e, 1, 0, True, My.Forms.Znaczniki_Sygnatura.SignatureSource, 0, 0, 0)
+                If My.Forms.Znaczniki_Sygnatura.RadioSd.Checked Or My.Forms.Znaczniki_Sygnatura.RadioSgd.Checked Then AddSignatureMarks(d, e, 2, 0, False, My.Forms.Znaczniki_Sygnatura.SignatureSource, 0, 0, 0)
 
             End If
 
@@ -58,22 +58,22 @@ Partial Module EdgeSignatureDrawer
             DrawGlueStrip(1, 1, SettingsExport.SettingsExporter.XPosition / 2)
             DrawGlueStrip(1, 2, SettingsExport.SettingsExporter.XPosition / 2)
 
-            If Not Ui.AppServices.Forms.Znaczniki_Sygnatura.sb_SygnaturaNaKrawedzi.Value Then
+            If Not My.Forms.Znaczniki_Sygnatura.sb_SygnaturaNaKrawedzi.Value Then
 
-                DrawSignatureMark(d, e, 1, 1, True, Ui.AppServices.Forms.Znaczniki_Sygnatura.SignatureSource, 0, 0, 270)
-                DrawSignatureMark(d, e, 1, 2, False, Ui.AppServices.Forms.Znaczniki_Sygnatura.SignatureSource, 0, 0, 90)
+                DrawSignatureMark(d, e, 1, 1, True, My.Forms.Znaczniki_Sygnatura.SignatureSource, 0, 0, 270)
+                DrawSignatureMark(d, e, 1, 2, False, My.Forms.Znaczniki_Sygnatura.SignatureSource, 0, 0, 90)
 
             End If
-            If Ui.AppServices.Forms.Znaczniki_Sygnatura.sb_SygnaturaNaKrawedzi.Value Then
+            If My.Forms.Znaczniki_Sygnatura.sb_SygnaturaNaKrawedzi.Value Then
 
-                If Ui.AppServices.Forms.Znaczniki_Sygnatura.RadioSg.Checked Or Ui.AppServices.Forms.Znaczniki_Sygnatura.RadioSgd.Checked Then AddSignatureMarks(d, e, 1, 1, True, Ui.AppServices.Forms.Znaczniki_Sygnatura.SignatureSource, 0, 0, 180)
+                If My.Forms.Znaczniki_Sygnatura.RadioSg.Checked Or My.Forms.Znaczniki_Sygnatura.RadioSgd.Checked Then AddSignatureMarks(d, e, 1, 1, True, My.Forms.Znaczniki_Sygnatura.SignatureSource, 0, 0, 180)
 
-                If Ui.AppServices.Forms.Znaczniki_Sygnatura.RadioSg.Checked Or Ui.AppServices.Forms.Znaczniki_Sygnatura.RadioSgd.Checked Then AddSignatureMarks(d, e, 2, 1, False, Ui.AppServices.Forms.Znaczniki_Sygnatura.SignatureSource, 0, 0, 0)
-                If Ui.AppServices.Forms.Znaczniki_Sygnatura.RadioSd.Checked Or Ui.AppServices.Forms.Znaczniki_Sygnatura.RadioSgd.Checked Then AddSignatureMarks(d, e, 2, 2, False, Ui.AppServices.Forms.Znaczniki_Sygnatura.SignatureSource, 0, 0, 180)
-                If Ui.AppServices.Forms.Znaczniki_Sygnatura.RadioSd.Checked Or Ui.AppServices.Forms.Znaczniki_Sygnatura.RadioSgd.Checked Then AddSignatureMarks(d, e, 1, 2, True, Ui.AppServices.Forms.Znaczniki_Sygnatura.SignatureSource, 0, 0, 180)
+                If My.Forms.Znaczniki_Sygnatura.RadioSg.Checked Or My.Forms.Znaczniki_Sygnatura.RadioSgd.Checked Then AddSignatureMarks(d, e, 2, 1, False, My.Forms.Znaczniki_Sygnatura.SignatureSource, 0, 0, 0)
+                If My.Forms.Znaczniki_Sygnatura.RadioSd.Checked Or My.Forms.Znaczniki_Sygnatura.RadioSgd.Checked Then AddSignatureMarks(d, e, 2, 2, False, My.Forms.Znaczniki_Sygnatura.SignatureSource, 0, 0, 180)
+                If My.Forms.Znaczniki_Sygnatura.RadioSd.Checked Or My.Forms.Znaczniki_Sygnatura.RadioSgd.Checked Then AddSignatureMarks(d, e, 1, 2, True, My.Forms.Znaczniki_Sygnatura.SignatureSource, 0, 0, 180)
 
-                If Ui.AppServices.Forms.Znaczniki_Sygnatura.RadioSd.Checked Or Ui.AppServices.Forms.Znaczniki_Sygnatura.RadioSgd.Checked Then AddSignatureMarks(d, e, 1, 0, True, Ui.AppServices.Forms.Znaczniki_Sygnatura.SignatureSource, 0, 0, 0)
-                If Ui.AppServices.Forms.Znaczniki_Sygnatura.RadioSd.Checked Or Ui.AppServices.Forms.Znaczniki_Sygnatura.RadioSgd.Checked Then AddSignatureMarks(d, e, 2, 0, False, Ui.AppServices.Forms.Znaczniki_Sygnatura.SignatureSource, 0, 0, 0)
+                If My.Forms.Znaczniki_Sygnatura.RadioSd.Checked Or My.Forms.Znaczniki_Sygnatura.RadioSgd.Checked Then AddSignatureMarks(d, e, 1, 0, True, My.Forms.Znaczniki_Sygnatura.SignatureSource, 0, 0, 0)
+                If My.Forms.Znaczniki_Sygnatura.RadioSd.Checked Or My.Forms.Znaczniki_Sygnatura.RadioSgd.Checked Then AddSignatureMarks(d, e, 2, 0, False, My.Forms.Znaczniki_Sygnatura.SignatureSource, 0, 0, 0)
 
             End If
 
@@ -92,18 +92,18 @@ Partial Module EdgeSignatureDrawer
             DrawGlueStrip(1, 2, -SettingsExport.SettingsExporter.XPosition / 2)
             DrawGlueStrip(1, 2, SettingsExport.SettingsExporter.XPosition / 2)
 
-            If Not Ui.AppServices.Forms.Znaczniki_Sygnatura.sb_SygnaturaNaKrawedzi.Value Then DrawSignatureMark(d, e, 1, 2, False, Ui.AppServices.Forms.Znaczniki_Sygnatura.SignatureSource, 0, 0, 90)
-            If Ui.AppServices.Forms.Znaczniki_Sygnatura.sb_SygnaturaNaKrawedzi.Value Then
+            If Not My.Forms.Znaczniki_Sygnatura.sb_SygnaturaNaKrawedzi.Value Then DrawSignatureMark(d, e, 1, 2, False, My.Forms.Znaczniki_Sygnatura.SignatureSource, 0, 0, 90)
+            If My.Forms.Znaczniki_Sygnatura.sb_SygnaturaNaKrawedzi.Value Then
 
                 ' Every angle here is the one used for the same cell in DrawEdgeMarks turned by
                 ' 180. For example, cell (1,1) gets 180 instead of 0 and cell (2,2) gets 0 instead
                 ' of 180.
-                If Ui.AppServices.Forms.Znaczniki_Sygnatura.RadioSg.Checked Or Ui.AppServices.Forms.Znaczniki_Sygnatura.RadioSgd.Checked Then AddSignatureMarks(d, e, 1, 1, True, Ui.AppServices.Forms.Znaczniki_Sygnatura.SignatureSource, 0, 0, 180)
-                If Ui.AppServices.Forms.Znaczniki_Sygnatura.RadioSg.Checked Or Ui.AppServices.Forms.Znaczniki_Sygnatura.RadioSgd.Checked Then AddSignatureMarks(d, e, 2, 1, False, Ui.AppServices.Forms.Znaczniki_Sygnatura.SignatureSource, 0, 0, 180)
-                If Ui.AppServices.Forms.Znaczniki_Sygnatura.RadioSd.Checked Or Ui.AppServices.Forms.Znaczniki_Sygnatura.RadioSgd.Checked Then AddSignatureMarks(d, e, 2, 2, False, Ui.AppServices.Forms.Znaczniki_Sygnatura.SignatureSource, 0, 0, 0)
-                If Ui.AppServices.Forms.Znaczniki_Sygnatura.RadioSd.Checked Or Ui.AppServices.Forms.Znaczniki_Sygnatura.RadioSgd.Checked Then AddSignatureMarks(d, e, 1, 2, True, Ui.AppServices.Forms.Znaczniki_Sygnatura.SignatureSource, 0, 0, 0)
-                If Ui.AppServices.Forms.Znaczniki_Sygnatura.RadioSd.Checked Or Ui.AppServices.Forms.Znaczniki_Sygnatura.RadioSgd.Checked Then AddSignatureMarks(d, e, 1, 0, True, Ui.AppServices.Forms.Znaczniki_Sygnatura.SignatureSource, 0, 0, 180)
-                If Ui.AppServices.Forms.Znaczniki_Sygnatura.RadioSd.Checked Or Ui.AppServices.Forms.Znaczniki_Sygnatura.RadioSgd.Checked Then AddSignatureMarks(d, e, 2, 0, False, Ui.AppServices.Forms.Znaczniki_Sygnatura.SignatureSource, 0, 0, 180)
+                If My.Forms.Znaczniki_Sygnatura.RadioSg.Checked Or My.Forms.Znaczniki_Sygnatura.RadioSgd.Checked Then AddSignatureMarks(d, e, 1, 1, True, My.Forms.Znaczniki_Sygnatura.SignatureSource, 0, 0, 180)
+                If My.Forms.Znaczniki_Sygnatura.RadioSg.Checked Or My.Forms.Znaczniki_Sygnatura.RadioSgd.Checked Then AddSignatureMarks(d, e, 2, 1, False, My.Forms.Znaczniki_Sygnatura.SignatureSource, 0, 0, 180)
+                If My.Forms.Znaczniki_Sygnatura.RadioSd.Checked Or My.Forms.Znaczniki_Sygnatura.RadioSgd.Checked Then AddSignatureMarks(d, e, 2, 2, False, My.Forms.Znaczniki_Sygnatura.SignatureSource, 0, 0, 0)
+                If My.Forms.Znaczniki_Sygnatura.RadioSd.Checked Or My.Forms.Znaczniki_Sygnatura.RadioSgd.Checked Then AddSignatureMarks(d, e, 1, 2, True, My.Forms.Znaczniki_Sygnatura.SignatureSource, 0, 0, 0)
+                If My.Forms.Znaczniki_Sygnatura.RadioSd.Checked Or My.Forms.Znaczniki_Sygnatura.RadioSgd.Checked Then AddSignatureMarks(d, e, 1, 0, True, My.Forms.Znaczniki_Sygnatura.SignatureSource, 0, 0, 180)
+                If My.Forms.Znaczniki_Sygnatura.RadioSd.Checked Or My.Forms.Znaczniki_Sygnatura.RadioSgd.Checked Then AddSignatureMarks(d, e, 2, 0, False, My.Forms.Znaczniki_Sygnatura.SignatureSource, 0, 0, 180)
 
             End If
 
@@ -117,25 +117,25 @@ Partial Module EdgeSignatureDrawer
             DrawGlueStrip(1, 1, SettingsExport.SettingsExporter.XPosition / 2)
             DrawGlueStrip(1, 2, SettingsExport.SettingsExporter.XPosition / 2)
 
-            If Not Ui.AppServices.Forms.Znaczniki_Sygnatura.sb_SygnaturaNaKrawedzi.Value Then
+            If Not My.Forms.Znaczniki_Sygnatura.sb_SygnaturaNaKrawedzi.Value Then
 
-                DrawSignatureMark(d, e, 1, 1, True, Ui.AppServices.Forms.Znaczniki_Sygnatura.SignatureSource, 0, 0, 270)
-                DrawSignatureMark(d, e, 1, 2, False, Ui.AppServices.Forms.Znaczniki_Sygnatura.SignatureSource, 0, 0, 90)
+                DrawSignatureMark(d, e, 1, 1, True, My.Forms.Znaczniki_Sygnatura.SignatureSource, 0, 0, 270)
+                DrawSignatureMark(d, e, 1, 2, False, My.Forms.Znaczniki_Sygnatura.SignatureSource, 0, 0, 90)
 
 
             End If
-            If Ui.AppServices.Forms.Znaczniki_Sygnatura.sb_SygnaturaNaKrawedzi.Value Then
+            If My.Forms.Znaczniki_Sygnatura.sb_SygnaturaNaKrawedzi.Value Then
 
                 ' The RadioSg pair keeps the angles from the 77242 branch of DrawEdgeMarks. Cells
                 ' (2,2), (1,2), (1,0) and (2,0) get 0, 0, 180, 180 instead of 180, 180, 0, 0.
-                If Ui.AppServices.Forms.Znaczniki_Sygnatura.RadioSg.Checked Or Ui.AppServices.Forms.Znaczniki_Sygnatura.RadioSgd.Checked Then AddSignatureMarks(d, e, 1, 1, True, Ui.AppServices.Forms.Znaczniki_Sygnatura.SignatureSource, 0, 0, 180)
+                If My.Forms.Znaczniki_Sygnatura.RadioSg.Checked Or My.Forms.Znaczniki_Sygnatura.RadioSgd.Checked Then AddSignatureMarks(d, e, 1, 1, True, My.Forms.Znaczniki_Sygnatura.SignatureSource, 0, 0, 180)
 
-                If Ui.AppServices.Forms.Znaczniki_Sygnatura.RadioSg.Checked Or Ui.AppServices.Forms.Znaczniki_Sygnatura.RadioSgd.Checked Then AddSignatureMarks(d, e, 2, 1, False, Ui.AppServices.Forms.Znaczniki_Sygnatura.SignatureSource, 0, 0, 0)
-                If Ui.AppServices.Forms.Znaczniki_Sygnatura.RadioSd.Checked Or Ui.AppServices.Forms.Znaczniki_Sygnatura.RadioSgd.Checked Then AddSignatureMarks(d, e, 2, 2, False, Ui.AppServices.Forms.Znaczniki_Sygnatura.SignatureSource, 0, 0, 0)
+                If My.Forms.Znaczniki_Sygnatura.RadioSg.Checked Or My.Forms.Znaczniki_Sygnatura.RadioSgd.Checked Then AddSignatureMarks(d, e, 2, 1, False, My.Forms.Znaczniki_Sygnatura.SignatureSource, 0, 0, 0)
+                If My.Forms.Znaczniki_Sygnatura.RadioSd.Checked Or My.Forms.Znaczniki_Sygnatura.RadioSgd.Checked Then AddSignatureMarks(d, e, 2, 2, False, My.Forms.Znaczniki_Sygnatura.SignatureSource, 0, 0, 0)
 
-                If Ui.AppServices.Forms.Znaczniki_Sygnatura.RadioSd.Checked Or Ui.AppServices.Forms.Znaczniki_Sygnatura.RadioSgd.Checked Then AddSignatureMarks(d, e, 1, 2, True, Ui.AppServices.Forms.Znaczniki_Sygnatura.SignatureSource, 0, 0, 0)
-                If Ui.AppServices.Forms.Znaczniki_Sygnatura.RadioSd.Checked Or Ui.AppServices.Forms.Znaczniki_Sygnatura.RadioSgd.Checked Then AddSignatureMarks(d, e, 1, 0, True, Ui.AppServices.Forms.Znaczniki_Sygnatura.SignatureSource, 0, 0, 180)
-                If Ui.AppServices.Forms.Znaczniki_Sygnatura.RadioSd.Checked Or Ui.AppServices.Forms.Znaczniki_Sygnatura.RadioSgd.Checked Then AddSignatureMarks(d, e, 2, 0, False, Ui.AppServices.Forms.Znaczniki_Sygnatura.SignatureSource, 0, 0, 180)
+                If My.Forms.Znaczniki_Sygnatura.RadioSd.Checked Or My.Forms.Znaczniki_Sygnatura.RadioSgd.Checked Then AddSignatureMarks(d, e, 1, 2, True, My.Forms.Znaczniki_Sygnatura.SignatureSource, 0, 0, 0)
+                If My.Forms.Znaczniki_Sygnatura.RadioSd.Checked Or My.Forms.Znaczniki_Sygnatura.RadioSgd.Checked Then AddSignatureMarks(d, e, 1, 0, True, My.Forms.Znaczniki_Sygnatura.SignatureSource, 0, 0, 180)
+                If My.Forms.Znaczniki_Sygnatura.RadioSd.Checked Or My.Forms.Znaczniki_Sygnatura.RadioSgd.Checked Then AddSignatureMarks(d, e, 2, 0, False, My.Forms.Znaczniki_Sygnatura.SignatureSource, 0, 0, 180)
 
             End If
         End If

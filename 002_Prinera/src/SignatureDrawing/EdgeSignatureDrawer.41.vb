@@ -18,33 +18,33 @@ Partial Friend Module EdgeSignatureDrawer
 
             ' This test and the one below are complementary, so exactly one runs. When the value
             ' is False, one mark is drawn inside the page; otherwise marks go on the edge.
-            If Ui.AppServices.Forms.Znaczniki_Sygnatura.sb_SygnaturaNaKrawedzi.Value = False Then
-                DrawSignatureMark(d, e, 1, 2, True, Ui.AppServices.Forms.Znaczniki_Sygnatura.SignatureSource, 0, 0, 270)
+            If My.Forms.Znaczniki_Sygnatura.sb_SygnaturaNaKrawedzi.Value = False Then
+                DrawSignatureMark(d, e, 1, 2, True, My.Forms.Znaczniki_Sygnatura.SignatureSource, 0, 0, 270)
             End If
 
-            If Ui.AppServices.Forms.Znaczniki_Sygnatura.sb_SygnaturaNaKrawedzi.Value Then
+            If My.Forms.Znaczniki_Sygnatura.sb_SygnaturaNaKrawedzi.Value Then
                 ' RadioSd or RadioSgd enables the two calls with second argument 1. RadioSg or
                 ' RadioSgd enables the four calls with second argument 2 or 0. If no radio is
                 ' checked, no edge marks are drawn, but the glue strips are still drawn.
-                If Ui.AppServices.Forms.Znaczniki_Sygnatura.RadioSd.Checked Or Ui.AppServices.Forms.Znaczniki_Sygnatura.RadioSgd.Checked Then
+                If My.Forms.Znaczniki_Sygnatura.RadioSd.Checked Or My.Forms.Znaczniki_Sygnatura.RadioSgd.Checked Then
                     ' In every call in this module, a first argument of 1 comes with True and 2
                     ' comes with False. Keep that pairing when adding marks.
-                    AddSignatureMarks(d, e, 1, 1, True, Ui.AppServices.Forms.Znaczniki_Sygnatura.SignatureSource, 0, 0, 0)
+                    AddSignatureMarks(d, e, 1, 1, True, My.Forms.Znaczniki_Sygnatura.SignatureSource, 0, 0, 0)
                 End If
-                If Ui.AppServices.Forms.Znaczniki_Sygnatura.RadioSd.Checked Or Ui.AppServices.Forms.Znaczniki_Sygnatura.RadioSgd.Checked Then
-                    AddSignatureMarks(d, e, 2, 1, False, Ui.AppServices.Forms.Znaczniki_Sygnatura.SignatureSource, 0, 0, 0)
+                If My.Forms.Znaczniki_Sygnatura.RadioSd.Checked Or My.Forms.Znaczniki_Sygnatura.RadioSgd.Checked Then
+                    AddSignatureMarks(d, e, 2, 1, False, My.Forms.Znaczniki_Sygnatura.SignatureSource, 0, 0, 0)
                 End If
-                If Ui.AppServices.Forms.Znaczniki_Sygnatura.RadioSg.Checked Or Ui.AppServices.Forms.Znaczniki_Sygnatura.RadioSgd.Checked Then
-                    AddSignatureMarks(d, e, 2, 2, False, Ui.AppServices.Forms.Znaczniki_Sygnatura.SignatureSource, 0, 0, 180)
+                If My.Forms.Znaczniki_Sygnatura.RadioSg.Checked Or My.Forms.Znaczniki_Sygnatura.RadioSgd.Checked Then
+                    AddSignatureMarks(d, e, 2, 2, False, My.Forms.Znaczniki_Sygnatura.SignatureSource, 0, 0, 180)
                 End If
-                If Ui.AppServices.Forms.Znaczniki_Sygnatura.RadioSg.Checked Or Ui.AppServices.Forms.Znaczniki_Sygnatura.RadioSgd.Checked Then
-                    AddSignatureMarks(d, e, 1, 2, True, Ui.AppServices.Forms.Znaczniki_Sygnatura.SignatureSource, 0, 0, 180)
+                If My.Forms.Znaczniki_Sygnatura.RadioSg.Checked Or My.Forms.Znaczniki_Sygnatura.RadioSgd.Checked Then
+                    AddSignatureMarks(d, e, 1, 2, True, My.Forms.Znaczniki_Sygnatura.SignatureSource, 0, 0, 180)
                 End If
-                If Ui.AppServices.Forms.Znaczniki_Sygnatura.RadioSg.Checked Or Ui.AppServices.Forms.Znaczniki_Sygnatura.RadioSgd.Checked Then
-                    AddSignatureMarks(d, e, 1, 0, True, Ui.AppServices.Forms.Znaczniki_Sygnatura.SignatureSource, 0, 0, 0)
+                If My.Forms.Znaczniki_Sygnatura.RadioSg.Checked Or My.Forms.Znaczniki_Sygnatura.RadioSgd.Checked Then
+                    AddSignatureMarks(d, e, 1, 0, True, My.Forms.Znaczniki_Sygnatura.SignatureSource, 0, 0, 0)
                 End If
-                If Ui.AppServices.Forms.Znaczniki_Sygnatura.RadioSg.Checked Or Ui.AppServices.Forms.Znaczniki_Sygnatura.RadioSgd.Checked Then
-                    AddSignatureMarks(d, e, 2, 0, False, Ui.AppServices.Forms.Znaczniki_Sygnatura.SignatureSource, 0, 0, 0)
+                If My.Forms.Znaczniki_Sygnatura.RadioSg.Checked Or My.Forms.Znaczniki_Sygnatura.RadioSgd.Checked Then
+                    AddSignatureMarks(d, e, 2, 0, False, My.Forms.Znaczniki_Sygnatura.SignatureSource, 0, 0, 0)
                 End If
             End If
 
@@ -60,31 +60,31 @@ Partial Friend Module EdgeSignatureDrawer
 
             ' One inside mark per strip side: second argument 2 is rotated 270 and second argument
             ' 1 is rotated 90.
-            If Ui.AppServices.Forms.Znaczniki_Sygnatura.sb_SygnaturaNaKrawedzi.Value = False Then
-                DrawSignatureMark(d, e, 1, 2, True, Ui.AppServices.Forms.Znaczniki_Sygnatura.SignatureSource, 0, 0, 270)
-                DrawSignatureMark(d, e, 1, 1, False, Ui.AppServices.Forms.Znaczniki_Sygnatura.SignatureSource, 0, 0, 90)
+            If My.Forms.Znaczniki_Sygnatura.sb_SygnaturaNaKrawedzi.Value = False Then
+                DrawSignatureMark(d, e, 1, 2, True, My.Forms.Znaczniki_Sygnatura.SignatureSource, 0, 0, 270)
+                DrawSignatureMark(d, e, 1, 1, False, My.Forms.Znaczniki_Sygnatura.SignatureSource, 0, 0, 90)
             End If
 
-            If Ui.AppServices.Forms.Znaczniki_Sygnatura.sb_SygnaturaNaKrawedzi.Value Then
-                If Ui.AppServices.Forms.Znaczniki_Sygnatura.RadioSd.Checked Or Ui.AppServices.Forms.Znaczniki_Sygnatura.RadioSgd.Checked Then
+            If My.Forms.Znaczniki_Sygnatura.sb_SygnaturaNaKrawedzi.Value Then
+                If My.Forms.Znaczniki_Sygnatura.RadioSd.Checked Or My.Forms.Znaczniki_Sygnatura.RadioSgd.Checked Then
                     ' Rotation here is 180, where the same call in the first layout uses 0. This
                     ' is the only difference between the two layouts' edge marks.
-                    AddSignatureMarks(d, e, 1, 1, True, Ui.AppServices.Forms.Znaczniki_Sygnatura.SignatureSource, 0, 0, 180)
+                    AddSignatureMarks(d, e, 1, 1, True, My.Forms.Znaczniki_Sygnatura.SignatureSource, 0, 0, 180)
                 End If
-                If Ui.AppServices.Forms.Znaczniki_Sygnatura.RadioSd.Checked Or Ui.AppServices.Forms.Znaczniki_Sygnatura.RadioSgd.Checked Then
-                    AddSignatureMarks(d, e, 2, 1, False, Ui.AppServices.Forms.Znaczniki_Sygnatura.SignatureSource, 0, 0, 0)
+                If My.Forms.Znaczniki_Sygnatura.RadioSd.Checked Or My.Forms.Znaczniki_Sygnatura.RadioSgd.Checked Then
+                    AddSignatureMarks(d, e, 2, 1, False, My.Forms.Znaczniki_Sygnatura.SignatureSource, 0, 0, 0)
                 End If
-                If Ui.AppServices.Forms.Znaczniki_Sygnatura.RadioSg.Checked Or Ui.AppServices.Forms.Znaczniki_Sygnatura.RadioSgd.Checked Then
-                    AddSignatureMarks(d, e, 2, 2, False, Ui.AppServices.Forms.Znaczniki_Sygnatura.SignatureSource, 0, 0, 180)
+                If My.Forms.Znaczniki_Sygnatura.RadioSg.Checked Or My.Forms.Znaczniki_Sygnatura.RadioSgd.Checked Then
+                    AddSignatureMarks(d, e, 2, 2, False, My.Forms.Znaczniki_Sygnatura.SignatureSource, 0, 0, 180)
                 End If
-                If Ui.AppServices.Forms.Znaczniki_Sygnatura.RadioSg.Checked Or Ui.AppServices.Forms.Znaczniki_Sygnatura.RadioSgd.Checked Then
-                    AddSignatureMarks(d, e, 1, 2, True, Ui.AppServices.Forms.Znaczniki_Sygnatura.SignatureSource, 0, 0, 180)
+                If My.Forms.Znaczniki_Sygnatura.RadioSg.Checked Or My.Forms.Znaczniki_Sygnatura.RadioSgd.Checked Then
+                    AddSignatureMarks(d, e, 1, 2, True, My.Forms.Znaczniki_Sygnatura.SignatureSource, 0, 0, 180)
                 End If
-                If Ui.AppServices.Forms.Znaczniki_Sygnatura.RadioSg.Checked Or Ui.AppServices.Forms.Znaczniki_Sygnatura.RadioSgd.Checked Then
-                    AddSignatureMarks(d, e, 1, 0, True, Ui.AppServices.Forms.Znaczniki_Sygnatura.SignatureSource, 0, 0, 0)
+                If My.Forms.Znaczniki_Sygnatura.RadioSg.Checked Or My.Forms.Znaczniki_Sygnatura.RadioSgd.Checked Then
+                    AddSignatureMarks(d, e, 1, 0, True, My.Forms.Znaczniki_Sygnatura.SignatureSource, 0, 0, 0)
                 End If
-                If Ui.AppServices.Forms.Znaczniki_Sygnatura.RadioSg.Checked Or Ui.AppServices.Forms.Znaczniki_Sygnatura.RadioSgd.Checked Then
-                    AddSignatureMarks(d, e, 2, 0, False, Ui.AppServices.Forms.Znaczniki_Sygnatura.SignatureSource, 0, 0, 0)
+                If My.Forms.Znaczniki_Sygnatura.RadioSg.Checked Or My.Forms.Znaczniki_Sygnatura.RadioSgd.Checked Then
+                    AddSignatureMarks(d, e, 2, 0, False, My.Forms.Znaczniki_Sygnatura.SignatureSource, 0, 0, 0)
                 End If
             End If
 
@@ -105,28 +105,28 @@ Partial Friend Module EdgeSignatureDrawer
             DrawGlueStrip(1, 1, -SettingsExport.SettingsExporter.XPosition / 2)
             DrawGlueStrip(1, 1, SettingsExport.SettingsExporter.XPosition / 2)
 
-            If Ui.AppServices.Forms.Znaczniki_Sygnatura.sb_SygnaturaNaKrawedzi.Value = False Then
-                DrawSignatureMark(d, e, 1, 1, False, Ui.AppServices.Forms.Znaczniki_Sygnatura.SignatureSource, 0, 0, 90)
+            If My.Forms.Znaczniki_Sygnatura.sb_SygnaturaNaKrawedzi.Value = False Then
+                DrawSignatureMark(d, e, 1, 1, False, My.Forms.Znaczniki_Sygnatura.SignatureSource, 0, 0, 90)
             End If
 
-            If Ui.AppServices.Forms.Znaczniki_Sygnatura.sb_SygnaturaNaKrawedzi.Value Then
-                If Ui.AppServices.Forms.Znaczniki_Sygnatura.RadioSd.Checked Or Ui.AppServices.Forms.Znaczniki_Sygnatura.RadioSgd.Checked Then
-                    AddSignatureMarks(d, e, 1, 1, True, Ui.AppServices.Forms.Znaczniki_Sygnatura.SignatureSource, 0, 0, 0)
+            If My.Forms.Znaczniki_Sygnatura.sb_SygnaturaNaKrawedzi.Value Then
+                If My.Forms.Znaczniki_Sygnatura.RadioSd.Checked Or My.Forms.Znaczniki_Sygnatura.RadioSgd.Checked Then
+                    AddSignatureMarks(d, e, 1, 1, True, My.Forms.Znaczniki_Sygnatura.SignatureSource, 0, 0, 0)
                 End If
-                If Ui.AppServices.Forms.Znaczniki_Sygnatura.RadioSd.Checked Or Ui.AppServices.Forms.Znaczniki_Sygnatura.RadioSgd.Checked Then
-                    AddSignatureMarks(d, e, 2, 1, False, Ui.AppServices.Forms.Znaczniki_Sygnatura.SignatureSource, 0, 0, 0)
+                If My.Forms.Znaczniki_Sygnatura.RadioSd.Checked Or My.Forms.Znaczniki_Sygnatura.RadioSgd.Checked Then
+                    AddSignatureMarks(d, e, 2, 1, False, My.Forms.Znaczniki_Sygnatura.SignatureSource, 0, 0, 0)
                 End If
-                If Ui.AppServices.Forms.Znaczniki_Sygnatura.RadioSg.Checked Or Ui.AppServices.Forms.Znaczniki_Sygnatura.RadioSgd.Checked Then
-                    AddSignatureMarks(d, e, 2, 2, False, Ui.AppServices.Forms.Znaczniki_Sygnatura.SignatureSource, 0, 0, 180)
+                If My.Forms.Znaczniki_Sygnatura.RadioSg.Checked Or My.Forms.Znaczniki_Sygnatura.RadioSgd.Checked Then
+                    AddSignatureMarks(d, e, 2, 2, False, My.Forms.Znaczniki_Sygnatura.SignatureSource, 0, 0, 180)
                 End If
-                If Ui.AppServices.Forms.Znaczniki_Sygnatura.RadioSg.Checked Or Ui.AppServices.Forms.Znaczniki_Sygnatura.RadioSgd.Checked Then
-                    AddSignatureMarks(d, e, 1, 2, True, Ui.AppServices.Forms.Znaczniki_Sygnatura.SignatureSource, 0, 0, 180)
+                If My.Forms.Znaczniki_Sygnatura.RadioSg.Checked Or My.Forms.Znaczniki_Sygnatura.RadioSgd.Checked Then
+                    AddSignatureMarks(d, e, 1, 2, True, My.Forms.Znaczniki_Sygnatura.SignatureSource, 0, 0, 180)
                 End If
-                If Ui.AppServices.Forms.Znaczniki_Sygnatura.RadioSg.Checked Or Ui.AppServices.Forms.Znaczniki_Sygnatura.RadioSgd.Checked Then
-                    AddSignatureMarks(d, e, 1, 0, True, Ui.AppServices.Forms.Znaczniki_Sygnatura.SignatureSource, 0, 0, 0)
+                If My.Forms.Znaczniki_Sygnatura.RadioSg.Checked Or My.Forms.Znaczniki_Sygnatura.RadioSgd.Checked Then
+                    AddSignatureMarks(d, e, 1, 0, True, My.Forms.Znaczniki_Sygnatura.SignatureSource, 0, 0, 0)
                 End If
-                If Ui.AppServices.Forms.Znaczniki_Sygnatura.RadioSg.Checked Or Ui.AppServices.Forms.Znaczniki_Sygnatura.RadioSgd.Checked Then
-                    AddSignatureMarks(d, e, 2, 0, False, Ui.AppServices.Forms.Znaczniki_Sygnatura.SignatureSource, 0, 0, 0)
+                If My.Forms.Znaczniki_Sygnatura.RadioSg.Checked Or My.Forms.Znaczniki_Sygnatura.RadioSgd.Checked Then
+                    AddSignatureMarks(d, e, 2, 0, False, My.Forms.Znaczniki_Sygnatura.SignatureSource, 0, 0, 0)
                 End If
             End If
 
@@ -139,29 +139,29 @@ Partial Friend Module EdgeSignatureDrawer
             DrawGlueStrip(1, 2, SettingsExport.SettingsExporter.XPosition / 2)
             DrawGlueStrip(1, 1, SettingsExport.SettingsExporter.XPosition / 2)
 
-            If Ui.AppServices.Forms.Znaczniki_Sygnatura.sb_SygnaturaNaKrawedzi.Value = False Then
-                DrawSignatureMark(d, e, 1, 2, True, Ui.AppServices.Forms.Znaczniki_Sygnatura.SignatureSource, 0, 0, 270)
-                DrawSignatureMark(d, e, 1, 1, False, Ui.AppServices.Forms.Znaczniki_Sygnatura.SignatureSource, 0, 0, 90)
+            If My.Forms.Znaczniki_Sygnatura.sb_SygnaturaNaKrawedzi.Value = False Then
+                DrawSignatureMark(d, e, 1, 2, True, My.Forms.Znaczniki_Sygnatura.SignatureSource, 0, 0, 270)
+                DrawSignatureMark(d, e, 1, 1, False, My.Forms.Znaczniki_Sygnatura.SignatureSource, 0, 0, 90)
             End If
 
-            If Ui.AppServices.Forms.Znaczniki_Sygnatura.sb_SygnaturaNaKrawedzi.Value Then
-                If Ui.AppServices.Forms.Znaczniki_Sygnatura.RadioSd.Checked Or Ui.AppServices.Forms.Znaczniki_Sygnatura.RadioSgd.Checked Then
-                    AddSignatureMarks(d, e, 1, 1, True, Ui.AppServices.Forms.Znaczniki_Sygnatura.SignatureSource, 0, 0, 180)
+            If My.Forms.Znaczniki_Sygnatura.sb_SygnaturaNaKrawedzi.Value Then
+                If My.Forms.Znaczniki_Sygnatura.RadioSd.Checked Or My.Forms.Znaczniki_Sygnatura.RadioSgd.Checked Then
+                    AddSignatureMarks(d, e, 1, 1, True, My.Forms.Znaczniki_Sygnatura.SignatureSource, 0, 0, 180)
                 End If
-                If Ui.AppServices.Forms.Znaczniki_Sygnatura.RadioSd.Checked Or Ui.AppServices.Forms.Znaczniki_Sygnatura.RadioSgd.Checked Then
-                    AddSignatureMarks(d, e, 2, 1, False, Ui.AppServices.Forms.Znaczniki_Sygnatura.SignatureSource, 0, 0, 0)
+                If My.Forms.Znaczniki_Sygnatura.RadioSd.Checked Or My.Forms.Znaczniki_Sygnatura.RadioSgd.Checked Then
+                    AddSignatureMarks(d, e, 2, 1, False, My.Forms.Znaczniki_Sygnatura.SignatureSource, 0, 0, 0)
                 End If
-                If Ui.AppServices.Forms.Znaczniki_Sygnatura.RadioSg.Checked Or Ui.AppServices.Forms.Znaczniki_Sygnatura.RadioSgd.Checked Then
-                    AddSignatureMarks(d, e, 2, 2, False, Ui.AppServices.Forms.Znaczniki_Sygnatura.SignatureSource, 0, 0, 180)
+                If My.Forms.Znaczniki_Sygnatura.RadioSg.Checked Or My.Forms.Znaczniki_Sygnatura.RadioSgd.Checked Then
+                    AddSignatureMarks(d, e, 2, 2, False, My.Forms.Znaczniki_Sygnatura.SignatureSource, 0, 0, 180)
                 End If
-                If Ui.AppServices.Forms.Znaczniki_Sygnatura.RadioSg.Checked Or Ui.AppServices.Forms.Znaczniki_Sygnatura.RadioSgd.Checked Then
-                    AddSignatureMarks(d, e, 1, 2, True, Ui.AppServices.Forms.Znaczniki_Sygnatura.SignatureSource, 0, 0, 180)
+                If My.Forms.Znaczniki_Sygnatura.RadioSg.Checked Or My.Forms.Znaczniki_Sygnatura.RadioSgd.Checked Then
+                    AddSignatureMarks(d, e, 1, 2, True, My.Forms.Znaczniki_Sygnatura.SignatureSource, 0, 0, 180)
                 End If
-                If Ui.AppServices.Forms.Znaczniki_Sygnatura.RadioSg.Checked Or Ui.AppServices.Forms.Znaczniki_Sygnatura.RadioSgd.Checked Then
-                    AddSignatureMarks(d, e, 1, 0, True, Ui.AppServices.Forms.Znaczniki_Sygnatura.SignatureSource, 0, 0, 0)
+                If My.Forms.Znaczniki_Sygnatura.RadioSg.Checked Or My.Forms.Znaczniki_Sygnatura.RadioSgd.Checked Then
+                    AddSignatureMarks(d, e, 1, 0, True, My.Forms.Znaczniki_Sygnatura.SignatureSource, 0, 0, 0)
                 End If
-                If Ui.AppServices.Forms.Znaczniki_Sygnatura.RadioSg.Checked Or Ui.AppServices.Forms.Znaczniki_Sygnatura.RadioSgd.Checked Then
-                    AddSignatureMarks(d, e, 2, 0, False, Ui.AppServices.Forms.Znaczniki_Sygnatura.SignatureSource, 0, 0, 0)
+                If My.Forms.Znaczniki_Sygnatura.RadioSg.Checked Or My.Forms.Znaczniki_Sygnatura.RadioSgd.Checked Then
+                    AddSignatureMarks(d, e, 2, 0, False, My.Forms.Znaczniki_Sygnatura.SignatureSource, 0, 0, 0)
                 End If
             End If
 

@@ -28,19 +28,19 @@ Partial Module EdgeSignatureDrawer
         ' Off the edge, the rotation follows the Boolean argument: calls with True use 270 degrees
         ' and calls with False use 90. The positions match the glue strips one for one, so
         ' Krzyżyki, XXXX and XXXXXX give 1, 2 and 4 marks.
-        If Ui.AppServices.Forms.Znaczniki_Sygnatura.sb_SygnaturaNaKrawedzi.Value = False Then
+        If My.Forms.Znaczniki_Sygnatura.sb_SygnaturaNaKrawedzi.Value = False Then
             If i = "Krzyżyki" Then
-                DrawSignatureMark(d, e, 3, 1, True, Ui.AppServices.Forms.Znaczniki_Sygnatura.SignatureSource, 0F, 0F, 270)
+                DrawSignatureMark(d, e, 3, 1, True, My.Forms.Znaczniki_Sygnatura.SignatureSource, 0F, 0F, 270)
             End If
             If i = "XXXX" Then
-                DrawSignatureMark(d, e, 3, 1, True, Ui.AppServices.Forms.Znaczniki_Sygnatura.SignatureSource, 0F, 0F, 270)
-                DrawSignatureMark(d, e, 3, 2, False, Ui.AppServices.Forms.Znaczniki_Sygnatura.SignatureSource, 0F, 0F, 90)
+                DrawSignatureMark(d, e, 3, 1, True, My.Forms.Znaczniki_Sygnatura.SignatureSource, 0F, 0F, 270)
+                DrawSignatureMark(d, e, 3, 2, False, My.Forms.Znaczniki_Sygnatura.SignatureSource, 0F, 0F, 90)
             End If
             If i = "XXXXXX" Then
-                DrawSignatureMark(d, e, 3, 1, True, Ui.AppServices.Forms.Znaczniki_Sygnatura.SignatureSource, 0F, 0F, 270)
-                DrawSignatureMark(d, e, 1, 1, True, Ui.AppServices.Forms.Znaczniki_Sygnatura.SignatureSource, 0F, 0F, 270)
-                DrawSignatureMark(d, e, 1, 2, False, Ui.AppServices.Forms.Znaczniki_Sygnatura.SignatureSource, 0F, 0F, 90)
-                DrawSignatureMark(d, e, 3, 2, False, Ui.AppServices.Forms.Znaczniki_Sygnatura.SignatureSource, 0F, 0F, 90)
+                DrawSignatureMark(d, e, 3, 1, True, My.Forms.Znaczniki_Sygnatura.SignatureSource, 0F, 0F, 270)
+                DrawSignatureMark(d, e, 1, 1, True, My.Forms.Znaczniki_Sygnatura.SignatureSource, 0F, 0F, 270)
+                DrawSignatureMark(d, e, 1, 2, False, My.Forms.Znaczniki_Sygnatura.SignatureSource, 0F, 0F, 90)
+                DrawSignatureMark(d, e, 3, 2, False, My.Forms.Znaczniki_Sygnatura.SignatureSource, 0F, 0F, 90)
             End If
         End If
 
@@ -48,87 +48,87 @@ Partial Module EdgeSignatureDrawer
         ' in every condition, so it enables both groups. RadioSg gates only the row-1 calls
         ' (second argument 1), and RadioSd gates the row-0 and row-2 calls. If no radio is
         ' checked, only the glue strips from the top of the method are drawn.
-        If Ui.AppServices.Forms.Znaczniki_Sygnatura.sb_SygnaturaNaKrawedzi.Value = True Then
+        If My.Forms.Znaczniki_Sygnatura.sb_SygnaturaNaKrawedzi.Value = True Then
             If i = "Krzyżyki" Then
                 ' Krzyżyki adds only columns 3 and 4 to row 1, both at 0 degrees. The other styles
                 ' fill columns 1 to 4.
-                If Ui.AppServices.Forms.Znaczniki_Sygnatura.RadioSg.Checked = True Or Ui.AppServices.Forms.Znaczniki_Sygnatura.RadioSgd.Checked = True Then
-                    AddSignatureMarks(d, e, 3, 1, True, Ui.AppServices.Forms.Znaczniki_Sygnatura.SignatureSource, 0F, 0F, 0)
+                If My.Forms.Znaczniki_Sygnatura.RadioSg.Checked = True Or My.Forms.Znaczniki_Sygnatura.RadioSgd.Checked = True Then
+                    AddSignatureMarks(d, e, 3, 1, True, My.Forms.Znaczniki_Sygnatura.SignatureSource, 0F, 0F, 0)
                 End If
-                If Ui.AppServices.Forms.Znaczniki_Sygnatura.RadioSg.Checked = True Or Ui.AppServices.Forms.Znaczniki_Sygnatura.RadioSgd.Checked = True Then
-                    AddSignatureMarks(d, e, 4, 1, False, Ui.AppServices.Forms.Znaczniki_Sygnatura.SignatureSource, 0F, 0F, 0)
+                If My.Forms.Znaczniki_Sygnatura.RadioSg.Checked = True Or My.Forms.Znaczniki_Sygnatura.RadioSgd.Checked = True Then
+                    AddSignatureMarks(d, e, 4, 1, False, My.Forms.Znaczniki_Sygnatura.SignatureSource, 0F, 0F, 0)
                 End If
 
                 ' Rows 0 and 2 are the same in all three styles: columns 1 to 4 each, at 0 degrees
                 ' in row 0 and 180 degrees in row 2. With RadioSgd, Krzyżyki gives 2 + 8 = 10
                 ' marks, and XXXX and XXXXXX give 4 + 8 = 12 each.
-                If Ui.AppServices.Forms.Znaczniki_Sygnatura.RadioSd.Checked = True Or Ui.AppServices.Forms.Znaczniki_Sygnatura.RadioSgd.Checked = True Then
-                    AddSignatureMarks(d, e, 1, 0, True, Ui.AppServices.Forms.Znaczniki_Sygnatura.SignatureSource, 0F, 0F, 0)
+                If My.Forms.Znaczniki_Sygnatura.RadioSd.Checked = True Or My.Forms.Znaczniki_Sygnatura.RadioSgd.Checked = True Then
+                    AddSignatureMarks(d, e, 1, 0, True, My.Forms.Znaczniki_Sygnatura.SignatureSource, 0F, 0F, 0)
                 End If
-                If Ui.AppServices.Forms.Znaczniki_Sygnatura.RadioSd.Checked = True Or Ui.AppServices.Forms.Znaczniki_Sygnatura.RadioSgd.Checked = True Then
-                    AddSignatureMarks(d, e, 2, 0, False, Ui.AppServices.Forms.Znaczniki_Sygnatura.SignatureSource, 0F, 0F, 0)
+                If My.Forms.Znaczniki_Sygnatura.RadioSd.Checked = True Or My.Forms.Znaczniki_Sygnatura.RadioSgd.Checked = True Then
+                    AddSignatureMarks(d, e, 2, 0, False, My.Forms.Znaczniki_Sygnatura.SignatureSource, 0F, 0F, 0)
                 End If
-                If Ui.AppServices.Forms.Znaczniki_Sygnatura.RadioSd.Checked = True Or Ui.AppServices.Forms.Znaczniki_Sygnatura.RadioSgd.Checked = True Then
-                    AddSignatureMarks(d, e, 3, 0, True, Ui.AppServices.Forms.Znaczniki_Sygnatura.SignatureSource, 0F, 0F, 0)
+                If My.Forms.Znaczniki_Sygnatura.RadioSd.Checked = True Or My.Forms.Znaczniki_Sygnatura.RadioSgd.Checked = True Then
+                    AddSignatureMarks(d, e, 3, 0, True, My.Forms.Znaczniki_Sygnatura.SignatureSource, 0F, 0F, 0)
                 End If
-                If Ui.AppServices.Forms.Znaczniki_Sygnatura.RadioSd.Checked = True Or Ui.AppServices.Forms.Znaczniki_Sygnatura.RadioSgd.Checked = True Then
-                    AddSignatureMarks(d, e, 4, 0, False, Ui.AppServices.Forms.Znaczniki_Sygnatura.SignatureSource, 0F, 0F, 0)
+                If My.Forms.Znaczniki_Sygnatura.RadioSd.Checked = True Or My.Forms.Znaczniki_Sygnatura.RadioSgd.Checked = True Then
+                    AddSignatureMarks(d, e, 4, 0, False, My.Forms.Znaczniki_Sygnatura.SignatureSource, 0F, 0F, 0)
                 End If
 
-                If Ui.AppServices.Forms.Znaczniki_Sygnatura.RadioSd.Checked = True Or Ui.AppServices.Forms.Znaczniki_Sygnatura.RadioSgd.Checked = True Then
-                    AddSignatureMarks(d, e, 1, 2, True, Ui.AppServices.Forms.Znaczniki_Sygnatura.SignatureSource, 0F, 0F, 180)
+                If My.Forms.Znaczniki_Sygnatura.RadioSd.Checked = True Or My.Forms.Znaczniki_Sygnatura.RadioSgd.Checked = True Then
+                    AddSignatureMarks(d, e, 1, 2, True, My.Forms.Znaczniki_Sygnatura.SignatureSource, 0F, 0F, 180)
                 End If
-                If Ui.AppServices.Forms.Znaczniki_Sygnatura.RadioSd.Checked = True Or Ui.AppServices.Forms.Znaczniki_Sygnatura.RadioSgd.Checked = True Then
-                    AddSignatureMarks(d, e, 2, 2, False, Ui.AppServices.Forms.Znaczniki_Sygnatura.SignatureSource, 0F, 0F, 180)
+                If My.Forms.Znaczniki_Sygnatura.RadioSd.Checked = True Or My.Forms.Znaczniki_Sygnatura.RadioSgd.Checked = True Then
+                    AddSignatureMarks(d, e, 2, 2, False, My.Forms.Znaczniki_Sygnatura.SignatureSource, 0F, 0F, 180)
                 End If
-                If Ui.AppServices.Forms.Znaczniki_Sygnatura.RadioSd.Checked = True Or Ui.AppServices.Forms.Znaczniki_Sygnatura.RadioSgd.Checked = True Then
-                    AddSignatureMarks(d, e, 3, 2, True, Ui.AppServices.Forms.Znaczniki_Sygnatura.SignatureSource, 0F, 0F, 180)
+                If My.Forms.Znaczniki_Sygnatura.RadioSd.Checked = True Or My.Forms.Znaczniki_Sygnatura.RadioSgd.Checked = True Then
+                    AddSignatureMarks(d, e, 3, 2, True, My.Forms.Znaczniki_Sygnatura.SignatureSource, 0F, 0F, 180)
                 End If
-                If Ui.AppServices.Forms.Znaczniki_Sygnatura.RadioSd.Checked = True Or Ui.AppServices.Forms.Znaczniki_Sygnatura.RadioSgd.Checked = True Then
-                    AddSignatureMarks(d, e, 4, 2, False, Ui.AppServices.Forms.Znaczniki_Sygnatura.SignatureSource, 0F, 0F, 180)
+                If My.Forms.Znaczniki_Sygnatura.RadioSd.Checked = True Or My.Forms.Znaczniki_Sygnatura.RadioSgd.Checked = True Then
+                    AddSignatureMarks(d, e, 4, 2, False, My.Forms.Znaczniki_Sygnatura.SignatureSource, 0F, 0F, 180)
                 End If
             End If
 
             ' In row 1, the Boolean argument alternates True and False with odd and even columns
             ' in all three styles. Only the rotation changes between styles.
             If i = "XXXX" Then
-                If Ui.AppServices.Forms.Znaczniki_Sygnatura.RadioSg.Checked = True Or Ui.AppServices.Forms.Znaczniki_Sygnatura.RadioSgd.Checked = True Then
-                    AddSignatureMarks(d, e, 1, 1, True, Ui.AppServices.Forms.Znaczniki_Sygnatura.SignatureSource, 0F, 0F, 0)
+                If My.Forms.Znaczniki_Sygnatura.RadioSg.Checked = True Or My.Forms.Znaczniki_Sygnatura.RadioSgd.Checked = True Then
+                    AddSignatureMarks(d, e, 1, 1, True, My.Forms.Znaczniki_Sygnatura.SignatureSource, 0F, 0F, 0)
                 End If
-                If Ui.AppServices.Forms.Znaczniki_Sygnatura.RadioSg.Checked = True Or Ui.AppServices.Forms.Znaczniki_Sygnatura.RadioSgd.Checked = True Then
-                    AddSignatureMarks(d, e, 2, 1, False, Ui.AppServices.Forms.Znaczniki_Sygnatura.SignatureSource, 0F, 0F, 180)
+                If My.Forms.Znaczniki_Sygnatura.RadioSg.Checked = True Or My.Forms.Znaczniki_Sygnatura.RadioSgd.Checked = True Then
+                    AddSignatureMarks(d, e, 2, 1, False, My.Forms.Znaczniki_Sygnatura.SignatureSource, 0F, 0F, 180)
                 End If
-                If Ui.AppServices.Forms.Znaczniki_Sygnatura.RadioSg.Checked = True Or Ui.AppServices.Forms.Znaczniki_Sygnatura.RadioSgd.Checked = True Then
-                    AddSignatureMarks(d, e, 3, 1, True, Ui.AppServices.Forms.Znaczniki_Sygnatura.SignatureSource, 0F, 0F, 180)
-                End If
-
-                If Ui.AppServices.Forms.Znaczniki_Sygnatura.RadioSg.Checked = True Or Ui.AppServices.Forms.Znaczniki_Sygnatura.RadioSgd.Checked = True Then
-                    AddSignatureMarks(d, e, 4, 1, False, Ui.AppServices.Forms.Znaczniki_Sygnatura.SignatureSource, 0F, 0F, 0)
-                End If
-                If Ui.AppServices.Forms.Znaczniki_Sygnatura.RadioSd.Checked = True Or Ui.AppServices.Forms.Znaczniki_Sygnatura.RadioSgd.Checked = True Then
-                    AddSignatureMarks(d, e, 1, 0, True, Ui.AppServices.Forms.Znaczniki_Sygnatura.SignatureSource, 0F, 0F, 0)
-                End If
-                If Ui.AppServices.Forms.Znaczniki_Sygnatura.RadioSd.Checked = True Or Ui.AppServices.Forms.Znaczniki_Sygnatura.RadioSgd.Checked = True Then
-                    AddSignatureMarks(d, e, 2, 0, False, Ui.AppServices.Forms.Znaczniki_Sygnatura.SignatureSource, 0F, 0F, 0)
-                End If
-                If Ui.AppServices.Forms.Znaczniki_Sygnatura.RadioSd.Checked = True Or Ui.AppServices.Forms.Znaczniki_Sygnatura.RadioSgd.Checked = True Then
-                    AddSignatureMarks(d, e, 3, 0, True, Ui.AppServices.Forms.Znaczniki_Sygnatura.SignatureSource, 0F, 0F, 0)
-                End If
-                If Ui.AppServices.Forms.Znaczniki_Sygnatura.RadioSd.Checked = True Or Ui.AppServices.Forms.Znaczniki_Sygnatura.RadioSgd.Checked = True Then
-                    AddSignatureMarks(d, e, 4, 0, False, Ui.AppServices.Forms.Znaczniki_Sygnatura.SignatureSource, 0F, 0F, 0)
+                If My.Forms.Znaczniki_Sygnatura.RadioSg.Checked = True Or My.Forms.Znaczniki_Sygnatura.RadioSgd.Checked = True Then
+                    AddSignatureMarks(d, e, 3, 1, True, My.Forms.Znaczniki_Sygnatura.SignatureSource, 0F, 0F, 180)
                 End If
 
-                If Ui.AppServices.Forms.Znaczniki_Sygnatura.RadioSd.Checked = True Or Ui.AppServices.Forms.Znaczniki_Sygnatura.RadioSgd.Checked = True Then
-                    AddSignatureMarks(d, e, 1, 2, True, Ui.AppServices.Forms.Znaczniki_Sygnatura.SignatureSource, 0F, 0F, 180)
+                If My.Forms.Znaczniki_Sygnatura.RadioSg.Checked = True Or My.Forms.Znaczniki_Sygnatura.RadioSgd.Checked = True Then
+                    AddSignatureMarks(d, e, 4, 1, False, My.Forms.Znaczniki_Sygnatura.SignatureSource, 0F, 0F, 0)
                 End If
-                If Ui.AppServices.Forms.Znaczniki_Sygnatura.RadioSd.Checked = True Or Ui.AppServices.Forms.Znaczniki_Sygnatura.RadioSgd.Checked = True Then
-                    AddSignatureMarks(d, e, 2, 2, False, Ui.AppServices.Forms.Znaczniki_Sygnatura.SignatureSource, 0F, 0F, 180)
+                If My.Forms.Znaczniki_Sygnatura.RadioSd.Checked = True Or My.Forms.Znaczniki_Sygnatura.RadioSgd.Checked = True Then
+                    AddSignatureMarks(d, e, 1, 0, True, My.Forms.Znaczniki_Sygnatura.SignatureSource, 0F, 0F, 0)
                 End If
-                If Ui.AppServices.Forms.Znaczniki_Sygnatura.RadioSd.Checked = True Or Ui.AppServices.Forms.Znaczniki_Sygnatura.RadioSgd.Checked = True Then
-                    AddSignatureMarks(d, e, 3, 2, True, Ui.AppServices.Forms.Znaczniki_Sygnatura.SignatureSource, 0F, 0F, 180)
+                If My.Forms.Znaczniki_Sygnatura.RadioSd.Checked = True Or My.Forms.Znaczniki_Sygnatura.RadioSgd.Checked = True Then
+                    AddSignatureMarks(d, e, 2, 0, False, My.Forms.Znaczniki_Sygnatura.SignatureSource, 0F, 0F, 0)
                 End If
-                If Ui.AppServices.Forms.Znaczniki_Sygnatura.RadioSd.Checked = True Or Ui.AppServices.Forms.Znaczniki_Sygnatura.RadioSgd.Checked = True Then
-                    AddSignatureMarks(d, e, 4, 2, False, Ui.AppServices.Forms.Znaczniki_Sygnatura.SignatureSource, 0F, 0F, 180)
+                If My.Forms.Znaczniki_Sygnatura.RadioSd.Checked = True Or My.Forms.Znaczniki_Sygnatura.RadioSgd.Checked = True Then
+                    AddSignatureMarks(d, e, 3, 0, True, My.Forms.Znaczniki_Sygnatura.SignatureSource, 0F, 0F, 0)
+                End If
+                If My.Forms.Znaczniki_Sygnatura.RadioSd.Checked = True Or My.Forms.Znaczniki_Sygnatura.RadioSgd.Checked = True Then
+                    AddSignatureMarks(d, e, 4, 0, False, My.Forms.Znaczniki_Sygnatura.SignatureSource, 0F, 0F, 0)
+                End If
+
+                If My.Forms.Znaczniki_Sygnatura.RadioSd.Checked = True Or My.Forms.Znaczniki_Sygnatura.RadioSgd.Checked = True Then
+                    AddSignatureMarks(d, e, 1, 2, True, My.Forms.Znaczniki_Sygnatura.SignatureSource, 0F, 0F, 180)
+                End If
+                If My.Forms.Znaczniki_Sygnatura.RadioSd.Checked = True Or My.Forms.Znaczniki_Sygnatura.RadioSgd.Checked = True Then
+                    AddSignatureMarks(d, e, 2, 2, False, My.Forms.Znaczniki_Sygnatura.SignatureSource, 0F, 0F, 180)
+                End If
+                If My.Forms.Znaczniki_Sygnatura.RadioSd.Checked = True Or My.Forms.Znaczniki_Sygnatura.RadioSgd.Checked = True Then
+                    AddSignatureMarks(d, e, 3, 2, True, My.Forms.Znaczniki_Sygnatura.SignatureSource, 0F, 0F, 180)
+                End If
+                If My.Forms.Znaczniki_Sygnatura.RadioSd.Checked = True Or My.Forms.Znaczniki_Sygnatura.RadioSgd.Checked = True Then
+                    AddSignatureMarks(d, e, 4, 2, False, My.Forms.Znaczniki_Sygnatura.SignatureSource, 0F, 0F, 180)
                 End If
             End If
 
@@ -136,42 +136,42 @@ Partial Module EdgeSignatureDrawer
             ' Keep each style's pattern when editing, because only row 1 tells the two styles
             ' apart here.
             If i = "XXXXXX" Then
-                If Ui.AppServices.Forms.Znaczniki_Sygnatura.RadioSg.Checked = True Or Ui.AppServices.Forms.Znaczniki_Sygnatura.RadioSgd.Checked = True Then
-                    AddSignatureMarks(d, e, 1, 1, True, Ui.AppServices.Forms.Znaczniki_Sygnatura.SignatureSource, 0F, 0F, 180)
+                If My.Forms.Znaczniki_Sygnatura.RadioSg.Checked = True Or My.Forms.Znaczniki_Sygnatura.RadioSgd.Checked = True Then
+                    AddSignatureMarks(d, e, 1, 1, True, My.Forms.Znaczniki_Sygnatura.SignatureSource, 0F, 0F, 180)
                 End If
-                If Ui.AppServices.Forms.Znaczniki_Sygnatura.RadioSg.Checked = True Or Ui.AppServices.Forms.Znaczniki_Sygnatura.RadioSgd.Checked = True Then
-                    AddSignatureMarks(d, e, 2, 1, False, Ui.AppServices.Forms.Znaczniki_Sygnatura.SignatureSource, 0F, 0F, 0)
+                If My.Forms.Znaczniki_Sygnatura.RadioSg.Checked = True Or My.Forms.Znaczniki_Sygnatura.RadioSgd.Checked = True Then
+                    AddSignatureMarks(d, e, 2, 1, False, My.Forms.Znaczniki_Sygnatura.SignatureSource, 0F, 0F, 0)
                 End If
-                If Ui.AppServices.Forms.Znaczniki_Sygnatura.RadioSg.Checked = True Or Ui.AppServices.Forms.Znaczniki_Sygnatura.RadioSgd.Checked = True Then
-                    AddSignatureMarks(d, e, 3, 1, True, Ui.AppServices.Forms.Znaczniki_Sygnatura.SignatureSource, 0F, 0F, 180)
+                If My.Forms.Znaczniki_Sygnatura.RadioSg.Checked = True Or My.Forms.Znaczniki_Sygnatura.RadioSgd.Checked = True Then
+                    AddSignatureMarks(d, e, 3, 1, True, My.Forms.Znaczniki_Sygnatura.SignatureSource, 0F, 0F, 180)
                 End If
-                If Ui.AppServices.Forms.Znaczniki_Sygnatura.RadioSg.Checked = True Or Ui.AppServices.Forms.Znaczniki_Sygnatura.RadioSgd.Checked = True Then
-                    AddSignatureMarks(d, e, 4, 1, False, Ui.AppServices.Forms.Znaczniki_Sygnatura.SignatureSource, 0F, 0F, 0)
+                If My.Forms.Znaczniki_Sygnatura.RadioSg.Checked = True Or My.Forms.Znaczniki_Sygnatura.RadioSgd.Checked = True Then
+                    AddSignatureMarks(d, e, 4, 1, False, My.Forms.Znaczniki_Sygnatura.SignatureSource, 0F, 0F, 0)
                 End If
-                If Ui.AppServices.Forms.Znaczniki_Sygnatura.RadioSd.Checked = True Or Ui.AppServices.Forms.Znaczniki_Sygnatura.RadioSgd.Checked = True Then
-                    AddSignatureMarks(d, e, 1, 0, True, Ui.AppServices.Forms.Znaczniki_Sygnatura.SignatureSource, 0F, 0F, 0)
+                If My.Forms.Znaczniki_Sygnatura.RadioSd.Checked = True Or My.Forms.Znaczniki_Sygnatura.RadioSgd.Checked = True Then
+                    AddSignatureMarks(d, e, 1, 0, True, My.Forms.Znaczniki_Sygnatura.SignatureSource, 0F, 0F, 0)
                 End If
-                If Ui.AppServices.Forms.Znaczniki_Sygnatura.RadioSd.Checked = True Or Ui.AppServices.Forms.Znaczniki_Sygnatura.RadioSgd.Checked = True Then
-                    AddSignatureMarks(d, e, 2, 0, False, Ui.AppServices.Forms.Znaczniki_Sygnatura.SignatureSource, 0F, 0F, 0)
+                If My.Forms.Znaczniki_Sygnatura.RadioSd.Checked = True Or My.Forms.Znaczniki_Sygnatura.RadioSgd.Checked = True Then
+                    AddSignatureMarks(d, e, 2, 0, False, My.Forms.Znaczniki_Sygnatura.SignatureSource, 0F, 0F, 0)
                 End If
-                If Ui.AppServices.Forms.Znaczniki_Sygnatura.RadioSd.Checked = True Or Ui.AppServices.Forms.Znaczniki_Sygnatura.RadioSgd.Checked = True Then
-                    AddSignatureMarks(d, e, 3, 0, True, Ui.AppServices.Forms.Znaczniki_Sygnatura.SignatureSource, 0F, 0F, 0)
+                If My.Forms.Znaczniki_Sygnatura.RadioSd.Checked = True Or My.Forms.Znaczniki_Sygnatura.RadioSgd.Checked = True Then
+                    AddSignatureMarks(d, e, 3, 0, True, My.Forms.Znaczniki_Sygnatura.SignatureSource, 0F, 0F, 0)
                 End If
-                If Ui.AppServices.Forms.Znaczniki_Sygnatura.RadioSd.Checked = True Or Ui.AppServices.Forms.Znaczniki_Sygnatura.RadioSgd.Checked = True Then
-                    AddSignatureMarks(d, e, 4, 0, False, Ui.AppServices.Forms.Znaczniki_Sygnatura.SignatureSource, 0F, 0F, 0)
+                If My.Forms.Znaczniki_Sygnatura.RadioSd.Checked = True Or My.Forms.Znaczniki_Sygnatura.RadioSgd.Checked = True Then
+                    AddSignatureMarks(d, e, 4, 0, False, My.Forms.Znaczniki_Sygnatura.SignatureSource, 0F, 0F, 0)
                 End If
 
-                If Ui.AppServices.Forms.Znaczniki_Sygnatura.RadioSd.Checked = True Or Ui.AppServices.Forms.Znaczniki_Sygnatura.RadioSgd.Checked = True Then
-                    AddSignatureMarks(d, e, 1, 2, True, Ui.AppServices.Forms.Znaczniki_Sygnatura.SignatureSource, 0F, 0F, 180)
+                If My.Forms.Znaczniki_Sygnatura.RadioSd.Checked = True Or My.Forms.Znaczniki_Sygnatura.RadioSgd.Checked = True Then
+                    AddSignatureMarks(d, e, 1, 2, True, My.Forms.Znaczniki_Sygnatura.SignatureSource, 0F, 0F, 180)
                 End If
-                If Ui.AppServices.Forms.Znaczniki_Sygnatura.RadioSd.Checked = True Or Ui.AppServices.Forms.Znaczniki_Sygnatura.RadioSgd.Checked = True Then
-                    AddSignatureMarks(d, e, 2, 2, False, Ui.AppServices.Forms.Znaczniki_Sygnatura.SignatureSource, 0F, 0F, 180)
+                If My.Forms.Znaczniki_Sygnatura.RadioSd.Checked = True Or My.Forms.Znaczniki_Sygnatura.RadioSgd.Checked = True Then
+                    AddSignatureMarks(d, e, 2, 2, False, My.Forms.Znaczniki_Sygnatura.SignatureSource, 0F, 0F, 180)
                 End If
-                If Ui.AppServices.Forms.Znaczniki_Sygnatura.RadioSd.Checked = True Or Ui.AppServices.Forms.Znaczniki_Sygnatura.RadioSgd.Checked = True Then
-                    AddSignatureMarks(d, e, 3, 2, True, Ui.AppServices.Forms.Znaczniki_Sygnatura.SignatureSource, 0F, 0F, 180)
+                If My.Forms.Znaczniki_Sygnatura.RadioSd.Checked = True Or My.Forms.Znaczniki_Sygnatura.RadioSgd.Checked = True Then
+                    AddSignatureMarks(d, e, 3, 2, True, My.Forms.Znaczniki_Sygnatura.SignatureSource, 0F, 0F, 180)
                 End If
-                If Ui.AppServices.Forms.Znaczniki_Sygnatura.RadioSd.Checked = True Or Ui.AppServices.Forms.Znaczniki_Sygnatura.RadioSgd.Checked = True Then
-                    AddSignatureMarks(d, e, 4, 2, False, Ui.AppServices.Forms.Znaczniki_Sygnatura.SignatureSource, 0F, 0F, 180)
+                If My.Forms.Znaczniki_Sygnatura.RadioSd.Checked = True Or My.Forms.Znaczniki_Sygnatura.RadioSgd.Checked = True Then
+                    AddSignatureMarks(d, e, 4, 2, False, My.Forms.Znaczniki_Sygnatura.SignatureSource, 0F, 0F, 180)
                 End If
 
             End If

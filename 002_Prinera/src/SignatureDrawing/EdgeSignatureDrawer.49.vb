@@ -1,4 +1,3 @@
-Imports Ui
 
 Namespace SignatureDrawing
     Partial Module EdgeSignatureDrawer
@@ -34,24 +33,24 @@ Namespace SignatureDrawing
             ' second value is 2 takes True and 270. Keep marks and strips in step when adding or
             ' changing a format. The front/back radio buttons are not read in this branch, so
             ' inside marks are drawn whatever side is chosen.
-            If Not AppServices.Forms.Znaczniki_Sygnatura.sb_SygnaturaNaKrawedzi.Value Then
-                If format = "A1" Then DrawSignatureMark(signatureIndex, signatureCount, 3, 2, True, AppServices.Forms.Znaczniki_Sygnatura.SignatureSource, 0, 0, 270)
+            If Not My.Forms.Znaczniki_Sygnatura.sb_SygnaturaNaKrawedzi.Value Then
+                If format = "A1" Then DrawSignatureMark(signatureIndex, signatureCount, 3, 2, True, My.Forms.Znaczniki_Sygnatura.SignatureSource, 0, 0, 270)
                 If format = "A2" Then
-                    DrawSignatureMark(signatureIndex, signatureCount, 3, 1, False, AppServices.Forms.Znaczniki_Sygnatura.SignatureSource, 0, 0, 90)
-                    DrawSignatureMark(signatureIndex, signatureCount, 3, 2, True, AppServices.Forms.Znaczniki_Sygnatura.SignatureSource, 0, 0, 270)
+                    DrawSignatureMark(signatureIndex, signatureCount, 3, 1, False, My.Forms.Znaczniki_Sygnatura.SignatureSource, 0, 0, 90)
+                    DrawSignatureMark(signatureIndex, signatureCount, 3, 2, True, My.Forms.Znaczniki_Sygnatura.SignatureSource, 0, 0, 270)
                 End If
                 If format = "A3" Then
-                    DrawSignatureMark(signatureIndex, signatureCount, 3, 1, False, AppServices.Forms.Znaczniki_Sygnatura.SignatureSource, 0, 0, 90)
-                    DrawSignatureMark(signatureIndex, signatureCount, 1, 1, False, AppServices.Forms.Znaczniki_Sygnatura.SignatureSource, 0, 0, 90)
-                    DrawSignatureMark(signatureIndex, signatureCount, 1, 2, True, AppServices.Forms.Znaczniki_Sygnatura.SignatureSource, 0, 0, 270)
-                    DrawSignatureMark(signatureIndex, signatureCount, 3, 2, True, AppServices.Forms.Znaczniki_Sygnatura.SignatureSource, 0, 0, 270)
+                    DrawSignatureMark(signatureIndex, signatureCount, 3, 1, False, My.Forms.Znaczniki_Sygnatura.SignatureSource, 0, 0, 90)
+                    DrawSignatureMark(signatureIndex, signatureCount, 1, 1, False, My.Forms.Znaczniki_Sygnatura.SignatureSource, 0, 0, 90)
+                    DrawSignatureMark(signatureIndex, signatureCount, 1, 2, True, My.Forms.Znaczniki_Sygnatura.SignatureSource, 0, 0, 270)
+                    DrawSignatureMark(signatureIndex, signatureCount, 3, 2, True, My.Forms.Znaczniki_Sygnatura.SignatureSource, 0, 0, 270)
                 End If
             End If
 
 
             ' This branch is the complement of the one above: the same flag decides, so only one
             ' of the two runs for a given setting.
-            If AppServices.Forms.Znaczniki_Sygnatura.sb_SygnaturaNaKrawedzi.Value Then
+            If My.Forms.Znaczniki_Sygnatura.sb_SygnaturaNaKrawedzi.Value Then
                 ' For A1, only first values 3 and 4 get a mark with second value 1. A2 and A3 use
                 ' first values 1 to 4 there.
                 If format = "A1" Then
@@ -59,60 +58,60 @@ Namespace SignatureDrawing
                     ' 1 and also those with second values 0 and 2. With none of the three checked,
                     ' this branch draws no marks at all. In edge mode the boolean is True for
                     ' first values 1 and 3 and False for 2 and 4.
-                    If AppServices.Forms.Znaczniki_Sygnatura.RadioSd.Checked Or AppServices.Forms.Znaczniki_Sygnatura.RadioSgd.Checked Then AddSignatureMarks(signatureIndex, signatureCount, 3, 1, True, AppServices.Forms.Znaczniki_Sygnatura.SignatureSource, 0, 0, 180)
-                    If AppServices.Forms.Znaczniki_Sygnatura.RadioSd.Checked Or AppServices.Forms.Znaczniki_Sygnatura.RadioSgd.Checked Then AddSignatureMarks(signatureIndex, signatureCount, 4, 1, False, AppServices.Forms.Znaczniki_Sygnatura.SignatureSource, 0, 0, 180)
+                    If My.Forms.Znaczniki_Sygnatura.RadioSd.Checked Or My.Forms.Znaczniki_Sygnatura.RadioSgd.Checked Then AddSignatureMarks(signatureIndex, signatureCount, 3, 1, True, My.Forms.Znaczniki_Sygnatura.SignatureSource, 0, 0, 180)
+                    If My.Forms.Znaczniki_Sygnatura.RadioSd.Checked Or My.Forms.Znaczniki_Sygnatura.RadioSgd.Checked Then AddSignatureMarks(signatureIndex, signatureCount, 4, 1, False, My.Forms.Znaczniki_Sygnatura.SignatureSource, 0, 0, 180)
 
                     'teraz sygnatura na awersie
-                    If AppServices.Forms.Znaczniki_Sygnatura.RadioSg.Checked Or AppServices.Forms.Znaczniki_Sygnatura.RadioSgd.Checked Then AddSignatureMarks(signatureIndex, signatureCount, 1, 0, True, AppServices.Forms.Znaczniki_Sygnatura.SignatureSource, 0, 0, 0)
-                    If AppServices.Forms.Znaczniki_Sygnatura.RadioSg.Checked Or AppServices.Forms.Znaczniki_Sygnatura.RadioSgd.Checked Then AddSignatureMarks(signatureIndex, signatureCount, 2, 0, False, AppServices.Forms.Znaczniki_Sygnatura.SignatureSource, 0, 0, 0)
-                    If AppServices.Forms.Znaczniki_Sygnatura.RadioSg.Checked Or AppServices.Forms.Znaczniki_Sygnatura.RadioSgd.Checked Then AddSignatureMarks(signatureIndex, signatureCount, 3, 0, True, AppServices.Forms.Znaczniki_Sygnatura.SignatureSource, 0, 0, 0)
-                    If AppServices.Forms.Znaczniki_Sygnatura.RadioSg.Checked Or AppServices.Forms.Znaczniki_Sygnatura.RadioSgd.Checked Then AddSignatureMarks(signatureIndex, signatureCount, 4, 0, False, AppServices.Forms.Znaczniki_Sygnatura.SignatureSource, 0, 0, 0)
+                    If My.Forms.Znaczniki_Sygnatura.RadioSg.Checked Or My.Forms.Znaczniki_Sygnatura.RadioSgd.Checked Then AddSignatureMarks(signatureIndex, signatureCount, 1, 0, True, My.Forms.Znaczniki_Sygnatura.SignatureSource, 0, 0, 0)
+                    If My.Forms.Znaczniki_Sygnatura.RadioSg.Checked Or My.Forms.Znaczniki_Sygnatura.RadioSgd.Checked Then AddSignatureMarks(signatureIndex, signatureCount, 2, 0, False, My.Forms.Znaczniki_Sygnatura.SignatureSource, 0, 0, 0)
+                    If My.Forms.Znaczniki_Sygnatura.RadioSg.Checked Or My.Forms.Znaczniki_Sygnatura.RadioSgd.Checked Then AddSignatureMarks(signatureIndex, signatureCount, 3, 0, True, My.Forms.Znaczniki_Sygnatura.SignatureSource, 0, 0, 0)
+                    If My.Forms.Znaczniki_Sygnatura.RadioSg.Checked Or My.Forms.Znaczniki_Sygnatura.RadioSgd.Checked Then AddSignatureMarks(signatureIndex, signatureCount, 4, 0, False, My.Forms.Znaczniki_Sygnatura.SignatureSource, 0, 0, 0)
 
                     ' Second value 0 always takes 0 as the last argument, and second value 2
                     ' always takes 180. These eight calls are identical for A1, A2 and A3, so a
                     ' change here usually belongs in all three blocks.
-                    If AppServices.Forms.Znaczniki_Sygnatura.RadioSg.Checked Or AppServices.Forms.Znaczniki_Sygnatura.RadioSgd.Checked Then AddSignatureMarks(signatureIndex, signatureCount, 1, 2, True, AppServices.Forms.Znaczniki_Sygnatura.SignatureSource, 0, 0, 180)
-                    If AppServices.Forms.Znaczniki_Sygnatura.RadioSg.Checked Or AppServices.Forms.Znaczniki_Sygnatura.RadioSgd.Checked Then AddSignatureMarks(signatureIndex, signatureCount, 2, 2, False, AppServices.Forms.Znaczniki_Sygnatura.SignatureSource, 0, 0, 180)
-                    If AppServices.Forms.Znaczniki_Sygnatura.RadioSg.Checked Or AppServices.Forms.Znaczniki_Sygnatura.RadioSgd.Checked Then AddSignatureMarks(signatureIndex, signatureCount, 3, 2, True, AppServices.Forms.Znaczniki_Sygnatura.SignatureSource, 0, 0, 180)
-                    If AppServices.Forms.Znaczniki_Sygnatura.RadioSg.Checked Or AppServices.Forms.Znaczniki_Sygnatura.RadioSgd.Checked Then AddSignatureMarks(signatureIndex, signatureCount, 4, 2, False, AppServices.Forms.Znaczniki_Sygnatura.SignatureSource, 0, 0, 180)
+                    If My.Forms.Znaczniki_Sygnatura.RadioSg.Checked Or My.Forms.Znaczniki_Sygnatura.RadioSgd.Checked Then AddSignatureMarks(signatureIndex, signatureCount, 1, 2, True, My.Forms.Znaczniki_Sygnatura.SignatureSource, 0, 0, 180)
+                    If My.Forms.Znaczniki_Sygnatura.RadioSg.Checked Or My.Forms.Znaczniki_Sygnatura.RadioSgd.Checked Then AddSignatureMarks(signatureIndex, signatureCount, 2, 2, False, My.Forms.Znaczniki_Sygnatura.SignatureSource, 0, 0, 180)
+                    If My.Forms.Znaczniki_Sygnatura.RadioSg.Checked Or My.Forms.Znaczniki_Sygnatura.RadioSgd.Checked Then AddSignatureMarks(signatureIndex, signatureCount, 3, 2, True, My.Forms.Znaczniki_Sygnatura.SignatureSource, 0, 0, 180)
+                    If My.Forms.Znaczniki_Sygnatura.RadioSg.Checked Or My.Forms.Znaczniki_Sygnatura.RadioSgd.Checked Then AddSignatureMarks(signatureIndex, signatureCount, 4, 2, False, My.Forms.Znaczniki_Sygnatura.SignatureSource, 0, 0, 180)
                 End If
 
                 If format = "A2" Then
                     ' For A2, the marks with second value 1 take 180, 0, 0, 180 for first values 1
                     ' to 4.
-                    If AppServices.Forms.Znaczniki_Sygnatura.RadioSd.Checked Or AppServices.Forms.Znaczniki_Sygnatura.RadioSgd.Checked Then AddSignatureMarks(signatureIndex, signatureCount, 1, 1, True, AppServices.Forms.Znaczniki_Sygnatura.SignatureSource, 0, 0, 180)
-                    If AppServices.Forms.Znaczniki_Sygnatura.RadioSd.Checked Or AppServices.Forms.Znaczniki_Sygnatura.RadioSgd.Checked Then AddSignatureMarks(signatureIndex, signatureCount, 2, 1, False, AppServices.Forms.Znaczniki_Sygnatura.SignatureSource, 0, 0, 0)
-                    If AppServices.Forms.Znaczniki_Sygnatura.RadioSd.Checked Or AppServices.Forms.Znaczniki_Sygnatura.RadioSgd.Checked Then AddSignatureMarks(signatureIndex, signatureCount, 3, 1, True, AppServices.Forms.Znaczniki_Sygnatura.SignatureSource, 0, 0, 0)
-                    If AppServices.Forms.Znaczniki_Sygnatura.RadioSd.Checked Or AppServices.Forms.Znaczniki_Sygnatura.RadioSgd.Checked Then AddSignatureMarks(signatureIndex, signatureCount, 4, 1, False, AppServices.Forms.Znaczniki_Sygnatura.SignatureSource, 0, 0, 180)
+                    If My.Forms.Znaczniki_Sygnatura.RadioSd.Checked Or My.Forms.Znaczniki_Sygnatura.RadioSgd.Checked Then AddSignatureMarks(signatureIndex, signatureCount, 1, 1, True, My.Forms.Znaczniki_Sygnatura.SignatureSource, 0, 0, 180)
+                    If My.Forms.Znaczniki_Sygnatura.RadioSd.Checked Or My.Forms.Znaczniki_Sygnatura.RadioSgd.Checked Then AddSignatureMarks(signatureIndex, signatureCount, 2, 1, False, My.Forms.Znaczniki_Sygnatura.SignatureSource, 0, 0, 0)
+                    If My.Forms.Znaczniki_Sygnatura.RadioSd.Checked Or My.Forms.Znaczniki_Sygnatura.RadioSgd.Checked Then AddSignatureMarks(signatureIndex, signatureCount, 3, 1, True, My.Forms.Znaczniki_Sygnatura.SignatureSource, 0, 0, 0)
+                    If My.Forms.Znaczniki_Sygnatura.RadioSd.Checked Or My.Forms.Znaczniki_Sygnatura.RadioSgd.Checked Then AddSignatureMarks(signatureIndex, signatureCount, 4, 1, False, My.Forms.Znaczniki_Sygnatura.SignatureSource, 0, 0, 180)
 
-                    If AppServices.Forms.Znaczniki_Sygnatura.RadioSg.Checked Or AppServices.Forms.Znaczniki_Sygnatura.RadioSgd.Checked Then AddSignatureMarks(signatureIndex, signatureCount, 1, 0, True, AppServices.Forms.Znaczniki_Sygnatura.SignatureSource, 0, 0, 0)
-                    If AppServices.Forms.Znaczniki_Sygnatura.RadioSg.Checked Or AppServices.Forms.Znaczniki_Sygnatura.RadioSgd.Checked Then AddSignatureMarks(signatureIndex, signatureCount, 2, 0, False, AppServices.Forms.Znaczniki_Sygnatura.SignatureSource, 0, 0, 0)
-                    If AppServices.Forms.Znaczniki_Sygnatura.RadioSg.Checked Or AppServices.Forms.Znaczniki_Sygnatura.RadioSgd.Checked Then AddSignatureMarks(signatureIndex, signatureCount, 3, 0, True, AppServices.Forms.Znaczniki_Sygnatura.SignatureSource, 0, 0, 0)
-                    If AppServices.Forms.Znaczniki_Sygnatura.RadioSg.Checked Or AppServices.Forms.Znaczniki_Sygnatura.RadioSgd.Checked Then AddSignatureMarks(signatureIndex, signatureCount, 4, 0, False, AppServices.Forms.Znaczniki_Sygnatura.SignatureSource, 0, 0, 0)
+                    If My.Forms.Znaczniki_Sygnatura.RadioSg.Checked Or My.Forms.Znaczniki_Sygnatura.RadioSgd.Checked Then AddSignatureMarks(signatureIndex, signatureCount, 1, 0, True, My.Forms.Znaczniki_Sygnatura.SignatureSource, 0, 0, 0)
+                    If My.Forms.Znaczniki_Sygnatura.RadioSg.Checked Or My.Forms.Znaczniki_Sygnatura.RadioSgd.Checked Then AddSignatureMarks(signatureIndex, signatureCount, 2, 0, False, My.Forms.Znaczniki_Sygnatura.SignatureSource, 0, 0, 0)
+                    If My.Forms.Znaczniki_Sygnatura.RadioSg.Checked Or My.Forms.Znaczniki_Sygnatura.RadioSgd.Checked Then AddSignatureMarks(signatureIndex, signatureCount, 3, 0, True, My.Forms.Znaczniki_Sygnatura.SignatureSource, 0, 0, 0)
+                    If My.Forms.Znaczniki_Sygnatura.RadioSg.Checked Or My.Forms.Znaczniki_Sygnatura.RadioSgd.Checked Then AddSignatureMarks(signatureIndex, signatureCount, 4, 0, False, My.Forms.Znaczniki_Sygnatura.SignatureSource, 0, 0, 0)
 
-                    If AppServices.Forms.Znaczniki_Sygnatura.RadioSg.Checked Or AppServices.Forms.Znaczniki_Sygnatura.RadioSgd.Checked Then AddSignatureMarks(signatureIndex, signatureCount, 1, 2, True, AppServices.Forms.Znaczniki_Sygnatura.SignatureSource, 0, 0, 180)
-                    If AppServices.Forms.Znaczniki_Sygnatura.RadioSg.Checked Or AppServices.Forms.Znaczniki_Sygnatura.RadioSgd.Checked Then AddSignatureMarks(signatureIndex, signatureCount, 2, 2, False, AppServices.Forms.Znaczniki_Sygnatura.SignatureSource, 0, 0, 180)
-                    If AppServices.Forms.Znaczniki_Sygnatura.RadioSg.Checked Or AppServices.Forms.Znaczniki_Sygnatura.RadioSgd.Checked Then AddSignatureMarks(signatureIndex, signatureCount, 3, 2, True, AppServices.Forms.Znaczniki_Sygnatura.SignatureSource, 0, 0, 180)
-                    If AppServices.Forms.Znaczniki_Sygnatura.RadioSg.Checked Or AppServices.Forms.Znaczniki_Sygnatura.RadioSgd.Checked Then AddSignatureMarks(signatureIndex, signatureCount, 4, 2, False, AppServices.Forms.Znaczniki_Sygnatura.SignatureSource, 0, 0, 180)
+                    If My.Forms.Znaczniki_Sygnatura.RadioSg.Checked Or My.Forms.Znaczniki_Sygnatura.RadioSgd.Checked Then AddSignatureMarks(signatureIndex, signatureCount, 1, 2, True, My.Forms.Znaczniki_Sygnatura.SignatureSource, 0, 0, 180)
+                    If My.Forms.Znaczniki_Sygnatura.RadioSg.Checked Or My.Forms.Znaczniki_Sygnatura.RadioSgd.Checked Then AddSignatureMarks(signatureIndex, signatureCount, 2, 2, False, My.Forms.Znaczniki_Sygnatura.SignatureSource, 0, 0, 180)
+                    If My.Forms.Znaczniki_Sygnatura.RadioSg.Checked Or My.Forms.Znaczniki_Sygnatura.RadioSgd.Checked Then AddSignatureMarks(signatureIndex, signatureCount, 3, 2, True, My.Forms.Znaczniki_Sygnatura.SignatureSource, 0, 0, 180)
+                    If My.Forms.Znaczniki_Sygnatura.RadioSg.Checked Or My.Forms.Znaczniki_Sygnatura.RadioSgd.Checked Then AddSignatureMarks(signatureIndex, signatureCount, 4, 2, False, My.Forms.Znaczniki_Sygnatura.SignatureSource, 0, 0, 180)
                 End If
 
                 If format = "A3" Then
                     ' For A3 the same marks alternate 0, 180, 0, 180, which differs from A2, so
                     ' these lines cannot be copied between the two formats.
-                    If AppServices.Forms.Znaczniki_Sygnatura.RadioSd.Checked Or AppServices.Forms.Znaczniki_Sygnatura.RadioSgd.Checked Then AddSignatureMarks(signatureIndex, signatureCount, 1, 1, True, AppServices.Forms.Znaczniki_Sygnatura.SignatureSource, 0, 0, 0)
-                    If AppServices.Forms.Znaczniki_Sygnatura.RadioSd.Checked Or AppServices.Forms.Znaczniki_Sygnatura.RadioSgd.Checked Then AddSignatureMarks(signatureIndex, signatureCount, 2, 1, False, AppServices.Forms.Znaczniki_Sygnatura.SignatureSource, 0, 0, 180)
-                    If AppServices.Forms.Znaczniki_Sygnatura.RadioSd.Checked Or AppServices.Forms.Znaczniki_Sygnatura.RadioSgd.Checked Then AddSignatureMarks(signatureIndex, signatureCount, 3, 1, True, AppServices.Forms.Znaczniki_Sygnatura.SignatureSource, 0, 0, 0)
-                    If AppServices.Forms.Znaczniki_Sygnatura.RadioSd.Checked Or AppServices.Forms.Znaczniki_Sygnatura.RadioSgd.Checked Then AddSignatureMarks(signatureIndex, signatureCount, 4, 1, False, AppServices.Forms.Znaczniki_Sygnatura.SignatureSource, 0, 0, 180)
+                    If My.Forms.Znaczniki_Sygnatura.RadioSd.Checked Or My.Forms.Znaczniki_Sygnatura.RadioSgd.Checked Then AddSignatureMarks(signatureIndex, signatureCount, 1, 1, True, My.Forms.Znaczniki_Sygnatura.SignatureSource, 0, 0, 0)
+                    If My.Forms.Znaczniki_Sygnatura.RadioSd.Checked Or My.Forms.Znaczniki_Sygnatura.RadioSgd.Checked Then AddSignatureMarks(signatureIndex, signatureCount, 2, 1, False, My.Forms.Znaczniki_Sygnatura.SignatureSource, 0, 0, 180)
+                    If My.Forms.Znaczniki_Sygnatura.RadioSd.Checked Or My.Forms.Znaczniki_Sygnatura.RadioSgd.Checked Then AddSignatureMarks(signatureIndex, signatureCount, 3, 1, True, My.Forms.Znaczniki_Sygnatura.SignatureSource, 0, 0, 0)
+                    If My.Forms.Znaczniki_Sygnatura.RadioSd.Checked Or My.Forms.Znaczniki_Sygnatura.RadioSgd.Checked Then AddSignatureMarks(signatureIndex, signatureCount, 4, 1, False, My.Forms.Znaczniki_Sygnatura.SignatureSource, 0, 0, 180)
 
-                    If AppServices.Forms.Znaczniki_Sygnatura.RadioSg.Checked Or AppServices.Forms.Znaczniki_Sygnatura.RadioSgd.Checked Then AddSignatureMarks(signatureIndex, signatureCount, 1, 0, True, AppServices.Forms.Znaczniki_Sygnatura.SignatureSource, 0, 0, 0)
-                    If AppServices.Forms.Znaczniki_Sygnatura.RadioSg.Checked Or AppServices.Forms.Znaczniki_Sygnatura.RadioSgd.Checked Then AddSignatureMarks(signatureIndex, signatureCount, 2, 0, False, AppServices.Forms.Znaczniki_Sygnatura.SignatureSource, 0, 0, 0)
-                    If AppServices.Forms.Znaczniki_Sygnatura.RadioSg.Checked Or AppServices.Forms.Znaczniki_Sygnatura.RadioSgd.Checked Then AddSignatureMarks(signatureIndex, signatureCount, 3, 0, True, AppServices.Forms.Znaczniki_Sygnatura.SignatureSource, 0, 0, 0)
-                    If AppServices.Forms.Znaczniki_Sygnatura.RadioSg.Checked Or AppServices.Forms.Znaczniki_Sygnatura.RadioSgd.Checked Then AddSignatureMarks(signatureIndex, signatureCount, 4, 0, False, AppServices.Forms.Znaczniki_Sygnatura.SignatureSource, 0, 0, 0)
+                    If My.Forms.Znaczniki_Sygnatura.RadioSg.Checked Or My.Forms.Znaczniki_Sygnatura.RadioSgd.Checked Then AddSignatureMarks(signatureIndex, signatureCount, 1, 0, True, My.Forms.Znaczniki_Sygnatura.SignatureSource, 0, 0, 0)
+                    If My.Forms.Znaczniki_Sygnatura.RadioSg.Checked Or My.Forms.Znaczniki_Sygnatura.RadioSgd.Checked Then AddSignatureMarks(signatureIndex, signatureCount, 2, 0, False, My.Forms.Znaczniki_Sygnatura.SignatureSource, 0, 0, 0)
+                    If My.Forms.Znaczniki_Sygnatura.RadioSg.Checked Or My.Forms.Znaczniki_Sygnatura.RadioSgd.Checked Then AddSignatureMarks(signatureIndex, signatureCount, 3, 0, True, My.Forms.Znaczniki_Sygnatura.SignatureSource, 0, 0, 0)
+                    If My.Forms.Znaczniki_Sygnatura.RadioSg.Checked Or My.Forms.Znaczniki_Sygnatura.RadioSgd.Checked Then AddSignatureMarks(signatureIndex, signatureCount, 4, 0, False, My.Forms.Znaczniki_Sygnatura.SignatureSource, 0, 0, 0)
 
-                    If AppServices.Forms.Znaczniki_Sygnatura.RadioSg.Checked Or AppServices.Forms.Znaczniki_Sygnatura.RadioSgd.Checked Then AddSignatureMarks(signatureIndex, signatureCount, 1, 2, True, AppServices.Forms.Znaczniki_Sygnatura.SignatureSource, 0, 0, 180)
-                    If AppServices.Forms.Znaczniki_Sygnatura.RadioSg.Checked Or AppServices.Forms.Znaczniki_Sygnatura.RadioSgd.Checked Then AddSignatureMarks(signatureIndex, signatureCount, 2, 2, False, AppServices.Forms.Znaczniki_Sygnatura.SignatureSource, 0, 0, 180)
-                    If AppServices.Forms.Znaczniki_Sygnatura.RadioSg.Checked Or AppServices.Forms.Znaczniki_Sygnatura.RadioSgd.Checked Then AddSignatureMarks(signatureIndex, signatureCount, 3, 2, True, AppServices.Forms.Znaczniki_Sygnatura.SignatureSource, 0, 0, 180)
-                    If AppServices.Forms.Znaczniki_Sygnatura.RadioSg.Checked Or AppServices.Forms.Znaczniki_Sygnatura.RadioSgd.Checked Then AddSignatureMarks(signatureIndex, signatureCount, 4, 2, False, AppServices.Forms.Znaczniki_Sygnatura.SignatureSource, 0, 0, 180)
+                    If My.Forms.Znaczniki_Sygnatura.RadioSg.Checked Or My.Forms.Znaczniki_Sygnatura.RadioSgd.Checked Then AddSignatureMarks(signatureIndex, signatureCount, 1, 2, True, My.Forms.Znaczniki_Sygnatura.SignatureSource, 0, 0, 180)
+                    If My.Forms.Znaczniki_Sygnatura.RadioSg.Checked Or My.Forms.Znaczniki_Sygnatura.RadioSgd.Checked Then AddSignatureMarks(signatureIndex, signatureCount, 2, 2, False, My.Forms.Znaczniki_Sygnatura.SignatureSource, 0, 0, 180)
+                    If My.Forms.Znaczniki_Sygnatura.RadioSg.Checked Or My.Forms.Znaczniki_Sygnatura.RadioSgd.Checked Then AddSignatureMarks(signatureIndex, signatureCount, 3, 2, True, My.Forms.Znaczniki_Sygnatura.SignatureSource, 0, 0, 180)
+                    If My.Forms.Znaczniki_Sygnatura.RadioSg.Checked Or My.Forms.Znaczniki_Sygnatura.RadioSgd.Checked Then AddSignatureMarks(signatureIndex, signatureCount, 4, 2, False, My.Forms.Znaczniki_Sygnatura.SignatureSource, 0, 0, 180)
                 End If
             End If
 

@@ -42,81 +42,81 @@ Partial Module EdgeSignatureDrawer
 
         ' This block and the one below test the same switch with opposite sense, so exactly one of
         ' them runs per call.
-        If Not Ui.AppServices.Forms.Znaczniki_Sygnatura.sb_SygnaturaNaKrawedzi.Value Then
+        If Not My.Forms.Znaczniki_Sygnatura.sb_SygnaturaNaKrawedzi.Value Then
             If i = StringTable.StringTable.LookupString(77252) Then
                 ' In the one-position layout, the single inside mark is turned 180 degrees.
-                AddSignatureMarks(d, e, 1, 1, False, Ui.AppServices.Forms.Znaczniki_Sygnatura.SignatureSource, 0, 0, 180)
+                AddSignatureMarks(d, e, 1, 1, False, My.Forms.Znaczniki_Sygnatura.SignatureSource, 0, 0, 180)
             End If
 
             If i = StringTable.StringTable.LookupString(77262) Then
                 ' Odd positions are drawn at 0 degrees with False, and even positions at 180
                 ' degrees with True, so neighbouring marks alternate orientation.
-                AddSignatureMarks(d, e, 1, 1, False, Ui.AppServices.Forms.Znaczniki_Sygnatura.SignatureSource, 0, 0, 0)
-                AddSignatureMarks(d, e, 2, 1, True, Ui.AppServices.Forms.Znaczniki_Sygnatura.SignatureSource, 0, 0, 180)
+                AddSignatureMarks(d, e, 1, 1, False, My.Forms.Znaczniki_Sygnatura.SignatureSource, 0, 0, 0)
+                AddSignatureMarks(d, e, 2, 1, True, My.Forms.Znaczniki_Sygnatura.SignatureSource, 0, 0, 180)
             End If
 
             If i = StringTable.StringTable.LookupString(77272) Then
-                AddSignatureMarks(d, e, 1, 1, False, Ui.AppServices.Forms.Znaczniki_Sygnatura.SignatureSource, 0, 0, 0)
-                AddSignatureMarks(d, e, 2, 1, True, Ui.AppServices.Forms.Znaczniki_Sygnatura.SignatureSource, 0, 0, 180)
-                AddSignatureMarks(d, e, 3, 1, False, Ui.AppServices.Forms.Znaczniki_Sygnatura.SignatureSource, 0, 0, 0)
-                AddSignatureMarks(d, e, 4, 1, True, Ui.AppServices.Forms.Znaczniki_Sygnatura.SignatureSource, 0, 0, 180)
+                AddSignatureMarks(d, e, 1, 1, False, My.Forms.Znaczniki_Sygnatura.SignatureSource, 0, 0, 0)
+                AddSignatureMarks(d, e, 2, 1, True, My.Forms.Znaczniki_Sygnatura.SignatureSource, 0, 0, 180)
+                AddSignatureMarks(d, e, 3, 1, False, My.Forms.Znaczniki_Sygnatura.SignatureSource, 0, 0, 0)
+                AddSignatureMarks(d, e, 4, 1, True, My.Forms.Znaczniki_Sygnatura.SignatureSource, 0, 0, 180)
             End If
         End If
 
-        If Ui.AppServices.Forms.Znaczniki_Sygnatura.sb_SygnaturaNaKrawedzi.Value Then
+        If My.Forms.Znaczniki_Sygnatura.sb_SygnaturaNaKrawedzi.Value Then
             If i = StringTable.StringTable.LookupString(77252) Then
                 ' RadioSgd satisfies both the RadioSg tests and the RadioSd tests, so it draws
                 ' both groups. With none of the three checked, edge mode draws no marks, although
                 ' the strips above are still drawn.
-                If Ui.AppServices.Forms.Znaczniki_Sygnatura.RadioSg.Checked Or Ui.AppServices.Forms.Znaczniki_Sygnatura.RadioSgd.Checked Then
+                If My.Forms.Znaczniki_Sygnatura.RadioSg.Checked Or My.Forms.Znaczniki_Sygnatura.RadioSgd.Checked Then
                     ' Edge marks come in pairs: second argument 1 with False and 2 with True.
                     ' Positions 0 and 1 are both turned 270.
-                    DrawSignatureMark(d, e, 1, 1, False, Ui.AppServices.Forms.Znaczniki_Sygnatura.SignatureSource, 0, 0, 270)
+                    DrawSignatureMark(d, e, 1, 1, False, My.Forms.Znaczniki_Sygnatura.SignatureSource, 0, 0, 270)
                 End If
-                If Ui.AppServices.Forms.Znaczniki_Sygnatura.RadioSg.Checked Or Ui.AppServices.Forms.Znaczniki_Sygnatura.RadioSgd.Checked Then
-                    DrawSignatureMark(d, e, 1, 2, True, Ui.AppServices.Forms.Znaczniki_Sygnatura.SignatureSource, 0, 0, 270)
+                If My.Forms.Znaczniki_Sygnatura.RadioSg.Checked Or My.Forms.Znaczniki_Sygnatura.RadioSgd.Checked Then
+                    DrawSignatureMark(d, e, 1, 2, True, My.Forms.Znaczniki_Sygnatura.SignatureSource, 0, 0, 270)
                 End If
-                If Ui.AppServices.Forms.Znaczniki_Sygnatura.RadioSd.Checked Or Ui.AppServices.Forms.Znaczniki_Sygnatura.RadioSgd.Checked Then
-                    DrawSignatureMark(d, e, 0, 1, False, Ui.AppServices.Forms.Znaczniki_Sygnatura.SignatureSource, 0, 0, 270)
+                If My.Forms.Znaczniki_Sygnatura.RadioSd.Checked Or My.Forms.Znaczniki_Sygnatura.RadioSgd.Checked Then
+                    DrawSignatureMark(d, e, 0, 1, False, My.Forms.Znaczniki_Sygnatura.SignatureSource, 0, 0, 270)
                 End If
-                If Ui.AppServices.Forms.Znaczniki_Sygnatura.RadioSd.Checked Or Ui.AppServices.Forms.Znaczniki_Sygnatura.RadioSgd.Checked Then
-                    DrawSignatureMark(d, e, 0, 2, True, Ui.AppServices.Forms.Znaczniki_Sygnatura.SignatureSource, 0, 0, 270)
+                If My.Forms.Znaczniki_Sygnatura.RadioSd.Checked Or My.Forms.Znaczniki_Sygnatura.RadioSgd.Checked Then
+                    DrawSignatureMark(d, e, 0, 2, True, My.Forms.Znaczniki_Sygnatura.SignatureSource, 0, 0, 270)
                 End If
                 'w przypadku czterostronnego składania
                 If (SettingsExport.SettingsExporter.XPosition > 0) Then
                     ' With a positive XPosition, position 2 gets four marks. Both marks at
                     ' -XPosition/2 are turned 90 and both at +XPosition/2 are turned 270. For
                     ' example, XPosition 40 places them at -20 (90) and +20 (270).
-                    If Ui.AppServices.Forms.Znaczniki_Sygnatura.RadioSd.Checked Or Ui.AppServices.Forms.Znaczniki_Sygnatura.RadioSgd.Checked Then
-                        DrawSignatureMark(d, e, 2, 1, False, Ui.AppServices.Forms.Znaczniki_Sygnatura.SignatureSource, -SettingsExport.SettingsExporter.XPosition / 2, 0, 90)
+                    If My.Forms.Znaczniki_Sygnatura.RadioSd.Checked Or My.Forms.Znaczniki_Sygnatura.RadioSgd.Checked Then
+                        DrawSignatureMark(d, e, 2, 1, False, My.Forms.Znaczniki_Sygnatura.SignatureSource, -SettingsExport.SettingsExporter.XPosition / 2, 0, 90)
                     End If
-                    If Ui.AppServices.Forms.Znaczniki_Sygnatura.RadioSd.Checked Or Ui.AppServices.Forms.Znaczniki_Sygnatura.RadioSgd.Checked Then
-                        DrawSignatureMark(d, e, 2, 2, True, Ui.AppServices.Forms.Znaczniki_Sygnatura.SignatureSource, SettingsExport.SettingsExporter.XPosition / 2, 0, 270)
+                    If My.Forms.Znaczniki_Sygnatura.RadioSd.Checked Or My.Forms.Znaczniki_Sygnatura.RadioSgd.Checked Then
+                        DrawSignatureMark(d, e, 2, 2, True, My.Forms.Znaczniki_Sygnatura.SignatureSource, SettingsExport.SettingsExporter.XPosition / 2, 0, 270)
                     End If
-                    If Ui.AppServices.Forms.Znaczniki_Sygnatura.RadioSd.Checked Or Ui.AppServices.Forms.Znaczniki_Sygnatura.RadioSgd.Checked Then
-                        DrawSignatureMark(d, e, 2, 1, False, Ui.AppServices.Forms.Znaczniki_Sygnatura.SignatureSource, SettingsExport.SettingsExporter.XPosition / 2, 0, 270)
+                    If My.Forms.Znaczniki_Sygnatura.RadioSd.Checked Or My.Forms.Znaczniki_Sygnatura.RadioSgd.Checked Then
+                        DrawSignatureMark(d, e, 2, 1, False, My.Forms.Znaczniki_Sygnatura.SignatureSource, SettingsExport.SettingsExporter.XPosition / 2, 0, 270)
                     End If
-                    If Ui.AppServices.Forms.Znaczniki_Sygnatura.RadioSd.Checked Or Ui.AppServices.Forms.Znaczniki_Sygnatura.RadioSgd.Checked Then
-                        DrawSignatureMark(d, e, 2, 2, True, Ui.AppServices.Forms.Znaczniki_Sygnatura.SignatureSource, -SettingsExport.SettingsExporter.XPosition / 2, 0, 90)
+                    If My.Forms.Znaczniki_Sygnatura.RadioSd.Checked Or My.Forms.Znaczniki_Sygnatura.RadioSgd.Checked Then
+                        DrawSignatureMark(d, e, 2, 2, True, My.Forms.Znaczniki_Sygnatura.SignatureSource, -SettingsExport.SettingsExporter.XPosition / 2, 0, 90)
                     End If
                 Else
                     ' With XPosition zero or negative, only one pair is drawn and the rotations
                     ' swap sides: 270 at -XPosition/2 and 90 at +XPosition/2. At zero both marks
                     ' sit at offset 0 facing opposite ways. A value of -10 puts the 270 mark at +5
                     ' and the 90 mark at -5.
-                    If Ui.AppServices.Forms.Znaczniki_Sygnatura.RadioSd.Checked Or Ui.AppServices.Forms.Znaczniki_Sygnatura.RadioSgd.Checked Then
-                        DrawSignatureMark(d, e, 2, 1, False, Ui.AppServices.Forms.Znaczniki_Sygnatura.SignatureSource, -SettingsExport.SettingsExporter.XPosition / 2, 0, 270)
+                    If My.Forms.Znaczniki_Sygnatura.RadioSd.Checked Or My.Forms.Znaczniki_Sygnatura.RadioSgd.Checked Then
+                        DrawSignatureMark(d, e, 2, 1, False, My.Forms.Znaczniki_Sygnatura.SignatureSource, -SettingsExport.SettingsExporter.XPosition / 2, 0, 270)
                     End If
-                    If Ui.AppServices.Forms.Znaczniki_Sygnatura.RadioSd.Checked Or Ui.AppServices.Forms.Znaczniki_Sygnatura.RadioSgd.Checked Then
-                        DrawSignatureMark(d, e, 2, 2, True, Ui.AppServices.Forms.Znaczniki_Sygnatura.SignatureSource, SettingsExport.SettingsExporter.XPosition / 2, 0, 90)
+                    If My.Forms.Znaczniki_Sygnatura.RadioSd.Checked Or My.Forms.Znaczniki_Sygnatura.RadioSgd.Checked Then
+                        DrawSignatureMark(d, e, 2, 2, True, My.Forms.Znaczniki_Sygnatura.SignatureSource, SettingsExport.SettingsExporter.XPosition / 2, 0, 90)
                     End If
                 End If
-                If Ui.AppServices.Forms.Znaczniki_Sygnatura.RadioSd.Checked Or Ui.AppServices.Forms.Znaczniki_Sygnatura.RadioSgd.Checked Then
+                If My.Forms.Znaczniki_Sygnatura.RadioSd.Checked Or My.Forms.Znaczniki_Sygnatura.RadioSgd.Checked Then
                     ' The position 4 pair is always turned 90, opposite to positions 0 and 1.
-                    DrawSignatureMark(d, e, 4, 1, False, Ui.AppServices.Forms.Znaczniki_Sygnatura.SignatureSource, 0, 0, 90)
+                    DrawSignatureMark(d, e, 4, 1, False, My.Forms.Znaczniki_Sygnatura.SignatureSource, 0, 0, 90)
                 End If
-                If Ui.AppServices.Forms.Znaczniki_Sygnatura.RadioSd.Checked Or Ui.AppServices.Forms.Znaczniki_Sygnatura.RadioSgd.Checked Then
-                    DrawSignatureMark(d, e, 4, 2, True, Ui.AppServices.Forms.Znaczniki_Sygnatura.SignatureSource, 0, 0, 90)
+                If My.Forms.Znaczniki_Sygnatura.RadioSd.Checked Or My.Forms.Znaczniki_Sygnatura.RadioSgd.Checked Then
+                    DrawSignatureMark(d, e, 4, 2, True, My.Forms.Znaczniki_Sygnatura.SignatureSource, 0, 0, 90)
                 End If
             End If
 
@@ -124,100 +124,100 @@ Partial Module EdgeSignatureDrawer
             ' one-position layout, so a change to one must be copied to the other to keep them
             ' matching.
             If i = StringTable.StringTable.LookupString(77262) Then
-                If Ui.AppServices.Forms.Znaczniki_Sygnatura.RadioSg.Checked Or Ui.AppServices.Forms.Znaczniki_Sygnatura.RadioSgd.Checked Then
-                    DrawSignatureMark(d, e, 1, 1, False, Ui.AppServices.Forms.Znaczniki_Sygnatura.SignatureSource, 0, 0, 270)
+                If My.Forms.Znaczniki_Sygnatura.RadioSg.Checked Or My.Forms.Znaczniki_Sygnatura.RadioSgd.Checked Then
+                    DrawSignatureMark(d, e, 1, 1, False, My.Forms.Znaczniki_Sygnatura.SignatureSource, 0, 0, 270)
                 End If
-                If Ui.AppServices.Forms.Znaczniki_Sygnatura.RadioSg.Checked Or Ui.AppServices.Forms.Znaczniki_Sygnatura.RadioSgd.Checked Then
-                    DrawSignatureMark(d, e, 1, 2, True, Ui.AppServices.Forms.Znaczniki_Sygnatura.SignatureSource, 0, 0, 270)
+                If My.Forms.Znaczniki_Sygnatura.RadioSg.Checked Or My.Forms.Znaczniki_Sygnatura.RadioSgd.Checked Then
+                    DrawSignatureMark(d, e, 1, 2, True, My.Forms.Znaczniki_Sygnatura.SignatureSource, 0, 0, 270)
                 End If
-                If Ui.AppServices.Forms.Znaczniki_Sygnatura.RadioSd.Checked Or Ui.AppServices.Forms.Znaczniki_Sygnatura.RadioSgd.Checked Then
-                    DrawSignatureMark(d, e, 0, 1, False, Ui.AppServices.Forms.Znaczniki_Sygnatura.SignatureSource, 0, 0, 270)
+                If My.Forms.Znaczniki_Sygnatura.RadioSd.Checked Or My.Forms.Znaczniki_Sygnatura.RadioSgd.Checked Then
+                    DrawSignatureMark(d, e, 0, 1, False, My.Forms.Znaczniki_Sygnatura.SignatureSource, 0, 0, 270)
                 End If
-                If Ui.AppServices.Forms.Znaczniki_Sygnatura.RadioSd.Checked Or Ui.AppServices.Forms.Znaczniki_Sygnatura.RadioSgd.Checked Then
-                    DrawSignatureMark(d, e, 0, 2, True, Ui.AppServices.Forms.Znaczniki_Sygnatura.SignatureSource, 0, 0, 270)
+                If My.Forms.Znaczniki_Sygnatura.RadioSd.Checked Or My.Forms.Znaczniki_Sygnatura.RadioSgd.Checked Then
+                    DrawSignatureMark(d, e, 0, 2, True, My.Forms.Znaczniki_Sygnatura.SignatureSource, 0, 0, 270)
                 End If
                 'w przypadku czterostronnego składania
                 If (SettingsExport.SettingsExporter.XPosition > 0) Then
-                    If Ui.AppServices.Forms.Znaczniki_Sygnatura.RadioSd.Checked Or Ui.AppServices.Forms.Znaczniki_Sygnatura.RadioSgd.Checked Then
-                        DrawSignatureMark(d, e, 2, 1, False, Ui.AppServices.Forms.Znaczniki_Sygnatura.SignatureSource, -SettingsExport.SettingsExporter.XPosition / 2, 0, 90)
+                    If My.Forms.Znaczniki_Sygnatura.RadioSd.Checked Or My.Forms.Znaczniki_Sygnatura.RadioSgd.Checked Then
+                        DrawSignatureMark(d, e, 2, 1, False, My.Forms.Znaczniki_Sygnatura.SignatureSource, -SettingsExport.SettingsExporter.XPosition / 2, 0, 90)
                     End If
-                    If Ui.AppServices.Forms.Znaczniki_Sygnatura.RadioSd.Checked Or Ui.AppServices.Forms.Znaczniki_Sygnatura.RadioSgd.Checked Then
-                        DrawSignatureMark(d, e, 2, 2, True, Ui.AppServices.Forms.Znaczniki_Sygnatura.SignatureSource, SettingsExport.SettingsExporter.XPosition / 2, 0, 270)
+                    If My.Forms.Znaczniki_Sygnatura.RadioSd.Checked Or My.Forms.Znaczniki_Sygnatura.RadioSgd.Checked Then
+                        DrawSignatureMark(d, e, 2, 2, True, My.Forms.Znaczniki_Sygnatura.SignatureSource, SettingsExport.SettingsExporter.XPosition / 2, 0, 270)
                     End If
-                    If Ui.AppServices.Forms.Znaczniki_Sygnatura.RadioSd.Checked Or Ui.AppServices.Forms.Znaczniki_Sygnatura.RadioSgd.Checked Then
-                        DrawSignatureMark(d, e, 2, 1, False, Ui.AppServices.Forms.Znaczniki_Sygnatura.SignatureSource, SettingsExport.SettingsExporter.XPosition / 2, 0, 270)
+                    If My.Forms.Znaczniki_Sygnatura.RadioSd.Checked Or My.Forms.Znaczniki_Sygnatura.RadioSgd.Checked Then
+                        DrawSignatureMark(d, e, 2, 1, False, My.Forms.Znaczniki_Sygnatura.SignatureSource, SettingsExport.SettingsExporter.XPosition / 2, 0, 270)
                     End If
-                    If Ui.AppServices.Forms.Znaczniki_Sygnatura.RadioSd.Checked Or Ui.AppServices.Forms.Znaczniki_Sygnatura.RadioSgd.Checked Then
-                        DrawSignatureMark(d, e, 2, 2, True, Ui.AppServices.Forms.Znaczniki_Sygnatura.SignatureSource, -SettingsExport.SettingsExporter.XPosition / 2, 0, 90)
+                    If My.Forms.Znaczniki_Sygnatura.RadioSd.Checked Or My.Forms.Znaczniki_Sygnatura.RadioSgd.Checked Then
+                        DrawSignatureMark(d, e, 2, 2, True, My.Forms.Znaczniki_Sygnatura.SignatureSource, -SettingsExport.SettingsExporter.XPosition / 2, 0, 90)
                     End If
                 Else
-                    If Ui.AppServices.Forms.Znaczniki_Sygnatura.RadioSd.Checked Or Ui.AppServices.Forms.Znaczniki_Sygnatura.RadioSgd.Checked Then
-                        DrawSignatureMark(d, e, 2, 1, False, Ui.AppServices.Forms.Znaczniki_Sygnatura.SignatureSource, -SettingsExport.SettingsExporter.XPosition / 2, 0, 270)
+                    If My.Forms.Znaczniki_Sygnatura.RadioSd.Checked Or My.Forms.Znaczniki_Sygnatura.RadioSgd.Checked Then
+                        DrawSignatureMark(d, e, 2, 1, False, My.Forms.Znaczniki_Sygnatura.SignatureSource, -SettingsExport.SettingsExporter.XPosition / 2, 0, 270)
                     End If
-                    If Ui.AppServices.Forms.Znaczniki_Sygnatura.RadioSd.Checked Or Ui.AppServices.Forms.Znaczniki_Sygnatura.RadioSgd.Checked Then
-                        DrawSignatureMark(d, e, 2, 2, True, Ui.AppServices.Forms.Znaczniki_Sygnatura.SignatureSource, SettingsExport.SettingsExporter.XPosition / 2, 0, 90)
+                    If My.Forms.Znaczniki_Sygnatura.RadioSd.Checked Or My.Forms.Znaczniki_Sygnatura.RadioSgd.Checked Then
+                        DrawSignatureMark(d, e, 2, 2, True, My.Forms.Znaczniki_Sygnatura.SignatureSource, SettingsExport.SettingsExporter.XPosition / 2, 0, 90)
                     End If
                 End If
-                If Ui.AppServices.Forms.Znaczniki_Sygnatura.RadioSd.Checked Or Ui.AppServices.Forms.Znaczniki_Sygnatura.RadioSgd.Checked Then
-                    DrawSignatureMark(d, e, 4, 1, False, Ui.AppServices.Forms.Znaczniki_Sygnatura.SignatureSource, 0, 0, 90)
+                If My.Forms.Znaczniki_Sygnatura.RadioSd.Checked Or My.Forms.Znaczniki_Sygnatura.RadioSgd.Checked Then
+                    DrawSignatureMark(d, e, 4, 1, False, My.Forms.Znaczniki_Sygnatura.SignatureSource, 0, 0, 90)
                 End If
-                If Ui.AppServices.Forms.Znaczniki_Sygnatura.RadioSd.Checked Or Ui.AppServices.Forms.Znaczniki_Sygnatura.RadioSgd.Checked Then
-                    DrawSignatureMark(d, e, 4, 2, True, Ui.AppServices.Forms.Znaczniki_Sygnatura.SignatureSource, 0, 0, 90)
+                If My.Forms.Znaczniki_Sygnatura.RadioSd.Checked Or My.Forms.Znaczniki_Sygnatura.RadioSgd.Checked Then
+                    DrawSignatureMark(d, e, 4, 2, True, My.Forms.Znaczniki_Sygnatura.SignatureSource, 0, 0, 90)
                 End If
             End If
 
             ' The four-position layout repeats the edge pattern above and adds position 3.
             If i = StringTable.StringTable.LookupString(77272) Then
-                If Ui.AppServices.Forms.Znaczniki_Sygnatura.RadioSg.Checked Or Ui.AppServices.Forms.Znaczniki_Sygnatura.RadioSgd.Checked Then
-                    DrawSignatureMark(d, e, 1, 1, False, Ui.AppServices.Forms.Znaczniki_Sygnatura.SignatureSource, 0, 0, 270)
+                If My.Forms.Znaczniki_Sygnatura.RadioSg.Checked Or My.Forms.Znaczniki_Sygnatura.RadioSgd.Checked Then
+                    DrawSignatureMark(d, e, 1, 1, False, My.Forms.Znaczniki_Sygnatura.SignatureSource, 0, 0, 270)
                 End If
-                If Ui.AppServices.Forms.Znaczniki_Sygnatura.RadioSg.Checked Or Ui.AppServices.Forms.Znaczniki_Sygnatura.RadioSgd.Checked Then
-                    DrawSignatureMark(d, e, 1, 2, True, Ui.AppServices.Forms.Znaczniki_Sygnatura.SignatureSource, 0, 0, 270)
+                If My.Forms.Znaczniki_Sygnatura.RadioSg.Checked Or My.Forms.Znaczniki_Sygnatura.RadioSgd.Checked Then
+                    DrawSignatureMark(d, e, 1, 2, True, My.Forms.Znaczniki_Sygnatura.SignatureSource, 0, 0, 270)
                 End If
                 ' Only this layout draws edge marks at position 3. They use the same RadioSg gate,
                 ' pairing and 270 rotation as position 1.
-                If Ui.AppServices.Forms.Znaczniki_Sygnatura.RadioSg.Checked Or Ui.AppServices.Forms.Znaczniki_Sygnatura.RadioSgd.Checked Then
-                    DrawSignatureMark(d, e, 3, 1, False, Ui.AppServices.Forms.Znaczniki_Sygnatura.SignatureSource, 0, 0, 270)
+                If My.Forms.Znaczniki_Sygnatura.RadioSg.Checked Or My.Forms.Znaczniki_Sygnatura.RadioSgd.Checked Then
+                    DrawSignatureMark(d, e, 3, 1, False, My.Forms.Znaczniki_Sygnatura.SignatureSource, 0, 0, 270)
                 End If
-                If Ui.AppServices.Forms.Znaczniki_Sygnatura.RadioSg.Checked Or Ui.AppServices.Forms.Znaczniki_Sygnatura.RadioSgd.Checked Then
-                    DrawSignatureMark(d, e, 3, 2, True, Ui.AppServices.Forms.Znaczniki_Sygnatura.SignatureSource, 0, 0, 270)
+                If My.Forms.Znaczniki_Sygnatura.RadioSg.Checked Or My.Forms.Znaczniki_Sygnatura.RadioSgd.Checked Then
+                    DrawSignatureMark(d, e, 3, 2, True, My.Forms.Znaczniki_Sygnatura.SignatureSource, 0, 0, 270)
                 End If
 
                 ' Positions 0, 2 and 4 are gated on RadioSd or RadioSgd here too, so they are
                 ' independent of the strip count.
-                If Ui.AppServices.Forms.Znaczniki_Sygnatura.RadioSd.Checked Or Ui.AppServices.Forms.Znaczniki_Sygnatura.RadioSgd.Checked Then
-                    DrawSignatureMark(d, e, 0, 1, False, Ui.AppServices.Forms.Znaczniki_Sygnatura.SignatureSource, 0, 0, 270)
+                If My.Forms.Znaczniki_Sygnatura.RadioSd.Checked Or My.Forms.Znaczniki_Sygnatura.RadioSgd.Checked Then
+                    DrawSignatureMark(d, e, 0, 1, False, My.Forms.Znaczniki_Sygnatura.SignatureSource, 0, 0, 270)
                 End If
-                If Ui.AppServices.Forms.Znaczniki_Sygnatura.RadioSd.Checked Or Ui.AppServices.Forms.Znaczniki_Sygnatura.RadioSgd.Checked Then
-                    DrawSignatureMark(d, e, 0, 2, True, Ui.AppServices.Forms.Znaczniki_Sygnatura.SignatureSource, 0, 0, 270)
+                If My.Forms.Znaczniki_Sygnatura.RadioSd.Checked Or My.Forms.Znaczniki_Sygnatura.RadioSgd.Checked Then
+                    DrawSignatureMark(d, e, 0, 2, True, My.Forms.Znaczniki_Sygnatura.SignatureSource, 0, 0, 270)
                 End If
                 'w przypadku czterostronnego składania
                 If (SettingsExport.SettingsExporter.XPosition > 0) Then
-                    If Ui.AppServices.Forms.Znaczniki_Sygnatura.RadioSd.Checked Or Ui.AppServices.Forms.Znaczniki_Sygnatura.RadioSgd.Checked Then
-                        DrawSignatureMark(d, e, 2, 1, False, Ui.AppServices.Forms.Znaczniki_Sygnatura.SignatureSource, -SettingsExport.SettingsExporter.XPosition / 2, 0, 90)
+                    If My.Forms.Znaczniki_Sygnatura.RadioSd.Checked Or My.Forms.Znaczniki_Sygnatura.RadioSgd.Checked Then
+                        DrawSignatureMark(d, e, 2, 1, False, My.Forms.Znaczniki_Sygnatura.SignatureSource, -SettingsExport.SettingsExporter.XPosition / 2, 0, 90)
                     End If
-                    If Ui.AppServices.Forms.Znaczniki_Sygnatura.RadioSd.Checked Or Ui.AppServices.Forms.Znaczniki_Sygnatura.RadioSgd.Checked Then
-                        DrawSignatureMark(d, e, 2, 2, True, Ui.AppServices.Forms.Znaczniki_Sygnatura.SignatureSource, SettingsExport.SettingsExporter.XPosition / 2, 0, 270)
+                    If My.Forms.Znaczniki_Sygnatura.RadioSd.Checked Or My.Forms.Znaczniki_Sygnatura.RadioSgd.Checked Then
+                        DrawSignatureMark(d, e, 2, 2, True, My.Forms.Znaczniki_Sygnatura.SignatureSource, SettingsExport.SettingsExporter.XPosition / 2, 0, 270)
                     End If
-                    If Ui.AppServices.Forms.Znaczniki_Sygnatura.RadioSd.Checked Or Ui.AppServices.Forms.Znaczniki_Sygnatura.RadioSgd.Checked Then
-                        DrawSignatureMark(d, e, 2, 1, False, Ui.AppServices.Forms.Znaczniki_Sygnatura.SignatureSource, SettingsExport.SettingsExporter.XPosition / 2, 0, 270)
+                    If My.Forms.Znaczniki_Sygnatura.RadioSd.Checked Or My.Forms.Znaczniki_Sygnatura.RadioSgd.Checked Then
+                        DrawSignatureMark(d, e, 2, 1, False, My.Forms.Znaczniki_Sygnatura.SignatureSource, SettingsExport.SettingsExporter.XPosition / 2, 0, 270)
                     End If
-                    If Ui.AppServices.Forms.Znaczniki_Sygnatura.RadioSd.Checked Or Ui.AppServices.Forms.Znaczniki_Sygnatura.RadioSgd.Checked Then
-                        DrawSignatureMark(d, e, 2, 2, True, Ui.AppServices.Forms.Znaczniki_Sygnatura.SignatureSource, -SettingsExport.SettingsExporter.XPosition / 2, 0, 90)
+                    If My.Forms.Znaczniki_Sygnatura.RadioSd.Checked Or My.Forms.Znaczniki_Sygnatura.RadioSgd.Checked Then
+                        DrawSignatureMark(d, e, 2, 2, True, My.Forms.Znaczniki_Sygnatura.SignatureSource, -SettingsExport.SettingsExporter.XPosition / 2, 0, 90)
                     End If
                 Else
-                    If Ui.AppServices.Forms.Znaczniki_Sygnatura.RadioSd.Checked Or Ui.AppServices.Forms.Znaczniki_Sygnatura.RadioSgd.Checked Then
-                        DrawSignatureMark(d, e, 2, 1, False, Ui.AppServices.Forms.Znaczniki_Sygnatura.SignatureSource, -SettingsExport.SettingsExporter.XPosition / 2, 0, 270)
+                    If My.Forms.Znaczniki_Sygnatura.RadioSd.Checked Or My.Forms.Znaczniki_Sygnatura.RadioSgd.Checked Then
+                        DrawSignatureMark(d, e, 2, 1, False, My.Forms.Znaczniki_Sygnatura.SignatureSource, -SettingsExport.SettingsExporter.XPosition / 2, 0, 270)
                     End If
-                    If Ui.AppServices.Forms.Znaczniki_Sygnatura.RadioSd.Checked Or Ui.AppServices.Forms.Znaczniki_Sygnatura.RadioSgd.Checked Then
-                        DrawSignatureMark(d, e, 2, 2, True, Ui.AppServices.Forms.Znaczniki_Sygnatura.SignatureSource, SettingsExport.SettingsExporter.XPosition / 2, 0, 90)
+                    If My.Forms.Znaczniki_Sygnatura.RadioSd.Checked Or My.Forms.Znaczniki_Sygnatura.RadioSgd.Checked Then
+                        DrawSignatureMark(d, e, 2, 2, True, My.Forms.Znaczniki_Sygnatura.SignatureSource, SettingsExport.SettingsExporter.XPosition / 2, 0, 90)
                     End If
                 End If
-                If Ui.AppServices.Forms.Znaczniki_Sygnatura.RadioSd.Checked Or Ui.AppServices.Forms.Znaczniki_Sygnatura.RadioSgd.Checked Then
-                    DrawSignatureMark(d, e, 4, 1, False, Ui.AppServices.Forms.Znaczniki_Sygnatura.SignatureSource, 0, 0, 90)
+                If My.Forms.Znaczniki_Sygnatura.RadioSd.Checked Or My.Forms.Znaczniki_Sygnatura.RadioSgd.Checked Then
+                    DrawSignatureMark(d, e, 4, 1, False, My.Forms.Znaczniki_Sygnatura.SignatureSource, 0, 0, 90)
                 End If
-                If Ui.AppServices.Forms.Znaczniki_Sygnatura.RadioSd.Checked Or Ui.AppServices.Forms.Znaczniki_Sygnatura.RadioSgd.Checked Then
-                    DrawSignatureMark(d, e, 4, 2, True, Ui.AppServices.Forms.Znaczniki_Sygnatura.SignatureSource, 0, 0, 90)
+                If My.Forms.Znaczniki_Sygnatura.RadioSd.Checked Or My.Forms.Znaczniki_Sygnatura.RadioSgd.Checked Then
+                    DrawSignatureMark(d, e, 4, 2, True, My.Forms.Znaczniki_Sygnatura.SignatureSource, 0, 0, 90)
                 End If
             End If
 

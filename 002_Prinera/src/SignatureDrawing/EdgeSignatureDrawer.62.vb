@@ -18,34 +18,34 @@ Partial Module EdgeSignatureDrawer
                 DrawStripRectangle(1, 1, 0)
                 ' With the edge switch off, exactly these two marks are drawn and the radio
                 ' buttons are ignored.
-                If Not Ui.AppServices.Forms.Znaczniki_Sygnatura.sb_SygnaturaNaKrawedzi.Value Then
-                    AddSignatureMarks(d, e, 2, 1, True, Ui.AppServices.Forms.Znaczniki_Sygnatura.SignatureSource, 0, 0, 180)
-                    AddSignatureMarks(d, e, 1, 1, False, Ui.AppServices.Forms.Znaczniki_Sygnatura.SignatureSource, 0, 0, 0)
+                If Not My.Forms.Znaczniki_Sygnatura.sb_SygnaturaNaKrawedzi.Value Then
+                    AddSignatureMarks(d, e, 2, 1, True, My.Forms.Znaczniki_Sygnatura.SignatureSource, 0, 0, 180)
+                    AddSignatureMarks(d, e, 1, 1, False, My.Forms.Znaczniki_Sygnatura.SignatureSource, 0, 0, 0)
                 End If
                 ' RadioSgd satisfies every condition in this block, so it gives the union of the
                 ' RadioSg and RadioSd marks. If none of the three radios is checked, only the
                 ' strips above are drawn.
-                If Ui.AppServices.Forms.Znaczniki_Sygnatura.sb_SygnaturaNaKrawedzi.Value Then
+                If My.Forms.Znaczniki_Sygnatura.sb_SygnaturaNaKrawedzi.Value Then
                     ' In this mode RadioSg owns the marks with first index 1, and RadioSd owns
                     ' those with first index 2 and 0. The next mode swaps that ownership, so the
                     ' two blocks must be kept mirrored.
-                    If Ui.AppServices.Forms.Znaczniki_Sygnatura.RadioSg.Checked Or Ui.AppServices.Forms.Znaczniki_Sygnatura.RadioSgd.Checked Then
-                        DrawSignatureMark(d, e, 1, 1, False, Ui.AppServices.Forms.Znaczniki_Sygnatura.SignatureSource, 0, 0, 90)
+                    If My.Forms.Znaczniki_Sygnatura.RadioSg.Checked Or My.Forms.Znaczniki_Sygnatura.RadioSgd.Checked Then
+                        DrawSignatureMark(d, e, 1, 1, False, My.Forms.Znaczniki_Sygnatura.SignatureSource, 0, 0, 90)
                     End If
-                    If Ui.AppServices.Forms.Znaczniki_Sygnatura.RadioSg.Checked Or Ui.AppServices.Forms.Znaczniki_Sygnatura.RadioSgd.Checked Then
-                        DrawSignatureMark(d, e, 1, 2, True, Ui.AppServices.Forms.Znaczniki_Sygnatura.SignatureSource, 0, 0, 270)
+                    If My.Forms.Znaczniki_Sygnatura.RadioSg.Checked Or My.Forms.Znaczniki_Sygnatura.RadioSgd.Checked Then
+                        DrawSignatureMark(d, e, 1, 2, True, My.Forms.Znaczniki_Sygnatura.SignatureSource, 0, 0, 270)
                     End If
-                    If Ui.AppServices.Forms.Znaczniki_Sygnatura.RadioSd.Checked Or Ui.AppServices.Forms.Znaczniki_Sygnatura.RadioSgd.Checked Then
-                        DrawSignatureMark(d, e, 2, 1, False, Ui.AppServices.Forms.Znaczniki_Sygnatura.SignatureSource, 0, 0, 90)
+                    If My.Forms.Znaczniki_Sygnatura.RadioSd.Checked Or My.Forms.Znaczniki_Sygnatura.RadioSgd.Checked Then
+                        DrawSignatureMark(d, e, 2, 1, False, My.Forms.Znaczniki_Sygnatura.SignatureSource, 0, 0, 90)
                     End If
-                    If Ui.AppServices.Forms.Znaczniki_Sygnatura.RadioSd.Checked Or Ui.AppServices.Forms.Znaczniki_Sygnatura.RadioSgd.Checked Then
-                        DrawSignatureMark(d, e, 2, 2, True, Ui.AppServices.Forms.Znaczniki_Sygnatura.SignatureSource, 0, 0, 90)
+                    If My.Forms.Znaczniki_Sygnatura.RadioSd.Checked Or My.Forms.Znaczniki_Sygnatura.RadioSgd.Checked Then
+                        DrawSignatureMark(d, e, 2, 2, True, My.Forms.Znaczniki_Sygnatura.SignatureSource, 0, 0, 90)
                     End If
-                    If Ui.AppServices.Forms.Znaczniki_Sygnatura.RadioSd.Checked Or Ui.AppServices.Forms.Znaczniki_Sygnatura.RadioSgd.Checked Then
-                        DrawSignatureMark(d, e, 0, 1, False, Ui.AppServices.Forms.Znaczniki_Sygnatura.SignatureSource, 0, 0, 270)
+                    If My.Forms.Znaczniki_Sygnatura.RadioSd.Checked Or My.Forms.Znaczniki_Sygnatura.RadioSgd.Checked Then
+                        DrawSignatureMark(d, e, 0, 1, False, My.Forms.Znaczniki_Sygnatura.SignatureSource, 0, 0, 270)
                     End If
-                    If Ui.AppServices.Forms.Znaczniki_Sygnatura.RadioSd.Checked Or Ui.AppServices.Forms.Znaczniki_Sygnatura.RadioSgd.Checked Then
-                        DrawSignatureMark(d, e, 0, 2, True, Ui.AppServices.Forms.Znaczniki_Sygnatura.SignatureSource, 0, 0, 270)
+                    If My.Forms.Znaczniki_Sygnatura.RadioSd.Checked Or My.Forms.Znaczniki_Sygnatura.RadioSgd.Checked Then
+                        DrawSignatureMark(d, e, 0, 2, True, My.Forms.Znaczniki_Sygnatura.SignatureSource, 0, 0, 270)
                     End If
                 End If
             End If
@@ -55,28 +55,28 @@ Partial Module EdgeSignatureDrawer
             If Imposition.LayoutCalculator.Mode = StringTable.StringTable.LookupString(77304) Then
                 DrawStripRectangle(1, 1, 0)
                 DrawStripRectangle(2, 1, 0)
-                If Not Ui.AppServices.Forms.Znaczniki_Sygnatura.sb_SygnaturaNaKrawedzi.Value Then
-                    AddSignatureMarks(d, e, 1, 1, True, Ui.AppServices.Forms.Znaczniki_Sygnatura.SignatureSource, 0, 0, 180)
-                    AddSignatureMarks(d, e, 2, 1, False, Ui.AppServices.Forms.Znaczniki_Sygnatura.SignatureSource, 0, 0, 0)
+                If Not My.Forms.Znaczniki_Sygnatura.sb_SygnaturaNaKrawedzi.Value Then
+                    AddSignatureMarks(d, e, 1, 1, True, My.Forms.Znaczniki_Sygnatura.SignatureSource, 0, 0, 180)
+                    AddSignatureMarks(d, e, 2, 1, False, My.Forms.Znaczniki_Sygnatura.SignatureSource, 0, 0, 0)
                 End If
-                If Ui.AppServices.Forms.Znaczniki_Sygnatura.sb_SygnaturaNaKrawedzi.Value Then
-                    If Ui.AppServices.Forms.Znaczniki_Sygnatura.RadioSd.Checked Or Ui.AppServices.Forms.Znaczniki_Sygnatura.RadioSgd.Checked Then
-                        DrawSignatureMark(d, e, 1, 1, False, Ui.AppServices.Forms.Znaczniki_Sygnatura.SignatureSource, 0, 0, 270)
+                If My.Forms.Znaczniki_Sygnatura.sb_SygnaturaNaKrawedzi.Value Then
+                    If My.Forms.Znaczniki_Sygnatura.RadioSd.Checked Or My.Forms.Znaczniki_Sygnatura.RadioSgd.Checked Then
+                        DrawSignatureMark(d, e, 1, 1, False, My.Forms.Znaczniki_Sygnatura.SignatureSource, 0, 0, 270)
                     End If
-                    If Ui.AppServices.Forms.Znaczniki_Sygnatura.RadioSd.Checked Or Ui.AppServices.Forms.Znaczniki_Sygnatura.RadioSgd.Checked Then
-                        DrawSignatureMark(d, e, 1, 2, True, Ui.AppServices.Forms.Znaczniki_Sygnatura.SignatureSource, 0, 0, 90)
+                    If My.Forms.Znaczniki_Sygnatura.RadioSd.Checked Or My.Forms.Znaczniki_Sygnatura.RadioSgd.Checked Then
+                        DrawSignatureMark(d, e, 1, 2, True, My.Forms.Znaczniki_Sygnatura.SignatureSource, 0, 0, 90)
                     End If
-                    If Ui.AppServices.Forms.Znaczniki_Sygnatura.RadioSg.Checked Or Ui.AppServices.Forms.Znaczniki_Sygnatura.RadioSgd.Checked Then
-                        DrawSignatureMark(d, e, 2, 1, False, Ui.AppServices.Forms.Znaczniki_Sygnatura.SignatureSource, 0, 0, 90)
+                    If My.Forms.Znaczniki_Sygnatura.RadioSg.Checked Or My.Forms.Znaczniki_Sygnatura.RadioSgd.Checked Then
+                        DrawSignatureMark(d, e, 2, 1, False, My.Forms.Znaczniki_Sygnatura.SignatureSource, 0, 0, 90)
                     End If
-                    If Ui.AppServices.Forms.Znaczniki_Sygnatura.RadioSg.Checked Or Ui.AppServices.Forms.Znaczniki_Sygnatura.RadioSgd.Checked Then
-                        DrawSignatureMark(d, e, 2, 2, True, Ui.AppServices.Forms.Znaczniki_Sygnatura.SignatureSource, 0, 0, 90)
+                    If My.Forms.Znaczniki_Sygnatura.RadioSg.Checked Or My.Forms.Znaczniki_Sygnatura.RadioSgd.Checked Then
+                        DrawSignatureMark(d, e, 2, 2, True, My.Forms.Znaczniki_Sygnatura.SignatureSource, 0, 0, 90)
                     End If
-                    If Ui.AppServices.Forms.Znaczniki_Sygnatura.RadioSg.Checked Or Ui.AppServices.Forms.Znaczniki_Sygnatura.RadioSgd.Checked Then
-                        DrawSignatureMark(d, e, 0, 1, False, Ui.AppServices.Forms.Znaczniki_Sygnatura.SignatureSource, 0, 0, 270)
+                    If My.Forms.Znaczniki_Sygnatura.RadioSg.Checked Or My.Forms.Znaczniki_Sygnatura.RadioSgd.Checked Then
+                        DrawSignatureMark(d, e, 0, 1, False, My.Forms.Znaczniki_Sygnatura.SignatureSource, 0, 0, 270)
                     End If
-                    If Ui.AppServices.Forms.Znaczniki_Sygnatura.RadioSg.Checked Or Ui.AppServices.Forms.Znaczniki_Sygnatura.RadioSgd.Checked Then
-                        DrawSignatureMark(d, e, 0, 2, True, Ui.AppServices.Forms.Znaczniki_Sygnatura.SignatureSource, 0, 0, 270)
+                    If My.Forms.Znaczniki_Sygnatura.RadioSg.Checked Or My.Forms.Znaczniki_Sygnatura.RadioSgd.Checked Then
+                        DrawSignatureMark(d, e, 0, 2, True, My.Forms.Znaczniki_Sygnatura.SignatureSource, 0, 0, 270)
                     End If
                 End If
             End If
@@ -85,39 +85,39 @@ Partial Module EdgeSignatureDrawer
             If Imposition.LayoutCalculator.Mode = StringTable.StringTable.LookupString(77326) Then
                 DrawStripRectangle(1, 1, 0)
                 DrawStripRectangle(2, 1, 0)
-                If Not Ui.AppServices.Forms.Znaczniki_Sygnatura.sb_SygnaturaNaKrawedzi.Value Then
-                    AddSignatureMarks(d, e, 1, 1, True, Ui.AppServices.Forms.Znaczniki_Sygnatura.SignatureSource, 0, 0, 180)
-                    AddSignatureMarks(d, e, 2, 1, True, Ui.AppServices.Forms.Znaczniki_Sygnatura.SignatureSource, 0, 0, 180)
+                If Not My.Forms.Znaczniki_Sygnatura.sb_SygnaturaNaKrawedzi.Value Then
+                    AddSignatureMarks(d, e, 1, 1, True, My.Forms.Znaczniki_Sygnatura.SignatureSource, 0, 0, 180)
+                    AddSignatureMarks(d, e, 2, 1, True, My.Forms.Znaczniki_Sygnatura.SignatureSource, 0, 0, 180)
                 End If
-                If Ui.AppServices.Forms.Znaczniki_Sygnatura.sb_SygnaturaNaKrawedzi.Value Then
+                If My.Forms.Znaczniki_Sygnatura.sb_SygnaturaNaKrawedzi.Value Then
                     ' In this mode first index 1 is used by both RadioSd and RadioSg, and the x
                     ' offsets keep them apart. RadioSd marks sit at -XPosition/2 and RadioSg marks
                     ' at +XPosition/2, so an XPosition of 12 gives -6 and +6, 12 apart. Marks with
                     ' first index 2 and 0 keep an offset of 0. VB's / returns a Double, so the
                     ' halving itself does not truncate.
-                    If Ui.AppServices.Forms.Znaczniki_Sygnatura.RadioSd.Checked Or Ui.AppServices.Forms.Znaczniki_Sygnatura.RadioSgd.Checked Then
-                        DrawSignatureMark(d, e, 1, 1, False, Ui.AppServices.Forms.Znaczniki_Sygnatura.SignatureSource, -SettingsExport.SettingsExporter.XPosition / 2, 0, 90)
+                    If My.Forms.Znaczniki_Sygnatura.RadioSd.Checked Or My.Forms.Znaczniki_Sygnatura.RadioSgd.Checked Then
+                        DrawSignatureMark(d, e, 1, 1, False, My.Forms.Znaczniki_Sygnatura.SignatureSource, -SettingsExport.SettingsExporter.XPosition / 2, 0, 90)
                     End If
-                    If Ui.AppServices.Forms.Znaczniki_Sygnatura.RadioSd.Checked Or Ui.AppServices.Forms.Znaczniki_Sygnatura.RadioSgd.Checked Then
-                        DrawSignatureMark(d, e, 1, 2, True, Ui.AppServices.Forms.Znaczniki_Sygnatura.SignatureSource, -SettingsExport.SettingsExporter.XPosition / 2, 0, 90)
+                    If My.Forms.Znaczniki_Sygnatura.RadioSd.Checked Or My.Forms.Znaczniki_Sygnatura.RadioSgd.Checked Then
+                        DrawSignatureMark(d, e, 1, 2, True, My.Forms.Znaczniki_Sygnatura.SignatureSource, -SettingsExport.SettingsExporter.XPosition / 2, 0, 90)
                     End If
-                    If Ui.AppServices.Forms.Znaczniki_Sygnatura.RadioSd.Checked Or Ui.AppServices.Forms.Znaczniki_Sygnatura.RadioSgd.Checked Then
-                        DrawSignatureMark(d, e, 2, 1, False, Ui.AppServices.Forms.Znaczniki_Sygnatura.SignatureSource, 0, 0, 90)
+                    If My.Forms.Znaczniki_Sygnatura.RadioSd.Checked Or My.Forms.Znaczniki_Sygnatura.RadioSgd.Checked Then
+                        DrawSignatureMark(d, e, 2, 1, False, My.Forms.Znaczniki_Sygnatura.SignatureSource, 0, 0, 90)
                     End If
-                    If Ui.AppServices.Forms.Znaczniki_Sygnatura.RadioSd.Checked Or Ui.AppServices.Forms.Znaczniki_Sygnatura.RadioSgd.Checked Then
-                        DrawSignatureMark(d, e, 2, 2, True, Ui.AppServices.Forms.Znaczniki_Sygnatura.SignatureSource, 0, 0, 90)
+                    If My.Forms.Znaczniki_Sygnatura.RadioSd.Checked Or My.Forms.Znaczniki_Sygnatura.RadioSgd.Checked Then
+                        DrawSignatureMark(d, e, 2, 2, True, My.Forms.Znaczniki_Sygnatura.SignatureSource, 0, 0, 90)
                     End If
-                    If Ui.AppServices.Forms.Znaczniki_Sygnatura.RadioSg.Checked Or Ui.AppServices.Forms.Znaczniki_Sygnatura.RadioSgd.Checked Then
-                        DrawSignatureMark(d, e, 1, 1, False, Ui.AppServices.Forms.Znaczniki_Sygnatura.SignatureSource, SettingsExport.SettingsExporter.XPosition / 2, 0, 270)
+                    If My.Forms.Znaczniki_Sygnatura.RadioSg.Checked Or My.Forms.Znaczniki_Sygnatura.RadioSgd.Checked Then
+                        DrawSignatureMark(d, e, 1, 1, False, My.Forms.Znaczniki_Sygnatura.SignatureSource, SettingsExport.SettingsExporter.XPosition / 2, 0, 270)
                     End If
-                    If Ui.AppServices.Forms.Znaczniki_Sygnatura.RadioSg.Checked Or Ui.AppServices.Forms.Znaczniki_Sygnatura.RadioSgd.Checked Then
-                        DrawSignatureMark(d, e, 1, 2, True, Ui.AppServices.Forms.Znaczniki_Sygnatura.SignatureSource, SettingsExport.SettingsExporter.XPosition / 2, 0, 270)
+                    If My.Forms.Znaczniki_Sygnatura.RadioSg.Checked Or My.Forms.Znaczniki_Sygnatura.RadioSgd.Checked Then
+                        DrawSignatureMark(d, e, 1, 2, True, My.Forms.Znaczniki_Sygnatura.SignatureSource, SettingsExport.SettingsExporter.XPosition / 2, 0, 270)
                     End If
-                    If Ui.AppServices.Forms.Znaczniki_Sygnatura.RadioSg.Checked Or Ui.AppServices.Forms.Znaczniki_Sygnatura.RadioSgd.Checked Then
-                        DrawSignatureMark(d, e, 0, 1, False, Ui.AppServices.Forms.Znaczniki_Sygnatura.SignatureSource, 0, 0, 270)
+                    If My.Forms.Znaczniki_Sygnatura.RadioSg.Checked Or My.Forms.Znaczniki_Sygnatura.RadioSgd.Checked Then
+                        DrawSignatureMark(d, e, 0, 1, False, My.Forms.Znaczniki_Sygnatura.SignatureSource, 0, 0, 270)
                     End If
-                    If Ui.AppServices.Forms.Znaczniki_Sygnatura.RadioSg.Checked Or Ui.AppServices.Forms.Znaczniki_Sygnatura.RadioSgd.Checked Then
-                        DrawSignatureMark(d, e, 0, 2, True, Ui.AppServices.Forms.Znaczniki_Sygnatura.SignatureSource, 0, 0, 270)
+                    If My.Forms.Znaczniki_Sygnatura.RadioSg.Checked Or My.Forms.Znaczniki_Sygnatura.RadioSgd.Checked Then
+                        DrawSignatureMark(d, e, 0, 2, True, My.Forms.Znaczniki_Sygnatura.SignatureSource, 0, 0, 270)
                     End If
                 End If
             End If
@@ -129,30 +129,30 @@ Partial Module EdgeSignatureDrawer
                 DrawGlueStrip(1, 1, 0)
                 DrawGlueStrip(1, 2, 0)
                 ' With the edge switch off, these two marks are drawn whatever radio is checked.
-                If Not Ui.AppServices.Forms.Znaczniki_Sygnatura.sb_SygnaturaNaKrawedzi.Value Then
-                    DrawSignatureMark(d, e, 1, 1, False, Ui.AppServices.Forms.Znaczniki_Sygnatura.SignatureSource, 0, 0, 90)
-                    DrawSignatureMark(d, e, 1, 2, True, Ui.AppServices.Forms.Znaczniki_Sygnatura.SignatureSource, 0, 0, 270)
+                If Not My.Forms.Znaczniki_Sygnatura.sb_SygnaturaNaKrawedzi.Value Then
+                    DrawSignatureMark(d, e, 1, 1, False, My.Forms.Znaczniki_Sygnatura.SignatureSource, 0, 0, 90)
+                    DrawSignatureMark(d, e, 1, 2, True, My.Forms.Znaczniki_Sygnatura.SignatureSource, 0, 0, 270)
                 End If
-                If Ui.AppServices.Forms.Znaczniki_Sygnatura.sb_SygnaturaNaKrawedzi.Value Then
+                If My.Forms.Znaczniki_Sygnatura.sb_SygnaturaNaKrawedzi.Value Then
                     ' Here RadioSd owns the two marks with second index 1, and RadioSg owns those
                     ' with second index 2 and 0. The next mode swaps that ownership.
-                    If Ui.AppServices.Forms.Znaczniki_Sygnatura.RadioSd.Checked Or Ui.AppServices.Forms.Znaczniki_Sygnatura.RadioSgd.Checked Then
-                        AddSignatureMarks(d, e, 1, 1, True, Ui.AppServices.Forms.Znaczniki_Sygnatura.SignatureSource, 0, 0, 0)
+                    If My.Forms.Znaczniki_Sygnatura.RadioSd.Checked Or My.Forms.Znaczniki_Sygnatura.RadioSgd.Checked Then
+                        AddSignatureMarks(d, e, 1, 1, True, My.Forms.Znaczniki_Sygnatura.SignatureSource, 0, 0, 0)
                     End If
-                    If Ui.AppServices.Forms.Znaczniki_Sygnatura.RadioSd.Checked Or Ui.AppServices.Forms.Znaczniki_Sygnatura.RadioSgd.Checked Then
-                        AddSignatureMarks(d, e, 2, 1, False, Ui.AppServices.Forms.Znaczniki_Sygnatura.SignatureSource, 0, 0, 180)
+                    If My.Forms.Znaczniki_Sygnatura.RadioSd.Checked Or My.Forms.Znaczniki_Sygnatura.RadioSgd.Checked Then
+                        AddSignatureMarks(d, e, 2, 1, False, My.Forms.Znaczniki_Sygnatura.SignatureSource, 0, 0, 180)
                     End If
-                    If Ui.AppServices.Forms.Znaczniki_Sygnatura.RadioSg.Checked Or Ui.AppServices.Forms.Znaczniki_Sygnatura.RadioSgd.Checked Then
-                        AddSignatureMarks(d, e, 2, 2, False, Ui.AppServices.Forms.Znaczniki_Sygnatura.SignatureSource, 0, 0, 180)
+                    If My.Forms.Znaczniki_Sygnatura.RadioSg.Checked Or My.Forms.Znaczniki_Sygnatura.RadioSgd.Checked Then
+                        AddSignatureMarks(d, e, 2, 2, False, My.Forms.Znaczniki_Sygnatura.SignatureSource, 0, 0, 180)
                     End If
-                    If Ui.AppServices.Forms.Znaczniki_Sygnatura.RadioSg.Checked Or Ui.AppServices.Forms.Znaczniki_Sygnatura.RadioSgd.Checked Then
-                        AddSignatureMarks(d, e, 1, 2, True, Ui.AppServices.Forms.Znaczniki_Sygnatura.SignatureSource, 0, 0, 180)
+                    If My.Forms.Znaczniki_Sygnatura.RadioSg.Checked Or My.Forms.Znaczniki_Sygnatura.RadioSgd.Checked Then
+                        AddSignatureMarks(d, e, 1, 2, True, My.Forms.Znaczniki_Sygnatura.SignatureSource, 0, 0, 180)
                     End If
-                    If Ui.AppServices.Forms.Znaczniki_Sygnatura.RadioSg.Checked Or Ui.AppServices.Forms.Znaczniki_Sygnatura.RadioSgd.Checked Then
-                        AddSignatureMarks(d, e, 1, 0, True, Ui.AppServices.Forms.Znaczniki_Sygnatura.SignatureSource, 0, 0, 0)
+                    If My.Forms.Znaczniki_Sygnatura.RadioSg.Checked Or My.Forms.Znaczniki_Sygnatura.RadioSgd.Checked Then
+                        AddSignatureMarks(d, e, 1, 0, True, My.Forms.Znaczniki_Sygnatura.SignatureSource, 0, 0, 0)
                     End If
-                    If Ui.AppServices.Forms.Znaczniki_Sygnatura.RadioSg.Checked Or Ui.AppServices.Forms.Znaczniki_Sygnatura.RadioSgd.Checked Then
-                        AddSignatureMarks(d, e, 2, 0, False, Ui.AppServices.Forms.Znaczniki_Sygnatura.SignatureSource, 0, 0, 0)
+                    If My.Forms.Znaczniki_Sygnatura.RadioSg.Checked Or My.Forms.Znaczniki_Sygnatura.RadioSgd.Checked Then
+                        AddSignatureMarks(d, e, 2, 0, False, My.Forms.Znaczniki_Sygnatura.SignatureSource, 0, 0, 0)
                     End If
                 End If
             End If
@@ -162,28 +162,28 @@ Partial Module EdgeSignatureDrawer
             If Imposition.LayoutCalculator.Mode = StringTable.StringTable.LookupString(77304) Then
                 DrawGlueStrip(1, 2, 0)
                 DrawGlueStrip(1, 1, 0)
-                If Not Ui.AppServices.Forms.Znaczniki_Sygnatura.sb_SygnaturaNaKrawedzi.Value Then
-                    DrawSignatureMark(d, e, 1, 2, False, Ui.AppServices.Forms.Znaczniki_Sygnatura.SignatureSource, 0, 0, 90)
-                    DrawSignatureMark(d, e, 1, 1, True, Ui.AppServices.Forms.Znaczniki_Sygnatura.SignatureSource, 0, 0, 270)
+                If Not My.Forms.Znaczniki_Sygnatura.sb_SygnaturaNaKrawedzi.Value Then
+                    DrawSignatureMark(d, e, 1, 2, False, My.Forms.Znaczniki_Sygnatura.SignatureSource, 0, 0, 90)
+                    DrawSignatureMark(d, e, 1, 1, True, My.Forms.Znaczniki_Sygnatura.SignatureSource, 0, 0, 270)
                 End If
-                If Ui.AppServices.Forms.Znaczniki_Sygnatura.sb_SygnaturaNaKrawedzi.Value Then
-                    If Ui.AppServices.Forms.Znaczniki_Sygnatura.RadioSg.Checked Or Ui.AppServices.Forms.Znaczniki_Sygnatura.RadioSgd.Checked Then
-                        AddSignatureMarks(d, e, 1, 1, True, Ui.AppServices.Forms.Znaczniki_Sygnatura.SignatureSource, 0, 0, 180)
+                If My.Forms.Znaczniki_Sygnatura.sb_SygnaturaNaKrawedzi.Value Then
+                    If My.Forms.Znaczniki_Sygnatura.RadioSg.Checked Or My.Forms.Znaczniki_Sygnatura.RadioSgd.Checked Then
+                        AddSignatureMarks(d, e, 1, 1, True, My.Forms.Znaczniki_Sygnatura.SignatureSource, 0, 0, 180)
                     End If
-                    If Ui.AppServices.Forms.Znaczniki_Sygnatura.RadioSg.Checked Or Ui.AppServices.Forms.Znaczniki_Sygnatura.RadioSgd.Checked Then
-                        AddSignatureMarks(d, e, 2, 1, False, Ui.AppServices.Forms.Znaczniki_Sygnatura.SignatureSource, 0, 0, 0)
+                    If My.Forms.Znaczniki_Sygnatura.RadioSg.Checked Or My.Forms.Znaczniki_Sygnatura.RadioSgd.Checked Then
+                        AddSignatureMarks(d, e, 2, 1, False, My.Forms.Znaczniki_Sygnatura.SignatureSource, 0, 0, 0)
                     End If
-                    If Ui.AppServices.Forms.Znaczniki_Sygnatura.RadioSd.Checked Or Ui.AppServices.Forms.Znaczniki_Sygnatura.RadioSgd.Checked Then
-                        AddSignatureMarks(d, e, 2, 2, False, Ui.AppServices.Forms.Znaczniki_Sygnatura.SignatureSource, 0, 0, 180)
+                    If My.Forms.Znaczniki_Sygnatura.RadioSd.Checked Or My.Forms.Znaczniki_Sygnatura.RadioSgd.Checked Then
+                        AddSignatureMarks(d, e, 2, 2, False, My.Forms.Znaczniki_Sygnatura.SignatureSource, 0, 0, 180)
                     End If
-                    If Ui.AppServices.Forms.Znaczniki_Sygnatura.RadioSd.Checked Or Ui.AppServices.Forms.Znaczniki_Sygnatura.RadioSgd.Checked Then
-                        AddSignatureMarks(d, e, 1, 2, True, Ui.AppServices.Forms.Znaczniki_Sygnatura.SignatureSource, 0, 0, 180)
+                    If My.Forms.Znaczniki_Sygnatura.RadioSd.Checked Or My.Forms.Znaczniki_Sygnatura.RadioSgd.Checked Then
+                        AddSignatureMarks(d, e, 1, 2, True, My.Forms.Znaczniki_Sygnatura.SignatureSource, 0, 0, 180)
                     End If
-                    If Ui.AppServices.Forms.Znaczniki_Sygnatura.RadioSd.Checked Or Ui.AppServices.Forms.Znaczniki_Sygnatura.RadioSgd.Checked Then
-                        AddSignatureMarks(d, e, 1, 0, True, Ui.AppServices.Forms.Znaczniki_Sygnatura.SignatureSource, 0, 0, 0)
+                    If My.Forms.Znaczniki_Sygnatura.RadioSd.Checked Or My.Forms.Znaczniki_Sygnatura.RadioSgd.Checked Then
+                        AddSignatureMarks(d, e, 1, 0, True, My.Forms.Znaczniki_Sygnatura.SignatureSource, 0, 0, 0)
                     End If
-                    If Ui.AppServices.Forms.Znaczniki_Sygnatura.RadioSd.Checked Or Ui.AppServices.Forms.Znaczniki_Sygnatura.RadioSgd.Checked Then
-                        AddSignatureMarks(d, e, 2, 0, False, Ui.AppServices.Forms.Znaczniki_Sygnatura.SignatureSource, 0, 0, 0)
+                    If My.Forms.Znaczniki_Sygnatura.RadioSd.Checked Or My.Forms.Znaczniki_Sygnatura.RadioSgd.Checked Then
+                        AddSignatureMarks(d, e, 2, 0, False, My.Forms.Znaczniki_Sygnatura.SignatureSource, 0, 0, 0)
                     End If
                 End If
             End If
@@ -192,42 +192,42 @@ Partial Module EdgeSignatureDrawer
             If Imposition.LayoutCalculator.Mode = StringTable.StringTable.LookupString(77326) Then
                 DrawGlueStrip(1, 2, 0)
                 DrawGlueStrip(1, 1, 0)
-                If Not Ui.AppServices.Forms.Znaczniki_Sygnatura.sb_SygnaturaNaKrawedzi.Value Then
-                    DrawSignatureMark(d, e, 1, 2, True, Ui.AppServices.Forms.Znaczniki_Sygnatura.SignatureSource, 0, 0, 270)
-                    DrawSignatureMark(d, e, 1, 1, True, Ui.AppServices.Forms.Znaczniki_Sygnatura.SignatureSource, 0, 0, 270)
+                If Not My.Forms.Znaczniki_Sygnatura.sb_SygnaturaNaKrawedzi.Value Then
+                    DrawSignatureMark(d, e, 1, 2, True, My.Forms.Znaczniki_Sygnatura.SignatureSource, 0, 0, 270)
+                    DrawSignatureMark(d, e, 1, 1, True, My.Forms.Znaczniki_Sygnatura.SignatureSource, 0, 0, 270)
                 End If
-                If Ui.AppServices.Forms.Znaczniki_Sygnatura.sb_SygnaturaNaKrawedzi.Value Then
+                If My.Forms.Znaczniki_Sygnatura.sb_SygnaturaNaKrawedzi.Value Then
                     ' In this mode second index 1 is used by both RadioSg and RadioSd, and the y
                     ' offsets keep them apart. RadioSg marks sit at +StripHeightLimit/2 and
                     ' RadioSd marks at -StripHeightLimit/2, so a StripHeightLimit of 8 gives +4
                     ' and -4, 8 apart. Marks with second index 0 and 2 keep an offset of 0, and
                     ' every rotation in this block is 0.
-                    If Ui.AppServices.Forms.Znaczniki_Sygnatura.RadioSg.Checked Or Ui.AppServices.Forms.Znaczniki_Sygnatura.RadioSgd.Checked Then
-                        AddSignatureMarks(d, e, 1, 1, True, Ui.AppServices.Forms.Znaczniki_Sygnatura.SignatureSource, 0, SettingsExport.SettingsExporter.StripHeightLimit / 2, 0)
+                    If My.Forms.Znaczniki_Sygnatura.RadioSg.Checked Or My.Forms.Znaczniki_Sygnatura.RadioSgd.Checked Then
+                        AddSignatureMarks(d, e, 1, 1, True, My.Forms.Znaczniki_Sygnatura.SignatureSource, 0, SettingsExport.SettingsExporter.StripHeightLimit / 2, 0)
                     End If
-                    If Ui.AppServices.Forms.Znaczniki_Sygnatura.RadioSg.Checked Or Ui.AppServices.Forms.Znaczniki_Sygnatura.RadioSgd.Checked Then
-                        AddSignatureMarks(d, e, 2, 1, False, Ui.AppServices.Forms.Znaczniki_Sygnatura.SignatureSource, 0, SettingsExport.SettingsExporter.StripHeightLimit / 2, 0)
+                    If My.Forms.Znaczniki_Sygnatura.RadioSg.Checked Or My.Forms.Znaczniki_Sygnatura.RadioSgd.Checked Then
+                        AddSignatureMarks(d, e, 2, 1, False, My.Forms.Znaczniki_Sygnatura.SignatureSource, 0, SettingsExport.SettingsExporter.StripHeightLimit / 2, 0)
                     End If
-                    If Ui.AppServices.Forms.Znaczniki_Sygnatura.RadioSg.Checked Or Ui.AppServices.Forms.Znaczniki_Sygnatura.RadioSgd.Checked Then
-                        AddSignatureMarks(d, e, 1, 0, True, Ui.AppServices.Forms.Znaczniki_Sygnatura.SignatureSource, 0, 0, 0)
+                    If My.Forms.Znaczniki_Sygnatura.RadioSg.Checked Or My.Forms.Znaczniki_Sygnatura.RadioSgd.Checked Then
+                        AddSignatureMarks(d, e, 1, 0, True, My.Forms.Znaczniki_Sygnatura.SignatureSource, 0, 0, 0)
                     End If
-                    If Ui.AppServices.Forms.Znaczniki_Sygnatura.RadioSg.Checked Or Ui.AppServices.Forms.Znaczniki_Sygnatura.RadioSgd.Checked Then
-                        AddSignatureMarks(d, e, 2, 0, False, Ui.AppServices.Forms.Znaczniki_Sygnatura.SignatureSource, 0, 0, 0)
+                    If My.Forms.Znaczniki_Sygnatura.RadioSg.Checked Or My.Forms.Znaczniki_Sygnatura.RadioSgd.Checked Then
+                        AddSignatureMarks(d, e, 2, 0, False, My.Forms.Znaczniki_Sygnatura.SignatureSource, 0, 0, 0)
                     End If
-                    If Ui.AppServices.Forms.Znaczniki_Sygnatura.RadioSd.Checked Or Ui.AppServices.Forms.Znaczniki_Sygnatura.RadioSgd.Checked Then
-                        AddSignatureMarks(d, e, 2, 2, False, Ui.AppServices.Forms.Znaczniki_Sygnatura.SignatureSource, 0, 0, 0)
+                    If My.Forms.Znaczniki_Sygnatura.RadioSd.Checked Or My.Forms.Znaczniki_Sygnatura.RadioSgd.Checked Then
+                        AddSignatureMarks(d, e, 2, 2, False, My.Forms.Znaczniki_Sygnatura.SignatureSource, 0, 0, 0)
                     End If
-                    If Ui.AppServices.Forms.Znaczniki_Sygnatura.RadioSd.Checked Or Ui.AppServices.Forms.Znaczniki_Sygnatura.RadioSgd.Checked Then
-                        AddSignatureMarks(d, e, 1, 2, True, Ui.AppServices.Forms.Znaczniki_Sygnatura.SignatureSource, 0, 0, 0)
+                    If My.Forms.Znaczniki_Sygnatura.RadioSd.Checked Or My.Forms.Znaczniki_Sygnatura.RadioSgd.Checked Then
+                        AddSignatureMarks(d, e, 1, 2, True, My.Forms.Znaczniki_Sygnatura.SignatureSource, 0, 0, 0)
                     End If
-                    If Ui.AppServices.Forms.Znaczniki_Sygnatura.RadioSd.Checked Or Ui.AppServices.Forms.Znaczniki_Sygnatura.RadioSgd.Checked Then
+                    If My.Forms.Znaczniki_Sygnatura.RadioSd.Checked Or My.Forms.Znaczniki_Sygnatura.RadioSgd.Checked Then
                         ' This is the RadioSd counterpart of the +StripHeightLimit/2 marks at the
                         ' top of this block. If either offset changes, the other must change with
                         ' it to keep the pair symmetric.
-                        AddSignatureMarks(d, e, 1, 1, True, Ui.AppServices.Forms.Znaczniki_Sygnatura.SignatureSource, 0, -SettingsExport.SettingsExporter.StripHeightLimit / 2, 0)
+                        AddSignatureMarks(d, e, 1, 1, True, My.Forms.Znaczniki_Sygnatura.SignatureSource, 0, -SettingsExport.SettingsExporter.StripHeightLimit / 2, 0)
                     End If
-                    If Ui.AppServices.Forms.Znaczniki_Sygnatura.RadioSd.Checked Or Ui.AppServices.Forms.Znaczniki_Sygnatura.RadioSgd.Checked Then
-                        AddSignatureMarks(d, e, 2, 1, False, Ui.AppServices.Forms.Znaczniki_Sygnatura.SignatureSource, 0, -SettingsExport.SettingsExporter.StripHeightLimit / 2, 0)
+                    If My.Forms.Znaczniki_Sygnatura.RadioSd.Checked Or My.Forms.Znaczniki_Sygnatura.RadioSgd.Checked Then
+                        AddSignatureMarks(d, e, 2, 1, False, My.Forms.Znaczniki_Sygnatura.SignatureSource, 0, -SettingsExport.SettingsExporter.StripHeightLimit / 2, 0)
                     End If
                 End If
             End If

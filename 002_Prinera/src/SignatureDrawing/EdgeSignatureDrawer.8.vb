@@ -83,32 +83,32 @@ Friend Partial Module EdgeSignatureDrawer
         ' With edge placement off, one AddSignatureMarks call replaces all six DrawSignatureMark
         ' calls below. Its first argument (2) matches the strips above, so keep the two in step
         ' when changing the position.
-        If Not Ui.AppServices.Forms.Znaczniki_Sygnatura.sb_SygnaturaNaKrawedzi.Value Then
-            AddSignatureMarks(d, e, 2, 1, True, Ui.AppServices.Forms.Znaczniki_Sygnatura.SignatureSource, 0, 0, 180)
+        If Not My.Forms.Znaczniki_Sygnatura.sb_SygnaturaNaKrawedzi.Value Then
+            AddSignatureMarks(d, e, 2, 1, True, My.Forms.Znaczniki_Sygnatura.SignatureSource, 0, 0, 180)
         End If
         ' With edge placement on, each mark is drawn twice, once with 1/False and once with
         ' 2/True.
-        If Ui.AppServices.Forms.Znaczniki_Sygnatura.sb_SygnaturaNaKrawedzi.Value = True Then
+        If My.Forms.Znaczniki_Sygnatura.sb_SygnaturaNaKrawedzi.Value = True Then
             ' RadioSgd appears in every condition, so choosing it draws all six marks. RadioSg
             ' alone draws only the pair at index 1. RadioSd alone draws the pairs at 2 and 0.
-            If Ui.AppServices.Forms.Znaczniki_Sygnatura.RadioSg.Checked = True Or Ui.AppServices.Forms.Znaczniki_Sygnatura.RadioSgd.Checked = True Then
-                DrawSignatureMark(d, e, 1, 1, False, Ui.AppServices.Forms.Znaczniki_Sygnatura.SignatureSource, 0, 0, 270)
+            If My.Forms.Znaczniki_Sygnatura.RadioSg.Checked = True Or My.Forms.Znaczniki_Sygnatura.RadioSgd.Checked = True Then
+                DrawSignatureMark(d, e, 1, 1, False, My.Forms.Znaczniki_Sygnatura.SignatureSource, 0, 0, 270)
             End If
-            If Ui.AppServices.Forms.Znaczniki_Sygnatura.RadioSg.Checked = True Or Ui.AppServices.Forms.Znaczniki_Sygnatura.RadioSgd.Checked = True Then
-                DrawSignatureMark(d, e, 1, 2, True, Ui.AppServices.Forms.Znaczniki_Sygnatura.SignatureSource, 0, 0, 270)
+            If My.Forms.Znaczniki_Sygnatura.RadioSg.Checked = True Or My.Forms.Znaczniki_Sygnatura.RadioSgd.Checked = True Then
+                DrawSignatureMark(d, e, 1, 2, True, My.Forms.Znaczniki_Sygnatura.SignatureSource, 0, 0, 270)
             End If
-            If Ui.AppServices.Forms.Znaczniki_Sygnatura.RadioSd.Checked = True Or Ui.AppServices.Forms.Znaczniki_Sygnatura.RadioSgd.Checked = True Then
+            If My.Forms.Znaczniki_Sygnatura.RadioSd.Checked = True Or My.Forms.Znaczniki_Sygnatura.RadioSgd.Checked = True Then
                 ' Index 2 is rotated 90, while indexes 1 and 0 use 270 in this layout.
-                DrawSignatureMark(d, e, 2, 1, False, Ui.AppServices.Forms.Znaczniki_Sygnatura.SignatureSource, 0, 0, 90)
+                DrawSignatureMark(d, e, 2, 1, False, My.Forms.Znaczniki_Sygnatura.SignatureSource, 0, 0, 90)
             End If
-            If Ui.AppServices.Forms.Znaczniki_Sygnatura.RadioSd.Checked = True Or Ui.AppServices.Forms.Znaczniki_Sygnatura.RadioSgd.Checked = True Then
-                DrawSignatureMark(d, e, 2, 2, True, Ui.AppServices.Forms.Znaczniki_Sygnatura.SignatureSource, 0, 0, 90)
+            If My.Forms.Znaczniki_Sygnatura.RadioSd.Checked = True Or My.Forms.Znaczniki_Sygnatura.RadioSgd.Checked = True Then
+                DrawSignatureMark(d, e, 2, 2, True, My.Forms.Znaczniki_Sygnatura.SignatureSource, 0, 0, 90)
             End If
-            If Ui.AppServices.Forms.Znaczniki_Sygnatura.RadioSd.Checked = True Or Ui.AppServices.Forms.Znaczniki_Sygnatura.RadioSgd.Checked = True Then
-                DrawSignatureMark(d, e, 0, 1, False, Ui.AppServices.Forms.Znaczniki_Sygnatura.SignatureSource, 0, 0, 270)
+            If My.Forms.Znaczniki_Sygnatura.RadioSd.Checked = True Or My.Forms.Znaczniki_Sygnatura.RadioSgd.Checked = True Then
+                DrawSignatureMark(d, e, 0, 1, False, My.Forms.Znaczniki_Sygnatura.SignatureSource, 0, 0, 270)
             End If
-            If Ui.AppServices.Forms.Znaczniki_Sygnatura.RadioSd.Checked = True Or Ui.AppServices.Forms.Znaczniki_Sygnatura.RadioSgd.Checked = True Then
-                DrawSignatureMark(d, e, 0, 2, True, Ui.AppServices.Forms.Znaczniki_Sygnatura.SignatureSource, 0, 0, 270)
+            If My.Forms.Znaczniki_Sygnatura.RadioSd.Checked = True Or My.Forms.Znaczniki_Sygnatura.RadioSgd.Checked = True Then
+                DrawSignatureMark(d, e, 0, 2, True, My.Forms.Znaczniki_Sygnatura.SignatureSource, 0, 0, 270)
             End If
         End If
     End Sub
@@ -120,27 +120,27 @@ Friend Partial Module EdgeSignatureDrawer
     Public Sub MarkEdgeGroupTwo(d As Integer, e As Integer)
         DrawStripRectangle(1, 1, -SettingsExport.SettingsExporter.StripHeightLimit / 2.0F)
         DrawStripRectangle(1, 1, SettingsExport.SettingsExporter.StripHeightLimit / 2.0F)
-        If Not Ui.AppServices.Forms.Znaczniki_Sygnatura.sb_SygnaturaNaKrawedzi.Value Then
-            AddSignatureMarks(d, e, 1, 1, False, Ui.AppServices.Forms.Znaczniki_Sygnatura.SignatureSource, 0, 0, 0)
+        If Not My.Forms.Znaczniki_Sygnatura.sb_SygnaturaNaKrawedzi.Value Then
+            AddSignatureMarks(d, e, 1, 1, False, My.Forms.Znaczniki_Sygnatura.SignatureSource, 0, 0, 0)
         End If
-        If Ui.AppServices.Forms.Znaczniki_Sygnatura.sb_SygnaturaNaKrawedzi.Value = True Then
-            If Ui.AppServices.Forms.Znaczniki_Sygnatura.RadioSg.Checked = True Or Ui.AppServices.Forms.Znaczniki_Sygnatura.RadioSgd.Checked = True Then
-                DrawSignatureMark(d, e, 1, 1, False, Ui.AppServices.Forms.Znaczniki_Sygnatura.SignatureSource, 0, 0, 90)
+        If My.Forms.Znaczniki_Sygnatura.sb_SygnaturaNaKrawedzi.Value = True Then
+            If My.Forms.Znaczniki_Sygnatura.RadioSg.Checked = True Or My.Forms.Znaczniki_Sygnatura.RadioSgd.Checked = True Then
+                DrawSignatureMark(d, e, 1, 1, False, My.Forms.Znaczniki_Sygnatura.SignatureSource, 0, 0, 90)
             End If
-            If Ui.AppServices.Forms.Znaczniki_Sygnatura.RadioSg.Checked = True Or Ui.AppServices.Forms.Znaczniki_Sygnatura.RadioSgd.Checked = True Then
-                DrawSignatureMark(d, e, 1, 2, True, Ui.AppServices.Forms.Znaczniki_Sygnatura.SignatureSource, 0, 0, 90)
+            If My.Forms.Znaczniki_Sygnatura.RadioSg.Checked = True Or My.Forms.Znaczniki_Sygnatura.RadioSgd.Checked = True Then
+                DrawSignatureMark(d, e, 1, 2, True, My.Forms.Znaczniki_Sygnatura.SignatureSource, 0, 0, 90)
             End If
-            If Ui.AppServices.Forms.Znaczniki_Sygnatura.RadioSd.Checked = True Or Ui.AppServices.Forms.Znaczniki_Sygnatura.RadioSgd.Checked = True Then
-                DrawSignatureMark(d, e, 2, 1, False, Ui.AppServices.Forms.Znaczniki_Sygnatura.SignatureSource, 0, 0, 90)
+            If My.Forms.Znaczniki_Sygnatura.RadioSd.Checked = True Or My.Forms.Znaczniki_Sygnatura.RadioSgd.Checked = True Then
+                DrawSignatureMark(d, e, 2, 1, False, My.Forms.Znaczniki_Sygnatura.SignatureSource, 0, 0, 90)
             End If
-            If Ui.AppServices.Forms.Znaczniki_Sygnatura.RadioSd.Checked = True Or Ui.AppServices.Forms.Znaczniki_Sygnatura.RadioSgd.Checked = True Then
-                DrawSignatureMark(d, e, 2, 2, True, Ui.AppServices.Forms.Znaczniki_Sygnatura.SignatureSource, 0, 0, 90)
+            If My.Forms.Znaczniki_Sygnatura.RadioSd.Checked = True Or My.Forms.Znaczniki_Sygnatura.RadioSgd.Checked = True Then
+                DrawSignatureMark(d, e, 2, 2, True, My.Forms.Znaczniki_Sygnatura.SignatureSource, 0, 0, 90)
             End If
-            If Ui.AppServices.Forms.Znaczniki_Sygnatura.RadioSd.Checked = True Or Ui.AppServices.Forms.Znaczniki_Sygnatura.RadioSgd.Checked = True Then
-                DrawSignatureMark(d, e, 0, 1, False, Ui.AppServices.Forms.Znaczniki_Sygnatura.SignatureSource, 0, 0, 270)
+            If My.Forms.Znaczniki_Sygnatura.RadioSd.Checked = True Or My.Forms.Znaczniki_Sygnatura.RadioSgd.Checked = True Then
+                DrawSignatureMark(d, e, 0, 1, False, My.Forms.Znaczniki_Sygnatura.SignatureSource, 0, 0, 270)
             End If
-            If Ui.AppServices.Forms.Znaczniki_Sygnatura.RadioSd.Checked = True Or Ui.AppServices.Forms.Znaczniki_Sygnatura.RadioSgd.Checked = True Then
-                DrawSignatureMark(d, e, 0, 2, True, Ui.AppServices.Forms.Znaczniki_Sygnatura.SignatureSource, 0, 0, 270)
+            If My.Forms.Znaczniki_Sygnatura.RadioSd.Checked = True Or My.Forms.Znaczniki_Sygnatura.RadioSgd.Checked = True Then
+                DrawSignatureMark(d, e, 0, 2, True, My.Forms.Znaczniki_Sygnatura.SignatureSource, 0, 0, 270)
             End If
         End If
     End Sub
@@ -153,29 +153,29 @@ Friend Partial Module EdgeSignatureDrawer
     Public Sub MarkEdgeGroupThree(d As Integer, e As Integer)
         DrawStripRectangle(2, 1, -SettingsExport.SettingsExporter.StripHeightLimit / 2.0F)
         DrawStripRectangle(2, 1, SettingsExport.SettingsExporter.StripHeightLimit / 2.0F)
-        If Not Ui.AppServices.Forms.Znaczniki_Sygnatura.sb_SygnaturaNaKrawedzi.Value Then
-            AddSignatureMarks(d, e, 2, 1, False, Ui.AppServices.Forms.Znaczniki_Sygnatura.SignatureSource, 0, 0, 0)
+        If Not My.Forms.Znaczniki_Sygnatura.sb_SygnaturaNaKrawedzi.Value Then
+            AddSignatureMarks(d, e, 2, 1, False, My.Forms.Znaczniki_Sygnatura.SignatureSource, 0, 0, 0)
         End If
-        If Ui.AppServices.Forms.Znaczniki_Sygnatura.sb_SygnaturaNaKrawedzi.Value = True Then
+        If My.Forms.Znaczniki_Sygnatura.sb_SygnaturaNaKrawedzi.Value = True Then
             ' Here RadioSd alone draws the index-1 pair, and RadioSg alone draws the pairs at 2
             ' and 0.
-            If Ui.AppServices.Forms.Znaczniki_Sygnatura.RadioSd.Checked = True Or Ui.AppServices.Forms.Znaczniki_Sygnatura.RadioSgd.Checked = True Then
-                DrawSignatureMark(d, e, 1, 1, False, Ui.AppServices.Forms.Znaczniki_Sygnatura.SignatureSource, 0, 0, 270)
+            If My.Forms.Znaczniki_Sygnatura.RadioSd.Checked = True Or My.Forms.Znaczniki_Sygnatura.RadioSgd.Checked = True Then
+                DrawSignatureMark(d, e, 1, 1, False, My.Forms.Znaczniki_Sygnatura.SignatureSource, 0, 0, 270)
             End If
-            If Ui.AppServices.Forms.Znaczniki_Sygnatura.RadioSd.Checked = True Or Ui.AppServices.Forms.Znaczniki_Sygnatura.RadioSgd.Checked = True Then
-                DrawSignatureMark(d, e, 1, 2, True, Ui.AppServices.Forms.Znaczniki_Sygnatura.SignatureSource, 0, 0, 270)
+            If My.Forms.Znaczniki_Sygnatura.RadioSd.Checked = True Or My.Forms.Znaczniki_Sygnatura.RadioSgd.Checked = True Then
+                DrawSignatureMark(d, e, 1, 2, True, My.Forms.Znaczniki_Sygnatura.SignatureSource, 0, 0, 270)
             End If
-            If Ui.AppServices.Forms.Znaczniki_Sygnatura.RadioSg.Checked = True Or Ui.AppServices.Forms.Znaczniki_Sygnatura.RadioSgd.Checked = True Then
-                DrawSignatureMark(d, e, 2, 1, False, Ui.AppServices.Forms.Znaczniki_Sygnatura.SignatureSource, 0, 0, 90)
+            If My.Forms.Znaczniki_Sygnatura.RadioSg.Checked = True Or My.Forms.Znaczniki_Sygnatura.RadioSgd.Checked = True Then
+                DrawSignatureMark(d, e, 2, 1, False, My.Forms.Znaczniki_Sygnatura.SignatureSource, 0, 0, 90)
             End If
-            If Ui.AppServices.Forms.Znaczniki_Sygnatura.RadioSg.Checked = True Or Ui.AppServices.Forms.Znaczniki_Sygnatura.RadioSgd.Checked = True Then
-                DrawSignatureMark(d, e, 2, 2, True, Ui.AppServices.Forms.Znaczniki_Sygnatura.SignatureSource, 0, 0, 90)
+            If My.Forms.Znaczniki_Sygnatura.RadioSg.Checked = True Or My.Forms.Znaczniki_Sygnatura.RadioSgd.Checked = True Then
+                DrawSignatureMark(d, e, 2, 2, True, My.Forms.Znaczniki_Sygnatura.SignatureSource, 0, 0, 90)
             End If
-            If Ui.AppServices.Forms.Znaczniki_Sygnatura.RadioSg.Checked = True Or Ui.AppServices.Forms.Znaczniki_Sygnatura.RadioSgd.Checked = True Then
-                DrawSignatureMark(d, e, 0, 1, False, Ui.AppServices.Forms.Znaczniki_Sygnatura.SignatureSource, 0, 0, 270)
+            If My.Forms.Znaczniki_Sygnatura.RadioSg.Checked = True Or My.Forms.Znaczniki_Sygnatura.RadioSgd.Checked = True Then
+                DrawSignatureMark(d, e, 0, 1, False, My.Forms.Znaczniki_Sygnatura.SignatureSource, 0, 0, 270)
             End If
-            If Ui.AppServices.Forms.Znaczniki_Sygnatura.RadioSg.Checked = True Or Ui.AppServices.Forms.Znaczniki_Sygnatura.RadioSgd.Checked = True Then
-                DrawSignatureMark(d, e, 0, 2, True, Ui.AppServices.Forms.Znaczniki_Sygnatura.SignatureSource, 0, 0, 270)
+            If My.Forms.Znaczniki_Sygnatura.RadioSg.Checked = True Or My.Forms.Znaczniki_Sygnatura.RadioSgd.Checked = True Then
+                DrawSignatureMark(d, e, 0, 2, True, My.Forms.Znaczniki_Sygnatura.SignatureSource, 0, 0, 270)
             End If
         End If
     End Sub
@@ -187,29 +187,29 @@ Friend Partial Module EdgeSignatureDrawer
     Public Sub MarkEdgeGroupFour(d As Integer, e As Integer)
         DrawStripRectangle(1, 1, -SettingsExport.SettingsExporter.StripHeightLimit / 2.0F)
         DrawStripRectangle(1, 1, SettingsExport.SettingsExporter.StripHeightLimit / 2.0F)
-        If Not Ui.AppServices.Forms.Znaczniki_Sygnatura.sb_SygnaturaNaKrawedzi.Value Then
-            AddSignatureMarks(d, e, 1, 1, True, Ui.AppServices.Forms.Znaczniki_Sygnatura.SignatureSource, 0, 0, 180)
+        If Not My.Forms.Znaczniki_Sygnatura.sb_SygnaturaNaKrawedzi.Value Then
+            AddSignatureMarks(d, e, 1, 1, True, My.Forms.Znaczniki_Sygnatura.SignatureSource, 0, 0, 180)
         End If
-        If Ui.AppServices.Forms.Znaczniki_Sygnatura.sb_SygnaturaNaKrawedzi.Value = True Then
+        If My.Forms.Znaczniki_Sygnatura.sb_SygnaturaNaKrawedzi.Value = True Then
             ' RadioSd alone draws only the index-1 pair here, and RadioSg alone draws indexes 2
             ' and 0. RadioSgd still draws all six.
-            If Ui.AppServices.Forms.Znaczniki_Sygnatura.RadioSd.Checked = True Or Ui.AppServices.Forms.Znaczniki_Sygnatura.RadioSgd.Checked = True Then
-                DrawSignatureMark(d, e, 1, 1, False, Ui.AppServices.Forms.Znaczniki_Sygnatura.SignatureSource, 0, 0, 90)
+            If My.Forms.Znaczniki_Sygnatura.RadioSd.Checked = True Or My.Forms.Znaczniki_Sygnatura.RadioSgd.Checked = True Then
+                DrawSignatureMark(d, e, 1, 1, False, My.Forms.Znaczniki_Sygnatura.SignatureSource, 0, 0, 90)
             End If
-            If Ui.AppServices.Forms.Znaczniki_Sygnatura.RadioSd.Checked = True Or Ui.AppServices.Forms.Znaczniki_Sygnatura.RadioSgd.Checked = True Then
-                DrawSignatureMark(d, e, 1, 2, True, Ui.AppServices.Forms.Znaczniki_Sygnatura.SignatureSource, 0, 0, 90)
+            If My.Forms.Znaczniki_Sygnatura.RadioSd.Checked = True Or My.Forms.Znaczniki_Sygnatura.RadioSgd.Checked = True Then
+                DrawSignatureMark(d, e, 1, 2, True, My.Forms.Znaczniki_Sygnatura.SignatureSource, 0, 0, 90)
             End If
-            If Ui.AppServices.Forms.Znaczniki_Sygnatura.RadioSg.Checked = True Or Ui.AppServices.Forms.Znaczniki_Sygnatura.RadioSgd.Checked = True Then
-                DrawSignatureMark(d, e, 2, 1, False, Ui.AppServices.Forms.Znaczniki_Sygnatura.SignatureSource, 0, 0, 90)
+            If My.Forms.Znaczniki_Sygnatura.RadioSg.Checked = True Or My.Forms.Znaczniki_Sygnatura.RadioSgd.Checked = True Then
+                DrawSignatureMark(d, e, 2, 1, False, My.Forms.Znaczniki_Sygnatura.SignatureSource, 0, 0, 90)
             End If
-            If Ui.AppServices.Forms.Znaczniki_Sygnatura.RadioSg.Checked = True Or Ui.AppServices.Forms.Znaczniki_Sygnatura.RadioSgd.Checked = True Then
-                DrawSignatureMark(d, e, 2, 2, True, Ui.AppServices.Forms.Znaczniki_Sygnatura.SignatureSource, 0, 0, 90)
+            If My.Forms.Znaczniki_Sygnatura.RadioSg.Checked = True Or My.Forms.Znaczniki_Sygnatura.RadioSgd.Checked = True Then
+                DrawSignatureMark(d, e, 2, 2, True, My.Forms.Znaczniki_Sygnatura.SignatureSource, 0, 0, 90)
             End If
-            If Ui.AppServices.Forms.Znaczniki_Sygnatura.RadioSg.Checked = True Or Ui.AppServices.Forms.Znaczniki_Sygnatura.RadioSgd.Checked = True Then
-                DrawSignatureMark(d, e, 0, 1, False, Ui.AppServices.Forms.Znaczniki_Sygnatura.SignatureSource, 0, 0, 270)
+            If My.Forms.Znaczniki_Sygnatura.RadioSg.Checked = True Or My.Forms.Znaczniki_Sygnatura.RadioSgd.Checked = True Then
+                DrawSignatureMark(d, e, 0, 1, False, My.Forms.Znaczniki_Sygnatura.SignatureSource, 0, 0, 270)
             End If
-            If Ui.AppServices.Forms.Znaczniki_Sygnatura.RadioSg.Checked = True Or Ui.AppServices.Forms.Znaczniki_Sygnatura.RadioSgd.Checked = True Then
-                DrawSignatureMark(d, e, 0, 2, True, Ui.AppServices.Forms.Znaczniki_Sygnatura.SignatureSource, 0, 0, 270)
+            If My.Forms.Znaczniki_Sygnatura.RadioSg.Checked = True Or My.Forms.Znaczniki_Sygnatura.RadioSgd.Checked = True Then
+                DrawSignatureMark(d, e, 0, 2, True, My.Forms.Znaczniki_Sygnatura.SignatureSource, 0, 0, 270)
             End If
         End If
     End Sub

@@ -15,7 +15,7 @@ Namespace SignatureLayout
             ' The binding checks are separate Ifs. If several are checked, the later block
             ' overwrites the earlier one. If none is checked, the four page values left in
             ' LayoutCalculator by an earlier call are used.
-            If Ui.AppServices.Forms.Form_Glowna.BI_KlejonaANA.Checked Or Ui.AppServices.Forms.Form_Glowna.BI_ZeszytowaANA.Checked Then
+            If My.Forms.Form_Glowna.BI_KlejonaANA.Checked Or My.Forms.Form_Glowna.BI_ZeszytowaANA.Checked Then
                 ' These are the centre pages of the layout. With PageCount 16, ByeCount 4 and
                 ' LastRowIndex 0 this gives PageWidth 7, RightMargin 10, PageHeight 8 and
                 ' LeftMargin 9. PageWidth must be computed before PageHeight, and RightMargin
@@ -28,7 +28,7 @@ Namespace SignatureLayout
             End If
 
             ' These are four consecutive pages from firstPage: firstPage 5 gives 5, 6, 7 and 8.
-            If Ui.AppServices.Forms.Form_Glowna.BI_KlejonaAOA.Checked Then
+            If My.Forms.Form_Glowna.BI_KlejonaAOA.Checked Then
                 LayoutCalculator.PageWidth = 1 + firstPage - 1
                 LayoutCalculator.PageHeight = 2 + firstPage - 1
                 LayoutCalculator.LeftMargin = 3 + firstPage - 1
@@ -36,7 +36,7 @@ Namespace SignatureLayout
             End If
 
             ' These are two pages from each end: firstPage 1 and lastPage 16 give 1, 2, 15 and 16.
-            If Ui.AppServices.Forms.Form_Glowna.BI_ZeszytowaAWA.Checked Or Ui.AppServices.Forms.Form_Glowna.BI_SzytoKlejona.Checked Then
+            If My.Forms.Form_Glowna.BI_ZeszytowaAWA.Checked Or My.Forms.Form_Glowna.BI_SzytoKlejona.Checked Then
                 LayoutCalculator.PageWidth = firstPage
                 LayoutCalculator.PageHeight = firstPage + 1
                 LayoutCalculator.LeftMargin = lastPage - 1
@@ -45,34 +45,34 @@ Namespace SignatureLayout
 
             ' Both grids grow together so that the last row of the rotation grid stays paired with
             ' the last row of the sheet grid. SetTurnoverRowPages writes only to that last row.
-            Ui.AppServices.Forms.Form_Glowna.DataGridView_Skladka_M.RowCount = Ui.AppServices.Forms.Form_Glowna.DataGridView_Skladka_M.RowCount + 1
-            Ui.AppServices.Forms.Form_Glowna.DataGridView_Obroty_M.RowCount = Ui.AppServices.Forms.Form_Glowna.DataGridView_Obroty_M.RowCount + 1
+            My.Forms.Form_Glowna.DataGridView_Skladka_M.RowCount = My.Forms.Form_Glowna.DataGridView_Skladka_M.RowCount + 1
+            My.Forms.Form_Glowna.DataGridView_Obroty_M.RowCount = My.Forms.Form_Glowna.DataGridView_Obroty_M.RowCount + 1
             ' Every write below goes to RowCount - 1, the row just added.
-            Ui.AppServices.Forms.Form_Glowna.DataGridView_Skladka_M.Item(LookupString(101676), Ui.AppServices.Forms.Form_Glowna.DataGridView_Skladka_M.RowCount - 1).Value = My.Resources.ResourceStrings.txtTak
+            My.Forms.Form_Glowna.DataGridView_Skladka_M.Item(LookupString(101676), My.Forms.Form_Glowna.DataGridView_Skladka_M.RowCount - 1).Value = My.Resources.ResourceStrings.txtTak
             ' This is the 1-based ordinal of the new row: with two rows already present it writes
             ' 3.
-            Ui.AppServices.Forms.Form_Glowna.DataGridView_Skladka_M.Item(LookupString(103346), Ui.AppServices.Forms.Form_Glowna.DataGridView_Skladka_M.RowCount - 1).Value = Ui.AppServices.Forms.Form_Glowna.DataGridView_Skladka_M.RowCount
-            Ui.AppServices.Forms.Form_Glowna.DataGridView_Skladka_M.Item(LookupString(77348), Ui.AppServices.Forms.Form_Glowna.DataGridView_Skladka_M.RowCount - 1).Value = LookupString(77364)
-            Ui.AppServices.Forms.Form_Glowna.DataGridView_Skladka_M.Item(LookupString(39390), Ui.AppServices.Forms.Form_Glowna.DataGridView_Skladka_M.RowCount - 1).Value = signatureName 'm_NazwaSkladki
-            Ui.AppServices.Forms.Form_Glowna.DataGridView_Skladka_M.Item(LookupString(81086), Ui.AppServices.Forms.Form_Glowna.DataGridView_Skladka_M.RowCount - 1).Value = signaturePosition 'm_PozycjaSkladki
+            My.Forms.Form_Glowna.DataGridView_Skladka_M.Item(LookupString(103346), My.Forms.Form_Glowna.DataGridView_Skladka_M.RowCount - 1).Value = My.Forms.Form_Glowna.DataGridView_Skladka_M.RowCount
+            My.Forms.Form_Glowna.DataGridView_Skladka_M.Item(LookupString(77348), My.Forms.Form_Glowna.DataGridView_Skladka_M.RowCount - 1).Value = LookupString(77364)
+            My.Forms.Form_Glowna.DataGridView_Skladka_M.Item(LookupString(39390), My.Forms.Form_Glowna.DataGridView_Skladka_M.RowCount - 1).Value = signatureName 'm_NazwaSkladki
+            My.Forms.Form_Glowna.DataGridView_Skladka_M.Item(LookupString(81086), My.Forms.Form_Glowna.DataGridView_Skladka_M.RowCount - 1).Value = signaturePosition 'm_PozycjaSkladki
 
-            If Ui.AppServices.Forms.Form_Glowna.BI_KlejonaANA.Checked Or Ui.AppServices.Forms.Form_Glowna.BI_ZeszytowaANA.Checked Then
+            If My.Forms.Form_Glowna.BI_KlejonaANA.Checked Or My.Forms.Form_Glowna.BI_ZeszytowaANA.Checked Then
                 ' The first row is named 1 plus the suffix. Later rows add one to the leading
                 ' number of the previous row's name, which overwrites signatureName. Val reads
                 ' only leading digits, so a previous name starting with 4 gives 5, and a name with
                 ' no leading number restarts at 1.
-                If Ui.AppServices.Forms.Form_Glowna.DataGridView_Skladka_M.RowCount = 1 Then
-                    Ui.AppServices.Forms.Form_Glowna.DataGridView_Skladka_M.Item(LookupString(39390), Ui.AppServices.Forms.Form_Glowna.DataGridView_Skladka_M.RowCount - 1).Value = (1).ToString & LookupString(110068)
+                If My.Forms.Form_Glowna.DataGridView_Skladka_M.RowCount = 1 Then
+                    My.Forms.Form_Glowna.DataGridView_Skladka_M.Item(LookupString(39390), My.Forms.Form_Glowna.DataGridView_Skladka_M.RowCount - 1).Value = (1).ToString & LookupString(110068)
                 Else
-                    Ui.AppServices.Forms.Form_Glowna.DataGridView_Skladka_M.Item(LookupString(39390), Ui.AppServices.Forms.Form_Glowna.DataGridView_Skladka_M.RowCount - 1).Value = (CInt(Val(Ui.AppServices.Forms.Form_Glowna.DataGridView_Skladka_M.Item(LookupString(39390), Ui.AppServices.Forms.Form_Glowna.DataGridView_Skladka_M.RowCount - 2).Value)) + 1) & LookupString(110068)
+                    My.Forms.Form_Glowna.DataGridView_Skladka_M.Item(LookupString(39390), My.Forms.Form_Glowna.DataGridView_Skladka_M.RowCount - 1).Value = (CInt(Val(My.Forms.Form_Glowna.DataGridView_Skladka_M.Item(LookupString(39390), My.Forms.Form_Glowna.DataGridView_Skladka_M.RowCount - 2).Value)) + 1) & LookupString(110068)
                 End If
             End If
             ' These are the row defaults: SkyBlue on column 0 and LightGray on columns 1 to 4. The
             ' mode branches run afterwards, so their colours take precedence on any cells they
             ' also set. A mode that matches no branch keeps these defaults.
-            Ui.AppServices.Forms.Form_Glowna.DataGridView_Skladka_M.Item(0, Ui.AppServices.Forms.Form_Glowna.DataGridView_Skladka_M.RowCount - 1).Style.BackColor = Color.SkyBlue
+            My.Forms.Form_Glowna.DataGridView_Skladka_M.Item(0, My.Forms.Form_Glowna.DataGridView_Skladka_M.RowCount - 1).Style.BackColor = Color.SkyBlue
             For r = 1 To 4
-                Ui.AppServices.Forms.Form_Glowna.DataGridView_Skladka_M.Item(r, Ui.AppServices.Forms.Form_Glowna.DataGridView_Skladka_M.RowCount - 1).Style.BackColor = Color.LightGray
+                My.Forms.Form_Glowna.DataGridView_Skladka_M.Item(r, My.Forms.Form_Glowna.DataGridView_Skladka_M.RowCount - 1).Style.BackColor = Color.LightGray
             Next
 
 
@@ -80,7 +80,7 @@ Namespace SignatureLayout
             ' and column LookupString(76618). Any other value leaves the new row without pages and
             ' its rotation row empty.
             If ImpositionState.BlankCellText = LookupString(6392) Then
-                Ui.AppServices.Forms.Form_Glowna.DataGridView_Skladka_M.Item(LookupString(76618), Ui.AppServices.Forms.Form_Glowna.DataGridView_Skladka_M.RowCount - 1).Value = LookupString(77232) + My.Resources.ResourceStrings.skrotMB
+                My.Forms.Form_Glowna.DataGridView_Skladka_M.Item(LookupString(76618), My.Forms.Form_Glowna.DataGridView_Skladka_M.RowCount - 1).Value = LookupString(77232) + My.Resources.ResourceStrings.skrotMB
 
                 ' In every branch of this block, Gold lands on the cells holding PageWidth and
                 ' PageHeight and Goldenrod on those holding LeftMargin and RightMargin. Colour and
@@ -118,7 +118,7 @@ Namespace SignatureLayout
 
 
             If ImpositionState.BlankCellText = LookupString(6296) Then
-                Ui.AppServices.Forms.Form_Glowna.DataGridView_Skladka_M.Item(LookupString(76618), Ui.AppServices.Forms.Form_Glowna.DataGridView_Skladka_M.RowCount - 1).Value = LookupString(77232) + My.Resources.ResourceStrings.skrotMC
+                My.Forms.Form_Glowna.DataGridView_Skladka_M.Item(LookupString(76618), My.Forms.Form_Glowna.DataGridView_Skladka_M.RowCount - 1).Value = LookupString(77232) + My.Resources.ResourceStrings.skrotMC
                 ' Here the colours alternate cell by cell and still follow the pages, with Gold on
                 ' PageWidth and PageHeight. The LookupString(76530) and LookupString(76574)
                 ' branches are different: their colours go by cell position, so Gold covers one
@@ -151,14 +151,14 @@ Namespace SignatureLayout
                     SetRowCellColors(Color.Gold, Color.Gold, Color.Goldenrod, Color.Goldenrod)
                     SetRowPages(LayoutCalculator.RightMargin, LayoutCalculator.PageWidth, LayoutCalculator.LeftMargin, LayoutCalculator.PageHeight)
                     SetTurnoverRowPages(0, 0, 18, 18)
-                    Ui.AppServices.Forms.Form_Glowna.DataGridView_Skladka_M.Item(LookupString(76618), Ui.AppServices.Forms.Form_Glowna.DataGridView_Skladka_M.RowCount - 1).Value = LookupString(77232) + My.Resources.ResourceStrings.skrotMC
+                    My.Forms.Form_Glowna.DataGridView_Skladka_M.Item(LookupString(76618), My.Forms.Form_Glowna.DataGridView_Skladka_M.RowCount - 1).Value = LookupString(77232) + My.Resources.ResourceStrings.skrotMC
                 End If
 
                 If LayoutCalculator.Mode = LookupString(76574) Then
                     SetRowCellColors(Color.Goldenrod, Color.Goldenrod, Color.Gold, Color.Gold)
                     SetRowPages(LayoutCalculator.PageHeight, LayoutCalculator.LeftMargin, LayoutCalculator.PageWidth, LayoutCalculator.RightMargin)
                     SetTurnoverRowPages(0, 0, 18, 18)
-                    Ui.AppServices.Forms.Form_Glowna.DataGridView_Skladka_M.Item(LookupString(76618), Ui.AppServices.Forms.Form_Glowna.DataGridView_Skladka_M.RowCount - 1).Value = LookupString(77232) + My.Resources.ResourceStrings.skrotMC
+                    My.Forms.Form_Glowna.DataGridView_Skladka_M.Item(LookupString(76618), My.Forms.Form_Glowna.DataGridView_Skladka_M.RowCount - 1).Value = LookupString(77232) + My.Resources.ResourceStrings.skrotMC
                 End If
 
                 If LayoutCalculator.Mode = LookupString(76268) Then
@@ -173,13 +173,13 @@ Namespace SignatureLayout
             ' / 2, which must exist in the grid. ImpositionState.PlatePageCount is the loop
             ' counter, so it keeps its final value after the loop.
             For ImpositionState.PlatePageCount = 1 To LayoutCalculator.GroupSize / 2
-                Ui.AppServices.Forms.Form_Glowna.DataGridView_Skladka_M.Item(CStr(ImpositionState.PlatePageCount).ToString, Ui.AppServices.Forms.Form_Glowna.DataGridView_Skladka_M.RowCount - 1).Style.SelectionBackColor = Ui.AppServices.Forms.Form_Glowna.DataGridView_Skladka_M.Item(CStr(ImpositionState.PlatePageCount).ToString, Ui.AppServices.Forms.Form_Glowna.DataGridView_Skladka_M.RowCount - 1).Style.BackColor
-                Ui.AppServices.Forms.Form_Glowna.DataGridView_Skladka_M.Item(CStr(ImpositionState.PlatePageCount).ToString, Ui.AppServices.Forms.Form_Glowna.DataGridView_Skladka_M.RowCount - 1).Style.SelectionForeColor = Color.Black
+                My.Forms.Form_Glowna.DataGridView_Skladka_M.Item(CStr(ImpositionState.PlatePageCount).ToString, My.Forms.Form_Glowna.DataGridView_Skladka_M.RowCount - 1).Style.SelectionBackColor = My.Forms.Form_Glowna.DataGridView_Skladka_M.Item(CStr(ImpositionState.PlatePageCount).ToString, My.Forms.Form_Glowna.DataGridView_Skladka_M.RowCount - 1).Style.BackColor
+                My.Forms.Form_Glowna.DataGridView_Skladka_M.Item(CStr(ImpositionState.PlatePageCount).ToString, My.Forms.Form_Glowna.DataGridView_Skladka_M.RowCount - 1).Style.SelectionForeColor = Color.Black
             Next
 
             ' Column 0 keeps SkyBlue when the row is selected, matching its back colour.
-            Ui.AppServices.Forms.Form_Glowna.DataGridView_Skladka_M.Item(0, Ui.AppServices.Forms.Form_Glowna.DataGridView_Skladka_M.RowCount - 1).Style.SelectionBackColor = Color.SkyBlue
-            Ui.AppServices.Forms.Form_Glowna.DataGridView_Skladka_M.Item(0, Ui.AppServices.Forms.Form_Glowna.DataGridView_Skladka_M.RowCount - 1).Style.SelectionForeColor = Color.Black
+            My.Forms.Form_Glowna.DataGridView_Skladka_M.Item(0, My.Forms.Form_Glowna.DataGridView_Skladka_M.RowCount - 1).Style.SelectionBackColor = Color.SkyBlue
+            My.Forms.Form_Glowna.DataGridView_Skladka_M.Item(0, My.Forms.Form_Glowna.DataGridView_Skladka_M.RowCount - 1).Style.SelectionForeColor = Color.Black
         End Sub
 
         ''' <summary>
@@ -188,44 +188,44 @@ Namespace SignatureLayout
         ''' the previous PageWidth and PageHeight are used.
         ''' </summary>
         Public Sub AddSingleSheetRows(firstPage As Integer, lastPage As Integer, signatureName As String, signaturePosition As String, extraText As String)
-            If Ui.AppServices.Forms.Form_Glowna.BI_KlejonaANA.Checked Then
+            If My.Forms.Form_Glowna.BI_KlejonaANA.Checked Then
                 ' This is the middle pair of the book: PageCount 16 with LastRowIndex 0 gives
                 ' pages 8 and 9.
                 LayoutCalculator.PageWidth = LayoutCalculator.PageCount / 2 + LayoutCalculator.LastRowIndex
                 LayoutCalculator.PageHeight = LayoutCalculator.PageWidth + 1
             End If
 
-            If Ui.AppServices.Forms.Form_Glowna.BI_KlejonaAOA.Checked Then
+            If My.Forms.Form_Glowna.BI_KlejonaAOA.Checked Then
                 LayoutCalculator.PageWidth = 1 + firstPage - 1
                 LayoutCalculator.PageHeight = 2 + firstPage - 1
             End If
 
-            Ui.AppServices.Forms.Form_Glowna.DataGridView_Skladka_M.RowCount = Ui.AppServices.Forms.Form_Glowna.DataGridView_Skladka_M.RowCount + 1
-            Ui.AppServices.Forms.Form_Glowna.DataGridView_Obroty_M.RowCount = Ui.AppServices.Forms.Form_Glowna.DataGridView_Obroty_M.RowCount + 1
-            Ui.AppServices.Forms.Form_Glowna.DataGridView_Skladka_M.Item(LookupString(101676), Ui.AppServices.Forms.Form_Glowna.DataGridView_Skladka_M.RowCount - 1).Value = My.Resources.ResourceStrings.txtTak
-            Ui.AppServices.Forms.Form_Glowna.DataGridView_Skladka_M.Item(LookupString(103346), Ui.AppServices.Forms.Form_Glowna.DataGridView_Skladka_M.RowCount - 1).Value = Ui.AppServices.Forms.Form_Glowna.DataGridView_Skladka_M.RowCount
-            Ui.AppServices.Forms.Form_Glowna.DataGridView_Skladka_M.Item(LookupString(77348), Ui.AppServices.Forms.Form_Glowna.DataGridView_Skladka_M.RowCount - 1).Value = LookupString(77364)
-            Ui.AppServices.Forms.Form_Glowna.DataGridView_Skladka_M.Item(LookupString(39390), Ui.AppServices.Forms.Form_Glowna.DataGridView_Skladka_M.RowCount - 1).Value = signatureName 'm_NazwaSkladki
-            Ui.AppServices.Forms.Form_Glowna.DataGridView_Skladka_M.Item(LookupString(81086), Ui.AppServices.Forms.Form_Glowna.DataGridView_Skladka_M.RowCount - 1).Value = signaturePosition 'm_PozycjaSkladki
+            My.Forms.Form_Glowna.DataGridView_Skladka_M.RowCount = My.Forms.Form_Glowna.DataGridView_Skladka_M.RowCount + 1
+            My.Forms.Form_Glowna.DataGridView_Obroty_M.RowCount = My.Forms.Form_Glowna.DataGridView_Obroty_M.RowCount + 1
+            My.Forms.Form_Glowna.DataGridView_Skladka_M.Item(LookupString(101676), My.Forms.Form_Glowna.DataGridView_Skladka_M.RowCount - 1).Value = My.Resources.ResourceStrings.txtTak
+            My.Forms.Form_Glowna.DataGridView_Skladka_M.Item(LookupString(103346), My.Forms.Form_Glowna.DataGridView_Skladka_M.RowCount - 1).Value = My.Forms.Form_Glowna.DataGridView_Skladka_M.RowCount
+            My.Forms.Form_Glowna.DataGridView_Skladka_M.Item(LookupString(77348), My.Forms.Form_Glowna.DataGridView_Skladka_M.RowCount - 1).Value = LookupString(77364)
+            My.Forms.Form_Glowna.DataGridView_Skladka_M.Item(LookupString(39390), My.Forms.Form_Glowna.DataGridView_Skladka_M.RowCount - 1).Value = signatureName 'm_NazwaSkladki
+            My.Forms.Form_Glowna.DataGridView_Skladka_M.Item(LookupString(81086), My.Forms.Form_Glowna.DataGridView_Skladka_M.RowCount - 1).Value = signaturePosition 'm_PozycjaSkladki
             ' Unlike in AddSheetRows, this column is set for every row whatever BlankCellText
             ' holds, and it carries both skrotMB and skrotMC.
-            Ui.AppServices.Forms.Form_Glowna.DataGridView_Skladka_M.Item(LookupString(76618), Ui.AppServices.Forms.Form_Glowna.DataGridView_Skladka_M.RowCount - 1).Value = LookupString(77242) + My.Resources.ResourceStrings.skrotMB + My.Resources.ResourceStrings.skrotMC
+            My.Forms.Form_Glowna.DataGridView_Skladka_M.Item(LookupString(76618), My.Forms.Form_Glowna.DataGridView_Skladka_M.RowCount - 1).Value = LookupString(77242) + My.Resources.ResourceStrings.skrotMB + My.Resources.ResourceStrings.skrotMC
 
-            If Ui.AppServices.Forms.Form_Glowna.BI_KlejonaANA.Checked Or Ui.AppServices.Forms.Form_Glowna.BI_ZeszytowaANA.Checked Then
-                If Ui.AppServices.Forms.Form_Glowna.DataGridView_Skladka_M.RowCount = 1 Then
-                    Ui.AppServices.Forms.Form_Glowna.DataGridView_Skladka_M.Item(LookupString(39390), Ui.AppServices.Forms.Form_Glowna.DataGridView_Skladka_M.RowCount - 1).Value = (1).ToString & LookupString(110096)
+            If My.Forms.Form_Glowna.BI_KlejonaANA.Checked Or My.Forms.Form_Glowna.BI_ZeszytowaANA.Checked Then
+                If My.Forms.Form_Glowna.DataGridView_Skladka_M.RowCount = 1 Then
+                    My.Forms.Form_Glowna.DataGridView_Skladka_M.Item(LookupString(39390), My.Forms.Form_Glowna.DataGridView_Skladka_M.RowCount - 1).Value = (1).ToString & LookupString(110096)
                 Else
-                    Ui.AppServices.Forms.Form_Glowna.DataGridView_Skladka_M.Item(LookupString(39390), Ui.AppServices.Forms.Form_Glowna.DataGridView_Skladka_M.RowCount - 1).Value = (CInt(Val(Ui.AppServices.Forms.Form_Glowna.DataGridView_Skladka_M.Item(LookupString(39390), Ui.AppServices.Forms.Form_Glowna.DataGridView_Skladka_M.RowCount - 2).Value)) + 1) & LookupString(110096)
+                    My.Forms.Form_Glowna.DataGridView_Skladka_M.Item(LookupString(39390), My.Forms.Form_Glowna.DataGridView_Skladka_M.RowCount - 1).Value = (CInt(Val(My.Forms.Form_Glowna.DataGridView_Skladka_M.Item(LookupString(39390), My.Forms.Form_Glowna.DataGridView_Skladka_M.RowCount - 2).Value)) + 1) & LookupString(110096)
                 End If
             End If
 
             ' Column 0 is Gold here rather than SkyBlue, and the selection colour set at the end
             ' of this method matches it.
-            Ui.AppServices.Forms.Form_Glowna.DataGridView_Skladka_M.Item(0, Ui.AppServices.Forms.Form_Glowna.DataGridView_Skladka_M.RowCount - 1).Style.BackColor = Color.Gold
+            My.Forms.Form_Glowna.DataGridView_Skladka_M.Item(0, My.Forms.Form_Glowna.DataGridView_Skladka_M.RowCount - 1).Style.BackColor = Color.Gold
             ' This loop uses ImpositionState.PlatePageCount as its counter with integer column
             ' indexes. The selection loop further down reuses the same counter.
             For ImpositionState.PlatePageCount = 1 To 4
-                Ui.AppServices.Forms.Form_Glowna.DataGridView_Skladka_M.Item(ImpositionState.PlatePageCount, Ui.AppServices.Forms.Form_Glowna.DataGridView_Skladka_M.RowCount - 1).Style.BackColor = Color.LightGray
+                My.Forms.Form_Glowna.DataGridView_Skladka_M.Item(ImpositionState.PlatePageCount, My.Forms.Form_Glowna.DataGridView_Skladka_M.RowCount - 1).Style.BackColor = Color.LightGray
             Next
 
             If ImpositionState.BlankCellText = LookupString(6392) Then
@@ -278,11 +278,11 @@ Namespace SignatureLayout
 
 
             For ImpositionState.PlatePageCount = 1 To LayoutCalculator.GroupSize / 2
-                Ui.AppServices.Forms.Form_Glowna.DataGridView_Skladka_M.Item(CStr(ImpositionState.PlatePageCount).ToString, Ui.AppServices.Forms.Form_Glowna.DataGridView_Skladka_M.RowCount - 1).Style.SelectionBackColor = Ui.AppServices.Forms.Form_Glowna.DataGridView_Skladka_M.Item(CStr(ImpositionState.PlatePageCount).ToString, Ui.AppServices.Forms.Form_Glowna.DataGridView_Skladka_M.RowCount - 1).Style.BackColor
-                Ui.AppServices.Forms.Form_Glowna.DataGridView_Skladka_M.Item(CStr(ImpositionState.PlatePageCount).ToString, Ui.AppServices.Forms.Form_Glowna.DataGridView_Skladka_M.RowCount - 1).Style.SelectionForeColor = Color.Black
+                My.Forms.Form_Glowna.DataGridView_Skladka_M.Item(CStr(ImpositionState.PlatePageCount).ToString, My.Forms.Form_Glowna.DataGridView_Skladka_M.RowCount - 1).Style.SelectionBackColor = My.Forms.Form_Glowna.DataGridView_Skladka_M.Item(CStr(ImpositionState.PlatePageCount).ToString, My.Forms.Form_Glowna.DataGridView_Skladka_M.RowCount - 1).Style.BackColor
+                My.Forms.Form_Glowna.DataGridView_Skladka_M.Item(CStr(ImpositionState.PlatePageCount).ToString, My.Forms.Form_Glowna.DataGridView_Skladka_M.RowCount - 1).Style.SelectionForeColor = Color.Black
             Next
-            Ui.AppServices.Forms.Form_Glowna.DataGridView_Skladka_M.Item(0, Ui.AppServices.Forms.Form_Glowna.DataGridView_Skladka_M.RowCount - 1).Style.SelectionBackColor = Color.Gold
-            Ui.AppServices.Forms.Form_Glowna.DataGridView_Skladka_M.Item(0, Ui.AppServices.Forms.Form_Glowna.DataGridView_Skladka_M.RowCount - 1).Style.SelectionForeColor = Color.Black
+            My.Forms.Form_Glowna.DataGridView_Skladka_M.Item(0, My.Forms.Form_Glowna.DataGridView_Skladka_M.RowCount - 1).Style.SelectionBackColor = Color.Gold
+            My.Forms.Form_Glowna.DataGridView_Skladka_M.Item(0, My.Forms.Form_Glowna.DataGridView_Skladka_M.RowCount - 1).Style.SelectionForeColor = Color.Black
         End Sub
 
         ''' <summary>
@@ -291,27 +291,27 @@ Namespace SignatureLayout
         ''' least one row in its grid.
         ''' </summary>
         Public Sub SetRowCellColors(color1 As Color, color2 As Color, color3 As Color, color4 As Color)
-            Ui.AppServices.Forms.Form_Glowna.DataGridView_Skladka_M.Item(LookupString(49008), Ui.AppServices.Forms.Form_Glowna.DataGridView_Skladka_M.RowCount - 1).Style.BackColor = color1
-            Ui.AppServices.Forms.Form_Glowna.DataGridView_Skladka_M.Item(LookupString(49028), Ui.AppServices.Forms.Form_Glowna.DataGridView_Skladka_M.RowCount - 1).Style.BackColor = color2
-            Ui.AppServices.Forms.Form_Glowna.DataGridView_Skladka_M.Item(LookupString(49048), Ui.AppServices.Forms.Form_Glowna.DataGridView_Skladka_M.RowCount - 1).Style.BackColor = color3
-            Ui.AppServices.Forms.Form_Glowna.DataGridView_Skladka_M.Item(LookupString(49068), Ui.AppServices.Forms.Form_Glowna.DataGridView_Skladka_M.RowCount - 1).Style.BackColor = color4
+            My.Forms.Form_Glowna.DataGridView_Skladka_M.Item(LookupString(49008), My.Forms.Form_Glowna.DataGridView_Skladka_M.RowCount - 1).Style.BackColor = color1
+            My.Forms.Form_Glowna.DataGridView_Skladka_M.Item(LookupString(49028), My.Forms.Form_Glowna.DataGridView_Skladka_M.RowCount - 1).Style.BackColor = color2
+            My.Forms.Form_Glowna.DataGridView_Skladka_M.Item(LookupString(49048), My.Forms.Form_Glowna.DataGridView_Skladka_M.RowCount - 1).Style.BackColor = color3
+            My.Forms.Form_Glowna.DataGridView_Skladka_M.Item(LookupString(49068), My.Forms.Form_Glowna.DataGridView_Skladka_M.RowCount - 1).Style.BackColor = color4
         End Sub
 
         Public Sub SetRowPages(page1 As Integer, page2 As Integer, page3 As Integer, page4 As Integer)
-            Ui.AppServices.Forms.Form_Glowna.DataGridView_Skladka_M.Item(LookupString(49008), Ui.AppServices.Forms.Form_Glowna.DataGridView_Skladka_M.RowCount - 1).Value = page1
-            Ui.AppServices.Forms.Form_Glowna.DataGridView_Skladka_M.Item(LookupString(49028), Ui.AppServices.Forms.Form_Glowna.DataGridView_Skladka_M.RowCount - 1).Value = page2
-            Ui.AppServices.Forms.Form_Glowna.DataGridView_Skladka_M.Item(LookupString(49048), Ui.AppServices.Forms.Form_Glowna.DataGridView_Skladka_M.RowCount - 1).Value = page3
-            Ui.AppServices.Forms.Form_Glowna.DataGridView_Skladka_M.Item(LookupString(49068), Ui.AppServices.Forms.Form_Glowna.DataGridView_Skladka_M.RowCount - 1).Value = page4
+            My.Forms.Form_Glowna.DataGridView_Skladka_M.Item(LookupString(49008), My.Forms.Form_Glowna.DataGridView_Skladka_M.RowCount - 1).Value = page1
+            My.Forms.Form_Glowna.DataGridView_Skladka_M.Item(LookupString(49028), My.Forms.Form_Glowna.DataGridView_Skladka_M.RowCount - 1).Value = page2
+            My.Forms.Form_Glowna.DataGridView_Skladka_M.Item(LookupString(49048), My.Forms.Form_Glowna.DataGridView_Skladka_M.RowCount - 1).Value = page3
+            My.Forms.Form_Glowna.DataGridView_Skladka_M.Item(LookupString(49068), My.Forms.Form_Glowna.DataGridView_Skladka_M.RowCount - 1).Value = page4
         End Sub
         ''' <summary>
         ''' This writes to DataGridView_Obroty_M, so callers must grow that grid in step with
         ''' DataGridView_Skladka_M before calling.
         ''' </summary>
         Public Sub SetTurnoverRowPages(turn1 As Integer, turn2 As Integer, turn3 As Integer, turn4 As Integer)
-            Ui.AppServices.Forms.Form_Glowna.DataGridView_Obroty_M.Item(LookupString(49008), Ui.AppServices.Forms.Form_Glowna.DataGridView_Obroty_M.RowCount - 1).Value = turn1
-            Ui.AppServices.Forms.Form_Glowna.DataGridView_Obroty_M.Item(LookupString(49028), Ui.AppServices.Forms.Form_Glowna.DataGridView_Obroty_M.RowCount - 1).Value = turn2
-            Ui.AppServices.Forms.Form_Glowna.DataGridView_Obroty_M.Item(LookupString(49048), Ui.AppServices.Forms.Form_Glowna.DataGridView_Obroty_M.RowCount - 1).Value = turn3
-            Ui.AppServices.Forms.Form_Glowna.DataGridView_Obroty_M.Item(LookupString(49068), Ui.AppServices.Forms.Form_Glowna.DataGridView_Obroty_M.RowCount - 1).Value = turn4
+            My.Forms.Form_Glowna.DataGridView_Obroty_M.Item(LookupString(49008), My.Forms.Form_Glowna.DataGridView_Obroty_M.RowCount - 1).Value = turn1
+            My.Forms.Form_Glowna.DataGridView_Obroty_M.Item(LookupString(49028), My.Forms.Form_Glowna.DataGridView_Obroty_M.RowCount - 1).Value = turn2
+            My.Forms.Form_Glowna.DataGridView_Obroty_M.Item(LookupString(49048), My.Forms.Form_Glowna.DataGridView_Obroty_M.RowCount - 1).Value = turn3
+            My.Forms.Form_Glowna.DataGridView_Obroty_M.Item(LookupString(49068), My.Forms.Form_Glowna.DataGridView_Obroty_M.RowCount - 1).Value = turn4
         End Sub
 
 
@@ -339,7 +339,7 @@ Namespace SignatureLayout
             ' These option blocks are separate Ifs, so the last checked one decides Layout5 and
             ' the count. With none checked, the count stays 0 and no rows are added for a positive
             ' startPage.
-            If Ui.AppServices.Forms.Form_Glowna.BI_4Powielone.Checked Then
+            If My.Forms.Form_Glowna.BI_4Powielone.Checked Then
                 ' ReDim clears the whole table. Each position holds two front pages and two back
                 ' pages: endPage 16 gives 1, 2, 15, 16 at position 1 and 3, 4, 13, 14 at position
                 ' 2. Page numbers do not shift with startPage, and positions below startPage keep
@@ -354,7 +354,7 @@ Namespace SignatureLayout
                 Ilosc4Powielone = endPage \ 4
             End If
 
-            If Ui.AppServices.Forms.Form_Glowna.BI_SzytoKlejona4.Checked Then
+            If My.Forms.Form_Glowna.BI_SzytoKlejona4.Checked Then
                 ' The table is sized by the count that the row loop reads. Pages start at startPage:
                 ' startPage 5 and endPage 12 give 5, 6, 11, 12 and then 7, 8, 9, 10, with a count
                 ' of (12 - 5 + 1) \ 4 = 2.
@@ -369,7 +369,7 @@ Namespace SignatureLayout
                 LayoutCalculator.PageWidth = 1
             End If
 
-            If Ui.AppServices.Forms.Form_Glowna.BI_KartkiPowieloneK.Checked Then
+            If My.Forms.Form_Glowna.BI_KartkiPowieloneK.Checked Then
                 ' There is one position per leaf pair. endPage 8 gives four positions: 1, 2, 7, 8,
                 ' then 3, 4, 5, 6. Positions 3 and 4 repeat these pages with the front and back
                 ' pairs swapped.
@@ -389,30 +389,30 @@ Namespace SignatureLayout
             For NrPoz = LayoutCalculator.PageWidth To Ilosc4Powielone
                 For kN = 1 To 2
 
-                    Ui.AppServices.Forms.Form_Glowna.DataGridView_Skladka_M.RowCount = Ui.AppServices.Forms.Form_Glowna.DataGridView_Skladka_M.RowCount + 1
-                    Ui.AppServices.Forms.Form_Glowna.DataGridView_Obroty_M.RowCount = Ui.AppServices.Forms.Form_Glowna.DataGridView_Obroty_M.RowCount + 1
+                    My.Forms.Form_Glowna.DataGridView_Skladka_M.RowCount = My.Forms.Form_Glowna.DataGridView_Skladka_M.RowCount + 1
+                    My.Forms.Form_Glowna.DataGridView_Obroty_M.RowCount = My.Forms.Form_Glowna.DataGridView_Obroty_M.RowCount + 1
                     ' The very first row gets LookupString(49008) as both its ordinal and its
                     ' name; this is the same key that names the first page column. Later rows add
                     ' one to the previous ordinal.
-                    If Ui.AppServices.Forms.Form_Glowna.DataGridView_Skladka_M.RowCount = 1 Then
-                        Ui.AppServices.Forms.Form_Glowna.DataGridView_Skladka_M.Item(LookupString(103346), Ui.AppServices.Forms.Form_Glowna.DataGridView_Skladka_M.RowCount - 1).Value = LookupString(49008)
-                        Ui.AppServices.Forms.Form_Glowna.DataGridView_Skladka_M.Item(LookupString(39390), Ui.AppServices.Forms.Form_Glowna.DataGridView_Skladka_M.RowCount - 1).Value = LookupString(49008)
+                    If My.Forms.Form_Glowna.DataGridView_Skladka_M.RowCount = 1 Then
+                        My.Forms.Form_Glowna.DataGridView_Skladka_M.Item(LookupString(103346), My.Forms.Form_Glowna.DataGridView_Skladka_M.RowCount - 1).Value = LookupString(49008)
+                        My.Forms.Form_Glowna.DataGridView_Skladka_M.Item(LookupString(39390), My.Forms.Form_Glowna.DataGridView_Skladka_M.RowCount - 1).Value = LookupString(49008)
                     Else
-                        Ui.AppServices.Forms.Form_Glowna.DataGridView_Skladka_M.Item(LookupString(103346), Ui.AppServices.Forms.Form_Glowna.DataGridView_Skladka_M.RowCount - 1).Value = Ui.AppServices.Forms.Form_Glowna.DataGridView_Skladka_M.Item(LookupString(103346), Ui.AppServices.Forms.Form_Glowna.DataGridView_Skladka_M.RowCount - 2).Value + 1
+                        My.Forms.Form_Glowna.DataGridView_Skladka_M.Item(LookupString(103346), My.Forms.Form_Glowna.DataGridView_Skladka_M.RowCount - 1).Value = My.Forms.Form_Glowna.DataGridView_Skladka_M.Item(LookupString(103346), My.Forms.Form_Glowna.DataGridView_Skladka_M.RowCount - 2).Value + 1
                         ' kN = 1 takes the previous name's leading number plus one, and kN = 2
                         ' repeats it, so both rows of a position share a name: after 3 come 4 and
                         ' 4. BI_SzytoKlejona4 replaces the name with the position number, except
                         ' on the grid's very first row.
-                        If kN = 1 Then Ui.AppServices.Forms.Form_Glowna.DataGridView_Skladka_M.Item(LookupString(39390), Ui.AppServices.Forms.Form_Glowna.DataGridView_Skladka_M.RowCount - 1).Value = (Val(Ui.AppServices.Forms.Form_Glowna.DataGridView_Skladka_M.Item(LookupString(39390), Ui.AppServices.Forms.Form_Glowna.DataGridView_Skladka_M.RowCount - 2).Value) + 1)
-                        If kN = 2 Then Ui.AppServices.Forms.Form_Glowna.DataGridView_Skladka_M.Item(LookupString(39390), Ui.AppServices.Forms.Form_Glowna.DataGridView_Skladka_M.RowCount - 1).Value = Val(Ui.AppServices.Forms.Form_Glowna.DataGridView_Skladka_M.Item(LookupString(39390), Ui.AppServices.Forms.Form_Glowna.DataGridView_Skladka_M.RowCount - 2).Value)
-                        If Ui.AppServices.Forms.Form_Glowna.BI_SzytoKlejona4.Checked Then Ui.AppServices.Forms.Form_Glowna.DataGridView_Skladka_M.Item(LookupString(39390), Ui.AppServices.Forms.Form_Glowna.DataGridView_Skladka_M.RowCount - 1).Value = NrPoz
+                        If kN = 1 Then My.Forms.Form_Glowna.DataGridView_Skladka_M.Item(LookupString(39390), My.Forms.Form_Glowna.DataGridView_Skladka_M.RowCount - 1).Value = (Val(My.Forms.Form_Glowna.DataGridView_Skladka_M.Item(LookupString(39390), My.Forms.Form_Glowna.DataGridView_Skladka_M.RowCount - 2).Value) + 1)
+                        If kN = 2 Then My.Forms.Form_Glowna.DataGridView_Skladka_M.Item(LookupString(39390), My.Forms.Form_Glowna.DataGridView_Skladka_M.RowCount - 1).Value = Val(My.Forms.Form_Glowna.DataGridView_Skladka_M.Item(LookupString(39390), My.Forms.Form_Glowna.DataGridView_Skladka_M.RowCount - 2).Value)
+                        If My.Forms.Form_Glowna.BI_SzytoKlejona4.Checked Then My.Forms.Form_Glowna.DataGridView_Skladka_M.Item(LookupString(39390), My.Forms.Form_Glowna.DataGridView_Skladka_M.RowCount - 1).Value = NrPoz
                     End If
                     ' True writes the bare signature number; False appends txtNskladka to it.
-                    If numberPositions = True Then Ui.AppServices.Forms.Form_Glowna.DataGridView_Skladka_M.Item(LookupString(81086), Ui.AppServices.Forms.Form_Glowna.DataGridView_Skladka_M.RowCount - 1).Value = signatureNumber Else Ui.AppServices.Forms.Form_Glowna.DataGridView_Skladka_M.Item(LookupString(81086), Ui.AppServices.Forms.Form_Glowna.DataGridView_Skladka_M.RowCount - 1).Value = signatureNumber.ToString & My.Resources.ResourceStrings.txtNskladka
-                    Ui.AppServices.Forms.Form_Glowna.DataGridView_Skladka_M.Item(LookupString(101676), Ui.AppServices.Forms.Form_Glowna.DataGridView_Skladka_M.RowCount - 1).Value = My.Resources.ResourceStrings.txtTak
+                    If numberPositions = True Then My.Forms.Form_Glowna.DataGridView_Skladka_M.Item(LookupString(81086), My.Forms.Form_Glowna.DataGridView_Skladka_M.RowCount - 1).Value = signatureNumber Else My.Forms.Form_Glowna.DataGridView_Skladka_M.Item(LookupString(81086), My.Forms.Form_Glowna.DataGridView_Skladka_M.RowCount - 1).Value = signatureNumber.ToString & My.Resources.ResourceStrings.txtNskladka
+                    My.Forms.Form_Glowna.DataGridView_Skladka_M.Item(LookupString(101676), My.Forms.Form_Glowna.DataGridView_Skladka_M.RowCount - 1).Value = My.Resources.ResourceStrings.txtTak
                     ' Column LookupString(77348) records which of the position's two rows this is,
                     ' 1 or 2.
-                    Ui.AppServices.Forms.Form_Glowna.DataGridView_Skladka_M.Item(LookupString(77348), Ui.AppServices.Forms.Form_Glowna.DataGridView_Skladka_M.RowCount - 1).Value = kN
+                    My.Forms.Form_Glowna.DataGridView_Skladka_M.Item(LookupString(77348), My.Forms.Form_Glowna.DataGridView_Skladka_M.RowCount - 1).Value = kN
 
                     ' In every branch of both mode blocks below, Gold marks the cells holding
                     ' Layout5 rows 1 and 2 and Goldenrod those holding rows 3 and 4. The kN = 1
@@ -425,26 +425,26 @@ Namespace SignatureLayout
                                     SetRowCellColors(Color.Goldenrod, Color.Gold, Color.Gold, Color.Goldenrod)
                                     SetRowPages(LayoutCalculator.Layout5(4, NrPoz), LayoutCalculator.Layout5(1, NrPoz), LayoutCalculator.Layout5(1, NrPoz), LayoutCalculator.Layout5(4, NrPoz))
                                     SetTurnoverRowPages(91, 27, 91, 27)
-                                    Ui.AppServices.Forms.Form_Glowna.DataGridView_Skladka_M.Item(LookupString(76618), Ui.AppServices.Forms.Form_Glowna.DataGridView_Skladka_M.RowCount - 1).Value = LookupString(77232) + My.Resources.ResourceStrings.skrotMB + My.Resources.ResourceStrings.skrotMC
+                                    My.Forms.Form_Glowna.DataGridView_Skladka_M.Item(LookupString(76618), My.Forms.Form_Glowna.DataGridView_Skladka_M.RowCount - 1).Value = LookupString(77232) + My.Resources.ResourceStrings.skrotMB + My.Resources.ResourceStrings.skrotMC
                                 End If
                                 If kN = 2 Then
                                     SetRowCellColors(Color.Gold, Color.Goldenrod, Color.Goldenrod, Color.Gold)
                                     SetRowPages(LayoutCalculator.Layout5(2, NrPoz), LayoutCalculator.Layout5(3, NrPoz), LayoutCalculator.Layout5(3, NrPoz), LayoutCalculator.Layout5(2, NrPoz))
                                     SetTurnoverRowPages(91, 27, 91, 27)
-                                    Ui.AppServices.Forms.Form_Glowna.DataGridView_Skladka_M.Item(LookupString(76618), Ui.AppServices.Forms.Form_Glowna.DataGridView_Skladka_M.RowCount - 1).Value = LookupString(77232) + My.Resources.ResourceStrings.skrotMB + My.Resources.ResourceStrings.skrotMC
+                                    My.Forms.Form_Glowna.DataGridView_Skladka_M.Item(LookupString(76618), My.Forms.Form_Glowna.DataGridView_Skladka_M.RowCount - 1).Value = LookupString(77232) + My.Resources.ResourceStrings.skrotMB + My.Resources.ResourceStrings.skrotMC
                                 End If
                             Case LookupString(77304)
                                 If kN = 1 Then
                                     SetRowCellColors(Color.Gold, Color.Goldenrod, Color.Goldenrod, Color.Gold)
                                     SetRowPages(LayoutCalculator.Layout5(1, NrPoz), LayoutCalculator.Layout5(4, NrPoz), LayoutCalculator.Layout5(4, NrPoz), LayoutCalculator.Layout5(1, NrPoz))
                                     SetTurnoverRowPages(27, 91, 27, 91)
-                                    Ui.AppServices.Forms.Form_Glowna.DataGridView_Skladka_M.Item(LookupString(76618), Ui.AppServices.Forms.Form_Glowna.DataGridView_Skladka_M.RowCount - 1).Value = LookupString(77232) + My.Resources.ResourceStrings.skrotMB + My.Resources.ResourceStrings.skrotMC
+                                    My.Forms.Form_Glowna.DataGridView_Skladka_M.Item(LookupString(76618), My.Forms.Form_Glowna.DataGridView_Skladka_M.RowCount - 1).Value = LookupString(77232) + My.Resources.ResourceStrings.skrotMB + My.Resources.ResourceStrings.skrotMC
                                 End If
                                 If kN = 2 Then
                                     SetRowCellColors(Color.Goldenrod, Color.Gold, Color.Gold, Color.Goldenrod)
                                     SetRowPages(LayoutCalculator.Layout5(3, NrPoz), LayoutCalculator.Layout5(2, NrPoz), LayoutCalculator.Layout5(2, NrPoz), LayoutCalculator.Layout5(3, NrPoz))
                                     SetTurnoverRowPages(27, 91, 27, 91)
-                                    Ui.AppServices.Forms.Form_Glowna.DataGridView_Skladka_M.Item(LookupString(76618), Ui.AppServices.Forms.Form_Glowna.DataGridView_Skladka_M.RowCount - 1).Value = LookupString(77232) + My.Resources.ResourceStrings.skrotMB + My.Resources.ResourceStrings.skrotMC
+                                    My.Forms.Form_Glowna.DataGridView_Skladka_M.Item(LookupString(76618), My.Forms.Form_Glowna.DataGridView_Skladka_M.RowCount - 1).Value = LookupString(77232) + My.Resources.ResourceStrings.skrotMB + My.Resources.ResourceStrings.skrotMC
                                 End If
 
                             Case LookupString(77326)
@@ -452,13 +452,13 @@ Namespace SignatureLayout
                                     SetRowCellColors(Color.Gold, Color.Gold, Color.Goldenrod, Color.Goldenrod)
                                     SetRowPages(LayoutCalculator.Layout5(1, NrPoz), LayoutCalculator.Layout5(1, NrPoz), LayoutCalculator.Layout5(4, NrPoz), LayoutCalculator.Layout5(4, NrPoz))
                                     SetTurnoverRowPages(27, 27, 27, 27)
-                                    Ui.AppServices.Forms.Form_Glowna.DataGridView_Skladka_M.Item(LookupString(76618), Ui.AppServices.Forms.Form_Glowna.DataGridView_Skladka_M.RowCount - 1).Value = LookupString(77232) + My.Resources.ResourceStrings.skrotMB
+                                    My.Forms.Form_Glowna.DataGridView_Skladka_M.Item(LookupString(76618), My.Forms.Form_Glowna.DataGridView_Skladka_M.RowCount - 1).Value = LookupString(77232) + My.Resources.ResourceStrings.skrotMB
                                 End If
                                 If kN = 2 Then
                                     SetRowCellColors(Color.Gold, Color.Gold, Color.Goldenrod, Color.Goldenrod)
                                     SetRowPages(LayoutCalculator.Layout5(2, NrPoz), LayoutCalculator.Layout5(2, NrPoz), LayoutCalculator.Layout5(3, NrPoz), LayoutCalculator.Layout5(3, NrPoz))
                                     SetTurnoverRowPages(91, 91, 91, 91)
-                                    Ui.AppServices.Forms.Form_Glowna.DataGridView_Skladka_M.Item(LookupString(76618), Ui.AppServices.Forms.Form_Glowna.DataGridView_Skladka_M.RowCount - 1).Value = LookupString(77232) + My.Resources.ResourceStrings.skrotMB
+                                    My.Forms.Form_Glowna.DataGridView_Skladka_M.Item(LookupString(76618), My.Forms.Form_Glowna.DataGridView_Skladka_M.RowCount - 1).Value = LookupString(77232) + My.Resources.ResourceStrings.skrotMB
                                 End If
                         End Select
                     End If
@@ -470,26 +470,26 @@ Namespace SignatureLayout
                                     SetRowCellColors(Color.Goldenrod, Color.Gold, Color.Gold, Color.Goldenrod)
                                     SetRowPages(LayoutCalculator.Layout5(4, NrPoz), LayoutCalculator.Layout5(1, NrPoz), LayoutCalculator.Layout5(1, NrPoz), LayoutCalculator.Layout5(4, NrPoz))
                                     SetTurnoverRowPages(0, 0, 18, 18)
-                                    Ui.AppServices.Forms.Form_Glowna.DataGridView_Skladka_M.Item(LookupString(76618), Ui.AppServices.Forms.Form_Glowna.DataGridView_Skladka_M.RowCount - 1).Value = LookupString(77232) + My.Resources.ResourceStrings.skrotMB + My.Resources.ResourceStrings.skrotMC
+                                    My.Forms.Form_Glowna.DataGridView_Skladka_M.Item(LookupString(76618), My.Forms.Form_Glowna.DataGridView_Skladka_M.RowCount - 1).Value = LookupString(77232) + My.Resources.ResourceStrings.skrotMB + My.Resources.ResourceStrings.skrotMC
                                 End If
                                 If kN = 2 Then
                                     SetRowCellColors(Color.Gold, Color.Goldenrod, Color.Goldenrod, Color.Gold)
                                     SetRowPages(LayoutCalculator.Layout5(2, NrPoz), LayoutCalculator.Layout5(3, NrPoz), LayoutCalculator.Layout5(3, NrPoz), LayoutCalculator.Layout5(2, NrPoz))
                                     SetTurnoverRowPages(0, 0, 18, 18)
-                                    Ui.AppServices.Forms.Form_Glowna.DataGridView_Skladka_M.Item(LookupString(76618), Ui.AppServices.Forms.Form_Glowna.DataGridView_Skladka_M.RowCount - 1).Value = LookupString(77232) + My.Resources.ResourceStrings.skrotMB + My.Resources.ResourceStrings.skrotMC
+                                    My.Forms.Form_Glowna.DataGridView_Skladka_M.Item(LookupString(76618), My.Forms.Form_Glowna.DataGridView_Skladka_M.RowCount - 1).Value = LookupString(77232) + My.Resources.ResourceStrings.skrotMB + My.Resources.ResourceStrings.skrotMC
                                 End If
                             Case LookupString(77304)
                                 If kN = 1 Then
                                     SetRowCellColors(Color.Gold, Color.Goldenrod, Color.Goldenrod, Color.Gold)
                                     SetRowPages(LayoutCalculator.Layout5(1, NrPoz), LayoutCalculator.Layout5(4, NrPoz), LayoutCalculator.Layout5(4, NrPoz), LayoutCalculator.Layout5(1, NrPoz))
                                     SetTurnoverRowPages(18, 18, 0, 0)
-                                    Ui.AppServices.Forms.Form_Glowna.DataGridView_Skladka_M.Item(LookupString(76618), Ui.AppServices.Forms.Form_Glowna.DataGridView_Skladka_M.RowCount - 1).Value = LookupString(77232) + My.Resources.ResourceStrings.skrotMB + My.Resources.ResourceStrings.skrotMC
+                                    My.Forms.Form_Glowna.DataGridView_Skladka_M.Item(LookupString(76618), My.Forms.Form_Glowna.DataGridView_Skladka_M.RowCount - 1).Value = LookupString(77232) + My.Resources.ResourceStrings.skrotMB + My.Resources.ResourceStrings.skrotMC
                                 End If
                                 If kN = 2 Then
                                     SetRowCellColors(Color.Goldenrod, Color.Gold, Color.Gold, Color.Goldenrod)
                                     SetRowPages(LayoutCalculator.Layout5(3, NrPoz), LayoutCalculator.Layout5(2, NrPoz), LayoutCalculator.Layout5(2, NrPoz), LayoutCalculator.Layout5(3, NrPoz))
                                     SetTurnoverRowPages(18, 18, 0, 0)
-                                    Ui.AppServices.Forms.Form_Glowna.DataGridView_Skladka_M.Item(LookupString(76618), Ui.AppServices.Forms.Form_Glowna.DataGridView_Skladka_M.RowCount - 1).Value = LookupString(77232) + My.Resources.ResourceStrings.skrotMB + My.Resources.ResourceStrings.skrotMC
+                                    My.Forms.Form_Glowna.DataGridView_Skladka_M.Item(LookupString(76618), My.Forms.Form_Glowna.DataGridView_Skladka_M.RowCount - 1).Value = LookupString(77232) + My.Resources.ResourceStrings.skrotMB + My.Resources.ResourceStrings.skrotMC
                                 End If
 
                             Case LookupString(77326)
@@ -497,21 +497,21 @@ Namespace SignatureLayout
                                     SetRowCellColors(Color.Goldenrod, Color.Gold, Color.Goldenrod, Color.Gold)
                                     SetRowPages(LayoutCalculator.Layout5(4, NrPoz), LayoutCalculator.Layout5(1, NrPoz), LayoutCalculator.Layout5(4, NrPoz), LayoutCalculator.Layout5(1, NrPoz))
                                     SetTurnoverRowPages(0, 0, 0, 0)
-                                    Ui.AppServices.Forms.Form_Glowna.DataGridView_Skladka_M.Item(LookupString(76618), Ui.AppServices.Forms.Form_Glowna.DataGridView_Skladka_M.RowCount - 1).Value = LookupString(77232) + My.Resources.ResourceStrings.skrotMB
+                                    My.Forms.Form_Glowna.DataGridView_Skladka_M.Item(LookupString(76618), My.Forms.Form_Glowna.DataGridView_Skladka_M.RowCount - 1).Value = LookupString(77232) + My.Resources.ResourceStrings.skrotMB
                                 End If
                                 If kN = 2 Then
                                     SetRowCellColors(Color.Gold, Color.Goldenrod, Color.Gold, Color.Goldenrod)
                                     SetRowPages(LayoutCalculator.Layout5(2, NrPoz), LayoutCalculator.Layout5(3, NrPoz), LayoutCalculator.Layout5(2, NrPoz), LayoutCalculator.Layout5(3, NrPoz))
                                     SetTurnoverRowPages(0, 0, 0, 0)
-                                    Ui.AppServices.Forms.Form_Glowna.DataGridView_Skladka_M.Item(LookupString(76618), Ui.AppServices.Forms.Form_Glowna.DataGridView_Skladka_M.RowCount - 1).Value = LookupString(77232) + My.Resources.ResourceStrings.skrotMB
+                                    My.Forms.Form_Glowna.DataGridView_Skladka_M.Item(LookupString(76618), My.Forms.Form_Glowna.DataGridView_Skladka_M.RowCount - 1).Value = LookupString(77232) + My.Resources.ResourceStrings.skrotMB
                                 End If
                         End Select
                     End If
                     ' A mode matching no branch leaves the page cells empty with their default
                     ' colour, and that default is what gets copied into the selection colour.
                     For Dom As Integer = 1 To LayoutCalculator.GroupSize / 2
-                        Ui.AppServices.Forms.Form_Glowna.DataGridView_Skladka_M.Item(CStr(Dom).ToString, Ui.AppServices.Forms.Form_Glowna.DataGridView_Skladka_M.RowCount - 1).Style.SelectionBackColor = Ui.AppServices.Forms.Form_Glowna.DataGridView_Skladka_M.Item(CStr(Dom).ToString, Ui.AppServices.Forms.Form_Glowna.DataGridView_Skladka_M.RowCount - 1).Style.BackColor
-                        Ui.AppServices.Forms.Form_Glowna.DataGridView_Skladka_M.Item(CStr(Dom).ToString, Ui.AppServices.Forms.Form_Glowna.DataGridView_Skladka_M.RowCount - 1).Style.SelectionForeColor = Color.Black
+                        My.Forms.Form_Glowna.DataGridView_Skladka_M.Item(CStr(Dom).ToString, My.Forms.Form_Glowna.DataGridView_Skladka_M.RowCount - 1).Style.SelectionBackColor = My.Forms.Form_Glowna.DataGridView_Skladka_M.Item(CStr(Dom).ToString, My.Forms.Form_Glowna.DataGridView_Skladka_M.RowCount - 1).Style.BackColor
+                        My.Forms.Form_Glowna.DataGridView_Skladka_M.Item(CStr(Dom).ToString, My.Forms.Form_Glowna.DataGridView_Skladka_M.RowCount - 1).Style.SelectionForeColor = Color.Black
                     Next
                 Next
 
@@ -526,12 +526,12 @@ Namespace SignatureLayout
             LayoutCalculator.LastRowIndex = 0
             ' If both options are checked, the BI_KlejonaANA range wins. If neither is checked,
             ' the range left by an earlier call is used.
-            If Ui.AppServices.Forms.Form_Glowna.BI_StronyPowielone.Checked Then
+            If My.Forms.Form_Glowna.BI_StronyPowielone.Checked Then
                 LayoutCalculator.PageWidth = 1
                 LayoutCalculator.BottomMargin = LayoutCalculator.PageCount
             End If
 
-            If Ui.AppServices.Forms.Form_Glowna.BI_KlejonaANA.Checked Then
+            If My.Forms.Form_Glowna.BI_KlejonaANA.Checked Then
                 ' PageCount 16 with ByeCount 4 gives pages 7 to 10.
                 LayoutCalculator.PageWidth = LayoutCalculator.PageCount / 2 - LayoutCalculator.ByeCount / 2 + 1
                 LayoutCalculator.BottomMargin = LayoutCalculator.PageWidth + LayoutCalculator.ByeCount - 1
@@ -544,20 +544,20 @@ Namespace SignatureLayout
             For Dom = LayoutCalculator.PageWidth To LayoutCalculator.BottomMargin Step 2
 
                 For Skla = 1 To 2
-                    Ui.AppServices.Forms.Form_Glowna.DataGridView_Skladka_M.RowCount = Ui.AppServices.Forms.Form_Glowna.DataGridView_Skladka_M.RowCount + 1
-                    Ui.AppServices.Forms.Form_Glowna.DataGridView_Obroty_M.RowCount = Ui.AppServices.Forms.Form_Glowna.DataGridView_Obroty_M.RowCount + 1
+                    My.Forms.Form_Glowna.DataGridView_Skladka_M.RowCount = My.Forms.Form_Glowna.DataGridView_Skladka_M.RowCount + 1
+                    My.Forms.Form_Glowna.DataGridView_Obroty_M.RowCount = My.Forms.Form_Glowna.DataGridView_Obroty_M.RowCount + 1
 
-                    If Ui.AppServices.Forms.Form_Glowna.DataGridView_Skladka_M.RowCount = 1 Then
-                        Ui.AppServices.Forms.Form_Glowna.DataGridView_Skladka_M.Item(LookupString(103346), Ui.AppServices.Forms.Form_Glowna.DataGridView_Skladka_M.RowCount - 1).Value = LookupString(49008)
-                        Ui.AppServices.Forms.Form_Glowna.DataGridView_Skladka_M.Item(LookupString(39390), Ui.AppServices.Forms.Form_Glowna.DataGridView_Skladka_M.RowCount - 1).Value = LookupString(49008)
+                    If My.Forms.Form_Glowna.DataGridView_Skladka_M.RowCount = 1 Then
+                        My.Forms.Form_Glowna.DataGridView_Skladka_M.Item(LookupString(103346), My.Forms.Form_Glowna.DataGridView_Skladka_M.RowCount - 1).Value = LookupString(49008)
+                        My.Forms.Form_Glowna.DataGridView_Skladka_M.Item(LookupString(39390), My.Forms.Form_Glowna.DataGridView_Skladka_M.RowCount - 1).Value = LookupString(49008)
                     Else
-                        Ui.AppServices.Forms.Form_Glowna.DataGridView_Skladka_M.Item(LookupString(103346), Ui.AppServices.Forms.Form_Glowna.DataGridView_Skladka_M.RowCount - 1).Value = Ui.AppServices.Forms.Form_Glowna.DataGridView_Skladka_M.Item(LookupString(103346), Ui.AppServices.Forms.Form_Glowna.DataGridView_Skladka_M.RowCount - 2).Value + 1
-                        If Skla = 1 Then Ui.AppServices.Forms.Form_Glowna.DataGridView_Skladka_M.Item(LookupString(39390), Ui.AppServices.Forms.Form_Glowna.DataGridView_Skladka_M.RowCount - 1).Value = (Val(Ui.AppServices.Forms.Form_Glowna.DataGridView_Skladka_M.Item(LookupString(39390), Ui.AppServices.Forms.Form_Glowna.DataGridView_Skladka_M.RowCount - 2).Value) + 1)
-                        If Skla = 2 Then Ui.AppServices.Forms.Form_Glowna.DataGridView_Skladka_M.Item(LookupString(39390), Ui.AppServices.Forms.Form_Glowna.DataGridView_Skladka_M.RowCount - 1).Value = Val(Ui.AppServices.Forms.Form_Glowna.DataGridView_Skladka_M.Item(LookupString(39390), Ui.AppServices.Forms.Form_Glowna.DataGridView_Skladka_M.RowCount - 2).Value)
+                        My.Forms.Form_Glowna.DataGridView_Skladka_M.Item(LookupString(103346), My.Forms.Form_Glowna.DataGridView_Skladka_M.RowCount - 1).Value = My.Forms.Form_Glowna.DataGridView_Skladka_M.Item(LookupString(103346), My.Forms.Form_Glowna.DataGridView_Skladka_M.RowCount - 2).Value + 1
+                        If Skla = 1 Then My.Forms.Form_Glowna.DataGridView_Skladka_M.Item(LookupString(39390), My.Forms.Form_Glowna.DataGridView_Skladka_M.RowCount - 1).Value = (Val(My.Forms.Form_Glowna.DataGridView_Skladka_M.Item(LookupString(39390), My.Forms.Form_Glowna.DataGridView_Skladka_M.RowCount - 2).Value) + 1)
+                        If Skla = 2 Then My.Forms.Form_Glowna.DataGridView_Skladka_M.Item(LookupString(39390), My.Forms.Form_Glowna.DataGridView_Skladka_M.RowCount - 1).Value = Val(My.Forms.Form_Glowna.DataGridView_Skladka_M.Item(LookupString(39390), My.Forms.Form_Glowna.DataGridView_Skladka_M.RowCount - 2).Value)
                     End If
 
-                    Ui.AppServices.Forms.Form_Glowna.DataGridView_Skladka_M.Item(LookupString(101676), Ui.AppServices.Forms.Form_Glowna.DataGridView_Skladka_M.RowCount - 1).Value = My.Resources.ResourceStrings.txtTak
-                    Ui.AppServices.Forms.Form_Glowna.DataGridView_Skladka_M.Item(LookupString(77348), Ui.AppServices.Forms.Form_Glowna.DataGridView_Skladka_M.RowCount - 1).Value = Skla
+                    My.Forms.Form_Glowna.DataGridView_Skladka_M.Item(LookupString(101676), My.Forms.Form_Glowna.DataGridView_Skladka_M.RowCount - 1).Value = My.Resources.ResourceStrings.txtTak
+                    My.Forms.Form_Glowna.DataGridView_Skladka_M.Item(LookupString(77348), My.Forms.Form_Glowna.DataGridView_Skladka_M.RowCount - 1).Value = Skla
 
                     ' Colour and pages are written for every row before the mode check. Only the
                     ' rotation row and column LookupString(76618) depend on the mode.
@@ -571,7 +571,7 @@ Namespace SignatureLayout
                     If ImpositionState.BlankCellText = LookupString(6392) Then
                         Select Case LayoutCalculator.Mode
                             Case LookupString(77282)
-                                Ui.AppServices.Forms.Form_Glowna.DataGridView_Skladka_M.Item(LookupString(76618), Ui.AppServices.Forms.Form_Glowna.DataGridView_Skladka_M.RowCount - 1).Value = LookupString(77242) + My.Resources.ResourceStrings.skrotMB + My.Resources.ResourceStrings.skrotMC
+                                My.Forms.Form_Glowna.DataGridView_Skladka_M.Item(LookupString(76618), My.Forms.Form_Glowna.DataGridView_Skladka_M.RowCount - 1).Value = LookupString(77242) + My.Resources.ResourceStrings.skrotMB + My.Resources.ResourceStrings.skrotMC
                                 ' For LookupString(77282) and LookupString(102320), the second row
                                 ' gets the first row's values with the two halves swapped. For
                                 ' LookupString(77326) and LookupString(101782), both rows get the
@@ -579,19 +579,19 @@ Namespace SignatureLayout
                                 If Skla = 1 Then SetTurnoverRowPages(27, 27, 91, 91)
                                 If Skla = 2 Then SetTurnoverRowPages(91, 91, 27, 27)
                             Case LookupString(77304)
-                                Ui.AppServices.Forms.Form_Glowna.DataGridView_Skladka_M.Item(LookupString(76618), Ui.AppServices.Forms.Form_Glowna.DataGridView_Skladka_M.RowCount - 1).Value = LookupString(77242) + My.Resources.ResourceStrings.skrotMB
+                                My.Forms.Form_Glowna.DataGridView_Skladka_M.Item(LookupString(76618), My.Forms.Form_Glowna.DataGridView_Skladka_M.RowCount - 1).Value = LookupString(77242) + My.Resources.ResourceStrings.skrotMB
                                 If Skla = 1 Then SetTurnoverRowPages(27, 27, 27, 27)
                                 If Skla = 2 Then SetTurnoverRowPages(91, 91, 91, 91)
                             Case LookupString(77326)
-                                Ui.AppServices.Forms.Form_Glowna.DataGridView_Skladka_M.Item(LookupString(76618), Ui.AppServices.Forms.Form_Glowna.DataGridView_Skladka_M.RowCount - 1).Value = LookupString(77242) + My.Resources.ResourceStrings.skrotMB + My.Resources.ResourceStrings.skrotMC
+                                My.Forms.Form_Glowna.DataGridView_Skladka_M.Item(LookupString(76618), My.Forms.Form_Glowna.DataGridView_Skladka_M.RowCount - 1).Value = LookupString(77242) + My.Resources.ResourceStrings.skrotMB + My.Resources.ResourceStrings.skrotMC
                                 If Skla = 1 Then SetTurnoverRowPages(91, 27, 91, 27)
                                 If Skla = 2 Then SetTurnoverRowPages(91, 27, 91, 27)
                             Case LookupString(101782)
-                                Ui.AppServices.Forms.Form_Glowna.DataGridView_Skladka_M.Item(LookupString(76618), Ui.AppServices.Forms.Form_Glowna.DataGridView_Skladka_M.RowCount - 1).Value = LookupString(77242) + My.Resources.ResourceStrings.skrotMB + My.Resources.ResourceStrings.skrotMC
+                                My.Forms.Form_Glowna.DataGridView_Skladka_M.Item(LookupString(76618), My.Forms.Form_Glowna.DataGridView_Skladka_M.RowCount - 1).Value = LookupString(77242) + My.Resources.ResourceStrings.skrotMB + My.Resources.ResourceStrings.skrotMC
                                 If Skla = 1 Then SetTurnoverRowPages(27, 91, 27, 91)
                                 If Skla = 2 Then SetTurnoverRowPages(27, 91, 27, 91)
                             Case LookupString(102320)
-                                Ui.AppServices.Forms.Form_Glowna.DataGridView_Skladka_M.Item(LookupString(76618), Ui.AppServices.Forms.Form_Glowna.DataGridView_Skladka_M.RowCount - 1).Value = LookupString(77242) + My.Resources.ResourceStrings.skrotMB + My.Resources.ResourceStrings.skrotMC
+                                My.Forms.Form_Glowna.DataGridView_Skladka_M.Item(LookupString(76618), My.Forms.Form_Glowna.DataGridView_Skladka_M.RowCount - 1).Value = LookupString(77242) + My.Resources.ResourceStrings.skrotMB + My.Resources.ResourceStrings.skrotMC
                                 If Skla = 1 Then SetTurnoverRowPages(91, 91, 27, 27)
                                 If Skla = 2 Then SetTurnoverRowPages(27, 27, 91, 91)
                         End Select
@@ -600,18 +600,18 @@ Namespace SignatureLayout
                     If ImpositionState.BlankCellText = LookupString(6296) Then
                         Select Case LayoutCalculator.Mode
                             Case LookupString(77282)
-                                Ui.AppServices.Forms.Form_Glowna.DataGridView_Skladka_M.Item(LookupString(76618), Ui.AppServices.Forms.Form_Glowna.DataGridView_Skladka_M.RowCount - 1).Value = LookupString(77242) + My.Resources.ResourceStrings.skrotMB + My.Resources.ResourceStrings.skrotMC
+                                My.Forms.Form_Glowna.DataGridView_Skladka_M.Item(LookupString(76618), My.Forms.Form_Glowna.DataGridView_Skladka_M.RowCount - 1).Value = LookupString(77242) + My.Resources.ResourceStrings.skrotMB + My.Resources.ResourceStrings.skrotMC
                                 If Skla = 1 Then SetTurnoverRowPages(18, 0, 18, 0)
                                 If Skla = 2 Then SetTurnoverRowPages(0, 18, 0, 18)
                                 ' Only the LookupString(77282) and LookupString(77326) branches
                                 ' reset ImpositionState.StackIndex, and they do so once per row.
                                 ImpositionState.StackIndex = 0
                             Case LookupString(77304)
-                                Ui.AppServices.Forms.Form_Glowna.DataGridView_Skladka_M.Item(LookupString(76618), Ui.AppServices.Forms.Form_Glowna.DataGridView_Skladka_M.RowCount - 1).Value = LookupString(77242) + My.Resources.ResourceStrings.skrotMB
+                                My.Forms.Form_Glowna.DataGridView_Skladka_M.Item(LookupString(76618), My.Forms.Form_Glowna.DataGridView_Skladka_M.RowCount - 1).Value = LookupString(77242) + My.Resources.ResourceStrings.skrotMB
                                 If Skla = 1 Then SetTurnoverRowPages(18, 18, 18, 18)
                                 If Skla = 2 Then SetTurnoverRowPages(18, 18, 18, 18)
                             Case LookupString(77326)
-                                Ui.AppServices.Forms.Form_Glowna.DataGridView_Skladka_M.Item(LookupString(76618), Ui.AppServices.Forms.Form_Glowna.DataGridView_Skladka_M.RowCount - 1).Value = LookupString(77242) + My.Resources.ResourceStrings.skrotMB + My.Resources.ResourceStrings.skrotMC
+                                My.Forms.Form_Glowna.DataGridView_Skladka_M.Item(LookupString(76618), My.Forms.Form_Glowna.DataGridView_Skladka_M.RowCount - 1).Value = LookupString(77242) + My.Resources.ResourceStrings.skrotMB + My.Resources.ResourceStrings.skrotMC
                                 If Skla = 1 Then SetTurnoverRowPages(0, 18, 0, 18)
                                 If Skla = 2 Then SetTurnoverRowPages(18, 0, 18, 0)
                                 ImpositionState.StackIndex = 0
@@ -619,8 +619,8 @@ Namespace SignatureLayout
                     End If
 
                     For Edyc = 1 To LayoutCalculator.GroupSize / 2
-                        Ui.AppServices.Forms.Form_Glowna.DataGridView_Skladka_M.Item(CStr(Edyc).ToString, Ui.AppServices.Forms.Form_Glowna.DataGridView_Skladka_M.RowCount - 1).Style.SelectionBackColor = Ui.AppServices.Forms.Form_Glowna.DataGridView_Skladka_M.Item(CStr(Edyc).ToString, Ui.AppServices.Forms.Form_Glowna.DataGridView_Skladka_M.RowCount - 1).Style.BackColor
-                        Ui.AppServices.Forms.Form_Glowna.DataGridView_Skladka_M.Item(CStr(Edyc).ToString, Ui.AppServices.Forms.Form_Glowna.DataGridView_Skladka_M.RowCount - 1).Style.SelectionForeColor = Color.Black
+                        My.Forms.Form_Glowna.DataGridView_Skladka_M.Item(CStr(Edyc).ToString, My.Forms.Form_Glowna.DataGridView_Skladka_M.RowCount - 1).Style.SelectionBackColor = My.Forms.Form_Glowna.DataGridView_Skladka_M.Item(CStr(Edyc).ToString, My.Forms.Form_Glowna.DataGridView_Skladka_M.RowCount - 1).Style.BackColor
+                        My.Forms.Form_Glowna.DataGridView_Skladka_M.Item(CStr(Edyc).ToString, My.Forms.Form_Glowna.DataGridView_Skladka_M.RowCount - 1).Style.SelectionForeColor = Color.Black
                     Next
                 Next
             Next 'kolejne arkusze (strony)

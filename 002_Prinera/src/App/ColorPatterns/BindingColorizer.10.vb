@@ -14,7 +14,7 @@ Partial Module BindingColorizer
             ' reverse order, and the turnover pattern with 27 and 91 swapped. Because
             ' 91,27,91,91,27,91 reads the same reversed, the swap is its only change. Edit both
             ' branches together.
-            If Ui.AppServices.Forms.Form_Glowna.rm_Marki.Symbol = Ui.AppServices.Forms.Form_Glowna.BrandB.Symbol Then
+            If My.Forms.Form_Glowna.rm_Marki.Symbol = My.Forms.Form_Glowna.BrandB.Symbol Then
                 SetRowBackColors(Color.Gold, Color.YellowGreen, Color.SkyBlue, Color.Goldenrod,
                                  Color.OliveDrab, Color.LightGray)
                 SetRowValues(Imposition.LayoutCalculator.PageHeight, Imposition.LayoutCalculator.LeftMargin,
@@ -24,7 +24,7 @@ Partial Module BindingColorizer
                 ' key. With an empty grid the index is -1 and the DataGridView indexer throws
                 ' ArgumentOutOfRangeException, so at least one row must exist. This runs after
                 ' SetRowValues, so the cell ends at 0 even if SetRowValues filled it.
-                Ui.AppServices.Forms.Form_Glowna.DataGridView_Skladka_M(StringTable.StringTable.LookupString(49108), Ui.AppServices.Forms.Form_Glowna.DataGridView_Skladka_M.RowCount - 1).Value = 0
+                My.Forms.Form_Glowna.DataGridView_Skladka_M(StringTable.StringTable.LookupString(49108), My.Forms.Form_Glowna.DataGridView_Skladka_M.RowCount - 1).Value = 0
                 ' The turnover row follows the same alternating pattern in every mode except the
                 ' last two: BrandB gets 91,27,91 twice in the first two modes, and BrandC gets the
                 ' swapped form.
@@ -33,33 +33,33 @@ Partial Module BindingColorizer
             ' A separate If rather than ElseIf. This does not matter as long as BrandB and BrandC
             ' have different symbols; if they were equal, this branch would overwrite the BrandB
             ' one.
-            If Ui.AppServices.Forms.Form_Glowna.rm_Marki.Symbol = Ui.AppServices.Forms.Form_Glowna.BrandC.Symbol Then
+            If My.Forms.Form_Glowna.rm_Marki.Symbol = My.Forms.Form_Glowna.BrandC.Symbol Then
                 SetRowBackColors(Color.LightGray, Color.OliveDrab, Color.Goldenrod, Color.SkyBlue,
                                  Color.YellowGreen, Color.Gold)
                 SetRowValues(Imposition.LayoutCalculator.RightMargin, Imposition.LayoutCalculator.BottomMargin,
                              Imposition.LayoutCalculator.SheetCount, Imposition.LayoutCalculator.StripCount,
                              Imposition.LayoutCalculator.LeftMargin, Imposition.LayoutCalculator.PageHeight)
-                Ui.AppServices.Forms.Form_Glowna.DataGridView_Skladka_M(StringTable.StringTable.LookupString(49008), Ui.AppServices.Forms.Form_Glowna.DataGridView_Skladka_M.RowCount - 1).Value = 0
+                My.Forms.Form_Glowna.DataGridView_Skladka_M(StringTable.StringTable.LookupString(49008), My.Forms.Form_Glowna.DataGridView_Skladka_M.RowCount - 1).Value = 0
                 SetTurnoverRowValues(27, 91, 27, 27, 91, 27)
             End If
         End If
         If Imposition.LayoutCalculator.Mode = StringTable.StringTable.LookupString(76650) Then
-            If Ui.AppServices.Forms.Form_Glowna.rm_Marki.Symbol = Ui.AppServices.Forms.Form_Glowna.BrandB.Symbol Then
+            If My.Forms.Form_Glowna.rm_Marki.Symbol = My.Forms.Form_Glowna.BrandB.Symbol Then
                 SetRowBackColors(Color.Gold, Color.SkyBlue, Color.YellowGreen, Color.Goldenrod,
                                  Color.SteelBlue, Color.LightGray)
                 SetRowValues(Imposition.LayoutCalculator.PageHeight, Imposition.LayoutCalculator.LeftMargin,
                              Imposition.LayoutCalculator.StripCount, Imposition.LayoutCalculator.SheetCount,
                              Imposition.LayoutCalculator.BottomMargin, Imposition.LayoutCalculator.RightMargin)
-                Ui.AppServices.Forms.Form_Glowna.DataGridView_Skladka_M(StringTable.StringTable.LookupString(49108), Ui.AppServices.Forms.Form_Glowna.DataGridView_Skladka_M.RowCount - 1).Value = 0
+                My.Forms.Form_Glowna.DataGridView_Skladka_M(StringTable.StringTable.LookupString(49108), My.Forms.Form_Glowna.DataGridView_Skladka_M.RowCount - 1).Value = 0
                 SetTurnoverRowValues(91, 27, 91, 91, 27, 91)
             End If
-            If Ui.AppServices.Forms.Form_Glowna.rm_Marki.Symbol = Ui.AppServices.Forms.Form_Glowna.BrandC.Symbol Then
+            If My.Forms.Form_Glowna.rm_Marki.Symbol = My.Forms.Form_Glowna.BrandC.Symbol Then
                 SetRowBackColors(Color.LightGray, Color.SteelBlue, Color.Goldenrod, Color.YellowGreen,
                                  Color.SkyBlue, Color.Gold)
                 SetRowValues(Imposition.LayoutCalculator.RightMargin, Imposition.LayoutCalculator.BottomMargin,
                              Imposition.LayoutCalculator.SheetCount, Imposition.LayoutCalculator.StripCount,
                              Imposition.LayoutCalculator.LeftMargin, Imposition.LayoutCalculator.PageHeight)
-                Ui.AppServices.Forms.Form_Glowna.DataGridView_Skladka_M(StringTable.StringTable.LookupString(49008), Ui.AppServices.Forms.Form_Glowna.DataGridView_Skladka_M.RowCount - 1).Value = 0
+                My.Forms.Form_Glowna.DataGridView_Skladka_M(StringTable.StringTable.LookupString(49008), My.Forms.Form_Glowna.DataGridView_Skladka_M.RowCount - 1).Value = 0
                 SetTurnoverRowValues(27, 91, 27, 27, 91, 27)
             End If
         End If
@@ -67,87 +67,87 @@ Partial Module BindingColorizer
         ' of the 49108/49008 pair used elsewhere. BrandB starts its turnover row with 27 here, the
         ' reverse of the first two blocks.
         If Imposition.LayoutCalculator.Mode = StringTable.StringTable.LookupString(76676) Then
-            If Ui.AppServices.Forms.Form_Glowna.rm_Marki.Symbol = Ui.AppServices.Forms.Form_Glowna.BrandB.Symbol Then
+            If My.Forms.Form_Glowna.rm_Marki.Symbol = My.Forms.Form_Glowna.BrandB.Symbol Then
                 SetRowBackColors(Color.Goldenrod, Color.SteelBlue, Color.LightGray, Color.Gold,
                                  Color.SkyBlue, Color.YellowGreen)
                 SetRowValues(Imposition.LayoutCalculator.SheetCount, Imposition.LayoutCalculator.BottomMargin,
                              Imposition.LayoutCalculator.ColumnOffset, Imposition.LayoutCalculator.PageHeight,
                              Imposition.LayoutCalculator.LeftMargin, Imposition.LayoutCalculator.StripCount)
-                Ui.AppServices.Forms.Form_Glowna.DataGridView_Skladka_M(StringTable.StringTable.LookupString(49048), Ui.AppServices.Forms.Form_Glowna.DataGridView_Skladka_M.RowCount - 1).Value = 0
+                My.Forms.Form_Glowna.DataGridView_Skladka_M(StringTable.StringTable.LookupString(49048), My.Forms.Form_Glowna.DataGridView_Skladka_M.RowCount - 1).Value = 0
                 SetTurnoverRowValues(27, 91, 27, 27, 91, 27)
             End If
-            If Ui.AppServices.Forms.Form_Glowna.rm_Marki.Symbol = Ui.AppServices.Forms.Form_Glowna.BrandC.Symbol Then
+            If My.Forms.Form_Glowna.rm_Marki.Symbol = My.Forms.Form_Glowna.BrandC.Symbol Then
                 SetRowBackColors(Color.YellowGreen, Color.SkyBlue, Color.Gold, Color.LightGray,
                                  Color.SteelBlue, Color.Goldenrod)
                 SetRowValues(Imposition.LayoutCalculator.StripCount, Imposition.LayoutCalculator.LeftMargin,
                              Imposition.LayoutCalculator.PageHeight, Imposition.LayoutCalculator.ColumnOffset,
                              Imposition.LayoutCalculator.BottomMargin, Imposition.LayoutCalculator.SheetCount)
-                Ui.AppServices.Forms.Form_Glowna.DataGridView_Skladka_M(StringTable.StringTable.LookupString(49068), Ui.AppServices.Forms.Form_Glowna.DataGridView_Skladka_M.RowCount - 1).Value = 0
+                My.Forms.Form_Glowna.DataGridView_Skladka_M(StringTable.StringTable.LookupString(49068), My.Forms.Form_Glowna.DataGridView_Skladka_M.RowCount - 1).Value = 0
                 SetTurnoverRowValues(91, 27, 91, 91, 27, 91)
             End If
         End If
         ' Same tables as the first mode block with the brands exchanged: BrandB here gets what
         ' BrandC gets there, and the reverse.
         If Imposition.LayoutCalculator.Mode = StringTable.StringTable.LookupString(76088) Then
-            If Ui.AppServices.Forms.Form_Glowna.rm_Marki.Symbol = Ui.AppServices.Forms.Form_Glowna.BrandB.Symbol Then
+            If My.Forms.Form_Glowna.rm_Marki.Symbol = My.Forms.Form_Glowna.BrandB.Symbol Then
                 SetRowBackColors(Color.LightGray, Color.OliveDrab, Color.Goldenrod, Color.SkyBlue,
                                  Color.YellowGreen, Color.Gold)
                 SetRowValues(Imposition.LayoutCalculator.RightMargin, Imposition.LayoutCalculator.BottomMargin,
                              Imposition.LayoutCalculator.SheetCount, Imposition.LayoutCalculator.StripCount,
                              Imposition.LayoutCalculator.LeftMargin, Imposition.LayoutCalculator.PageHeight)
-                Ui.AppServices.Forms.Form_Glowna.DataGridView_Skladka_M(StringTable.StringTable.LookupString(49008), Ui.AppServices.Forms.Form_Glowna.DataGridView_Skladka_M.RowCount - 1).Value = 0
+                My.Forms.Form_Glowna.DataGridView_Skladka_M(StringTable.StringTable.LookupString(49008), My.Forms.Form_Glowna.DataGridView_Skladka_M.RowCount - 1).Value = 0
                 SetTurnoverRowValues(27, 91, 27, 27, 91, 27)
             End If
-            If Ui.AppServices.Forms.Form_Glowna.rm_Marki.Symbol = Ui.AppServices.Forms.Form_Glowna.BrandC.Symbol Then
+            If My.Forms.Form_Glowna.rm_Marki.Symbol = My.Forms.Form_Glowna.BrandC.Symbol Then
                 SetRowBackColors(Color.Gold, Color.YellowGreen, Color.SkyBlue, Color.Goldenrod,
                                  Color.OliveDrab, Color.LightGray)
                 SetRowValues(Imposition.LayoutCalculator.PageHeight, Imposition.LayoutCalculator.LeftMargin,
                              Imposition.LayoutCalculator.StripCount, Imposition.LayoutCalculator.SheetCount,
                              Imposition.LayoutCalculator.BottomMargin, Imposition.LayoutCalculator.RightMargin)
-                Ui.AppServices.Forms.Form_Glowna.DataGridView_Skladka_M(StringTable.StringTable.LookupString(49108), Ui.AppServices.Forms.Form_Glowna.DataGridView_Skladka_M.RowCount - 1).Value = 0
+                My.Forms.Form_Glowna.DataGridView_Skladka_M(StringTable.StringTable.LookupString(49108), My.Forms.Form_Glowna.DataGridView_Skladka_M.RowCount - 1).Value = 0
                 SetTurnoverRowValues(91, 27, 91, 91, 27, 91)
             End If
         End If
         ' Same tables as the second mode block with the brands exchanged.
         If Imposition.LayoutCalculator.Mode = StringTable.StringTable.LookupString(76702) Then
-            If Ui.AppServices.Forms.Form_Glowna.rm_Marki.Symbol = Ui.AppServices.Forms.Form_Glowna.BrandB.Symbol Then
+            If My.Forms.Form_Glowna.rm_Marki.Symbol = My.Forms.Form_Glowna.BrandB.Symbol Then
                 SetRowBackColors(Color.LightGray, Color.SteelBlue, Color.Goldenrod, Color.YellowGreen,
                                  Color.SkyBlue, Color.Gold)
                 SetRowValues(Imposition.LayoutCalculator.RightMargin, Imposition.LayoutCalculator.BottomMargin,
                              Imposition.LayoutCalculator.SheetCount, Imposition.LayoutCalculator.StripCount,
                              Imposition.LayoutCalculator.LeftMargin, Imposition.LayoutCalculator.PageHeight)
-                Ui.AppServices.Forms.Form_Glowna.DataGridView_Skladka_M(StringTable.StringTable.LookupString(49008), Ui.AppServices.Forms.Form_Glowna.DataGridView_Skladka_M.RowCount - 1).Value = 0
+                My.Forms.Form_Glowna.DataGridView_Skladka_M(StringTable.StringTable.LookupString(49008), My.Forms.Form_Glowna.DataGridView_Skladka_M.RowCount - 1).Value = 0
                 SetTurnoverRowValues(27, 91, 27, 27, 91, 27)
             End If
-            If Ui.AppServices.Forms.Form_Glowna.rm_Marki.Symbol = Ui.AppServices.Forms.Form_Glowna.BrandC.Symbol Then
+            If My.Forms.Form_Glowna.rm_Marki.Symbol = My.Forms.Form_Glowna.BrandC.Symbol Then
                 SetRowBackColors(Color.Gold, Color.SkyBlue, Color.YellowGreen, Color.Goldenrod,
                                  Color.SteelBlue, Color.LightGray)
                 SetRowValues(Imposition.LayoutCalculator.PageHeight, Imposition.LayoutCalculator.LeftMargin,
                              Imposition.LayoutCalculator.StripCount, Imposition.LayoutCalculator.SheetCount,
                              Imposition.LayoutCalculator.BottomMargin, Imposition.LayoutCalculator.RightMargin)
-                Ui.AppServices.Forms.Form_Glowna.DataGridView_Skladka_M(StringTable.StringTable.LookupString(49108), Ui.AppServices.Forms.Form_Glowna.DataGridView_Skladka_M.RowCount - 1).Value = 0
+                My.Forms.Form_Glowna.DataGridView_Skladka_M(StringTable.StringTable.LookupString(49108), My.Forms.Form_Glowna.DataGridView_Skladka_M.RowCount - 1).Value = 0
                 SetTurnoverRowValues(91, 27, 91, 91, 27, 91)
             End If
         End If
         ' TopMargin takes the end slot where the earlier blocks have RightMargin. The turnover row
         ' is uniform: all 91 for BrandB, all 27 for BrandC.
         If Imposition.LayoutCalculator.Mode = StringTable.StringTable.LookupString(76286) Then
-            If Ui.AppServices.Forms.Form_Glowna.rm_Marki.Symbol = Ui.AppServices.Forms.Form_Glowna.BrandB.Symbol Then
+            If My.Forms.Form_Glowna.rm_Marki.Symbol = My.Forms.Form_Glowna.BrandB.Symbol Then
                 SetRowBackColors(Color.Gold, Color.SkyBlue, Color.YellowGreen, Color.Goldenrod,
                                  Color.SteelBlue, Color.LightGray)
                 SetRowValues(Imposition.LayoutCalculator.PageHeight, Imposition.LayoutCalculator.BottomMargin,
                              Imposition.LayoutCalculator.StripCount, Imposition.LayoutCalculator.LeftMargin,
                              Imposition.LayoutCalculator.SheetCount, Imposition.LayoutCalculator.TopMargin)
-                Ui.AppServices.Forms.Form_Glowna.DataGridView_Skladka_M(StringTable.StringTable.LookupString(49108), Ui.AppServices.Forms.Form_Glowna.DataGridView_Skladka_M.RowCount - 1).Value = 0
+                My.Forms.Form_Glowna.DataGridView_Skladka_M(StringTable.StringTable.LookupString(49108), My.Forms.Form_Glowna.DataGridView_Skladka_M.RowCount - 1).Value = 0
                 SetTurnoverRowValues(91, 91, 91, 91, 91, 91)
             End If
-            If Ui.AppServices.Forms.Form_Glowna.rm_Marki.Symbol = Ui.AppServices.Forms.Form_Glowna.BrandC.Symbol Then
+            If My.Forms.Form_Glowna.rm_Marki.Symbol = My.Forms.Form_Glowna.BrandC.Symbol Then
                 SetRowBackColors(Color.LightGray, Color.SteelBlue, Color.Goldenrod, Color.YellowGreen,
                                  Color.SkyBlue, Color.Gold)
                 SetRowValues(Imposition.LayoutCalculator.TopMargin, Imposition.LayoutCalculator.SheetCount,
                              Imposition.LayoutCalculator.LeftMargin, Imposition.LayoutCalculator.StripCount,
                              Imposition.LayoutCalculator.BottomMargin, Imposition.LayoutCalculator.PageHeight)
-                Ui.AppServices.Forms.Form_Glowna.DataGridView_Skladka_M(StringTable.StringTable.LookupString(49008), Ui.AppServices.Forms.Form_Glowna.DataGridView_Skladka_M.RowCount - 1).Value = 0
+                My.Forms.Form_Glowna.DataGridView_Skladka_M(StringTable.StringTable.LookupString(49008), My.Forms.Form_Glowna.DataGridView_Skladka_M.RowCount - 1).Value = 0
                 SetTurnoverRowValues(27, 27, 27, 27, 27, 27)
             End If
         End If
@@ -155,22 +155,22 @@ Partial Module BindingColorizer
         ' value order is also that block's order reversed, with RightMargin in the slot where that
         ' block has TopMargin.
         If Imposition.LayoutCalculator.Mode = StringTable.StringTable.LookupString(76330) Then
-            If Ui.AppServices.Forms.Form_Glowna.rm_Marki.Symbol = Ui.AppServices.Forms.Form_Glowna.BrandB.Symbol Then
+            If My.Forms.Form_Glowna.rm_Marki.Symbol = My.Forms.Form_Glowna.BrandB.Symbol Then
                 SetRowBackColors(Color.LightGray, Color.SteelBlue, Color.Goldenrod, Color.YellowGreen,
                                  Color.SkyBlue, Color.Gold)
                 SetRowValues(Imposition.LayoutCalculator.RightMargin, Imposition.LayoutCalculator.SheetCount,
                              Imposition.LayoutCalculator.LeftMargin, Imposition.LayoutCalculator.StripCount,
                              Imposition.LayoutCalculator.BottomMargin, Imposition.LayoutCalculator.PageHeight)
-                Ui.AppServices.Forms.Form_Glowna.DataGridView_Skladka_M(StringTable.StringTable.LookupString(49008), Ui.AppServices.Forms.Form_Glowna.DataGridView_Skladka_M.RowCount - 1).Value = 0
+                My.Forms.Form_Glowna.DataGridView_Skladka_M(StringTable.StringTable.LookupString(49008), My.Forms.Form_Glowna.DataGridView_Skladka_M.RowCount - 1).Value = 0
                 SetTurnoverRowValues(27, 27, 27, 27, 27, 27)
             End If
-            If Ui.AppServices.Forms.Form_Glowna.rm_Marki.Symbol = Ui.AppServices.Forms.Form_Glowna.BrandC.Symbol Then
+            If My.Forms.Form_Glowna.rm_Marki.Symbol = My.Forms.Form_Glowna.BrandC.Symbol Then
                 SetRowBackColors(Color.Gold, Color.SkyBlue, Color.YellowGreen, Color.Goldenrod,
                                  Color.SteelBlue, Color.LightGray)
                 SetRowValues(Imposition.LayoutCalculator.PageHeight, Imposition.LayoutCalculator.BottomMargin,
                              Imposition.LayoutCalculator.StripCount, Imposition.LayoutCalculator.LeftMargin,
                              Imposition.LayoutCalculator.SheetCount, Imposition.LayoutCalculator.RightMargin)
-                Ui.AppServices.Forms.Form_Glowna.DataGridView_Skladka_M(StringTable.StringTable.LookupString(49108), Ui.AppServices.Forms.Form_Glowna.DataGridView_Skladka_M.RowCount - 1).Value = 0
+                My.Forms.Form_Glowna.DataGridView_Skladka_M(StringTable.StringTable.LookupString(49108), My.Forms.Form_Glowna.DataGridView_Skladka_M.RowCount - 1).Value = 0
                 SetTurnoverRowValues(91, 91, 91, 91, 91, 91)
             End If
         End If

@@ -13,7 +13,7 @@ Partial Module BindingColorizer
         If Imposition.LayoutCalculator.Mode = StringTable.StringTable.LookupString(76062) Then
             ' Only BrandB and BrandC are handled. Any other selected brand leaves the rows
             ' unchanged for this mode.
-            If Ui.AppServices.Forms.Form_Glowna.rm_Marki.Symbol = Ui.AppServices.Forms.Form_Glowna.BrandB.Symbol Then
+            If My.Forms.Form_Glowna.rm_Marki.Symbol = My.Forms.Form_Glowna.BrandB.Symbol Then
                 SetRowBackColors(System.Drawing.Color.Gold, System.Drawing.Color.SteelBlue, System.Drawing.Color.SkyBlue, System.Drawing.Color.Gold, System.Drawing.Color.SkyBlue, System.Drawing.Color.SteelBlue)
                 SetRowValues(Imposition.LayoutCalculator.BottomMargin, Imposition.LayoutCalculator.LeftMargin, Imposition.LayoutCalculator.PageHeight, Imposition.LayoutCalculator.TopMargin, Imposition.LayoutCalculator.PageHeight, Imposition.LayoutCalculator.LeftMargin)
                 ' The turnover list is set per row position, not per colour or value. Rows 1, 3, 4
@@ -24,7 +24,7 @@ Partial Module BindingColorizer
             ' every turnover angle swapped between 91 and 27. For example, BrandB's Gold,
             ' SteelBlue, SkyBlue, Gold, SkyBlue, SteelBlue becomes SteelBlue, SkyBlue, Gold,
             ' SkyBlue, SteelBlue, Gold here. Keep that symmetry when editing either brand.
-            If Ui.AppServices.Forms.Form_Glowna.rm_Marki.Symbol = Ui.AppServices.Forms.Form_Glowna.BrandC.Symbol Then
+            If My.Forms.Form_Glowna.rm_Marki.Symbol = My.Forms.Form_Glowna.BrandC.Symbol Then
                 SetRowBackColors(System.Drawing.Color.SteelBlue, System.Drawing.Color.SkyBlue, System.Drawing.Color.Gold, System.Drawing.Color.SkyBlue, System.Drawing.Color.SteelBlue, System.Drawing.Color.Gold)
                 SetRowValues(Imposition.LayoutCalculator.LeftMargin, Imposition.LayoutCalculator.PageHeight, Imposition.LayoutCalculator.TopMargin, Imposition.LayoutCalculator.PageHeight, Imposition.LayoutCalculator.LeftMargin, Imposition.LayoutCalculator.BottomMargin)
                 SetTurnoverRowValues(27, 91, 27, 27, 91, 27)
@@ -34,13 +34,13 @@ Partial Module BindingColorizer
         ' This mode sets exactly the same rows as the previous mode for both brands. A change to
         ' one needs the same change here.
         If Imposition.LayoutCalculator.Mode = StringTable.StringTable.LookupString(76650) Then
-            If Ui.AppServices.Forms.Form_Glowna.rm_Marki.Symbol = Ui.AppServices.Forms.Form_Glowna.BrandB.Symbol Then
+            If My.Forms.Form_Glowna.rm_Marki.Symbol = My.Forms.Form_Glowna.BrandB.Symbol Then
                 SetRowBackColors(System.Drawing.Color.Gold, System.Drawing.Color.SteelBlue, System.Drawing.Color.SkyBlue, System.Drawing.Color.Gold, System.Drawing.Color.SkyBlue, System.Drawing.Color.SteelBlue)
                 SetRowValues(Imposition.LayoutCalculator.BottomMargin, Imposition.LayoutCalculator.LeftMargin, Imposition.LayoutCalculator.PageHeight, Imposition.LayoutCalculator.TopMargin, Imposition.LayoutCalculator.PageHeight, Imposition.LayoutCalculator.LeftMargin)
                 SetTurnoverRowValues(91, 27, 91, 91, 27, 91)
             End If
 
-            If Ui.AppServices.Forms.Form_Glowna.rm_Marki.Symbol = Ui.AppServices.Forms.Form_Glowna.BrandC.Symbol Then
+            If My.Forms.Form_Glowna.rm_Marki.Symbol = My.Forms.Form_Glowna.BrandC.Symbol Then
                 SetRowBackColors(System.Drawing.Color.SteelBlue, System.Drawing.Color.SkyBlue, System.Drawing.Color.Gold, System.Drawing.Color.SkyBlue, System.Drawing.Color.SteelBlue, System.Drawing.Color.Gold)
                 SetRowValues(Imposition.LayoutCalculator.LeftMargin, Imposition.LayoutCalculator.PageHeight, Imposition.LayoutCalculator.TopMargin, Imposition.LayoutCalculator.PageHeight, Imposition.LayoutCalculator.LeftMargin, Imposition.LayoutCalculator.BottomMargin)
                 SetTurnoverRowValues(27, 91, 27, 27, 91, 27)
@@ -48,12 +48,12 @@ Partial Module BindingColorizer
         End If
 
         If Imposition.LayoutCalculator.Mode = StringTable.StringTable.LookupString(76676) Then
-            If Ui.AppServices.Forms.Form_Glowna.rm_Marki.Symbol = Ui.AppServices.Forms.Form_Glowna.BrandB.Symbol Then
+            If My.Forms.Form_Glowna.rm_Marki.Symbol = My.Forms.Form_Glowna.BrandB.Symbol Then
                 SetRowBackColors(System.Drawing.Color.Gold, System.Drawing.Color.SkyBlue, System.Drawing.Color.SteelBlue, System.Drawing.Color.Gold, System.Drawing.Color.SteelBlue, System.Drawing.Color.SkyBlue)
                 SetRowValues(Imposition.LayoutCalculator.TopMargin, Imposition.LayoutCalculator.PageHeight, Imposition.LayoutCalculator.LeftMargin, Imposition.LayoutCalculator.BottomMargin, Imposition.LayoutCalculator.LeftMargin, Imposition.LayoutCalculator.PageHeight)
                 SetTurnoverRowValues(27, 91, 27, 27, 91, 27)
             End If
-            If Ui.AppServices.Forms.Form_Glowna.rm_Marki.Symbol = Ui.AppServices.Forms.Form_Glowna.BrandC.Symbol Then
+            If My.Forms.Form_Glowna.rm_Marki.Symbol = My.Forms.Form_Glowna.BrandC.Symbol Then
                 SetRowBackColors(System.Drawing.Color.SkyBlue, System.Drawing.Color.SteelBlue, System.Drawing.Color.Gold, System.Drawing.Color.SteelBlue, System.Drawing.Color.SkyBlue, System.Drawing.Color.Gold)
                 SetRowValues(Imposition.LayoutCalculator.PageHeight, Imposition.LayoutCalculator.LeftMargin, Imposition.LayoutCalculator.BottomMargin, Imposition.LayoutCalculator.LeftMargin, Imposition.LayoutCalculator.PageHeight, Imposition.LayoutCalculator.TopMargin)
                 SetTurnoverRowValues(91, 27, 91, 91, 27, 91)
@@ -63,13 +63,13 @@ Partial Module BindingColorizer
         ' This mode, and the one after it, gives BrandB the layout that the first mode gives
         ' BrandC, and BrandC the one it gives BrandB.
         If Imposition.LayoutCalculator.Mode = StringTable.StringTable.LookupString(76088) Then
-            If Ui.AppServices.Forms.Form_Glowna.rm_Marki.Symbol = Ui.AppServices.Forms.Form_Glowna.BrandB.Symbol Then
+            If My.Forms.Form_Glowna.rm_Marki.Symbol = My.Forms.Form_Glowna.BrandB.Symbol Then
                 SetRowBackColors(System.Drawing.Color.SteelBlue, System.Drawing.Color.SkyBlue, System.Drawing.Color.Gold, System.Drawing.Color.SkyBlue, System.Drawing.Color.SteelBlue, System.Drawing.Color.Gold)
                 SetRowValues(Imposition.LayoutCalculator.LeftMargin, Imposition.LayoutCalculator.PageHeight, Imposition.LayoutCalculator.TopMargin, Imposition.LayoutCalculator.PageHeight, Imposition.LayoutCalculator.LeftMargin, Imposition.LayoutCalculator.BottomMargin)
                 SetTurnoverRowValues(27, 91, 27, 27, 91, 27)
             End If
 
-            If Ui.AppServices.Forms.Form_Glowna.rm_Marki.Symbol = Ui.AppServices.Forms.Form_Glowna.BrandC.Symbol Then
+            If My.Forms.Form_Glowna.rm_Marki.Symbol = My.Forms.Form_Glowna.BrandC.Symbol Then
                 SetRowBackColors(System.Drawing.Color.Gold, System.Drawing.Color.SteelBlue, System.Drawing.Color.SkyBlue, System.Drawing.Color.Gold, System.Drawing.Color.SkyBlue, System.Drawing.Color.SteelBlue)
                 SetRowValues(Imposition.LayoutCalculator.BottomMargin, Imposition.LayoutCalculator.LeftMargin, Imposition.LayoutCalculator.PageHeight, Imposition.LayoutCalculator.TopMargin, Imposition.LayoutCalculator.PageHeight, Imposition.LayoutCalculator.LeftMargin)
                 SetTurnoverRowValues(91, 27, 91, 91, 27, 91)
@@ -77,13 +77,13 @@ Partial Module BindingColorizer
         End If
 
         If Imposition.LayoutCalculator.Mode = StringTable.StringTable.LookupString(76702) Then
-            If Ui.AppServices.Forms.Form_Glowna.rm_Marki.Symbol = Ui.AppServices.Forms.Form_Glowna.BrandB.Symbol Then
+            If My.Forms.Form_Glowna.rm_Marki.Symbol = My.Forms.Form_Glowna.BrandB.Symbol Then
                 SetRowBackColors(System.Drawing.Color.SteelBlue, System.Drawing.Color.SkyBlue, System.Drawing.Color.Gold, System.Drawing.Color.SkyBlue, System.Drawing.Color.SteelBlue, System.Drawing.Color.Gold)
                 SetRowValues(Imposition.LayoutCalculator.LeftMargin, Imposition.LayoutCalculator.PageHeight, Imposition.LayoutCalculator.TopMargin, Imposition.LayoutCalculator.PageHeight, Imposition.LayoutCalculator.LeftMargin, Imposition.LayoutCalculator.BottomMargin)
                 SetTurnoverRowValues(27, 91, 27, 27, 91, 27)
             End If
 
-            If Ui.AppServices.Forms.Form_Glowna.rm_Marki.Symbol = Ui.AppServices.Forms.Form_Glowna.BrandC.Symbol Then
+            If My.Forms.Form_Glowna.rm_Marki.Symbol = My.Forms.Form_Glowna.BrandC.Symbol Then
                 SetRowBackColors(System.Drawing.Color.Gold, System.Drawing.Color.SteelBlue, System.Drawing.Color.SkyBlue, System.Drawing.Color.Gold, System.Drawing.Color.SkyBlue, System.Drawing.Color.SteelBlue)
                 SetRowValues(Imposition.LayoutCalculator.BottomMargin, Imposition.LayoutCalculator.LeftMargin, Imposition.LayoutCalculator.PageHeight, Imposition.LayoutCalculator.TopMargin, Imposition.LayoutCalculator.PageHeight, Imposition.LayoutCalculator.LeftMargin)
                 SetTurnoverRowValues(91, 27, 91, 91, 27, 91)
@@ -93,12 +93,12 @@ Partial Module BindingColorizer
         ' Here, and in the next mode, one brand uses a single turnover angle for all six rows.
         ' Equal colours and values sit on adjacent rows instead of alternating.
         If Imposition.LayoutCalculator.Mode = StringTable.StringTable.LookupString(76286) Then
-            If Ui.AppServices.Forms.Form_Glowna.rm_Marki.Symbol = Ui.AppServices.Forms.Form_Glowna.BrandB.Symbol Then
+            If My.Forms.Form_Glowna.rm_Marki.Symbol = My.Forms.Form_Glowna.BrandB.Symbol Then
                 SetRowBackColors(System.Drawing.Color.Gold, System.Drawing.Color.SkyBlue, System.Drawing.Color.SkyBlue, System.Drawing.Color.Gold, System.Drawing.Color.SteelBlue, System.Drawing.Color.SteelBlue)
                 SetRowValues(Imposition.LayoutCalculator.BottomMargin, Imposition.LayoutCalculator.PageHeight, Imposition.LayoutCalculator.PageHeight, Imposition.LayoutCalculator.TopMargin, Imposition.LayoutCalculator.LeftMargin, Imposition.LayoutCalculator.LeftMargin)
                 SetTurnoverRowValues(91, 91, 91, 91, 91, 91)
             End If
-            If Ui.AppServices.Forms.Form_Glowna.rm_Marki.Symbol = Ui.AppServices.Forms.Form_Glowna.BrandC.Symbol Then
+            If My.Forms.Form_Glowna.rm_Marki.Symbol = My.Forms.Form_Glowna.BrandC.Symbol Then
                 SetRowBackColors(System.Drawing.Color.SteelBlue, System.Drawing.Color.SteelBlue, System.Drawing.Color.Gold, System.Drawing.Color.SkyBlue, System.Drawing.Color.SkyBlue, System.Drawing.Color.Gold)
                 SetRowValues(Imposition.LayoutCalculator.LeftMargin, Imposition.LayoutCalculator.LeftMargin, Imposition.LayoutCalculator.TopMargin, Imposition.LayoutCalculator.PageHeight, Imposition.LayoutCalculator.PageHeight, Imposition.LayoutCalculator.BottomMargin)
                 SetTurnoverRowValues(27, 27, 27, 27, 27, 27)
@@ -109,12 +109,12 @@ Partial Module BindingColorizer
         ' their colours and values regrouped. Top and bottom margins stay on rows 1 and 4 for
         ' BrandB and rows 6 and 3 for BrandC.
         If Imposition.LayoutCalculator.Mode = StringTable.StringTable.LookupString(76330) Then
-            If Ui.AppServices.Forms.Form_Glowna.rm_Marki.Symbol = Ui.AppServices.Forms.Form_Glowna.BrandB.Symbol Then
+            If My.Forms.Form_Glowna.rm_Marki.Symbol = My.Forms.Form_Glowna.BrandB.Symbol Then
                 SetRowBackColors(System.Drawing.Color.Gold, System.Drawing.Color.SteelBlue, System.Drawing.Color.SteelBlue, System.Drawing.Color.Gold, System.Drawing.Color.SkyBlue, System.Drawing.Color.SkyBlue)
                 SetRowValues(Imposition.LayoutCalculator.TopMargin, Imposition.LayoutCalculator.LeftMargin, Imposition.LayoutCalculator.LeftMargin, Imposition.LayoutCalculator.BottomMargin, Imposition.LayoutCalculator.PageHeight, Imposition.LayoutCalculator.PageHeight)
                 SetTurnoverRowValues(27, 27, 27, 27, 27, 27)
             End If
-            If Ui.AppServices.Forms.Form_Glowna.rm_Marki.Symbol = Ui.AppServices.Forms.Form_Glowna.BrandC.Symbol Then
+            If My.Forms.Form_Glowna.rm_Marki.Symbol = My.Forms.Form_Glowna.BrandC.Symbol Then
                 SetRowBackColors(System.Drawing.Color.SkyBlue, System.Drawing.Color.SkyBlue, System.Drawing.Color.Gold, System.Drawing.Color.SteelBlue, System.Drawing.Color.SteelBlue, System.Drawing.Color.Gold)
                 SetRowValues(Imposition.LayoutCalculator.PageHeight, Imposition.LayoutCalculator.PageHeight, Imposition.LayoutCalculator.BottomMargin, Imposition.LayoutCalculator.LeftMargin, Imposition.LayoutCalculator.LeftMargin, Imposition.LayoutCalculator.TopMargin)
                 SetTurnoverRowValues(91, 91, 91, 91, 91, 91)

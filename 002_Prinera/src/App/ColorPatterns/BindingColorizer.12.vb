@@ -15,7 +15,7 @@ Partial Module BindingColorizer
         If Imposition.LayoutCalculator.Mode = StringTable.StringTable.LookupString(76062) Then
             ' The two brand tests are also independent. If BrandB and BrandC shared a symbol, the
             ' BrandC settings would overwrite the BrandB ones.
-            If Ui.AppServices.Forms.Form_Glowna.rm_Marki.Symbol = Ui.AppServices.Forms.Form_Glowna.BrandB.Symbol Then
+            If My.Forms.Form_Glowna.rm_Marki.Symbol = My.Forms.Form_Glowna.BrandB.Symbol Then
                 ' The three calls for one brand must stay in step. In every block, a Gold row gets
                 ' PageHeight and a Goldenrod row gets LeftMargin, position by position.
                 SetRowBackColors(Color.Gold, Color.Goldenrod, Color.Gold, Color.Goldenrod, Color.Gold, Color.Goldenrod)
@@ -26,7 +26,7 @@ Partial Module BindingColorizer
             End If
             ' Within each mode, BrandC mirrors BrandB: the colours are swapped, PageHeight and
             ' LeftMargin are swapped, and 91 and 27 are swapped.
-            If Ui.AppServices.Forms.Form_Glowna.rm_Marki.Symbol = Ui.AppServices.Forms.Form_Glowna.BrandC.Symbol Then
+            If My.Forms.Form_Glowna.rm_Marki.Symbol = My.Forms.Form_Glowna.BrandC.Symbol Then
                 SetRowBackColors(Color.Goldenrod, Color.Gold, Color.Goldenrod, Color.Gold, Color.Goldenrod, Color.Gold)
                 SetRowValues(Imposition.LayoutCalculator.LeftMargin, Imposition.LayoutCalculator.PageHeight, Imposition.LayoutCalculator.LeftMargin, Imposition.LayoutCalculator.PageHeight, Imposition.LayoutCalculator.LeftMargin, Imposition.LayoutCalculator.PageHeight)
                 SetTurnoverRowValues(27, 91, 27, 27, 91, 27)
@@ -35,12 +35,12 @@ Partial Module BindingColorizer
 
         ' Same settings as the 76062 mode.
         If Imposition.LayoutCalculator.Mode = StringTable.StringTable.LookupString(76650) Then
-            If Ui.AppServices.Forms.Form_Glowna.rm_Marki.Symbol = Ui.AppServices.Forms.Form_Glowna.BrandB.Symbol Then
+            If My.Forms.Form_Glowna.rm_Marki.Symbol = My.Forms.Form_Glowna.BrandB.Symbol Then
                 SetRowBackColors(Color.Gold, Color.Goldenrod, Color.Gold, Color.Goldenrod, Color.Gold, Color.Goldenrod)
                 SetRowValues(Imposition.LayoutCalculator.PageHeight, Imposition.LayoutCalculator.LeftMargin, Imposition.LayoutCalculator.PageHeight, Imposition.LayoutCalculator.LeftMargin, Imposition.LayoutCalculator.PageHeight, Imposition.LayoutCalculator.LeftMargin)
                 SetTurnoverRowValues(91, 27, 91, 91, 27, 91)
             End If
-            If Ui.AppServices.Forms.Form_Glowna.rm_Marki.Symbol = Ui.AppServices.Forms.Form_Glowna.BrandC.Symbol Then
+            If My.Forms.Form_Glowna.rm_Marki.Symbol = My.Forms.Form_Glowna.BrandC.Symbol Then
                 SetRowBackColors(Color.Goldenrod, Color.Gold, Color.Goldenrod, Color.Gold, Color.Goldenrod, Color.Gold)
                 SetRowValues(Imposition.LayoutCalculator.LeftMargin, Imposition.LayoutCalculator.PageHeight, Imposition.LayoutCalculator.LeftMargin, Imposition.LayoutCalculator.PageHeight, Imposition.LayoutCalculator.LeftMargin, Imposition.LayoutCalculator.PageHeight)
                 SetTurnoverRowValues(27, 91, 27, 27, 91, 27)
@@ -50,12 +50,12 @@ Partial Module BindingColorizer
         ' This mode gives BrandB and BrandC the settings the other way round from the two modes
         ' above. The 76088 and 76702 modes below match this one.
         If Imposition.LayoutCalculator.Mode = StringTable.StringTable.LookupString(76676) Then
-            If Ui.AppServices.Forms.Form_Glowna.rm_Marki.Symbol = Ui.AppServices.Forms.Form_Glowna.BrandB.Symbol Then
+            If My.Forms.Form_Glowna.rm_Marki.Symbol = My.Forms.Form_Glowna.BrandB.Symbol Then
                 SetRowBackColors(Color.Goldenrod, Color.Gold, Color.Goldenrod, Color.Gold, Color.Goldenrod, Color.Gold)
                 SetRowValues(Imposition.LayoutCalculator.LeftMargin, Imposition.LayoutCalculator.PageHeight, Imposition.LayoutCalculator.LeftMargin, Imposition.LayoutCalculator.PageHeight, Imposition.LayoutCalculator.LeftMargin, Imposition.LayoutCalculator.PageHeight)
                 SetTurnoverRowValues(27, 91, 27, 27, 91, 27)
             End If
-            If Ui.AppServices.Forms.Form_Glowna.rm_Marki.Symbol = Ui.AppServices.Forms.Form_Glowna.BrandC.Symbol Then
+            If My.Forms.Form_Glowna.rm_Marki.Symbol = My.Forms.Form_Glowna.BrandC.Symbol Then
                 SetRowBackColors(Color.Gold, Color.Goldenrod, Color.Gold, Color.Goldenrod, Color.Gold, Color.Goldenrod)
                 SetRowValues(Imposition.LayoutCalculator.PageHeight, Imposition.LayoutCalculator.LeftMargin, Imposition.LayoutCalculator.PageHeight, Imposition.LayoutCalculator.LeftMargin, Imposition.LayoutCalculator.PageHeight, Imposition.LayoutCalculator.LeftMargin)
                 SetTurnoverRowValues(91, 27, 91, 91, 27, 91)
@@ -63,12 +63,12 @@ Partial Module BindingColorizer
         End If
 
         If Imposition.LayoutCalculator.Mode = StringTable.StringTable.LookupString(76088) Then
-            If Ui.AppServices.Forms.Form_Glowna.rm_Marki.Symbol = Ui.AppServices.Forms.Form_Glowna.BrandB.Symbol Then
+            If My.Forms.Form_Glowna.rm_Marki.Symbol = My.Forms.Form_Glowna.BrandB.Symbol Then
                 SetRowBackColors(Color.Goldenrod, Color.Gold, Color.Goldenrod, Color.Gold, Color.Goldenrod, Color.Gold)
                 SetRowValues(Imposition.LayoutCalculator.LeftMargin, Imposition.LayoutCalculator.PageHeight, Imposition.LayoutCalculator.LeftMargin, Imposition.LayoutCalculator.PageHeight, Imposition.LayoutCalculator.LeftMargin, Imposition.LayoutCalculator.PageHeight)
                 SetTurnoverRowValues(27, 91, 27, 27, 91, 27)
             End If
-            If Ui.AppServices.Forms.Form_Glowna.rm_Marki.Symbol = Ui.AppServices.Forms.Form_Glowna.BrandC.Symbol Then
+            If My.Forms.Form_Glowna.rm_Marki.Symbol = My.Forms.Form_Glowna.BrandC.Symbol Then
                 SetRowBackColors(Color.Gold, Color.Goldenrod, Color.Gold, Color.Goldenrod, Color.Gold, Color.Goldenrod)
                 SetRowValues(Imposition.LayoutCalculator.PageHeight, Imposition.LayoutCalculator.LeftMargin, Imposition.LayoutCalculator.PageHeight, Imposition.LayoutCalculator.LeftMargin, Imposition.LayoutCalculator.PageHeight, Imposition.LayoutCalculator.LeftMargin)
                 SetTurnoverRowValues(91, 27, 91, 91, 27, 91)
@@ -76,12 +76,12 @@ Partial Module BindingColorizer
         End If
 
         If Imposition.LayoutCalculator.Mode = StringTable.StringTable.LookupString(76702) Then
-            If Ui.AppServices.Forms.Form_Glowna.rm_Marki.Symbol = Ui.AppServices.Forms.Form_Glowna.BrandB.Symbol Then
+            If My.Forms.Form_Glowna.rm_Marki.Symbol = My.Forms.Form_Glowna.BrandB.Symbol Then
                 SetRowBackColors(Color.Goldenrod, Color.Gold, Color.Goldenrod, Color.Gold, Color.Goldenrod, Color.Gold)
                 SetRowValues(Imposition.LayoutCalculator.LeftMargin, Imposition.LayoutCalculator.PageHeight, Imposition.LayoutCalculator.LeftMargin, Imposition.LayoutCalculator.PageHeight, Imposition.LayoutCalculator.LeftMargin, Imposition.LayoutCalculator.PageHeight)
                 SetTurnoverRowValues(27, 91, 27, 27, 91, 27)
             End If
-            If Ui.AppServices.Forms.Form_Glowna.rm_Marki.Symbol = Ui.AppServices.Forms.Form_Glowna.BrandC.Symbol Then
+            If My.Forms.Form_Glowna.rm_Marki.Symbol = My.Forms.Form_Glowna.BrandC.Symbol Then
                 SetRowBackColors(Color.Gold, Color.Goldenrod, Color.Gold, Color.Goldenrod, Color.Gold, Color.Goldenrod)
                 SetRowValues(Imposition.LayoutCalculator.PageHeight, Imposition.LayoutCalculator.LeftMargin, Imposition.LayoutCalculator.PageHeight, Imposition.LayoutCalculator.LeftMargin, Imposition.LayoutCalculator.PageHeight, Imposition.LayoutCalculator.LeftMargin)
                 SetTurnoverRowValues(91, 27, 91, 91, 27, 91)
@@ -91,12 +91,12 @@ Partial Module BindingColorizer
         ' In this mode the rows split into two halves of three instead of alternating. Every
         ' turnover value for a brand is the same: 91 for BrandB and 27 for BrandC.
         If Imposition.LayoutCalculator.Mode = StringTable.StringTable.LookupString(76286) Then
-            If Ui.AppServices.Forms.Form_Glowna.rm_Marki.Symbol = Ui.AppServices.Forms.Form_Glowna.BrandB.Symbol Then
+            If My.Forms.Form_Glowna.rm_Marki.Symbol = My.Forms.Form_Glowna.BrandB.Symbol Then
                 SetRowBackColors(Color.Gold, Color.Gold, Color.Gold, Color.Goldenrod, Color.Goldenrod, Color.Goldenrod)
                 SetRowValues(Imposition.LayoutCalculator.PageHeight, Imposition.LayoutCalculator.PageHeight, Imposition.LayoutCalculator.PageHeight, Imposition.LayoutCalculator.LeftMargin, Imposition.LayoutCalculator.LeftMargin, Imposition.LayoutCalculator.LeftMargin)
                 SetTurnoverRowValues(91, 91, 91, 91, 91, 91)
             End If
-            If Ui.AppServices.Forms.Form_Glowna.rm_Marki.Symbol = Ui.AppServices.Forms.Form_Glowna.BrandC.Symbol Then
+            If My.Forms.Form_Glowna.rm_Marki.Symbol = My.Forms.Form_Glowna.BrandC.Symbol Then
                 SetRowBackColors(Color.Goldenrod, Color.Goldenrod, Color.Goldenrod, Color.Gold, Color.Gold, Color.Gold)
                 SetRowValues(Imposition.LayoutCalculator.LeftMargin, Imposition.LayoutCalculator.LeftMargin, Imposition.LayoutCalculator.LeftMargin, Imposition.LayoutCalculator.PageHeight, Imposition.LayoutCalculator.PageHeight, Imposition.LayoutCalculator.PageHeight)
                 SetTurnoverRowValues(27, 27, 27, 27, 27, 27)
@@ -105,12 +105,12 @@ Partial Module BindingColorizer
 
         ' This mode is the 76286 mode with the two brands' settings exchanged.
         If Imposition.LayoutCalculator.Mode = StringTable.StringTable.LookupString(76330) Then
-            If Ui.AppServices.Forms.Form_Glowna.rm_Marki.Symbol = Ui.AppServices.Forms.Form_Glowna.BrandB.Symbol Then
+            If My.Forms.Form_Glowna.rm_Marki.Symbol = My.Forms.Form_Glowna.BrandB.Symbol Then
                 SetRowBackColors(Color.Goldenrod, Color.Goldenrod, Color.Goldenrod, Color.Gold, Color.Gold, Color.Gold)
                 SetRowValues(Imposition.LayoutCalculator.LeftMargin, Imposition.LayoutCalculator.LeftMargin, Imposition.LayoutCalculator.LeftMargin, Imposition.LayoutCalculator.PageHeight, Imposition.LayoutCalculator.PageHeight, Imposition.LayoutCalculator.PageHeight)
                 SetTurnoverRowValues(27, 27, 27, 27, 27, 27)
             End If
-            If Ui.AppServices.Forms.Form_Glowna.rm_Marki.Symbol = Ui.AppServices.Forms.Form_Glowna.BrandC.Symbol Then
+            If My.Forms.Form_Glowna.rm_Marki.Symbol = My.Forms.Form_Glowna.BrandC.Symbol Then
                 SetRowBackColors(Color.Gold, Color.Gold, Color.Gold, Color.Goldenrod, Color.Goldenrod, Color.Goldenrod)
                 SetRowValues(Imposition.LayoutCalculator.PageHeight, Imposition.LayoutCalculator.PageHeight, Imposition.LayoutCalculator.PageHeight, Imposition.LayoutCalculator.LeftMargin, Imposition.LayoutCalculator.LeftMargin, Imposition.LayoutCalculator.LeftMargin)
                 SetTurnoverRowValues(91, 91, 91, 91, 91, 91)

@@ -10,7 +10,7 @@ Partial Module BindingColorizer
         ' This offset shifts each position in the first branch so that it starts from firstPage
         ' rather than from page 1.
         Imposition.LayoutCalculator.LastRowIndex = firstPage - 1
-        If Ui.AppServices.Forms.Form_Glowna.BI_KlejonaANA.Checked Or Ui.AppServices.Forms.Form_Glowna.BI_ZeszytowaANA.Checked Then
+        If My.Forms.Form_Glowna.BI_KlejonaANA.Checked Or My.Forms.Form_Glowna.BI_ZeszytowaANA.Checked Then
             ' CInt rounds halves to even, so an odd PageCount or ByeCount rounds this value.
             ' Example: PageCount 16, ByeCount 0, firstPage 1 gives 9, 8, 10, 11, 12, 7, 6, 5, in
             ' assignment order.
@@ -26,7 +26,7 @@ Partial Module BindingColorizer
         End If
         ' The three style checks are separate Ifs. If several are checked, the last matching block
         ' wins. If none is checked, the positions keep their earlier values.
-        If Ui.AppServices.Forms.Form_Glowna.BI_KlejonaAOA.Checked Then
+        If My.Forms.Form_Glowna.BI_KlejonaAOA.Checked Then
             ' Eight consecutive pages starting at firstPage. Example: firstPage 9 gives 9 through
             ' 16.
             Imposition.LayoutCalculator.PageWidth = 1 + firstPage - 1
@@ -41,7 +41,7 @@ Partial Module BindingColorizer
         End If
         ' The first four positions count up from firstPage and the last four count up to lastPage.
         ' Example: 1 and 16 give 1, 2, 3, 4 and 13, 14, 15, 16.
-        If Ui.AppServices.Forms.Form_Glowna.BI_ZeszytowaAWA.Checked Or Ui.AppServices.Forms.Form_Glowna.BI_SzytoKlejona.Checked Then
+        If My.Forms.Form_Glowna.BI_ZeszytowaAWA.Checked Or My.Forms.Form_Glowna.BI_SzytoKlejona.Checked Then
             Imposition.LayoutCalculator.PageWidth = firstPage
             Imposition.LayoutCalculator.PageHeight = firstPage + 1
             Imposition.LayoutCalculator.LeftMargin = firstPage + 2
@@ -53,13 +53,13 @@ Partial Module BindingColorizer
             Imposition.LayoutCalculator.RowOffset = lastPage
 
         End If
-        With Ui.AppServices.Forms.Form_Glowna.DataGridView_Skladka_M
+        With My.Forms.Form_Glowna.DataGridView_Skladka_M
             .RowCount = .RowCount + 1
         End With
         ' DataGridView_Obroty_M grows in step with DataGridView_Skladka_M, so rows at the same
         ' index stay paired.
-        Ui.AppServices.Forms.Form_Glowna.DataGridView_Obroty_M.RowCount = Ui.AppServices.Forms.Form_Glowna.DataGridView_Obroty_M.RowCount + 1
-        With Ui.AppServices.Forms.Form_Glowna.DataGridView_Skladka_M
+        My.Forms.Form_Glowna.DataGridView_Obroty_M.RowCount = My.Forms.Form_Glowna.DataGridView_Obroty_M.RowCount + 1
+        With My.Forms.Form_Glowna.DataGridView_Skladka_M
             ' The number column holds the 1-based row number.
             .Item(StringTable.StringTable.LookupString(103346), .RowCount - 1).Value = .RowCount
             .Item(StringTable.StringTable.LookupString(101676), .RowCount - 1).Value = My.Resources.ResourceStrings.txtTak
@@ -68,13 +68,13 @@ Partial Module BindingColorizer
             .Item(StringTable.StringTable.LookupString(77348), .RowCount - 1).Value = StringTable.StringTable.LookupString(49008)
             ' The brand abbreviation is written only for BrandB or BrandC. For any other brand,
             ' the cell keeps its previous value.
-            If Ui.AppServices.Forms.Form_Glowna.rm_Marki.Symbol = Ui.AppServices.Forms.Form_Glowna.BrandB.Symbol Then
+            If My.Forms.Form_Glowna.rm_Marki.Symbol = My.Forms.Form_Glowna.BrandB.Symbol Then
                 .Item(StringTable.StringTable.LookupString(76618), .RowCount - 1).Value = StringTable.StringTable.LookupString(79042) & My.Resources.ResourceStrings.skrotMB
             End If
-            If Ui.AppServices.Forms.Form_Glowna.rm_Marki.Symbol = Ui.AppServices.Forms.Form_Glowna.BrandC.Symbol Then
+            If My.Forms.Form_Glowna.rm_Marki.Symbol = My.Forms.Form_Glowna.BrandC.Symbol Then
                 .Item(StringTable.StringTable.LookupString(76618), .RowCount - 1).Value = StringTable.StringTable.LookupString(79042) & My.Resources.ResourceStrings.skrotMC
             End If
-            If Ui.AppServices.Forms.Form_Glowna.BI_KlejonaANA.Checked Or Ui.AppServices.Forms.Form_Glowna.BI_ZeszytowaANA.Checked Then
+            If My.Forms.Form_Glowna.BI_KlejonaANA.Checked Or My.Forms.Form_Glowna.BI_ZeszytowaANA.Checked Then
                 ' These styles replace pagesText. Val reads only the leading number of the
                 ' previous row, for example 12 from "12 x", and gives 0 if there is none.
                 If .RowCount = 1 Then
@@ -98,13 +98,13 @@ Partial Module BindingColorizer
         Dim halfCount As Integer = CInt(Imposition.LayoutCalculator.GroupSize / 2)
         t = 1
         Do Until t > halfCount
-            With Ui.AppServices.Forms.Form_Glowna.DataGridView_Skladka_M
+            With My.Forms.Form_Glowna.DataGridView_Skladka_M
                 .Item(t.ToString, .RowCount - 1).Style.SelectionBackColor = .Item(t.ToString, .RowCount - 1).Style.BackColor()
                 .Item(t.ToString, .RowCount - 1).Style.SelectionForeColor = Color.Black
             End With
             t = t + 1
         Loop
-        With Ui.AppServices.Forms.Form_Glowna.DataGridView_Skladka_M
+        With My.Forms.Form_Glowna.DataGridView_Skladka_M
             ' Column 0 keeps its violet colour when selected instead of taking the default
             ' highlight.
             .Item(0, .RowCount - 1).Style.SelectionBackColor = Color.Violet
@@ -114,22 +114,22 @@ Partial Module BindingColorizer
 
         ' The second row matches the first except for the label lookup and the colour routine it
         ' uses. On this row, RowCount - 2 refers to the first row.
-        Ui.AppServices.Forms.Form_Glowna.DataGridView_Skladka_M.RowCount = Ui.AppServices.Forms.Form_Glowna.DataGridView_Skladka_M.RowCount + 1
-        Ui.AppServices.Forms.Form_Glowna.DataGridView_Obroty_M.RowCount = Ui.AppServices.Forms.Form_Glowna.DataGridView_Obroty_M.RowCount + 1
+        My.Forms.Form_Glowna.DataGridView_Skladka_M.RowCount = My.Forms.Form_Glowna.DataGridView_Skladka_M.RowCount + 1
+        My.Forms.Form_Glowna.DataGridView_Obroty_M.RowCount = My.Forms.Form_Glowna.DataGridView_Obroty_M.RowCount + 1
 
-        With Ui.AppServices.Forms.Form_Glowna.DataGridView_Skladka_M
+        With My.Forms.Form_Glowna.DataGridView_Skladka_M
             .Item(StringTable.StringTable.LookupString(103346), .RowCount - 1).Value = .RowCount
             .Item(StringTable.StringTable.LookupString(101676), .RowCount - 1).Value = My.Resources.ResourceStrings.txtTak
             .Item(StringTable.StringTable.LookupString(39390), .RowCount - 1).Value = pagesText
             .Item(StringTable.StringTable.LookupString(81086), .RowCount - 1).Value = sheetText
             .Item(StringTable.StringTable.LookupString(77348), .RowCount - 1).Value = StringTable.StringTable.LookupString(49028)
-            If Ui.AppServices.Forms.Form_Glowna.rm_Marki.Symbol = Ui.AppServices.Forms.Form_Glowna.BrandB.Symbol Then
+            If My.Forms.Form_Glowna.rm_Marki.Symbol = My.Forms.Form_Glowna.BrandB.Symbol Then
                 .Item(StringTable.StringTable.LookupString(76618), .RowCount - 1).Value = StringTable.StringTable.LookupString(79042) & My.Resources.ResourceStrings.skrotMB
             End If
-            If Ui.AppServices.Forms.Form_Glowna.rm_Marki.Symbol = Ui.AppServices.Forms.Form_Glowna.BrandC.Symbol Then
+            If My.Forms.Form_Glowna.rm_Marki.Symbol = My.Forms.Form_Glowna.BrandC.Symbol Then
                 .Item(StringTable.StringTable.LookupString(76618), .RowCount - 1).Value = StringTable.StringTable.LookupString(79042) & My.Resources.ResourceStrings.skrotMC
             End If
-            If Ui.AppServices.Forms.Form_Glowna.BI_KlejonaANA.Checked Or Ui.AppServices.Forms.Form_Glowna.BI_ZeszytowaANA.Checked Then
+            If My.Forms.Form_Glowna.BI_KlejonaANA.Checked Or My.Forms.Form_Glowna.BI_ZeszytowaANA.Checked Then
                 If .RowCount = 1 Then
                     .Item(StringTable.StringTable.LookupString(39390), .RowCount - 1).Value = 1 & StringTable.StringTable.LookupString(110026)
                 Else
@@ -145,13 +145,13 @@ Partial Module BindingColorizer
         Dim halfCount2 As Integer = CInt(Imposition.LayoutCalculator.GroupSize / 2)
         t = 1
         Do Until t > halfCount2
-            With Ui.AppServices.Forms.Form_Glowna.DataGridView_Skladka_M
+            With My.Forms.Form_Glowna.DataGridView_Skladka_M
                 .Item(t.ToString, .RowCount - 1).Style.SelectionBackColor = .Item(t.ToString, .RowCount - 1).Style.BackColor()
                 .Item(t.ToString, .RowCount - 1).Style.SelectionForeColor = Color.Black
             End With
             t = t + 1
         Loop
-        With Ui.AppServices.Forms.Form_Glowna.DataGridView_Skladka_M
+        With My.Forms.Form_Glowna.DataGridView_Skladka_M
             .Item(0, .RowCount - 1).Style.SelectionBackColor = Color.Violet
             .Item(0, .RowCount - 1).Style.SelectionForeColor = Color.Black
         End With

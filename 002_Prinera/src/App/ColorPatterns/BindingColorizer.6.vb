@@ -2,7 +2,6 @@ Imports DevComponents.DotNetBar.SuperGrid
 Imports DevComponents.DotNetBar
 Imports App.Geometry
 Imports Imposition
-Imports Ui
 
 Namespace App.ColorPatterns
 Partial Module BindingColorizer
@@ -16,7 +15,7 @@ Partial Module BindingColorizer
         Dim colIndex As Integer = 0
         ' Every page position below is shifted by this offset, so d = 1 gives unshifted positions.
         LayoutCalculator.LastRowIndex = d - 1
-        If AppServices.Forms.Form_Glowna.BI_KlejonaANA.Checked Or AppServices.Forms.Form_Glowna.BI_ZeszytowaANA.Checked Then
+        If My.Forms.Form_Glowna.BI_KlejonaANA.Checked Or My.Forms.Form_Glowna.BI_ZeszytowaANA.Checked Then
             ' Each line builds on the one before, so the order of these assignments must be kept.
             ' For example, PageCount 16, ByeCount 0 and d = 1 give PageWidth 9, BottomMargin 8,
             ' TopMargin 7, RightMargin 6, PageHeight 10 and LeftMargin 11.
@@ -30,7 +29,7 @@ Partial Module BindingColorizer
         End If
         ' This runs after the block above, so if both options are checked these fixed positions
         ' win. If no binding option is checked, the positions keep their earlier values.
-        If AppServices.Forms.Form_Glowna.BI_KlejonaAOA.Checked Then
+        If My.Forms.Form_Glowna.BI_KlejonaAOA.Checked Then
             LayoutCalculator.PageWidth = 1 + LayoutCalculator.LastRowIndex
             LayoutCalculator.PageHeight = 2 + LayoutCalculator.LastRowIndex
             LayoutCalculator.LeftMargin = 3 + LayoutCalculator.LastRowIndex
@@ -39,33 +38,33 @@ Partial Module BindingColorizer
             LayoutCalculator.BottomMargin = 6 + LayoutCalculator.LastRowIndex
         End If
         ' Both grids grow together so their row counts stay in step.
-        AppServices.Forms.Form_Glowna.DataGridView_Skladka_M.RowCount = AppServices.Forms.Form_Glowna.DataGridView_Skladka_M.RowCount + 1
-        AppServices.Forms.Form_Glowna.DataGridView_Obroty_M.RowCount = AppServices.Forms.Form_Glowna.DataGridView_Obroty_M.RowCount + 1
+        My.Forms.Form_Glowna.DataGridView_Skladka_M.RowCount = My.Forms.Form_Glowna.DataGridView_Skladka_M.RowCount + 1
+        My.Forms.Form_Glowna.DataGridView_Obroty_M.RowCount = My.Forms.Form_Glowna.DataGridView_Obroty_M.RowCount + 1
         ' The row number is 1-based and equals the new row count.
-        AppServices.Forms.Form_Glowna.DataGridView_Skladka_M.Item("No", AppServices.Forms.Form_Glowna.DataGridView_Skladka_M.RowCount - 1).Value = AppServices.Forms.Form_Glowna.DataGridView_Skladka_M.RowCount()
-        AppServices.Forms.Form_Glowna.DataGridView_Skladka_M.Item("Active", AppServices.Forms.Form_Glowna.DataGridView_Skladka_M.RowCount - 1).Value = My.Resources.ResourceStrings.txtTak
-        AppServices.Forms.Form_Glowna.DataGridView_Skladka_M.Item("Nazwa", AppServices.Forms.Form_Glowna.DataGridView_Skladka_M.RowCount - 1).Value = i
-        AppServices.Forms.Form_Glowna.DataGridView_Skladka_M.Item("format", AppServices.Forms.Form_Glowna.DataGridView_Skladka_M.RowCount - 1).Value = k
+        My.Forms.Form_Glowna.DataGridView_Skladka_M.Item("No", My.Forms.Form_Glowna.DataGridView_Skladka_M.RowCount - 1).Value = My.Forms.Form_Glowna.DataGridView_Skladka_M.RowCount()
+        My.Forms.Form_Glowna.DataGridView_Skladka_M.Item("Active", My.Forms.Form_Glowna.DataGridView_Skladka_M.RowCount - 1).Value = My.Resources.ResourceStrings.txtTak
+        My.Forms.Form_Glowna.DataGridView_Skladka_M.Item("Nazwa", My.Forms.Form_Glowna.DataGridView_Skladka_M.RowCount - 1).Value = i
+        My.Forms.Form_Glowna.DataGridView_Skladka_M.Item("format", My.Forms.Form_Glowna.DataGridView_Skladka_M.RowCount - 1).Value = k
         ' GIL is "0" on the first side of the sheet and "3" on the second.
-        AppServices.Forms.Form_Glowna.DataGridView_Skladka_M.Item("GIL", AppServices.Forms.Form_Glowna.DataGridView_Skladka_M.RowCount - 1).Value = "0"
+        My.Forms.Form_Glowna.DataGridView_Skladka_M.Item("GIL", My.Forms.Form_Glowna.DataGridView_Skladka_M.RowCount - 1).Value = "0"
         ' The outline code is only written for brands B and C.
-        If AppServices.Forms.Form_Glowna.rm_Marki.Symbol = AppServices.Forms.Form_Glowna.BrandB.Symbol Then AppServices.Forms.Form_Glowna.DataGridView_Skladka_M.Item("obrys_st", AppServices.Forms.Form_Glowna.DataGridView_Skladka_M.RowCount - 1).Value = "U" & My.Resources.ResourceStrings.skrotMB
-        If AppServices.Forms.Form_Glowna.rm_Marki.Symbol = AppServices.Forms.Form_Glowna.BrandC.Symbol Then AppServices.Forms.Form_Glowna.DataGridView_Skladka_M.Item("obrys_st", AppServices.Forms.Form_Glowna.DataGridView_Skladka_M.RowCount - 1).Value = "U" & My.Resources.ResourceStrings.skrotMC
+        If My.Forms.Form_Glowna.rm_Marki.Symbol = My.Forms.Form_Glowna.BrandB.Symbol Then My.Forms.Form_Glowna.DataGridView_Skladka_M.Item("obrys_st", My.Forms.Form_Glowna.DataGridView_Skladka_M.RowCount - 1).Value = "U" & My.Resources.ResourceStrings.skrotMB
+        If My.Forms.Form_Glowna.rm_Marki.Symbol = My.Forms.Form_Glowna.BrandC.Symbol Then My.Forms.Form_Glowna.DataGridView_Skladka_M.Item("obrys_st", My.Forms.Form_Glowna.DataGridView_Skladka_M.RowCount - 1).Value = "U" & My.Resources.ResourceStrings.skrotMC
 
-        If AppServices.Forms.Form_Glowna.BI_KlejonaANA.Checked Or AppServices.Forms.Form_Glowna.BI_ZeszytowaANA.Checked Then
-            If AppServices.Forms.Form_Glowna.DataGridView_Skladka_M.RowCount = 1 Then
-                AppServices.Forms.Form_Glowna.DataGridView_Skladka_M.Item("Nazwa", AppServices.Forms.Form_Glowna.DataGridView_Skladka_M.RowCount - 1).Value = 1 & My.Resources.ResourceStrings.str_rozklad_arkusza_impozycji
+        If My.Forms.Form_Glowna.BI_KlejonaANA.Checked Or My.Forms.Form_Glowna.BI_ZeszytowaANA.Checked Then
+            If My.Forms.Form_Glowna.DataGridView_Skladka_M.RowCount = 1 Then
+                My.Forms.Form_Glowna.DataGridView_Skladka_M.Item("Nazwa", My.Forms.Form_Glowna.DataGridView_Skladka_M.RowCount - 1).Value = 1 & My.Resources.ResourceStrings.str_rozklad_arkusza_impozycji
             Else
                 ' Val reads the leading number of the previous row's name, so "3" followed by the
                 ' suffix gives 4. A name with no leading digits counts as 0.
-                AppServices.Forms.Form_Glowna.DataGridView_Skladka_M.Item("Nazwa", AppServices.Forms.Form_Glowna.DataGridView_Skladka_M.RowCount - 1).Value = CStr(CInt(Val(AppServices.Forms.Form_Glowna.DataGridView_Skladka_M.Item("Nazwa", AppServices.Forms.Form_Glowna.DataGridView_Skladka_M.RowCount - 2).Value)) + 1) & My.Resources.ResourceStrings.str_rozklad_arkusza_impozycji
+                My.Forms.Form_Glowna.DataGridView_Skladka_M.Item("Nazwa", My.Forms.Form_Glowna.DataGridView_Skladka_M.RowCount - 1).Value = CStr(CInt(Val(My.Forms.Form_Glowna.DataGridView_Skladka_M.Item("Nazwa", My.Forms.Form_Glowna.DataGridView_Skladka_M.RowCount - 2).Value)) + 1) & My.Resources.ResourceStrings.str_rozklad_arkusza_impozycji
             End If
         End If
 
-        AppServices.Forms.Form_Glowna.DataGridView_Skladka_M.Item(0, AppServices.Forms.Form_Glowna.DataGridView_Skladka_M.RowCount - 1).Style.BackColor = Color.Violet()
+        My.Forms.Form_Glowna.DataGridView_Skladka_M.Item(0, My.Forms.Form_Glowna.DataGridView_Skladka_M.RowCount - 1).Style.BackColor = Color.Violet()
         ' The shared PlatePageCount field is the loop variable, so it holds 5 after the loop.
         For ImpositionState.PlatePageCount = 1 To 4
-            AppServices.Forms.Form_Glowna.DataGridView_Skladka_M.Item(ImpositionState.PlatePageCount, AppServices.Forms.Form_Glowna.DataGridView_Skladka_M.RowCount - 1).Style.BackColor = Color.LightGray
+            My.Forms.Form_Glowna.DataGridView_Skladka_M.Item(ImpositionState.PlatePageCount, My.Forms.Form_Glowna.DataGridView_Skladka_M.RowCount - 1).Style.BackColor = Color.LightGray
         Next
 
         'nowe ****
@@ -75,47 +74,47 @@ Partial Module BindingColorizer
         ' BackColor into its selection colour so selected cells look unchanged. For example,
         ' GroupSize 8 covers the columns named "1" to "4".
         For colIndex = 1 To LayoutCalculator.GroupSize / 2
-            AppServices.Forms.Form_Glowna.DataGridView_Skladka_M.Item(CStr(colIndex).ToString, AppServices.Forms.Form_Glowna.DataGridView_Skladka_M.RowCount - 1).Style.SelectionBackColor = AppServices.Forms.Form_Glowna.DataGridView_Skladka_M.Item(CStr(colIndex).ToString, AppServices.Forms.Form_Glowna.DataGridView_Skladka_M.RowCount - 1).Style.BackColor
-            AppServices.Forms.Form_Glowna.DataGridView_Skladka_M.Item(CStr(colIndex).ToString, AppServices.Forms.Form_Glowna.DataGridView_Skladka_M.RowCount - 1).Style.SelectionForeColor = Color.Black
+            My.Forms.Form_Glowna.DataGridView_Skladka_M.Item(CStr(colIndex).ToString, My.Forms.Form_Glowna.DataGridView_Skladka_M.RowCount - 1).Style.SelectionBackColor = My.Forms.Form_Glowna.DataGridView_Skladka_M.Item(CStr(colIndex).ToString, My.Forms.Form_Glowna.DataGridView_Skladka_M.RowCount - 1).Style.BackColor
+            My.Forms.Form_Glowna.DataGridView_Skladka_M.Item(CStr(colIndex).ToString, My.Forms.Form_Glowna.DataGridView_Skladka_M.RowCount - 1).Style.SelectionForeColor = Color.Black
         Next
         ' Column 0 keeps violet when selected, matching its unselected colour.
-        AppServices.Forms.Form_Glowna.DataGridView_Skladka_M.Item(0, AppServices.Forms.Form_Glowna.DataGridView_Skladka_M.RowCount - 1).Style.SelectionBackColor = Color.Violet
-        AppServices.Forms.Form_Glowna.DataGridView_Skladka_M.Item(0, AppServices.Forms.Form_Glowna.DataGridView_Skladka_M.RowCount - 1).Style.SelectionForeColor = Color.Black
+        My.Forms.Form_Glowna.DataGridView_Skladka_M.Item(0, My.Forms.Form_Glowna.DataGridView_Skladka_M.RowCount - 1).Style.SelectionBackColor = Color.Violet
+        My.Forms.Form_Glowna.DataGridView_Skladka_M.Item(0, My.Forms.Form_Glowna.DataGridView_Skladka_M.RowCount - 1).Style.SelectionForeColor = Color.Black
 
         ' This adds the second row, for the other side of the same sheet.
-        AppServices.Forms.Form_Glowna.DataGridView_Skladka_M.RowCount = AppServices.Forms.Form_Glowna.DataGridView_Skladka_M.RowCount + 1
-        AppServices.Forms.Form_Glowna.DataGridView_Obroty_M.RowCount = AppServices.Forms.Form_Glowna.DataGridView_Obroty_M.RowCount + 1
-        AppServices.Forms.Form_Glowna.DataGridView_Skladka_M.Item("No", AppServices.Forms.Form_Glowna.DataGridView_Skladka_M.RowCount - 1).Value = AppServices.Forms.Form_Glowna.DataGridView_Skladka_M.RowCount()
-        AppServices.Forms.Form_Glowna.DataGridView_Skladka_M.Item("Active", AppServices.Forms.Form_Glowna.DataGridView_Skladka_M.RowCount - 1).Value = My.Resources.ResourceStrings.txtTak
-        AppServices.Forms.Form_Glowna.DataGridView_Skladka_M.Item("Nazwa", AppServices.Forms.Form_Glowna.DataGridView_Skladka_M.RowCount - 1).Value = i
-        AppServices.Forms.Form_Glowna.DataGridView_Skladka_M.Item("format", AppServices.Forms.Form_Glowna.DataGridView_Skladka_M.RowCount - 1).Value = k
-        AppServices.Forms.Form_Glowna.DataGridView_Skladka_M.Item("GIL", AppServices.Forms.Form_Glowna.DataGridView_Skladka_M.RowCount - 1).Value = "3"
-        If AppServices.Forms.Form_Glowna.rm_Marki.Symbol = AppServices.Forms.Form_Glowna.BrandB.Symbol Then AppServices.Forms.Form_Glowna.DataGridView_Skladka_M.Item("obrys_st", AppServices.Forms.Form_Glowna.DataGridView_Skladka_M.RowCount - 1).Value = "U" & My.Resources.ResourceStrings.skrotMB
-        If AppServices.Forms.Form_Glowna.rm_Marki.Symbol = AppServices.Forms.Form_Glowna.BrandC.Symbol Then AppServices.Forms.Form_Glowna.DataGridView_Skladka_M.Item("obrys_st", AppServices.Forms.Form_Glowna.DataGridView_Skladka_M.RowCount - 1).Value = "U" & My.Resources.ResourceStrings.skrotMC
+        My.Forms.Form_Glowna.DataGridView_Skladka_M.RowCount = My.Forms.Form_Glowna.DataGridView_Skladka_M.RowCount + 1
+        My.Forms.Form_Glowna.DataGridView_Obroty_M.RowCount = My.Forms.Form_Glowna.DataGridView_Obroty_M.RowCount + 1
+        My.Forms.Form_Glowna.DataGridView_Skladka_M.Item("No", My.Forms.Form_Glowna.DataGridView_Skladka_M.RowCount - 1).Value = My.Forms.Form_Glowna.DataGridView_Skladka_M.RowCount()
+        My.Forms.Form_Glowna.DataGridView_Skladka_M.Item("Active", My.Forms.Form_Glowna.DataGridView_Skladka_M.RowCount - 1).Value = My.Resources.ResourceStrings.txtTak
+        My.Forms.Form_Glowna.DataGridView_Skladka_M.Item("Nazwa", My.Forms.Form_Glowna.DataGridView_Skladka_M.RowCount - 1).Value = i
+        My.Forms.Form_Glowna.DataGridView_Skladka_M.Item("format", My.Forms.Form_Glowna.DataGridView_Skladka_M.RowCount - 1).Value = k
+        My.Forms.Form_Glowna.DataGridView_Skladka_M.Item("GIL", My.Forms.Form_Glowna.DataGridView_Skladka_M.RowCount - 1).Value = "3"
+        If My.Forms.Form_Glowna.rm_Marki.Symbol = My.Forms.Form_Glowna.BrandB.Symbol Then My.Forms.Form_Glowna.DataGridView_Skladka_M.Item("obrys_st", My.Forms.Form_Glowna.DataGridView_Skladka_M.RowCount - 1).Value = "U" & My.Resources.ResourceStrings.skrotMB
+        If My.Forms.Form_Glowna.rm_Marki.Symbol = My.Forms.Form_Glowna.BrandC.Symbol Then My.Forms.Form_Glowna.DataGridView_Skladka_M.Item("obrys_st", My.Forms.Form_Glowna.DataGridView_Skladka_M.RowCount - 1).Value = "U" & My.Resources.ResourceStrings.skrotMC
 
-        If AppServices.Forms.Form_Glowna.BI_KlejonaANA.Checked Or AppServices.Forms.Form_Glowna.BI_ZeszytowaANA.Checked Then
-            If AppServices.Forms.Form_Glowna.DataGridView_Skladka_M.RowCount = 1 Then
-                AppServices.Forms.Form_Glowna.DataGridView_Skladka_M.Item("Nazwa", AppServices.Forms.Form_Glowna.DataGridView_Skladka_M.RowCount - 1).Value = 1 & My.Resources.ResourceStrings.str_rozklad_arkusza_impozycji
+        If My.Forms.Form_Glowna.BI_KlejonaANA.Checked Or My.Forms.Form_Glowna.BI_ZeszytowaANA.Checked Then
+            If My.Forms.Form_Glowna.DataGridView_Skladka_M.RowCount = 1 Then
+                My.Forms.Form_Glowna.DataGridView_Skladka_M.Item("Nazwa", My.Forms.Form_Glowna.DataGridView_Skladka_M.RowCount - 1).Value = 1 & My.Resources.ResourceStrings.str_rozklad_arkusza_impozycji
             Else
                 ' Unlike the first row, there is no +1 here, so both sides carry the same sheet
                 ' number.
-                AppServices.Forms.Form_Glowna.DataGridView_Skladka_M.Item("Nazwa", AppServices.Forms.Form_Glowna.DataGridView_Skladka_M.RowCount - 1).Value = CStr(CInt(Val(AppServices.Forms.Form_Glowna.DataGridView_Skladka_M.Item("Nazwa", AppServices.Forms.Form_Glowna.DataGridView_Skladka_M.RowCount - 2).Value))) & My.Resources.ResourceStrings.str_rozklad_arkusza_impozycji
+                My.Forms.Form_Glowna.DataGridView_Skladka_M.Item("Nazwa", My.Forms.Form_Glowna.DataGridView_Skladka_M.RowCount - 1).Value = CStr(CInt(Val(My.Forms.Form_Glowna.DataGridView_Skladka_M.Item("Nazwa", My.Forms.Form_Glowna.DataGridView_Skladka_M.RowCount - 2).Value))) & My.Resources.ResourceStrings.str_rozklad_arkusza_impozycji
             End If
         End If
-        AppServices.Forms.Form_Glowna.DataGridView_Skladka_M.Item(0, AppServices.Forms.Form_Glowna.DataGridView_Skladka_M.RowCount - 1).Style.BackColor = Color.Violet()
-        For ImpositionState.PlatePageCount = 1 To 4 : AppServices.Forms.Form_Glowna.DataGridView_Skladka_M.Item(ImpositionState.PlatePageCount, AppServices.Forms.Form_Glowna.DataGridView_Skladka_M.RowCount - 1).Style.BackColor = Color.LightGray : Next
+        My.Forms.Form_Glowna.DataGridView_Skladka_M.Item(0, My.Forms.Form_Glowna.DataGridView_Skladka_M.RowCount - 1).Style.BackColor = Color.Violet()
+        For ImpositionState.PlatePageCount = 1 To 4 : My.Forms.Form_Glowna.DataGridView_Skladka_M.Item(ImpositionState.PlatePageCount, My.Forms.Form_Glowna.DataGridView_Skladka_M.RowCount - 1).Style.BackColor = Color.LightGray : Next
 
         'nowe ****
         ApplyColors(d)
 
         ' This runs after the size replacement so that the copied BackColor is the final one.
         For colIndex = 1 To LayoutCalculator.GroupSize / 2
-            AppServices.Forms.Form_Glowna.DataGridView_Skladka_M.Item(CStr(colIndex).ToString, AppServices.Forms.Form_Glowna.DataGridView_Skladka_M.RowCount - 1).Style.SelectionBackColor = AppServices.Forms.Form_Glowna.DataGridView_Skladka_M.Item(CStr(colIndex).ToString, AppServices.Forms.Form_Glowna.DataGridView_Skladka_M.RowCount - 1).Style.BackColor
-            AppServices.Forms.Form_Glowna.DataGridView_Skladka_M.Item(CStr(colIndex).ToString, AppServices.Forms.Form_Glowna.DataGridView_Skladka_M.RowCount - 1).Style.SelectionForeColor = Color.Black
+            My.Forms.Form_Glowna.DataGridView_Skladka_M.Item(CStr(colIndex).ToString, My.Forms.Form_Glowna.DataGridView_Skladka_M.RowCount - 1).Style.SelectionBackColor = My.Forms.Form_Glowna.DataGridView_Skladka_M.Item(CStr(colIndex).ToString, My.Forms.Form_Glowna.DataGridView_Skladka_M.RowCount - 1).Style.BackColor
+            My.Forms.Form_Glowna.DataGridView_Skladka_M.Item(CStr(colIndex).ToString, My.Forms.Form_Glowna.DataGridView_Skladka_M.RowCount - 1).Style.SelectionForeColor = Color.Black
 
         Next
-        AppServices.Forms.Form_Glowna.DataGridView_Skladka_M.Item(0, AppServices.Forms.Form_Glowna.DataGridView_Skladka_M.RowCount - 1).Style.SelectionBackColor = Color.Violet
-        AppServices.Forms.Form_Glowna.DataGridView_Skladka_M.Item(0, AppServices.Forms.Form_Glowna.DataGridView_Skladka_M.RowCount - 1).Style.SelectionForeColor = Color.Black
+        My.Forms.Form_Glowna.DataGridView_Skladka_M.Item(0, My.Forms.Form_Glowna.DataGridView_Skladka_M.RowCount - 1).Style.SelectionBackColor = Color.Violet
+        My.Forms.Form_Glowna.DataGridView_Skladka_M.Item(0, My.Forms.Form_Glowna.DataGridView_Skladka_M.RowCount - 1).Style.SelectionForeColor = Color.Black
 
 
     End Sub

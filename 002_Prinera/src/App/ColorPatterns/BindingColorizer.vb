@@ -1,4 +1,3 @@
-Imports Ui
 Imports Imposition
 Imports App.Geometry
 Namespace App.ColorPatterns
@@ -16,7 +15,7 @@ Partial Module BindingColorizer
 
         ' With d = 1 LastRowIndex is 0 and the positions below are not shifted.
         LayoutCalculator.LastRowIndex = d - 1
-        If (AppServices.Forms.Form_Glowna.BI_KlejonaANA.Checked) Or (AppServices.Forms.Form_Glowna.BI_ZeszytowaANA.Checked) Then
+        If (My.Forms.Form_Glowna.BI_KlejonaANA.Checked) Or (My.Forms.Form_Glowna.BI_ZeszytowaANA.Checked) Then
             ' CInt rounds the whole sum once, half to even. With PageCount 16, ByeCount 0 and d =
             ' 1 this gives 9, the next lines give StripCount 8 and PageHeight 10 up to TopMargin
             ' 13, and ColumnOffset 7 down to BottomMargin 4.
@@ -34,7 +33,7 @@ Partial Module BindingColorizer
         End If
         ' This block runs after the ANA block, so if an ANA option is also checked, these fixed
         ' values 1 to 10 (plus LastRowIndex) replace the computed ones.
-        If AppServices.Forms.Form_Glowna.BI_KlejonaAOA.Checked Then
+        If My.Forms.Form_Glowna.BI_KlejonaAOA.Checked Then
             LayoutCalculator.PageWidth = 1 + LayoutCalculator.LastRowIndex
             LayoutCalculator.PageHeight = 2 + LayoutCalculator.LastRowIndex
             LayoutCalculator.LeftMargin = 3 + LayoutCalculator.LastRowIndex
@@ -49,42 +48,42 @@ Partial Module BindingColorizer
 
         ' Both grids grow together so their row counts stay equal. Every write below targets
         ' RowCount - 1, the row just added.
-        AppServices.Forms.Form_Glowna.DataGridView_Skladka_M.RowCount = AppServices.Forms.Form_Glowna.DataGridView_Skladka_M.RowCount + 1
-        AppServices.Forms.Form_Glowna.DataGridView_Obroty_M.RowCount = AppServices.Forms.Form_Glowna.DataGridView_Obroty_M.RowCount + 1
+        My.Forms.Form_Glowna.DataGridView_Skladka_M.RowCount = My.Forms.Form_Glowna.DataGridView_Skladka_M.RowCount + 1
+        My.Forms.Form_Glowna.DataGridView_Obroty_M.RowCount = My.Forms.Form_Glowna.DataGridView_Obroty_M.RowCount + 1
 
         ' The row number is 1-based, since it is the new RowCount.
-        AppServices.Forms.Form_Glowna.DataGridView_Skladka_M("ColumnNoSkladka", AppServices.Forms.Form_Glowna.DataGridView_Skladka_M.RowCount - 1).Value = AppServices.Forms.Form_Glowna.DataGridView_Skladka_M.RowCount
-        AppServices.Forms.Form_Glowna.DataGridView_Skladka_M("ColumnNoSkladkaWybrane", AppServices.Forms.Form_Glowna.DataGridView_Skladka_M.RowCount - 1).Value = My.Resources.ResourceStrings.txtTak
-        AppServices.Forms.Form_Glowna.DataGridView_Skladka_M("ColumnNazwaSkladka", AppServices.Forms.Form_Glowna.DataGridView_Skladka_M.RowCount - 1).Value = i
-        AppServices.Forms.Form_Glowna.DataGridView_Skladka_M("ColumnSkladkaX", AppServices.Forms.Form_Glowna.DataGridView_Skladka_M.RowCount - 1).Value = k
+        My.Forms.Form_Glowna.DataGridView_Skladka_M("ColumnNoSkladka", My.Forms.Form_Glowna.DataGridView_Skladka_M.RowCount - 1).Value = My.Forms.Form_Glowna.DataGridView_Skladka_M.RowCount
+        My.Forms.Form_Glowna.DataGridView_Skladka_M("ColumnNoSkladkaWybrane", My.Forms.Form_Glowna.DataGridView_Skladka_M.RowCount - 1).Value = My.Resources.ResourceStrings.txtTak
+        My.Forms.Form_Glowna.DataGridView_Skladka_M("ColumnNazwaSkladka", My.Forms.Form_Glowna.DataGridView_Skladka_M.RowCount - 1).Value = i
+        My.Forms.Form_Glowna.DataGridView_Skladka_M("ColumnSkladkaX", My.Forms.Form_Glowna.DataGridView_Skladka_M.RowCount - 1).Value = k
         ' The front row is marked "False" and the back row "True", both stored as text.
-        AppServices.Forms.Form_Glowna.DataGridView_Skladka_M("ColumnSkladkaY", AppServices.Forms.Form_Glowna.DataGridView_Skladka_M.RowCount - 1).Value = "False"
+        My.Forms.Form_Glowna.DataGridView_Skladka_M("ColumnSkladkaY", My.Forms.Form_Glowna.DataGridView_Skladka_M.RowCount - 1).Value = "False"
         ' ColumnMB is written only for brand B or C. For any other brand the new row's cell is
         ' left unset.
-        If AppServices.Forms.Form_Glowna.rm_Marki.Symbol = AppServices.Forms.Form_Glowna.BrandB.Symbol Then
-            AppServices.Forms.Form_Glowna.DataGridView_Skladka_M("ColumnMB", AppServices.Forms.Form_Glowna.DataGridView_Skladka_M.RowCount - 1).Value = "0" + My.Resources.ResourceStrings.skrotMB
+        If My.Forms.Form_Glowna.rm_Marki.Symbol = My.Forms.Form_Glowna.BrandB.Symbol Then
+            My.Forms.Form_Glowna.DataGridView_Skladka_M("ColumnMB", My.Forms.Form_Glowna.DataGridView_Skladka_M.RowCount - 1).Value = "0" + My.Resources.ResourceStrings.skrotMB
         End If
-        If AppServices.Forms.Form_Glowna.rm_Marki.Symbol = AppServices.Forms.Form_Glowna.BrandC.Symbol Then
-            AppServices.Forms.Form_Glowna.DataGridView_Skladka_M("ColumnMB", AppServices.Forms.Form_Glowna.DataGridView_Skladka_M.RowCount - 1).Value = "0" + My.Resources.ResourceStrings.skrotMC
+        If My.Forms.Form_Glowna.rm_Marki.Symbol = My.Forms.Form_Glowna.BrandC.Symbol Then
+            My.Forms.Form_Glowna.DataGridView_Skladka_M("ColumnMB", My.Forms.Form_Glowna.DataGridView_Skladka_M.RowCount - 1).Value = "0" + My.Resources.ResourceStrings.skrotMC
         End If
 
-        If (AppServices.Forms.Form_Glowna.BI_KlejonaANA.Checked) Or (AppServices.Forms.Form_Glowna.BI_ZeszytowaANA.Checked) Then
-            If AppServices.Forms.Form_Glowna.DataGridView_Skladka_M.RowCount = 1 Then
-                AppServices.Forms.Form_Glowna.DataGridView_Skladka_M("ColumnNazwaSkladka", AppServices.Forms.Form_Glowna.DataGridView_Skladka_M.RowCount - 1).Value = CStr(1) + " str. okł."
+        If (My.Forms.Form_Glowna.BI_KlejonaANA.Checked) Or (My.Forms.Form_Glowna.BI_ZeszytowaANA.Checked) Then
+            If My.Forms.Form_Glowna.DataGridView_Skladka_M.RowCount = 1 Then
+                My.Forms.Form_Glowna.DataGridView_Skladka_M("ColumnNazwaSkladka", My.Forms.Form_Glowna.DataGridView_Skladka_M.RowCount - 1).Value = CStr(1) + " str. okł."
             Else
                 ' Val reads only the leading number of the previous row's label, so after "3 str.
                 ' okł." this row becomes "4 str. okł.". A label with no leading number counts as
                 ' 0, giving "1 str. okł.".
-                AppServices.Forms.Form_Glowna.DataGridView_Skladka_M("ColumnNazwaSkladka", AppServices.Forms.Form_Glowna.DataGridView_Skladka_M.RowCount - 1).Value = CStr(CInt(Val(AppServices.Forms.Form_Glowna.DataGridView_Skladka_M("ColumnNazwaSkladka", AppServices.Forms.Form_Glowna.DataGridView_Skladka_M.RowCount - 2).Value)) + 1) + " str. okł."
+                My.Forms.Form_Glowna.DataGridView_Skladka_M("ColumnNazwaSkladka", My.Forms.Form_Glowna.DataGridView_Skladka_M.RowCount - 1).Value = CStr(CInt(Val(My.Forms.Form_Glowna.DataGridView_Skladka_M("ColumnNazwaSkladka", My.Forms.Form_Glowna.DataGridView_Skladka_M.RowCount - 2).Value)) + 1) + " str. okł."
             End If
         End If
 
 
-        AppServices.Forms.Form_Glowna.DataGridView_Skladka_M(0, AppServices.Forms.Form_Glowna.DataGridView_Skladka_M.RowCount - 1).Style.BackColor = Color.Violet
+        My.Forms.Form_Glowna.DataGridView_Skladka_M(0, My.Forms.Form_Glowna.DataGridView_Skladka_M.RowCount - 1).Style.BackColor = Color.Violet
         ' The shared ImpositionState.PlatePageCount is the loop counter, so it is left at 5 when
         ' the loop ends.
         For ImpositionState.PlatePageCount = 1 To 4
-            AppServices.Forms.Form_Glowna.DataGridView_Skladka_M(ImpositionState.PlatePageCount, AppServices.Forms.Form_Glowna.DataGridView_Skladka_M.RowCount - 1).Style.BackColor = Color.LightGray
+            My.Forms.Form_Glowna.DataGridView_Skladka_M(ImpositionState.PlatePageCount, My.Forms.Form_Glowna.DataGridView_Skladka_M.RowCount - 1).Style.BackColor = Color.LightGray
         Next
         ApplyModeColors(d)
         ' CInt rounds half to even, so a GroupSize of 5 covers columns "1" and "2", and a
@@ -95,45 +94,45 @@ Partial Module BindingColorizer
             ' Copying BackColor into SelectionBackColor keeps the applied colours visible on a
             ' selected row, so this must run after ApplyStandardColors. Columns named "1" up to x
             ' must exist.
-            AppServices.Forms.Form_Glowna.DataGridView_Skladka_M(CStr(j).ToString, AppServices.Forms.Form_Glowna.DataGridView_Skladka_M.RowCount - 1).Style.SelectionBackColor = AppServices.Forms.Form_Glowna.DataGridView_Skladka_M(CStr(j).ToString, AppServices.Forms.Form_Glowna.DataGridView_Skladka_M.RowCount - 1).Style.BackColor
-            AppServices.Forms.Form_Glowna.DataGridView_Skladka_M(CStr(j).ToString, AppServices.Forms.Form_Glowna.DataGridView_Skladka_M.RowCount - 1).Style.SelectionForeColor = Color.Black
+            My.Forms.Form_Glowna.DataGridView_Skladka_M(CStr(j).ToString, My.Forms.Form_Glowna.DataGridView_Skladka_M.RowCount - 1).Style.SelectionBackColor = My.Forms.Form_Glowna.DataGridView_Skladka_M(CStr(j).ToString, My.Forms.Form_Glowna.DataGridView_Skladka_M.RowCount - 1).Style.BackColor
+            My.Forms.Form_Glowna.DataGridView_Skladka_M(CStr(j).ToString, My.Forms.Form_Glowna.DataGridView_Skladka_M.RowCount - 1).Style.SelectionForeColor = Color.Black
             j += 1
         Loop
         ' Column 0 is not reached by the named-column loop, so its selection colour is set here to
         ' match its violet background.
-        AppServices.Forms.Form_Glowna.DataGridView_Skladka_M(0, AppServices.Forms.Form_Glowna.DataGridView_Skladka_M.RowCount - 1).Style.SelectionBackColor = Color.Violet
-        AppServices.Forms.Form_Glowna.DataGridView_Skladka_M(0, AppServices.Forms.Form_Glowna.DataGridView_Skladka_M.RowCount - 1).Style.SelectionForeColor = Color.Black
+        My.Forms.Form_Glowna.DataGridView_Skladka_M(0, My.Forms.Form_Glowna.DataGridView_Skladka_M.RowCount - 1).Style.SelectionBackColor = Color.Violet
+        My.Forms.Form_Glowna.DataGridView_Skladka_M(0, My.Forms.Form_Glowna.DataGridView_Skladka_M.RowCount - 1).Style.SelectionForeColor = Color.Black
 
 
-        AppServices.Forms.Form_Glowna.DataGridView_Skladka_M.RowCount = AppServices.Forms.Form_Glowna.DataGridView_Skladka_M.RowCount + 1
-        AppServices.Forms.Form_Glowna.DataGridView_Obroty_M.RowCount = AppServices.Forms.Form_Glowna.DataGridView_Obroty_M.RowCount + 1
+        My.Forms.Form_Glowna.DataGridView_Skladka_M.RowCount = My.Forms.Form_Glowna.DataGridView_Skladka_M.RowCount + 1
+        My.Forms.Form_Glowna.DataGridView_Obroty_M.RowCount = My.Forms.Form_Glowna.DataGridView_Obroty_M.RowCount + 1
 
-        AppServices.Forms.Form_Glowna.DataGridView_Skladka_M("ColumnNoSkladka", AppServices.Forms.Form_Glowna.DataGridView_Skladka_M.RowCount - 1).Value = AppServices.Forms.Form_Glowna.DataGridView_Skladka_M.RowCount
-        AppServices.Forms.Form_Glowna.DataGridView_Skladka_M("ColumnNoSkladkaWybrane", AppServices.Forms.Form_Glowna.DataGridView_Skladka_M.RowCount - 1).Value = My.Resources.ResourceStrings.txtTak
-        AppServices.Forms.Form_Glowna.DataGridView_Skladka_M("ColumnNazwaSkladka", AppServices.Forms.Form_Glowna.DataGridView_Skladka_M.RowCount - 1).Value = i
-        AppServices.Forms.Form_Glowna.DataGridView_Skladka_M("ColumnSkladkaX", AppServices.Forms.Form_Glowna.DataGridView_Skladka_M.RowCount - 1).Value = k
-        AppServices.Forms.Form_Glowna.DataGridView_Skladka_M("ColumnSkladkaY", AppServices.Forms.Form_Glowna.DataGridView_Skladka_M.RowCount - 1).Value = "True"
-        If AppServices.Forms.Form_Glowna.rm_Marki.Symbol = AppServices.Forms.Form_Glowna.BrandB.Symbol Then
-            AppServices.Forms.Form_Glowna.DataGridView_Skladka_M("ColumnMB", AppServices.Forms.Form_Glowna.DataGridView_Skladka_M.RowCount - 1).Value = "0" + My.Resources.ResourceStrings.skrotMB
+        My.Forms.Form_Glowna.DataGridView_Skladka_M("ColumnNoSkladka", My.Forms.Form_Glowna.DataGridView_Skladka_M.RowCount - 1).Value = My.Forms.Form_Glowna.DataGridView_Skladka_M.RowCount
+        My.Forms.Form_Glowna.DataGridView_Skladka_M("ColumnNoSkladkaWybrane", My.Forms.Form_Glowna.DataGridView_Skladka_M.RowCount - 1).Value = My.Resources.ResourceStrings.txtTak
+        My.Forms.Form_Glowna.DataGridView_Skladka_M("ColumnNazwaSkladka", My.Forms.Form_Glowna.DataGridView_Skladka_M.RowCount - 1).Value = i
+        My.Forms.Form_Glowna.DataGridView_Skladka_M("ColumnSkladkaX", My.Forms.Form_Glowna.DataGridView_Skladka_M.RowCount - 1).Value = k
+        My.Forms.Form_Glowna.DataGridView_Skladka_M("ColumnSkladkaY", My.Forms.Form_Glowna.DataGridView_Skladka_M.RowCount - 1).Value = "True"
+        If My.Forms.Form_Glowna.rm_Marki.Symbol = My.Forms.Form_Glowna.BrandB.Symbol Then
+            My.Forms.Form_Glowna.DataGridView_Skladka_M("ColumnMB", My.Forms.Form_Glowna.DataGridView_Skladka_M.RowCount - 1).Value = "0" + My.Resources.ResourceStrings.skrotMB
         End If
-        If AppServices.Forms.Form_Glowna.rm_Marki.Symbol = AppServices.Forms.Form_Glowna.BrandC.Symbol Then
-            AppServices.Forms.Form_Glowna.DataGridView_Skladka_M("ColumnMB", AppServices.Forms.Form_Glowna.DataGridView_Skladka_M.RowCount - 1).Value = "0" + My.Resources.ResourceStrings.skrotMC
+        If My.Forms.Form_Glowna.rm_Marki.Symbol = My.Forms.Form_Glowna.BrandC.Symbol Then
+            My.Forms.Form_Glowna.DataGridView_Skladka_M("ColumnMB", My.Forms.Form_Glowna.DataGridView_Skladka_M.RowCount - 1).Value = "0" + My.Resources.ResourceStrings.skrotMC
         End If
 
 
-        If (AppServices.Forms.Form_Glowna.BI_KlejonaANA.Checked) Or (AppServices.Forms.Form_Glowna.BI_ZeszytowaANA.Checked) Then
-            If AppServices.Forms.Form_Glowna.DataGridView_Skladka_M.RowCount = 1 Then
-                AppServices.Forms.Form_Glowna.DataGridView_Skladka_M("ColumnNazwaSkladka", AppServices.Forms.Form_Glowna.DataGridView_Skladka_M.RowCount - 1).Value = CStr(1) + " str. okł."
+        If (My.Forms.Form_Glowna.BI_KlejonaANA.Checked) Or (My.Forms.Form_Glowna.BI_ZeszytowaANA.Checked) Then
+            If My.Forms.Form_Glowna.DataGridView_Skladka_M.RowCount = 1 Then
+                My.Forms.Form_Glowna.DataGridView_Skladka_M("ColumnNazwaSkladka", My.Forms.Form_Glowna.DataGridView_Skladka_M.RowCount - 1).Value = CStr(1) + " str. okł."
             Else
                 ' There is no +1 here, so the back row repeats the front row's count and a pair
                 ' added after "3 str. okł." reads 4 and 4.
-                AppServices.Forms.Form_Glowna.DataGridView_Skladka_M("ColumnNazwaSkladka", AppServices.Forms.Form_Glowna.DataGridView_Skladka_M.RowCount - 1).Value = CStr(CInt(Val(AppServices.Forms.Form_Glowna.DataGridView_Skladka_M("ColumnNazwaSkladka", AppServices.Forms.Form_Glowna.DataGridView_Skladka_M.RowCount - 2).Value))) + " str. okł."
+                My.Forms.Form_Glowna.DataGridView_Skladka_M("ColumnNazwaSkladka", My.Forms.Form_Glowna.DataGridView_Skladka_M.RowCount - 1).Value = CStr(CInt(Val(My.Forms.Form_Glowna.DataGridView_Skladka_M("ColumnNazwaSkladka", My.Forms.Form_Glowna.DataGridView_Skladka_M.RowCount - 2).Value))) + " str. okł."
             End If
         End If
 
-        AppServices.Forms.Form_Glowna.DataGridView_Skladka_M(0, AppServices.Forms.Form_Glowna.DataGridView_Skladka_M.RowCount - 1).Style.BackColor = Color.Violet
+        My.Forms.Form_Glowna.DataGridView_Skladka_M(0, My.Forms.Form_Glowna.DataGridView_Skladka_M.RowCount - 1).Style.BackColor = Color.Violet
         For ImpositionState.PlatePageCount = 1 To 4
-            AppServices.Forms.Form_Glowna.DataGridView_Skladka_M(ImpositionState.PlatePageCount, AppServices.Forms.Form_Glowna.DataGridView_Skladka_M.RowCount - 1).Style.BackColor = Color.LightGray
+            My.Forms.Form_Glowna.DataGridView_Skladka_M(ImpositionState.PlatePageCount, My.Forms.Form_Glowna.DataGridView_Skladka_M.RowCount - 1).Style.BackColor = Color.LightGray
         Next
         ' The back row takes brand colours where the front row took standard ones. The selection
         ' copy below picks up whichever was applied.
@@ -141,12 +140,12 @@ Partial Module BindingColorizer
         Dim b As Integer = CInt(LayoutCalculator.GroupSize / 2)
         j = 1
         Do While j <= b
-            AppServices.Forms.Form_Glowna.DataGridView_Skladka_M(CStr(j).ToString, AppServices.Forms.Form_Glowna.DataGridView_Skladka_M.RowCount - 1).Style.SelectionBackColor = AppServices.Forms.Form_Glowna.DataGridView_Skladka_M(CStr(j).ToString, AppServices.Forms.Form_Glowna.DataGridView_Skladka_M.RowCount - 1).Style.BackColor
-            AppServices.Forms.Form_Glowna.DataGridView_Skladka_M(CStr(j).ToString, AppServices.Forms.Form_Glowna.DataGridView_Skladka_M.RowCount - 1).Style.SelectionForeColor = Color.Black
+            My.Forms.Form_Glowna.DataGridView_Skladka_M(CStr(j).ToString, My.Forms.Form_Glowna.DataGridView_Skladka_M.RowCount - 1).Style.SelectionBackColor = My.Forms.Form_Glowna.DataGridView_Skladka_M(CStr(j).ToString, My.Forms.Form_Glowna.DataGridView_Skladka_M.RowCount - 1).Style.BackColor
+            My.Forms.Form_Glowna.DataGridView_Skladka_M(CStr(j).ToString, My.Forms.Form_Glowna.DataGridView_Skladka_M.RowCount - 1).Style.SelectionForeColor = Color.Black
             j += 1
         Loop
-        AppServices.Forms.Form_Glowna.DataGridView_Skladka_M(0, AppServices.Forms.Form_Glowna.DataGridView_Skladka_M.RowCount - 1).Style.SelectionBackColor = Color.Violet
-        AppServices.Forms.Form_Glowna.DataGridView_Skladka_M(0, AppServices.Forms.Form_Glowna.DataGridView_Skladka_M.RowCount - 1).Style.SelectionForeColor = Color.Black
+        My.Forms.Form_Glowna.DataGridView_Skladka_M(0, My.Forms.Form_Glowna.DataGridView_Skladka_M.RowCount - 1).Style.SelectionBackColor = Color.Violet
+        My.Forms.Form_Glowna.DataGridView_Skladka_M(0, My.Forms.Form_Glowna.DataGridView_Skladka_M.RowCount - 1).Style.SelectionForeColor = Color.Black
 
 
     End Sub
