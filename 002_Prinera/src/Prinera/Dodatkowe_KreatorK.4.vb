@@ -33,7 +33,7 @@ Partial Public Class Dodatkowe_KreatorK
     ''' never set. _isPreviewReady stays False while the clicks below run, and becomes True only
     ''' just before the single explicit preview draw at the end.
     ''' </summary>
-    Private Sub OnFormLoad2(sender As Object, e As EventArgs) Handles Me.Load
+    Private Sub OnFormLoad(sender As Object, e As EventArgs) Handles Me.Load
         _isPreviewReady = False
         _fontsLoaded = False
 

@@ -12,7 +12,7 @@ Partial Public Class Dodatkowe_KreatorK
 
     Private ReadOnly _isNamedColor() As Boolean
 
-    Private Sub OnFormLoad(ByVal d As Object, ByVal e As EventArgs) Handles ButtonX_Nowy.Click
+    Private Sub OnNewClick(ByVal d As Object, ByVal e As EventArgs) Handles ButtonX_Nowy.Click
         Me.Text = My.Resources.ResourceStrings.txtKreator_kalendarzy
         OdczytajBiezaceUstawienia_KreatorK(SettingsExport.SettingsExporter.BasePath & StringTable.StringTable.LookupString(56826))
         ' ReDim without Preserve clears every array. The arrays use index 1 onward. 366 leaves

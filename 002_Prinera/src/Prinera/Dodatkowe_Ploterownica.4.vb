@@ -6,7 +6,7 @@ Namespace Prinera
 Partial Public Class Dodatkowe_Ploterownica
     Inherits DevComponents.DotNetBar.Office2007Form
 
-    Private _halfLineWidth, _innerMarkerOffset, XxtImgOKx1 As Single
+    Private _halfLineWidth, _innerMarkerOffset, _guideLineWidth As Single
 
     ''' <summary>
     ''' Adds the registration marks for the selected plotter type to MyPage. It only appends
@@ -511,7 +511,7 @@ Partial Public Class Dodatkowe_Ploterownica
 
         End If
 
-        ' Optional guide line, stroked with the 64618 value held in XxtImgOKx1. Its ends are
+        ' Optional guide line, stroked with the 64618 value held in _guideLineWidth. Its ends are
         ' symmetric: it starts _marginOffset + k·s past base Y and stops the same distance before
         ' _pageLength − base Y. k is 3 for type 56930 and 2 for the other types. Example: with
         ' _pageLength 1000, base Y 20, _marginOffset 10 and s 6, type 56930 runs 48..952 and the
@@ -519,29 +519,29 @@ Partial Public Class Dodatkowe_Ploterownica
         ' this option is true.
         If ReadBool(StringResources.StringTable.LookupString(64662)) Then
 
-            XxtImgOKx1 = ReadFloat(StringResources.StringTable.LookupString(64618))
+            _guideLineWidth = ReadFloat(StringResources.StringTable.LookupString(64618))
 
             If ReadString(StringResources.StringTable.LookupString(67694)) = StringResources.StringTable.LookupString(56930) Then
 
-                MyPage.Elements.Add(New ceTe.DynamicPDF.PageElements.Line(ReadFloat(StringResources.StringTable.LookupString(65434)), ReadFloat(StringResources.StringTable.LookupString(65586)) + _marginOffset + _markerSizeRounded + _markerSizeRounded + _markerSizeRounded, ReadFloat(StringResources.StringTable.LookupString(65434)), _printPaperHeight - ReadFloat(StringResources.StringTable.LookupString(65586)) - _marginOffset - _markerSizeRounded - _markerSizeRounded - _markerSizeRounded, XxtImgOKx1, MarkerKolor))
+                MyPage.Elements.Add(New ceTe.DynamicPDF.PageElements.Line(ReadFloat(StringResources.StringTable.LookupString(65434)), ReadFloat(StringResources.StringTable.LookupString(65586)) + _marginOffset + _markerSizeRounded + _markerSizeRounded + _markerSizeRounded, ReadFloat(StringResources.StringTable.LookupString(65434)), _printPaperHeight - ReadFloat(StringResources.StringTable.LookupString(65586)) - _marginOffset - _markerSizeRounded - _markerSizeRounded - _markerSizeRounded, _guideLineWidth, MarkerKolor))
 
             End If
 
             If ReadString(StringResources.StringTable.LookupString(67694)) = StringResources.StringTable.LookupString(2992) Then
 
-                MyPage.Elements.Add(New ceTe.DynamicPDF.PageElements.Line(ReadFloat(StringResources.StringTable.LookupString(65434)) + XxtImgOKx1 / 2F, ReadFloat(StringResources.StringTable.LookupString(65586)) + _marginOffset + _markerSizeRounded + _markerSizeRounded, ReadFloat(StringResources.StringTable.LookupString(65434)) + XxtImgOKx1 / 2F, _printPaperHeight - ReadFloat(StringResources.StringTable.LookupString(65586)) - _marginOffset - _markerSizeRounded - _markerSizeRounded, XxtImgOKx1, MarkerKolor))
+                MyPage.Elements.Add(New ceTe.DynamicPDF.PageElements.Line(ReadFloat(StringResources.StringTable.LookupString(65434)) + _guideLineWidth / 2F, ReadFloat(StringResources.StringTable.LookupString(65586)) + _marginOffset + _markerSizeRounded + _markerSizeRounded, ReadFloat(StringResources.StringTable.LookupString(65434)) + _guideLineWidth / 2F, _printPaperHeight - ReadFloat(StringResources.StringTable.LookupString(65586)) - _marginOffset - _markerSizeRounded - _markerSizeRounded, _guideLineWidth, MarkerKolor))
 
             End If
 
             If ReadString(StringResources.StringTable.LookupString(67694)) = StringResources.StringTable.LookupString(6182) Then
 
-                MyPage.Elements.Add(New ceTe.DynamicPDF.PageElements.Line(ReadFloat(StringResources.StringTable.LookupString(65434)) + _markerSizeRounded / 2, ReadFloat(StringResources.StringTable.LookupString(65586)) + _marginOffset + _markerSizeRounded + _markerSizeRounded, ReadFloat(StringResources.StringTable.LookupString(65434)) + _markerSizeRounded / 2, _printPaperHeight - ReadFloat(StringResources.StringTable.LookupString(65586)) - _marginOffset - _markerSizeRounded - _markerSizeRounded, XxtImgOKx1, MarkerKolor))
+                MyPage.Elements.Add(New ceTe.DynamicPDF.PageElements.Line(ReadFloat(StringResources.StringTable.LookupString(65434)) + _markerSizeRounded / 2, ReadFloat(StringResources.StringTable.LookupString(65586)) + _marginOffset + _markerSizeRounded + _markerSizeRounded, ReadFloat(StringResources.StringTable.LookupString(65434)) + _markerSizeRounded / 2, _printPaperHeight - ReadFloat(StringResources.StringTable.LookupString(65586)) - _marginOffset - _markerSizeRounded - _markerSizeRounded, _guideLineWidth, MarkerKolor))
 
             End If
 
             If ReadString(StringResources.StringTable.LookupString(67694)) = StringResources.StringTable.LookupString(67760) Then
 
-                MyPage.Elements.Add(New ceTe.DynamicPDF.PageElements.Line(ReadFloat(StringResources.StringTable.LookupString(65434)) + _markerSizeRounded / 2, ReadFloat(StringResources.StringTable.LookupString(65586)) + _marginOffset + _markerSizeRounded + _markerSizeRounded, ReadFloat(StringResources.StringTable.LookupString(65434)) + _markerSizeRounded / 2, _printPaperHeight - ReadFloat(StringResources.StringTable.LookupString(65586)) - _marginOffset - _markerSizeRounded - _markerSizeRounded, XxtImgOKx1, MarkerKolor))
+                MyPage.Elements.Add(New ceTe.DynamicPDF.PageElements.Line(ReadFloat(StringResources.StringTable.LookupString(65434)) + _markerSizeRounded / 2, ReadFloat(StringResources.StringTable.LookupString(65586)) + _marginOffset + _markerSizeRounded + _markerSizeRounded, ReadFloat(StringResources.StringTable.LookupString(65434)) + _markerSizeRounded / 2, _printPaperHeight - ReadFloat(StringResources.StringTable.LookupString(65586)) - _marginOffset - _markerSizeRounded - _markerSizeRounded, _guideLineWidth, MarkerKolor))
 
             End If
 

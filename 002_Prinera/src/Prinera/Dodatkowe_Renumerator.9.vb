@@ -14,7 +14,7 @@ Partial Public Class Dodatkowe_Renumerator
     ''' Writes the default settings file, reloads it from the same path, and refreshes every control
     ''' from the reloaded values before one preview redraw.
     ''' </summary>
-    Private Sub SaveSettings(ByVal d As Object, ByVal e As EventArgs) Handles Button_Przywroc.Click
+    Private Sub RestoreDefaultSettings(ByVal d As Object, ByVal e As EventArgs) Handles Button_Przywroc.Click
 
         Dim path As String = SettingsExport.SettingsExporter.BasePath & StringTable.StringTable.LookupString(53200)
         Dim writer = New StreamWriter(path)

@@ -451,7 +451,7 @@ Partial Public Class Form_PasekWykonaj
             SettingsExporter.WriteFoldingSettings(PlikTxt)
             SettingsExporter.WriteReductionReport(PlikTxt)
             SettingsExporter.WriteSignatureSettings(PlikTxt)
-            SettingsExporter.nSSVavaXp1j(PlikTxt)
+            SettingsExporter.WriteMainWindowSettings(PlikTxt)
             SettingsExporter.WriteCropSettings(PlikTxt)
             SettingsExporter.WriteHeader(PlikTxt)
             SettingsExporter.WriteBruttoPaserSettings(PlikTxt)

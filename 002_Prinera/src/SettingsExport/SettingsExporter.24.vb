@@ -117,7 +117,7 @@ Partial Module SettingsExporter
 
 
             ' Errors raised while writing are caught below and reported to the operator.
-            nSSVavaXp1j(sWriter)
+            WriteMainWindowSettings(sWriter)
             Cursor.Current = Cursors.Default
         Catch ex As Exception
             ShowMessageDialog(My.Resources.ResourceStrings.txtNie_mozna_zapisac_ustawien_do_pliku & StringTable.StringTable.LookupString(161386), My.Resources.ResourceStrings.txtKomunikat, StringTable.StringTable.LookupString(40466), "", "", "!"c, False)

@@ -4,7 +4,7 @@ Partial Module SettingsExporter
     ''' Writes the settings as plain text lines with no keys. A line is identified only by its
     ''' position, so adding, removing or reordering a WriteLine shifts every line after it.
     ''' </summary>
-    Public Sub nSSVavaXp1j(d As System.IO.StreamWriter)
+    Public Sub WriteMainWindowSettings(d As System.IO.StreamWriter)
 
         d.WriteLine("SAVE GLOWNA")
         ' Only the major and minor parts are written, for example "version.3.2" for version 3.2.

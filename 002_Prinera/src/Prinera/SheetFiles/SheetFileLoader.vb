@@ -556,42 +556,42 @@ Namespace Prinera.SheetFiles
         ''' the header. Labels that match no entry, and files with the default code, come back
         ''' unchanged.
         ''' </summary>
-        Function TranslateLabel(ByVal ABCD0125 As String) As String
-            Dim ABCD0125New As String = ABCD0125
+        Function TranslateLabel(ByVal label As String) As String
+            Dim translatedLabel As String = label
             If SettingsExporter.BackupFolder = StringTable.StringTable.LookupString(50160) Then
-                ABCD0125New = ABCD0125
+                translatedLabel = label
             Else
                 If SettingsExporter.BackupFolder = StringTable.StringTable.LookupString(50160) Then
 
-                    If ABCD0125 = StringTable.StringTable.LookupString(6188) Then ABCD0125New = My.Resources.ResourceStrings.LocalizedTextCC
-                    If ABCD0125 = StringTable.StringTable.LookupString(6310) Then ABCD0125New = My.Resources.ResourceStrings.LocalizedTextLG
-                    If ABCD0125 = StringTable.StringTable.LookupString(6302) Then ABCD0125New = My.Resources.ResourceStrings.LocalizedTextLD
-                    If ABCD0125 = StringTable.StringTable.LookupString(6406) Then ABCD0125New = My.Resources.ResourceStrings.LocalizedTextPG
-                    If ABCD0125 = StringTable.StringTable.LookupString(6398) Then ABCD0125New = My.Resources.ResourceStrings.LocalizedTextPD
+                    If label = StringTable.StringTable.LookupString(6188) Then translatedLabel = My.Resources.ResourceStrings.LocalizedTextCC
+                    If label = StringTable.StringTable.LookupString(6310) Then translatedLabel = My.Resources.ResourceStrings.LocalizedTextLG
+                    If label = StringTable.StringTable.LookupString(6302) Then translatedLabel = My.Resources.ResourceStrings.LocalizedTextLD
+                    If label = StringTable.StringTable.LookupString(6406) Then translatedLabel = My.Resources.ResourceStrings.LocalizedTextPG
+                    If label = StringTable.StringTable.LookupString(6398) Then translatedLabel = My.Resources.ResourceStrings.LocalizedTextPD
 
                 End If
                 ' Each language code has its own set of saved label spellings, all mapped onto the
                 ' same five resource texts.
                 If SettingsExporter.BackupFolder = StringTable.StringTable.LookupString(101442) Then
 
-                    If ABCD0125 = StringTable.StringTable.LookupString(6188) Then ABCD0125New = My.Resources.ResourceStrings.LocalizedTextCC
-                    If ABCD0125 = StringTable.StringTable.LookupString(101450) Then ABCD0125New = My.Resources.ResourceStrings.LocalizedTextLG
-                    If ABCD0125 = StringTable.StringTable.LookupString(101458) Then ABCD0125New = My.Resources.ResourceStrings.LocalizedTextLD
-                    If ABCD0125 = StringTable.StringTable.LookupString(94774) Then ABCD0125New = My.Resources.ResourceStrings.LocalizedTextPG
-                    If ABCD0125 = StringTable.StringTable.LookupString(101466) Then ABCD0125New = My.Resources.ResourceStrings.LocalizedTextPD
+                    If label = StringTable.StringTable.LookupString(6188) Then translatedLabel = My.Resources.ResourceStrings.LocalizedTextCC
+                    If label = StringTable.StringTable.LookupString(101450) Then translatedLabel = My.Resources.ResourceStrings.LocalizedTextLG
+                    If label = StringTable.StringTable.LookupString(101458) Then translatedLabel = My.Resources.ResourceStrings.LocalizedTextLD
+                    If label = StringTable.StringTable.LookupString(94774) Then translatedLabel = My.Resources.ResourceStrings.LocalizedTextPG
+                    If label = StringTable.StringTable.LookupString(101466) Then translatedLabel = My.Resources.ResourceStrings.LocalizedTextPD
 
                 End If
                 If SettingsExporter.BackupFolder = StringTable.StringTable.LookupString(101474) Then
 
-                    If ABCD0125 = StringTable.StringTable.LookupString(101482) Then ABCD0125New = My.Resources.ResourceStrings.LocalizedTextCC
-                    If ABCD0125 = StringTable.StringTable.LookupString(101490) Then ABCD0125New = My.Resources.ResourceStrings.LocalizedTextLG
-                    If ABCD0125 = StringTable.StringTable.LookupString(101498) Then ABCD0125New = My.Resources.ResourceStrings.LocalizedTextLD
-                    If ABCD0125 = StringTable.StringTable.LookupString(101506) Then ABCD0125New = My.Resources.ResourceStrings.LocalizedTextPG
-                    If ABCD0125 = StringTable.StringTable.LookupString(101514) Then ABCD0125New = My.Resources.ResourceStrings.LocalizedTextPD
+                    If label = StringTable.StringTable.LookupString(101482) Then translatedLabel = My.Resources.ResourceStrings.LocalizedTextCC
+                    If label = StringTable.StringTable.LookupString(101490) Then translatedLabel = My.Resources.ResourceStrings.LocalizedTextLG
+                    If label = StringTable.StringTable.LookupString(101498) Then translatedLabel = My.Resources.ResourceStrings.LocalizedTextLD
+                    If label = StringTable.StringTable.LookupString(101506) Then translatedLabel = My.Resources.ResourceStrings.LocalizedTextPG
+                    If label = StringTable.StringTable.LookupString(101514) Then translatedLabel = My.Resources.ResourceStrings.LocalizedTextPD
 
                 End If
             End If
-            Return ABCD0125New
+            Return translatedLabel
         End Function
 
 
