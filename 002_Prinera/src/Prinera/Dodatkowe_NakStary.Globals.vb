@@ -1,6 +1,6 @@
 Namespace Prinera
 Partial Public Class Dodatkowe_NakStary
-    ''' <summary>The texts the test run of this tool (.6.vb) uses under the name CultureInfo: the answer button of the
+    ''' <summary>The texts the test run of this tool (OnGenerateClicked) uses under the name CultureInfo: the answer button of the
     ''' optimisation question, and the pieces of the test file name "Test_Impozycja_N.pdf" in PDF\Wynikowe.</summary>
     Private NotInheritable Class CultureInfo
         Public Shared ReadOnly Property txt_Tak As String

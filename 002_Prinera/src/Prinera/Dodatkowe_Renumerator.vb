@@ -21,15 +21,15 @@ Partial Class Dodatkowe_Renumerator
     Friend WithEvents Slider_Nud_RTWys As DevComponents.DotNetBar.Controls.Slider
     Friend WithEvents Slider_Nud_RTY As DevComponents.DotNetBar.Controls.Slider
     Friend WithEvents LabelX19 As DevComponents.DotNetBar.LabelX
-#If False Then ' the same control as RtXNumeric/RtYNumeric/RtHeightNumeric (Dodatkowe_Renumerator.2.vb)
+#If False Then ' the same control as RtXNumeric/RtYNumeric/RtHeightNumeric (Dodatkowe_Renumerator.DeleteOutputFile.vb)
     Friend WithEvents Nud_RTX As System.Windows.Forms.NumericUpDown
 #End If
     Friend WithEvents LabelX21 As DevComponents.DotNetBar.LabelX
-#If False Then ' the same control as RtXNumeric/RtYNumeric/RtHeightNumeric (Dodatkowe_Renumerator.2.vb)
+#If False Then ' the same control as RtXNumeric/RtYNumeric/RtHeightNumeric (Dodatkowe_Renumerator.DeleteOutputFile.vb)
     Friend WithEvents Nud_RTY As System.Windows.Forms.NumericUpDown
 #End If
     Friend WithEvents LabelX22 As DevComponents.DotNetBar.LabelX
-#If False Then ' the same control as RtXNumeric/RtYNumeric/RtHeightNumeric (Dodatkowe_Renumerator.2.vb)
+#If False Then ' the same control as RtXNumeric/RtYNumeric/RtHeightNumeric (Dodatkowe_Renumerator.DeleteOutputFile.vb)
     Friend WithEvents Nud_RTWys As System.Windows.Forms.NumericUpDown
 #End If
     Friend WithEvents Slider_Nud_RTX As DevComponents.DotNetBar.Controls.Slider

@@ -10,7 +10,7 @@ Partial Public Class Form_Koryguj
     ''' WithEvents lets the Handles clauses follow whatever instance a field holds. Replacing a
     ''' control here moves its handlers to the new instance and drops them from the old one.
     ''' </summary>
-#If False Then ' repeats, under other names, the declarations in Form_Koryguj.2.Designer.vb
+#If False Then ' repeats, under other names, the declarations in Form_Koryguj.ControlFields.Designer.vb
     Friend WithEvents TableLayoutPanel102 As System.Windows.Forms.TableLayoutPanel
     Friend WithEvents GpViewer As DevComponents.DotNetBar.Controls.GroupPanel
     Friend WithEvents Panel22 As System.Windows.Forms.Panel
