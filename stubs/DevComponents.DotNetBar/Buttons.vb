@@ -141,9 +141,9 @@ Namespace DevComponents.DotNetBar
 
         Private Sub UpdateAlign()
             Dim h = CInt(_align), v = CInt(_lineAlign)
-            TextAlign = CType({{ContentAlignment.TopLeft, ContentAlignment.TopCenter, ContentAlignment.TopRight},
+            TextAlign = {{ContentAlignment.TopLeft, ContentAlignment.TopCenter, ContentAlignment.TopRight},
                                {ContentAlignment.MiddleLeft, ContentAlignment.MiddleCenter, ContentAlignment.MiddleRight},
-                               {ContentAlignment.BottomLeft, ContentAlignment.BottomCenter, ContentAlignment.BottomRight}}(v, h), ContentAlignment)
+                               {ContentAlignment.BottomLeft, ContentAlignment.BottomCenter, ContentAlignment.BottomRight}}(v, h)
         End Sub
     End Class
 

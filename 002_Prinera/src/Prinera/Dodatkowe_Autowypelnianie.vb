@@ -182,7 +182,7 @@ Public Class Dodatkowe_Autowypelnianie
 
             If Form_Glowna.ButtonX_Jednostronny.Checked Then
                 Podstawa = (ImpositionState.PlateCopies * ImpositionState.PlateColumnsCount)
-                ILoscElementowNaArkuszu = CInt(Form_Glowna.DGW_ListaPlikowI.RowCount)
+                ILoscElementowNaArkuszu = Form_Glowna.DGW_ListaPlikowI.RowCount
                 ' Ceiling division: 7 files on base 6 gives 1 sheet plus 1 for the remainder, so 2
                 ' sheets.
                 ILoscArkuszy = ILoscElementowNaArkuszu \ Podstawa
@@ -205,7 +205,7 @@ Public Class Dodatkowe_Autowypelnianie
                 ' Two-sided layouts need an even page count, so an odd count is rounded up.
                 ' Example: 5 files count as 6.
                 If Form_Glowna.DGW_ListaPlikowI.RowCount Mod 2 = 0 Then
-                    ILoscElementowNaArkuszu = CInt(Form_Glowna.DGW_ListaPlikowI.RowCount)
+                    ILoscElementowNaArkuszu = Form_Glowna.DGW_ListaPlikowI.RowCount
                 End If
 
                 If Form_Glowna.DGW_ListaPlikowI.RowCount Mod 2 = 1 Then
@@ -229,7 +229,7 @@ Public Class Dodatkowe_Autowypelnianie
                 Podstawa = (ImpositionState.PlateCopies * ImpositionState.PlateColumnsCount) * 2
 
                 If Form_Glowna.DGW_ListaPlikowI.RowCount Mod 2 = 0 Then
-                    ILoscElementowNaArkuszu = CInt(Form_Glowna.DGW_ListaPlikowI.RowCount)
+                    ILoscElementowNaArkuszu = Form_Glowna.DGW_ListaPlikowI.RowCount
                 End If
 
                 If Form_Glowna.DGW_ListaPlikowI.RowCount Mod 2 = 1 Then

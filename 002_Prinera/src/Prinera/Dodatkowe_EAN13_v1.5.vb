@@ -137,7 +137,7 @@ Partial Public Class Dodatkowe_EAN13_v1
             s1.Y = CSng(Nud_MarginesGD.Value * SettingsExporter.UnitScale)
 
             ' The page is exactly the size of the background, with a page margin of zero.
-            pdfPage = New Page(CSng(fond.Width), CSng(fond.Height), 0)
+            pdfPage = New Page(fond.Width, fond.Height, 0)
             ' A transparent background only skips the rectangle. The page keeps its margins, so
             ' its size stays the same.
             If SB_TloPrzezroczyste.Value = False Then
@@ -158,7 +158,7 @@ Partial Public Class Dodatkowe_EAN13_v1
             s1.X = CSng(Nud_MarginesLP.Value * SettingsExporter.UnitScale)
             s1.Y = CSng(Nud_MarginesGD.Value * SettingsExporter.UnitScale)
 
-            pdfPage = New Page(CSng(fond.Width), CSng(fond.Height), 0)
+            pdfPage = New Page(fond.Width, fond.Height, 0)
             If SB_TloPrzezroczyste.Value = False Then
                 pdfPage.Elements.Add(fond)
             End If
@@ -177,7 +177,7 @@ Partial Public Class Dodatkowe_EAN13_v1
             s1.Y = CSng(Nud_MarginesGD.Value * SettingsExporter.UnitScale)
 
 
-            pdfPage = New Page(CSng(fond.Width), CSng(fond.Height), 0)
+            pdfPage = New Page(fond.Width, fond.Height, 0)
             If SB_TloPrzezroczyste.Value = False Then
                 pdfPage.Elements.Add(fond)
             End If
@@ -196,7 +196,7 @@ Partial Public Class Dodatkowe_EAN13_v1
             s1.Y = CSng(Nud_MarginesGD.Value * SettingsExporter.UnitScale)
 
 
-            pdfPage = New Page(CSng(fond.Width), CSng(fond.Height), 0)
+            pdfPage = New Page(fond.Width, fond.Height, 0)
             If SB_TloPrzezroczyste.Value = False Then
                 pdfPage.Elements.Add(fond)
             End If
@@ -215,7 +215,7 @@ Partial Public Class Dodatkowe_EAN13_v1
             s1.Y = CSng(Nud_MarginesGD.Value * SettingsExporter.UnitScale)
 
 
-            pdfPage = New Page(CSng(fond.Width), CSng(fond.Height), 0)
+            pdfPage = New Page(fond.Width, fond.Height, 0)
             If SB_TloPrzezroczyste.Value = False Then
                 pdfPage.Elements.Add(fond)
             End If
@@ -234,7 +234,7 @@ Partial Public Class Dodatkowe_EAN13_v1
             s1.Y = CSng(Nud_MarginesGD.Value * SettingsExporter.UnitScale)
 
 
-            pdfPage = New Page(CSng(fond.Width), CSng(fond.Height), 0)
+            pdfPage = New Page(fond.Width, fond.Height, 0)
             If SB_TloPrzezroczyste.Value = False Then
                 pdfPage.Elements.Add(fond)
             End If

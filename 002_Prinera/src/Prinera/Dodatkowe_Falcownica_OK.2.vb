@@ -67,7 +67,7 @@ Partial Public Class Dodatkowe_Falcownica_OK
             'import the page from the PDF file to the page
             Dim importedpage As New ceTe.DynamicPDF.Merger.ImportedPageArea(file, pic, 0, 0, 1)
 
-            Dim PD As ceTe.DynamicPDF.PageDimensions = CType(_currentPage.Dimensions, PageDimensions)
+            Dim PD As ceTe.DynamicPDF.PageDimensions = _currentPage.Dimensions
             Dim EP As New ExtendedPageDimensions(DirectCast(PD, AreaDimensions).Edge, DirectCast(PD, AreaDimensions).Body)
             ' Zero margins make element coordinates count from the sheet edge.
             DirectCast(EP, AreaDimensions).TopMargin = 0

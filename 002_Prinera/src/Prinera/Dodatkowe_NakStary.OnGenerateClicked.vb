@@ -47,7 +47,7 @@ Partial Public Class Dodatkowe_NakStary
         ' In custom size mode the page count comes straight from NUD_ilosc_stron_NK, and range
         ' inputs are only enabled, never disabled.
         If SB_RozmiarStronyDefiniowany.Value = True Then
-            lblIloscStron.Text = CInt(NUD_ilosc_stron_NK.Value)
+            lblIloscStron.Text = NUD_ilosc_stron_NK.Value
             u = 0
             Do
                 If Me.FileNameLabels(u).Text <> "" Then
@@ -60,7 +60,7 @@ Partial Public Class Dodatkowe_NakStary
 
 
         ' jezeli nie uzywamy SB_RozmiarStronyDefiniowany.Value
-        lblIloscStron.Text = CInt(0)
+        lblIloscStron.Text = 0
 
         u = 0
         Do
@@ -69,7 +69,7 @@ Partial Public Class Dodatkowe_NakStary
 
                 PageRangeInputs(u).Enabled = True
                 ' Any loaded file gives a provisional count of 1, which the next loop may replace.
-                lblIloscStron.Text = CInt(1)
+                lblIloscStron.Text = 1
 
             End If
 

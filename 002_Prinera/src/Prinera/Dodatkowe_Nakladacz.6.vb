@@ -148,11 +148,11 @@ Partial Public Class Dodatkowe_Nakladacz
 
 
                 ' Points are shown as mm (25.4/72 ≈ 0.35278), rounded to one decimal.
-                Me.gp_Podglad.Text = ResourceStrings.txtPodglad & " : " & Math.Round(Math.Abs(CSng(CurrentPage.Dimensions.Width) * (0.35278)), 1) & " mm x " & Math.Round(Math.Abs(CSng(CurrentPage.Dimensions.Height) * (0.35278)), 1) & " mm"
+                Me.gp_Podglad.Text = ResourceStrings.txtPodglad & " : " & Math.Round(Math.Abs(CurrentPage.Dimensions.Width * (0.35278)), 1) & " mm x " & Math.Round(Math.Abs(CurrentPage.Dimensions.Height * (0.35278)), 1) & " mm"
 
                 If btn_SIATKA.Checked Then
 
-                    Rysuj_Siatke_mm(CurrentPage, CSng(CurrentPage.Dimensions.Width), CSng(CurrentPage.Dimensions.Height))
+                    Rysuj_Siatke_mm(CurrentPage, CurrentPage.Dimensions.Width, CurrentPage.Dimensions.Height)
 
                 End If
                 Document2.Pages.Add(CurrentPage)
@@ -187,9 +187,9 @@ Partial Public Class Dodatkowe_Nakladacz
                         ' of the page content.
                         If btn_PreviewTrue.Checked = False Then
                             CurrentPage.Elements.Add(New ceTe.DynamicPDF.PageElements.Rectangle(X_I_pom, Y_I_pom, _cellWidths(i_pom), _cellHeights(i_pom), 0, _frameColors(i_pom)))
-                            CurrentPage.Elements.Add(New ceTe.DynamicPDF.PageElements.Line(CSng((_horizontalOffsets(i_pom) * 2.8346456692913386)), CSng(0), CSng((_horizontalOffsets(i_pom) * 2.8346456692913386)), CSng(CurrentPage.Dimensions.Height), 0.1!, _frameColors(i_pom)))
+                            CurrentPage.Elements.Add(New ceTe.DynamicPDF.PageElements.Line(CSng((_horizontalOffsets(i_pom) * 2.8346456692913386)), CSng(0), CSng((_horizontalOffsets(i_pom) * 2.8346456692913386)), CurrentPage.Dimensions.Height, 0.1!, _frameColors(i_pom)))
 
-                            CurrentPage.Elements.Add(New ceTe.DynamicPDF.PageElements.Line(CSng(0), CSng((_verticalOffsets(i_pom) * 2.8346456692913386)), CSng(CurrentPage.Dimensions.Width), CSng((_verticalOffsets(i_pom) * 2.8346456692913386)), 0.1!, _frameColors(i_pom)))
+                            CurrentPage.Elements.Add(New ceTe.DynamicPDF.PageElements.Line(CSng(0), CSng((_verticalOffsets(i_pom) * 2.8346456692913386)), CurrentPage.Dimensions.Width, CSng((_verticalOffsets(i_pom) * 2.8346456692913386)), 0.1!, _frameColors(i_pom)))
 
                             CurrentPage.Elements.Add(New ceTe.DynamicPDF.PageElements.Line(CSng((_horizontalOffsets(i_pom) * 2.8346456692913386)), CSng(((_verticalOffsets(i_pom) - 1.0!) * 2.8346456692913386)), CSng((_horizontalOffsets(i_pom) * 2.8346456692913386)), CSng(((_verticalOffsets(i_pom) + 1.0!) * 2.8346456692913386)), 0.5!, RgbColor.Black))
                             CurrentPage.Elements.Add(New ceTe.DynamicPDF.PageElements.Line(CSng(((_horizontalOffsets(i_pom) - 1) * 2.8346456692913386)), CSng((_verticalOffsets(i_pom) * 2.8346456692913386)), CSng(((_horizontalOffsets(i_pom) + 1.0!) * 2.8346456692913386)), CSng((_verticalOffsets(i_pom) * 2.8346456692913386)), 0.5!, RgbColor.Black))

@@ -84,7 +84,7 @@ Partial Class Dodatkowe_Oczkowator2
 
     Private Sub OnUserRingChecked(ByVal d As Object, ByVal e As EventArgs) Handles rb_OczkaUser.CheckedChanged
         ' The offset spinners are enabled only while user placement is chosen.
-        tlp_OdsuniecieOczka.Enabled = CBool(rb_OczkaUser.Checked)
+        tlp_OdsuniecieOczka.Enabled = rb_OczkaUser.Checked
         If rb_OczkaUser.Checked Then
             Narysuj_podglad()
         End If
@@ -100,7 +100,7 @@ Partial Class Dodatkowe_Oczkowator2
 
     Private Sub OnEyeColorEnabledChanged(ByVal d As Object, ByVal e As EventArgs) Handles sb_KolorOczka.ValueChanged
         ' The colour button is usable only while the eye colour switch is on.
-        btn_KolorOczko.Enabled = CBool(sb_KolorOczka.Value)
+        btn_KolorOczko.Enabled = sb_KolorOczka.Value
         Narysuj_podglad()
     End Sub
 
@@ -115,7 +115,7 @@ Partial Class Dodatkowe_Oczkowator2
     Private Sub OnSection1ExpandedChanged(ByVal d As Object, ByVal e As DevComponents.DotNetBar.ExpandedChangeEventArgs) Handles ExpandablePanel1.ExpandedChanged
         ' Only one section stays open at a time. Collapsing the others raises their own
         ' ExpandedChanged, which restores their title font and background.
-        If CBool(ExpandablePanel1.Expanded) Then
+        If ExpandablePanel1.Expanded Then
             ExpandablePanel2.Expanded = False
             ExpandablePanel3.Expanded = False
             ExpandablePanel4.Expanded = False
@@ -123,8 +123,8 @@ Partial Class Dodatkowe_Oczkowator2
         End If
         ' An open section gets a bold title and takes its background from
         ' Form_Glowna.SB_PytajONazwe2.OnBackColor. A closed one takes its title colours.
-        If CBool(ExpandablePanel1.Expanded) Then ExpandablePanel1.TitleStyle.Font = New System.Drawing.Font("Verdana", 9, FontStyle.Bold) Else ExpandablePanel1.TitleStyle.Font = New System.Drawing.Font("Verdana", 9, FontStyle.Regular)
-        If CBool(ExpandablePanel1.Expanded) Then
+        If ExpandablePanel1.Expanded Then ExpandablePanel1.TitleStyle.Font = New System.Drawing.Font("Verdana", 9, FontStyle.Bold) Else ExpandablePanel1.TitleStyle.Font = New System.Drawing.Font("Verdana", 9, FontStyle.Regular)
+        If ExpandablePanel1.Expanded Then
             ExpandablePanel1.Style.BackColor1.Color = Form_Glowna.SB_PytajONazwe2.OnBackColor
             ExpandablePanel1.Style.BackColor2.Color = Form_Glowna.SB_PytajONazwe2.OnBackColor
         Else
@@ -134,14 +134,14 @@ Partial Class Dodatkowe_Oczkowator2
     End Sub
 
     Private Sub OnSection2ExpandedChanged(ByVal d As Object, ByVal e As DevComponents.DotNetBar.ExpandedChangeEventArgs) Handles ExpandablePanel2.ExpandedChanged
-        If CBool(ExpandablePanel2.Expanded) Then
+        If ExpandablePanel2.Expanded Then
             ExpandablePanel1.Expanded = False
             ExpandablePanel3.Expanded = False
             ExpandablePanel4.Expanded = False
             ExpandablePanel5.Expanded = False
         End If
-        If CBool(ExpandablePanel2.Expanded) Then ExpandablePanel2.TitleStyle.Font = New System.Drawing.Font("Verdana", 9, FontStyle.Bold) Else ExpandablePanel2.TitleStyle.Font = New System.Drawing.Font("Verdana", 9, FontStyle.Regular)
-        If CBool(ExpandablePanel2.Expanded) Then
+        If ExpandablePanel2.Expanded Then ExpandablePanel2.TitleStyle.Font = New System.Drawing.Font("Verdana", 9, FontStyle.Bold) Else ExpandablePanel2.TitleStyle.Font = New System.Drawing.Font("Verdana", 9, FontStyle.Regular)
+        If ExpandablePanel2.Expanded Then
             ExpandablePanel2.Style.BackColor1.Color = Form_Glowna.SB_PytajONazwe2.OnBackColor
             ExpandablePanel2.Style.BackColor2.Color = Form_Glowna.SB_PytajONazwe2.OnBackColor
         Else
@@ -151,14 +151,14 @@ Partial Class Dodatkowe_Oczkowator2
     End Sub
 
     Private Sub OnSection3ExpandedChanged(ByVal d As Object, ByVal e As DevComponents.DotNetBar.ExpandedChangeEventArgs) Handles ExpandablePanel3.ExpandedChanged
-        If CBool(ExpandablePanel3.Expanded) Then
+        If ExpandablePanel3.Expanded Then
             ExpandablePanel1.Expanded = False
             ExpandablePanel2.Expanded = False
             ExpandablePanel4.Expanded = False
             ExpandablePanel5.Expanded = False
         End If
-        If CBool(ExpandablePanel3.Expanded) Then ExpandablePanel3.TitleStyle.Font = New System.Drawing.Font("Verdana", 9, FontStyle.Bold) Else ExpandablePanel3.TitleStyle.Font = New System.Drawing.Font("Verdana", 9, FontStyle.Regular)
-        If CBool(ExpandablePanel3.Expanded) Then
+        If ExpandablePanel3.Expanded Then ExpandablePanel3.TitleStyle.Font = New System.Drawing.Font("Verdana", 9, FontStyle.Bold) Else ExpandablePanel3.TitleStyle.Font = New System.Drawing.Font("Verdana", 9, FontStyle.Regular)
+        If ExpandablePanel3.Expanded Then
             ExpandablePanel3.Style.BackColor1.Color = Form_Glowna.SB_PytajONazwe2.OnBackColor
             ExpandablePanel3.Style.BackColor2.Color = Form_Glowna.SB_PytajONazwe2.OnBackColor
         Else
@@ -168,14 +168,14 @@ Partial Class Dodatkowe_Oczkowator2
     End Sub
 
     Private Sub OnSection4ExpandedChanged(ByVal d As Object, ByVal e As DevComponents.DotNetBar.ExpandedChangeEventArgs) Handles ExpandablePanel4.ExpandedChanged
-        If CBool(ExpandablePanel4.Expanded) Then
+        If ExpandablePanel4.Expanded Then
             ExpandablePanel1.Expanded = False
             ExpandablePanel2.Expanded = False
             ExpandablePanel3.Expanded = False
             ExpandablePanel5.Expanded = False
         End If
-        If CBool(ExpandablePanel4.Expanded) Then ExpandablePanel4.TitleStyle.Font = New System.Drawing.Font("Verdana", 9, FontStyle.Bold) Else ExpandablePanel4.TitleStyle.Font = New System.Drawing.Font("Verdana", 9, FontStyle.Regular)
-        If CBool(ExpandablePanel4.Expanded) Then
+        If ExpandablePanel4.Expanded Then ExpandablePanel4.TitleStyle.Font = New System.Drawing.Font("Verdana", 9, FontStyle.Bold) Else ExpandablePanel4.TitleStyle.Font = New System.Drawing.Font("Verdana", 9, FontStyle.Regular)
+        If ExpandablePanel4.Expanded Then
             ExpandablePanel4.Style.BackColor1.Color = Form_Glowna.SB_PytajONazwe2.OnBackColor
             ExpandablePanel4.Style.BackColor2.Color = Form_Glowna.SB_PytajONazwe2.OnBackColor
         Else
@@ -185,14 +185,14 @@ Partial Class Dodatkowe_Oczkowator2
     End Sub
 
     Private Sub OnSection5ExpandedChanged(ByVal d As Object, ByVal e As DevComponents.DotNetBar.ExpandedChangeEventArgs) Handles ExpandablePanel5.ExpandedChanged
-        If CBool(ExpandablePanel5.Expanded) Then
+        If ExpandablePanel5.Expanded Then
             ExpandablePanel1.Expanded = False
             ExpandablePanel2.Expanded = False
             ExpandablePanel3.Expanded = False
             ExpandablePanel4.Expanded = False
         End If
-        If CBool(ExpandablePanel5.Expanded) Then ExpandablePanel5.TitleStyle.Font = New System.Drawing.Font("Verdana", 9, FontStyle.Bold) Else ExpandablePanel5.TitleStyle.Font = New System.Drawing.Font("Verdana", 9, FontStyle.Regular)
-        If CBool(ExpandablePanel5.Expanded) Then
+        If ExpandablePanel5.Expanded Then ExpandablePanel5.TitleStyle.Font = New System.Drawing.Font("Verdana", 9, FontStyle.Bold) Else ExpandablePanel5.TitleStyle.Font = New System.Drawing.Font("Verdana", 9, FontStyle.Regular)
+        If ExpandablePanel5.Expanded Then
             ExpandablePanel5.Style.BackColor1.Color = Form_Glowna.SB_PytajONazwe2.OnBackColor
             ExpandablePanel5.Style.BackColor2.Color = Form_Glowna.SB_PytajONazwe2.OnBackColor
         Else
@@ -202,7 +202,7 @@ Partial Class Dodatkowe_Oczkowator2
     End Sub
 
     Private Sub OnOwnDescriptionToggled(ByVal d As Object, ByVal e As EventArgs) Handles sb_OpisWlasny.ValueChanged
-        tb_Opis.Enabled = CBool(sb_OpisWlasny.Value)
+        tb_Opis.Enabled = sb_OpisWlasny.Value
         Narysuj_podglad()
     End Sub
 
@@ -215,7 +215,7 @@ Partial Class Dodatkowe_Oczkowator2
     ''' only while the own-caption switch is on.
     ''' </summary>
     Private Sub OnOwnDescriptionChecked(ByVal d As Object, ByVal e As EventArgs) Handles tb_Opis.LostFocus
-        If CBool(sb_OpisWlasny.Value) Then
+        If sb_OpisWlasny.Value Then
             Narysuj_podglad()
         End If
     End Sub
@@ -236,8 +236,8 @@ Partial Class Dodatkowe_Oczkowator2
         Page.Elements.Add(New ceTe.DynamicPDF.PageElements.Circle(x, y, r, kolor_kontur, kolor_oczko, kontur))
         ' With centre marks on, two lines of length 2r cross at the centre, drawn in the outline
         ' colour and width.
-        If CBool(sb_SrodekOczka.Value) Then Page.Elements.Add(New ceTe.DynamicPDF.PageElements.Line(x - r, y, x + r, y, kontur, kolor_kontur))
-        If CBool(sb_SrodekOczka.Value) Then Page.Elements.Add(New ceTe.DynamicPDF.PageElements.Line(x, y - r, x, y + r, kontur, kolor_kontur))
+        If sb_SrodekOczka.Value Then Page.Elements.Add(New ceTe.DynamicPDF.PageElements.Line(x - r, y, x + r, y, kontur, kolor_kontur))
+        If sb_SrodekOczka.Value Then Page.Elements.Add(New ceTe.DynamicPDF.PageElements.Line(x, y - r, x, y + r, kontur, kolor_kontur))
     End Sub
 
     Private Sub OnCenterMarkChanged(ByVal d As Object, ByVal e As EventArgs) Handles nud_OdstepSrodkow.ValueChanged
@@ -246,7 +246,7 @@ Partial Class Dodatkowe_Oczkowator2
 
     Private Sub OnDoubleRingToggled(ByVal d As Object, ByVal e As EventArgs) Handles sb_Podwojne.ValueChanged
         ' The spacing between centres applies only to double rings.
-        If CBool(sb_Podwojne.Value) Then
+        If sb_Podwojne.Value Then
             tlp_OdstepSrodkow.Enabled = True
         Else
             tlp_OdstepSrodkow.Enabled = False
@@ -257,7 +257,7 @@ Partial Class Dodatkowe_Oczkowator2
     Private Sub OnSegmentFillToggled(ByVal d As Object, ByVal e As EventArgs) Handles sb_WypelnienieWycinkiem.ValueChanged
         ' Segment fill and frame colour are exclusive: turning one on disables the other's
         ' control.
-        If CBool(sb_WypelnienieWycinkiem.Value) Then
+        If sb_WypelnienieWycinkiem.Value Then
             tlp_Wycinek.Enabled = True
             btn_KolorRamki.Enabled = False
         Else

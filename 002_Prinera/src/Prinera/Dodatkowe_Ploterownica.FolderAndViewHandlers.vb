@@ -131,7 +131,7 @@ Partial Public Class Dodatkowe_Ploterownica
     Private Sub TogglePreview(d As Object, e As EventArgs) Handles Button_PodgladTrue.Click
         ' When checked, markers are white and auto-fit is off. When unchecked, markers are red and
         ' auto-fit is on. The preview is redrawn so the change shows at once.
-        _isInitialized = CBool(Button_PodgladTrue.Checked)
+        _isInitialized = Button_PodgladTrue.Checked
         If _isInitialized = True Then
             MarkerKolorOB = ceTe.DynamicPDF.CmykColor.White
             _isAutoFit = False

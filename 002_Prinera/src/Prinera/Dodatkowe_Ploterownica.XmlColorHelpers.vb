@@ -147,10 +147,10 @@ Partial Public Class Dodatkowe_Ploterownica
 
         xmlInterface.GetElementsByTagName(NazwaNode)(0).ChildNodes(0).InnerText = If(ImpositionState.IsFlipped, "spot", "kolor")
         ' The CMYK percentages are saved for both colour kinds.
-        xmlInterface.GetElementsByTagName(NazwaNode)(0).ChildNodes(2).InnerText = CStr(CInt(ImpositionState.GapHeight))
-        xmlInterface.GetElementsByTagName(NazwaNode)(0).ChildNodes(3).InnerText = CStr(CInt(ImpositionState.RowGap))
-        xmlInterface.GetElementsByTagName(NazwaNode)(0).ChildNodes(4).InnerText = CStr(CInt(ImpositionState.PrintCopies))
-        xmlInterface.GetElementsByTagName(NazwaNode)(0).ChildNodes(5).InnerText = CStr(CInt(ImpositionState.ColumnGap))
+        xmlInterface.GetElementsByTagName(NazwaNode)(0).ChildNodes(2).InnerText = CStr(ImpositionState.GapHeight)
+        xmlInterface.GetElementsByTagName(NazwaNode)(0).ChildNodes(3).InnerText = CStr(ImpositionState.RowGap)
+        xmlInterface.GetElementsByTagName(NazwaNode)(0).ChildNodes(4).InnerText = CStr(ImpositionState.PrintCopies)
+        xmlInterface.GetElementsByTagName(NazwaNode)(0).ChildNodes(5).InnerText = CStr(ImpositionState.ColumnGap)
 
         Return kolor_cmyk_rgb
     End Function

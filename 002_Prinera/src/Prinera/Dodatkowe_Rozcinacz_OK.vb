@@ -347,7 +347,7 @@ Public Class Dodatkowe_Rozcinacz_OK
                 ' Remove before Add replaces any entry already stored under this spot name with
                 ' "c,m,y,k".
                 SettingsExporter.FontCache.Remove(zrSpotName)
-                SettingsExporter.FontCache.Add(zrSpotName, CStr(_cyan & "," & _magenta & "," & _yellow & "," & _black))
+                SettingsExporter.FontCache.Add(zrSpotName, _cyan & "," & _magenta & "," & _yellow & "," & _black)
             End If
         End If
         sb_DodajZakladki.Value = False
@@ -404,7 +404,7 @@ Public Class Dodatkowe_Rozcinacz_OK
                 If zrSpotName = "PANTONE X" Then KolorRozcinaczaXPDF = New ceTe.DynamicPDF.SpotColor(zrSpotTinta / 100, ImpositionState.CutMarkInk)
                 If zrSpotName <> "PANTONE X" Then
                     SettingsExporter.FontCache.Remove(zrSpotName)
-                    SettingsExporter.FontCache.Add(zrSpotName, CStr(_cyan & "," & _magenta & "," & _yellow & "," & _black))
+                    SettingsExporter.FontCache.Add(zrSpotName, _cyan & "," & _magenta & "," & _yellow & "," & _black)
                 End If
             End If
         End If

@@ -65,7 +65,7 @@ Partial Public Class Form_Glowna
 
         ' This runs after the Try block even when a step failed, and shows columns times rows: 4
         ' columns and 3 rows give 12.
-        GroupPanel_PRINERA.Text = My.Resources.ResourceStrings.txtSiatka_uzytkow & " - " & CDec(NUD_UzytkiKolumny.Value * NUD_UzytkiWiersze.Value) & " " & My.Resources.ResourceStrings.szt
+        GroupPanel_PRINERA.Text = My.Resources.ResourceStrings.txtSiatka_uzytkow & " - " & (NUD_UzytkiKolumny.Value * NUD_UzytkiWiersze.Value) & " " & My.Resources.ResourceStrings.szt
 
 
     End Sub

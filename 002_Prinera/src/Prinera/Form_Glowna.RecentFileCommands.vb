@@ -176,7 +176,7 @@ Partial Public Class Form_Glowna
         End If
         SettingsExporter.IsRightToLeft = False
 
-        CType(Me, Form_Glowna).GetToolTip.SetToolTip(tabela, My.Resources.ResourceStrings.txtZaznaczoneFiltry + CType(tabela.SelectedRows.Count, String))
+        Me.GetToolTip.SetToolTip(tabela, My.Resources.ResourceStrings.txtZaznaczoneFiltry + CType(tabela.SelectedRows.Count, String))
 
 
         Refresh()

@@ -55,7 +55,7 @@ Partial Public Class Form_Glowna
                 If lastfiletext(k) <> "" Then
                     ' Each entry is stored as path#type. The path is the menu text, and a type of
                     ' "2" picks the other icon.
-                    Dim lst As String() = lastfiletext(k).Split(CChar("#"))
+                    Dim lst As String() = lastfiletext(k).Split("#"c)
 
 
                     ' A line starting with '#' has no path and gets no menu item.
@@ -141,7 +141,7 @@ Partial Public Class Form_Glowna
 
                 'Sprawdzanie czy projeckie isniej wczesniej
                 If lastfiletext(k) <> "" Then
-                    Dim lst = lastfiletext(k).Split(CChar("#"))
+                    Dim lst = lastfiletext(k).Split("#"c)
 
                     ' Only the path before '#' is checked against the disk. Missing files are
                     ' blanked and drop out on rewrite.
@@ -448,7 +448,7 @@ Partial Public Class Form_Glowna
         BI_KlejonaAOA.Checked = True
         ' The item text must contain '•'. The character after it is dropped, so "X • Y" shows as
         ' "X :Y".
-        Dim tmp As String() = BI_KlejonaAOA.Text.Split(CChar("•"))
+        Dim tmp As String() = BI_KlejonaAOA.Text.Split("•"c)
         ButtonX_RodzajOprawy.Text = tmp(0) + ":" + tmp(1).Remove(0, 1)
         ButtonX_RodzajOprawy.Symbol = My.Resources.ResourceStrings.txtSymbol_Klejona
 
@@ -548,7 +548,7 @@ Partial Public Class Form_Glowna
 
 
         BI_ZeszytowaAWA.Checked = True
-        Dim tmp As String() = BI_ZeszytowaAWA.Text.Split(CChar("•"))
+        Dim tmp As String() = BI_ZeszytowaAWA.Text.Split("•"c)
         ButtonX_RodzajOprawy.Text = tmp(0) + ":" + tmp(1).Remove(0, 1)
         ButtonX_RodzajOprawy.Symbol = My.Resources.ResourceStrings.txtSymbol_Zeszytowa
 

@@ -78,7 +78,7 @@ Partial Public Class Form_PasekWykonaj
         If SettingsExport.SettingsExporter.FontCache.Count > 0 Then
             For j = 0 To My.Forms.Form_Kolor.ComboBoxEx2.Items.Count - 1
                 My.Forms.Form_Kolor.ComboBoxEx2.SelectedIndex = j
-                If My.Forms.Form_Kolor.ComboBoxEx2.SelectedItem.ToString.Split(CChar(","))(0) <> "ALL" Then
+                If My.Forms.Form_Kolor.ComboBoxEx2.SelectedItem.ToString.Split(","c)(0) <> "ALL" Then
                     index = index + 1
                 End If
             Next
@@ -124,7 +124,7 @@ Partial Public Class Form_PasekWykonaj
             ' is used as the FontCache key.
             For j = 1 To My.Forms.Form_Kolor.ComboBoxEx2.Items.Count
                 My.Forms.Form_Kolor.ComboBoxEx2.SelectedIndex = j - 1
-                Dim SplitCENZA As String() = My.Forms.Form_Kolor.ComboBoxEx2.SelectedItem.ToString.Split(CChar(","))
+                Dim SplitCENZA As String() = My.Forms.Form_Kolor.ComboBoxEx2.SelectedItem.ToString.Split(","c)
                 SplitCENZA(0) = SplitCENZA(0).Replace(":Copies", "")
 
                 ' Entries named "ALL" get no spot cell, the same rule the count above uses.

@@ -163,7 +163,7 @@ Partial Public Class Form_PasekWykonaj
             Dim SuperBlack As New CmykColor(0.0F, 0.0F, 0.0F, 0.0F)
             Dim Czerwony As New CmykColor(0.0F, 1.0F, 1.0F, 0.1F)
             Dim c As ceTe.DynamicPDF.Color
-            c = New CmykColor(CType(0.0F, Single), CType(0.0F, Single), CType(0.3, Single), CType(0.3, Single))
+            c = New CmykColor(0.0F, 0.0F, CType(0.3, Single), CType(0.3, Single))
 
             ' Centre lines added before imposition, so pages placed later are drawn over them.
             If SettingsExporter.DecorationsEnabled = True And Form_Glowna.SB_PZ_CyfraPapier.Value = True And Form_Glowna.RB_TrybOffsetowy.Value = False Then

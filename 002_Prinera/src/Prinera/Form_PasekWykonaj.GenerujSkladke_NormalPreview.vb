@@ -593,9 +593,9 @@ Partial Public Class Form_PasekWykonaj
                 Dim posX, posY, rozmX, Rozmy As Single
                 If (Lewo_korekt > 0) Then
                     posX = CSng(((Form_Glowna.NUD_RPlyty_Szer_I.Value - Form_Glowna.NUD_RPapieru_Szer_I.Value) / 2) * UnitScale)
-                    posY = My.Settings.MarginesGorny * CSng(UnitScale)
-                    rozmX = -Lewo_korekt * CSng(UnitScale)
-                    Rozmy = PaperHeightAdjust * CSng(UnitScale)
+                    posY = My.Settings.MarginesGorny * UnitScale
+                    rozmX = -Lewo_korekt * UnitScale
+                    Rozmy = PaperHeightAdjust * UnitScale
                     SourcePage.Elements.Add(New Rectangle(posX, posY, rozmX, Rozmy, clrZnak, 1, LineStyle.Solid))
 
 
@@ -616,9 +616,9 @@ Partial Public Class Form_PasekWykonaj
                 End If
                 If (Prawo_korekt < 0) Then
                     posX = CSng((Form_Glowna.NUD_RPlyty_Szer_I.Value - ((Form_Glowna.NUD_RPlyty_Szer_I.Value - Form_Glowna.NUD_RPapieru_Szer_I.Value) / 2)) * UnitScale)
-                    posY = My.Settings.MarginesGorny * CSng(UnitScale)
-                    rozmX = -Prawo_korekt * CSng(UnitScale)
-                    Rozmy = PaperHeightAdjust * CSng(UnitScale)
+                    posY = My.Settings.MarginesGorny * UnitScale
+                    rozmX = -Prawo_korekt * UnitScale
+                    Rozmy = PaperHeightAdjust * UnitScale
                     SourcePage.Elements.Add(New Rectangle(posX, posY, rozmX, Rozmy, clrZnak, 1, LineStyle.Solid))
 
 
@@ -639,21 +639,21 @@ Partial Public Class Form_PasekWykonaj
                 Dim Gora_korekt As Single = Form_Glowna.NUD_RPlyty_Wys_I.Value - Form_Glowna.NUD_RPapieru_Wys_I.Value - (Form_Glowna.NUD_MarginesDolny_I.Value - Form_Glowna.NUD_Lapki_I.Value) - My.Settings.MarginesGorny
                 If (Gora_korekt > 0) Then
 
-                    posX = My.Settings.MarginesLewy * CSng(UnitScale)
+                    posX = My.Settings.MarginesLewy * UnitScale
                     If (Lewo_korekt > 0) Then
-                        posX = (My.Settings.MarginesLewy + Lewo_korekt) * CSng(UnitScale)
+                        posX = (My.Settings.MarginesLewy + Lewo_korekt) * UnitScale
                     End If
-                    posY = My.Settings.MarginesGorny * CSng(UnitScale)
-                    rozmX = PaperWidthAdjust * CSng(UnitScale)
+                    posY = My.Settings.MarginesGorny * UnitScale
+                    rozmX = PaperWidthAdjust * UnitScale
                     ' When the side strips exist, this strip starts at the paper's left edge and
                     ' is shortened by each of them, so the corners are not covered twice.
                     If (Lewo_korekt > 0) Then
-                        rozmX = rozmX - (Lewo_korekt * CSng(UnitScale))
+                        rozmX = rozmX - (Lewo_korekt * UnitScale)
                     End If
                     If (Prawo_korekt < 0) Then
-                        rozmX = rozmX + (Prawo_korekt * CSng(UnitScale))
+                        rozmX = rozmX + (Prawo_korekt * UnitScale)
                     End If
-                    Rozmy = Gora_korekt * CSng(UnitScale)
+                    Rozmy = Gora_korekt * UnitScale
                     SourcePage.Elements.Add(New Rectangle(posX, posY, rozmX, Rozmy, clrZnak, 1, LineStyle.Solid))
 
                     ''-----------------------------------------------------------------------------------------

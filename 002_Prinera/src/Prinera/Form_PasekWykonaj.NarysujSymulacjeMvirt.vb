@@ -327,16 +327,16 @@ Partial Public Class Form_PasekWykonaj
         ' Strona_arkusza is 1-based here. Each of the four codes appends a different marker
         ' character to the label; any other value appends none.
         If Form_Glowna.DataGridView_Obroty_M(strona + 4, Strona_arkusza - 1).Value = 0 Then
-            staly_tekst = CStr("˚")
+            staly_tekst = "˚"
         End If
         If Form_Glowna.DataGridView_Obroty_M(strona + 4, Strona_arkusza - 1).Value = 18 Then
-            staly_tekst = CStr("°")
+            staly_tekst = "°"
         End If
         If Form_Glowna.DataGridView_Obroty_M(strona + 4, Strona_arkusza - 1).Value = 91 Then
-            staly_tekst = CStr("o")
+            staly_tekst = "o"
         End If
         If Form_Glowna.DataGridView_Obroty_M(strona + 4, Strona_arkusza - 1).Value = 27 Then
-            staly_tekst = CStr("*")
+            staly_tekst = "*"
         End If
 
         Dim myKomplet As String
@@ -367,7 +367,7 @@ Partial Public Class Form_PasekWykonaj
         End If
         ' Each call appends one entry, so the text grows with every page drawn. With 8 pages per
         ' sheet, each call adds "8/".
-        _pageDescription = _pageDescription + CStr(ImpositionState.PagesPerSheet) + CStr("/")
+        _pageDescription = _pageDescription + CStr(ImpositionState.PagesPerSheet) + "/"
     End Sub
 End Class
 End Namespace

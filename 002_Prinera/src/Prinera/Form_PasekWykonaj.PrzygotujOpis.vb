@@ -173,7 +173,7 @@ Partial Public Class Form_PasekWykonaj
             If Form_InfoDodatkoweDefinicja.OpisD4_OK.Checked = True Then
                 ' The fold mode is appended after the binding text. This happens even when d is
                 ' empty.
-                ExtraDefinition4Text = d + StringTable.StringTable.LookupString(40480) + My.Resources.ResourceStrings.txtFalc + StringTable.StringTable.LookupString(40474) + CType(LayoutCalculator.Mode, String)
+                ExtraDefinition4Text = d + StringTable.StringTable.LookupString(40480) + My.Resources.ResourceStrings.txtFalc + StringTable.StringTable.LookupString(40474) + LayoutCalculator.Mode
                 ExtraDefinition4Text = StringTable.StringTable.LookupString(112110) + ExtraDefinition4Text + StringTable.StringTable.LookupString(87368)
                 ExtraDefinition4Text = ExtraDefinition4Text.ToUpper
             Else

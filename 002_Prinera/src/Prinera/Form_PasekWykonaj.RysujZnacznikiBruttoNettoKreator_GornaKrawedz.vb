@@ -148,7 +148,7 @@ Partial Public Class Form_PasekWykonaj
             ' A length of zero or less draws nothing. The mark runs down from y_zn by the set
             ' length. Coordinates are multiplied by UnitScale, and the thickness goes in as set,
             ' without UnitScale.
-            If (Form_Glowna.ButtonX_ZnacznikiBrutto.Checked = True) And Not CDec(Znaczniki_Brutto.nud_ZnacznikiBruttoDlugoscGD.Value) <= 0 Then
+            If (Form_Glowna.ButtonX_ZnacznikiBrutto.Checked = True) And Not Znaczniki_Brutto.nud_ZnacznikiBruttoDlugoscGD.Value <= 0 Then
                 ImpositionState.SourcePage.Elements.Add(New Line(x_biezace * SettingsExporter.UnitScale, y_zn * SettingsExporter.UnitScale, x_biezace * SettingsExporter.UnitScale, (y_zn + CSng(Znaczniki_Brutto.nud_ZnacznikiBruttoDlugoscGD.Value)) * SettingsExporter.UnitScale, CSng(Znaczniki_Brutto.nud_ZnacznikiBruttoGrubosc.Value), Znaczniki_Brutto.KZB))
             End If
         End If
@@ -160,7 +160,7 @@ Partial Public Class Form_PasekWykonaj
 
 
         If (netto_Rysowac = True) Then
-            If (Form_Glowna.ButtonX_ZnacznikiNetto.Checked = True) And Not CDec(Znaczniki_Netto.nud_ZnacznikiNettoDlugoscGD.Value) <= 0 Then ImpositionState.SourcePage.Elements.Add(New Line(y2_zn * SettingsExporter.UnitScale, y_zn * SettingsExporter.UnitScale, y2_zn * SettingsExporter.UnitScale, (y_zn + CSng(Znaczniki_Netto.nud_ZnacznikiNettoDlugoscGD.Value)) * SettingsExporter.UnitScale, CSng(Znaczniki_Netto.nud_ZnacznikiNettoGrubosc.Value), Znaczniki_Netto.LineColor))
+            If (Form_Glowna.ButtonX_ZnacznikiNetto.Checked = True) And Not Znaczniki_Netto.nud_ZnacznikiNettoDlugoscGD.Value <= 0 Then ImpositionState.SourcePage.Elements.Add(New Line(y2_zn * SettingsExporter.UnitScale, y_zn * SettingsExporter.UnitScale, y2_zn * SettingsExporter.UnitScale, (y_zn + CSng(Znaczniki_Netto.nud_ZnacznikiNettoDlugoscGD.Value)) * SettingsExporter.UnitScale, CSng(Znaczniki_Netto.nud_ZnacznikiNettoGrubosc.Value), Znaczniki_Netto.LineColor))
         End If
 
         ' The right gross mark of an odd strip is pulled in by x_netto, while an even strip uses
@@ -170,7 +170,7 @@ Partial Public Class Form_PasekWykonaj
         If k Mod 2 = 0 Then x1_zn = My.MySettings.Default.MarginesLewy + ImpositionState.CropOffsetLeft + (k) * ImpositionState.StripWidth + przesuniecie_biezace
 
         If (brutto_Rysowac = True) Then
-            If (Form_Glowna.ButtonX_ZnacznikiBrutto.Checked = True) And Not CDec(Znaczniki_Brutto.nud_ZnacznikiBruttoDlugoscGD.Value) <= 0 Then
+            If (Form_Glowna.ButtonX_ZnacznikiBrutto.Checked = True) And Not Znaczniki_Brutto.nud_ZnacznikiBruttoDlugoscGD.Value <= 0 Then
                 ImpositionState.SourcePage.Elements.Add(New Line(x1_zn * SettingsExporter.UnitScale, y_zn * SettingsExporter.UnitScale, x1_zn * SettingsExporter.UnitScale, (y_zn + CSng(Znaczniki_Brutto.nud_ZnacznikiBruttoDlugoscGD.Value)) * SettingsExporter.UnitScale, CSng(Znaczniki_Brutto.nud_ZnacznikiBruttoGrubosc.Value), Znaczniki_Brutto.KZB))
             End If
         End If
@@ -182,7 +182,7 @@ Partial Public Class Form_PasekWykonaj
         If (k Mod 2 = 0) Then x2_zn = x1_zn - CSng(Form_Glowna.NUD_Sl_i.Value)
 
         If (netto_Rysowac = True) Then
-            If (Form_Glowna.ButtonX_ZnacznikiNetto.Checked = True) And Not CDec(Znaczniki_Netto.nud_ZnacznikiNettoDlugoscGD.Value) <= 0 Then ImpositionState.SourcePage.Elements.Add(New Line(x2_zn * SettingsExporter.UnitScale, y_zn * SettingsExporter.UnitScale, x2_zn * SettingsExporter.UnitScale, (y_zn + CSng(Znaczniki_Netto.nud_ZnacznikiNettoDlugoscGD.Value)) * SettingsExporter.UnitScale, CSng(Znaczniki_Netto.nud_ZnacznikiNettoGrubosc.Value), Znaczniki_Netto.LineColor))
+            If (Form_Glowna.ButtonX_ZnacznikiNetto.Checked = True) And Not Znaczniki_Netto.nud_ZnacznikiNettoDlugoscGD.Value <= 0 Then ImpositionState.SourcePage.Elements.Add(New Line(x2_zn * SettingsExporter.UnitScale, y_zn * SettingsExporter.UnitScale, x2_zn * SettingsExporter.UnitScale, (y_zn + CSng(Znaczniki_Netto.nud_ZnacznikiNettoDlugoscGD.Value)) * SettingsExporter.UnitScale, CSng(Znaczniki_Netto.nud_ZnacznikiNettoGrubosc.Value), Znaczniki_Netto.LineColor))
         End If
 
     End Sub

@@ -194,7 +194,7 @@ Partial Public Class Znaczniki_Paski
         ' Left clicks are left to the checkbox's own toggling. Only a right-button release goes
         ' further.
         If e.Button = Windows.Forms.MouseButtons.Right Then
-            DefiniujKolorKostki(CInt(Val(Microsoft.VisualBasic.Right(CType(sender, Object).Name.ToString, Len(CType(sender, Object).Name.ToString) - 1))))
+            DefiniujKolorKostki(CInt(Val(Microsoft.VisualBasic.Right(sender.Name.ToString, Len(sender.Name.ToString) - 1))))
         End If
     End Sub
 

@@ -174,7 +174,7 @@ Partial Module StripDrawer
 
         ' The guide offset depends only on the code in the column named after ColumnCount. A code
         ' of 0 or 18 selects GuideOffsetF, and any other value selects GuideOffsetE.
-        If My.Forms.Form_Glowna.DataGridView_Obroty_M.Item(CInt(Imposition.LayoutCalculator.ColumnCount).ToString, PageIndex).Value = 0 Or My.Forms.Form_Glowna.DataGridView_Obroty_M.Item(CInt(Imposition.LayoutCalculator.ColumnCount).ToString, PageIndex).Value = 18 Then
+        If My.Forms.Form_Glowna.DataGridView_Obroty_M.Item(Imposition.LayoutCalculator.ColumnCount.ToString, PageIndex).Value = 0 Or My.Forms.Form_Glowna.DataGridView_Obroty_M.Item(Imposition.LayoutCalculator.ColumnCount.ToString, PageIndex).Value = 18 Then
             _pageHeight = App.Geometry.ImpositionState.GuideOffsetF
         Else
             _pageHeight = App.Geometry.ImpositionState.GuideOffsetE

@@ -117,7 +117,7 @@ Partial Module SettingsExporter
             ' znSpotTinta is also a percentage. For example, 80 gives a tint of 0.8.
             Znaczniki_Netto.LineColor = New SpotColor(Znaczniki_Netto.znSpotTinta / 100, JesbNaKrajarle)
             If Znaczniki_Netto.znSpotName = StringTable.StringTable.LookupString(41502) Then
-                Znaczniki_Netto.LineColor = New SpotColor(CByte(Znaczniki_Netto.znSpotTinta) / 100, App.Geometry.ImpositionState.CutMarkInk)
+                Znaczniki_Netto.LineColor = New SpotColor(Znaczniki_Netto.znSpotTinta / 100, App.Geometry.ImpositionState.CutMarkInk)
             End If
             If Znaczniki_Netto.znSpotName <> StringTable.StringTable.LookupString(41502) Then
                 ' Remove comes first because SortedDictionary.Add throws on a key that already

@@ -561,8 +561,8 @@ Partial Module SettingsExporter
         If version >= 37 Then
             Try
                 tmp = lines(20).Split
-                My.Forms.Form_Glowna.PageWidthNumeric.Value = CDec(Decimal.Parse(tmp(0).Replace(StringTable.StringTable.LookupString(40490), StringTable.StringTable.LookupString(40496)), System.Globalization.CultureInfo.InvariantCulture))
-                My.Forms.Form_Glowna.PageHeightNumeric.Value = CDec(Decimal.Parse(tmp(1).Replace(StringTable.StringTable.LookupString(40490), StringTable.StringTable.LookupString(40496)), System.Globalization.CultureInfo.InvariantCulture))
+                My.Forms.Form_Glowna.PageWidthNumeric.Value = Decimal.Parse(tmp(0).Replace(StringTable.StringTable.LookupString(40490), StringTable.StringTable.LookupString(40496)), System.Globalization.CultureInfo.InvariantCulture)
+                My.Forms.Form_Glowna.PageHeightNumeric.Value = Decimal.Parse(tmp(1).Replace(StringTable.StringTable.LookupString(40490), StringTable.StringTable.LookupString(40496)), System.Globalization.CultureInfo.InvariantCulture)
                 My.Forms.Form_Glowna.sb_PrzesuniecieWierszy.Value = CBool(tmp(2))
                 My.Forms.Form_Glowna.sb_PrzesuniecieOnOff.Value = CBool(tmp(3))
                 My.Forms.Form_Glowna.sb_PominKrancowe.Value = CBool(tmp(4))
@@ -611,8 +611,8 @@ Partial Module SettingsExporter
         '----------------------------------------------------
         Try
             tmp = lines(24).Split
-            My.Forms.Form_PrzesuniecieLP_na_plycie.nud_PNP.Value = CDec(Decimal.Parse(tmp(0).Replace(StringTable.StringTable.LookupString(40490), StringTable.StringTable.LookupString(40496)), System.Globalization.CultureInfo.InvariantCulture))
-            My.Forms.Form_PrzesuniecieLP_na_plycie.nud_PP.Value = CDec(Decimal.Parse(tmp(1).Replace(StringTable.StringTable.LookupString(40490), StringTable.StringTable.LookupString(40496)), System.Globalization.CultureInfo.InvariantCulture))
+            My.Forms.Form_PrzesuniecieLP_na_plycie.nud_PNP.Value = Decimal.Parse(tmp(0).Replace(StringTable.StringTable.LookupString(40490), StringTable.StringTable.LookupString(40496)), System.Globalization.CultureInfo.InvariantCulture)
+            My.Forms.Form_PrzesuniecieLP_na_plycie.nud_PP.Value = Decimal.Parse(tmp(1).Replace(StringTable.StringTable.LookupString(40490), StringTable.StringTable.LookupString(40496)), System.Globalization.CultureInfo.InvariantCulture)
             My.Forms.Form_PrzesuniecieLP_na_plycie.sb_ParzystaNiezaleznieOD.Value = CBool(tmp(2))
 
         Catch ex As Exception

@@ -474,7 +474,7 @@ Namespace SettingsExport
                 End If
 
                 If My.Settings.MarginesPrawy > 0 Then
-                    ImpositionState.ScaleY = CSng(My.Settings.MarginesPrawy) + ImpositionState.ScaleX
+                    ImpositionState.ScaleY = My.Settings.MarginesPrawy + ImpositionState.ScaleX
                 Else
                     ImpositionState.ScaleY = ImpositionState.ScaleX
                 End If
@@ -512,7 +512,7 @@ Namespace SettingsExport
                     ImpositionState.GripperClearance = 0
                     ImpositionState.MinimumMarginX = 0
                     ImpositionState.ScaleX = 0
-                    ImpositionState.ScaleY = If(My.Settings.MarginesPrawy > 0, CSng(My.Settings.MarginesPrawy), 0)
+                    ImpositionState.ScaleY = If(My.Settings.MarginesPrawy > 0, My.Settings.MarginesPrawy, 0)
                 End If
 
                 ' The offsets are rebuilt from the mark sizes, not from their previous values, so

@@ -20,7 +20,7 @@ Partial Module SettingsExporter
             Dim importedPage As New ceTe.DynamicPDF.Merger.ImportedPage(document.GetPage(pageNumber))
             PageRotation = (New ceTe.DynamicPDF.Merger.ImportedPage(document.GetPage(pageNumber))).Rotate
             Dim bounds As ceTe.DynamicPDF.AutoPageDimensions = importedPage.Dimensions
-            Dim dimensions As New ceTe.DynamicPDF.ExtendedPageDimensions(DirectCast(bounds.MediaBox, ceTe.DynamicPDF.Dimensions), DirectCast(bounds.CropBox, ceTe.DynamicPDF.Dimensions), DirectCast(bounds.BleedBox, ceTe.DynamicPDF.Dimensions), DirectCast(bounds.TrimBox, ceTe.DynamicPDF.Dimensions), DirectCast(bounds.ArtBox, ceTe.DynamicPDF.Dimensions))
+            Dim dimensions As New ceTe.DynamicPDF.ExtendedPageDimensions(bounds.MediaBox, bounds.CropBox, bounds.BleedBox, bounds.TrimBox, bounds.ArtBox)
             ' The stored margins are zeroed. The margins used later come from box differences, not
             ' from these fields.
             dimensions.TopMargin = 0
@@ -142,7 +142,7 @@ Partial Module SettingsExporter
 
 
             Dim bounds As ceTe.DynamicPDF.AutoPageDimensions = iPage.Dimensions
-            Dim dimensions As New ceTe.DynamicPDF.ExtendedPageDimensions(DirectCast(bounds.MediaBox, ceTe.DynamicPDF.Dimensions), DirectCast(bounds.CropBox, ceTe.DynamicPDF.Dimensions), DirectCast(bounds.BleedBox, ceTe.DynamicPDF.Dimensions), DirectCast(bounds.TrimBox, ceTe.DynamicPDF.Dimensions), DirectCast(bounds.ArtBox, ceTe.DynamicPDF.Dimensions))
+            Dim dimensions As New ceTe.DynamicPDF.ExtendedPageDimensions(bounds.MediaBox, bounds.CropBox, bounds.BleedBox, bounds.TrimBox, bounds.ArtBox)
 
 
             dimensions.TopMargin = 0

@@ -383,7 +383,7 @@ Partial Module SettingsExporter
     ''' NullReferenceException.
     ''' </summary>
     Function GetLastSegment(ByVal d As String) As String
-        Dim wynik() As String = d.Split(CType(",", Char))
+        Dim wynik() As String = d.Split(","c)
         GetLastSegment = wynik(wynik.GetUpperBound(0))
         Return GetLastSegment
     End Function

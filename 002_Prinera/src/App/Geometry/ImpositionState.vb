@@ -529,13 +529,13 @@ l2:
                         If Form_KonwersjaBitmap.sb_H_prop.Value Then
                             wt = Form_KonwersjaBitmap.NewPDFPageHeight * (mp.Width / mp.Height)
                         Else
-                            wt = CSng(Form_KonwersjaBitmap.NewPDFPageWidth)
+                            wt = Form_KonwersjaBitmap.NewPDFPageWidth
                         End If
                         ht = 0
                         If Form_KonwersjaBitmap.sb_V_prop.Value Then
                             ht = Form_KonwersjaBitmap.NewPDFPageWidth * (mp.Height / mp.Width)
                         Else
-                            ht = CSng(Form_KonwersjaBitmap.NewPDFPageHeight)
+                            ht = Form_KonwersjaBitmap.NewPDFPageHeight
                         End If
 
                         If Form_KonwersjaBitmap.ObrotBmp = 0 Or Form_KonwersjaBitmap.ObrotBmp = 180 Then

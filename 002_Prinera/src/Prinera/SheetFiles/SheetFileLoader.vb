@@ -637,7 +637,7 @@ Namespace Prinera.SheetFiles
             Form_Glowna.DGW_Arkusze.ColumnCount = 1
             For i = 0 To LiczbaArkuszyWSkladzie - 1
                 Form_Glowna.DGW_Arkusze.Columns.Add(CStr(Form_Glowna.DGW_Arkusze.ColumnCount + 1), CStr(Form_Glowna.DGW_Arkusze.ColumnCount + 1))
-                Form_Glowna.DGW_Arkusze.Columns(CInt(Form_Glowna.DGW_Arkusze.ColumnCount - 1)).FillWeight = 1
+                Form_Glowna.DGW_Arkusze.Columns(Form_Glowna.DGW_Arkusze.ColumnCount - 1).FillWeight = 1
             Next
 
             ' ArrangementFlags is sized while the grid still holds one extra column, so 4 sheets
@@ -1030,7 +1030,7 @@ Namespace Prinera.SheetFiles
             Dim wiersze As Integer = objReader.ReadLine
 
             For i = 0 To Form_Glowna.DataGridView_Skladka_M.RowCount - 1
-                Dim readTMP As String() = objReader.ReadLine.Split(CType("*", Char))
+                Dim readTMP As String() = objReader.ReadLine.Split("*"c)
                 For k = 0 To Form_Glowna.DataGridView_Skladka_M.ColumnCount - 1
                     ' The two special tokens give an empty or light grey background with black
                     ' selection and white text. Named colours reuse the background for selection
@@ -1078,12 +1078,12 @@ Namespace Prinera.SheetFiles
             End If
 
             For i = 0 To Form_Glowna.DataGridView_Skladka_M.RowCount - 1
-                Dim readTMP As String() = objReader.ReadLine.Split(CType("*", Char))
+                Dim readTMP As String() = objReader.ReadLine.Split("*"c)
                 For k = 0 To Form_Glowna.DataGridView_Skladka_M.ColumnCount - 1
                     If readTMP(k) = StringTable.StringTable.LookupString(40474) Then
                         Form_Glowna.DataGridView_Skladka_M.Item(k, i).Value = Nothing
                     Else
-                        Form_Glowna.DataGridView_Skladka_M.Item(k, i).Value = CType(readTMP(k), String)
+                        Form_Glowna.DataGridView_Skladka_M.Item(k, i).Value = readTMP(k)
                     End If
                     ' Column 1 is stored as a value-or-empty token, and is shown as yes when any
                     ' value is present and no when it is empty.
@@ -1099,7 +1099,7 @@ Namespace Prinera.SheetFiles
 
             Form_Glowna.DataGridView_Obroty_M.RowCount = objReader.ReadLine
             For i = 0 To Form_Glowna.DataGridView_Obroty_M.RowCount - 1
-                Dim readTMP_0 As String() = objReader.ReadLine.Split(CType("*", Char))
+                Dim readTMP_0 As String() = objReader.ReadLine.Split("*"c)
                 For k = 0 To Form_Glowna.DataGridView_Obroty_M.ColumnCount - 1
                     If readTMP_0(k) = StringTable.StringTable.LookupString(40474) Then
                         Form_Glowna.DataGridView_Obroty_M.Item(k, i).Value = Nothing
@@ -1162,7 +1162,7 @@ Namespace Prinera.SheetFiles
 
             Form_Glowna.DGW_ListaPlikowM.RowCount = objReader.ReadLine
             For i = 0 To Form_Glowna.DGW_ListaPlikowM.RowCount - 1
-                Dim linefeed0126 As String() = objReader.ReadLine.Split(CType("*", Char))
+                Dim linefeed0126 As String() = objReader.ReadLine.Split("*"c)
                 For k = 0 To Form_Glowna.DGW_ListaPlikowM.ColumnCount - 2
                     If linefeed0126(k) = StringTable.StringTable.LookupString(40474) Then
                         Form_Glowna.DGW_ListaPlikowM.Item(k, i).Value = Nothing
@@ -1240,7 +1240,7 @@ Namespace Prinera.SheetFiles
 
             Form_Glowna.DGW_ListaPlikowI.RowCount = objReader.ReadLine()
             For i = 0 To Form_Glowna.DGW_ListaPlikowI.RowCount - 1
-                Dim linefeed0126 As String() = objReader.ReadLine.Split(CType("*", Char))
+                Dim linefeed0126 As String() = objReader.ReadLine.Split("*"c)
                 For k = 0 To Form_Glowna.DGW_ListaPlikowI.ColumnCount - 2
                     If linefeed0126(k) = StringTable.StringTable.LookupString(40474) Then
                         Form_Glowna.DGW_ListaPlikowI.Item(k, i).Value = Nothing
