@@ -29,26 +29,22 @@ Namespace Imposition
 
             ' Each looked-up list must split into no more entries than its flags array holds
             ' (four, two and three), or these loops index out of range.
-            Dim initLast16 As Integer = kinds16.Length - 1
-            For j = 0 To initLast16
+            For j = 0 To kinds16.Length - 1
                 flags16(j) = False
             Next
 
-            Dim initLast12 As Integer = kinds12.Length - 1
-            For j = 0 To initLast12
+            For j = 0 To kinds12.Length - 1
                 flags12(j) = False
             Next
 
-            Dim initLast8 As Integer = kinds8.Length - 1
-            For j = 0 To initLast8
+            For j = 0 To kinds8.Length - 1
                 flags8(j) = False
             Next
 
             Select Case GroupSize
                 Case 12
                     If FullGroupCount > 0 Then
-                        Dim lastIndex12a As Integer = kinds12.Length - 1
-                        For j = 0 To lastIndex12a
+                        For j = 0 To kinds12.Length - 1
                             ' A kind is flagged only when its text equals the looked-up entry
                             ' exactly, so case or spacing differences leave it unflagged.
                             If kinds12(j) = StringTable.StringTable.LookupString(55434) Then
@@ -59,8 +55,7 @@ Namespace Imposition
                     ' For 12, every entry not matching 55434 is flagged and replaced by ByeCount.
                     ' The integer is stored as text and converted back when copied into ItemKinds.
                     If ByeCount > 0 Then
-                        Dim lastIndex12b As Integer = kinds12.Length - 1
-                        For j = 0 To lastIndex12b
+                        For j = 0 To kinds12.Length - 1
                             If kinds12(j) <> StringTable.StringTable.LookupString(55434) Then
                                 flags12(j) = True
                             End If
@@ -71,16 +66,14 @@ Namespace Imposition
                     End If
                 Case 8
                     If FullGroupCount > 0 Then
-                        Dim lastIndex8a As Integer = kinds8.Length - 1
-                        For j = 0 To lastIndex8a
+                        For j = 0 To kinds8.Length - 1
                             If kinds8(j) = StringTable.StringTable.LookupString(49148) Then
                                 flags8(j) = True
                             End If
                         Next
                     End If
                     If ByeCount = 4 Or ByeCount = 6 Then
-                        Dim lastIndex8b As Integer = kinds8.Length - 1
-                        For j = 0 To lastIndex8b
+                        For j = 0 To kinds8.Length - 1
                             If kinds8(j) = StringTable.StringTable.LookupString(49068) Then
                                 flags8(j) = True
                             End If
@@ -88,8 +81,7 @@ Namespace Imposition
                     End If
                 Case 16
                     If FullGroupCount > 0 Then
-                        Dim lastIndex16a As Integer = kinds16.Length - 1
-                        For j = 0 To lastIndex16a
+                        For j = 0 To kinds16.Length - 1
                             If kinds16(j) = StringTable.StringTable.LookupString(55514) Then
                                 flags16(j) = True
                             End If
@@ -98,8 +90,7 @@ Namespace Imposition
                     ' Only even bye counts from 4 to 14 flag anything here. Any other ByeCount
                     ' adds no partial item for group size 16.
                     If ByeCount = 12 Or ByeCount = 14 Then
-                        Dim lastIndex16b As Integer = kinds16.Length - 1
-                        For j = 0 To lastIndex16b
+                        For j = 0 To kinds16.Length - 1
                             If kinds16(j) = StringTable.StringTable.LookupString(49148) Then
                                 flags16(j) = True
                             End If
@@ -109,16 +100,14 @@ Namespace Imposition
                         Next
                     End If
                     If ByeCount = 8 Or ByeCount = 10 Then
-                        Dim lastIndex16c As Integer = kinds16.Length - 1
-                        For j = 0 To lastIndex16c
+                        For j = 0 To kinds16.Length - 1
                             If kinds16(j) = StringTable.StringTable.LookupString(49148) Then
                                 flags16(j) = True
                             End If
                         Next
                     End If
                     If ByeCount = 4 Or ByeCount = 6 Then
-                        Dim lastIndex16d As Integer = kinds16.Length - 1
-                        For j = 0 To lastIndex16d
+                        For j = 0 To kinds16.Length - 1
                             If kinds16(j) = StringTable.StringTable.LookupString(49068) Then
                                 flags16(j) = True
                             End If
@@ -228,8 +217,7 @@ Namespace Imposition
                             extraKinds(0) = StringTable.StringTable.LookupString(49068)
                             extraFlags(0) = True
 
-                            Dim lastExtra As Integer = extraKinds.Length - 1
-                            For extraIndex = 0 To lastExtra
+                            For extraIndex = 0 To extraKinds.Length - 1
                                 If extraFlags(extraIndex) = True Then
 
                                     ItemNumbers(itemIndex) = itemIndex

@@ -176,8 +176,7 @@ Partial Public Class Dodatkowe_Autoobliczanie
 
     Private Sub RemoveSelectedRow(ByVal d As Object, ByVal e As EventArgs) Handles UsunWiersz.Click
         Cursor = Cursors.WaitCursor
-        Dim rowdel As Integer = DGWX.CurrentCell.RowIndex
-        DGWX.Rows.RemoveAt(rowdel)
+        DGWX.Rows.RemoveAt(DGWX.CurrentCell.RowIndex)
         maxwierszy -= 1
         ' Drops every computed sheet column, so a layout made for the old row set is discarded.
         ' The closing prompt treats ColumnCount = 3 as "nothing to save".

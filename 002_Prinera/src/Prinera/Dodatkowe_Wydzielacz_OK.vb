@@ -69,8 +69,7 @@ Public Class Dodatkowe_Wydzielacz_OK
                 SettingsExporter.ShowMessageDialog(My.Resources.ResourceStrings.txtPodaj_numery_stron_do_przetworzenia, My.Resources.ResourceStrings.txtKomunikat, My.Resources.ResourceStrings.txtOK, "", "", "?"c, False)
                 Exit Sub
             End If
-            Dim i = TextBox_Zakres.Text.Length
-            For k As Integer = 1 To i
+            For k As Integer = 1 To TextBox_Zakres.Text.Length
                 ' Whitelist of characters passed to ParsePageRange. The first disallowed character
                 ' is shown and nothing runs.
                 If Mid(TextBox_Zakres.Text, k, 1) = "," Or Mid(TextBox_Zakres.Text, k, 1) = "-" Or Mid(TextBox_Zakres.Text, k, 1) = "/" Or _

@@ -96,10 +96,9 @@ Partial Public Class Form_Autoobliczanie
         ' zewnetrzna pętla określająca ilość arkuszy
         For licznik_ivsiz As Integer = IloscArkuszy To 1 Step -1
             'pętla zwiekszajaca naklad przypadajacy na arkusz
-            Dim ZmiennaDoLoopa_K_Start As Integer = 1
             ' Runs are tried from 1 upward in reduced units, so the first run that fits is the
             ' smallest one. If none fits up to maxnaklad, the sheet keeps a run of 0.
-            For licznik_k As Integer = ZmiennaDoLoopa_K_Start To maxnaklad Step 1
+            For licznik_k As Integer = 1 To maxnaklad Step 1
 
                 lblDiag1.Text = licznik_k
                 Wynik_Nakladu = 0

@@ -175,8 +175,7 @@ Partial Public Class Form_Autoobliczanie
   End Sub
   Private Sub RemoveRowAndRecalculate(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles UsunWiersz.Click
     Me.Cursor = Cursors.WaitCursor
-    Dim yyy As Integer = DGWX.CurrentCell.RowIndex
-    DGWX.Rows.RemoveAt(yyy)
+    DGWX.Rows.RemoveAt(DGWX.CurrentCell.RowIndex)
     maxwierszy -= 1
     ' Cutting the grid back to three columns drops the computed layout, so it has to be
     ' recalculated after the runs change.

@@ -179,14 +179,13 @@ Namespace Prinera
                             End If
                         Next
 
-                        Dim QuantityBorder As Integer = PlateColumnsCount
                         ' The right half is filled from the right edge, and each column reads the
                         ' old column shifted by the change in count. With old 4 and new 6 the
                         ' shift is 2, so column 6 reads 4, column 5 reads 3, and column 4 is new
                         ' because old 2 belonged to the left half. With old 6 and new 4 the shift
                         ' is -2, so columns 4 and 3 read 6 and 5, and old columns 3 and 4 are
                         ' dropped.
-                        For iIterator As Integer = QuantityBorder To (PlateColumnsCount \ 2) + 1 Step -1
+                        For iIterator As Integer = PlateColumnsCount To (PlateColumnsCount \ 2) + 1 Step -1
                             ' This copies only from the old right half, so a right-half column
                             ' never takes a left-half cell.
                             If (iIterator - (PlateColumnsCount - UzytkiKolumny_Old)) >= ((UzytkiKolumny_Old \ 2) + 1) Then

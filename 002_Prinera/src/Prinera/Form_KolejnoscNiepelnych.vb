@@ -35,9 +35,8 @@ Public Class Form_KolejnoscNiepelnych
         SettingsExporter.ApplyColorScheme(Me)
 
         '----------------------------------------------------------------------------
-        Dim GC11 = SpecialSheetColumn
         ' GC11's Name may be replaced later. In group size 12 it takes the special sheet's code.
-        With GC11
+        With SpecialSheetColumn
             .ReadOnly = True
             .ColumnSortMode = DevComponents.DotNetBar.SuperGrid.ColumnSortMode.None
             .ResizeMode = DevComponents.DotNetBar.SuperGrid.ColumnResizeMode.None
@@ -50,8 +49,7 @@ Public Class Form_KolejnoscNiepelnych
         End With
 
         '----------------------------------------------------------------------------
-        Dim GC10 = Sheet8Column
-        With GC10
+        With Sheet8Column
             .ReadOnly = True
             .ColumnSortMode = DevComponents.DotNetBar.SuperGrid.ColumnSortMode.None
             .ResizeMode = DevComponents.DotNetBar.SuperGrid.ColumnResizeMode.None
@@ -64,10 +62,9 @@ Public Class Form_KolejnoscNiepelnych
         End With
 
         '----------------------------------------------------------------------------
-        Dim GC1 = Sheet4Column
         ' GC1 and GC2 get no Name here, because Wypelnij_Grid names them from resources according
         ' to GroupSize.
-        With GC1
+        With Sheet4Column
             .ReadOnly = True
             .ColumnSortMode = DevComponents.DotNetBar.SuperGrid.ColumnSortMode.None
             .ResizeMode = DevComponents.DotNetBar.SuperGrid.ColumnResizeMode.None
@@ -79,8 +76,7 @@ Public Class Form_KolejnoscNiepelnych
         End With
 
         '-------------------------------------------------------------------------
-        Dim GC2 = Sheet2Column
-        With GC2
+        With Sheet2Column
             .ReadOnly = True
             .ColumnSortMode = DevComponents.DotNetBar.SuperGrid.ColumnSortMode.None
             .ResizeMode = DevComponents.DotNetBar.SuperGrid.ColumnResizeMode.None

@@ -26,8 +26,7 @@ Partial Module SettingsExporter
         If message = My.Resources.ResourceStrings.txtCzy_przywrocic_poinstalacyjne Then DialogForm.BackColor = Color.Black
         DialogForm.ShowDialog()
         ' The DialogResult is returned as its integer value.
-        Dim result As Integer = DialogForm.DialogResult
-        Return result
+        Return DialogForm.DialogResult
     End Function
     Sub LoadUchidaMarkers(fileName As String)
         Dim reader = New System.IO.StreamReader(fileName), line As String = "", setLineCount As Integer, lineIndex As Integer
