@@ -20,17 +20,17 @@ Partial Public Class Dodatkowe_Autoobliczanie
         For p As Integer = 1 To IloscArkuszy
             h = 0
             For k As Integer = 0 To maxwierszy - 1
-                h = h + DGWX.Item("Nakład arkusza" & p, k).Value
+                h = h + DGWX.Item(ShColumn33 & p, k).Value
                 ' Items produced for a job are its placements on each sheet times that sheet's
                 ' run. For example, 2 placements on a 500 run plus 1 on a 300 run gives 1300.
-                DGWX.Item("Użytków_łącznie", k).Value = DGWX.Item("Użytków_łącznie", k).Value + (DGWX.Item("Nakład arkusza" & p, k).Value * NakladyArkuszy(p))
+                DGWX.Item("Użytków_łącznie", k).Value = DGWX.Item("Użytków_łącznie", k).Value + (DGWX.Item(ShColumn33 & p, k).Value * NakladyArkuszy(p))
             Next
-            DGWX.Item("Nakład arkusza" & p, maxwierszy).Value = h
+            DGWX.Item(ShColumn33 & p, maxwierszy).Value = h
             ' These are the unused slots on sheet p. With 8 per sheet and 7 placed, 1 is left.
-            DGWX.Item("Nakład arkusza" & p, maxwierszy + 1).Value = UsagePerSheet - DGWX.Item("Nakład arkusza" & p, maxwierszy).Value
+            DGWX.Item(ShColumn33 & p, maxwierszy + 1).Value = UsagePerSheet - DGWX.Item(ShColumn33 & p, maxwierszy).Value
             ' Each unused slot prints once per run, so it adds that sheet's run to the waste.
-            DGWX.Item("Do wykonania", maxwierszy + 1).Value = DGWX.Item("Do wykonania", maxwierszy + 1).Value + DGWX.Item("Nakład arkusza" & p, maxwierszy + 1).Value * NakladyArkuszy(p)
-            DGWX.Columns("Nakład arkusza" & p).HeaderText = "Nakład " & p & " ark. po  " & NakladyArkuszy(p)
+            DGWX.Item("Do wykonania", maxwierszy + 1).Value = DGWX.Item("Do wykonania", maxwierszy + 1).Value + DGWX.Item(ShColumn33 & p, maxwierszy + 1).Value * NakladyArkuszy(p)
+            DGWX.Columns(ShColumn33 & p).HeaderText = "Nakład " & p & " ark. po  " & NakladyArkuszy(p)
 
         Next
         Dim suma As Integer = 0
@@ -38,12 +38,12 @@ Partial Public Class Dodatkowe_Autoobliczanie
         For y As Integer = 0 To maxwierszy - 1
             ' A positive value is overrun and a negative value is a shortfall. Zero is shown blank
             ' on the next line.
-            DGWX.Item("Do wykonania", y).Value = DGWX.Item("Użytków_łącznie", y).Value - DGWX.Item("Nakłady prac", y).Value
+            DGWX.Item("Do wykonania", y).Value = DGWX.Item("Użytków_łącznie", y).Value - DGWX.Item(ShColumn32, y).Value
 
             If DGWX.Item("Do wykonania", y).Value = 0 Then DGWX.Item("Do wykonania", y).Value = Nothing
             ' A job with quantity zero gets no percentage, which avoids division by zero.
-            If DGWX.Item("Nakłady prac", y).Value <> 0 Then
-                DGWX.Item("Nadmiar w prostym", y).Value = Math.Round((DGWX.Item("Do wykonania", y).Value / DGWX.Item("Nakłady prac", y).Value) * 100, 0)
+            If DGWX.Item(ShColumn32, y).Value <> 0 Then
+                DGWX.Item("Nadmiar w prostym", y).Value = Math.Round((DGWX.Item("Do wykonania", y).Value / DGWX.Item(ShColumn32, y).Value) * 100, 0)
             End If
             If DGWX.Item("Nadmiar w prostym", y).Value = 0 Then DGWX.Item("Nadmiar w prostym", y).Value = Nothing
             suma = suma + DGWX.Item("Do wykonania", y).Value
@@ -54,7 +54,7 @@ Partial Public Class Dodatkowe_Autoobliczanie
         Next
         DGWX.Item("Do wykonania", maxwierszy).Value = suma
         DGWX.Item("Użytków_łącznie", maxwierszy).Value = ilosc
-        DGWX.Item("Nadmiar w prostym", maxwierszy).Value = Math.Round(suma / DGWX.Item("Nakłady prac", maxwierszy).Value * 100, 0)
+        DGWX.Item("Nadmiar w prostym", maxwierszy).Value = Math.Round(suma / DGWX.Item(ShColumn32, maxwierszy).Value * 100, 0)
 
         Dim mall As Integer = 0
         For a As Integer = 1 To IloscArkuszy
@@ -79,15 +79,15 @@ Partial Public Class Dodatkowe_Autoobliczanie
         DGWX.Item("Do wykonania", maxwierszy + 4).Style.ForeColor = Color.White
 
         NadmiarArkuszy = Math.Ceiling(wszystkichuz / UsagePerSheet)
-        DGWX.Item("Nakłady prac", maxwierszy + 2).Value = RunCount
-        DGWX.Item("Nakłady prac", maxwierszy + 3).Value = Math.Ceiling(RunCount / UsagePerSheet)
-        DGWX.Item("Nadmiar w prostym", maxwierszy + 2).Value = Math.Round(wszystkichuz / DGWX.Item("Nakłady prac", maxwierszy).Value * 100, 0)
-        DGWX.Item("Nadmiar w prostym", maxwierszy + 3).Value = Math.Round((DGWX.Item("Do wykonania", maxwierszy + 3).Value / DGWX.Item("Nakłady prac", maxwierszy + 3).Value) * 100, 0)
-        DGWX.Item("Nakłady prac", DGWX.RowCount - 4).Style.ForeColor = Color.LightGray
-        DGWX.Item("Nakłady prac", DGWX.RowCount - 1).Style.ForeColor = Color.DimGray
+        DGWX.Item(ShColumn32, maxwierszy + 2).Value = RunCount
+        DGWX.Item(ShColumn32, maxwierszy + 3).Value = Math.Ceiling(RunCount / UsagePerSheet)
+        DGWX.Item("Nadmiar w prostym", maxwierszy + 2).Value = Math.Round(wszystkichuz / DGWX.Item(ShColumn32, maxwierszy).Value * 100, 0)
+        DGWX.Item("Nadmiar w prostym", maxwierszy + 3).Value = Math.Round((DGWX.Item("Do wykonania", maxwierszy + 3).Value / DGWX.Item(ShColumn32, maxwierszy + 3).Value) * 100, 0)
+        DGWX.Item(ShColumn32, DGWX.RowCount - 4).Style.ForeColor = Color.LightGray
+        DGWX.Item(ShColumn32, DGWX.RowCount - 1).Style.ForeColor = Color.DimGray
         For p As Integer = 1 To IloscArkuszy
             For k As Integer = 0 To maxwierszy - 1
-                DGWX.Item("Nakład arkusza" & p, maxwierszy + 1).Value = UsagePerSheet - DGWX.Item("Nakład arkusza" & p, maxwierszy).Value
+                DGWX.Item(ShColumn33 & p, maxwierszy + 1).Value = UsagePerSheet - DGWX.Item(ShColumn33 & p, maxwierszy).Value
             Next
         Next
         ' A make-ready cost is charged only for sheets beyond the minimum. For example, 5 sheets
@@ -152,14 +152,14 @@ Partial Public Class Dodatkowe_Autoobliczanie
     Private Sub OnGridCellValueChanged(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewCellEventArgs)
         RunCount = 0
         For k As Integer = 0 To maxwierszy - 1
-            RunCount += DGWX.Item("Nakłady prac", k).Value
-            NakladyPrac(k) = DGWX.Item("Nakłady prac", k).Value
+            RunCount += DGWX.Item(ShColumn32, k).Value
+            NakladyPrac(k) = DGWX.Item(ShColumn32, k).Value
         Next
-        DGWX.Item("Nakłady prac", maxwierszy).Value = RunCount
+        DGWX.Item(ShColumn32, maxwierszy).Value = RunCount
         MinimalnaIloscArkuszy = Math.Ceiling(maxwierszy / UsagePerSheet)
         'Nakłady prostej
-        DGWX.Item("Nakłady prac", maxwierszy + 2).Value = RunCount
-        DGWX.Item("Nakłady prac", maxwierszy + 3).Value = Math.Ceiling(RunCount / UsagePerSheet)
+        DGWX.Item(ShColumn32, maxwierszy + 2).Value = RunCount
+        DGWX.Item(ShColumn32, maxwierszy + 3).Value = Math.Ceiling(RunCount / UsagePerSheet)
         Me.Btn_Zapisz.Enabled = True
         CanUpdate = True
     End Sub

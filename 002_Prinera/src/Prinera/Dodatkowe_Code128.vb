@@ -259,7 +259,7 @@ Public Class Dodatkowe_Code128
                         If Przerwij = True Then
                             ' A result of 1 (the first, "yes" button) ends the run. Any other
                             ' answer clears the flag and carries on with the next line.
-                            If SettingsExporter.ShowMessageDialog(My.Resources.ResourceStrings.txtPrzerwac_dzialanie_modulu, My.Resources.ResourceStrings.txtKomunikat, My.Resources.ResourceStrings.txtTak, My.Resources.ResourceStrings.txtNie, "", "?"c, False) = 1 Then
+                            If SettingsExporter.ShowMessageDialog(My.Resources.ResourceStrings.txtPrzerwac_dzialanie_modulu, My.Resources.ResourceStrings.txtKomunikat, My.Resources.ResourceStrings.txtTak, My.Resources.ResourceStrings.txtNie, "", "?"c, False) = DialogResult.OK Then
                                 CP.Value = 0
                                 CP.Visible = False
                                 FileClose(1)
@@ -370,7 +370,7 @@ Public Class Dodatkowe_Code128
                     Application.DoEvents()
                     ' -----------------------------
                     If Przerwij = True Then
-                        If SettingsExporter.ShowMessageDialog(My.Resources.ResourceStrings.txtPrzerwac_dzialanie_modulu, My.Resources.ResourceStrings.txtKomunikat, My.Resources.ResourceStrings.txtTak, My.Resources.ResourceStrings.txtNie, "", "?"c, False) = 1 Then
+                        If SettingsExporter.ShowMessageDialog(My.Resources.ResourceStrings.txtPrzerwac_dzialanie_modulu, My.Resources.ResourceStrings.txtKomunikat, My.Resources.ResourceStrings.txtTak, My.Resources.ResourceStrings.txtNie, "", "?"c, False) = DialogResult.OK Then
                             CP.Value = 0
                             CP.Visible = False
                             FileClose(1)

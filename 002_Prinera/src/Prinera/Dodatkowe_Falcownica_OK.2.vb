@@ -40,7 +40,7 @@ Partial Public Class Dodatkowe_Falcownica_OK
 
                 ' A reply of 1 ends the run. Any other reply clears the flag and continues with
                 ' the same page n.
-                If SettingsExporter.ShowMessageDialog(My.Resources.ResourceStrings.txtPrzerwac_dzialanie_modulu, My.Resources.ResourceStrings.txtKomunikat, My.Resources.ResourceStrings.txtTak, My.Resources.ResourceStrings.txtNie, "", "?"c, False) = 1 Then
+                If SettingsExporter.ShowMessageDialog(My.Resources.ResourceStrings.txtPrzerwac_dzialanie_modulu, My.Resources.ResourceStrings.txtKomunikat, My.Resources.ResourceStrings.txtTak, My.Resources.ResourceStrings.txtNie, "", "?"c, False) = DialogResult.OK Then
                     CP.Value = 0
                     CP.Visible = False
                     Exit Sub

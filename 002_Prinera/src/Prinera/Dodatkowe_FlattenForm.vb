@@ -157,7 +157,7 @@ Public Class Dodatkowe_FlattenForm
                 ' dialog result of 1 ends the batch; any other answer clears the flag and
                 ' continues.
                 If przerwanie Then
-                    If SettingsExport.SettingsExporter.ShowMessageDialog(My.Resources.ResourceStrings.txtPrzerwac_dzialanie_modulu, My.Resources.ResourceStrings.txtKomunikat, My.Resources.ResourceStrings.txtTak, My.Resources.ResourceStrings.txtNie, "", "?"c, False) = 1 Then
+                    If SettingsExport.SettingsExporter.ShowMessageDialog(My.Resources.ResourceStrings.txtPrzerwac_dzialanie_modulu, My.Resources.ResourceStrings.txtKomunikat, My.Resources.ResourceStrings.txtTak, My.Resources.ResourceStrings.txtNie, "", "?"c, False) = DialogResult.OK Then
                         CP.Value = 0
                         ' Hiding CP restores the buttons, the cancel button and the cursor through
                         ' CP_VisibleChanged.

@@ -68,7 +68,7 @@ Public Class Dodatkowe_KonwersjaBitmap
             ' The abort request is checked once per file. Answering yes returns before the merged
             ' document is saved. Any other answer clears the flag and carries on.
             If Przerwac Then
-                If SettingsExport.SettingsExporter.ShowMessageDialog(My.Resources.ResourceStrings.txtPrzerwac_dzialanie_modulu, My.Resources.ResourceStrings.txtKomunikat, My.Resources.ResourceStrings.txtTak, My.Resources.ResourceStrings.txtNie, "", "?"c, False) = 1 Then
+                If SettingsExport.SettingsExporter.ShowMessageDialog(My.Resources.ResourceStrings.txtPrzerwac_dzialanie_modulu, My.Resources.ResourceStrings.txtKomunikat, My.Resources.ResourceStrings.txtTak, My.Resources.ResourceStrings.txtNie, "", "?"c, False) = DialogResult.OK Then
                     CP.Value = 0
                     CP.Visible = False
                     Przerwac = False

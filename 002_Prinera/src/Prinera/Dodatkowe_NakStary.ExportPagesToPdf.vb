@@ -59,7 +59,7 @@ Partial Public Class Dodatkowe_NakStary
                 ' Answering 1 (yes) stops the run. Sheets already saved stay on disk.
                 System.Windows.Forms.Application.DoEvents()
                 If CancelPending = True Then
-                    If SettingsExporter.ShowMessageDialog(My.Resources.ResourceStrings.txtPrzerwac_dzialanie_modulu, My.Resources.ResourceStrings.txtKomunikat, My.Resources.ResourceStrings.txtTak, My.Resources.ResourceStrings.txtNie, "", "?"c, False) = 1 Then
+                    If SettingsExporter.ShowMessageDialog(My.Resources.ResourceStrings.txtPrzerwac_dzialanie_modulu, My.Resources.ResourceStrings.txtKomunikat, My.Resources.ResourceStrings.txtTak, My.Resources.ResourceStrings.txtNie, "", "?"c, False) = DialogResult.OK Then
                         ProgressBar_Postep.Visible = False
                         ProgressBar_Postep.Value = 0
                         ProgressBar_Postep.Text = ""
@@ -249,7 +249,7 @@ nastepny2:
                 For k = 0 To CInt(lblIloscStron.Text) - 1
                     System.Windows.Forms.Application.DoEvents()
                     If CancelPending = True Then
-                        If SettingsExporter.ShowMessageDialog(My.Resources.ResourceStrings.txtPrzerwac_dzialanie_modulu, My.Resources.ResourceStrings.txtKomunikat, My.Resources.ResourceStrings.txtTak, My.Resources.ResourceStrings.txtNie, "", "?"c, False) = 1 Then
+                        If SettingsExporter.ShowMessageDialog(My.Resources.ResourceStrings.txtPrzerwac_dzialanie_modulu, My.Resources.ResourceStrings.txtKomunikat, My.Resources.ResourceStrings.txtTak, My.Resources.ResourceStrings.txtNie, "", "?"c, False) = DialogResult.OK Then
                             ProgressBar_Postep.Visible = False
                             ProgressBar_Postep.Value = 0
                             ProgressBar_Postep.Text = ""
@@ -314,7 +314,7 @@ nastepny:
                 For k = 0 To CInt(lblIloscStron.Text) - 1
                     System.Windows.Forms.Application.DoEvents()
                     If CancelPending = True Then
-                        If SettingsExporter.ShowMessageDialog(My.Resources.ResourceStrings.txtPrzerwac_dzialanie_modulu, My.Resources.ResourceStrings.txtKomunikat, My.Resources.ResourceStrings.txtTak, My.Resources.ResourceStrings.txtNie, "", "?"c, False) = 1 Then
+                        If SettingsExporter.ShowMessageDialog(My.Resources.ResourceStrings.txtPrzerwac_dzialanie_modulu, My.Resources.ResourceStrings.txtKomunikat, My.Resources.ResourceStrings.txtTak, My.Resources.ResourceStrings.txtNie, "", "?"c, False) = DialogResult.OK Then
                             ProgressBar_Postep.Visible = False
                             ProgressBar_Postep.Text = ""
                             ProgressBar_Postep.Value = 0

@@ -158,7 +158,7 @@ Partial Public Class Dodatkowe_NakStary
     Private Sub OnOptimizationChanged(d As Object, e As EventArgs) Handles ChB_Optymalizacja.ValueChanged
         If ChB_Optymalizacja.Value = True Then
             If Form_Glowna.Komunikat_sb_Optymalizacja = True Then
-                If SettingsExporter.ShowMessageDialog(My.Resources.ResourceStrings.txtKomunikatOptymalizacjaON, My.Resources.ResourceStrings.txtOstrzezenie, "", "", CultureInfo.txt_Tak, "?"c, True) = 2 Then
+                If SettingsExporter.ShowMessageDialog(My.Resources.ResourceStrings.txtKomunikatOptymalizacjaON, My.Resources.ResourceStrings.txtOstrzezenie, "", "", CultureInfo.txt_Tak, "?"c, True) = DialogResult.Cancel Then
 
                     ' Whichever button was pressed, only the don't-show-again box decides whether
                     ' this warning appears again.
@@ -186,7 +186,7 @@ Partial Public Class Dodatkowe_NakStary
         ' only sheet 2.
         For licznik = CInt(lblIloscStron.Text) \ 2 To CInt(lblIloscStron.Text) \ 2
             If CancelPending = True Then
-                If SettingsExporter.ShowMessageDialog(My.Resources.ResourceStrings.txtPrzerwac_dzialanie_modulu, My.Resources.ResourceStrings.txtKomunikat, My.Resources.ResourceStrings.txtTak, My.Resources.ResourceStrings.txtNie, "", "?"c, False) = 1 Then
+                If SettingsExporter.ShowMessageDialog(My.Resources.ResourceStrings.txtPrzerwac_dzialanie_modulu, My.Resources.ResourceStrings.txtKomunikat, My.Resources.ResourceStrings.txtTak, My.Resources.ResourceStrings.txtNie, "", "?"c, False) = DialogResult.OK Then
                     ProgressBar_Postep.Visible = False
                     ProgressBar_Postep.Value = 0
                     ProgressBar_Postep.Text = ""

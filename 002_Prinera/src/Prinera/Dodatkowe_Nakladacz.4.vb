@@ -198,7 +198,7 @@ Partial Public Class Dodatkowe_Nakladacz
 
         If AnyFileMissing = True Then
             If AnyFileMissing = True Then
-                If SettingsExport.SettingsExporter.ShowMessageDialog(My.Resources.ResourceStrings.txtRoznaIloscStronWPlikach, My.Resources.ResourceStrings.txtOstrzezenie, My.Resources.ResourceStrings.txtTak, My.Resources.ResourceStrings.txtNie, "", "?"c, False) = 2 Then
+                If SettingsExport.SettingsExporter.ShowMessageDialog(My.Resources.ResourceStrings.txtRoznaIloscStronWPlikach, My.Resources.ResourceStrings.txtOstrzezenie, My.Resources.ResourceStrings.txtTak, My.Resources.ResourceStrings.txtNie, "", "?"c, False) = DialogResult.Cancel Then
                     Exit Sub
                 End If
             End If
@@ -280,7 +280,7 @@ Partial Public Class Dodatkowe_Nakladacz
 
                 If (Me.CancelRequested = True) Then
 
-                    If SettingsExport.SettingsExporter.ShowMessageDialog(My.Resources.ResourceStrings.txtPrzerwac_dzialanie_modulu, My.Resources.ResourceStrings.txtKomunikat, My.Resources.ResourceStrings.txtTak, My.Resources.ResourceStrings.txtNie, "", "?"c, False) = 1 Then
+                    If SettingsExport.SettingsExporter.ShowMessageDialog(My.Resources.ResourceStrings.txtPrzerwac_dzialanie_modulu, My.Resources.ResourceStrings.txtKomunikat, My.Resources.ResourceStrings.txtTak, My.Resources.ResourceStrings.txtNie, "", "?"c, False) = DialogResult.OK Then
                         ProgressIndicator.Value = 0
                         ProgressIndicator.Visible = False
                         RootLayoutPanel.Visible = False

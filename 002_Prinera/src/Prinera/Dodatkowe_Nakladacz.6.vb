@@ -53,7 +53,7 @@ Partial Public Class Dodatkowe_Nakladacz
                 Application.DoEvents()
                 If _cancelRequested = True Then
 
-                    If SettingsExport.SettingsExporter.ShowMessageDialog(ResourceStrings.txtPrzerwac_dzialanie_modulu, ResourceStrings.txtKomunikat, ResourceStrings.txtTak, ResourceStrings.txtNie, "", "?"c, False) = 1 Then
+                    If SettingsExport.SettingsExporter.ShowMessageDialog(ResourceStrings.txtPrzerwac_dzialanie_modulu, ResourceStrings.txtKomunikat, ResourceStrings.txtTak, ResourceStrings.txtNie, "", "?"c, False) = DialogResult.OK Then
                         ProgressIndicator.Value = 0
                         ProgressIndicator.Visible = False
                         RootLayoutPanel.Visible = False

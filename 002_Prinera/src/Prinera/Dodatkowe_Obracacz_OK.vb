@@ -700,7 +700,7 @@ Public Class Dodatkowe_Obracacz_OK
         ' The warning is shown only while Form_Glowna.Komunikat_sb_Optymalizacja is set. Ticking
         ' "don't show again" clears that flag for either answer.
         If ChB_Optymalizacja.Value = True AndAlso Form_Glowna.Komunikat_sb_Optymalizacja Then
-            If ShowMessageDialog(My.Resources.ResourceStrings.txtKomunikatOptymalizacjaON, My.Resources.ResourceStrings.txtOstrzezenie, "", "", "", "?"c, True) = 2 Then
+            If ShowMessageDialog(My.Resources.ResourceStrings.txtKomunikatOptymalizacjaON, My.Resources.ResourceStrings.txtOstrzezenie, "", "", "", "?"c, True) = DialogResult.Cancel Then
                 If DialogForm.ChB_NiePokazujKomunikatu.Checked = True Then
                     Form_Glowna.Komunikat_sb_Optymalizacja = False
                     Exit Sub

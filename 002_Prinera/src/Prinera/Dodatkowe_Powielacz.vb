@@ -108,7 +108,7 @@ Public Class Dodatkowe_Powielacz
             If Anuluj_Operacje = True Then
                 ' A result of 1 aborts without saving the output. Any other answer clears the flag
                 ' and carries on with the next page.
-                If SettingsExporter.ShowMessageDialog(My.Resources.ResourceStrings.txtPrzerwac_dzialanie_modulu, My.Resources.ResourceStrings.txtKomunikat, My.Resources.ResourceStrings.txtTak, My.Resources.ResourceStrings.txtNie, "", "?"c, False) = 1 Then
+                If SettingsExporter.ShowMessageDialog(My.Resources.ResourceStrings.txtPrzerwac_dzialanie_modulu, My.Resources.ResourceStrings.txtKomunikat, My.Resources.ResourceStrings.txtTak, My.Resources.ResourceStrings.txtNie, "", "?"c, False) = DialogResult.OK Then
                     CP.Value = 0
                     CP.Visible = False
                     Exit Sub
@@ -186,7 +186,7 @@ Public Class Dodatkowe_Powielacz
     Private Sub ChB_Optymalizacja_ValueChanged(ByVal d As Object, ByVal e As System.EventArgs) Handles ChB_Optymalizacja.ValueChanged
         If ChB_Optymalizacja.Value Then
             If My.Forms.Form_Glowna.Komunikat_sb_Optymalizacja Then
-                If SettingsExporter.ShowMessageDialog(My.Resources.ResourceStrings.txtKomunikatOptymalizacjaON, My.Resources.ResourceStrings.txtOstrzezenie, "", "", "", "?"c, True) = 2 Then
+                If SettingsExporter.ShowMessageDialog(My.Resources.ResourceStrings.txtKomunikatOptymalizacjaON, My.Resources.ResourceStrings.txtOstrzezenie, "", "", "", "?"c, True) = DialogResult.Cancel Then
                     ' In either answer, ticking the checkbox stops this warning from showing
                     ' again.
                     If My.Forms.DialogForm.ChB_NiePokazujKomunikatu.Checked Then

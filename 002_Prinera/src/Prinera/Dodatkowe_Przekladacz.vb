@@ -92,7 +92,7 @@ Aa:     If ImpositionState.TryPrepareOutputFile(IO.Path.GetDirectoryName(plikA) 
         SettingsExporter.OutputFileSuffix = ""
 
         ' The suffix is cleared first, so C:\x\a.pdf gives C:\x\Impozycja\a_Przelozone.pdf.
-        Dim NazwFile_out As String = IO.Path.GetDirectoryName(plikA) + "\Impozycja\" + IO.Path.GetFileNameWithoutExtension(plikA) & SettingsExporter.OutputFileSuffix & "_Przelozone.pdf"
+        Dim NazwFile_out As String = IO.Path.GetDirectoryName(plikA) + "\Impozycja\" + IO.Path.GetFileNameWithoutExtension(plikA) & SettingsExporter.OutputFileSuffix & Predruk_Tmp
 
         Dim Dokument As New ceTe.DynamicPDF.Document
         Dim Plik_A As New ceTe.DynamicPDF.Merger.PdfDocument(plikA)
@@ -181,7 +181,7 @@ Aa:     If ImpositionState.TryPrepareOutputFile(IO.Path.GetDirectoryName(plikA) 
 
         SettingsExporter.OutputFileSuffix = ""
 
-        Dim NazwFile_out As String = IO.Path.GetDirectoryName(plikA) + "\Impozycja\" + IO.Path.GetFileNameWithoutExtension(plikA) & SettingsExporter.OutputFileSuffix & "_Przelozone.pdf"
+        Dim NazwFile_out As String = IO.Path.GetDirectoryName(plikA) + "\Impozycja\" + IO.Path.GetFileNameWithoutExtension(plikA) & SettingsExporter.OutputFileSuffix & Predruk_Tmp
 
         Dim Dokument As New ceTe.DynamicPDF.Merger.MergeDocument
         Dim Plik_A As New ceTe.DynamicPDF.Merger.PdfDocument(plikA)

@@ -229,7 +229,7 @@ Public Class Dodatkowe_QR
                         If userClosing Then
                             ' A result of 1 stops the run. Any other answer clears the flag and
                             ' continues with the next line.
-                            If SettingsExporter.ShowMessageDialog(My.Resources.ResourceStrings.txtPrzerwac_dzialanie_modulu, My.Resources.ResourceStrings.txtKomunikat, My.Resources.ResourceStrings.txtTak, My.Resources.ResourceStrings.txtNie, "", "?"c, False) = 1 Then
+                            If SettingsExporter.ShowMessageDialog(My.Resources.ResourceStrings.txtPrzerwac_dzialanie_modulu, My.Resources.ResourceStrings.txtKomunikat, My.Resources.ResourceStrings.txtTak, My.Resources.ResourceStrings.txtNie, "", "?"c, False) = DialogResult.OK Then
                                 ProgressCircle.Value = 0
                                 ProgressCircle.Visible = False
                                 FileClose(1)
@@ -378,7 +378,7 @@ Public Class Dodatkowe_QR
                     System.Windows.Forms.Application.DoEvents()
 
                     If userClosing Then
-                        If SettingsExporter.ShowMessageDialog(My.Resources.ResourceStrings.txtPrzerwac_dzialanie_modulu, My.Resources.ResourceStrings.txtKomunikat, My.Resources.ResourceStrings.txtTak, My.Resources.ResourceStrings.txtNie, "", "?"c, False) = 1 Then
+                        If SettingsExporter.ShowMessageDialog(My.Resources.ResourceStrings.txtPrzerwac_dzialanie_modulu, My.Resources.ResourceStrings.txtKomunikat, My.Resources.ResourceStrings.txtTak, My.Resources.ResourceStrings.txtNie, "", "?"c, False) = DialogResult.OK Then
                             ProgressCircle.Value = 0
                             ProgressCircle.Visible = False
                             FileClose(1)

@@ -31,7 +31,7 @@ Public Class Dodatkowe_RasteryzatorRGB
             ' UI thread. It also repaints the progress circle.
             Application.DoEvents()
             If Przerwij Then
-                If SettingsExporter.ShowMessageDialog(My.Resources.ResourceStrings.txtPrzerwac_dzialanie_modulu, My.Resources.ResourceStrings.txtKomunikat, My.Resources.ResourceStrings.txtTak, My.Resources.ResourceStrings.txtNie, "", "?"c, False) = 1 Then
+                If SettingsExporter.ShowMessageDialog(My.Resources.ResourceStrings.txtPrzerwac_dzialanie_modulu, My.Resources.ResourceStrings.txtKomunikat, My.Resources.ResourceStrings.txtTak, My.Resources.ResourceStrings.txtNie, "", "?"c, False) = DialogResult.OK Then
                     ProgressCircle.Value = 0
                     ProgressCircle.Visible = False
                     Exit Sub

@@ -112,7 +112,7 @@ Public Class Dodatkowe_RenameName
                 ' DoEvents above lets the KeyDown handler set the flag while the loop runs.
                 Select Case AnulujDzialanieModulu
                     Case True
-                        If SettingsExport.SettingsExporter.ShowMessageDialog(My.Resources.ResourceStrings.txtPrzerwac_dzialanie_modulu, My.Resources.ResourceStrings.txtKomunikat, My.Resources.ResourceStrings.txtTak, My.Resources.ResourceStrings.txtNie, "", "?"c, False) = 1 Then
+                        If SettingsExport.SettingsExporter.ShowMessageDialog(My.Resources.ResourceStrings.txtPrzerwac_dzialanie_modulu, My.Resources.ResourceStrings.txtKomunikat, My.Resources.ResourceStrings.txtTak, My.Resources.ResourceStrings.txtNie, "", "?"c, False) = DialogResult.OK Then
                             Dim FIP As String = ((folder_docelowy_licznik - 1) * opcja_renamename + (1).ToString)
                             If RB_1.Checked = False Then FIP = ((folder_docelowy_licznik - 1) * opcja_renamename).ToString
                             Do While Len(FIP) < Len(pdffiles.Length.ToString)

@@ -91,7 +91,7 @@ Partial Public Class Dodatkowe_Renumerator
             _pmMagenta(1) = CType(dane(3), Integer)
             _pmYellow(1) = CType(dane(4), Integer)
             ' NUL characters are stripped from the ink name before it is compared or cached.
-            _pmColorNames(1) = dane(5).Replace(Chr(0), "")
+            _pmColorNames(1) = dane(5).Replace(ControlChars.NullChar, "")
             ' Both labels lead to the same white handling below.
             If _pmColorNames(1) = "Brak do wydruku" Then _pmColorNames(1) = "Biały"
             ' A tint above 255 or below 0 overflows the Byte and ends the load.
@@ -134,7 +134,7 @@ Partial Public Class Dodatkowe_Renumerator
             _pmBlack(2) = CType(dane(2), Integer)
             _pmMagenta(2) = CType(dane(3), Integer)
             _pmYellow(2) = CType(dane(4), Integer)
-            _pmColorNames(2) = dane(5).Replace(Chr(0), "")
+            _pmColorNames(2) = dane(5).Replace(ControlChars.NullChar, "")
             If _pmColorNames(2) = "Brak do wydruku" Then _pmColorNames(2) = "Biały"
             SpotTints(2) = CType(dane(6), Byte)
             If _pmIsNamedColor(2) = False Then
@@ -171,7 +171,7 @@ Partial Public Class Dodatkowe_Renumerator
             _rtBlack(1) = CType(dane(2), Integer)
             _rtMagenta(1) = CType(dane(3), Integer)
             _rtYellow(1) = CType(dane(4), Integer)
-            _rtColorNames(1) = dane(5).Replace(Chr(0), "")
+            _rtColorNames(1) = dane(5).Replace(ControlChars.NullChar, "")
             If _rtColorNames(1) = "Brak do wydruku" Then _rtColorNames(1) = "Biały"
             AltSpotTints(1) = CType(dane(6), Byte)
             If _rtIsNamedColor(1) = False Then
@@ -206,7 +206,7 @@ Partial Public Class Dodatkowe_Renumerator
             _rtBlack(2) = CType(dane(2), Integer)
             _rtMagenta(2) = CType(dane(3), Integer)
             _rtYellow(2) = CType(dane(4), Integer)
-            _rtColorNames(2) = dane(5).Replace(Chr(0), "")
+            _rtColorNames(2) = dane(5).Replace(ControlChars.NullChar, "")
             If _rtColorNames(2) = "Brak do wydruku" Then _rtColorNames(2) = "Biały"
 
             AltSpotTints(2) = CType(dane(6), Byte)

@@ -96,7 +96,7 @@ Public Class Dodatkowe_Rozcinacz_OK
             If MWp = True Then
                 ' A result of 1 stops the whole run and hides the progress. Any other answer
                 ' clears the flag and carries on.
-                If SettingsExporter.ShowMessageDialog(My.Resources.ResourceStrings.txtPrzerwac_dzialanie_modulu, My.Resources.ResourceStrings.txtKomunikat, My.Resources.ResourceStrings.txtTak, My.Resources.ResourceStrings.txtNie, "", "?"c, False) = 1 Then
+                If SettingsExporter.ShowMessageDialog(My.Resources.ResourceStrings.txtPrzerwac_dzialanie_modulu, My.Resources.ResourceStrings.txtKomunikat, My.Resources.ResourceStrings.txtTak, My.Resources.ResourceStrings.txtNie, "", "?"c, False) = DialogResult.OK Then
                     CP.Value = 0
                     CP.Visible = False
                     Exit Sub

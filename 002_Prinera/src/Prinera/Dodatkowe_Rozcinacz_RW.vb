@@ -143,7 +143,7 @@ Public Class Dodatkowe_Rozcinacz_RW
                 Application.DoEvents()
                 If PrzerwijRozcinanie Then
                     ' Stopping here saves nothing; the pages built so far are dropped.
-                    If SettingsExporter.ShowMessageDialog(My.Resources.ResourceStrings.txtPrzerwac_dzialanie_modulu, My.Resources.ResourceStrings.txtKomunikat, My.Resources.ResourceStrings.txtTak, My.Resources.ResourceStrings.txtNie, "", "?"c, False) = 1 Then
+                    If SettingsExporter.ShowMessageDialog(My.Resources.ResourceStrings.txtPrzerwac_dzialanie_modulu, My.Resources.ResourceStrings.txtKomunikat, My.Resources.ResourceStrings.txtTak, My.Resources.ResourceStrings.txtNie, "", "?"c, False) = DialogResult.OK Then
                         CP.Value = 0
                         CP.Visible = False
                         Exit Sub
@@ -413,7 +413,7 @@ Public Class Dodatkowe_Rozcinacz_RW
             If My.Forms.Form_Glowna.Komunikat_sb_Optymalizacja = True Then
                 ' Either answer turns off later warnings when the dialog's do-not-show box is
                 ' ticked; the switch stays on in both cases.
-                If SettingsExporter.ShowMessageDialog(My.Resources.ResourceStrings.txtKomunikatOptymalizacjaON, My.Resources.ResourceStrings.txtOstrzezenie, "", "", My.Resources.ResourceStrings.txtOK, "?"c, True) = 2 Then
+                If SettingsExporter.ShowMessageDialog(My.Resources.ResourceStrings.txtKomunikatOptymalizacjaON, My.Resources.ResourceStrings.txtOstrzezenie, "", "", My.Resources.ResourceStrings.txtOK, "?"c, True) = DialogResult.Cancel Then
                     If My.Forms.DialogForm.ChB_NiePokazujKomunikatu.Checked = True Then
                         My.Forms.Form_Glowna.Komunikat_sb_Optymalizacja = False
                     End If

@@ -72,7 +72,7 @@ Public Class Dodatkowe_Scalacz_OK
                     Dim pyt As Integer = SettingsExporter.ShowMessageDialog(My.Resources.ResourceStrings.txtPrzerwac_dzialanie_modulu, My.Resources.ResourceStrings.txtKomunikat, My.Resources.ResourceStrings.txtTak, My.Resources.ResourceStrings.txtNie, "", "?"c, False)
                     ' Only a result of 1 aborts, discarding the partial merge with nothing
                     ' written. Any other answer clears the flag and continues with the next file.
-                    If pyt = 1 Then
+                    If pyt = DialogResult.OK Then
                         CP.Value = 0
                         CP.Visible = False
                         Exit Sub
@@ -264,7 +264,7 @@ Public Class Dodatkowe_Scalacz_OK
 #End Region
 
     Private Sub ButtonX1_Click(sender As Object, e As EventArgs) Handles ButtonX1.Click
-        If FolderBrowserDialog1.ShowDialog() = vbOK Then
+        If FolderBrowserDialog1.ShowDialog() = DialogResult.OK Then
             Cursor.Current = Cursors.WaitCursor
             ' Only the chosen folder itself is searched, not subfolders. Files are appended to the
             ' list, and repeats are not filtered.

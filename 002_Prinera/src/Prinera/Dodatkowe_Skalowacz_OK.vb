@@ -258,7 +258,7 @@ wyjscie2:
             If bl_Anulowac = True Then
                 ' Answer 1 (the first button) aborts before saving, so no output file is written.
                 ' Any other answer clears the flag and continues.
-                If SettingsExporter.ShowMessageDialog(ResourceStrings.txtPrzerwac_dzialanie_modulu, ResourceStrings.txtKomunikat, ResourceStrings.txtTak, ResourceStrings.txtNie, "", "?"c, False) = 1 Then
+                If SettingsExporter.ShowMessageDialog(ResourceStrings.txtPrzerwac_dzialanie_modulu, ResourceStrings.txtKomunikat, ResourceStrings.txtTak, ResourceStrings.txtNie, "", "?"c, False) = DialogResult.OK Then
                     CP.Value = 0
                     CP.Visible = False
                     Exit Sub
@@ -976,7 +976,7 @@ wyjscie2:
     Private Sub ChB_Optymalizacja_ValueChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles ChB_Optymalizacja.ValueChanged
         If ChB_Optymalizacja.Value Then
             If My.Forms.Form_Glowna.Komunikat_sb_Optymalizacja = True Then
-                If SettingsExporter.ShowMessageDialog(ResourceStrings.txtKomunikatOptymalizacjaON, ResourceStrings.txtOstrzezenie, "", "", "OK", "?"c, True) = 2 Then
+                If SettingsExporter.ShowMessageDialog(ResourceStrings.txtKomunikatOptymalizacjaON, ResourceStrings.txtOstrzezenie, "", "", "OK", "?"c, True) = DialogResult.Cancel Then
 
                     If My.Forms.DialogForm.ChB_NiePokazujKomunikatu.Checked = True Then
 

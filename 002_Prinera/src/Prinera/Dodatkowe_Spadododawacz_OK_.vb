@@ -52,7 +52,7 @@ Partial Class Dodatkowe_Spadododawacz_OK
                 Dim rsm = SettingsExporter.ShowMessageDialog(My.Resources.ResourceStrings.txtPrzerwac_dzialanie_modulu, My.Resources.ResourceStrings.txtKomunikat, My.Resources.ResourceStrings.txtTak, My.Resources.ResourceStrings.txtNie, "", "?"c, False)
                 ' 1 means the user confirmed, so the run stops and nothing is saved. Any other
                 ' answer clears the flag and the loop continues.
-                If rsm = 1 Then
+                If rsm = DialogResult.OK Then
                     SpinnerProgress.Value = 0
                     SpinnerProgress.Visible = False
                     Exit Sub

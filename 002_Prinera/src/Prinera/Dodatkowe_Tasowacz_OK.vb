@@ -79,7 +79,7 @@ Public Class Dodatkowe_Tasowacz_OK
                 ' on.
                 Application.DoEvents()
                 If PRZERWANO Then
-                    If SettingsExport.SettingsExporter.ShowMessageDialog(My.Resources.ResourceStrings.txtPrzerwac_dzialanie_modulu, My.Resources.ResourceStrings.txtKomunikat, My.Resources.ResourceStrings.txtTak, My.Resources.ResourceStrings.txtNie, "", "?"c, False) = 1 Then CP.Value = 0 : CP.Visible = False : Exit Sub
+                    If SettingsExport.SettingsExporter.ShowMessageDialog(My.Resources.ResourceStrings.txtPrzerwac_dzialanie_modulu, My.Resources.ResourceStrings.txtKomunikat, My.Resources.ResourceStrings.txtTak, My.Resources.ResourceStrings.txtNie, "", "?"c, False) = DialogResult.OK Then CP.Value = 0 : CP.Visible = False : Exit Sub
                     PRZERWANO = False
                 End If
                 Dim importedPage As New ImportedPage(pdfDocument.GetPage(i))
@@ -99,7 +99,7 @@ Public Class Dodatkowe_Tasowacz_OK
                 ' on.
                 Application.DoEvents()
                 If PRZERWANO Then
-                    If SettingsExport.SettingsExporter.ShowMessageDialog(My.Resources.ResourceStrings.txtPrzerwac_dzialanie_modulu, My.Resources.ResourceStrings.txtKomunikat, My.Resources.ResourceStrings.txtTak, My.Resources.ResourceStrings.txtNie, "", "?"c, False) = 1 Then CP.Value = 0 : CP.Visible = False : Exit Sub
+                    If SettingsExport.SettingsExporter.ShowMessageDialog(My.Resources.ResourceStrings.txtPrzerwac_dzialanie_modulu, My.Resources.ResourceStrings.txtKomunikat, My.Resources.ResourceStrings.txtTak, My.Resources.ResourceStrings.txtNie, "", "?"c, False) = DialogResult.OK Then CP.Value = 0 : CP.Visible = False : Exit Sub
                     PRZERWANO = False
                 End If
                 Dim importedPage1 As New ImportedPage(pdfDocument.GetPage(i - 1))
@@ -165,7 +165,7 @@ Public Class Dodatkowe_Tasowacz_OK
     Private Sub ChB_Optymalizacja_ValueChanged(sender As Object, e As EventArgs) Handles ChB_Optymalizacja.ValueChanged
         If ChB_Optymalizacja.Value Then
             If Form_Glowna.Komunikat_sb_Optymalizacja Then
-                If SettingsExport.SettingsExporter.ShowMessageDialog(My.Resources.ResourceStrings.txtKomunikatOptymalizacjaON, My.Resources.ResourceStrings.txtOstrzezenie, "", "", My.Resources.ResourceStrings.txtOK, "?"c, True) = 2 Then
+                If SettingsExport.SettingsExporter.ShowMessageDialog(My.Resources.ResourceStrings.txtKomunikatOptymalizacjaON, My.Resources.ResourceStrings.txtOstrzezenie, "", "", My.Resources.ResourceStrings.txtOK, "?"c, True) = DialogResult.Cancel Then
                     If DialogForm.ChB_NiePokazujKomunikatu.Checked Then Form_Glowna.Komunikat_sb_Optymalizacja = False
                 Else
                     If DialogForm.ChB_NiePokazujKomunikatu.Checked Then Form_Glowna.Komunikat_sb_Optymalizacja = False

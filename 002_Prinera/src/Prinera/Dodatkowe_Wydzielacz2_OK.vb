@@ -56,7 +56,7 @@ Public Class Dodatkowe_Wydzielacz2_OK
                 ' continues.
                 Application.DoEvents()
                 If anulowano = True Then
-                    If SettingsExporter.ShowMessageDialog(My.Resources.ResourceStrings.txtPrzerwac_dzialanie_modulu, My.Resources.ResourceStrings.txtKomunikat, My.Resources.ResourceStrings.txtTak, My.Resources.ResourceStrings.txtNie, "", "?"c, False) = 1 Then
+                    If SettingsExporter.ShowMessageDialog(My.Resources.ResourceStrings.txtPrzerwac_dzialanie_modulu, My.Resources.ResourceStrings.txtKomunikat, My.Resources.ResourceStrings.txtTak, My.Resources.ResourceStrings.txtNie, "", "?"c, False) = DialogResult.OK Then
                         ProgressIndicator.Value = 0
                         ProgressIndicator.Visible = False
                         Exit Sub
@@ -189,7 +189,7 @@ Public Class Dodatkowe_Wydzielacz2_OK
     Private Sub ChB_Optymalizacja_ValueChanged(sender As Object, e As EventArgs) Handles ChB_Optymalizacja.ValueChanged
         If Me.ChB_Optymalizacja.Value = True Then
             If Form_Glowna.Komunikat_sb_Optymalizacja = True Then
-                If (SettingsExporter.ShowMessageDialog(My.Resources.ResourceStrings.txtKomunikatOptymalizacjaON, My.Resources.ResourceStrings.txtOstrzezenie, "", "", "", "?"c, True)) = 2 Then
+                If (SettingsExporter.ShowMessageDialog(My.Resources.ResourceStrings.txtKomunikatOptymalizacjaON, My.Resources.ResourceStrings.txtOstrzezenie, "", "", "", "?"c, True)) = DialogResult.Cancel Then
                     ' Whatever the dialog returns, ticking the don't-show box turns the warning
                     ' off for later. The switch keeps the value the user set.
                     If DialogForm.ChB_NiePokazujKomunikatu.Checked = True Then

@@ -74,7 +74,7 @@ Partial Public Class Dodatkowe_Wypelniacz
         If _abortWarningPending = True Then
             ' An answer of 1 leaves without building anything. Any other answer clears the flag
             ' and continues.
-            If SettingsExporter.ShowMessageDialog(My.Resources.ResourceStrings.txtPrzerwac_dzialanie_modulu, My.Resources.ResourceStrings.txtKomunikat, My.Resources.ResourceStrings.txtTak, My.Resources.ResourceStrings.txtNie, "", "?"c, False) = 1 Then
+            If SettingsExporter.ShowMessageDialog(My.Resources.ResourceStrings.txtPrzerwac_dzialanie_modulu, My.Resources.ResourceStrings.txtKomunikat, My.Resources.ResourceStrings.txtTak, My.Resources.ResourceStrings.txtNie, "", "?"c, False) = DialogResult.OK Then
                 Exit Sub
             Else
                 _abortWarningPending = False

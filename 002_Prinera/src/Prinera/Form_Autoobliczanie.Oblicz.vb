@@ -324,7 +324,7 @@ Partial Public Class Form_Autoobliczanie
         ' clears the request. Both paths restore the cursor.
         System.Windows.Forms.Application.DoEvents()
         If StopRequested = True Then
-            If SettingsExport.SettingsExporter.ShowMessageDialog(My.Resources.ResourceStrings.txtPrzerwac_dzialanie_modulu, My.Resources.ResourceStrings.txtKomunikat, My.Resources.ResourceStrings.txtTak, My.Resources.ResourceStrings.txtNie, "", "?"c, False) = 1 Then
+            If SettingsExport.SettingsExporter.ShowMessageDialog(My.Resources.ResourceStrings.txtPrzerwac_dzialanie_modulu, My.Resources.ResourceStrings.txtKomunikat, My.Resources.ResourceStrings.txtTak, My.Resources.ResourceStrings.txtNie, "", "?"c, False) = DialogResult.OK Then
                 Cursor = Cursors.Default
                 Exit Sub
             Else

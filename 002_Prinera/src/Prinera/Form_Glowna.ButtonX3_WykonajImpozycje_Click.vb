@@ -326,7 +326,7 @@ Partial Public Class Form_Glowna
             ' the answer counts as yes.
             If NUD_Sg_m.Value <> NUD_Sd_m.Value Then
                If BI_StronyPowielone.Checked = True Then
-                  If SettingsExporter.ShowMessageDialog(My.Resources.ResourceStrings.txtSpadDG_rozne_1 & StringTable.LookupString(46014) & My.Resources.ResourceStrings.txtSpadDG_rozne_2 & StringTable.LookupString(44406) & My.Resources.ResourceStrings.txtKontynuowac, My.Resources.ResourceStrings.txtOstrzezenie, My.Resources.ResourceStrings.txtTak, My.Resources.ResourceStrings.txtNie, "", "?"c, False) = 1 Then
+                  If SettingsExporter.ShowMessageDialog(My.Resources.ResourceStrings.txtSpadDG_rozne_1 & StringTable.LookupString(46014) & My.Resources.ResourceStrings.txtSpadDG_rozne_2 & StringTable.LookupString(44406) & My.Resources.ResourceStrings.txtKontynuowac, My.Resources.ResourceStrings.txtOstrzezenie, My.Resources.ResourceStrings.txtTak, My.Resources.ResourceStrings.txtNie, "", "?"c, False) = DialogResult.OK Then
                      odp_pytanie_jesli_spad_dolny_rozny_od_gornego_ale_tylko_w_drukach_powielanych = True
                   Else
                      odp_pytanie_jesli_spad_dolny_rozny_od_gornego_ale_tylko_w_drukach_powielanych = False

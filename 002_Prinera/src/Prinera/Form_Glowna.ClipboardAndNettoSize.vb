@@ -63,8 +63,8 @@ Partial Public Class Form_Glowna
             ' Both CR and LF split lines, and RemoveEmptyEntries drops the empty piece between
             ' them. For example, "a<TAB>b<CR><LF>c<TAB>d" gives two rows. A blank line in the
             ' copied text is dropped too.
-            Dim rowSplitter As Char() = {ChrW(13), ChrW(10)}
-            Dim columnSplitter As Char() = {ChrW(9)}
+            Dim rowSplitter As Char() = {ControlChars.Cr, ControlChars.Lf}
+            Dim columnSplitter As Char() = {ControlChars.Tab}
             'get the text from clipboard
             Dim Data_z_Schowka As IDataObject = Clipboard.GetDataObject
             'split it into lines

@@ -35,7 +35,7 @@ Partial Public Class Form_Glowna
         ' Warns when the rows do not fill whole templates. A dialog result of 2 (No) cancels the
         ' whole run.
         If DGW_ListaPlikowI.RowCount Mod SettingsExport.SettingsExporter.ErrorCount <> 0 Then
-            If SettingsExport.SettingsExporter.ShowMessageDialog(My.Resources.ResourceStrings.txtAkcydensySzablon1 & SettingsExport.SettingsExporter.PassCounter & "" & My.Resources.ResourceStrings.txtAkcydensySzablon2 & SettingsExport.SettingsExporter.ErrorCount & "" & My.Resources.ResourceStrings.txtAkcydensySzablon3 & DGW_ListaPlikowI.RowCount Mod SettingsExport.SettingsExporter.ErrorCount & "" & My.Resources.ResourceStrings.txtAkcydensySzablon4 & "" & My.Resources.ResourceStrings.txtKontynuowac, My.Resources.ResourceStrings.txtKomunikat, My.Resources.ResourceStrings.txtTak, My.Resources.ResourceStrings.txtNie, "", "?"c, False) = 2 Then Exit Sub
+            If SettingsExport.SettingsExporter.ShowMessageDialog(My.Resources.ResourceStrings.txtAkcydensySzablon1 & SettingsExport.SettingsExporter.PassCounter & "" & My.Resources.ResourceStrings.txtAkcydensySzablon2 & SettingsExport.SettingsExporter.ErrorCount & "" & My.Resources.ResourceStrings.txtAkcydensySzablon3 & DGW_ListaPlikowI.RowCount Mod SettingsExport.SettingsExporter.ErrorCount & "" & My.Resources.ResourceStrings.txtAkcydensySzablon4 & "" & My.Resources.ResourceStrings.txtKontynuowac, My.Resources.ResourceStrings.txtKomunikat, My.Resources.ResourceStrings.txtTak, My.Resources.ResourceStrings.txtNie, "", "?"c, False) = DialogResult.Cancel Then Exit Sub
         End If
 
         ' Checks and generation run only when ActiveSourceTab is empty; otherwise the handler only
@@ -50,7 +50,7 @@ Partial Public Class Form_Glowna
                 Dim Maj_rozne_spady As Boolean = True
 
                 If NUD_Sd_i.Value <> NUD_Sg_i.Value And Maj_rozne_spady = True Then
-                    If SettingsExport.SettingsExporter.ShowMessageDialog(My.Resources.ResourceStrings.txtAkcydensy_rozne_spady1 & "" & My.Resources.ResourceStrings.txtKontynuowac, My.Resources.ResourceStrings.txtKomunikat, My.Resources.ResourceStrings.txtTak, My.Resources.ResourceStrings.txtNie, "", "?"c, False) = 2 Then
+                    If SettingsExport.SettingsExporter.ShowMessageDialog(My.Resources.ResourceStrings.txtAkcydensy_rozne_spady1 & "" & My.Resources.ResourceStrings.txtKontynuowac, My.Resources.ResourceStrings.txtKomunikat, My.Resources.ResourceStrings.txtTak, My.Resources.ResourceStrings.txtNie, "", "?"c, False) = DialogResult.Cancel Then
                         Exit Sub
                     Else
                         Maj_rozne_spady = False
@@ -58,7 +58,7 @@ Partial Public Class Form_Glowna
                 End If
 
                 If NUD_Sl_i.Value <> NUD_Sp_i.Value And Maj_rozne_spady = True Then
-                    If SettingsExport.SettingsExporter.ShowMessageDialog(My.Resources.ResourceStrings.txtAkcydensy_rozne_spady1 & "" & My.Resources.ResourceStrings.txtKontynuowac, My.Resources.ResourceStrings.txtKomunikat, My.Resources.ResourceStrings.txtTak, My.Resources.ResourceStrings.txtNie, "", "?"c, False) = 2 Then
+                    If SettingsExport.SettingsExporter.ShowMessageDialog(My.Resources.ResourceStrings.txtAkcydensy_rozne_spady1 & "" & My.Resources.ResourceStrings.txtKontynuowac, My.Resources.ResourceStrings.txtKomunikat, My.Resources.ResourceStrings.txtTak, My.Resources.ResourceStrings.txtNie, "", "?"c, False) = DialogResult.Cancel Then
                         Exit Sub
                     Else
                         Maj_rozne_spady = False
@@ -66,7 +66,7 @@ Partial Public Class Form_Glowna
                 End If
 
                 If NUD_Sd_i.Value <> NUD_Sl_i.Value And Maj_rozne_spady = True Then
-                    If SettingsExport.SettingsExporter.ShowMessageDialog(My.Resources.ResourceStrings.txtAkcydensy_rozne_spady1 & "" & My.Resources.ResourceStrings.txtKontynuowac, My.Resources.ResourceStrings.txtKomunikat, My.Resources.ResourceStrings.txtTak, My.Resources.ResourceStrings.txtNie, "", "?"c, False) = 2 Then
+                    If SettingsExport.SettingsExporter.ShowMessageDialog(My.Resources.ResourceStrings.txtAkcydensy_rozne_spady1 & "" & My.Resources.ResourceStrings.txtKontynuowac, My.Resources.ResourceStrings.txtKomunikat, My.Resources.ResourceStrings.txtTak, My.Resources.ResourceStrings.txtNie, "", "?"c, False) = DialogResult.Cancel Then
                         Exit Sub
                     Else
                         Maj_rozne_spady = False
@@ -74,7 +74,7 @@ Partial Public Class Form_Glowna
                 End If
 
                 If NUD_Sd_i.Value <> NUD_Sp_i.Value And Maj_rozne_spady = True Then
-                    If SettingsExport.SettingsExporter.ShowMessageDialog(My.Resources.ResourceStrings.txtAkcydensy_rozne_spady1 & "" & My.Resources.ResourceStrings.txtKontynuowac, My.Resources.ResourceStrings.txtKomunikat, My.Resources.ResourceStrings.txtTak, My.Resources.ResourceStrings.txtNie, "", "?"c, False) = 2 Then
+                    If SettingsExport.SettingsExporter.ShowMessageDialog(My.Resources.ResourceStrings.txtAkcydensy_rozne_spady1 & "" & My.Resources.ResourceStrings.txtKontynuowac, My.Resources.ResourceStrings.txtKomunikat, My.Resources.ResourceStrings.txtTak, My.Resources.ResourceStrings.txtNie, "", "?"c, False) = DialogResult.Cancel Then
                         Exit Sub
                     Else
                         Maj_rozne_spady = False
@@ -82,7 +82,7 @@ Partial Public Class Form_Glowna
                 End If
 
                 If NUD_Sg_i.Value <> NUD_Sl_i.Value And Maj_rozne_spady = True Then
-                    If SettingsExport.SettingsExporter.ShowMessageDialog(My.Resources.ResourceStrings.txtAkcydensy_rozne_spady1 & "" & My.Resources.ResourceStrings.txtKontynuowac, My.Resources.ResourceStrings.txtKomunikat, My.Resources.ResourceStrings.txtTak, My.Resources.ResourceStrings.txtNie, "", "?"c, False) = 2 Then
+                    If SettingsExport.SettingsExporter.ShowMessageDialog(My.Resources.ResourceStrings.txtAkcydensy_rozne_spady1 & "" & My.Resources.ResourceStrings.txtKontynuowac, My.Resources.ResourceStrings.txtKomunikat, My.Resources.ResourceStrings.txtTak, My.Resources.ResourceStrings.txtNie, "", "?"c, False) = DialogResult.Cancel Then
                         Exit Sub
                     Else
                         Maj_rozne_spady = False
@@ -90,7 +90,7 @@ Partial Public Class Form_Glowna
                 End If
 
                 If NUD_Sg_i.Value <> NUD_Sp_i.Value And Maj_rozne_spady = True Then
-                    If SettingsExport.SettingsExporter.ShowMessageDialog(My.Resources.ResourceStrings.txtAkcydensy_rozne_spady1 & "" & My.Resources.ResourceStrings.txtKontynuowac, My.Resources.ResourceStrings.txtKomunikat, My.Resources.ResourceStrings.txtTak, My.Resources.ResourceStrings.txtNie, "", "?"c, False) = 2 Then
+                    If SettingsExport.SettingsExporter.ShowMessageDialog(My.Resources.ResourceStrings.txtAkcydensy_rozne_spady1 & "" & My.Resources.ResourceStrings.txtKontynuowac, My.Resources.ResourceStrings.txtKomunikat, My.Resources.ResourceStrings.txtTak, My.Resources.ResourceStrings.txtNie, "", "?"c, False) = DialogResult.Cancel Then
                         Exit Sub
                     End If
                 End If

@@ -305,7 +305,7 @@ Partial Public Class Form_Glowna
                 ' If flags are set but the watermark is disabled, execution falls to the plain
                 ' unlock below and the grids are left as they are.
                 If CZYIJESTcoTILEtrue = True And ImpositionState.IsWatermarkEnabled Then
-                    If SettingsExporter.ShowMessageDialog(My.Resources.ResourceStrings.txtZmianaSpadowNarowne1, My.Resources.ResourceStrings.txtKomunikat, My.Resources.ResourceStrings.txtTak, My.Resources.ResourceStrings.txtNie, "", "?"c, False) = 1 Then
+                    If SettingsExporter.ShowMessageDialog(My.Resources.ResourceStrings.txtZmianaSpadowNarowne1, My.Resources.ResourceStrings.txtKomunikat, My.Resources.ResourceStrings.txtTak, My.Resources.ResourceStrings.txtNie, "", "?"c, False) = DialogResult.OK Then
                         For ImpositionState.OutputPageCount = 1 To ImpositionState.PlateColumnsCount
                             ' Both sides (index 0 and 1) are reset to the guide offsets, and the
                             ' flags and sizes are cleared.

@@ -47,7 +47,7 @@ Partial Public Class Form_Glowna
             ' Answer 1 stops the run without saving and clears LastOpenedFile. Any other answer
             ' clears IsRotated so the prompt doesn't come back on the next page.
             If ImpositionState.IsRotated And Not ImpositionState.IsSplitPages Then
-                If SettingsExporter.ShowMessageDialog(My.Resources.ResourceStrings.txtPrzerwac_dzialanie_modulu, My.Resources.ResourceStrings.txtOstrzezenie, My.Resources.ResourceStrings.txtTak, My.Resources.ResourceStrings.txtNie, "", "?"c, False) = 1 Then
+                If SettingsExporter.ShowMessageDialog(My.Resources.ResourceStrings.txtPrzerwac_dzialanie_modulu, My.Resources.ResourceStrings.txtOstrzezenie, My.Resources.ResourceStrings.txtTak, My.Resources.ResourceStrings.txtNie, "", "?"c, False) = DialogResult.OK Then
                     ImpositionState.LastOpenedFile = ""
                     ImpositionState.IsRotated = False
                     writer.Close()

@@ -304,7 +304,7 @@ Partial Public Class Form_Glowna
         ' dialog's do-not-show box clears the flag whatever the answer, so later toggles stay
         ' silent.
         If ChB_Optymalizacja.Value = True AndAlso Komunikat_sb_Optymalizacja Then
-            If SettingsExporter.ShowMessageDialog(My.Resources.ResourceStrings.txtKomunikatOptymalizacjaON, My.Resources.ResourceStrings.txtOstrzezenie, "", "", "", "?"c, True) = 2 Then
+            If SettingsExporter.ShowMessageDialog(My.Resources.ResourceStrings.txtKomunikatOptymalizacjaON, My.Resources.ResourceStrings.txtOstrzezenie, "", "", "", "?"c, True) = DialogResult.Cancel Then
                 If My.Forms.DialogForm.ChB_NiePokazujKomunikatu.Checked Then
                     Komunikat_sb_Optymalizacja = False
                     Exit Sub

@@ -120,7 +120,7 @@ Partial Public Class Form_Glowna
                     ' A dialog result of 2 leaves the method at once. Then no partner is written
                     ' and no Current* value is switched. Any other result goes on and places the
                     ' page despite the size difference.
-                    If SettingsExporter.ShowMessageDialog(message, My.Resources.ResourceStrings.txtOstrzezenie, My.Resources.ResourceStrings.txtTak, My.Resources.ResourceStrings.txtNie, "", "!"c, False) = 2 Then Exit Sub
+                    If SettingsExporter.ShowMessageDialog(message, My.Resources.ResourceStrings.txtOstrzezenie, My.Resources.ResourceStrings.txtTak, My.Resources.ResourceStrings.txtNie, "", "!"c, False) = DialogResult.Cancel Then Exit Sub
                 End If
             End If
             ' Each of the following blocks serves one layout, chosen by comparing the fold count

@@ -96,7 +96,7 @@ Partial Public Class Form_Glowna
                     Dim Result3 As Integer = SettingsExporter.ShowMessageDialog(My.Resources.ResourceStrings.txtPrzerwac_wczytywanie, My.Resources.ResourceStrings.txtOstrzezenie, My.Resources.ResourceStrings.txtTak, My.Resources.ResourceStrings.txtNie, "", "?"c, False)
 
                     Select Case Result3
-                        Case 1
+                        Case DialogResult.OK
                             ImpositionState.IsBleedEnabled = True
                             Me.Enabled = True
                             Label_nazwa.Text = ""

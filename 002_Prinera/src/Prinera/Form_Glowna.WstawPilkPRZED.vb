@@ -70,7 +70,7 @@ Partial Public Class Form_Glowna
                 Else
 
                     ' Answer 1 stops loading. Any other answer clears the request and continues.
-                    If SettingsExporter.ShowMessageDialog(My.Resources.ResourceStrings.txtPrzerwac_wczytywanie, My.Resources.ResourceStrings.txtOstrzezenie, My.Resources.ResourceStrings.txtTak, My.Resources.ResourceStrings.txtNie, "", "?"c, False) = 1 Then
+                    If SettingsExporter.ShowMessageDialog(My.Resources.ResourceStrings.txtPrzerwac_wczytywanie, My.Resources.ResourceStrings.txtOstrzezenie, My.Resources.ResourceStrings.txtTak, My.Resources.ResourceStrings.txtNie, "", "?"c, False) = DialogResult.OK Then
                         ImpositionState.IsBleedEnabled = True
                         Me.Enabled = True
                         Label_nazwa.Text = ""

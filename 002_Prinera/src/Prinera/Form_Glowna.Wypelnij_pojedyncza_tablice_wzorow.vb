@@ -182,7 +182,7 @@ Partial Public Class Form_Glowna
 
                     ' A result of 2 exits before any placement or Temp* reference is written, so
                     ' the layout stays exactly as it was.
-                    If SettingsExporter.ShowMessageDialog(Wiadomosc, My.Resources.ResourceStrings.txtOstrzezenie, My.Resources.ResourceStrings.txtTak, My.Resources.ResourceStrings.txtNie, "", "!"c, False) = 2 Then Exit Sub
+                    If SettingsExporter.ShowMessageDialog(Wiadomosc, My.Resources.ResourceStrings.txtOstrzezenie, My.Resources.ResourceStrings.txtTak, My.Resources.ResourceStrings.txtNie, "", "!"c, False) = DialogResult.Cancel Then Exit Sub
 
                 End If
 

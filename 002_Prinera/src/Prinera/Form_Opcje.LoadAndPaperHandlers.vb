@@ -115,7 +115,7 @@ Partial Public Class Form_Opcje
     Private Sub ConfirmPaperReset(ByVal d As Object, ByVal e As EventArgs) Handles ButtonX_PrzywrocPapiery.Click
         Dim result As Integer
 
-        result = SettingsExporter.ShowMessageDialog(My.Resources.ResourceStrings.txtDefnicje_papierow_zastapione & My.Resources.ResourceStrings._2enter & My.Resources.ResourceStrings.txtKontynuowac, My.Resources.ResourceStrings.txtOstrzezenie, My.Resources.ResourceStrings.txtTak, My.Resources.ResourceStrings.txtNie, "", ChrW(63), False)
+        result = SettingsExporter.ShowMessageDialog(My.Resources.ResourceStrings.txtDefnicje_papierow_zastapione & My.Resources.ResourceStrings._2enter & My.Resources.ResourceStrings.txtKontynuowac, My.Resources.ResourceStrings.txtOstrzezenie, My.Resources.ResourceStrings.txtTak, My.Resources.ResourceStrings.txtNie, "", "?"c, False)
 
         ' Only a result of 1 writes the defaults. Reloading afterwards makes the grid show them.
         If result = 1 Then
@@ -170,7 +170,7 @@ Partial Public Class Form_Opcje
     Private Sub ConfirmPlateReset(ByVal d As Object, ByVal e As EventArgs) Handles ButtonX_PrzywrocPlyty.Click
         Dim result As Integer
 
-        result = SettingsExporter.ShowMessageDialog(My.Resources.ResourceStrings.txtDefnicje_plyt_zastapione & My.Resources.ResourceStrings._2enter & My.Resources.ResourceStrings.txtKontynuowac, My.Resources.ResourceStrings.txtOstrzezenie, My.Resources.ResourceStrings.txtTak, My.Resources.ResourceStrings.txtNie, "", ChrW(63), False)
+        result = SettingsExporter.ShowMessageDialog(My.Resources.ResourceStrings.txtDefnicje_plyt_zastapione & My.Resources.ResourceStrings._2enter & My.Resources.ResourceStrings.txtKontynuowac, My.Resources.ResourceStrings.txtOstrzezenie, My.Resources.ResourceStrings.txtTak, My.Resources.ResourceStrings.txtNie, "", "?"c, False)
 
         If result = 1 Then
             SettingsExporter.CreateDefaultSettings(True)

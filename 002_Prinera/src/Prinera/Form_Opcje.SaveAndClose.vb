@@ -110,10 +110,10 @@ Partial Public Class Form_Opcje
         My.Settings.Save()
         ' This reads the saved setting rather than the boxes, so an unchanged version is still
         ' applied to the library. "1.5" becomes 15.
-        If My.Settings.Pdf_version = "1.3" Then Document.DefaultPdfVersion = 13
-        If My.Settings.Pdf_version = "1.4" Then Document.DefaultPdfVersion = 14
-        If My.Settings.Pdf_version = "1.5" Then Document.DefaultPdfVersion = 15
-        If My.Settings.Pdf_version = "1.6" Then Document.DefaultPdfVersion = 16
+        If My.Settings.Pdf_version = "1.3" Then Document.DefaultPdfVersion = PdfVersion.v1_3
+        If My.Settings.Pdf_version = "1.4" Then Document.DefaultPdfVersion = PdfVersion.v1_4
+        If My.Settings.Pdf_version = "1.5" Then Document.DefaultPdfVersion = PdfVersion.v1_5
+        If My.Settings.Pdf_version = "1.6" Then Document.DefaultPdfVersion = PdfVersion.v1_6
 
         _initialized = True
         Me.Close()

@@ -31,7 +31,7 @@ Partial Public Class Form_PasekWykonaj
             If SettingsExporter.TryMeasureFilePage(nazwa_pliku, strona_pliku, True) = False Then Return ("")
         Catch ex As Exception
             'Jesli plik jest uszkodzony to zapytaj o pominiecie strony
-            If SettingsExporter.ShowMessageDialog(My.Resources.mmsg.txtWiersz & vbTab & ImpositionState.PagesPerSheet & vbTab & My.Resources.mmsg.txtBlad_wyswietlania1 & vbCrLf & My.Resources.mmsg.txtMozesz_pominac_strone, My.Resources.mmsg.txtKomunikat, My.Resources.mmsg.txtPomin_strone, My.Resources.mmsg.txtPrzerwij, "", "!"c, False) = 2 Then
+            If SettingsExporter.ShowMessageDialog(My.Resources.mmsg.txtWiersz & vbTab & ImpositionState.PagesPerSheet & vbTab & My.Resources.mmsg.txtBlad_wyswietlania1 & vbCrLf & My.Resources.mmsg.txtMozesz_pominac_strone, My.Resources.mmsg.txtKomunikat, My.Resources.mmsg.txtPomin_strone, My.Resources.mmsg.txtPrzerwij, "", "!"c, False) = DialogResult.Cancel Then
                 'Przerwij wykonywanie instrukcji
                 ImpositionState.IsRotated = True
                 'Odznacz wszystkie pozycje

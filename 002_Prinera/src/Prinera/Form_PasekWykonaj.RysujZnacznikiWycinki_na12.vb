@@ -135,7 +135,7 @@ Partial Public Class Form_PasekWykonaj
             ' The flag is cleared before the dialog opens, so it stays false while the question is
             ' shown and stays false for any answer other than 1.
             ImpositionState.IsRotated = False
-            If SettingsExporter.ShowMessageDialog(My.Resources.ResourceStrings.txtPrzerwac_dzialanie_modulu, My.Resources.ResourceStrings.txtKomunikat, My.Resources.ResourceStrings.txtTak, My.Resources.ResourceStrings.txtNie, "", "!"c, False) = 1 Then
+            If SettingsExporter.ShowMessageDialog(My.Resources.ResourceStrings.txtPrzerwac_dzialanie_modulu, My.Resources.ResourceStrings.txtKomunikat, My.Resources.ResourceStrings.txtTak, My.Resources.ResourceStrings.txtNie, "", "!"c, False) = DialogResult.OK Then
 
                 ImpositionState.IsRotated = True
 

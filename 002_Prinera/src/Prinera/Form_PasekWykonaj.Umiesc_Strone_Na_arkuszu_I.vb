@@ -919,7 +919,7 @@ Namespace Prinera
                         Catch ex As Exception
                             ' A result of 2 sets IsRotated, selects the failing row and closes
                             ' this form. Any other result leaves the page out and continues.
-                            If SettingsExporter.ShowMessageDialog(My.Resources.ResourceStrings.txtWiersz & vbTab & Strona & vbTab & My.Resources.ResourceStrings.txtBlad_wyswietlania1 & vbTab & My.Resources.ResourceStrings.txtMozesz_pominac_strone, My.Resources.ResourceStrings.txtKomunikat, My.Resources.ResourceStrings.txtPomin_strone, My.Resources.ResourceStrings.txtPrzerwij, "", "!"c, False) = 2 Then
+                            If SettingsExporter.ShowMessageDialog(My.Resources.ResourceStrings.txtWiersz & vbTab & Strona & vbTab & My.Resources.ResourceStrings.txtBlad_wyswietlania1 & vbTab & My.Resources.ResourceStrings.txtMozesz_pominac_strone, My.Resources.ResourceStrings.txtKomunikat, My.Resources.ResourceStrings.txtPomin_strone, My.Resources.ResourceStrings.txtPrzerwij, "", "!"c, False) = DialogResult.Cancel Then
 
                                 ImpositionState.IsRotated = True
                                 With Form_Glowna.DGW_ListaPlikowI
@@ -971,7 +971,7 @@ Namespace Prinera
                                 ipaTest3 = Nothing
                                 _pageDescription = _pageDescription & Strona & ", "
                             Catch ex As Exception
-                                If SettingsExporter.ShowMessageDialog(My.Resources.ResourceStrings.txtWiersz & vbTab & Strona & vbTab & My.Resources.ResourceStrings.txtBlad_wyswietlania1 & vbTab & My.Resources.ResourceStrings.txtMozesz_pominac_strone, My.Resources.ResourceStrings.txtKomunikat, My.Resources.ResourceStrings.txtPomin_strone, My.Resources.ResourceStrings.txtPrzerwij, "", "!"c, False) = 2 Then
+                                If SettingsExporter.ShowMessageDialog(My.Resources.ResourceStrings.txtWiersz & vbTab & Strona & vbTab & My.Resources.ResourceStrings.txtBlad_wyswietlania1 & vbTab & My.Resources.ResourceStrings.txtMozesz_pominac_strone, My.Resources.ResourceStrings.txtKomunikat, My.Resources.ResourceStrings.txtPomin_strone, My.Resources.ResourceStrings.txtPrzerwij, "", "!"c, False) = DialogResult.Cancel Then
 
                                     ImpositionState.IsRotated = True
                                     With Form_Glowna.DGW_ListaPlikowI

@@ -674,7 +674,7 @@ Partial Public Class Form_PasekWykonaj
                         Catch ex As Exception
                             ' A dialog result of 2 sets IsRotated, selects the failed row and
                             ' closes the form. Any other result just ends this call.
-                            If SettingsExporter.ShowMessageDialog(My.Resources.ResourceStrings.txtWiersz & " stron " & Strona & StringTable.StringTable.LookupString(44406) & My.Resources.ResourceStrings.txtBlad_wyswietlania1 & StringTable.StringTable.LookupString(46014) & My.Resources.ResourceStrings.txtMozesz_pominac_strone, My.Resources.ResourceStrings.txtKomunikat, My.Resources.ResourceStrings.txtPomin_strone, My.Resources.ResourceStrings.txtPrzerwij, "", "!"c, False) = 2 Then
+                            If SettingsExporter.ShowMessageDialog(My.Resources.ResourceStrings.txtWiersz & " stron " & Strona & StringTable.StringTable.LookupString(44406) & My.Resources.ResourceStrings.txtBlad_wyswietlania1 & StringTable.StringTable.LookupString(46014) & My.Resources.ResourceStrings.txtMozesz_pominac_strone, My.Resources.ResourceStrings.txtKomunikat, My.Resources.ResourceStrings.txtPomin_strone, My.Resources.ResourceStrings.txtPrzerwij, "", "!"c, False) = DialogResult.Cancel Then
                                 ImpositionState.IsRotated = True
                                 Form_Glowna.DGW_ListaPlikowI.ClearSelection()
                                 Form_Glowna.DGW_ListaPlikowI.Rows(Strona - 1).Selected = True
@@ -705,7 +705,7 @@ Partial Public Class Form_PasekWykonaj
                             iap = Nothing
                             _pageDescription = _pageDescription & Strona & ", "
                         Catch ex As Exception
-                            If SettingsExporter.ShowMessageDialog(My.Resources.ResourceStrings.txtWiersz & " stron " & Strona & StringTable.StringTable.LookupString(44406) & My.Resources.ResourceStrings.txtBlad_wyswietlania1 & StringTable.StringTable.LookupString(46014) & My.Resources.ResourceStrings.txtMozesz_pominac_strone, My.Resources.ResourceStrings.txtKomunikat, My.Resources.ResourceStrings.txtPomin_strone, My.Resources.ResourceStrings.txtPrzerwij, "", "!"c, False) = 2 Then
+                            If SettingsExporter.ShowMessageDialog(My.Resources.ResourceStrings.txtWiersz & " stron " & Strona & StringTable.StringTable.LookupString(44406) & My.Resources.ResourceStrings.txtBlad_wyswietlania1 & StringTable.StringTable.LookupString(46014) & My.Resources.ResourceStrings.txtMozesz_pominac_strone, My.Resources.ResourceStrings.txtKomunikat, My.Resources.ResourceStrings.txtPomin_strone, My.Resources.ResourceStrings.txtPrzerwij, "", "!"c, False) = DialogResult.Cancel Then
                                 ImpositionState.IsRotated = True
                                 Form_Glowna.DGW_ListaPlikowI.ClearSelection()
                                 Form_Glowna.DGW_ListaPlikowI.Rows(Strona - 1).Selected = True
@@ -742,7 +742,7 @@ Partial Public Class Form_PasekWykonaj
                             iap = Nothing
                             _pageDescription = _pageDescription & Strona & ", "
                         Catch ex As Exception
-                            If SettingsExporter.ShowMessageDialog(My.Resources.ResourceStrings.txtWiersz & " stron " & Strona & StringTable.StringTable.LookupString(44406) & My.Resources.ResourceStrings.txtBlad_wyswietlania1 & StringTable.StringTable.LookupString(46014) & My.Resources.ResourceStrings.txtMozesz_pominac_strone, My.Resources.ResourceStrings.txtKomunikat, My.Resources.ResourceStrings.txtPomin_strone, My.Resources.ResourceStrings.txtPrzerwij, "", "!"c, False) = 2 Then
+                            If SettingsExporter.ShowMessageDialog(My.Resources.ResourceStrings.txtWiersz & " stron " & Strona & StringTable.StringTable.LookupString(44406) & My.Resources.ResourceStrings.txtBlad_wyswietlania1 & StringTable.StringTable.LookupString(46014) & My.Resources.ResourceStrings.txtMozesz_pominac_strone, My.Resources.ResourceStrings.txtKomunikat, My.Resources.ResourceStrings.txtPomin_strone, My.Resources.ResourceStrings.txtPrzerwij, "", "!"c, False) = DialogResult.Cancel Then
                                 ImpositionState.IsRotated = True
                                 Form_Glowna.DGW_ListaPlikowI.ClearSelection()
                                 Form_Glowna.DGW_ListaPlikowI.Rows(Strona - 1).Selected = True

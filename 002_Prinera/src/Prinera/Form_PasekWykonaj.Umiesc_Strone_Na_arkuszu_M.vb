@@ -712,7 +712,7 @@ Partial Public Class Form_PasekWykonaj
                         ' dialog result of 2 sets IsRotated and closes the form. Any other result
                         ' returns without further work on this page. Close does not stop this
                         ' method; the later branches are skipped by their own conditions.
-                        If SettingsExporter.ShowMessageDialog(My.Resources.ResourceStrings.txtWiersz & StringTable.StringTable.LookupString(41552) & Strona & StringTable.StringTable.LookupString(44406) & My.Resources.ResourceStrings.txtBlad_wyswietlania1 & StringTable.StringTable.LookupString(46014) & My.Resources.ResourceStrings.txtMozesz_pominac_strone, My.Resources.ResourceStrings.txtKomunikat, My.Resources.ResourceStrings.txtPomin_strone, My.Resources.ResourceStrings.txtPrzerwij, "", "!"c, False) = 2 Then
+                        If SettingsExporter.ShowMessageDialog(My.Resources.ResourceStrings.txtWiersz & StringTable.StringTable.LookupString(41552) & Strona & StringTable.StringTable.LookupString(44406) & My.Resources.ResourceStrings.txtBlad_wyswietlania1 & StringTable.StringTable.LookupString(46014) & My.Resources.ResourceStrings.txtMozesz_pominac_strone, My.Resources.ResourceStrings.txtKomunikat, My.Resources.ResourceStrings.txtPomin_strone, My.Resources.ResourceStrings.txtPrzerwij, "", "!"c, False) = DialogResult.Cancel Then
                             ImpositionState.IsRotated = True
 
                             Me.Close()
@@ -818,7 +818,7 @@ Partial Public Class Form_PasekWykonaj
 
 
                         Catch ex As Exception
-                            If SettingsExporter.ShowMessageDialog(My.Resources.ResourceStrings.txtWiersz & StringTable.StringTable.LookupString(41552) & Strona & StringTable.StringTable.LookupString(44406) & My.Resources.ResourceStrings.txtBlad_wyswietlania1 & StringTable.StringTable.LookupString(46014) & My.Resources.ResourceStrings.txtMozesz_pominac_strone, My.Resources.ResourceStrings.txtKomunikat, My.Resources.ResourceStrings.txtPomin_strone, My.Resources.ResourceStrings.txtPrzerwij, "", "!"c, False) = 2 Then
+                            If SettingsExporter.ShowMessageDialog(My.Resources.ResourceStrings.txtWiersz & StringTable.StringTable.LookupString(41552) & Strona & StringTable.StringTable.LookupString(44406) & My.Resources.ResourceStrings.txtBlad_wyswietlania1 & StringTable.StringTable.LookupString(46014) & My.Resources.ResourceStrings.txtMozesz_pominac_strone, My.Resources.ResourceStrings.txtKomunikat, My.Resources.ResourceStrings.txtPomin_strone, My.Resources.ResourceStrings.txtPrzerwij, "", "!"c, False) = DialogResult.Cancel Then
                                 ImpositionState.IsRotated = True
 
                                 Me.Close()

@@ -15,7 +15,7 @@ Public Class Form_PasekWykonajPloterownica
 
         Select Case e.KeyCode
             ' 27 is Escape; KeyPreview lets the form catch it first.
-            Case 27
+            Case Keys.Escape
                 Me.Close()
         End Select
 

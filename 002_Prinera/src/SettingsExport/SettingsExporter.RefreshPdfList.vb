@@ -107,7 +107,7 @@ Namespace SettingsExport
                     ElseIf HasMismatchedCells(ImpositionState.DefaultCellText) = True Then
                         ' Result 2 follows the usual preview-dependent path; any other result
                         ' summarises and redraws even in preview mode.
-                        If ShowMessageDialog(My.Resources.ResourceStrings.txtZerowanieObrotowWyrownan, My.Resources.ResourceStrings.txtKomunikat, My.Resources.ResourceStrings.txtTak, My.Resources.ResourceStrings.txtNie, "", "?"c, False) = 2 Then
+                        If ShowMessageDialog(My.Resources.ResourceStrings.txtZerowanieObrotowWyrownan, My.Resources.ResourceStrings.txtKomunikat, My.Resources.ResourceStrings.txtTak, My.Resources.ResourceStrings.txtNie, "", "?"c, False) = DialogResult.Cancel Then
                             If IsPreviewMode = False Then
                                 My.Forms.Form_Glowna.Podsumuj_skladke_I_KreatorFalse()
                                 My.Forms.Form_Glowna.Rysuj_ctp(False)

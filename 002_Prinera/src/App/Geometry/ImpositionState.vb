@@ -392,7 +392,7 @@ Partial Module ImpositionState
             If Form_Glowna.DGW_ListaPlikowI(6, DGW_ListaPlikowM).Value = d Then
 
 
-                SettingsExporter.ShowMessageDialog(My.Resources.ResourceStrings.txtProgram_probuje_utworzyc_plik & StringTable.LookupString(146586) & d & StringTable.LookupString(44406) & My.Resources.ResourceStrings.txtProgram_probuje_utworzyc_plik_2 & StringTable.LookupString(46014) & My.Resources.ResourceStrings.txtZmien_rdzen, My.Resources.ResourceStrings.txtKomunikat, StringTable.LookupString(40466), "", "", Chr(63), False)
+                SettingsExporter.ShowMessageDialog(My.Resources.ResourceStrings.txtProgram_probuje_utworzyc_plik & StringTable.LookupString(146586) & d & StringTable.LookupString(44406) & My.Resources.ResourceStrings.txtProgram_probuje_utworzyc_plik_2 & StringTable.LookupString(46014) & My.Resources.ResourceStrings.txtZmien_rdzen, My.Resources.ResourceStrings.txtKomunikat, StringTable.LookupString(40466), "", "", "?"c, False)
 
                 e = False
                 IsOutputFileLocked = True
@@ -405,7 +405,7 @@ Partial Module ImpositionState
             If Form_Glowna.DGW_ListaPlikowM(6, DGW_ListaPlikowM).Value = d Then
 
 
-                SettingsExporter.ShowMessageDialog(My.Resources.ResourceStrings.txtProgram_probuje_utworzyc_plik & StringTable.LookupString(146586) & d & StringTable.LookupString(44406) & My.Resources.ResourceStrings.txtProgram_probuje_utworzyc_plik_2 & StringTable.LookupString(46014) & My.Resources.ResourceStrings.txtZmien_rdzen, My.Resources.ResourceStrings.txtKomunikat, StringTable.LookupString(40466), "", "", Chr(63), False)
+                SettingsExporter.ShowMessageDialog(My.Resources.ResourceStrings.txtProgram_probuje_utworzyc_plik & StringTable.LookupString(146586) & d & StringTable.LookupString(44406) & My.Resources.ResourceStrings.txtProgram_probuje_utworzyc_plik_2 & StringTable.LookupString(46014) & My.Resources.ResourceStrings.txtZmien_rdzen, My.Resources.ResourceStrings.txtKomunikat, StringTable.LookupString(40466), "", "", "?"c, False)
 
                 e = False
                 IsOutputFileLocked = True
@@ -429,7 +429,7 @@ Partial Module ImpositionState
             If ex.GetType().Name = StringTable.LookupString(83974) Then
                 ' A result of 1 from the dialog returns False with the flag clear, which makes
                 ' ConvertSourceToPdf loop and try the delete again.
-                If SettingsExporter.ShowMessageDialog(My.Resources.ResourceStrings.txtNie_mozna_utworzyc_pliku & StringTable.LookupString(84000) & d & StringTable.LookupString(46014) & My.Resources.ResourceStrings.txtPlik_zajety_inna_aplikacja & StringTable.LookupString(46014) & My.Resources.ResourceStrings.txtZwolnij_plik_iponow, My.Resources.ResourceStrings.txtKomunikat, My.Resources.ResourceStrings.txtPonow, My.Resources.ResourceStrings.txtAnuluj, "", Chr(33), False) = 1 Then
+                If SettingsExporter.ShowMessageDialog(My.Resources.ResourceStrings.txtNie_mozna_utworzyc_pliku & StringTable.LookupString(84000) & d & StringTable.LookupString(46014) & My.Resources.ResourceStrings.txtPlik_zajety_inna_aplikacja & StringTable.LookupString(46014) & My.Resources.ResourceStrings.txtZwolnij_plik_iponow, My.Resources.ResourceStrings.txtKomunikat, My.Resources.ResourceStrings.txtPonow, My.Resources.ResourceStrings.txtAnuluj, "", "!"c, False) = DialogResult.OK Then
                     e = False
                     IsOutputFileLocked = False
                     GoTo l2
@@ -440,7 +440,7 @@ Partial Module ImpositionState
                 End If
             ElseIf ex.GetType().Name = StringTable.LookupString(146596) Then
                 ' A result of 1 here sets the flag, so the caller stops instead of retrying.
-                If SettingsExporter.ShowMessageDialog(My.Resources.ResourceStrings.txtNie_mozna_uzyskac_dostepu & StringTable.LookupString(84000) & d & StringTable.LookupString(46014) & My.Resources.ResourceStrings.txtPrawdopodobnie_only_read, My.Resources.ResourceStrings.txtKomunikat, My.Resources.ResourceStrings.txtPonow, My.Resources.ResourceStrings.txtAnuluj, "", Chr(33), False) = 1 Then
+                If SettingsExporter.ShowMessageDialog(My.Resources.ResourceStrings.txtNie_mozna_uzyskac_dostepu & StringTable.LookupString(84000) & d & StringTable.LookupString(46014) & My.Resources.ResourceStrings.txtPrawdopodobnie_only_read, My.Resources.ResourceStrings.txtKomunikat, My.Resources.ResourceStrings.txtPonow, My.Resources.ResourceStrings.txtAnuluj, "", "!"c, False) = DialogResult.OK Then
                     e = False
                     IsOutputFileLocked = True
                     GoTo l2
@@ -655,9 +655,9 @@ Pon:
                 ' other wording, including one a newer library version might use, gets the generic
                 ' message.
                 Dim o As String = Err.Description
-                If o = StringTable.LookupString(146654) Then SettingsExporter.ShowMessageDialog(My.Resources.ResourceStrings.txtPlik & StringTable.LookupString(41552) & Path.GetFileName(d) & StringTable.LookupString(44406) & My.Resources.ResourceStrings.txtPNG_przeplot1, My.Resources.ResourceStrings.txtKomunikat, StringTable.LookupString(40466), "", "", Chr(105), False) : GoTo Koniec
-                If o = StringTable.LookupString(146774) Then SettingsExporter.ShowMessageDialog(My.Resources.ResourceStrings.txtPlik & StringTable.LookupString(41552) & Path.GetFileName(d) & StringTable.LookupString(44406) & My.Resources.ResourceStrings.txtTIF_kompresja, My.Resources.ResourceStrings.txtKomunikat, StringTable.LookupString(40466), "", "", Chr(105), False) : GoTo Koniec
-                SettingsExporter.ShowMessageDialog(My.Resources.ResourceStrings.txtPlik & StringTable.LookupString(41552) & Path.GetFileName(d) & StringTable.LookupString(44406) & My.Resources.ResourceStrings.txtWystapil_blad1, My.Resources.ResourceStrings.txtKomunikat, StringTable.LookupString(40466), "", "", Chr(63), False)
+                If o = StringTable.LookupString(146654) Then SettingsExporter.ShowMessageDialog(My.Resources.ResourceStrings.txtPlik & StringTable.LookupString(41552) & Path.GetFileName(d) & StringTable.LookupString(44406) & My.Resources.ResourceStrings.txtPNG_przeplot1, My.Resources.ResourceStrings.txtKomunikat, StringTable.LookupString(40466), "", "", "i"c, False) : GoTo Koniec
+                If o = StringTable.LookupString(146774) Then SettingsExporter.ShowMessageDialog(My.Resources.ResourceStrings.txtPlik & StringTable.LookupString(41552) & Path.GetFileName(d) & StringTable.LookupString(44406) & My.Resources.ResourceStrings.txtTIF_kompresja, My.Resources.ResourceStrings.txtKomunikat, StringTable.LookupString(40466), "", "", "i"c, False) : GoTo Koniec
+                SettingsExporter.ShowMessageDialog(My.Resources.ResourceStrings.txtPlik & StringTable.LookupString(41552) & Path.GetFileName(d) & StringTable.LookupString(44406) & My.Resources.ResourceStrings.txtWystapil_blad1, My.Resources.ResourceStrings.txtKomunikat, StringTable.LookupString(40466), "", "", "?"c, False)
 Koniec:
                 ConvertSourceToPdf = ""
                 Exit Function
@@ -757,10 +757,10 @@ Koniec:
             ' Password protection is recognised only by the exact exception message. Every other
             ' failure to open is reported as damage.
             If exp.Message = StringTable.LookupString(146930) Then
-                SettingsExporter.ShowMessageDialog(My.Resources.ResourceStrings.txtPlik & StringTable.LookupString(41552) & d & StringTable.LookupString(44406) & My.Resources.ResourceStrings.txtJest_zabezpieczony_haslem & StringTable.LookupString(46014), My.Resources.ResourceStrings.txtKomunikat, StringTable.LookupString(40466), "", "", Chr(33), False)
+                SettingsExporter.ShowMessageDialog(My.Resources.ResourceStrings.txtPlik & StringTable.LookupString(41552) & d & StringTable.LookupString(44406) & My.Resources.ResourceStrings.txtJest_zabezpieczony_haslem & StringTable.LookupString(46014), My.Resources.ResourceStrings.txtKomunikat, StringTable.LookupString(40466), "", "", "!"c, False)
 
             Else
-                SettingsExporter.ShowMessageDialog(My.Resources.ResourceStrings.txtPlik & StringTable.LookupString(41552) & d & StringTable.LookupString(44406) & My.Resources.ResourceStrings.txtJest_uszkodzony1, My.Resources.ResourceStrings.txtKomunikat, StringTable.LookupString(40466), "", "", Chr(33), False)
+                SettingsExporter.ShowMessageDialog(My.Resources.ResourceStrings.txtPlik & StringTable.LookupString(41552) & d & StringTable.LookupString(44406) & My.Resources.ResourceStrings.txtJest_uszkodzony1, My.Resources.ResourceStrings.txtKomunikat, StringTable.LookupString(40466), "", "", "!"c, False)
 
             End If
             ConvertSourceToPdf = ""
