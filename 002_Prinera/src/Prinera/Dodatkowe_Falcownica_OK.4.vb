@@ -48,7 +48,7 @@ Partial Public Class Dodatkowe_Falcownica_OK
     End Sub
 
     Private Sub OnEscapeKeyDown(sender As Object, e As KeyEventArgs) Handles Me.KeyDown
-        ' 27 is the Escape key code. Only the flag is set; the form is not closed here.
+        ' Only the flag is set; the form is not closed here.
         If e.KeyCode = Keys.Escape Then
             _cancelRequested = True
         End If

@@ -14,7 +14,7 @@ Public Class Form_PasekWykonajPloterownica
     Private Sub PasekWykonaj_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles Me.KeyDown
 
         Select Case e.KeyCode
-            ' 27 is Escape; KeyPreview lets the form catch it first.
+            ' KeyPreview lets the form catch Escape first.
             Case Keys.Escape
                 Me.Close()
         End Select
