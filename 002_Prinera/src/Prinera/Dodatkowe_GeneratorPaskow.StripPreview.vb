@@ -9,7 +9,7 @@ Imports SettingsExport
 Namespace Prinera
 Partial Public Class Dodatkowe_GeneratorPaskow
     Inherits DevComponents.DotNetBar.Office2007Form
-#If False Then ' repeats the declarations in Dodatkowe_GeneratorPaskow.2.Designer.vb
+#If False Then ' repeats the declarations in Dodatkowe_GeneratorPaskow.ControlFields.Designer.vb
     Public WithEvents ViewerSekwencji As O2S.Components.PDFView4NET.PDFPageView
     Public WithEvents ViewerPaska As O2S.Components.PDFView4NET.PDFPageView
 #End If
