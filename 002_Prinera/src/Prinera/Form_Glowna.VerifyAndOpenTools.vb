@@ -144,7 +144,7 @@ Partial Public Class Form_Glowna
         My.Forms.Dodatkowe_Wypelniacz.ShowDialog()
     End Sub
 
-    Private Sub OpenPrzekladacz(sender As Object, e As EventArgs) Handles ButtonItem20.Click
+    Private Sub OpenInterleaver(sender As Object, e As EventArgs) Handles ButtonItem20.Click
         My.Forms.Dodatkowe_Przekladacz.ShowDialog()
     End Sub
 
