@@ -81,11 +81,11 @@ Partial Public Class Dodatkowe_Falcownica_OK
                 .TrimBox.Width = SettingsExporter.CurrentPage.TrimBox.Width
                 .TrimBox.Height = SettingsExporter.CurrentPage.TrimBox.Height
                 ' The trim box is shifted by the mark areas. For example, a trim width of 210 with
-                ' RegistrationMarkOffset 10 gives Left 10 and Right 220.
-                .TrimBox.Top = ImpositionState.ColorBarWidth
+                ' PageGapLeft 10 gives Left 10 and Right 220.
+                .TrimBox.Top = ImpositionState.PageGapTop
                 .TrimBox.Bottom = .TrimBox.Top + SettingsExporter.CurrentPage.TrimBox.Height
 
-                .TrimBox.Left = ImpositionState.RegistrationMarkOffset
+                .TrimBox.Left = ImpositionState.PageGapLeft
                 .TrimBox.Right = .TrimBox.Left + SettingsExporter.CurrentPage.TrimBox.Width
             End With
 
@@ -117,11 +117,11 @@ Partial Public Class Dodatkowe_Falcownica_OK
                     Dim ZX As Single = Single.Parse(ConfigXml.GetElementsByTagName(StringTable.StringTable.LookupString(68884))(ListaSchematow.SelectedIndex).InnerText.Replace(StringTable.StringTable.LookupString(40490), StringTable.StringTable.LookupString(40496)), CultureInfo.InvariantCulture)
                     Dim ZY As Single = Single.Parse(ConfigXml.GetElementsByTagName(StringTable.StringTable.LookupString(68836))(ListaSchematow.SelectedIndex).InnerText.Replace(StringTable.StringTable.LookupString(40490), StringTable.StringTable.LookupString(40496)), CultureInfo.InvariantCulture)
                     If POZ > 0 Then
-                        ' Adding RegistrationMarkOffset measures POZ from the trim box left edge.
+                        ' Adding PageGapLeft measures POZ from the trim box left edge.
                         ' For example, POZ 100 with offset 10 gives x = 110.
-                        _currentPage.Elements.Add(New Line(POZ + ImpositionState.RegistrationMarkOffset, 0, POZ + ImpositionState.RegistrationMarkOffset, ImpositionState.ColorBarWidth + ZY, ZX, _lineColor))
+                        _currentPage.Elements.Add(New Line(POZ + ImpositionState.PageGapLeft, 0, POZ + ImpositionState.PageGapLeft, ImpositionState.PageGapTop + ZY, ZX, _lineColor))
                         ' PD.Edge is the W×H sheet, so this mark starts at the bottom edge.
-                        _currentPage.Elements.Add(New Line(POZ + ImpositionState.RegistrationMarkOffset, PD.Edge.Height, POZ + ImpositionState.RegistrationMarkOffset, PD.Edge.Height - ImpositionState.FoldMarkOffset - ZY, ZX, _lineColor))
+                        _currentPage.Elements.Add(New Line(POZ + ImpositionState.PageGapLeft, PD.Edge.Height, POZ + ImpositionState.PageGapLeft, PD.Edge.Height - ImpositionState.PageGapBottom - ZY, ZX, _lineColor))
                     End If
                 Next
 
@@ -133,9 +133,9 @@ Partial Public Class Dodatkowe_Falcownica_OK
                     Dim ZY As Single = Single.Parse(ConfigXml.GetElementsByTagName(StringTable.StringTable.LookupString(68836))(ListaSchematow.SelectedIndex).InnerText.Replace(StringTable.StringTable.LookupString(40490), StringTable.StringTable.LookupString(40496)), CultureInfo.InvariantCulture)
                     If POZ > 0 Then
                         ' Horizontal marks run inward from the left and right sheet edges at y =
-                        ' POZ + ColorBarWidth.
-                        _currentPage.Elements.Add(New Line(0, POZ + ImpositionState.ColorBarWidth, ImpositionState.RegistrationMarkOffset + ZY, POZ + ImpositionState.ColorBarWidth, ZX, _lineColor))
-                        _currentPage.Elements.Add(New Line(PD.Edge.Width - ImpositionState.FoldMarkLength - ZY, POZ + ImpositionState.ColorBarWidth, PD.Edge.Width, POZ + ImpositionState.ColorBarWidth, ZX, _lineColor))
+                        ' POZ + PageGapTop.
+                        _currentPage.Elements.Add(New Line(0, POZ + ImpositionState.PageGapTop, ImpositionState.PageGapLeft + ZY, POZ + ImpositionState.PageGapTop, ZX, _lineColor))
+                        _currentPage.Elements.Add(New Line(PD.Edge.Width - ImpositionState.PageGapRight - ZY, POZ + ImpositionState.PageGapTop, PD.Edge.Width, POZ + ImpositionState.PageGapTop, ZX, _lineColor))
                     End If
                 Next
 

@@ -51,14 +51,14 @@ Partial Public Class Dodatkowe_Falcownica_OK
             SettingsExporter.CurrentPage.MediaBox.Top = ExtendedDimensions.MediaBox.Top
             If ExtendedDimensions.TrimBox.Width > 0 And ExtendedDimensions.TrimBox.Height > 0 Then
                 ' The gaps between crop and trim box, e.g. crop 612 wide at left 0 and trim 595
-                ' wide at left 8.5 give RegistrationMarkOffset 8.5 and FoldMarkLength 612 - 595 -
+                ' wide at left 8.5 give PageGapLeft 8.5 and PageGapRight 612 - 595 -
                 ' 8.5 = 8.5.
-                ImpositionState.RegistrationMarkOffset = ExtendedDimensions.TrimBox.Left - ExtendedDimensions.CropBox.Left
-                ImpositionState.FoldMarkLength = ExtendedDimensions.CropBox.Width - SettingsExporter.CurrentPage.TrimBox.Width - ImpositionState.RegistrationMarkOffset
-                ' Same split vertically: ColorBarWidth is whatever height is left after the trim
-                ' height and FoldMarkOffset.
-                ImpositionState.FoldMarkOffset = ExtendedDimensions.CropBox.Bottom - ExtendedDimensions.TrimBox.Bottom
-                ImpositionState.ColorBarWidth = ExtendedDimensions.CropBox.Height - SettingsExporter.CurrentPage.TrimBox.Height - ImpositionState.FoldMarkOffset
+                ImpositionState.PageGapLeft = ExtendedDimensions.TrimBox.Left - ExtendedDimensions.CropBox.Left
+                ImpositionState.PageGapRight = ExtendedDimensions.CropBox.Width - SettingsExporter.CurrentPage.TrimBox.Width - ImpositionState.PageGapLeft
+                ' Same split vertically: PageGapTop is whatever height is left after the trim
+                ' height and PageGapBottom.
+                ImpositionState.PageGapBottom = ExtendedDimensions.CropBox.Bottom - ExtendedDimensions.TrimBox.Bottom
+                ImpositionState.PageGapTop = ExtendedDimensions.CropBox.Height - SettingsExporter.CurrentPage.TrimBox.Height - ImpositionState.PageGapBottom
             Else
                 ' Without a usable trim box the whole page size is taken as both crop and trim,
                 ' and all offsets are zeroed so marks are measured from the page edge.
@@ -72,10 +72,10 @@ Partial Public Class Dodatkowe_Falcownica_OK
                 ExtendedDimensions.TrimBox.Height = SettingsExporter.CurrentPage.TrimBox.Height
                 SettingsExporter.CurrentPage.MediaBox.Left = 0
                 SettingsExporter.CurrentPage.MediaBox.Top = 0
-                ImpositionState.RegistrationMarkOffset = 0
-                ImpositionState.FoldMarkLength = 0
-                ImpositionState.FoldMarkOffset = 0
-                ImpositionState.ColorBarWidth = 0
+                ImpositionState.PageGapLeft = 0
+                ImpositionState.PageGapRight = 0
+                ImpositionState.PageGapBottom = 0
+                ImpositionState.PageGapTop = 0
             End If
 
         Catch ex As Exception
@@ -90,10 +90,10 @@ Partial Public Class Dodatkowe_Falcownica_OK
                 SettingsExporter.CurrentPage.TrimBox.Height = SettingsExporter.CurrentPage.CropBox.Height
                 SettingsExporter.CurrentPage.MediaBox.Left = 0
                 SettingsExporter.CurrentPage.MediaBox.Top = 0
-                ImpositionState.RegistrationMarkOffset = 0
-                ImpositionState.FoldMarkLength = 0
-                ImpositionState.FoldMarkOffset = 0
-                ImpositionState.ColorBarWidth = 0
+                ImpositionState.PageGapLeft = 0
+                ImpositionState.PageGapRight = 0
+                ImpositionState.PageGapBottom = 0
+                ImpositionState.PageGapTop = 0
             Catch
                 Return False
             End Try
@@ -139,9 +139,9 @@ Partial Public Class Dodatkowe_Falcownica_OK
                     .TrimBox.Height = SettingsExporter.CurrentPage.CropBox.Height
                     ' Moves the trim rectangle inside the crop-sized page, e.g. offset 8.5 and
                     ' trim width 595 give Left 8.5 and Right 603.5.
-                    .TrimBox.Top = ImpositionState.ColorBarWidth
+                    .TrimBox.Top = ImpositionState.PageGapTop
                     .TrimBox.Bottom = .TrimBox.Top + SettingsExporter.CurrentPage.TrimBox.Height
-                    .TrimBox.Left = ImpositionState.RegistrationMarkOffset
+                    .TrimBox.Left = ImpositionState.PageGapLeft
                     .TrimBox.Right = .TrimBox.Left + SettingsExporter.CurrentPage.TrimBox.Width
                 End With
                 CropPage.Dimensions = newDimensions
@@ -177,14 +177,14 @@ Partial Public Class Dodatkowe_Falcownica_OK
                         Dim Wielkosc_Kreski_Gora As Single = Single.Parse(ConfigXml.GetElementsByTagName("Gora_Wielkosc_M")(ListaSchematow.SelectedIndex).InnerText.Replace(",", "."), Globalization.CultureInfo.InvariantCulture)
                         ' A wing of 0 or less is skipped and does not advance the label offset.
                         If Skrzydelo > 0 Then
-                            If btn_Wymiarowanie.Checked Then RysujWPoziomyD("Szerokosc", ImpositionState.RegistrationMarkOffset, ImpositionState.ColorBarWidth + (opusk_od_brzegu_dzielenie * SettingsExporter.UnitScale), Skrzydelo, CropPage)
+                            If btn_Wymiarowanie.Checked Then RysujWPoziomyD("Szerokosc", ImpositionState.PageGapLeft, ImpositionState.PageGapTop + (opusk_od_brzegu_dzielenie * SettingsExporter.UnitScale), Skrzydelo, CropPage)
                             ' Each wing value is a distance from the trim's left edge, not from
                             ' the previous wing. The top mark runs from the page edge to
-                            ' ColorBarWidth plus the Gora length.
-                            CropPage.Elements.Add(New ceTe.DynamicPDF.PageElements.Line(Skrzydelo + ImpositionState.RegistrationMarkOffset, 0, Skrzydelo + ImpositionState.RegistrationMarkOffset, ImpositionState.ColorBarWidth + Wielkosc_Kreski_Gora, Wielkosc_Kreski, _lineColor))
-                            ' The bottom mark starts at the page edge and stops FoldMarkOffset plus
+                            ' PageGapTop plus the Gora length.
+                            CropPage.Elements.Add(New ceTe.DynamicPDF.PageElements.Line(Skrzydelo + ImpositionState.PageGapLeft, 0, Skrzydelo + ImpositionState.PageGapLeft, ImpositionState.PageGapTop + Wielkosc_Kreski_Gora, Wielkosc_Kreski, _lineColor))
+                            ' The bottom mark starts at the page edge and stops PageGapBottom plus
                             ' the Gora length short of it.
-                            CropPage.Elements.Add(New ceTe.DynamicPDF.PageElements.Line(Skrzydelo + ImpositionState.RegistrationMarkOffset, pageDimensions.Edge.Height, Skrzydelo + ImpositionState.RegistrationMarkOffset, pageDimensions.Edge.Height - ImpositionState.FoldMarkOffset - Wielkosc_Kreski_Gora, Wielkosc_Kreski, _lineColor))
+                            CropPage.Elements.Add(New ceTe.DynamicPDF.PageElements.Line(Skrzydelo + ImpositionState.PageGapLeft, pageDimensions.Edge.Height, Skrzydelo + ImpositionState.PageGapLeft, pageDimensions.Edge.Height - ImpositionState.PageGapBottom - Wielkosc_Kreski_Gora, Wielkosc_Kreski, _lineColor))
                             opusk_od_brzegu_dzielenie += 10
                         End If
                     Next
@@ -195,11 +195,11 @@ Partial Public Class Dodatkowe_Falcownica_OK
                         Dim Wielkosc_Kreski As Single = Single.Parse(ConfigXml.GetElementsByTagName("Text_falcowania_M_txt")(ListaSchematow.SelectedIndex).InnerText.Replace(",", "."), Globalization.CultureInfo.InvariantCulture)
                         Dim Wielkosc_Kreski_Gora As Single = Single.Parse(ConfigXml.GetElementsByTagName("Gora_Wielkosc_M")(ListaSchematow.SelectedIndex).InnerText.Replace(",", "."), Globalization.CultureInfo.InvariantCulture)
                         If Skrzydelo > 0 Then
-                            If btn_Wymiarowanie.Checked Then RysujWPionowyD("Szerokosc", ImpositionState.RegistrationMarkOffset + (opusk_od_brzegu_dzielenie * SettingsExporter.UnitScale), ImpositionState.ColorBarWidth, Skrzydelo, CropPage)
-                            CropPage.Elements.Add(New ceTe.DynamicPDF.PageElements.Line(0, Skrzydelo + ImpositionState.ColorBarWidth, ImpositionState.RegistrationMarkOffset + Wielkosc_Kreski_Gora, Skrzydelo + ImpositionState.ColorBarWidth, Wielkosc_Kreski, _lineColor))
+                            If btn_Wymiarowanie.Checked Then RysujWPionowyD("Szerokosc", ImpositionState.PageGapLeft + (opusk_od_brzegu_dzielenie * SettingsExporter.UnitScale), ImpositionState.PageGapTop, Skrzydelo, CropPage)
+                            CropPage.Elements.Add(New ceTe.DynamicPDF.PageElements.Line(0, Skrzydelo + ImpositionState.PageGapTop, ImpositionState.PageGapLeft + Wielkosc_Kreski_Gora, Skrzydelo + ImpositionState.PageGapTop, Wielkosc_Kreski, _lineColor))
                             ' The right-hand mark is measured back from the page's right edge by
-                            ' FoldMarkLength plus the Gora length.
-                            CropPage.Elements.Add(New ceTe.DynamicPDF.PageElements.Line(pageDimensions.Edge.Width - ImpositionState.FoldMarkLength - Wielkosc_Kreski_Gora, Skrzydelo + ImpositionState.ColorBarWidth, pageDimensions.Edge.Width, Skrzydelo + ImpositionState.ColorBarWidth, Wielkosc_Kreski, _lineColor))
+                            ' PageGapRight plus the Gora length.
+                            CropPage.Elements.Add(New ceTe.DynamicPDF.PageElements.Line(pageDimensions.Edge.Width - ImpositionState.PageGapRight - Wielkosc_Kreski_Gora, Skrzydelo + ImpositionState.PageGapTop, pageDimensions.Edge.Width, Skrzydelo + ImpositionState.PageGapTop, Wielkosc_Kreski, _lineColor))
                             opusk_od_brzegu_dzielenie += 10
                         End If
                     Next

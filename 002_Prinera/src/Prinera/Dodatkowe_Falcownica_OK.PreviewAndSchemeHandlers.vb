@@ -21,7 +21,7 @@ Partial Public Class Dodatkowe_Falcownica_OK
         MyPage.Elements.Add(New PageElements.Line(xstart - 2.5 * SettingsExporter.UnitScale, ystart + dlugosc, xstart + 2.5 * SettingsExporter.UnitScale, ystart + dlugosc, 2, KolorLinii))
         ' A dashed guide spans the whole trim width at the end of the dimension, starting at the
         ' registration mark offset.
-        MyPage.Elements.Add(New PageElements.Line(ImpositionState.RegistrationMarkOffset, ystart + dlugosc, ImpositionState.RegistrationMarkOffset + SettingsExporter.CurrentPage.TrimBox.Width, ystart + dlugosc, 0.5F, KolorLinii, LineStyle.Dash))
+        MyPage.Elements.Add(New PageElements.Line(ImpositionState.PageGapLeft, ystart + dlugosc, ImpositionState.PageGapLeft + SettingsExporter.CurrentPage.TrimBox.Width, ystart + dlugosc, 0.5F, KolorLinii, LineStyle.Dash))
 
         ' Arrowheads use the same threshold of 8 times UnitScale as the label below.
         If dlugosc > 8 * SettingsExporter.UnitScale Then

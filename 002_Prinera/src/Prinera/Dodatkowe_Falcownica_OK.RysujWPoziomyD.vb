@@ -27,8 +27,8 @@ Partial Public Class Dodatkowe_Falcownica_OK
         MyPage.Elements.Add(New ceTe.DynamicPDF.PageElements.Line(xstart, ystart - 2.5 * SettingsExporter.UnitScale, xstart, ystart + 2.5 * SettingsExporter.UnitScale, 2, MyPen))
         MyPage.Elements.Add(New ceTe.DynamicPDF.PageElements.Line(xstart + dlugosc, ystart - 2.5 * SettingsExporter.UnitScale, xstart + dlugosc, ystart + 2.5 * SettingsExporter.UnitScale, 2, MyPen))
         ' The dashed guide sits at the right end only and spans the current page's trim box
-        ' height, starting at ColorBarWidth.
-        MyPage.Elements.Add(New ceTe.DynamicPDF.PageElements.Line(xstart + dlugosc, ImpositionState.ColorBarWidth, xstart + dlugosc, ImpositionState.ColorBarWidth + SettingsExporter.CurrentPage.TrimBox.Height, 0.5, MyPen, LineStyle.Dash))
+        ' height, starting at PageGapTop.
+        MyPage.Elements.Add(New ceTe.DynamicPDF.PageElements.Line(xstart + dlugosc, ImpositionState.PageGapTop, xstart + dlugosc, ImpositionState.PageGapTop + SettingsExporter.CurrentPage.TrimBox.Height, 0.5, MyPen, LineStyle.Dash))
 
         If dlugosc > 8 * SettingsExporter.UnitScale Then
             ' Each arrowhead is a closed, filled triangle 2 units long and 2 units wide, with its

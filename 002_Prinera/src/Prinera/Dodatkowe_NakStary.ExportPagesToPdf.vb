@@ -92,9 +92,9 @@ nastepny2:
                     wymiary.RightMargin = 0
                     wymiary.TrimBox.Width = SettingsExporter.CurrentPage.TrimBox.Width
                     wymiary.TrimBox.Height = SettingsExporter.CurrentPage.TrimBox.Height
-                    wymiary.TrimBox.Top = ImpositionState.ColorBarWidth
+                    wymiary.TrimBox.Top = ImpositionState.PageGapTop
                     wymiary.TrimBox.Bottom = wymiary.TrimBox.Top + SettingsExporter.CurrentPage.TrimBox.Height
-                    wymiary.TrimBox.Left = ImpositionState.RegistrationMarkOffset
+                    wymiary.TrimBox.Left = ImpositionState.PageGapLeft
                     wymiary.TrimBox.Right = wymiary.TrimBox.Left + SettingsExporter.CurrentPage.TrimBox.Width
                     CurrentPage.Dimensions = wymiary
                     ImportedPage1 = New ImportedPageArea(FilePaths(ActiveFileIndex), PageMatrix(ActiveFileIndex, j), 0, 0, 1)

@@ -217,12 +217,12 @@ Partial Public Class Dodatkowe_NakStary
                 myDimensions1.TrimBox.Width = SettingsExporter.CurrentPage.TrimBox.Width
                 myDimensions1.TrimBox.Height = SettingsExporter.CurrentPage.TrimBox.Height
                 '-- Set the y-coordinate of the TrimBox's top
-                myDimensions1.TrimBox.Top = ImpositionState.ColorBarWidth
+                myDimensions1.TrimBox.Top = ImpositionState.PageGapTop
 
                 '-- Set the y-coordinate of the TrimBox's bottom
                 myDimensions1.TrimBox.Bottom = myDimensions1.TrimBox.Top + SettingsExporter.CurrentPage.TrimBox.Height
                 '-- Set the x-coordinate of the TrimBox's left side
-                myDimensions1.TrimBox.Left = ImpositionState.RegistrationMarkOffset
+                myDimensions1.TrimBox.Left = ImpositionState.PageGapLeft
                 '-- Set the x-coordinate of the TrimBox's right side
                 myDimensions1.TrimBox.Right = myDimensions1.TrimBox.Left + SettingsExporter.CurrentPage.TrimBox.Width
                 '-- Set the page's dimensions to the ExtendedPageDimensions object

@@ -314,8 +314,8 @@ Partial Public Class Dodatkowe_Nakladacz
                             _offsetY = SettingsExport.SettingsExporter.CurrentPage.CropBox.Height
                             TrimWidth = SettingsExport.SettingsExporter.CurrentPage.TrimBox.Width
                             TrimHeight = SettingsExport.SettingsExporter.CurrentPage.TrimBox.Height
-                            TrimTop = App.Geometry.ImpositionState.ColorBarWidth
-                            TrimLeft = App.Geometry.ImpositionState.RegistrationMarkOffset
+                            TrimTop = App.Geometry.ImpositionState.PageGapTop
+                            TrimLeft = App.Geometry.ImpositionState.PageGapLeft
                         End If
                     Else
                         'Rozpatrzenie dla pierwszego przypadku jako odmiennego
@@ -324,8 +324,8 @@ Partial Public Class Dodatkowe_Nakladacz
                         _offsetY = SettingsExport.SettingsExporter.CurrentPage.CropBox.Height
                         TrimWidth = SettingsExport.SettingsExporter.CurrentPage.TrimBox.Width
                         TrimHeight = SettingsExport.SettingsExporter.CurrentPage.TrimBox.Height
-                        TrimTop = App.Geometry.ImpositionState.ColorBarWidth
-                        TrimLeft = App.Geometry.ImpositionState.RegistrationMarkOffset
+                        TrimTop = App.Geometry.ImpositionState.PageGapTop
+                        TrimLeft = App.Geometry.ImpositionState.PageGapLeft
                     End If
                     CurrentPage = New Page(_offsetX, _offsetY, 0)
                     Dim PageDimensions_temp As PageDimensions = CurrentPage.Dimensions

@@ -92,9 +92,9 @@ Partial Public Class Dodatkowe_Nakladacz
                                 ' The trim box is shifted by the colour bar width at the top and
                                 ' the registration mark offset at the left, inside a page sized to
                                 ' the base file's crop box.
-                                .Top = App.Geometry.ImpositionState.ColorBarWidth
+                                .Top = App.Geometry.ImpositionState.PageGapTop
                                 .Bottom = .Top + SettingsExport.SettingsExporter.CurrentPage.TrimBox.Height
-                                .Left = App.Geometry.ImpositionState.RegistrationMarkOffset
+                                .Left = App.Geometry.ImpositionState.PageGapLeft
                                 .Right = .Left + SettingsExport.SettingsExporter.CurrentPage.TrimBox.Width
 
                             End With
@@ -107,7 +107,7 @@ Partial Public Class Dodatkowe_Nakladacz
                     _importedPageArea = New ceTe.DynamicPDF.Merger.ImportedPageArea(FilePaths(0), PageMap(0, nr_strony), 0, 0, 1) With {.Width = SettingsExport.SettingsExporter.CurrentPage.CropBox.Width, .Height = SettingsExport.SettingsExporter.CurrentPage.CropBox.Height}
                     CurrentPage.Elements.Add(_importedPageArea)
                     If btn_TB.Checked Then
-                        CurrentPage.Elements.Add(New ceTe.DynamicPDF.PageElements.Rectangle(App.Geometry.ImpositionState.RegistrationMarkOffset, App.Geometry.ImpositionState.ColorBarWidth, SettingsExport.SettingsExporter.CurrentPage.TrimBox.Width, SettingsExport.SettingsExporter.CurrentPage.TrimBox.Height, RgbColor.LightGreen, Nothing, 1.0!))
+                        CurrentPage.Elements.Add(New ceTe.DynamicPDF.PageElements.Rectangle(App.Geometry.ImpositionState.PageGapLeft, App.Geometry.ImpositionState.PageGapTop, SettingsExport.SettingsExporter.CurrentPage.TrimBox.Width, SettingsExport.SettingsExporter.CurrentPage.TrimBox.Height, RgbColor.LightGreen, Nothing, 1.0!))
                     End If
                 End If
                 If SB_RozmiarStronyDefiniowany.Value = True Then

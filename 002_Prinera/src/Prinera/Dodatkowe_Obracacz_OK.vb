@@ -256,9 +256,9 @@ Public Class Dodatkowe_Obracacz_OK
             With zz.TrimBox
                 .Width = CurrentPage.TrimBox.Width
                 .Height = CurrentPage.TrimBox.Height
-                .Top = ColorBarWidth
+                .Top = PageGapTop
                 .Bottom = .Top + CurrentPage.TrimBox.Height
-                .Left = RegistrationMarkOffset
+                .Left = PageGapLeft
                 .Right = .Left + CurrentPage.TrimBox.Width
             End With
             Pagepdf.Dimensions = zz
@@ -274,9 +274,9 @@ Public Class Dodatkowe_Obracacz_OK
             With zz.TrimBox
                 .Width = CurrentPage.TrimBox.Width
                 .Height = CurrentPage.TrimBox.Height
-                .Top = FoldMarkOffset
+                .Top = PageGapBottom
                 .Bottom = .Top + CurrentPage.TrimBox.Height
-                .Left = FoldMarkLength
+                .Left = PageGapRight
                 .Right = .Left + CurrentPage.TrimBox.Width
             End With
             Pagepdf.Dimensions = zz
@@ -293,9 +293,9 @@ Public Class Dodatkowe_Obracacz_OK
             With zz.TrimBox
                 .Width = CurrentPage.TrimBox.Width
                 .Height = CurrentPage.TrimBox.Height
-                .Top = FoldMarkLength
+                .Top = PageGapRight
                 .Bottom = .Top + CurrentPage.TrimBox.Width
-                .Left = ColorBarWidth
+                .Left = PageGapTop
                 .Right = .Left + CurrentPage.TrimBox.Height
             End With
             Pagepdf.Dimensions = zz
@@ -311,9 +311,9 @@ Public Class Dodatkowe_Obracacz_OK
             With zz.TrimBox
                 .Width = CurrentPage.TrimBox.Width
                 .Height = CurrentPage.TrimBox.Height
-                .Top = RegistrationMarkOffset
+                .Top = PageGapLeft
                 .Bottom = .Top + CurrentPage.TrimBox.Width
-                .Left = FoldMarkOffset
+                .Left = PageGapBottom
                 .Right = .Left + CurrentPage.TrimBox.Height
             End With
             Pagepdf.Dimensions = zz
@@ -826,9 +826,9 @@ Public Class Dodatkowe_Obracacz_OK
                 With zz.TrimBox
                     .Width = CurrentPage.TrimBox.Width
                     .Height = CurrentPage.TrimBox.Height
-                    .Top = ColorBarWidth
+                    .Top = PageGapTop
                     .Bottom = .Top + CurrentPage.TrimBox.Height
-                    .Left = RegistrationMarkOffset
+                    .Left = PageGapLeft
                     .Right = .Left + CurrentPage.TrimBox.Width
                 End With
                 Pagepdf.Dimensions = zz
@@ -844,9 +844,9 @@ Public Class Dodatkowe_Obracacz_OK
                 With zz.TrimBox
                     .Width = CurrentPage.TrimBox.Width
                     .Height = CurrentPage.TrimBox.Height
-                    .Top = FoldMarkOffset
+                    .Top = PageGapBottom
                     .Bottom = .Top + CurrentPage.TrimBox.Height
-                    .Left = FoldMarkLength
+                    .Left = PageGapRight
                     .Right = .Left + CurrentPage.TrimBox.Width
                 End With
                 Pagepdf.Dimensions = zz
@@ -863,9 +863,9 @@ Public Class Dodatkowe_Obracacz_OK
                 With zz.TrimBox
                     .Width = CurrentPage.TrimBox.Width
                     .Height = CurrentPage.TrimBox.Height
-                    .Top = FoldMarkLength
+                    .Top = PageGapRight
                     .Bottom = .Top + CurrentPage.TrimBox.Width
-                    .Left = ColorBarWidth
+                    .Left = PageGapTop
                     .Right = .Left + CurrentPage.TrimBox.Height
                 End With
                 Pagepdf.Dimensions = zz
@@ -881,9 +881,9 @@ Public Class Dodatkowe_Obracacz_OK
                 With zz.TrimBox
                     .Width = CurrentPage.TrimBox.Width
                     .Height = CurrentPage.TrimBox.Height
-                    .Top = RegistrationMarkOffset
+                    .Top = PageGapLeft
                     .Bottom = .Top + CurrentPage.TrimBox.Width
-                    .Left = FoldMarkOffset
+                    .Left = PageGapBottom
                     .Right = .Left + CurrentPage.TrimBox.Height
                 End With
                 Pagepdf.Dimensions = zz

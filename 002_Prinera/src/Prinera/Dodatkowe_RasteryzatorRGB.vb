@@ -119,9 +119,9 @@ Public Class Dodatkowe_RasteryzatorRGB
                     ' The trim box is shifted down by the colour bar width and right by the
                     ' registration mark offset. Bottom and Right add the trim size to those
                     ' offsets.
-                    pagesize.TrimBox.Top = ImpositionState.ColorBarWidth
+                    pagesize.TrimBox.Top = ImpositionState.PageGapTop
                     pagesize.TrimBox.Bottom = pagesize.TrimBox.Top + SettingsExporter.CurrentPage.TrimBox.Height
-                    pagesize.TrimBox.Left = ImpositionState.RegistrationMarkOffset
+                    pagesize.TrimBox.Left = ImpositionState.PageGapLeft
                     pagesize.TrimBox.Right = pagesize.TrimBox.Left + SettingsExporter.CurrentPage.TrimBox.Width
 
                     page2.Dimensions = pagesize

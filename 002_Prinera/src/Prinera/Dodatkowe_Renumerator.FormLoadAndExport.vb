@@ -238,9 +238,9 @@ Partial Public Class Dodatkowe_Renumerator
                 ' The trim box keeps the source trim size but is offset by the colour bar width
                 ' from the top and by the registration mark offset from the left. For example, top
                 ' 10 with height 800 gives bottom 810.
-                extendedPageDimensions.TrimBox.Top = App.Geometry.ImpositionState.ColorBarWidth
+                extendedPageDimensions.TrimBox.Top = App.Geometry.ImpositionState.PageGapTop
                 extendedPageDimensions.TrimBox.Bottom = extendedPageDimensions.TrimBox.Top + SettingsExport.SettingsExporter.CurrentPage.TrimBox.Height
-                extendedPageDimensions.TrimBox.Left = App.Geometry.ImpositionState.RegistrationMarkOffset
+                extendedPageDimensions.TrimBox.Left = App.Geometry.ImpositionState.PageGapLeft
                 extendedPageDimensions.TrimBox.Right = extendedPageDimensions.TrimBox.Left + SettingsExport.SettingsExporter.CurrentPage.TrimBox.Width
                 Strona_DodatkowejRenumeracji.Dimensions = extendedPageDimensions
 

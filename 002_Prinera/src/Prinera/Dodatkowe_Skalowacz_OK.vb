@@ -479,9 +479,9 @@ wyjscie2:
                 myExtendedDimensions.TrimBox.Height = SettingsExporter.CurrentPage.TrimBox.Height * scaleY
                 ' The trim edges are offset from the page edge by ImpositionState values times the
                 ' same factors. This keeps the trim position proportional to the scaled page.
-                myExtendedDimensions.TrimBox.Top = ImpositionState.ColorBarWidth * scaleY
+                myExtendedDimensions.TrimBox.Top = ImpositionState.PageGapTop * scaleY
                 myExtendedDimensions.TrimBox.Bottom = myExtendedDimensions.TrimBox.Top + (SettingsExporter.CurrentPage.TrimBox.Height * scaleY)
-                myExtendedDimensions.TrimBox.Left = ImpositionState.RegistrationMarkOffset * scaleX
+                myExtendedDimensions.TrimBox.Left = ImpositionState.PageGapLeft * scaleX
                 myExtendedDimensions.TrimBox.Right = myExtendedDimensions.TrimBox.Left + SettingsExporter.CurrentPage.TrimBox.Width * scaleX
                 ' The TrimBox built above is applied only when no new page size is chosen. With a
                 ' new size, the page keeps the dimensions it was created with.
@@ -527,9 +527,9 @@ wyjscie2:
 
                 myExtendedDimensions.TrimBox.Width = SettingsExporter.CurrentPage.TrimBox.Width
                 myExtendedDimensions.TrimBox.Height = SettingsExporter.CurrentPage.TrimBox.Height
-                myExtendedDimensions.TrimBox.Top = ImpositionState.ColorBarWidth
+                myExtendedDimensions.TrimBox.Top = ImpositionState.PageGapTop
                 myExtendedDimensions.TrimBox.Bottom = myExtendedDimensions.TrimBox.Top + SettingsExporter.CurrentPage.TrimBox.Height
-                myExtendedDimensions.TrimBox.Left = ImpositionState.RegistrationMarkOffset
+                myExtendedDimensions.TrimBox.Left = ImpositionState.PageGapLeft
                 myExtendedDimensions.TrimBox.Right = myExtendedDimensions.TrimBox.Left + SettingsExporter.CurrentPage.TrimBox.Width
 
 
@@ -773,9 +773,9 @@ wyjscie2:
 
         mya.TrimBox.Width = SettingsExporter.CurrentPage.TrimBox.Width * scaleX
         mya.TrimBox.Height = SettingsExporter.CurrentPage.TrimBox.Height * scaleY
-        mya.TrimBox.Top = ImpositionState.ColorBarWidth * scaleY
+        mya.TrimBox.Top = ImpositionState.PageGapTop * scaleY
         mya.TrimBox.Bottom = mya.TrimBox.Top + (SettingsExporter.CurrentPage.TrimBox.Height * scaleY)
-        mya.TrimBox.Left = ImpositionState.RegistrationMarkOffset * scaleX
+        mya.TrimBox.Left = ImpositionState.PageGapLeft * scaleX
         mya.TrimBox.Right = mya.TrimBox.Left + SettingsExporter.CurrentPage.TrimBox.Width * scaleX
 
 

@@ -192,9 +192,9 @@ Partial Public Class Dodatkowe_Spadododawacz_OK
             dim2.TrimBox.Height = SettingsExporter.CurrentPage.CropBox.Height
             ' The trim box is shifted by the top and left bleed plus the mark offsets, so it stays
             ' over the original page area.
-            dim2.TrimBox.Top = ImpositionState.ColorBarWidth + SpadG
+            dim2.TrimBox.Top = ImpositionState.PageGapTop + SpadG
             dim2.TrimBox.Bottom = dim2.TrimBox.Top + SettingsExporter.CurrentPage.TrimBox.Height
-            dim2.TrimBox.Left = ImpositionState.RegistrationMarkOffset + SpadL
+            dim2.TrimBox.Left = ImpositionState.PageGapLeft + SpadL
             dim2.TrimBox.Right = dim2.TrimBox.Left + SettingsExporter.CurrentPage.TrimBox.Width
 
             plik22.Dimensions = dim2

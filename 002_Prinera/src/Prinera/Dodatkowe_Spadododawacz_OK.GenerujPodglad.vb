@@ -213,9 +213,9 @@ Partial Class Dodatkowe_Spadododawacz_OK
 
                 ' The trim box origin is the mark offset plus the top bleed, and its left edge is
                 ' the mark offset plus the left bleed.
-                DimsExt.TrimBox.Top = App.Geometry.ImpositionState.ColorBarWidth + (Spad_Top)
+                DimsExt.TrimBox.Top = App.Geometry.ImpositionState.PageGapTop + (Spad_Top)
                 DimsExt.TrimBox.Bottom = DimsExt.TrimBox.Top + SettingsExport.SettingsExporter.CurrentPage.TrimBox.Height
-                DimsExt.TrimBox.Left = App.Geometry.ImpositionState.RegistrationMarkOffset + (Spad_Left)
+                DimsExt.TrimBox.Left = App.Geometry.ImpositionState.PageGapLeft + (Spad_Left)
                 DimsExt.TrimBox.Right = DimsExt.TrimBox.Left + SettingsExport.SettingsExporter.CurrentPage.TrimBox.Width
 
 

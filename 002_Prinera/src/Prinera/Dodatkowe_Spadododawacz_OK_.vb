@@ -212,9 +212,9 @@ Partial Class Dodatkowe_Spadododawacz_OK
                     NewDim.TrimBox.Height = SettingsExporter.CurrentPage.CropBox.Height
                     ' The trim box is shifted by SpG and SpL so it starts where the page body was
                     ' placed. For example, an offset of 0 with SpG 9 gives Top 9.
-                    NewDim.TrimBox.Top = ImpositionState.ColorBarWidth + SpG
+                    NewDim.TrimBox.Top = ImpositionState.PageGapTop + SpG
                     NewDim.TrimBox.Bottom = NewDim.TrimBox.Top + SettingsExporter.CurrentPage.TrimBox.Height
-                    NewDim.TrimBox.Left = ImpositionState.RegistrationMarkOffset + SpL
+                    NewDim.TrimBox.Left = ImpositionState.PageGapLeft + SpL
                     NewDim.TrimBox.Right = NewDim.TrimBox.Left + SettingsExporter.CurrentPage.TrimBox.Width
 
                     NameOFDoukument.Dimensions = NewDim
@@ -266,9 +266,9 @@ Partial Class Dodatkowe_Spadododawacz_OK
                     dNewDim.TrimBox.Height = SettingsExporter.CurrentPage.TrimBox.Height
                     ' Unselected pages have no bleed, so the trim box starts at the mark offsets
                     ' alone.
-                    dNewDim.TrimBox.Top = ImpositionState.ColorBarWidth
+                    dNewDim.TrimBox.Top = ImpositionState.PageGapTop
                     dNewDim.TrimBox.Bottom = dNewDim.TrimBox.Top + SettingsExporter.CurrentPage.TrimBox.Height
-                    dNewDim.TrimBox.Left = ImpositionState.RegistrationMarkOffset
+                    dNewDim.TrimBox.Left = ImpositionState.PageGapLeft
                     dNewDim.TrimBox.Right = dNewDim.TrimBox.Left + SettingsExporter.CurrentPage.TrimBox.Width
 
                     nowaStrona.Dimensions = dNewDim

@@ -98,10 +98,10 @@ Partial Public Class Dodatkowe_Wypelniacz
             offsetToNextPage.TrimBox.Height = SettingsExporter.CurrentPage.TrimBox.Height
 
             ' -----
-            offsetToNextPage.TrimBox.Top = ImpositionState.ColorBarWidth
+            offsetToNextPage.TrimBox.Top = ImpositionState.PageGapTop
             offsetToNextPage.TrimBox.Bottom = offsetToNextPage.TrimBox.Top + SettingsExporter.CurrentPage.TrimBox.Height
 
-            offsetToNextPage.TrimBox.Left = ImpositionState.RegistrationMarkOffset
+            offsetToNextPage.TrimBox.Left = ImpositionState.PageGapLeft
             offsetToNextPage.TrimBox.Right = offsetToNextPage.TrimBox.Left + SettingsExporter.CurrentPage.TrimBox.Width
             ' -----
         End With

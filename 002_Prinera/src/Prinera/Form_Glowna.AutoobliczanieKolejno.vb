@@ -302,9 +302,9 @@ Partial Public Class Form_Glowna
                         With .TrimBox
                             .Width = SettingsExporter.CurrentPage.TrimBox.Width
                             .Height = SettingsExporter.CurrentPage.TrimBox.Height
-                            .Top = ImpositionState.ColorBarWidth
+                            .Top = ImpositionState.PageGapTop
                             .Bottom = .Top + SettingsExporter.CurrentPage.TrimBox.Height
-                            .Left = ImpositionState.RegistrationMarkOffset
+                            .Left = ImpositionState.PageGapLeft
                             .Right = .Left + SettingsExporter.CurrentPage.TrimBox.Width
                         End With
                         Page.Dimensions = Wymiary
@@ -322,9 +322,9 @@ Partial Public Class Form_Glowna
                         With .TrimBox
                             .Width = SettingsExporter.CurrentPage.TrimBox.Width
                             .Height = SettingsExporter.CurrentPage.TrimBox.Height
-                            .Top = ImpositionState.FoldMarkOffset
+                            .Top = ImpositionState.PageGapBottom
                             .Bottom = .Top + SettingsExporter.CurrentPage.TrimBox.Height
-                            .Left = ImpositionState.FoldMarkLength
+                            .Left = ImpositionState.PageGapRight
                             .Right = .Left + SettingsExporter.CurrentPage.TrimBox.Width
                         End With
                         Page.Dimensions = Wymiary
@@ -342,12 +342,12 @@ Partial Public Class Form_Glowna
                         With .TrimBox
                             .Width = SettingsExporter.CurrentPage.TrimBox.Width
                             .Height = SettingsExporter.CurrentPage.TrimBox.Height
-                            .Top = ImpositionState.FoldMarkLength
+                            .Top = ImpositionState.PageGapRight
                             ' For quarter turns the trim box takes the page width as its vertical
                             ' extent and the height as its horizontal one, matching the swapped
                             ' page.
                             .Bottom = .Top + SettingsExporter.CurrentPage.TrimBox.Width
-                            .Left = ImpositionState.ColorBarWidth
+                            .Left = ImpositionState.PageGapTop
                             .Right = .Left + SettingsExporter.CurrentPage.TrimBox.Height
                         End With
                         Page.Dimensions = Wymiary
@@ -365,9 +365,9 @@ Partial Public Class Form_Glowna
                         With .TrimBox
                             .Width = SettingsExporter.CurrentPage.TrimBox.Width
                             .Height = SettingsExporter.CurrentPage.TrimBox.Height
-                            .Top = ImpositionState.RegistrationMarkOffset
+                            .Top = ImpositionState.PageGapLeft
                             .Bottom = .Top + SettingsExporter.CurrentPage.TrimBox.Width
-                            .Left = ImpositionState.FoldMarkOffset
+                            .Left = ImpositionState.PageGapBottom
                             .Right = .Left + SettingsExporter.CurrentPage.TrimBox.Height
                         End With
                         Page.Dimensions = Wymiary

@@ -136,10 +136,10 @@ Partial Public Class Form_Glowna
                     .TrimBox.Width = SettingsExporter.CurrentPage.TrimBox.Width
                     .TrimBox.Height = SettingsExporter.CurrentPage.TrimBox.Height
 
-                    .TrimBox.Top = ImpositionState.ColorBarWidth
+                    .TrimBox.Top = ImpositionState.PageGapTop
                     .TrimBox.Bottom = .TrimBox.Top + SettingsExporter.CurrentPage.TrimBox.Height
 
-                    .TrimBox.Left = ImpositionState.RegistrationMarkOffset
+                    .TrimBox.Left = ImpositionState.PageGapLeft
                     .TrimBox.Right = .TrimBox.Left + SettingsExporter.CurrentPage.TrimBox.Width
                 End With
                 mPage_out.Dimensions = mSettings
@@ -156,10 +156,10 @@ Partial Public Class Form_Glowna
                     .TrimBox.Width = SettingsExporter.CurrentPage.TrimBox.Width
                     .TrimBox.Height = SettingsExporter.CurrentPage.TrimBox.Height
 
-                    .TrimBox.Top = ImpositionState.FoldMarkOffset
+                    .TrimBox.Top = ImpositionState.PageGapBottom
                     .TrimBox.Bottom = .TrimBox.Top + SettingsExporter.CurrentPage.TrimBox.Height
 
-                    .TrimBox.Left = ImpositionState.FoldMarkLength
+                    .TrimBox.Left = ImpositionState.PageGapRight
                     .TrimBox.Right = .TrimBox.Left + SettingsExporter.CurrentPage.TrimBox.Width
                 End With
                 mPage_out.Dimensions = mSettings
@@ -178,10 +178,10 @@ Partial Public Class Form_Glowna
                     .TrimBox.Width = SettingsExporter.CurrentPage.TrimBox.Width
                     .TrimBox.Height = SettingsExporter.CurrentPage.TrimBox.Height
 
-                    .TrimBox.Top = ImpositionState.FoldMarkLength
+                    .TrimBox.Top = ImpositionState.PageGapRight
                     .TrimBox.Bottom = .TrimBox.Top + SettingsExporter.CurrentPage.TrimBox.Width
 
-                    .TrimBox.Left = ImpositionState.ColorBarWidth
+                    .TrimBox.Left = ImpositionState.PageGapTop
                     .TrimBox.Right = .TrimBox.Left + SettingsExporter.CurrentPage.TrimBox.Height
                 End With
                 mPage_out.Dimensions = mSettings
@@ -198,10 +198,10 @@ Partial Public Class Form_Glowna
                     .TrimBox.Width = SettingsExporter.CurrentPage.TrimBox.Width
                     .TrimBox.Height = SettingsExporter.CurrentPage.TrimBox.Height
 
-                    .TrimBox.Top = ImpositionState.RegistrationMarkOffset
+                    .TrimBox.Top = ImpositionState.PageGapLeft
                     .TrimBox.Bottom = .TrimBox.Top + SettingsExporter.CurrentPage.TrimBox.Width
 
-                    .TrimBox.Left = ImpositionState.FoldMarkOffset
+                    .TrimBox.Left = ImpositionState.PageGapBottom
                     .TrimBox.Right = .TrimBox.Left + SettingsExporter.CurrentPage.TrimBox.Height
                 End With
                 mPage_out.Dimensions = mSettings

@@ -108,7 +108,7 @@ Partial Public Class Form_Glowna
 
                             ' The negated ImpositionState offsets shift the source content up and
                             ' left on the new page. Scale 1 keeps the original size.
-                            Dim pageAreaOutPutPage As ImportedPageArea = New ImportedPageArea(myPage, (-ImpositionState.RegistrationMarkOffset), (-ImpositionState.ColorBarWidth), 1)
+                            Dim pageAreaOutPutPage As ImportedPageArea = New ImportedPageArea(myPage, (-ImpositionState.PageGapLeft), (-ImpositionState.PageGapTop), 1)
 
                             Dim PageDimensions As PageDimensions = ImpositionState.SourcePage.Dimensions
 
@@ -271,7 +271,7 @@ Partial Public Class Form_Glowna
                             ' The imported page moves 3 bleed units further right and down than in
                             ' the exact variant, so its trim area starts at the bleed offset
                             ' instead of the page edge.
-                            Dim pageAreaOutPutPage As ImportedPageArea = New ImportedPageArea(CStr(tabela.Item(6, i).Value), CInt(Val(tabela.Item(1, i).Value)), -ImpositionState.RegistrationMarkOffset + (3 * SettingsExporter.UnitScale), -ImpositionState.ColorBarWidth + (3 * SettingsExporter.UnitScale), 1)
+                            Dim pageAreaOutPutPage As ImportedPageArea = New ImportedPageArea(CStr(tabela.Item(6, i).Value), CInt(Val(tabela.Item(1, i).Value)), -ImpositionState.PageGapLeft + (3 * SettingsExporter.UnitScale), -ImpositionState.PageGapTop + (3 * SettingsExporter.UnitScale), 1)
 
                             Dim PageDimensions As PageDimensions = ImpositionState.SourcePage.Dimensions
 

@@ -72,12 +72,12 @@ Partial Public Class Form_PasekWykonaj
         'Zmiana rozmiarow
         epd.TrimBox.Width = SettingsExporter.CurrentPage.TrimBox.Width
         epd.TrimBox.Height = SettingsExporter.CurrentPage.TrimBox.Height
-        ' The trim box is pushed down by ColorBarWidth and right by RegistrationMarkOffset. Bottom
-        ' and Right are derived from the source trim size. For example, with ColorBarWidth 20 and
+        ' The trim box is pushed down by PageGapTop and right by PageGapLeft. Bottom
+        ' and Right are derived from the source trim size. For example, with PageGapTop 20 and
         ' a trim height of 800, Top is 20 and Bottom is 820.
-        epd.TrimBox.Top = ImpositionState.ColorBarWidth
+        epd.TrimBox.Top = ImpositionState.PageGapTop
         epd.TrimBox.Bottom = epd.TrimBox.Top + SettingsExporter.CurrentPage.TrimBox.Height
-        epd.TrimBox.Left = ImpositionState.RegistrationMarkOffset
+        epd.TrimBox.Left = ImpositionState.PageGapLeft
         epd.TrimBox.Right = epd.TrimBox.Left + SettingsExporter.CurrentPage.TrimBox.Width
         'Ustawienie BleedBox na rozmiar krawedzi strony
         epd.BleedBox.Width = pd.Edge.Width
@@ -105,22 +105,22 @@ Partial Public Class Form_PasekWykonaj
 
         'Na podanej stronie zostana wyrysowane znaczniki ciecia
         '####LEWY GORNY RYS
-        page.Elements.Add(New Line(ImpositionState.RegistrationMarkOffset, 0, ImpositionState.RegistrationMarkOffset, ImpositionState.ColorBarWidth - (CSng(My.Forms.Form_Opcje.ZnacznikiCieciaOdleglosc.Value) * SettingsExporter.UnitScale), CSng(My.Forms.Form_Opcje.ZnacznikiCieciaGrubosc.Value), My.Forms.Form_Opcje.CutMarkColor))
+        page.Elements.Add(New Line(ImpositionState.PageGapLeft, 0, ImpositionState.PageGapLeft, ImpositionState.PageGapTop - (CSng(My.Forms.Form_Opcje.ZnacznikiCieciaOdleglosc.Value) * SettingsExporter.UnitScale), CSng(My.Forms.Form_Opcje.ZnacznikiCieciaGrubosc.Value), My.Forms.Form_Opcje.CutMarkColor))
         '####LEWY DOLNY RYS
-        page.Elements.Add(New Line(ImpositionState.RegistrationMarkOffset, pd.Edge.Height - ImpositionState.FoldMarkOffset + (CSng(My.Forms.Form_Opcje.ZnacznikiCieciaOdleglosc.Value) * SettingsExporter.UnitScale), ImpositionState.RegistrationMarkOffset, pd.Edge.Height, CSng(My.Forms.Form_Opcje.ZnacznikiCieciaGrubosc.Value), My.Forms.Form_Opcje.CutMarkColor))
+        page.Elements.Add(New Line(ImpositionState.PageGapLeft, pd.Edge.Height - ImpositionState.PageGapBottom + (CSng(My.Forms.Form_Opcje.ZnacznikiCieciaOdleglosc.Value) * SettingsExporter.UnitScale), ImpositionState.PageGapLeft, pd.Edge.Height, CSng(My.Forms.Form_Opcje.ZnacznikiCieciaGrubosc.Value), My.Forms.Form_Opcje.CutMarkColor))
         '####PRAWY GORNY RYS
-        page.Elements.Add(New Line(ImpositionState.RegistrationMarkOffset + SettingsExporter.CurrentPage.TrimBox.Width, 0, ImpositionState.RegistrationMarkOffset + SettingsExporter.CurrentPage.TrimBox.Width, ImpositionState.ColorBarWidth - (CSng(My.Forms.Form_Opcje.ZnacznikiCieciaOdleglosc.Value) * SettingsExporter.UnitScale), CSng(My.Forms.Form_Opcje.ZnacznikiCieciaGrubosc.Value), My.Forms.Form_Opcje.CutMarkColor))
+        page.Elements.Add(New Line(ImpositionState.PageGapLeft + SettingsExporter.CurrentPage.TrimBox.Width, 0, ImpositionState.PageGapLeft + SettingsExporter.CurrentPage.TrimBox.Width, ImpositionState.PageGapTop - (CSng(My.Forms.Form_Opcje.ZnacznikiCieciaOdleglosc.Value) * SettingsExporter.UnitScale), CSng(My.Forms.Form_Opcje.ZnacznikiCieciaGrubosc.Value), My.Forms.Form_Opcje.CutMarkColor))
         '####PRAWY DOLNY RYS
-        page.Elements.Add(New Line(ImpositionState.RegistrationMarkOffset + SettingsExporter.CurrentPage.TrimBox.Width, pd.Edge.Height - ImpositionState.FoldMarkOffset + (CSng(My.Forms.Form_Opcje.ZnacznikiCieciaOdleglosc.Value) * SettingsExporter.UnitScale), ImpositionState.RegistrationMarkOffset + SettingsExporter.CurrentPage.TrimBox.Width, pd.Edge.Height, CSng(My.Forms.Form_Opcje.ZnacznikiCieciaGrubosc.Value), My.Forms.Form_Opcje.CutMarkColor))
+        page.Elements.Add(New Line(ImpositionState.PageGapLeft + SettingsExporter.CurrentPage.TrimBox.Width, pd.Edge.Height - ImpositionState.PageGapBottom + (CSng(My.Forms.Form_Opcje.ZnacznikiCieciaOdleglosc.Value) * SettingsExporter.UnitScale), ImpositionState.PageGapLeft + SettingsExporter.CurrentPage.TrimBox.Width, pd.Edge.Height, CSng(My.Forms.Form_Opcje.ZnacznikiCieciaGrubosc.Value), My.Forms.Form_Opcje.CutMarkColor))
 
         '####LEWY GORNY RYS
-        page.Elements.Add(New Line(0, ImpositionState.ColorBarWidth, ImpositionState.RegistrationMarkOffset - (CSng(My.Forms.Form_Opcje.ZnacznikiCieciaOdleglosc.Value) * SettingsExporter.UnitScale), ImpositionState.ColorBarWidth, CSng(My.Forms.Form_Opcje.ZnacznikiCieciaGrubosc.Value), My.Forms.Form_Opcje.CutMarkColor))
+        page.Elements.Add(New Line(0, ImpositionState.PageGapTop, ImpositionState.PageGapLeft - (CSng(My.Forms.Form_Opcje.ZnacznikiCieciaOdleglosc.Value) * SettingsExporter.UnitScale), ImpositionState.PageGapTop, CSng(My.Forms.Form_Opcje.ZnacznikiCieciaGrubosc.Value), My.Forms.Form_Opcje.CutMarkColor))
         '####PRAWY GORNY RYS
-        page.Elements.Add(New Line(pd.Edge.Width - ImpositionState.FoldMarkLength + (CSng(My.Forms.Form_Opcje.ZnacznikiCieciaOdleglosc.Value) * SettingsExporter.UnitScale), ImpositionState.ColorBarWidth, pd.Edge.Width, ImpositionState.ColorBarWidth, CSng(My.Forms.Form_Opcje.ZnacznikiCieciaGrubosc.Value), My.Forms.Form_Opcje.CutMarkColor))
+        page.Elements.Add(New Line(pd.Edge.Width - ImpositionState.PageGapRight + (CSng(My.Forms.Form_Opcje.ZnacznikiCieciaOdleglosc.Value) * SettingsExporter.UnitScale), ImpositionState.PageGapTop, pd.Edge.Width, ImpositionState.PageGapTop, CSng(My.Forms.Form_Opcje.ZnacznikiCieciaGrubosc.Value), My.Forms.Form_Opcje.CutMarkColor))
         '####LEWY DOLNY RYS
-        page.Elements.Add(New Line(0, ImpositionState.ColorBarWidth + SettingsExporter.CurrentPage.TrimBox.Height, ImpositionState.RegistrationMarkOffset - (CSng(My.Forms.Form_Opcje.ZnacznikiCieciaOdleglosc.Value) * SettingsExporter.UnitScale), ImpositionState.ColorBarWidth + SettingsExporter.CurrentPage.TrimBox.Height, CSng(My.Forms.Form_Opcje.ZnacznikiCieciaGrubosc.Value), My.Forms.Form_Opcje.CutMarkColor))
+        page.Elements.Add(New Line(0, ImpositionState.PageGapTop + SettingsExporter.CurrentPage.TrimBox.Height, ImpositionState.PageGapLeft - (CSng(My.Forms.Form_Opcje.ZnacznikiCieciaOdleglosc.Value) * SettingsExporter.UnitScale), ImpositionState.PageGapTop + SettingsExporter.CurrentPage.TrimBox.Height, CSng(My.Forms.Form_Opcje.ZnacznikiCieciaGrubosc.Value), My.Forms.Form_Opcje.CutMarkColor))
         '####PRAWY DOLNY RYS
-        page.Elements.Add(New Line(pd.Edge.Width - ImpositionState.FoldMarkLength + (CSng(My.Forms.Form_Opcje.ZnacznikiCieciaOdleglosc.Value) * SettingsExporter.UnitScale), ImpositionState.ColorBarWidth + SettingsExporter.CurrentPage.TrimBox.Height, pd.Edge.Width, ImpositionState.ColorBarWidth + SettingsExporter.CurrentPage.TrimBox.Height, CSng(My.Forms.Form_Opcje.ZnacznikiCieciaGrubosc.Value), My.Forms.Form_Opcje.CutMarkColor))
+        page.Elements.Add(New Line(pd.Edge.Width - ImpositionState.PageGapRight + (CSng(My.Forms.Form_Opcje.ZnacznikiCieciaOdleglosc.Value) * SettingsExporter.UnitScale), ImpositionState.PageGapTop + SettingsExporter.CurrentPage.TrimBox.Height, pd.Edge.Width, ImpositionState.PageGapTop + SettingsExporter.CurrentPage.TrimBox.Height, CSng(My.Forms.Form_Opcje.ZnacznikiCieciaGrubosc.Value), My.Forms.Form_Opcje.CutMarkColor))
         'Dodaj strone do pliku tymczasowego
         doc.Pages.Add(page)
 

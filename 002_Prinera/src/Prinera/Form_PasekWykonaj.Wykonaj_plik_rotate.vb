@@ -61,11 +61,11 @@ Partial Public Class Form_PasekWykonaj
                 .TrimBox.Width = SettingsExport.SettingsExporter.CurrentPage.TrimBox.Width
                 .TrimBox.Height = SettingsExport.SettingsExporter.CurrentPage.TrimBox.Height
                 ' Each rotation takes the trim offsets from a different pair of ImpositionState
-                ' values: here ColorBarWidth from the top and RegistrationMarkOffset from the
+                ' values: here PageGapTop from the top and PageGapLeft from the
                 ' left.
-                .TrimBox.Top = App.Geometry.ImpositionState.ColorBarWidth
+                .TrimBox.Top = App.Geometry.ImpositionState.PageGapTop
                 .TrimBox.Bottom = .TrimBox.Top + SettingsExport.SettingsExporter.CurrentPage.TrimBox.Height
-                .TrimBox.Left = App.Geometry.ImpositionState.RegistrationMarkOffset
+                .TrimBox.Left = App.Geometry.ImpositionState.PageGapLeft
                 .TrimBox.Right = .TrimBox.Left + SettingsExport.SettingsExporter.CurrentPage.TrimBox.Width
                 ' Bleed and media boxes copy the page edge, so the bleed reaches the edge of the
                 ' new page with no margin beyond it.
@@ -105,9 +105,9 @@ Partial Public Class Form_PasekWykonaj
             With pagedimensions1
                 .TrimBox.Width = SettingsExport.SettingsExporter.CurrentPage.TrimBox.Width
                 .TrimBox.Height = SettingsExport.SettingsExporter.CurrentPage.TrimBox.Height
-                .TrimBox.Top = App.Geometry.ImpositionState.FoldMarkOffset
+                .TrimBox.Top = App.Geometry.ImpositionState.PageGapBottom
                 .TrimBox.Bottom = .TrimBox.Top + SettingsExport.SettingsExporter.CurrentPage.TrimBox.Height
-                .TrimBox.Left = App.Geometry.ImpositionState.FoldMarkLength
+                .TrimBox.Left = App.Geometry.ImpositionState.PageGapRight
                 .TrimBox.Right = .TrimBox.Left + SettingsExport.SettingsExporter.CurrentPage.TrimBox.Width
                 .BleedBox.Width = pagedimension.Edge.Width
                 .BleedBox.Height = pagedimension.Edge.Height
@@ -144,12 +144,12 @@ Partial Public Class Form_PasekWykonaj
             With pagedimensions1
                 .TrimBox.Width = SettingsExport.SettingsExporter.CurrentPage.TrimBox.Width
                 .TrimBox.Height = SettingsExport.SettingsExporter.CurrentPage.TrimBox.Height
-                .TrimBox.Top = App.Geometry.ImpositionState.FoldMarkLength
+                .TrimBox.Top = App.Geometry.ImpositionState.PageGapRight
                 ' Bottom uses the trim width and Right uses the trim height, because the trim box
                 ' turns with the page. A 210 x 297 trim at 90 ends 297 across and 210 down from
                 ' its top left corner.
                 .TrimBox.Bottom = .TrimBox.Top + SettingsExport.SettingsExporter.CurrentPage.TrimBox.Width
-                .TrimBox.Left = App.Geometry.ImpositionState.ColorBarWidth
+                .TrimBox.Left = App.Geometry.ImpositionState.PageGapTop
                 .TrimBox.Right = .TrimBox.Left + SettingsExport.SettingsExporter.CurrentPage.TrimBox.Height
                 .BleedBox.Width = pagedimension.Edge.Width
                 .BleedBox.Height = pagedimension.Edge.Height
@@ -187,11 +187,11 @@ Partial Public Class Form_PasekWykonaj
             With pagedimensions1
                 .TrimBox.Width = SettingsExport.SettingsExporter.CurrentPage.TrimBox.Width
                 .TrimBox.Height = SettingsExport.SettingsExporter.CurrentPage.TrimBox.Height
-                .TrimBox.Top = App.Geometry.ImpositionState.RegistrationMarkOffset
+                .TrimBox.Top = App.Geometry.ImpositionState.PageGapLeft
                 ' As at 90, the width and height are swapped when Bottom and Right are computed,
-                ' but the offsets come from RegistrationMarkOffset and FoldMarkOffset.
+                ' but the offsets come from PageGapLeft and PageGapBottom.
                 .TrimBox.Bottom = .TrimBox.Top + SettingsExport.SettingsExporter.CurrentPage.TrimBox.Width
-                .TrimBox.Left = App.Geometry.ImpositionState.FoldMarkOffset
+                .TrimBox.Left = App.Geometry.ImpositionState.PageGapBottom
                 .TrimBox.Right = .TrimBox.Left + SettingsExport.SettingsExporter.CurrentPage.TrimBox.Height
                 .BleedBox.Width = pagedimension.Edge.Width
                 .BleedBox.Height = pagedimension.Edge.Height

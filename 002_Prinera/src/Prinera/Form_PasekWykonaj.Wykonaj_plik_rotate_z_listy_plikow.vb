@@ -75,13 +75,13 @@ Partial Public Class Form_PasekWykonaj
             With Ex_PgDim
 
                 ' The trim box keeps the trim size of SettingsExporter.CurrentPage. It is placed
-                ' ColorBarWidth from the top and RegistrationMarkOffset from the left. Bottom and
+                ' PageGapTop from the top and PageGapLeft from the left. Bottom and
                 ' right are derived from that position, e.g. top 12 + height 800 = 812.
                 .TrimBox.Width = SettingsExporter.CurrentPage.TrimBox.Width
                 .TrimBox.Height = SettingsExporter.CurrentPage.TrimBox.Height
-                .TrimBox.Top = ImpositionState.ColorBarWidth
+                .TrimBox.Top = ImpositionState.PageGapTop
                 .TrimBox.Bottom = .TrimBox.Top + SettingsExporter.CurrentPage.TrimBox.Height
-                .TrimBox.Left = ImpositionState.RegistrationMarkOffset
+                .TrimBox.Left = ImpositionState.PageGapLeft
                 .TrimBox.Right = .TrimBox.Left + SettingsExporter.CurrentPage.TrimBox.Width
 
 
@@ -125,11 +125,11 @@ Partial Public Class Form_PasekWykonaj
 
                 .TrimBox.Width = SettingsExporter.CurrentPage.TrimBox.Width
                 .TrimBox.Height = SettingsExporter.CurrentPage.TrimBox.Height
-                ' At 180 the trim origin comes from FoldMarkOffset (top) and FoldMarkLength
+                ' At 180 the trim origin comes from PageGapBottom (top) and PageGapRight
                 ' (left).
-                .TrimBox.Top = ImpositionState.FoldMarkOffset
+                .TrimBox.Top = ImpositionState.PageGapBottom
                 .TrimBox.Bottom = .TrimBox.Top + SettingsExporter.CurrentPage.TrimBox.Height
-                .TrimBox.Left = ImpositionState.FoldMarkLength
+                .TrimBox.Left = ImpositionState.PageGapRight
                 .TrimBox.Right = .TrimBox.Left + SettingsExporter.CurrentPage.TrimBox.Width
 
 
@@ -173,9 +173,9 @@ Partial Public Class Form_PasekWykonaj
                 ' For a quarter turn the trim axes swap: bottom adds the width and right adds the
                 ' height. E.g. a 600 x 800 trim box at top 20, left 15 gives bottom 620 and right
                 ' 815.
-                .TrimBox.Top = ImpositionState.FoldMarkLength
+                .TrimBox.Top = ImpositionState.PageGapRight
                 .TrimBox.Bottom = .TrimBox.Top + SettingsExporter.CurrentPage.TrimBox.Width
-                .TrimBox.Left = ImpositionState.ColorBarWidth
+                .TrimBox.Left = ImpositionState.PageGapTop
                 .TrimBox.Right = .TrimBox.Left + SettingsExporter.CurrentPage.TrimBox.Height
 
 
@@ -216,11 +216,11 @@ Partial Public Class Form_PasekWykonaj
 
                 .TrimBox.Width = SettingsExporter.CurrentPage.TrimBox.Width
                 .TrimBox.Height = SettingsExporter.CurrentPage.TrimBox.Height
-                ' At 270 the top offset is RegistrationMarkOffset and the left offset is
-                ' FoldMarkOffset.
-                .TrimBox.Top = ImpositionState.RegistrationMarkOffset
+                ' At 270 the top offset is PageGapLeft and the left offset is
+                ' PageGapBottom.
+                .TrimBox.Top = ImpositionState.PageGapLeft
                 .TrimBox.Bottom = .TrimBox.Top + SettingsExporter.CurrentPage.TrimBox.Width
-                .TrimBox.Left = ImpositionState.FoldMarkOffset
+                .TrimBox.Left = ImpositionState.PageGapBottom
                 .TrimBox.Right = .TrimBox.Left + SettingsExporter.CurrentPage.TrimBox.Height
 
 

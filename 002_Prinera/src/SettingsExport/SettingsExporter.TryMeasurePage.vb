@@ -93,17 +93,17 @@ Partial Module SettingsExporter
         ' width of 612, a trim width of 576 and a trim left 18 points in from the crop left, the
         ' left gap is 18 and the right gap is 612 - 576 - 18 = 18. The bottom and top gaps are
         ' found the same way from the heights.
-        ImpositionState.RegistrationMarkOffset = CurrentPage.TrimBox.Left - CurrentPage.CropBox.Left
-        ImpositionState.FoldMarkLength = CurrentPage.CropBox.Width - CurrentPage.TrimBox.Width - ImpositionState.RegistrationMarkOffset
-        ImpositionState.FoldMarkOffset = CurrentPage.CropBox.Bottom - CurrentPage.TrimBox.Bottom
-        ImpositionState.ColorBarWidth = CurrentPage.CropBox.Height - CurrentPage.TrimBox.Height - ImpositionState.FoldMarkOffset
+        ImpositionState.PageGapLeft = CurrentPage.TrimBox.Left - CurrentPage.CropBox.Left
+        ImpositionState.PageGapRight = CurrentPage.CropBox.Width - CurrentPage.TrimBox.Width - ImpositionState.PageGapLeft
+        ImpositionState.PageGapBottom = CurrentPage.CropBox.Bottom - CurrentPage.TrimBox.Bottom
+        ImpositionState.PageGapTop = CurrentPage.CropBox.Height - CurrentPage.TrimBox.Height - ImpositionState.PageGapBottom
 
         ' The four gaps are scaled the same way as the trimmed size, and in the same order they
         ' were derived.
-        ImpositionState.CropMarkLength = Round(ImpositionState.RegistrationMarkOffset * ScaleFactor, 5)
-        ImpositionState.CropMarkOffset = Round((ImpositionState.FoldMarkLength * ScaleFactor), 5)
-        ImpositionState.CropMarkThickness = Round((ImpositionState.FoldMarkOffset * ScaleFactor), 5)
-        ImpositionState.RegistrationMarkSize = Round((ImpositionState.ColorBarWidth * ScaleFactor), 5)
+        ImpositionState.CropMarkLength = Round(ImpositionState.PageGapLeft * ScaleFactor, 5)
+        ImpositionState.CropMarkOffset = Round((ImpositionState.PageGapRight * ScaleFactor), 5)
+        ImpositionState.CropMarkThickness = Round((ImpositionState.PageGapBottom * ScaleFactor), 5)
+        ImpositionState.RegistrationMarkSize = Round((ImpositionState.PageGapTop * ScaleFactor), 5)
 
 
         ' A missing or empty crop box gives False even though every value above has been set.
@@ -218,15 +218,15 @@ Partial Module SettingsExporter
         ImpositionState.ColorBarHeight = Round(CurrentPage.TrimBox.Width * ScaleFactor, 5)
         ImpositionState.ColorBarOffset = Round(CurrentPage.TrimBox.Height * ScaleFactor, 5)
 
-        ImpositionState.RegistrationMarkOffset = CurrentPage.TrimBox.Left - CurrentPage.CropBox.Left
-        ImpositionState.FoldMarkLength = CurrentPage.CropBox.Width - CurrentPage.TrimBox.Width - ImpositionState.RegistrationMarkOffset
-        ImpositionState.FoldMarkOffset = CurrentPage.CropBox.Bottom - CurrentPage.TrimBox.Bottom
-        ImpositionState.ColorBarWidth = CurrentPage.CropBox.Height - CurrentPage.TrimBox.Height - ImpositionState.FoldMarkOffset
+        ImpositionState.PageGapLeft = CurrentPage.TrimBox.Left - CurrentPage.CropBox.Left
+        ImpositionState.PageGapRight = CurrentPage.CropBox.Width - CurrentPage.TrimBox.Width - ImpositionState.PageGapLeft
+        ImpositionState.PageGapBottom = CurrentPage.CropBox.Bottom - CurrentPage.TrimBox.Bottom
+        ImpositionState.PageGapTop = CurrentPage.CropBox.Height - CurrentPage.TrimBox.Height - ImpositionState.PageGapBottom
 
-        ImpositionState.CropMarkLength = Round(ImpositionState.RegistrationMarkOffset * ScaleFactor, 5)
-        ImpositionState.CropMarkOffset = Round((ImpositionState.FoldMarkLength * ScaleFactor), 5)
-        ImpositionState.CropMarkThickness = Round((ImpositionState.FoldMarkOffset * ScaleFactor), 5)
-        ImpositionState.RegistrationMarkSize = Round((ImpositionState.ColorBarWidth * ScaleFactor), 5)
+        ImpositionState.CropMarkLength = Round(ImpositionState.PageGapLeft * ScaleFactor, 5)
+        ImpositionState.CropMarkOffset = Round((ImpositionState.PageGapRight * ScaleFactor), 5)
+        ImpositionState.CropMarkThickness = Round((ImpositionState.PageGapBottom * ScaleFactor), 5)
+        ImpositionState.RegistrationMarkSize = Round((ImpositionState.PageGapTop * ScaleFactor), 5)
 
 
         ' False here means the page was read but has no usable crop box. The shared state has

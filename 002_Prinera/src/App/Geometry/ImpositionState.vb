@@ -167,10 +167,10 @@ Partial Module ImpositionState
     Public CropMarkOffset As Single
     Public CropMarkThickness As Single
     Public RegistrationMarkSize As Single
-    Public RegistrationMarkOffset As Single
-    Public FoldMarkLength As Single
-    Public FoldMarkOffset As Single
-    Public ColorBarWidth As Single
+    Public PageGapLeft As Single
+    Public PageGapRight As Single
+    Public PageGapBottom As Single
+    Public PageGapTop As Single
     Public ColorBarHeight As Single
     Public ColorBarOffset As Single
     Public SourcePageCountText As String
