@@ -76,28 +76,28 @@ Partial Public Class Form_Glowna
                         ' rotation. Any rotation other than 0, 90, 180 or 270 leaves the old
                         ' values in place.
                         If SettingsExporter.PageRotation = 0 Then
-                            tabela.Item(12, ImpositionState.OutputPageCount).Value = ImpositionState.CropMarkLength
-                            tabela.Item(13, ImpositionState.OutputPageCount).Value = ImpositionState.CropMarkOffset
-                            tabela.Item(14, ImpositionState.OutputPageCount).Value = ImpositionState.CropMarkThickness
-                            tabela.Item(15, ImpositionState.OutputPageCount).Value = ImpositionState.RegistrationMarkSize
+                            tabela.Item(12, ImpositionState.OutputPageCount).Value = ImpositionState.PageGapLeftMm
+                            tabela.Item(13, ImpositionState.OutputPageCount).Value = ImpositionState.PageGapRightMm
+                            tabela.Item(14, ImpositionState.OutputPageCount).Value = ImpositionState.PageGapBottomMm
+                            tabela.Item(15, ImpositionState.OutputPageCount).Value = ImpositionState.PageGapTopMm
                         End If
                         If SettingsExporter.PageRotation = 180 Then
-                            tabela.Item(12, ImpositionState.OutputPageCount).Value = ImpositionState.CropMarkOffset
-                            tabela.Item(13, ImpositionState.OutputPageCount).Value = ImpositionState.CropMarkLength
-                            tabela.Item(14, ImpositionState.OutputPageCount).Value = ImpositionState.RegistrationMarkSize
-                            tabela.Item(15, ImpositionState.OutputPageCount).Value = ImpositionState.CropMarkThickness
+                            tabela.Item(12, ImpositionState.OutputPageCount).Value = ImpositionState.PageGapRightMm
+                            tabela.Item(13, ImpositionState.OutputPageCount).Value = ImpositionState.PageGapLeftMm
+                            tabela.Item(14, ImpositionState.OutputPageCount).Value = ImpositionState.PageGapTopMm
+                            tabela.Item(15, ImpositionState.OutputPageCount).Value = ImpositionState.PageGapBottomMm
                         End If
                         If SettingsExporter.PageRotation = 90 Then
-                            tabela.Item(12, ImpositionState.OutputPageCount).Value = ImpositionState.RegistrationMarkSize
-                            tabela.Item(13, ImpositionState.OutputPageCount).Value = ImpositionState.CropMarkThickness
-                            tabela.Item(14, ImpositionState.OutputPageCount).Value = ImpositionState.CropMarkLength
-                            tabela.Item(15, ImpositionState.OutputPageCount).Value = ImpositionState.CropMarkOffset
+                            tabela.Item(12, ImpositionState.OutputPageCount).Value = ImpositionState.PageGapTopMm
+                            tabela.Item(13, ImpositionState.OutputPageCount).Value = ImpositionState.PageGapBottomMm
+                            tabela.Item(14, ImpositionState.OutputPageCount).Value = ImpositionState.PageGapLeftMm
+                            tabela.Item(15, ImpositionState.OutputPageCount).Value = ImpositionState.PageGapRightMm
                         End If
                         If SettingsExporter.PageRotation = 270 Then
-                            tabela.Item(12, ImpositionState.OutputPageCount).Value = ImpositionState.CropMarkThickness
-                            tabela.Item(13, ImpositionState.OutputPageCount).Value = ImpositionState.RegistrationMarkSize
-                            tabela.Item(14, ImpositionState.OutputPageCount).Value = ImpositionState.CropMarkOffset
-                            tabela.Item(15, ImpositionState.OutputPageCount).Value = ImpositionState.CropMarkLength
+                            tabela.Item(12, ImpositionState.OutputPageCount).Value = ImpositionState.PageGapBottomMm
+                            tabela.Item(13, ImpositionState.OutputPageCount).Value = ImpositionState.PageGapTopMm
+                            tabela.Item(14, ImpositionState.OutputPageCount).Value = ImpositionState.PageGapRightMm
+                            tabela.Item(15, ImpositionState.OutputPageCount).Value = ImpositionState.PageGapLeftMm
                         End If
                         tabela.Item(17, ImpositionState.OutputPageCount).Value = 0
                         tabela.Item(18, ImpositionState.OutputPageCount).Value = SettingsExporter.PageRotation.ToString

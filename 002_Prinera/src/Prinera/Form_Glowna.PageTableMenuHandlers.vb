@@ -381,36 +381,36 @@ Partial Public Class Form_Glowna
                     tabela.Item(6, i).Value = My.Forms.Form_DodajPlik.Button_Open.Text
 
                     If SettingsExporter.PageRotation = 0 Then
-                        tabela.Item(12, i).Value = ImpositionState.CropMarkLength
-                        tabela.Item(13, i).Value = ImpositionState.CropMarkOffset
-                        tabela.Item(14, i).Value = ImpositionState.CropMarkThickness
-                        tabela.Item(15, i).Value = ImpositionState.RegistrationMarkSize
+                        tabela.Item(12, i).Value = ImpositionState.PageGapLeftMm
+                        tabela.Item(13, i).Value = ImpositionState.PageGapRightMm
+                        tabela.Item(14, i).Value = ImpositionState.PageGapBottomMm
+                        tabela.Item(15, i).Value = ImpositionState.PageGapTopMm
 
                     End If
 
                     If SettingsExporter.PageRotation = 180 Then
-                        tabela.Item(12, i).Value = ImpositionState.CropMarkOffset
-                        tabela.Item(13, i).Value = ImpositionState.CropMarkLength
-                        tabela.Item(14, i).Value = ImpositionState.RegistrationMarkSize
-                        tabela.Item(15, i).Value = ImpositionState.CropMarkThickness
+                        tabela.Item(12, i).Value = ImpositionState.PageGapRightMm
+                        tabela.Item(13, i).Value = ImpositionState.PageGapLeftMm
+                        tabela.Item(14, i).Value = ImpositionState.PageGapTopMm
+                        tabela.Item(15, i).Value = ImpositionState.PageGapBottomMm
 
                     End If
 
-                    ' For 90 and 270 the four mark values shift by a quarter turn, so each column
+                    ' For 90 and 270 the four gap values shift by a quarter turn, so each column
                     ' keeps the page edge it had before rotation.
                     If SettingsExporter.PageRotation = 90 Then
-                        tabela.Item(12, i).Value = ImpositionState.RegistrationMarkSize
-                        tabela.Item(13, i).Value = ImpositionState.CropMarkThickness
-                        tabela.Item(14, i).Value = ImpositionState.CropMarkLength
-                        tabela.Item(15, i).Value = ImpositionState.CropMarkOffset
+                        tabela.Item(12, i).Value = ImpositionState.PageGapTopMm
+                        tabela.Item(13, i).Value = ImpositionState.PageGapBottomMm
+                        tabela.Item(14, i).Value = ImpositionState.PageGapLeftMm
+                        tabela.Item(15, i).Value = ImpositionState.PageGapRightMm
 
                     End If
 
                     If SettingsExporter.PageRotation = 270 Then
-                        tabela.Item(12, i).Value = ImpositionState.CropMarkThickness
-                        tabela.Item(13, i).Value = ImpositionState.RegistrationMarkSize
-                        tabela.Item(14, i).Value = ImpositionState.CropMarkOffset
-                        tabela.Item(15, i).Value = ImpositionState.CropMarkLength
+                        tabela.Item(12, i).Value = ImpositionState.PageGapBottomMm
+                        tabela.Item(13, i).Value = ImpositionState.PageGapTopMm
+                        tabela.Item(14, i).Value = ImpositionState.PageGapRightMm
+                        tabela.Item(15, i).Value = ImpositionState.PageGapLeftMm
 
                     End If
 

@@ -48,10 +48,10 @@ Partial Public Class Form_Glowna
             tabela.Item(6, x).Value = SettingsExporter.LastError
 
             'pasy
-            tabela.Item(12, x).Value = ImpositionState.CropMarkLength
-            tabela.Item(13, x).Value = ImpositionState.CropMarkOffset
-            tabela.Item(14, x).Value = ImpositionState.CropMarkThickness
-            tabela.Item(15, x).Value = ImpositionState.RegistrationMarkSize
+            tabela.Item(12, x).Value = ImpositionState.PageGapLeftMm
+            tabela.Item(13, x).Value = ImpositionState.PageGapRightMm
+            tabela.Item(14, x).Value = ImpositionState.PageGapBottomMm
+            tabela.Item(15, x).Value = ImpositionState.PageGapTopMm
 
             tabela.Item(17, x).Value = "01/01/2016"
             tabela.Item(18, x).Value = SettingsExporter.PageRotation.ToString

@@ -250,10 +250,10 @@ Partial Public Class Form_Glowna
 
                 tabela.Item(9, od_wiersza + licznik).Value = "***"
 
-                tabela.Item(12, od_wiersza + licznik).Value = ImpositionState.CropMarkLength
-                tabela.Item(13, od_wiersza + licznik).Value = ImpositionState.CropMarkOffset
-                tabela.Item(14, od_wiersza + licznik).Value = ImpositionState.CropMarkThickness
-                tabela.Item(15, od_wiersza + licznik).Value = ImpositionState.RegistrationMarkSize
+                tabela.Item(12, od_wiersza + licznik).Value = ImpositionState.PageGapLeftMm
+                tabela.Item(13, od_wiersza + licznik).Value = ImpositionState.PageGapRightMm
+                tabela.Item(14, od_wiersza + licznik).Value = ImpositionState.PageGapBottomMm
+                tabela.Item(15, od_wiersza + licznik).Value = ImpositionState.PageGapTopMm
 
 
                 tabela.Item(17, od_wiersza + licznik).Value = 0

@@ -224,10 +224,10 @@ Partial Public Class Form_Glowna
 
                 tabela.Item(9, od_wiersza + i).Value = My.Resources.ResourceStrings.txtWK_BoczSpad  'spady boczne
 
-                tabela.Item(12, od_wiersza + i).Value = ImpositionState.CropMarkLength
-                tabela.Item(13, od_wiersza + i).Value = ImpositionState.CropMarkOffset
-                tabela.Item(14, od_wiersza + i).Value = ImpositionState.CropMarkThickness
-                tabela.Item(15, od_wiersza + i).Value = ImpositionState.RegistrationMarkSize
+                tabela.Item(12, od_wiersza + i).Value = ImpositionState.PageGapLeftMm
+                tabela.Item(13, od_wiersza + i).Value = ImpositionState.PageGapRightMm
+                tabela.Item(14, od_wiersza + i).Value = ImpositionState.PageGapBottomMm
+                tabela.Item(15, od_wiersza + i).Value = ImpositionState.PageGapTopMm
                 tabela.Item(17, od_wiersza + i).Value = 0 ' KratkaNaBieguny: 0 - nie (puste), 1 - tak
 
                 ' The rotation is stored as text. Copied rows get txtKrzyznowa in this column

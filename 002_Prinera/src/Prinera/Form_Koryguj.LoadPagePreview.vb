@@ -43,28 +43,28 @@ Partial Public Class Form_Koryguj
                 ' rotation writes all four columns. A rotation other than 0, 90, 180 or 270 leaves
                 ' them unchanged.
                 If SettingsExporter.PageRotation = 0 Then
-                    Form_Glowna.tabela.Item(12, Form_Glowna.tabela.CurrentRow.Index).Value = ImpositionState.CropMarkLength
-                    Form_Glowna.tabela.Item(13, Form_Glowna.tabela.CurrentRow.Index).Value = ImpositionState.CropMarkOffset
-                    Form_Glowna.tabela.Item(14, Form_Glowna.tabela.CurrentRow.Index).Value = ImpositionState.CropMarkThickness
-                    Form_Glowna.tabela.Item(15, Form_Glowna.tabela.CurrentRow.Index).Value = ImpositionState.RegistrationMarkSize
+                    Form_Glowna.tabela.Item(12, Form_Glowna.tabela.CurrentRow.Index).Value = ImpositionState.PageGapLeftMm
+                    Form_Glowna.tabela.Item(13, Form_Glowna.tabela.CurrentRow.Index).Value = ImpositionState.PageGapRightMm
+                    Form_Glowna.tabela.Item(14, Form_Glowna.tabela.CurrentRow.Index).Value = ImpositionState.PageGapBottomMm
+                    Form_Glowna.tabela.Item(15, Form_Glowna.tabela.CurrentRow.Index).Value = ImpositionState.PageGapTopMm
                 End If
                 If SettingsExporter.PageRotation = 180 Then
-                    Form_Glowna.tabela.Item(12, Form_Glowna.tabela.CurrentRow.Index).Value = ImpositionState.CropMarkOffset
-                    Form_Glowna.tabela.Item(13, Form_Glowna.tabela.CurrentRow.Index).Value = ImpositionState.CropMarkLength
-                    Form_Glowna.tabela.Item(14, Form_Glowna.tabela.CurrentRow.Index).Value = ImpositionState.RegistrationMarkSize
-                    Form_Glowna.tabela.Item(15, Form_Glowna.tabela.CurrentRow.Index).Value = ImpositionState.CropMarkThickness
+                    Form_Glowna.tabela.Item(12, Form_Glowna.tabela.CurrentRow.Index).Value = ImpositionState.PageGapRightMm
+                    Form_Glowna.tabela.Item(13, Form_Glowna.tabela.CurrentRow.Index).Value = ImpositionState.PageGapLeftMm
+                    Form_Glowna.tabela.Item(14, Form_Glowna.tabela.CurrentRow.Index).Value = ImpositionState.PageGapTopMm
+                    Form_Glowna.tabela.Item(15, Form_Glowna.tabela.CurrentRow.Index).Value = ImpositionState.PageGapBottomMm
                 End If
                 If SettingsExporter.PageRotation = 90 Then
-                    Form_Glowna.tabela.Item(12, Form_Glowna.tabela.CurrentRow.Index).Value = ImpositionState.RegistrationMarkSize
-                    Form_Glowna.tabela.Item(13, Form_Glowna.tabela.CurrentRow.Index).Value = ImpositionState.CropMarkThickness
-                    Form_Glowna.tabela.Item(14, Form_Glowna.tabela.CurrentRow.Index).Value = ImpositionState.CropMarkLength
-                    Form_Glowna.tabela.Item(15, Form_Glowna.tabela.CurrentRow.Index).Value = ImpositionState.CropMarkOffset
+                    Form_Glowna.tabela.Item(12, Form_Glowna.tabela.CurrentRow.Index).Value = ImpositionState.PageGapTopMm
+                    Form_Glowna.tabela.Item(13, Form_Glowna.tabela.CurrentRow.Index).Value = ImpositionState.PageGapBottomMm
+                    Form_Glowna.tabela.Item(14, Form_Glowna.tabela.CurrentRow.Index).Value = ImpositionState.PageGapLeftMm
+                    Form_Glowna.tabela.Item(15, Form_Glowna.tabela.CurrentRow.Index).Value = ImpositionState.PageGapRightMm
                 End If
                 If SettingsExporter.PageRotation = 270 Then
-                    Form_Glowna.tabela.Item(12, Form_Glowna.tabela.CurrentRow.Index).Value = ImpositionState.CropMarkThickness
-                    Form_Glowna.tabela.Item(13, Form_Glowna.tabela.CurrentRow.Index).Value = ImpositionState.RegistrationMarkSize
-                    Form_Glowna.tabela.Item(14, Form_Glowna.tabela.CurrentRow.Index).Value = ImpositionState.CropMarkOffset
-                    Form_Glowna.tabela.Item(15, Form_Glowna.tabela.CurrentRow.Index).Value = ImpositionState.CropMarkLength
+                    Form_Glowna.tabela.Item(12, Form_Glowna.tabela.CurrentRow.Index).Value = ImpositionState.PageGapBottomMm
+                    Form_Glowna.tabela.Item(13, Form_Glowna.tabela.CurrentRow.Index).Value = ImpositionState.PageGapTopMm
+                    Form_Glowna.tabela.Item(14, Form_Glowna.tabela.CurrentRow.Index).Value = ImpositionState.PageGapRightMm
+                    Form_Glowna.tabela.Item(15, Form_Glowna.tabela.CurrentRow.Index).Value = ImpositionState.PageGapLeftMm
                 End If
                 ' A check mark character written into column 16.
                 Form_Glowna.tabela.Item(16, Form_Glowna.tabela.CurrentRow.Index).Value = ChrW(10004)

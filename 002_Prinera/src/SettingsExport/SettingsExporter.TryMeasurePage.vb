@@ -100,10 +100,10 @@ Partial Module SettingsExporter
 
         ' The four gaps are scaled the same way as the trimmed size, and in the same order they
         ' were derived.
-        ImpositionState.CropMarkLength = Round(ImpositionState.PageGapLeft * ScaleFactor, 5)
-        ImpositionState.CropMarkOffset = Round((ImpositionState.PageGapRight * ScaleFactor), 5)
-        ImpositionState.CropMarkThickness = Round((ImpositionState.PageGapBottom * ScaleFactor), 5)
-        ImpositionState.RegistrationMarkSize = Round((ImpositionState.PageGapTop * ScaleFactor), 5)
+        ImpositionState.PageGapLeftMm = Round(ImpositionState.PageGapLeft * ScaleFactor, 5)
+        ImpositionState.PageGapRightMm = Round((ImpositionState.PageGapRight * ScaleFactor), 5)
+        ImpositionState.PageGapBottomMm = Round((ImpositionState.PageGapBottom * ScaleFactor), 5)
+        ImpositionState.PageGapTopMm = Round((ImpositionState.PageGapTop * ScaleFactor), 5)
 
 
         ' A missing or empty crop box gives False even though every value above has been set.
@@ -223,10 +223,10 @@ Partial Module SettingsExporter
         ImpositionState.PageGapBottom = CurrentPage.CropBox.Bottom - CurrentPage.TrimBox.Bottom
         ImpositionState.PageGapTop = CurrentPage.CropBox.Height - CurrentPage.TrimBox.Height - ImpositionState.PageGapBottom
 
-        ImpositionState.CropMarkLength = Round(ImpositionState.PageGapLeft * ScaleFactor, 5)
-        ImpositionState.CropMarkOffset = Round((ImpositionState.PageGapRight * ScaleFactor), 5)
-        ImpositionState.CropMarkThickness = Round((ImpositionState.PageGapBottom * ScaleFactor), 5)
-        ImpositionState.RegistrationMarkSize = Round((ImpositionState.PageGapTop * ScaleFactor), 5)
+        ImpositionState.PageGapLeftMm = Round(ImpositionState.PageGapLeft * ScaleFactor, 5)
+        ImpositionState.PageGapRightMm = Round((ImpositionState.PageGapRight * ScaleFactor), 5)
+        ImpositionState.PageGapBottomMm = Round((ImpositionState.PageGapBottom * ScaleFactor), 5)
+        ImpositionState.PageGapTopMm = Round((ImpositionState.PageGapTop * ScaleFactor), 5)
 
 
         ' False here means the page was read but has no usable crop box. The shared state has

@@ -163,10 +163,10 @@ Partial Module ImpositionState
     Public SheetMarginBottom As Single
     Public SheetMarginLeft As Single
     Public SheetMarginRight As Single
-    Public CropMarkLength As Single
-    Public CropMarkOffset As Single
-    Public CropMarkThickness As Single
-    Public RegistrationMarkSize As Single
+    Public PageGapLeftMm As Single
+    Public PageGapRightMm As Single
+    Public PageGapBottomMm As Single
+    Public PageGapTopMm As Single
     Public PageGapLeft As Single
     Public PageGapRight As Single
     Public PageGapBottom As Single
