@@ -299,8 +299,8 @@ Public Class Dodatkowe_Rozcinacz_RW
                 Button_Otworz.Text = SettingsExporter.Abbreviate(PlikWejsciowyPDF, 48)
                 ' NumericUpDown throws when a value lies outside 1 to 100000, so sizes read from
                 ' the file must fall in that range.
-                NUD_Szerokosc.Value = ImpositionState.ColorBarHeight
-                NUD_Wysokosc.Value = ImpositionState.ColorBarOffset
+                NUD_Szerokosc.Value = ImpositionState.TrimWidthMm
+                NUD_Wysokosc.Value = ImpositionState.TrimHeightMm
                 PrawidlowyPlikWejsciowy = True
                 GroupPanel1.Text = My.Resources.ResourceStrings.txtPDF_przetwarzany & "= (" & ImpositionState.SourcePageCountText & " " & My.Resources.ResourceStrings.txtstrony & ")"
 
@@ -310,7 +310,7 @@ Public Class Dodatkowe_Rozcinacz_RW
                     SB_RozetnijPS.Enabled = False
                     SB_RozetnijOS.Enabled = False
                     ' The width is halved because the sheet becomes two pages.
-                    NUD_Szerokosc.Value = ImpositionState.ColorBarHeight / 2
+                    NUD_Szerokosc.Value = ImpositionState.TrimWidthMm / 2
                 Else
                     SB_RozetnijPS.Enabled = True
                     SB_RozetnijOS.Enabled = True
@@ -395,8 +395,8 @@ Public Class Dodatkowe_Rozcinacz_RW
         ' Re-reads the sizes from the file; the boxes are then locked while the switch is on.
         If SB_ReadTBFirstPage.Value = True And PrawidlowyPlikWejsciowy = True Then
             ImpositionState.ConvertSourceToPdf(PlikWejsciowyPDF, 1)
-            NUD_Szerokosc.Value = ImpositionState.ColorBarHeight
-            NUD_Wysokosc.Value = ImpositionState.ColorBarOffset
+            NUD_Szerokosc.Value = ImpositionState.TrimWidthMm
+            NUD_Wysokosc.Value = ImpositionState.TrimHeightMm
         End If
 
         If SB_ReadTBFirstPage.Value = True Then

@@ -97,8 +97,8 @@ Public Class Dodatkowe_Skalowacz_OK
                     NUD_Vproc.Value = 100
                     ' Values are rounded to one decimal to match DecimalPlaces. A value outside 1
                     ' to 500000 throws when assigned to a NumericUpDown.
-                    NUD_Hmm.Value = CDec(CStr(Math.Round(ImpositionState.ColorBarHeight, 1)))
-                    NUD_Vmm.Value = CDec(CStr(Math.Round(ImpositionState.ColorBarOffset, 1)))
+                    NUD_Hmm.Value = CDec(CStr(Math.Round(ImpositionState.TrimWidthMm, 1)))
+                    NUD_Vmm.Value = CDec(CStr(Math.Round(ImpositionState.TrimHeightMm, 1)))
                     ' The new-size fields start at the current CropBox converted with ScaleFactor.
                     ' Enabling a new size without editing them keeps the page size.
                     nud_Szer.Value = CDec(CStr(Math.Round(SettingsExporter.CurrentPage.CropBox.Width * SettingsExporter.ScaleFactor, 1)))
@@ -112,7 +112,7 @@ Public Class Dodatkowe_Skalowacz_OK
                     GroupPanel1.Text = ResourceStrings.txtPDF_przetwarzany & ": " & ImpositionState.SourcePageCountText & " " & ResourceStrings.txtStron.ToLower & ")"
 
                     If sb_SkalujMediaBox.Value = False Then
-                        GroupPanel3.Text = ResourceStrings.txtRozmiar_pierwszej_strony & ": " & Math.Round(ImpositionState.ColorBarHeight, 1) & " mm x " & Math.Round(ImpositionState.ColorBarOffset, 1) & " mm"
+                        GroupPanel3.Text = ResourceStrings.txtRozmiar_pierwszej_strony & ": " & Math.Round(ImpositionState.TrimWidthMm, 1) & " mm x " & Math.Round(ImpositionState.TrimHeightMm, 1) & " mm"
                     End If
 
                     If sb_SkalujMediaBox.Value = True Then
@@ -818,8 +818,8 @@ wyjscie2:
                 If SettingsExporter.TryMeasureFilePage(NazwaPDFprzetwarzany, 1, True) = True Then
                     NUD_Hproc.Value = 100
                     NUD_Vproc.Value = 100
-                    NUD_Hmm.Value = CDec(CStr(Math.Round(ImpositionState.ColorBarHeight, 1)))
-                    NUD_Vmm.Value = CDec(CStr(Math.Round(ImpositionState.ColorBarOffset, 1)))
+                    NUD_Hmm.Value = CDec(CStr(Math.Round(ImpositionState.TrimWidthMm, 1)))
+                    NUD_Vmm.Value = CDec(CStr(Math.Round(ImpositionState.TrimHeightMm, 1)))
                     nud_Szer.Value = CDec(CStr(Math.Round(SettingsExporter.CurrentPage.CropBox.Width * SettingsExporter.ScaleFactor, 1)))
                     nud_Wys.Value = CDec(CStr(Math.Round(SettingsExporter.CurrentPage.CropBox.Height * SettingsExporter.ScaleFactor, 1)))
                     H_Arkusza_mm = NUD_Hmm.Value
@@ -829,7 +829,7 @@ wyjscie2:
                     H_AreaPDFprzetwarzany = SettingsExporter.CurrentPage.TrimBox.Height
                     GroupPanel1.Text = ResourceStrings.txtPDF_przetwarzany & ": " & ImpositionState.SourcePageCountText & " " & ResourceStrings.txtStron.ToLower & ")"
                     If sb_SkalujMediaBox.Value = False Then
-                        GroupPanel3.Text = ResourceStrings.txtRozmiar_pierwszej_strony & ": " & Math.Round(ImpositionState.ColorBarHeight, 1) & " mm x " & Math.Round(ImpositionState.ColorBarOffset, 1) & " mm"
+                        GroupPanel3.Text = ResourceStrings.txtRozmiar_pierwszej_strony & ": " & Math.Round(ImpositionState.TrimWidthMm, 1) & " mm x " & Math.Round(ImpositionState.TrimHeightMm, 1) & " mm"
                     End If
 
                     If sb_SkalujMediaBox.Value = True Then
@@ -1011,7 +1011,7 @@ wyjscie2:
         tlp_Strona.Enabled = sb_SkalujMediaBox.Value
 
         If sb_SkalujMediaBox.Value = False Then
-            GroupPanel3.Text = ResourceStrings.txtRozmiar_pierwszej_strony & ": " & Math.Round(ImpositionState.ColorBarHeight, 1) & " mm x " & Math.Round(ImpositionState.ColorBarOffset, 1) & " mm"
+            GroupPanel3.Text = ResourceStrings.txtRozmiar_pierwszej_strony & ": " & Math.Round(ImpositionState.TrimWidthMm, 1) & " mm x " & Math.Round(ImpositionState.TrimHeightMm, 1) & " mm"
         End If
 
         If sb_SkalujMediaBox.Value = True Then

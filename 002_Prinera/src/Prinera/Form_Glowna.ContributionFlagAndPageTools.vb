@@ -117,8 +117,8 @@ Partial Public Class Form_Glowna
             Dim m As Integer = tabela.CurrentRow.Index
             tabela.Item(1, m).Value = 1
             tabela.Item(2, m).Value = System.IO.Path.GetFileName(SettingsExporter.LastError)
-            tabela.Item(3, m).Value = Math.Round(CDbl(ImpositionState.ColorBarHeight), 1)
-            tabela.Item(4, m).Value = Math.Round(CDbl(ImpositionState.ColorBarOffset), 1)
+            tabela.Item(3, m).Value = Math.Round(CDbl(ImpositionState.TrimWidthMm), 1)
+            tabela.Item(4, m).Value = Math.Round(CDbl(ImpositionState.TrimHeightMm), 1)
             tabela.Item(7, m).Value = SettingsExporter.CurrentPage.CropBox.Width
             tabela.Item(8, m).Value = SettingsExporter.CurrentPage.CropBox.Height
             tabela.Item(10, m).Value = SettingsExporter.CurrentPage.TrimBox.Width
@@ -168,8 +168,8 @@ Partial Public Class Form_Glowna
             Dim m As Integer = tabela.CurrentRow.Index
             tabela.Item(1, m).Value = 1
             tabela.Item(2, m).Value = System.IO.Path.GetFileName(SettingsExporter.LastError)
-            tabela.Item(3, m).Value = Math.Round(CDbl(ImpositionState.ColorBarHeight), 1)
-            tabela.Item(4, m).Value = Math.Round(CDbl(ImpositionState.ColorBarOffset), 1)
+            tabela.Item(3, m).Value = Math.Round(CDbl(ImpositionState.TrimWidthMm), 1)
+            tabela.Item(4, m).Value = Math.Round(CDbl(ImpositionState.TrimHeightMm), 1)
             tabela.Item(7, m).Value = SettingsExporter.CurrentPage.CropBox.Width
             tabela.Item(8, m).Value = SettingsExporter.CurrentPage.CropBox.Height
             tabela.Item(10, m).Value = SettingsExporter.CurrentPage.TrimBox.Width

@@ -56,15 +56,15 @@ Partial Public Class Form_Glowna
                         ' holds the page as it is seen. A 210 by 297 crop box rotated 90 gives 297
                         ' in column 7 and 210 in column 8.
                         If SettingsExporter.PageRotation = 0 Or SettingsExporter.PageRotation = 180 Then
-                            tabela.Item(3, ImpositionState.OutputPageCount).Value = Math.Round(ImpositionState.ColorBarHeight, 1)
-                            tabela.Item(4, ImpositionState.OutputPageCount).Value = Math.Round(ImpositionState.ColorBarOffset, 1)
+                            tabela.Item(3, ImpositionState.OutputPageCount).Value = Math.Round(ImpositionState.TrimWidthMm, 1)
+                            tabela.Item(4, ImpositionState.OutputPageCount).Value = Math.Round(ImpositionState.TrimHeightMm, 1)
                             tabela.Item(7, ImpositionState.OutputPageCount).Value = SettingsExporter.CurrentPage.CropBox.Width
                             tabela.Item(8, ImpositionState.OutputPageCount).Value = SettingsExporter.CurrentPage.CropBox.Height
                             tabela.Item(10, ImpositionState.OutputPageCount).Value = SettingsExporter.CurrentPage.TrimBox.Width
                             tabela.Item(11, ImpositionState.OutputPageCount).Value = SettingsExporter.CurrentPage.TrimBox.Height
                         Else
-                            tabela.Item(3, ImpositionState.OutputPageCount).Value = Math.Round(ImpositionState.ColorBarOffset, 1)
-                            tabela.Item(4, ImpositionState.OutputPageCount).Value = Math.Round(ImpositionState.ColorBarHeight, 1)
+                            tabela.Item(3, ImpositionState.OutputPageCount).Value = Math.Round(ImpositionState.TrimHeightMm, 1)
+                            tabela.Item(4, ImpositionState.OutputPageCount).Value = Math.Round(ImpositionState.TrimWidthMm, 1)
                             tabela.Item(7, ImpositionState.OutputPageCount).Value = SettingsExporter.CurrentPage.CropBox.Height
                             tabela.Item(8, ImpositionState.OutputPageCount).Value = SettingsExporter.CurrentPage.CropBox.Width
                             tabela.Item(10, ImpositionState.OutputPageCount).Value = SettingsExporter.CurrentPage.TrimBox.Height

@@ -359,8 +359,8 @@ Partial Public Class Form_Glowna
                     ' At 90 or 270 degrees width and height swap. For example, a 210 x 297 page
                     ' rotated 90 is stored as 297 in column 7 and 210 in column 8.
                     If SettingsExporter.PageRotation = 0 Or SettingsExporter.PageRotation = 180 Then
-                        tabela.Item(3, i).Value = Math.Round(CDbl(ImpositionState.ColorBarHeight), 1)
-                        tabela.Item(4, i).Value = Math.Round(CDbl(ImpositionState.ColorBarOffset), 1)
+                        tabela.Item(3, i).Value = Math.Round(CDbl(ImpositionState.TrimWidthMm), 1)
+                        tabela.Item(4, i).Value = Math.Round(CDbl(ImpositionState.TrimHeightMm), 1)
                         tabela.Item(7, i).Value = SettingsExporter.CurrentPage.CropBox.Width
                         tabela.Item(8, i).Value = SettingsExporter.CurrentPage.CropBox.Height
 
@@ -368,8 +368,8 @@ Partial Public Class Form_Glowna
                         tabela.Item(11, i).Value = SettingsExporter.CurrentPage.TrimBox.Height
 
                     Else
-                        tabela.Item(3, i).Value = Math.Round(CDbl(ImpositionState.ColorBarOffset), 1)
-                        tabela.Item(4, i).Value = Math.Round(CDbl(ImpositionState.ColorBarHeight), 1)
+                        tabela.Item(3, i).Value = Math.Round(CDbl(ImpositionState.TrimHeightMm), 1)
+                        tabela.Item(4, i).Value = Math.Round(CDbl(ImpositionState.TrimWidthMm), 1)
                         tabela.Item(7, i).Value = SettingsExporter.CurrentPage.CropBox.Height
                         tabela.Item(8, i).Value = SettingsExporter.CurrentPage.CropBox.Width
 

@@ -37,8 +37,8 @@ Partial Public Class Form_Glowna
 
             tabela.Item(1, x).Value = 1
             tabela.Item(2, x).Value = GetFileName(SettingsExporter.LastError)
-            tabela.Item(3, x).Value = Math.Round(ImpositionState.ColorBarHeight, 1)
-            tabela.Item(4, x).Value = Math.Round(ImpositionState.ColorBarOffset, 1)
+            tabela.Item(3, x).Value = Math.Round(ImpositionState.TrimWidthMm, 1)
+            tabela.Item(4, x).Value = Math.Round(ImpositionState.TrimHeightMm, 1)
 
             tabela.Item(7, x).Value = SettingsExporter.CurrentPage.CropBox.Width
             tabela.Item(8, x).Value = SettingsExporter.CurrentPage.CropBox.Height

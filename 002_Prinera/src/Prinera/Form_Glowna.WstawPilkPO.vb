@@ -236,8 +236,8 @@ Partial Public Class Form_Glowna
 
                 ' Columns 3 and 4 are rounded to one decimal, which is what the arrow comparison
                 ' below sees.
-                tabela.Item(3, od_wiersza + licznik).Value = Math.Round(ImpositionState.ColorBarHeight, 1)
-                tabela.Item(4, od_wiersza + licznik).Value = Math.Round(ImpositionState.ColorBarOffset, 1)
+                tabela.Item(3, od_wiersza + licznik).Value = Math.Round(ImpositionState.TrimWidthMm, 1)
+                tabela.Item(4, od_wiersza + licznik).Value = Math.Round(ImpositionState.TrimHeightMm, 1)
                 tabela.Item(7, od_wiersza + licznik).Value = SettingsExporter.CurrentPage.CropBox.Width
                 tabela.Item(8, od_wiersza + licznik).Value = SettingsExporter.CurrentPage.CropBox.Height
 

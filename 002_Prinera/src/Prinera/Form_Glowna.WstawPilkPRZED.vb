@@ -206,8 +206,8 @@ Partial Public Class Form_Glowna
 
                 If Not obrocona Then tabela.Item(2, od_wiersza + i).Value = pliknazwa 'nazwa pliku
                 ' Rounded to one decimal, e.g. 3.14159 becomes 3.1.
-                tabela.Item(3, od_wiersza + i).Value = Math.Round(ImpositionState.ColorBarHeight, 1) 'BleedBox width
-                tabela.Item(4, od_wiersza + i).Value = Math.Round(ImpositionState.ColorBarOffset, 1)           'BleedBox height
+                tabela.Item(3, od_wiersza + i).Value = Math.Round(ImpositionState.TrimWidthMm, 1) 'TrimBox width
+                tabela.Item(4, od_wiersza + i).Value = Math.Round(ImpositionState.TrimHeightMm, 1)           'TrimBox height
 
                 tabela.Item(7, od_wiersza + i).Value = SettingsExporter.CurrentPage.CropBox.Width
                 'CropBox szerokość
@@ -253,8 +253,8 @@ Partial Public Class Form_Glowna
                     tabela.Item(0, od_wiersza + i).Value = i 'nr strony
                     tabela.Item(1, od_wiersza + i).Value = i 'sztuk
                     tabela.Item(2, od_wiersza + i).Value = pliknazwa 'nazwa pliku
-                    tabela.Item(3, od_wiersza + i).Value = tabela.Item(3, 1).Value 'BleedBox width
-                    tabela.Item(4, od_wiersza + i).Value = tabela.Item(4, 1).Value 'BleedBox height
+                    tabela.Item(3, od_wiersza + i).Value = tabela.Item(3, 1).Value 'TrimBox width
+                    tabela.Item(4, od_wiersza + i).Value = tabela.Item(4, 1).Value 'TrimBox height
                     tabela.Item(7, od_wiersza + i).Value = tabela.Item(7, 1).Value 'CropBox szerokość
                     tabela.Item(8, od_wiersza + i).Value = tabela.Item(8, 1).Value 'CropBox wysokość
                     tabela.Item(10, od_wiersza + i).Value = tabela.Item(10, 1).Value 'TrimBox szerokość
@@ -280,8 +280,8 @@ Partial Public Class Form_Glowna
                     tabela.Item(0, od_wiersza + i).Value = i 'nr strony
                     tabela.Item(1, od_wiersza + i).Value = i 'sztuk
                     tabela.Item(2, od_wiersza + i).Value = pliknazwa 'nazwa pliku
-                    tabela.Item(3, od_wiersza + i).Value = tabela.Item(3, 0).Value 'BleedBox width
-                    tabela.Item(4, od_wiersza + i).Value = tabela.Item(4, 0).Value 'BleedBox height
+                    tabela.Item(3, od_wiersza + i).Value = tabela.Item(3, 0).Value 'TrimBox width
+                    tabela.Item(4, od_wiersza + i).Value = tabela.Item(4, 0).Value 'TrimBox height
                     tabela.Item(7, od_wiersza + i).Value = tabela.Item(7, 0).Value 'CropBox szerokość
                     tabela.Item(8, od_wiersza + i).Value = tabela.Item(8, 0).Value 'CropBox wysokość
                     tabela.Item(10, od_wiersza + i).Value = tabela.Item(10, 0).Value 'TrimBox szerokość

@@ -21,8 +21,8 @@ Partial Public Class Form_Koryguj
                     ImpositionState.SideStripWidth = CSng(Math.Round(SettingsExporter.CurrentPage.CropBox.Width * SettingsExporter.ScaleFactor, 5))
                     ImpositionState.SideStripHeight = CSng(Math.Round(SettingsExporter.CurrentPage.CropBox.Height * SettingsExporter.ScaleFactor, 5))
 
-                    Form_Glowna.tabela.Item(3, Form_Glowna.tabela.CurrentRow.Index).Value = Math.Round(ImpositionState.ColorBarHeight, 1)
-                    Form_Glowna.tabela.Item(4, Form_Glowna.tabela.CurrentRow.Index).Value = Math.Round(ImpositionState.ColorBarOffset, 1)
+                    Form_Glowna.tabela.Item(3, Form_Glowna.tabela.CurrentRow.Index).Value = Math.Round(ImpositionState.TrimWidthMm, 1)
+                    Form_Glowna.tabela.Item(4, Form_Glowna.tabela.CurrentRow.Index).Value = Math.Round(ImpositionState.TrimHeightMm, 1)
                     Form_Glowna.tabela.Item(7, Form_Glowna.tabela.CurrentRow.Index).Value = SettingsExporter.CurrentPage.CropBox.Width
                     Form_Glowna.tabela.Item(8, Form_Glowna.tabela.CurrentRow.Index).Value = SettingsExporter.CurrentPage.CropBox.Height
                     Form_Glowna.tabela.Item(10, Form_Glowna.tabela.CurrentRow.Index).Value = SettingsExporter.CurrentPage.TrimBox.Width
@@ -32,8 +32,8 @@ Partial Public Class Form_Koryguj
                     ImpositionState.SideStripWidth = CSng(Math.Round(SettingsExporter.CurrentPage.CropBox.Height * SettingsExporter.ScaleFactor, 5))
                     ' Under a quarter turn the two values in columns 3 and 4 change places, the
                     ' same way the crop and trim sizes do.
-                    Form_Glowna.tabela.Item(3, Form_Glowna.tabela.CurrentRow.Index).Value = Math.Round(ImpositionState.ColorBarOffset, 1)
-                    Form_Glowna.tabela.Item(4, Form_Glowna.tabela.CurrentRow.Index).Value = Math.Round(ImpositionState.ColorBarHeight, 1)
+                    Form_Glowna.tabela.Item(3, Form_Glowna.tabela.CurrentRow.Index).Value = Math.Round(ImpositionState.TrimHeightMm, 1)
+                    Form_Glowna.tabela.Item(4, Form_Glowna.tabela.CurrentRow.Index).Value = Math.Round(ImpositionState.TrimWidthMm, 1)
                     Form_Glowna.tabela.Item(7, Form_Glowna.tabela.CurrentRow.Index).Value = SettingsExporter.CurrentPage.CropBox.Height
                     Form_Glowna.tabela.Item(8, Form_Glowna.tabela.CurrentRow.Index).Value = SettingsExporter.CurrentPage.CropBox.Width
                     Form_Glowna.tabela.Item(10, Form_Glowna.tabela.CurrentRow.Index).Value = SettingsExporter.CurrentPage.TrimBox.Height

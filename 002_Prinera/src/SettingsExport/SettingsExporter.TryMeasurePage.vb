@@ -86,8 +86,8 @@ Partial Module SettingsExporter
         End Try
         ' The trimmed width and height are scaled to working units and rounded to 5 decimal
         ' places. A ScaleFactor of 0 makes every scaled value 0.
-        ImpositionState.ColorBarHeight = Round(CurrentPage.TrimBox.Width * ScaleFactor, 5)
-        ImpositionState.ColorBarOffset = Round(CurrentPage.TrimBox.Height * ScaleFactor, 5)
+        ImpositionState.TrimWidthMm = Round(CurrentPage.TrimBox.Width * ScaleFactor, 5)
+        ImpositionState.TrimHeightMm = Round(CurrentPage.TrimBox.Height * ScaleFactor, 5)
 
         ' The margins are the gaps between the crop box and the trim box. For example, with a crop
         ' width of 612, a trim width of 576 and a trim left 18 points in from the crop left, the
@@ -215,8 +215,8 @@ Partial Module SettingsExporter
 
         ' The derived values are computed the same way as in TryMeasureDocumentPage, so a change
         ' to one should be matched in the other.
-        ImpositionState.ColorBarHeight = Round(CurrentPage.TrimBox.Width * ScaleFactor, 5)
-        ImpositionState.ColorBarOffset = Round(CurrentPage.TrimBox.Height * ScaleFactor, 5)
+        ImpositionState.TrimWidthMm = Round(CurrentPage.TrimBox.Width * ScaleFactor, 5)
+        ImpositionState.TrimHeightMm = Round(CurrentPage.TrimBox.Height * ScaleFactor, 5)
 
         ImpositionState.PageGapLeft = CurrentPage.TrimBox.Left - CurrentPage.CropBox.Left
         ImpositionState.PageGapRight = CurrentPage.CropBox.Width - CurrentPage.TrimBox.Width - ImpositionState.PageGapLeft

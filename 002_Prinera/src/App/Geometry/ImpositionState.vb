@@ -171,8 +171,8 @@ Partial Module ImpositionState
     Public PageGapRight As Single
     Public PageGapBottom As Single
     Public PageGapTop As Single
-    Public ColorBarHeight As Single
-    Public ColorBarOffset As Single
+    Public TrimWidthMm As Single
+    Public TrimHeightMm As Single
     Public SourcePageCountText As String
     Public DocumentWidthPt As Single
     Public DocumentHeightPt As Single
