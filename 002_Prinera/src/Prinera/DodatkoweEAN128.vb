@@ -368,16 +368,16 @@ Public Class DodatkoweEAN128
 
     Private Sub btn_KolorKodu_Click(sender As System.Object, e As System.EventArgs) Handles btn_KolorKodu.Click
 
-        ' Form_Kolor exchanges CMYK through ImpositionState: GapHeight holds C, RowGap M,
-        ' PrintCopies Y and ColumnGap K. CInt rounds the stored values to whole percents on the
+        ' Form_Kolor exchanges CMYK through ImpositionState: CyanPercent holds C, MagentaPercent M,
+        ' YellowPercent Y and BlackPercent K. CInt rounds the stored values to whole percents on the
         ' way in.
-        App.Geometry.ImpositionState.GapHeight = CInt(Kod_Kolor_Cyjan)
-        App.Geometry.ImpositionState.RowGap = CInt(Kod_Kolor_Magenta)
-        App.Geometry.ImpositionState.PrintCopies = CInt(Kod_Kolor_Yellow)
-        App.Geometry.ImpositionState.ColumnGap = CInt(Kod_Kolor_Black)
+        App.Geometry.ImpositionState.CyanPercent = CInt(Kod_Kolor_Cyjan)
+        App.Geometry.ImpositionState.MagentaPercent = CInt(Kod_Kolor_Magenta)
+        App.Geometry.ImpositionState.YellowPercent = CInt(Kod_Kolor_Yellow)
+        App.Geometry.ImpositionState.BlackPercent = CInt(Kod_Kolor_Black)
 
-        App.Geometry.ImpositionState.IsFlipped = False
-        App.Geometry.ImpositionState.ProfileName = ""
+        App.Geometry.ImpositionState.IsSpotColor = False
+        App.Geometry.ImpositionState.SpotColorName = ""
 
         App.Geometry.ImpositionState.SpotTint = 100
 
@@ -391,10 +391,10 @@ Public Class DodatkoweEAN128
         ' Values are copied back and the preview redrawn only on OK, so Cancel keeps the old
         ' colour.
         If My.Forms.Form_Kolor.DialogResult = DialogResult.OK Then
-            Kod_Kolor_Cyjan = App.Geometry.ImpositionState.GapHeight
-            Kod_Kolor_Magenta = App.Geometry.ImpositionState.RowGap
-            Kod_Kolor_Yellow = App.Geometry.ImpositionState.PrintCopies
-            Kod_Kolor_Black = App.Geometry.ImpositionState.ColumnGap
+            Kod_Kolor_Cyjan = App.Geometry.ImpositionState.CyanPercent
+            Kod_Kolor_Magenta = App.Geometry.ImpositionState.MagentaPercent
+            Kod_Kolor_Yellow = App.Geometry.ImpositionState.YellowPercent
+            Kod_Kolor_Black = App.Geometry.ImpositionState.BlackPercent
 
             btn_KolorKodu.Text = My.Resources.ResourceStrings.txtKolor_kodu & ": " & Kod_Kolor_Cyjan & ";" & Kod_Kolor_Magenta & ";" & Kod_Kolor_Yellow & ";" & Kod_Kolor_Black
 
@@ -421,13 +421,13 @@ Public Class DodatkoweEAN128
 
     Private Sub btn_KolorNapisu_Click(sender As System.Object, e As System.EventArgs) Handles btn_KolorNapisu.Click
 
-        App.Geometry.ImpositionState.GapHeight = CInt(Kod_Text_Kolor_Cyjan)
-        App.Geometry.ImpositionState.RowGap = CInt(Kod_Text_Kolor_Magenta)
-        App.Geometry.ImpositionState.PrintCopies = CInt(Kod_Text_Kolor_Yellow)
-        App.Geometry.ImpositionState.ColumnGap = CInt(Kod_Text_Kolor_Black)
+        App.Geometry.ImpositionState.CyanPercent = CInt(Kod_Text_Kolor_Cyjan)
+        App.Geometry.ImpositionState.MagentaPercent = CInt(Kod_Text_Kolor_Magenta)
+        App.Geometry.ImpositionState.YellowPercent = CInt(Kod_Text_Kolor_Yellow)
+        App.Geometry.ImpositionState.BlackPercent = CInt(Kod_Text_Kolor_Black)
 
-        App.Geometry.ImpositionState.IsFlipped = False
-        App.Geometry.ImpositionState.ProfileName = ""
+        App.Geometry.ImpositionState.IsSpotColor = False
+        App.Geometry.ImpositionState.SpotColorName = ""
 
         App.Geometry.ImpositionState.SpotTint = 100
 
@@ -437,10 +437,10 @@ Public Class DodatkoweEAN128
         My.Forms.Form_Kolor.ShowDialog()
 
         If My.Forms.Form_Kolor.DialogResult = DialogResult.OK Then
-            Kod_Text_Kolor_Cyjan = App.Geometry.ImpositionState.GapHeight
-            Kod_Text_Kolor_Magenta = App.Geometry.ImpositionState.RowGap
-            Kod_Text_Kolor_Yellow = App.Geometry.ImpositionState.PrintCopies
-            Kod_Text_Kolor_Black = App.Geometry.ImpositionState.ColumnGap
+            Kod_Text_Kolor_Cyjan = App.Geometry.ImpositionState.CyanPercent
+            Kod_Text_Kolor_Magenta = App.Geometry.ImpositionState.MagentaPercent
+            Kod_Text_Kolor_Yellow = App.Geometry.ImpositionState.YellowPercent
+            Kod_Text_Kolor_Black = App.Geometry.ImpositionState.BlackPercent
 
             btn_KolorNapisu.Text = My.Resources.ResourceStrings.txtKolor_tekstu & ": " & Kod_Text_Kolor_Cyjan & ";" & Kod_Text_Kolor_Magenta & ";" & Kod_Text_Kolor_Yellow & ";" & Kod_Text_Kolor_Black
 
@@ -452,13 +452,13 @@ Public Class DodatkoweEAN128
 
     Private Sub btn_KolorTla_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btn_KolorTla.Click
 
-        App.Geometry.ImpositionState.GapHeight = CInt(Kod_Tlo_Kolor_Cyjan)
-        App.Geometry.ImpositionState.RowGap = CInt(Kod_Tlo_Kolor_Magenta)
-        App.Geometry.ImpositionState.PrintCopies = CInt(Kod_Tlo_Kolor_Yellow)
-        App.Geometry.ImpositionState.ColumnGap = CInt(Kod_Tlo_Kolor_Black)
+        App.Geometry.ImpositionState.CyanPercent = CInt(Kod_Tlo_Kolor_Cyjan)
+        App.Geometry.ImpositionState.MagentaPercent = CInt(Kod_Tlo_Kolor_Magenta)
+        App.Geometry.ImpositionState.YellowPercent = CInt(Kod_Tlo_Kolor_Yellow)
+        App.Geometry.ImpositionState.BlackPercent = CInt(Kod_Tlo_Kolor_Black)
 
-        App.Geometry.ImpositionState.IsFlipped = False
-        App.Geometry.ImpositionState.ProfileName = ""
+        App.Geometry.ImpositionState.IsSpotColor = False
+        App.Geometry.ImpositionState.SpotColorName = ""
 
         App.Geometry.ImpositionState.SpotTint = 100
 
@@ -468,10 +468,10 @@ Public Class DodatkoweEAN128
         My.Forms.Form_Kolor.ShowDialog()
 
         If My.Forms.Form_Kolor.DialogResult = DialogResult.OK Then
-            Kod_Tlo_Kolor_Cyjan = App.Geometry.ImpositionState.GapHeight
-            Kod_Tlo_Kolor_Magenta = App.Geometry.ImpositionState.RowGap
-            Kod_Tlo_Kolor_Yellow = App.Geometry.ImpositionState.PrintCopies
-            Kod_Tlo_Kolor_Black = App.Geometry.ImpositionState.ColumnGap
+            Kod_Tlo_Kolor_Cyjan = App.Geometry.ImpositionState.CyanPercent
+            Kod_Tlo_Kolor_Magenta = App.Geometry.ImpositionState.MagentaPercent
+            Kod_Tlo_Kolor_Yellow = App.Geometry.ImpositionState.YellowPercent
+            Kod_Tlo_Kolor_Black = App.Geometry.ImpositionState.BlackPercent
 
             btn_KolorTla.Text = My.Resources.ResourceStrings.txtKolor_tla & ": " & Kod_Tlo_Kolor_Cyjan & ";" & Kod_Tlo_Kolor_Magenta & ";" & Kod_Tlo_Kolor_Yellow & ";" & Kod_Tlo_Kolor_Black
 

@@ -406,14 +406,14 @@ Public Class DodatkoweEAN13
         Cursor.Current = Cursors.Default
     End Sub
     Private Sub btn_KolorKodu_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles btn_KolorKodu.Click
-        ' ImpositionState's GapHeight, RowGap, PrintCopies and ColumnGap carry the cyan, magenta,
+        ' ImpositionState's CyanPercent, MagentaPercent, YellowPercent and BlackPercent carry the cyan, magenta,
         ' yellow and black percentages to Form_Kolor and back. CInt rounds them to whole percent.
-        ImpositionState.GapHeight = CInt(Kolor_Kodu_Cyan)
-        ImpositionState.RowGap = CInt(Kolor_Kodu_Magenta)
-        ImpositionState.PrintCopies = CInt(Kolor_Kodu_Yellow)
-        ImpositionState.ColumnGap = CInt(Kolor_Kodu_Black)
-        ImpositionState.IsFlipped = False
-        ImpositionState.ProfileName = ""
+        ImpositionState.CyanPercent = CInt(Kolor_Kodu_Cyan)
+        ImpositionState.MagentaPercent = CInt(Kolor_Kodu_Magenta)
+        ImpositionState.YellowPercent = CInt(Kolor_Kodu_Yellow)
+        ImpositionState.BlackPercent = CInt(Kolor_Kodu_Black)
+        ImpositionState.IsSpotColor = False
+        ImpositionState.SpotColorName = ""
         ImpositionState.SpotTint = 100
         ' Spot colour is turned off so only CMYK can be picked. It is turned back on whatever the
         ' dialog result.
@@ -425,10 +425,10 @@ Public Class DodatkoweEAN13
         ' The colour and the preview change only on OK; any other result keeps the previous
         ' values.
         If Form_Kolor.DialogResult = Windows.Forms.DialogResult.OK Then
-            Kolor_Kodu_Cyan = ImpositionState.GapHeight
-            Kolor_Kodu_Magenta = ImpositionState.RowGap
-            Kolor_Kodu_Yellow = ImpositionState.PrintCopies
-            Kolor_Kodu_Black = ImpositionState.ColumnGap
+            Kolor_Kodu_Cyan = ImpositionState.CyanPercent
+            Kolor_Kodu_Magenta = ImpositionState.MagentaPercent
+            Kolor_Kodu_Yellow = ImpositionState.YellowPercent
+            Kolor_Kodu_Black = ImpositionState.BlackPercent
             btn_KolorKodu.Text = My.Resources.ResourceStrings.txtKolor_kodu & ": " & Kolor_Kodu_Cyan & " | " & Kolor_Kodu_Magenta & " | " & Kolor_Kodu_Yellow & " | " & Kolor_Kodu_Black
             Rysuj_kod()
         End If
@@ -455,12 +455,12 @@ Public Class DodatkoweEAN13
 
         ' This is the same exchange through ImpositionState as for the bar colour, here for the
         ' text colour.
-        ImpositionState.GapHeight = CInt(Kolor_Tekstu_Cyan)
-        ImpositionState.RowGap = CInt(Kolor_Tekstu_Magenta)
-        ImpositionState.PrintCopies = CInt(Kolor_Tekstu_Yellow)
-        ImpositionState.ColumnGap = CInt(Kolor_Tekstu_Black)
-        ImpositionState.IsFlipped = False
-        ImpositionState.ProfileName = ""
+        ImpositionState.CyanPercent = CInt(Kolor_Tekstu_Cyan)
+        ImpositionState.MagentaPercent = CInt(Kolor_Tekstu_Magenta)
+        ImpositionState.YellowPercent = CInt(Kolor_Tekstu_Yellow)
+        ImpositionState.BlackPercent = CInt(Kolor_Tekstu_Black)
+        ImpositionState.IsSpotColor = False
+        ImpositionState.SpotColorName = ""
         ImpositionState.SpotTint = 100
         Form_Kolor.ButtonX_ColorSpot.Enabled = False
         Form_Kolor.ButtonX_ColorCMYK.Checked = True
@@ -468,10 +468,10 @@ Public Class DodatkoweEAN13
 
 
         If Form_Kolor.DialogResult = Windows.Forms.DialogResult.OK Then
-            Kolor_Tekstu_Cyan = ImpositionState.GapHeight
-            Kolor_Tekstu_Magenta = ImpositionState.RowGap
-            Kolor_Tekstu_Yellow = ImpositionState.PrintCopies
-            Kolor_Tekstu_Black = ImpositionState.ColumnGap
+            Kolor_Tekstu_Cyan = ImpositionState.CyanPercent
+            Kolor_Tekstu_Magenta = ImpositionState.MagentaPercent
+            Kolor_Tekstu_Yellow = ImpositionState.YellowPercent
+            Kolor_Tekstu_Black = ImpositionState.BlackPercent
             btn_KolorNapisu.Text = My.Resources.ResourceStrings.txtKolor_tekstu & ": " & Kolor_Tekstu_Cyan & " | " & Kolor_Tekstu_Magenta & " | " & Kolor_Tekstu_Yellow & " | " & Kolor_Tekstu_Black
             Rysuj_kod()
         End If
@@ -482,12 +482,12 @@ Public Class DodatkoweEAN13
 
         ' This is the same exchange through ImpositionState as for the bar colour, here for the
         ' background.
-        ImpositionState.GapHeight = CInt(Kolor_Tla_Cyan)
-        ImpositionState.RowGap = CInt(Kolor_Tla_Magenta)
-        ImpositionState.PrintCopies = CInt(Kolor_Tla_Yellow)
-        ImpositionState.ColumnGap = CInt(Kolor_Tla_Black)
-        ImpositionState.IsFlipped = False
-        ImpositionState.ProfileName = ""
+        ImpositionState.CyanPercent = CInt(Kolor_Tla_Cyan)
+        ImpositionState.MagentaPercent = CInt(Kolor_Tla_Magenta)
+        ImpositionState.YellowPercent = CInt(Kolor_Tla_Yellow)
+        ImpositionState.BlackPercent = CInt(Kolor_Tla_Black)
+        ImpositionState.IsSpotColor = False
+        ImpositionState.SpotColorName = ""
         ImpositionState.SpotTint = 100
         Form_Kolor.ButtonX_ColorSpot.Enabled = False
         Form_Kolor.ButtonX_ColorCMYK.Checked = True
@@ -495,10 +495,10 @@ Public Class DodatkoweEAN13
 
 
         If Form_Kolor.DialogResult = Windows.Forms.DialogResult.OK Then
-            Kolor_Tla_Cyan = ImpositionState.GapHeight
-            Kolor_Tla_Magenta = ImpositionState.RowGap
-            Kolor_Tla_Yellow = ImpositionState.PrintCopies
-            Kolor_Tla_Black = ImpositionState.ColumnGap
+            Kolor_Tla_Cyan = ImpositionState.CyanPercent
+            Kolor_Tla_Magenta = ImpositionState.MagentaPercent
+            Kolor_Tla_Yellow = ImpositionState.YellowPercent
+            Kolor_Tla_Black = ImpositionState.BlackPercent
             btn_KolorTla.Text = My.Resources.ResourceStrings.txtKolor_tla & ": " & Kolor_Tla_Cyan & " | " & Kolor_Tla_Magenta & " | " & Kolor_Tla_Yellow & " | " & Kolor_Tla_Black
             Rysuj_kod()
         End If

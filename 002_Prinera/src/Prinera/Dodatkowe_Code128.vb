@@ -497,32 +497,32 @@ Public Class Dodatkowe_Code128
     End Sub
 
     ''' <summary>
-    ''' Form_Kolor reads and writes the colour through shared ImpositionState fields. GapHeight,
-    ''' RowGap, PrintCopies and ColumnGap carry c, m, y and k, while IsFlipped, ProfileName and
+    ''' Form_Kolor reads and writes the colour through shared ImpositionState fields. CyanPercent,
+    ''' MagentaPercent, YellowPercent and BlackPercent carry c, m, y and k, while IsSpotColor, SpotColorName and
     ''' f_Kolor_Spot_Tinta carry the spot flag, name and tint. Their earlier values are not restored
     ''' here.
     ''' </summary>
     Private Sub btn_KolorKodu_Click(sender As Object, e As EventArgs) Handles btn_KolorKodu.Click
-        ImpositionState.GapHeight = Kolor_K1
-        ImpositionState.RowGap = Kolor_K2
-        ImpositionState.PrintCopies = Kolor_K3
-        ImpositionState.ColumnGap = Kolor_K4
+        ImpositionState.CyanPercent = Kolor_K1
+        ImpositionState.MagentaPercent = Kolor_K2
+        ImpositionState.YellowPercent = Kolor_K3
+        ImpositionState.BlackPercent = Kolor_K4
 
-        ImpositionState.IsFlipped = kkSpot
-        ImpositionState.ProfileName = kkSpotName
+        ImpositionState.IsSpotColor = kkSpot
+        ImpositionState.SpotColorName = kkSpotName
         ImpositionState.SpotTint = kkSpotTinta
         Form_Kolor.ShowDialog()
 
         ' Values are copied back only on OK, so cancelling the colour dialog leaves the code
         ' colour unchanged.
         If Form_Kolor.DialogResult = Windows.Forms.DialogResult.OK Then
-            Kolor_K1 = ImpositionState.GapHeight
-            Kolor_K2 = ImpositionState.RowGap
-            Kolor_K3 = ImpositionState.PrintCopies
-            Kolor_K4 = ImpositionState.ColumnGap
+            Kolor_K1 = ImpositionState.CyanPercent
+            Kolor_K2 = ImpositionState.MagentaPercent
+            Kolor_K3 = ImpositionState.YellowPercent
+            Kolor_K4 = ImpositionState.BlackPercent
 
-            kkSpot = ImpositionState.IsFlipped
-            kkSpotName = ImpositionState.ProfileName
+            kkSpot = ImpositionState.IsSpotColor
+            kkSpotName = ImpositionState.SpotColorName
             kkSpotTinta = ImpositionState.SpotTint
 
 
@@ -537,24 +537,24 @@ Public Class Dodatkowe_Code128
     End Sub
 
     Private Sub btn_KolorTla_Click(sender As Object, e As EventArgs) Handles btn_KolorTla.Click
-        ImpositionState.GapHeight = Kolor_T1
-        ImpositionState.RowGap = Kolor_T2
-        ImpositionState.PrintCopies = Kolor_T3
-        ImpositionState.ColumnGap = Kolor_T4
+        ImpositionState.CyanPercent = Kolor_T1
+        ImpositionState.MagentaPercent = Kolor_T2
+        ImpositionState.YellowPercent = Kolor_T3
+        ImpositionState.BlackPercent = Kolor_T4
 
-        ImpositionState.IsFlipped = ktSpot
-        ImpositionState.ProfileName = ktSpotName
+        ImpositionState.IsSpotColor = ktSpot
+        ImpositionState.SpotColorName = ktSpotName
         ImpositionState.SpotTint = ktSpotTinta
         Form_Kolor.ShowDialog()
 
         If Form_Kolor.DialogResult = Windows.Forms.DialogResult.OK Then
-            Kolor_T1 = ImpositionState.GapHeight
-            Kolor_T2 = ImpositionState.RowGap
-            Kolor_T3 = ImpositionState.PrintCopies
-            Kolor_T4 = ImpositionState.ColumnGap
+            Kolor_T1 = ImpositionState.CyanPercent
+            Kolor_T2 = ImpositionState.MagentaPercent
+            Kolor_T3 = ImpositionState.YellowPercent
+            Kolor_T4 = ImpositionState.BlackPercent
 
-            ktSpot = ImpositionState.IsFlipped
-            ktSpotName = ImpositionState.ProfileName
+            ktSpot = ImpositionState.IsSpotColor
+            ktSpotName = ImpositionState.SpotColorName
             ktSpotTinta = ImpositionState.SpotTint
 
             If ktSpot = False Then btn_KolorTla.Text = My.Resources.ResourceStrings.txtKolor_tla & ": c" & Kolor_T1 & " m" & Kolor_T2 & " y" & Kolor_T3 & " k" & Kolor_T4

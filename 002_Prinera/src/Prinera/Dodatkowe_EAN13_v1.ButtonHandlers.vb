@@ -10,27 +10,27 @@ Partial Public Class Dodatkowe_EAN13_v1
 
 
     Private Sub OnCodeColorClick(ByVal sender As Object, ByVal e As EventArgs) Handles btn_KolorKodu.Click
-        ' The colour dialog exchanges values through ImpositionState: GapHeight, RowGap,
-        ' PrintCopies and ColumnGap carry C, M, Y and K, IsFlipped the spot flag, ProfileName the
+        ' The colour dialog exchanges values through ImpositionState: CyanPercent, MagentaPercent,
+        ' YellowPercent and BlackPercent carry C, M, Y and K, IsSpotColor the spot flag, SpotColorName the
         ' ink name and TintPercent the tint. CInt rounds the stored Single to a whole number
         ' before it is handed over.
-        ImpositionState.GapHeight = CInt(CodeCyan)
-        ImpositionState.RowGap = CInt(CodeMagenta)
-        ImpositionState.PrintCopies = CInt(CodeYellow)
-        ImpositionState.ColumnGap = CInt(CodeBlack)
-        ImpositionState.IsFlipped = kkSpot
-        ImpositionState.ProfileName = kkSpotName
+        ImpositionState.CyanPercent = CInt(CodeCyan)
+        ImpositionState.MagentaPercent = CInt(CodeMagenta)
+        ImpositionState.YellowPercent = CInt(CodeYellow)
+        ImpositionState.BlackPercent = CInt(CodeBlack)
+        ImpositionState.IsSpotColor = kkSpot
+        ImpositionState.SpotColorName = kkSpotName
         ImpositionState.SpotTint = kkSpotTinta
         My.Forms.Form_Kolor.ShowDialog()
         ' Values are copied back only on OK, so Cancel leaves the bar colour and the button text
         ' unchanged.
         If My.Forms.Form_Kolor.DialogResult = Windows.Forms.DialogResult.OK Then
-            CodeCyan = ImpositionState.GapHeight
-            CodeMagenta = ImpositionState.RowGap
-            CodeYellow = ImpositionState.PrintCopies
-            CodeBlack = ImpositionState.ColumnGap
-            kkSpot = ImpositionState.IsFlipped
-            kkSpotName = ImpositionState.ProfileName
+            CodeCyan = ImpositionState.CyanPercent
+            CodeMagenta = ImpositionState.MagentaPercent
+            CodeYellow = ImpositionState.YellowPercent
+            CodeBlack = ImpositionState.BlackPercent
+            kkSpot = ImpositionState.IsSpotColor
+            kkSpotName = ImpositionState.SpotColorName
             kkSpotTinta = ImpositionState.SpotTint
             ' The button shows CMYK percentages for a process colour, or the ink name and tint
             ' when a spot colour is chosen.
@@ -46,21 +46,21 @@ Partial Public Class Dodatkowe_EAN13_v1
     Private Sub OnBackgroundColorClick(ByVal sender As Object, ByVal e As EventArgs) Handles btn_KolorTla.Click
         ' Same exchange as the bar colour, but it reads and writes the background fields and the
         ' kt spot settings.
-        ImpositionState.GapHeight = CInt(BackgroundCyan)
-        ImpositionState.RowGap = CInt(BackgroundMagenta)
-        ImpositionState.PrintCopies = CInt(BackgroundYellow)
-        ImpositionState.ColumnGap = CInt(BackgroundBlack)
-        ImpositionState.IsFlipped = ktSpot
-        ImpositionState.ProfileName = ktSpotName
+        ImpositionState.CyanPercent = CInt(BackgroundCyan)
+        ImpositionState.MagentaPercent = CInt(BackgroundMagenta)
+        ImpositionState.YellowPercent = CInt(BackgroundYellow)
+        ImpositionState.BlackPercent = CInt(BackgroundBlack)
+        ImpositionState.IsSpotColor = ktSpot
+        ImpositionState.SpotColorName = ktSpotName
         ImpositionState.SpotTint = ktSpotTinta
         My.Forms.Form_Kolor.ShowDialog()
         If My.Forms.Form_Kolor.DialogResult = Windows.Forms.DialogResult.OK Then
-            BackgroundCyan = ImpositionState.GapHeight
-            BackgroundMagenta = ImpositionState.RowGap
-            BackgroundYellow = ImpositionState.PrintCopies
-            BackgroundBlack = ImpositionState.ColumnGap
-            ktSpot = ImpositionState.IsFlipped
-            ktSpotName = ImpositionState.ProfileName
+            BackgroundCyan = ImpositionState.CyanPercent
+            BackgroundMagenta = ImpositionState.MagentaPercent
+            BackgroundYellow = ImpositionState.YellowPercent
+            BackgroundBlack = ImpositionState.BlackPercent
+            ktSpot = ImpositionState.IsSpotColor
+            ktSpotName = ImpositionState.SpotColorName
             ktSpotTinta = ImpositionState.SpotTint
             If ktSpot = False Then btn_KolorTla.Text = My.Resources.ResourceStrings.txtKolor_tla & ": C=" & BackgroundCyan & " M=" & BackgroundMagenta & " Y=" & BackgroundYellow & " K=" & BackgroundBlack
             If ktSpot = True Then btn_KolorTla.Text = My.Resources.ResourceStrings.txtKolor_tla & ": " & ktSpotName & " " & My.Resources.ResourceStrings.txtOdcien & ": " & ktSpotTinta & "%"

@@ -78,43 +78,43 @@ Partial Public Class Dodatkowe_Falcownica_OK
             ' The ink comes from the SpotInk field, not from the colour, so SpotInk must always be
             ' set together with a spot _lineColor.
             Dim ink = SpotInk
-            ' These ImpositionState fields carry the colour to and from Form_Kolor: GapHeight,
-            ' RowGap, PrintCopies and ColumnGap hold C, M, Y and K as percentages, and IsFlipped
+            ' These ImpositionState fields carry the colour to and from Form_Kolor: CyanPercent,
+            ' MagentaPercent, YellowPercent and BlackPercent hold C, M, Y and K as percentages, and IsSpotColor
             ' means spot colour. A channel of 0.25 becomes 25.
-            ImpositionState.GapHeight = ink.AlternateColor.C * 100
-            ImpositionState.RowGap = ink.AlternateColor.M * 100
-            ImpositionState.PrintCopies = ink.AlternateColor.Y * 100
-            ImpositionState.ColumnGap = ink.AlternateColor.K * 100
-            ImpositionState.IsFlipped = True
-            ImpositionState.ProfileName = ink.Name.Replace("", "")
+            ImpositionState.CyanPercent = ink.AlternateColor.C * 100
+            ImpositionState.MagentaPercent = ink.AlternateColor.M * 100
+            ImpositionState.YellowPercent = ink.AlternateColor.Y * 100
+            ImpositionState.BlackPercent = ink.AlternateColor.K * 100
+            ImpositionState.IsSpotColor = True
+            ImpositionState.SpotColorName = ink.Name.Replace("", "")
             ImpositionState.SpotTint = spot.Tint * 100
         End If
 
         If _lineColor.ToString.ToLower = ("DynamicPDF.CmykColor").ToLower Then
             Dim spot = CType(_lineColor, CmykColor)
-            ImpositionState.GapHeight = spot.C * 100
-            ImpositionState.RowGap = spot.M * 100
-            ImpositionState.PrintCopies = spot.Y * 100
-            ImpositionState.ColumnGap = spot.K * 100
-            ImpositionState.IsFlipped = False
+            ImpositionState.CyanPercent = spot.C * 100
+            ImpositionState.MagentaPercent = spot.M * 100
+            ImpositionState.YellowPercent = spot.Y * 100
+            ImpositionState.BlackPercent = spot.K * 100
+            ImpositionState.IsSpotColor = False
         End If
 
         Form_Kolor.ShowDialog()
 
-        ' Exactly one of these two branches runs after the dialog, chosen by IsFlipped.
-        If ImpositionState.IsFlipped Then
-            Dim yellowFalc = New CmykColor(ImpositionState.GapHeight / 100, ImpositionState.RowGap / 100, ImpositionState.PrintCopies / 100, ImpositionState.ColumnGap / 100)
+        ' Exactly one of these two branches runs after the dialog, chosen by IsSpotColor.
+        If ImpositionState.IsSpotColor Then
+            Dim yellowFalc = New CmykColor(ImpositionState.CyanPercent / 100, ImpositionState.MagentaPercent / 100, ImpositionState.YellowPercent / 100, ImpositionState.BlackPercent / 100)
             ' SpotInk and _lineColor are replaced together so the next dialog opening reads the
             ' ink that matches.
-            SpotInk = New SpotColorInk(ImpositionState.ProfileName, yellowFalc)
+            SpotInk = New SpotColorInk(ImpositionState.SpotColorName, yellowFalc)
             _lineColor = New SpotColor(ImpositionState.SpotTint / 100, SpotInk)
 
-            Button_KolorZnacznikaFalcu.Text = My.Resources.ResourceStrings.txtKolor & "" & ImpositionState.ProfileName & "" & My.Resources.ResourceStrings.txtOdcien & "" & CStr(ImpositionState.SpotTint) & ""
+            Button_KolorZnacznikaFalcu.Text = My.Resources.ResourceStrings.txtKolor & "" & ImpositionState.SpotColorName & "" & My.Resources.ResourceStrings.txtOdcien & "" & CStr(ImpositionState.SpotTint) & ""
 
         End If
-        If ImpositionState.IsFlipped = False Then
-            _lineColor = New CmykColor(ImpositionState.GapHeight / 100, ImpositionState.RowGap / 100, ImpositionState.PrintCopies / 100, ImpositionState.ColumnGap / 100)
-            Button_KolorZnacznikaFalcu.Text = My.Resources.ResourceStrings.txtKolor & "" & CStr(ImpositionState.GapHeight) & "" & CStr(ImpositionState.RowGap) & "" & CStr(ImpositionState.PrintCopies) & "" & CStr(ImpositionState.ColumnGap)
+        If ImpositionState.IsSpotColor = False Then
+            _lineColor = New CmykColor(ImpositionState.CyanPercent / 100, ImpositionState.MagentaPercent / 100, ImpositionState.YellowPercent / 100, ImpositionState.BlackPercent / 100)
+            Button_KolorZnacznikaFalcu.Text = My.Resources.ResourceStrings.txtKolor & "" & CStr(ImpositionState.CyanPercent) & "" & CStr(ImpositionState.MagentaPercent) & "" & CStr(ImpositionState.YellowPercent) & "" & CStr(ImpositionState.BlackPercent)
         End If
 
         ' Redraws the preview so the new marker colour shows.

@@ -69,18 +69,18 @@ Namespace Prinera
                 Dim sc2sp2 As ceTe.DynamicPDF.SpotColorInk = _lowerSpotInks(Numer_kostki)
 
                 ' Fractions go to the picker as percentages in fields named for other settings: C
-                ' to GapHeight, M to RowGap, Y to PrintCopies and K to ColumnGap. For example, C
+                ' to CyanPercent, M to MagentaPercent, Y to YellowPercent and K to BlackPercent. For example, C
                 ' 0.35 becomes 35 and is divided by 100 again on return.
-                ImpositionState.GapHeight = sc2sp2.AlternateColor.C * 100
-                ImpositionState.RowGap = sc2sp2.AlternateColor.M * 100
-                ImpositionState.PrintCopies = sc2sp2.AlternateColor.Y * 100
-                ImpositionState.ColumnGap = sc2sp2.AlternateColor.K * 100
+                ImpositionState.CyanPercent = sc2sp2.AlternateColor.C * 100
+                ImpositionState.MagentaPercent = sc2sp2.AlternateColor.M * 100
+                ImpositionState.YellowPercent = sc2sp2.AlternateColor.Y * 100
+                ImpositionState.BlackPercent = sc2sp2.AlternateColor.K * 100
 
                 ' i nazwa sposób definicji; wszystko powinno być bez tint/shading
-                ImpositionState.IsFlipped = True ' kolor po koncwersji na CMYK
+                ImpositionState.IsSpotColor = True ' kolor po koncwersji na CMYK
                 ' Replace is case-sensitive, so only a lowercase "pantone" is removed. The ink is
-                ' later rebuilt under whatever ProfileName holds after the dialog.
-                ImpositionState.ProfileName = sc2sp2.Name.Replace("pantone", "") ' numer koloru Pantone
+                ' later rebuilt under whatever SpotColorName holds after the dialog.
+                ImpositionState.SpotColorName = sc2sp2.Name.Replace("pantone", "") ' numer koloru Pantone
 
 
                 ' A tint of 0.4 becomes 40. It is divided by 100 again when the SpotColor is
@@ -92,12 +92,12 @@ Namespace Prinera
             If LowerCellColors(Numer_kostki).ToString.ToLower = "ceTe.DynamicPDF.CmykColor".ToLower Then
 
                 Dim cmyk As ceTe.DynamicPDF.CmykColor = CType(LowerCellColors(Numer_kostki), ceTe.DynamicPDF.CmykColor)
-                ImpositionState.GapHeight = cmyk.C * 100
-                ImpositionState.RowGap = cmyk.M * 100
-                ImpositionState.PrintCopies = cmyk.Y * 100
-                ImpositionState.ColumnGap = cmyk.K * 100
+                ImpositionState.CyanPercent = cmyk.C * 100
+                ImpositionState.MagentaPercent = cmyk.M * 100
+                ImpositionState.YellowPercent = cmyk.Y * 100
+                ImpositionState.BlackPercent = cmyk.K * 100
 
-                ImpositionState.IsFlipped = False
+                ImpositionState.IsSpotColor = False
 
 
             End If
@@ -114,27 +114,27 @@ Namespace Prinera
 
             ' nadpisuje definicję koloru
 
-            If ImpositionState.IsFlipped = True Then '- kolor CMYK po konwersji na Pantone
+            If ImpositionState.IsSpotColor = True Then '- kolor CMYK po konwersji na Pantone
                 ' This compares against the lowercased type name. When it matches, the picker's
                 ' own CutMarkInk and CutMarkSpotColor are taken as they are. Only the lower patch
                 ' has this path.
-                If ImpositionState.ProfileName = "ceTe.DynamicPDF.CmykColor".ToLower Then
+                If ImpositionState.SpotColorName = "ceTe.DynamicPDF.CmykColor".ToLower Then
                     _lowerSpotInks(Numer_kostki) = ImpositionState.CutMarkInk
                     LowerCellColors(Numer_kostki) = ImpositionState.CutMarkSpotColor
                 Else
-                    Dim akolor As New CmykColor(ImpositionState.GapHeight / 100, ImpositionState.RowGap / 100, ImpositionState.PrintCopies / 100, ImpositionState.ColumnGap / 100)
+                    Dim akolor As New CmykColor(ImpositionState.CyanPercent / 100, ImpositionState.MagentaPercent / 100, ImpositionState.YellowPercent / 100, ImpositionState.BlackPercent / 100)
                     ' A new ink is built each time, so the cell no longer shares the ink object it
                     ' had before.
-                    _lowerSpotInks(Numer_kostki) = New SpotColorInk(ImpositionState.ProfileName, akolor)
+                    _lowerSpotInks(Numer_kostki) = New SpotColorInk(ImpositionState.SpotColorName, akolor)
                     LowerCellColors(Numer_kostki) = New SpotColor(ImpositionState.SpotTint / 100, _lowerSpotInks(Numer_kostki))
 
                 End If
             End If
 
-            If ImpositionState.IsFlipped = False Then
+            If ImpositionState.IsSpotColor = False Then
                 ' The previous ink stays in _lowerSpotInks, but it is read only while the colour
                 ' is a SpotColor.
-                LowerCellColors(Numer_kostki) = New CmykColor(ImpositionState.GapHeight / 100, ImpositionState.RowGap / 100, ImpositionState.PrintCopies / 100, ImpositionState.ColumnGap / 100)
+                LowerCellColors(Numer_kostki) = New CmykColor(ImpositionState.CyanPercent / 100, ImpositionState.MagentaPercent / 100, ImpositionState.YellowPercent / 100, ImpositionState.BlackPercent / 100)
             End If
 
 
@@ -210,14 +210,14 @@ Namespace Prinera
 
                 Dim sc2sp2 As ceTe.DynamicPDF.SpotColorInk = _upperSpotInks(Numer_kostki)
 
-                ImpositionState.GapHeight = sc2sp2.AlternateColor.C * 100
-                ImpositionState.RowGap = sc2sp2.AlternateColor.M * 100
-                ImpositionState.PrintCopies = sc2sp2.AlternateColor.Y * 100
-                ImpositionState.ColumnGap = sc2sp2.AlternateColor.K * 100
+                ImpositionState.CyanPercent = sc2sp2.AlternateColor.C * 100
+                ImpositionState.MagentaPercent = sc2sp2.AlternateColor.M * 100
+                ImpositionState.YellowPercent = sc2sp2.AlternateColor.Y * 100
+                ImpositionState.BlackPercent = sc2sp2.AlternateColor.K * 100
 
                 ' i nazwa sposób definicji; wszystko powinno być bez tint/shading
-                ImpositionState.IsFlipped = True ' kolor po koncwersji na CMYK
-                ImpositionState.ProfileName = sc2sp2.Name.Replace("pantone", "") ' numer koloru Pantone
+                ImpositionState.IsSpotColor = True ' kolor po koncwersji na CMYK
+                ImpositionState.SpotColorName = sc2sp2.Name.Replace("pantone", "") ' numer koloru Pantone
 
 
                 ImpositionState.SpotTint = sc2sp.Tint * 100
@@ -227,12 +227,12 @@ Namespace Prinera
             If CellColors(Numer_kostki).ToString.ToLower = "ceTe.DynamicPDF.CmykColor".ToLower Then
 
                 Dim cmyk As ceTe.DynamicPDF.CmykColor = CType(CellColors(Numer_kostki), ceTe.DynamicPDF.CmykColor)
-                ImpositionState.GapHeight = cmyk.C * 100
-                ImpositionState.RowGap = cmyk.M * 100
-                ImpositionState.PrintCopies = cmyk.Y * 100
-                ImpositionState.ColumnGap = cmyk.K * 100
+                ImpositionState.CyanPercent = cmyk.C * 100
+                ImpositionState.MagentaPercent = cmyk.M * 100
+                ImpositionState.YellowPercent = cmyk.Y * 100
+                ImpositionState.BlackPercent = cmyk.K * 100
 
-                ImpositionState.IsFlipped = False
+                ImpositionState.IsSpotColor = False
 
 
             End If
@@ -244,18 +244,18 @@ Namespace Prinera
 
 
             ' Unlike the lower patch, a spot choice here always builds a fresh ink from
-            ' ProfileName and the CMYK alternate.
-            If ImpositionState.IsFlipped = True Then
-                Dim akolor As New CmykColor(ImpositionState.GapHeight / 100, ImpositionState.RowGap / 100, ImpositionState.PrintCopies / 100, ImpositionState.ColumnGap / 100)
-                _upperSpotInks(Numer_kostki) = New SpotColorInk(ImpositionState.ProfileName, akolor)
+            ' SpotColorName and the CMYK alternate.
+            If ImpositionState.IsSpotColor = True Then
+                Dim akolor As New CmykColor(ImpositionState.CyanPercent / 100, ImpositionState.MagentaPercent / 100, ImpositionState.YellowPercent / 100, ImpositionState.BlackPercent / 100)
+                _upperSpotInks(Numer_kostki) = New SpotColorInk(ImpositionState.SpotColorName, akolor)
                 CellColors(Numer_kostki) = New SpotColor(ImpositionState.SpotTint / 100, _upperSpotInks(Numer_kostki))
 
             End If
 
-            If ImpositionState.IsFlipped = False Then
+            If ImpositionState.IsSpotColor = False Then
                 ' Switching to CMYK leaves the previous ink in _upperSpotInks, but it is read only
                 ' while the colour is a SpotColor.
-                CellColors(Numer_kostki) = New CmykColor(ImpositionState.GapHeight / 100, ImpositionState.RowGap / 100, ImpositionState.PrintCopies / 100, ImpositionState.ColumnGap / 100)
+                CellColors(Numer_kostki) = New CmykColor(ImpositionState.CyanPercent / 100, ImpositionState.MagentaPercent / 100, ImpositionState.YellowPercent / 100, ImpositionState.BlackPercent / 100)
             End If
 
 

@@ -22,26 +22,26 @@ Partial Public Class Dodatkowe_KreatorK
 #Region "Kolor wypełnienia pola tekstowego"
         ' The colour dialog reads and writes these shared ImpositionState fields, so the slot is
         ' copied in before ShowDialog. The arrays change only when the dialog returns OK.
-        ImpositionState.GapHeight = FirstColorComponent(_fillColorIndex)
-        ImpositionState.RowGap = GreenValues(_fillColorIndex)
-        ImpositionState.PrintCopies = BlueValues(_fillColorIndex)
-        ImpositionState.ColumnGap = AlphaValues(_fillColorIndex)
+        ImpositionState.CyanPercent = FirstColorComponent(_fillColorIndex)
+        ImpositionState.MagentaPercent = GreenValues(_fillColorIndex)
+        ImpositionState.YellowPercent = BlueValues(_fillColorIndex)
+        ImpositionState.BlackPercent = AlphaValues(_fillColorIndex)
 
-        ImpositionState.IsFlipped = ab_Kolorowe_Tlo(_fillColorIndex)
+        ImpositionState.IsSpotColor = ab_Kolorowe_Tlo(_fillColorIndex)
 
-        ImpositionState.ProfileName = ColorNames(_fillColorIndex)
+        ImpositionState.SpotColorName = ColorNames(_fillColorIndex)
         ImpositionState.SpotTint = ShadeLevels(_fillColorIndex)
 
         Form_Kolor.ShowDialog()
         If (Form_Kolor.DialogResult = Windows.Forms.DialogResult.OK) Then
-            FirstColorComponent(_fillColorIndex) = ImpositionState.GapHeight
-            GreenValues(_fillColorIndex) = ImpositionState.RowGap
-            BlueValues(_fillColorIndex) = ImpositionState.PrintCopies
-            AlphaValues(_fillColorIndex) = ImpositionState.ColumnGap
+            FirstColorComponent(_fillColorIndex) = ImpositionState.CyanPercent
+            GreenValues(_fillColorIndex) = ImpositionState.MagentaPercent
+            BlueValues(_fillColorIndex) = ImpositionState.YellowPercent
+            AlphaValues(_fillColorIndex) = ImpositionState.BlackPercent
 
-            ab_Kolorowe_Tlo(_fillColorIndex) = ImpositionState.IsFlipped
+            ab_Kolorowe_Tlo(_fillColorIndex) = ImpositionState.IsSpotColor
 
-            ColorNames(_fillColorIndex) = ImpositionState.ProfileName
+            ColorNames(_fillColorIndex) = ImpositionState.SpotColorName
             ShadeLevels(_fillColorIndex) = ImpositionState.SpotTint
 
             ' A slot with ab_Kolorowe_Tlo False is labelled with its four percentage values. A
@@ -104,26 +104,26 @@ Partial Public Class Dodatkowe_KreatorK
     Private Sub EditBorderColorClick(ByVal d As Object, ByVal e As System.EventArgs) Handles btn_KolorRamki.Click
 #Region "Kolor ramki"
         ' Slot 17 holds the border colour, apart from the slots the text elements use.
-        ImpositionState.GapHeight = FirstColorComponent(17)
-        ImpositionState.RowGap = GreenValues(17)
-        ImpositionState.PrintCopies = BlueValues(17)
-        ImpositionState.ColumnGap = AlphaValues(17)
+        ImpositionState.CyanPercent = FirstColorComponent(17)
+        ImpositionState.MagentaPercent = GreenValues(17)
+        ImpositionState.YellowPercent = BlueValues(17)
+        ImpositionState.BlackPercent = AlphaValues(17)
 
-        ImpositionState.IsFlipped = ab_Kolorowe_Tlo(17)
+        ImpositionState.IsSpotColor = ab_Kolorowe_Tlo(17)
 
-        ImpositionState.ProfileName = ColorNames(17)
+        ImpositionState.SpotColorName = ColorNames(17)
         ImpositionState.SpotTint = ShadeLevels(17)
 
         Form_Kolor.ShowDialog()
         If (Form_Kolor.DialogResult = Windows.Forms.DialogResult.OK) Then
-            FirstColorComponent(17) = ImpositionState.GapHeight
-            GreenValues(17) = ImpositionState.RowGap
-            BlueValues(17) = ImpositionState.PrintCopies
-            AlphaValues(17) = ImpositionState.ColumnGap
+            FirstColorComponent(17) = ImpositionState.CyanPercent
+            GreenValues(17) = ImpositionState.MagentaPercent
+            BlueValues(17) = ImpositionState.YellowPercent
+            AlphaValues(17) = ImpositionState.BlackPercent
 
-            ab_Kolorowe_Tlo(17) = ImpositionState.IsFlipped
+            ab_Kolorowe_Tlo(17) = ImpositionState.IsSpotColor
 
-            ColorNames(17) = ImpositionState.ProfileName
+            ColorNames(17) = ImpositionState.SpotColorName
             ShadeLevels(17) = ImpositionState.SpotTint
 
             If ab_Kolorowe_Tlo(17) = False Then

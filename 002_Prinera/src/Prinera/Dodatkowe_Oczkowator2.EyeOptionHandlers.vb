@@ -8,24 +8,24 @@ Partial Class Dodatkowe_Oczkowator2
     Private Sub OnEyeColorButtonClick(ByVal d As Object, ByVal e As EventArgs) Handles btn_KolorOczko.Click
         ' Form_Kolor exchanges its colour through ImpositionState. The eye colour is copied in
         ' before the dialog opens and read back after it closes.
-        ImpositionState.GapHeight = _eyeRed
-        ImpositionState.RowGap = _eyeGreen
-        ImpositionState.PrintCopies = _eyeBlue
-        ImpositionState.ColumnGap = _eyeAlpha
-        ImpositionState.IsFlipped = _eyeShade
-        ImpositionState.ProfileName = _eyeColorName
+        ImpositionState.CyanPercent = _eyeRed
+        ImpositionState.MagentaPercent = _eyeGreen
+        ImpositionState.YellowPercent = _eyeBlue
+        ImpositionState.BlackPercent = _eyeAlpha
+        ImpositionState.IsSpotColor = _eyeShade
+        ImpositionState.SpotColorName = _eyeColorName
         ImpositionState.SpotTint = _alignmentIndex
 
         ' The dialog result is not checked, so whatever values ImpositionState holds afterwards
         ' become the eye colour.
         Form_Kolor.ShowDialog()
 
-        _eyeRed = ImpositionState.GapHeight
-        _eyeGreen = ImpositionState.RowGap
-        _eyeBlue = ImpositionState.PrintCopies
-        _eyeAlpha = ImpositionState.ColumnGap
-        _eyeShade = ImpositionState.IsFlipped
-        _eyeColorName = ImpositionState.ProfileName
+        _eyeRed = ImpositionState.CyanPercent
+        _eyeGreen = ImpositionState.MagentaPercent
+        _eyeBlue = ImpositionState.YellowPercent
+        _eyeAlpha = ImpositionState.BlackPercent
+        _eyeShade = ImpositionState.IsSpotColor
+        _eyeColorName = ImpositionState.SpotColorName
         _alignmentIndex = ImpositionState.SpotTint
 
         ' Without a named shade the caption shows the four CMYK components. With a named shade it
@@ -37,22 +37,22 @@ Partial Class Dodatkowe_Oczkowator2
 
     Private Sub OnContourColorButtonClick(ByVal d As Object, ByVal e As EventArgs) Handles btn_KolorKontur.Click
         ' Same exchange as the eye colour, using the outline fields.
-        ImpositionState.GapHeight = _contourRed
-        ImpositionState.RowGap = _contourGreen
-        ImpositionState.PrintCopies = _contourBlue
-        ImpositionState.ColumnGap = _contourAlpha
-        ImpositionState.IsFlipped = _contourShade
-        ImpositionState.ProfileName = _contourColorName
+        ImpositionState.CyanPercent = _contourRed
+        ImpositionState.MagentaPercent = _contourGreen
+        ImpositionState.YellowPercent = _contourBlue
+        ImpositionState.BlackPercent = _contourAlpha
+        ImpositionState.IsSpotColor = _contourShade
+        ImpositionState.SpotColorName = _contourColorName
         ImpositionState.SpotTint = _contourTint
 
         Form_Kolor.ShowDialog()
 
-        _contourRed = ImpositionState.GapHeight
-        _contourGreen = ImpositionState.RowGap
-        _contourBlue = ImpositionState.PrintCopies
-        _contourAlpha = ImpositionState.ColumnGap
-        _contourShade = ImpositionState.IsFlipped
-        _contourColorName = ImpositionState.ProfileName
+        _contourRed = ImpositionState.CyanPercent
+        _contourGreen = ImpositionState.MagentaPercent
+        _contourBlue = ImpositionState.YellowPercent
+        _contourAlpha = ImpositionState.BlackPercent
+        _contourShade = ImpositionState.IsSpotColor
+        _contourColorName = ImpositionState.SpotColorName
         _contourTint = ImpositionState.SpotTint
 
         If Not _contourShade Then btn_KolorKontur.Text = My.Resources.ResourceStrings.txtKontur & ": C" & _contourRed & " M" & _contourGreen & " Y" & _contourBlue & " K" & _contourAlpha

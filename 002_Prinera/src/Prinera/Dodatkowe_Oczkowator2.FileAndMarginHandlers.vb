@@ -155,24 +155,25 @@ Partial Class Dodatkowe_Oczkowator2
         Me.Refresh()
     End Sub
     Private Sub PickColor_Click(sender As Object, e As EventArgs) Handles btn_KolorRamki.Click
-        ' The shared ImpositionState fields carry the colour to and from Form_Kolor. GapHeight
-        ' holds red, RowGap green, PrintCopies blue and ColumnGap alpha.
-        ImpositionState.GapHeight = _colorRed
-        ImpositionState.RowGap = _colorGreen
-        ImpositionState.PrintCopies = _colorBlue
-        ImpositionState.ColumnGap = _colorAlpha
-        ImpositionState.IsFlipped = _flagThree
-        ImpositionState.ProfileName = _colorName
+        ' The shared ImpositionState fields carry the colour to and from Form_Kolor. CyanPercent,
+        ' MagentaPercent, YellowPercent and BlackPercent take _colorRed, _colorGreen, _colorBlue
+        ' and _colorAlpha, which despite their names hold C, M, Y and K.
+        ImpositionState.CyanPercent = _colorRed
+        ImpositionState.MagentaPercent = _colorGreen
+        ImpositionState.YellowPercent = _colorBlue
+        ImpositionState.BlackPercent = _colorAlpha
+        ImpositionState.IsSpotColor = _flagThree
+        ImpositionState.SpotColorName = _colorName
         ImpositionState.SpotTint = _byteOne
 
         My.Forms.Form_Kolor.ShowDialog()
         ' The values are read back after the dialog closes, whatever button closed it.
-        _colorRed = ImpositionState.GapHeight
-        _colorGreen = ImpositionState.RowGap
-        _colorBlue = ImpositionState.PrintCopies
-        _colorAlpha = ImpositionState.ColumnGap
-        _flagThree = ImpositionState.IsFlipped
-        _colorName = ImpositionState.ProfileName
+        _colorRed = ImpositionState.CyanPercent
+        _colorGreen = ImpositionState.MagentaPercent
+        _colorBlue = ImpositionState.YellowPercent
+        _colorAlpha = ImpositionState.BlackPercent
+        _flagThree = ImpositionState.IsSpotColor
+        _colorName = ImpositionState.SpotColorName
         _byteOne = ImpositionState.SpotTint
         ' When _flagThree is set, the button shows the colour name and tint; otherwise it shows
         ' the RGBA parts.

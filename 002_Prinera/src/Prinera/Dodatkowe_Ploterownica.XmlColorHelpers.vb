@@ -96,31 +96,31 @@ Partial Public Class Dodatkowe_Ploterownica
     End Function
 
     ''' <summary>
-    ''' ImpositionState fields carry the values into Form_Kolor and back: GapHeight, RowGap,
-    ''' PrintCopies and ColumnGap hold C, M, Y and K, and IsFlipped marks a spot colour.
+    ''' ImpositionState fields carry the values into Form_Kolor and back: CyanPercent, MagentaPercent,
+    ''' YellowPercent and BlackPercent hold C, M, Y and K, and IsSpotColor marks a spot colour.
     ''' </summary>
     Public Function DefiniujKolor(ByVal NazwaNode As String, ByVal Klawisz As ButtonX) As ceTe.DynamicPDF.Color
         Dim kolor_cmyk_rgb As ceTe.DynamicPDF.Color = ImpositionState.CutMarkSpotColor
 
         If xmlInterface.GetElementsByTagName(NazwaNode)(0).ChildNodes(0).InnerText.ToString.ToLower = "spot" Then
-            ImpositionState.GapHeight = CInt(xmlInterface.GetElementsByTagName(NazwaNode)(0).ChildNodes(2).InnerText)
-            ImpositionState.RowGap = CInt(xmlInterface.GetElementsByTagName(NazwaNode)(0).ChildNodes(3).InnerText)
-            ImpositionState.PrintCopies = CInt(xmlInterface.GetElementsByTagName(NazwaNode)(0).ChildNodes(4).InnerText)
-            ImpositionState.ColumnGap = CInt(xmlInterface.GetElementsByTagName(NazwaNode)(0).ChildNodes(5).InnerText)
-            ImpositionState.IsFlipped = True
-            ImpositionState.ProfileName = xmlInterface.GetElementsByTagName(NazwaNode)(0).ChildNodes(1).InnerText
+            ImpositionState.CyanPercent = CInt(xmlInterface.GetElementsByTagName(NazwaNode)(0).ChildNodes(2).InnerText)
+            ImpositionState.MagentaPercent = CInt(xmlInterface.GetElementsByTagName(NazwaNode)(0).ChildNodes(3).InnerText)
+            ImpositionState.YellowPercent = CInt(xmlInterface.GetElementsByTagName(NazwaNode)(0).ChildNodes(4).InnerText)
+            ImpositionState.BlackPercent = CInt(xmlInterface.GetElementsByTagName(NazwaNode)(0).ChildNodes(5).InnerText)
+            ImpositionState.IsSpotColor = True
+            ImpositionState.SpotColorName = xmlInterface.GetElementsByTagName(NazwaNode)(0).ChildNodes(1).InnerText
             ' CByte throws if the stored tint is above 255.
             ImpositionState.SpotTint = CByte(CInt(xmlInterface.GetElementsByTagName(NazwaNode)(0).ChildNodes(6).InnerText))
         End If
 
 
         If xmlInterface.GetElementsByTagName(NazwaNode)(0).ChildNodes(0).InnerText.ToString.ToLower = "kolor" Then
-            ImpositionState.GapHeight = CInt(xmlInterface.GetElementsByTagName(NazwaNode)(0).ChildNodes(2).InnerText)
-            ImpositionState.RowGap = CInt(xmlInterface.GetElementsByTagName(NazwaNode)(0).ChildNodes(3).InnerText)
-            ImpositionState.PrintCopies = CInt(xmlInterface.GetElementsByTagName(NazwaNode)(0).ChildNodes(4).InnerText)
-            ImpositionState.ColumnGap = CInt(xmlInterface.GetElementsByTagName(NazwaNode)(0).ChildNodes(5).InnerText)
-            ' ProfileName and SPOT_Odcien keep whatever an earlier call left in them.
-            ImpositionState.IsFlipped = False
+            ImpositionState.CyanPercent = CInt(xmlInterface.GetElementsByTagName(NazwaNode)(0).ChildNodes(2).InnerText)
+            ImpositionState.MagentaPercent = CInt(xmlInterface.GetElementsByTagName(NazwaNode)(0).ChildNodes(3).InnerText)
+            ImpositionState.YellowPercent = CInt(xmlInterface.GetElementsByTagName(NazwaNode)(0).ChildNodes(4).InnerText)
+            ImpositionState.BlackPercent = CInt(xmlInterface.GetElementsByTagName(NazwaNode)(0).ChildNodes(5).InnerText)
+            ' SpotColorName and SPOT_Odcien keep whatever an earlier call left in them.
+            ImpositionState.IsSpotColor = False
 
         End If
 
@@ -128,29 +128,29 @@ Partial Public Class Dodatkowe_Ploterownica
         ' closes.
         Form_Kolor.ShowDialog()
 
-        If ImpositionState.IsFlipped = True Then
+        If ImpositionState.IsSpotColor = True Then
             ' Name and tint are saved only for spot colours.
-            xmlInterface.GetElementsByTagName(NazwaNode)(0).ChildNodes(1).InnerText = ImpositionState.ProfileName
+            xmlInterface.GetElementsByTagName(NazwaNode)(0).ChildNodes(1).InnerText = ImpositionState.SpotColorName
             xmlInterface.GetElementsByTagName(NazwaNode)(0).ChildNodes(6).InnerText = CStr((ImpositionState.SpotTint))
 
-            Dim dane_kolor_cmyk As ceTe.DynamicPDF.CmykColor = New ceTe.DynamicPDF.CmykColor(ImpositionState.GapHeight / 100, ImpositionState.RowGap / 100, ImpositionState.PrintCopies / 100, ImpositionState.ColumnGap / 100)
-            Dim dane_kolor_spot As ceTe.DynamicPDF.SpotColorInk = New ceTe.DynamicPDF.SpotColorInk(ImpositionState.ProfileName, dane_kolor_cmyk)
+            Dim dane_kolor_cmyk As ceTe.DynamicPDF.CmykColor = New ceTe.DynamicPDF.CmykColor(ImpositionState.CyanPercent / 100, ImpositionState.MagentaPercent / 100, ImpositionState.YellowPercent / 100, ImpositionState.BlackPercent / 100)
+            Dim dane_kolor_spot As ceTe.DynamicPDF.SpotColorInk = New ceTe.DynamicPDF.SpotColorInk(ImpositionState.SpotColorName, dane_kolor_cmyk)
             kolor_cmyk_rgb = New ceTe.DynamicPDF.SpotColor(CSng(ImpositionState.SpotTint / 100), dane_kolor_spot)
-            Klawisz.Text = ImpositionState.ProfileName & " ; " & My.Resources.ResourceStrings.txtOdcien & " : " & CStr((ImpositionState.SpotTint)) & "%"
+            Klawisz.Text = ImpositionState.SpotColorName & " ; " & My.Resources.ResourceStrings.txtOdcien & " : " & CStr((ImpositionState.SpotTint)) & "%"
         End If
 
         'ustawienia CMYK
-        If ImpositionState.IsFlipped = False Then
-            kolor_cmyk_rgb = New ceTe.DynamicPDF.CmykColor(CSng(ImpositionState.GapHeight / 100), CSng(ImpositionState.RowGap / 100), CSng(ImpositionState.PrintCopies / 100), CSng(ImpositionState.ColumnGap / 100))
-            Klawisz.Text = "C:" & CStr(ImpositionState.GapHeight) & " ; M:" & CStr(ImpositionState.RowGap) & " ; Y:" & CStr(ImpositionState.PrintCopies) & " ; K:" & CStr(ImpositionState.ColumnGap)
+        If ImpositionState.IsSpotColor = False Then
+            kolor_cmyk_rgb = New ceTe.DynamicPDF.CmykColor(CSng(ImpositionState.CyanPercent / 100), CSng(ImpositionState.MagentaPercent / 100), CSng(ImpositionState.YellowPercent / 100), CSng(ImpositionState.BlackPercent / 100))
+            Klawisz.Text = "C:" & CStr(ImpositionState.CyanPercent) & " ; M:" & CStr(ImpositionState.MagentaPercent) & " ; Y:" & CStr(ImpositionState.YellowPercent) & " ; K:" & CStr(ImpositionState.BlackPercent)
         End If
 
-        xmlInterface.GetElementsByTagName(NazwaNode)(0).ChildNodes(0).InnerText = If(ImpositionState.IsFlipped, "spot", "kolor")
+        xmlInterface.GetElementsByTagName(NazwaNode)(0).ChildNodes(0).InnerText = If(ImpositionState.IsSpotColor, "spot", "kolor")
         ' The CMYK percentages are saved for both colour kinds.
-        xmlInterface.GetElementsByTagName(NazwaNode)(0).ChildNodes(2).InnerText = CStr(ImpositionState.GapHeight)
-        xmlInterface.GetElementsByTagName(NazwaNode)(0).ChildNodes(3).InnerText = CStr(ImpositionState.RowGap)
-        xmlInterface.GetElementsByTagName(NazwaNode)(0).ChildNodes(4).InnerText = CStr(ImpositionState.PrintCopies)
-        xmlInterface.GetElementsByTagName(NazwaNode)(0).ChildNodes(5).InnerText = CStr(ImpositionState.ColumnGap)
+        xmlInterface.GetElementsByTagName(NazwaNode)(0).ChildNodes(2).InnerText = CStr(ImpositionState.CyanPercent)
+        xmlInterface.GetElementsByTagName(NazwaNode)(0).ChildNodes(3).InnerText = CStr(ImpositionState.MagentaPercent)
+        xmlInterface.GetElementsByTagName(NazwaNode)(0).ChildNodes(4).InnerText = CStr(ImpositionState.YellowPercent)
+        xmlInterface.GetElementsByTagName(NazwaNode)(0).ChildNodes(5).InnerText = CStr(ImpositionState.BlackPercent)
 
         Return kolor_cmyk_rgb
     End Function

@@ -631,28 +631,28 @@ Public Class Dodatkowe_QR
 
     Private Sub btn_KolorTla_Click(sender As Object, e As EventArgs) Handles btn_KolorTla.Click
 
-        ' The current colour is handed to Form_Kolor through ImpositionState: C in GapHeight, M in
-        ' RowGap, Y in PrintCopies, K in ColumnGap, and the spot flag in IsFlipped. The read-back
+        ' The current colour is handed to Form_Kolor through ImpositionState: C in CyanPercent, M in
+        ' MagentaPercent, Y in YellowPercent, K in BlackPercent, and the spot flag in IsSpotColor. The read-back
         ' after OK must use the same mapping.
-        ImpositionState.ColumnGap = CInt(K_ktSpot)
-        ImpositionState.GapHeight = CInt(C_ktSpot)
-        ImpositionState.RowGap = CInt(M_ktSpot)
-        ImpositionState.PrintCopies = CInt(Y_ktSpot)
-        ImpositionState.IsFlipped = ktSpot
-        ImpositionState.ProfileName = ktSpotName
+        ImpositionState.BlackPercent = CInt(K_ktSpot)
+        ImpositionState.CyanPercent = CInt(C_ktSpot)
+        ImpositionState.MagentaPercent = CInt(M_ktSpot)
+        ImpositionState.YellowPercent = CInt(Y_ktSpot)
+        ImpositionState.IsSpotColor = ktSpot
+        ImpositionState.SpotColorName = ktSpotName
         ImpositionState.SpotTint = ktSpotTinta
 
         Form_Kolor.ShowDialog()
 
         ' Any result other than OK leaves the stored colour and the button text unchanged.
         If Form_Kolor.DialogResult = DialogResult.OK Then
-            C_ktSpot = ImpositionState.GapHeight
-            M_ktSpot = ImpositionState.RowGap
-            Y_ktSpot = ImpositionState.PrintCopies
-            K_ktSpot = ImpositionState.ColumnGap
+            C_ktSpot = ImpositionState.CyanPercent
+            M_ktSpot = ImpositionState.MagentaPercent
+            Y_ktSpot = ImpositionState.YellowPercent
+            K_ktSpot = ImpositionState.BlackPercent
 
-            ktSpot = ImpositionState.IsFlipped
-            ktSpotName = ImpositionState.ProfileName
+            ktSpot = ImpositionState.IsSpotColor
+            ktSpotName = ImpositionState.SpotColorName
             ktSpotTinta = ImpositionState.SpotTint
 
 
@@ -669,24 +669,24 @@ Public Class Dodatkowe_QR
     Private Sub btn_KolorKodu_Click(sender As Object, e As EventArgs) Handles btn_KolorKodu.Click
 
         ' Same mapping through ImpositionState as the background colour, here for the code colour.
-        ImpositionState.ColumnGap = CInt(K_kkSpot)
-        ImpositionState.GapHeight = CInt(C_kkSpot)
-        ImpositionState.RowGap = CInt(M_kkSpot)
-        ImpositionState.PrintCopies = CInt(Y_kkSpot)
-        ImpositionState.IsFlipped = kkSpot
-        ImpositionState.ProfileName = kkSpotName
+        ImpositionState.BlackPercent = CInt(K_kkSpot)
+        ImpositionState.CyanPercent = CInt(C_kkSpot)
+        ImpositionState.MagentaPercent = CInt(M_kkSpot)
+        ImpositionState.YellowPercent = CInt(Y_kkSpot)
+        ImpositionState.IsSpotColor = kkSpot
+        ImpositionState.SpotColorName = kkSpotName
         ImpositionState.SpotTint = kkSpotTinta
 
         Form_Kolor.ShowDialog()
 
         If Form_Kolor.DialogResult = DialogResult.OK Then
-            C_kkSpot = ImpositionState.GapHeight
-            M_kkSpot = ImpositionState.RowGap
-            Y_kkSpot = ImpositionState.PrintCopies
-            K_kkSpot = ImpositionState.ColumnGap
+            C_kkSpot = ImpositionState.CyanPercent
+            M_kkSpot = ImpositionState.MagentaPercent
+            Y_kkSpot = ImpositionState.YellowPercent
+            K_kkSpot = ImpositionState.BlackPercent
 
-            kkSpot = ImpositionState.IsFlipped
-            kkSpotName = ImpositionState.ProfileName
+            kkSpot = ImpositionState.IsSpotColor
+            kkSpotName = ImpositionState.SpotColorName
             kkSpotTinta = ImpositionState.SpotTint
 
 

@@ -203,23 +203,23 @@ Partial Public Class Dodatkowe_Renumerator
         ' ImpositionState fields carry the slot's cyan, magenta, yellow, black, spot flag, ink
         ' name and tint into Form_Kolor and back. This mapping and the one after the dialog must
         ' stay in step.
-        ImpositionState.GapHeight = _pmCyan(_pmIndex)
-        ImpositionState.RowGap = _pmMagenta(_pmIndex)
-        ImpositionState.PrintCopies = _pmYellow(_pmIndex)
-        ImpositionState.ColumnGap = _pmBlack(_pmIndex)
-        ImpositionState.IsFlipped = _pmIsNamedColor(_pmIndex)
-        ImpositionState.ProfileName = _pmColorNames(_pmIndex)
+        ImpositionState.CyanPercent = _pmCyan(_pmIndex)
+        ImpositionState.MagentaPercent = _pmMagenta(_pmIndex)
+        ImpositionState.YellowPercent = _pmYellow(_pmIndex)
+        ImpositionState.BlackPercent = _pmBlack(_pmIndex)
+        ImpositionState.IsSpotColor = _pmIsNamedColor(_pmIndex)
+        ImpositionState.SpotColorName = _pmColorNames(_pmIndex)
         ImpositionState.SpotTint = SpotTints(_pmIndex)
         My.Forms.Form_Kolor.ShowDialog()
         ' Only OK copies the dialog values back. Any other result leaves the slot and its button
         ' text unchanged.
         If My.Forms.Form_Kolor.DialogResult = DialogResult.OK Then
-            _pmCyan(_pmIndex) = ImpositionState.GapHeight
-            _pmMagenta(_pmIndex) = ImpositionState.RowGap
-            _pmYellow(_pmIndex) = ImpositionState.PrintCopies
-            _pmBlack(_pmIndex) = ImpositionState.ColumnGap
-            _pmIsNamedColor(_pmIndex) = ImpositionState.IsFlipped
-            _pmColorNames(_pmIndex) = ImpositionState.ProfileName
+            _pmCyan(_pmIndex) = ImpositionState.CyanPercent
+            _pmMagenta(_pmIndex) = ImpositionState.MagentaPercent
+            _pmYellow(_pmIndex) = ImpositionState.YellowPercent
+            _pmBlack(_pmIndex) = ImpositionState.BlackPercent
+            _pmIsNamedColor(_pmIndex) = ImpositionState.IsSpotColor
+            _pmColorNames(_pmIndex) = ImpositionState.SpotColorName
             SpotTints(_pmIndex) = ImpositionState.SpotTint
 
             If _pmIsNamedColor(_pmIndex) = False Then

@@ -104,15 +104,15 @@ Partial Public Class Dodatkowe_Renumerator
 
     Private Sub OnColorButtonClick2(sender As Object, e As EventArgs) Handles ButtonX_KolorRT.Click
 
-        ' The colour dialog reads and writes these shared fields. Cyan goes through GapHeight,
-        ' magenta through RowGap, yellow through PrintCopies, black through ColumnGap and the spot
-        ' flag through IsFlipped. The read-back below must use the same mapping.
-        App.Geometry.ImpositionState.GapHeight = _rtCyan(_rtIndex)
-        App.Geometry.ImpositionState.RowGap = _rtMagenta(_rtIndex)
-        App.Geometry.ImpositionState.PrintCopies = _rtYellow(_rtIndex)
-        App.Geometry.ImpositionState.ColumnGap = _rtBlack(_rtIndex)
-        App.Geometry.ImpositionState.IsFlipped = _rtIsNamedColor(_rtIndex)
-        App.Geometry.ImpositionState.ProfileName = _rtColorNames(_rtIndex)
+        ' The colour dialog reads and writes these shared fields. Cyan goes through CyanPercent,
+        ' magenta through MagentaPercent, yellow through YellowPercent, black through BlackPercent and the spot
+        ' flag through IsSpotColor. The read-back below must use the same mapping.
+        App.Geometry.ImpositionState.CyanPercent = _rtCyan(_rtIndex)
+        App.Geometry.ImpositionState.MagentaPercent = _rtMagenta(_rtIndex)
+        App.Geometry.ImpositionState.YellowPercent = _rtYellow(_rtIndex)
+        App.Geometry.ImpositionState.BlackPercent = _rtBlack(_rtIndex)
+        App.Geometry.ImpositionState.IsSpotColor = _rtIsNamedColor(_rtIndex)
+        App.Geometry.ImpositionState.SpotColorName = _rtColorNames(_rtIndex)
         App.Geometry.ImpositionState.SpotTint = AltSpotTints(_rtIndex)
 
         Form_Kolor.ShowDialog()
@@ -121,12 +121,12 @@ Partial Public Class Dodatkowe_Renumerator
         ' as they were.
         If Form_Kolor.DialogResult = Windows.Forms.DialogResult.OK Then
 
-            _rtCyan(_rtIndex) = App.Geometry.ImpositionState.GapHeight
-            _rtMagenta(_rtIndex) = App.Geometry.ImpositionState.RowGap
-            _rtYellow(_rtIndex) = App.Geometry.ImpositionState.PrintCopies
-            _rtBlack(_rtIndex) = App.Geometry.ImpositionState.ColumnGap
-            _rtIsNamedColor(_rtIndex) = App.Geometry.ImpositionState.IsFlipped
-            _rtColorNames(_rtIndex) = App.Geometry.ImpositionState.ProfileName
+            _rtCyan(_rtIndex) = App.Geometry.ImpositionState.CyanPercent
+            _rtMagenta(_rtIndex) = App.Geometry.ImpositionState.MagentaPercent
+            _rtYellow(_rtIndex) = App.Geometry.ImpositionState.YellowPercent
+            _rtBlack(_rtIndex) = App.Geometry.ImpositionState.BlackPercent
+            _rtIsNamedColor(_rtIndex) = App.Geometry.ImpositionState.IsSpotColor
+            _rtColorNames(_rtIndex) = App.Geometry.ImpositionState.SpotColorName
             AltSpotTints(_rtIndex) = App.Geometry.ImpositionState.SpotTint
 
             If _rtIsNamedColor(_rtIndex) = False Then

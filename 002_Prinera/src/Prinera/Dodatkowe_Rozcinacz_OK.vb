@@ -380,21 +380,21 @@ Public Class Dodatkowe_Rozcinacz_OK
     Private Sub Button_KolorZnacznikaZakladki_Click(ByVal sender As Object, ByVal e As EventArgs) Handles Button_KolorZnacznikaZakladki.Click
         ' Form_Kolor reads and writes the colour through these ImpositionState members. The
         ' read-back below must use the same pairing.
-        ImpositionState.GapHeight = _cyan
-        ImpositionState.RowGap = _magenta
-        ImpositionState.PrintCopies = _yellow
-        ImpositionState.ColumnGap = _black
-        ImpositionState.IsFlipped = zrSpot
-        ImpositionState.ProfileName = zrSpotName
+        ImpositionState.CyanPercent = _cyan
+        ImpositionState.MagentaPercent = _magenta
+        ImpositionState.YellowPercent = _yellow
+        ImpositionState.BlackPercent = _black
+        ImpositionState.IsSpotColor = zrSpot
+        ImpositionState.SpotColorName = zrSpotName
         ImpositionState.SpotTint = zrSpotTinta
         Form_Kolor.ShowDialog()
         If Form_Kolor.DialogResult = DialogResult.OK Then
-            _cyan = ImpositionState.GapHeight
-            _magenta = ImpositionState.RowGap
-            _yellow = ImpositionState.PrintCopies
-            _black = ImpositionState.ColumnGap
-            zrSpot = ImpositionState.IsFlipped
-            zrSpotName = ImpositionState.ProfileName
+            _cyan = ImpositionState.CyanPercent
+            _magenta = ImpositionState.MagentaPercent
+            _yellow = ImpositionState.YellowPercent
+            _black = ImpositionState.BlackPercent
+            zrSpot = ImpositionState.IsSpotColor
+            zrSpotName = ImpositionState.SpotColorName
             zrSpotTinta = ImpositionState.SpotTint
             If zrSpot = False Then KolorRozcinaczaXPDF = New ceTe.DynamicPDF.CmykColor((_cyan / 100), (_magenta / 100), (_yellow / 100), (_black / 100))
             If zrSpot = True Then

@@ -41,20 +41,20 @@ Partial Public Class Form_Glowna
                 ' here.
                 For v = 1 To ImpositionState.PlateColumnsCount
                     For w = 1 To ImpositionState.PlateCopies
-                        ' ImpositionState.ColumnGap itself is the loop counter, so when the loop
+                        ' ImpositionState.BlackPercent itself is the loop counter, so when the loop
                         ' ends it holds j + 1 and not its earlier value. For i = j = 3 it ends at
                         ' 4.
-                        For ImpositionState.ColumnGap = i To j
+                        For ImpositionState.BlackPercent = i To j
                             ' Adding 180 and then subtracting 360 once keeps an angle in 0 to 359
                             ' if it started there. For example, 270 becomes 450 and then 90, and a
                             ' second click brings 90 back to 270. Only one subtraction is made, so
                             ' a stored angle of 540 or more stays at 360 or above.
-                            ImpositionState.CutMarkFlagGrid(v, w, ImpositionState.ColumnGap, u) = ImpositionState.CutMarkFlagGrid(v, w, ImpositionState.ColumnGap, u) + 180
-                            If ImpositionState.CutMarkFlagGrid(v, w, ImpositionState.ColumnGap, u) >= 360 Then ImpositionState.CutMarkFlagGrid(v, w, ImpositionState.ColumnGap, u) = ImpositionState.CutMarkFlagGrid(v, w, ImpositionState.ColumnGap, u) - 360
+                            ImpositionState.CutMarkFlagGrid(v, w, ImpositionState.BlackPercent, u) = ImpositionState.CutMarkFlagGrid(v, w, ImpositionState.BlackPercent, u) + 180
+                            If ImpositionState.CutMarkFlagGrid(v, w, ImpositionState.BlackPercent, u) >= 360 Then ImpositionState.CutMarkFlagGrid(v, w, ImpositionState.BlackPercent, u) = ImpositionState.CutMarkFlagGrid(v, w, ImpositionState.BlackPercent, u) - 360
                             ' SideFlagGrid and SideOrderGrid use 1 as the third index instead of
                             ' the sheet counter, so they are turned only once, on the first sheet
                             ' of the range i to j.
-                            If ImpositionState.ColumnGap = i Then
+                            If ImpositionState.BlackPercent = i Then
                                 ImpositionState.SideFlagGrid(v, w, 1, u) = ImpositionState.SideFlagGrid(v, w, 1, u) + 180
                                 If ImpositionState.SideFlagGrid(v, w, 1, u) >= 360 Then ImpositionState.SideFlagGrid(v, w, 1, u) = ImpositionState.SideFlagGrid(v, w, 1, u) - 360
                                 ImpositionState.SideOrderGrid(v, w, 1, u) = ImpositionState.SideOrderGrid(v, w, 1, u) + 180

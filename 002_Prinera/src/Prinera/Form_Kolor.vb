@@ -131,9 +131,9 @@ Public Class Form_Kolor
         End If
 
 
-        ' IsFlipped False means CMYK, and the tint resets to 100.
+        ' IsSpotColor False means CMYK, and the tint resets to 100.
         If ButtonX_ColorCMYK.Checked = True Then 'Zasilenie zmiennych przy powrocie do CMYK
-            ImpositionState.IsFlipped = False : ImpositionState.SpotTint = 100
+            ImpositionState.IsSpotColor = False : ImpositionState.SpotTint = 100
         End If
         ' Spot mode is checked again because the save block above runs only for edited inks.
         If ButtonX_ColorSpot.Checked = True Then 'Zasilenie do zmiennych przy wyborze 'SPOT
@@ -142,14 +142,14 @@ Public Class Form_Kolor
                 CBox_ListaSpot.Focus()
                 Exit Sub
             Else
-                ImpositionState.ProfileName = CBox_ListaSpot.Text
-                ImpositionState.IsFlipped = True
+                ImpositionState.SpotColorName = CBox_ListaSpot.Text
+                ImpositionState.IsSpotColor = True
                 ImpositionState.SpotTint = SliderTinta.Value
             End If
         End If
-        ' C, M, Y and K are stored in GapHeight, RowGap, PrintCopies and ColumnGap. Load and
+        ' C, M, Y and K are stored in CyanPercent, MagentaPercent, YellowPercent and BlackPercent. Load and
         ' FormClosing use the same mapping.
-        ImpositionState.GapHeight = nudC.Value : ImpositionState.RowGap = nudM.Value : ImpositionState.PrintCopies = nudY.Value : ImpositionState.ColumnGap = nudK.Value
+        ImpositionState.CyanPercent = nudC.Value : ImpositionState.MagentaPercent = nudM.Value : ImpositionState.YellowPercent = nudY.Value : ImpositionState.BlackPercent = nudK.Value
         DialogResult = System.Windows.Forms.DialogResult.OK
         ' Set before Close so FormClosing does not restore the snapshot.
         Zamkniecie_przez_Ok_Anuluj = True
@@ -194,10 +194,10 @@ Public Class Form_Kolor
             nudY.Value = 0
             nudK.Value = 100
         Finally
-            ImpositionState.GapHeight = nudC.Value : ImpositionState.RowGap = nudM.Value : ImpositionState.PrintCopies = nudY.Value : ImpositionState.ColumnGap = nudK.Value
+            ImpositionState.CyanPercent = nudC.Value : ImpositionState.MagentaPercent = nudM.Value : ImpositionState.YellowPercent = nudY.Value : ImpositionState.BlackPercent = nudK.Value
         End Try
         ' A fresh selection counts as having no unsaved edits.
-        ImpositionState.ProfileName = CBox_ListaSpot.Text : Stop_Update_CMYK_SPOT = True
+        ImpositionState.SpotColorName = CBox_ListaSpot.Text : Stop_Update_CMYK_SPOT = True
     End Sub
 
     Private Sub ButtonX_Usun_Click(d As Object, e As EventArgs) Handles ButtonX_Usun.Click
@@ -244,12 +244,12 @@ Public Class Form_Kolor
     ''' write ImpositionState as they run.
     ''' </summary>
     Private Sub Form_Kolor_Load(d As Object, e As EventArgs) Handles MyBase.Load
-        CMYKC_PDF = ImpositionState.GapHeight
-        CMYKK_PDF = ImpositionState.ColumnGap
-        CMYKM_PDF = ImpositionState.RowGap
-        CMYKY_PDF = ImpositionState.PrintCopies
-        CMYK_PDF = ImpositionState.IsFlipped
-        SpotNazwa_PDF = ImpositionState.ProfileName
+        CMYKC_PDF = ImpositionState.CyanPercent
+        CMYKK_PDF = ImpositionState.BlackPercent
+        CMYKM_PDF = ImpositionState.MagentaPercent
+        CMYKY_PDF = ImpositionState.YellowPercent
+        CMYK_PDF = ImpositionState.IsSpotColor
+        SpotNazwa_PDF = ImpositionState.SpotColorName
         Tinta_PDF = ImpositionState.SpotTint
         ' Kept invisible until Shown while the setup below redraws the controls.
         Me.Opacity = 0
@@ -259,14 +259,14 @@ Public Class Form_Kolor
 
         ' The CMYK command reads these back from ImpositionState. The spot command replaces them
         ' with the saved ink's values.
-        nudC.Value = ImpositionState.GapHeight : nudM.Value = ImpositionState.RowGap : nudY.Value = ImpositionState.PrintCopies : nudK.Value = ImpositionState.ColumnGap
-        SliderTinta.Value = ImpositionState.SpotTint : CBox_ListaSpot.Text = ImpositionState.ProfileName
+        nudC.Value = ImpositionState.CyanPercent : nudM.Value = ImpositionState.MagentaPercent : nudY.Value = ImpositionState.YellowPercent : nudK.Value = ImpositionState.BlackPercent
+        SliderTinta.Value = ImpositionState.SpotTint : CBox_ListaSpot.Text = ImpositionState.SpotColorName
 
-        ' Exactly one command runs, chosen by IsFlipped.
-        If ImpositionState.IsFlipped = False Then
+        ' Exactly one command runs, chosen by IsSpotColor.
+        If ImpositionState.IsSpotColor = False Then
             CMD_CMYKPerformClick.Execute()
         End If
-        If ImpositionState.IsFlipped = True Then
+        If ImpositionState.IsSpotColor = True Then
             CMD_SpotPerformClick.Execute()
         End If
         Pokaz_kolor()
@@ -334,7 +334,7 @@ Public Class Form_Kolor
     End Sub
 
     Private Sub CMD_SpotPerformClick_Executed(d As Object, e As EventArgs) Handles CMD_SpotPerformClick.Executed
-        ImpositionState.IsFlipped = True
+        ImpositionState.IsSpotColor = True
         tlpKD.Visible = True : SliderTinta.Visible = True
         ButtonX_ColorSpot.Checked = True : ButtonX_ColorCMYK.Checked = False
         tlpKD.Enabled = True
@@ -345,10 +345,10 @@ Public Class Form_Kolor
         CBox_ListaSpot.SelectedIndex = 0
         SettingsExporter.IsLoading = False
         ' Names that are not real inks map to the built-in entry.
-        If ImpositionState.ProfileName = txtBuiltIn OrElse ImpositionState.ProfileName = txtNowyPantone OrElse ImpositionState.ProfileName = "" OrElse ImpositionState.ProfileName Is Nothing OrElse ImpositionState.ProfileName.ToLower = "auto" Then
-            ImpositionState.ProfileName = txtBuiltIn
+        If ImpositionState.SpotColorName = txtBuiltIn OrElse ImpositionState.SpotColorName = txtNowyPantone OrElse ImpositionState.SpotColorName = "" OrElse ImpositionState.SpotColorName Is Nothing OrElse ImpositionState.SpotColorName.ToLower = "auto" Then
+            ImpositionState.SpotColorName = txtBuiltIn
         End If
-        CBox_ListaSpot.Text = ImpositionState.ProfileName
+        CBox_ListaSpot.Text = ImpositionState.SpotColorName
         ' Expects the name to be a key of DocumentMetadata. As in the selection handler, a
         ' missing name or a malformed entry falls back to 0/0/0/100.
         Try
@@ -363,8 +363,8 @@ Public Class Form_Kolor
             nudY.Value = 0
             nudK.Value = 100
         End Try
-        ImpositionState.GapHeight = nudC.Value : ImpositionState.RowGap = nudM.Value : ImpositionState.PrintCopies = nudY.Value : ImpositionState.ColumnGap = nudK.Value
-        If ImpositionState.ProfileName = txtBuiltIn Then
+        ImpositionState.CyanPercent = nudC.Value : ImpositionState.MagentaPercent = nudM.Value : ImpositionState.YellowPercent = nudY.Value : ImpositionState.BlackPercent = nudK.Value
+        If ImpositionState.SpotColorName = txtBuiltIn Then
             TableLayoutPanel1.Enabled = False
             ButtonX_Zapisz.Enabled = False
             ButtonX_Usun.Enabled = False
@@ -381,12 +381,12 @@ Public Class Form_Kolor
     End Sub
 
     Private Sub CMD_CMYKPerformClick_Executed(d As Object, e As EventArgs) Handles CMD_CMYKPerformClick.Executed
-        ImpositionState.IsFlipped = False
+        ImpositionState.IsSpotColor = False
         tlpKD.Visible = False : SliderTinta.Visible = False
         ButtonX_ColorSpot.Checked = False : ButtonX_ColorCMYK.Checked = True
         tlpKD.Enabled = False
         TableLayoutPanel1.Enabled = True
-        nudC.Value = ImpositionState.GapHeight : nudM.Value = ImpositionState.RowGap : nudY.Value = ImpositionState.PrintCopies : nudK.Value = ImpositionState.ColumnGap
+        nudC.Value = ImpositionState.CyanPercent : nudM.Value = ImpositionState.MagentaPercent : nudY.Value = ImpositionState.YellowPercent : nudK.Value = ImpositionState.BlackPercent
         SliderTinta.Enabled = False
         If SliderTinta.Value < 100 Then
             Pokaz_kolor()
@@ -413,12 +413,12 @@ Public Class Form_Kolor
         If Zamkniecie_przez_Ok_Anuluj = False Then
             Cursor.Current = System.Windows.Forms.Cursors.WaitCursor
             Me.Opacity = 0
-            ImpositionState.GapHeight = CMYKC_PDF
-            ImpositionState.ColumnGap = CMYKK_PDF
-            ImpositionState.RowGap = CMYKM_PDF
-            ImpositionState.PrintCopies = CMYKY_PDF
-            ImpositionState.IsFlipped = CMYK_PDF
-            ImpositionState.ProfileName = SpotNazwa_PDF
+            ImpositionState.CyanPercent = CMYKC_PDF
+            ImpositionState.BlackPercent = CMYKK_PDF
+            ImpositionState.MagentaPercent = CMYKM_PDF
+            ImpositionState.YellowPercent = CMYKY_PDF
+            ImpositionState.IsSpotColor = CMYK_PDF
+            ImpositionState.SpotColorName = SpotNazwa_PDF
             ImpositionState.SpotTint = Tinta_PDF
             Cursor.Current = System.Windows.Forms.Cursors.Default
         End If

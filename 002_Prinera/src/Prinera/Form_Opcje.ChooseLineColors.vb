@@ -24,28 +24,28 @@ Partial Public Class Form_Opcje
     ''' </summary>
     Private Sub ChooseColorN(ByVal sender As Object, ByVal e As System.EventArgs) Handles Btn_KolorNettoLine.Click
 
-        ' The colour reaches Form_Kolor through shared ImpositionState fields. GapHeight carries
-        ' C, RowGap carries M, PrintCopies carries Y and ColumnGap carries K. IsFlipped carries
-        ' the spot flag, ProfileName the ink name and ColorTint the tint. They are loaded before
+        ' The colour reaches Form_Kolor through shared ImpositionState fields. CyanPercent carries
+        ' C, MagentaPercent carries M, YellowPercent carries Y and BlackPercent carries K. IsSpotColor carries
+        ' the spot flag, SpotColorName the ink name and ColorTint the tint. They are loaded before
         ' ShowDialog and read back only on OK. On Cancel they keep this line's values while
         ' sum_n_* stay unchanged.
-        ImpositionState.GapHeight = sum_n_C
-        ImpositionState.RowGap = sum_n_M
-        ImpositionState.PrintCopies = sum_n_Y
-        ImpositionState.ColumnGap = sum_n_K
-        ImpositionState.IsFlipped = sum_n_Spot
-        ImpositionState.ProfileName = sum_n_Name
+        ImpositionState.CyanPercent = sum_n_C
+        ImpositionState.MagentaPercent = sum_n_M
+        ImpositionState.YellowPercent = sum_n_Y
+        ImpositionState.BlackPercent = sum_n_K
+        ImpositionState.IsSpotColor = sum_n_Spot
+        ImpositionState.SpotColorName = sum_n_Name
         ImpositionState.SpotTint = sum_n_Tinta
 
         Form_Kolor.ShowDialog()
         If Form_Kolor.DialogResult = Windows.Forms.DialogResult.OK Then
 
-            sum_n_C = ImpositionState.GapHeight
-            sum_n_M = ImpositionState.RowGap
-            sum_n_Y = ImpositionState.PrintCopies
-            sum_n_K = ImpositionState.ColumnGap
-            sum_n_Spot = ImpositionState.IsFlipped
-            sum_n_Name = ImpositionState.ProfileName
+            sum_n_C = ImpositionState.CyanPercent
+            sum_n_M = ImpositionState.MagentaPercent
+            sum_n_Y = ImpositionState.YellowPercent
+            sum_n_K = ImpositionState.BlackPercent
+            sum_n_Spot = ImpositionState.IsSpotColor
+            sum_n_Name = ImpositionState.SpotColorName
             sum_n_Tinta = ImpositionState.SpotTint
 
             If sum_n_Spot = False Then
@@ -96,23 +96,23 @@ Partial Public Class Form_Opcje
     ''' </summary>
     Private Sub ChooseColorM(ByVal sender As Object, ByVal e As System.EventArgs) Handles Btn_KolorMargLine.Click
 
-        ImpositionState.GapHeight = sum_m_C
-        ImpositionState.RowGap = sum_m_M
-        ImpositionState.PrintCopies = sum_m_Y
-        ImpositionState.ColumnGap = sum_m_K
-        ImpositionState.IsFlipped = sum_m_Spot
-        ImpositionState.ProfileName = sum_m_Name
+        ImpositionState.CyanPercent = sum_m_C
+        ImpositionState.MagentaPercent = sum_m_M
+        ImpositionState.YellowPercent = sum_m_Y
+        ImpositionState.BlackPercent = sum_m_K
+        ImpositionState.IsSpotColor = sum_m_Spot
+        ImpositionState.SpotColorName = sum_m_Name
         ImpositionState.SpotTint = sum_m_Tinta
 
         Form_Kolor.ShowDialog()
         If Form_Kolor.DialogResult = Windows.Forms.DialogResult.OK Then
 
-            sum_m_C = ImpositionState.GapHeight
-            sum_m_M = ImpositionState.RowGap
-            sum_m_Y = ImpositionState.PrintCopies
-            sum_m_K = ImpositionState.ColumnGap
-            sum_m_Spot = ImpositionState.IsFlipped
-            sum_m_Name = ImpositionState.ProfileName
+            sum_m_C = ImpositionState.CyanPercent
+            sum_m_M = ImpositionState.MagentaPercent
+            sum_m_Y = ImpositionState.YellowPercent
+            sum_m_K = ImpositionState.BlackPercent
+            sum_m_Spot = ImpositionState.IsSpotColor
+            sum_m_Name = ImpositionState.SpotColorName
             sum_m_Tinta = ImpositionState.SpotTint
 
             If sum_m_Spot = False Then
@@ -150,23 +150,23 @@ Partial Public Class Form_Opcje
     ''' </summary>
     Private Sub ChooseColorTxt(ByVal sender As Object, ByVal e As System.EventArgs) Handles Btn_KolorTekst.Click
 
-        ImpositionState.GapHeight = sum_txt_C
-        ImpositionState.RowGap = sum_txt_M
-        ImpositionState.PrintCopies = sum_txt_Y
-        ImpositionState.ColumnGap = sum_txt_K
-        ImpositionState.IsFlipped = sum_txt_Spot
-        ImpositionState.ProfileName = sum_txt_Name
+        ImpositionState.CyanPercent = sum_txt_C
+        ImpositionState.MagentaPercent = sum_txt_M
+        ImpositionState.YellowPercent = sum_txt_Y
+        ImpositionState.BlackPercent = sum_txt_K
+        ImpositionState.IsSpotColor = sum_txt_Spot
+        ImpositionState.SpotColorName = sum_txt_Name
         ImpositionState.SpotTint = sum_txt_Tinta
 
         Form_Kolor.ShowDialog()
         If Form_Kolor.DialogResult = Windows.Forms.DialogResult.OK Then
 
-            sum_txt_C = ImpositionState.GapHeight
-            sum_txt_M = ImpositionState.RowGap
-            sum_txt_Y = ImpositionState.PrintCopies
-            sum_txt_K = ImpositionState.ColumnGap
-            sum_txt_Spot = ImpositionState.IsFlipped
-            sum_txt_Name = ImpositionState.ProfileName
+            sum_txt_C = ImpositionState.CyanPercent
+            sum_txt_M = ImpositionState.MagentaPercent
+            sum_txt_Y = ImpositionState.YellowPercent
+            sum_txt_K = ImpositionState.BlackPercent
+            sum_txt_Spot = ImpositionState.IsSpotColor
+            sum_txt_Name = ImpositionState.SpotColorName
             sum_txt_Tinta = ImpositionState.SpotTint
 
             If sum_txt_Spot = False Then
@@ -205,23 +205,23 @@ Partial Public Class Form_Opcje
     ''' </summary>
     Private Sub ChooseColorCnt(ByVal sender As Object, ByVal e As System.EventArgs) Handles Btn_KolorKonturLine.Click
 
-        ImpositionState.GapHeight = sum_cnt_C
-        ImpositionState.RowGap = sum_cnt_M
-        ImpositionState.PrintCopies = sum_cnt_Y
-        ImpositionState.ColumnGap = sum_cnt_K
-        ImpositionState.IsFlipped = sum_cnt_Spot
-        ImpositionState.ProfileName = sum_cnt_Name
+        ImpositionState.CyanPercent = sum_cnt_C
+        ImpositionState.MagentaPercent = sum_cnt_M
+        ImpositionState.YellowPercent = sum_cnt_Y
+        ImpositionState.BlackPercent = sum_cnt_K
+        ImpositionState.IsSpotColor = sum_cnt_Spot
+        ImpositionState.SpotColorName = sum_cnt_Name
         ImpositionState.SpotTint = sum_cnt_Tinta
 
         Form_Kolor.ShowDialog()
         If Form_Kolor.DialogResult = Windows.Forms.DialogResult.OK Then
 
-            sum_cnt_C = ImpositionState.GapHeight
-            sum_cnt_M = ImpositionState.RowGap
-            sum_cnt_Y = ImpositionState.PrintCopies
-            sum_cnt_K = ImpositionState.ColumnGap
-            sum_cnt_Spot = ImpositionState.IsFlipped
-            sum_cnt_Name = ImpositionState.ProfileName
+            sum_cnt_C = ImpositionState.CyanPercent
+            sum_cnt_M = ImpositionState.MagentaPercent
+            sum_cnt_Y = ImpositionState.YellowPercent
+            sum_cnt_K = ImpositionState.BlackPercent
+            sum_cnt_Spot = ImpositionState.IsSpotColor
+            sum_cnt_Name = ImpositionState.SpotColorName
             sum_cnt_Tinta = ImpositionState.SpotTint
 
             If sum_cnt_Spot = False Then

@@ -190,15 +190,15 @@ Partial Public Class Form_Opcje
     Private Sub EditCutMarkColor(ByVal d As Object, ByVal e As EventArgs) Handles Button_KolorZnacznikaCiecia.Click
 
         ' The colour dialog reads and writes these ImpositionState fields regardless of their
-        ' names: GapHeight carries cyan, RowGap magenta, PrintCopies yellow, ColumnGap black,
-        ' IsFlipped the spot flag, ProfileName the ink name and SpotTint the tint. The read-back
+        ' names: CyanPercent carries cyan, MagentaPercent magenta, YellowPercent yellow, BlackPercent black,
+        ' IsSpotColor the spot flag, SpotColorName the ink name and SpotTint the tint. The read-back
         ' below must use the same mapping.
-        ImpositionState.GapHeight = Me.CutMarkCyan
-        ImpositionState.RowGap = Me.CutMarkMagenta
-        ImpositionState.PrintCopies = Me.CutMarkYellow
-        ImpositionState.ColumnGap = Me.CutMarkBlack
-        ImpositionState.IsFlipped = Me.zcSpot
-        ImpositionState.ProfileName = Me.zcName
+        ImpositionState.CyanPercent = Me.CutMarkCyan
+        ImpositionState.MagentaPercent = Me.CutMarkMagenta
+        ImpositionState.YellowPercent = Me.CutMarkYellow
+        ImpositionState.BlackPercent = Me.CutMarkBlack
+        ImpositionState.IsSpotColor = Me.zcSpot
+        ImpositionState.SpotColorName = Me.zcName
         ImpositionState.SpotTint = Me.zcTinta
 
         Form_Kolor.ShowDialog()
@@ -207,12 +207,12 @@ Partial Public Class Form_Opcje
         ' they were.
         If Form_Kolor.DialogResult = DialogResult.OK Then
 
-            Me.CutMarkCyan = ImpositionState.GapHeight
-            Me.CutMarkMagenta = ImpositionState.RowGap
-            Me.CutMarkYellow = ImpositionState.PrintCopies
-            Me.CutMarkBlack = ImpositionState.ColumnGap
-            Me.zcSpot = ImpositionState.IsFlipped
-            Me.zcName = ImpositionState.ProfileName
+            Me.CutMarkCyan = ImpositionState.CyanPercent
+            Me.CutMarkMagenta = ImpositionState.MagentaPercent
+            Me.CutMarkYellow = ImpositionState.YellowPercent
+            Me.CutMarkBlack = ImpositionState.BlackPercent
+            Me.zcSpot = ImpositionState.IsSpotColor
+            Me.zcName = ImpositionState.SpotColorName
             Me.zcTinta = ImpositionState.SpotTint
 
             If Me.zcSpot = False Then

@@ -254,24 +254,24 @@ Partial Public Class Form_Opcje
 
         ' Copies this form's fields into the shared ImpositionState, which Form_Kolor edits; they
         ' are read back only on OK, so Cancel leaves the fields and K_sum_b unchanged.
-        App.Geometry.ImpositionState.GapHeight = Me.sum_b_C
-        App.Geometry.ImpositionState.RowGap = Me.sum_b_M
-        App.Geometry.ImpositionState.PrintCopies = Me.sum_b_Y
-        App.Geometry.ImpositionState.ColumnGap = Me.sum_b_K
-        App.Geometry.ImpositionState.IsFlipped = Me.sum_b_Spot
-        App.Geometry.ImpositionState.ProfileName = Me.sum_b_Name
+        App.Geometry.ImpositionState.CyanPercent = Me.sum_b_C
+        App.Geometry.ImpositionState.MagentaPercent = Me.sum_b_M
+        App.Geometry.ImpositionState.YellowPercent = Me.sum_b_Y
+        App.Geometry.ImpositionState.BlackPercent = Me.sum_b_K
+        App.Geometry.ImpositionState.IsSpotColor = Me.sum_b_Spot
+        App.Geometry.ImpositionState.SpotColorName = Me.sum_b_Name
         App.Geometry.ImpositionState.SpotTint = Me.sum_b_Tinta
 
         My.Forms.Form_Kolor.ShowDialog()
 
         If My.Forms.Form_Kolor.DialogResult = Windows.Forms.DialogResult.OK Then
 
-            Me.sum_b_C = App.Geometry.ImpositionState.GapHeight
-            Me.sum_b_M = App.Geometry.ImpositionState.RowGap
-            Me.sum_b_Y = App.Geometry.ImpositionState.PrintCopies
-            Me.sum_b_K = App.Geometry.ImpositionState.ColumnGap
-            Me.sum_b_Spot = App.Geometry.ImpositionState.IsFlipped
-            Me.sum_b_Name = App.Geometry.ImpositionState.ProfileName
+            Me.sum_b_C = App.Geometry.ImpositionState.CyanPercent
+            Me.sum_b_M = App.Geometry.ImpositionState.MagentaPercent
+            Me.sum_b_Y = App.Geometry.ImpositionState.YellowPercent
+            Me.sum_b_K = App.Geometry.ImpositionState.BlackPercent
+            Me.sum_b_Spot = App.Geometry.ImpositionState.IsSpotColor
+            Me.sum_b_Name = App.Geometry.ImpositionState.SpotColorName
             Me.sum_b_Tinta = App.Geometry.ImpositionState.SpotTint
 
             If sum_b_Spot = False Then

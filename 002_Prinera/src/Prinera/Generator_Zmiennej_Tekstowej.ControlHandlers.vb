@@ -16,21 +16,21 @@ Partial Class Generator_Zmiennej_Tekstowej
     ''' describe what they carry in this exchange.
     ''' </summary>
     Private Sub PickTextColor(ByVal d As Object, ByVal e As System.EventArgs) Handles ButtonX_KolorTXT.Click
-        ImpositionState.GapHeight = FirstBlockValue1
-        ImpositionState.RowGap = FirstBlockValue2
-        ImpositionState.PrintCopies = FirstBlockValue3
-        ImpositionState.ColumnGap = FirstBlockValue4
-        ImpositionState.IsFlipped = FirstBlockFlag
-        ImpositionState.ProfileName = FirstBlockText
+        ImpositionState.CyanPercent = FirstBlockValue1
+        ImpositionState.MagentaPercent = FirstBlockValue2
+        ImpositionState.YellowPercent = FirstBlockValue3
+        ImpositionState.BlackPercent = FirstBlockValue4
+        ImpositionState.IsSpotColor = FirstBlockFlag
+        ImpositionState.SpotColorName = FirstBlockText
         ImpositionState.SpotTint = FirstBlockAlign
         Form_Kolor.ShowDialog()
         If Form_Kolor.DialogResult = Windows.Forms.DialogResult.OK Then
-            FirstBlockValue1 = ImpositionState.GapHeight
-            FirstBlockValue2 = ImpositionState.RowGap
-            FirstBlockValue3 = ImpositionState.PrintCopies
-            FirstBlockValue4 = ImpositionState.ColumnGap
-            FirstBlockFlag = ImpositionState.IsFlipped
-            FirstBlockText = ImpositionState.ProfileName
+            FirstBlockValue1 = ImpositionState.CyanPercent
+            FirstBlockValue2 = ImpositionState.MagentaPercent
+            FirstBlockValue3 = ImpositionState.YellowPercent
+            FirstBlockValue4 = ImpositionState.BlackPercent
+            FirstBlockFlag = ImpositionState.IsSpotColor
+            FirstBlockText = ImpositionState.SpotColorName
             FirstBlockAlign = ImpositionState.SpotTint
             If Not FirstBlockFlag Then
                 ButtonX_KolorTXT.Text = My.Resources.ResourceStrings.txtKolor & "C " & FirstBlockValue1 & " M " & FirstBlockValue2 & " Y " & FirstBlockValue3 & " K " & FirstBlockValue4
@@ -77,21 +77,21 @@ Partial Class Generator_Zmiennej_Tekstowej
     ''' Same exchange as PickTextColor, but it uses the background fields.
     ''' </summary>
     Private Sub PickBackgroundColor(ByVal d As Object, ByVal e As System.EventArgs) Handles ButtonX_KolorTlo.Click
-        ImpositionState.GapHeight = _backgroundCyan
-        ImpositionState.RowGap = _backgroundMagenta
-        ImpositionState.PrintCopies = _backgroundYellow
-        ImpositionState.ColumnGap = _backgroundBlack
-        ImpositionState.IsFlipped = SecondBlockFlag
-        ImpositionState.ProfileName = _backgroundSpotInkName
+        ImpositionState.CyanPercent = _backgroundCyan
+        ImpositionState.MagentaPercent = _backgroundMagenta
+        ImpositionState.YellowPercent = _backgroundYellow
+        ImpositionState.BlackPercent = _backgroundBlack
+        ImpositionState.IsSpotColor = SecondBlockFlag
+        ImpositionState.SpotColorName = _backgroundSpotInkName
         ImpositionState.SpotTint = _backgroundSpotTint
         Form_Kolor.ShowDialog()
         If Form_Kolor.DialogResult = Windows.Forms.DialogResult.OK Then
-            _backgroundCyan = ImpositionState.GapHeight
-            _backgroundMagenta = ImpositionState.RowGap
-            _backgroundYellow = ImpositionState.PrintCopies
-            _backgroundBlack = ImpositionState.ColumnGap
-            SecondBlockFlag = ImpositionState.IsFlipped
-            _backgroundSpotInkName = ImpositionState.ProfileName
+            _backgroundCyan = ImpositionState.CyanPercent
+            _backgroundMagenta = ImpositionState.MagentaPercent
+            _backgroundYellow = ImpositionState.YellowPercent
+            _backgroundBlack = ImpositionState.BlackPercent
+            SecondBlockFlag = ImpositionState.IsSpotColor
+            _backgroundSpotInkName = ImpositionState.SpotColorName
             _backgroundSpotTint = ImpositionState.SpotTint
             If Not SecondBlockFlag Then
                 ButtonX_KolorTlo.Text = My.Resources.ResourceStrings.txtKolor & "C " & _backgroundCyan & " M " & _backgroundMagenta & " Y " & _backgroundYellow & " K " & _backgroundBlack

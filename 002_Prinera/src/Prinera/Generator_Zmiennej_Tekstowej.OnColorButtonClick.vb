@@ -5,25 +5,25 @@ Partial Class Generator_Zmiennej_Tekstowej
     Private Sub OnColorButtonClick(d As Object, e As EventArgs) Handles ButtonX_KolorKontur.Click
         ' The shared imposition state carries the current outline colour to Form_Kolor, and the
         ' edited values are read back from it only on OK.
-        App.Geometry.ImpositionState.GapHeight = ThirdBlockValue1
-        App.Geometry.ImpositionState.RowGap = ThirdBlockValue2
-        App.Geometry.ImpositionState.PrintCopies = ThirdBlockValue3
-        App.Geometry.ImpositionState.ColumnGap = ThirdBlockValue4
-        App.Geometry.ImpositionState.IsFlipped = ThirdBlockFlag
+        App.Geometry.ImpositionState.CyanPercent = ThirdBlockValue1
+        App.Geometry.ImpositionState.MagentaPercent = ThirdBlockValue2
+        App.Geometry.ImpositionState.YellowPercent = ThirdBlockValue3
+        App.Geometry.ImpositionState.BlackPercent = ThirdBlockValue4
+        App.Geometry.ImpositionState.IsSpotColor = ThirdBlockFlag
 
-        App.Geometry.ImpositionState.ProfileName = ThirdBlockText
+        App.Geometry.ImpositionState.SpotColorName = ThirdBlockText
         App.Geometry.ImpositionState.SpotTint = ThirdBlockAlign
 
         Form_Kolor.ShowDialog()
         If Form_Kolor.DialogResult = DialogResult.OK Then
-            ThirdBlockValue1 = App.Geometry.ImpositionState.GapHeight
-            ThirdBlockValue2 = App.Geometry.ImpositionState.RowGap
-            ThirdBlockValue3 = App.Geometry.ImpositionState.PrintCopies
-            ThirdBlockValue4 = App.Geometry.ImpositionState.ColumnGap
+            ThirdBlockValue1 = App.Geometry.ImpositionState.CyanPercent
+            ThirdBlockValue2 = App.Geometry.ImpositionState.MagentaPercent
+            ThirdBlockValue3 = App.Geometry.ImpositionState.YellowPercent
+            ThirdBlockValue4 = App.Geometry.ImpositionState.BlackPercent
 
-            ThirdBlockFlag = App.Geometry.ImpositionState.IsFlipped
+            ThirdBlockFlag = App.Geometry.ImpositionState.IsSpotColor
 
-            ThirdBlockText = App.Geometry.ImpositionState.ProfileName
+            ThirdBlockText = App.Geometry.ImpositionState.SpotColorName
             ThirdBlockAlign = App.Geometry.ImpositionState.SpotTint
 
             If ThirdBlockFlag = False Then ButtonX_KolorKontur.Text = My.Resources.ResourceStrings.txtKolor & " C:" & ThirdBlockValue1 & " M:" & ThirdBlockValue2 & " Y:" & ThirdBlockValue3 & " K:" & ThirdBlockValue4

@@ -69,25 +69,25 @@ Public Class Znaczniki_BrutPas
 
     Private Sub btn_KolorPaser2_Click(sender As Object, e As EventArgs) Handles btn_KolorPaser2.Click
         ' The colour dialog reads and writes these ImpositionState fields, so Cyan goes through
-        ' GapHeight, Magenta through RowGap, and so on. Values are read back only on OK.
-        App.Geometry.ImpositionState.GapHeight = zp2C
-        App.Geometry.ImpositionState.RowGap = zp2M
-        App.Geometry.ImpositionState.PrintCopies = zp2Y
-        App.Geometry.ImpositionState.ColumnGap = zp2K
-        App.Geometry.ImpositionState.IsFlipped = zp2Spot
-        App.Geometry.ImpositionState.ProfileName = zp2SpotName
+        ' CyanPercent, Magenta through MagentaPercent, and so on. Values are read back only on OK.
+        App.Geometry.ImpositionState.CyanPercent = zp2C
+        App.Geometry.ImpositionState.MagentaPercent = zp2M
+        App.Geometry.ImpositionState.YellowPercent = zp2Y
+        App.Geometry.ImpositionState.BlackPercent = zp2K
+        App.Geometry.ImpositionState.IsSpotColor = zp2Spot
+        App.Geometry.ImpositionState.SpotColorName = zp2SpotName
         App.Geometry.ImpositionState.SpotTint = zp2SpotTinta
 
 
         My.Forms.Form_Kolor.ShowDialog()
         If My.Forms.Form_Kolor.DialogResult = Windows.Forms.DialogResult.OK Then
 
-            zp2C = App.Geometry.ImpositionState.GapHeight
-            zp2M = App.Geometry.ImpositionState.RowGap
-            zp2Y = App.Geometry.ImpositionState.PrintCopies
-            zp2K = App.Geometry.ImpositionState.ColumnGap
-            zp2Spot = App.Geometry.ImpositionState.IsFlipped
-            zp2SpotName = App.Geometry.ImpositionState.ProfileName
+            zp2C = App.Geometry.ImpositionState.CyanPercent
+            zp2M = App.Geometry.ImpositionState.MagentaPercent
+            zp2Y = App.Geometry.ImpositionState.YellowPercent
+            zp2K = App.Geometry.ImpositionState.BlackPercent
+            zp2Spot = App.Geometry.ImpositionState.IsSpotColor
+            zp2SpotName = App.Geometry.ImpositionState.SpotColorName
             zp2SpotTinta = App.Geometry.ImpositionState.SpotTint
 
             ' Percentages become fractions, e.g. Cyan 40 gives 0.4.

@@ -22,23 +22,23 @@ Public Class Znaczniki_Brutto
 
 		' The colour dialog gets its values through these shared ImpositionState fields and they
 		' are read back only on OK. On Cancel the zb fields keep their old values.
-		ImpositionState.GapHeight = zbC
-		ImpositionState.RowGap = zbM
-		ImpositionState.PrintCopies = zbY
-		ImpositionState.ColumnGap = zbK
-		ImpositionState.IsFlipped = zbSpot
-		ImpositionState.ProfileName = zbSpotName
+		ImpositionState.CyanPercent = zbC
+		ImpositionState.MagentaPercent = zbM
+		ImpositionState.YellowPercent = zbY
+		ImpositionState.BlackPercent = zbK
+		ImpositionState.IsSpotColor = zbSpot
+		ImpositionState.SpotColorName = zbSpotName
 		ImpositionState.SpotTint = zbSpotTinta
 
 		My.Forms.Form_Kolor.ShowDialog()
 
 		If My.Forms.Form_Kolor.DialogResult = System.Windows.Forms.DialogResult.OK Then
-			zbC = ImpositionState.GapHeight
-			zbM = ImpositionState.RowGap
-			zbY = ImpositionState.PrintCopies
-			zbK = ImpositionState.ColumnGap
-			zbSpot = ImpositionState.IsFlipped
-			zbSpotName = ImpositionState.ProfileName
+			zbC = ImpositionState.CyanPercent
+			zbM = ImpositionState.MagentaPercent
+			zbY = ImpositionState.YellowPercent
+			zbK = ImpositionState.BlackPercent
+			zbSpot = ImpositionState.IsSpotColor
+			zbSpotName = ImpositionState.SpotColorName
 			zbSpotTinta = ImpositionState.SpotTint
 
 			If Not zbSpot Then btn_KolorZnacznikaBrutto.Text = My.Resources.ResourceStrings.txtKolor & " c: " & zbC & " m: " & zbM & " y: " & zbY & " k: " & zbK

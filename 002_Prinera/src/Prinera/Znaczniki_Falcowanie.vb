@@ -65,24 +65,24 @@ Public Class Znaczniki_Falcowanie
 
         ' Form_Kolor works on these shared fields, so they are loaded first and copied back only
         ' on OK; cancelling leaves the colour unchanged.
-        GapHeight = zFK_C
-        App.Geometry.ImpositionState.RowGap = zFK_M
-        PrintCopies = zFK_Y
-        App.Geometry.ImpositionState.ColumnGap = zFK_K
-        IsFlipped = zFK_Spot
-        ProfileName = zFK_SpotName
+        CyanPercent = zFK_C
+        App.Geometry.ImpositionState.MagentaPercent = zFK_M
+        YellowPercent = zFK_Y
+        App.Geometry.ImpositionState.BlackPercent = zFK_K
+        IsSpotColor = zFK_Spot
+        SpotColorName = zFK_SpotName
         App.Geometry.ImpositionState.SpotTint = zFK_SpotTinta
         Form_Kolor.ShowDialog()
 
 
         If Form_Kolor.DialogResult = DialogResult.OK Then
 
-            zFK_C = GapHeight
-            zFK_M = App.Geometry.ImpositionState.RowGap
-            zFK_Y = PrintCopies
-            zFK_K = App.Geometry.ImpositionState.ColumnGap
-            zFK_Spot = IsFlipped
-            zFK_SpotName = ProfileName
+            zFK_C = CyanPercent
+            zFK_M = App.Geometry.ImpositionState.MagentaPercent
+            zFK_Y = YellowPercent
+            zFK_K = App.Geometry.ImpositionState.BlackPercent
+            zFK_Spot = IsSpotColor
+            zFK_SpotName = SpotColorName
             zFK_SpotTinta = App.Geometry.ImpositionState.SpotTint
 
             If zFK_Spot = False Then CrossColorButton.Text = My.Resources.ResourceStrings.txtKolor + ": " + zFK_C.ToString + "-" + zFK_M.ToString + "-" + zFK_Y.ToString + "-" + zFK_K.ToString

@@ -70,24 +70,24 @@ Partial Public Class Znaczniki_Marginesy
     Private Sub btn_KolorPapieru_Click(ByVal sender As System.Object, _
                                 ByVal e As System.EventArgs) _
                                 Handles btn_KolorPapieru.Click
-        ImpositionState.GapHeight = kaC
-        ImpositionState.RowGap = kaM
-        ImpositionState.PrintCopies = kaY
-        ImpositionState.ColumnGap = kaK
-        ImpositionState.IsFlipped = kaSpot
-        ImpositionState.ProfileName = kaSpotName
+        ImpositionState.CyanPercent = kaC
+        ImpositionState.MagentaPercent = kaM
+        ImpositionState.YellowPercent = kaY
+        ImpositionState.BlackPercent = kaK
+        ImpositionState.IsSpotColor = kaSpot
+        ImpositionState.SpotColorName = kaSpotName
         ImpositionState.SpotTint = kaSpotTinta
 
         My.Forms.Form_Kolor.ShowDialog()
 
         If My.Forms.Form_Kolor.DialogResult = DialogResult.OK Then
 
-            kaC = ImpositionState.GapHeight
-            kaM = ImpositionState.RowGap
-            kaY = ImpositionState.PrintCopies
-            kaK = ImpositionState.ColumnGap
-            kaSpot = ImpositionState.IsFlipped
-            kaSpotName = ImpositionState.ProfileName
+            kaC = ImpositionState.CyanPercent
+            kaM = ImpositionState.MagentaPercent
+            kaY = ImpositionState.YellowPercent
+            kaK = ImpositionState.BlackPercent
+            kaSpot = ImpositionState.IsSpotColor
+            kaSpotName = ImpositionState.SpotColorName
             kaSpotTinta = ImpositionState.SpotTint
 
             If Not kaSpot Then btn_KolorPapieru.Text = (My.Resources.ResourceStrings.txt_Kolor_apli + ": C=" & kaC & " M=" & kaM & " Y=" & kaY & " K=" & kaK)

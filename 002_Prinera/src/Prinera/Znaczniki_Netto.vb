@@ -17,12 +17,12 @@ Public Class Znaczniki_Netto
     Private Sub btn_KolorZnacznikaNetto_Click(sender As Object, e As EventArgs) Handles btn_KolorZnacznikaNetto.Click
         ' Form_Kolor exchanges its colour through these ImpositionState fields, so they are filled
         ' before it opens and read back after.
-        ImpositionState.GapHeight = znC
-        ImpositionState.RowGap = znM
-        ImpositionState.PrintCopies = znY
-        ImpositionState.ColumnGap = znK
-        ImpositionState.IsFlipped = znSpot
-        ImpositionState.ProfileName = znSpotName
+        ImpositionState.CyanPercent = znC
+        ImpositionState.MagentaPercent = znM
+        ImpositionState.YellowPercent = znY
+        ImpositionState.BlackPercent = znK
+        ImpositionState.IsSpotColor = znSpot
+        ImpositionState.SpotColorName = znSpotName
         ImpositionState.SpotTint = znSpotTinta
         My.Forms.Form_Kolor.ShowDialog()
 
@@ -30,12 +30,12 @@ Public Class Znaczniki_Netto
         ' On Cancel the fields are not read back, and this form keeps its previous colour.
         If My.Forms.Form_Kolor.DialogResult = Windows.Forms.DialogResult.OK Then
 
-            znC = ImpositionState.GapHeight
-            znM = ImpositionState.RowGap
-            znY = ImpositionState.PrintCopies
-            znK = ImpositionState.ColumnGap
-            znSpot = ImpositionState.IsFlipped
-            znSpotName = ImpositionState.ProfileName
+            znC = ImpositionState.CyanPercent
+            znM = ImpositionState.MagentaPercent
+            znY = ImpositionState.YellowPercent
+            znK = ImpositionState.BlackPercent
+            znSpot = ImpositionState.IsSpotColor
+            znSpotName = ImpositionState.SpotColorName
             znSpotTinta = ImpositionState.SpotTint
 
             If znSpot = False Then

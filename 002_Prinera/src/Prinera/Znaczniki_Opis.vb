@@ -171,21 +171,21 @@ Public Class Znaczniki_Opis
     ''' stay unchanged.
     ''' </summary>
     Private Sub btn_KolorInfDodatkowych_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btn_KolorInfDodatkowych.Click
-        ImpositionState.GapHeight = idC
-        ImpositionState.RowGap = idM
-        ImpositionState.PrintCopies = idY
-        ImpositionState.ColumnGap = idK
-        ImpositionState.IsFlipped = idSpot
-        ImpositionState.ProfileName = idSpotName
+        ImpositionState.CyanPercent = idC
+        ImpositionState.MagentaPercent = idM
+        ImpositionState.YellowPercent = idY
+        ImpositionState.BlackPercent = idK
+        ImpositionState.IsSpotColor = idSpot
+        ImpositionState.SpotColorName = idSpotName
         ImpositionState.SpotTint = idSpotTinta
         My.Forms.Form_Kolor.ShowDialog()
         If My.Forms.Form_Kolor.DialogResult = Windows.Forms.DialogResult.OK Then
-            idC = ImpositionState.GapHeight
-            idM = ImpositionState.RowGap
-            idY = ImpositionState.PrintCopies
-            idK = ImpositionState.ColumnGap
-            idSpot = ImpositionState.IsFlipped
-            idSpotName = ImpositionState.ProfileName
+            idC = ImpositionState.CyanPercent
+            idM = ImpositionState.MagentaPercent
+            idY = ImpositionState.YellowPercent
+            idK = ImpositionState.BlackPercent
+            idSpot = ImpositionState.IsSpotColor
+            idSpotName = ImpositionState.SpotColorName
             idSpotTinta = ImpositionState.SpotTint
             ' DynamicPDF takes colour components from 0 to 1, so the percentages are divided by
             ' 100, for example 40 → 0.4. In VB, "/" on integers yields a Double, so nothing is
@@ -222,21 +222,21 @@ Public Class Znaczniki_Opis
     End Sub '-------procedura btn_Definiuj_Click()
 
     Private Sub btn_KolorInfPodstawowych_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btn_KolorInfPodstawowych.Click
-        ImpositionState.GapHeight = ipC
-        ImpositionState.RowGap = ipM
-        ImpositionState.PrintCopies = ipY
-        ImpositionState.ColumnGap = ipK
-        ImpositionState.IsFlipped = ipSpot
-        ImpositionState.ProfileName = ipSpotName
+        ImpositionState.CyanPercent = ipC
+        ImpositionState.MagentaPercent = ipM
+        ImpositionState.YellowPercent = ipY
+        ImpositionState.BlackPercent = ipK
+        ImpositionState.IsSpotColor = ipSpot
+        ImpositionState.SpotColorName = ipSpotName
         ImpositionState.SpotTint = ipSpotTinta
         My.Forms.Form_Kolor.ShowDialog()
         If My.Forms.Form_Kolor.DialogResult = Windows.Forms.DialogResult.OK Then
-            ipC = ImpositionState.GapHeight
-            ipM = ImpositionState.RowGap
-            ipY = ImpositionState.PrintCopies
-            ipK = ImpositionState.ColumnGap
-            ipSpot = ImpositionState.IsFlipped
-            ipSpotName = ImpositionState.ProfileName
+            ipC = ImpositionState.CyanPercent
+            ipM = ImpositionState.MagentaPercent
+            ipY = ImpositionState.YellowPercent
+            ipK = ImpositionState.BlackPercent
+            ipSpot = ImpositionState.IsSpotColor
+            ipSpotName = ImpositionState.SpotColorName
             ipSpotTinta = ImpositionState.SpotTint
             If ipSpot = False Then KIP = New ceTe.DynamicPDF.CmykColor(ipC / 100, ipM / 100, ipY / 100, ipK / 100)
             If ipSpot = True Then
@@ -260,17 +260,17 @@ Public Class Znaczniki_Opis
 
     ''' <summary>
     ''' The spot ink editor hands its values to the colour dialog through shared ImpositionState
-    ''' fields. GapHeight, RowGap, PrintCopies and ColumnGap carry C, M, Y and K, IsFlipped carries
-    ''' the spot flag, ProfileName the name and SpotTint the tint. The ink name is taken from the
+    ''' fields. CyanPercent, MagentaPercent, YellowPercent and BlackPercent carry C, M, Y and K, IsSpotColor carries
+    ''' the spot flag, SpotColorName the name and SpotTint the tint. The ink name is taken from the
     ''' label text, not from Tablica_SpotName_Opis.
     ''' </summary>
     Private Sub btn_K5_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btn_K5.Click
-        ImpositionState.GapHeight = Tablica_C_Opis(5)
-        ImpositionState.RowGap = Tablica_M_Opis(5)
-        ImpositionState.PrintCopies = Tablica_Y_Opis(5)
-        ImpositionState.ColumnGap = Tablica_K_Opis(5)
-        ImpositionState.IsFlipped = Tablica_Spot_Opis(5)
-        ImpositionState.ProfileName = K5_text.Text
+        ImpositionState.CyanPercent = Tablica_C_Opis(5)
+        ImpositionState.MagentaPercent = Tablica_M_Opis(5)
+        ImpositionState.YellowPercent = Tablica_Y_Opis(5)
+        ImpositionState.BlackPercent = Tablica_K_Opis(5)
+        ImpositionState.IsSpotColor = Tablica_Spot_Opis(5)
+        ImpositionState.SpotColorName = K5_text.Text
         ImpositionState.SpotTint = Tablica_Tinta_Opis(5)
 
         ' CMYK mode is blocked and spot mode is forced before the dialog opens, so slots 5–8 can
@@ -282,17 +282,17 @@ Public Class Znaczniki_Opis
         My.Forms.Form_Kolor.ButtonX_ColorCMYK.Enabled = True
 
         If My.Forms.Form_Kolor.DialogResult = Windows.Forms.DialogResult.OK Then
-            Tablica_C_Opis(5) = ImpositionState.GapHeight
-            Tablica_M_Opis(5) = ImpositionState.RowGap
-            Tablica_Y_Opis(5) = ImpositionState.PrintCopies
-            Tablica_K_Opis(5) = ImpositionState.ColumnGap
-            Tablica_Spot_Opis(5) = ImpositionState.IsFlipped
+            Tablica_C_Opis(5) = ImpositionState.CyanPercent
+            Tablica_M_Opis(5) = ImpositionState.MagentaPercent
+            Tablica_Y_Opis(5) = ImpositionState.YellowPercent
+            Tablica_K_Opis(5) = ImpositionState.BlackPercent
+            Tablica_Spot_Opis(5) = ImpositionState.IsSpotColor
             Tablica_Tinta_Opis(5) = ImpositionState.SpotTint
             ' A non-spot result blanks the label. The switch is turned on only for a spot ink with
             ' a non-empty name. Changing the switch raises ValueChanged, which refreshes and
             ' redraws before the lines below do it again.
-            If Tablica_Spot_Opis(5) = True Then K5_text.Text = ImpositionState.ProfileName Else K5_text.Text = ""
-            If Tablica_Spot_Opis(5) = True And ImpositionState.ProfileName <> "" Then InkSwitch5.Value = True Else InkSwitch5.Value = False
+            If Tablica_Spot_Opis(5) = True Then K5_text.Text = ImpositionState.SpotColorName Else K5_text.Text = ""
+            If Tablica_Spot_Opis(5) = True And ImpositionState.SpotColorName <> "" Then InkSwitch5.Value = True Else InkSwitch5.Value = False
             Tablica_Tinta_Opis(5) = ImpositionState.SpotTint
         End If
 
@@ -302,12 +302,12 @@ Public Class Znaczniki_Opis
     End Sub '-------procedura btn_K5_Click()
 
     Private Sub btn_K6_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btn_K6.Click
-        ImpositionState.GapHeight = Tablica_C_Opis(6)
-        ImpositionState.RowGap = Tablica_M_Opis(6)
-        ImpositionState.PrintCopies = Tablica_Y_Opis(6)
-        ImpositionState.ColumnGap = Tablica_K_Opis(6)
-        ImpositionState.IsFlipped = Tablica_Spot_Opis(6)
-        ImpositionState.ProfileName = K6_text.Text
+        ImpositionState.CyanPercent = Tablica_C_Opis(6)
+        ImpositionState.MagentaPercent = Tablica_M_Opis(6)
+        ImpositionState.YellowPercent = Tablica_Y_Opis(6)
+        ImpositionState.BlackPercent = Tablica_K_Opis(6)
+        ImpositionState.IsSpotColor = Tablica_Spot_Opis(6)
+        ImpositionState.SpotColorName = K6_text.Text
         ImpositionState.SpotTint = Tablica_Tinta_Opis(6)
 
         My.Forms.Form_Kolor.ButtonX_ColorCMYK.Enabled = False
@@ -316,14 +316,14 @@ Public Class Znaczniki_Opis
         My.Forms.Form_Kolor.ButtonX_ColorCMYK.Enabled = True
 
         If My.Forms.Form_Kolor.DialogResult = Windows.Forms.DialogResult.OK Then
-            Tablica_C_Opis(6) = ImpositionState.GapHeight
-            Tablica_M_Opis(6) = ImpositionState.RowGap
-            Tablica_Y_Opis(6) = ImpositionState.PrintCopies
-            Tablica_K_Opis(6) = ImpositionState.ColumnGap
-            Tablica_Spot_Opis(6) = ImpositionState.IsFlipped
+            Tablica_C_Opis(6) = ImpositionState.CyanPercent
+            Tablica_M_Opis(6) = ImpositionState.MagentaPercent
+            Tablica_Y_Opis(6) = ImpositionState.YellowPercent
+            Tablica_K_Opis(6) = ImpositionState.BlackPercent
+            Tablica_Spot_Opis(6) = ImpositionState.IsSpotColor
             Tablica_Tinta_Opis(6) = ImpositionState.SpotTint
-            If Tablica_Spot_Opis(6) = True Then K6_text.Text = ImpositionState.ProfileName Else K6_text.Text = ""
-            If Tablica_Spot_Opis(6) = True And ImpositionState.ProfileName <> "" Then InkSwitch6.Value = True Else InkSwitch6.Value = False
+            If Tablica_Spot_Opis(6) = True Then K6_text.Text = ImpositionState.SpotColorName Else K6_text.Text = ""
+            If Tablica_Spot_Opis(6) = True And ImpositionState.SpotColorName <> "" Then InkSwitch6.Value = True Else InkSwitch6.Value = False
             Tablica_Tinta_Opis(6) = ImpositionState.SpotTint
         End If
 
@@ -332,12 +332,12 @@ Public Class Znaczniki_Opis
     End Sub '-------procedura btn_K6_Click()
 
     Private Sub btn_K7_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btn_K7.Click
-        ImpositionState.GapHeight = Tablica_C_Opis(7)
-        ImpositionState.RowGap = Tablica_M_Opis(7)
-        ImpositionState.PrintCopies = Tablica_Y_Opis(7)
-        ImpositionState.ColumnGap = Tablica_K_Opis(7)
-        ImpositionState.IsFlipped = Tablica_Spot_Opis(7)
-        ImpositionState.ProfileName = K7_text.Text
+        ImpositionState.CyanPercent = Tablica_C_Opis(7)
+        ImpositionState.MagentaPercent = Tablica_M_Opis(7)
+        ImpositionState.YellowPercent = Tablica_Y_Opis(7)
+        ImpositionState.BlackPercent = Tablica_K_Opis(7)
+        ImpositionState.IsSpotColor = Tablica_Spot_Opis(7)
+        ImpositionState.SpotColorName = K7_text.Text
         ImpositionState.SpotTint = Tablica_Tinta_Opis(7)
 
         My.Forms.Form_Kolor.ButtonX_ColorCMYK.Enabled = False
@@ -346,14 +346,14 @@ Public Class Znaczniki_Opis
         My.Forms.Form_Kolor.ButtonX_ColorCMYK.Enabled = True
 
         If My.Forms.Form_Kolor.DialogResult = Windows.Forms.DialogResult.OK Then
-            Tablica_C_Opis(7) = ImpositionState.GapHeight
-            Tablica_M_Opis(7) = ImpositionState.RowGap
-            Tablica_Y_Opis(7) = ImpositionState.PrintCopies
-            Tablica_K_Opis(7) = ImpositionState.ColumnGap
-            Tablica_Spot_Opis(7) = ImpositionState.IsFlipped
+            Tablica_C_Opis(7) = ImpositionState.CyanPercent
+            Tablica_M_Opis(7) = ImpositionState.MagentaPercent
+            Tablica_Y_Opis(7) = ImpositionState.YellowPercent
+            Tablica_K_Opis(7) = ImpositionState.BlackPercent
+            Tablica_Spot_Opis(7) = ImpositionState.IsSpotColor
             Tablica_Tinta_Opis(7) = ImpositionState.SpotTint
-            If Tablica_Spot_Opis(7) = True Then K7_text.Text = ImpositionState.ProfileName Else K7_text.Text = ""
-            If Tablica_Spot_Opis(7) = True And ImpositionState.ProfileName <> "" Then InkSwitch7.Value = True Else InkSwitch7.Value = False
+            If Tablica_Spot_Opis(7) = True Then K7_text.Text = ImpositionState.SpotColorName Else K7_text.Text = ""
+            If Tablica_Spot_Opis(7) = True And ImpositionState.SpotColorName <> "" Then InkSwitch7.Value = True Else InkSwitch7.Value = False
             Tablica_Tinta_Opis(7) = ImpositionState.SpotTint
         End If
 
@@ -362,12 +362,12 @@ Public Class Znaczniki_Opis
     End Sub '-------procedura btn_K7_Click()
 
     Private Sub btn_K8_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btn_K8.Click
-        ImpositionState.GapHeight = Tablica_C_Opis(8)
-        ImpositionState.RowGap = Tablica_M_Opis(8)
-        ImpositionState.PrintCopies = Tablica_Y_Opis(8)
-        ImpositionState.ColumnGap = Tablica_K_Opis(8)
-        ImpositionState.IsFlipped = Tablica_Spot_Opis(8)
-        ImpositionState.ProfileName = K8_text.Text
+        ImpositionState.CyanPercent = Tablica_C_Opis(8)
+        ImpositionState.MagentaPercent = Tablica_M_Opis(8)
+        ImpositionState.YellowPercent = Tablica_Y_Opis(8)
+        ImpositionState.BlackPercent = Tablica_K_Opis(8)
+        ImpositionState.IsSpotColor = Tablica_Spot_Opis(8)
+        ImpositionState.SpotColorName = K8_text.Text
         ImpositionState.SpotTint = Tablica_Tinta_Opis(8)
 
         My.Forms.Form_Kolor.ButtonX_ColorCMYK.Enabled = False
@@ -376,14 +376,14 @@ Public Class Znaczniki_Opis
         My.Forms.Form_Kolor.ButtonX_ColorCMYK.Enabled = True
 
         If My.Forms.Form_Kolor.DialogResult = Windows.Forms.DialogResult.OK Then
-            Tablica_C_Opis(8) = ImpositionState.GapHeight
-            Tablica_M_Opis(8) = ImpositionState.RowGap
-            Tablica_Y_Opis(8) = ImpositionState.PrintCopies
-            Tablica_K_Opis(8) = ImpositionState.ColumnGap
-            Tablica_Spot_Opis(8) = ImpositionState.IsFlipped
+            Tablica_C_Opis(8) = ImpositionState.CyanPercent
+            Tablica_M_Opis(8) = ImpositionState.MagentaPercent
+            Tablica_Y_Opis(8) = ImpositionState.YellowPercent
+            Tablica_K_Opis(8) = ImpositionState.BlackPercent
+            Tablica_Spot_Opis(8) = ImpositionState.IsSpotColor
             Tablica_Tinta_Opis(8) = ImpositionState.SpotTint
-            If Tablica_Spot_Opis(8) = True Then K8_text.Text = ImpositionState.ProfileName Else K8_text.Text = ""
-            If Tablica_Spot_Opis(8) = True And ImpositionState.ProfileName <> "" Then InkSwitch8.Value = True Else InkSwitch8.Value = False
+            If Tablica_Spot_Opis(8) = True Then K8_text.Text = ImpositionState.SpotColorName Else K8_text.Text = ""
+            If Tablica_Spot_Opis(8) = True And ImpositionState.SpotColorName <> "" Then InkSwitch8.Value = True Else InkSwitch8.Value = False
             Tablica_Tinta_Opis(8) = ImpositionState.SpotTint
         End If
 
@@ -446,21 +446,21 @@ Public Class Znaczniki_Opis
     ''' a CMYK or spot KIPlik, with the same Registration substitution.
     ''' </summary>
     Private Sub btn_KolorNazwyPliku_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btn_KolorNazwyPliku.Click
-        ImpositionState.GapHeight = iplikC
-        ImpositionState.RowGap = iplikM
-        ImpositionState.PrintCopies = iplikY
-        ImpositionState.ColumnGap = iplikK
-        ImpositionState.IsFlipped = iplikSpot
-        ImpositionState.ProfileName = iplikSpotName
+        ImpositionState.CyanPercent = iplikC
+        ImpositionState.MagentaPercent = iplikM
+        ImpositionState.YellowPercent = iplikY
+        ImpositionState.BlackPercent = iplikK
+        ImpositionState.IsSpotColor = iplikSpot
+        ImpositionState.SpotColorName = iplikSpotName
         ImpositionState.SpotTint = iplikSpotTinta
         My.Forms.Form_Kolor.ShowDialog()
         If My.Forms.Form_Kolor.DialogResult = Windows.Forms.DialogResult.OK Then
-            iplikC = ImpositionState.GapHeight
-            iplikM = ImpositionState.RowGap
-            iplikY = ImpositionState.PrintCopies
-            iplikK = ImpositionState.ColumnGap
-            iplikSpot = ImpositionState.IsFlipped
-            iplikSpotName = ImpositionState.ProfileName
+            iplikC = ImpositionState.CyanPercent
+            iplikM = ImpositionState.MagentaPercent
+            iplikY = ImpositionState.YellowPercent
+            iplikK = ImpositionState.BlackPercent
+            iplikSpot = ImpositionState.IsSpotColor
+            iplikSpotName = ImpositionState.SpotColorName
             iplikSpotTinta = ImpositionState.SpotTint
             If iplikSpot = False Then KIPlik = New ceTe.DynamicPDF.CmykColor(iplikC / 100, iplikM / 100, iplikY / 100, iplikK / 100)
             If iplikSpot = True Then

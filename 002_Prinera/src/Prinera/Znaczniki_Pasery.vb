@@ -185,21 +185,21 @@ Public Class Znaczniki_Pasery
     Private Sub ButtonItem1_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles ButtonItem1.Click
         ' The colour dialog is fed and read back through these ImpositionState members. The zp
         ' fields change only when it returns OK; on cancel SelectedColor stays as it was.
-        ImpositionState.GapHeight = zpC
-        ImpositionState.RowGap = zpM
-        ImpositionState.PrintCopies = zpY
-        ImpositionState.ColumnGap = zpK
-        ImpositionState.IsFlipped = zpSpot
-        ImpositionState.ProfileName = zpSpotName
+        ImpositionState.CyanPercent = zpC
+        ImpositionState.MagentaPercent = zpM
+        ImpositionState.YellowPercent = zpY
+        ImpositionState.BlackPercent = zpK
+        ImpositionState.IsSpotColor = zpSpot
+        ImpositionState.SpotColorName = zpSpotName
         ImpositionState.SpotTint = zpSpotTinta
         Form_Kolor.ShowDialog()
         If Form_Kolor.DialogResult = DialogResult.OK Then
-            zpC = ImpositionState.GapHeight
-            zpM = ImpositionState.RowGap
-            zpY = ImpositionState.PrintCopies
-            zpK = ImpositionState.ColumnGap
-            zpSpot = ImpositionState.IsFlipped
-            zpSpotName = ImpositionState.ProfileName
+            zpC = ImpositionState.CyanPercent
+            zpM = ImpositionState.MagentaPercent
+            zpY = ImpositionState.YellowPercent
+            zpK = ImpositionState.BlackPercent
+            zpSpot = ImpositionState.IsSpotColor
+            zpSpotName = ImpositionState.SpotColorName
             zpSpotTinta = ImpositionState.SpotTint
 
             If zpSpot = False Then

@@ -14,29 +14,29 @@ Partial Public Class Znaczniki_Paski
     ''' copies all seven back after the dialog closes, however it was closed.
     ''' </summary>
     Public Sub DefiniujKolorKostki(ByVal Numer_kostki As Integer)
-        ImpositionState.GapHeight = SettingsExporter.PageNumbers(Numer_kostki)
-        ImpositionState.RowGap = SettingsExporter.PageOffsets(Numer_kostki)
-        ImpositionState.PrintCopies = SettingsExporter.PageRotations(Numer_kostki)
-        ImpositionState.ColumnGap = SettingsExporter.PageWidths(Numer_kostki)
-        ImpositionState.IsFlipped = SettingsExporter.PageEnabled(Numer_kostki)
+        ImpositionState.CyanPercent = SettingsExporter.PageNumbers(Numer_kostki)
+        ImpositionState.MagentaPercent = SettingsExporter.PageOffsets(Numer_kostki)
+        ImpositionState.YellowPercent = SettingsExporter.PageRotations(Numer_kostki)
+        ImpositionState.BlackPercent = SettingsExporter.PageWidths(Numer_kostki)
+        ImpositionState.IsSpotColor = SettingsExporter.PageEnabled(Numer_kostki)
         ImpositionState.SpotTint = SettingsExporter.PageFlags(Numer_kostki)
 
         ' An empty label is replaced with RGB(255, 255, 240), so that value is written back if the
         ' colour dialog leaves it unchanged.
         If SettingsExporter.PageLabels(Numer_kostki) = vbNullString Or SettingsExporter.PageLabels(Numer_kostki) = "" Then
-            ImpositionState.ProfileName = RGB(255, 255, 240)
+            ImpositionState.SpotColorName = RGB(255, 255, 240)
         Else
-            ImpositionState.ProfileName = SettingsExporter.PageLabels(Numer_kostki)
+            ImpositionState.SpotColorName = SettingsExporter.PageLabels(Numer_kostki)
         End If
 
         Form_Kolor.ShowDialog()
 
-        SettingsExporter.PageNumbers(Numer_kostki) = ImpositionState.GapHeight
-        SettingsExporter.PageOffsets(Numer_kostki) = ImpositionState.RowGap
-        SettingsExporter.PageRotations(Numer_kostki) = ImpositionState.PrintCopies
-        SettingsExporter.PageWidths(Numer_kostki) = ImpositionState.ColumnGap
-        SettingsExporter.PageEnabled(Numer_kostki) = ImpositionState.IsFlipped
-        SettingsExporter.PageLabels(Numer_kostki) = ImpositionState.ProfileName
+        SettingsExporter.PageNumbers(Numer_kostki) = ImpositionState.CyanPercent
+        SettingsExporter.PageOffsets(Numer_kostki) = ImpositionState.MagentaPercent
+        SettingsExporter.PageRotations(Numer_kostki) = ImpositionState.YellowPercent
+        SettingsExporter.PageWidths(Numer_kostki) = ImpositionState.BlackPercent
+        SettingsExporter.PageEnabled(Numer_kostki) = ImpositionState.IsSpotColor
+        SettingsExporter.PageLabels(Numer_kostki) = ImpositionState.SpotColorName
         SettingsExporter.PageFlags(Numer_kostki) = ImpositionState.SpotTint
 
         Odswiez_kostki()

@@ -88,25 +88,25 @@ Public Class Znaczniki_Sygnatura
         Me.Close()
     End Sub
     Private Sub btn_KolorSygnaturyGrzbietowej_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles btn_KolorSygnaturyGrzbietowej.Click
-        ' Form_Kolor exchanges the colour through these shared fields: GapHeight holds C, RowGap
-        ' M, PrintCopies Y, ColumnGap K and IsFlipped the spot flag.
-        ImpositionState.GapHeight = zSG_C
-        ImpositionState.RowGap = zSG_M
-        ImpositionState.PrintCopies = zSG_Y
-        ImpositionState.ColumnGap = zSG_K
-        ImpositionState.IsFlipped = zSG_Spot
-        ImpositionState.ProfileName = zSG_SpotName
+        ' Form_Kolor exchanges the colour through these shared fields: CyanPercent holds C, MagentaPercent
+        ' M, YellowPercent Y, BlackPercent K and IsSpotColor the spot flag.
+        ImpositionState.CyanPercent = zSG_C
+        ImpositionState.MagentaPercent = zSG_M
+        ImpositionState.YellowPercent = zSG_Y
+        ImpositionState.BlackPercent = zSG_K
+        ImpositionState.IsSpotColor = zSG_Spot
+        ImpositionState.SpotColorName = zSG_SpotName
         ImpositionState.SpotTint = zSG_SpotTinta
 
         Form_Kolor.ShowDialog()
         ' On Cancel the zSG_ fields keep their old values.
         If Form_Kolor.DialogResult = System.Windows.Forms.DialogResult.OK Then
-            zSG_C = ImpositionState.GapHeight
-            zSG_M = ImpositionState.RowGap
-            zSG_Y = ImpositionState.PrintCopies
-            zSG_K = ImpositionState.ColumnGap
-            zSG_Spot = ImpositionState.IsFlipped
-            zSG_SpotName = ImpositionState.ProfileName
+            zSG_C = ImpositionState.CyanPercent
+            zSG_M = ImpositionState.MagentaPercent
+            zSG_Y = ImpositionState.YellowPercent
+            zSG_K = ImpositionState.BlackPercent
+            zSG_Spot = ImpositionState.IsSpotColor
+            zSG_SpotName = ImpositionState.SpotColorName
             zSG_SpotTinta = ImpositionState.SpotTint
             If zSG_Spot = False Then
                 btn_KolorSygnaturyGrzbietowej.Text = My.Resources.ResourceStrings.txtKolor & My.Resources.ResourceStrings.txtCMYK0 & zSG_C & My.Resources.ResourceStrings.txtCMYK1 & zSG_M & My.Resources.ResourceStrings.txtCMYK2 & zSG_Y & My.Resources.ResourceStrings.txtCMYK3 & zSG_K

@@ -122,27 +122,27 @@ Public Class Znaczniki_Wycinka
 #Region "PODORNE OKNA"
 
     ''' <summary>
-    ''' Form_Kolor gets and returns the colour through ImpositionState fields: GapHeight holds cyan,
-    ''' RowGap magenta, PrintCopies yellow, ColumnGap black, IsFlipped the spot flag, ProfileName
+    ''' Form_Kolor gets and returns the colour through ImpositionState fields: CyanPercent holds cyan,
+    ''' MagentaPercent magenta, YellowPercent yellow, BlackPercent black, IsSpotColor the spot flag, SpotColorName
     ''' the ink name and ColorTint the tint. Whatever those fields held before is overwritten here.
     ''' </summary>
     Private Sub btn_KolorZnacznikaWycinki_Click(sender As Object, e As EventArgs) Handles btn_KolorZnacznikaWycinki.Click
-        ImpositionState.GapHeight = zwC
-        ImpositionState.RowGap = zwM
-        ImpositionState.PrintCopies = zwY
-        ImpositionState.ColumnGap = zwK
-        ImpositionState.IsFlipped = zwSpot
-        ImpositionState.ProfileName = zwSpotName
+        ImpositionState.CyanPercent = zwC
+        ImpositionState.MagentaPercent = zwM
+        ImpositionState.YellowPercent = zwY
+        ImpositionState.BlackPercent = zwK
+        ImpositionState.IsSpotColor = zwSpot
+        ImpositionState.SpotColorName = zwSpotName
         ImpositionState.SpotTint = zwSpotTinta
         Form_Kolor.ShowDialog()
         If Form_Kolor.DialogResult = DialogResult.OK Then
-            zwC = ImpositionState.GapHeight
-            zwM = ImpositionState.RowGap
-            zwY = ImpositionState.PrintCopies
-            zwK = ImpositionState.ColumnGap
+            zwC = ImpositionState.CyanPercent
+            zwM = ImpositionState.MagentaPercent
+            zwY = ImpositionState.YellowPercent
+            zwK = ImpositionState.BlackPercent
 
-            zwSpot = ImpositionState.IsFlipped
-            zwSpotName = ImpositionState.ProfileName
+            zwSpot = ImpositionState.IsSpotColor
+            zwSpotName = ImpositionState.SpotColorName
             zwSpotTinta = ImpositionState.SpotTint
 
             If zwSpot = False Then

@@ -337,12 +337,12 @@ Partial Module ImpositionState
     Public ItemsAcross As Integer
     Public ItemsDown As Integer
     Public GapWidth As Integer
-    Public GapHeight As Integer
-    Public ColumnGap As Integer
-    Public RowGap As Integer
-    Public PrintCopies As Integer
-    Public IsFlipped As Boolean
-    Public ProfileName As String
+    Public CyanPercent As Integer
+    Public BlackPercent As Integer
+    Public MagentaPercent As Integer
+    Public YellowPercent As Integer
+    Public IsSpotColor As Boolean
+    Public SpotColorName As String
     Public ExportFlags As Byte
     Public ExportFormat As String
     Public ExportPath As String
