@@ -63,14 +63,14 @@ My.Forms.Form_Glowna.ChB_PasekKontrolnyPlyty_I.Enabled Then
 
                 ' Stored values are percentages; dividing by 100 gives the 0 to 1 range the colour
                 ' classes take, e.g. 40 becomes 0.4.
-                _cyanComponent = SettingsExporter.PageNumbers(ImpositionState.RowHeightsPx(iIndex - 1)) / 100
-                _floatOffsetI = SettingsExporter.PageOffsets(ImpositionState.RowHeightsPx(iIndex - 1)) / 100
-                _floatOffsetJ = SettingsExporter.PageRotations(ImpositionState.RowHeightsPx(iIndex - 1)) / 100
-                _blackComponent = SettingsExporter.PageWidths(ImpositionState.RowHeightsPx(iIndex - 1)) / 100
-                _flagA = SettingsExporter.PageEnabled(ImpositionState.RowHeightsPx(iIndex - 1))
-                _pendingTextE = SettingsExporter.PageLabels(ImpositionState.RowHeightsPx(iIndex - 1))
+                _cyanComponent = SettingsExporter.PatchCyanPercent(ImpositionState.RowHeightsPx(iIndex - 1)) / 100
+                _floatOffsetI = SettingsExporter.PatchMagentaPercent(ImpositionState.RowHeightsPx(iIndex - 1)) / 100
+                _floatOffsetJ = SettingsExporter.PatchYellowPercent(ImpositionState.RowHeightsPx(iIndex - 1)) / 100
+                _blackComponent = SettingsExporter.PatchBlackPercent(ImpositionState.RowHeightsPx(iIndex - 1)) / 100
+                _flagA = SettingsExporter.PatchIsSpot(ImpositionState.RowHeightsPx(iIndex - 1))
+                _pendingTextE = SettingsExporter.PatchSpotName(ImpositionState.RowHeightsPx(iIndex - 1))
                 ' CByte throws if the stored tint is not a whole number from 0 to 255.
-                _byteValue = CByte(CStr(SettingsExporter.PageFlags(ImpositionState.RowHeightsPx(iIndex - 1))))
+                _byteValue = CByte(CStr(SettingsExporter.PatchSpotTint(ImpositionState.RowHeightsPx(iIndex - 1))))
 
                 Dim NowyKolor As ceTe.DynamicPDF.Color = Nothing
 

@@ -14,30 +14,30 @@ Partial Public Class Znaczniki_Paski
     ''' copies all seven back after the dialog closes, however it was closed.
     ''' </summary>
     Public Sub DefiniujKolorKostki(ByVal Numer_kostki As Integer)
-        ImpositionState.CyanPercent = SettingsExporter.PageNumbers(Numer_kostki)
-        ImpositionState.MagentaPercent = SettingsExporter.PageOffsets(Numer_kostki)
-        ImpositionState.YellowPercent = SettingsExporter.PageRotations(Numer_kostki)
-        ImpositionState.BlackPercent = SettingsExporter.PageWidths(Numer_kostki)
-        ImpositionState.IsSpotColor = SettingsExporter.PageEnabled(Numer_kostki)
-        ImpositionState.SpotTint = SettingsExporter.PageFlags(Numer_kostki)
+        ImpositionState.CyanPercent = SettingsExporter.PatchCyanPercent(Numer_kostki)
+        ImpositionState.MagentaPercent = SettingsExporter.PatchMagentaPercent(Numer_kostki)
+        ImpositionState.YellowPercent = SettingsExporter.PatchYellowPercent(Numer_kostki)
+        ImpositionState.BlackPercent = SettingsExporter.PatchBlackPercent(Numer_kostki)
+        ImpositionState.IsSpotColor = SettingsExporter.PatchIsSpot(Numer_kostki)
+        ImpositionState.SpotTint = SettingsExporter.PatchSpotTint(Numer_kostki)
 
         ' An empty label is replaced with RGB(255, 255, 240), so that value is written back if the
         ' colour dialog leaves it unchanged.
-        If SettingsExporter.PageLabels(Numer_kostki) = vbNullString Or SettingsExporter.PageLabels(Numer_kostki) = "" Then
+        If SettingsExporter.PatchSpotName(Numer_kostki) = vbNullString Or SettingsExporter.PatchSpotName(Numer_kostki) = "" Then
             ImpositionState.SpotColorName = RGB(255, 255, 240)
         Else
-            ImpositionState.SpotColorName = SettingsExporter.PageLabels(Numer_kostki)
+            ImpositionState.SpotColorName = SettingsExporter.PatchSpotName(Numer_kostki)
         End If
 
         Form_Kolor.ShowDialog()
 
-        SettingsExporter.PageNumbers(Numer_kostki) = ImpositionState.CyanPercent
-        SettingsExporter.PageOffsets(Numer_kostki) = ImpositionState.MagentaPercent
-        SettingsExporter.PageRotations(Numer_kostki) = ImpositionState.YellowPercent
-        SettingsExporter.PageWidths(Numer_kostki) = ImpositionState.BlackPercent
-        SettingsExporter.PageEnabled(Numer_kostki) = ImpositionState.IsSpotColor
-        SettingsExporter.PageLabels(Numer_kostki) = ImpositionState.SpotColorName
-        SettingsExporter.PageFlags(Numer_kostki) = ImpositionState.SpotTint
+        SettingsExporter.PatchCyanPercent(Numer_kostki) = ImpositionState.CyanPercent
+        SettingsExporter.PatchMagentaPercent(Numer_kostki) = ImpositionState.MagentaPercent
+        SettingsExporter.PatchYellowPercent(Numer_kostki) = ImpositionState.YellowPercent
+        SettingsExporter.PatchBlackPercent(Numer_kostki) = ImpositionState.BlackPercent
+        SettingsExporter.PatchIsSpot(Numer_kostki) = ImpositionState.IsSpotColor
+        SettingsExporter.PatchSpotName(Numer_kostki) = ImpositionState.SpotColorName
+        SettingsExporter.PatchSpotTint(Numer_kostki) = ImpositionState.SpotTint
 
         Odswiez_kostki()
         Form_Glowna.Rysuj_ctp(False)

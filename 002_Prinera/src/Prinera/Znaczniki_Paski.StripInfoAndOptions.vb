@@ -51,10 +51,10 @@ Partial Public Class Znaczniki_Paski
 
             ' Enabled markers show a tint percentage; the rest show C, M, Y and K from four
             ' separate arrays.
-            If SettingsExporter.PageEnabled(numer) = True Then
-                ShiftLabel.Text = SettingsExporter.PageLabels(numer) & ": " & My.Resources.ResourceStrings.txtOdcien & ": " & SettingsExporter.PageFlags(numer) & "%"
+            If SettingsExporter.PatchIsSpot(numer) = True Then
+                ShiftLabel.Text = SettingsExporter.PatchSpotName(numer) & ": " & My.Resources.ResourceStrings.txtOdcien & ": " & SettingsExporter.PatchSpotTint(numer) & "%"
             Else
-                ShiftLabel.Text = "C=" & SettingsExporter.PageNumbers(numer) & " M=" & SettingsExporter.PageOffsets(numer) & " Y=" & SettingsExporter.PageRotations(numer) & " K=" & SettingsExporter.PageWidths(numer) & ""
+                ShiftLabel.Text = "C=" & SettingsExporter.PatchCyanPercent(numer) & " M=" & SettingsExporter.PatchMagentaPercent(numer) & " Y=" & SettingsExporter.PatchYellowPercent(numer) & " K=" & SettingsExporter.PatchBlackPercent(numer) & ""
             End If
         Else
             ShiftLabel.Text = ""

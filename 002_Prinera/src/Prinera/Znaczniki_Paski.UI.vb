@@ -14,113 +14,113 @@ Partial Public Class Znaczniki_Paski
         ' from an earlier box never reaches the next colour.
         Dim R, G, B As Integer
         ' Each of the twelve blocks follows the same rule and differs only in its index. In each
-        ' channel, the fourth percentage (PageWidths) is added to one of the other three before
+        ' channel, the fourth percentage (PatchBlackPercent) is added to one of the other three before
         ' scaling. 100 % maps to 2.55 × 100 = 255.
         If OptionCheckBox1.Checked Then
-            ' The channel is 255 − 2.55 × (PageNumbers + PageWidths), floored at 0 when the sum
+            ' The channel is 255 − 2.55 × (PatchCyanPercent + PatchBlackPercent), floored at 0 when the sum
             ' reaches 100 %. For example, 20 and 15 give 35 × 2.55 = 89.25, so the channel is
             ' 165.75, stored as 166 in the Integer. Only the lower bound is clamped: a negative
             ' sum gives a value above 255, and FromArgb then throws ArgumentException.
-            If SettingsExport.SettingsExporter.PageNumbers(1) * 2.55 + SettingsExport.SettingsExporter.PageWidths(1) * 2.55 < 255 Then R = 255 - (SettingsExport.SettingsExporter.PageNumbers(1) * 2.55 + SettingsExport.SettingsExporter.PageWidths(1) * 2.55) Else R = 0
-            ' Same rule for green, pairing PageOffsets with PageWidths. For example, 0 and 0 leave
+            If SettingsExport.SettingsExporter.PatchCyanPercent(1) * 2.55 + SettingsExport.SettingsExporter.PatchBlackPercent(1) * 2.55 < 255 Then R = 255 - (SettingsExport.SettingsExporter.PatchCyanPercent(1) * 2.55 + SettingsExport.SettingsExporter.PatchBlackPercent(1) * 2.55) Else R = 0
+            ' Same rule for green, pairing PatchMagentaPercent with PatchBlackPercent. For example, 0 and 0 leave
             ' the channel at 255, the unshaded case.
-            If SettingsExport.SettingsExporter.PageOffsets(1) * 2.55 + SettingsExport.SettingsExporter.PageWidths(1) * 2.55 < 255 Then G = 255 - (SettingsExport.SettingsExporter.PageOffsets(1) * 2.55 + SettingsExport.SettingsExporter.PageWidths(1) * 2.55) Else G = 0
-            ' Same rule for blue, pairing PageRotations with PageWidths. Any sum of 100 % or more
-            ' gives 0, so the three channels can all reach black through PageWidths alone.
-            If SettingsExport.SettingsExporter.PageRotations(1) * 2.55 + SettingsExport.SettingsExporter.PageWidths(1) * 2.55 < 255 Then B = 255 - (SettingsExport.SettingsExporter.PageRotations(1) * 2.55 + SettingsExport.SettingsExporter.PageWidths(1) * 2.55) Else B = 0
-            ' Alpha is PageFlags × 2.5, so 100 gives 250 and 102 is the largest value that stays
+            If SettingsExport.SettingsExporter.PatchMagentaPercent(1) * 2.55 + SettingsExport.SettingsExporter.PatchBlackPercent(1) * 2.55 < 255 Then G = 255 - (SettingsExport.SettingsExporter.PatchMagentaPercent(1) * 2.55 + SettingsExport.SettingsExporter.PatchBlackPercent(1) * 2.55) Else G = 0
+            ' Same rule for blue, pairing PatchYellowPercent with PatchBlackPercent. Any sum of 100 % or more
+            ' gives 0, so the three channels can all reach black through PatchBlackPercent alone.
+            If SettingsExport.SettingsExporter.PatchYellowPercent(1) * 2.55 + SettingsExport.SettingsExporter.PatchBlackPercent(1) * 2.55 < 255 Then B = 255 - (SettingsExport.SettingsExporter.PatchYellowPercent(1) * 2.55 + SettingsExport.SettingsExporter.PatchBlackPercent(1) * 2.55) Else B = 0
+            ' Alpha is PatchSpotTint × 2.5, so 100 gives 250 and 102 is the largest value that stays
             ' within the 0 to 255 FromArgb accepts. From 103 on, the product passes 255 and
             ' FromArgb throws ArgumentException. Unticked boxes use the three-argument overload,
             ' which is fully opaque white, so no tint stays on a cleared swatch.
-            OptionCheckBox1.BackColor = Drawing.Color.FromArgb(SettingsExport.SettingsExporter.PageFlags(1) * 2.5, R, G, B)
+            OptionCheckBox1.BackColor = Drawing.Color.FromArgb(SettingsExport.SettingsExporter.PatchSpotTint(1) * 2.5, R, G, B)
         Else : OptionCheckBox1.BackColor = Drawing.Color.FromArgb(255, 255, 255)
         End If
 
         If OptionCheckBox2.Checked Then
-            If SettingsExport.SettingsExporter.PageNumbers(2) * 2.55 + SettingsExport.SettingsExporter.PageWidths(2) * 2.55 < 255 Then R = 255 - (SettingsExport.SettingsExporter.PageNumbers(2) * 2.55 + SettingsExport.SettingsExporter.PageWidths(2) * 2.55) Else R = 0
-            If SettingsExport.SettingsExporter.PageOffsets(2) * 2.55 + SettingsExport.SettingsExporter.PageWidths(2) * 2.55 < 255 Then G = 255 - (SettingsExport.SettingsExporter.PageOffsets(2) * 2.55 + SettingsExport.SettingsExporter.PageWidths(2) * 2.55) Else G = 0
-            If SettingsExport.SettingsExporter.PageRotations(2) * 2.55 + SettingsExport.SettingsExporter.PageWidths(2) * 2.55 < 255 Then B = 255 - (SettingsExport.SettingsExporter.PageRotations(2) * 2.55 + SettingsExport.SettingsExporter.PageWidths(2) * 2.55) Else B = 0
-            OptionCheckBox2.BackColor = Drawing.Color.FromArgb(SettingsExport.SettingsExporter.PageFlags(2) * 2.5, R, G, B)
+            If SettingsExport.SettingsExporter.PatchCyanPercent(2) * 2.55 + SettingsExport.SettingsExporter.PatchBlackPercent(2) * 2.55 < 255 Then R = 255 - (SettingsExport.SettingsExporter.PatchCyanPercent(2) * 2.55 + SettingsExport.SettingsExporter.PatchBlackPercent(2) * 2.55) Else R = 0
+            If SettingsExport.SettingsExporter.PatchMagentaPercent(2) * 2.55 + SettingsExport.SettingsExporter.PatchBlackPercent(2) * 2.55 < 255 Then G = 255 - (SettingsExport.SettingsExporter.PatchMagentaPercent(2) * 2.55 + SettingsExport.SettingsExporter.PatchBlackPercent(2) * 2.55) Else G = 0
+            If SettingsExport.SettingsExporter.PatchYellowPercent(2) * 2.55 + SettingsExport.SettingsExporter.PatchBlackPercent(2) * 2.55 < 255 Then B = 255 - (SettingsExport.SettingsExporter.PatchYellowPercent(2) * 2.55 + SettingsExport.SettingsExporter.PatchBlackPercent(2) * 2.55) Else B = 0
+            OptionCheckBox2.BackColor = Drawing.Color.FromArgb(SettingsExport.SettingsExporter.PatchSpotTint(2) * 2.5, R, G, B)
         Else : OptionCheckBox2.BackColor = Drawing.Color.FromArgb(255, 255, 255)
         End If
 
         If OptionCheckBox3.Checked Then
-            If SettingsExport.SettingsExporter.PageNumbers(3) * 2.55 + SettingsExport.SettingsExporter.PageWidths(3) * 2.55 < 255 Then R = 255 - (SettingsExport.SettingsExporter.PageNumbers(3) * 2.55 + SettingsExport.SettingsExporter.PageWidths(3) * 2.55) Else R = 0
-            If SettingsExport.SettingsExporter.PageOffsets(3) * 2.55 + SettingsExport.SettingsExporter.PageWidths(3) * 2.55 < 255 Then G = 255 - (SettingsExport.SettingsExporter.PageOffsets(3) * 2.55 + SettingsExport.SettingsExporter.PageWidths(3) * 2.55) Else G = 0
-            If SettingsExport.SettingsExporter.PageRotations(3) * 2.55 + SettingsExport.SettingsExporter.PageWidths(3) * 2.55 < 255 Then B = 255 - (SettingsExport.SettingsExporter.PageRotations(3) * 2.55 + SettingsExport.SettingsExporter.PageWidths(3) * 2.55) Else B = 0
-            OptionCheckBox3.BackColor = Drawing.Color.FromArgb(SettingsExport.SettingsExporter.PageFlags(3) * 2.5, R, G, B)
+            If SettingsExport.SettingsExporter.PatchCyanPercent(3) * 2.55 + SettingsExport.SettingsExporter.PatchBlackPercent(3) * 2.55 < 255 Then R = 255 - (SettingsExport.SettingsExporter.PatchCyanPercent(3) * 2.55 + SettingsExport.SettingsExporter.PatchBlackPercent(3) * 2.55) Else R = 0
+            If SettingsExport.SettingsExporter.PatchMagentaPercent(3) * 2.55 + SettingsExport.SettingsExporter.PatchBlackPercent(3) * 2.55 < 255 Then G = 255 - (SettingsExport.SettingsExporter.PatchMagentaPercent(3) * 2.55 + SettingsExport.SettingsExporter.PatchBlackPercent(3) * 2.55) Else G = 0
+            If SettingsExport.SettingsExporter.PatchYellowPercent(3) * 2.55 + SettingsExport.SettingsExporter.PatchBlackPercent(3) * 2.55 < 255 Then B = 255 - (SettingsExport.SettingsExporter.PatchYellowPercent(3) * 2.55 + SettingsExport.SettingsExporter.PatchBlackPercent(3) * 2.55) Else B = 0
+            OptionCheckBox3.BackColor = Drawing.Color.FromArgb(SettingsExport.SettingsExporter.PatchSpotTint(3) * 2.5, R, G, B)
         Else : OptionCheckBox3.BackColor = Drawing.Color.FromArgb(255, 255, 255)
         End If
 
         If OptionCheckBox4.Checked Then
-            If SettingsExport.SettingsExporter.PageNumbers(4) * 2.55 + SettingsExport.SettingsExporter.PageWidths(4) * 2.55 < 255 Then R = 255 - (SettingsExport.SettingsExporter.PageNumbers(4) * 2.55 + SettingsExport.SettingsExporter.PageWidths(4) * 2.55) Else R = 0
-            If SettingsExport.SettingsExporter.PageOffsets(4) * 2.55 + SettingsExport.SettingsExporter.PageWidths(4) * 2.55 < 255 Then G = 255 - (SettingsExport.SettingsExporter.PageOffsets(4) * 2.55 + SettingsExport.SettingsExporter.PageWidths(4) * 2.55) Else G = 0
-            If SettingsExport.SettingsExporter.PageRotations(4) * 2.55 + SettingsExport.SettingsExporter.PageWidths(4) * 2.55 < 255 Then B = 255 - (SettingsExport.SettingsExporter.PageRotations(4) * 2.55 + SettingsExport.SettingsExporter.PageWidths(4) * 2.55) Else B = 0
-            OptionCheckBox4.BackColor = Drawing.Color.FromArgb(SettingsExport.SettingsExporter.PageFlags(4) * 2.5, R, G, B)
+            If SettingsExport.SettingsExporter.PatchCyanPercent(4) * 2.55 + SettingsExport.SettingsExporter.PatchBlackPercent(4) * 2.55 < 255 Then R = 255 - (SettingsExport.SettingsExporter.PatchCyanPercent(4) * 2.55 + SettingsExport.SettingsExporter.PatchBlackPercent(4) * 2.55) Else R = 0
+            If SettingsExport.SettingsExporter.PatchMagentaPercent(4) * 2.55 + SettingsExport.SettingsExporter.PatchBlackPercent(4) * 2.55 < 255 Then G = 255 - (SettingsExport.SettingsExporter.PatchMagentaPercent(4) * 2.55 + SettingsExport.SettingsExporter.PatchBlackPercent(4) * 2.55) Else G = 0
+            If SettingsExport.SettingsExporter.PatchYellowPercent(4) * 2.55 + SettingsExport.SettingsExporter.PatchBlackPercent(4) * 2.55 < 255 Then B = 255 - (SettingsExport.SettingsExporter.PatchYellowPercent(4) * 2.55 + SettingsExport.SettingsExporter.PatchBlackPercent(4) * 2.55) Else B = 0
+            OptionCheckBox4.BackColor = Drawing.Color.FromArgb(SettingsExport.SettingsExporter.PatchSpotTint(4) * 2.5, R, G, B)
         Else : OptionCheckBox4.BackColor = Drawing.Color.FromArgb(255, 255, 255)
         End If
 
         If OptionCheckBox5.Checked Then
-            If SettingsExport.SettingsExporter.PageNumbers(5) * 2.55 + SettingsExport.SettingsExporter.PageWidths(5) * 2.55 < 255 Then R = 255 - (SettingsExport.SettingsExporter.PageNumbers(5) * 2.55 + SettingsExport.SettingsExporter.PageWidths(5) * 2.55) Else R = 0
-            If SettingsExport.SettingsExporter.PageOffsets(5) * 2.55 + SettingsExport.SettingsExporter.PageWidths(5) * 2.55 < 255 Then G = 255 - (SettingsExport.SettingsExporter.PageOffsets(5) * 2.55 + SettingsExport.SettingsExporter.PageWidths(5) * 2.55) Else G = 0
-            If SettingsExport.SettingsExporter.PageRotations(5) * 2.55 + SettingsExport.SettingsExporter.PageWidths(5) * 2.55 < 255 Then B = 255 - (SettingsExport.SettingsExporter.PageRotations(5) * 2.55 + SettingsExport.SettingsExporter.PageWidths(5) * 2.55) Else B = 0
-            OptionCheckBox5.BackColor = Drawing.Color.FromArgb(SettingsExport.SettingsExporter.PageFlags(5) * 2.5, R, G, B)
+            If SettingsExport.SettingsExporter.PatchCyanPercent(5) * 2.55 + SettingsExport.SettingsExporter.PatchBlackPercent(5) * 2.55 < 255 Then R = 255 - (SettingsExport.SettingsExporter.PatchCyanPercent(5) * 2.55 + SettingsExport.SettingsExporter.PatchBlackPercent(5) * 2.55) Else R = 0
+            If SettingsExport.SettingsExporter.PatchMagentaPercent(5) * 2.55 + SettingsExport.SettingsExporter.PatchBlackPercent(5) * 2.55 < 255 Then G = 255 - (SettingsExport.SettingsExporter.PatchMagentaPercent(5) * 2.55 + SettingsExport.SettingsExporter.PatchBlackPercent(5) * 2.55) Else G = 0
+            If SettingsExport.SettingsExporter.PatchYellowPercent(5) * 2.55 + SettingsExport.SettingsExporter.PatchBlackPercent(5) * 2.55 < 255 Then B = 255 - (SettingsExport.SettingsExporter.PatchYellowPercent(5) * 2.55 + SettingsExport.SettingsExporter.PatchBlackPercent(5) * 2.55) Else B = 0
+            OptionCheckBox5.BackColor = Drawing.Color.FromArgb(SettingsExport.SettingsExporter.PatchSpotTint(5) * 2.5, R, G, B)
         Else : OptionCheckBox5.BackColor = Drawing.Color.FromArgb(255, 255, 255)
         End If
 
         If OptionCheckBox6.Checked Then
-            If SettingsExport.SettingsExporter.PageNumbers(6) * 2.55 + SettingsExport.SettingsExporter.PageWidths(6) * 2.55 < 255 Then R = 255 - (SettingsExport.SettingsExporter.PageNumbers(6) * 2.55 + SettingsExport.SettingsExporter.PageWidths(6) * 2.55) Else R = 0
-            If SettingsExport.SettingsExporter.PageOffsets(6) * 2.55 + SettingsExport.SettingsExporter.PageWidths(6) * 2.55 < 255 Then G = 255 - (SettingsExport.SettingsExporter.PageOffsets(6) * 2.55 + SettingsExport.SettingsExporter.PageWidths(6) * 2.55) Else G = 0
-            If SettingsExport.SettingsExporter.PageRotations(6) * 2.55 + SettingsExport.SettingsExporter.PageWidths(6) * 2.55 < 255 Then B = 255 - (SettingsExport.SettingsExporter.PageRotations(6) * 2.55 + SettingsExport.SettingsExporter.PageWidths(6) * 2.55) Else B = 0
-            OptionCheckBox6.BackColor = Drawing.Color.FromArgb(SettingsExport.SettingsExporter.PageFlags(6) * 2.5, R, G, B)
+            If SettingsExport.SettingsExporter.PatchCyanPercent(6) * 2.55 + SettingsExport.SettingsExporter.PatchBlackPercent(6) * 2.55 < 255 Then R = 255 - (SettingsExport.SettingsExporter.PatchCyanPercent(6) * 2.55 + SettingsExport.SettingsExporter.PatchBlackPercent(6) * 2.55) Else R = 0
+            If SettingsExport.SettingsExporter.PatchMagentaPercent(6) * 2.55 + SettingsExport.SettingsExporter.PatchBlackPercent(6) * 2.55 < 255 Then G = 255 - (SettingsExport.SettingsExporter.PatchMagentaPercent(6) * 2.55 + SettingsExport.SettingsExporter.PatchBlackPercent(6) * 2.55) Else G = 0
+            If SettingsExport.SettingsExporter.PatchYellowPercent(6) * 2.55 + SettingsExport.SettingsExporter.PatchBlackPercent(6) * 2.55 < 255 Then B = 255 - (SettingsExport.SettingsExporter.PatchYellowPercent(6) * 2.55 + SettingsExport.SettingsExporter.PatchBlackPercent(6) * 2.55) Else B = 0
+            OptionCheckBox6.BackColor = Drawing.Color.FromArgb(SettingsExport.SettingsExporter.PatchSpotTint(6) * 2.5, R, G, B)
         Else : OptionCheckBox6.BackColor = Drawing.Color.FromArgb(255, 255, 255)
         End If
 
         If OptionCheckBox7.Checked Then
-            If SettingsExport.SettingsExporter.PageNumbers(7) * 2.55 + SettingsExport.SettingsExporter.PageWidths(7) * 2.55 < 255 Then R = 255 - (SettingsExport.SettingsExporter.PageNumbers(7) * 2.55 + SettingsExport.SettingsExporter.PageWidths(7) * 2.55) Else R = 0
-            If SettingsExport.SettingsExporter.PageOffsets(7) * 2.55 + SettingsExport.SettingsExporter.PageWidths(7) * 2.55 < 255 Then G = 255 - (SettingsExport.SettingsExporter.PageOffsets(7) * 2.55 + SettingsExport.SettingsExporter.PageWidths(7) * 2.55) Else G = 0
-            If SettingsExport.SettingsExporter.PageRotations(7) * 2.55 + SettingsExport.SettingsExporter.PageWidths(7) * 2.55 < 255 Then B = 255 - (SettingsExport.SettingsExporter.PageRotations(7) * 2.55 + SettingsExport.SettingsExporter.PageWidths(7) * 2.55) Else B = 0
-            OptionCheckBox7.BackColor = Drawing.Color.FromArgb(SettingsExport.SettingsExporter.PageFlags(7) * 2.5, R, G, B)
+            If SettingsExport.SettingsExporter.PatchCyanPercent(7) * 2.55 + SettingsExport.SettingsExporter.PatchBlackPercent(7) * 2.55 < 255 Then R = 255 - (SettingsExport.SettingsExporter.PatchCyanPercent(7) * 2.55 + SettingsExport.SettingsExporter.PatchBlackPercent(7) * 2.55) Else R = 0
+            If SettingsExport.SettingsExporter.PatchMagentaPercent(7) * 2.55 + SettingsExport.SettingsExporter.PatchBlackPercent(7) * 2.55 < 255 Then G = 255 - (SettingsExport.SettingsExporter.PatchMagentaPercent(7) * 2.55 + SettingsExport.SettingsExporter.PatchBlackPercent(7) * 2.55) Else G = 0
+            If SettingsExport.SettingsExporter.PatchYellowPercent(7) * 2.55 + SettingsExport.SettingsExporter.PatchBlackPercent(7) * 2.55 < 255 Then B = 255 - (SettingsExport.SettingsExporter.PatchYellowPercent(7) * 2.55 + SettingsExport.SettingsExporter.PatchBlackPercent(7) * 2.55) Else B = 0
+            OptionCheckBox7.BackColor = Drawing.Color.FromArgb(SettingsExport.SettingsExporter.PatchSpotTint(7) * 2.5, R, G, B)
         Else : OptionCheckBox7.BackColor = Drawing.Color.FromArgb(255, 255, 255)
         End If
 
         If OptionCheckBox8.Checked Then
-            If SettingsExport.SettingsExporter.PageNumbers(8) * 2.55 + SettingsExport.SettingsExporter.PageWidths(8) * 2.55 < 255 Then R = 255 - (SettingsExport.SettingsExporter.PageNumbers(8) * 2.55 + SettingsExport.SettingsExporter.PageWidths(8) * 2.55) Else R = 0
-            If SettingsExport.SettingsExporter.PageOffsets(8) * 2.55 + SettingsExport.SettingsExporter.PageWidths(8) * 2.55 < 255 Then G = 255 - (SettingsExport.SettingsExporter.PageOffsets(8) * 2.55 + SettingsExport.SettingsExporter.PageWidths(8) * 2.55) Else G = 0
-            If SettingsExport.SettingsExporter.PageRotations(8) * 2.55 + SettingsExport.SettingsExporter.PageWidths(8) * 2.55 < 255 Then B = 255 - (SettingsExport.SettingsExporter.PageRotations(8) * 2.55 + SettingsExport.SettingsExporter.PageWidths(8) * 2.55) Else B = 0
-            OptionCheckBox8.BackColor = Drawing.Color.FromArgb(SettingsExport.SettingsExporter.PageFlags(8) * 2.5, R, G, B)
+            If SettingsExport.SettingsExporter.PatchCyanPercent(8) * 2.55 + SettingsExport.SettingsExporter.PatchBlackPercent(8) * 2.55 < 255 Then R = 255 - (SettingsExport.SettingsExporter.PatchCyanPercent(8) * 2.55 + SettingsExport.SettingsExporter.PatchBlackPercent(8) * 2.55) Else R = 0
+            If SettingsExport.SettingsExporter.PatchMagentaPercent(8) * 2.55 + SettingsExport.SettingsExporter.PatchBlackPercent(8) * 2.55 < 255 Then G = 255 - (SettingsExport.SettingsExporter.PatchMagentaPercent(8) * 2.55 + SettingsExport.SettingsExporter.PatchBlackPercent(8) * 2.55) Else G = 0
+            If SettingsExport.SettingsExporter.PatchYellowPercent(8) * 2.55 + SettingsExport.SettingsExporter.PatchBlackPercent(8) * 2.55 < 255 Then B = 255 - (SettingsExport.SettingsExporter.PatchYellowPercent(8) * 2.55 + SettingsExport.SettingsExporter.PatchBlackPercent(8) * 2.55) Else B = 0
+            OptionCheckBox8.BackColor = Drawing.Color.FromArgb(SettingsExport.SettingsExporter.PatchSpotTint(8) * 2.5, R, G, B)
         Else : OptionCheckBox8.BackColor = Drawing.Color.FromArgb(255, 255, 255)
         End If
 
         If OptionCheckBox9.Checked Then
-            If SettingsExport.SettingsExporter.PageNumbers(9) * 2.55 + SettingsExport.SettingsExporter.PageWidths(9) * 2.55 < 255 Then R = 255 - (SettingsExport.SettingsExporter.PageNumbers(9) * 2.55 + SettingsExport.SettingsExporter.PageWidths(9) * 2.55) Else R = 0
-            If SettingsExport.SettingsExporter.PageOffsets(9) * 2.55 + SettingsExport.SettingsExporter.PageWidths(9) * 2.55 < 255 Then G = 255 - (SettingsExport.SettingsExporter.PageOffsets(9) * 2.55 + SettingsExport.SettingsExporter.PageWidths(9) * 2.55) Else G = 0
-            If SettingsExport.SettingsExporter.PageRotations(9) * 2.55 + SettingsExport.SettingsExporter.PageWidths(9) * 2.55 < 255 Then B = 255 - (SettingsExport.SettingsExporter.PageRotations(9) * 2.55 + SettingsExport.SettingsExporter.PageWidths(9) * 2.55) Else B = 0
-            OptionCheckBox9.BackColor = Drawing.Color.FromArgb(SettingsExport.SettingsExporter.PageFlags(9) * 2.5, R, G, B)
+            If SettingsExport.SettingsExporter.PatchCyanPercent(9) * 2.55 + SettingsExport.SettingsExporter.PatchBlackPercent(9) * 2.55 < 255 Then R = 255 - (SettingsExport.SettingsExporter.PatchCyanPercent(9) * 2.55 + SettingsExport.SettingsExporter.PatchBlackPercent(9) * 2.55) Else R = 0
+            If SettingsExport.SettingsExporter.PatchMagentaPercent(9) * 2.55 + SettingsExport.SettingsExporter.PatchBlackPercent(9) * 2.55 < 255 Then G = 255 - (SettingsExport.SettingsExporter.PatchMagentaPercent(9) * 2.55 + SettingsExport.SettingsExporter.PatchBlackPercent(9) * 2.55) Else G = 0
+            If SettingsExport.SettingsExporter.PatchYellowPercent(9) * 2.55 + SettingsExport.SettingsExporter.PatchBlackPercent(9) * 2.55 < 255 Then B = 255 - (SettingsExport.SettingsExporter.PatchYellowPercent(9) * 2.55 + SettingsExport.SettingsExporter.PatchBlackPercent(9) * 2.55) Else B = 0
+            OptionCheckBox9.BackColor = Drawing.Color.FromArgb(SettingsExport.SettingsExporter.PatchSpotTint(9) * 2.5, R, G, B)
         Else : OptionCheckBox9.BackColor = Drawing.Color.FromArgb(255, 255, 255)
         End If
 
         If OptionCheckBox10.Checked Then
-            If SettingsExport.SettingsExporter.PageNumbers(10) * 2.55 + SettingsExport.SettingsExporter.PageWidths(10) * 2.55 < 255 Then R = 255 - (SettingsExport.SettingsExporter.PageNumbers(10) * 2.55 + SettingsExport.SettingsExporter.PageWidths(10) * 2.55) Else R = 0
-            If SettingsExport.SettingsExporter.PageOffsets(10) * 2.55 + SettingsExport.SettingsExporter.PageWidths(10) * 2.55 < 255 Then G = 255 - (SettingsExport.SettingsExporter.PageOffsets(10) * 2.55 + SettingsExport.SettingsExporter.PageWidths(10) * 2.55) Else G = 0
-            If SettingsExport.SettingsExporter.PageRotations(10) * 2.55 + SettingsExport.SettingsExporter.PageWidths(10) * 2.55 < 255 Then B = 255 - (SettingsExport.SettingsExporter.PageRotations(10) * 2.55 + SettingsExport.SettingsExporter.PageWidths(10) * 2.55) Else B = 0
-            OptionCheckBox10.BackColor = Drawing.Color.FromArgb(SettingsExport.SettingsExporter.PageFlags(10) * 2.5, R, G, B)
+            If SettingsExport.SettingsExporter.PatchCyanPercent(10) * 2.55 + SettingsExport.SettingsExporter.PatchBlackPercent(10) * 2.55 < 255 Then R = 255 - (SettingsExport.SettingsExporter.PatchCyanPercent(10) * 2.55 + SettingsExport.SettingsExporter.PatchBlackPercent(10) * 2.55) Else R = 0
+            If SettingsExport.SettingsExporter.PatchMagentaPercent(10) * 2.55 + SettingsExport.SettingsExporter.PatchBlackPercent(10) * 2.55 < 255 Then G = 255 - (SettingsExport.SettingsExporter.PatchMagentaPercent(10) * 2.55 + SettingsExport.SettingsExporter.PatchBlackPercent(10) * 2.55) Else G = 0
+            If SettingsExport.SettingsExporter.PatchYellowPercent(10) * 2.55 + SettingsExport.SettingsExporter.PatchBlackPercent(10) * 2.55 < 255 Then B = 255 - (SettingsExport.SettingsExporter.PatchYellowPercent(10) * 2.55 + SettingsExport.SettingsExporter.PatchBlackPercent(10) * 2.55) Else B = 0
+            OptionCheckBox10.BackColor = Drawing.Color.FromArgb(SettingsExport.SettingsExporter.PatchSpotTint(10) * 2.5, R, G, B)
         Else : OptionCheckBox10.BackColor = Drawing.Color.FromArgb(255, 255, 255)
         End If
 
         If OptionCheckBox11.Checked Then
-            If SettingsExport.SettingsExporter.PageNumbers(11) * 2.55 + SettingsExport.SettingsExporter.PageWidths(11) * 2.55 < 255 Then R = 255 - (SettingsExport.SettingsExporter.PageNumbers(11) * 2.55 + SettingsExport.SettingsExporter.PageWidths(11) * 2.55) Else R = 0
-            If SettingsExport.SettingsExporter.PageOffsets(11) * 2.55 + SettingsExport.SettingsExporter.PageWidths(11) * 2.55 < 255 Then G = 255 - (SettingsExport.SettingsExporter.PageOffsets(11) * 2.55 + SettingsExport.SettingsExporter.PageWidths(11) * 2.55) Else G = 0
-            If SettingsExport.SettingsExporter.PageRotations(11) * 2.55 + SettingsExport.SettingsExporter.PageWidths(11) * 2.55 < 255 Then B = 255 - (SettingsExport.SettingsExporter.PageRotations(11) * 2.55 + SettingsExport.SettingsExporter.PageWidths(11) * 2.55) Else B = 0
-            OptionCheckBox11.BackColor = Drawing.Color.FromArgb(SettingsExport.SettingsExporter.PageFlags(11) * 2.5, R, G, B)
+            If SettingsExport.SettingsExporter.PatchCyanPercent(11) * 2.55 + SettingsExport.SettingsExporter.PatchBlackPercent(11) * 2.55 < 255 Then R = 255 - (SettingsExport.SettingsExporter.PatchCyanPercent(11) * 2.55 + SettingsExport.SettingsExporter.PatchBlackPercent(11) * 2.55) Else R = 0
+            If SettingsExport.SettingsExporter.PatchMagentaPercent(11) * 2.55 + SettingsExport.SettingsExporter.PatchBlackPercent(11) * 2.55 < 255 Then G = 255 - (SettingsExport.SettingsExporter.PatchMagentaPercent(11) * 2.55 + SettingsExport.SettingsExporter.PatchBlackPercent(11) * 2.55) Else G = 0
+            If SettingsExport.SettingsExporter.PatchYellowPercent(11) * 2.55 + SettingsExport.SettingsExporter.PatchBlackPercent(11) * 2.55 < 255 Then B = 255 - (SettingsExport.SettingsExporter.PatchYellowPercent(11) * 2.55 + SettingsExport.SettingsExporter.PatchBlackPercent(11) * 2.55) Else B = 0
+            OptionCheckBox11.BackColor = Drawing.Color.FromArgb(SettingsExport.SettingsExporter.PatchSpotTint(11) * 2.5, R, G, B)
         Else : OptionCheckBox11.BackColor = Drawing.Color.FromArgb(255, 255, 255)
         End If
 
         If OptionCheckBox12.Checked Then
-            If SettingsExport.SettingsExporter.PageNumbers(12) * 2.55 + SettingsExport.SettingsExporter.PageWidths(12) * 2.55 < 255 Then R = 255 - (SettingsExport.SettingsExporter.PageNumbers(12) * 2.55 + SettingsExport.SettingsExporter.PageWidths(12) * 2.55) Else R = 0
-            If SettingsExport.SettingsExporter.PageOffsets(12) * 2.55 + SettingsExport.SettingsExporter.PageWidths(12) * 2.55 < 255 Then G = 255 - (SettingsExport.SettingsExporter.PageOffsets(12) * 2.55 + SettingsExport.SettingsExporter.PageWidths(12) * 2.55) Else G = 0
-            If SettingsExport.SettingsExporter.PageRotations(12) * 2.55 + SettingsExport.SettingsExporter.PageWidths(12) * 2.55 < 255 Then B = 255 - (SettingsExport.SettingsExporter.PageRotations(12) * 2.55 + SettingsExport.SettingsExporter.PageWidths(12) * 2.55) Else B = 0
-            OptionCheckBox12.BackColor = Drawing.Color.FromArgb(SettingsExport.SettingsExporter.PageFlags(12) * 2.5, R, G, B)
+            If SettingsExport.SettingsExporter.PatchCyanPercent(12) * 2.55 + SettingsExport.SettingsExporter.PatchBlackPercent(12) * 2.55 < 255 Then R = 255 - (SettingsExport.SettingsExporter.PatchCyanPercent(12) * 2.55 + SettingsExport.SettingsExporter.PatchBlackPercent(12) * 2.55) Else R = 0
+            If SettingsExport.SettingsExporter.PatchMagentaPercent(12) * 2.55 + SettingsExport.SettingsExporter.PatchBlackPercent(12) * 2.55 < 255 Then G = 255 - (SettingsExport.SettingsExporter.PatchMagentaPercent(12) * 2.55 + SettingsExport.SettingsExporter.PatchBlackPercent(12) * 2.55) Else G = 0
+            If SettingsExport.SettingsExporter.PatchYellowPercent(12) * 2.55 + SettingsExport.SettingsExporter.PatchBlackPercent(12) * 2.55 < 255 Then B = 255 - (SettingsExport.SettingsExporter.PatchYellowPercent(12) * 2.55 + SettingsExport.SettingsExporter.PatchBlackPercent(12) * 2.55) Else B = 0
+            OptionCheckBox12.BackColor = Drawing.Color.FromArgb(SettingsExport.SettingsExporter.PatchSpotTint(12) * 2.5, R, G, B)
         Else : OptionCheckBox12.BackColor = Drawing.Color.FromArgb(255, 255, 255)
         End If
         ' Runs once, after every swatch is updated, rather than once per box. It must run before

@@ -168,16 +168,16 @@ Partial Module SettingsExporter
     Public ExportFolder As String
     Public RecentFilePath As String
     ''' <summary>
-    ''' A bound of 12 gives 13 entries, 0 to 12. The Page* arrays below share this size and are
+    ''' A bound of 12 gives 13 entries, 0 to 12. The Patch* arrays below share this size and are
     ''' meant to be indexed together.
     ''' </summary>
-    Public PageNumbers(12) As Integer
-    Public PageOffsets(12) As Integer
-    Public PageRotations(12) As Integer
-    Public PageWidths(12) As Integer
-    Public PageEnabled(12) As Boolean
-    Public PageLabels(12) As String
-    Public PageFlags(12) As Byte
+    Public PatchCyanPercent(12) As Integer
+    Public PatchMagentaPercent(12) As Integer
+    Public PatchYellowPercent(12) As Integer
+    Public PatchBlackPercent(12) As Integer
+    Public PatchIsSpot(12) As Boolean
+    Public PatchSpotName(12) As String
+    Public PatchSpotTint(12) As Byte
     Public ImportedBookmarks As New SortedDictionary(Of String, String)
     Public DocumentMetadata As New SortedDictionary(Of String, String)
     Public FontCache As New SortedDictionary(Of String, String)
