@@ -201,16 +201,16 @@ Partial Public Class Form_PasekWykonaj
                                 If Form_Glowna.SB_PZ_CyfraPapier.Value = True Then
 
                                     If Form_Glowna.NUD_RPapieru_Szer_Cyfra.Value > 0 Then
-                                        My.Settings.MarginesLewy = SettingsExporter.ThumbWidth
-                                        My.Settings.MarginesPrawy = SettingsExporter.ThumbHeight
+                                        My.Settings.MarginesLewy = SettingsExporter.OddLeftOffset
+                                        My.Settings.MarginesPrawy = SettingsExporter.OddRightOffset
                                     Else
                                         My.Settings.MarginesLewy = 0
                                         My.Settings.MarginesPrawy = 0
                                     End If
 
                                     If Form_Glowna.NUD_RPapieru_Wys_Cyfra.Value > 0 Then
-                                        My.Settings.MarginesGorny = SettingsExporter.BorderWidth
-                                        My.Settings.MarginesDolny = SettingsExporter.LineWidth
+                                        My.Settings.MarginesGorny = SettingsExporter.OddTopOffset
+                                        My.Settings.MarginesDolny = SettingsExporter.OddBottomOffset
                                     Else
                                         My.Settings.MarginesGorny = 0
                                         My.Settings.MarginesDolny = 0
@@ -220,15 +220,15 @@ Partial Public Class Form_PasekWykonaj
                             If CStr(Form_Glowna.DataGridView_Skladka_M.Item(Rodzaj_papieru_M, StripDrawer.PageIndex).Value) = My.Resources.ResourceStrings.txtStrParz Then
                                 If Form_Glowna.SB_PZ_CyfraPapier.Value = True Then
                                     If Form_Glowna.NUD_RPapieru_Szer_Cyfra.Value > 0 Then
-                                        My.Settings.MarginesPrawy = SettingsExporter.GlowRadius
+                                        My.Settings.MarginesPrawy = SettingsExporter.EvenRightOffset
                                         My.Settings.MarginesLewy = SettingsExporter.EvenLeftOffset
                                     Else
                                         My.Settings.MarginesPrawy = 0
                                         My.Settings.MarginesLewy = 0
                                     End If
                                     If Form_Glowna.NUD_RPapieru_Wys_Cyfra.Value > 0 Then
-                                        My.Settings.MarginesGorny = SettingsExporter.StrokeWidth
-                                        My.Settings.MarginesDolny = SettingsExporter.DashLength
+                                        My.Settings.MarginesGorny = SettingsExporter.EvenTopOffset
+                                        My.Settings.MarginesDolny = SettingsExporter.EvenBottomOffset
                                     Else
                                         My.Settings.MarginesGorny = 0
                                         My.Settings.MarginesDolny = 0
@@ -315,15 +315,15 @@ Partial Public Class Form_PasekWykonaj
                             If CStr(Form_Glowna.DataGridView_Skladka_M.Item(Rodzaj_papieru_M, StripDrawer.PageIndex).Value) = My.Resources.ResourceStrings.txtStrNiep Or CStr(Form_Glowna.DataGridView_Skladka_M.Item(Rodzaj_papieru_M, StripDrawer.PageIndex).Value) = My.Resources.ResourceStrings.txtStrNiepParz Then
                                 If Form_Glowna.SB_PZ_CyfraPapier.Value = True Then
                                     If Form_Glowna.NUD_RPapieru_Szer_Cyfra.Value > 0 Then
-                                        My.Settings.MarginesLewy = SettingsExporter.ThumbWidth
-                                        My.Settings.MarginesPrawy = SettingsExporter.ThumbHeight
+                                        My.Settings.MarginesLewy = SettingsExporter.OddLeftOffset
+                                        My.Settings.MarginesPrawy = SettingsExporter.OddRightOffset
                                     Else
                                         My.Settings.MarginesLewy = 0
                                         My.Settings.MarginesPrawy = 0
                                     End If
                                     If Form_Glowna.NUD_RPapieru_Wys_Cyfra.Value > 0 Then
-                                        My.Settings.MarginesGorny = SettingsExporter.BorderWidth
-                                        My.Settings.MarginesDolny = SettingsExporter.LineWidth
+                                        My.Settings.MarginesGorny = SettingsExporter.OddTopOffset
+                                        My.Settings.MarginesDolny = SettingsExporter.OddBottomOffset
                                     Else
                                         My.Settings.MarginesGorny = 0
                                         My.Settings.MarginesDolny = 0
@@ -334,15 +334,15 @@ Partial Public Class Form_PasekWykonaj
                             If CStr(Form_Glowna.DataGridView_Skladka_M.Item(Rodzaj_papieru_M, StripDrawer.PageIndex).Value) = My.Resources.ResourceStrings.txtStrParz Then
                                 If Form_Glowna.SB_PZ_CyfraPapier.Value = True Then
                                     If Form_Glowna.NUD_RPapieru_Szer_Cyfra.Value > 0 Then
-                                        My.Settings.MarginesPrawy = SettingsExporter.GlowRadius
+                                        My.Settings.MarginesPrawy = SettingsExporter.EvenRightOffset
                                         My.Settings.MarginesLewy = SettingsExporter.EvenLeftOffset
                                     Else
                                         My.Settings.MarginesPrawy = 0
                                         My.Settings.MarginesLewy = 0
                                     End If
                                     If Form_Glowna.NUD_RPapieru_Wys_Cyfra.Value > 0 Then
-                                        My.Settings.MarginesGorny = SettingsExporter.StrokeWidth
-                                        My.Settings.MarginesDolny = SettingsExporter.DashLength
+                                        My.Settings.MarginesGorny = SettingsExporter.EvenTopOffset
+                                        My.Settings.MarginesDolny = SettingsExporter.EvenBottomOffset
                                     Else
                                         My.Settings.MarginesGorny = 0
                                         My.Settings.MarginesDolny = 0

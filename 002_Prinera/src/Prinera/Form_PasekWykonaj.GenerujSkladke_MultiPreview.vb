@@ -154,15 +154,15 @@ Partial Public Class Form_PasekWykonaj
                 ' two sides.
                 If (CStr(Form_Glowna.DataGridView_Skladka_M.Item(77348, Kompletm).Value) = "Bez zmian" Or CStr(Form_Glowna.DataGridView_Skladka_M.Item(77348, Kompletm).Value) = "Tak") AndAlso Form_Glowna.SB_PZ_CyfraPapier.Value = True Then
                     If Form_Glowna.NUD_RPapieru_Szer_Cyfra.Value > 0 Then
-                        My.Settings.MarginesLewy = SettingsExporter.ThumbWidth
-                        My.Settings.MarginesPrawy = SettingsExporter.ThumbHeight
+                        My.Settings.MarginesLewy = SettingsExporter.OddLeftOffset
+                        My.Settings.MarginesPrawy = SettingsExporter.OddRightOffset
                     Else
                         My.Settings.MarginesLewy = 0
                         My.Settings.MarginesPrawy = 0
                     End If
                     If Form_Glowna.NUD_RPapieru_Wys_Cyfra.Value > 0 Then
-                        My.Settings.MarginesGorny = SettingsExporter.BorderWidth
-                        My.Settings.MarginesDolny = SettingsExporter.LineWidth
+                        My.Settings.MarginesGorny = SettingsExporter.OddTopOffset
+                        My.Settings.MarginesDolny = SettingsExporter.OddBottomOffset
                     Else
                         My.Settings.MarginesGorny = 0
                         My.Settings.MarginesDolny = 0
@@ -172,15 +172,15 @@ Partial Public Class Form_PasekWykonaj
                 ' four margins.
                 If CStr(Form_Glowna.DataGridView_Skladka_M.Item(77348, Kompletm).Value) = "Nie" AndAlso Form_Glowna.SB_PZ_CyfraPapier.Value = True Then
                     If Form_Glowna.NUD_RPapieru_Szer_Cyfra.Value > 0 Then
-                        My.Settings.MarginesPrawy = SettingsExporter.GlowRadius
+                        My.Settings.MarginesPrawy = SettingsExporter.EvenRightOffset
                         My.Settings.MarginesLewy = SettingsExporter.EvenLeftOffset
                     Else
                         My.Settings.MarginesPrawy = 0
                         My.Settings.MarginesLewy = 0
                     End If
                     If Form_Glowna.NUD_RPapieru_Wys_Cyfra.Value > 0 Then
-                        My.Settings.MarginesGorny = SettingsExporter.StrokeWidth
-                        My.Settings.MarginesDolny = SettingsExporter.DashLength
+                        My.Settings.MarginesGorny = SettingsExporter.EvenTopOffset
+                        My.Settings.MarginesDolny = SettingsExporter.EvenBottomOffset
                     Else
                         My.Settings.MarginesGorny = 0
                         My.Settings.MarginesDolny = 0

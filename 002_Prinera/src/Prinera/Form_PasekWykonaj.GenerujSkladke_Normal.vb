@@ -197,8 +197,8 @@ Partial Public Class Form_PasekWykonaj
 
                         If Form_Glowna.NUD_RPapieru_Szer_Cyfra.Value > 0 Then
 
-                            My.Settings.MarginesLewy = SettingsExporter.ThumbWidth
-                            My.Settings.MarginesPrawy = SettingsExporter.ThumbHeight
+                            My.Settings.MarginesLewy = SettingsExporter.OddLeftOffset
+                            My.Settings.MarginesPrawy = SettingsExporter.OddRightOffset
 
                         Else
 
@@ -209,8 +209,8 @@ Partial Public Class Form_PasekWykonaj
 
                         If Form_Glowna.NUD_RPapieru_Wys_Cyfra.Value > 0 Then
 
-                            My.Settings.MarginesGorny = SettingsExporter.BorderWidth
-                            My.Settings.MarginesDolny = SettingsExporter.LineWidth
+                            My.Settings.MarginesGorny = SettingsExporter.OddTopOffset
+                            My.Settings.MarginesDolny = SettingsExporter.OddBottomOffset
 
                         Else
 
@@ -232,7 +232,7 @@ Partial Public Class Form_PasekWykonaj
 
                         If Form_Glowna.NUD_RPapieru_Szer_Cyfra.Value > 0 Then
 
-                            My.Settings.MarginesPrawy = SettingsExporter.GlowRadius
+                            My.Settings.MarginesPrawy = SettingsExporter.EvenRightOffset
                             My.Settings.MarginesLewy = SettingsExporter.EvenLeftOffset
 
 
@@ -246,8 +246,8 @@ Partial Public Class Form_PasekWykonaj
 
                         If Form_Glowna.NUD_RPapieru_Wys_Cyfra.Value > 0 Then
 
-                            My.Settings.MarginesGorny = SettingsExporter.StrokeWidth
-                            My.Settings.MarginesDolny = SettingsExporter.DashLength
+                            My.Settings.MarginesGorny = SettingsExporter.EvenTopOffset
+                            My.Settings.MarginesDolny = SettingsExporter.EvenBottomOffset
 
                         Else
 

@@ -162,16 +162,16 @@ Partial Public Class Form_PasekWykonaj
                 ' the paper. Side 2 takes its own set of values.
                 If (aktualnaStronaNakladu = 1 AndAlso Form_Glowna.SB_PZ_CyfraPapier.Value) Then
                     If (Form_Glowna.NUD_RPapieru_Szer_Cyfra.Value > 0) Then
-                        My.Settings.MarginesLewy = ThumbWidth
-                        My.Settings.MarginesPrawy = ThumbHeight
+                        My.Settings.MarginesLewy = OddLeftOffset
+                        My.Settings.MarginesPrawy = OddRightOffset
                     Else
                         My.Settings.MarginesLewy = 0
                         My.Settings.MarginesPrawy = 0
                     End If
 
                     If (Form_Glowna.NUD_RPapieru_Wys_Cyfra.Value > 0) Then
-                        My.Settings.MarginesGorny = BorderWidth
-                        My.Settings.MarginesDolny = LineWidth
+                        My.Settings.MarginesGorny = OddTopOffset
+                        My.Settings.MarginesDolny = OddBottomOffset
                     Else
                         My.Settings.MarginesGorny = 0
                         My.Settings.MarginesDolny = 0
@@ -179,7 +179,7 @@ Partial Public Class Form_PasekWykonaj
                 End If
                 If (aktualnaStronaNakladu = 2 AndAlso Form_Glowna.SB_PZ_CyfraPapier.Value) Then
                     If (Form_Glowna.NUD_RPapieru_Szer_Cyfra.Value > 0) Then
-                        My.Settings.MarginesPrawy = GlowRadius
+                        My.Settings.MarginesPrawy = EvenRightOffset
                         My.Settings.MarginesLewy = EvenLeftOffset
                     Else
                         My.Settings.MarginesPrawy = 0
@@ -187,8 +187,8 @@ Partial Public Class Form_PasekWykonaj
                     End If
 
                     If (Form_Glowna.NUD_RPapieru_Wys_Cyfra.Value > 0) Then
-                        My.Settings.MarginesGorny = StrokeWidth
-                        My.Settings.MarginesDolny = DashLength
+                        My.Settings.MarginesGorny = EvenTopOffset
+                        My.Settings.MarginesDolny = EvenBottomOffset
                     Else
                         My.Settings.MarginesGorny = 0
                         My.Settings.MarginesDolny = 0

@@ -25,17 +25,17 @@ Partial Module StripDrawer
 
                 ' In digital mode d = 1 takes the first SettingsExporter set and any other d takes
                 ' the second, so each side carries its own four margins.
-                If d = 1 Then BaseOffset = SettingsExporter.BorderWidth
-                If d <> 1 Then BaseOffset = SettingsExporter.StrokeWidth
+                If d = 1 Then BaseOffset = SettingsExporter.OddTopOffset
+                If d <> 1 Then BaseOffset = SettingsExporter.EvenTopOffset
 
-                If d = 1 Then BottomOffset = SettingsExporter.LineWidth
-                If d <> 1 Then BottomOffset = SettingsExporter.DashLength
+                If d = 1 Then BottomOffset = SettingsExporter.OddBottomOffset
+                If d <> 1 Then BottomOffset = SettingsExporter.EvenBottomOffset
 
-                If d = 1 Then BaseY = SettingsExporter.ThumbWidth
+                If d = 1 Then BaseY = SettingsExporter.OddLeftOffset
                 If d <> 1 Then BaseY = SettingsExporter.EvenLeftOffset
 
-                If d = 1 Then ExtraWidth = SettingsExporter.ThumbHeight
-                If d <> 1 Then ExtraWidth = SettingsExporter.GlowRadius
+                If d = 1 Then ExtraWidth = SettingsExporter.OddRightOffset
+                If d <> 1 Then ExtraWidth = SettingsExporter.EvenRightOffset
 
             End If
 

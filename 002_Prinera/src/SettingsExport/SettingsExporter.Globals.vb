@@ -1,6 +1,6 @@
 Namespace SettingsExport
 Partial Module SettingsExporter
-    ''' <summary>Left margin of an even (second) side in digital mode; ThumbWidth holds the odd side's.</summary>
+    ''' <summary>Left margin of an even (second) side in digital mode; OddLeftOffset holds the odd side's.</summary>
     Public EvenLeftOffset As Single = 0.0F
 End Module
 End Namespace

@@ -201,14 +201,14 @@ Partial Module SettingsExporter
     Public RowGap As Single = 0.0F
     Public ErrorLevelSetting As String
     Public ReplaceText As String
-    Public ThumbWidth As Single = 0.0F
-    Public ThumbHeight As Single = 0.0F
-    Public BorderWidth As Single = 0.0F
-    Public LineWidth As Single = 0.0F
+    Public OddLeftOffset As Single = 0.0F
+    Public OddRightOffset As Single = 0.0F
+    Public OddTopOffset As Single = 0.0F
+    Public OddBottomOffset As Single = 0.0F
     Public BlurRadius As Single = 0.0F
-    Public GlowRadius As Single = 0.0F
-    Public StrokeWidth As Single = 0.0F
-    Public DashLength As Single = 0.0F
+    Public EvenRightOffset As Single = 0.0F
+    Public EvenTopOffset As Single = 0.0F
+    Public EvenBottomOffset As Single = 0.0F
     Public Opacity As Single = 0.0F
     ''' <summary>
     ''' One row of five labels, indexes (0, 0) to (0, 4).

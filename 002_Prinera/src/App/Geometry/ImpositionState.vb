@@ -994,14 +994,14 @@ Koniec:
                 My.Settings.MarginesPrawy = 0
                 My.Settings.MarginesLewy = 0
 
-                SettingsExporter.ThumbWidth = 0
-                SettingsExporter.ThumbHeight = 0
-                SettingsExporter.BorderWidth = 0
-                SettingsExporter.LineWidth = 0
+                SettingsExporter.OddLeftOffset = 0
+                SettingsExporter.OddRightOffset = 0
+                SettingsExporter.OddTopOffset = 0
+                SettingsExporter.OddBottomOffset = 0
                 SettingsExporter.EvenLeftOffset = 0
-                SettingsExporter.GlowRadius = 0
-                SettingsExporter.StrokeWidth = 0
-                SettingsExporter.DashLength = 0
+                SettingsExporter.EvenRightOffset = 0
+                SettingsExporter.EvenTopOffset = 0
+                SettingsExporter.EvenBottomOffset = 0
             End If
             If Form_Glowna.SB_PZ_CyfraPapier.Value = True Then
                 If Form_Glowna.sb_OstatniaScinka.Value = True Then
@@ -1168,19 +1168,19 @@ Koniec:
 
                 End If
                 ' Each pair of edge distances always adds up to (paper − adjust). For example,
-                ' height 320, adjust 300 and shift 9 give BorderWidth 19 and LineWidth 1. These
+                ' height 320, adjust 300 and shift 9 give OddTopOffset 19 and OddBottomOffset 1. These
                 ' lines run whether or not the last cut is on.
-                SettingsExporter.BorderWidth = ((Form_Glowna.NUD_RPapieru_Wys_Cyfra.Value - PaperHeightAdjust) / 2) + Form_Glowna.DI_Y_Nieparzysta.Value
-                SettingsExporter.LineWidth = ((Form_Glowna.NUD_RPapieru_Wys_Cyfra.Value - PaperHeightAdjust) / 2) - Form_Glowna.DI_Y_Nieparzysta.Value
+                SettingsExporter.OddTopOffset = ((Form_Glowna.NUD_RPapieru_Wys_Cyfra.Value - PaperHeightAdjust) / 2) + Form_Glowna.DI_Y_Nieparzysta.Value
+                SettingsExporter.OddBottomOffset = ((Form_Glowna.NUD_RPapieru_Wys_Cyfra.Value - PaperHeightAdjust) / 2) - Form_Glowna.DI_Y_Nieparzysta.Value
 
-                SettingsExporter.StrokeWidth = ((Form_Glowna.NUD_RPapieru_Wys_Cyfra.Value - PaperHeightAdjust) / 2) + Form_Glowna.DI_Y_Parzysta.Value
-                SettingsExporter.DashLength = ((Form_Glowna.NUD_RPapieru_Wys_Cyfra.Value - PaperHeightAdjust) / 2) - Form_Glowna.DI_Y_Parzysta.Value
+                SettingsExporter.EvenTopOffset = ((Form_Glowna.NUD_RPapieru_Wys_Cyfra.Value - PaperHeightAdjust) / 2) + Form_Glowna.DI_Y_Parzysta.Value
+                SettingsExporter.EvenBottomOffset = ((Form_Glowna.NUD_RPapieru_Wys_Cyfra.Value - PaperHeightAdjust) / 2) - Form_Glowna.DI_Y_Parzysta.Value
 
-                SettingsExporter.ThumbWidth = ((Form_Glowna.NUD_RPapieru_Szer_Cyfra.Value - PaperWidthAdjust) / 2) + Form_Glowna.DI_X_Nieparzysta.Value
-                SettingsExporter.ThumbHeight = ((Form_Glowna.NUD_RPapieru_Szer_Cyfra.Value - PaperWidthAdjust) / 2) - Form_Glowna.DI_X_Nieparzysta.Value
+                SettingsExporter.OddLeftOffset = ((Form_Glowna.NUD_RPapieru_Szer_Cyfra.Value - PaperWidthAdjust) / 2) + Form_Glowna.DI_X_Nieparzysta.Value
+                SettingsExporter.OddRightOffset = ((Form_Glowna.NUD_RPapieru_Szer_Cyfra.Value - PaperWidthAdjust) / 2) - Form_Glowna.DI_X_Nieparzysta.Value
 
                 SettingsExporter.EvenLeftOffset = ((Form_Glowna.NUD_RPapieru_Szer_Cyfra.Value - PaperWidthAdjust) / 2) + Form_Glowna.DI_X_Parzysta.Value
-                SettingsExporter.GlowRadius = ((Form_Glowna.NUD_RPapieru_Szer_Cyfra.Value - PaperWidthAdjust) / 2) - Form_Glowna.DI_X_Parzysta.Value
+                SettingsExporter.EvenRightOffset = ((Form_Glowna.NUD_RPapieru_Szer_Cyfra.Value - PaperWidthAdjust) / 2) - Form_Glowna.DI_X_Parzysta.Value
 
 
             End If
