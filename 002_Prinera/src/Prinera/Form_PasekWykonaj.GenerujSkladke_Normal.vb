@@ -523,11 +523,11 @@ Partial Public Class Form_PasekWykonaj
                 ' Top is inset by the bottom margin and Bottom by the top margin, and the
                 ' horizontal pair follows the same pattern. Example with UnitScale 1 and BoxWys
                 ' 1000: a bottom term of 20 gives Top 20, and a top term of 30 gives Bottom 970.
-                MyNewPageDimensions.TrimBox.Top = (My.Settings.MarginesDolny + ImpositionState.ComputedBaseOffset + SettingsExporter.CropTop) * SettingsExporter.UnitScale
-                MyNewPageDimensions.TrimBox.Bottom = BoxWys - (My.Settings.MarginesGorny + ImpositionState.ExtraOffsetTop + SettingsExporter.CropLeft) * SettingsExporter.UnitScale
+                MyNewPageDimensions.TrimBox.Top = (My.Settings.MarginesDolny + ImpositionState.ComputedBaseOffset + SettingsExporter.MinBottomLimit) * SettingsExporter.UnitScale
+                MyNewPageDimensions.TrimBox.Bottom = BoxWys - (My.Settings.MarginesGorny + ImpositionState.ExtraOffsetTop + SettingsExporter.MinTopLimit) * SettingsExporter.UnitScale
 
-                MyNewPageDimensions.TrimBox.Left = (My.Settings.MarginesLewy + ImpositionState.CropOffsetLeft + SettingsExporter.MinFrontLimit) * SettingsExporter.UnitScale
-                MyNewPageDimensions.TrimBox.Right = BoxSzer - (My.Settings.MarginesPrawy + ImpositionState.CropOffsetLeft + SettingsExporter.MinSideLimit) * SettingsExporter.UnitScale
+                MyNewPageDimensions.TrimBox.Left = (My.Settings.MarginesLewy + ImpositionState.CropOffsetLeft + SettingsExporter.MinLeftLimit) * SettingsExporter.UnitScale
+                MyNewPageDimensions.TrimBox.Right = BoxSzer - (My.Settings.MarginesPrawy + ImpositionState.CropOffsetLeft + SettingsExporter.MinRightLimit) * SettingsExporter.UnitScale
 
                 ImpositionState.SourcePage.Dimensions = MyNewPageDimensions
 

@@ -115,10 +115,10 @@ Partial Module SettingsExporter
     Public IsGridVisible As Boolean = False
     Public GridStep As Integer = 0
     Public RowCount As Integer
-    Public MinFrontLimit As Single
-    Public MinSideLimit As Single
-    Public CropLeft As Single
-    Public CropTop As Single
+    Public MinLeftLimit As Single
+    Public MinRightLimit As Single
+    Public MinTopLimit As Single
+    Public MinBottomLimit As Single
     ''' <summary>
     ''' Each matrix is 2×2, indexed (0..1, 0..1).
     ''' </summary>

@@ -1027,18 +1027,18 @@ Koniec:
                         If SettingsExporter.ActiveSourceTab = StringTable.LookupString(71346) Then
                             If IsGripperSingleMode = False Then SettingsExporter.ComputeLimitsFromSheet(0)
                             If IsGripperSingleMode = True Then
-                                SettingsExporter.CropTop = CSng(Form_Glowna.NUD_Sl_i.Value)
-                                SettingsExporter.CropLeft = CSng(Form_Glowna.NUD_Sl_i.Value)
-                                SettingsExporter.MinSideLimit = CSng(Form_Glowna.NUD_Sl_i.Value)
-                                SettingsExporter.MinFrontLimit = CSng(Form_Glowna.NUD_Sl_i.Value)
+                                SettingsExporter.MinBottomLimit = CSng(Form_Glowna.NUD_Sl_i.Value)
+                                SettingsExporter.MinTopLimit = CSng(Form_Glowna.NUD_Sl_i.Value)
+                                SettingsExporter.MinRightLimit = CSng(Form_Glowna.NUD_Sl_i.Value)
+                                SettingsExporter.MinLeftLimit = CSng(Form_Glowna.NUD_Sl_i.Value)
                             End If
                         End If
                         If SettingsExporter.ActiveSourceTab = StringTable.LookupString(71436) Then SettingsExporter.Wczytaj_Marginesy_Draw()
 
-                        If Form_Glowna.KeyPoint.Symbol = Form_Glowna.itemTop.Symbol Then offsetZnacznikow = SettingsExporter.CropTop
-                        If Form_Glowna.KeyPoint.Symbol = Form_Glowna.itemBottom.Symbol Then offsetZnacznikow = SettingsExporter.CropLeft
-                        If Form_Glowna.KeyPoint.Symbol = Form_Glowna.itemLeft.Symbol Then offsetZnacznikow = SettingsExporter.MinSideLimit
-                        If Form_Glowna.KeyPoint.Symbol = Form_Glowna.itemRight.Symbol Then offsetZnacznikow = SettingsExporter.MinFrontLimit
+                        If Form_Glowna.KeyPoint.Symbol = Form_Glowna.itemTop.Symbol Then offsetZnacznikow = SettingsExporter.MinBottomLimit
+                        If Form_Glowna.KeyPoint.Symbol = Form_Glowna.itemBottom.Symbol Then offsetZnacznikow = SettingsExporter.MinTopLimit
+                        If Form_Glowna.KeyPoint.Symbol = Form_Glowna.itemLeft.Symbol Then offsetZnacznikow = SettingsExporter.MinRightLimit
+                        If Form_Glowna.KeyPoint.Symbol = Form_Glowna.itemRight.Symbol Then offsetZnacznikow = SettingsExporter.MinLeftLimit
                     End If
                     Dim pasek As Single = 0
 
