@@ -80,13 +80,13 @@ Partial Public Class Form_PasekWykonaj
                     ' second to the Y sum, in sheet units before UnitScale.
                     Dim WSP_T() As String = ImpositionState.CellLabelGrid(kolumna, wiersz, 0).Split(":")
                     ' The position is the grid origin plus margins and offsets, summed in sheet
-                    ' units and only then multiplied by UnitScale. SourceMatrix by column gives
-                    ' the width and ResultMatrix by row gives the height.
+                    ' units and only then multiplied by UnitScale. ColumnWidths by column gives
+                    ' the width and RowHeights by row gives the height.
                     wspolrzedneI = New PageElements.Rectangle( _
-                        (SettingsExporter.TransformMatrix(kolumna, Strona_arkusza) + CSng(WSP_T(0)) + My.Settings.MarginesLewy + ImpositionState.CropOffsetLeft + _floatOffsetF) * SettingsExporter.UnitScale, _
-                        (SettingsExporter.TargetMatrix(wiersz, Strona_arkusza) + CSng(WSP_T(1)) + My.Settings.MarginesGorny + ImpositionState.ExtraOffsetTop + _floatOffsetG) * SettingsExporter.UnitScale, _
-                        SettingsExporter.SourceMatrix(kolumna, Strona_arkusza) * SettingsExporter.UnitScale, _
-                        SettingsExporter.ResultMatrix(wiersz, Strona_arkusza) * SettingsExporter.UnitScale, _
+                        (SettingsExporter.ColumnOffsets(kolumna, Strona_arkusza) + CSng(WSP_T(0)) + My.Settings.MarginesLewy + ImpositionState.CropOffsetLeft + _floatOffsetF) * SettingsExporter.UnitScale, _
+                        (SettingsExporter.RowOffsets(wiersz, Strona_arkusza) + CSng(WSP_T(1)) + My.Settings.MarginesGorny + ImpositionState.ExtraOffsetTop + _floatOffsetG) * SettingsExporter.UnitScale, _
+                        SettingsExporter.ColumnWidths(kolumna, Strona_arkusza) * SettingsExporter.UnitScale, _
+                        SettingsExporter.RowHeights(wiersz, Strona_arkusza) * SettingsExporter.UnitScale, _
                         KolorBrzeg, _
                         KolorBrzeg, _
                         0.0F)
@@ -95,10 +95,10 @@ Partial Public Class Form_PasekWykonaj
 
                 If ImpositionState.IsProcessingCanceled = False Then
                     wspolrzedneI = New PageElements.Rectangle( _
-                        (SettingsExporter.TransformMatrix(kolumna, Strona_arkusza) + My.Settings.MarginesLewy + ImpositionState.CropOffsetLeft + _floatOffsetF) * SettingsExporter.UnitScale, _
-                        (SettingsExporter.TargetMatrix(wiersz, Strona_arkusza) + My.Settings.MarginesGorny + ImpositionState.ExtraOffsetTop + _floatOffsetG) * SettingsExporter.UnitScale, _
-                        SettingsExporter.SourceMatrix(kolumna, Strona_arkusza) * SettingsExporter.UnitScale, _
-                        SettingsExporter.ResultMatrix(wiersz, Strona_arkusza) * SettingsExporter.UnitScale, _
+                        (SettingsExporter.ColumnOffsets(kolumna, Strona_arkusza) + My.Settings.MarginesLewy + ImpositionState.CropOffsetLeft + _floatOffsetF) * SettingsExporter.UnitScale, _
+                        (SettingsExporter.RowOffsets(wiersz, Strona_arkusza) + My.Settings.MarginesGorny + ImpositionState.ExtraOffsetTop + _floatOffsetG) * SettingsExporter.UnitScale, _
+                        SettingsExporter.ColumnWidths(kolumna, Strona_arkusza) * SettingsExporter.UnitScale, _
+                        SettingsExporter.RowHeights(wiersz, Strona_arkusza) * SettingsExporter.UnitScale, _
                         KolorBrzeg, _
                         KolorBrzeg, _
                         0.0F)
@@ -112,10 +112,10 @@ Partial Public Class Form_PasekWykonaj
 
                     Dim WSP_T() As String = ImpositionState.CellLabelGrid(kolumna, wiersz, 0).Split(":")
                     wspolrzedneI = New PageElements.Rectangle( _
-                        (SettingsExporter.TransformMatrix(kolumna, Strona_arkusza) + CSng(WSP_T(0)) + My.Settings.MarginesLewy + ImpositionState.CropOffsetLeft + _floatOffsetF) * SettingsExporter.UnitScale, _
-                        (SettingsExporter.TargetMatrix(wiersz, Strona_arkusza) + CSng(WSP_T(1)) + My.Settings.MarginesGorny + ImpositionState.ExtraOffsetTop + _floatOffsetG) * SettingsExporter.UnitScale, _
-                        SettingsExporter.SourceMatrix(kolumna, Strona_arkusza) * SettingsExporter.UnitScale, _
-                        SettingsExporter.ResultMatrix(wiersz, Strona_arkusza) * SettingsExporter.UnitScale, _
+                        (SettingsExporter.ColumnOffsets(kolumna, Strona_arkusza) + CSng(WSP_T(0)) + My.Settings.MarginesLewy + ImpositionState.CropOffsetLeft + _floatOffsetF) * SettingsExporter.UnitScale, _
+                        (SettingsExporter.RowOffsets(wiersz, Strona_arkusza) + CSng(WSP_T(1)) + My.Settings.MarginesGorny + ImpositionState.ExtraOffsetTop + _floatOffsetG) * SettingsExporter.UnitScale, _
+                        SettingsExporter.ColumnWidths(kolumna, Strona_arkusza) * SettingsExporter.UnitScale, _
+                        SettingsExporter.RowHeights(wiersz, Strona_arkusza) * SettingsExporter.UnitScale, _
                         KolorBrzeg, _
                         KolorParametryczny, _
                         3.0F)
@@ -124,10 +124,10 @@ Partial Public Class Form_PasekWykonaj
 
                 If ImpositionState.IsProcessingCanceled = False Then
                     wspolrzedneI = New PageElements.Rectangle( _
-                        (SettingsExporter.TransformMatrix(kolumna, Strona_arkusza) + My.Settings.MarginesLewy + ImpositionState.CropOffsetLeft + _floatOffsetF) * SettingsExporter.UnitScale, _
-                        (SettingsExporter.TargetMatrix(wiersz, Strona_arkusza) + My.Settings.MarginesGorny + ImpositionState.ExtraOffsetTop + _floatOffsetG) * SettingsExporter.UnitScale, _
-                        SettingsExporter.SourceMatrix(kolumna, Strona_arkusza) * SettingsExporter.UnitScale, _
-                        SettingsExporter.ResultMatrix(wiersz, Strona_arkusza) * SettingsExporter.UnitScale, _
+                        (SettingsExporter.ColumnOffsets(kolumna, Strona_arkusza) + My.Settings.MarginesLewy + ImpositionState.CropOffsetLeft + _floatOffsetF) * SettingsExporter.UnitScale, _
+                        (SettingsExporter.RowOffsets(wiersz, Strona_arkusza) + My.Settings.MarginesGorny + ImpositionState.ExtraOffsetTop + _floatOffsetG) * SettingsExporter.UnitScale, _
+                        SettingsExporter.ColumnWidths(kolumna, Strona_arkusza) * SettingsExporter.UnitScale, _
+                        SettingsExporter.RowHeights(wiersz, Strona_arkusza) * SettingsExporter.UnitScale, _
                         KolorBrzeg, _
                         KolorParametryczny, _
                         3.0F)
@@ -196,10 +196,10 @@ Partial Public Class Form_PasekWykonaj
             ' because in this branch only the label carries the rotation. Bleed amounts are passed
             ' already scaled by UnitScale.
             If My.Forms.Form_Glowna.btn_PokazSpadyI.Checked = True Then
-                NarysujSymulacjeSpadLewy(Strona_arkusza, kolumna, wiersz, DirectCast(ObliczenieWielkosciTekstu, PageElements.RotatingPageElement).Angle, DirectCast(ObliczenieWielkosciTekstu, PageElements.RotatingPageElement).X, DirectCast(ObliczenieWielkosciTekstu, PageElements.RotatingPageElement).Y, ObliczenieWielkosciTekstu.Width, ObliczenieWielkosciTekstu.Height, SettingsExporter.SourceMatrix(kolumna, Strona_arkusza) * SettingsExporter.UnitScale, SettingsExporter.ResultMatrix(wiersz, Strona_arkusza) * SettingsExporter.UnitScale, My.Forms.Form_Glowna.NUD_Sl_i.Value * SettingsExporter.UnitScale)
-                NarysujSymulacjeSpadPrawy(Strona_arkusza, kolumna, wiersz, DirectCast(ObliczenieWielkosciTekstu, PageElements.RotatingPageElement).Angle, DirectCast(ObliczenieWielkosciTekstu, PageElements.RotatingPageElement).X, DirectCast(ObliczenieWielkosciTekstu, PageElements.RotatingPageElement).Y, ObliczenieWielkosciTekstu.Width, ObliczenieWielkosciTekstu.Height, SettingsExporter.SourceMatrix(kolumna, Strona_arkusza) * SettingsExporter.UnitScale, SettingsExporter.ResultMatrix(wiersz, Strona_arkusza) * SettingsExporter.UnitScale, My.Forms.Form_Glowna.NUD_Sp_i.Value * SettingsExporter.UnitScale)
-                NarysujSymulacjeSpadGorny(Strona_arkusza, kolumna, wiersz, DirectCast(ObliczenieWielkosciTekstu, PageElements.RotatingPageElement).Angle, DirectCast(ObliczenieWielkosciTekstu, PageElements.RotatingPageElement).X, DirectCast(ObliczenieWielkosciTekstu, PageElements.RotatingPageElement).Y, ObliczenieWielkosciTekstu.Width, ObliczenieWielkosciTekstu.Height, SettingsExporter.SourceMatrix(kolumna, Strona_arkusza) * SettingsExporter.UnitScale, SettingsExporter.ResultMatrix(wiersz, Strona_arkusza) * SettingsExporter.UnitScale, My.Forms.Form_Glowna.NUD_Sg_i.Value * SettingsExporter.UnitScale)
-                NarysujSymulacjeSpadDolny(Strona_arkusza, kolumna, wiersz, DirectCast(ObliczenieWielkosciTekstu, PageElements.RotatingPageElement).Angle, DirectCast(ObliczenieWielkosciTekstu, PageElements.RotatingPageElement).X, DirectCast(ObliczenieWielkosciTekstu, PageElements.RotatingPageElement).Y, ObliczenieWielkosciTekstu.Width, ObliczenieWielkosciTekstu.Height, SettingsExporter.SourceMatrix(kolumna, Strona_arkusza) * SettingsExporter.UnitScale, SettingsExporter.ResultMatrix(wiersz, Strona_arkusza) * SettingsExporter.UnitScale, My.Forms.Form_Glowna.NUD_Sd_i.Value * SettingsExporter.UnitScale)
+                NarysujSymulacjeSpadLewy(Strona_arkusza, kolumna, wiersz, DirectCast(ObliczenieWielkosciTekstu, PageElements.RotatingPageElement).Angle, DirectCast(ObliczenieWielkosciTekstu, PageElements.RotatingPageElement).X, DirectCast(ObliczenieWielkosciTekstu, PageElements.RotatingPageElement).Y, ObliczenieWielkosciTekstu.Width, ObliczenieWielkosciTekstu.Height, SettingsExporter.ColumnWidths(kolumna, Strona_arkusza) * SettingsExporter.UnitScale, SettingsExporter.RowHeights(wiersz, Strona_arkusza) * SettingsExporter.UnitScale, My.Forms.Form_Glowna.NUD_Sl_i.Value * SettingsExporter.UnitScale)
+                NarysujSymulacjeSpadPrawy(Strona_arkusza, kolumna, wiersz, DirectCast(ObliczenieWielkosciTekstu, PageElements.RotatingPageElement).Angle, DirectCast(ObliczenieWielkosciTekstu, PageElements.RotatingPageElement).X, DirectCast(ObliczenieWielkosciTekstu, PageElements.RotatingPageElement).Y, ObliczenieWielkosciTekstu.Width, ObliczenieWielkosciTekstu.Height, SettingsExporter.ColumnWidths(kolumna, Strona_arkusza) * SettingsExporter.UnitScale, SettingsExporter.RowHeights(wiersz, Strona_arkusza) * SettingsExporter.UnitScale, My.Forms.Form_Glowna.NUD_Sp_i.Value * SettingsExporter.UnitScale)
+                NarysujSymulacjeSpadGorny(Strona_arkusza, kolumna, wiersz, DirectCast(ObliczenieWielkosciTekstu, PageElements.RotatingPageElement).Angle, DirectCast(ObliczenieWielkosciTekstu, PageElements.RotatingPageElement).X, DirectCast(ObliczenieWielkosciTekstu, PageElements.RotatingPageElement).Y, ObliczenieWielkosciTekstu.Width, ObliczenieWielkosciTekstu.Height, SettingsExporter.ColumnWidths(kolumna, Strona_arkusza) * SettingsExporter.UnitScale, SettingsExporter.RowHeights(wiersz, Strona_arkusza) * SettingsExporter.UnitScale, My.Forms.Form_Glowna.NUD_Sg_i.Value * SettingsExporter.UnitScale)
+                NarysujSymulacjeSpadDolny(Strona_arkusza, kolumna, wiersz, DirectCast(ObliczenieWielkosciTekstu, PageElements.RotatingPageElement).Angle, DirectCast(ObliczenieWielkosciTekstu, PageElements.RotatingPageElement).X, DirectCast(ObliczenieWielkosciTekstu, PageElements.RotatingPageElement).Y, ObliczenieWielkosciTekstu.Width, ObliczenieWielkosciTekstu.Height, SettingsExporter.ColumnWidths(kolumna, Strona_arkusza) * SettingsExporter.UnitScale, SettingsExporter.RowHeights(wiersz, Strona_arkusza) * SettingsExporter.UnitScale, My.Forms.Form_Glowna.NUD_Sd_i.Value * SettingsExporter.UnitScale)
             End If
 
         Else
@@ -756,10 +756,10 @@ Partial Public Class Form_PasekWykonaj
 
 
             If My.Forms.Form_Glowna.btn_PokazSpadyI.Checked = True Then
-                NarysujSymulacjeSpadLewy(Strona_arkusza, kolumna, wiersz, DirectCast(ObliczenieWielkosciTekstu, PageElements.RotatingPageElement).Angle, DirectCast(ObliczenieWielkosciTekstu, PageElements.RotatingPageElement).X, DirectCast(ObliczenieWielkosciTekstu, PageElements.RotatingPageElement).Y, ObliczenieWielkosciTekstu.Width, ObliczenieWielkosciTekstu.Height, SettingsExporter.SourceMatrix(kolumna, Strona_arkusza) * SettingsExporter.UnitScale, SettingsExporter.ResultMatrix(wiersz, Strona_arkusza) * SettingsExporter.UnitScale, My.Forms.Form_Glowna.NUD_Sl_i.Value * SettingsExporter.UnitScale)
-                NarysujSymulacjeSpadPrawy(Strona_arkusza, kolumna, wiersz, DirectCast(ObliczenieWielkosciTekstu, PageElements.RotatingPageElement).Angle, DirectCast(ObliczenieWielkosciTekstu, PageElements.RotatingPageElement).X, DirectCast(ObliczenieWielkosciTekstu, PageElements.RotatingPageElement).Y, ObliczenieWielkosciTekstu.Width, ObliczenieWielkosciTekstu.Height, SettingsExporter.SourceMatrix(kolumna, Strona_arkusza) * SettingsExporter.UnitScale, SettingsExporter.ResultMatrix(wiersz, Strona_arkusza) * SettingsExporter.UnitScale, My.Forms.Form_Glowna.NUD_Sp_i.Value * SettingsExporter.UnitScale)
-                NarysujSymulacjeSpadGorny(Strona_arkusza, kolumna, wiersz, DirectCast(ObliczenieWielkosciTekstu, PageElements.RotatingPageElement).Angle, DirectCast(ObliczenieWielkosciTekstu, PageElements.RotatingPageElement).X, DirectCast(ObliczenieWielkosciTekstu, PageElements.RotatingPageElement).Y, ObliczenieWielkosciTekstu.Width, ObliczenieWielkosciTekstu.Height, SettingsExporter.SourceMatrix(kolumna, Strona_arkusza) * SettingsExporter.UnitScale, SettingsExporter.ResultMatrix(wiersz, Strona_arkusza) * SettingsExporter.UnitScale, My.Forms.Form_Glowna.NUD_Sg_i.Value * SettingsExporter.UnitScale)
-                NarysujSymulacjeSpadDolny(Strona_arkusza, kolumna, wiersz, DirectCast(ObliczenieWielkosciTekstu, PageElements.RotatingPageElement).Angle, DirectCast(ObliczenieWielkosciTekstu, PageElements.RotatingPageElement).X, DirectCast(ObliczenieWielkosciTekstu, PageElements.RotatingPageElement).Y, ObliczenieWielkosciTekstu.Width, ObliczenieWielkosciTekstu.Height, SettingsExporter.SourceMatrix(kolumna, Strona_arkusza) * SettingsExporter.UnitScale, SettingsExporter.ResultMatrix(wiersz, Strona_arkusza) * SettingsExporter.UnitScale, My.Forms.Form_Glowna.NUD_Sd_i.Value * SettingsExporter.UnitScale)
+                NarysujSymulacjeSpadLewy(Strona_arkusza, kolumna, wiersz, DirectCast(ObliczenieWielkosciTekstu, PageElements.RotatingPageElement).Angle, DirectCast(ObliczenieWielkosciTekstu, PageElements.RotatingPageElement).X, DirectCast(ObliczenieWielkosciTekstu, PageElements.RotatingPageElement).Y, ObliczenieWielkosciTekstu.Width, ObliczenieWielkosciTekstu.Height, SettingsExporter.ColumnWidths(kolumna, Strona_arkusza) * SettingsExporter.UnitScale, SettingsExporter.RowHeights(wiersz, Strona_arkusza) * SettingsExporter.UnitScale, My.Forms.Form_Glowna.NUD_Sl_i.Value * SettingsExporter.UnitScale)
+                NarysujSymulacjeSpadPrawy(Strona_arkusza, kolumna, wiersz, DirectCast(ObliczenieWielkosciTekstu, PageElements.RotatingPageElement).Angle, DirectCast(ObliczenieWielkosciTekstu, PageElements.RotatingPageElement).X, DirectCast(ObliczenieWielkosciTekstu, PageElements.RotatingPageElement).Y, ObliczenieWielkosciTekstu.Width, ObliczenieWielkosciTekstu.Height, SettingsExporter.ColumnWidths(kolumna, Strona_arkusza) * SettingsExporter.UnitScale, SettingsExporter.RowHeights(wiersz, Strona_arkusza) * SettingsExporter.UnitScale, My.Forms.Form_Glowna.NUD_Sp_i.Value * SettingsExporter.UnitScale)
+                NarysujSymulacjeSpadGorny(Strona_arkusza, kolumna, wiersz, DirectCast(ObliczenieWielkosciTekstu, PageElements.RotatingPageElement).Angle, DirectCast(ObliczenieWielkosciTekstu, PageElements.RotatingPageElement).X, DirectCast(ObliczenieWielkosciTekstu, PageElements.RotatingPageElement).Y, ObliczenieWielkosciTekstu.Width, ObliczenieWielkosciTekstu.Height, SettingsExporter.ColumnWidths(kolumna, Strona_arkusza) * SettingsExporter.UnitScale, SettingsExporter.RowHeights(wiersz, Strona_arkusza) * SettingsExporter.UnitScale, My.Forms.Form_Glowna.NUD_Sg_i.Value * SettingsExporter.UnitScale)
+                NarysujSymulacjeSpadDolny(Strona_arkusza, kolumna, wiersz, DirectCast(ObliczenieWielkosciTekstu, PageElements.RotatingPageElement).Angle, DirectCast(ObliczenieWielkosciTekstu, PageElements.RotatingPageElement).X, DirectCast(ObliczenieWielkosciTekstu, PageElements.RotatingPageElement).Y, ObliczenieWielkosciTekstu.Width, ObliczenieWielkosciTekstu.Height, SettingsExporter.ColumnWidths(kolumna, Strona_arkusza) * SettingsExporter.UnitScale, SettingsExporter.RowHeights(wiersz, Strona_arkusza) * SettingsExporter.UnitScale, My.Forms.Form_Glowna.NUD_Sd_i.Value * SettingsExporter.UnitScale)
             End If
 
             ' Only the local reference is cleared; the rectangle stays in the page's element list.
@@ -776,19 +776,19 @@ Partial Public Class Form_PasekWykonaj
             If wiersz = 1 And ImpositionState.ColumnLockedGrid(kolumna, Strona_arkusza) = True Then
                 ImpositionState.SourcePage.Elements.Add( _
                              New PageElements.Rectangle( _
-                            (SettingsExporter.TransformMatrix(kolumna, Strona_arkusza) + My.Settings.MarginesLewy + ImpositionState.CropOffsetLeft + _floatOffsetF + My.Forms.Form_Glowna.NUD_Sl_i.Value) * SettingsExporter.UnitScale, _
+                            (SettingsExporter.ColumnOffsets(kolumna, Strona_arkusza) + My.Settings.MarginesLewy + ImpositionState.CropOffsetLeft + _floatOffsetF + My.Forms.Form_Glowna.NUD_Sl_i.Value) * SettingsExporter.UnitScale, _
                             (My.Settings.MarginesGorny + ImpositionState.ExtraOffsetTop) * SettingsExporter.UnitScale, _
                             ImpositionState.ScaleGrid(kolumna, Strona_arkusza) * SettingsExporter.UnitScale, _
                             8.0F * SettingsExporter.UnitScale, _
                             Category1Color, Category1Color, 0.0F))
-                ' The text is SourceMatrix minus the left and right bleed, passed as the Label
+                ' The text is ColumnWidths minus the left and right bleed, passed as the Label
                 ' text and so turned into a string under the current culture: 216 with 3 + 3 bleed
                 ' shows "210". It sits 1 unit below the bar's top and is 6 units tall.
                 ImpositionState.SourcePage.Elements.Add( _
-                New PageElements.Label(SettingsExporter.SourceMatrix(kolumna, Strona_arkusza) - My.Forms.Form_Glowna.NUD_Sl_i.Value - My.Forms.Form_Glowna.NUD_Sp_i.Value, _
-                (SettingsExporter.TransformMatrix(kolumna, Strona_arkusza) + My.Settings.MarginesLewy + ImpositionState.CropOffsetLeft + _floatOffsetF) * SettingsExporter.UnitScale, _
+                New PageElements.Label(SettingsExporter.ColumnWidths(kolumna, Strona_arkusza) - My.Forms.Form_Glowna.NUD_Sl_i.Value - My.Forms.Form_Glowna.NUD_Sp_i.Value, _
+                (SettingsExporter.ColumnOffsets(kolumna, Strona_arkusza) + My.Settings.MarginesLewy + ImpositionState.CropOffsetLeft + _floatOffsetF) * SettingsExporter.UnitScale, _
                 (My.Settings.MarginesGorny + ImpositionState.ExtraOffsetTop + 1) * SettingsExporter.UnitScale, _
-                SettingsExporter.SourceMatrix(kolumna, Strona_arkusza) * SettingsExporter.UnitScale, _
+                SettingsExporter.ColumnWidths(kolumna, Strona_arkusza) * SettingsExporter.UnitScale, _
                 6.0F * SettingsExporter.UnitScale, _
                 My.Forms.Form_Glowna.MyFontBoldH, 16.0F, TextAlign.Center, cmykWhite))
 
@@ -800,17 +800,17 @@ Partial Public Class Form_PasekWykonaj
             If wiersz = ImpositionState.PlateCopies And ImpositionState.ColumnLockedGrid(kolumna, Strona_arkusza) = True Then
                 ImpositionState.SourcePage.Elements.Add( _
                              New PageElements.Rectangle( _
-                            (SettingsExporter.TransformMatrix(kolumna, Strona_arkusza) + My.Settings.MarginesLewy + ImpositionState.CropOffsetLeft + _floatOffsetF + My.Forms.Form_Glowna.NUD_Sl_i.Value) * SettingsExporter.UnitScale, _
+                            (SettingsExporter.ColumnOffsets(kolumna, Strona_arkusza) + My.Settings.MarginesLewy + ImpositionState.CropOffsetLeft + _floatOffsetF + My.Forms.Form_Glowna.NUD_Sl_i.Value) * SettingsExporter.UnitScale, _
                             (My.Settings.MarginesGorny + ImpositionState.PaperHeightAdjust - ImpositionState.ComputedBaseOffset - 8.0F) * SettingsExporter.UnitScale, _
                             ImpositionState.ScaleGrid(kolumna, Strona_arkusza) * SettingsExporter.UnitScale, _
                             8.0F * SettingsExporter.UnitScale, _
                             Category1Color, Category1Color, 0.0F))
                 ImpositionState.SourcePage.Elements.Add( _
                 New PageElements.Label( _
-                SettingsExporter.SourceMatrix(kolumna, Strona_arkusza) - My.Forms.Form_Glowna.NUD_Sl_i.Value - My.Forms.Form_Glowna.NUD_Sp_i.Value, _
-                (SettingsExporter.TransformMatrix(kolumna, Strona_arkusza) + My.Settings.MarginesLewy + ImpositionState.CropOffsetLeft + _floatOffsetF) * SettingsExporter.UnitScale, _
+                SettingsExporter.ColumnWidths(kolumna, Strona_arkusza) - My.Forms.Form_Glowna.NUD_Sl_i.Value - My.Forms.Form_Glowna.NUD_Sp_i.Value, _
+                (SettingsExporter.ColumnOffsets(kolumna, Strona_arkusza) + My.Settings.MarginesLewy + ImpositionState.CropOffsetLeft + _floatOffsetF) * SettingsExporter.UnitScale, _
                 (My.Settings.MarginesGorny + ImpositionState.PaperHeightAdjust - ImpositionState.ComputedBaseOffset - 7.0F) * SettingsExporter.UnitScale, _
-                SettingsExporter.SourceMatrix(kolumna, Strona_arkusza) * SettingsExporter.UnitScale, _
+                SettingsExporter.ColumnWidths(kolumna, Strona_arkusza) * SettingsExporter.UnitScale, _
                 6.0F * SettingsExporter.UnitScale, _
                 My.Forms.Form_Glowna.MyFontBoldH, 16.0F, TextAlign.Center, cmykWhite))
             End If
@@ -818,15 +818,15 @@ Partial Public Class Form_PasekWykonaj
             ' The first column of a locked row gets a vertical bar 8 units wide at the left
             ' margin, with its height taken from OffsetGrid.
             If kolumna = 1 And ImpositionState.CellLockedGrid(wiersz, Strona_arkusza) = True Then
-                ImpositionState.SourcePage.Elements.Add(New PageElements.Rectangle((My.Settings.MarginesLewy + ImpositionState.CropOffsetLeft) * SettingsExporter.UnitScale, (SettingsExporter.TargetMatrix(wiersz, Strona_arkusza) + My.Settings.MarginesGorny + ImpositionState.ExtraOffsetTop + My.Forms.Form_Glowna.NUD_Sg_i.Value) * SettingsExporter.UnitScale, 8.0F * SettingsExporter.UnitScale, ImpositionState.OffsetGrid(wiersz, Strona_arkusza) * SettingsExporter.UnitScale, Category1Color, Category1Color, 0.0F))
+                ImpositionState.SourcePage.Elements.Add(New PageElements.Rectangle((My.Settings.MarginesLewy + ImpositionState.CropOffsetLeft) * SettingsExporter.UnitScale, (SettingsExporter.RowOffsets(wiersz, Strona_arkusza) + My.Settings.MarginesGorny + ImpositionState.ExtraOffsetTop + My.Forms.Form_Glowna.NUD_Sg_i.Value) * SettingsExporter.UnitScale, 8.0F * SettingsExporter.UnitScale, ImpositionState.OffsetGrid(wiersz, Strona_arkusza) * SettingsExporter.UnitScale, Category1Color, Category1Color, 0.0F))
 
-                ' The row's trim height is ResultMatrix minus the top and bottom bleed. It is
-                ' anchored at the bottom of the cell, TargetMatrix + ResultMatrix, and turned 270,
+                ' The row's trim height is RowHeights minus the top and bottom bleed. It is
+                ' anchored at the bottom of the cell, RowOffsets + RowHeights, and turned 270,
                 ' so it reads bottom to top across the full row height inside the 8-wide bar.
-                Dim ObliczenieWielkosciTekstu As PageElements.Label = New PageElements.Label(SettingsExporter.ResultMatrix(wiersz, Strona_arkusza) - My.Forms.Form_Glowna.NUD_Sg_i.Value - My.Forms.Form_Glowna.NUD_Sd_i.Value, _
+                Dim ObliczenieWielkosciTekstu As PageElements.Label = New PageElements.Label(SettingsExporter.RowHeights(wiersz, Strona_arkusza) - My.Forms.Form_Glowna.NUD_Sg_i.Value - My.Forms.Form_Glowna.NUD_Sd_i.Value, _
                 (My.Settings.MarginesLewy + ImpositionState.CropOffsetLeft + 1) * SettingsExporter.UnitScale, _
-                (SettingsExporter.TargetMatrix(wiersz, Strona_arkusza) + My.Settings.MarginesGorny + ImpositionState.ExtraOffsetTop + SettingsExporter.ResultMatrix(wiersz, Strona_arkusza)) * SettingsExporter.UnitScale, _
-                 SettingsExporter.ResultMatrix(wiersz, Strona_arkusza) * SettingsExporter.UnitScale, 8.0F * SettingsExporter.UnitScale, _
+                (SettingsExporter.RowOffsets(wiersz, Strona_arkusza) + My.Settings.MarginesGorny + ImpositionState.ExtraOffsetTop + SettingsExporter.RowHeights(wiersz, Strona_arkusza)) * SettingsExporter.UnitScale, _
+                 SettingsExporter.RowHeights(wiersz, Strona_arkusza) * SettingsExporter.UnitScale, 8.0F * SettingsExporter.UnitScale, _
                 My.Forms.Form_Glowna.MyFontBoldH, 16.0F, TextAlign.Center, cmykWhite)
 
                 DirectCast(ObliczenieWielkosciTekstu, PageElements.RotatingPageElement).Angle = 270
@@ -840,8 +840,8 @@ Partial Public Class Form_PasekWykonaj
             ' The last column mirrors this at the right, 8 units in from PaperWidthAdjust −
             ' CropOffsetLeft, with the label starting 1 unit right of the bar.
             If kolumna = ImpositionState.PlateColumnsCount And ImpositionState.CellLockedGrid(wiersz, Strona_arkusza) = True Then
-                ImpositionState.SourcePage.Elements.Add(New PageElements.Rectangle((ImpositionState.PaperWidthAdjust - ImpositionState.CropOffsetLeft - 8.0F + My.Settings.MarginesLewy) * SettingsExporter.UnitScale, (SettingsExporter.TargetMatrix(wiersz, Strona_arkusza) + My.Settings.MarginesGorny + ImpositionState.ExtraOffsetTop + My.Forms.Form_Glowna.NUD_Sg_i.Value) * SettingsExporter.UnitScale, 8.0F * SettingsExporter.UnitScale, ImpositionState.OffsetGrid(wiersz, Strona_arkusza) * SettingsExporter.UnitScale, Category1Color, Category1Color, 0.0F))
-                Dim ObliczenieWielkosciTekstu As PageElements.Label = New PageElements.Label(SettingsExporter.ResultMatrix(wiersz, Strona_arkusza) - My.Forms.Form_Glowna.NUD_Sg_i.Value - My.Forms.Form_Glowna.NUD_Sd_i.Value, (ImpositionState.PaperWidthAdjust - ImpositionState.CropOffsetLeft - 7.0F + My.Settings.MarginesLewy) * SettingsExporter.UnitScale, (SettingsExporter.TargetMatrix(wiersz, Strona_arkusza) + My.Settings.MarginesGorny + ImpositionState.ExtraOffsetTop + SettingsExporter.ResultMatrix(wiersz, Strona_arkusza)) * SettingsExporter.UnitScale, SettingsExporter.ResultMatrix(wiersz, Strona_arkusza) * SettingsExporter.UnitScale, 8.0F * SettingsExporter.UnitScale, My.Forms.Form_Glowna.MyFontBoldH, 16.0F, TextAlign.Center, cmykWhite)
+                ImpositionState.SourcePage.Elements.Add(New PageElements.Rectangle((ImpositionState.PaperWidthAdjust - ImpositionState.CropOffsetLeft - 8.0F + My.Settings.MarginesLewy) * SettingsExporter.UnitScale, (SettingsExporter.RowOffsets(wiersz, Strona_arkusza) + My.Settings.MarginesGorny + ImpositionState.ExtraOffsetTop + My.Forms.Form_Glowna.NUD_Sg_i.Value) * SettingsExporter.UnitScale, 8.0F * SettingsExporter.UnitScale, ImpositionState.OffsetGrid(wiersz, Strona_arkusza) * SettingsExporter.UnitScale, Category1Color, Category1Color, 0.0F))
+                Dim ObliczenieWielkosciTekstu As PageElements.Label = New PageElements.Label(SettingsExporter.RowHeights(wiersz, Strona_arkusza) - My.Forms.Form_Glowna.NUD_Sg_i.Value - My.Forms.Form_Glowna.NUD_Sd_i.Value, (ImpositionState.PaperWidthAdjust - ImpositionState.CropOffsetLeft - 7.0F + My.Settings.MarginesLewy) * SettingsExporter.UnitScale, (SettingsExporter.RowOffsets(wiersz, Strona_arkusza) + My.Settings.MarginesGorny + ImpositionState.ExtraOffsetTop + SettingsExporter.RowHeights(wiersz, Strona_arkusza)) * SettingsExporter.UnitScale, SettingsExporter.RowHeights(wiersz, Strona_arkusza) * SettingsExporter.UnitScale, 8.0F * SettingsExporter.UnitScale, My.Forms.Form_Glowna.MyFontBoldH, 16.0F, TextAlign.Center, cmykWhite)
 
                 DirectCast(ObliczenieWielkosciTekstu, PageElements.RotatingPageElement).Angle = 270
                 ImpositionState.SourcePage.Elements.Add(ObliczenieWielkosciTekstu)

@@ -41,15 +41,15 @@ If ImpositionState.IsProcessingCanceled Then
     If ImpositionState.CellLabelGrid(kolumna, wiersz, 0) = Nothing Then ImpositionState.CellLabelGrid(kolumna, wiersz, 0) = "Brak Informacji Wydruku"
     parts = ImpositionState.CellLabelGrid(kolumna, wiersz, 0).Split(":")
     If parts.Length < 2 Then parts = New String() {"0", "0"}
-    ' All terms are summed in sheet units and scaled once. For example, TransformMatrix 10, label
+    ' All terms are summed in sheet units and scaled once. For example, ColumnOffsets 10, label
     ' X 2, MarginesLewy 5 and both offsets 0 give 17, so with UnitScale 2 the box starts at X 34.
-    B_sym_Rect = New ceTe.DynamicPDF.PageElements.Rectangle(((SettingsExporter.TransformMatrix(kolumna, Strona_arkusza) + CType(parts(0), Single) + My.Settings.MarginesLewy + ImpositionState.CropOffsetLeft + _floatOffsetF) * SettingsExporter.UnitScale), (SettingsExporter.TargetMatrix(wiersz, Strona_arkusza) + CType(parts(1), Single) + My.Settings.MarginesGorny + ImpositionState.ExtraOffsetTop + _floatOffsetG) * SettingsExporter.UnitScale, SettingsExporter.SourceMatrix(kolumna, Strona_arkusza) * SettingsExporter.UnitScale, SettingsExporter.ResultMatrix(wiersz, Strona_arkusza) * SettingsExporter.UnitScale, Form_Opcje.K_sum_b, Nothing, System.Convert.ToSingle(Form_Opcje.Nud_BruttoLineSize.Value), Form_Opcje.BStyle)
+    B_sym_Rect = New ceTe.DynamicPDF.PageElements.Rectangle(((SettingsExporter.ColumnOffsets(kolumna, Strona_arkusza) + CType(parts(0), Single) + My.Settings.MarginesLewy + ImpositionState.CropOffsetLeft + _floatOffsetF) * SettingsExporter.UnitScale), (SettingsExporter.RowOffsets(wiersz, Strona_arkusza) + CType(parts(1), Single) + My.Settings.MarginesGorny + ImpositionState.ExtraOffsetTop + _floatOffsetG) * SettingsExporter.UnitScale, SettingsExporter.ColumnWidths(kolumna, Strona_arkusza) * SettingsExporter.UnitScale, SettingsExporter.RowHeights(wiersz, Strona_arkusza) * SettingsExporter.UnitScale, Form_Opcje.K_sum_b, Nothing, System.Convert.ToSingle(Form_Opcje.Nud_BruttoLineSize.Value), Form_Opcje.BStyle)
 
 End If
 
 
 If ImpositionState.IsProcessingCanceled = False Then
-    B_sym_Rect = New ceTe.DynamicPDF.PageElements.Rectangle(((SettingsExporter.TransformMatrix(kolumna, Strona_arkusza) + My.Settings.MarginesLewy + ImpositionState.CropOffsetLeft + _floatOffsetF) * SettingsExporter.UnitScale), (SettingsExporter.TargetMatrix(wiersz, Strona_arkusza) + My.Settings.MarginesGorny + ImpositionState.ExtraOffsetTop + _floatOffsetG) * SettingsExporter.UnitScale, SettingsExporter.SourceMatrix(kolumna, Strona_arkusza) * SettingsExporter.UnitScale, SettingsExporter.ResultMatrix(wiersz, Strona_arkusza) * SettingsExporter.UnitScale, Form_Opcje.K_sum_b, Nothing, System.Convert.ToSingle(Form_Opcje.Nud_BruttoLineSize.Value), Form_Opcje.BStyle)
+    B_sym_Rect = New ceTe.DynamicPDF.PageElements.Rectangle(((SettingsExporter.ColumnOffsets(kolumna, Strona_arkusza) + My.Settings.MarginesLewy + ImpositionState.CropOffsetLeft + _floatOffsetF) * SettingsExporter.UnitScale), (SettingsExporter.RowOffsets(wiersz, Strona_arkusza) + My.Settings.MarginesGorny + ImpositionState.ExtraOffsetTop + _floatOffsetG) * SettingsExporter.UnitScale, SettingsExporter.ColumnWidths(kolumna, Strona_arkusza) * SettingsExporter.UnitScale, SettingsExporter.RowHeights(wiersz, Strona_arkusza) * SettingsExporter.UnitScale, Form_Opcje.K_sum_b, Nothing, System.Convert.ToSingle(Form_Opcje.Nud_BruttoLineSize.Value), Form_Opcje.BStyle)
 
 
 End If

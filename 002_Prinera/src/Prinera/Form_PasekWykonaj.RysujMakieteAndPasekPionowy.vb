@@ -212,7 +212,7 @@ Partial Public Class Form_PasekWykonaj
 
     ''' <summary>
     ''' Same strip as the MultiKreator variant. Here the length and X position are taken from the
-    ''' per-page matrices for column Strona_p_n - 1.
+    ''' per-page arrays for column Strona_p_n - 1.
     ''' </summary>
     Sub RysujPasekPionowy_Normal(ByVal Strona_p_n As Integer)
         If Znaczniki_Wycinka.sb_DodajPasekKalibracyjny.Value = True And Znaczniki_Wycinka.sb_DodajPasekKalibracyjny.Enabled = True And SettingsExporter.IsLoadComplete = True Then
@@ -277,7 +277,7 @@ Partial Public Class Form_PasekWykonaj
             ' it changed for later readers. With SzerokoscWDol = 0 neither loop runs, and the
             ' length is only StripHeightLimit * UnitScale.
             For ImpositionState.OutputPageCount = 1 To SzerokoscWDol
-                dlugibok2 = dlugibok2 + SettingsExporter.ResultMatrix(ImpositionState.OutputPageCount, Strona_p_n - 1)
+                dlugibok2 = dlugibok2 + SettingsExporter.RowHeights(ImpositionState.OutputPageCount, Strona_p_n - 1)
             Next
 
             ' There is one gap fewer than there are rows. For example, 3 rows of 100 with gaps of
@@ -291,7 +291,7 @@ Partial Public Class Form_PasekWykonaj
 
             ' The Double index LiczbaWykWzglWDol / 2 is converted to Integer with
             ' round-half-to-even. So 3 / 2 becomes 2, and 5 / 2 also becomes 2.
-            Dim szerokoscx As Single = (My.Settings.MarginesLewy + ImpositionState.CropOffsetLeft + (SettingsExporter.TransformMatrix(LiczbaWykWzglWDol / 2, Strona_p_n - 1) + SettingsExporter.SourceMatrix(LiczbaWykWzglWDol / 2, Strona_p_n - 1)) * SettingsExporter.UnitScale)
+            Dim szerokoscx As Single = (My.Settings.MarginesLewy + ImpositionState.CropOffsetLeft + (SettingsExporter.ColumnOffsets(LiczbaWykWzglWDol / 2, Strona_p_n - 1) + SettingsExporter.ColumnWidths(LiczbaWykWzglWDol / 2, Strona_p_n - 1)) * SettingsExporter.UnitScale)
 
             ' ProcessedPageCount / 2 is converted to an index the same way, by rounding half to
             ' even.

@@ -9,7 +9,7 @@ Partial Public Class Form_PasekWykonaj
     '###################################################################################################################################
 #Region "Rysowanie Znaczników Bruttowych"
     ''' <summary>
-    ''' Draws the gross edge ticks and corner marks for sheet Strona_p_n. The matrices are read at
+    ''' Draws the gross edge ticks and corner marks for sheet Strona_p_n. The arrays are read at
     ''' column Strona_p_n - 1 while k and i start at 1, so Strona_p_n is 1-based. Positions are
     ''' summed in layout units and multiplied by UnitScale only when each element is built. Line
     ''' weight is passed unscaled.
@@ -178,7 +178,7 @@ Partial Public Class Form_PasekWykonaj
                     ' Top tick: starts at the top margin plus GripperClearance and runs down by
                     ' the GD length.
                     n += 1
-                    x = My.Settings.MarginesLewy + ImpositionState.CropOffsetLeft + SettingsExporter.TransformMatrix(k, Strona_p_n - 1) + dodatkowy_odstep_k
+                    x = My.Settings.MarginesLewy + ImpositionState.CropOffsetLeft + SettingsExporter.ColumnOffsets(k, Strona_p_n - 1) + dodatkowy_odstep_k
                     y = My.Settings.MarginesGorny + ImpositionState.GripperClearance
 
                     ' Row shifting moves column k right by (k - 1) times PageHeightNumeric, added
@@ -197,10 +197,10 @@ Partial Public Class Form_PasekWykonaj
                     '=================================
                     'Rysunek do strony drugiej - powtórzoną !!! 
                     n += 1
-                    ' The second tick of the column sits SourceMatrix further right, at the cell's
+                    ' The second tick of the column sits ColumnWidths further right, at the cell's
                     ' far edge. The gutter and shift are applied exactly as for the first tick, so
                     ' both edges move together.
-                    x = My.Settings.MarginesLewy + ImpositionState.CropOffsetLeft + SettingsExporter.TransformMatrix(k, Strona_p_n - 1) + SettingsExporter.SourceMatrix(k, Strona_p_n - 1) + dodatkowy_odstep_k
+                    x = My.Settings.MarginesLewy + ImpositionState.CropOffsetLeft + SettingsExporter.ColumnOffsets(k, Strona_p_n - 1) + SettingsExporter.ColumnWidths(k, Strona_p_n - 1) + dodatkowy_odstep_k
                     y = My.Settings.MarginesGorny + ImpositionState.GripperClearance
 
                     If Form_Glowna.sb_PrzesuniecieOnOff.Value = True And Form_Glowna.sb_PrzesuniecieWierszy.Value Then
@@ -234,7 +234,7 @@ Partial Public Class Form_PasekWykonaj
 
                     n += 1
                     ' Left tick: starts at MarginesLewy + ScaleX and runs right by the LP length.
-                    y = My.Settings.MarginesGorny + ImpositionState.ExtraOffsetTop + SettingsExporter.TargetMatrix(i, Strona_p_n - 1) + dodatkowy_odstep_w
+                    y = My.Settings.MarginesGorny + ImpositionState.ExtraOffsetTop + SettingsExporter.RowOffsets(i, Strona_p_n - 1) + dodatkowy_odstep_w
                     x = My.Settings.MarginesLewy + ImpositionState.ScaleX
                     'Lewa
                     If Form_Glowna.sb_PrzesuniecieOnOff.Value = True And Form_Glowna.sb_PrzesuniecieWierszy.Value = False Then
@@ -253,8 +253,8 @@ Partial Public Class Form_PasekWykonaj
                     'Zwiekszam o 1
                     'Rysunek do strony drugiej - powtórzoną !!! 
                     n += 1
-                    ' The second tick of the row sits ResultMatrix lower, at the cell's far edge.
-                    y = My.Settings.MarginesGorny + ImpositionState.ExtraOffsetTop + SettingsExporter.TargetMatrix(i, Strona_p_n - 1) + SettingsExporter.ResultMatrix(i, Strona_p_n - 1) + dodatkowy_odstep_w
+                    ' The second tick of the row sits RowHeights lower, at the cell's far edge.
+                    y = My.Settings.MarginesGorny + ImpositionState.ExtraOffsetTop + SettingsExporter.RowOffsets(i, Strona_p_n - 1) + SettingsExporter.RowHeights(i, Strona_p_n - 1) + dodatkowy_odstep_w
                     x = My.Settings.MarginesLewy + ImpositionState.ScaleX
 
                     If Form_Glowna.sb_PrzesuniecieOnOff.Value = True And Form_Glowna.sb_PrzesuniecieWierszy.Value = False Then
@@ -301,8 +301,8 @@ Partial Public Class Form_PasekWykonaj
 
                         ' The corner positions use the same column and row origins and gutters as
                         ' the edge ticks, so the corners line up with them.
-                        x = My.Settings.MarginesLewy + ImpositionState.CropOffsetLeft + SettingsExporter.TransformMatrix(k, Strona_p_n - 1) + dodatkowy_odstep_k
-                        y = My.Settings.MarginesGorny + ImpositionState.ExtraOffsetTop + SettingsExporter.TargetMatrix(i, Strona_p_n - 1) + dodatkowy_odstep_w
+                        x = My.Settings.MarginesLewy + ImpositionState.CropOffsetLeft + SettingsExporter.ColumnOffsets(k, Strona_p_n - 1) + dodatkowy_odstep_k
+                        y = My.Settings.MarginesGorny + ImpositionState.ExtraOffsetTop + SettingsExporter.RowOffsets(i, Strona_p_n - 1) + dodatkowy_odstep_w
 
                         ' Each corner is an open L path: it starts 2 units along one arm, goes to
                         ' the corner and ends 2 units along the other. The arm length is fixed and
@@ -313,8 +313,8 @@ Partial Public Class Form_PasekWykonaj
                         Ram.SubPaths.Add(New ceTe.DynamicPDF.PageElements.LineSubPath(x * SettingsExporter.UnitScale, (y + 2) * SettingsExporter.UnitScale))
                         ImpositionState.SourcePage.Elements.Add(Ram)
                         '=========================================================================
-                        x = My.Settings.MarginesLewy + ImpositionState.CropOffsetLeft + SettingsExporter.TransformMatrix(k, Strona_p_n - 1) + SettingsExporter.SourceMatrix(k, Strona_p_n - 1) + dodatkowy_odstep_k
-                        y = My.Settings.MarginesGorny + ImpositionState.ExtraOffsetTop + SettingsExporter.TargetMatrix(i, Strona_p_n - 1) + dodatkowy_odstep_w
+                        x = My.Settings.MarginesLewy + ImpositionState.CropOffsetLeft + SettingsExporter.ColumnOffsets(k, Strona_p_n - 1) + SettingsExporter.ColumnWidths(k, Strona_p_n - 1) + dodatkowy_odstep_k
+                        y = My.Settings.MarginesGorny + ImpositionState.ExtraOffsetTop + SettingsExporter.RowOffsets(i, Strona_p_n - 1) + dodatkowy_odstep_w
 
                         ' Top-right corner, with arms going left and down.
                         Ram = New ceTe.DynamicPDF.PageElements.Path((x - 2) * SettingsExporter.UnitScale, y * SettingsExporter.UnitScale, Znaczniki_Brutto.KZB, CSng(Znaczniki_Brutto.nud_ZnacznikiBruttoGrubosc.Value), ceTe.DynamicPDF.LineStyle.Solid, False)
@@ -322,8 +322,8 @@ Partial Public Class Form_PasekWykonaj
                         Ram.SubPaths.Add(New ceTe.DynamicPDF.PageElements.LineSubPath(x * SettingsExporter.UnitScale, (y + 2) * SettingsExporter.UnitScale))
                         ImpositionState.SourcePage.Elements.Add(Ram)
                         '=========================================================================
-                        x = My.Settings.MarginesLewy + ImpositionState.CropOffsetLeft + SettingsExporter.TransformMatrix(k, Strona_p_n - 1) + dodatkowy_odstep_k
-                        y = My.Settings.MarginesGorny + ImpositionState.ExtraOffsetTop + SettingsExporter.TargetMatrix(i, Strona_p_n - 1) + SettingsExporter.ResultMatrix(i, Strona_p_n - 1) + dodatkowy_odstep_w
+                        x = My.Settings.MarginesLewy + ImpositionState.CropOffsetLeft + SettingsExporter.ColumnOffsets(k, Strona_p_n - 1) + dodatkowy_odstep_k
+                        y = My.Settings.MarginesGorny + ImpositionState.ExtraOffsetTop + SettingsExporter.RowOffsets(i, Strona_p_n - 1) + SettingsExporter.RowHeights(i, Strona_p_n - 1) + dodatkowy_odstep_w
 
                         ' Bottom-left corner, with arms going up and right. dodatkowy_odstep_GD_p
                         ' is always zero here, because it is set only when shifting is on and
@@ -333,8 +333,8 @@ Partial Public Class Form_PasekWykonaj
                         Ram.SubPaths.Add(New ceTe.DynamicPDF.PageElements.LineSubPath((x + 2) * SettingsExporter.UnitScale, y * SettingsExporter.UnitScale))
                         ImpositionState.SourcePage.Elements.Add(Ram)
                         '=========================================================================
-                        x = My.Settings.MarginesLewy + ImpositionState.CropOffsetLeft + SettingsExporter.TransformMatrix(k, Strona_p_n - 1) + SettingsExporter.SourceMatrix(k, Strona_p_n - 1) + dodatkowy_odstep_k
-                        y = My.Settings.MarginesGorny + ImpositionState.ExtraOffsetTop + SettingsExporter.TargetMatrix(i, Strona_p_n - 1) + SettingsExporter.ResultMatrix(i, Strona_p_n - 1) + dodatkowy_odstep_w
+                        x = My.Settings.MarginesLewy + ImpositionState.CropOffsetLeft + SettingsExporter.ColumnOffsets(k, Strona_p_n - 1) + SettingsExporter.ColumnWidths(k, Strona_p_n - 1) + dodatkowy_odstep_k
+                        y = My.Settings.MarginesGorny + ImpositionState.ExtraOffsetTop + SettingsExporter.RowOffsets(i, Strona_p_n - 1) + SettingsExporter.RowHeights(i, Strona_p_n - 1) + dodatkowy_odstep_w
 
                         ' Bottom-right corner, with arms going left and up.
                         Ram = New ceTe.DynamicPDF.PageElements.Path((x - 2) * SettingsExporter.UnitScale, y * SettingsExporter.UnitScale, Znaczniki_Brutto.KZB, CSng(Znaczniki_Brutto.nud_ZnacznikiBruttoGrubosc.Value), ceTe.DynamicPDF.LineStyle.Solid, False)

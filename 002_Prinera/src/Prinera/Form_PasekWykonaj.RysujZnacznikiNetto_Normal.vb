@@ -83,7 +83,7 @@ Partial Public Class Form_PasekWykonaj
                     If SettingsExporter.ActiveSourceTab = StringTable.StringTable.LookupString(71436) Then
                         If LayoutCalculator.GroupSize = 12 Then
                             If LayoutCalculator.Mode = StringTable.StringTable.LookupString(76062) Then
-                                ' The grid is read at row Strona_p_n, while every matrix below is
+                                ' The grid is read at row Strona_p_n, while every array below is
                                 ' indexed at Strona_p_n - 1. The two differ by one on purpose of
                                 ' the indexing, so they must change together.
                                 If CStr(My.Forms.Form_Glowna.DataGridView_Skladka_M.Item(StringTable.StringTable.LookupString(77348), Strona_p_n).Value) = StringTable.StringTable.LookupString(49008) Or CStr(My.Forms.Form_Glowna.DataGridView_Skladka_M.Item(StringTable.StringTable.LookupString(77348), Strona_p_n).Value) = StringTable.StringTable.LookupString(77364) Then
@@ -169,31 +169,31 @@ Partial Public Class Form_PasekWykonaj
                     ' Yn is passed as the x coordinate of the vertical mark. All coordinates are
                     ' built in layout units and multiplied by UnitScale only when the element is
                     ' created.
-                    Yn = My.Settings.MarginesLewy + ImpositionState.CropOffsetLeft + SettingsExporter.TransformMatrix(j, Strona_p_n - 1) + ImpositionState.NineCellSpacingA(k) + Wysokosc_Wiersza
+                    Yn = My.Settings.MarginesLewy + ImpositionState.CropOffsetLeft + SettingsExporter.ColumnOffsets(j, Strona_p_n - 1) + ImpositionState.NineCellSpacingA(k) + Wysokosc_Wiersza
                     ' With row shift on, each column moves further than the one before. With
                     ' PageHeightNumeric at 5, column 3 is moved by (3 - 1) * 5 = 10.
                     If My.Forms.Form_Glowna.sb_PrzesuniecieOnOff.Value = True And My.Forms.Form_Glowna.sb_PrzesuniecieWierszy.Value = True Then Yn += (j - 1) * My.Forms.Form_Glowna.PageHeightNumeric.Value
                     ImpositionState.SourcePage.Elements.Add(New ceTe.DynamicPDF.PageElements.Line((Yn + Margines_L) * SettingsExporter.UnitScale, Xtmp * SettingsExporter.UnitScale, (Yn + Margines_L) * SettingsExporter.UnitScale, (Xtmp + Convert.ToSingle(My.Forms.Znaczniki_Netto.nud_ZnacznikiNettoDlugoscGD.Value)) * SettingsExporter.UnitScale, Convert.ToSingle(My.Forms.Znaczniki_Netto.nud_ZnacznikiNettoGrubosc.Value), My.Forms.Znaczniki_Netto.LineColor))
                     ' The centre mark sits midway between this column's leading and trailing net
-                    ' edges. With SourceMatrix 210, leading spacing 3 at index k and trailing
+                    ' edges. With ColumnWidths 210, leading spacing 3 at index k and trailing
                     ' spacing 5 at index k+1, the edges fall at 3 and 205, and the centre at 3 +
                     ' (210 - 5 - 3) / 2 = 104.
-                    If My.Forms.Znaczniki_Netto.SwitchNettoCenter.Value = True Then ImpositionState.SourcePage.Elements.Add(New ceTe.DynamicPDF.PageElements.Line((Yn + Margines_L + ((SettingsExporter.SourceMatrix(j, Strona_p_n - 1) - ImpositionState.NineCellSpacingA(k + 1) - ImpositionState.NineCellSpacingA(k)) / 2)) * SettingsExporter.UnitScale, Xtmp * SettingsExporter.UnitScale, (Yn + Margines_L + ((SettingsExporter.SourceMatrix(j, Strona_p_n - 1) - ImpositionState.NineCellSpacingA(k + 1) - ImpositionState.NineCellSpacingA(k)) / 2)) * SettingsExporter.UnitScale, (Xtmp + Convert.ToSingle(My.Forms.Znaczniki_Netto.nud_ZnacznikiNettoDlugoscGD.Value)) * SettingsExporter.UnitScale, Convert.ToSingle(My.Forms.Znaczniki_Netto.nud_ZnacznikiNettoGrubosc.Value), My.Forms.Znaczniki_Netto.LineColor))
+                    If My.Forms.Znaczniki_Netto.SwitchNettoCenter.Value = True Then ImpositionState.SourcePage.Elements.Add(New ceTe.DynamicPDF.PageElements.Line((Yn + Margines_L + ((SettingsExporter.ColumnWidths(j, Strona_p_n - 1) - ImpositionState.NineCellSpacingA(k + 1) - ImpositionState.NineCellSpacingA(k)) / 2)) * SettingsExporter.UnitScale, Xtmp * SettingsExporter.UnitScale, (Yn + Margines_L + ((SettingsExporter.ColumnWidths(j, Strona_p_n - 1) - ImpositionState.NineCellSpacingA(k + 1) - ImpositionState.NineCellSpacingA(k)) / 2)) * SettingsExporter.UnitScale, (Xtmp + Convert.ToSingle(My.Forms.Znaczniki_Netto.nud_ZnacznikiNettoDlugoscGD.Value)) * SettingsExporter.UnitScale, Convert.ToSingle(My.Forms.Znaczniki_Netto.nud_ZnacznikiNettoGrubosc.Value), My.Forms.Znaczniki_Netto.LineColor))
 
-                    Yn = My.Settings.MarginesLewy + ImpositionState.CropOffsetLeft + SettingsExporter.TransformMatrix(j, Strona_p_n - 1) + ImpositionState.NineCellSpacingB(k) + Wysokosc_Wiersza
+                    Yn = My.Settings.MarginesLewy + ImpositionState.CropOffsetLeft + SettingsExporter.ColumnOffsets(j, Strona_p_n - 1) + ImpositionState.NineCellSpacingB(k) + Wysokosc_Wiersza
                     If My.Forms.Form_Glowna.sb_PrzesuniecieOnOff.Value = True And My.Forms.Form_Glowna.sb_PrzesuniecieWierszy.Value = True Then Yn += (j - 1) * My.Forms.Form_Glowna.PageHeightNumeric.Value
                     ' The bottom marks take their spacing from NineCellSpacingB, and the top marks
                     ' from NineCellSpacingA, at the same index k.
                     ImpositionState.SourcePage.Elements.Add(New ceTe.DynamicPDF.PageElements.Line((Yn + Margines_P) * SettingsExporter.UnitScale, Ytmp * SettingsExporter.UnitScale, (Yn + Margines_P) * SettingsExporter.UnitScale, (Ytmp + Convert.ToSingle(My.Forms.Znaczniki_Netto.nud_ZnacznikiNettoDlugoscGD.Value)) * SettingsExporter.UnitScale, Convert.ToSingle(My.Forms.Znaczniki_Netto.nud_ZnacznikiNettoGrubosc.Value), My.Forms.Znaczniki_Netto.LineColor))
-                    If My.Forms.Znaczniki_Netto.SwitchNettoCenter.Value = True Then ImpositionState.SourcePage.Elements.Add(New ceTe.DynamicPDF.PageElements.Line((Yn + Margines_P + ((SettingsExporter.SourceMatrix(j, Strona_p_n - 1) - ImpositionState.NineCellSpacingB(k + 1) - ImpositionState.NineCellSpacingB(k)) / 2)) * SettingsExporter.UnitScale, Ytmp * SettingsExporter.UnitScale, (Yn + Margines_P + ((SettingsExporter.SourceMatrix(j, Strona_p_n - 1) - ImpositionState.NineCellSpacingB(k + 1) - ImpositionState.NineCellSpacingB(k)) / 2)) * SettingsExporter.UnitScale, (Ytmp + Convert.ToSingle(My.Forms.Znaczniki_Netto.nud_ZnacznikiNettoDlugoscGD.Value)) * SettingsExporter.UnitScale, Convert.ToSingle(My.Forms.Znaczniki_Netto.nud_ZnacznikiNettoGrubosc.Value), My.Forms.Znaczniki_Netto.LineColor))
+                    If My.Forms.Znaczniki_Netto.SwitchNettoCenter.Value = True Then ImpositionState.SourcePage.Elements.Add(New ceTe.DynamicPDF.PageElements.Line((Yn + Margines_P + ((SettingsExporter.ColumnWidths(j, Strona_p_n - 1) - ImpositionState.NineCellSpacingB(k + 1) - ImpositionState.NineCellSpacingB(k)) / 2)) * SettingsExporter.UnitScale, Ytmp * SettingsExporter.UnitScale, (Yn + Margines_P + ((SettingsExporter.ColumnWidths(j, Strona_p_n - 1) - ImpositionState.NineCellSpacingB(k + 1) - ImpositionState.NineCellSpacingB(k)) / 2)) * SettingsExporter.UnitScale, (Ytmp + Convert.ToSingle(My.Forms.Znaczniki_Netto.nud_ZnacznikiNettoDlugoscGD.Value)) * SettingsExporter.UnitScale, Convert.ToSingle(My.Forms.Znaczniki_Netto.nud_ZnacznikiNettoGrubosc.Value), My.Forms.Znaczniki_Netto.LineColor))
 
                     k += 1
 
-                    Yn = My.Settings.MarginesLewy + ImpositionState.CropOffsetLeft + SettingsExporter.TransformMatrix(j, Strona_p_n - 1) + SettingsExporter.SourceMatrix(j, Strona_p_n - 1) - ImpositionState.NineCellSpacingA(k) + Wysokosc_Wiersza
+                    Yn = My.Settings.MarginesLewy + ImpositionState.CropOffsetLeft + SettingsExporter.ColumnOffsets(j, Strona_p_n - 1) + SettingsExporter.ColumnWidths(j, Strona_p_n - 1) - ImpositionState.NineCellSpacingA(k) + Wysokosc_Wiersza
                     If My.Forms.Form_Glowna.sb_PrzesuniecieOnOff.Value = True And My.Forms.Form_Glowna.sb_PrzesuniecieWierszy.Value = True Then Yn += (j - 1) * My.Forms.Form_Glowna.PageHeightNumeric.Value
                     ImpositionState.SourcePage.Elements.Add(New ceTe.DynamicPDF.PageElements.Line((Yn + Margines_L) * SettingsExporter.UnitScale, Xtmp * SettingsExporter.UnitScale, (Yn + Margines_L) * SettingsExporter.UnitScale, (Xtmp + Convert.ToSingle(My.Forms.Znaczniki_Netto.nud_ZnacznikiNettoDlugoscGD.Value)) * SettingsExporter.UnitScale, Convert.ToSingle(My.Forms.Znaczniki_Netto.nud_ZnacznikiNettoGrubosc.Value), My.Forms.Znaczniki_Netto.LineColor))
 
-                    Yn = My.Settings.MarginesLewy + ImpositionState.CropOffsetLeft + SettingsExporter.TransformMatrix(j, Strona_p_n - 1) + SettingsExporter.SourceMatrix(j, Strona_p_n - 1) - ImpositionState.NineCellSpacingB(k) + Wysokosc_Wiersza
+                    Yn = My.Settings.MarginesLewy + ImpositionState.CropOffsetLeft + SettingsExporter.ColumnOffsets(j, Strona_p_n - 1) + SettingsExporter.ColumnWidths(j, Strona_p_n - 1) - ImpositionState.NineCellSpacingB(k) + Wysokosc_Wiersza
                     If My.Forms.Form_Glowna.sb_PrzesuniecieOnOff.Value = True And My.Forms.Form_Glowna.sb_PrzesuniecieWierszy.Value = True Then Yn += (j - 1) * My.Forms.Form_Glowna.PageHeightNumeric.Value
                     ImpositionState.SourcePage.Elements.Add(New ceTe.DynamicPDF.PageElements.Line((Yn + Margines_P) * SettingsExporter.UnitScale, Ytmp * SettingsExporter.UnitScale, (Yn + Margines_P) * SettingsExporter.UnitScale, (Ytmp + Convert.ToSingle(My.Forms.Znaczniki_Netto.nud_ZnacznikiNettoDlugoscGD.Value)) * SettingsExporter.UnitScale, Convert.ToSingle(My.Forms.Znaczniki_Netto.nud_ZnacznikiNettoGrubosc.Value), My.Forms.Znaczniki_Netto.LineColor))
 
@@ -225,26 +225,26 @@ Partial Public Class Form_PasekWykonaj
                     ' As with columns, row k takes odd indexes for the leading edge and even
                     ' indexes for the trailing edge.
                     k += 1
-                    Yn = My.Settings.MarginesGorny + ImpositionState.ExtraOffsetTop + SettingsExporter.TargetMatrix(i, Strona_p_n - 1) + ImpositionState.FiveCellSpacing(k) + Szerokosc_Wiersza
+                    Yn = My.Settings.MarginesGorny + ImpositionState.ExtraOffsetTop + SettingsExporter.RowOffsets(i, Strona_p_n - 1) + ImpositionState.FiveCellSpacing(k) + Szerokosc_Wiersza
                     ' In column-shift mode each row moves by (i - 1) * PageWidthNumeric. Row 1
                     ' never moves.
                     If My.Forms.Form_Glowna.sb_PrzesuniecieOnOff.Value = True And My.Forms.Form_Glowna.sb_PrzesuniecieWierszy.Value = False Then Yn += (i - 1) * My.Forms.Form_Glowna.PageWidthNumeric.Value
                     ImpositionState.SourcePage.Elements.Add(New ceTe.DynamicPDF.PageElements.Line(Xn * SettingsExporter.UnitScale, (Yn + Margines_G) * SettingsExporter.UnitScale, (Xn + Convert.ToSingle(My.Forms.Znaczniki_Netto.nud_ZnacznikiNettoDlugoscLP.Value)) * SettingsExporter.UnitScale, (Yn + Margines_G) * SettingsExporter.UnitScale, Convert.ToSingle(My.Forms.Znaczniki_Netto.nud_ZnacznikiNettoGrubosc.Value), My.Forms.Znaczniki_Netto.LineColor))
-                    If My.Forms.Znaczniki_Netto.SwitchNettoCenter.Value = True Then ImpositionState.SourcePage.Elements.Add(New ceTe.DynamicPDF.PageElements.Line(Xn * SettingsExporter.UnitScale, (Yn + Margines_G + ((SettingsExporter.ResultMatrix(i, Strona_p_n - 1) - ImpositionState.FiveCellSpacing(k + 1) - ImpositionState.FiveCellSpacing(k)) / 2)) * SettingsExporter.UnitScale, (Xn + Convert.ToSingle(My.Forms.Znaczniki_Netto.nud_ZnacznikiNettoDlugoscLP.Value)) * SettingsExporter.UnitScale, (Yn + Margines_G + ((SettingsExporter.ResultMatrix(i, Strona_p_n - 1) - ImpositionState.FiveCellSpacing(k + 1) - ImpositionState.FiveCellSpacing(k)) / 2)) * SettingsExporter.UnitScale, Convert.ToSingle(My.Forms.Znaczniki_Netto.nud_ZnacznikiNettoGrubosc.Value), My.Forms.Znaczniki_Netto.LineColor))
+                    If My.Forms.Znaczniki_Netto.SwitchNettoCenter.Value = True Then ImpositionState.SourcePage.Elements.Add(New ceTe.DynamicPDF.PageElements.Line(Xn * SettingsExporter.UnitScale, (Yn + Margines_G + ((SettingsExporter.RowHeights(i, Strona_p_n - 1) - ImpositionState.FiveCellSpacing(k + 1) - ImpositionState.FiveCellSpacing(k)) / 2)) * SettingsExporter.UnitScale, (Xn + Convert.ToSingle(My.Forms.Znaczniki_Netto.nud_ZnacznikiNettoDlugoscLP.Value)) * SettingsExporter.UnitScale, (Yn + Margines_G + ((SettingsExporter.RowHeights(i, Strona_p_n - 1) - ImpositionState.FiveCellSpacing(k + 1) - ImpositionState.FiveCellSpacing(k)) / 2)) * SettingsExporter.UnitScale, Convert.ToSingle(My.Forms.Znaczniki_Netto.nud_ZnacznikiNettoGrubosc.Value), My.Forms.Znaczniki_Netto.LineColor))
 
                     ' The right-side marks take their inset from NineCellSpacingC, while the
                     ' left-side marks use FiveCellSpacing at the same k.
-                    Yn = My.Settings.MarginesGorny + ImpositionState.ExtraOffsetTop + SettingsExporter.TargetMatrix(i, Strona_p_n - 1) + ImpositionState.NineCellSpacingC(k) + Szerokosc_Wiersza
+                    Yn = My.Settings.MarginesGorny + ImpositionState.ExtraOffsetTop + SettingsExporter.RowOffsets(i, Strona_p_n - 1) + ImpositionState.NineCellSpacingC(k) + Szerokosc_Wiersza
                     If My.Forms.Form_Glowna.sb_PrzesuniecieOnOff.Value = True And My.Forms.Form_Glowna.sb_PrzesuniecieWierszy.Value = False Then Yn += (i - 1) * My.Forms.Form_Glowna.PageWidthNumeric.Value
                     ImpositionState.SourcePage.Elements.Add(New ceTe.DynamicPDF.PageElements.Line(Xp * SettingsExporter.UnitScale, (Yn + Margines_D) * SettingsExporter.UnitScale, (Xp + Convert.ToSingle(My.Forms.Znaczniki_Netto.nud_ZnacznikiNettoDlugoscLP.Value)) * SettingsExporter.UnitScale, (Yn + Margines_D) * SettingsExporter.UnitScale, Convert.ToSingle(My.Forms.Znaczniki_Netto.nud_ZnacznikiNettoGrubosc.Value), My.Forms.Znaczniki_Netto.LineColor))
-                    If My.Forms.Znaczniki_Netto.SwitchNettoCenter.Value = True Then ImpositionState.SourcePage.Elements.Add(New ceTe.DynamicPDF.PageElements.Line(Xp * SettingsExporter.UnitScale, (Yn + Margines_D + ((SettingsExporter.ResultMatrix(i, Strona_p_n - 1) - ImpositionState.NineCellSpacingC(k + 1) - ImpositionState.NineCellSpacingC(k)) / 2)) * SettingsExporter.UnitScale, (Xp + Convert.ToSingle(My.Forms.Znaczniki_Netto.nud_ZnacznikiNettoDlugoscLP.Value)) * SettingsExporter.UnitScale, (Yn + Margines_D + ((SettingsExporter.ResultMatrix(i, Strona_p_n - 1) - ImpositionState.NineCellSpacingC(k + 1) - ImpositionState.NineCellSpacingC(k)) / 2)) * SettingsExporter.UnitScale, Convert.ToSingle(My.Forms.Znaczniki_Netto.nud_ZnacznikiNettoGrubosc.Value), My.Forms.Znaczniki_Netto.LineColor))
+                    If My.Forms.Znaczniki_Netto.SwitchNettoCenter.Value = True Then ImpositionState.SourcePage.Elements.Add(New ceTe.DynamicPDF.PageElements.Line(Xp * SettingsExporter.UnitScale, (Yn + Margines_D + ((SettingsExporter.RowHeights(i, Strona_p_n - 1) - ImpositionState.NineCellSpacingC(k + 1) - ImpositionState.NineCellSpacingC(k)) / 2)) * SettingsExporter.UnitScale, (Xp + Convert.ToSingle(My.Forms.Znaczniki_Netto.nud_ZnacznikiNettoDlugoscLP.Value)) * SettingsExporter.UnitScale, (Yn + Margines_D + ((SettingsExporter.RowHeights(i, Strona_p_n - 1) - ImpositionState.NineCellSpacingC(k + 1) - ImpositionState.NineCellSpacingC(k)) / 2)) * SettingsExporter.UnitScale, Convert.ToSingle(My.Forms.Znaczniki_Netto.nud_ZnacznikiNettoGrubosc.Value), My.Forms.Znaczniki_Netto.LineColor))
 
                     k += 1
-                    Yn = My.Settings.MarginesGorny + ImpositionState.ExtraOffsetTop + SettingsExporter.TargetMatrix(i, Strona_p_n - 1) + SettingsExporter.ResultMatrix(i, Strona_p_n - 1) - ImpositionState.FiveCellSpacing(k) + Szerokosc_Wiersza
+                    Yn = My.Settings.MarginesGorny + ImpositionState.ExtraOffsetTop + SettingsExporter.RowOffsets(i, Strona_p_n - 1) + SettingsExporter.RowHeights(i, Strona_p_n - 1) - ImpositionState.FiveCellSpacing(k) + Szerokosc_Wiersza
                     If My.Forms.Form_Glowna.sb_PrzesuniecieOnOff.Value = True And My.Forms.Form_Glowna.sb_PrzesuniecieWierszy.Value = False Then Yn += (i - 1) * My.Forms.Form_Glowna.PageWidthNumeric.Value
                     ImpositionState.SourcePage.Elements.Add(New ceTe.DynamicPDF.PageElements.Line(Xn * SettingsExporter.UnitScale, (Yn + Margines_G) * SettingsExporter.UnitScale, (Xn + Convert.ToSingle(My.Forms.Znaczniki_Netto.nud_ZnacznikiNettoDlugoscLP.Value)) * SettingsExporter.UnitScale, (Yn + Margines_G) * SettingsExporter.UnitScale, Convert.ToSingle(My.Forms.Znaczniki_Netto.nud_ZnacznikiNettoGrubosc.Value), My.Forms.Znaczniki_Netto.LineColor))
 
-                    Yn = My.Settings.MarginesGorny + ImpositionState.ExtraOffsetTop + SettingsExporter.TargetMatrix(i, Strona_p_n - 1) + SettingsExporter.ResultMatrix(i, Strona_p_n - 1) - ImpositionState.NineCellSpacingC(k) + Szerokosc_Wiersza
+                    Yn = My.Settings.MarginesGorny + ImpositionState.ExtraOffsetTop + SettingsExporter.RowOffsets(i, Strona_p_n - 1) + SettingsExporter.RowHeights(i, Strona_p_n - 1) - ImpositionState.NineCellSpacingC(k) + Szerokosc_Wiersza
                     If My.Forms.Form_Glowna.sb_PrzesuniecieOnOff.Value = True And My.Forms.Form_Glowna.sb_PrzesuniecieWierszy.Value = False Then Yn += (i - 1) * My.Forms.Form_Glowna.PageWidthNumeric.Value
                     ImpositionState.SourcePage.Elements.Add(New ceTe.DynamicPDF.PageElements.Line(Xp * SettingsExporter.UnitScale, (Yn + Margines_D) * SettingsExporter.UnitScale, (Xp + Convert.ToSingle(My.Forms.Znaczniki_Netto.nud_ZnacznikiNettoDlugoscLP.Value)) * SettingsExporter.UnitScale, (Yn + Margines_D) * SettingsExporter.UnitScale, Convert.ToSingle(My.Forms.Znaczniki_Netto.nud_ZnacznikiNettoGrubosc.Value), My.Forms.Znaczniki_Netto.LineColor))
 
@@ -297,8 +297,8 @@ Partial Public Class Form_PasekWykonaj
                             End If
                         End If
 
-                        Yn = My.Settings.MarginesLewy + ImpositionState.CropOffsetLeft + SettingsExporter.TransformMatrix(j, Strona_p_n - 1) + Wysokosc_Wiersza
-                        Xn = My.Settings.MarginesGorny + ImpositionState.ExtraOffsetTop + SettingsExporter.TargetMatrix(i, Strona_p_n - 1) + Szerokosc_Wiersza
+                        Yn = My.Settings.MarginesLewy + ImpositionState.CropOffsetLeft + SettingsExporter.ColumnOffsets(j, Strona_p_n - 1) + Wysokosc_Wiersza
+                        Xn = My.Settings.MarginesGorny + ImpositionState.ExtraOffsetTop + SettingsExporter.RowOffsets(i, Strona_p_n - 1) + Szerokosc_Wiersza
                         ' NineGridWidths and NineGridHeights store two insets per column or row.
                         ' Index 2n - 1 is the leading side and 2n is the trailing side, so both
                         ' arrays need a first index up to twice the loop count.
@@ -325,8 +325,8 @@ Partial Public Class Form_PasekWykonaj
                             ImpositionState.SourcePage.Elements.Add(Krecka)
                         End If
 
-                        Yn = My.Settings.MarginesLewy + ImpositionState.CropOffsetLeft + SettingsExporter.TransformMatrix(j, Strona_p_n - 1) + SettingsExporter.SourceMatrix(j, Strona_p_n - 1) + Wysokosc_Wiersza
-                        Xn = My.Settings.MarginesGorny + ImpositionState.ExtraOffsetTop + SettingsExporter.TargetMatrix(i, Strona_p_n - 1) + Szerokosc_Wiersza
+                        Yn = My.Settings.MarginesLewy + ImpositionState.CropOffsetLeft + SettingsExporter.ColumnOffsets(j, Strona_p_n - 1) + SettingsExporter.ColumnWidths(j, Strona_p_n - 1) + Wysokosc_Wiersza
+                        Xn = My.Settings.MarginesGorny + ImpositionState.ExtraOffsetTop + SettingsExporter.RowOffsets(i, Strona_p_n - 1) + Szerokosc_Wiersza
                         Yn -= ImpositionState.NineGridWidths(j * 2, i)
                         Xn += ImpositionState.NineGridHeights(i * 2 - 1, j)
 
@@ -344,8 +344,8 @@ Partial Public Class Form_PasekWykonaj
                             ImpositionState.SourcePage.Elements.Add(Krecka)
                         End If
 
-                        Yn = My.Settings.MarginesLewy + ImpositionState.CropOffsetLeft + SettingsExporter.TransformMatrix(j, Strona_p_n - 1) + Wysokosc_Wiersza
-                        Xn = My.Settings.MarginesGorny + ImpositionState.ExtraOffsetTop + SettingsExporter.TargetMatrix(i, Strona_p_n - 1) + SettingsExporter.ResultMatrix(i, Strona_p_n - 1) + Szerokosc_Wiersza
+                        Yn = My.Settings.MarginesLewy + ImpositionState.CropOffsetLeft + SettingsExporter.ColumnOffsets(j, Strona_p_n - 1) + Wysokosc_Wiersza
+                        Xn = My.Settings.MarginesGorny + ImpositionState.ExtraOffsetTop + SettingsExporter.RowOffsets(i, Strona_p_n - 1) + SettingsExporter.RowHeights(i, Strona_p_n - 1) + Szerokosc_Wiersza
                         Yn += ImpositionState.NineGridWidths(j * 2 - 1, i)
                         Xn -= ImpositionState.NineGridHeights(i * 2, j)
 
@@ -363,8 +363,8 @@ Partial Public Class Form_PasekWykonaj
                             ImpositionState.SourcePage.Elements.Add(Krecka)
                         End If
 
-                        Yn = My.Settings.MarginesLewy + ImpositionState.CropOffsetLeft + SettingsExporter.TransformMatrix(j, Strona_p_n - 1) + SettingsExporter.SourceMatrix(j, Strona_p_n - 1) + Wysokosc_Wiersza
-                        Xn = My.Settings.MarginesGorny + ImpositionState.ExtraOffsetTop + SettingsExporter.TargetMatrix(i, Strona_p_n - 1) + SettingsExporter.ResultMatrix(i, Strona_p_n - 1) + Szerokosc_Wiersza
+                        Yn = My.Settings.MarginesLewy + ImpositionState.CropOffsetLeft + SettingsExporter.ColumnOffsets(j, Strona_p_n - 1) + SettingsExporter.ColumnWidths(j, Strona_p_n - 1) + Wysokosc_Wiersza
+                        Xn = My.Settings.MarginesGorny + ImpositionState.ExtraOffsetTop + SettingsExporter.RowOffsets(i, Strona_p_n - 1) + SettingsExporter.RowHeights(i, Strona_p_n - 1) + Szerokosc_Wiersza
                         Yn -= ImpositionState.NineGridWidths(j * 2, i)
                         Xn -= ImpositionState.NineGridHeights(i * 2, j)
 

@@ -42,11 +42,11 @@ Partial Public Class Form_PasekWykonaj
                     If ImpositionState.RemainingPageCount Mod 2 = 0 Then
                         ' CInt(count / 2) rounds half to even: 1 gives 0, 3 gives 2 and 5 gives 2.
                         ' Odd counts therefore do not always map to the lower cell.
-                        WspX = (My.Settings.MarginesLewy + ImpositionState.CropOffsetLeft + (SettingsExporter.TransformMatrix(CInt(ImpositionState.ProcessedPageCount / 2), Strona_p_n - 1) + SettingsExporter.SourceMatrix(CInt(ImpositionState.ProcessedPageCount / 2), Strona_p_n - 1))) * SettingsExporter.UnitScale
+                        WspX = (My.Settings.MarginesLewy + ImpositionState.CropOffsetLeft + (SettingsExporter.ColumnOffsets(CInt(ImpositionState.ProcessedPageCount / 2), Strona_p_n - 1) + SettingsExporter.ColumnWidths(CInt(ImpositionState.ProcessedPageCount / 2), Strona_p_n - 1))) * SettingsExporter.UnitScale
                         ' Half of XPosition is added after the cell width, so X falls in the
                         ' middle of the gap that follows the cell.
                         WspX = WspX + CSng((ImpositionState.CellWidthGrid(CInt(ImpositionState.ProcessedPageCount / 2), Strona_p_n - 1) + SettingsExporter.XPosition / 2) * SettingsExporter.UnitScale)
-                        WspY = (My.Settings.MarginesGorny + ImpositionState.ExtraOffsetTop + (SettingsExporter.TargetMatrix(CInt(ImpositionState.RemainingPageCount / 2), Strona_p_n - 1) + SettingsExporter.ResultMatrix(CInt(ImpositionState.RemainingPageCount / 2), Strona_p_n - 1))) * SettingsExporter.UnitScale
+                        WspY = (My.Settings.MarginesGorny + ImpositionState.ExtraOffsetTop + (SettingsExporter.RowOffsets(CInt(ImpositionState.RemainingPageCount / 2), Strona_p_n - 1) + SettingsExporter.RowHeights(CInt(ImpositionState.RemainingPageCount / 2), Strona_p_n - 1))) * SettingsExporter.UnitScale
                         WspY = WspY + CSng((ImpositionState.CellHeightGrid(CInt(ImpositionState.RemainingPageCount / 2), Strona_p_n - 1) + SettingsExporter.StripHeightLimit / 2) * SettingsExporter.UnitScale)
                         ' The mark is centred on the point, with half its length on each side.
                         ' With a length of 10, it runs 5 above and 5 below before scaling.
@@ -55,7 +55,7 @@ Partial Public Class Form_PasekWykonaj
                     End If
                     'Zapisywanie 1 polowa lewy gorny
                     If ImpositionState.RemainingPageCount Mod 2 = 1 Then
-                        WspX = (My.Settings.MarginesLewy + ImpositionState.CropOffsetLeft + (SettingsExporter.TransformMatrix(CInt(ImpositionState.ProcessedPageCount / 2), Strona_p_n - 1) + SettingsExporter.SourceMatrix(CInt(ImpositionState.ProcessedPageCount / 2), Strona_p_n - 1))) * SettingsExporter.UnitScale
+                        WspX = (My.Settings.MarginesLewy + ImpositionState.CropOffsetLeft + (SettingsExporter.ColumnOffsets(CInt(ImpositionState.ProcessedPageCount / 2), Strona_p_n - 1) + SettingsExporter.ColumnWidths(CInt(ImpositionState.ProcessedPageCount / 2), Strona_p_n - 1))) * SettingsExporter.UnitScale
                         WspX = WspX + CSng((ImpositionState.CellWidthGrid(CInt(ImpositionState.ProcessedPageCount / 2), Strona_p_n - 1) + SettingsExporter.XPosition / 2) * SettingsExporter.UnitScale)
                         ' An odd remaining count puts the mark halfway down SpacingTop, below the
                         ' top margin and gripper clearance.
@@ -65,7 +65,7 @@ Partial Public Class Form_PasekWykonaj
                 End If
 
                 If My.Forms.Znaczniki_Wycinka.sb_ZnacznikPoleZadruku.Value Then
-                    WspX = (My.Settings.MarginesLewy + ImpositionState.CropOffsetLeft + (SettingsExporter.TransformMatrix(CInt(ImpositionState.ProcessedPageCount / 2), Strona_p_n - 1) + SettingsExporter.SourceMatrix(CInt(ImpositionState.ProcessedPageCount / 2), Strona_p_n - 1))) * SettingsExporter.UnitScale
+                    WspX = (My.Settings.MarginesLewy + ImpositionState.CropOffsetLeft + (SettingsExporter.ColumnOffsets(CInt(ImpositionState.ProcessedPageCount / 2), Strona_p_n - 1) + SettingsExporter.ColumnWidths(CInt(ImpositionState.ProcessedPageCount / 2), Strona_p_n - 1))) * SettingsExporter.UnitScale
                     WspX = WspX + CSng((ImpositionState.CellWidthGrid(CInt(ImpositionState.ProcessedPageCount / 2), Strona_p_n - 1) + SettingsExporter.XPosition / 2) * SettingsExporter.UnitScale)
                     ' In print-area mode, Y is kept unscaled here and scaled when the line is
                     ' built.
@@ -84,7 +84,7 @@ Partial Public Class Form_PasekWykonaj
                 If My.Forms.Znaczniki_Wycinka.sb_ZnacznikPoleZadruku.Value = False Then
                     If ImpositionState.ProcessedPageCount Mod 2 = 0 Then
                         'Zapisywanie 1 polowa lewy dolny
-                        WspX = (My.Settings.MarginesLewy + ImpositionState.CropOffsetLeft + (SettingsExporter.TransformMatrix(CInt(ImpositionState.ProcessedPageCount / 2), Strona_p_n - 1) + SettingsExporter.SourceMatrix(CInt(ImpositionState.ProcessedPageCount / 2), Strona_p_n - 1))) * SettingsExporter.UnitScale
+                        WspX = (My.Settings.MarginesLewy + ImpositionState.CropOffsetLeft + (SettingsExporter.ColumnOffsets(CInt(ImpositionState.ProcessedPageCount / 2), Strona_p_n - 1) + SettingsExporter.ColumnWidths(CInt(ImpositionState.ProcessedPageCount / 2), Strona_p_n - 1))) * SettingsExporter.UnitScale
                         WspX = WspX + CSng((ImpositionState.CellWidthGrid(CInt(ImpositionState.ProcessedPageCount / 2), Strona_p_n - 1) + SettingsExporter.XPosition / 2) * SettingsExporter.UnitScale)
                     End If
                     If ImpositionState.ProcessedPageCount Mod 2 = 1 Then
@@ -93,7 +93,7 @@ Partial Public Class Form_PasekWykonaj
                     End If
                     ' The row position is computed the same way for either parity. Only X depends
                     ' on it.
-                    WspY = (My.Settings.MarginesGorny + ImpositionState.ExtraOffsetTop + (SettingsExporter.TargetMatrix(CInt(ImpositionState.RemainingPageCount / 2), Strona_p_n - 1) + SettingsExporter.ResultMatrix(CInt(ImpositionState.RemainingPageCount / 2), Strona_p_n - 1))) * SettingsExporter.UnitScale
+                    WspY = (My.Settings.MarginesGorny + ImpositionState.ExtraOffsetTop + (SettingsExporter.RowOffsets(CInt(ImpositionState.RemainingPageCount / 2), Strona_p_n - 1) + SettingsExporter.RowHeights(CInt(ImpositionState.RemainingPageCount / 2), Strona_p_n - 1))) * SettingsExporter.UnitScale
                     WspY = WspY + CSng((ImpositionState.CellHeightGrid(CInt(ImpositionState.RemainingPageCount / 2), Strona_p_n - 1) + SettingsExporter.StripHeightLimit / 2) * SettingsExporter.UnitScale)
                     ImpositionState.SourcePage.Elements.Add(New Line(WspX - Decimal.Divide(My.Forms.Znaczniki_Wycinka.nud_WycinkaZnacznikiDlugosc.Value, 2) * SettingsExporter.UnitScale, WspY, WspX + Decimal.Divide(My.Forms.Znaczniki_Wycinka.nud_WycinkaZnacznikiDlugosc.Value, 2) * SettingsExporter.UnitScale, WspY, My.Forms.Znaczniki_Wycinka.nud_WycinkaZnacznikiGrubosc.Value, My.Forms.Znaczniki_Wycinka.KZW))
                 End If
@@ -102,7 +102,7 @@ Partial Public Class Form_PasekWykonaj
                     ' X stays unscaled here and is scaled inside the Line call, while Y is already
                     ' scaled.
                     WspX = My.Settings.MarginesLewy + ImpositionState.ScaleX
-                    WspY = (My.Settings.MarginesGorny + ImpositionState.ExtraOffsetTop + (SettingsExporter.TargetMatrix(CInt(ImpositionState.RemainingPageCount / 2), Strona_p_n - 1) + SettingsExporter.ResultMatrix(CInt(ImpositionState.RemainingPageCount / 2), Strona_p_n - 1))) * SettingsExporter.UnitScale
+                    WspY = (My.Settings.MarginesGorny + ImpositionState.ExtraOffsetTop + (SettingsExporter.RowOffsets(CInt(ImpositionState.RemainingPageCount / 2), Strona_p_n - 1) + SettingsExporter.RowHeights(CInt(ImpositionState.RemainingPageCount / 2), Strona_p_n - 1))) * SettingsExporter.UnitScale
                     WspY = WspY + CSng((ImpositionState.CellHeightGrid(CInt(ImpositionState.RemainingPageCount / 2), Strona_p_n - 1) + SettingsExporter.StripHeightLimit / 2) * SettingsExporter.UnitScale)
                     ImpositionState.SourcePage.Elements.Add(New Line(WspX * SettingsExporter.UnitScale, WspY, (WspX + ImpositionState.MinimumMarginY) * SettingsExporter.UnitScale, WspY, My.Forms.Znaczniki_Wycinka.nud_WycinkaZnacznikiGrubosc.Value, My.Forms.Znaczniki_Wycinka.KZW))
                 End If

@@ -35,9 +35,9 @@ Namespace Prinera
             ' x and y are the cell's width and height on this sheet side. They are kept in
             ' GuideOffsetG and GuideOffsetH for comparison with ColumnGap and RowGap in the
             ' clip-size step.
-            x = SettingsExporter.SourceMatrix(kolumna, Strona_arkusza)
+            x = SettingsExporter.ColumnWidths(kolumna, Strona_arkusza)
             ImpositionState.GuideOffsetG = x
-            y = SettingsExporter.ResultMatrix(wiersz, Strona_arkusza)
+            y = SettingsExporter.RowHeights(wiersz, Strona_arkusza)
             ImpositionState.GuideOffsetH = y
             Dim rotacja_str As Integer = 0
             If Strona <> 0 And plik_pdf <> "" Then
@@ -753,27 +753,27 @@ Namespace Prinera
                     ' half-excess by which the clip was widened. Example: x 220, ColumnGap 216, x1
                     ' 0 gives 2; x 210, ColumnGap 216, x1 3 gives −3 + 3 = 0. Subtracting lewy
                     ' moves the anchor left by the same amount ClipLeft shrinks.
-                    _floatOffsetB = SettingsExporter.TransformMatrix(kolumna, Strona_arkusza) + _floatOffsetF + pola_marginesy_przesuniecie_x + (x - SettingsExporter.ColumnGap) / 2 + x1 - lewy
-                    _floatOffsetC = SettingsExporter.TargetMatrix(wiersz, Strona_arkusza) + _floatOffsetG + pola_marginesy_przesuniecie_y + (y - SettingsExporter.RowGap) / 2 + y1 - gorny
+                    _floatOffsetB = SettingsExporter.ColumnOffsets(kolumna, Strona_arkusza) + _floatOffsetF + pola_marginesy_przesuniecie_x + (x - SettingsExporter.ColumnGap) / 2 + x1 - lewy
+                    _floatOffsetC = SettingsExporter.RowOffsets(wiersz, Strona_arkusza) + _floatOffsetG + pola_marginesy_przesuniecie_y + (y - SettingsExporter.RowGap) / 2 + y1 - gorny
                 End If
                 If plikiv = My.Resources.ResourceStrings.LocalizedTextLG Then
-                    _floatOffsetB = SettingsExporter.TransformMatrix(kolumna, Strona_arkusza) + _floatOffsetF + pola_marginesy_przesuniecie_x - lewy
-                    _floatOffsetC = SettingsExporter.TargetMatrix(wiersz, Strona_arkusza) + _floatOffsetG + pola_marginesy_przesuniecie_y - gorny
+                    _floatOffsetB = SettingsExporter.ColumnOffsets(kolumna, Strona_arkusza) + _floatOffsetF + pola_marginesy_przesuniecie_x - lewy
+                    _floatOffsetC = SettingsExporter.RowOffsets(wiersz, Strona_arkusza) + _floatOffsetG + pola_marginesy_przesuniecie_y - gorny
                 End If
                 If plikiv = My.Resources.ResourceStrings.LocalizedTextPG Then
                     ' PG aligns horizontally to the far side: x − ColumnGap + 2·x1. Example: x 220
                     ' and ColumnGap 216 give 4. When ColumnGap exceeds x the terms cancel: 210 −
                     ' 216 + 3 + 3 = 0.
-                    _floatOffsetB = SettingsExporter.TransformMatrix(kolumna, Strona_arkusza) + _floatOffsetF + pola_marginesy_przesuniecie_x + x - SettingsExporter.ColumnGap + x1 + x1 - lewy
-                    _floatOffsetC = SettingsExporter.TargetMatrix(wiersz, Strona_arkusza) + _floatOffsetG + pola_marginesy_przesuniecie_y - gorny
+                    _floatOffsetB = SettingsExporter.ColumnOffsets(kolumna, Strona_arkusza) + _floatOffsetF + pola_marginesy_przesuniecie_x + x - SettingsExporter.ColumnGap + x1 + x1 - lewy
+                    _floatOffsetC = SettingsExporter.RowOffsets(wiersz, Strona_arkusza) + _floatOffsetG + pola_marginesy_przesuniecie_y - gorny
                 End If
                 If plikiv = My.Resources.ResourceStrings.LocalizedTextLD Then
-                    _floatOffsetB = SettingsExporter.TransformMatrix(kolumna, Strona_arkusza) + _floatOffsetF + pola_marginesy_przesuniecie_x - lewy
-                    _floatOffsetC = SettingsExporter.TargetMatrix(wiersz, Strona_arkusza) + _floatOffsetG + pola_marginesy_przesuniecie_y + y - SettingsExporter.RowGap + y1 + y1 - gorny
+                    _floatOffsetB = SettingsExporter.ColumnOffsets(kolumna, Strona_arkusza) + _floatOffsetF + pola_marginesy_przesuniecie_x - lewy
+                    _floatOffsetC = SettingsExporter.RowOffsets(wiersz, Strona_arkusza) + _floatOffsetG + pola_marginesy_przesuniecie_y + y - SettingsExporter.RowGap + y1 + y1 - gorny
                 End If
                 If plikiv = My.Resources.ResourceStrings.LocalizedTextPD Then
-                    _floatOffsetB = SettingsExporter.TransformMatrix(kolumna, Strona_arkusza) + _floatOffsetF + pola_marginesy_przesuniecie_x + x - SettingsExporter.ColumnGap + x1 + x1 - lewy
-                    _floatOffsetC = SettingsExporter.TargetMatrix(wiersz, Strona_arkusza) + _floatOffsetG + pola_marginesy_przesuniecie_y + y - SettingsExporter.RowGap + y1 + y1 - gorny
+                    _floatOffsetB = SettingsExporter.ColumnOffsets(kolumna, Strona_arkusza) + _floatOffsetF + pola_marginesy_przesuniecie_x + x - SettingsExporter.ColumnGap + x1 + x1 - lewy
+                    _floatOffsetC = SettingsExporter.RowOffsets(wiersz, Strona_arkusza) + _floatOffsetG + pola_marginesy_przesuniecie_y + y - SettingsExporter.RowGap + y1 + y1 - gorny
                 End If
             End If
             If obrot = 180 Then
@@ -781,24 +781,24 @@ Namespace Prinera
                     ' At 180 the anchor is the opposite corner of the page box. ColumnGap and
                     ' RowGap are added, and x1, y1, lewy and gorny enter with the opposite sign to
                     ' the 0 case.
-                    _floatOffsetB = SettingsExporter.TransformMatrix(kolumna, Strona_arkusza) + _floatOffsetF + pola_marginesy_przesuniecie_x + SettingsExporter.ColumnGap + (x - SettingsExporter.ColumnGap) / 2 - x1 + lewy
-                    _floatOffsetC = SettingsExporter.TargetMatrix(wiersz, Strona_arkusza) + _floatOffsetG + pola_marginesy_przesuniecie_y + SettingsExporter.RowGap + (y - SettingsExporter.RowGap) / 2 - y1 + gorny
+                    _floatOffsetB = SettingsExporter.ColumnOffsets(kolumna, Strona_arkusza) + _floatOffsetF + pola_marginesy_przesuniecie_x + SettingsExporter.ColumnGap + (x - SettingsExporter.ColumnGap) / 2 - x1 + lewy
+                    _floatOffsetC = SettingsExporter.RowOffsets(wiersz, Strona_arkusza) + _floatOffsetG + pola_marginesy_przesuniecie_y + SettingsExporter.RowGap + (y - SettingsExporter.RowGap) / 2 - y1 + gorny
                 End If
                 If plikiv = My.Resources.ResourceStrings.LocalizedTextLG Then
-                    _floatOffsetB = SettingsExporter.TransformMatrix(kolumna, Strona_arkusza) + _floatOffsetF + pola_marginesy_przesuniecie_x + SettingsExporter.ColumnGap - x1 - x1 + lewy
-                    _floatOffsetC = SettingsExporter.TargetMatrix(wiersz, Strona_arkusza) + _floatOffsetG + pola_marginesy_przesuniecie_y + SettingsExporter.RowGap - y1 - y1 + gorny
+                    _floatOffsetB = SettingsExporter.ColumnOffsets(kolumna, Strona_arkusza) + _floatOffsetF + pola_marginesy_przesuniecie_x + SettingsExporter.ColumnGap - x1 - x1 + lewy
+                    _floatOffsetC = SettingsExporter.RowOffsets(wiersz, Strona_arkusza) + _floatOffsetG + pola_marginesy_przesuniecie_y + SettingsExporter.RowGap - y1 - y1 + gorny
                 End If
                 If plikiv = My.Resources.ResourceStrings.LocalizedTextPG Then
-                    _floatOffsetB = SettingsExporter.TransformMatrix(kolumna, Strona_arkusza) + _floatOffsetF + pola_marginesy_przesuniecie_x + x + lewy
-                    _floatOffsetC = SettingsExporter.TargetMatrix(wiersz, Strona_arkusza) + _floatOffsetG + pola_marginesy_przesuniecie_y + SettingsExporter.RowGap - y1 - y1 + gorny
+                    _floatOffsetB = SettingsExporter.ColumnOffsets(kolumna, Strona_arkusza) + _floatOffsetF + pola_marginesy_przesuniecie_x + x + lewy
+                    _floatOffsetC = SettingsExporter.RowOffsets(wiersz, Strona_arkusza) + _floatOffsetG + pola_marginesy_przesuniecie_y + SettingsExporter.RowGap - y1 - y1 + gorny
                 End If
                 If plikiv = My.Resources.ResourceStrings.LocalizedTextLD Then
-                    _floatOffsetB = SettingsExporter.TransformMatrix(kolumna, Strona_arkusza) + _floatOffsetF + pola_marginesy_przesuniecie_x + SettingsExporter.ColumnGap - x1 - x1 + lewy
-                    _floatOffsetC = SettingsExporter.TargetMatrix(wiersz, Strona_arkusza) + _floatOffsetG + pola_marginesy_przesuniecie_y + y + gorny
+                    _floatOffsetB = SettingsExporter.ColumnOffsets(kolumna, Strona_arkusza) + _floatOffsetF + pola_marginesy_przesuniecie_x + SettingsExporter.ColumnGap - x1 - x1 + lewy
+                    _floatOffsetC = SettingsExporter.RowOffsets(wiersz, Strona_arkusza) + _floatOffsetG + pola_marginesy_przesuniecie_y + y + gorny
                 End If
                 If plikiv = My.Resources.ResourceStrings.LocalizedTextPD Then
-                    _floatOffsetB = SettingsExporter.TransformMatrix(kolumna, Strona_arkusza) + _floatOffsetF + pola_marginesy_przesuniecie_x + x + lewy
-                    _floatOffsetC = SettingsExporter.TargetMatrix(wiersz, Strona_arkusza) + _floatOffsetG + pola_marginesy_przesuniecie_y + y + gorny
+                    _floatOffsetB = SettingsExporter.ColumnOffsets(kolumna, Strona_arkusza) + _floatOffsetF + pola_marginesy_przesuniecie_x + x + lewy
+                    _floatOffsetC = SettingsExporter.RowOffsets(wiersz, Strona_arkusza) + _floatOffsetG + pola_marginesy_przesuniecie_y + y + gorny
                 End If
             End If
             If obrot = 270 Then
@@ -806,24 +806,24 @@ Namespace Prinera
                     ' At 270 the axes swap. The horizontal offset is built from RowGap, y1 and
                     ' gorny, and the vertical one from ColumnGap, x1 and lewy, matching the
                     ' crossed comparisons in the clip-size step.
-                    _floatOffsetB = SettingsExporter.TransformMatrix(kolumna, Strona_arkusza) + _floatOffsetF + pola_marginesy_przesuniecie_x + (x - SettingsExporter.RowGap) / 2 + y1 - gorny
-                    _floatOffsetC = SettingsExporter.TargetMatrix(wiersz, Strona_arkusza) + _floatOffsetG + pola_marginesy_przesuniecie_y + SettingsExporter.ColumnGap + (y - SettingsExporter.ColumnGap) / 2 - x1 + lewy
+                    _floatOffsetB = SettingsExporter.ColumnOffsets(kolumna, Strona_arkusza) + _floatOffsetF + pola_marginesy_przesuniecie_x + (x - SettingsExporter.RowGap) / 2 + y1 - gorny
+                    _floatOffsetC = SettingsExporter.RowOffsets(wiersz, Strona_arkusza) + _floatOffsetG + pola_marginesy_przesuniecie_y + SettingsExporter.ColumnGap + (y - SettingsExporter.ColumnGap) / 2 - x1 + lewy
                 End If
                 If plikiv = My.Resources.ResourceStrings.LocalizedTextLG Then
-                    _floatOffsetB = SettingsExporter.TransformMatrix(kolumna, Strona_arkusza) + _floatOffsetF + pola_marginesy_przesuniecie_x - gorny
-                    _floatOffsetC = SettingsExporter.TargetMatrix(wiersz, Strona_arkusza) + _floatOffsetG + pola_marginesy_przesuniecie_y + SettingsExporter.ColumnGap - x1 - x1 + lewy
+                    _floatOffsetB = SettingsExporter.ColumnOffsets(kolumna, Strona_arkusza) + _floatOffsetF + pola_marginesy_przesuniecie_x - gorny
+                    _floatOffsetC = SettingsExporter.RowOffsets(wiersz, Strona_arkusza) + _floatOffsetG + pola_marginesy_przesuniecie_y + SettingsExporter.ColumnGap - x1 - x1 + lewy
                 End If
                 If plikiv = My.Resources.ResourceStrings.LocalizedTextPG Then
-                    _floatOffsetB = SettingsExporter.TransformMatrix(kolumna, Strona_arkusza) + _floatOffsetF + pola_marginesy_przesuniecie_x + x - SettingsExporter.RowGap + y1 + y1 - gorny
-                    _floatOffsetC = SettingsExporter.TargetMatrix(wiersz, Strona_arkusza) + _floatOffsetG + pola_marginesy_przesuniecie_y + SettingsExporter.ColumnGap - x1 - x1 + lewy
+                    _floatOffsetB = SettingsExporter.ColumnOffsets(kolumna, Strona_arkusza) + _floatOffsetF + pola_marginesy_przesuniecie_x + x - SettingsExporter.RowGap + y1 + y1 - gorny
+                    _floatOffsetC = SettingsExporter.RowOffsets(wiersz, Strona_arkusza) + _floatOffsetG + pola_marginesy_przesuniecie_y + SettingsExporter.ColumnGap - x1 - x1 + lewy
                 End If
                 If plikiv = My.Resources.ResourceStrings.LocalizedTextLD Then
-                    _floatOffsetB = SettingsExporter.TransformMatrix(kolumna, Strona_arkusza) + _floatOffsetF + ImpositionState.CropOffsetLeft - gorny
-                    _floatOffsetC = SettingsExporter.TargetMatrix(wiersz, Strona_arkusza) + _floatOffsetG + pola_marginesy_przesuniecie_y + y + lewy
+                    _floatOffsetB = SettingsExporter.ColumnOffsets(kolumna, Strona_arkusza) + _floatOffsetF + ImpositionState.CropOffsetLeft - gorny
+                    _floatOffsetC = SettingsExporter.RowOffsets(wiersz, Strona_arkusza) + _floatOffsetG + pola_marginesy_przesuniecie_y + y + lewy
                 End If
                 If plikiv = My.Resources.ResourceStrings.LocalizedTextPD Then
-                    _floatOffsetB = SettingsExporter.TransformMatrix(kolumna, Strona_arkusza) + _floatOffsetF + pola_marginesy_przesuniecie_x + x - SettingsExporter.RowGap + y1 + y1 - gorny
-                    _floatOffsetC = SettingsExporter.TargetMatrix(wiersz, Strona_arkusza) + _floatOffsetG + pola_marginesy_przesuniecie_y + y + lewy
+                    _floatOffsetB = SettingsExporter.ColumnOffsets(kolumna, Strona_arkusza) + _floatOffsetF + pola_marginesy_przesuniecie_x + x - SettingsExporter.RowGap + y1 + y1 - gorny
+                    _floatOffsetC = SettingsExporter.RowOffsets(wiersz, Strona_arkusza) + _floatOffsetG + pola_marginesy_przesuniecie_y + y + lewy
                 End If
             End If
 
@@ -831,27 +831,27 @@ Namespace Prinera
                 If plikiv = My.Resources.ResourceStrings.LocalizedTextCC Then
                     ' At 90 the axes swap as at 270, and the horizontal anchor also adds RowGap,
                     ' like the 180 case on that axis.
-                    _floatOffsetB = SettingsExporter.TransformMatrix(kolumna, Strona_arkusza) + _floatOffsetF + pola_marginesy_przesuniecie_x + SettingsExporter.RowGap + (x - SettingsExporter.RowGap) / 2 - y1 + gorny
-                    _floatOffsetC = SettingsExporter.TargetMatrix(wiersz, Strona_arkusza) + _floatOffsetG + pola_marginesy_przesuniecie_y + (y - SettingsExporter.ColumnGap) / 2 + x1 - lewy
+                    _floatOffsetB = SettingsExporter.ColumnOffsets(kolumna, Strona_arkusza) + _floatOffsetF + pola_marginesy_przesuniecie_x + SettingsExporter.RowGap + (x - SettingsExporter.RowGap) / 2 - y1 + gorny
+                    _floatOffsetC = SettingsExporter.RowOffsets(wiersz, Strona_arkusza) + _floatOffsetG + pola_marginesy_przesuniecie_y + (y - SettingsExporter.ColumnGap) / 2 + x1 - lewy
                 End If
                 If plikiv = My.Resources.ResourceStrings.LocalizedTextLG Then
-                    _floatOffsetB = SettingsExporter.TransformMatrix(kolumna, Strona_arkusza) + _floatOffsetF + pola_marginesy_przesuniecie_x + SettingsExporter.RowGap - y1 - y1 + gorny
-                    _floatOffsetC = SettingsExporter.TargetMatrix(wiersz, Strona_arkusza) + _floatOffsetG + pola_marginesy_przesuniecie_y - lewy
+                    _floatOffsetB = SettingsExporter.ColumnOffsets(kolumna, Strona_arkusza) + _floatOffsetF + pola_marginesy_przesuniecie_x + SettingsExporter.RowGap - y1 - y1 + gorny
+                    _floatOffsetC = SettingsExporter.RowOffsets(wiersz, Strona_arkusza) + _floatOffsetG + pola_marginesy_przesuniecie_y - lewy
                 End If
                 If plikiv = My.Resources.ResourceStrings.LocalizedTextPG Then
-                    _floatOffsetB = SettingsExporter.TransformMatrix(kolumna, Strona_arkusza) + _floatOffsetF + pola_marginesy_przesuniecie_x + x + gorny
-                    _floatOffsetC = SettingsExporter.TargetMatrix(wiersz, Strona_arkusza) + _floatOffsetG + pola_marginesy_przesuniecie_y - lewy
+                    _floatOffsetB = SettingsExporter.ColumnOffsets(kolumna, Strona_arkusza) + _floatOffsetF + pola_marginesy_przesuniecie_x + x + gorny
+                    _floatOffsetC = SettingsExporter.RowOffsets(wiersz, Strona_arkusza) + _floatOffsetG + pola_marginesy_przesuniecie_y - lewy
                 End If
                 If plikiv = My.Resources.ResourceStrings.LocalizedTextLD Then
-                    _floatOffsetB = SettingsExporter.TransformMatrix(kolumna, Strona_arkusza) + _floatOffsetF + pola_marginesy_przesuniecie_x + SettingsExporter.RowGap - y1 - y1 + gorny
-                    _floatOffsetC = SettingsExporter.TargetMatrix(wiersz, Strona_arkusza) + _floatOffsetG + pola_marginesy_przesuniecie_y + y - SettingsExporter.ColumnGap + x1 + x1 - lewy
+                    _floatOffsetB = SettingsExporter.ColumnOffsets(kolumna, Strona_arkusza) + _floatOffsetF + pola_marginesy_przesuniecie_x + SettingsExporter.RowGap - y1 - y1 + gorny
+                    _floatOffsetC = SettingsExporter.RowOffsets(wiersz, Strona_arkusza) + _floatOffsetG + pola_marginesy_przesuniecie_y + y - SettingsExporter.ColumnGap + x1 + x1 - lewy
                 End If
                 If plikiv = My.Resources.ResourceStrings.LocalizedTextPD Then
-                    _floatOffsetB = SettingsExporter.TransformMatrix(kolumna, Strona_arkusza) + _floatOffsetF + pola_marginesy_przesuniecie_x + x + gorny
-                    _floatOffsetC = SettingsExporter.TargetMatrix(wiersz, Strona_arkusza) + _floatOffsetG + pola_marginesy_przesuniecie_y + y - SettingsExporter.ColumnGap + x1 + x1 - lewy
+                    _floatOffsetB = SettingsExporter.ColumnOffsets(kolumna, Strona_arkusza) + _floatOffsetF + pola_marginesy_przesuniecie_x + x + gorny
+                    _floatOffsetC = SettingsExporter.RowOffsets(wiersz, Strona_arkusza) + _floatOffsetG + pola_marginesy_przesuniecie_y + y - SettingsExporter.ColumnGap + x1 + x1 - lewy
                 End If
             End If
-            ' Settings margins are added before scaling, so they share the units of the matrices
+            ' Settings margins are added before scaling, so they share the units of the arrays
             ' and offsets. Example: an offset of 100 and a margin of 10 with UnitScale 2 give 220.
             _floatOffsetB = (_floatOffsetB + My.Settings.MarginesLewy) * SettingsExporter.UnitScale
             _floatOffsetC = (_floatOffsetC + My.Settings.MarginesGorny) * SettingsExporter.UnitScale

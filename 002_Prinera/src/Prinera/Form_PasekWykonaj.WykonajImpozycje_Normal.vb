@@ -7,8 +7,8 @@ Partial Public Class Form_PasekWykonaj
 
     ''' <summary>
     ''' Works out where each column and row starts on one sheet side (1 or 2). The starts go into
-    ''' TransformMatrix (columns) and TargetMatrix (rows). The sizes they are built from go into
-    ''' SourceMatrix and ResultMatrix.
+    ''' ColumnOffsets (columns) and RowOffsets (rows). The sizes they are built from go into
+    ''' ColumnWidths and RowHeights.
     ''' </summary>
     Public Sub Wypelnij_StartKolumny(aktualna_s As Integer)
         ' The arrays are only created for side 1, so side 1 must run first. Side 2 then writes
@@ -16,10 +16,10 @@ Partial Public Class Form_PasekWykonaj
         If aktualna_s = 1 Then
             ' VB bounds are upper bounds: positions 1..count are used, 0 stays empty, and the
             ' second index 0/1 is the side.
-            SettingsExporter.TransformMatrix = New Single(ImpositionState.PlateColumnsCount, 1) {}
-            SettingsExporter.SourceMatrix = New Single(ImpositionState.PlateColumnsCount, 1) {}
-            SettingsExporter.TargetMatrix = New Single(ImpositionState.PlateCopies, 1) {}
-            SettingsExporter.ResultMatrix = New Single(ImpositionState.PlateCopies, 1) {}
+            SettingsExporter.ColumnOffsets = New Single(ImpositionState.PlateColumnsCount, 1) {}
+            SettingsExporter.ColumnWidths = New Single(ImpositionState.PlateColumnsCount, 1) {}
+            SettingsExporter.RowOffsets = New Single(ImpositionState.PlateCopies, 1) {}
+            SettingsExporter.RowHeights = New Single(ImpositionState.PlateCopies, 1) {}
         End If
         Dim columnSize As Single
 
@@ -38,56 +38,56 @@ Partial Public Class Form_PasekWykonaj
                 columnSize = columnBase + Convert.ToSingle(Form_Glowna.NUD_Sl_i.Value) + Convert.ToSingle(Form_Glowna.NUD_Sp_i.Value)
             End If
 
-            SettingsExporter.SourceMatrix(ipP1, (aktualna_s - 1)) = columnSize
+            SettingsExporter.ColumnWidths(ipP1, (aktualna_s - 1)) = columnSize
 
             ' Each start is the previous start plus the previous size plus a gap, e.g. sizes 100,
             ' gap 5 give starts 0, 105, 210.
             If ipP1 = 1 Then
-                SettingsExporter.TransformMatrix(1, (aktualna_s - 1)) = 0
+                SettingsExporter.ColumnOffsets(1, (aktualna_s - 1)) = 0
             Else
                 If Form_Glowna.ButtonX_Jednostronny.Checked Then
-                    SettingsExporter.TransformMatrix(ipP1, (aktualna_s - 1)) = SettingsExporter.TransformMatrix((ipP1 - 1), (aktualna_s - 1)) + SettingsExporter.SourceMatrix((ipP1 - 1), (aktualna_s - 1)) + ImpositionState.CellWidthGrid(ipP1 - 1, aktualna_s - 1)
+                    SettingsExporter.ColumnOffsets(ipP1, (aktualna_s - 1)) = SettingsExporter.ColumnOffsets((ipP1 - 1), (aktualna_s - 1)) + SettingsExporter.ColumnWidths((ipP1 - 1), (aktualna_s - 1)) + ImpositionState.CellWidthGrid(ipP1 - 1, aktualna_s - 1)
                 End If
                 If Form_Glowna.ButtonX_DwustronnyPelnyB.Checked Then
                     If aktualna_s = 1 Then
-                        SettingsExporter.TransformMatrix(ipP1, (aktualna_s - 1)) = SettingsExporter.TransformMatrix((ipP1 - 1), (aktualna_s - 1)) + SettingsExporter.SourceMatrix((ipP1 - 1), (aktualna_s - 1)) + ImpositionState.CellWidthGrid(ipP1 - 1, aktualna_s - 1)
+                        SettingsExporter.ColumnOffsets(ipP1, (aktualna_s - 1)) = SettingsExporter.ColumnOffsets((ipP1 - 1), (aktualna_s - 1)) + SettingsExporter.ColumnWidths((ipP1 - 1), (aktualna_s - 1)) + ImpositionState.CellWidthGrid(ipP1 - 1, aktualna_s - 1)
                     End If
                     If aktualna_s = 2 Then
                         ' On side 2 the gap comes from this column's own entry, not the previous
                         ' one's.
-                        SettingsExporter.TransformMatrix(ipP1, (aktualna_s - 1)) = SettingsExporter.TransformMatrix((ipP1 - 1), (aktualna_s - 1)) + SettingsExporter.SourceMatrix((ipP1 - 1), (aktualna_s - 1)) + ImpositionState.CellWidthGrid(ipP1, aktualna_s - 1)
+                        SettingsExporter.ColumnOffsets(ipP1, (aktualna_s - 1)) = SettingsExporter.ColumnOffsets((ipP1 - 1), (aktualna_s - 1)) + SettingsExporter.ColumnWidths((ipP1 - 1), (aktualna_s - 1)) + ImpositionState.CellWidthGrid(ipP1, aktualna_s - 1)
                     End If
                 End If
                 If Form_Glowna.ButtonX_DwustronnyPelnyC.Checked Then
                     If aktualna_s = 1 Then
-                        SettingsExporter.TransformMatrix(ipP1, (aktualna_s - 1)) = SettingsExporter.TransformMatrix((ipP1 - 1), (aktualna_s - 1)) + SettingsExporter.SourceMatrix((ipP1 - 1), (aktualna_s - 1)) + ImpositionState.CellWidthGrid(ipP1 - 1, aktualna_s - 1)
+                        SettingsExporter.ColumnOffsets(ipP1, (aktualna_s - 1)) = SettingsExporter.ColumnOffsets((ipP1 - 1), (aktualna_s - 1)) + SettingsExporter.ColumnWidths((ipP1 - 1), (aktualna_s - 1)) + ImpositionState.CellWidthGrid(ipP1 - 1, aktualna_s - 1)
                     End If
                     If aktualna_s = 2 Then
-                        SettingsExporter.TransformMatrix(ipP1, (aktualna_s - 1)) = SettingsExporter.TransformMatrix((ipP1 - 1), (aktualna_s - 1)) + SettingsExporter.SourceMatrix((ipP1 - 1), (aktualna_s - 1)) + ImpositionState.CellWidthGrid(ipP1 - 1, aktualna_s - 1)
+                        SettingsExporter.ColumnOffsets(ipP1, (aktualna_s - 1)) = SettingsExporter.ColumnOffsets((ipP1 - 1), (aktualna_s - 1)) + SettingsExporter.ColumnWidths((ipP1 - 1), (aktualna_s - 1)) + ImpositionState.CellWidthGrid(ipP1 - 1, aktualna_s - 1)
                     End If
                 End If
                 If Form_Glowna.ButtonX_DwustronnyNiepelnyB.Checked Then
                     ' Halves are compared as Double, so with 4 columns the half is 2.0 and column
                     ' 3 is the first of the second half.
                     If ipP1 <= (ImpositionState.PlateColumnsCount / 2.0R) Then
-                        SettingsExporter.TransformMatrix(ipP1, (aktualna_s - 1)) = SettingsExporter.TransformMatrix((ipP1 - 1), (aktualna_s - 1)) + SettingsExporter.SourceMatrix((ipP1 - 1), (aktualna_s - 1)) + ImpositionState.CellWidthGrid(ipP1 - 1, aktualna_s - 1)
+                        SettingsExporter.ColumnOffsets(ipP1, (aktualna_s - 1)) = SettingsExporter.ColumnOffsets((ipP1 - 1), (aktualna_s - 1)) + SettingsExporter.ColumnWidths((ipP1 - 1), (aktualna_s - 1)) + ImpositionState.CellWidthGrid(ipP1 - 1, aktualna_s - 1)
                     End If
                     If ipP1 = Math.Floor(ImpositionState.PlateColumnsCount / 2.0R) + 1.0R Then
                         ' The first column of the second half gets the gap added twice, e.g. 4
                         ' columns, gap 5, sizes 100: starts 0, 105, 215, 320.
-                        SettingsExporter.TransformMatrix(ipP1, (aktualna_s - 1)) = SettingsExporter.TransformMatrix((ipP1 - 1), (aktualna_s - 1)) + SettingsExporter.SourceMatrix((ipP1 - 1), (aktualna_s - 1)) + ImpositionState.CellWidthGrid(ipP1 - 1, aktualna_s - 1) + ImpositionState.CellWidthGrid(ipP1 - 1, aktualna_s - 1)
+                        SettingsExporter.ColumnOffsets(ipP1, (aktualna_s - 1)) = SettingsExporter.ColumnOffsets((ipP1 - 1), (aktualna_s - 1)) + SettingsExporter.ColumnWidths((ipP1 - 1), (aktualna_s - 1)) + ImpositionState.CellWidthGrid(ipP1 - 1, aktualna_s - 1) + ImpositionState.CellWidthGrid(ipP1 - 1, aktualna_s - 1)
                     End If
                     If ipP1 > Math.Floor(ImpositionState.PlateColumnsCount / 2.0R) + 1.0R Then
                         ' Past the middle, the gap is taken from this column's own entry.
-                        SettingsExporter.TransformMatrix(ipP1, (aktualna_s - 1)) = SettingsExporter.TransformMatrix((ipP1 - 1), (aktualna_s - 1)) + SettingsExporter.SourceMatrix((ipP1 - 1), (aktualna_s - 1)) + ImpositionState.CellWidthGrid(ipP1, aktualna_s - 1)
+                        SettingsExporter.ColumnOffsets(ipP1, (aktualna_s - 1)) = SettingsExporter.ColumnOffsets((ipP1 - 1), (aktualna_s - 1)) + SettingsExporter.ColumnWidths((ipP1 - 1), (aktualna_s - 1)) + ImpositionState.CellWidthGrid(ipP1, aktualna_s - 1)
                     End If
                 End If
                 If Form_Glowna.ButtonX_DwustronnyNiepelnyC.Checked Then
                     If ipP1 <= (ImpositionState.PlateColumnsCount / 2.0R) Then
-                        SettingsExporter.TransformMatrix(ipP1, (aktualna_s - 1)) = SettingsExporter.TransformMatrix((ipP1 - 1), (aktualna_s - 1)) + SettingsExporter.SourceMatrix((ipP1 - 1), (aktualna_s - 1)) + ImpositionState.CellWidthGrid(ipP1 - 1, aktualna_s - 1)
+                        SettingsExporter.ColumnOffsets(ipP1, (aktualna_s - 1)) = SettingsExporter.ColumnOffsets((ipP1 - 1), (aktualna_s - 1)) + SettingsExporter.ColumnWidths((ipP1 - 1), (aktualna_s - 1)) + ImpositionState.CellWidthGrid(ipP1 - 1, aktualna_s - 1)
                     End If
                     If ipP1 > (ImpositionState.PlateColumnsCount / 2.0R) Then
-                        SettingsExporter.TransformMatrix(ipP1, (aktualna_s - 1)) = SettingsExporter.TransformMatrix((ipP1 - 1), (aktualna_s - 1)) + SettingsExporter.SourceMatrix((ipP1 - 1), (aktualna_s - 1)) + ImpositionState.CellWidthGrid(ipP1 - 1, aktualna_s - 1)
+                        SettingsExporter.ColumnOffsets(ipP1, (aktualna_s - 1)) = SettingsExporter.ColumnOffsets((ipP1 - 1), (aktualna_s - 1)) + SettingsExporter.ColumnWidths((ipP1 - 1), (aktualna_s - 1)) + ImpositionState.CellWidthGrid(ipP1 - 1, aktualna_s - 1)
                     End If
                 End If
             End If
@@ -109,49 +109,49 @@ Partial Public Class Form_PasekWykonaj
                 rowSize = rowBase + Convert.ToSingle(Form_Glowna.NUD_Sd_i.Value) + Convert.ToSingle(Form_Glowna.NUD_Sg_i.Value)
             End If
 
-            SettingsExporter.ResultMatrix(ipL1, (aktualna_s - 1)) = rowSize
+            SettingsExporter.RowHeights(ipL1, (aktualna_s - 1)) = rowSize
 
             If ipL1 = 1 Then
-                SettingsExporter.TargetMatrix(1, (aktualna_s - 1)) = 0
+                SettingsExporter.RowOffsets(1, (aktualna_s - 1)) = 0
             Else
                 If Form_Glowna.ButtonX_Jednostronny.Checked Then
-                    SettingsExporter.TargetMatrix(ipL1, (aktualna_s - 1)) = SettingsExporter.TargetMatrix((ipL1 - 1), (aktualna_s - 1)) + SettingsExporter.ResultMatrix((ipL1 - 1), (aktualna_s - 1)) + ImpositionState.CellHeightGrid(ipL1 - 1, aktualna_s - 1)
+                    SettingsExporter.RowOffsets(ipL1, (aktualna_s - 1)) = SettingsExporter.RowOffsets((ipL1 - 1), (aktualna_s - 1)) + SettingsExporter.RowHeights((ipL1 - 1), (aktualna_s - 1)) + ImpositionState.CellHeightGrid(ipL1 - 1, aktualna_s - 1)
                 End If
                 If Form_Glowna.ButtonX_DwustronnyPelnyB.Checked Then
                     If aktualna_s = 1 Then
-                        SettingsExporter.TargetMatrix(ipL1, (aktualna_s - 1)) = SettingsExporter.TargetMatrix((ipL1 - 1), (aktualna_s - 1)) + SettingsExporter.ResultMatrix((ipL1 - 1), (aktualna_s - 1)) + ImpositionState.CellHeightGrid(ipL1 - 1, aktualna_s - 1)
+                        SettingsExporter.RowOffsets(ipL1, (aktualna_s - 1)) = SettingsExporter.RowOffsets((ipL1 - 1), (aktualna_s - 1)) + SettingsExporter.RowHeights((ipL1 - 1), (aktualna_s - 1)) + ImpositionState.CellHeightGrid(ipL1 - 1, aktualna_s - 1)
                     End If
                     If aktualna_s = 2 Then
-                        SettingsExporter.TargetMatrix(ipL1, (aktualna_s - 1)) = SettingsExporter.TargetMatrix((ipL1 - 1), (aktualna_s - 1)) + SettingsExporter.ResultMatrix((ipL1 - 1), (aktualna_s - 1)) + ImpositionState.CellHeightGrid(ipL1 - 1, aktualna_s - 1)
+                        SettingsExporter.RowOffsets(ipL1, (aktualna_s - 1)) = SettingsExporter.RowOffsets((ipL1 - 1), (aktualna_s - 1)) + SettingsExporter.RowHeights((ipL1 - 1), (aktualna_s - 1)) + ImpositionState.CellHeightGrid(ipL1 - 1, aktualna_s - 1)
                     End If
                 End If
                 If Form_Glowna.ButtonX_DwustronnyPelnyC.Checked Then
                     If aktualna_s = 1 Then
-                        SettingsExporter.TargetMatrix(ipL1, (aktualna_s - 1)) = SettingsExporter.TargetMatrix((ipL1 - 1), (aktualna_s - 1)) + SettingsExporter.ResultMatrix((ipL1 - 1), (aktualna_s - 1)) + ImpositionState.CellHeightGrid(ipL1 - 1, aktualna_s - 1)
+                        SettingsExporter.RowOffsets(ipL1, (aktualna_s - 1)) = SettingsExporter.RowOffsets((ipL1 - 1), (aktualna_s - 1)) + SettingsExporter.RowHeights((ipL1 - 1), (aktualna_s - 1)) + ImpositionState.CellHeightGrid(ipL1 - 1, aktualna_s - 1)
                     End If
                     If aktualna_s = 2 Then
                         ' On side 2 the gap comes from this row's own entry.
-                        SettingsExporter.TargetMatrix(ipL1, (aktualna_s - 1)) = SettingsExporter.TargetMatrix((ipL1 - 1), (aktualna_s - 1)) + SettingsExporter.ResultMatrix((ipL1 - 1), (aktualna_s - 1)) + ImpositionState.CellHeightGrid(ipL1, aktualna_s - 1)
+                        SettingsExporter.RowOffsets(ipL1, (aktualna_s - 1)) = SettingsExporter.RowOffsets((ipL1 - 1), (aktualna_s - 1)) + SettingsExporter.RowHeights((ipL1 - 1), (aktualna_s - 1)) + ImpositionState.CellHeightGrid(ipL1, aktualna_s - 1)
                     End If
                 End If
                 If Form_Glowna.ButtonX_DwustronnyNiepelnyB.Checked Then
                     If ipL1 <= (ImpositionState.PlateCopies / 2.0R) Then
-                        SettingsExporter.TargetMatrix(ipL1, (aktualna_s - 1)) = SettingsExporter.TargetMatrix((ipL1 - 1), (aktualna_s - 1)) + SettingsExporter.ResultMatrix((ipL1 - 1), (aktualna_s - 1)) + ImpositionState.CellHeightGrid(ipL1 - 1, aktualna_s - 1)
+                        SettingsExporter.RowOffsets(ipL1, (aktualna_s - 1)) = SettingsExporter.RowOffsets((ipL1 - 1), (aktualna_s - 1)) + SettingsExporter.RowHeights((ipL1 - 1), (aktualna_s - 1)) + ImpositionState.CellHeightGrid(ipL1 - 1, aktualna_s - 1)
                     End If
                     If ipL1 > (ImpositionState.PlateCopies / 2.0R) Then
-                        SettingsExporter.TargetMatrix(ipL1, (aktualna_s - 1)) = SettingsExporter.TargetMatrix((ipL1 - 1), (aktualna_s - 1)) + SettingsExporter.ResultMatrix((ipL1 - 1), (aktualna_s - 1)) + ImpositionState.CellHeightGrid(ipL1, aktualna_s - 1)
+                        SettingsExporter.RowOffsets(ipL1, (aktualna_s - 1)) = SettingsExporter.RowOffsets((ipL1 - 1), (aktualna_s - 1)) + SettingsExporter.RowHeights((ipL1 - 1), (aktualna_s - 1)) + ImpositionState.CellHeightGrid(ipL1, aktualna_s - 1)
                     End If
                 End If
                 If Form_Glowna.ButtonX_DwustronnyNiepelnyC.Checked Then
                     If ipL1 <= (ImpositionState.PlateCopies / 2.0R) Then
-                        SettingsExporter.TargetMatrix(ipL1, (aktualna_s - 1)) = SettingsExporter.TargetMatrix((ipL1 - 1), (aktualna_s - 1)) + SettingsExporter.ResultMatrix((ipL1 - 1), (aktualna_s - 1)) + ImpositionState.CellHeightGrid(ipL1 - 1, aktualna_s - 1)
+                        SettingsExporter.RowOffsets(ipL1, (aktualna_s - 1)) = SettingsExporter.RowOffsets((ipL1 - 1), (aktualna_s - 1)) + SettingsExporter.RowHeights((ipL1 - 1), (aktualna_s - 1)) + ImpositionState.CellHeightGrid(ipL1 - 1, aktualna_s - 1)
                     End If
                     If ipL1 = Math.Floor(ImpositionState.PlateCopies / 2.0R) + 1.0R Then
                         ' The first row of the second half adds this row's own gap twice.
-                        SettingsExporter.TargetMatrix(ipL1, (aktualna_s - 1)) = SettingsExporter.TargetMatrix((ipL1 - 1), (aktualna_s - 1)) + SettingsExporter.ResultMatrix((ipL1 - 1), (aktualna_s - 1)) + ImpositionState.CellHeightGrid(ipL1, aktualna_s - 1) + ImpositionState.CellHeightGrid(ipL1, aktualna_s - 1)
+                        SettingsExporter.RowOffsets(ipL1, (aktualna_s - 1)) = SettingsExporter.RowOffsets((ipL1 - 1), (aktualna_s - 1)) + SettingsExporter.RowHeights((ipL1 - 1), (aktualna_s - 1)) + ImpositionState.CellHeightGrid(ipL1, aktualna_s - 1) + ImpositionState.CellHeightGrid(ipL1, aktualna_s - 1)
                     End If
                     If ipL1 > Math.Floor(ImpositionState.PlateCopies / 2.0R) + 1.0R Then
-                        SettingsExporter.TargetMatrix(ipL1, (aktualna_s - 1)) = SettingsExporter.TargetMatrix((ipL1 - 1), (aktualna_s - 1)) + SettingsExporter.ResultMatrix((ipL1 - 1), (aktualna_s - 1)) + ImpositionState.CellHeightGrid(ipL1, aktualna_s - 1)
+                        SettingsExporter.RowOffsets(ipL1, (aktualna_s - 1)) = SettingsExporter.RowOffsets((ipL1 - 1), (aktualna_s - 1)) + SettingsExporter.RowHeights((ipL1 - 1), (aktualna_s - 1)) + ImpositionState.CellHeightGrid(ipL1, aktualna_s - 1)
                     End If
                 End If
             End If

@@ -27,7 +27,7 @@ Partial Module StripDrawer
 
         For i = 1 To ImpositionState.PlateCopies Step 1
 
-            DrawVerticalRuler("3", BaseX, CurrentY, SettingsExporter.ResultMatrix(i, d - 1))
+            DrawVerticalRuler("3", BaseX, CurrentY, SettingsExporter.RowHeights(i, d - 1))
 
             If ImpositionState.CellHeightGrid(i, d - 1) > 0 Then DrawVerticalRuler("3", BaseX, CurrentY, ImpositionState.CellHeightGrid(i, d - 1))
 
@@ -39,7 +39,7 @@ Partial Module StripDrawer
 
             ' This is the running total of strip heights and gaps. Heights 100 and 100 with gaps 5
             ' and 0 give 205, and with StripHeightLimit 10 the overall ruler measures 215.
-            Odsunecie += SettingsExporter.ResultMatrix(i, d - 1) + ImpositionState.CellHeightGrid(i, d - 1)
+            Odsunecie += SettingsExporter.RowHeights(i, d - 1) + ImpositionState.CellHeightGrid(i, d - 1)
 
         Next
 

@@ -33,7 +33,7 @@ Partial Module StripDrawer
         ' For each copy this draws its strip length and then its cell height. A zero cell height
         ' draws nothing, so no empty ruler appears.
         For y = 1 To ImpositionState.PlateCopies
-            DrawVerticalRuler(StringTable.StringTable.LookupString(56918), BaseX, CurrentY, SettingsExporter.ResultMatrix(y, d - 1))
+            DrawVerticalRuler(StringTable.StringTable.LookupString(56918), BaseX, CurrentY, SettingsExporter.RowHeights(y, d - 1))
             If ImpositionState.CellHeightGrid(y, d - 1) > 0.0F Then
                 DrawVerticalRuler(StringTable.StringTable.LookupString(56918), BaseX, CurrentY, ImpositionState.CellHeightGrid(y, d - 1))
             End If
@@ -51,7 +51,7 @@ Partial Module StripDrawer
 
             End If
 
-            dlugosc = dlugosc + SettingsExporter.ResultMatrix(y, d - 1) + ImpositionState.CellHeightGrid(y, d - 1)
+            dlugosc = dlugosc + SettingsExporter.RowHeights(y, d - 1) + ImpositionState.CellHeightGrid(y, d - 1)
 
         Next
         If Znaczniki_Paski.SB_PasekNaDole.Value And Znaczniki_Paski.sb_PASKI.Value Then

@@ -28,7 +28,7 @@ Partial Module StripDrawer
 
         For k As Integer = 1 To ImpositionState.PlateCopies
 
-            DrawVerticalRuler(StringTable.StringTable.LookupString(56918), BaseX, CurrentY, SettingsExporter.ResultMatrix(k, d - 1))
+            DrawVerticalRuler(StringTable.StringTable.LookupString(56918), BaseX, CurrentY, SettingsExporter.RowHeights(k, d - 1))
 
             If ImpositionState.CellHeightGrid(k, d - 1) > 0 Then
                 DrawVerticalRuler(StringTable.StringTable.LookupString(56918), BaseX, CurrentY, ImpositionState.CellHeightGrid(k, d - 1))
@@ -47,7 +47,7 @@ Partial Module StripDrawer
             End If
             ' Running height of all copies and gaps. Copies of 100 with gaps of 3 and 0 give 203,
             ' and the overall ruler adds StripHeightLimit, so a limit of 5 gives 208.
-            aktualna_wysokosc = aktualna_wysokosc + SettingsExporter.ResultMatrix(k, d - 1) + ImpositionState.CellHeightGrid(k, d - 1)
+            aktualna_wysokosc = aktualna_wysokosc + SettingsExporter.RowHeights(k, d - 1) + ImpositionState.CellHeightGrid(k, d - 1)
         Next
 
         If My.Forms.Znaczniki_Paski.SB_PasekNaDole.Value And My.Forms.Znaczniki_Paski.sb_PASKI.Value Then

@@ -26,7 +26,7 @@ Namespace PrintLayout
                 'Linia dziurowania w poziomie 1
 
                 '----Rysowanie---
-                DrawHorizontalRuler(StringTable.StringTable.LookupString(56918), BaseX, CurrentY, SettingsExporter.SourceMatrix(col, d - 1))
+                DrawHorizontalRuler(StringTable.StringTable.LookupString(56918), BaseX, CurrentY, SettingsExporter.ColumnWidths(col, d - 1))
                 '----------------
                 If ImpositionState.CellWidthGrid(col, d - 1) > 0 Then
                     DrawHorizontalRuler(StringTable.StringTable.LookupString(56918), BaseX, CurrentY, ImpositionState.CellWidthGrid(col, d - 1))
@@ -40,7 +40,7 @@ Namespace PrintLayout
                 'Linie Lovs
                 If col = (ImpositionState.PlateColumnsCount \ 2) Then _indentWidth = (BaseX - ImpositionState.CellWidthGrid(ImpositionState.PlateColumnsCount \ 2, d - 1) - SettingsExporter.XPosition)
                 '----Stałe---
-                Y = Y + SettingsExporter.SourceMatrix(col, d - 1) + ImpositionState.CellWidthGrid(col, d - 1)
+                Y = Y + SettingsExporter.ColumnWidths(col, d - 1) + ImpositionState.CellWidthGrid(col, d - 1)
             Next
 
             DrawHorizontalRuler(StringTable.StringTable.LookupString(56918), BaseX, CurrentY, My.Settings.MarginesPrawy + ImpositionState.ScaleX + ImpositionState.SheetOffsetX + ImpositionState.SideMarginMarkLength)

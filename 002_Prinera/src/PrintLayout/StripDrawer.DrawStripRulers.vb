@@ -18,13 +18,13 @@ Partial Module StripDrawer
         Dim x0 As Single = 0
         Dim i As Integer
         For i = 1 To ImpositionState.PlateColumnsCount
-            DrawHorizontalRuler(StringTable.StringTable.LookupString(56918), BaseX, CurrentY, SettingsExporter.SourceMatrix(i, d - 1))
+            DrawHorizontalRuler(StringTable.StringTable.LookupString(56918), BaseX, CurrentY, SettingsExporter.ColumnWidths(i, d - 1))
             If ImpositionState.CellWidthGrid(i, d - 1) > 0 Then DrawHorizontalRuler(StringTable.StringTable.LookupString(56918), BaseX, CurrentY, ImpositionState.CellWidthGrid(i, d - 1))
             ' PlateColumnsCount \ 2 is an integer division, so with an odd count (5 gives 2) these
             ' middle-column steps follow column 2, where the layout places the XPosition gap.
             If i = ImpositionState.PlateColumnsCount \ 2 And SettingsExporter.XPosition > 0 Then DrawHorizontalRuler(StringTable.StringTable.LookupString(56918), BaseX, CurrentY, SettingsExporter.XPosition)
             If i = ImpositionState.PlateColumnsCount \ 2 Then _indentWidth = BaseX - ImpositionState.CellWidthGrid(ImpositionState.PlateColumnsCount \ 2, d - 1) - SettingsExporter.XPosition
-            x0 = x0 + SettingsExporter.SourceMatrix(i, d - 1) + ImpositionState.CellWidthGrid(i, d - 1)
+            x0 = x0 + SettingsExporter.ColumnWidths(i, d - 1) + ImpositionState.CellWidthGrid(i, d - 1)
 
         Next
 

@@ -31,7 +31,7 @@ Partial Module StripDrawer
         For i As Integer = 1 To ImpositionState.PlateColumnsCount
 
             DrawHorizontalRuler(StringTable.StringTable.LookupString(56918), BaseX, CurrentY,
-                          SettingsExporter.SourceMatrix(i, d - 1))
+                          SettingsExporter.ColumnWidths(i, d - 1))
             ' Zero or negative gaps get no ruler.
             If ImpositionState.CellWidthGrid(i, d - 1) > 0 Then
                 DrawHorizontalRuler(StringTable.StringTable.LookupString(56918), BaseX, CurrentY,
@@ -47,7 +47,7 @@ Partial Module StripDrawer
             If i = ImpositionState.PlateColumnsCount \ 2 Then
                 _indentWidth = BaseX - ImpositionState.CellWidthGrid(ImpositionState.PlateColumnsCount \ 2, d - 1) - SettingsExporter.XPosition
             End If
-            Temp_A4 = Temp_A4 + SettingsExporter.SourceMatrix(i, d - 1) + ImpositionState.CellWidthGrid(i, d - 1)
+            Temp_A4 = Temp_A4 + SettingsExporter.ColumnWidths(i, d - 1) + ImpositionState.CellWidthGrid(i, d - 1)
         Next i
 
         DrawHorizontalRuler(StringTable.StringTable.LookupString(56918), BaseX, CurrentY,

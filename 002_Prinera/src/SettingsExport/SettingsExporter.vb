@@ -120,12 +120,12 @@ Partial Module SettingsExporter
     Public MinTopLimit As Single
     Public MinBottomLimit As Single
     ''' <summary>
-    ''' Each matrix is 2×2, indexed (0..1, 0..1).
+    ''' Each array is declared 2×2, indexed (0..1, 0..1); Wypelnij_StartKolumny re-creates it as (count, side).
     ''' </summary>
-    Public TransformMatrix(1, 1) As Single
-    Public SourceMatrix(1, 1) As Single
-    Public TargetMatrix(1, 1) As Single
-    Public ResultMatrix(1, 1) As Single
+    Public ColumnOffsets(1, 1) As Single
+    Public ColumnWidths(1, 1) As Single
+    Public RowOffsets(1, 1) As Single
+    Public RowHeights(1, 1) As Single
     Public LineSpacing As Single
     Public CharSpacing As Single
     Public WordSpacing As Single
