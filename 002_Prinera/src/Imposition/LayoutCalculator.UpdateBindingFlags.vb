@@ -258,7 +258,7 @@ Partial Module LayoutCalculator
 
             ' An even copy count sets IsDirty. For example, 2 copies gives True and 1 copy gives
             ' False.
-            If ImpositionState.PlateCopies Mod 2 = 0 Then
+            If ImpositionState.PlateRowCount Mod 2 = 0 Then
                 SettingsExporter.IsDirty = True
             Else
                 SettingsExporter.IsDirty = False

@@ -166,7 +166,7 @@ Public Class Dodatkowe_Autowypelnianie
     End Sub
 
     ''' <summary>
-    ''' Suggests a repeat count when every listed file fits on one sheet. The base is PlateCopies *
+    ''' Suggests a repeat count when every listed file fits on one sheet. The base is PlateRowCount *
     ''' PlateColumnsCount, doubled for full two-sided. Example: 2 copies, 3 columns, 4 files
     ''' one-sided gives base 6, one sheet, so 6 \ 4 = 1 repeat. The result is at least 1 because the
     ''' file count is never above the base on a single sheet.
@@ -181,7 +181,7 @@ Public Class Dodatkowe_Autowypelnianie
             Dim ILoscArkuszy, Podstawa As Integer
 
             If Form_Glowna.ButtonX_Jednostronny.Checked Then
-                Podstawa = (ImpositionState.PlateCopies * ImpositionState.PlateColumnsCount)
+                Podstawa = (ImpositionState.PlateRowCount * ImpositionState.PlateColumnsCount)
                 ILoscElementowNaArkuszu = Form_Glowna.DGW_ListaPlikowI.RowCount
                 ' Ceiling division: 7 files on base 6 gives 1 sheet plus 1 for the remainder, so 2
                 ' sheets.
@@ -200,7 +200,7 @@ Public Class Dodatkowe_Autowypelnianie
 
 
             If Form_Glowna.ButtonX_DwustronnyNiepelnyC.Checked Or Form_Glowna.ButtonX_DwustronnyNiepelnyB.Checked Then
-                Podstawa = (ImpositionState.PlateCopies * ImpositionState.PlateColumnsCount)
+                Podstawa = (ImpositionState.PlateRowCount * ImpositionState.PlateColumnsCount)
 
                 ' Two-sided layouts need an even page count, so an odd count is rounded up.
                 ' Example: 5 files count as 6.
@@ -226,7 +226,7 @@ Public Class Dodatkowe_Autowypelnianie
             If Form_Glowna.ButtonX_DwustronnyPelnyB.Checked Or Form_Glowna.ButtonX_DwustronnyPelnyC.Checked Then
                 ' Full two-sided places pages on both sides, so one sheet holds twice the base.
                 ' Example: 2 copies, 3 columns gives 12.
-                Podstawa = (ImpositionState.PlateCopies * ImpositionState.PlateColumnsCount) * 2
+                Podstawa = (ImpositionState.PlateRowCount * ImpositionState.PlateColumnsCount) * 2
 
                 If Form_Glowna.DGW_ListaPlikowI.RowCount Mod 2 = 0 Then
                     ILoscElementowNaArkuszu = Form_Glowna.DGW_ListaPlikowI.RowCount

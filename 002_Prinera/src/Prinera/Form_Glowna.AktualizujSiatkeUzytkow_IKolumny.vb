@@ -19,7 +19,7 @@ Namespace Prinera
             Dim UzytkiKolumny_Old As Integer = PlateColumnsCount
 
             PlateColumnsCount = NUD_UzytkiKolumny.Value
-            PlateCopies = NUD_UzytkiWiersze.Value
+            PlateRowCount = NUD_UzytkiWiersze.Value
 
             ' IsLoadComplete follows column parity and IsDirty follows row parity.
             If PlateColumnsCount Mod 2 = 0 Then
@@ -28,7 +28,7 @@ Namespace Prinera
                 IsLoadComplete = False
             End If
 
-            If PlateCopies Mod 2 = 0 Then
+            If PlateRowCount Mod 2 = 0 Then
                 IsDirty = True
             Else
                 IsDirty = False
@@ -42,7 +42,7 @@ Namespace Prinera
                 ButtonX_DwustronnyNiepelnyB.Enabled = False
             End If
 
-            If PlateCopies Mod 2 = 0 Then
+            If PlateRowCount Mod 2 = 0 Then
                 ButtonX_DwustronnyNiepelnyC.Enabled = True
             Else
                 ButtonX_DwustronnyNiepelnyC.Enabled = False
@@ -62,15 +62,15 @@ Namespace Prinera
             ' Upper bounds equal the counts and the loops start at 1, so index 0 of the column,
             ' row and sheet dimensions is never written here. The last dimension holds the two
             ' sides.
-            ReDim FoldMarkFlagGrid(PlateColumnsCount, PlateCopies, DGW_Arkusze.ColumnCount, 1)
-            ReDim MarkLabelGrid(PlateColumnsCount, PlateCopies, DGW_Arkusze.ColumnCount, 1)
+            ReDim FoldMarkFlagGrid(PlateColumnsCount, PlateRowCount, DGW_Arkusze.ColumnCount, 1)
+            ReDim MarkLabelGrid(PlateColumnsCount, PlateRowCount, DGW_Arkusze.ColumnCount, 1)
             ' These have no backup, so they start empty on every rebuild.
-            ReDim SideLabelGrid(PlateColumnsCount, PlateCopies, 1, 1)
-            ReDim ColorGrid(PlateColumnsCount, PlateCopies, 1)
-            ReDim CutMarkFlagGrid(PlateColumnsCount, PlateCopies, DGW_Arkusze.ColumnCount, 1)
-            ReDim SideFlagGrid(PlateColumnsCount, PlateCopies, 1, 1)
-            ReDim SideOrderGrid(PlateColumnsCount, PlateCopies, 1, 1)
-            ReDim CellLabelGrid(PlateColumnsCount, PlateCopies, 0)
+            ReDim SideLabelGrid(PlateColumnsCount, PlateRowCount, 1, 1)
+            ReDim ColorGrid(PlateColumnsCount, PlateRowCount, 1)
+            ReDim CutMarkFlagGrid(PlateColumnsCount, PlateRowCount, DGW_Arkusze.ColumnCount, 1)
+            ReDim SideFlagGrid(PlateColumnsCount, PlateRowCount, 1, 1)
+            ReDim SideOrderGrid(PlateColumnsCount, PlateRowCount, 1, 1)
+            ReDim CellLabelGrid(PlateColumnsCount, PlateRowCount, 0)
             ReDim ScaleGrid(PlateColumnsCount, 1)
             ReDim CellWidthGrid(PlateColumnsCount, 1)
 
@@ -89,7 +89,7 @@ Namespace Prinera
             ' their index, old columns past the new count are dropped, and only side 0 is copied.
             If PendingAction = LookupString(90372) Or PendingAction = LookupString(73048) Then
                 For ActiveSheetIndex = 1 To DGW_Arkusze.ColumnCount
-                    For j = 1 To PlateCopies
+                    For j = 1 To PlateRowCount
                         For i = 1 To PlateColumnsCount
                             If i <= UzytkiKolumny_Old Then
                                 FoldMarkFlagGrid(i, j, ActiveSheetIndex, 0) = TempUzytkiOrientBackup(i, j, ActiveSheetIndex, 0)
@@ -117,7 +117,7 @@ Namespace Prinera
             ' This uses the same index mapping as the first branch, applied to both sides.
             If PendingAction = LookupString(73036) Then
                 For ActiveSheetIndex = 1 To DGW_Arkusze.ColumnCount
-                    For j = 1 To PlateCopies
+                    For j = 1 To PlateRowCount
                         For i = 1 To PlateColumnsCount
                             If i <= UzytkiKolumny_Old Then
                                 FoldMarkFlagGrid(i, j, ActiveSheetIndex, 0) = TempUzytkiOrientBackup(i, j, ActiveSheetIndex, 0)
@@ -158,7 +158,7 @@ Namespace Prinera
             ' columns the left half is 1–2 and the right half is 3–5.
             If PendingAction = LookupString(73060) Then
                 For ActiveSheetIndex = 1 To DGW_Arkusze.ColumnCount
-                    For j = 1 To PlateCopies
+                    For j = 1 To PlateRowCount
                         For i = 1 To PlateColumnsCount \ 2
                             ' The left half keeps its indexes. With old 4 and new 6, columns 1–2
                             ' are copied and column 3 is new.
@@ -213,7 +213,7 @@ Namespace Prinera
             ' right edge in the loop below.
             If PendingAction = LookupString(73024) Then
                 For ActiveSheetIndex = 1 To DGW_Arkusze.ColumnCount
-                    For j = 1 To PlateCopies
+                    For j = 1 To PlateRowCount
                         For i = 1 To PlateColumnsCount
                             If i <= UzytkiKolumny_Old Then
                                 FoldMarkFlagGrid(i, j, ActiveSheetIndex, 0) = TempUzytkiOrientBackup(i, j, ActiveSheetIndex, 0)
@@ -277,7 +277,7 @@ Namespace Prinera
                 IsLoadComplete = True
             End If
 
-            If (PlateCopies Mod 2) <> 0 Then
+            If (PlateRowCount Mod 2) <> 0 Then
                 IsDirty = False
             Else
                 IsDirty = True

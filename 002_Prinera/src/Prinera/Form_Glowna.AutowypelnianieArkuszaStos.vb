@@ -176,7 +176,7 @@ Partial Public Class Form_Glowna
 
         ' Each corner block overwrites all six bounds, so if several switches are checked the last
         ' block wins. A step of -1 walks that coordinate down from PlateColumnsCount or
-        ' PlateCopies to 1. If no switch is checked, every bound stays 0 and each position loop
+        ' PlateRowCount to 1. If no switch is checked, every bound stays 0 and each position loop
         ' makes a single pass at 0.
         If ButtonX_Jednostronny.Checked = True Or ButtonX_DwustronnyPelnyB.Checked = True Or ButtonX_DwustronnyPelnyC.Checked = True Then
             If Dodatkowe_Autowypelnianie.sb_LG.Checked = True Then
@@ -184,7 +184,7 @@ Partial Public Class Form_Glowna
                 start_lewy_biezacy = 1
                 start_prawy_biezacy = ImpositionState.PlateColumnsCount
                 nastepny_prawy_biezacy = 1
-                nastepny_lewy_biezacy = ImpositionState.PlateCopies
+                nastepny_lewy_biezacy = ImpositionState.PlateRowCount
                 rozpoczecie_petli_lewy_biezacy = 1
                 rozpoczecie_petli_prawy_biezacy = 1
             End If
@@ -193,7 +193,7 @@ Partial Public Class Form_Glowna
                 start_lewy_biezacy = ImpositionState.PlateColumnsCount
                 start_prawy_biezacy = 1
                 nastepny_prawy_biezacy = 1
-                nastepny_lewy_biezacy = ImpositionState.PlateCopies
+                nastepny_lewy_biezacy = ImpositionState.PlateRowCount
                 rozpoczecie_petli_lewy_biezacy = -1
                 rozpoczecie_petli_prawy_biezacy = 1
             End If
@@ -201,7 +201,7 @@ Partial Public Class Form_Glowna
             If Dodatkowe_Autowypelnianie.sb_LD.Checked = True Then
                 start_lewy_biezacy = 1
                 start_prawy_biezacy = ImpositionState.PlateColumnsCount
-                nastepny_prawy_biezacy = ImpositionState.PlateCopies
+                nastepny_prawy_biezacy = ImpositionState.PlateRowCount
                 nastepny_lewy_biezacy = 1
                 rozpoczecie_petli_lewy_biezacy = 1
                 rozpoczecie_petli_prawy_biezacy = -1
@@ -210,7 +210,7 @@ Partial Public Class Form_Glowna
             If Dodatkowe_Autowypelnianie.sb_PD.Checked = True Then
                 start_lewy_biezacy = ImpositionState.PlateColumnsCount
                 start_prawy_biezacy = 1
-                nastepny_prawy_biezacy = ImpositionState.PlateCopies
+                nastepny_prawy_biezacy = ImpositionState.PlateRowCount
                 nastepny_lewy_biezacy = 1
                 rozpoczecie_petli_lewy_biezacy = -1
                 rozpoczecie_petli_prawy_biezacy = -1
@@ -228,7 +228,7 @@ Partial Public Class Form_Glowna
                 ' column 3 is never reached.
                 start_prawy_biezacy = CInt(ImpositionState.PlateColumnsCount / 2)
                 nastepny_prawy_biezacy = 1
-                nastepny_lewy_biezacy = ImpositionState.PlateCopies
+                nastepny_lewy_biezacy = ImpositionState.PlateRowCount
                 rozpoczecie_petli_lewy_biezacy = 1
                 rozpoczecie_petli_prawy_biezacy = 1
             End If
@@ -237,7 +237,7 @@ Partial Public Class Form_Glowna
                 start_lewy_biezacy = ImpositionState.PlateColumnsCount
                 start_prawy_biezacy = CInt(ImpositionState.PlateColumnsCount / 2 + 1)
                 nastepny_prawy_biezacy = 1
-                nastepny_lewy_biezacy = ImpositionState.PlateCopies
+                nastepny_lewy_biezacy = ImpositionState.PlateRowCount
                 rozpoczecie_petli_lewy_biezacy = -1
                 rozpoczecie_petli_prawy_biezacy = 1
             End If
@@ -245,7 +245,7 @@ Partial Public Class Form_Glowna
             If Dodatkowe_Autowypelnianie.sb_LD.Checked = True Then
                 start_lewy_biezacy = 1
                 start_prawy_biezacy = CInt(ImpositionState.PlateColumnsCount / 2)
-                nastepny_prawy_biezacy = ImpositionState.PlateCopies
+                nastepny_prawy_biezacy = ImpositionState.PlateRowCount
                 nastepny_lewy_biezacy = 1
                 rozpoczecie_petli_lewy_biezacy = 1
                 rozpoczecie_petli_prawy_biezacy = -1
@@ -254,7 +254,7 @@ Partial Public Class Form_Glowna
             If Dodatkowe_Autowypelnianie.sb_PD.Checked = True Then
                 start_lewy_biezacy = ImpositionState.PlateColumnsCount
                 start_prawy_biezacy = CInt(ImpositionState.PlateColumnsCount / 2 + 1)
-                nastepny_prawy_biezacy = ImpositionState.PlateCopies
+                nastepny_prawy_biezacy = ImpositionState.PlateRowCount
                 nastepny_lewy_biezacy = 1
                 rozpoczecie_petli_lewy_biezacy = -1
                 rozpoczecie_petli_prawy_biezacy = -1
@@ -270,7 +270,7 @@ Partial Public Class Form_Glowna
                 nastepny_prawy_biezacy = 1
                 ' Likewise for the second coordinate. With 6 copies, fronts use 1 to 3, or 6 down
                 ' to 4.
-                nastepny_lewy_biezacy = CInt(ImpositionState.PlateCopies / 2)
+                nastepny_lewy_biezacy = CInt(ImpositionState.PlateRowCount / 2)
                 rozpoczecie_petli_lewy_biezacy = 1
                 rozpoczecie_petli_prawy_biezacy = 1
             End If
@@ -279,7 +279,7 @@ Partial Public Class Form_Glowna
                 start_lewy_biezacy = ImpositionState.PlateColumnsCount
                 start_prawy_biezacy = 1
                 nastepny_prawy_biezacy = 1
-                nastepny_lewy_biezacy = CInt(ImpositionState.PlateCopies / 2)
+                nastepny_lewy_biezacy = CInt(ImpositionState.PlateRowCount / 2)
                 rozpoczecie_petli_lewy_biezacy = -1
                 rozpoczecie_petli_prawy_biezacy = 1
             End If
@@ -287,8 +287,8 @@ Partial Public Class Form_Glowna
             If Dodatkowe_Autowypelnianie.sb_LD.Checked = True Then
                 start_lewy_biezacy = 1
                 start_prawy_biezacy = ImpositionState.PlateColumnsCount
-                nastepny_prawy_biezacy = ImpositionState.PlateCopies
-                nastepny_lewy_biezacy = CInt(ImpositionState.PlateCopies / 2 + 1)
+                nastepny_prawy_biezacy = ImpositionState.PlateRowCount
+                nastepny_lewy_biezacy = CInt(ImpositionState.PlateRowCount / 2 + 1)
                 rozpoczecie_petli_lewy_biezacy = 1
                 rozpoczecie_petli_prawy_biezacy = -1
             End If
@@ -296,8 +296,8 @@ Partial Public Class Form_Glowna
             If Dodatkowe_Autowypelnianie.sb_PD.Checked = True Then
                 start_lewy_biezacy = ImpositionState.PlateColumnsCount
                 start_prawy_biezacy = 1
-                nastepny_prawy_biezacy = ImpositionState.PlateCopies
-                nastepny_lewy_biezacy = CInt(ImpositionState.PlateCopies / 2 + 1)
+                nastepny_prawy_biezacy = ImpositionState.PlateRowCount
+                nastepny_lewy_biezacy = CInt(ImpositionState.PlateRowCount / 2 + 1)
                 rozpoczecie_petli_lewy_biezacy = -1
                 rozpoczecie_petli_prawy_biezacy = -1
             End If
@@ -315,7 +315,7 @@ Partial Public Class Form_Glowna
             ' consecutive sequence entries go to the same grid position on successive sheets
             ' before the position moves. With 3 sheets, entries 1, 2 and 3 land on the first
             ' position of sheets 1, 2 and 3, and entry 4 starts the next position. Here the second
-            ' coordinate, which ranges within PlateCopies, is the outer loop, so the first
+            ' coordinate, which ranges within PlateRowCount, is the outer loop, so the first
             ' coordinate runs through its whole range before the second one steps.
             For licznik_pole_prawe_biezace_SL = nastepny_prawy_biezacy To nastepny_lewy_biezacy Step rozpoczecie_petli_prawy_biezacy
                 For licznik_pole_lewe_biezace_SL = start_lewy_biezacy To start_prawy_biezacy Step rozpoczecie_petli_lewy_biezacy
@@ -367,16 +367,16 @@ Partial Public Class Form_Glowna
                                 If ButtonX_DwustronnyNiepelnyC.Checked = True Then
                                     If ostatni_ujety + PrzesunieciePowtorzenia <= DGW_ListaPlikowI.RowCount And ostatni_ujety > 0 Then
                                         ' The back mirrors the second coordinate within
-                                        ' PlateCopies. With 6 copies, rows 1 to 3 map to 6 to 4,
+                                        ' PlateRowCount. With 6 copies, rows 1 to 3 map to 6 to 4,
                                         ' the half the front loop for this mode leaves free.
-                                        ZajmijUzytek(licznik_pole_lewe_biezace_SL, ImpositionState.PlateCopies - licznik_pole_prawe_biezace_SL + 1, ImpositionState.ActiveSheetIndex, 0, ostatni_ujety + PrzesunieciePowtorzenia)
+                                        ZajmijUzytek(licznik_pole_lewe_biezace_SL, ImpositionState.PlateRowCount - licznik_pole_prawe_biezace_SL + 1, ImpositionState.ActiveSheetIndex, 0, ostatni_ujety + PrzesunieciePowtorzenia)
                                     End If
                                 End If
                                 If ButtonX_DwustronnyPelnyC.Checked = True Then
                                     If ostatni_ujety + PrzesunieciePowtorzenia <= DGW_ListaPlikowI.RowCount And ostatni_ujety > 0 Then
                                         ' The full two-sided modes pass 1 as the fourth argument.
                                         ' Every front placement and both partial modes pass 0.
-                                        ZajmijUzytek(licznik_pole_lewe_biezace_SL, ImpositionState.PlateCopies - licznik_pole_prawe_biezace_SL + 1, ImpositionState.ActiveSheetIndex, 1, ostatni_ujety + PrzesunieciePowtorzenia)
+                                        ZajmijUzytek(licznik_pole_lewe_biezace_SL, ImpositionState.PlateRowCount - licznik_pole_prawe_biezace_SL + 1, ImpositionState.ActiveSheetIndex, 1, ostatni_ujety + PrzesunieciePowtorzenia)
                                     End If
                                 End If
 
@@ -434,12 +434,12 @@ Partial Public Class Form_Glowna
                                 End If
                                 If ButtonX_DwustronnyNiepelnyC.Checked = True Then
                                     If ostatni_ujety + PrzesunieciePowtorzenia <= DGW_ListaPlikowI.RowCount And ostatni_ujety > 0 Then
-                                        ZajmijUzytek(licznik_pole_lewe_biezace_SL, ImpositionState.PlateCopies - licznik_pole_prawe_biezace_SL + 1, ImpositionState.ActiveSheetIndex, 0, ostatni_ujety + PrzesunieciePowtorzenia)
+                                        ZajmijUzytek(licznik_pole_lewe_biezace_SL, ImpositionState.PlateRowCount - licznik_pole_prawe_biezace_SL + 1, ImpositionState.ActiveSheetIndex, 0, ostatni_ujety + PrzesunieciePowtorzenia)
                                     End If
                                 End If
                                 If ButtonX_DwustronnyPelnyC.Checked = True Then
                                     If ostatni_ujety + PrzesunieciePowtorzenia <= DGW_ListaPlikowI.RowCount And ostatni_ujety > 0 Then
-                                        ZajmijUzytek(licznik_pole_lewe_biezace_SL, ImpositionState.PlateCopies - licznik_pole_prawe_biezace_SL + 1, ImpositionState.ActiveSheetIndex, 1, ostatni_ujety + PrzesunieciePowtorzenia)
+                                        ZajmijUzytek(licznik_pole_lewe_biezace_SL, ImpositionState.PlateRowCount - licznik_pole_prawe_biezace_SL + 1, ImpositionState.ActiveSheetIndex, 1, ostatni_ujety + PrzesunieciePowtorzenia)
                                     End If
                                 End If
 

@@ -234,7 +234,7 @@ Partial Public Class Form_Glowna
 
         Next
 
-        For i = 1 To ImpositionState.PlateCopies
+        For i = 1 To ImpositionState.PlateRowCount
             If ImpositionState.CellLockedGrid(i, 1) = False Then ImpositionState.OffsetGrid(i, 1) = ImpositionState.GuideOffsetD
             If ImpositionState.CellLockedGrid(i, 0) = False Then ImpositionState.OffsetGrid(i, 0) = ImpositionState.GuideOffsetD
 

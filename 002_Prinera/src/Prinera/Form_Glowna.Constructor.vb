@@ -289,7 +289,7 @@ Partial Public Class Form_Glowna
             ImpositionState.CellWidthGrid(o, 1) = 0
         Next
 
-        For u = 1 To ImpositionState.PlateCopies
+        For u = 1 To ImpositionState.PlateRowCount
 
             ImpositionState.CellHeightGrid(u, 0) = 0
             ImpositionState.CellHeightGrid(u, 1) = 0
@@ -318,7 +318,7 @@ Partial Public Class Form_Glowna
                 ImpositionState.ScaleGrid(ImpositionState.PlateColumnsCount - o + 1, 1) = ImpositionState.ScaleGrid(o, 0)
                 ImpositionState.ColumnLockedGrid(ImpositionState.PlateColumnsCount - o + 1, 1) = ImpositionState.ColumnLockedGrid(o, 0)
             Next
-            For u = 1 To ImpositionState.PlateCopies
+            For u = 1 To ImpositionState.PlateRowCount
 
                 ImpositionState.OffsetGrid(u, 1) = ImpositionState.OffsetGrid(u, 0)
                 ImpositionState.CellLockedGrid(u, 1) = ImpositionState.CellLockedGrid(u, 0)
@@ -335,10 +335,10 @@ Partial Public Class Form_Glowna
         If ButtonX_DwustronnyNiepelnyC.Checked = True Then
 
 
-            For u = 1 To ImpositionState.PlateCopies / 2
+            For u = 1 To ImpositionState.PlateRowCount / 2
 
-                ImpositionState.OffsetGrid(ImpositionState.PlateCopies - u + 1, 0) = ImpositionState.OffsetGrid(u, 0)
-                ImpositionState.CellLockedGrid(ImpositionState.PlateCopies - u + 1, 0) = ImpositionState.CellLockedGrid(u, 0)
+                ImpositionState.OffsetGrid(ImpositionState.PlateRowCount - u + 1, 0) = ImpositionState.OffsetGrid(u, 0)
+                ImpositionState.CellLockedGrid(ImpositionState.PlateRowCount - u + 1, 0) = ImpositionState.CellLockedGrid(u, 0)
 
             Next
         End If
@@ -346,14 +346,14 @@ Partial Public Class Form_Glowna
         ' This runs after the B blocks, so when a B and a C option are both checked, the C
         ' assignments to the same side 1 cells win.
         If ButtonX_DwustronnyPelnyC.Checked = True Then
-            For u = 1 To ImpositionState.PlateCopies
+            For u = 1 To ImpositionState.PlateRowCount
 
 
-                ' -(u - PlateCopies) + 1 equals PlateCopies - u + 1, so with 4 rows side 1 row 4
+                ' -(u - PlateRowCount) + 1 equals PlateRowCount - u + 1, so with 4 rows side 1 row 4
                 ' gets row 1 and row 1 gets row 4. Rows are reversed while columns are copied
                 ' straight.
-                ImpositionState.OffsetGrid(-(u - ImpositionState.PlateCopies) + 1, 1) = ImpositionState.OffsetGrid(u, 0)
-                ImpositionState.CellLockedGrid(-(u - ImpositionState.PlateCopies) + 1, 1) = ImpositionState.CellLockedGrid(u, 0)
+                ImpositionState.OffsetGrid(-(u - ImpositionState.PlateRowCount) + 1, 1) = ImpositionState.OffsetGrid(u, 0)
+                ImpositionState.CellLockedGrid(-(u - ImpositionState.PlateRowCount) + 1, 1) = ImpositionState.CellLockedGrid(u, 0)
 
             Next
 
@@ -373,7 +373,7 @@ Partial Public Class Form_Glowna
         Dim wyrownanie As String
         Dim jestMakroN As Boolean
         Dim nazwaMakroN_wiersza_tabeli As String
-        For i = 1 To ImpositionState.PlateCopies
+        For i = 1 To ImpositionState.PlateRowCount
             For o = 1 To ImpositionState.PlateColumnsCount
                 If ImpositionState.FoldMarkFlagGrid(o, i, akomplet, astrona) <> 0 Then
                     jestMakroN = True
@@ -424,7 +424,7 @@ Partial Public Class Form_Glowna
         ' In modes other than Libre and NxM, labels are copied for both sides but rotations are
         ' recomputed only for side 0.
         If SettingsExporter.PendingAction <> "Impozycja Libre" And SettingsExporter.PendingAction <> "Impozycja NxM" Then
-            For o = 1 To ImpositionState.PlateCopies
+            For o = 1 To ImpositionState.PlateRowCount
                 For u = 1 To ImpositionState.PlateColumnsCount
                     ImpositionState.MarkLabelGrid(u, o, aKomplet, 0) = ImpositionState.SideLabelGrid(u, o, 1, 0)
                     ImpositionState.MarkLabelGrid(u, o, aKomplet, 1) = ImpositionState.SideLabelGrid(u, o, 1, 1)
@@ -436,7 +436,7 @@ Partial Public Class Form_Glowna
 
         Else
 
-            For o = 1 To ImpositionState.PlateCopies
+            For o = 1 To ImpositionState.PlateRowCount
                 For u = 1 To ImpositionState.PlateColumnsCount
                     ImpositionState.MarkLabelGrid(u, o, aKomplet, 0) = ImpositionState.SideLabelGrid(u, o, 1, 0)
                     ImpositionState.MarkLabelGrid(u, o, aKomplet, 1) = ImpositionState.SideLabelGrid(u, o, 1, 1)

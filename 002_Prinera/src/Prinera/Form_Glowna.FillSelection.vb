@@ -200,13 +200,13 @@ Namespace Prinera
 
         ''' <summary>
         ''' Copies mark labels and cut-mark flags from sheet komplet_wzorcowy to every sheet, for
-        ''' the first PlateColumnsCount by PlateCopies cells. It does nothing unless multi-sheet use
+        ''' the first PlateColumnsCount by PlateRowCount cells. It does nothing unless multi-sheet use
         ''' is checked. The template sheet is also copied onto itself.
         ''' </summary>
         Sub Wyrownaj_ustawienia_na_arkuszach(komplet_wzorcowy As Integer)
             If ButtonX_UzytekWieloarkuszowy.Checked Then
                 For arkusz = 1 To DGW_Arkusze.ColumnCount
-                    For strona = 1 To ImpositionState.PlateCopies
+                    For strona = 1 To ImpositionState.PlateRowCount
                         For kolor = 1 To ImpositionState.PlateColumnsCount
                             ' Both values 0 and 1 of the last index are copied, whatever side is
                             ' currently selected.

@@ -168,11 +168,11 @@ Partial Public Class Form_Glowna
     Private Sub FillAllSheetsWithData(d As Object, e As EventArgs) Handles Item_UmiescNaUzytkach.Click
         'zabezpieczenia przed niedozwolonymi warunkami
         If SettingsExport.SettingsExporter.ActiveSourceTab = My.Resources.ResourceStrings.txtSkladka Then
-            ' Row by row: the outer loop walks PlateCopies and the inner loop walks columns.
+            ' Row by row: the outer loop walks PlateRowCount and the inner loop walks columns.
             ' ZajmijUzytek always takes column first and row second.
             If My.Forms.Form_Opcje.SB_Wierszami.Value = True Then
                 Try
-                    For i = 1 To App.Geometry.ImpositionState.PlateCopies Step 1
+                    For i = 1 To App.Geometry.ImpositionState.PlateRowCount Step 1
                         For j = 1 To App.Geometry.ImpositionState.PlateColumnsCount Step 1
                             ' The job number comes from column 0 of the selected row in the file
                             ' list.
@@ -202,7 +202,7 @@ Partial Public Class Form_Glowna
             If My.Forms.Form_Opcje.SB_Wierszami.Value = False Then
                 Try
                     For i = 1 To App.Geometry.ImpositionState.PlateColumnsCount Step 1
-                        For j = 1 To App.Geometry.ImpositionState.PlateCopies Step 1
+                        For j = 1 To App.Geometry.ImpositionState.PlateRowCount Step 1
 
                             ZajmijUzytek(i, j, App.Geometry.ImpositionState.ActiveSheetIndex, wybrana_strona, CType(DGW_ListaPlikowI.Item(0, DGW_ListaPlikowI.CurrentCell.RowIndex).Value, Integer))
                             If ButtonX_UzytekWieloarkuszowy.Checked = True Then
@@ -247,7 +247,7 @@ Partial Public Class Form_Glowna
         Rysuj_ctp(False)
     End Sub
     Private Sub FillSelectedColumn(d As Object, e As EventArgs) Handles Item_UmiescNaUzytkachKolumna.Click
-        For i = 1 To App.Geometry.ImpositionState.PlateCopies Step 1
+        For i = 1 To App.Geometry.ImpositionState.PlateRowCount Step 1
             ZajmijUzytek(wybrana_kolumna, i, App.Geometry.ImpositionState.ActiveSheetIndex, wybrana_strona, CType(DGW_ListaPlikowI.Item(0, DGW_ListaPlikowI.CurrentCell.RowIndex).Value, Integer))
             If ButtonX_UzytekWieloarkuszowy.Checked = True Then
                 Dim jjjj As Integer = App.Geometry.ImpositionState.FoldMarkFlagGrid(wybrana_kolumna, i, App.Geometry.ImpositionState.ActiveSheetIndex, wybrana_strona)

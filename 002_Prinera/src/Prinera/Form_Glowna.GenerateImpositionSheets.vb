@@ -41,7 +41,7 @@ Partial Public Class Form_Glowna
 
         If SettingsExporter.ActiveSourceTab = StringTable.StringTable.LookupString(71346) Then
             For o As Integer = 0 To DGW_Arkusze.Columns.Count - 1
-                For r As Integer = 1 To ImpositionState.PlateCopies
+                For r As Integer = 1 To ImpositionState.PlateRowCount
                     For i As Integer = 1 To ImpositionState.PlateColumnsCount
                         If ImpositionState.FoldMarkFlagGrid(i, r, o, 0) = tabela.Item(0, tabela.CurrentRow.Index).Value Then
 

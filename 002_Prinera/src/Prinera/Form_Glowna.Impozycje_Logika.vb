@@ -183,19 +183,19 @@ Partial Public Class Form_Glowna
 
         If ButtonX_Jednostronny.Checked Or ButtonX_DwustronnyPelnyB.Checked Or ButtonX_DwustronnyPelnyC.Checked Then
             If Dodatkowe_Autowypelnianie.sb_LG.Checked Then
-                LGw = 1 : LDw = 1 : LGk = ImpositionState.PlateCopies : LDk = ImpositionState.PlateColumnsCount : SKX = 1 : SKY = 1
+                LGw = 1 : LDw = 1 : LGk = ImpositionState.PlateRowCount : LDk = ImpositionState.PlateColumnsCount : SKX = 1 : SKY = 1
             End If
 
             If Dodatkowe_Autowypelnianie.sb_PG.Checked Then
-                LGw = ImpositionState.PlateColumnsCount : LDw = 1 : LGk = ImpositionState.PlateCopies : LDk = 1 : SKX = -1 : SKY = 1
+                LGw = ImpositionState.PlateColumnsCount : LDw = 1 : LGk = ImpositionState.PlateRowCount : LDk = 1 : SKX = -1 : SKY = 1
             End If
 
             If Dodatkowe_Autowypelnianie.sb_LD.Checked Then
-                LGw = 1 : LDw = ImpositionState.PlateCopies : LGk = 1 : LDk = ImpositionState.PlateColumnsCount : SKX = 1 : SKY = -1
+                LGw = 1 : LDw = ImpositionState.PlateRowCount : LGk = 1 : LDk = ImpositionState.PlateColumnsCount : SKX = 1 : SKY = -1
             End If
 
             If Dodatkowe_Autowypelnianie.sb_PD.Checked Then
-                LGw = ImpositionState.PlateColumnsCount : LDw = ImpositionState.PlateCopies : LGk = 1 : LDk = 1 : SKX = -1 : SKY = -1
+                LGw = ImpositionState.PlateColumnsCount : LDw = ImpositionState.PlateRowCount : LGk = 1 : LDk = 1 : SKX = -1 : SKY = -1
             End If
 
         End If
@@ -206,42 +206,42 @@ Partial Public Class Form_Glowna
         If ButtonX_DwustronnyNiepelnyB.Checked Then
 
             If Dodatkowe_Autowypelnianie.sb_LG.Checked Then
-                LGw = 1 : LDw = 1 : LGk = ImpositionState.PlateCopies : LDk = CInt(ImpositionState.PlateColumnsCount / 2) : SKX = 1 : SKY = 1
+                LGw = 1 : LDw = 1 : LGk = ImpositionState.PlateRowCount : LDk = CInt(ImpositionState.PlateColumnsCount / 2) : SKX = 1 : SKY = 1
             End If
 
             If Dodatkowe_Autowypelnianie.sb_PG.Checked Then
-                LGw = ImpositionState.PlateColumnsCount : LDw = 1 : LGk = ImpositionState.PlateCopies : LDk = CInt(ImpositionState.PlateColumnsCount / 2 + 1) : SKX = -1 : SKY = 1
+                LGw = ImpositionState.PlateColumnsCount : LDw = 1 : LGk = ImpositionState.PlateRowCount : LDk = CInt(ImpositionState.PlateColumnsCount / 2 + 1) : SKX = -1 : SKY = 1
             End If
 
             If Dodatkowe_Autowypelnianie.sb_LD.Checked Then
-                LGw = 1 : LDw = ImpositionState.PlateCopies : LGk = 1 : LDk = CInt(ImpositionState.PlateColumnsCount / 2) : SKX = 1 : SKY = -1
+                LGw = 1 : LDw = ImpositionState.PlateRowCount : LGk = 1 : LDk = CInt(ImpositionState.PlateColumnsCount / 2) : SKX = 1 : SKY = -1
             End If
 
             If Dodatkowe_Autowypelnianie.sb_PD.Checked Then
-                LGw = ImpositionState.PlateColumnsCount : LDw = ImpositionState.PlateCopies : LGk = 1 : LDk = CInt(ImpositionState.PlateColumnsCount / 2 + 1) : SKX = -1 : SKY = -1
+                LGw = ImpositionState.PlateColumnsCount : LDw = ImpositionState.PlateRowCount : LGk = 1 : LDk = CInt(ImpositionState.PlateColumnsCount / 2 + 1) : SKX = -1 : SKY = -1
             End If
 
 
         End If
 
-        ' Fronts fill only half the rows, and each back goes in the mirrored row PlateCopies - w +
+        ' Fronts fill only half the rows, and each back goes in the mirrored row PlateRowCount - w +
         ' 1.
         If ButtonX_DwustronnyNiepelnyC.Checked Then
 
             If Dodatkowe_Autowypelnianie.sb_LG.Checked Then
-                LGw = 1 : LDw = 1 : LGk = CInt(ImpositionState.PlateCopies / 2) : LDk = ImpositionState.PlateColumnsCount : SKX = 1 : SKY = 1
+                LGw = 1 : LDw = 1 : LGk = CInt(ImpositionState.PlateRowCount / 2) : LDk = ImpositionState.PlateColumnsCount : SKX = 1 : SKY = 1
             End If
 
             If Dodatkowe_Autowypelnianie.sb_PG.Checked Then
-                LGw = ImpositionState.PlateColumnsCount : LDw = 1 : LGk = CInt(ImpositionState.PlateCopies / 2) : LDk = 1 : SKX = -1 : SKY = 1
+                LGw = ImpositionState.PlateColumnsCount : LDw = 1 : LGk = CInt(ImpositionState.PlateRowCount / 2) : LDk = 1 : SKX = -1 : SKY = 1
             End If
 
             If Dodatkowe_Autowypelnianie.sb_LD.Checked Then
-                LGw = 1 : LDw = ImpositionState.PlateCopies : LGk = CInt(ImpositionState.PlateCopies / 2 + 1) : LDk = ImpositionState.PlateColumnsCount : SKX = 1 : SKY = -1
+                LGw = 1 : LDw = ImpositionState.PlateRowCount : LGk = CInt(ImpositionState.PlateRowCount / 2 + 1) : LDk = ImpositionState.PlateColumnsCount : SKX = 1 : SKY = -1
             End If
 
             If Dodatkowe_Autowypelnianie.sb_PD.Checked Then
-                LGw = ImpositionState.PlateColumnsCount : LDw = ImpositionState.PlateCopies : LGk = CInt(ImpositionState.PlateCopies / 2 + 1) : LDk = 1 : SKX = -1 : SKY = -1
+                LGw = ImpositionState.PlateColumnsCount : LDw = ImpositionState.PlateRowCount : LGk = CInt(ImpositionState.PlateRowCount / 2 + 1) : LDk = 1 : SKX = -1 : SKY = -1
             End If
 
 
@@ -283,12 +283,12 @@ Partial Public Class Form_Glowna
                             If ButtonX_DwustronnyNiepelnyB.Checked = True AndAlso (ostatni_ujety + przeskok <= DGW_ListaPlikowI.RowCount And ostatni_ujety > 0) Then _
                                 ZajmijUzytek(ImpositionState.PlateColumnsCount - s + 1, w, ImpositionState.ActiveSheetIndex, 0, ostatni_ujety + przeskok)
                             If ButtonX_DwustronnyNiepelnyC.Checked = True AndAlso (ostatni_ujety + przeskok <= DGW_ListaPlikowI.RowCount And ostatni_ujety > 0) Then _
-                                ZajmijUzytek(s, ImpositionState.PlateCopies - w + 1, ImpositionState.ActiveSheetIndex, 0, ostatni_ujety + przeskok)
+                                ZajmijUzytek(s, ImpositionState.PlateRowCount - w + 1, ImpositionState.ActiveSheetIndex, 0, ostatni_ujety + przeskok)
 
                             ' Full layouts pass 1 as the fourth argument for the back; half
                             ' layouts pass 0.
                             If ButtonX_DwustronnyPelnyC.Checked = True AndAlso (ostatni_ujety + przeskok <= DGW_ListaPlikowI.RowCount And ostatni_ujety > 0) Then _
-                                ZajmijUzytek(s, ImpositionState.PlateCopies - w + 1, ImpositionState.ActiveSheetIndex, 1, ostatni_ujety + przeskok)
+                                ZajmijUzytek(s, ImpositionState.PlateRowCount - w + 1, ImpositionState.ActiveSheetIndex, 1, ostatni_ujety + przeskok)
 
                             If ButtonX_DwustronnyPelnyB.Checked = True AndAlso (ostatni_ujety + przeskok <= DGW_ListaPlikowI.RowCount And ostatni_ujety > 0) Then _
                                 ZajmijUzytek(ImpositionState.PlateColumnsCount - s + 1, w, ImpositionState.ActiveSheetIndex, 1, ostatni_ujety + przeskok)
@@ -325,10 +325,10 @@ Partial Public Class Form_Glowna
                             If ButtonX_DwustronnyNiepelnyB.Checked = True AndAlso (ostatni_ujety + przeskok <= DGW_ListaPlikowI.RowCount And ostatni_ujety > 0) Then _
                                 ZajmijUzytek(ImpositionState.PlateColumnsCount - s + 1, w, ImpositionState.ActiveSheetIndex, 0, ostatni_ujety + przeskok)
                             If ButtonX_DwustronnyNiepelnyC.Checked = True AndAlso (ostatni_ujety + przeskok <= DGW_ListaPlikowI.RowCount And ostatni_ujety > 0) Then _
-                                ZajmijUzytek(s, ImpositionState.PlateCopies - w + 1, ImpositionState.ActiveSheetIndex, 0, ostatni_ujety + przeskok)
+                                ZajmijUzytek(s, ImpositionState.PlateRowCount - w + 1, ImpositionState.ActiveSheetIndex, 0, ostatni_ujety + przeskok)
 
                             If ButtonX_DwustronnyPelnyC.Checked = True AndAlso (ostatni_ujety + przeskok <= DGW_ListaPlikowI.RowCount And ostatni_ujety > 0) Then _
-                                ZajmijUzytek(s, ImpositionState.PlateCopies - w + 1, ImpositionState.ActiveSheetIndex, 1, ostatni_ujety + przeskok)
+                                ZajmijUzytek(s, ImpositionState.PlateRowCount - w + 1, ImpositionState.ActiveSheetIndex, 1, ostatni_ujety + przeskok)
 
                             If ButtonX_DwustronnyPelnyB.Checked = True AndAlso (ostatni_ujety + przeskok <= DGW_ListaPlikowI.RowCount And ostatni_ujety > 0) Then _
                                 ZajmijUzytek(ImpositionState.PlateColumnsCount - s + 1, w, ImpositionState.ActiveSheetIndex, 1, ostatni_ujety + przeskok)

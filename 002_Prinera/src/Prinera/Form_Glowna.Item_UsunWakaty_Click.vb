@@ -124,7 +124,7 @@ Partial Public Class Form_Glowna
                     ' here and restored after the loop.
                     Dim poprzedniArkusz As Integer = ImpositionState.ActiveSheetIndex
                     For ImpositionState.ActiveSheetIndex = 1 To DGW_Arkusze.ColumnCount
-                        For ImpositionState.CutCountHorizontal = 1 To ImpositionState.PlateCopies
+                        For ImpositionState.CutCountHorizontal = 1 To ImpositionState.PlateRowCount
                             For ImpositionState.CutCountVertical = 1 To ImpositionState.PlateColumnsCount
 
                                 ' A reference to a row number above the current row count now
@@ -295,7 +295,7 @@ Partial Public Class Form_Glowna
                     End If
                 Next
                 If CZYIJESTcoTILEtrue = False Then
-                    For ImpositionState.ImposedPageCount = 1 To ImpositionState.PlateCopies
+                    For ImpositionState.ImposedPageCount = 1 To ImpositionState.PlateRowCount
                         If ImpositionState.CellLockedGrid(ImpositionState.ImposedPageCount, 0) = True Then
                             CZYIJESTcoTILEtrue = True
                             Exit For
@@ -316,7 +316,7 @@ Partial Public Class Form_Glowna
                             ImpositionState.CellWidthGrid(ImpositionState.OutputPageCount, 1) = 0
                             ImpositionState.CellWidthGrid(ImpositionState.OutputPageCount, 0) = 0
                         Next
-                        For ImpositionState.ImposedPageCount = 1 To ImpositionState.PlateCopies
+                        For ImpositionState.ImposedPageCount = 1 To ImpositionState.PlateRowCount
                             ImpositionState.OffsetGrid(ImpositionState.ImposedPageCount, 1) = ImpositionState.GuideOffsetD
                             ImpositionState.OffsetGrid(ImpositionState.ImposedPageCount, 0) = ImpositionState.GuideOffsetD
                             ImpositionState.CellLockedGrid(ImpositionState.ImposedPageCount, 1) = False

@@ -38,10 +38,10 @@ Partial Public Class Form_Glowna
         ' Kept False while the offset grids are rewritten, then set back to True before the
         ' recalculations run.
         ImpositionState.IsWatermarkEnabled = False
-        ' The loop variable is a shared field, so afterwards ImposedPageCount holds PlateCopies +
+        ' The loop variable is a shared field, so afterwards ImposedPageCount holds PlateRowCount +
         ' 1, e.g. 5 for 4 copies. Only unlocked cells on both sides (0 and 1) return to the guide
         ' offset.
-        For ImpositionState.ImposedPageCount = 1 To ImpositionState.PlateCopies
+        For ImpositionState.ImposedPageCount = 1 To ImpositionState.PlateRowCount
             If ImpositionState.CellLockedGrid(ImpositionState.ImposedPageCount, 1) = False Then ImpositionState.OffsetGrid(ImpositionState.ImposedPageCount, 1) = ImpositionState.GuideOffsetD
             If ImpositionState.CellLockedGrid(ImpositionState.ImposedPageCount, 0) = False Then ImpositionState.OffsetGrid(ImpositionState.ImposedPageCount, 0) = ImpositionState.GuideOffsetD
         Next
@@ -94,7 +94,7 @@ Partial Public Class Form_Glowna
 
             ' Unlike the size handler, this discards locks and zeroes cell heights and widths, so
             ' manual edits on both sides are lost.
-            For i = 1 To ImpositionState.PlateCopies
+            For i = 1 To ImpositionState.PlateRowCount
                 ImpositionState.OffsetGrid(i, 1) = ImpositionState.GuideOffsetD
                 ImpositionState.OffsetGrid(i, 0) = ImpositionState.GuideOffsetD
                 ImpositionState.CellLockedGrid(i, 1) = False
@@ -148,7 +148,7 @@ Partial Public Class Form_Glowna
             End If
 
             ' Partial double-sided C needs an even number of copies.
-            If ImpositionState.PlateCopies Mod 2 = 0 Then
+            If ImpositionState.PlateRowCount Mod 2 = 0 Then
                 ButtonX_DwustronnyNiepelnyC.Enabled = True
             Else
                 ButtonX_DwustronnyNiepelnyC.Enabled = False
@@ -174,7 +174,7 @@ Partial Public Class Form_Glowna
             PanelExI_podklad.Visible = False
             LayoutCalculator.IsMiddlePageActive = True
 
-            For i = 1 To ImpositionState.PlateCopies
+            For i = 1 To ImpositionState.PlateRowCount
                 ImpositionState.OffsetGrid(i, 1) = ImpositionState.GuideOffsetD
                 ImpositionState.OffsetGrid(i, 0) = ImpositionState.GuideOffsetD
                 ImpositionState.CellLockedGrid(i, 1) = False
@@ -218,7 +218,7 @@ Partial Public Class Form_Glowna
                 ButtonX_DwustronnyNiepelnyB.Enabled = False
             End If
 
-            If ImpositionState.PlateCopies Mod 2 = 0 Then
+            If ImpositionState.PlateRowCount Mod 2 = 0 Then
                 ButtonX_DwustronnyNiepelnyC.Enabled = True
             Else
                 ButtonX_DwustronnyNiepelnyC.Enabled = False
@@ -242,7 +242,7 @@ Partial Public Class Form_Glowna
             PanelExI_podklad.Visible = False
             LayoutCalculator.IsMiddlePageActive = True
 
-            For i = 1 To ImpositionState.PlateCopies
+            For i = 1 To ImpositionState.PlateRowCount
                 ImpositionState.OffsetGrid(i, 1) = ImpositionState.GuideOffsetD
                 ImpositionState.OffsetGrid(i, 0) = ImpositionState.GuideOffsetD
                 ImpositionState.CellLockedGrid(i, 1) = False
@@ -286,7 +286,7 @@ Partial Public Class Form_Glowna
                 ButtonX_DwustronnyNiepelnyB.Enabled = False
             End If
 
-            If ImpositionState.PlateCopies Mod 2 = 0 Then
+            If ImpositionState.PlateRowCount Mod 2 = 0 Then
                 ButtonX_DwustronnyNiepelnyC.Enabled = True
             Else
                 ButtonX_DwustronnyNiepelnyC.Enabled = False

@@ -15,7 +15,7 @@ Partial Public Class Form_Glowna
     Public Function SprawdzKliknietyUzytekNormalWiersz(xKLIK As Integer, yKLIK As Integer) As Integer
         Dim wybrany_wiersz As Integer = 0
         Dim ZmianaPolozeniaWstęg As Single = 0.0
-        For y As Integer = 1 To ImpositionState.PlateCopies
+        For y As Integer = 1 To ImpositionState.PlateRowCount
             If SettingsExporter.StripHeightLimit > 0 Then
                 ' "/" divides as floating point, so with RemainingPageCount = 5 rows 1 and 2 stay
                 ' in place and rows 3 onward move down by StripHeightLimit.

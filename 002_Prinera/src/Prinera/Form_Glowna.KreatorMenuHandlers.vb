@@ -103,7 +103,7 @@ Partial Public Class Form_Glowna
         ButtonX_WykonajIMakieteI.Enabled = True
 
         ' Read before the parity checks below, which test these two values.
-        ImpositionState.PlateCopies = NUD_UzytkiWiersze.Value
+        ImpositionState.PlateRowCount = NUD_UzytkiWiersze.Value
         ImpositionState.PlateColumnsCount = NUD_UzytkiKolumny.Value
 
         ImpositionState.IsGripperSingleMode = False
@@ -148,7 +148,7 @@ Partial Public Class Form_Glowna
         Else
             ButtonX_DwustronnyNiepelnyB.Enabled = False
         End If
-        If ImpositionState.PlateCopies Mod 2 = 0 Then
+        If ImpositionState.PlateRowCount Mod 2 = 0 Then
             ButtonX_DwustronnyNiepelnyC.Enabled = True
         Else
             ButtonX_DwustronnyNiepelnyC.Enabled = False
@@ -259,7 +259,7 @@ Partial Public Class Form_Glowna
     End Sub
     Public Sub CzyszczenieArkuszy()
         Dim z As Integer = 0
-        For i1 As Integer = 1 To ImpositionState.PlateCopies
+        For i1 As Integer = 1 To ImpositionState.PlateRowCount
             For k1 As Integer = 1 To ImpositionState.PlateColumnsCount
                 'pętla dla ilości arkuszy
                 For z = 1 To DGW_Arkusze.ColumnCount
@@ -274,7 +274,7 @@ Partial Public Class Form_Glowna
             Next k1
         Next i1
         ' After the loop z is ColumnCount + 1, so the last sheet becomes active, e.g. 4 columns
-        ' give 4. If PlateCopies or PlateColumnsCount is below 1 the loop never runs and this sets
+        ' give 4. If PlateRowCount or PlateColumnsCount is below 1 the loop never runs and this sets
         ' -1.
         ImpositionState.ActiveSheetIndex = z - 1
 
@@ -298,15 +298,15 @@ Partial Public Class Form_Glowna
         ' ReDim without Preserve allocates new zeroed arrays, which is why the old grids are held
         ' in the three locals first. Preserve could not be used because it only resizes the last
         ' dimension, and the sheet count is the third.
-        ReDim ImpositionState.FoldMarkFlagGrid(ImpositionState.PlateColumnsCount, ImpositionState.PlateCopies, DGW_Arkusze.ColumnCount, 1)
-        ReDim ImpositionState.CutMarkFlagGrid(ImpositionState.PlateColumnsCount, ImpositionState.PlateCopies, DGW_Arkusze.ColumnCount, 1)
-        ReDim ImpositionState.MarkLabelGrid(ImpositionState.PlateColumnsCount, ImpositionState.PlateCopies, DGW_Arkusze.ColumnCount, 1)
+        ReDim ImpositionState.FoldMarkFlagGrid(ImpositionState.PlateColumnsCount, ImpositionState.PlateRowCount, DGW_Arkusze.ColumnCount, 1)
+        ReDim ImpositionState.CutMarkFlagGrid(ImpositionState.PlateColumnsCount, ImpositionState.PlateRowCount, DGW_Arkusze.ColumnCount, 1)
+        ReDim ImpositionState.MarkLabelGrid(ImpositionState.PlateColumnsCount, ImpositionState.PlateRowCount, DGW_Arkusze.ColumnCount, 1)
 
         ImpositionState.ActiveSheetIndex = 1
         ' Copies every old sheet into the same slot. ActiveSheetIndex advances in step with
         ' kolumny and ends on the new sheet, e.g. 3 old sheets leave it at 4.
         For kolumny As Integer = 1 To DGW_Arkusze.ColumnCount - 1
-            For i1 As Integer = 1 To ImpositionState.PlateCopies
+            For i1 As Integer = 1 To ImpositionState.PlateRowCount
                 'pętla dla ilości arkuszy
 
                 For k1 As Integer = 1 To ImpositionState.PlateColumnsCount
@@ -329,7 +329,7 @@ Partial Public Class Form_Glowna
         ' In multi-sheet mode the new sheet takes its labels and cut flags from sheet 1, while its
         ' fold flags stay zero.
         If ButtonX_UzytekWieloarkuszowy.Checked = True Then
-            For i1 As Integer = 1 To ImpositionState.PlateCopies
+            For i1 As Integer = 1 To ImpositionState.PlateRowCount
                 For k1 As Integer = 1 To ImpositionState.PlateColumnsCount
                     ImpositionState.MarkLabelGrid(k1, i1, DGW_Arkusze.ColumnCount, 0) = ImpositionState.MarkLabelGrid(k1, i1, 1, 0)
                     ImpositionState.MarkLabelGrid(k1, i1, DGW_Arkusze.ColumnCount, 1) = ImpositionState.MarkLabelGrid(k1, i1, 1, 1)
@@ -356,13 +356,13 @@ Partial Public Class Form_Glowna
 
         ' Sized by the total column count, so any earlier grid contents are dropped rather than
         ' copied. Cut flags start at 0 and labels at Nothing.
-        ReDim ImpositionState.FoldMarkFlagGrid(ImpositionState.PlateColumnsCount, ImpositionState.PlateCopies, DGW_Arkusze.ColumnCount, 1)
-        ReDim ImpositionState.CutMarkFlagGrid(ImpositionState.PlateColumnsCount, ImpositionState.PlateCopies, DGW_Arkusze.ColumnCount, 1)
-        ReDim ImpositionState.MarkLabelGrid(ImpositionState.PlateColumnsCount, ImpositionState.PlateCopies, DGW_Arkusze.ColumnCount, 1)
+        ReDim ImpositionState.FoldMarkFlagGrid(ImpositionState.PlateColumnsCount, ImpositionState.PlateRowCount, DGW_Arkusze.ColumnCount, 1)
+        ReDim ImpositionState.CutMarkFlagGrid(ImpositionState.PlateColumnsCount, ImpositionState.PlateRowCount, DGW_Arkusze.ColumnCount, 1)
+        ReDim ImpositionState.MarkLabelGrid(ImpositionState.PlateColumnsCount, ImpositionState.PlateRowCount, DGW_Arkusze.ColumnCount, 1)
 
         For kolumny As Integer = 1 To DGW_Arkusze.ColumnCount
             Oblicz_Obroty_I_Wyrownania_Na_Komplecie(kolumny)
-            For i1 As Integer = 1 To ImpositionState.PlateCopies
+            For i1 As Integer = 1 To ImpositionState.PlateRowCount
 
                 For k1 As Integer = 1 To ImpositionState.PlateColumnsCount
                     ImpositionState.FoldMarkFlagGrid(k1, i1, kolumny, 0) = 0

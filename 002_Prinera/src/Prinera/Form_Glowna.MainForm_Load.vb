@@ -210,7 +210,7 @@ Partial Public Class Form_Glowna
 
         SplashScreen1.ProgressBar_Splash1.Value += 1
 
-        ImpositionState.PlateCopies = 1
+        ImpositionState.PlateRowCount = 1
         ImpositionState.PlateColumnsCount = 1
 
         ' Both row-1 entries of each grid get the same start values: offset from NUD_VNetto_i,

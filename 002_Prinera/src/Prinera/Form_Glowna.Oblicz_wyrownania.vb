@@ -38,14 +38,14 @@ Partial Public Class Form_Glowna
 
                     ' ReDim without Preserve discards the previous spacing and size values. Each
                     ' upper bound is twice the count, so 3 plate columns give indices 0 to 6. The
-                    ' sizes come from PlateColumnsCount and PlateCopies as they stand after the
+                    ' sizes come from PlateColumnsCount and PlateRowCount as they stand after the
                     ' steps above.
                     ReDim ImpositionState.NineCellSpacingA(ImpositionState.PlateColumnsCount * 2)
-                    ReDim ImpositionState.FiveCellSpacing(ImpositionState.PlateCopies * 2)
+                    ReDim ImpositionState.FiveCellSpacing(ImpositionState.PlateRowCount * 2)
                     ReDim ImpositionState.NineCellSpacingB(ImpositionState.PlateColumnsCount * 2)
-                    ReDim ImpositionState.NineCellSpacingC(ImpositionState.PlateCopies * 2)
-                    ReDim ImpositionState.NineGridWidths(ImpositionState.PlateColumnsCount * 2, ImpositionState.PlateCopies)
-                    ReDim ImpositionState.NineGridHeights(ImpositionState.PlateCopies * 2, ImpositionState.PlateColumnsCount)
+                    ReDim ImpositionState.NineCellSpacingC(ImpositionState.PlateRowCount * 2)
+                    ReDim ImpositionState.NineGridWidths(ImpositionState.PlateColumnsCount * 2, ImpositionState.PlateRowCount)
+                    ReDim ImpositionState.NineGridHeights(ImpositionState.PlateRowCount * 2, ImpositionState.PlateColumnsCount)
 
                     ' While settings are loading, both the summary and the redraw below are
                     ' skipped.
@@ -157,8 +157,8 @@ Partial Public Class Form_Glowna
                 End If
 
                 If Me.ButtonX_DwustronnyPelnyC.Checked = True Then
-                    ' An even PlateCopies gives the standard labels again.
-                    If ImpositionState.PlateCopies Mod 2 = 0 Then
+                    ' An even PlateRowCount gives the standard labels again.
+                    If ImpositionState.PlateRowCount Mod 2 = 0 Then
                         ' standard, ale odbicie lustrzane - układ kolumn przesunięty o 1 kol.
                         If w Mod 2 = 1 Then
                             ImpositionState.SideLabelGrid(w, RR, 1, 0) = My.Resources.ResourceStrings.LocalizedTextL
@@ -181,7 +181,7 @@ Partial Public Class Form_Glowna
                             ImpositionState.SideLabelGrid(w, RR, 1, 1) = ImpositionState.SideLabelGrid(w, RR, 1, 1) & My.Resources.ResourceStrings.LocalizedTextD
                         End If
                     Else
-                        ' With an odd PlateCopies only entry 1 swaps rows: odd rows get
+                        ' With an odd PlateRowCount only entry 1 swaps rows: odd rows get
                         ' LocalizedTextD and even rows LocalizedTextG. Columns stay standard.
                         If w Mod 2 = 1 Then
                             ImpositionState.SideLabelGrid(w, RR, 1, 0) = My.Resources.ResourceStrings.LocalizedTextL

@@ -75,7 +75,7 @@ Partial Public Class Form_Glowna
 
 	Private Sub OnClearColumnClick(d As Object, e As EventArgs) Handles Item_WyczyscKolumne.Click
 		' A column clear walks every copy at the chosen column.
-		For r = 1 To ImpositionState.PlateCopies
+		For r = 1 To ImpositionState.PlateRowCount
 			ImpositionState.FoldMarkFlagGrid(wybrana_kolumna, r, ImpositionState.ActiveSheetIndex, wybrana_strona) = 0
 			ImpositionState.CutMarkFlagGrid(wybrana_kolumna, r, ImpositionState.ActiveSheetIndex, wybrana_strona) = ImpositionState.SideFlagGrid(wybrana_kolumna, r, 1, wybrana_strona)
 
@@ -116,7 +116,7 @@ Partial Public Class Form_Glowna
 		' This loop moves the shared ActiveSheetIndex across the range. It is restored from
 		' Kolumna_temp before the totals, numbering and redraw run.
 		For ImpositionState.ActiveSheetIndex = kol_od To kol_do
-			For p = 1 To ImpositionState.PlateCopies
+			For p = 1 To ImpositionState.PlateRowCount
 				For w = 1 To ImpositionState.PlateColumnsCount
 
 					' Both sides, 0 and 1, are cleared whatever side wybrana_strona selects.

@@ -37,9 +37,9 @@ Partial Public Class Form_Glowna
                 App.Geometry.ImpositionState.CellWidthGrid(i, 1) = 0
                 App.Geometry.ImpositionState.CellWidthGrid(i, 0) = 0
             Next
-            ' Rows use PlateCopies as their count and GuideOffsetD as their default, where columns
+            ' Rows use PlateRowCount as their count and GuideOffsetD as their default, where columns
             ' use PlateColumnsCount and GuideOffsetC.
-            For i As Integer = 1 To App.Geometry.ImpositionState.PlateCopies
+            For i As Integer = 1 To App.Geometry.ImpositionState.PlateRowCount
                 App.Geometry.ImpositionState.OffsetGrid(i, 1) = App.Geometry.ImpositionState.GuideOffsetD
                 App.Geometry.ImpositionState.OffsetGrid(i, 0) = App.Geometry.ImpositionState.GuideOffsetD
                 App.Geometry.ImpositionState.CellLockedGrid(i, 1) = False
@@ -80,7 +80,7 @@ Partial Public Class Form_Glowna
             End If
 
             ' Variant C can be chosen only with an even number of copies.
-            If App.Geometry.ImpositionState.PlateCopies Mod 2 = 0 Then
+            If App.Geometry.ImpositionState.PlateRowCount Mod 2 = 0 Then
                 ButtonX_DwustronnyNiepelnyC.Enabled = True
             Else
                 ButtonX_DwustronnyNiepelnyC.Enabled = False
@@ -119,7 +119,7 @@ Partial Public Class Form_Glowna
                 App.Geometry.ImpositionState.CellWidthGrid(i, 1) = 0
                 App.Geometry.ImpositionState.CellWidthGrid(i, 0) = 0
             Next
-            For i As Integer = 1 To App.Geometry.ImpositionState.PlateCopies
+            For i As Integer = 1 To App.Geometry.ImpositionState.PlateRowCount
                 App.Geometry.ImpositionState.OffsetGrid(i, 1) = App.Geometry.ImpositionState.GuideOffsetD
                 App.Geometry.ImpositionState.OffsetGrid(i, 0) = App.Geometry.ImpositionState.GuideOffsetD
                 App.Geometry.ImpositionState.CellLockedGrid(i, 1) = False
@@ -154,7 +154,7 @@ Partial Public Class Form_Glowna
                 ButtonX_DwustronnyNiepelnyB.Enabled = False
             End If
 
-            If App.Geometry.ImpositionState.PlateCopies Mod 2 = 0 Then
+            If App.Geometry.ImpositionState.PlateRowCount Mod 2 = 0 Then
                 ButtonX_DwustronnyNiepelnyC.Enabled = True
             Else
                 ButtonX_DwustronnyNiepelnyC.Enabled = False

@@ -247,16 +247,16 @@ Partial Public Class Form_Glowna
 
             ' ReDim without Preserve replaces the arrays. The MATP, MATGW_plikowPD and MATG locals
             ' still point to the old arrays, so they remain readable as the copy source.
-            ReDim ImpositionState.FoldMarkFlagGrid(ImpositionState.PlateColumnsCount, ImpositionState.PlateCopies, DGW_Arkusze.ColumnCount, 1)
-            ReDim ImpositionState.CutMarkFlagGrid(ImpositionState.PlateColumnsCount, ImpositionState.PlateCopies, DGW_Arkusze.ColumnCount, 1)
-            ReDim ImpositionState.MarkLabelGrid(ImpositionState.PlateColumnsCount, ImpositionState.PlateCopies, DGW_Arkusze.ColumnCount, 1)
+            ReDim ImpositionState.FoldMarkFlagGrid(ImpositionState.PlateColumnsCount, ImpositionState.PlateRowCount, DGW_Arkusze.ColumnCount, 1)
+            ReDim ImpositionState.CutMarkFlagGrid(ImpositionState.PlateColumnsCount, ImpositionState.PlateRowCount, DGW_Arkusze.ColumnCount, 1)
+            ReDim ImpositionState.MarkLabelGrid(ImpositionState.PlateColumnsCount, ImpositionState.PlateRowCount, DGW_Arkusze.ColumnCount, 1)
 
             ' ActiveSheetIndex is shared state used as the loop variable. Sheets before PLIKA keep
             ' their index, and sheets after it read from index - 1. For example, with 3 sheets and
             ' PLIKA 2, old sheet 1 stays, sheet 2 is new, and old sheets 2 and 3 become 3 and 4.
             For ImpositionState.ActiveSheetIndex = 1 To DGW_Arkusze.ColumnCount
                 If ImpositionState.ActiveSheetIndex < PLIKA Then
-                    For s = 1 To ImpositionState.PlateCopies
+                    For s = 1 To ImpositionState.PlateRowCount
                         For t = 1 To ImpositionState.PlateColumnsCount
                             ImpositionState.FoldMarkFlagGrid(t, s, ImpositionState.ActiveSheetIndex, 0) = MATP(t, s, ImpositionState.ActiveSheetIndex, 0)
                             ImpositionState.CutMarkFlagGrid(t, s, ImpositionState.ActiveSheetIndex, 0) = MATGW_plikowPD(t, s, ImpositionState.ActiveSheetIndex, 0)
@@ -270,7 +270,7 @@ Partial Public Class Form_Glowna
                 End If
 
                 If ImpositionState.ActiveSheetIndex > PLIKA Then
-                    For s = 1 To ImpositionState.PlateCopies
+                    For s = 1 To ImpositionState.PlateRowCount
                         For t = 1 To ImpositionState.PlateColumnsCount
 
                             ImpositionState.FoldMarkFlagGrid(t, s, ImpositionState.ActiveSheetIndex, 0) = MATP(t, s, ImpositionState.ActiveSheetIndex - 1, 0)

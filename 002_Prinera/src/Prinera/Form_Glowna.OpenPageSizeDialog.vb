@@ -81,9 +81,9 @@ Partial Public Class Form_Glowna
             End If
             If ButtonX_DwustronnyNiepelnyC.Checked = True Then
 
-                ' Same floating split as for columns, by row against PlateCopies. With 3 copies,
+                ' Same floating split as for columns, by row against PlateRowCount. With 3 copies,
                 ' row 1 gets PW and rows 2 and 3 get NW.
-                If Form_NowyRozmiar.biezacy_wiersz <= (ImpositionState.PlateCopies / 2) Then
+                If Form_NowyRozmiar.biezacy_wiersz <= (ImpositionState.PlateRowCount / 2) Then
                     Form_NowyRozmiar.LabelX4.Text = My.Resources.ResourceStrings.txtWycinka_PK
                     Form_NowyRozmiar.LabelX5.Text = My.Resources.ResourceStrings.txtWycinka_PW
 

@@ -42,7 +42,7 @@ Partial Public Class Form_Glowna
     ''' <summary>
     ''' Occupies, on each sheet up to k, the mirrored slot for the partner page of the current row's
     ''' page. PendingAction picks the mirror: d is reflected against PlateColumnsCount, e against
-    ''' PlateCopies, and two modes set the fourth argument from the hovered viewer.
+    ''' PlateRowCount, and two modes set the fourth argument from the hovered viewer.
     ''' </summary>
     Private Sub PlaceSheetPairs(d As Integer, e As Integer)
 
@@ -72,19 +72,19 @@ Partial Public Class Form_Glowna
                 If i < (Me.DGW_ListaPlikowI.RowCount - 1) Then
                     If Me.DGW_ListaPlikowI.Item(6, i + 1).Value = Me.DGW_ListaPlikowI.Item(6, i).Value Then
                         If CInt(Me.DGW_ListaPlikowI.Item(1, i).Value) + 1 = CInt(Me.DGW_ListaPlikowI.Item(1, i + 1).Value) Then
-                            ' Both branches give the same slot, PlateCopies - e + 1, because -(e -
-                            ' PlateCopies) + 1 equals it. With PlateCopies = 6, e = 2 goes to 5
-                            ' and e = 5 goes to 2. The / is floating division, so with PlateCopies
+                            ' Both branches give the same slot, PlateRowCount - e + 1, because -(e -
+                            ' PlateRowCount) + 1 equals it. With PlateRowCount = 6, e = 2 goes to 5
+                            ' and e = 5 goes to 2. The / is floating division, so with PlateRowCount
                             ' = 5 the middle value e = 3 fails 3 <= 2.5, takes the second branch
                             ' and maps onto itself.
-                            If e <= (App.Geometry.ImpositionState.PlateCopies) / 2 Then
+                            If e <= (App.Geometry.ImpositionState.PlateRowCount) / 2 Then
                                 For i_pom = 1 To k
-                                    ZajmijUzytek(d, App.Geometry.ImpositionState.PlateCopies - e + 1, i_pom, 0, CInt(Me.DGW_ListaPlikowI.Item(0, i + 1).Value))
+                                    ZajmijUzytek(d, App.Geometry.ImpositionState.PlateRowCount - e + 1, i_pom, 0, CInt(Me.DGW_ListaPlikowI.Item(0, i + 1).Value))
                                 Next
                             End If
-                            If e > App.Geometry.ImpositionState.PlateCopies / 2 Then
+                            If e > App.Geometry.ImpositionState.PlateRowCount / 2 Then
                                 For i_pom = 1 To k
-                                    ZajmijUzytek(d, -(e - App.Geometry.ImpositionState.PlateCopies) + 1, i_pom, 0, CInt(Me.DGW_ListaPlikowI.Item(0, i + 1).Value))
+                                    ZajmijUzytek(d, -(e - App.Geometry.ImpositionState.PlateRowCount) + 1, i_pom, 0, CInt(Me.DGW_ListaPlikowI.Item(0, i + 1).Value))
                                 Next
                             End If
                         End If
@@ -99,14 +99,14 @@ Partial Public Class Form_Glowna
                 If i > 0 Then
                     If Me.DGW_ListaPlikowI.Item(6, i - 1).Value = Me.DGW_ListaPlikowI.Item(6, i).Value Then
                         If CInt(Me.DGW_ListaPlikowI.Item(1, i - 1).Value) + 1 = CInt(Me.DGW_ListaPlikowI.Item(1, i).Value) Then
-                            If e <= (App.Geometry.ImpositionState.PlateCopies) / 2 Then
+                            If e <= (App.Geometry.ImpositionState.PlateRowCount) / 2 Then
                                 For i_pom = 1 To k
-                                    ZajmijUzytek(d, App.Geometry.ImpositionState.PlateCopies - e + 1, i_pom, 0, CInt(Me.DGW_ListaPlikowI.Item(0, i - 1).Value))
+                                    ZajmijUzytek(d, App.Geometry.ImpositionState.PlateRowCount - e + 1, i_pom, 0, CInt(Me.DGW_ListaPlikowI.Item(0, i - 1).Value))
                                 Next
                             End If
-                            If e > App.Geometry.ImpositionState.PlateCopies / 2 Then
+                            If e > App.Geometry.ImpositionState.PlateRowCount / 2 Then
                                 For i_pom = 1 To k
-                                    ZajmijUzytek(d, -(e - App.Geometry.ImpositionState.PlateCopies) + 1, i_pom, 0, CInt(Me.DGW_ListaPlikowI.Item(0, i - 1).Value))
+                                    ZajmijUzytek(d, -(e - App.Geometry.ImpositionState.PlateRowCount) + 1, i_pom, 0, CInt(Me.DGW_ListaPlikowI.Item(0, i - 1).Value))
                                 Next
                             End If
                         End If
@@ -223,16 +223,16 @@ Partial Public Class Form_Glowna
                 If i < (Me.DGW_ListaPlikowI.RowCount - 1) Then
                     If Me.DGW_ListaPlikowI.Item(6, i + 1).Value = Me.DGW_ListaPlikowI.Item(6, i).Value Then
                         If CInt(Me.DGW_ListaPlikowI.Item(1, i).Value) + 1 = CInt(Me.DGW_ListaPlikowI.Item(1, i + 1).Value) Then
-                            ' Both viewer cases mirror the row to PlateCopies - e + 1. Only the
+                            ' Both viewer cases mirror the row to PlateRowCount - e + 1. Only the
                             ' fourth argument depends on wybrana_strona.
                             If wybrana_strona = 0 Then
                                 For i_pom = 1 To k
-                                    ZajmijUzytek(d, App.Geometry.ImpositionState.PlateCopies - e + 1, i_pom, 1, CInt(Me.DGW_ListaPlikowI.Item(0, i + 1).Value))
+                                    ZajmijUzytek(d, App.Geometry.ImpositionState.PlateRowCount - e + 1, i_pom, 1, CInt(Me.DGW_ListaPlikowI.Item(0, i + 1).Value))
                                 Next
                             End If
                             If wybrana_strona = 1 Then
                                 For i_pom = 1 To k
-                                    ZajmijUzytek(d, App.Geometry.ImpositionState.PlateCopies - e + 1, i_pom, 0, CInt(Me.DGW_ListaPlikowI.Item(0, i + 1).Value))
+                                    ZajmijUzytek(d, App.Geometry.ImpositionState.PlateRowCount - e + 1, i_pom, 0, CInt(Me.DGW_ListaPlikowI.Item(0, i + 1).Value))
                                 Next
                             End If
                         End If
@@ -247,12 +247,12 @@ Partial Public Class Form_Glowna
                         If CInt(Me.DGW_ListaPlikowI.Item(1, i - 1).Value) + 1 = CInt(Me.DGW_ListaPlikowI.Item(1, i).Value) Then
                             If wybrana_strona = 0 Then
                                 For i_pom = 1 To k
-                                    ZajmijUzytek(d, App.Geometry.ImpositionState.PlateCopies - e + 1, i_pom, 1, CInt(Me.DGW_ListaPlikowI.Item(0, i - 1).Value))
+                                    ZajmijUzytek(d, App.Geometry.ImpositionState.PlateRowCount - e + 1, i_pom, 1, CInt(Me.DGW_ListaPlikowI.Item(0, i - 1).Value))
                                 Next
                             End If
                             If wybrana_strona = 1 Then
                                 For i_pom = 1 To k
-                                    ZajmijUzytek(d, App.Geometry.ImpositionState.PlateCopies - e + 1, i_pom, 0, CInt(Me.DGW_ListaPlikowI.Item(0, i - 1).Value))
+                                    ZajmijUzytek(d, App.Geometry.ImpositionState.PlateRowCount - e + 1, i_pom, 0, CInt(Me.DGW_ListaPlikowI.Item(0, i - 1).Value))
                                 Next
                             End If
                         End If

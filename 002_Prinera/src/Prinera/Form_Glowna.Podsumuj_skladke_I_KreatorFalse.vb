@@ -40,7 +40,7 @@ Partial Public Class Form_Glowna
 
         If SettingsExporter.PendingAction = "FALCOWANIE" Then
 
-            For ix = 1 To ImpositionState.PlateCopies
+            For ix = 1 To ImpositionState.PlateRowCount
 
                 For ixx = 1 To ImpositionState.PlateColumnsCount
 
@@ -63,7 +63,7 @@ Partial Public Class Form_Glowna
         ' results with mirrored colours.
         If SettingsExporter.PendingAction = "FALCOWANIE" Then
 
-            For ix = 1 To ImpositionState.PlateCopies
+            For ix = 1 To ImpositionState.PlateRowCount
 
                 For ixx = 1 To ImpositionState.PlateColumnsCount
 
@@ -107,31 +107,31 @@ Partial Public Class Form_Glowna
 
         If SettingsExporter.PendingAction = "PLAKATOWA" Then
 
-            For ix = 1 To ImpositionState.PlateCopies
+            For ix = 1 To ImpositionState.PlateRowCount
 
                 For ixx = 1 To ImpositionState.PlateColumnsCount
 
                     If ImpositionState.FoldMarkFlagGrid(ixx, ix, ImpositionState.ActiveSheetIndex, 0) > 0 Then
 
                         ' This is the same scheme as the folding pass, but pages are mirrored
-                        ' across rows, so row ix pairs with row PlateCopies - ix + 1.
-                        If ix <= (ImpositionState.PlateCopies + 1) / 2 Then
+                        ' across rows, so row ix pairs with row PlateRowCount - ix + 1.
+                        If ix <= (ImpositionState.PlateRowCount + 1) / 2 Then
                             ImpositionState.ColorGrid(ixx, ix, 0) = ImpositionState.PaletteColors(((ImpositionState.FoldMarkFlagGrid(ixx, ix, ImpositionState.ActiveSheetIndex, 0) - 1) Mod 20) + 1)           ' ROZPOOZNANIE   KOLORU STRONY
-                            ImpositionState.ColorGrid(ixx, ImpositionState.PlateCopies - ix + 1, 0) = ImpositionState.ColorGrid(ixx, ix, 0)
+                            ImpositionState.ColorGrid(ixx, ImpositionState.PlateRowCount - ix + 1, 0) = ImpositionState.ColorGrid(ixx, ix, 0)
 
                         End If
 
-                        If ix > ImpositionState.PlateCopies / 2 Then
+                        If ix > ImpositionState.PlateRowCount / 2 Then
                             If ImpositionState.ColorGrid(ixx, ix, 0) = ImpositionState.PaletteColors(0) Or ImpositionState.ColorGrid(ixx, ix, 0) = ImpositionState.PaletteColors(0) Then
                                 ImpositionState.ColorGrid(ixx, ix, 0) = ImpositionState.PaletteColors(((ImpositionState.FoldMarkFlagGrid(ixx, ix, ImpositionState.ActiveSheetIndex, 0) - 1) Mod 20) + 1)           ' ROZPOOZNANIE   KOLORU STRONY
-                                ImpositionState.ColorGrid(ixx, -(ix - ImpositionState.PlateCopies) + 1, 0) = ImpositionState.ColorGrid(ixx, ix, 0)
+                                ImpositionState.ColorGrid(ixx, -(ix - ImpositionState.PlateRowCount) + 1, 0) = ImpositionState.ColorGrid(ixx, ix, 0)
 
                             End If
                         End If
                     Else
-                        If ix <= (ImpositionState.PlateCopies + 1) / 2 Then
+                        If ix <= (ImpositionState.PlateRowCount + 1) / 2 Then
                             ImpositionState.ColorGrid(ixx, ix, 0) = ImpositionState.PaletteColors(0)            ' ROZPOOZNANIE   KOLORU STRONY
-                            ImpositionState.ColorGrid(ixx, ImpositionState.PlateCopies - ix + 1, 0) = ImpositionState.ColorGrid(ixx, ix, 0)
+                            ImpositionState.ColorGrid(ixx, ImpositionState.PlateRowCount - ix + 1, 0) = ImpositionState.ColorGrid(ixx, ix, 0)
                         End If
 
 
@@ -144,7 +144,7 @@ Partial Public Class Form_Glowna
         End If
 
         If SettingsExporter.PendingAction = "LEWY_PRAWY" Then
-            For ix = 1 To ImpositionState.PlateCopies
+            For ix = 1 To ImpositionState.PlateRowCount
 
                 For ixx = 1 To ImpositionState.PlateColumnsCount
 
@@ -186,20 +186,20 @@ Partial Public Class Form_Glowna
         End If
 
         If SettingsExporter.PendingAction = "GORA_DOL" Then
-            For ix = 1 To ImpositionState.PlateCopies
+            For ix = 1 To ImpositionState.PlateRowCount
 
                 For ixx = 1 To ImpositionState.PlateColumnsCount
 
                     If ImpositionState.FoldMarkFlagGrid(ixx, ix, ImpositionState.ActiveSheetIndex, 0) > 0 Then
 
                         ' This is the same pairing as LEWY_PRAWY, but side 0 row ix pairs with
-                        ' side 1 row PlateCopies - ix + 1.
+                        ' side 1 row PlateRowCount - ix + 1.
                         ImpositionState.ColorGrid(ixx, ix, 0) = ImpositionState.PaletteColors(((ImpositionState.FoldMarkFlagGrid(ixx, ix, ImpositionState.ActiveSheetIndex, 0) - 1) Mod 20) + 1)           ' ROZPOOZNANIE   KOLORU STRONY
-                        ImpositionState.ColorGrid(ixx, ImpositionState.PlateCopies - ix + 1, 1) = ImpositionState.ColorGrid(ixx, ix, 0)
+                        ImpositionState.ColorGrid(ixx, ImpositionState.PlateRowCount - ix + 1, 1) = ImpositionState.ColorGrid(ixx, ix, 0)
 
-                    ElseIf ImpositionState.FoldMarkFlagGrid(ixx, ImpositionState.PlateCopies - ix + 1, ImpositionState.ActiveSheetIndex, 1) > 0 Then
-                        ImpositionState.ColorGrid(ixx, ImpositionState.PlateCopies - ix + 1, 1) = ImpositionState.PaletteColors(((ImpositionState.FoldMarkFlagGrid(ixx, ImpositionState.PlateCopies - ix + 1, ImpositionState.ActiveSheetIndex, 1) - 1) Mod 20) + 1)           ' ROZPOOZNANIE   KOLORU STRONY
-                        ImpositionState.ColorGrid(ixx, ix, 0) = ImpositionState.ColorGrid(ixx, ImpositionState.PlateCopies - ix + 1, 1)
+                    ElseIf ImpositionState.FoldMarkFlagGrid(ixx, ImpositionState.PlateRowCount - ix + 1, ImpositionState.ActiveSheetIndex, 1) > 0 Then
+                        ImpositionState.ColorGrid(ixx, ImpositionState.PlateRowCount - ix + 1, 1) = ImpositionState.PaletteColors(((ImpositionState.FoldMarkFlagGrid(ixx, ImpositionState.PlateRowCount - ix + 1, ImpositionState.ActiveSheetIndex, 1) - 1) Mod 20) + 1)           ' ROZPOOZNANIE   KOLORU STRONY
+                        ImpositionState.ColorGrid(ixx, ix, 0) = ImpositionState.ColorGrid(ixx, ImpositionState.PlateRowCount - ix + 1, 1)
                     Else
 
                         ImpositionState.ColorGrid(ixx, ix, 0) = ImpositionState.PaletteColors(0)            ' ROZPOOZNANIE   KOLORU STRONY
@@ -210,10 +210,10 @@ Partial Public Class Form_Glowna
 
                         If ImpositionState.ColorGrid(ixx, ix, 1) = ImpositionState.PaletteColors(0) Or ImpositionState.ColorGrid(ixx, ix, 1) = ImpositionState.PaletteColors(0) Then
                             ImpositionState.ColorGrid(ixx, ix, 1) = ImpositionState.PaletteColors(((ImpositionState.FoldMarkFlagGrid(ixx, ix, ImpositionState.ActiveSheetIndex, 1) - 1) Mod 20) + 1)           ' ROZPOOZNANIE   KOLORU STRONY
-                            ImpositionState.ColorGrid(ixx, ImpositionState.PlateCopies - ix + 1, 0) = ImpositionState.ColorGrid(ixx, ix, 1)
+                            ImpositionState.ColorGrid(ixx, ImpositionState.PlateRowCount - ix + 1, 0) = ImpositionState.ColorGrid(ixx, ix, 1)
                         End If
-                    ElseIf ImpositionState.FoldMarkFlagGrid(ixx, ImpositionState.PlateCopies - ix + 1, ImpositionState.ActiveSheetIndex, 0) > 0 Then
-                        ImpositionState.ColorGrid(ixx, ix, 1) = ImpositionState.ColorGrid(ixx, ImpositionState.PlateCopies - ix + 1, 0)
+                    ElseIf ImpositionState.FoldMarkFlagGrid(ixx, ImpositionState.PlateRowCount - ix + 1, ImpositionState.ActiveSheetIndex, 0) > 0 Then
+                        ImpositionState.ColorGrid(ixx, ix, 1) = ImpositionState.ColorGrid(ixx, ImpositionState.PlateRowCount - ix + 1, 0)
                     Else
 
                         ImpositionState.ColorGrid(ixx, ix, 1) = ImpositionState.PaletteColors(0)
@@ -243,7 +243,7 @@ Partial Public Class Form_Glowna
 
         'FORMULARZE MAJA LISTE PLIKOW ZAGNIEZDZONYCH NA STRONACH 
         For ImpositionState.ActiveSheetIndex = 1 To DGW_Arkusze.ColumnCount
-            For i = 1 To ImpositionState.PlateCopies
+            For i = 1 To ImpositionState.PlateRowCount
                 For ii = 1 To ImpositionState.PlateColumnsCount
 
 

@@ -17,7 +17,7 @@ Partial Public Class Form_Glowna
     ''' </summary>
     Public Sub OliczIloscArkuszyAutowypelnianieF5()
         ' Copies per sheet. Every division below uses it as the divisor, so it must be nonzero.
-        ilosc_uzytkowF5 = ImpositionState.PlateCopies * ImpositionState.PlateColumnsCount
+        ilosc_uzytkowF5 = ImpositionState.PlateRowCount * ImpositionState.PlateColumnsCount
 
         If My.Forms.Dodatkowe_Autowypelnianie.RB_Nieparzyste.Checked Then
             ' Odd-page and all-page modes round an odd row count up to even, and even-page mode

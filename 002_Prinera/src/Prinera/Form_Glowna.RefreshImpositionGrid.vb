@@ -53,11 +53,11 @@ Partial Public Class Form_Glowna
                 ' ReDim without Preserve discards the old spacing values. An upper bound of n * 2
                 ' gives 2n + 1 slots, so 3 columns give indices 0 to 6.
                 ReDim ImpositionState.NineCellSpacingA(ImpositionState.PlateColumnsCount * 2)
-                ReDim ImpositionState.FiveCellSpacing(ImpositionState.PlateCopies * 2)
+                ReDim ImpositionState.FiveCellSpacing(ImpositionState.PlateRowCount * 2)
                 ReDim ImpositionState.NineCellSpacingB(ImpositionState.PlateColumnsCount * 2)
-                ReDim ImpositionState.NineCellSpacingC(ImpositionState.PlateCopies * 2)
-                ReDim ImpositionState.NineGridWidths(ImpositionState.PlateColumnsCount * 2, ImpositionState.PlateCopies)
-                ReDim ImpositionState.NineGridHeights(ImpositionState.PlateCopies * 2, ImpositionState.PlateColumnsCount)
+                ReDim ImpositionState.NineCellSpacingC(ImpositionState.PlateRowCount * 2)
+                ReDim ImpositionState.NineGridWidths(ImpositionState.PlateColumnsCount * 2, ImpositionState.PlateRowCount)
+                ReDim ImpositionState.NineGridHeights(ImpositionState.PlateRowCount * 2, ImpositionState.PlateColumnsCount)
 
                 ' The summary and the preview redraw are skipped while settings are loading.
                 If SettingsExporter.IsLoading = False Then

@@ -136,9 +136,9 @@ Partial Public Class Form_Glowna
                 ImpositionState.CellWidthGrid(ImpositionState.OutputPageCount, 0) = 0
             Next
 
-            ' Likewise ImposedPageCount is left at PlateCopies + 1; both index 0 and index 1 of
+            ' Likewise ImposedPageCount is left at PlateRowCount + 1; both index 0 and index 1 of
             ' every row from 1 up are reset.
-            For ImpositionState.ImposedPageCount = 1 To ImpositionState.PlateCopies
+            For ImpositionState.ImposedPageCount = 1 To ImpositionState.PlateRowCount
                 ImpositionState.OffsetGrid(ImpositionState.ImposedPageCount, 1) = ImpositionState.GuideOffsetD
                 ImpositionState.OffsetGrid(ImpositionState.ImposedPageCount, 0) = ImpositionState.GuideOffsetD
 

@@ -15,7 +15,7 @@ Partial Public Class Form_Glowna
         ' redraw.
         If Not ImpositionState.IsGripperSingleMode Then
 
-            For row As Integer = 1 To ImpositionState.PlateCopies
+            For row As Integer = 1 To ImpositionState.PlateRowCount
                 For column As Integer = 1 To ImpositionState.PlateColumnsCount
                     For sheet As Integer = 1 To DGW_Arkusze.ColumnCount
                         ImpositionState.FoldMarkFlagGrid(column, row, sheet, 0) = 0
@@ -48,9 +48,9 @@ Partial Public Class Form_Glowna
 
     Private Sub RotateColumnBy180(sender As Object, e As EventArgs) Handles Item_Plus180Kolumna.Click
 
-        ' In this handler, rows run up to PlateCopies. Only the selected column on the selected
+        ' In this handler, rows run up to PlateRowCount. Only the selected column on the selected
         ' side is changed.
-        For row As Integer = 1 To ImpositionState.PlateCopies
+        For row As Integer = 1 To ImpositionState.PlateRowCount
             ' Adding 180 then subtracting 360 once keeps the angle in 0 to 359 only while the
             ' stored value already lies in that range, e.g. 270 + 180 = 450, and 450 - 360 = 90.
             ImpositionState.CutMarkFlagGrid(wybrana_kolumna, row, ImpositionState.ActiveSheetIndex, wybrana_strona) = ImpositionState.CutMarkFlagGrid(wybrana_kolumna, row, ImpositionState.ActiveSheetIndex, wybrana_strona) + 180

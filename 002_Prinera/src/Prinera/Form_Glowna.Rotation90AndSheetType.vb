@@ -233,7 +233,7 @@ Partial Public Class Form_Glowna
             End If
         Next
 
-        For w As Integer = 1 To ImpositionState.PlateCopies
+        For w As Integer = 1 To ImpositionState.PlateRowCount
             If ImpositionState.CellLockedGrid(w, 1) = False Then
                 ImpositionState.OffsetGrid(w, 1) = ImpositionState.GuideOffsetD
             End If
@@ -257,7 +257,7 @@ Partial Public Class Form_Glowna
 
         If SettingsExporter.TargetFilePath = "Indywidualne" And (SettingsExporter.PendingAction = "MozliwePosuniecie" Or SettingsExporter.PendingAction = "MozliwePosuniecieKomplet") Then
             'petla wiersz po wierszu aby przywrocic wyłodki pas dolny 1
-            For ImpositionState.CutCountHorizontal = 1 To ImpositionState.PlateCopies
+            For ImpositionState.CutCountHorizontal = 1 To ImpositionState.PlateRowCount
 
                 For ImpositionState.CutCountVertical = 1 To ImpositionState.PlateColumnsCount
                     For KR As Integer = 1 To DGW_Arkusze.ColumnCount
@@ -267,7 +267,7 @@ Partial Public Class Form_Glowna
             Next
         Else
             ReDim ImpositionState.FoldMarkFlagGrid(0, 0, 0, 0)
-            ReDim ImpositionState.FoldMarkFlagGrid(ImpositionState.PlateColumnsCount, ImpositionState.PlateCopies, DGW_Arkusze.ColumnCount, 1)
+            ReDim ImpositionState.FoldMarkFlagGrid(ImpositionState.PlateColumnsCount, ImpositionState.PlateRowCount, DGW_Arkusze.ColumnCount, 1)
         End If
 
 
@@ -292,7 +292,7 @@ Partial Public Class Form_Glowna
         If SettingsExporter.TargetFilePath = "Indywidualne" And SettingsExporter.PendingAction = StringTable.StringTable.LookupString(73060) Then
             For k As Integer = 1 To DGW_Arkusze.ColumnCount
                 If ImpositionState.ArrangementFlags(k) Then
-                    For wi As Integer = 1 To ImpositionState.PlateCopies
+                    For wi As Integer = 1 To ImpositionState.PlateRowCount
                         Dim la As Integer = CInt(ImpositionState.PlateColumnsCount / 2 + 1)
                         For job As Integer = la To ImpositionState.PlateColumnsCount
                             ImpositionState.FoldMarkFlagGrid(job, wi, k, 0) = 0
@@ -304,8 +304,8 @@ Partial Public Class Form_Glowna
         If SettingsExporter.TargetFilePath = "Indywidualne" And SettingsExporter.PendingAction = StringTable.StringTable.LookupString(73048) Then
             For k As Integer = 1 To DGW_Arkusze.ColumnCount
                 If ImpositionState.ArrangementFlags(k) Then
-                    Dim la As Integer = CInt(ImpositionState.PlateCopies / 2 + 1)
-                    For job As Integer = la To ImpositionState.PlateCopies
+                    Dim la As Integer = CInt(ImpositionState.PlateRowCount / 2 + 1)
+                    For job As Integer = la To ImpositionState.PlateRowCount
                         For rowj As Integer = 1 To ImpositionState.PlateColumnsCount
                             ImpositionState.FoldMarkFlagGrid(rowj, job, k, 0) = 0
                         Next

@@ -7,7 +7,7 @@ Partial Public Class Form_Glowna
 
     ''' <summary>
     ''' Fills the rotation grids (SideFlagGrid, SideOrderGrid) and the label grid (SideLabelGrid)
-    ''' for every plate cell: columns 1 to PlateColumnsCount by rows 1 to PlateCopies, for the
+    ''' for every plate cell: columns 1 to PlateColumnsCount by rows 1 to PlateRowCount, for the
     ''' pattern in SettingsExporter.PendingAction. Only "1", "2", "3", "5" and "6" are handled; any
     ''' other value leaves every grid unchanged, and a zero count skips the loops. In the last
     ''' index, 0 is the side laid out directly and 1 is the flipped side, which only patterns 5 and
@@ -19,7 +19,7 @@ Partial Public Class Form_Glowna
         If SettingsExporter.PendingAction = "1" Then
             ' Rows drive the outer loop and columns the inner one, while the grids take the column
             ' index first.
-            For RowLength As Integer = 1 To ImpositionState.PlateCopies
+            For RowLength As Integer = 1 To ImpositionState.PlateRowCount
                 For ColumnLength As Integer = 1 To ImpositionState.PlateColumnsCount
                     ' Preview mode swaps which grid starts at 0 and which starts at 90, and Add180
                     ' is added to both. For example, an Add180 of 180 gives 180 and 270 outside
@@ -66,7 +66,7 @@ Partial Public Class Form_Glowna
         'WZÓR 2
         If SettingsExporter.PendingAction = "2" Then
 
-            For RowLength As Integer = 1 To ImpositionState.PlateCopies
+            For RowLength As Integer = 1 To ImpositionState.PlateRowCount
                 For ColumnLength As Integer = 1 To ImpositionState.PlateColumnsCount
                     ' "/" is floating-point division, so with 5 columns the split falls at 3.
                     ' Columns 1–3 take base angles and columns 4–5 are mirrored.
@@ -117,11 +117,11 @@ Partial Public Class Form_Glowna
         End If
         'WZÓR 3
         If SettingsExporter.PendingAction = "3" Then
-            For RowLength As Integer = 1 To ImpositionState.PlateCopies
+            For RowLength As Integer = 1 To ImpositionState.PlateRowCount
                 For ColumnLength As Integer = 1 To ImpositionState.PlateColumnsCount
                     ' This uses the same floating-point split, now over rows: with 5 rows, rows
                     ' 1–3 take base angles and rows 4–5 are mirrored.
-                    If RowLength <= (ImpositionState.PlateCopies + 1) / 2 Then
+                    If RowLength <= (ImpositionState.PlateRowCount + 1) / 2 Then
                         If SettingsExporter.IsPreviewMode = False Then
                             '________OBROTY
                             ImpositionState.SideFlagGrid(ColumnLength, RowLength, 1, 0) = 0 + Add180
@@ -133,20 +133,20 @@ Partial Public Class Form_Glowna
                             ImpositionState.SideOrderGrid(ColumnLength, RowLength, 1, 0) = 0 + Add180
                         End If
                     End If
-                    If RowLength > (ImpositionState.PlateCopies + 1) / 2 Then
+                    If RowLength > (ImpositionState.PlateRowCount + 1) / 2 Then
                         ' Lower-half rows copy the row mirrored about the sheet centre, which an
                         ' earlier pass of the outer loop filled; for example, with 4 rows, row 3
                         ' reads row 2 and row 4 reads row 1. A vertical mirror turns 0 into 180
                         ' and back, while 90 and 270 stay. Only these four values are mapped.
-                        If ImpositionState.SideFlagGrid(ColumnLength, ImpositionState.PlateCopies - RowLength + 1, 1, 0) = 0 Then ImpositionState.SideFlagGrid(ColumnLength, RowLength, 1, 0) = 180
-                        If ImpositionState.SideFlagGrid(ColumnLength, ImpositionState.PlateCopies - RowLength + 1, 1, 0) = 180 Then ImpositionState.SideFlagGrid(ColumnLength, RowLength, 1, 0) = 0
-                        If ImpositionState.SideFlagGrid(ColumnLength, ImpositionState.PlateCopies - RowLength + 1, 1, 0) = 90 Then ImpositionState.SideFlagGrid(ColumnLength, RowLength, 1, 0) = 90
-                        If ImpositionState.SideFlagGrid(ColumnLength, ImpositionState.PlateCopies - RowLength + 1, 1, 0) = 270 Then ImpositionState.SideFlagGrid(ColumnLength, RowLength, 1, 0) = 270
+                        If ImpositionState.SideFlagGrid(ColumnLength, ImpositionState.PlateRowCount - RowLength + 1, 1, 0) = 0 Then ImpositionState.SideFlagGrid(ColumnLength, RowLength, 1, 0) = 180
+                        If ImpositionState.SideFlagGrid(ColumnLength, ImpositionState.PlateRowCount - RowLength + 1, 1, 0) = 180 Then ImpositionState.SideFlagGrid(ColumnLength, RowLength, 1, 0) = 0
+                        If ImpositionState.SideFlagGrid(ColumnLength, ImpositionState.PlateRowCount - RowLength + 1, 1, 0) = 90 Then ImpositionState.SideFlagGrid(ColumnLength, RowLength, 1, 0) = 90
+                        If ImpositionState.SideFlagGrid(ColumnLength, ImpositionState.PlateRowCount - RowLength + 1, 1, 0) = 270 Then ImpositionState.SideFlagGrid(ColumnLength, RowLength, 1, 0) = 270
 
-                        If ImpositionState.SideOrderGrid(ColumnLength, ImpositionState.PlateCopies - RowLength + 1, 1, 0) = 0 Then ImpositionState.SideOrderGrid(ColumnLength, RowLength, 1, 0) = 180
-                        If ImpositionState.SideOrderGrid(ColumnLength, ImpositionState.PlateCopies - RowLength + 1, 1, 0) = 180 Then ImpositionState.SideOrderGrid(ColumnLength, RowLength, 1, 0) = 0
-                        If ImpositionState.SideOrderGrid(ColumnLength, ImpositionState.PlateCopies - RowLength + 1, 1, 0) = 90 Then ImpositionState.SideOrderGrid(ColumnLength, RowLength, 1, 0) = 90
-                        If ImpositionState.SideOrderGrid(ColumnLength, ImpositionState.PlateCopies - RowLength + 1, 1, 0) = 270 Then ImpositionState.SideOrderGrid(ColumnLength, RowLength, 1, 0) = 270
+                        If ImpositionState.SideOrderGrid(ColumnLength, ImpositionState.PlateRowCount - RowLength + 1, 1, 0) = 0 Then ImpositionState.SideOrderGrid(ColumnLength, RowLength, 1, 0) = 180
+                        If ImpositionState.SideOrderGrid(ColumnLength, ImpositionState.PlateRowCount - RowLength + 1, 1, 0) = 180 Then ImpositionState.SideOrderGrid(ColumnLength, RowLength, 1, 0) = 0
+                        If ImpositionState.SideOrderGrid(ColumnLength, ImpositionState.PlateRowCount - RowLength + 1, 1, 0) = 90 Then ImpositionState.SideOrderGrid(ColumnLength, RowLength, 1, 0) = 90
+                        If ImpositionState.SideOrderGrid(ColumnLength, ImpositionState.PlateRowCount - RowLength + 1, 1, 0) = 270 Then ImpositionState.SideOrderGrid(ColumnLength, RowLength, 1, 0) = 270
 
                     End If
                     '________WYRÓWNANIA
@@ -165,7 +165,7 @@ Partial Public Class Form_Glowna
         End If
         'Wzór 5
         If SettingsExporter.PendingAction = "5" Then
-            For RowLength As Integer = 1 To ImpositionState.PlateCopies
+            For RowLength As Integer = 1 To ImpositionState.PlateRowCount
                 For ColumnLength As Integer = 1 To ImpositionState.PlateColumnsCount
                     If SettingsExporter.IsPreviewMode = False Then
                         '________OBROTY
@@ -263,7 +263,7 @@ Partial Public Class Form_Glowna
         End If
         'WZOR 6
         If SettingsExporter.PendingAction = "6" Then
-            For RowLength As Integer = 1 To ImpositionState.PlateCopies
+            For RowLength As Integer = 1 To ImpositionState.PlateRowCount
                 For ColumnLength As Integer = 1 To ImpositionState.PlateColumnsCount
                     If SettingsExporter.IsPreviewMode = False Then
                         '________OBROTY
@@ -278,7 +278,7 @@ Partial Public Class Form_Glowna
 
                     ' Folding has to come first here too, because the flipped-side steps match
                     ' only the four right angles. They write index 1 at the mirrored row
-                    ' PlateCopies - RowLength + 1, with 0 and 180 swapped and 90 and 270 kept; for
+                    ' PlateRowCount - RowLength + 1, with 0 and 180 swapped and 90 and 270 kept; for
                     ' example, with 3 rows, row 1 fills row 3 of the flipped side.
                     If ImpositionState.SideFlagGrid(ColumnLength, RowLength, 1, 0) >= 360 Then
                         ImpositionState.SideFlagGrid(ColumnLength, RowLength, 1, 0) = ImpositionState.SideFlagGrid(ColumnLength, RowLength, 1, 0) - 360
@@ -287,20 +287,20 @@ Partial Public Class Form_Glowna
                         ImpositionState.SideOrderGrid(ColumnLength, RowLength, 1, 0) = ImpositionState.SideOrderGrid(ColumnLength, RowLength, 1, 0) - 360
                     End If
                     '_______OBRÓT PRZERZUCONE STRONY
-                    If ImpositionState.SideFlagGrid(ColumnLength, RowLength, 1, 0) = 0 Then ImpositionState.SideFlagGrid(ColumnLength, ImpositionState.PlateCopies - RowLength + 1, 1, 1) = 180
-                    If ImpositionState.SideFlagGrid(ColumnLength, RowLength, 1, 0) = 180 Then ImpositionState.SideFlagGrid(ColumnLength, ImpositionState.PlateCopies - RowLength + 1, 1, 1) = 0
-                    If ImpositionState.SideFlagGrid(ColumnLength, RowLength, 1, 0) = 90 Then ImpositionState.SideFlagGrid(ColumnLength, ImpositionState.PlateCopies - RowLength + 1, 1, 1) = 90
-                    If ImpositionState.SideFlagGrid(ColumnLength, RowLength, 1, 0) = 270 Then ImpositionState.SideFlagGrid(ColumnLength, ImpositionState.PlateCopies - RowLength + 1, 1, 1) = 270
+                    If ImpositionState.SideFlagGrid(ColumnLength, RowLength, 1, 0) = 0 Then ImpositionState.SideFlagGrid(ColumnLength, ImpositionState.PlateRowCount - RowLength + 1, 1, 1) = 180
+                    If ImpositionState.SideFlagGrid(ColumnLength, RowLength, 1, 0) = 180 Then ImpositionState.SideFlagGrid(ColumnLength, ImpositionState.PlateRowCount - RowLength + 1, 1, 1) = 0
+                    If ImpositionState.SideFlagGrid(ColumnLength, RowLength, 1, 0) = 90 Then ImpositionState.SideFlagGrid(ColumnLength, ImpositionState.PlateRowCount - RowLength + 1, 1, 1) = 90
+                    If ImpositionState.SideFlagGrid(ColumnLength, RowLength, 1, 0) = 270 Then ImpositionState.SideFlagGrid(ColumnLength, ImpositionState.PlateRowCount - RowLength + 1, 1, 1) = 270
 
                     ' The order grid uses the same half-turn swap and the same mirrored row on the
                     ' flipped side as the flag grid above.
-                    If ImpositionState.SideOrderGrid(ColumnLength, RowLength, 1, 0) = 0 Then ImpositionState.SideOrderGrid(ColumnLength, ImpositionState.PlateCopies - RowLength + 1, 1, 1) = 180
-                    If ImpositionState.SideOrderGrid(ColumnLength, RowLength, 1, 0) = 180 Then ImpositionState.SideOrderGrid(ColumnLength, ImpositionState.PlateCopies - RowLength + 1, 1, 1) = 0
-                    If ImpositionState.SideOrderGrid(ColumnLength, RowLength, 1, 0) = 90 Then ImpositionState.SideOrderGrid(ColumnLength, ImpositionState.PlateCopies - RowLength + 1, 1, 1) = 90
-                    If ImpositionState.SideOrderGrid(ColumnLength, RowLength, 1, 0) = 270 Then ImpositionState.SideOrderGrid(ColumnLength, ImpositionState.PlateCopies - RowLength + 1, 1, 1) = 270
+                    If ImpositionState.SideOrderGrid(ColumnLength, RowLength, 1, 0) = 0 Then ImpositionState.SideOrderGrid(ColumnLength, ImpositionState.PlateRowCount - RowLength + 1, 1, 1) = 180
+                    If ImpositionState.SideOrderGrid(ColumnLength, RowLength, 1, 0) = 180 Then ImpositionState.SideOrderGrid(ColumnLength, ImpositionState.PlateRowCount - RowLength + 1, 1, 1) = 0
+                    If ImpositionState.SideOrderGrid(ColumnLength, RowLength, 1, 0) = 90 Then ImpositionState.SideOrderGrid(ColumnLength, ImpositionState.PlateRowCount - RowLength + 1, 1, 1) = 90
+                    If ImpositionState.SideOrderGrid(ColumnLength, RowLength, 1, 0) = 270 Then ImpositionState.SideOrderGrid(ColumnLength, ImpositionState.PlateRowCount - RowLength + 1, 1, 1) = 270
 
                     '_______WYRÓWNANIE PRZERZUCONE STRONY
-                    If ImpositionState.PlateCopies Mod 2 = 0 Then
+                    If ImpositionState.PlateRowCount Mod 2 = 0 Then
                         ' This pattern tests the parity of the row count, not the column count,
                         ' because its flip runs across rows. With an even count, both sides are
                         ' labelled alike. With an odd count, the G/D part is swapped on the

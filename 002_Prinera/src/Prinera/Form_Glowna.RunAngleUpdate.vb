@@ -40,7 +40,7 @@ Partial Public Class Form_Glowna
                 ' v and w start at 1, so index 0 of the first two dimensions is never changed
                 ' here.
                 For v = 1 To ImpositionState.PlateColumnsCount
-                    For w = 1 To ImpositionState.PlateCopies
+                    For w = 1 To ImpositionState.PlateRowCount
                         ' ImpositionState.BlackPercent itself is the loop counter, so when the loop
                         ' ends it holds j + 1 and not its earlier value. For i = j = 3 it ends at
                         ' 4.

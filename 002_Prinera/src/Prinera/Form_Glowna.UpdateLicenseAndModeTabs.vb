@@ -265,9 +265,9 @@ Partial Public Class Form_Glowna
 
             My.Forms.Znaczniki_Netto.TLP_NaroznikiNetto.Enabled = True
             ' Parity flags. For example, 4 plate columns sets IsLoadComplete to True and 3 sets it
-            ' to False. PlateCopies sets IsDirty the same way.
+            ' to False. PlateRowCount sets IsDirty the same way.
             If App.Geometry.ImpositionState.PlateColumnsCount Mod 2 = 0 Then SettingsExport.SettingsExporter.IsLoadComplete = True Else SettingsExport.SettingsExporter.IsLoadComplete = False
-            If App.Geometry.ImpositionState.PlateCopies Mod 2 = 0 Then SettingsExport.SettingsExporter.IsDirty = True Else SettingsExport.SettingsExporter.IsDirty = False
+            If App.Geometry.ImpositionState.PlateRowCount Mod 2 = 0 Then SettingsExport.SettingsExporter.IsDirty = True Else SettingsExport.SettingsExporter.IsDirty = False
 
             SettingsExport.SettingsExporter.RecalculateLabelLayout()
             ' And does not short-circuit, so Item(0, 0) is read even when the file list is empty.

@@ -49,9 +49,9 @@ Partial Public Class Form_Glowna
         DGW_Arkusze.Columns.RemoveAt(DGW_Arkusze.ColumnCount - 1)
         ' The sheet dimension's upper bound equals the new sheet count because loops index sheets
         ' from 1; the last dimension holds sides 0 and 1.
-        ReDim ImpositionState.FoldMarkFlagGrid(ImpositionState.PlateColumnsCount, ImpositionState.PlateCopies, DGW_Arkusze.ColumnCount, 1)
-        ReDim ImpositionState.CutMarkFlagGrid(ImpositionState.PlateColumnsCount, ImpositionState.PlateCopies, DGW_Arkusze.ColumnCount, 1)
-        ReDim ImpositionState.MarkLabelGrid(ImpositionState.PlateColumnsCount, ImpositionState.PlateCopies, DGW_Arkusze.ColumnCount, 1)
+        ReDim ImpositionState.FoldMarkFlagGrid(ImpositionState.PlateColumnsCount, ImpositionState.PlateRowCount, DGW_Arkusze.ColumnCount, 1)
+        ReDim ImpositionState.CutMarkFlagGrid(ImpositionState.PlateColumnsCount, ImpositionState.PlateRowCount, DGW_Arkusze.ColumnCount, 1)
+        ReDim ImpositionState.MarkLabelGrid(ImpositionState.PlateColumnsCount, ImpositionState.PlateRowCount, DGW_Arkusze.ColumnCount, 1)
 
         Dim dm1 As Integer = DGW_Arkusze.ColumnCount
         Dim Komplet As Integer = dm1
@@ -68,7 +68,7 @@ Partial Public Class Form_Glowna
                 i = ImpositionState.ActiveSheetIndex + 1
             End If
 
-            For Y = 1 To ImpositionState.PlateCopies
+            For Y = 1 To ImpositionState.PlateRowCount
 
                 For X = 1 To ImpositionState.PlateColumnsCount
                     ImpositionState.FoldMarkFlagGrid(X, Y, ImpositionState.ActiveSheetIndex, 0) = FoldMarkFlagGrid_1(X, Y, i, 0)

@@ -83,7 +83,7 @@ Partial Public Class Form_Glowna
                 Label_nazwa.Text = ""
 
                 For ImpositionState.DuplicatePageCount = 0 To 1 Step 1
-                    For ImpositionState.OutputPageCount = 1 To ImpositionState.PlateCopies Step 1
+                    For ImpositionState.OutputPageCount = 1 To ImpositionState.PlateRowCount Step 1
                         For ImpositionState.ImposedPageCount = 1 To ImpositionState.PlateColumnsCount Step 1
 
                         Next
@@ -97,7 +97,7 @@ Partial Public Class Form_Glowna
                 Label_nazwa.Text = Me.tabela.Item(6, Me.tabela.CurrentRow.Index).Value
 
                 For ImpositionState.DuplicatePageCount = 0 To 1 Step 1
-                    For ImpositionState.OutputPageCount = 1 To ImpositionState.PlateCopies Step 1
+                    For ImpositionState.OutputPageCount = 1 To ImpositionState.PlateRowCount Step 1
                         For ImpositionState.ImposedPageCount = 1 To ImpositionState.PlateColumnsCount Step 1
 
 

@@ -137,20 +137,20 @@ Public Class Form_NowyRozmiar
 
         ' Incomplete C mirrors rows within side 0 the same way: row r maps to copies - r + 1.
         If Form_Glowna.ButtonX_DwustronnyNiepelnyC.Checked = True Then
-            If biezacy_wiersz <= ImpositionState.PlateCopies / 2 Then
-                ImpositionState.OffsetGrid(ImpositionState.PlateCopies - biezacy_wiersz + 1, 0) = ImpositionState.OffsetGrid(biezacy_wiersz, 0)
-                If ImpositionState.OffsetGrid(ImpositionState.PlateCopies - biezacy_wiersz + 1, 0) <> nowaVNetto Then
-                    ImpositionState.CellLockedGrid(ImpositionState.PlateCopies - biezacy_wiersz + 1, 0) = True
+            If biezacy_wiersz <= ImpositionState.PlateRowCount / 2 Then
+                ImpositionState.OffsetGrid(ImpositionState.PlateRowCount - biezacy_wiersz + 1, 0) = ImpositionState.OffsetGrid(biezacy_wiersz, 0)
+                If ImpositionState.OffsetGrid(ImpositionState.PlateRowCount - biezacy_wiersz + 1, 0) <> nowaVNetto Then
+                    ImpositionState.CellLockedGrid(ImpositionState.PlateRowCount - biezacy_wiersz + 1, 0) = True
                 Else
-                    ImpositionState.CellLockedGrid(ImpositionState.PlateCopies - biezacy_wiersz + 1, 0) = False
+                    ImpositionState.CellLockedGrid(ImpositionState.PlateRowCount - biezacy_wiersz + 1, 0) = False
                 End If
             End If
-            If biezacy_wiersz > ImpositionState.PlateCopies / 2 Then
-                ImpositionState.OffsetGrid(-(biezacy_wiersz - ImpositionState.PlateCopies) + 1, 0) = ImpositionState.OffsetGrid(biezacy_wiersz, 0)
-                If ImpositionState.OffsetGrid(-(biezacy_wiersz - ImpositionState.PlateCopies) + 1, 0) <> nowaVNetto Then
-                    ImpositionState.CellLockedGrid(-(biezacy_wiersz - ImpositionState.PlateCopies) + 1, 0) = True
+            If biezacy_wiersz > ImpositionState.PlateRowCount / 2 Then
+                ImpositionState.OffsetGrid(-(biezacy_wiersz - ImpositionState.PlateRowCount) + 1, 0) = ImpositionState.OffsetGrid(biezacy_wiersz, 0)
+                If ImpositionState.OffsetGrid(-(biezacy_wiersz - ImpositionState.PlateRowCount) + 1, 0) <> nowaVNetto Then
+                    ImpositionState.CellLockedGrid(-(biezacy_wiersz - ImpositionState.PlateRowCount) + 1, 0) = True
                 Else
-                    ImpositionState.CellLockedGrid(-(biezacy_wiersz - ImpositionState.PlateCopies) + 1, 0) = False
+                    ImpositionState.CellLockedGrid(-(biezacy_wiersz - ImpositionState.PlateRowCount) + 1, 0) = False
                 End If
             End If
         End If
@@ -161,11 +161,11 @@ Public Class Form_NowyRozmiar
             If biezaca_strona = 0 Then
                 ' -(r - copies) + 1 equals copies - r + 1, so the write and the following test
                 ' address the same cell.
-                ImpositionState.OffsetGrid(-(biezacy_wiersz - ImpositionState.PlateCopies) + 1, 1) = ImpositionState.OffsetGrid(biezacy_wiersz, 0)
-                If ImpositionState.OffsetGrid(ImpositionState.PlateCopies - biezacy_wiersz + 1, 1) <> nowaVNetto Then
-                    ImpositionState.CellLockedGrid(ImpositionState.PlateCopies - biezacy_wiersz + 1, 1) = True
+                ImpositionState.OffsetGrid(-(biezacy_wiersz - ImpositionState.PlateRowCount) + 1, 1) = ImpositionState.OffsetGrid(biezacy_wiersz, 0)
+                If ImpositionState.OffsetGrid(ImpositionState.PlateRowCount - biezacy_wiersz + 1, 1) <> nowaVNetto Then
+                    ImpositionState.CellLockedGrid(ImpositionState.PlateRowCount - biezacy_wiersz + 1, 1) = True
                 Else
-                    ImpositionState.CellLockedGrid(ImpositionState.PlateCopies - biezacy_wiersz + 1, 1) = False
+                    ImpositionState.CellLockedGrid(ImpositionState.PlateRowCount - biezacy_wiersz + 1, 1) = False
                 End If
                 ImpositionState.ScaleGrid(biezaca_kolumna, 1) = ImpositionState.ScaleGrid(biezaca_kolumna, 0)
                 If ImpositionState.ScaleGrid(biezaca_kolumna, 1) <> nowaHNetto Then
@@ -175,11 +175,11 @@ Public Class Form_NowyRozmiar
                 End If
             End If
             If biezaca_strona = 1 Then
-                ImpositionState.OffsetGrid(ImpositionState.PlateCopies - biezacy_wiersz + 1, 0) = ImpositionState.OffsetGrid(biezacy_wiersz, 1)
-                If ImpositionState.OffsetGrid(ImpositionState.PlateCopies - biezacy_wiersz + 1, 0) <> nowaVNetto Then
-                    ImpositionState.CellLockedGrid(ImpositionState.PlateCopies - biezacy_wiersz + 1, 0) = True
+                ImpositionState.OffsetGrid(ImpositionState.PlateRowCount - biezacy_wiersz + 1, 0) = ImpositionState.OffsetGrid(biezacy_wiersz, 1)
+                If ImpositionState.OffsetGrid(ImpositionState.PlateRowCount - biezacy_wiersz + 1, 0) <> nowaVNetto Then
+                    ImpositionState.CellLockedGrid(ImpositionState.PlateRowCount - biezacy_wiersz + 1, 0) = True
                 Else
-                    ImpositionState.CellLockedGrid(ImpositionState.PlateCopies - biezacy_wiersz + 1, 0) = False
+                    ImpositionState.CellLockedGrid(ImpositionState.PlateRowCount - biezacy_wiersz + 1, 0) = False
                 End If
                 ImpositionState.ScaleGrid(biezaca_kolumna, 0) = ImpositionState.ScaleGrid(biezaca_kolumna, 1)
                 If ImpositionState.ScaleGrid(biezaca_kolumna, 0) <> nowaHNetto Then
@@ -209,7 +209,7 @@ Public Class Form_NowyRozmiar
             If sb_WszystkieWiersze.Value = False Then : biezacy_wiersz_do = biezacy_wiersz : End If
 
             If sb_WszystkieWiersze.Value = True Then : biezacy_wiersz_od = 1 : End If
-            If sb_WszystkieWiersze.Value = True Then : biezacy_wiersz_do = ImpositionState.PlateCopies - 1 : End If
+            If sb_WszystkieWiersze.Value = True Then : biezacy_wiersz_do = ImpositionState.PlateRowCount - 1 : End If
         End If
 
         If Form_Glowna.ButtonX_DwustronnyPelnyB.Checked = True Then
@@ -231,7 +231,7 @@ Public Class Form_NowyRozmiar
             If sb_WszystkieWiersze.Value = False Then : biezacy_wiersz_do = biezacy_wiersz : End If
 
             If sb_WszystkieWiersze.Value = True Then : biezacy_wiersz_od = 1 : End If
-            If sb_WszystkieWiersze.Value = True Then : biezacy_wiersz_do = ImpositionState.PlateCopies - 1 : End If
+            If sb_WszystkieWiersze.Value = True Then : biezacy_wiersz_do = ImpositionState.PlateRowCount - 1 : End If
         End If
 
         If Form_Glowna.ButtonX_DwustronnyNiepelnyB.Checked Then
@@ -253,7 +253,7 @@ Public Class Form_NowyRozmiar
             If sb_WszystkieWiersze.Value = False Then : biezacy_wiersz_do = biezacy_wiersz : End If
 
             If sb_WszystkieWiersze.Value = True Then : biezacy_wiersz_od = 1 : End If
-            If sb_WszystkieWiersze.Value = True Then : biezacy_wiersz_do = ImpositionState.PlateCopies - 1 : End If
+            If sb_WszystkieWiersze.Value = True Then : biezacy_wiersz_do = ImpositionState.PlateRowCount - 1 : End If
         End If
 
         If Form_Glowna.ButtonX_DwustronnyPelnyC.Checked = True Then
@@ -269,12 +269,12 @@ Public Class Form_NowyRozmiar
 
             If biezaca_strona = 0 Then
                 If sb_WszystkieWiersze.Value = True Then : biezacy_wiersz_od = 1 : End If
-                If sb_WszystkieWiersze.Value = True Then : biezacy_wiersz_do = ImpositionState.PlateCopies - 1 : End If
+                If sb_WszystkieWiersze.Value = True Then : biezacy_wiersz_do = ImpositionState.PlateRowCount - 1 : End If
             End If
             If biezaca_strona = 1 Then
                 If sb_WszystkieWiersze.Value = True Then : biezacy_wiersz_od = 2 : End If
                 ' On side 1 of full C, "all rows" is shifted by one to 2 .. copies.
-                If sb_WszystkieWiersze.Value = True Then : biezacy_wiersz_do = ImpositionState.PlateCopies : End If
+                If sb_WszystkieWiersze.Value = True Then : biezacy_wiersz_do = ImpositionState.PlateRowCount : End If
             End If
         End If
 
@@ -290,14 +290,14 @@ Public Class Form_NowyRozmiar
             If sb_WszystkieWiersze.Value = False Then : biezacy_wiersz_do = biezacy_wiersz : End If
 
 
-            If biezacy_wiersz <= ImpositionState.PlateCopies / 2 Then
+            If biezacy_wiersz <= ImpositionState.PlateRowCount / 2 Then
                 If sb_WszystkieWiersze.Value = True Then : biezacy_wiersz_od = 1 : End If
                 ' The same half-to-even rounding applies here: 5 copies end the first half at 2.
-                If sb_WszystkieWiersze.Value = True Then : biezacy_wiersz_do = ImpositionState.PlateCopies / 2 : End If
+                If sb_WszystkieWiersze.Value = True Then : biezacy_wiersz_do = ImpositionState.PlateRowCount / 2 : End If
             End If
-            If biezacy_wiersz > ImpositionState.PlateCopies / 2 Then
-                If sb_WszystkieWiersze.Value = True Then : biezacy_wiersz_od = ImpositionState.PlateCopies / 2 + 1 : End If
-                If sb_WszystkieWiersze.Value = True Then : biezacy_wiersz_do = ImpositionState.PlateCopies : End If
+            If biezacy_wiersz > ImpositionState.PlateRowCount / 2 Then
+                If sb_WszystkieWiersze.Value = True Then : biezacy_wiersz_od = ImpositionState.PlateRowCount / 2 + 1 : End If
+                If sb_WszystkieWiersze.Value = True Then : biezacy_wiersz_do = ImpositionState.PlateRowCount : End If
             End If
 
         End If
@@ -347,19 +347,19 @@ Public Class Form_NowyRozmiar
                 End If
             End If
             If Form_Glowna.ButtonX_DwustronnyNiepelnyC.Checked Then
-                If biezacy_wiersz <= ImpositionState.PlateCopies / 2 Then
-                    ImpositionState.CellHeightGrid(ImpositionState.PlateCopies - biezacy_wiersz + 1, 0) = ImpositionState.CellHeightGrid(biezacy_wiersz, 0)
+                If biezacy_wiersz <= ImpositionState.PlateRowCount / 2 Then
+                    ImpositionState.CellHeightGrid(ImpositionState.PlateRowCount - biezacy_wiersz + 1, 0) = ImpositionState.CellHeightGrid(biezacy_wiersz, 0)
                 End If
-                If biezacy_wiersz > ImpositionState.PlateCopies / 2 Then
-                    ImpositionState.CellHeightGrid(-(biezacy_wiersz - ImpositionState.PlateCopies) + 1, 0) = ImpositionState.CellHeightGrid(biezacy_wiersz, 0)
+                If biezacy_wiersz > ImpositionState.PlateRowCount / 2 Then
+                    ImpositionState.CellHeightGrid(-(biezacy_wiersz - ImpositionState.PlateRowCount) + 1, 0) = ImpositionState.CellHeightGrid(biezacy_wiersz, 0)
                 End If
             End If
             If Form_Glowna.ButtonX_DwustronnyPelnyC.Checked Then
                 If biezaca_strona = 0 Then
-                    ImpositionState.CellHeightGrid(-(biezacy_wiersz - ImpositionState.PlateCopies) + 1, 1) = ImpositionState.CellHeightGrid(biezacy_wiersz, 0)
+                    ImpositionState.CellHeightGrid(-(biezacy_wiersz - ImpositionState.PlateRowCount) + 1, 1) = ImpositionState.CellHeightGrid(biezacy_wiersz, 0)
                 End If
                 If biezaca_strona = 1 Then
-                    ImpositionState.CellHeightGrid(ImpositionState.PlateCopies - biezacy_wiersz + 1, 0) = ImpositionState.CellHeightGrid(biezacy_wiersz, 1)
+                    ImpositionState.CellHeightGrid(ImpositionState.PlateRowCount - biezacy_wiersz + 1, 0) = ImpositionState.CellHeightGrid(biezacy_wiersz, 1)
                 End If
             End If
         Next
@@ -404,7 +404,7 @@ Public Class Form_NowyRozmiar
             ImpositionState.CellWidthGrid(ImpositionState.OutputPageCount, 0) = 0
             ImpositionState.OutputPageCount = ImpositionState.OutputPageCount + 1
         End While
-        Dim iloscWierszy As Integer = ImpositionState.PlateCopies
+        Dim iloscWierszy As Integer = ImpositionState.PlateRowCount
         ImpositionState.ImposedPageCount = 1
         While ImpositionState.ImposedPageCount <= iloscWierszy
             ImpositionState.OffsetGrid(ImpositionState.ImposedPageCount, 1) = ImpositionState.GuideOffsetD

@@ -38,7 +38,7 @@ Partial Public Class Form_PasekWykonaj
                 App.Geometry.ImpositionState.StripWidth = App.Geometry.ImpositionState.GuideOffsetG
                 App.Geometry.ImpositionState.StripHeight = App.Geometry.ImpositionState.GuideOffsetH
                 App.Geometry.ImpositionState.ProcessedPageCount = App.Geometry.ImpositionState.PlateColumnsCount
-                App.Geometry.ImpositionState.RemainingPageCount = App.Geometry.ImpositionState.PlateCopies
+                App.Geometry.ImpositionState.RemainingPageCount = App.Geometry.ImpositionState.PlateRowCount
             End If
             If App.Geometry.ImpositionState.IsGripperSingleMode = True Then
                 App.Geometry.ImpositionState.ProcessedPageCount = 1

@@ -308,7 +308,7 @@ Partial Public Class Form_PasekWykonaj
                         ' Cell references in FoldMarkFlagGrid that point past the now shorter file
                         ' list are reset to 0. For example, with 5 rows left, a reference to 7
                         ' becomes 0, while a reference to 5 stays.
-                        For _countB = 1 To ImpositionState.PlateCopies
+                        For _countB = 1 To ImpositionState.PlateRowCount
                             For _countA = 1 To ImpositionState.PlateColumnsCount
                                 If ImpositionState.FoldMarkFlagGrid(_countA, _countB, ImpositionState.ActiveSheetIndex, 0) > Form_Glowna.DGW_ListaPlikowI.Rows.Count Then
                                     ImpositionState.FoldMarkFlagGrid(_countA, _countB, ImpositionState.ActiveSheetIndex, 0) = 0

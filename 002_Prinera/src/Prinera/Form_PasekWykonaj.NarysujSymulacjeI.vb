@@ -13,7 +13,7 @@ Partial Public Class Form_PasekWykonaj
 
     ''' <summary>
     ''' Draws the preview of one sheet cell at column kolumna, row wiersz on side Strona_arkusza.
-    ''' Indices are 1-based: column 1 and PlateColumnsCount, and row 1 and PlateCopies, are treated
+    ''' Indices are 1-based: column 1 and PlateColumnsCount, and row 1 and PlateRowCount, are treated
     ''' as the sheet edges. With ipa Nothing the cell is a coloured block with a centred
     ''' description. Otherwise a frame sized to ipa is drawn, turned by Obrot_sym, with trim area,
     ''' orientation marks and description. Everything is appended to
@@ -794,10 +794,10 @@ Partial Public Class Form_PasekWykonaj
 
             End If
 
-            ' The last row, PlateCopies, repeats the bar 8 units up from the edge given by
+            ' The last row, PlateRowCount, repeats the bar 8 units up from the edge given by
             ' MarginesGorny + PaperHeightAdjust − ComputedBaseOffset. Its label sits 1 unit lower,
             ' at −7.
-            If wiersz = ImpositionState.PlateCopies And ImpositionState.ColumnLockedGrid(kolumna, Strona_arkusza) = True Then
+            If wiersz = ImpositionState.PlateRowCount And ImpositionState.ColumnLockedGrid(kolumna, Strona_arkusza) = True Then
                 ImpositionState.SourcePage.Elements.Add( _
                              New PageElements.Rectangle( _
                             (SettingsExporter.ColumnOffsets(kolumna, Strona_arkusza) + My.Settings.MarginesLewy + ImpositionState.CropOffsetLeft + _floatOffsetF + My.Forms.Form_Glowna.NUD_Sl_i.Value) * SettingsExporter.UnitScale, _

@@ -117,8 +117,8 @@ Partial Public Class Form_PasekWykonaj
                 End If
             End If
             ' This uses the same half-split rule as the column split above, but counts wiersz
-            ' against PlateCopies. The first half gets the same offsets as the side 0 block.
-            If strona_arkusza = 0 And SettingsExporter.PendingAction = StringTable.StringTable.LookupString(73048) And wiersz < (ImpositionState.PlateCopies / 2 + 1) Then
+            ' against PlateRowCount. The first half gets the same offsets as the side 0 block.
+            If strona_arkusza = 0 And SettingsExporter.PendingAction = StringTable.StringTable.LookupString(73048) And wiersz < (ImpositionState.PlateRowCount / 2 + 1) Then
                 If ImpositionState.EmptyCellText = ImpositionState.DefaultCellText Then
                     If opis_ramka_Angle = 0 Then RectSpadDolny = New Rectangle(opis_ramka_X, opis_ramka_Y + rV - sD, opis_ramka_Width, sD, FrameColor, FrameColor, 0)
                     If opis_ramka_Angle = 90 Then RectSpadDolny = New Rectangle(opis_ramka_X - rH + sD, opis_ramka_Y, opis_ramka_Width, sD, FrameColor, FrameColor, 0)
@@ -138,7 +138,7 @@ Partial Public Class Form_PasekWykonaj
                 End If
             End If
             ' Second-half rows reuse the strona_arkusza = 1 offsets in both branches.
-            If strona_arkusza = 0 And SettingsExporter.PendingAction = StringTable.StringTable.LookupString(73048) And wiersz >= (ImpositionState.PlateCopies / 2 + 1) Then
+            If strona_arkusza = 0 And SettingsExporter.PendingAction = StringTable.StringTable.LookupString(73048) And wiersz >= (ImpositionState.PlateRowCount / 2 + 1) Then
                 If ImpositionState.EmptyCellText = ImpositionState.DefaultCellText Then
                     If opis_ramka_Angle = 0 Then RectSpadDolny = New Rectangle(opis_ramka_X, opis_ramka_Y + rV - sD, opis_ramka_Width, sD, FrameColor, FrameColor, 0)
                     If opis_ramka_Angle = 90 Then RectSpadDolny = New Rectangle(opis_ramka_X - rH, opis_ramka_Y, sD, opis_ramka_Width, FrameColor, FrameColor, 0)

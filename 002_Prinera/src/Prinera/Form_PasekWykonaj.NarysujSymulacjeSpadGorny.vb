@@ -119,9 +119,9 @@ Partial Public Class Form_PasekWykonaj
 
             End If
 
-            ' Rows are split against PlateCopies with the same half-plus-one rule as columns. Rows
+            ' Rows are split against PlateRowCount with the same half-plus-one rule as columns. Rows
             ' in the upper half mirror like side 1.
-            If strona_arkusza = 0 And SettingsExporter.PendingAction = StringTable.LookupString(73048) And wiersz < ImpositionState.PlateCopies / 2 + 1 Then
+            If strona_arkusza = 0 And SettingsExporter.PendingAction = StringTable.LookupString(73048) And wiersz < ImpositionState.PlateRowCount / 2 + 1 Then
 
                 If ImpositionState.EmptyCellText = ImpositionState.DefaultCellText Then
                     ramka_opisowa = New Rectangle(opis_ramka_X, opis_ramka_Y, opis_ramka_Width, sG, FrameColor, FrameColor, 0)
@@ -138,7 +138,7 @@ Partial Public Class Form_PasekWykonaj
 
             End If
 
-            If strona_arkusza = 0 And SettingsExporter.PendingAction = StringTable.LookupString(73048) And wiersz >= ImpositionState.PlateCopies / 2 + 1 Then
+            If strona_arkusza = 0 And SettingsExporter.PendingAction = StringTable.LookupString(73048) And wiersz >= ImpositionState.PlateRowCount / 2 + 1 Then
 
                 If ImpositionState.EmptyCellText = ImpositionState.DefaultCellText Then
                     ramka_opisowa = New Rectangle(opis_ramka_X, opis_ramka_Y, opis_ramka_Width, sG, FrameColor, FrameColor, 0)

@@ -195,9 +195,9 @@ Namespace Prinera
                 ' In the row-split layout the same two placements are chosen by wiersz instead of
                 ' kolumna.
                 If strona_arkusza = 0 And SettingsExport.SettingsExporter.PendingAction = StringTable.StringTable.LookupString(73048) Then
-                    ' The row split uses PlateCopies as its count. With PlateCopies 3 the
+                    ' The row split uses PlateRowCount as its count. With PlateRowCount 3 the
                     ' threshold is 2.5, so wiersz 0 to 2 take this branch.
-                    If wiersz < App.Geometry.ImpositionState.PlateCopies / 2 + 1 Then
+                    If wiersz < App.Geometry.ImpositionState.PlateRowCount / 2 + 1 Then
                         If App.Geometry.ImpositionState.EmptyCellText = App.Geometry.ImpositionState.DefaultCellText Then
                             metkaElemt = New ceTe.DynamicPDF.PageElements.Rectangle(opis_ramka_X, opis_ramka_Y, sL, opis_ramka_Height,
                                                                                     FrameColor, FrameColor, 0)
@@ -226,7 +226,7 @@ Namespace Prinera
                     End If
                     ' This is the complement of the row test above. Like the column split, this
                     ' half reuses the side-1 geometry.
-                    If wiersz >= App.Geometry.ImpositionState.PlateCopies / 2 + 1 Then
+                    If wiersz >= App.Geometry.ImpositionState.PlateRowCount / 2 + 1 Then
                         If App.Geometry.ImpositionState.EmptyCellText = App.Geometry.ImpositionState.DefaultCellText Then
                             If opis_ramka_Angle = 0 Then
                                 metkaElemt = New ceTe.DynamicPDF.PageElements.Rectangle(opis_ramka_X + rH - sL, opis_ramka_Y, sL,

@@ -130,9 +130,9 @@ Partial Public Class Form_PasekWykonaj
             End If
 
             If strona_arkusza = 0 And SettingsExporter.PendingAction = "HotStamping" Then
-                ' The HotStamping split is by row against PlateCopies, not by column. For example,
-                ' PlateCopies 6 gives a threshold of 4.
-                If wiersz < ImpositionState.PlateCopies / 2 + 1 Then
+                ' The HotStamping split is by row against PlateRowCount, not by column. For example,
+                ' PlateRowCount 6 gives a threshold of 4.
+                If wiersz < ImpositionState.PlateRowCount / 2 + 1 Then
                     If ImpositionState.EmptyCellText = ImpositionState.DefaultCellText Then
                         If opis_ramka_Angle = 0 Then _M = New Rectangle((opis_ramka_X + rH - sP), (opis_ramka_Y), sP, opis_ramka_Height, FrameColor, FrameColor, 0)
                         If opis_ramka_Angle = 90 Then _M = New Rectangle((opis_ramka_X), (opis_ramka_Y + rV - sP), sP, opis_ramka_Height, FrameColor, FrameColor, 0)
@@ -155,7 +155,7 @@ Partial Public Class Form_PasekWykonaj
             If strona_arkusza = 0 And SettingsExporter.PendingAction = "HotStamping" Then
                 ' This is the complement of the HotStamping row test above, so each row is drawn
                 ' once.
-                If wiersz >= ImpositionState.PlateCopies / 2 + 1 Then
+                If wiersz >= ImpositionState.PlateRowCount / 2 + 1 Then
                     If ImpositionState.EmptyCellText = ImpositionState.DefaultCellText Then
                         If opis_ramka_Angle = 0 Then _M = New Rectangle((opis_ramka_X), (opis_ramka_Y), sP, opis_ramka_Height, FrameColor, FrameColor, 0)
                         If opis_ramka_Angle = 90 Then _M = New Rectangle((opis_ramka_X), (opis_ramka_Y), sP, opis_ramka_Height, FrameColor, FrameColor, 0)

@@ -312,7 +312,7 @@ Partial Public Class Form_PasekWykonaj
                 ' The cell grid is scanned only when no plate column was flagged. This method
                 ' never sets the flag back to False.
                 If Form_Glowna.jest_zmianZWlubZK = False Then
-                    For ImpositionState.ImposedPageCount = 1 To ImpositionState.PlateCopies
+                    For ImpositionState.ImposedPageCount = 1 To ImpositionState.PlateRowCount
                         If ImpositionState.CellLockedGrid(ImpositionState.ImposedPageCount, 0) = True Then
                             Form_Glowna.jest_zmianZWlubZK = True
                             Exit For

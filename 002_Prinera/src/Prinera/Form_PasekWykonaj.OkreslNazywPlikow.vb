@@ -78,10 +78,10 @@ Partial Public Class Form_PasekWykonaj
 
                 If My.Forms.Form_Opcje.SB_fraza2.Value = True Then
 
-                    ' For example, with PlateCopies 3 and PlateColumnsCount 2, "3" follows the row
+                    ' For example, with PlateRowCount 3 and PlateColumnsCount 2, "3" follows the row
                     ' abbreviation and "2" follows the column abbreviation, and the sheet side
                     ' abbreviation comes last.
-                    fraza2 = StringTable.StringTable.LookupString(64308) + My.Resources.ResourceStrings.txt_skrotWiersz + CStr(App.Geometry.ImpositionState.PlateCopies) + My.Resources.ResourceStrings.txt_SkrotKolumna + CStr(App.Geometry.ImpositionState.PlateColumnsCount) + fraza_rodzaj_arkusza
+                    fraza2 = StringTable.StringTable.LookupString(64308) + My.Resources.ResourceStrings.txt_skrotWiersz + CStr(App.Geometry.ImpositionState.PlateRowCount) + My.Resources.ResourceStrings.txt_SkrotKolumna + CStr(App.Geometry.ImpositionState.PlateColumnsCount) + fraza_rodzaj_arkusza
 
 
                 Else

@@ -227,10 +227,10 @@ My.Forms.Znaczniki_Paski.SB_PaseknaWycince.Enabled = True) Then
 Not ImpositionState.IsGripperSingleMode) Then
 
                 Dim indeks As Integer = 0
-                If (ImpositionState.PlateCopies > 1) Then
+                If (ImpositionState.PlateRowCount > 1) Then
                     ' One bar between each pair of adjacent plate copies, so copies minus one
                     ' bars; RowOffsets is read one row ahead of CellHeightGrid.
-                    For indeks = 1 To ImpositionState.PlateCopies - 1
+                    For indeks = 1 To ImpositionState.PlateRowCount - 1
                         RysujPasery2Znacznik(My.Settings.MarginesGorny + ImpositionState.GripperClearance + ImpositionState.SheetOffsetY + SettingsExporter.StripHeightLimit / 2 + ocMar + SettingsExporter.RowOffsets(indeks + 1, 0) - ImpositionState.CellHeightGrid(indeks, 0) / 2, My.Settings.MarginesLewy + ImpositionState.ScaleX + ImpositionState.SheetOffsetX)
                     Next
                 End If

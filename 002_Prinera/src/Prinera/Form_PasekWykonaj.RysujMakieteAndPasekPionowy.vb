@@ -137,7 +137,7 @@ Partial Public Class Form_PasekWykonaj
                 ImpositionState.StripWidth = ImpositionState.GuideOffsetG
                 ImpositionState.StripHeight = ImpositionState.GuideOffsetH
                 LiczbaWykWzglWDol = ImpositionState.PlateColumnsCount
-                SzerokoscWDol = ImpositionState.PlateCopies
+                SzerokoscWDol = ImpositionState.PlateRowCount
 
                 ' Single-gripper mode treats the sheet as one cell sized by the gross format. A
                 ' SelectedFormat outside 1 to 3 keeps the GuideOffset sizes set above.
@@ -240,7 +240,7 @@ Partial Public Class Form_PasekWykonaj
                 ImpositionState.StripWidth = ImpositionState.GuideOffsetG
                 ImpositionState.StripHeight = ImpositionState.GuideOffsetH
                 LiczbaWykWzglWDol = ImpositionState.PlateColumnsCount
-                SzerokoscWDol = ImpositionState.PlateCopies
+                SzerokoscWDol = ImpositionState.PlateRowCount
 
                 If ImpositionState.IsGripperSingleMode = True Then
 

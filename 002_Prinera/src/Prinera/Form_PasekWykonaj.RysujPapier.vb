@@ -17,7 +17,7 @@ Partial Public Class Form_PasekWykonaj
             If SettingsExporter.ActiveSourceTab = "Arkusz ręczny" Then
                 If ImpositionState.IsGripperSingleMode = False Then
                     ImpositionState.ProcessedPageCount = ImpositionState.PlateColumnsCount
-                    ImpositionState.RemainingPageCount = ImpositionState.PlateCopies
+                    ImpositionState.RemainingPageCount = ImpositionState.PlateRowCount
                     ImpositionState.StripWidth = ImpositionState.GuideOffsetG
                     ImpositionState.StripHeight = ImpositionState.GuideOffsetH
                 End If
@@ -85,7 +85,7 @@ Partial Public Class Form_PasekWykonaj
                 ' For example, two 100-wide columns with 3 and 3 added give 212, plus Pole_bbbbb
                 ' and the mark margin on both sides.
                 wysokosc = wysokosc + Pole_bbbbb + (2 * ImpositionState.MarkOffsetMargin)
-                For hh = 1 To ImpositionState.PlateCopies
+                For hh = 1 To ImpositionState.PlateRowCount
                     ImpositionState.GuideOffsetB = ImpositionState.OffsetGrid(hh, 0)
                     If SettingsExporter.IsPreviewMode = False Then ImpositionState.GuideOffsetH = ImpositionState.GuideOffsetB + Convert.ToSingle(My.Forms.Form_Glowna.NUD_Sd_i.Value) + Convert.ToSingle(My.Forms.Form_Glowna.NUD_Sg_i.Value) + ImpositionState.CellHeightGrid(hh, 0)
                     If SettingsExporter.IsPreviewMode = True Then ImpositionState.GuideOffsetH = ImpositionState.GuideOffsetB + Convert.ToSingle(My.Forms.Form_Glowna.NUD_Sl_i.Value) + Convert.ToSingle(My.Forms.Form_Glowna.NUD_Sp_i.Value) + ImpositionState.CellHeightGrid(hh, 0)

@@ -13,7 +13,7 @@ Partial Public Class Form_PasekWykonaj
         If SettingsExporter.ActiveSourceTab = "K" Then
             If Not ImpositionState.IsGripperSingleMode Then
                 ImpositionState.ProcessedPageCount = ImpositionState.PlateColumnsCount
-                ImpositionState.RemainingPageCount = ImpositionState.PlateCopies
+                ImpositionState.RemainingPageCount = ImpositionState.PlateRowCount
                 ImpositionState.StripWidth = ImpositionState.GuideOffsetG
                 ImpositionState.StripHeight = ImpositionState.GuideOffsetH
             End If
@@ -101,7 +101,7 @@ Partial Public Class Form_PasekWykonaj
 
             szer = szer + Wielokartka + 2 * ImpositionState.MarkOffsetMargin
 
-            For elementyV = 1 To ImpositionState.PlateCopies
+            For elementyV = 1 To ImpositionState.PlateRowCount
                 ImpositionState.GuideOffsetB = ImpositionState.OffsetGrid(elementyV, 0)
 
                 If SettingsExporter.IsPreviewMode = False Then

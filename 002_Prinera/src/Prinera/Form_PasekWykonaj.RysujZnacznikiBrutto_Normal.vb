@@ -37,7 +37,7 @@ Partial Public Class Form_PasekWykonaj
             ImpositionState.StripWidth = ImpositionState.GuideOffsetG
             ImpositionState.StripHeight = ImpositionState.GuideOffsetH
             ImpositionState.ProcessedPageCount = ImpositionState.PlateColumnsCount
-            ImpositionState.RemainingPageCount = ImpositionState.PlateCopies
+            ImpositionState.RemainingPageCount = ImpositionState.PlateRowCount
         End If
 
         '<2.0.2 DNA> Taka sama zasada jak dla traktowania G-P w rysowaniu bruttowym NADAL DOTYCZY 2.0.2

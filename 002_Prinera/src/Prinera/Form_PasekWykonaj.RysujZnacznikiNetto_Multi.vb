@@ -46,10 +46,10 @@ Partial Public Class Form_PasekWykonaj
 
             End If
 
-            ' Columns come from PlateColumnsCount and rows from PlateCopies. If neither tab
+            ' Columns come from PlateColumnsCount and rows from PlateRowCount. If neither tab
             ' matches, both counts keep whatever value they already had.
             ImpositionState.ProcessedPageCount = ImpositionState.PlateColumnsCount
-            ImpositionState.RemainingPageCount = ImpositionState.PlateCopies
+            ImpositionState.RemainingPageCount = ImpositionState.PlateRowCount
 
         End If
 

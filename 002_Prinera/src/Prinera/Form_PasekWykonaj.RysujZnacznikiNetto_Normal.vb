@@ -25,10 +25,10 @@ Partial Public Class Form_PasekWykonaj
                 NN_Cale_V = Convert.ToSingle(My.Forms.Form_Glowna.NUD_HNetto_i.Value)
             End If
             ' In this tab the loop counts are overwritten. The j loops (columns) run
-            ' PlateColumnsCount times and the i loops (rows) run PlateCopies times. These values
+            ' PlateColumnsCount times and the i loops (rows) run PlateRowCount times. These values
             ' stay in ImpositionState after the method returns.
             ImpositionState.ProcessedPageCount = ImpositionState.PlateColumnsCount
-            ImpositionState.RemainingPageCount = ImpositionState.PlateCopies
+            ImpositionState.RemainingPageCount = ImpositionState.PlateRowCount
         End If
 
         Dim j As Integer

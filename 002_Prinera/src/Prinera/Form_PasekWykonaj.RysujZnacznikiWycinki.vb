@@ -36,7 +36,7 @@ Partial Public Class Form_PasekWykonaj
                 ' These counts are written to shared ImpositionState, so they stay set after this
                 ' call.
                 ImpositionState.ProcessedPageCount = ImpositionState.PlateColumnsCount
-                ImpositionState.RemainingPageCount = ImpositionState.PlateCopies
+                ImpositionState.RemainingPageCount = ImpositionState.PlateRowCount
             End If
             If ImpositionState.IsGripperSingleMode Then
                 ImpositionState.ProcessedPageCount = 1

@@ -26,7 +26,7 @@ Partial Public Class Form_PasekWykonaj
         If SettingsExporter.ActiveSourceTab = StringTable.StringTable.LookupString(71346) Then
             If ImpositionState.IsGripperSingleMode = False Then
                 ImpositionState.ProcessedPageCount = ImpositionState.PlateColumnsCount
-                ImpositionState.RemainingPageCount = ImpositionState.PlateCopies
+                ImpositionState.RemainingPageCount = ImpositionState.PlateRowCount
             End If
         End If
 

@@ -381,7 +381,7 @@ Namespace Prinera
             End If
 
             ' Edge cells record their bleeds for outer spacing: the first row into
-            ' NineCellSpacingA, the last row (PlateCopies) into B, the first column into
+            ' NineCellSpacingA, the last row (PlateRowCount) into B, the first column into
             ' FiveCellSpacing and the last column (PlateColumnsCount) into C. Each column or row
             ' owns slots 2n−1 and 2n, so column 3 writes slots 5 and 6. In a 1×1 layout a single
             ' cell writes all four.
@@ -389,7 +389,7 @@ Namespace Prinera
                 ImpositionState.NineCellSpacingA(kolumna * 2 - 1) = spadn_gl
                 ImpositionState.NineCellSpacingA(kolumna * 2) = spadw_gl
             End If
-            If wiersz = ImpositionState.PlateCopies Then
+            If wiersz = ImpositionState.PlateRowCount Then
                 ImpositionState.NineCellSpacingB(kolumna * 2 - 1) = spadn_gl
                 ImpositionState.NineCellSpacingB(kolumna * 2) = spadw_gl
             End If
@@ -611,7 +611,7 @@ Namespace Prinera
                     If wiersz = 1 And Form_Glowna.NUD_Sg_i.Value = 0 Then
                         gorny = ImpositionState.MarkOffsetMargin
                     End If
-                    If wiersz = ImpositionState.PlateCopies And Form_Glowna.NUD_Sd_i.Value = 0 Then
+                    If wiersz = ImpositionState.PlateRowCount And Form_Glowna.NUD_Sd_i.Value = 0 Then
                         dolny = ImpositionState.MarkOffsetMargin
                     End If
                     If kolumna = 1 And Form_Glowna.NUD_Sl_i.Value = 0 Then
@@ -637,10 +637,10 @@ Namespace Prinera
 
                     End If
                     If SettingsExporter.IsDirty = True And Znaczniki_Wycinka.nud_WycinkaPozioma.Value >= ImpositionState.MarkOffsetMargin * 2 Then
-                        If wiersz = ImpositionState.PlateCopies / 2 + 1 And Form_Glowna.NUD_Sg_i.Value = 0 Then
+                        If wiersz = ImpositionState.PlateRowCount / 2 + 1 And Form_Glowna.NUD_Sg_i.Value = 0 Then
                             gorny = ImpositionState.MarkOffsetMargin
                         End If
-                        If wiersz = ImpositionState.PlateCopies / 2 And Form_Glowna.NUD_Sd_i.Value = 0 Then
+                        If wiersz = ImpositionState.PlateRowCount / 2 And Form_Glowna.NUD_Sd_i.Value = 0 Then
                             dolny = ImpositionState.MarkOffsetMargin
                         End If
                     End If
@@ -651,7 +651,7 @@ Namespace Prinera
                     If wiersz = 1 And Form_Glowna.NUD_Sd_i.Value = 0 Then
                         dolny = ImpositionState.MarkOffsetMargin
                     End If
-                    If wiersz = ImpositionState.PlateCopies And Form_Glowna.NUD_Sg_i.Value = 0 Then
+                    If wiersz = ImpositionState.PlateRowCount And Form_Glowna.NUD_Sg_i.Value = 0 Then
                         gorny = ImpositionState.MarkOffsetMargin
                     End If
                     If kolumna = 1 And Form_Glowna.NUD_Sp_i.Value = 0 Then
@@ -670,10 +670,10 @@ Namespace Prinera
                     End If
 
                     If SettingsExporter.IsDirty = True And Znaczniki_Wycinka.nud_WycinkaPozioma.Value >= ImpositionState.MarkOffsetMargin * 2 Then
-                        If wiersz = ImpositionState.PlateCopies / 2 + 1 And Form_Glowna.NUD_Sd_i.Value = 0 Then
+                        If wiersz = ImpositionState.PlateRowCount / 2 + 1 And Form_Glowna.NUD_Sd_i.Value = 0 Then
                             dolny = ImpositionState.MarkOffsetMargin
                         End If
-                        If wiersz = ImpositionState.PlateCopies / 2 And Form_Glowna.NUD_Sg_i.Value = 0 Then
+                        If wiersz = ImpositionState.PlateRowCount / 2 And Form_Glowna.NUD_Sg_i.Value = 0 Then
                             gorny = ImpositionState.MarkOffsetMargin
                         End If
                     End If
@@ -684,7 +684,7 @@ Namespace Prinera
                     If wiersz = 1 And Form_Glowna.NUD_Sl_i.Value = 0 Then
                         lewy = ImpositionState.MarkOffsetMargin
                     End If
-                    If wiersz = ImpositionState.PlateCopies And Form_Glowna.NUD_Sp_i.Value = 0 Then
+                    If wiersz = ImpositionState.PlateRowCount And Form_Glowna.NUD_Sp_i.Value = 0 Then
                         prawy = ImpositionState.MarkOffsetMargin
                     End If
                     If kolumna = 1 And Form_Glowna.NUD_Sd_i.Value = 0 Then
@@ -703,10 +703,10 @@ Namespace Prinera
 
                     End If
                     If SettingsExporter.IsDirty = True And Znaczniki_Wycinka.nud_WycinkaPozioma.Value >= ImpositionState.MarkOffsetMargin * 2 Then
-                        If wiersz = ImpositionState.PlateCopies / 2 + 1 And Form_Glowna.NUD_Sl_i.Value = 0 Then
+                        If wiersz = ImpositionState.PlateRowCount / 2 + 1 And Form_Glowna.NUD_Sl_i.Value = 0 Then
                             lewy = ImpositionState.MarkOffsetMargin
                         End If
-                        If wiersz = ImpositionState.PlateCopies / 2 And Form_Glowna.NUD_Sp_i.Value = 0 Then
+                        If wiersz = ImpositionState.PlateRowCount / 2 And Form_Glowna.NUD_Sp_i.Value = 0 Then
                             prawy = ImpositionState.MarkOffsetMargin
                         End If
                     End If
@@ -715,7 +715,7 @@ Namespace Prinera
                     If wiersz = 1 And Form_Glowna.NUD_Sp_i.Value = 0 Then
                         prawy = ImpositionState.MarkOffsetMargin
                     End If
-                    If wiersz = ImpositionState.PlateCopies And Form_Glowna.NUD_Sl_i.Value = 0 Then
+                    If wiersz = ImpositionState.PlateRowCount And Form_Glowna.NUD_Sl_i.Value = 0 Then
                         lewy = ImpositionState.MarkOffsetMargin
                     End If
                     If kolumna = 1 And Form_Glowna.NUD_Sg_i.Value = 0 Then
@@ -733,10 +733,10 @@ Namespace Prinera
                         End If
                     End If
                     If SettingsExporter.IsDirty = True And Znaczniki_Wycinka.nud_WycinkaPozioma.Value >= ImpositionState.MarkOffsetMargin * 2 Then
-                        If wiersz = ImpositionState.PlateCopies / 2 + 1 And Form_Glowna.NUD_Sp_i.Value = 0 Then
+                        If wiersz = ImpositionState.PlateRowCount / 2 + 1 And Form_Glowna.NUD_Sp_i.Value = 0 Then
                             prawy = ImpositionState.MarkOffsetMargin
                         End If
-                        If wiersz = ImpositionState.PlateCopies / 2 And Form_Glowna.NUD_Sl_i.Value = 0 Then
+                        If wiersz = ImpositionState.PlateRowCount / 2 And Form_Glowna.NUD_Sl_i.Value = 0 Then
                             lewy = ImpositionState.MarkOffsetMargin
                         End If
                     End If

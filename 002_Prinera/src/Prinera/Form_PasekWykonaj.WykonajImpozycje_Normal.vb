@@ -18,8 +18,8 @@ Partial Public Class Form_PasekWykonaj
             ' second index 0/1 is the side.
             SettingsExporter.ColumnOffsets = New Single(ImpositionState.PlateColumnsCount, 1) {}
             SettingsExporter.ColumnWidths = New Single(ImpositionState.PlateColumnsCount, 1) {}
-            SettingsExporter.RowOffsets = New Single(ImpositionState.PlateCopies, 1) {}
-            SettingsExporter.RowHeights = New Single(ImpositionState.PlateCopies, 1) {}
+            SettingsExporter.RowOffsets = New Single(ImpositionState.PlateRowCount, 1) {}
+            SettingsExporter.RowHeights = New Single(ImpositionState.PlateRowCount, 1) {}
         End If
         Dim columnSize As Single
 
@@ -95,7 +95,7 @@ Partial Public Class Form_PasekWykonaj
 
         Dim rowSize As Single
 
-        For ipL1 As Integer = 1 To ImpositionState.PlateCopies
+        For ipL1 As Integer = 1 To ImpositionState.PlateRowCount
             Dim rowBase As Single = ImpositionState.OffsetGrid(ipL1, (aktualna_s - 1))
             ' Rows mirror the columns: in preview mode, unlocked rows add Sl/Sp instead of Sd/Sg.
             If Not ImpositionState.CellLockedGrid(ipL1, (aktualna_s - 1)) Then
@@ -135,22 +135,22 @@ Partial Public Class Form_PasekWykonaj
                     End If
                 End If
                 If Form_Glowna.ButtonX_DwustronnyNiepelnyB.Checked Then
-                    If ipL1 <= (ImpositionState.PlateCopies / 2.0R) Then
+                    If ipL1 <= (ImpositionState.PlateRowCount / 2.0R) Then
                         SettingsExporter.RowOffsets(ipL1, (aktualna_s - 1)) = SettingsExporter.RowOffsets((ipL1 - 1), (aktualna_s - 1)) + SettingsExporter.RowHeights((ipL1 - 1), (aktualna_s - 1)) + ImpositionState.CellHeightGrid(ipL1 - 1, aktualna_s - 1)
                     End If
-                    If ipL1 > (ImpositionState.PlateCopies / 2.0R) Then
+                    If ipL1 > (ImpositionState.PlateRowCount / 2.0R) Then
                         SettingsExporter.RowOffsets(ipL1, (aktualna_s - 1)) = SettingsExporter.RowOffsets((ipL1 - 1), (aktualna_s - 1)) + SettingsExporter.RowHeights((ipL1 - 1), (aktualna_s - 1)) + ImpositionState.CellHeightGrid(ipL1, aktualna_s - 1)
                     End If
                 End If
                 If Form_Glowna.ButtonX_DwustronnyNiepelnyC.Checked Then
-                    If ipL1 <= (ImpositionState.PlateCopies / 2.0R) Then
+                    If ipL1 <= (ImpositionState.PlateRowCount / 2.0R) Then
                         SettingsExporter.RowOffsets(ipL1, (aktualna_s - 1)) = SettingsExporter.RowOffsets((ipL1 - 1), (aktualna_s - 1)) + SettingsExporter.RowHeights((ipL1 - 1), (aktualna_s - 1)) + ImpositionState.CellHeightGrid(ipL1 - 1, aktualna_s - 1)
                     End If
-                    If ipL1 = Math.Floor(ImpositionState.PlateCopies / 2.0R) + 1.0R Then
+                    If ipL1 = Math.Floor(ImpositionState.PlateRowCount / 2.0R) + 1.0R Then
                         ' The first row of the second half adds this row's own gap twice.
                         SettingsExporter.RowOffsets(ipL1, (aktualna_s - 1)) = SettingsExporter.RowOffsets((ipL1 - 1), (aktualna_s - 1)) + SettingsExporter.RowHeights((ipL1 - 1), (aktualna_s - 1)) + ImpositionState.CellHeightGrid(ipL1, aktualna_s - 1) + ImpositionState.CellHeightGrid(ipL1, aktualna_s - 1)
                     End If
-                    If ipL1 > Math.Floor(ImpositionState.PlateCopies / 2.0R) + 1.0R Then
+                    If ipL1 > Math.Floor(ImpositionState.PlateRowCount / 2.0R) + 1.0R Then
                         SettingsExporter.RowOffsets(ipL1, (aktualna_s - 1)) = SettingsExporter.RowOffsets((ipL1 - 1), (aktualna_s - 1)) + SettingsExporter.RowHeights((ipL1 - 1), (aktualna_s - 1)) + ImpositionState.CellHeightGrid(ipL1, aktualna_s - 1)
                     End If
                 End If
@@ -176,7 +176,7 @@ Partial Public Class Form_PasekWykonaj
 
         ' po szerokosci arkusza
 
-        For ipL1 = 1 To ImpositionState.PlateCopies
+        For ipL1 = 1 To ImpositionState.PlateRowCount
             For ipP1 = 1 To ImpositionState.PlateColumnsCount
 
                 ' Lets the UI handle input between pages, so a stop request can set the flag
@@ -220,10 +220,10 @@ Partial Public Class Form_PasekWykonaj
 
                 ' spadki wzgl do wysokosci
                 If SettingsExporter.StripHeightLimit > 0.0F Then
-                    If ipL1 <= (ImpositionState.PlateCopies / 2.0R) Then
+                    If ipL1 <= (ImpositionState.PlateRowCount / 2.0R) Then
                         _floatOffsetG = 0.0F
                     End If
-                    If ipL1 > (ImpositionState.PlateCopies / 2.0R) Then
+                    If ipL1 > (ImpositionState.PlateRowCount / 2.0R) Then
                         _floatOffsetG = SettingsExporter.StripHeightLimit
                     End If
                 Else

@@ -56,39 +56,39 @@ Partial Module StripDrawer
             ' than 0, 90, 180 or 270 leaves that margin at its previous value.
             If SettingsExporter.ActiveSourceTab = StringTable.StringTable.LookupString(71346) And ImpositionState.IsGripperSingleMode = False Then
 
-                ' BottomMargin3 reads the corner cell (1, PlateCopies).
-                If ImpositionState.CutMarkFlagGrid(1, ImpositionState.PlateCopies, ImpositionState.ActiveSheetIndex, d - 1) = 0 Then
+                ' BottomMargin3 reads the corner cell (1, PlateRowCount).
+                If ImpositionState.CutMarkFlagGrid(1, ImpositionState.PlateRowCount, ImpositionState.ActiveSheetIndex, d - 1) = 0 Then
                     BottomMargin3 = Form_PasekWykonaj.NUD_Sl_i_Value
                 End If
 
-                If ImpositionState.CutMarkFlagGrid(1, ImpositionState.PlateCopies, ImpositionState.ActiveSheetIndex, d - 1) = 180 Then
+                If ImpositionState.CutMarkFlagGrid(1, ImpositionState.PlateRowCount, ImpositionState.ActiveSheetIndex, d - 1) = 180 Then
                     BottomMargin3 = Form_PasekWykonaj.NUD_Sp_i_Value
                 End If
 
-                If ImpositionState.CutMarkFlagGrid(1, ImpositionState.PlateCopies, ImpositionState.ActiveSheetIndex, d - 1) = 90 Then
+                If ImpositionState.CutMarkFlagGrid(1, ImpositionState.PlateRowCount, ImpositionState.ActiveSheetIndex, d - 1) = 90 Then
                     BottomMargin3 = Form_PasekWykonaj.NUD_Sd_i_Value
                 End If
 
-                If ImpositionState.CutMarkFlagGrid(1, ImpositionState.PlateCopies, ImpositionState.ActiveSheetIndex, d - 1) = 270 Then
+                If ImpositionState.CutMarkFlagGrid(1, ImpositionState.PlateRowCount, ImpositionState.ActiveSheetIndex, d - 1) = 270 Then
                     BottomMargin3 = Form_PasekWykonaj.NUD_Sg_i_Value
                 End If
 
 
                 ' BottomMargin2 and BottomMargin both read the cell (PlateColumnsCount,
-                ' PlateCopies), so they always turn together and stay one step apart in the cycle.
-                If ImpositionState.CutMarkFlagGrid(ImpositionState.PlateColumnsCount, ImpositionState.PlateCopies, ImpositionState.ActiveSheetIndex, d - 1) = 0 Then
+                ' PlateRowCount), so they always turn together and stay one step apart in the cycle.
+                If ImpositionState.CutMarkFlagGrid(ImpositionState.PlateColumnsCount, ImpositionState.PlateRowCount, ImpositionState.ActiveSheetIndex, d - 1) = 0 Then
                     BottomMargin2 = Form_PasekWykonaj.NUD_Sp_i_Value
                 End If
 
-                If ImpositionState.CutMarkFlagGrid(ImpositionState.PlateColumnsCount, ImpositionState.PlateCopies, ImpositionState.ActiveSheetIndex, d - 1) = 180 Then
+                If ImpositionState.CutMarkFlagGrid(ImpositionState.PlateColumnsCount, ImpositionState.PlateRowCount, ImpositionState.ActiveSheetIndex, d - 1) = 180 Then
                     BottomMargin2 = Form_PasekWykonaj.NUD_Sl_i_Value
                 End If
 
-                If ImpositionState.CutMarkFlagGrid(ImpositionState.PlateColumnsCount, ImpositionState.PlateCopies, ImpositionState.ActiveSheetIndex, d - 1) = 90 Then
+                If ImpositionState.CutMarkFlagGrid(ImpositionState.PlateColumnsCount, ImpositionState.PlateRowCount, ImpositionState.ActiveSheetIndex, d - 1) = 90 Then
                     BottomMargin2 = Form_PasekWykonaj.NUD_Sg_i_Value
                 End If
 
-                If ImpositionState.CutMarkFlagGrid(ImpositionState.PlateColumnsCount, ImpositionState.PlateCopies, ImpositionState.ActiveSheetIndex, d - 1) = 270 Then
+                If ImpositionState.CutMarkFlagGrid(ImpositionState.PlateColumnsCount, ImpositionState.PlateRowCount, ImpositionState.ActiveSheetIndex, d - 1) = 270 Then
                     BottomMargin2 = Form_PasekWykonaj.NUD_Sd_i_Value
                 End If
 
@@ -111,19 +111,19 @@ Partial Module StripDrawer
                 End If
 
 
-                If ImpositionState.CutMarkFlagGrid(ImpositionState.PlateColumnsCount, ImpositionState.PlateCopies, ImpositionState.ActiveSheetIndex, d - 1) = 0 Then
+                If ImpositionState.CutMarkFlagGrid(ImpositionState.PlateColumnsCount, ImpositionState.PlateRowCount, ImpositionState.ActiveSheetIndex, d - 1) = 0 Then
                     BottomMargin = Form_PasekWykonaj.NUD_Sd_i_Value
                 End If
 
-                If ImpositionState.CutMarkFlagGrid(ImpositionState.PlateColumnsCount, ImpositionState.PlateCopies, ImpositionState.ActiveSheetIndex, d - 1) = 180 Then
+                If ImpositionState.CutMarkFlagGrid(ImpositionState.PlateColumnsCount, ImpositionState.PlateRowCount, ImpositionState.ActiveSheetIndex, d - 1) = 180 Then
                     BottomMargin = Form_PasekWykonaj.NUD_Sg_i_Value
                 End If
 
-                If ImpositionState.CutMarkFlagGrid(ImpositionState.PlateColumnsCount, ImpositionState.PlateCopies, ImpositionState.ActiveSheetIndex, d - 1) = 90 Then
+                If ImpositionState.CutMarkFlagGrid(ImpositionState.PlateColumnsCount, ImpositionState.PlateRowCount, ImpositionState.ActiveSheetIndex, d - 1) = 90 Then
                     BottomMargin = Form_PasekWykonaj.NUD_Sp_i_Value
                 End If
 
-                If ImpositionState.CutMarkFlagGrid(ImpositionState.PlateColumnsCount, ImpositionState.PlateCopies, ImpositionState.ActiveSheetIndex, d - 1) = 270 Then
+                If ImpositionState.CutMarkFlagGrid(ImpositionState.PlateColumnsCount, ImpositionState.PlateRowCount, ImpositionState.ActiveSheetIndex, d - 1) = 270 Then
                     BottomMargin = Form_PasekWykonaj.NUD_Sl_i_Value
                 End If
 

@@ -82,9 +82,9 @@ Namespace PrintLayout
             For i As Integer = 1 To StripCount - 1 Step 1
 
                 DrawVerticalRuler(StringTable.StringTable.LookupString(56918), BaseX, CurrentY, Form_PasekWykonaj.virt_BruttoV - NextAngleOffset - CurrentAngleOffset)
-                ' Same rule on PlateCopies. The gap after strip PlateCopies \ 2 also carries
+                ' Same rule on PlateRowCount. The gap after strip PlateRowCount \ 2 also carries
                 ' StripHeightLimit. Other gaps get just the two angle offsets.
-                If i = ImpositionState.PlateCopies \ 2 Then
+                If i = ImpositionState.PlateRowCount \ 2 Then
                     DrawVerticalRuler(StringTable.StringTable.LookupString(56918), BaseX, CurrentY, NextAngleOffset + CurrentAngleOffset + SettingsExporter.StripHeightLimit)
                 Else
                     DrawVerticalRuler(StringTable.StringTable.LookupString(56918), BaseX, CurrentY, CurrentAngleOffset + NextAngleOffset)

@@ -25,17 +25,17 @@ Partial Module StripDrawer
             DrawVerticalRuler("3", BaseX, 0, BaseOffset + ImpositionState.SheetOffsetY + ImpositionState.PlateIndexB)
         End If
 
-        For i = 1 To ImpositionState.PlateCopies Step 1
+        For i = 1 To ImpositionState.PlateRowCount Step 1
 
             DrawVerticalRuler("3", BaseX, CurrentY, SettingsExporter.RowHeights(i, d - 1))
 
             If ImpositionState.CellHeightGrid(i, d - 1) > 0 Then DrawVerticalRuler("3", BaseX, CurrentY, ImpositionState.CellHeightGrid(i, d - 1))
 
-            ' The middle mark follows copy PlateCopies \ 2, so an odd count (5 \ 2 = 2) gets it
+            ' The middle mark follows copy PlateRowCount \ 2, so an odd count (5 \ 2 = 2) gets it
             ' too, and MiddleLabelY is set in this call.
-            If i = ImpositionState.PlateCopies \ 2 And SettingsExporter.StripHeightLimit > 0 Then DrawVerticalRuler("3", BaseX, CurrentY, SettingsExporter.StripHeightLimit)
+            If i = ImpositionState.PlateRowCount \ 2 And SettingsExporter.StripHeightLimit > 0 Then DrawVerticalRuler("3", BaseX, CurrentY, SettingsExporter.StripHeightLimit)
 
-            If i = ImpositionState.PlateCopies \ 2 Then MiddleLabelY = CurrentY - ImpositionState.CellHeightGrid(ImpositionState.PlateCopies \ 2, d - 1) - SettingsExporter.StripHeightLimit
+            If i = ImpositionState.PlateRowCount \ 2 Then MiddleLabelY = CurrentY - ImpositionState.CellHeightGrid(ImpositionState.PlateRowCount \ 2, d - 1) - SettingsExporter.StripHeightLimit
 
             ' This is the running total of strip heights and gaps. Heights 100 and 100 with gaps 5
             ' and 0 give 205, and with StripHeightLimit 10 the overall ruler measures 215.
@@ -57,11 +57,11 @@ Partial Module StripDrawer
             DrawVerticalRuler("3", BaseX + 6, BaseOffset + ImpositionState.SheetOffsetY + ImpositionState.PlateIndexB, Odsunecie + SettingsExporter.StripHeightLimit)
         End If
 
-        If ImpositionState.CellHeightGrid(ImpositionState.PlateCopies \ 2, d - 1) > 0 And SettingsExporter.StripHeightLimit > 0 Then
+        If ImpositionState.CellHeightGrid(ImpositionState.PlateRowCount \ 2, d - 1) > 0 And SettingsExporter.StripHeightLimit > 0 Then
             ' This draws a combined ruler for the middle gap plus StripHeightLimit, 12 units left
             ' of the column, starting at MiddleLabelY. It is drawn only when both parts are
             ' positive.
-            DrawVerticalRuler("3", BaseX - 12, MiddleLabelY, ImpositionState.CellHeightGrid(ImpositionState.PlateCopies \ 2, d - 1) + SettingsExporter.StripHeightLimit)
+            DrawVerticalRuler("3", BaseX - 12, MiddleLabelY, ImpositionState.CellHeightGrid(ImpositionState.PlateRowCount \ 2, d - 1) + SettingsExporter.StripHeightLimit)
         End If
 
         ' The second column is measured back from PaperWidthAdjust, using 10 + 13 where the first
@@ -74,9 +74,9 @@ Partial Module StripDrawer
             DrawVerticalRuler("3", BaseX, 0, BaseOffset + ImpositionState.SheetOffsetY + ImpositionState.PlateIndexB + TopMargin)
         End If
 
-        ' The loop stops at PlateCopies - 1 because each pass reads strip i + 1. The last strip's
+        ' The loop stops at PlateRowCount - 1 because each pass reads strip i + 1. The last strip's
         ' offset is drawn after the loop.
-        For i = 1 To ImpositionState.PlateCopies - 1
+        For i = 1 To ImpositionState.PlateRowCount - 1
 
             ' The flag is read as a rotation of 0, 90, 180 or 270. Any other value leaves
             ' CurrentAngleOffset and NextAngleOffset holding their values from the previous strip
@@ -111,7 +111,7 @@ Partial Module StripDrawer
             End If
 
             DrawVerticalRuler("3", BaseX, CurrentY, ImpositionState.OffsetGrid(i, d - 1))
-            If i = ImpositionState.PlateCopies \ 2 Then
+            If i = ImpositionState.PlateRowCount \ 2 Then
                 DrawVerticalRuler("3", BaseX, CurrentY, NextAngleOffset + CurrentAngleOffset + ImpositionState.CellHeightGrid(i, d - 1) + SettingsExporter.StripHeightLimit)
             Else
                 DrawVerticalRuler("3", BaseX, CurrentY, CurrentAngleOffset + NextAngleOffset + ImpositionState.CellHeightGrid(i, d - 1))
@@ -119,11 +119,11 @@ Partial Module StripDrawer
 
         Next
 
-        DrawVerticalRuler("3", BaseX, CurrentY, ImpositionState.OffsetGrid(ImpositionState.PlateCopies, d - 1))
+        DrawVerticalRuler("3", BaseX, CurrentY, ImpositionState.OffsetGrid(ImpositionState.PlateRowCount, d - 1))
         If Znaczniki_Paski.SB_PasekNaDole.Value And Znaczniki_Paski.sb_PASKI.Value Then
-            DrawVerticalRuler("3", BaseX, CurrentY, BottomMargin + ImpositionState.CellHeightGrid(ImpositionState.PlateCopies, d - 1) + BottomOffset + SettingsExporter.Opacity + Convert.ToSingle(Znaczniki_Paski.nud_OdsuniecieBrodzikow.Value) + ImpositionState.SheetOffsetY + ImpositionState.PlateIndexC)
+            DrawVerticalRuler("3", BaseX, CurrentY, BottomMargin + ImpositionState.CellHeightGrid(ImpositionState.PlateRowCount, d - 1) + BottomOffset + SettingsExporter.Opacity + Convert.ToSingle(Znaczniki_Paski.nud_OdsuniecieBrodzikow.Value) + ImpositionState.SheetOffsetY + ImpositionState.PlateIndexC)
         Else
-            DrawVerticalRuler("3", BaseX, CurrentY, BottomMargin + ImpositionState.CellHeightGrid(ImpositionState.PlateCopies, d - 1) + BottomOffset + ImpositionState.SheetOffsetY + ImpositionState.PlateIndexC)
+            DrawVerticalRuler("3", BaseX, CurrentY, BottomMargin + ImpositionState.CellHeightGrid(ImpositionState.PlateRowCount, d - 1) + BottomOffset + ImpositionState.SheetOffsetY + ImpositionState.PlateIndexC)
         End If
 
 

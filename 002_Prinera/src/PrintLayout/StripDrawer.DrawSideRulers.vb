@@ -32,22 +32,22 @@ Partial Module StripDrawer
 
         ' For each copy this draws its strip length and then its cell height. A zero cell height
         ' draws nothing, so no empty ruler appears.
-        For y = 1 To ImpositionState.PlateCopies
+        For y = 1 To ImpositionState.PlateRowCount
             DrawVerticalRuler(StringTable.StringTable.LookupString(56918), BaseX, CurrentY, SettingsExporter.RowHeights(y, d - 1))
             If ImpositionState.CellHeightGrid(y, d - 1) > 0.0F Then
                 DrawVerticalRuler(StringTable.StringTable.LookupString(56918), BaseX, CurrentY, ImpositionState.CellHeightGrid(y, d - 1))
             End If
 
 
-            ' y is compared with the whole half of PlateCopies, e.g. y = 3 for 6 copies and y = 2
+            ' y is compared with the whole half of PlateRowCount, e.g. y = 3 for 6 copies and y = 2
             ' for 5, where the layout puts the StripHeightLimit gap.
-            If y = ImpositionState.PlateCopies \ 2 And SettingsExporter.StripHeightLimit > 0.0F Then
+            If y = ImpositionState.PlateRowCount \ 2 And SettingsExporter.StripHeightLimit > 0.0F Then
                 DrawVerticalRuler(StringTable.StringTable.LookupString(56918), BaseX, CurrentY, SettingsExporter.StripHeightLimit)
             End If
 
-            If y = ImpositionState.PlateCopies \ 2 Then
+            If y = ImpositionState.PlateRowCount \ 2 Then
 
-                MiddleLabelY = CurrentY - ImpositionState.CellHeightGrid(ImpositionState.PlateCopies \ 2, d - 1) - SettingsExporter.StripHeightLimit
+                MiddleLabelY = CurrentY - ImpositionState.CellHeightGrid(ImpositionState.PlateRowCount \ 2, d - 1) - SettingsExporter.StripHeightLimit
 
             End If
 
@@ -67,8 +67,8 @@ Partial Module StripDrawer
         End If
 
         Dim Borderzz_Y = CurrentY
-        If ImpositionState.CellHeightGrid(ImpositionState.PlateCopies \ 2, d - 1) > 0.0F And SettingsExporter.StripHeightLimit > 0.0F Then
-            DrawVerticalRuler(StringTable.StringTable.LookupString(56918), BaseX - 12, MiddleLabelY, ImpositionState.CellHeightGrid(ImpositionState.PlateCopies \ 2, d - 1) + SettingsExporter.StripHeightLimit)
+        If ImpositionState.CellHeightGrid(ImpositionState.PlateRowCount \ 2, d - 1) > 0.0F And SettingsExporter.StripHeightLimit > 0.0F Then
+            DrawVerticalRuler(StringTable.StringTable.LookupString(56918), BaseX - 12, MiddleLabelY, ImpositionState.CellHeightGrid(ImpositionState.PlateRowCount \ 2, d - 1) + SettingsExporter.StripHeightLimit)
         End If
 
 
@@ -81,7 +81,7 @@ Partial Module StripDrawer
             DrawVerticalRuler(StringTable.StringTable.LookupString(56918), BaseX, 0.0F, My.Settings.MarginesGorny + ImpositionState.SheetOffsetY + ImpositionState.PlateIndexB + TopMargin)
         End If
 
-        For y = 1 To ImpositionState.PlateCopies - 1
+        For y = 1 To ImpositionState.PlateRowCount - 1
             ' Maps the current row's angle to the offset of the side facing the next row. The next
             ' row takes the opposite option for the same angle: 0 gives Sd here and Sg there, 90
             ' gives Sp here and Sl there. Any other angle leaves the previous value unchanged.
@@ -96,7 +96,7 @@ Partial Module StripDrawer
             If ImpositionState.CutMarkFlagGrid(ImpositionState.PlateColumnsCount, y + 1, ImpositionState.ActiveSheetIndex, d - 1) = 270 Then NextAngleOffset = Form_PasekWykonaj.NUD_Sp_i_Value
 
             DrawVerticalRuler(StringTable.StringTable.LookupString(56918), BaseX, CurrentY, ImpositionState.OffsetGrid(y, d - 1))
-            If y = ImpositionState.PlateCopies \ 2 Then
+            If y = ImpositionState.PlateRowCount \ 2 Then
                 ' The middle gap also carries StripHeightLimit, matching where the left column
                 ' draws it.
                 DrawVerticalRuler(StringTable.StringTable.LookupString(56918), BaseX, CurrentY, NextAngleOffset + CurrentAngleOffset + ImpositionState.CellHeightGrid(y, d - 1) + SettingsExporter.StripHeightLimit)
@@ -105,12 +105,12 @@ Partial Module StripDrawer
             End If
         Next
 
-        DrawVerticalRuler(StringTable.StringTable.LookupString(56918), BaseX, CurrentY, ImpositionState.OffsetGrid(ImpositionState.PlateCopies, d - 1))
+        DrawVerticalRuler(StringTable.StringTable.LookupString(56918), BaseX, CurrentY, ImpositionState.OffsetGrid(ImpositionState.PlateRowCount, d - 1))
 
         If Znaczniki_Paski.SB_PasekNaDole.Value And Znaczniki_Paski.sb_PASKI.Value Then
-            DrawVerticalRuler(StringTable.StringTable.LookupString(56918), BaseX, CurrentY, BottomMargin + ImpositionState.CellHeightGrid(ImpositionState.PlateCopies, d - 1) + marginesdolny + SettingsExporter.Opacity + Convert.ToSingle(Znaczniki_Paski.nud_OdsuniecieBrodzikow.Value) + ImpositionState.SheetOffsetY + ImpositionState.PlateIndexC)
+            DrawVerticalRuler(StringTable.StringTable.LookupString(56918), BaseX, CurrentY, BottomMargin + ImpositionState.CellHeightGrid(ImpositionState.PlateRowCount, d - 1) + marginesdolny + SettingsExporter.Opacity + Convert.ToSingle(Znaczniki_Paski.nud_OdsuniecieBrodzikow.Value) + ImpositionState.SheetOffsetY + ImpositionState.PlateIndexC)
         Else
-            DrawVerticalRuler(StringTable.StringTable.LookupString(56918), BaseX, CurrentY, BottomMargin + ImpositionState.CellHeightGrid(ImpositionState.PlateCopies, d - 1) + marginesdolny + ImpositionState.SheetOffsetY + ImpositionState.PlateIndexC)
+            DrawVerticalRuler(StringTable.StringTable.LookupString(56918), BaseX, CurrentY, BottomMargin + ImpositionState.CellHeightGrid(ImpositionState.PlateRowCount, d - 1) + marginesdolny + ImpositionState.SheetOffsetY + ImpositionState.PlateIndexC)
         End If
         If Znaczniki_Paski.SB_PasekNaGorze.Value And Znaczniki_Paski.sb_PASKI.Value Then
             DrawVerticalRuler(StringTable.StringTable.LookupString(56918), BaseX + 6, My.Settings.MarginesGorny + SettingsExporter.Opacity + Convert.ToSingle(Znaczniki_Paski.nud_OdsuniecieBrodzikow.Value) + ImpositionState.SheetOffsetY + ImpositionState.PlateIndexB + TopMargin, dlugosc + SettingsExporter.StripHeightLimit - TopMargin - BottomMargin)

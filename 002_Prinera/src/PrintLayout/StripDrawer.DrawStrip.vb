@@ -26,7 +26,7 @@ Partial Module StripDrawer
             DrawVerticalRuler(StringTable.StringTable.LookupString(56918), BaseX, 0, BaseOffset + ImpositionState.SheetOffsetY + ImpositionState.PlateIndexB)
         End If
 
-        For k As Integer = 1 To ImpositionState.PlateCopies
+        For k As Integer = 1 To ImpositionState.PlateRowCount
 
             DrawVerticalRuler(StringTable.StringTable.LookupString(56918), BaseX, CurrentY, SettingsExporter.RowHeights(k, d - 1))
 
@@ -34,16 +34,16 @@ Partial Module StripDrawer
                 DrawVerticalRuler(StringTable.StringTable.LookupString(56918), BaseX, CurrentY, ImpositionState.CellHeightGrid(k, d - 1))
             End If
 
-            ' PlateCopies \ 2 is an integer division, so this test and the next also match for an
+            ' PlateRowCount \ 2 is an integer division, so this test and the next also match for an
             ' odd number of copies: with 5 copies the middle ruler follows copy 2.
-            If k = ImpositionState.PlateCopies \ 2 And SettingsExporter.StripHeightLimit > 0 Then
+            If k = ImpositionState.PlateRowCount \ 2 And SettingsExporter.StripHeightLimit > 0 Then
                 DrawVerticalRuler(StringTable.StringTable.LookupString(56918), BaseX, CurrentY, SettingsExporter.StripHeightLimit)
             End If
 
-            If k = ImpositionState.PlateCopies \ 2 Then
+            If k = ImpositionState.PlateRowCount \ 2 Then
                 ' Backs up from CurrentY by the middle gap and StripHeightLimit, so the combined
                 ' middle ruler drawn after the loop spans exactly these two lengths.
-                MiddleLabelY = CurrentY - ImpositionState.CellHeightGrid(ImpositionState.PlateCopies \ 2, d - 1) - SettingsExporter.StripHeightLimit
+                MiddleLabelY = CurrentY - ImpositionState.CellHeightGrid(ImpositionState.PlateRowCount \ 2, d - 1) - SettingsExporter.StripHeightLimit
             End If
             ' Running height of all copies and gaps. Copies of 100 with gaps of 3 and 0 give 203,
             ' and the overall ruler adds StripHeightLimit, so a limit of 5 gives 208.
@@ -64,8 +64,8 @@ Partial Module StripDrawer
 
         ' The same middle row that set MiddleLabelY above: 5 copies read row 2 and 7 copies read
         ' row 3.
-        If ImpositionState.CellHeightGrid(ImpositionState.PlateCopies \ 2, d - 1) > 0 And SettingsExporter.StripHeightLimit > 0 Then
-            DrawVerticalRuler(StringTable.StringTable.LookupString(56918), BaseX - 12, MiddleLabelY, ImpositionState.CellHeightGrid(ImpositionState.PlateCopies \ 2, d - 1) + SettingsExporter.StripHeightLimit)
+        If ImpositionState.CellHeightGrid(ImpositionState.PlateRowCount \ 2, d - 1) > 0 And SettingsExporter.StripHeightLimit > 0 Then
+            DrawVerticalRuler(StringTable.StringTable.LookupString(56918), BaseX - 12, MiddleLabelY, ImpositionState.CellHeightGrid(ImpositionState.PlateRowCount \ 2, d - 1) + SettingsExporter.StripHeightLimit)
         End If
 
         ' Mirrors the first column from the far side: the same terms are subtracted from
@@ -78,9 +78,9 @@ Partial Module StripDrawer
             DrawVerticalRuler(StringTable.StringTable.LookupString(56918), BaseX, 0, BaseOffset + ImpositionState.SheetOffsetY + ImpositionState.PlateIndexB + TopMargin)
         End If
 
-        ' Walks adjacent pairs of copies, so it stops one short of PlateCopies; the last copy's
+        ' Walks adjacent pairs of copies, so it stops one short of PlateRowCount; the last copy's
         ' offset is drawn after the loop.
-        For s As Integer = 1 To ImpositionState.PlateCopies - 1
+        For s As Integer = 1 To ImpositionState.PlateRowCount - 1
 
             ' The plate angle picks which offset the current copy contributes. Any angle other
             ' than 0, 90, 180 or 270 keeps the value from the previous pair or the previous call,
@@ -115,22 +115,22 @@ Partial Module StripDrawer
             DrawVerticalRuler(StringTable.StringTable.LookupString(56918), BaseX, CurrentY, ImpositionState.OffsetGrid(s, d - 1))
 
             ' The middle gap also holds StripHeightLimit. As in the first loop, an odd copy count
-            ' puts it after copy PlateCopies \ 2.
-            If s = ImpositionState.PlateCopies \ 2 Then
+            ' puts it after copy PlateRowCount \ 2.
+            If s = ImpositionState.PlateRowCount \ 2 Then
                 DrawVerticalRuler(StringTable.StringTable.LookupString(56918), BaseX, CurrentY, NextAngleOffset + CurrentAngleOffset + ImpositionState.CellHeightGrid(s, d - 1) + SettingsExporter.StripHeightLimit)
             Else
                 DrawVerticalRuler(StringTable.StringTable.LookupString(56918), BaseX, CurrentY, CurrentAngleOffset + NextAngleOffset + ImpositionState.CellHeightGrid(s, d - 1))
             End If
         Next
 
-        DrawVerticalRuler(StringTable.StringTable.LookupString(56918), BaseX, CurrentY, ImpositionState.OffsetGrid(ImpositionState.PlateCopies, d - 1))
+        DrawVerticalRuler(StringTable.StringTable.LookupString(56918), BaseX, CurrentY, ImpositionState.OffsetGrid(ImpositionState.PlateRowCount, d - 1))
 
         If My.Forms.Znaczniki_Paski.SB_PasekNaDole.Value And My.Forms.Znaczniki_Paski.sb_PASKI.Value Then
             ' This bottom segment also takes BottomMargin and the last copy's cell height, and
             ' ends with PlateIndexC rather than PlateIndexB.
-            DrawVerticalRuler(StringTable.StringTable.LookupString(56918), BaseX, CurrentY, BottomMargin + ImpositionState.CellHeightGrid(ImpositionState.PlateCopies, d - 1) + BottomOffset + SettingsExporter.Opacity + System.Convert.ToSingle(My.Forms.Znaczniki_Paski.nud_OdsuniecieBrodzikow.Value) + ImpositionState.SheetOffsetY + ImpositionState.PlateIndexC)
+            DrawVerticalRuler(StringTable.StringTable.LookupString(56918), BaseX, CurrentY, BottomMargin + ImpositionState.CellHeightGrid(ImpositionState.PlateRowCount, d - 1) + BottomOffset + SettingsExporter.Opacity + System.Convert.ToSingle(My.Forms.Znaczniki_Paski.nud_OdsuniecieBrodzikow.Value) + ImpositionState.SheetOffsetY + ImpositionState.PlateIndexC)
         Else
-            DrawVerticalRuler(StringTable.StringTable.LookupString(56918), BaseX, CurrentY, BottomMargin + ImpositionState.CellHeightGrid(ImpositionState.PlateCopies, d - 1) + BottomOffset + ImpositionState.SheetOffsetY + ImpositionState.PlateIndexC)
+            DrawVerticalRuler(StringTable.StringTable.LookupString(56918), BaseX, CurrentY, BottomMargin + ImpositionState.CellHeightGrid(ImpositionState.PlateRowCount, d - 1) + BottomOffset + ImpositionState.SheetOffsetY + ImpositionState.PlateIndexC)
         End If
 
         If My.Forms.Znaczniki_Paski.SB_PasekNaGorze.Value And My.Forms.Znaczniki_Paski.sb_PASKI.Value Then

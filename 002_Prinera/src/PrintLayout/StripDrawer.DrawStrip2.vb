@@ -70,35 +70,35 @@ Namespace PrintLayout
 
 
                 '####### Granice grup ##########
-                If ImpositionState.CutMarkFlagGrid(row, ImpositionState.PlateCopies, ImpositionState.ActiveSheetIndex, d - 1) = 0 Then
+                If ImpositionState.CutMarkFlagGrid(row, ImpositionState.PlateRowCount, ImpositionState.ActiveSheetIndex, d - 1) = 0 Then
                     RightSpacing = Form_PasekWykonaj.NUD_Sp_i_Value
                 End If
 
-                If ImpositionState.CutMarkFlagGrid(row, ImpositionState.PlateCopies, ImpositionState.ActiveSheetIndex, d - 1) = 180 Then
+                If ImpositionState.CutMarkFlagGrid(row, ImpositionState.PlateRowCount, ImpositionState.ActiveSheetIndex, d - 1) = 180 Then
                     RightSpacing = Form_PasekWykonaj.NUD_Sl_i_Value
                 End If
 
-                If ImpositionState.CutMarkFlagGrid(row, ImpositionState.PlateCopies, ImpositionState.ActiveSheetIndex, d - 1) = 90 Then
+                If ImpositionState.CutMarkFlagGrid(row, ImpositionState.PlateRowCount, ImpositionState.ActiveSheetIndex, d - 1) = 90 Then
                     RightSpacing = Form_PasekWykonaj.NUD_Sg_i_Value
                 End If
 
-                If ImpositionState.CutMarkFlagGrid(row, ImpositionState.PlateCopies, ImpositionState.ActiveSheetIndex, d - 1) = 270 Then
+                If ImpositionState.CutMarkFlagGrid(row, ImpositionState.PlateRowCount, ImpositionState.ActiveSheetIndex, d - 1) = 270 Then
                     RightSpacing = Form_PasekWykonaj.NUD_Sd_i_Value
                 End If
 
-                If ImpositionState.CutMarkFlagGrid(row + 1, ImpositionState.PlateCopies, ImpositionState.ActiveSheetIndex, d - 1) = 0 Then
+                If ImpositionState.CutMarkFlagGrid(row + 1, ImpositionState.PlateRowCount, ImpositionState.ActiveSheetIndex, d - 1) = 0 Then
                     LeftSpacing = Form_PasekWykonaj.NUD_Sl_i_Value
                 End If
 
-                If ImpositionState.CutMarkFlagGrid(row + 1, ImpositionState.PlateCopies, ImpositionState.ActiveSheetIndex, d - 1) = 180 Then
+                If ImpositionState.CutMarkFlagGrid(row + 1, ImpositionState.PlateRowCount, ImpositionState.ActiveSheetIndex, d - 1) = 180 Then
                     LeftSpacing = Form_PasekWykonaj.NUD_Sp_i_Value
                 End If
 
-                If ImpositionState.CutMarkFlagGrid(row + 1, ImpositionState.PlateCopies, ImpositionState.ActiveSheetIndex, d - 1) = 90 Then
+                If ImpositionState.CutMarkFlagGrid(row + 1, ImpositionState.PlateRowCount, ImpositionState.ActiveSheetIndex, d - 1) = 90 Then
                     LeftSpacing = Form_PasekWykonaj.NUD_Sd_i_Value
                 End If
 
-                If ImpositionState.CutMarkFlagGrid(row + 1, ImpositionState.PlateCopies, ImpositionState.ActiveSheetIndex, d - 1) = 270 Then
+                If ImpositionState.CutMarkFlagGrid(row + 1, ImpositionState.PlateRowCount, ImpositionState.ActiveSheetIndex, d - 1) = 270 Then
                     LeftSpacing = Form_PasekWykonaj.NUD_Sg_i_Value
                 End If
 
@@ -111,19 +111,19 @@ Namespace PrintLayout
             Next
 
             DrawHorizontalRuler(StringTable.StringTable.LookupString(56918), BaseX, CurrentY, ImpositionState.ScaleGrid((ImpositionState.PlateColumnsCount), d - 1))
-            If ImpositionState.CutMarkFlagGrid(ImpositionState.PlateColumnsCount, ImpositionState.PlateCopies, ImpositionState.ActiveSheetIndex, d - 1) = 0 Then
+            If ImpositionState.CutMarkFlagGrid(ImpositionState.PlateColumnsCount, ImpositionState.PlateRowCount, ImpositionState.ActiveSheetIndex, d - 1) = 0 Then
                 RightSpacing = Form_PasekWykonaj.NUD_Sp_i_Value
             End If
 
-            If ImpositionState.CutMarkFlagGrid(ImpositionState.PlateColumnsCount, ImpositionState.PlateCopies, ImpositionState.ActiveSheetIndex, d - 1) = 180 Then
+            If ImpositionState.CutMarkFlagGrid(ImpositionState.PlateColumnsCount, ImpositionState.PlateRowCount, ImpositionState.ActiveSheetIndex, d - 1) = 180 Then
                 RightSpacing = Form_PasekWykonaj.NUD_Sl_i_Value
             End If
 
-            If ImpositionState.CutMarkFlagGrid(ImpositionState.PlateColumnsCount, ImpositionState.PlateCopies, ImpositionState.ActiveSheetIndex, d - 1) = 90 Then
+            If ImpositionState.CutMarkFlagGrid(ImpositionState.PlateColumnsCount, ImpositionState.PlateRowCount, ImpositionState.ActiveSheetIndex, d - 1) = 90 Then
                 RightSpacing = Form_PasekWykonaj.NUD_Sg_i_Value
             End If
 
-            If ImpositionState.CutMarkFlagGrid(ImpositionState.PlateColumnsCount, ImpositionState.PlateCopies, ImpositionState.ActiveSheetIndex, d - 1) = 270 Then
+            If ImpositionState.CutMarkFlagGrid(ImpositionState.PlateColumnsCount, ImpositionState.PlateRowCount, ImpositionState.ActiveSheetIndex, d - 1) = 270 Then
                 RightSpacing = Form_PasekWykonaj.NUD_Sd_i_Value
             End If
             ' RightSpacing now holds the value set for the rotation of the last column.

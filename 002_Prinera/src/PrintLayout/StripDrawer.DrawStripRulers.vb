@@ -45,17 +45,17 @@ Partial Module StripDrawer
         For i = 1 To ImpositionState.PlateColumnsCount - 1
             ' Rotation picks which side spacing faces the gap. A value other than 0, 90, 180 or
             ' 270 leaves the spacing from the previous column.
-            If ImpositionState.CutMarkFlagGrid(i, ImpositionState.PlateCopies, ImpositionState.ActiveSheetIndex, d - 1) = 0 Then RightSpacing = My.Forms.Form_PasekWykonaj.NUD_Sp_i_Value
-            If ImpositionState.CutMarkFlagGrid(i, ImpositionState.PlateCopies, ImpositionState.ActiveSheetIndex, d - 1) = 180 Then RightSpacing = My.Forms.Form_PasekWykonaj.NUD_Sl_i_Value
-            If ImpositionState.CutMarkFlagGrid(i, ImpositionState.PlateCopies, ImpositionState.ActiveSheetIndex, d - 1) = 90 Then RightSpacing = My.Forms.Form_PasekWykonaj.NUD_Sg_i_Value
-            If ImpositionState.CutMarkFlagGrid(i, ImpositionState.PlateCopies, ImpositionState.ActiveSheetIndex, d - 1) = 270 Then RightSpacing = My.Forms.Form_PasekWykonaj.NUD_Sd_i_Value
+            If ImpositionState.CutMarkFlagGrid(i, ImpositionState.PlateRowCount, ImpositionState.ActiveSheetIndex, d - 1) = 0 Then RightSpacing = My.Forms.Form_PasekWykonaj.NUD_Sp_i_Value
+            If ImpositionState.CutMarkFlagGrid(i, ImpositionState.PlateRowCount, ImpositionState.ActiveSheetIndex, d - 1) = 180 Then RightSpacing = My.Forms.Form_PasekWykonaj.NUD_Sl_i_Value
+            If ImpositionState.CutMarkFlagGrid(i, ImpositionState.PlateRowCount, ImpositionState.ActiveSheetIndex, d - 1) = 90 Then RightSpacing = My.Forms.Form_PasekWykonaj.NUD_Sg_i_Value
+            If ImpositionState.CutMarkFlagGrid(i, ImpositionState.PlateRowCount, ImpositionState.ActiveSheetIndex, d - 1) = 270 Then RightSpacing = My.Forms.Form_PasekWykonaj.NUD_Sd_i_Value
 
 
             ' The next column's left edge uses the opposite setting, so 0 and 180 swap Sl and Sp.
-            If ImpositionState.CutMarkFlagGrid(i + 1, ImpositionState.PlateCopies, ImpositionState.ActiveSheetIndex, d - 1) = 0 Then LeftSpacing = My.Forms.Form_PasekWykonaj.NUD_Sl_i_Value
-            If ImpositionState.CutMarkFlagGrid(i + 1, ImpositionState.PlateCopies, ImpositionState.ActiveSheetIndex, d - 1) = 180 Then LeftSpacing = My.Forms.Form_PasekWykonaj.NUD_Sp_i_Value
-            If ImpositionState.CutMarkFlagGrid(i + 1, ImpositionState.PlateCopies, ImpositionState.ActiveSheetIndex, d - 1) = 90 Then LeftSpacing = My.Forms.Form_PasekWykonaj.NUD_Sd_i_Value
-            If ImpositionState.CutMarkFlagGrid(i + 1, ImpositionState.PlateCopies, ImpositionState.ActiveSheetIndex, d - 1) = 270 Then LeftSpacing = My.Forms.Form_PasekWykonaj.NUD_Sg_i_Value
+            If ImpositionState.CutMarkFlagGrid(i + 1, ImpositionState.PlateRowCount, ImpositionState.ActiveSheetIndex, d - 1) = 0 Then LeftSpacing = My.Forms.Form_PasekWykonaj.NUD_Sl_i_Value
+            If ImpositionState.CutMarkFlagGrid(i + 1, ImpositionState.PlateRowCount, ImpositionState.ActiveSheetIndex, d - 1) = 180 Then LeftSpacing = My.Forms.Form_PasekWykonaj.NUD_Sp_i_Value
+            If ImpositionState.CutMarkFlagGrid(i + 1, ImpositionState.PlateRowCount, ImpositionState.ActiveSheetIndex, d - 1) = 90 Then LeftSpacing = My.Forms.Form_PasekWykonaj.NUD_Sd_i_Value
+            If ImpositionState.CutMarkFlagGrid(i + 1, ImpositionState.PlateRowCount, ImpositionState.ActiveSheetIndex, d - 1) = 270 Then LeftSpacing = My.Forms.Form_PasekWykonaj.NUD_Sg_i_Value
 
             DrawHorizontalRuler(StringTable.StringTable.LookupString(56918), BaseX, CurrentY, ImpositionState.ScaleGrid(i, d - 1))
             If i = ImpositionState.PlateColumnsCount \ 2 Then
@@ -66,10 +66,10 @@ Partial Module StripDrawer
         Next
         DrawHorizontalRuler(StringTable.StringTable.LookupString(56918), BaseX, CurrentY, ImpositionState.ScaleGrid(ImpositionState.PlateColumnsCount, d - 1))
         ' The last column's own rotation picks the spacing on its right, as in the loop.
-        If ImpositionState.CutMarkFlagGrid(ImpositionState.PlateColumnsCount, ImpositionState.PlateCopies, ImpositionState.ActiveSheetIndex, d - 1) = 0 Then RightSpacing = My.Forms.Form_PasekWykonaj.NUD_Sp_i_Value
-        If ImpositionState.CutMarkFlagGrid(ImpositionState.PlateColumnsCount, ImpositionState.PlateCopies, ImpositionState.ActiveSheetIndex, d - 1) = 180 Then RightSpacing = My.Forms.Form_PasekWykonaj.NUD_Sl_i_Value
-        If ImpositionState.CutMarkFlagGrid(ImpositionState.PlateColumnsCount, ImpositionState.PlateCopies, ImpositionState.ActiveSheetIndex, d - 1) = 90 Then RightSpacing = My.Forms.Form_PasekWykonaj.NUD_Sg_i_Value
-        If ImpositionState.CutMarkFlagGrid(ImpositionState.PlateColumnsCount, ImpositionState.PlateCopies, ImpositionState.ActiveSheetIndex, d - 1) = 270 Then RightSpacing = My.Forms.Form_PasekWykonaj.NUD_Sd_i_Value
+        If ImpositionState.CutMarkFlagGrid(ImpositionState.PlateColumnsCount, ImpositionState.PlateRowCount, ImpositionState.ActiveSheetIndex, d - 1) = 0 Then RightSpacing = My.Forms.Form_PasekWykonaj.NUD_Sp_i_Value
+        If ImpositionState.CutMarkFlagGrid(ImpositionState.PlateColumnsCount, ImpositionState.PlateRowCount, ImpositionState.ActiveSheetIndex, d - 1) = 180 Then RightSpacing = My.Forms.Form_PasekWykonaj.NUD_Sl_i_Value
+        If ImpositionState.CutMarkFlagGrid(ImpositionState.PlateColumnsCount, ImpositionState.PlateRowCount, ImpositionState.ActiveSheetIndex, d - 1) = 90 Then RightSpacing = My.Forms.Form_PasekWykonaj.NUD_Sg_i_Value
+        If ImpositionState.CutMarkFlagGrid(ImpositionState.PlateColumnsCount, ImpositionState.PlateRowCount, ImpositionState.ActiveSheetIndex, d - 1) = 270 Then RightSpacing = My.Forms.Form_PasekWykonaj.NUD_Sd_i_Value
         DrawHorizontalRuler(StringTable.StringTable.LookupString(56918), BaseX, CurrentY, RightSpacing + ImpositionState.CellWidthGrid(ImpositionState.PlateColumnsCount, d - 1) + ExtraWidth + ImpositionState.ScaleX + ImpositionState.SheetOffsetX + ImpositionState.SideMarginMarkLength)
 
         DrawHorizontalRuler(StringTable.StringTable.LookupString(56918), BaseY + ImpositionState.ScaleX + ImpositionState.SheetOffsetX + ImpositionState.SideMarginMarkLength + BottomMargin3, CurrentY + 6, x0 - BottomMargin3 - BottomMargin2 + SettingsExporter.XPosition)

@@ -79,30 +79,30 @@ Partial Module StripDrawer
             ' 180 swaps the left and right values, and 90 and 270 use Sg and Sd. Any other angle
             ' keeps the value from the previous pass, because RightSpacing and LeftSpacing are not
             ' reset.
-            If ImpositionState.CutMarkFlagGrid(i, ImpositionState.PlateCopies, ImpositionState.ActiveSheetIndex, d - 1) = 0 Then
+            If ImpositionState.CutMarkFlagGrid(i, ImpositionState.PlateRowCount, ImpositionState.ActiveSheetIndex, d - 1) = 0 Then
                 RightSpacing = Form_PasekWykonaj.NUD_Sp_i_Value
             End If
-            If ImpositionState.CutMarkFlagGrid(i, ImpositionState.PlateCopies, ImpositionState.ActiveSheetIndex, d - 1) = 180 Then
+            If ImpositionState.CutMarkFlagGrid(i, ImpositionState.PlateRowCount, ImpositionState.ActiveSheetIndex, d - 1) = 180 Then
                 RightSpacing = Form_PasekWykonaj.NUD_Sl_i_Value
             End If
-            If ImpositionState.CutMarkFlagGrid(i, ImpositionState.PlateCopies, ImpositionState.ActiveSheetIndex, d - 1) = 90 Then
+            If ImpositionState.CutMarkFlagGrid(i, ImpositionState.PlateRowCount, ImpositionState.ActiveSheetIndex, d - 1) = 90 Then
                 RightSpacing = Form_PasekWykonaj.NUD_Sg_i_Value
             End If
-            If ImpositionState.CutMarkFlagGrid(i, ImpositionState.PlateCopies, ImpositionState.ActiveSheetIndex, d - 1) = 270 Then
+            If ImpositionState.CutMarkFlagGrid(i, ImpositionState.PlateRowCount, ImpositionState.ActiveSheetIndex, d - 1) = 270 Then
                 RightSpacing = Form_PasekWykonaj.NUD_Sd_i_Value
             End If
             ' Column i + 1 uses the mirrored mapping for its left edge: 0 uses Sl, 180 uses Sp, 90
             ' uses Sd and 270 uses Sg.
-            If ImpositionState.CutMarkFlagGrid(i + 1, ImpositionState.PlateCopies, ImpositionState.ActiveSheetIndex, d - 1) = 0 Then
+            If ImpositionState.CutMarkFlagGrid(i + 1, ImpositionState.PlateRowCount, ImpositionState.ActiveSheetIndex, d - 1) = 0 Then
                 LeftSpacing = Form_PasekWykonaj.NUD_Sl_i_Value
             End If
-            If ImpositionState.CutMarkFlagGrid(i + 1, ImpositionState.PlateCopies, ImpositionState.ActiveSheetIndex, d - 1) = 180 Then
+            If ImpositionState.CutMarkFlagGrid(i + 1, ImpositionState.PlateRowCount, ImpositionState.ActiveSheetIndex, d - 1) = 180 Then
                 LeftSpacing = Form_PasekWykonaj.NUD_Sp_i_Value
             End If
-            If ImpositionState.CutMarkFlagGrid(i + 1, ImpositionState.PlateCopies, ImpositionState.ActiveSheetIndex, d - 1) = 90 Then
+            If ImpositionState.CutMarkFlagGrid(i + 1, ImpositionState.PlateRowCount, ImpositionState.ActiveSheetIndex, d - 1) = 90 Then
                 LeftSpacing = Form_PasekWykonaj.NUD_Sd_i_Value
             End If
-            If ImpositionState.CutMarkFlagGrid(i + 1, ImpositionState.PlateCopies, ImpositionState.ActiveSheetIndex, d - 1) = 270 Then
+            If ImpositionState.CutMarkFlagGrid(i + 1, ImpositionState.PlateRowCount, ImpositionState.ActiveSheetIndex, d - 1) = 270 Then
                 LeftSpacing = Form_PasekWykonaj.NUD_Sg_i_Value
             End If
             DrawHorizontalRuler(StringTable.StringTable.LookupString(56918), BaseX, CurrentY, ImpositionState.ScaleGrid(i, d - 1))
@@ -118,16 +118,16 @@ Partial Module StripDrawer
 
         DrawHorizontalRuler(StringTable.StringTable.LookupString(56918), BaseX, CurrentY,
                       ImpositionState.ScaleGrid(ImpositionState.PlateColumnsCount, d - 1))
-        If ImpositionState.CutMarkFlagGrid(ImpositionState.PlateColumnsCount, ImpositionState.PlateCopies, ImpositionState.ActiveSheetIndex, d - 1) = 0 Then
+        If ImpositionState.CutMarkFlagGrid(ImpositionState.PlateColumnsCount, ImpositionState.PlateRowCount, ImpositionState.ActiveSheetIndex, d - 1) = 0 Then
             RightSpacing = Form_PasekWykonaj.NUD_Sp_i_Value
         End If
-        If ImpositionState.CutMarkFlagGrid(ImpositionState.PlateColumnsCount, ImpositionState.PlateCopies, ImpositionState.ActiveSheetIndex, d - 1) = 180 Then
+        If ImpositionState.CutMarkFlagGrid(ImpositionState.PlateColumnsCount, ImpositionState.PlateRowCount, ImpositionState.ActiveSheetIndex, d - 1) = 180 Then
             RightSpacing = Form_PasekWykonaj.NUD_Sl_i_Value
         End If
-        If ImpositionState.CutMarkFlagGrid(ImpositionState.PlateColumnsCount, ImpositionState.PlateCopies, ImpositionState.ActiveSheetIndex, d - 1) = 90 Then
+        If ImpositionState.CutMarkFlagGrid(ImpositionState.PlateColumnsCount, ImpositionState.PlateRowCount, ImpositionState.ActiveSheetIndex, d - 1) = 90 Then
             RightSpacing = Form_PasekWykonaj.NUD_Sg_i_Value
         End If
-        If ImpositionState.CutMarkFlagGrid(ImpositionState.PlateColumnsCount, ImpositionState.PlateCopies, ImpositionState.ActiveSheetIndex, d - 1) = 270 Then
+        If ImpositionState.CutMarkFlagGrid(ImpositionState.PlateColumnsCount, ImpositionState.PlateRowCount, ImpositionState.ActiveSheetIndex, d - 1) = 270 Then
             RightSpacing = Form_PasekWykonaj.NUD_Sd_i_Value
         End If
         ' RightSpacing now holds the value set for the rotation of column PlateColumnsCount.

@@ -252,7 +252,7 @@ Finish:
 
             Dim rowCount As Integer = 0
             If ActiveSourceTab = "M700Prime" Then
-                rowCount = App.Geometry.ImpositionState.PlateCopies
+                rowCount = App.Geometry.ImpositionState.PlateRowCount
             End If
             If ActiveSourceTab = "VP210" Then
                 rowCount = Imposition.LayoutCalculator.ColumnCount
@@ -302,7 +302,7 @@ Finish:
                 ' In gripper single mode, all files stay "Nie".
                 If App.Geometry.ImpositionState.IsGripperSingleMode = False Then
                     For sheet = 1 To My.Forms.Form_Glowna.DGW_Arkusze.ColumnCount
-                        For plateRow = 1 To App.Geometry.ImpositionState.PlateCopies
+                        For plateRow = 1 To App.Geometry.ImpositionState.PlateRowCount
                             For column = 1 To App.Geometry.ImpositionState.PlateColumnsCount
                                 If My.Forms.Form_Glowna.DGW_ListaPlikowI.RowCount > 0 Then
                                     ' A grid value is a file row number plus one, and 0 means an

@@ -271,7 +271,7 @@ Namespace SettingsExport
 
                         'poszczegolne dlugosci poszczególnego arkusza
 
-                        For ikk = 1 To ImpositionState.PlateCopies
+                        For ikk = 1 To ImpositionState.PlateRowCount
                             ' The total height that follows is SumL1 plus top and bottom offsets
                             ' plus StripHeightLimit.
                             ImpositionState.GuideOffsetB = ImpositionState.OffsetGrid(ikk, 0)
@@ -300,7 +300,7 @@ Namespace SettingsExport
                             If ImpositionState.CellLabelGrid(0, 0, 0) = Nothing Then ImpositionState.CellLabelGrid(0, 0, 0) = "-5.0:2:true:false:false:::::::::::::::"
 
                             Dim itablicaPar = ImpositionState.CellLabelGrid(0, 0, 0).Split(":"c)
-                            ' Field 2 false means the copies repeat along PlateCopies. Height
+                            ' Field 2 false means the copies repeat along PlateRowCount. Height
                             ' grows by field 1 once per gap between copies, for example 2 * (3 -
                             ' 1) = 4 for three copies. Width grows by |field 0| unless the check
                             ' below leaves rysujRozne true.
@@ -312,14 +312,14 @@ Namespace SettingsExport
                                     ' ones when it is zero or more, even ones when it is negative.
                                     ' Any non-zero fold flag among them turns rysujRozne off.
                                     If CDbl(itablicaPar(0)) >= 0 Then
-                                        For z = 1 To ImpositionState.PlateCopies
+                                        For z = 1 To ImpositionState.PlateRowCount
                                             If ImpositionState.FoldMarkFlagGrid(ImpositionState.PlateColumnsCount, z, 1, 0) <> 0 And z Mod 2 = 1 Then
                                                 rysujRozne = False
                                             End If
                                         Next
                                     End If
                                     If CDbl(itablicaPar(0)) < 0 Then
-                                        For z = 1 To ImpositionState.PlateCopies
+                                        For z = 1 To ImpositionState.PlateRowCount
                                             If ImpositionState.FoldMarkFlagGrid(ImpositionState.PlateColumnsCount, z, 1, 0) <> 0 And z Mod 2 = 0 Then
                                                 rysujRozne = False
                                             End If
@@ -328,14 +328,14 @@ Namespace SettingsExport
 
                                     If rysujRozne Then
                                         ImpositionState.MinimumMarginY = ImpositionState.MinimumMarginY
-                                        ImpositionState.SpacingTop = ImpositionState.SpacingTop + CSng(itablicaPar(1)) * (ImpositionState.PlateCopies - 1)
+                                        ImpositionState.SpacingTop = ImpositionState.SpacingTop + CSng(itablicaPar(1)) * (ImpositionState.PlateRowCount - 1)
                                     Else
                                         ImpositionState.MinimumMarginY = ImpositionState.MinimumMarginY + Math.Abs(CSng(itablicaPar(0)))
-                                        ImpositionState.SpacingTop = ImpositionState.SpacingTop + CSng(itablicaPar(1)) * (ImpositionState.PlateCopies - 1)
+                                        ImpositionState.SpacingTop = ImpositionState.SpacingTop + CSng(itablicaPar(1)) * (ImpositionState.PlateRowCount - 1)
                                     End If
                                 Else
                                     ImpositionState.MinimumMarginY = ImpositionState.MinimumMarginY + Math.Abs(CSng(itablicaPar(0)))
-                                    ImpositionState.SpacingTop = ImpositionState.SpacingTop + CSng(itablicaPar(1)) * (ImpositionState.PlateCopies - 1)
+                                    ImpositionState.SpacingTop = ImpositionState.SpacingTop + CSng(itablicaPar(1)) * (ImpositionState.PlateRowCount - 1)
                                 End If
                             End If
                             ' Field 2 true is the mirror case along PlateColumnsCount. Width grows
@@ -347,14 +347,14 @@ Namespace SettingsExport
 
                                     If CDbl(itablicaPar(0)) >= 0 Then
                                         For z = 1 To ImpositionState.PlateColumnsCount
-                                            If ImpositionState.FoldMarkFlagGrid(z, ImpositionState.PlateCopies, 1, 0) <> 0 And z Mod 2 = 1 Then
+                                            If ImpositionState.FoldMarkFlagGrid(z, ImpositionState.PlateRowCount, 1, 0) <> 0 And z Mod 2 = 1 Then
                                                 rysujRozne = False
                                             End If
                                         Next
                                     End If
                                     If CDbl(itablicaPar(0)) < 0 Then
                                         For z = 1 To ImpositionState.PlateColumnsCount
-                                            If ImpositionState.FoldMarkFlagGrid(z, ImpositionState.PlateCopies, 1, 0) <> 0 And z Mod 2 = 0 Then
+                                            If ImpositionState.FoldMarkFlagGrid(z, ImpositionState.PlateRowCount, 1, 0) <> 0 And z Mod 2 = 0 Then
                                                 rysujRozne = False
                                             End If
                                         Next

@@ -170,7 +170,7 @@ Namespace SettingsExport
             Dim T As Boolean = False
             For C As Integer = 0 To 1
                 For j As Integer = 1 To My.Forms.Form_Glowna.DGW_Arkusze.ColumnCount
-                    For a As Integer = 1 To ImpositionState.PlateCopies
+                    For a As Integer = 1 To ImpositionState.PlateRowCount
                         For jk As Integer = 1 To ImpositionState.PlateColumnsCount
                             If d = StringTable.StringTable.LookupString(6392) Then If ImpositionState.SideLabelGrid(jk, a, 1, C) <> ImpositionState.MarkLabelGrid(jk, a, j, C) Then T = True
                             If d = StringTable.StringTable.LookupString(6296) Then If ImpositionState.SideLabelGrid(jk, a, 1, C) <> ImpositionState.MarkLabelGrid(jk, a, j, C) Then T = True

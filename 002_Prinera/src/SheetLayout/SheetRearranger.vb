@@ -9,13 +9,13 @@ Module SheetRearranger
         Dim kolX, wierszX, strona As Integer
         For strona = 1 To My.Forms.Form_Glowna.DGW_Arkusze.ColumnCount
             If App.Geometry.ImpositionState.ArrangementFlags(strona) = True Then
-                For wierszX = 1 To App.Geometry.ImpositionState.PlateCopies
+                For wierszX = 1 To App.Geometry.ImpositionState.PlateRowCount
                     For kolX = 1 To App.Geometry.ImpositionState.PlateColumnsCount
                         App.Geometry.ImpositionState.FoldMarkFlagGrid(kolX, wierszX, strona, 0) = App.Geometry.ImpositionState.SideIndexGrid(kolX, wierszX, strona, 0)
                         ' The column and copy are both reversed on the back side. For example,
                         ' with 4 columns and 2 copies, target (1,1) takes source (4,2) and target
                         ' (3,2) takes source (2,1).
-                        App.Geometry.ImpositionState.FoldMarkFlagGrid(kolX, wierszX, strona, 1) = App.Geometry.ImpositionState.SideIndexGrid((App.Geometry.ImpositionState.PlateColumnsCount - kolX + 1), (App.Geometry.ImpositionState.PlateCopies - wierszX + 1), strona, 1)
+                        App.Geometry.ImpositionState.FoldMarkFlagGrid(kolX, wierszX, strona, 1) = App.Geometry.ImpositionState.SideIndexGrid((App.Geometry.ImpositionState.PlateColumnsCount - kolX + 1), (App.Geometry.ImpositionState.PlateRowCount - wierszX + 1), strona, 1)
                     Next kolX
                 Next wierszX
             End If
@@ -51,18 +51,18 @@ Module SheetRearranger
 
     ''' <summary>
     ''' This is front side only (side 0). The front rows of a sheet are regrouped so that each
-    ''' target row takes half-rows from two source rows. PlateCopies and PlateColumnsCount are
+    ''' target row takes half-rows from two source rows. PlateRowCount and PlateColumnsCount are
     ''' expected to be even.
     ''' </summary>
     Public Sub FoldSheetHalvesLeft()
         Dim kolX, wierszX, strona, kolejny_slot As Integer
         For strona = 1 To My.Forms.Form_Glowna.DGW_Arkusze.ColumnCount
             If App.Geometry.ImpositionState.ArrangementFlags(strona) = True Then
-                Dim kolejny_rzad As Integer = App.Geometry.ImpositionState.PlateCopies
+                Dim kolejny_rzad As Integer = App.Geometry.ImpositionState.PlateRowCount
                 ' Halving with / gives a Double, which VB rounds to the nearest even integer when
                 ' it is used as a bound or an index. For example, 5/2 becomes 2 and 7/2 becomes 4,
                 ' so odd counts do not split into equal halves.
-                For wierszX = App.Geometry.ImpositionState.PlateCopies / 2 To 1 Step -1
+                For wierszX = App.Geometry.ImpositionState.PlateRowCount / 2 To 1 Step -1
                     For kolX = (App.Geometry.ImpositionState.PlateColumnsCount / 2 + 1) To App.Geometry.ImpositionState.PlateColumnsCount
                         ' With 4 copies, target row 2 takes source rows 4 and 3, and row 1 takes
                         ' rows 2 and 1. The right half is filled from source row kolejny_rzad and
@@ -77,7 +77,7 @@ Module SheetRearranger
                 Next wierszX
                 kolejny_slot = 0
                 kolejny_rzad = 1
-                For wierszX = App.Geometry.ImpositionState.PlateCopies To App.Geometry.ImpositionState.PlateCopies / 2 + 1 Step -1
+                For wierszX = App.Geometry.ImpositionState.PlateRowCount To App.Geometry.ImpositionState.PlateRowCount / 2 + 1 Step -1
                     kolejny_slot = 0
                     For kolX = App.Geometry.ImpositionState.PlateColumnsCount / 2 + 1 To App.Geometry.ImpositionState.PlateColumnsCount
                         ' The index reduces to PlateColumnsCount - kolejny_slot. The source's
@@ -117,17 +117,17 @@ Module SheetRearranger
 
     ''' <summary>
     ''' This is front side only. Each source row fills a pair of target rows. Source rows 1 to
-    ''' PlateCopies/2 feed the left halves, and the rows above feed the right halves in reverse.
+    ''' PlateRowCount/2 feed the left halves, and the rows above feed the right halves in reverse.
     ''' </summary>
     Public Sub FoldSheetHalvesRight()
         Dim kolX, wierszX, strona, kolejny_slot As Integer
         For strona = 1 To My.Forms.Form_Glowna.DGW_Arkusze.ColumnCount
             If App.Geometry.ImpositionState.ArrangementFlags(strona) = True Then
-                Dim kolejny_rzad As Integer = (App.Geometry.ImpositionState.PlateCopies / 2)
-                ' Step -2 writes rows wierszX and wierszX - 1, so PlateCopies must be even or row
+                Dim kolejny_rzad As Integer = (App.Geometry.ImpositionState.PlateRowCount / 2)
+                ' Step -2 writes rows wierszX and wierszX - 1, so PlateRowCount must be even or row
                 ' 0 is written. With 4 copies, rows 4 and 3 come from source row 2, and rows 2 and
                 ' 1 from source row 1.
-                For wierszX = App.Geometry.ImpositionState.PlateCopies To 1 Step -2
+                For wierszX = App.Geometry.ImpositionState.PlateRowCount To 1 Step -2
                     For kolX = 1 To (App.Geometry.ImpositionState.PlateColumnsCount / 2)
                         App.Geometry.ImpositionState.FoldMarkFlagGrid(kolX, wierszX, strona, 0) = App.Geometry.ImpositionState.SideIndexGrid(kolX + (App.Geometry.ImpositionState.PlateColumnsCount / 2), kolejny_rzad, strona, 0)
                     Next kolX
@@ -137,8 +137,8 @@ Module SheetRearranger
                     kolejny_rzad -= 1
                 Next wierszX
                 kolejny_slot = 0
-                kolejny_rzad = App.Geometry.ImpositionState.PlateCopies
-                For wierszX = 1 To App.Geometry.ImpositionState.PlateCopies Step 2
+                kolejny_rzad = App.Geometry.ImpositionState.PlateRowCount
+                For wierszX = 1 To App.Geometry.ImpositionState.PlateRowCount Step 2
                     kolejny_slot = 0
                     For kolX = (App.Geometry.ImpositionState.PlateColumnsCount / 2 + 1) To App.Geometry.ImpositionState.PlateColumnsCount
                         ' This reduces to PlateColumnsCount/2 - kolejny_slot, so the source's left
@@ -150,7 +150,7 @@ Module SheetRearranger
                     For kolX = (App.Geometry.ImpositionState.PlateColumnsCount / 2 + 1) To App.Geometry.ImpositionState.PlateColumnsCount
                         ' This reduces to PlateColumnsCount - kolejny_slot, so the source's right
                         ' half is read in reverse into row wierszX + 1. That row must exist, which
-                        ' again needs an even PlateCopies.
+                        ' again needs an even PlateRowCount.
                         App.Geometry.ImpositionState.FoldMarkFlagGrid(kolX, wierszX + 1, strona, 0) = App.Geometry.ImpositionState.SideIndexGrid(kolX + (App.Geometry.ImpositionState.PlateColumnsCount - kolX) - kolejny_slot, kolejny_rzad, strona, 0)
                         kolejny_slot += 1
                     Next kolX
@@ -196,7 +196,7 @@ Module SheetRearranger
         Dim kolejny_rzad As Integer = My.Forms.Form_Glowna.DGW_Arkusze.ColumnCount
         For strona = liczba_stron_tyl To 1 Step -1
             If App.Geometry.ImpositionState.ArrangementFlags(strona) = True Then
-                For wierszX = 1 To App.Geometry.ImpositionState.PlateCopies
+                For wierszX = 1 To App.Geometry.ImpositionState.PlateRowCount
                     For kolX = 1 To App.Geometry.ImpositionState.PlateColumnsCount / 2
                         ' With 4 columns, sheet kolejny_rzad - 1 gets front columns 1–2 in columns
                         ' 1–2, and sheet kolejny_rzad gets front columns 3–4 in columns 1–2.
@@ -204,7 +204,7 @@ Module SheetRearranger
                         App.Geometry.ImpositionState.FoldMarkFlagGrid(kolX, wierszX, kolejny_rzad, 0) = App.Geometry.ImpositionState.SideIndexGrid(kolX + App.Geometry.ImpositionState.PlateColumnsCount / 2, wierszX, strona, 0)
                     Next kolX
                 Next wierszX
-                For wierszX = 1 To App.Geometry.ImpositionState.PlateCopies
+                For wierszX = 1 To App.Geometry.ImpositionState.PlateRowCount
                     For kolX = (App.Geometry.ImpositionState.PlateColumnsCount / 2 + 1) To App.Geometry.ImpositionState.PlateColumnsCount
                         ' The right halves come from the back side. Sheet kolejny_rzad - 1 gets
                         ' back columns 3–4 in place, and sheet kolejny_rzad gets back columns 1–2
@@ -246,19 +246,19 @@ Module SheetRearranger
         Do While strona <= My.Forms.Form_Glowna.DGW_Arkusze.ColumnCount
             If App.Geometry.ImpositionState.ArrangementFlags(strona) = True Then
                 If tryb_calosc_nowy_stary = True Then
-                    For wierszX = 1 To App.Geometry.ImpositionState.PlateCopies
+                    For wierszX = 1 To App.Geometry.ImpositionState.PlateRowCount
                         For kolX = 1 To App.Geometry.ImpositionState.PlateColumnsCount / 2
                             App.Geometry.ImpositionState.FoldMarkFlagGrid(kolX, wierszX, strona, 0) = App.Geometry.ImpositionState.SideIndexGrid(kolX, wierszX, strona, 0)
                         Next kolX
                     Next wierszX
-                    For wierszX = 1 To App.Geometry.ImpositionState.PlateCopies
+                    For wierszX = 1 To App.Geometry.ImpositionState.PlateRowCount
                         For kolX = (App.Geometry.ImpositionState.PlateColumnsCount / 2 + 1) To App.Geometry.ImpositionState.PlateColumnsCount
                             App.Geometry.ImpositionState.FoldMarkFlagGrid(kolX, wierszX, strona, 1) = App.Geometry.ImpositionState.SideIndexGrid(kolX, wierszX, strona, 0)
                         Next kolX
                     Next wierszX
                     tryb_calosc_nowy_stary = False
                 Else
-                    For wierszX = 1 To App.Geometry.ImpositionState.PlateCopies
+                    For wierszX = 1 To App.Geometry.ImpositionState.PlateRowCount
                         For kolX = 1 To App.Geometry.ImpositionState.PlateColumnsCount / 2
                             ' The partner is addressed as strona - 1, the sheet directly before,
                             ' not the previously flagged one. Pairs are therefore expected to be
@@ -266,7 +266,7 @@ Module SheetRearranger
                             App.Geometry.ImpositionState.FoldMarkFlagGrid(kolX + App.Geometry.ImpositionState.PlateColumnsCount / 2, wierszX, strona - 1, 0) = App.Geometry.ImpositionState.SideIndexGrid(kolX, wierszX, strona, 0)
                         Next kolX
                     Next wierszX
-                    For wierszX = 1 To App.Geometry.ImpositionState.PlateCopies
+                    For wierszX = 1 To App.Geometry.ImpositionState.PlateRowCount
                         For kolX = (App.Geometry.ImpositionState.PlateColumnsCount / 2 + 1) To App.Geometry.ImpositionState.PlateColumnsCount
                             App.Geometry.ImpositionState.FoldMarkFlagGrid(kolX - App.Geometry.ImpositionState.PlateColumnsCount / 2, wierszX, strona - 1, 1) = App.Geometry.ImpositionState.SideIndexGrid(kolX, wierszX, strona, 0)
                         Next kolX
@@ -312,18 +312,18 @@ Module SheetRearranger
         For strona = liczba_stron_tyl To 1 Step -1
             If App.Geometry.ImpositionState.ArrangementFlags(strona) = True Then
                 For wierszX = 1 To App.Geometry.ImpositionState.PlateColumnsCount
-                    For kolX = 1 To App.Geometry.ImpositionState.PlateCopies / 2
+                    For kolX = 1 To App.Geometry.ImpositionState.PlateRowCount / 2
                         App.Geometry.ImpositionState.FoldMarkFlagGrid(wierszX, kolX, kolejny_rzad - 1, 0) = App.Geometry.ImpositionState.SideIndexGrid(wierszX, kolX, strona, 0)
                         ' With 4 copies, sheet kolejny_rzad gets back copies 1–2 in copies 3–4,
                         ' while sheet kolejny_rzad - 1 keeps front copies 1–2 in place.
-                        App.Geometry.ImpositionState.FoldMarkFlagGrid(wierszX, kolX + App.Geometry.ImpositionState.PlateCopies / 2, kolejny_rzad, 0) = App.Geometry.ImpositionState.SideIndexGrid(wierszX, kolX, strona, 1)
+                        App.Geometry.ImpositionState.FoldMarkFlagGrid(wierszX, kolX + App.Geometry.ImpositionState.PlateRowCount / 2, kolejny_rzad, 0) = App.Geometry.ImpositionState.SideIndexGrid(wierszX, kolX, strona, 1)
                     Next kolX
                 Next wierszX
                 For wierszX = 1 To App.Geometry.ImpositionState.PlateColumnsCount
-                    For kolX = (App.Geometry.ImpositionState.PlateCopies / 2 + 1) To App.Geometry.ImpositionState.PlateCopies
+                    For kolX = (App.Geometry.ImpositionState.PlateRowCount / 2 + 1) To App.Geometry.ImpositionState.PlateRowCount
                         ' Sheet kolejny_rzad gets front copies 3–4 in copies 1–2, and sheet
                         ' kolejny_rzad - 1 gets back copies 3–4 in place.
-                        App.Geometry.ImpositionState.FoldMarkFlagGrid(wierszX, kolX - App.Geometry.ImpositionState.PlateCopies / 2, kolejny_rzad, 0) = App.Geometry.ImpositionState.SideIndexGrid(wierszX, kolX, strona, 0)
+                        App.Geometry.ImpositionState.FoldMarkFlagGrid(wierszX, kolX - App.Geometry.ImpositionState.PlateRowCount / 2, kolejny_rzad, 0) = App.Geometry.ImpositionState.SideIndexGrid(wierszX, kolX, strona, 0)
                         App.Geometry.ImpositionState.FoldMarkFlagGrid(wierszX, kolX, kolejny_rzad - 1, 0) = App.Geometry.ImpositionState.SideIndexGrid(wierszX, kolX, strona, 1)
                     Next kolX
                 Next wierszX
@@ -363,14 +363,14 @@ Module SheetRearranger
         For strona = liczba_stron_tyl To 1 Step -1
             If App.Geometry.ImpositionState.ArrangementFlags(strona) = True Then
                 For wierszX = 1 To App.Geometry.ImpositionState.PlateColumnsCount
-                    For kolX = 1 To App.Geometry.ImpositionState.PlateCopies / 2
+                    For kolX = 1 To App.Geometry.ImpositionState.PlateRowCount / 2
                         App.Geometry.ImpositionState.FoldMarkFlagGrid(wierszX, kolX, kolejny_rzad - 1, 0) = App.Geometry.ImpositionState.SideIndexGrid(wierszX, kolX, strona, 0)
-                        App.Geometry.ImpositionState.FoldMarkFlagGrid(wierszX, kolX + App.Geometry.ImpositionState.PlateCopies / 2, kolejny_rzad, 0) = App.Geometry.ImpositionState.SideIndexGrid(wierszX, kolX, strona, 1)
+                        App.Geometry.ImpositionState.FoldMarkFlagGrid(wierszX, kolX + App.Geometry.ImpositionState.PlateRowCount / 2, kolejny_rzad, 0) = App.Geometry.ImpositionState.SideIndexGrid(wierszX, kolX, strona, 1)
                     Next kolX
                 Next wierszX
                 For wierszX = 1 To App.Geometry.ImpositionState.PlateColumnsCount
-                    For kolX = (App.Geometry.ImpositionState.PlateCopies / 2 + 1) To App.Geometry.ImpositionState.PlateCopies
-                        App.Geometry.ImpositionState.FoldMarkFlagGrid(wierszX, kolX - App.Geometry.ImpositionState.PlateCopies / 2, kolejny_rzad, 0) = App.Geometry.ImpositionState.SideIndexGrid(wierszX, kolX, strona, 0)
+                    For kolX = (App.Geometry.ImpositionState.PlateRowCount / 2 + 1) To App.Geometry.ImpositionState.PlateRowCount
+                        App.Geometry.ImpositionState.FoldMarkFlagGrid(wierszX, kolX - App.Geometry.ImpositionState.PlateRowCount / 2, kolejny_rzad, 0) = App.Geometry.ImpositionState.SideIndexGrid(wierszX, kolX, strona, 0)
                         App.Geometry.ImpositionState.FoldMarkFlagGrid(wierszX, kolX, kolejny_rzad - 1, 0) = App.Geometry.ImpositionState.SideIndexGrid(wierszX, kolX, strona, 1)
                     Next kolX
                 Next wierszX
@@ -406,25 +406,25 @@ Module SheetRearranger
             If App.Geometry.ImpositionState.ArrangementFlags(strona) = True Then
                 If tryb_calosc_nowy_stary = True Then
                     For wierszX = 1 To App.Geometry.ImpositionState.PlateColumnsCount
-                        For kolX = 1 To App.Geometry.ImpositionState.PlateCopies / 2
+                        For kolX = 1 To App.Geometry.ImpositionState.PlateRowCount / 2
                             App.Geometry.ImpositionState.FoldMarkFlagGrid(wierszX, kolX, strona, 0) = App.Geometry.ImpositionState.SideIndexGrid(wierszX, kolX, strona, 0)
                         Next kolX
                     Next wierszX
                     For wierszX = 1 To App.Geometry.ImpositionState.PlateColumnsCount
-                        For kolX = (App.Geometry.ImpositionState.PlateCopies / 2 + 1) To App.Geometry.ImpositionState.PlateCopies
+                        For kolX = (App.Geometry.ImpositionState.PlateRowCount / 2 + 1) To App.Geometry.ImpositionState.PlateRowCount
                             App.Geometry.ImpositionState.FoldMarkFlagGrid(wierszX, kolX, strona, 1) = App.Geometry.ImpositionState.SideIndexGrid(wierszX, kolX, strona, 0)
                         Next kolX
                     Next wierszX
                     tryb_calosc_nowy_stary = False
                 Else
                     For wierszX = 1 To App.Geometry.ImpositionState.PlateColumnsCount
-                        For kolX = 1 To App.Geometry.ImpositionState.PlateCopies / 2
-                            App.Geometry.ImpositionState.FoldMarkFlagGrid(wierszX, kolX, strona - 1, 1) = App.Geometry.ImpositionState.SideIndexGrid(wierszX, kolX + App.Geometry.ImpositionState.PlateCopies / 2, strona, 0)
+                        For kolX = 1 To App.Geometry.ImpositionState.PlateRowCount / 2
+                            App.Geometry.ImpositionState.FoldMarkFlagGrid(wierszX, kolX, strona - 1, 1) = App.Geometry.ImpositionState.SideIndexGrid(wierszX, kolX + App.Geometry.ImpositionState.PlateRowCount / 2, strona, 0)
                         Next kolX
                     Next wierszX
                     For wierszX = 1 To App.Geometry.ImpositionState.PlateColumnsCount
-                        For kolX = (App.Geometry.ImpositionState.PlateCopies / 2 + 1) To App.Geometry.ImpositionState.PlateCopies
-                            App.Geometry.ImpositionState.FoldMarkFlagGrid(wierszX, kolX, strona - 1, 0) = App.Geometry.ImpositionState.SideIndexGrid(wierszX, kolX - App.Geometry.ImpositionState.PlateCopies / 2, strona, 0)
+                        For kolX = (App.Geometry.ImpositionState.PlateRowCount / 2 + 1) To App.Geometry.ImpositionState.PlateRowCount
+                            App.Geometry.ImpositionState.FoldMarkFlagGrid(wierszX, kolX, strona - 1, 0) = App.Geometry.ImpositionState.SideIndexGrid(wierszX, kolX - App.Geometry.ImpositionState.PlateRowCount / 2, strona, 0)
                         Next kolX
                     Next wierszX
                     tryb_calosc_nowy_stary = True
@@ -512,7 +512,7 @@ Module SheetRearranger
                 ' read after the first step has already removed sheets.
                 App.Geometry.ImpositionState.SideIndexGrid = New Integer(
                             App.Geometry.ImpositionState.PlateColumnsCount,
-                            App.Geometry.ImpositionState.PlateCopies,
+                            App.Geometry.ImpositionState.PlateRowCount,
                             My.Forms.Form_Glowna.DGW_Arkusze.ColumnCount,
                             1) {}
                 ' Array.Copy treats both multidimensional arrays as flat sequences. Elements only
@@ -535,7 +535,7 @@ Module SheetRearranger
             Try
                 App.Geometry.ImpositionState.SideIndexGrid = New Integer(
                             App.Geometry.ImpositionState.PlateColumnsCount,
-                            App.Geometry.ImpositionState.PlateCopies,
+                            App.Geometry.ImpositionState.PlateRowCount,
                             My.Forms.Form_Glowna.DGW_Arkusze.ColumnCount,
                             1) {}
                 Array.Copy(App.Geometry.ImpositionState.FoldMarkFlagGrid, App.Geometry.ImpositionState.SideIndexGrid, App.Geometry.ImpositionState.FoldMarkFlagGrid.Length)
@@ -552,7 +552,7 @@ Module SheetRearranger
             Try
                 App.Geometry.ImpositionState.SideIndexGrid = New Integer(
                             App.Geometry.ImpositionState.PlateColumnsCount,
-                            App.Geometry.ImpositionState.PlateCopies,
+                            App.Geometry.ImpositionState.PlateRowCount,
                             My.Forms.Form_Glowna.DGW_Arkusze.ColumnCount,
                             1) {}
                 Array.Copy(App.Geometry.ImpositionState.FoldMarkFlagGrid, App.Geometry.ImpositionState.SideIndexGrid, App.Geometry.ImpositionState.FoldMarkFlagGrid.Length)
@@ -570,7 +570,7 @@ Module SheetRearranger
             Try
                 App.Geometry.ImpositionState.SideIndexGrid = New Integer(
                             App.Geometry.ImpositionState.PlateColumnsCount,
-                            App.Geometry.ImpositionState.PlateCopies,
+                            App.Geometry.ImpositionState.PlateRowCount,
                             My.Forms.Form_Glowna.DGW_Arkusze.ColumnCount,
                             1) {}
                 Array.Copy(App.Geometry.ImpositionState.FoldMarkFlagGrid, App.Geometry.ImpositionState.SideIndexGrid, App.Geometry.ImpositionState.FoldMarkFlagGrid.Length)

@@ -181,7 +181,7 @@ Partial Module ImpositionState
     Public PlatePageCount As Integer
     Public PlateRowsCount As Integer
     Public PlateColumnsCount As Integer
-    Public PlateCopies As Integer
+    Public PlateRowCount As Integer
     Public PlateSequenceNumber As Integer
     Public StackCount As Integer
     Public StackIndex As Integer
@@ -361,7 +361,7 @@ Partial Module ImpositionState
         Form_Glowna.NUD_UzytkiKolumny.Value = 1
 
         PlateColumnsCount = 1
-        PlateCopies = 1
+        PlateRowCount = 1
 
         DefaultCellText = StringTable.LookupString(6392)
 

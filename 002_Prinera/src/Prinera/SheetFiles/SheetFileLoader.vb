@@ -150,11 +150,11 @@ Namespace Prinera.SheetFiles
                 ' ReDim without Preserve discards the previous contents. With 4 plate columns the
                 ' A and B spacing arrays get bounds 0 to 8.
                 ReDim ImpositionState.NineCellSpacingA(2 * ImpositionState.PlateColumnsCount)
-                ReDim ImpositionState.FiveCellSpacing(2 * ImpositionState.PlateCopies)
+                ReDim ImpositionState.FiveCellSpacing(2 * ImpositionState.PlateRowCount)
                 ReDim ImpositionState.NineCellSpacingB(2 * ImpositionState.PlateColumnsCount)
-                ReDim ImpositionState.NineCellSpacingC(2 * ImpositionState.PlateCopies)
-                ReDim ImpositionState.NineGridWidths(2 * ImpositionState.PlateColumnsCount, ImpositionState.PlateCopies)
-                ReDim ImpositionState.NineGridHeights(2 * ImpositionState.PlateCopies, ImpositionState.PlateColumnsCount)
+                ReDim ImpositionState.NineCellSpacingC(2 * ImpositionState.PlateRowCount)
+                ReDim ImpositionState.NineGridWidths(2 * ImpositionState.PlateColumnsCount, ImpositionState.PlateRowCount)
+                ReDim ImpositionState.NineGridHeights(2 * ImpositionState.PlateRowCount, ImpositionState.PlateColumnsCount)
 
                 objReader.Close()
             End If
@@ -660,12 +660,12 @@ Namespace Prinera.SheetFiles
             Form_Glowna.NUD_VNetto_i.Value = Decimal.Parse(czyLAtmp(1).Replace(StringTable.StringTable.LookupString(40490), StringTable.StringTable.LookupString(40496)), CultureInfo.InvariantCulture)
             Form_Glowna.NUD_Sl_i.Value = Decimal.Parse(czyLAtmp(2).Replace(StringTable.StringTable.LookupString(40490), StringTable.StringTable.LookupString(40496)), CultureInfo.InvariantCulture)
             ImpositionState.PlateColumnsCount = CInt(czyLAtmp(3))
-            ImpositionState.PlateCopies = CInt(czyLAtmp(4))
+            ImpositionState.PlateRowCount = CInt(czyLAtmp(4))
             ' The mark grids are 1-based in columns, rows and sheets, with index 0 left unused,
             ' plus a side index of 0 or 1.
-            ReDim ImpositionState.FoldMarkFlagGrid(0 To ImpositionState.PlateColumnsCount, 0 To ImpositionState.PlateCopies, 0 To LiczbaArkuszyWSkladzie, 0 To 1)
-            ReDim ImpositionState.CutMarkFlagGrid(0 To ImpositionState.PlateColumnsCount, 0 To ImpositionState.PlateCopies, 0 To LiczbaArkuszyWSkladzie, 0 To 1)
-            ReDim ImpositionState.MarkLabelGrid(0 To ImpositionState.PlateColumnsCount, 0 To ImpositionState.PlateCopies, 0 To LiczbaArkuszyWSkladzie, 0 To 1)
+            ReDim ImpositionState.FoldMarkFlagGrid(0 To ImpositionState.PlateColumnsCount, 0 To ImpositionState.PlateRowCount, 0 To LiczbaArkuszyWSkladzie, 0 To 1)
+            ReDim ImpositionState.CutMarkFlagGrid(0 To ImpositionState.PlateColumnsCount, 0 To ImpositionState.PlateRowCount, 0 To LiczbaArkuszyWSkladzie, 0 To 1)
+            ReDim ImpositionState.MarkLabelGrid(0 To ImpositionState.PlateColumnsCount, 0 To ImpositionState.PlateRowCount, 0 To LiczbaArkuszyWSkladzie, 0 To 1)
             Form_Glowna.NUD_UzytkiKolumny.Value = czyLAtmp(3)
             Form_Glowna.NUD_UzytkiWiersze.Value = czyLAtmp(4)
 
@@ -712,7 +712,7 @@ Namespace Prinera.SheetFiles
             ' This trims the extra column added while the sheets were being built.
             Form_Glowna.DGW_Arkusze.ColumnCount = LiczbaArkuszyWSkladzie
             For s = 1 To LiczbaArkuszyWSkladzie
-                For rT = 1 To ImpositionState.PlateCopies
+                For rT = 1 To ImpositionState.PlateRowCount
                     For iK = 1 To ImpositionState.PlateColumnsCount
                         Dim read_liniaTMP As String() = objReader.ReadLine.Split
                         ImpositionState.FoldMarkFlagGrid(iK, rT, s, 0) = read_liniaTMP(0)
@@ -730,7 +730,7 @@ Namespace Prinera.SheetFiles
 
             ' The side 1 block follows all of side 0 and has the same layout.
             For s = 1 To LiczbaArkuszyWSkladzie
-                For rT = 1 To ImpositionState.PlateCopies
+                For rT = 1 To ImpositionState.PlateRowCount
                     For iK = 1 To ImpositionState.PlateColumnsCount
                         Dim read_liniaTMP As String() = objReader.ReadLine.Split
                         ImpositionState.FoldMarkFlagGrid(iK, rT, s, 1) = read_liniaTMP(0)
@@ -873,7 +873,7 @@ Namespace Prinera.SheetFiles
                 ' The blocks then follow in the same sheet, row, column order as the first pass,
                 ' side 0 first.
                 For s = 1 To LiczbaArkuszyWSkladzie
-                    For rT = 1 To ImpositionState.PlateCopies
+                    For rT = 1 To ImpositionState.PlateRowCount
                         For iK = 1 To ImpositionState.PlateColumnsCount
                             Dim linia0_spadybis As String() = objReader_spadybis.ReadLine.Split
                             If ImpositionState.DefaultCellText = StringTable.StringTable.LookupString(6392) Then ImpositionState.CutMarkFlagGrid(iK, rT, s, 0) = linia0_spadybis(2)
@@ -883,7 +883,7 @@ Namespace Prinera.SheetFiles
                 Next
 
                 For s = 1 To LiczbaArkuszyWSkladzie
-                    For rT = 1 To ImpositionState.PlateCopies
+                    For rT = 1 To ImpositionState.PlateRowCount
                         For iK = 1 To ImpositionState.PlateColumnsCount
                             Dim linia3_spadybis As String() = objReader_spadybis.ReadLine.Split
                             If ImpositionState.DefaultCellText = StringTable.StringTable.LookupString(6392) Then ImpositionState.CutMarkFlagGrid(iK, rT, s, 1) = linia3_spadybis(2)
