@@ -111,14 +111,14 @@ Partial Public Class Form_PasekWykonaj
             If My.Forms.Form_Glowna.ButtonX_ZnacznikiMarginesy.Checked = True Then LengthY -= ImpositionState.MarkOffsetMargin
             ' When colour bars are on and placed at the bottom, the mark is shortened so it stays
             ' clear of the bar.
-            If My.Forms.Form_Glowna.ButtonX_ZnacznikiPaski.Checked = True And My.Forms.Znaczniki_Paski.SB_PasekNaDole.Value = True Then LengthY = LengthY - SettingsExporter.Opacity - My.Forms.Znaczniki_Paski.nud_OdsuniecieBrodzikow.Value
+            If My.Forms.Form_Glowna.ButtonX_ZnacznikiPaski.Checked = True And My.Forms.Znaczniki_Paski.SB_PasekNaDole.Value = True Then LengthY = LengthY - SettingsExporter.ColorBarHeightMm - My.Forms.Znaczniki_Paski.nud_OdsuniecieBrodzikow.Value
         End If
         If My.Forms.Znaczniki_UCHIDA.UCHIDA_1el_SB_V1_value(SettingsExporter.ConfigRevision) = False Then
             MarkOriginY = My.Forms.Form_Glowna.NUD_RPapieru_Wys_Cyfra.Value - (My.Settings.MarginesDolny + ImpositionState.SheetOffsetY + Spad - My.Forms.Znaczniki_UCHIDA.UCHIDA_1el_DI_V_value(SettingsExporter.ConfigRevision) - My.Forms.Znaczniki_UCHIDA.UCHIDA_1el_DI_V2_value(SettingsExporter.ConfigRevision) + My.Forms.Znaczniki_UCHIDA.UCHIDA_1el_DI_V_value(SettingsExporter.ConfigRevision))
             MarkOriginY = MarkOriginY + My.Forms.Form_Glowna.DI_Y_Nieparzysta.Value
             LengthY = My.Forms.Znaczniki_UCHIDA.UCHIDA_1el_DI_V_value(SettingsExporter.ConfigRevision)
             If My.Forms.Form_Glowna.ButtonX_ZnacznikiMarginesy.Checked = True Then MarkOriginY -= ImpositionState.MarkOffsetMargin
-            If My.Forms.Form_Glowna.ButtonX_ZnacznikiPaski.Checked = True And My.Forms.Znaczniki_Paski.SB_PasekNaDole.Value = True Then MarkOriginY = MarkOriginY - SettingsExporter.Opacity - My.Forms.Znaczniki_Paski.nud_OdsuniecieBrodzikow.Value
+            If My.Forms.Form_Glowna.ButtonX_ZnacznikiPaski.Checked = True And My.Forms.Znaczniki_Paski.SB_PasekNaDole.Value = True Then MarkOriginY = MarkOriginY - SettingsExporter.ColorBarHeightMm - My.Forms.Znaczniki_Paski.nud_OdsuniecieBrodzikow.Value
         End If
 
         If My.Forms.Znaczniki_UCHIDA.UCHIDA_1el_SB_V2_value(SettingsExporter.ConfigRevision) = False Then

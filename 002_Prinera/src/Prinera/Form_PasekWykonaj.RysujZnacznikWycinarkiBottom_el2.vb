@@ -153,10 +153,10 @@ Partial Public Class Form_PasekWykonaj
 
             'dodanie szerokoœci ramki
             If Form_Glowna.ButtonX_ZnacznikiMarginesy.Checked = True Then LengthY -= ImpositionState.MarkOffsetMargin
-            ' When the strip sits at the bottom, the mark gives up Opacity plus the strip offset
+            ' When the strip sits at the bottom, the mark gives up ColorBarHeightMm plus the strip offset
             ' so the two do not overlap.
             If Form_Glowna.ButtonX_ZnacznikiPaski.Checked And Znaczniki_Paski.SB_PasekNaDole.Value = True Then
-                LengthY = LengthY - SettingsExporter.Opacity - CType(Znaczniki_Paski.nud_OdsuniecieBrodzikow.Value, Single)
+                LengthY = LengthY - SettingsExporter.ColorBarHeightMm - CType(Znaczniki_Paski.nud_OdsuniecieBrodzikow.Value, Single)
             End If
 
         End If
@@ -169,7 +169,7 @@ Partial Public Class Form_PasekWykonaj
 
             If Form_Glowna.ButtonX_ZnacznikiMarginesy.Checked = True Then MarkOriginY -= ImpositionState.MarkOffsetMargin
             If Form_Glowna.ButtonX_ZnacznikiPaski.Checked And Znaczniki_Paski.SB_PasekNaDole.Value = True Then
-                MarkOriginY = MarkOriginY - SettingsExporter.Opacity - CType(Znaczniki_Paski.nud_OdsuniecieBrodzikow.Value, Single)
+                MarkOriginY = MarkOriginY - SettingsExporter.ColorBarHeightMm - CType(Znaczniki_Paski.nud_OdsuniecieBrodzikow.Value, Single)
             End If
 
         End If

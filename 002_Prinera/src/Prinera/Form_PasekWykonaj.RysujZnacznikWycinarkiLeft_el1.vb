@@ -30,7 +30,7 @@ Partial Public Class Form_PasekWykonaj
                         If My.Forms.Form_Glowna.ButtonX_ZnacznikiMarginesy.Checked = True Then
                             MarkOriginY = MarkOriginY + ImpositionState.MarkOffsetMargin
                         End If
-                        If My.Forms.Form_Glowna.ButtonX_ZnacznikiPaski.Checked = True And My.Forms.Znaczniki_Paski.SB_PasekNaGorze.Value = True Then MarkOriginY = MarkOriginY + SettingsExporter.Opacity + CSng(My.Forms.Znaczniki_Paski.nud_OdsuniecieBrodzikow.Value)
+                        If My.Forms.Form_Glowna.ButtonX_ZnacznikiPaski.Checked = True And My.Forms.Znaczniki_Paski.SB_PasekNaGorze.Value = True Then MarkOriginY = MarkOriginY + SettingsExporter.ColorBarHeightMm + CSng(My.Forms.Znaczniki_Paski.nud_OdsuniecieBrodzikow.Value)
 
                         ' SheetOffsetY and Spad are taken off twice, once at each end. For
                         ' example, SpacingTop 300, offset 5 and Spad 3 give 300-5-3-5-3=284, and
@@ -62,7 +62,7 @@ Partial Public Class Form_PasekWykonaj
                         If My.Forms.Form_Glowna.ButtonX_ZnacznikiMarginesy.Checked = True Then
                             MarkOriginY = MarkOriginY + ImpositionState.MarkOffsetMargin
                         End If
-                        If My.Forms.Form_Glowna.ButtonX_ZnacznikiPaski.Checked = True And My.Forms.Znaczniki_Paski.SB_PasekNaGorze.Value = True Then MarkOriginY = MarkOriginY + SettingsExporter.Opacity + CSng(My.Forms.Znaczniki_Paski.nud_OdsuniecieBrodzikow.Value)
+                        If My.Forms.Form_Glowna.ButtonX_ZnacznikiPaski.Checked = True And My.Forms.Znaczniki_Paski.SB_PasekNaGorze.Value = True Then MarkOriginY = MarkOriginY + SettingsExporter.ColorBarHeightMm + CSng(My.Forms.Znaczniki_Paski.nud_OdsuniecieBrodzikow.Value)
 
                         LengthY = CSng(My.Forms.Form_Glowna.NUD_RPapieru_Wys_Cyfra.Value) - My.Forms.Znaczniki_UCHIDA.UCHIDA_1el_DI_H1_value(SettingsExporter.ConfigRevision) - MarkOriginY
                     End If
@@ -83,7 +83,7 @@ Partial Public Class Form_PasekWykonaj
 
                 If My.Forms.Znaczniki_UCHIDA.UCHIDA_1el_DI_H2_mp(SettingsExporter.ConfigRevision) Then
                     MarkOriginY = My.Settings.MarginesGorny + ImpositionState.SheetOffsetY + Spad
-                    If My.Forms.Form_Glowna.ButtonX_ZnacznikiPaski.Checked = True And My.Forms.Znaczniki_Paski.SB_PasekNaGorze.Value = True Then MarkOriginY = MarkOriginY + SettingsExporter.Opacity + CSng(My.Forms.Znaczniki_Paski.nud_OdsuniecieBrodzikow.Value)
+                    If My.Forms.Form_Glowna.ButtonX_ZnacznikiPaski.Checked = True And My.Forms.Znaczniki_Paski.SB_PasekNaGorze.Value = True Then MarkOriginY = MarkOriginY + SettingsExporter.ColorBarHeightMm + CSng(My.Forms.Znaczniki_Paski.nud_OdsuniecieBrodzikow.Value)
 
                     If My.Forms.Form_Glowna.ButtonX_ZnacznikiMarginesy.Checked = True Then
                         MarkOriginY = MarkOriginY + ImpositionState.MarkOffsetMargin
@@ -105,7 +105,7 @@ Partial Public Class Form_PasekWykonaj
                     If My.Forms.Form_Glowna.ButtonX_ZnacznikiMarginesy.Checked = True Then
                         MarkOriginY = MarkOriginY - (ImpositionState.MarkOffsetMargin)
                     End If
-                    If My.Forms.Form_Glowna.ButtonX_ZnacznikiPaski.Checked = True And My.Forms.Znaczniki_Paski.SB_PasekNaDole.Value = True Then MarkOriginY = MarkOriginY - SettingsExporter.Opacity - CSng(My.Forms.Znaczniki_Paski.nud_OdsuniecieBrodzikow.Value)
+                    If My.Forms.Form_Glowna.ButtonX_ZnacznikiPaski.Checked = True And My.Forms.Znaczniki_Paski.SB_PasekNaDole.Value = True Then MarkOriginY = MarkOriginY - SettingsExporter.ColorBarHeightMm - CSng(My.Forms.Znaczniki_Paski.nud_OdsuniecieBrodzikow.Value)
                 End If
 
                 If Not My.Forms.Znaczniki_UCHIDA.UCHIDA_1el_DI_H1_ml(SettingsExporter.ConfigRevision) Then
@@ -124,8 +124,8 @@ Partial Public Class Form_PasekWykonaj
             MarkOriginY = (SettingsExporter.PaddingLeft) / 2 - (LengthY) / 2 + CSng(My.Forms.Form_Glowna.DI_Y_Nieparzysta.Value)
             ' A bar moves the centre by half its size plus the gap. When both bars are on, the two
             ' shifts cancel.
-            If (My.Forms.Form_Glowna.ButtonX_ZnacznikiPaski.Checked = True And My.Forms.Znaczniki_Paski.SB_PasekNaDole.Value = True) Then MarkOriginY = MarkOriginY - (SettingsExporter.Opacity + CSng(My.Forms.Znaczniki_Paski.nud_OdsuniecieBrodzikow.Value)) / 2
-            If (My.Forms.Form_Glowna.ButtonX_ZnacznikiPaski.Checked = True And My.Forms.Znaczniki_Paski.SB_PasekNaGorze.Value = True) Then MarkOriginY = MarkOriginY + (SettingsExporter.Opacity + CSng(My.Forms.Znaczniki_Paski.nud_OdsuniecieBrodzikow.Value)) / 2
+            If (My.Forms.Form_Glowna.ButtonX_ZnacznikiPaski.Checked = True And My.Forms.Znaczniki_Paski.SB_PasekNaDole.Value = True) Then MarkOriginY = MarkOriginY - (SettingsExporter.ColorBarHeightMm + CSng(My.Forms.Znaczniki_Paski.nud_OdsuniecieBrodzikow.Value)) / 2
+            If (My.Forms.Form_Glowna.ButtonX_ZnacznikiPaski.Checked = True And My.Forms.Znaczniki_Paski.SB_PasekNaGorze.Value = True) Then MarkOriginY = MarkOriginY + (SettingsExporter.ColorBarHeightMm + CSng(My.Forms.Znaczniki_Paski.nud_OdsuniecieBrodzikow.Value)) / 2
 
         End If
 

@@ -27,9 +27,9 @@ Partial Public Class Form_PasekWykonaj
 
                         MarkOriginY = My.Settings.MarginesGorny + Spad + ImpositionState.SheetOffsetY
                         If Form_Glowna.ButtonX_ZnacznikiMarginesy.Checked = True Then MarkOriginY += ImpositionState.MarkOffsetMargin
-                        ' A colour bar at the top pushes the mark down by the bar size (Opacity)
+                        ' A colour bar at the top pushes the mark down by the bar size (ColorBarHeightMm)
                         ' plus the bar offset.
-                        If Form_Glowna.ButtonX_ZnacznikiPaski.Checked = True And Znaczniki_Paski.SB_PasekNaGorze.Value = True Then MarkOriginY = MarkOriginY + SettingsExporter.Opacity + Znaczniki_Paski.nud_OdsuniecieBrodzikow.Value
+                        If Form_Glowna.ButtonX_ZnacznikiPaski.Checked = True And Znaczniki_Paski.SB_PasekNaGorze.Value = True Then MarkOriginY = MarkOriginY + SettingsExporter.ColorBarHeightMm + Znaczniki_Paski.nud_OdsuniecieBrodzikow.Value
 
                         ' The sheet offset and bleed are taken off once per side. For example,
                         ' SpacingTop 100, offset 5 and bleed 3 give 100-5-3-5-3 = 84.
@@ -52,7 +52,7 @@ Partial Public Class Form_PasekWykonaj
                     If Znaczniki_UCHIDA.UCHIDA_2el_DI_H2_mp(SettingsExporter.ConfigRevision) = True Then
                         MarkOriginY = My.Settings.MarginesGorny + Spad + ImpositionState.SheetOffsetY
                         If Form_Glowna.ButtonX_ZnacznikiMarginesy.Checked = True Then MarkOriginY += ImpositionState.MarkOffsetMargin
-                        If Form_Glowna.ButtonX_ZnacznikiPaski.Checked = True And Znaczniki_Paski.SB_PasekNaGorze.Value = True Then MarkOriginY = MarkOriginY + SettingsExporter.Opacity + Znaczniki_Paski.nud_OdsuniecieBrodzikow.Value
+                        If Form_Glowna.ButtonX_ZnacznikiPaski.Checked = True And Znaczniki_Paski.SB_PasekNaGorze.Value = True Then MarkOriginY = MarkOriginY + SettingsExporter.ColorBarHeightMm + Znaczniki_Paski.nud_OdsuniecieBrodzikow.Value
                         LengthY = Form_Glowna.NUD_RPapieru_Wys_Cyfra.Value - Znaczniki_UCHIDA.UCHIDA_2el_DI_H1_value(SettingsExporter.ConfigRevision) - MarkOriginY
                     End If
                     If Znaczniki_UCHIDA.UCHIDA_2el_DI_H2_mp(SettingsExporter.ConfigRevision) = False Then
@@ -67,7 +67,7 @@ Partial Public Class Form_PasekWykonaj
                 LengthY = Znaczniki_UCHIDA.UCHIDA_2el_DI_H_value(SettingsExporter.ConfigRevision)
                 If Znaczniki_UCHIDA.UCHIDA_2el_DI_H2_mp(SettingsExporter.ConfigRevision) = True Then
                     MarkOriginY = My.Settings.MarginesGorny + ImpositionState.SheetOffsetY + Spad
-                    If Form_Glowna.ButtonX_ZnacznikiPaski.Checked = True And Znaczniki_Paski.SB_PasekNaGorze.Value = True Then MarkOriginY = MarkOriginY + SettingsExporter.Opacity + Znaczniki_Paski.nud_OdsuniecieBrodzikow.Value
+                    If Form_Glowna.ButtonX_ZnacznikiPaski.Checked = True And Znaczniki_Paski.SB_PasekNaGorze.Value = True Then MarkOriginY = MarkOriginY + SettingsExporter.ColorBarHeightMm + Znaczniki_Paski.nud_OdsuniecieBrodzikow.Value
                     If Form_Glowna.ButtonX_ZnacznikiMarginesy.Checked = True Then MarkOriginY += ImpositionState.MarkOffsetMargin
                 End If
                 If Znaczniki_UCHIDA.UCHIDA_2el_DI_H2_mp(SettingsExporter.ConfigRevision) = False Then MarkOriginY = Znaczniki_UCHIDA.UCHIDA_2el_DI_H2_value(SettingsExporter.ConfigRevision)
@@ -79,7 +79,7 @@ Partial Public Class Form_PasekWykonaj
                     ' bottom-margin block short of that edge. A bottom bar moves it further back.
                     MarkOriginY = SettingsExporter.PaddingLeft - (My.Settings.MarginesDolny + ImpositionState.SheetOffsetY + Spad) - Znaczniki_UCHIDA.UCHIDA_2el_DI_H_value(SettingsExporter.ConfigRevision)
                     If Form_Glowna.ButtonX_ZnacznikiMarginesy.Checked = True Then MarkOriginY -= ImpositionState.MarkOffsetMargin
-                    If Form_Glowna.ButtonX_ZnacznikiPaski.Checked = True And Znaczniki_Paski.SB_PasekNaDole.Value = True Then MarkOriginY = MarkOriginY - SettingsExporter.Opacity - Znaczniki_Paski.nud_OdsuniecieBrodzikow.Value
+                    If Form_Glowna.ButtonX_ZnacznikiPaski.Checked = True And Znaczniki_Paski.SB_PasekNaDole.Value = True Then MarkOriginY = MarkOriginY - SettingsExporter.ColorBarHeightMm - Znaczniki_Paski.nud_OdsuniecieBrodzikow.Value
                 End If
                 If Znaczniki_UCHIDA.UCHIDA_2el_DI_H1_ml(SettingsExporter.ConfigRevision) = False Then
                     MarkOriginY = SettingsExporter.PaddingLeft - Znaczniki_UCHIDA.UCHIDA_2el_DI_H1_value(SettingsExporter.ConfigRevision) - Znaczniki_UCHIDA.UCHIDA_2el_DI_H_value(SettingsExporter.ConfigRevision)
@@ -94,8 +94,8 @@ Partial Public Class Form_PasekWykonaj
             MarkOriginY = (SettingsExporter.PaddingLeft / 2) - (LengthY / 2) + Form_Glowna.DI_Y_Nieparzysta.Value
             ' Only half of the bar plus its offset is applied, so the mark stays centred in the
             ' space the bar leaves. When bars are both top and bottom, the two shifts cancel out.
-            If Form_Glowna.ButtonX_ZnacznikiPaski.Checked = True And Znaczniki_Paski.SB_PasekNaDole.Value = True Then MarkOriginY -= (SettingsExporter.Opacity + Znaczniki_Paski.nud_OdsuniecieBrodzikow.Value) / 2
-            If Form_Glowna.ButtonX_ZnacznikiPaski.Checked = True And Znaczniki_Paski.SB_PasekNaGorze.Value = True Then MarkOriginY += (SettingsExporter.Opacity + Znaczniki_Paski.nud_OdsuniecieBrodzikow.Value) / 2
+            If Form_Glowna.ButtonX_ZnacznikiPaski.Checked = True And Znaczniki_Paski.SB_PasekNaDole.Value = True Then MarkOriginY -= (SettingsExporter.ColorBarHeightMm + Znaczniki_Paski.nud_OdsuniecieBrodzikow.Value) / 2
+            If Form_Glowna.ButtonX_ZnacznikiPaski.Checked = True And Znaczniki_Paski.SB_PasekNaGorze.Value = True Then MarkOriginY += (SettingsExporter.ColorBarHeightMm + Znaczniki_Paski.nud_OdsuniecieBrodzikow.Value) / 2
         End If
 
         ' The sheet's vertical origin and height copy the mark's values exactly.

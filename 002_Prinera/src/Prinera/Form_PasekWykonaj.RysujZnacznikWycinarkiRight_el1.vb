@@ -26,7 +26,7 @@ Partial Public Class Form_PasekWykonaj
                     ' down by the margin offset and by a top colour bar with its spacing.
                     MarkOriginY = My.Settings.MarginesGorny + ImpositionState.SheetOffsetY + Spad
                     If My.Forms.Form_Glowna.ButtonX_ZnacznikiMarginesy.Checked Then MarkOriginY += ImpositionState.MarkOffsetMargin
-                    If My.Forms.Form_Glowna.ButtonX_ZnacznikiPaski.Checked And My.Forms.Znaczniki_Paski.SB_PasekNaGorze.Value = True Then MarkOriginY = MarkOriginY + SettingsExporter.Opacity + My.Forms.Znaczniki_Paski.nud_OdsuniecieBrodzikow.Value
+                    If My.Forms.Form_Glowna.ButtonX_ZnacznikiPaski.Checked And My.Forms.Znaczniki_Paski.SB_PasekNaGorze.Value = True Then MarkOriginY = MarkOriginY + SettingsExporter.ColorBarHeightMm + My.Forms.Znaczniki_Paski.nud_OdsuniecieBrodzikow.Value
                 End If
                 If Not My.Forms.Znaczniki_UCHIDA.UCHIDA_1el_DI_H1_ml(SettingsExporter.ConfigRevision) Then MarkOriginY = My.Forms.Znaczniki_UCHIDA.UCHIDA_1el_DI_H1_value(SettingsExporter.ConfigRevision)
                 If My.Forms.Znaczniki_UCHIDA.UCHIDA_1el_DI_H2_mp(SettingsExporter.ConfigRevision) Then
@@ -47,7 +47,7 @@ Partial Public Class Form_PasekWykonaj
                     MarkOriginY = SettingsExporter.PaddingLeft - ((My.Forms.Form_Glowna.NUD_RPapieru_Wys_Cyfra.Value - ImpositionState.PaperHeightAdjust) / 2 + ImpositionState.SheetOffsetY + Spad) - LengthY + My.Forms.Form_Glowna.DI_Y_Nieparzysta.Value
                     If My.Forms.Form_Glowna.ButtonX_ZnacznikiMarginesy.Checked Then MarkOriginY -= ImpositionState.MarkOffsetMargin
                     ' A bottom colour bar pushes the mark up by the bar plus its spacing.
-                    If My.Forms.Form_Glowna.ButtonX_ZnacznikiPaski.Checked And My.Forms.Znaczniki_Paski.SB_PasekNaDole.Value = True Then MarkOriginY = MarkOriginY - SettingsExporter.Opacity - My.Forms.Znaczniki_Paski.nud_OdsuniecieBrodzikow.Value
+                    If My.Forms.Form_Glowna.ButtonX_ZnacznikiPaski.Checked And My.Forms.Znaczniki_Paski.SB_PasekNaDole.Value = True Then MarkOriginY = MarkOriginY - SettingsExporter.ColorBarHeightMm - My.Forms.Znaczniki_Paski.nud_OdsuniecieBrodzikow.Value
                 End If
                 If Not My.Forms.Znaczniki_UCHIDA.UCHIDA_1el_DI_H2_mp(SettingsExporter.ConfigRevision) Then MarkOriginY = SettingsExporter.PaddingLeft - My.Forms.Znaczniki_UCHIDA.UCHIDA_1el_DI_H2_value(SettingsExporter.ConfigRevision) - LengthY
             End If
@@ -55,7 +55,7 @@ Partial Public Class Form_PasekWykonaj
                 If My.Forms.Znaczniki_UCHIDA.UCHIDA_1el_DI_H1_ml(SettingsExporter.ConfigRevision) Then
                     MarkOriginY = My.Settings.MarginesGorny + ImpositionState.SheetOffsetY + Spad
                     If My.Forms.Form_Glowna.ButtonX_ZnacznikiMarginesy.Checked Then MarkOriginY += ImpositionState.MarkOffsetMargin
-                    If My.Forms.Form_Glowna.ButtonX_ZnacznikiPaski.Checked And My.Forms.Znaczniki_Paski.SB_PasekNaGorze.Value = True Then MarkOriginY = MarkOriginY + SettingsExporter.Opacity + My.Forms.Znaczniki_Paski.nud_OdsuniecieBrodzikow.Value
+                    If My.Forms.Form_Glowna.ButtonX_ZnacznikiPaski.Checked And My.Forms.Znaczniki_Paski.SB_PasekNaGorze.Value = True Then MarkOriginY = MarkOriginY + SettingsExporter.ColorBarHeightMm + My.Forms.Znaczniki_Paski.nud_OdsuniecieBrodzikow.Value
                 End If
                 If Not My.Forms.Znaczniki_UCHIDA.UCHIDA_1el_DI_H1_ml(SettingsExporter.ConfigRevision) Then MarkOriginY = My.Forms.Znaczniki_UCHIDA.UCHIDA_1el_DI_H1_value(SettingsExporter.ConfigRevision)
                 LengthY = My.Forms.Znaczniki_UCHIDA.UCHIDA_1el_DI_H_value(SettingsExporter.ConfigRevision)
@@ -66,8 +66,8 @@ Partial Public Class Form_PasekWykonaj
             ' offset.
             MarkOriginY = SettingsExporter.PaddingLeft / 2 - LengthY / 2 + My.Forms.Form_Glowna.DI_Y_Nieparzysta.Value
             ' Half the bar plus spacing keeps the mark centred on the area left beside the bar.
-            If My.Forms.Form_Glowna.ButtonX_ZnacznikiPaski.Checked And My.Forms.Znaczniki_Paski.SB_PasekNaDole.Value = True Then MarkOriginY -= (SettingsExporter.Opacity + My.Forms.Znaczniki_Paski.nud_OdsuniecieBrodzikow.Value) / 2
-            If My.Forms.Form_Glowna.ButtonX_ZnacznikiPaski.Checked And My.Forms.Znaczniki_Paski.SB_PasekNaGorze.Value = True Then MarkOriginY += (SettingsExporter.Opacity + My.Forms.Znaczniki_Paski.nud_OdsuniecieBrodzikow.Value) / 2
+            If My.Forms.Form_Glowna.ButtonX_ZnacznikiPaski.Checked And My.Forms.Znaczniki_Paski.SB_PasekNaDole.Value = True Then MarkOriginY -= (SettingsExporter.ColorBarHeightMm + My.Forms.Znaczniki_Paski.nud_OdsuniecieBrodzikow.Value) / 2
+            If My.Forms.Form_Glowna.ButtonX_ZnacznikiPaski.Checked And My.Forms.Znaczniki_Paski.SB_PasekNaGorze.Value = True Then MarkOriginY += (SettingsExporter.ColorBarHeightMm + My.Forms.Znaczniki_Paski.nud_OdsuniecieBrodzikow.Value) / 2
         End If
         PaperOriginY = MarkOriginY : PaperHeight = LengthY
 

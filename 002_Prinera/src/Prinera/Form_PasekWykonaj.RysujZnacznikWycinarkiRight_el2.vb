@@ -28,7 +28,7 @@ Partial Public Class Form_PasekWykonaj
                     MarkOriginY = My.Settings.MarginesGorny + ImpositionState.SheetOffsetY + Spad
 
                     If Form_Glowna.ButtonX_ZnacznikiMarginesy.Checked Then MarkOriginY += ImpositionState.MarkOffsetMargin
-                    If Form_Glowna.ButtonX_ZnacznikiPaski.Checked And Znaczniki_Paski.SB_PasekNaGorze.Value Then MarkOriginY = MarkOriginY + SettingsExporter.Opacity + Znaczniki_Paski.nud_OdsuniecieBrodzikow.Value
+                    If Form_Glowna.ButtonX_ZnacznikiPaski.Checked And Znaczniki_Paski.SB_PasekNaGorze.Value Then MarkOriginY = MarkOriginY + SettingsExporter.ColorBarHeightMm + Znaczniki_Paski.nud_OdsuniecieBrodzikow.Value
 
                 End If
 
@@ -55,7 +55,7 @@ Partial Public Class Form_PasekWykonaj
                 If Znaczniki_UCHIDA.UCHIDA_2el_DI_H2_mp(SettingsExporter.ConfigRevision) Then
                     MarkOriginY = SettingsExporter.PaddingLeft - ((Form_Glowna.NUD_RPapieru_Wys_Cyfra.Value - ImpositionState.PaperHeightAdjust) / 2 + ImpositionState.SheetOffsetY + Spad) - LengthY + Form_Glowna.DI_Y_Nieparzysta.Value
                     If Form_Glowna.ButtonX_ZnacznikiMarginesy.Checked Then MarkOriginY -= ImpositionState.MarkOffsetMargin
-                    If Form_Glowna.ButtonX_ZnacznikiPaski.Checked And Znaczniki_Paski.SB_PasekNaDole.Value Then MarkOriginY = MarkOriginY - SettingsExporter.Opacity - Znaczniki_Paski.nud_OdsuniecieBrodzikow.Value
+                    If Form_Glowna.ButtonX_ZnacznikiPaski.Checked And Znaczniki_Paski.SB_PasekNaDole.Value Then MarkOriginY = MarkOriginY - SettingsExporter.ColorBarHeightMm - Znaczniki_Paski.nud_OdsuniecieBrodzikow.Value
                 End If
 
                 If Not Znaczniki_UCHIDA.UCHIDA_2el_DI_H2_mp(SettingsExporter.ConfigRevision) Then MarkOriginY = SettingsExporter.PaddingLeft - Znaczniki_UCHIDA.UCHIDA_2el_DI_H2_value(SettingsExporter.ConfigRevision) - LengthY
@@ -67,7 +67,7 @@ Partial Public Class Form_PasekWykonaj
 
                     MarkOriginY = My.Settings.MarginesGorny + ImpositionState.SheetOffsetY + Spad
                     If Form_Glowna.ButtonX_ZnacznikiMarginesy.Checked Then MarkOriginY += ImpositionState.MarkOffsetMargin
-                    If Form_Glowna.ButtonX_ZnacznikiPaski.Checked And Znaczniki_Paski.SB_PasekNaGorze.Value Then MarkOriginY = MarkOriginY + SettingsExporter.Opacity + Znaczniki_Paski.nud_OdsuniecieBrodzikow.Value
+                    If Form_Glowna.ButtonX_ZnacznikiPaski.Checked And Znaczniki_Paski.SB_PasekNaGorze.Value Then MarkOriginY = MarkOriginY + SettingsExporter.ColorBarHeightMm + Znaczniki_Paski.nud_OdsuniecieBrodzikow.Value
                 End If
 
                 If Not Znaczniki_UCHIDA.UCHIDA_2el_DI_H1_ml(SettingsExporter.ConfigRevision) Then MarkOriginY = Znaczniki_UCHIDA.UCHIDA_2el_DI_H1_value(SettingsExporter.ConfigRevision)
@@ -81,8 +81,8 @@ Partial Public Class Form_PasekWykonaj
             MarkOriginY = SettingsExporter.PaddingLeft / 2 - LengthY / 2 + Form_Glowna.DI_Y_Nieparzysta.Value
 
             ' A strip takes space from only one side, so the centre moves by half of its size.
-            If Form_Glowna.ButtonX_ZnacznikiPaski.Checked And Znaczniki_Paski.SB_PasekNaDole.Value Then MarkOriginY -= (SettingsExporter.Opacity + Znaczniki_Paski.nud_OdsuniecieBrodzikow.Value) / 2
-            If Form_Glowna.ButtonX_ZnacznikiPaski.Checked And Znaczniki_Paski.SB_PasekNaGorze.Value Then MarkOriginY += (SettingsExporter.Opacity + Znaczniki_Paski.nud_OdsuniecieBrodzikow.Value) / 2
+            If Form_Glowna.ButtonX_ZnacznikiPaski.Checked And Znaczniki_Paski.SB_PasekNaDole.Value Then MarkOriginY -= (SettingsExporter.ColorBarHeightMm + Znaczniki_Paski.nud_OdsuniecieBrodzikow.Value) / 2
+            If Form_Glowna.ButtonX_ZnacznikiPaski.Checked And Znaczniki_Paski.SB_PasekNaGorze.Value Then MarkOriginY += (SettingsExporter.ColorBarHeightMm + Znaczniki_Paski.nud_OdsuniecieBrodzikow.Value) / 2
         End If
 
         ' The vertical result is stored before Spad is replaced for the horizontal pass.

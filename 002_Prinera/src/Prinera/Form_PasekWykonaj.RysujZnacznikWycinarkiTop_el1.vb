@@ -164,7 +164,7 @@ Partial Public Class Form_PasekWykonaj
             If My.Forms.Form_Glowna.ButtonX_ZnacznikiMarginesy.Checked = True Then LengthY += ImpositionState.MarkOffsetMargin    'Jeżeli margines to zwiększ 
             If (My.Forms.Form_Glowna.ButtonX_ZnacznikiPaski.Checked And My.Forms.Znaczniki_Paski.SB_PasekNaGorze.Value = True) Then
                 ' When a strip is printed on top, the mark is extended past the strip and its gap.
-                LengthY = LengthY + SettingsExporter.Opacity + My.Forms.Znaczniki_Paski.nud_OdsuniecieBrodzikow.Value
+                LengthY = LengthY + SettingsExporter.ColorBarHeightMm + My.Forms.Znaczniki_Paski.nud_OdsuniecieBrodzikow.Value
             End If
         End If
 
@@ -175,7 +175,7 @@ Partial Public Class Form_PasekWykonaj
             LengthY = My.Forms.Znaczniki_UCHIDA.UCHIDA_1el_DI_V_value(SettingsExporter.ConfigRevision)
             If My.Forms.Form_Glowna.ButtonX_ZnacznikiMarginesy.Checked = True Then MarkOriginY += ImpositionState.MarkOffsetMargin    'Jeżeli margines to zwiększ 
             If (My.Forms.Form_Glowna.ButtonX_ZnacznikiPaski.Checked And My.Forms.Znaczniki_Paski.SB_PasekNaGorze.Value = True) Then
-                MarkOriginY = MarkOriginY + SettingsExporter.Opacity + My.Forms.Znaczniki_Paski.nud_OdsuniecieBrodzikow.Value
+                MarkOriginY = MarkOriginY + SettingsExporter.ColorBarHeightMm + My.Forms.Znaczniki_Paski.nud_OdsuniecieBrodzikow.Value
             End If
         End If
 

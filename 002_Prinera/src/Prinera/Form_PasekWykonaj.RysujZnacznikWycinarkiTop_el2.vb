@@ -131,8 +131,8 @@ Namespace Prinera
                 If My.Forms.Form_Glowna.ButtonX_ZnacznikiMarginesy.Checked = True Then
                     LengthY += App.Geometry.ImpositionState.MarkOffsetMargin
                 End If
-                ' With strips on top, the mark also covers Opacity plus the strip gap.
-                If My.Forms.Form_Glowna.ButtonX_ZnacznikiPaski.Checked = True And My.Forms.Znaczniki_Paski.SB_PasekNaGorze.Value = True Then LengthY = LengthY + SettingsExport.SettingsExporter.Opacity + Convert.ToSingle(My.Forms.Znaczniki_Paski.nud_OdsuniecieBrodzikow.Value)
+                ' With strips on top, the mark also covers ColorBarHeightMm plus the strip gap.
+                If My.Forms.Form_Glowna.ButtonX_ZnacznikiPaski.Checked = True And My.Forms.Znaczniki_Paski.SB_PasekNaGorze.Value = True Then LengthY = LengthY + SettingsExport.SettingsExporter.ColorBarHeightMm + Convert.ToSingle(My.Forms.Znaczniki_Paski.nud_OdsuniecieBrodzikow.Value)
 
 
             End If
@@ -146,7 +146,7 @@ Namespace Prinera
                     MarkOriginY += App.Geometry.ImpositionState.MarkOffsetMargin
                 End If
 
-                If My.Forms.Form_Glowna.ButtonX_ZnacznikiPaski.Checked = True And My.Forms.Znaczniki_Paski.SB_PasekNaGorze.Value = True Then MarkOriginY = MarkOriginY + SettingsExport.SettingsExporter.Opacity + Convert.ToSingle(My.Forms.Znaczniki_Paski.nud_OdsuniecieBrodzikow.Value)
+                If My.Forms.Form_Glowna.ButtonX_ZnacznikiPaski.Checked = True And My.Forms.Znaczniki_Paski.SB_PasekNaGorze.Value = True Then MarkOriginY = MarkOriginY + SettingsExport.SettingsExporter.ColorBarHeightMm + Convert.ToSingle(My.Forms.Znaczniki_Paski.nud_OdsuniecieBrodzikow.Value)
 
             End If
 

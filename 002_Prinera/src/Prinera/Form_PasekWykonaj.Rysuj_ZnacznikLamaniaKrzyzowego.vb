@@ -30,8 +30,8 @@ Partial Public Class Form_PasekWykonaj
         If Znaczniki_Paski.SB_PasekNaGorze.Value = False And Znaczniki_Paski.SB_PasekNaDole.Value = False Then ofsetbrodzik = 0
         ' A positive shift comes only from a top bar alone. With both bars on, no line matches and
         ' the shift stays zero.
-        If Znaczniki_Paski.SB_PasekNaGorze.Value = True And Znaczniki_Paski.SB_PasekNaDole.Value = False Then ofsetbrodzik = SettingsExporter.Opacity + Znaczniki_Paski.nud_OdsuniecieBrodzikow.Value
-        If Znaczniki_Paski.SB_PasekNaGorze.Value = False And Znaczniki_Paski.SB_PasekNaDole.Value = True Then ofsetbrodzik = -(SettingsExporter.Opacity + Znaczniki_Paski.nud_OdsuniecieBrodzikow.Value)
+        If Znaczniki_Paski.SB_PasekNaGorze.Value = True And Znaczniki_Paski.SB_PasekNaDole.Value = False Then ofsetbrodzik = SettingsExporter.ColorBarHeightMm + Znaczniki_Paski.nud_OdsuniecieBrodzikow.Value
+        If Znaczniki_Paski.SB_PasekNaGorze.Value = False And Znaczniki_Paski.SB_PasekNaDole.Value = True Then ofsetbrodzik = -(SettingsExporter.ColorBarHeightMm + Znaczniki_Paski.nud_OdsuniecieBrodzikow.Value)
 
         'Jezlei wyzej wyliczony ofset wyszedl na minusie to ustawienie tego na zero.
         If ofsetbrodzik < 0 Then ofsetbrodzik = 0

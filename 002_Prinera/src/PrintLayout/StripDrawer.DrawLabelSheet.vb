@@ -12,10 +12,10 @@ Partial Module StripDrawer
     Public Sub DrawLabelSheet(ByVal d As Integer)
 
         ' The top row sits below the strip block only when both the top-strip and strips switches
-        ' are on; otherwise Opacity and the strip offset are left out. Example: margin 10, Opacity
+        ' are on; otherwise ColorBarHeightMm and the strip offset are left out. Example: margin 10, ColorBarHeightMm
         ' 5, offset 2, SheetOffsetY 0 and PlateIndexB 3 give 10 + 5 + 2 + 0 + 3 + 17 = 37.
         If My.Forms.Znaczniki_Paski.SB_PasekNaGorze.Value = True And My.Forms.Znaczniki_Paski.sb_PASKI.Value = True Then
-            CurrentY = My.Settings.MarginesGorny + SettingsExporter.Opacity + Convert.ToSingle(My.Forms.Znaczniki_Paski.nud_OdsuniecieBrodzikow.Value) + ImpositionState.SheetOffsetY + ImpositionState.PlateIndexB + 10 + 7.0!
+            CurrentY = My.Settings.MarginesGorny + SettingsExporter.ColorBarHeightMm + Convert.ToSingle(My.Forms.Znaczniki_Paski.nud_OdsuniecieBrodzikow.Value) + ImpositionState.SheetOffsetY + ImpositionState.PlateIndexB + 10 + 7.0!
         Else
             CurrentY = My.Settings.MarginesGorny + ImpositionState.SheetOffsetY + ImpositionState.PlateIndexB + 10 + 7.0!
         End If
@@ -95,7 +95,7 @@ Partial Module StripDrawer
         ' here where the top row adds it.
         CurrentY = My.Settings.MarginesGorny + ImpositionState.PaperHeightAdjust - ImpositionState.SheetOffsetY - ImpositionState.PlateIndexC - 10.0! - 13.0!
         If My.Forms.Znaczniki_Paski.SB_PasekNaDole.Value = True And My.Forms.Znaczniki_Paski.sb_PASKI.Value = True Then
-            CurrentY = CurrentY - (SettingsExporter.Opacity) - (Convert.ToSingle(My.Forms.Znaczniki_Paski.nud_OdsuniecieBrodzikow.Value))
+            CurrentY = CurrentY - (SettingsExporter.ColorBarHeightMm) - (Convert.ToSingle(My.Forms.Znaczniki_Paski.nud_OdsuniecieBrodzikow.Value))
         End If
         DrawHorizontalRuler(StringTable.StringTable.LookupString(56918), 0.0!, CurrentY, My.Settings.MarginesLewy + ImpositionState.ScaleX + ImpositionState.SheetOffsetX + ImpositionState.SideMarginMarkLength + BottomMargin3)
 
@@ -288,9 +288,9 @@ Partial Module StripDrawer
 
             DrawHorizontalRuler(StringTable.StringTable.LookupString(56918), My.Settings.MarginesLewy + ImpositionState.ScaleX + ImpositionState.SheetOffsetX + ImpositionState.SideMarginMarkLength + BottomMargin3, CurrentY + 6.0!, Sadd - BottomMargin3 - BottomMargin2 + SettingsExporter.XPosition + ZapasNaObciecie)
         End If
-        ' Info-block row. Unlike the top row, Opacity and the strip offset are added regardless of
+        ' Info-block row. Unlike the top row, ColorBarHeightMm and the strip offset are added regardless of
         ' the strip switches; together with the 12 added below, the fixed part is 25 + 12 = 37.
-        CurrentY = BaseOffset + SettingsExporter.Opacity + Convert.ToSingle(My.Forms.Znaczniki_Paski.nud_OdsuniecieBrodzikow.Value) + ImpositionState.SheetOffsetY + ImpositionState.PlateIndexB + 10 + 15.0!
+        CurrentY = BaseOffset + SettingsExporter.ColorBarHeightMm + Convert.ToSingle(My.Forms.Znaczniki_Paski.nud_OdsuniecieBrodzikow.Value) + ImpositionState.SheetOffsetY + ImpositionState.PlateIndexB + 10 + 15.0!
 
         BaseX = 0.0!
         CurrentY += 12.0!

@@ -16,7 +16,7 @@ Partial Module StripDrawer
         If My.Forms.Znaczniki_Paski.SB_PasekNaGorze.Value And My.Forms.Znaczniki_Paski.sb_PASKI.Value Then
             ' The top row moves down by the bar height and the bar offset only when the top bar
             ' and the bars are both switched on. The constant 10 + 7 is added in both branches.
-            CurrentY = BaseOffset + SettingsExport.SettingsExporter.Opacity + My.Forms.Znaczniki_Paski.nud_OdsuniecieBrodzikow.Value + App.Geometry.ImpositionState.SheetOffsetY + App.Geometry.ImpositionState.PlateIndexB + 10 + 7
+            CurrentY = BaseOffset + SettingsExport.SettingsExporter.ColorBarHeightMm + My.Forms.Znaczniki_Paski.nud_OdsuniecieBrodzikow.Value + App.Geometry.ImpositionState.SheetOffsetY + App.Geometry.ImpositionState.PlateIndexB + 10 + 7
         Else
             CurrentY = BaseOffset + App.Geometry.ImpositionState.SheetOffsetY + App.Geometry.ImpositionState.PlateIndexB + 10 + 7
         End If
@@ -79,7 +79,7 @@ Partial Module StripDrawer
         ' is subtracted only when the bottom bar and the bars are both on.
         CurrentY = BaseOffset + App.Geometry.ImpositionState.PaperHeightAdjust - App.Geometry.ImpositionState.SheetOffsetY - App.Geometry.ImpositionState.PlateIndexC - 10 - 13
         If My.Forms.Znaczniki_Paski.SB_PasekNaDole.Value And My.Forms.Znaczniki_Paski.sb_PASKI.Value Then
-            CurrentY = CurrentY - SettingsExport.SettingsExporter.Opacity - My.Forms.Znaczniki_Paski.nud_OdsuniecieBrodzikow.Value
+            CurrentY = CurrentY - SettingsExport.SettingsExporter.ColorBarHeightMm - My.Forms.Znaczniki_Paski.nud_OdsuniecieBrodzikow.Value
         End If
         DrawHorizontalRuler(StringTable.StringTable.LookupString(56918), 0, CurrentY, BaseY + App.Geometry.ImpositionState.ScaleX + App.Geometry.ImpositionState.SheetOffsetX + App.Geometry.ImpositionState.SideMarginMarkLength + BottomMargin3)
 
@@ -265,7 +265,7 @@ Partial Module StripDrawer
 
         ' Unlike the first row, this row always includes the bar height and offset, whatever the
         ' switches. With 10 + 15 + 12 it lies 20 below the top labels.
-        CurrentY = BaseOffset + SettingsExport.SettingsExporter.Opacity + My.Forms.Znaczniki_Paski.nud_OdsuniecieBrodzikow.Value + App.Geometry.ImpositionState.SheetOffsetY + App.Geometry.ImpositionState.PlateIndexB + 10 + 15
+        CurrentY = BaseOffset + SettingsExport.SettingsExporter.ColorBarHeightMm + My.Forms.Znaczniki_Paski.nud_OdsuniecieBrodzikow.Value + App.Geometry.ImpositionState.SheetOffsetY + App.Geometry.ImpositionState.PlateIndexB + 10 + 15
         CurrentY = CurrentY + 12
 
 

@@ -10,7 +10,7 @@ Partial Module StripDrawer
         If Znaczniki_Paski.SB_PasekNaGorze.Value And Znaczniki_Paski.sb_PASKI.Value Then
             ' When the top bar is shown, its thickness and the offset setting push the top ruler
             ' row down past it.
-            CurrentY = BaseOffset + SettingsExporter.Opacity + Convert.ToSingle(Znaczniki_Paski.nud_OdsuniecieBrodzikow.Value) + ImpositionState.SheetOffsetY + ImpositionState.PlateIndexB + 10 + 7
+            CurrentY = BaseOffset + SettingsExporter.ColorBarHeightMm + Convert.ToSingle(Znaczniki_Paski.nud_OdsuniecieBrodzikow.Value) + ImpositionState.SheetOffsetY + ImpositionState.PlateIndexB + 10 + 7
         Else
             CurrentY = BaseOffset + ImpositionState.SheetOffsetY + ImpositionState.PlateIndexB + 10 + 7
         End If
@@ -39,7 +39,7 @@ Partial Module StripDrawer
         '----------------------------------- 3 -----------------------------------
         CurrentY = BaseOffset + ImpositionState.PaperHeightAdjust - ImpositionState.SheetOffsetY - ImpositionState.PlateIndexC - 10 - 13
         ' When the bottom bar is shown, the bottom row moves up by the same two amounts.
-        If Znaczniki_Paski.SB_PasekNaDole.Value And Znaczniki_Paski.sb_PASKI.Value Then CurrentY = CurrentY - SettingsExporter.Opacity - Convert.ToSingle(Znaczniki_Paski.nud_OdsuniecieBrodzikow.Value)
+        If Znaczniki_Paski.SB_PasekNaDole.Value And Znaczniki_Paski.sb_PASKI.Value Then CurrentY = CurrentY - SettingsExporter.ColorBarHeightMm - Convert.ToSingle(Znaczniki_Paski.nud_OdsuniecieBrodzikow.Value)
 
         DrawHorizontalRuler("ObszarRysowania", 0, CurrentY, BaseY + ImpositionState.ScaleX + ImpositionState.SheetOffsetX + ImpositionState.SideMarginMarkLength + BottomMargin3)
 
@@ -69,7 +69,7 @@ Partial Module StripDrawer
         DrawHorizontalRuler("ObszarRysowania", BaseY + ImpositionState.ScaleX + ImpositionState.SheetOffsetX + ImpositionState.SideMarginMarkLength + BottomMargin3, CurrentY + 6, WB - BottomMargin3 - BottomMargin2 + SettingsExporter.XPosition)
 
         '----------------------------------- Ramki -----------------------------------
-        CurrentY = BaseOffset + SettingsExporter.Opacity + Convert.ToSingle(Znaczniki_Paski.nud_OdsuniecieBrodzikow.Value) + ImpositionState.SheetOffsetY + ImpositionState.PlateIndexB + 10 + 15
+        CurrentY = BaseOffset + SettingsExporter.ColorBarHeightMm + Convert.ToSingle(Znaczniki_Paski.nud_OdsuniecieBrodzikow.Value) + ImpositionState.SheetOffsetY + ImpositionState.PlateIndexB + 10 + 15
         DrawHorizontalRuler("ObszarRysowania", 0, CurrentY + 12, BaseY)
 
         ' Zero or negative widths are skipped, so no empty ruler segment is drawn.

@@ -5,7 +5,7 @@ Partial Module StripDrawer
         If My.Forms.Znaczniki_Paski.SB_PasekNaGorze.Value = True And My.Forms.Znaczniki_Paski.sb_PASKI.Value = True Then
             ' The top strip allowance counts only when both the top strip and strips in general
             ' are switched on.
-            CurrentY = My.Settings.MarginesGorny + SettingsExport.SettingsExporter.Opacity + Convert.ToSingle(My.Forms.Znaczniki_Paski.nud_OdsuniecieBrodzikow.Value) + App.Geometry.ImpositionState.SheetOffsetY + App.Geometry.ImpositionState.PlateIndexB + 10 + 7
+            CurrentY = My.Settings.MarginesGorny + SettingsExport.SettingsExporter.ColorBarHeightMm + Convert.ToSingle(My.Forms.Znaczniki_Paski.nud_OdsuniecieBrodzikow.Value) + App.Geometry.ImpositionState.SheetOffsetY + App.Geometry.ImpositionState.PlateIndexB + 10 + 7
         Else
             CurrentY = My.Settings.MarginesGorny + App.Geometry.ImpositionState.SheetOffsetY + App.Geometry.ImpositionState.PlateIndexB + 10 + 7
         End If
@@ -26,7 +26,7 @@ Partial Module StripDrawer
         DrawHorizontalRuler(StringTable.StringTable.LookupString(56918), My.Settings.MarginesLewy + App.Geometry.ImpositionState.ScaleX + App.Geometry.ImpositionState.SheetOffsetX + App.Geometry.ImpositionState.SideMarginMarkLength, CurrentY + 6, T1 + SettingsExport.SettingsExporter.XPosition)
         ' The bottom row is measured upward from the adjusted paper height.
         CurrentY = My.Settings.MarginesGorny + App.Geometry.ImpositionState.PaperHeightAdjust - App.Geometry.ImpositionState.SheetOffsetY - App.Geometry.ImpositionState.PlateIndexC - 10 - 13
-        If My.Forms.Znaczniki_Paski.SB_PasekNaDole.Value = True And My.Forms.Znaczniki_Paski.sb_PASKI.Value = True Then : CurrentY = CurrentY - SettingsExport.SettingsExporter.Opacity - Convert.ToSingle(My.Forms.Znaczniki_Paski.nud_OdsuniecieBrodzikow.Value) : End If
+        If My.Forms.Znaczniki_Paski.SB_PasekNaDole.Value = True And My.Forms.Znaczniki_Paski.sb_PASKI.Value = True Then : CurrentY = CurrentY - SettingsExport.SettingsExporter.ColorBarHeightMm - Convert.ToSingle(My.Forms.Znaczniki_Paski.nud_OdsuniecieBrodzikow.Value) : End If
         DrawHorizontalRuler(StringTable.StringTable.LookupString(56918), 0, CurrentY, My.Settings.MarginesLewy + App.Geometry.ImpositionState.ScaleX + App.Geometry.ImpositionState.SheetOffsetX + App.Geometry.ImpositionState.SideMarginMarkLength + BottomMargin3)
         ' Only StripCount2 - 1 strips are drawn here. The last one follows the loop, using the
         ' spacing values set before it, also with one strip or fewer.
@@ -47,7 +47,7 @@ Partial Module StripDrawer
         ' The bottom total excludes both bottom margins.
         DrawHorizontalRuler(StringTable.StringTable.LookupString(56918), My.Settings.MarginesLewy + App.Geometry.ImpositionState.ScaleX + App.Geometry.ImpositionState.SheetOffsetX + App.Geometry.ImpositionState.SideMarginMarkLength + BottomMargin3, CurrentY + 6, T1 - BottomMargin3 - BottomMargin2 + SettingsExport.SettingsExporter.XPosition)
         ' This Y always includes the strip allowance, whichever switches are set.
-        CurrentY = My.Settings.MarginesGorny + SettingsExport.SettingsExporter.Opacity + Convert.ToSingle(My.Forms.Znaczniki_Paski.nud_OdsuniecieBrodzikow.Value) + App.Geometry.ImpositionState.SheetOffsetY + App.Geometry.ImpositionState.PlateIndexB + 10 + 15
+        CurrentY = My.Settings.MarginesGorny + SettingsExport.SettingsExporter.ColorBarHeightMm + Convert.ToSingle(My.Forms.Znaczniki_Paski.nud_OdsuniecieBrodzikow.Value) + App.Geometry.ImpositionState.SheetOffsetY + App.Geometry.ImpositionState.PlateIndexB + 10 + 15
         BaseX = 0
         CurrentY = CurrentY + 12
         ' Centres a mock-up wider than the plate. For example, Final_HPZ 1030 and plate width 1000

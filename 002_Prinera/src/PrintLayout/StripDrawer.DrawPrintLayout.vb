@@ -21,10 +21,10 @@ Namespace PrintLayout
             Dim _dh As Single = 0
 
             ' The top strip counts only when both SB_PasekNaGorze and sb_PASKI are on. Its height
-            ' is Opacity plus nud_OdsuniecieBrodzikow. The same pair of switches governs every top
+            ' is ColorBarHeightMm plus nud_OdsuniecieBrodzikow. The same pair of switches governs every top
             ' branch below.
             If Znaczniki_Paski.SB_PasekNaGorze.Value = True And Znaczniki_Paski.sb_PASKI.Value = True Then
-                DrawVerticalRuler(StringTable.StringTable.LookupString(56918), BaseX, 0, My.Settings.MarginesGorny + SettingsExporter.Opacity + Znaczniki_Paski.nud_OdsuniecieBrodzikow.Value + ImpositionState.SheetOffsetY + ImpositionState.PlateIndexB)
+                DrawVerticalRuler(StringTable.StringTable.LookupString(56918), BaseX, 0, My.Settings.MarginesGorny + SettingsExporter.ColorBarHeightMm + Znaczniki_Paski.nud_OdsuniecieBrodzikow.Value + ImpositionState.SheetOffsetY + ImpositionState.PlateIndexB)
             Else
                 DrawVerticalRuler(StringTable.StringTable.LookupString(56918), BaseX, 0, My.Settings.MarginesGorny + ImpositionState.SheetOffsetY + ImpositionState.PlateIndexB)
             End If
@@ -48,13 +48,13 @@ Namespace PrintLayout
 
             ' Same rule for the bottom strip, with SB_PasekNaDole in place of SB_PasekNaGorze.
             If Znaczniki_Paski.SB_PasekNaDole.Value = True And Znaczniki_Paski.sb_PASKI.Value = True Then
-                DrawVerticalRuler(StringTable.StringTable.LookupString(56918), BaseX, CurrentY, MARGINES_DOLNY + ImpositionState.SheetOffsetY + SettingsExporter.Opacity + Znaczniki_Paski.nud_OdsuniecieBrodzikow.Value + ImpositionState.PlateIndexB)
+                DrawVerticalRuler(StringTable.StringTable.LookupString(56918), BaseX, CurrentY, MARGINES_DOLNY + ImpositionState.SheetOffsetY + SettingsExporter.ColorBarHeightMm + Znaczniki_Paski.nud_OdsuniecieBrodzikow.Value + ImpositionState.PlateIndexB)
             Else
                 DrawVerticalRuler(StringTable.StringTable.LookupString(56918), BaseX, CurrentY, MARGINES_DOLNY + ImpositionState.SheetOffsetY + ImpositionState.PlateIndexB)
             End If
 
             If Znaczniki_Paski.SB_PasekNaGorze.Value = True And Znaczniki_Paski.sb_PASKI.Value = True Then
-                DrawVerticalRuler(StringTable.StringTable.LookupString(56918), BaseX + 6, My.Settings.MarginesGorny + SettingsExporter.Opacity + Znaczniki_Paski.nud_OdsuniecieBrodzikow.Value + ImpositionState.SheetOffsetY + ImpositionState.PlateIndexB, _dh + SettingsExporter.StripHeightLimit)
+                DrawVerticalRuler(StringTable.StringTable.LookupString(56918), BaseX + 6, My.Settings.MarginesGorny + SettingsExporter.ColorBarHeightMm + Znaczniki_Paski.nud_OdsuniecieBrodzikow.Value + ImpositionState.SheetOffsetY + ImpositionState.PlateIndexB, _dh + SettingsExporter.StripHeightLimit)
             Else
                 DrawVerticalRuler(StringTable.StringTable.LookupString(56918), BaseX + 6, My.Settings.MarginesGorny + ImpositionState.SheetOffsetY + ImpositionState.PlateIndexB, _dh + SettingsExporter.StripHeightLimit)
             End If
@@ -68,7 +68,7 @@ Namespace PrintLayout
             BaseX = BaseY + ImpositionState.PaperWidthAdjust - ImpositionState.ScaleX - ImpositionState.SheetOffsetX - ImpositionState.SideMarginMarkLength - 10 - 13
 
             If Znaczniki_Paski.SB_PasekNaGorze.Value = True And Znaczniki_Paski.sb_PASKI.Value = True Then
-                DrawVerticalRuler(StringTable.StringTable.LookupString(56918), BaseX, 0, My.Settings.MarginesGorny + SettingsExporter.Opacity + Znaczniki_Paski.nud_OdsuniecieBrodzikow.Value + ImpositionState.SheetOffsetY + ImpositionState.PlateIndexB + TopMargin)
+                DrawVerticalRuler(StringTable.StringTable.LookupString(56918), BaseX, 0, My.Settings.MarginesGorny + SettingsExporter.ColorBarHeightMm + Znaczniki_Paski.nud_OdsuniecieBrodzikow.Value + ImpositionState.SheetOffsetY + ImpositionState.PlateIndexB + TopMargin)
             Else
                 DrawVerticalRuler(StringTable.StringTable.LookupString(56918), BaseX, 0, My.Settings.MarginesGorny + ImpositionState.SheetOffsetY + ImpositionState.PlateIndexB + TopMargin)
             End If
@@ -99,7 +99,7 @@ Namespace PrintLayout
             DrawVerticalRuler(StringTable.StringTable.LookupString(56918), BaseX, CurrentY, Form_PasekWykonaj.virt_BruttoV - NextAngleOffset - CurrentAngleOffset)
 
             If Znaczniki_Paski.SB_PasekNaDole.Value = True And Znaczniki_Paski.sb_PASKI.Value = True Then
-                DrawVerticalRuler(StringTable.StringTable.LookupString(56918), BaseX, CurrentY, BottomMargin + MARGINES_DOLNY + SettingsExporter.Opacity + Znaczniki_Paski.nud_OdsuniecieBrodzikow.Value + ImpositionState.SheetOffsetY + ImpositionState.PlateIndexC)
+                DrawVerticalRuler(StringTable.StringTable.LookupString(56918), BaseX, CurrentY, BottomMargin + MARGINES_DOLNY + SettingsExporter.ColorBarHeightMm + Znaczniki_Paski.nud_OdsuniecieBrodzikow.Value + ImpositionState.SheetOffsetY + ImpositionState.PlateIndexC)
             Else
                 DrawVerticalRuler(StringTable.StringTable.LookupString(56918), BaseX, CurrentY, BottomMargin + MARGINES_DOLNY + ImpositionState.SheetOffsetY + ImpositionState.PlateIndexC)
             End If
@@ -107,7 +107,7 @@ Namespace PrintLayout
             If Znaczniki_Paski.SB_PasekNaGorze.Value = True And Znaczniki_Paski.sb_PASKI.Value = True Then
                 ' Unlike the left span, this one starts below TopMargin and leaves out both
                 ' TopMargin and BottomMargin.
-                DrawVerticalRuler(StringTable.StringTable.LookupString(56918), BaseX + 6, My.Settings.MarginesGorny + SettingsExporter.Opacity + Znaczniki_Paski.nud_OdsuniecieBrodzikow.Value + ImpositionState.SheetOffsetY + ImpositionState.PlateIndexB + TopMargin, _dh + SettingsExporter.StripHeightLimit - TopMargin - BottomMargin)
+                DrawVerticalRuler(StringTable.StringTable.LookupString(56918), BaseX + 6, My.Settings.MarginesGorny + SettingsExporter.ColorBarHeightMm + Znaczniki_Paski.nud_OdsuniecieBrodzikow.Value + ImpositionState.SheetOffsetY + ImpositionState.PlateIndexB + TopMargin, _dh + SettingsExporter.StripHeightLimit - TopMargin - BottomMargin)
             Else
                 DrawVerticalRuler(StringTable.StringTable.LookupString(56918), BaseX + 6, My.Settings.MarginesGorny + ImpositionState.SheetOffsetY + ImpositionState.PlateIndexB + TopMargin, _dh + SettingsExporter.StripHeightLimit - TopMargin - BottomMargin)
             End If
@@ -116,9 +116,9 @@ Namespace PrintLayout
             BaseX = My.Settings.MarginesLewy + ImpositionState.ScaleX + ImpositionState.SheetOffsetX + ImpositionState.SideMarginMarkLength + 10 + 27
             DrawVerticalRuler(StringTable.StringTable.LookupString(56918), BaseX, 0, BaseOffset)
             ' Zero-height pieces are skipped. Going down from BaseOffset, the top pieces run
-            ' Opacity, gap, SheetOffsetY, PlateIndexB.
-            If Znaczniki_Paski.SB_PasekNaGorze.Value = True And Znaczniki_Paski.sb_PASKI.Value = True And SettingsExporter.Opacity > 0 Then
-                DrawVerticalRuler(StringTable.StringTable.LookupString(56918), BaseX, CurrentY, SettingsExporter.Opacity)
+            ' ColorBarHeightMm, gap, SheetOffsetY, PlateIndexB.
+            If Znaczniki_Paski.SB_PasekNaGorze.Value = True And Znaczniki_Paski.sb_PASKI.Value = True And SettingsExporter.ColorBarHeightMm > 0 Then
+                DrawVerticalRuler(StringTable.StringTable.LookupString(56918), BaseX, CurrentY, SettingsExporter.ColorBarHeightMm)
             End If
 
             If Znaczniki_Paski.SB_PasekNaGorze.Value = True And Znaczniki_Paski.sb_PASKI.Value = True And Znaczniki_Paski.nud_OdsuniecieBrodzikow.Value > 0 Then
@@ -134,7 +134,7 @@ Namespace PrintLayout
             CurrentY = tmp_markH
 
 
-            ' The bottom pieces mirror the top ones: PlateIndexC, SheetOffsetY, gap, Opacity, then
+            ' The bottom pieces mirror the top ones: PlateIndexC, SheetOffsetY, gap, ColorBarHeightMm, then
             ' the bottom margin.
             If ImpositionState.PlateIndexC > 0 Then DrawVerticalRuler(StringTable.StringTable.LookupString(56918), BaseX, CurrentY, ImpositionState.PlateIndexC)
 
@@ -144,8 +144,8 @@ Namespace PrintLayout
                 DrawVerticalRuler(StringTable.StringTable.LookupString(56918), BaseX, CurrentY, Znaczniki_Paski.nud_OdsuniecieBrodzikow.Value)
             End If
 
-            If Znaczniki_Paski.SB_PasekNaDole.Value = True And Znaczniki_Paski.sb_PASKI.Value = True And SettingsExporter.Opacity > 0 Then
-                DrawVerticalRuler(StringTable.StringTable.LookupString(56918), BaseX, CurrentY, SettingsExporter.Opacity)
+            If Znaczniki_Paski.SB_PasekNaDole.Value = True And Znaczniki_Paski.sb_PASKI.Value = True And SettingsExporter.ColorBarHeightMm > 0 Then
+                DrawVerticalRuler(StringTable.StringTable.LookupString(56918), BaseX, CurrentY, SettingsExporter.ColorBarHeightMm)
             End If
 
             DrawVerticalRuler(StringTable.StringTable.LookupString(56918), BaseX, CurrentY, MARGINES_DOLNY)
@@ -175,7 +175,7 @@ Namespace PrintLayout
             If Znaczniki_Paski.SB_PasekNaGorze.Value = True And Znaczniki_Paski.sb_PASKI.Value = True Then
 
 
-                DrawVerticalRuler(StringTable.StringTable.LookupString(56918), BaseX, CurrentY, BaseOffset - dh_max + SettingsExporter.Opacity + Znaczniki_Paski.nud_OdsuniecieBrodzikow.Value - Form_Glowna.NUD_Lapki_I.Value - Form_Glowna.NUD_MarginesDolny_I.Value - (Form_Glowna.NUD_RPlyty_Wys_I.Value - Form_Glowna.NUD_RPapieru_Wys_I.Value - Form_Glowna.NUD_MarginesDolny_I.Value - (Form_Glowna.NUD_MarginesDolny_I.Value - Form_Glowna.NUD_Lapki_I.Value)))
+                DrawVerticalRuler(StringTable.StringTable.LookupString(56918), BaseX, CurrentY, BaseOffset - dh_max + SettingsExporter.ColorBarHeightMm + Znaczniki_Paski.nud_OdsuniecieBrodzikow.Value - Form_Glowna.NUD_Lapki_I.Value - Form_Glowna.NUD_MarginesDolny_I.Value - (Form_Glowna.NUD_RPlyty_Wys_I.Value - Form_Glowna.NUD_RPapieru_Wys_I.Value - Form_Glowna.NUD_MarginesDolny_I.Value - (Form_Glowna.NUD_MarginesDolny_I.Value - Form_Glowna.NUD_Lapki_I.Value)))
 
             Else
 
@@ -197,7 +197,7 @@ Namespace PrintLayout
             ' Places CurrentY above the bottom margin and, when it is shown, above the bottom
             ' strip.
             If Znaczniki_Paski.SB_PasekNaDole.Value = True And Znaczniki_Paski.sb_PASKI.Value = True Then
-                CurrentY = REAL_Y_R - MARGINES_DOLNY - SettingsExporter.Opacity - Znaczniki_Paski.nud_OdsuniecieBrodzikow.Value
+                CurrentY = REAL_Y_R - MARGINES_DOLNY - SettingsExporter.ColorBarHeightMm - Znaczniki_Paski.nud_OdsuniecieBrodzikow.Value
             Else
                 CurrentY = REAL_Y_R - MARGINES_DOLNY
             End If
@@ -217,7 +217,7 @@ Namespace PrintLayout
                 ' Height of the bottom strip, or 0 when it is off.
                 Dim Mianownik_Marginesu As Single = 0
                 If Znaczniki_Paski.SB_PasekNaDole.Value = True And Znaczniki_Paski.sb_PASKI.Value = True Then
-                    Mianownik_Marginesu = SettingsExporter.Opacity + Znaczniki_Paski.nud_OdsuniecieBrodzikow.Value
+                    Mianownik_Marginesu = SettingsExporter.ColorBarHeightMm + Znaczniki_Paski.nud_OdsuniecieBrodzikow.Value
                 End If
 
                 ' Only d = 1 and d = 2 draw marks. Any other value leaves just the rulers.

@@ -8,11 +8,11 @@ Partial Module StripDrawer
         ' This is reset on every call so the overall height covers only this sheet's rows.
         Dim WysTabChartL As Single = 0
 
-        ' Strip, Opacity and nud_OdsuniecieBrodzikow only count toward the edge gap when both the
+        ' Strip, ColorBarHeightMm and nud_OdsuniecieBrodzikow only count toward the edge gap when both the
         ' top-strip switch and the master strip switch are on. The same pair of tests gates every
         ' strip term below.
         If My.Forms.Znaczniki_Paski.SB_PasekNaGorze.Value = True And My.Forms.Znaczniki_Paski.sb_PASKI.Value = True Then
-            DrawVerticalRuler(StringTable.StringTable.LookupString(56918), BaseX, 0, BaseOffset + SettingsExport.SettingsExporter.Opacity + My.Forms.Znaczniki_Paski.nud_OdsuniecieBrodzikow.Value + App.Geometry.ImpositionState.SheetOffsetY + App.Geometry.ImpositionState.PlateIndexB)
+            DrawVerticalRuler(StringTable.StringTable.LookupString(56918), BaseX, 0, BaseOffset + SettingsExport.SettingsExporter.ColorBarHeightMm + My.Forms.Znaczniki_Paski.nud_OdsuniecieBrodzikow.Value + App.Geometry.ImpositionState.SheetOffsetY + App.Geometry.ImpositionState.PlateIndexB)
         Else
             DrawVerticalRuler(StringTable.StringTable.LookupString(56918), BaseX, 0, BaseOffset + App.Geometry.ImpositionState.SheetOffsetY + App.Geometry.ImpositionState.PlateIndexB)
         End If
@@ -32,7 +32,7 @@ Partial Module StripDrawer
         Next
 
         If My.Forms.Znaczniki_Paski.SB_PasekNaDole.Value = True And My.Forms.Znaczniki_Paski.sb_PASKI.Value = True Then
-            DrawVerticalRuler(StringTable.StringTable.LookupString(56918), BaseX, CurrentY, BottomOffset + App.Geometry.ImpositionState.SheetOffsetY + SettingsExport.SettingsExporter.Opacity + My.Forms.Znaczniki_Paski.nud_OdsuniecieBrodzikow.Value + App.Geometry.ImpositionState.PlateIndexC)
+            DrawVerticalRuler(StringTable.StringTable.LookupString(56918), BaseX, CurrentY, BottomOffset + App.Geometry.ImpositionState.SheetOffsetY + SettingsExport.SettingsExporter.ColorBarHeightMm + My.Forms.Znaczniki_Paski.nud_OdsuniecieBrodzikow.Value + App.Geometry.ImpositionState.PlateIndexC)
         Else
             DrawVerticalRuler(StringTable.StringTable.LookupString(56918), BaseX, CurrentY, BottomOffset + App.Geometry.ImpositionState.SheetOffsetY + App.Geometry.ImpositionState.PlateIndexC)
         End If
@@ -40,7 +40,7 @@ Partial Module StripDrawer
         If My.Forms.Znaczniki_Paski.SB_PasekNaGorze.Value = True And My.Forms.Znaczniki_Paski.sb_PASKI.Value = True Then
             ' This is the overall marker, 6 units to the right. It starts below the top gap and
             ' spans all rows plus StripHeightLimit.
-            DrawVerticalRuler(StringTable.StringTable.LookupString(56918), BaseX + 6, BaseOffset + SettingsExport.SettingsExporter.Opacity + My.Forms.Znaczniki_Paski.nud_OdsuniecieBrodzikow.Value + App.Geometry.ImpositionState.SheetOffsetY + App.Geometry.ImpositionState.PlateIndexB, WysTabChartL + SettingsExport.SettingsExporter.StripHeightLimit)
+            DrawVerticalRuler(StringTable.StringTable.LookupString(56918), BaseX + 6, BaseOffset + SettingsExport.SettingsExporter.ColorBarHeightMm + My.Forms.Znaczniki_Paski.nud_OdsuniecieBrodzikow.Value + App.Geometry.ImpositionState.SheetOffsetY + App.Geometry.ImpositionState.PlateIndexB, WysTabChartL + SettingsExport.SettingsExporter.StripHeightLimit)
         Else
             DrawVerticalRuler(StringTable.StringTable.LookupString(56918), BaseX + 6, BaseOffset + App.Geometry.ImpositionState.SheetOffsetY + App.Geometry.ImpositionState.PlateIndexB, WysTabChartL + SettingsExport.SettingsExporter.StripHeightLimit)
         End If
@@ -50,7 +50,7 @@ Partial Module StripDrawer
         BaseX = BaseY + App.Geometry.ImpositionState.PaperWidthAdjust - App.Geometry.ImpositionState.ScaleX - App.Geometry.ImpositionState.SheetOffsetX - App.Geometry.ImpositionState.SideMarginMarkLength - 10 - 13
         If My.Forms.Znaczniki_Paski.SB_PasekNaGorze.Value = True And My.Forms.Znaczniki_Paski.sb_PASKI.Value = True Then
             ' On this side the top segment also includes TopMargin.
-            DrawVerticalRuler(StringTable.StringTable.LookupString(56918), BaseX, 0, BaseOffset + SettingsExport.SettingsExporter.Opacity + My.Forms.Znaczniki_Paski.nud_OdsuniecieBrodzikow.Value + App.Geometry.ImpositionState.SheetOffsetY + App.Geometry.ImpositionState.PlateIndexB + TopMargin)
+            DrawVerticalRuler(StringTable.StringTable.LookupString(56918), BaseX, 0, BaseOffset + SettingsExport.SettingsExporter.ColorBarHeightMm + My.Forms.Znaczniki_Paski.nud_OdsuniecieBrodzikow.Value + App.Geometry.ImpositionState.SheetOffsetY + App.Geometry.ImpositionState.PlateIndexB + TopMargin)
         Else
             DrawVerticalRuler(StringTable.StringTable.LookupString(56918), BaseX, 0, BaseOffset + App.Geometry.ImpositionState.SheetOffsetY + App.Geometry.ImpositionState.PlateIndexB + TopMargin)
         End If
@@ -197,13 +197,13 @@ Partial Module StripDrawer
             DrawVerticalRuler(StringTable.StringTable.LookupString(56918), BaseX, CurrentY, _pageHeight)
 
             If My.Forms.Znaczniki_Paski.SB_PasekNaDole.Value = True And My.Forms.Znaczniki_Paski.sb_PASKI.Value = True Then
-                DrawVerticalRuler(StringTable.StringTable.LookupString(56918), BaseX, CurrentY, BottomMargin + BottomOffset + SettingsExport.SettingsExporter.Opacity + My.Forms.Znaczniki_Paski.nud_OdsuniecieBrodzikow.Value + App.Geometry.ImpositionState.SheetOffsetY + App.Geometry.ImpositionState.PlateIndexC)
+                DrawVerticalRuler(StringTable.StringTable.LookupString(56918), BaseX, CurrentY, BottomMargin + BottomOffset + SettingsExport.SettingsExporter.ColorBarHeightMm + My.Forms.Znaczniki_Paski.nud_OdsuniecieBrodzikow.Value + App.Geometry.ImpositionState.SheetOffsetY + App.Geometry.ImpositionState.PlateIndexC)
             Else
                 DrawVerticalRuler(StringTable.StringTable.LookupString(56918), BaseX, CurrentY, BottomMargin + BottomOffset + App.Geometry.ImpositionState.SheetOffsetY + App.Geometry.ImpositionState.PlateIndexC)
             End If
         Else
             If My.Forms.Znaczniki_Paski.SB_PasekNaDole.Value = True And My.Forms.Znaczniki_Paski.sb_PASKI.Value = True Then
-                DrawVerticalRuler(StringTable.StringTable.LookupString(56918), BaseX, CurrentY, BottomMargin + BottomOffset + SettingsExport.SettingsExporter.Opacity + My.Forms.Znaczniki_Paski.nud_OdsuniecieBrodzikow.Value + App.Geometry.ImpositionState.SheetOffsetY + App.Geometry.ImpositionState.PlateIndexC)
+                DrawVerticalRuler(StringTable.StringTable.LookupString(56918), BaseX, CurrentY, BottomMargin + BottomOffset + SettingsExport.SettingsExporter.ColorBarHeightMm + My.Forms.Znaczniki_Paski.nud_OdsuniecieBrodzikow.Value + App.Geometry.ImpositionState.SheetOffsetY + App.Geometry.ImpositionState.PlateIndexC)
             Else
                 DrawVerticalRuler(StringTable.StringTable.LookupString(56918), BaseX, CurrentY, BottomMargin + BottomOffset + App.Geometry.ImpositionState.SheetOffsetY + App.Geometry.ImpositionState.PlateIndexC)
             End If
@@ -212,7 +212,7 @@ Partial Module StripDrawer
         If My.Forms.Znaczniki_Paski.SB_PasekNaGorze.Value = True And My.Forms.Znaczniki_Paski.sb_PASKI.Value = True Then
             ' The start is shifted by TopMargin, so both margins come off the height to keep the
             ' end at the same place as the left-hand overall marker.
-            DrawVerticalRuler(StringTable.StringTable.LookupString(56918), BaseX + 6, BaseOffset + SettingsExport.SettingsExporter.Opacity + My.Forms.Znaczniki_Paski.nud_OdsuniecieBrodzikow.Value + App.Geometry.ImpositionState.SheetOffsetY + App.Geometry.ImpositionState.PlateIndexB + TopMargin, WysTabChartL + SettingsExport.SettingsExporter.StripHeightLimit - TopMargin - BottomMargin)
+            DrawVerticalRuler(StringTable.StringTable.LookupString(56918), BaseX + 6, BaseOffset + SettingsExport.SettingsExporter.ColorBarHeightMm + My.Forms.Znaczniki_Paski.nud_OdsuniecieBrodzikow.Value + App.Geometry.ImpositionState.SheetOffsetY + App.Geometry.ImpositionState.PlateIndexB + TopMargin, WysTabChartL + SettingsExport.SettingsExporter.StripHeightLimit - TopMargin - BottomMargin)
         Else
             DrawVerticalRuler(StringTable.StringTable.LookupString(56918), BaseX + 6, BaseOffset + App.Geometry.ImpositionState.SheetOffsetY + App.Geometry.ImpositionState.PlateIndexB + TopMargin, WysTabChartL + SettingsExport.SettingsExporter.StripHeightLimit - TopMargin - BottomMargin)
         End If
@@ -221,8 +221,8 @@ Partial Module StripDrawer
         BaseX = BaseY + App.Geometry.ImpositionState.ScaleX + App.Geometry.ImpositionState.SheetOffsetX + App.Geometry.ImpositionState.SideMarginMarkLength + 10 + 27
 
         ' Zero-width pieces are skipped so no empty marker is drawn.
-        If My.Forms.Znaczniki_Paski.SB_PasekNaGorze.Value = True And My.Forms.Znaczniki_Paski.sb_PASKI.Value = True And SettingsExport.SettingsExporter.Opacity > 0 Then
-            DrawVerticalRuler(StringTable.StringTable.LookupString(56918), BaseX, 0, SettingsExport.SettingsExporter.Opacity)
+        If My.Forms.Znaczniki_Paski.SB_PasekNaGorze.Value = True And My.Forms.Znaczniki_Paski.sb_PASKI.Value = True And SettingsExport.SettingsExporter.ColorBarHeightMm > 0 Then
+            DrawVerticalRuler(StringTable.StringTable.LookupString(56918), BaseX, 0, SettingsExport.SettingsExporter.ColorBarHeightMm)
         End If
 
         If My.Forms.Znaczniki_Paski.SB_PasekNaGorze.Value = True And My.Forms.Znaczniki_Paski.sb_PASKI.Value = True And My.Forms.Znaczniki_Paski.nud_OdsuniecieBrodzikow.Value > 0 Then
@@ -249,7 +249,7 @@ Partial Module StripDrawer
             ' CurrentY jumps to where the bottom stack starts: paper height minus every bottom
             ' segment. Example: 1000 - (20 + 5 + 10) = 965 without the strip. The markers below
             ' then fill that span outward to the edge.
-            CurrentY = App.Geometry.ImpositionState.PaperHeightAdjust - (BottomOffset + App.Geometry.ImpositionState.SheetOffsetY + App.Geometry.ImpositionState.PlateIndexC + SettingsExport.SettingsExporter.Opacity + My.Forms.Znaczniki_Paski.nud_OdsuniecieBrodzikow.Value)
+            CurrentY = App.Geometry.ImpositionState.PaperHeightAdjust - (BottomOffset + App.Geometry.ImpositionState.SheetOffsetY + App.Geometry.ImpositionState.PlateIndexC + SettingsExport.SettingsExporter.ColorBarHeightMm + My.Forms.Znaczniki_Paski.nud_OdsuniecieBrodzikow.Value)
         Else
             CurrentY = App.Geometry.ImpositionState.PaperHeightAdjust - (BottomOffset + App.Geometry.ImpositionState.SheetOffsetY + App.Geometry.ImpositionState.PlateIndexC)
         End If
@@ -267,7 +267,7 @@ Partial Module StripDrawer
         End If
 
         If My.Forms.Znaczniki_Paski.SB_PasekNaDole.Value = True And My.Forms.Znaczniki_Paski.sb_PASKI.Value = True Then
-            DrawVerticalRuler(StringTable.StringTable.LookupString(56918), BaseX, CurrentY, SettingsExport.SettingsExporter.Opacity)
+            DrawVerticalRuler(StringTable.StringTable.LookupString(56918), BaseX, CurrentY, SettingsExport.SettingsExporter.ColorBarHeightMm)
         End If
     End Sub
 End Module

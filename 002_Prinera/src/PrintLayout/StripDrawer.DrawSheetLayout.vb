@@ -7,11 +7,11 @@ Partial Module StripDrawer
 
         BaseX = BaseY + ImpositionState.ScaleX + ImpositionState.SheetOffsetX + ImpositionState.SideMarginMarkLength + 10 + 7
         Dim d As Single = 0
-        ' Opacity and the nud_OdsuniecieBrodzikow value join the top block only when both the top
+        ' ColorBarHeightMm and the nud_OdsuniecieBrodzikow value join the top block only when both the top
         ' strip switch and sb_PASKI are on. Every top and bottom branch below follows the same
         ' rule.
         If Znaczniki_Paski.SB_PasekNaGorze.Value And Znaczniki_Paski.sb_PASKI.Value Then
-            DrawVerticalRuler(StringTable.StringTable.LookupString(56918), BaseX, 0, BaseOffset + SettingsExport.SettingsExporter.Opacity + System.Convert.ToSingle(Znaczniki_Paski.nud_OdsuniecieBrodzikow.Value) + ImpositionState.SheetOffsetY + ImpositionState.PlateIndexB)
+            DrawVerticalRuler(StringTable.StringTable.LookupString(56918), BaseX, 0, BaseOffset + SettingsExport.SettingsExporter.ColorBarHeightMm + System.Convert.ToSingle(Znaczniki_Paski.nud_OdsuniecieBrodzikow.Value) + ImpositionState.SheetOffsetY + ImpositionState.PlateIndexB)
         Else
             DrawVerticalRuler(StringTable.StringTable.LookupString(56918), BaseX, 0, BaseOffset + ImpositionState.SheetOffsetY + ImpositionState.PlateIndexB)
         End If
@@ -31,13 +31,13 @@ Partial Module StripDrawer
         Next
 
         If Znaczniki_Paski.SB_PasekNaDole.Value And Znaczniki_Paski.sb_PASKI.Value Then
-            DrawVerticalRuler(StringTable.StringTable.LookupString(56918), BaseX, CurrentY, BottomOffset + ImpositionState.SheetOffsetY + SettingsExport.SettingsExporter.Opacity + System.Convert.ToSingle(Znaczniki_Paski.nud_OdsuniecieBrodzikow.Value) + ImpositionState.PlateIndexB)
+            DrawVerticalRuler(StringTable.StringTable.LookupString(56918), BaseX, CurrentY, BottomOffset + ImpositionState.SheetOffsetY + SettingsExport.SettingsExporter.ColorBarHeightMm + System.Convert.ToSingle(Znaczniki_Paski.nud_OdsuniecieBrodzikow.Value) + ImpositionState.PlateIndexB)
         Else
             DrawVerticalRuler(StringTable.StringTable.LookupString(56918), BaseX, CurrentY, BottomOffset + ImpositionState.SheetOffsetY + ImpositionState.PlateIndexB)
         End If
 
         If Znaczniki_Paski.SB_PasekNaGorze.Value And Znaczniki_Paski.sb_PASKI.Value Then
-            DrawVerticalRuler(StringTable.StringTable.LookupString(56918), BaseX + 6, BaseOffset + SettingsExport.SettingsExporter.Opacity + System.Convert.ToSingle(Znaczniki_Paski.nud_OdsuniecieBrodzikow.Value) + ImpositionState.SheetOffsetY + ImpositionState.PlateIndexB, d + SettingsExport.SettingsExporter.StripHeightLimit)
+            DrawVerticalRuler(StringTable.StringTable.LookupString(56918), BaseX + 6, BaseOffset + SettingsExport.SettingsExporter.ColorBarHeightMm + System.Convert.ToSingle(Znaczniki_Paski.nud_OdsuniecieBrodzikow.Value) + ImpositionState.SheetOffsetY + ImpositionState.PlateIndexB, d + SettingsExport.SettingsExporter.StripHeightLimit)
         Else
             DrawVerticalRuler(StringTable.StringTable.LookupString(56918), BaseX + 6, BaseOffset + ImpositionState.SheetOffsetY + ImpositionState.PlateIndexB, d + SettingsExport.SettingsExporter.StripHeightLimit)
         End If
@@ -47,7 +47,7 @@ Partial Module StripDrawer
         BaseX = BaseY + ImpositionState.PaperWidthAdjust - ImpositionState.ScaleX - ImpositionState.SheetOffsetX - ImpositionState.SideMarginMarkLength - 10 - 13
 
         If Znaczniki_Paski.SB_PasekNaGorze.Value And Znaczniki_Paski.sb_PASKI.Value Then
-            DrawVerticalRuler(StringTable.StringTable.LookupString(56918), BaseX, 0, BaseOffset + SettingsExport.SettingsExporter.Opacity + System.Convert.ToSingle(Znaczniki_Paski.nud_OdsuniecieBrodzikow.Value) + ImpositionState.SheetOffsetY + ImpositionState.PlateIndexB + TopMargin)
+            DrawVerticalRuler(StringTable.StringTable.LookupString(56918), BaseX, 0, BaseOffset + SettingsExport.SettingsExporter.ColorBarHeightMm + System.Convert.ToSingle(Znaczniki_Paski.nud_OdsuniecieBrodzikow.Value) + ImpositionState.SheetOffsetY + ImpositionState.PlateIndexB + TopMargin)
         Else
             DrawVerticalRuler(StringTable.StringTable.LookupString(56918), BaseX, 0, BaseOffset + ImpositionState.SheetOffsetY + ImpositionState.PlateIndexB + TopMargin)
         End If
@@ -143,14 +143,14 @@ Partial Module StripDrawer
             DrawVerticalRuler(StringTable.StringTable.LookupString(56918), BaseX, CurrentY, _pageHeight)
 
             If Znaczniki_Paski.SB_PasekNaDole.Value And Znaczniki_Paski.sb_PASKI.Value Then
-                DrawVerticalRuler(StringTable.StringTable.LookupString(56918), BaseX, CurrentY, BottomMargin + BottomOffset + SettingsExport.SettingsExporter.Opacity + System.Convert.ToSingle(Znaczniki_Paski.nud_OdsuniecieBrodzikow.Value) + ImpositionState.SheetOffsetY + ImpositionState.PlateIndexC)
+                DrawVerticalRuler(StringTable.StringTable.LookupString(56918), BaseX, CurrentY, BottomMargin + BottomOffset + SettingsExport.SettingsExporter.ColorBarHeightMm + System.Convert.ToSingle(Znaczniki_Paski.nud_OdsuniecieBrodzikow.Value) + ImpositionState.SheetOffsetY + ImpositionState.PlateIndexC)
             Else
                 DrawVerticalRuler(StringTable.StringTable.LookupString(56918), BaseX, CurrentY, BottomMargin + BottomOffset + ImpositionState.SheetOffsetY + ImpositionState.PlateIndexC)
             End If
 
         Else
             If Znaczniki_Paski.SB_PasekNaDole.Value And Znaczniki_Paski.sb_PASKI.Value Then
-                DrawVerticalRuler(StringTable.StringTable.LookupString(56918), BaseX, CurrentY, BottomMargin + BottomOffset + SettingsExport.SettingsExporter.Opacity + System.Convert.ToSingle(Znaczniki_Paski.nud_OdsuniecieBrodzikow.Value) + ImpositionState.SheetOffsetY + ImpositionState.PlateIndexC)
+                DrawVerticalRuler(StringTable.StringTable.LookupString(56918), BaseX, CurrentY, BottomMargin + BottomOffset + SettingsExport.SettingsExporter.ColorBarHeightMm + System.Convert.ToSingle(Znaczniki_Paski.nud_OdsuniecieBrodzikow.Value) + ImpositionState.SheetOffsetY + ImpositionState.PlateIndexC)
             Else
                 DrawVerticalRuler(StringTable.StringTable.LookupString(56918), BaseX, CurrentY, BottomMargin + BottomOffset + ImpositionState.SheetOffsetY + ImpositionState.PlateIndexC)
             End If
@@ -160,7 +160,7 @@ Partial Module StripDrawer
         If Znaczniki_Paski.SB_PasekNaGorze.Value And Znaczniki_Paski.sb_PASKI.Value Then
             ' This is the same long rule as on the first side, moved down by TopMargin and
             ' shortened by both margins.
-            DrawVerticalRuler(StringTable.StringTable.LookupString(56918), BaseX + 6, BaseOffset + SettingsExport.SettingsExporter.Opacity + System.Convert.ToSingle(Znaczniki_Paski.nud_OdsuniecieBrodzikow.Value) + ImpositionState.SheetOffsetY + ImpositionState.PlateIndexB + TopMargin, d + SettingsExport.SettingsExporter.StripHeightLimit - TopMargin - BottomMargin)
+            DrawVerticalRuler(StringTable.StringTable.LookupString(56918), BaseX + 6, BaseOffset + SettingsExport.SettingsExporter.ColorBarHeightMm + System.Convert.ToSingle(Znaczniki_Paski.nud_OdsuniecieBrodzikow.Value) + ImpositionState.SheetOffsetY + ImpositionState.PlateIndexB + TopMargin, d + SettingsExport.SettingsExporter.StripHeightLimit - TopMargin - BottomMargin)
         Else
             DrawVerticalRuler(StringTable.StringTable.LookupString(56918), BaseX + 6, BaseOffset + ImpositionState.SheetOffsetY + ImpositionState.PlateIndexB + TopMargin, d + SettingsExport.SettingsExporter.StripHeightLimit - TopMargin - BottomMargin)
         End If
@@ -171,10 +171,10 @@ Partial Module StripDrawer
         DrawVerticalRuler(StringTable.StringTable.LookupString(56918), BaseX, 0, BaseOffset)
 
         ' rysowanie zaposkow  podwojnych
-        If Znaczniki_Paski.SB_PasekNaGorze.Value And Znaczniki_Paski.sb_PASKI.Value And SettingsExport.SettingsExporter.Opacity > 0 Then
+        If Znaczniki_Paski.SB_PasekNaGorze.Value And Znaczniki_Paski.sb_PASKI.Value And SettingsExport.SettingsExporter.ColorBarHeightMm > 0 Then
             ' Each part of the top block gets its own segment, and only when it is positive, so
             ' zero-length segments are never drawn.
-            DrawVerticalRuler(StringTable.StringTable.LookupString(56918), BaseX, CurrentY, SettingsExport.SettingsExporter.Opacity)
+            DrawVerticalRuler(StringTable.StringTable.LookupString(56918), BaseX, CurrentY, SettingsExport.SettingsExporter.ColorBarHeightMm)
         End If
         If Znaczniki_Paski.SB_PasekNaGorze.Value And Znaczniki_Paski.sb_PASKI.Value And Znaczniki_Paski.nud_OdsuniecieBrodzikow.Value > 0 Then
             DrawVerticalRuler(StringTable.StringTable.LookupString(56918), BaseX, CurrentY, Znaczniki_Paski.nud_OdsuniecieBrodzikow.Value)
@@ -192,7 +192,7 @@ Partial Module StripDrawer
             ' 5 + 3) = 682 with the bottom strip off. The segments below use the same terms in the
             ' reverse of the top order, so their lengths add up to that block when none is
             ' negative.
-            CurrentY = (Form_Glowna.NUD_RPapieru_Wys_Cyfra.Value) - (BottomOffset + ImpositionState.SheetOffsetY + ImpositionState.PlateIndexC + SettingsExport.SettingsExporter.Opacity + System.Convert.ToSingle(Znaczniki_Paski.nud_OdsuniecieBrodzikow.Value))
+            CurrentY = (Form_Glowna.NUD_RPapieru_Wys_Cyfra.Value) - (BottomOffset + ImpositionState.SheetOffsetY + ImpositionState.PlateIndexC + SettingsExport.SettingsExporter.ColorBarHeightMm + System.Convert.ToSingle(Znaczniki_Paski.nud_OdsuniecieBrodzikow.Value))
         Else
             CurrentY = (Form_Glowna.NUD_RPapieru_Wys_Cyfra.Value) - (BottomOffset + ImpositionState.SheetOffsetY + ImpositionState.PlateIndexC)
         End If
@@ -209,8 +209,8 @@ Partial Module StripDrawer
             DrawVerticalRuler(StringTable.StringTable.LookupString(56918), BaseX, CurrentY, Znaczniki_Paski.nud_OdsuniecieBrodzikow.Value)
         End If
 
-        If Znaczniki_Paski.SB_PasekNaDole.Value And Znaczniki_Paski.sb_PASKI.Value And SettingsExport.SettingsExporter.Opacity > 0 Then
-            DrawVerticalRuler(StringTable.StringTable.LookupString(56918), BaseX, CurrentY, SettingsExport.SettingsExporter.Opacity)
+        If Znaczniki_Paski.SB_PasekNaDole.Value And Znaczniki_Paski.sb_PASKI.Value And SettingsExport.SettingsExporter.ColorBarHeightMm > 0 Then
+            DrawVerticalRuler(StringTable.StringTable.LookupString(56918), BaseX, CurrentY, SettingsExport.SettingsExporter.ColorBarHeightMm)
         End If
 
         DrawVerticalRuler(StringTable.StringTable.LookupString(56918), BaseX, CurrentY, BottomOffset)

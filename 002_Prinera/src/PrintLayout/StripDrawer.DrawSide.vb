@@ -16,11 +16,11 @@ Partial Module StripDrawer
 
         Dim Odsunecie As Single = 0
 
-        ' The Opacity and nud_OdsuniecieBrodzikow terms are added only when both bar switches are
+        ' The ColorBarHeightMm and nud_OdsuniecieBrodzikow terms are added only when both bar switches are
         ' on. The same sum repeats in every top and overall ruler, so the copies must change
         ' together to stay aligned.
         If Znaczniki_Paski.SB_PasekNaGorze.Value And Znaczniki_Paski.sb_PASKI.Value Then
-            DrawVerticalRuler("3", BaseX, 0, BaseOffset + SettingsExporter.Opacity + Convert.ToSingle(Znaczniki_Paski.nud_OdsuniecieBrodzikow.Value) + ImpositionState.SheetOffsetY + ImpositionState.PlateIndexB)
+            DrawVerticalRuler("3", BaseX, 0, BaseOffset + SettingsExporter.ColorBarHeightMm + Convert.ToSingle(Znaczniki_Paski.nud_OdsuniecieBrodzikow.Value) + ImpositionState.SheetOffsetY + ImpositionState.PlateIndexB)
         Else
             DrawVerticalRuler("3", BaseX, 0, BaseOffset + ImpositionState.SheetOffsetY + ImpositionState.PlateIndexB)
         End If
@@ -44,7 +44,7 @@ Partial Module StripDrawer
         Next
 
         If Znaczniki_Paski.SB_PasekNaDole.Value And Znaczniki_Paski.sb_PASKI.Value Then
-            DrawVerticalRuler("3", BaseX, CurrentY, BottomOffset + ImpositionState.SheetOffsetY + SettingsExporter.Opacity + Convert.ToSingle(Znaczniki_Paski.nud_OdsuniecieBrodzikow.Value) + ImpositionState.PlateIndexB)
+            DrawVerticalRuler("3", BaseX, CurrentY, BottomOffset + ImpositionState.SheetOffsetY + SettingsExporter.ColorBarHeightMm + Convert.ToSingle(Znaczniki_Paski.nud_OdsuniecieBrodzikow.Value) + ImpositionState.PlateIndexB)
         Else
             DrawVerticalRuler("3", BaseX, CurrentY, BottomOffset + ImpositionState.SheetOffsetY + ImpositionState.PlateIndexB)
         End If
@@ -52,7 +52,7 @@ Partial Module StripDrawer
         If Znaczniki_Paski.SB_PasekNaGorze.Value And Znaczniki_Paski.sb_PASKI.Value Then
             ' A second ruler, 6 units right, spans all strips plus StripHeightLimit, starting
             ' below the top offset.
-            DrawVerticalRuler("3", BaseX + 6, BaseOffset + SettingsExporter.Opacity + Convert.ToSingle(Znaczniki_Paski.nud_OdsuniecieBrodzikow.Value) + ImpositionState.SheetOffsetY + ImpositionState.PlateIndexB, Odsunecie + SettingsExporter.StripHeightLimit)
+            DrawVerticalRuler("3", BaseX + 6, BaseOffset + SettingsExporter.ColorBarHeightMm + Convert.ToSingle(Znaczniki_Paski.nud_OdsuniecieBrodzikow.Value) + ImpositionState.SheetOffsetY + ImpositionState.PlateIndexB, Odsunecie + SettingsExporter.StripHeightLimit)
         Else
             DrawVerticalRuler("3", BaseX + 6, BaseOffset + ImpositionState.SheetOffsetY + ImpositionState.PlateIndexB, Odsunecie + SettingsExporter.StripHeightLimit)
         End If
@@ -69,7 +69,7 @@ Partial Module StripDrawer
         BaseX = BaseY + ImpositionState.PaperWidthAdjust - ImpositionState.ScaleX - ImpositionState.SheetOffsetX - ImpositionState.SideMarginMarkLength - 10 - 13
 
         If Znaczniki_Paski.SB_PasekNaGorze.Value And Znaczniki_Paski.sb_PASKI.Value Then
-            DrawVerticalRuler("3", BaseX, 0, BaseOffset + SettingsExporter.Opacity + Convert.ToSingle(Znaczniki_Paski.nud_OdsuniecieBrodzikow.Value) + ImpositionState.SheetOffsetY + ImpositionState.PlateIndexB + TopMargin)
+            DrawVerticalRuler("3", BaseX, 0, BaseOffset + SettingsExporter.ColorBarHeightMm + Convert.ToSingle(Znaczniki_Paski.nud_OdsuniecieBrodzikow.Value) + ImpositionState.SheetOffsetY + ImpositionState.PlateIndexB + TopMargin)
         Else
             DrawVerticalRuler("3", BaseX, 0, BaseOffset + ImpositionState.SheetOffsetY + ImpositionState.PlateIndexB + TopMargin)
         End If
@@ -121,7 +121,7 @@ Partial Module StripDrawer
 
         DrawVerticalRuler("3", BaseX, CurrentY, ImpositionState.OffsetGrid(ImpositionState.PlateRowCount, d - 1))
         If Znaczniki_Paski.SB_PasekNaDole.Value And Znaczniki_Paski.sb_PASKI.Value Then
-            DrawVerticalRuler("3", BaseX, CurrentY, BottomMargin + ImpositionState.CellHeightGrid(ImpositionState.PlateRowCount, d - 1) + BottomOffset + SettingsExporter.Opacity + Convert.ToSingle(Znaczniki_Paski.nud_OdsuniecieBrodzikow.Value) + ImpositionState.SheetOffsetY + ImpositionState.PlateIndexC)
+            DrawVerticalRuler("3", BaseX, CurrentY, BottomMargin + ImpositionState.CellHeightGrid(ImpositionState.PlateRowCount, d - 1) + BottomOffset + SettingsExporter.ColorBarHeightMm + Convert.ToSingle(Znaczniki_Paski.nud_OdsuniecieBrodzikow.Value) + ImpositionState.SheetOffsetY + ImpositionState.PlateIndexC)
         Else
             DrawVerticalRuler("3", BaseX, CurrentY, BottomMargin + ImpositionState.CellHeightGrid(ImpositionState.PlateRowCount, d - 1) + BottomOffset + ImpositionState.SheetOffsetY + ImpositionState.PlateIndexC)
         End If
@@ -130,7 +130,7 @@ Partial Module StripDrawer
         If Znaczniki_Paski.SB_PasekNaGorze.Value And Znaczniki_Paski.sb_PASKI.Value Then
             ' This is the same overall length with both margins removed, for example 215 - 8 - 8 =
             ' 199, and it starts TopMargin lower.
-            DrawVerticalRuler("3", BaseX + 6, BaseOffset + SettingsExporter.Opacity + Convert.ToSingle(Znaczniki_Paski.nud_OdsuniecieBrodzikow.Value) + ImpositionState.SheetOffsetY + ImpositionState.PlateIndexB + TopMargin, Odsunecie + SettingsExporter.StripHeightLimit - TopMargin - BottomMargin)
+            DrawVerticalRuler("3", BaseX + 6, BaseOffset + SettingsExporter.ColorBarHeightMm + Convert.ToSingle(Znaczniki_Paski.nud_OdsuniecieBrodzikow.Value) + ImpositionState.SheetOffsetY + ImpositionState.PlateIndexB + TopMargin, Odsunecie + SettingsExporter.StripHeightLimit - TopMargin - BottomMargin)
         Else
             DrawVerticalRuler("3", BaseX + 6, BaseOffset + ImpositionState.SheetOffsetY + ImpositionState.PlateIndexB + TopMargin, Odsunecie + SettingsExporter.StripHeightLimit - TopMargin - BottomMargin)
         End If
@@ -139,8 +139,8 @@ Partial Module StripDrawer
         ' into their parts. Any part that is zero is skipped.
         BaseX = BaseY + ImpositionState.ScaleX + ImpositionState.SheetOffsetX + ImpositionState.SideMarginMarkLength + 10 + 27
 
-        If Znaczniki_Paski.SB_PasekNaGorze.Value And Znaczniki_Paski.sb_PASKI.Value And SettingsExporter.Opacity > 0 Then
-            DrawVerticalRuler("3", BaseX, 0, SettingsExporter.Opacity)
+        If Znaczniki_Paski.SB_PasekNaGorze.Value And Znaczniki_Paski.sb_PASKI.Value And SettingsExporter.ColorBarHeightMm > 0 Then
+            DrawVerticalRuler("3", BaseX, 0, SettingsExporter.ColorBarHeightMm)
         End If
 
         If Znaczniki_Paski.SB_PasekNaGorze.Value And Znaczniki_Paski.sb_PASKI.Value And Znaczniki_Paski.nud_OdsuniecieBrodzikow.Value > 0 Then DrawVerticalRuler("3", BaseX, CurrentY, Znaczniki_Paski.nud_OdsuniecieBrodzikow.Value)
@@ -152,7 +152,7 @@ Partial Module StripDrawer
         If Znaczniki_Paski.SB_PasekNaDole.Value And Znaczniki_Paski.sb_PASKI.Value Then
             ' CurrentY moves to where the bottom stack begins. For example, 500 - (10 + 5 + 3) =
             ' 482. The bottom parts are then drawn in the reverse order of the top ones.
-            CurrentY = ImpositionState.PaperHeightAdjust - (BottomOffset + ImpositionState.SheetOffsetY + ImpositionState.PlateIndexC + SettingsExporter.Opacity + Convert.ToSingle(Znaczniki_Paski.nud_OdsuniecieBrodzikow.Value))
+            CurrentY = ImpositionState.PaperHeightAdjust - (BottomOffset + ImpositionState.SheetOffsetY + ImpositionState.PlateIndexC + SettingsExporter.ColorBarHeightMm + Convert.ToSingle(Znaczniki_Paski.nud_OdsuniecieBrodzikow.Value))
         Else
             CurrentY = ImpositionState.PaperHeightAdjust - (BottomOffset + ImpositionState.SheetOffsetY + ImpositionState.PlateIndexC)
         End If
@@ -162,7 +162,7 @@ Partial Module StripDrawer
 
         If Znaczniki_Paski.SB_PasekNaDole.Value And Znaczniki_Paski.sb_PASKI.Value And Znaczniki_Paski.nud_OdsuniecieBrodzikow.Value > 0 Then DrawVerticalRuler("3", BaseX, CurrentY, Znaczniki_Paski.nud_OdsuniecieBrodzikow.Value)
 
-        If Znaczniki_Paski.SB_PasekNaDole.Value And Znaczniki_Paski.sb_PASKI.Value And SettingsExporter.Opacity > 0 Then DrawVerticalRuler("3", BaseX, CurrentY, SettingsExporter.Opacity)
+        If Znaczniki_Paski.SB_PasekNaDole.Value And Znaczniki_Paski.sb_PASKI.Value And SettingsExporter.ColorBarHeightMm > 0 Then DrawVerticalRuler("3", BaseX, CurrentY, SettingsExporter.ColorBarHeightMm)
 
 
     End Sub

@@ -10,7 +10,7 @@ Namespace PrintLayout
         Public Sub DrawStrip2(ByVal d As Integer)
 
             If ((Znaczniki_Paski.SB_PasekNaGorze.Value) And (Znaczniki_Paski.sb_PASKI.Value)) Then
-                CurrentY = My.Settings.MarginesGorny + SettingsExporter.Opacity + Convert.ToSingle(Znaczniki_Paski.nud_OdsuniecieBrodzikow.Value) + ImpositionState.SheetOffsetY + ImpositionState.PlateIndexB + 10 + 7
+                CurrentY = My.Settings.MarginesGorny + SettingsExporter.ColorBarHeightMm + Convert.ToSingle(Znaczniki_Paski.nud_OdsuniecieBrodzikow.Value) + ImpositionState.SheetOffsetY + ImpositionState.PlateIndexB + 10 + 7
             Else
                 CurrentY = My.Settings.MarginesGorny + ImpositionState.SheetOffsetY + ImpositionState.PlateIndexB + 10 + 7
             End If
@@ -58,7 +58,7 @@ Namespace PrintLayout
 
 
             If ((Znaczniki_Paski.SB_PasekNaDole.Value) And (Znaczniki_Paski.sb_PASKI.Value)) Then
-                CurrentY = CurrentY - SettingsExporter.Opacity - Convert.ToSingle(Znaczniki_Paski.nud_OdsuniecieBrodzikow.Value)
+                CurrentY = CurrentY - SettingsExporter.ColorBarHeightMm - Convert.ToSingle(Znaczniki_Paski.nud_OdsuniecieBrodzikow.Value)
             End If
 
             'Odcinek przed kratkami składowymi
@@ -130,7 +130,7 @@ Namespace PrintLayout
             DrawHorizontalRuler(StringTable.StringTable.LookupString(56918), BaseX, CurrentY, RightSpacing + ImpositionState.CellWidthGrid((ImpositionState.PlateColumnsCount), d - 1) + My.Settings.MarginesPrawy + ImpositionState.ScaleX + ImpositionState.SheetOffsetX + ImpositionState.SideMarginMarkLength)
             DrawHorizontalRuler(StringTable.StringTable.LookupString(56918), My.Settings.MarginesLewy + ImpositionState.ScaleX + ImpositionState.SheetOffsetX + ImpositionState.SideMarginMarkLength + BottomMargin3, CurrentY + 6, Y - BottomMargin3 - BottomMargin2 + SettingsExporter.XPosition)
 
-            CurrentY = My.Settings.MarginesGorny + SettingsExporter.Opacity + Convert.ToSingle(Znaczniki_Paski.nud_OdsuniecieBrodzikow.Value) + ImpositionState.SheetOffsetY + ImpositionState.PlateIndexB + 10 + 15
+            CurrentY = My.Settings.MarginesGorny + SettingsExporter.ColorBarHeightMm + Convert.ToSingle(Znaczniki_Paski.nud_OdsuniecieBrodzikow.Value) + ImpositionState.SheetOffsetY + ImpositionState.PlateIndexB + 10 + 15
 
             BaseX = 0
             CurrentY = CurrentY + 12

@@ -9,7 +9,7 @@ Partial Module StripDrawer
     If My.Forms.Znaczniki_Paski.SB_PasekNaGorze.Value And My.Forms.Znaczniki_Paski.sb_PASKI.Value = True Then
         ' The offset and spacing are added only when the top strip and strips are both switched
         ' on.
-        CurrentY = BaseOffset + SettingsExport.SettingsExporter.Opacity + CSng(My.Forms.Znaczniki_Paski.nud_OdsuniecieBrodzikow.Value) + App.Geometry.ImpositionState.SheetOffsetY + App.Geometry.ImpositionState.PlateIndexB + TopMargin + 7
+        CurrentY = BaseOffset + SettingsExport.SettingsExporter.ColorBarHeightMm + CSng(My.Forms.Znaczniki_Paski.nud_OdsuniecieBrodzikow.Value) + App.Geometry.ImpositionState.SheetOffsetY + App.Geometry.ImpositionState.PlateIndexB + TopMargin + 7
     Else
         CurrentY = BaseOffset + App.Geometry.ImpositionState.SheetOffsetY + App.Geometry.ImpositionState.PlateIndexB + TopMargin + 7
     End If
@@ -42,7 +42,7 @@ Partial Module StripDrawer
     If My.Forms.Znaczniki_Paski.SB_PasekNaDole.Value And My.Forms.Znaczniki_Paski.sb_PASKI.Value Then
         ' This moves the bottom strip up by the same amount the top strip moves down when strips
         ' are enabled.
-        CurrentY = CurrentY - SettingsExport.SettingsExporter.Opacity - CSng(My.Forms.Znaczniki_Paski.nud_OdsuniecieBrodzikow.Value)
+        CurrentY = CurrentY - SettingsExport.SettingsExporter.ColorBarHeightMm - CSng(My.Forms.Znaczniki_Paski.nud_OdsuniecieBrodzikow.Value)
     End If
 
     '***************DOLNE PASKI
@@ -74,7 +74,7 @@ Partial Module StripDrawer
 
 
     '***************NASTEPNY KRAWEDZ BRZEGU-----------------------
-    CurrentY = BaseOffset + SettingsExport.SettingsExporter.Opacity + CSng(My.Forms.Znaczniki_Paski.nud_OdsuniecieBrodzikow.Value) + App.Geometry.ImpositionState.SheetOffsetY + App.Geometry.ImpositionState.PlateIndexB + 10 + 25
+    CurrentY = BaseOffset + SettingsExport.SettingsExporter.ColorBarHeightMm + CSng(My.Forms.Znaczniki_Paski.nud_OdsuniecieBrodzikow.Value) + App.Geometry.ImpositionState.SheetOffsetY + App.Geometry.ImpositionState.PlateIndexB + 10 + 25
     'notatnik na brzegu
     If App.Geometry.ImpositionState.ScaleX > 0 Then DrawHorizontalRuler("5918", 0, CurrentY, App.Geometry.ImpositionState.ScaleX)
     'pasek lewy

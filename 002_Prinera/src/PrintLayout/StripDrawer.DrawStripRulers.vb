@@ -9,7 +9,7 @@ Partial Module StripDrawer
         If (My.Forms.Znaczniki_Paski.SB_PasekNaGorze.Value And My.Forms.Znaczniki_Paski.sb_PASKI.Value) Then
             ' d is 1-based; every grid below is read at d - 1, so d = 0 throws
             ' IndexOutOfRangeException.
-            CurrentY = BaseOffset + SettingsExporter.Opacity + System.Convert.ToSingle(My.Forms.Znaczniki_Paski.nud_OdsuniecieBrodzikow.Value) + ImpositionState.SheetOffsetY + ImpositionState.PlateIndexB + TopMargin + 7
+            CurrentY = BaseOffset + SettingsExporter.ColorBarHeightMm + System.Convert.ToSingle(My.Forms.Znaczniki_Paski.nud_OdsuniecieBrodzikow.Value) + ImpositionState.SheetOffsetY + ImpositionState.PlateIndexB + TopMargin + 7
         Else
             CurrentY = BaseOffset + ImpositionState.SheetOffsetY + ImpositionState.PlateIndexB + TopMargin + 7
         End If
@@ -37,7 +37,7 @@ Partial Module StripDrawer
         ' The bottom strip is measured up from the adjusted paper height; when the bottom bar is
         ' on, it moves further up by the bar and the nudge spacing.
         CurrentY = BaseOffset + ImpositionState.PaperHeightAdjust - ImpositionState.SheetOffsetY - ImpositionState.PlateIndexC - 10 - 13
-        If (My.Forms.Znaczniki_Paski.SB_PasekNaDole.Value And My.Forms.Znaczniki_Paski.sb_PASKI.Value) Then CurrentY = CurrentY - SettingsExporter.Opacity - System.Convert.ToSingle(My.Forms.Znaczniki_Paski.nud_OdsuniecieBrodzikow.Value)
+        If (My.Forms.Znaczniki_Paski.SB_PasekNaDole.Value And My.Forms.Znaczniki_Paski.sb_PASKI.Value) Then CurrentY = CurrentY - SettingsExporter.ColorBarHeightMm - System.Convert.ToSingle(My.Forms.Znaczniki_Paski.nud_OdsuniecieBrodzikow.Value)
 
         DrawHorizontalRuler(StringTable.StringTable.LookupString(56918), 0, CurrentY, BaseY + ImpositionState.ScaleX + ImpositionState.SheetOffsetX + ImpositionState.SideMarginMarkLength + BottomMargin3)
         ' Each step pairs column i with i + 1, so the last column is drawn after the loop. A
@@ -74,7 +74,7 @@ Partial Module StripDrawer
 
         DrawHorizontalRuler(StringTable.StringTable.LookupString(56918), BaseY + ImpositionState.ScaleX + ImpositionState.SheetOffsetX + ImpositionState.SideMarginMarkLength + BottomMargin3, CurrentY + 6, x0 - BottomMargin3 - BottomMargin2 + SettingsExporter.XPosition)
         ' This row always includes the bar offset, whether or not the top bar is enabled.
-        CurrentY = BaseOffset + SettingsExporter.Opacity + System.Convert.ToSingle(My.Forms.Znaczniki_Paski.nud_OdsuniecieBrodzikow.Value) + ImpositionState.SheetOffsetY + ImpositionState.PlateIndexB + 10 + 25
+        CurrentY = BaseOffset + SettingsExporter.ColorBarHeightMm + System.Convert.ToSingle(My.Forms.Znaczniki_Paski.nud_OdsuniecieBrodzikow.Value) + ImpositionState.SheetOffsetY + ImpositionState.PlateIndexB + 10 + 25
 
         If ImpositionState.ScaleX > 0 Then DrawHorizontalRuler(StringTable.StringTable.LookupString(56918), 0, CurrentY, ImpositionState.ScaleX)
         If ImpositionState.SheetOffsetX > 0 Then DrawHorizontalRuler(StringTable.StringTable.LookupString(56918), BaseX, CurrentY, ImpositionState.SheetOffsetX)

@@ -13,10 +13,10 @@ Partial Module StripDrawer
 
         'GORA
         If Znaczniki_Paski.SB_PasekNaGorze.Value And Znaczniki_Paski.sb_PASKI.Value Then
-            ' The top strip is pushed down past the colour bar (Opacity plus
+            ' The top strip is pushed down past the colour bar (ColorBarHeightMm plus
             ' nud_OdsuniecieBrodzikow) only when both SB_PasekNaGorze and sb_PASKI are on.
             ' Otherwise it sits 10 + 7 below the sheet offset.
-            CurrentY = BaseOffset + SettingsExporter.Opacity + CSng(Znaczniki_Paski.nud_OdsuniecieBrodzikow.Value) _
+            CurrentY = BaseOffset + SettingsExporter.ColorBarHeightMm + CSng(Znaczniki_Paski.nud_OdsuniecieBrodzikow.Value) _
             + ImpositionState.SheetOffsetY + ImpositionState.PlateIndexB + 10 + 7
         Else
             CurrentY = BaseOffset + ImpositionState.SheetOffsetY + ImpositionState.PlateIndexB + 10 + 7
@@ -69,7 +69,7 @@ Partial Module StripDrawer
         ' The bottom strip moves up by the colour bar only when both SB_PasekNaDole and sb_PASKI
         ' are on.
         If Znaczniki_Paski.SB_PasekNaDole.Value And Znaczniki_Paski.sb_PASKI.Value Then
-            CurrentY = CurrentY - SettingsExporter.Opacity - CSng(Znaczniki_Paski.nud_OdsuniecieBrodzikow.Value)
+            CurrentY = CurrentY - SettingsExporter.ColorBarHeightMm - CSng(Znaczniki_Paski.nud_OdsuniecieBrodzikow.Value)
         End If
 
         DrawHorizontalRuler(StringTable.StringTable.LookupString(56918), 0, CurrentY,
@@ -140,7 +140,7 @@ Partial Module StripDrawer
                       BaseY + ImpositionState.ScaleX + ImpositionState.SheetOffsetX + ImpositionState.SideMarginMarkLength + BottomMargin3,
                       CurrentY + 6, Temp_A4 - BottomMargin3 - BottomMargin2 + SettingsExporter.XPosition)
 
-        CurrentY = BaseOffset + SettingsExporter.Opacity + CSng(Znaczniki_Paski.nud_OdsuniecieBrodzikow.Value) _
+        CurrentY = BaseOffset + SettingsExporter.ColorBarHeightMm + CSng(Znaczniki_Paski.nud_OdsuniecieBrodzikow.Value) _
         + ImpositionState.SheetOffsetY + ImpositionState.PlateIndexB + 10 + 15
 
         DrawHorizontalRuler(StringTable.StringTable.LookupString(56918), 0, CurrentY + 12, BaseY)

@@ -10,10 +10,10 @@ Partial Module StripDrawer
     Public Sub DrawStrips(ByVal d As Integer) 'Pasek, Plandeka
         'POZIOM GORNY
         If My.Forms.Znaczniki_Paski.SB_PasekNaGorze.Value = True And My.Forms.Znaczniki_Paski.sb_PASKI.Value = True Then
-            ' With both the top strip and the strips switch on, the row moves down by Opacity plus
+            ' With both the top strip and the strips switch on, the row moves down by ColorBarHeightMm plus
             ' nud_OdsuniecieBrodzikow. Otherwise it stays at the base position. Both branches add
             ' 10 + 7.
-            CurrentY = BaseOffset + SettingsExport.SettingsExporter.Opacity + Convert.ToSingle(My.Forms.Znaczniki_Paski.nud_OdsuniecieBrodzikow.Value) + App.Geometry.ImpositionState.SheetOffsetY + App.Geometry.ImpositionState.PlateIndexB + 10 + 7
+            CurrentY = BaseOffset + SettingsExport.SettingsExporter.ColorBarHeightMm + Convert.ToSingle(My.Forms.Znaczniki_Paski.nud_OdsuniecieBrodzikow.Value) + App.Geometry.ImpositionState.SheetOffsetY + App.Geometry.ImpositionState.PlateIndexB + 10 + 7
         Else
             CurrentY = BaseOffset + App.Geometry.ImpositionState.SheetOffsetY + App.Geometry.ImpositionState.PlateIndexB + 10 + 7
         End If
@@ -74,7 +74,7 @@ Partial Module StripDrawer
         'POZIOM DOLNA KRAWEDŹ
         If My.Forms.Znaczniki_Paski.SB_PasekNaDole.Value = True And My.Forms.Znaczniki_Paski.sb_PASKI.Value = True Then
             ' Moves the row up by the same amount the top row moves down.
-            CurrentY = CurrentY - SettingsExport.SettingsExporter.Opacity - Convert.ToSingle(My.Forms.Znaczniki_Paski.nud_OdsuniecieBrodzikow.Value)
+            CurrentY = CurrentY - SettingsExport.SettingsExporter.ColorBarHeightMm - Convert.ToSingle(My.Forms.Znaczniki_Paski.nud_OdsuniecieBrodzikow.Value)
         End If
 
         DrawHorizontalRuler(My.Settings.kolor_TLO, 0, CurrentY, BaseY + App.Geometry.ImpositionState.ScaleX + App.Geometry.ImpositionState.SheetOffsetX + App.Geometry.ImpositionState.SideMarginMarkLength + BottomMargin3)
@@ -265,9 +265,9 @@ Partial Module StripDrawer
             DrawHorizontalRuler(My.Settings.kolor_TLO, BaseX, CurrentY, BottomMargin2 + ExtraWidth + App.Geometry.ImpositionState.ScaleX + App.Geometry.ImpositionState.SheetOffsetX + App.Geometry.ImpositionState.SideMarginMarkLength)
             DrawHorizontalRuler(My.Settings.kolor_TLO, BaseY + App.Geometry.ImpositionState.ScaleX + App.Geometry.ImpositionState.SheetOffsetX + App.Geometry.ImpositionState.SideMarginMarkLength + BottomMargin3, CurrentY + 6, lf - BottomMargin3 - BottomMargin2 + SettingsExport.SettingsExporter.XPosition + Dodatek)
         End If
-        ' This row always includes Opacity and nud_OdsuniecieBrodzikow, whether or not the top
+        ' This row always includes ColorBarHeightMm and nud_OdsuniecieBrodzikow, whether or not the top
         ' strip is on, and adds 10 + 15.
-        CurrentY = BaseOffset + SettingsExport.SettingsExporter.Opacity + Convert.ToSingle(My.Forms.Znaczniki_Paski.nud_OdsuniecieBrodzikow.Value) + App.Geometry.ImpositionState.SheetOffsetY + App.Geometry.ImpositionState.PlateIndexB + 10 + 15
+        CurrentY = BaseOffset + SettingsExport.SettingsExporter.ColorBarHeightMm + Convert.ToSingle(My.Forms.Znaczniki_Paski.nud_OdsuniecieBrodzikow.Value) + App.Geometry.ImpositionState.SheetOffsetY + App.Geometry.ImpositionState.PlateIndexB + 10 + 15
         DrawHorizontalRuler(My.Settings.kolor_TLO, 0, CurrentY + 12, BaseY)
 
         ' Each left margin segment is drawn only when its width is positive. Zero or negative

@@ -420,7 +420,7 @@ Namespace SettingsExport
                     If Not Znaczniki_Paski.sb_PaskiZewnetrzne.Value Then
                         Znaczniki_Paski.ObliczDlugoscPaska_definiowanego()
 
-                        Opacity = Znaczniki_Paski.nud_Paski_WysokoscKostki.Value
+                        ColorBarHeightMm = Znaczniki_Paski.nud_Paski_WysokoscKostki.Value
 
                     ElseIf Znaczniki_Paski.SB_PasekNaGorze.Value Or Znaczniki_Paski.SB_PasekNaDole.Value Or Znaczniki_Paski.SB_PaseknaWycince.Value Then
 
@@ -429,7 +429,7 @@ Namespace SettingsExport
                             ' Bar length and height come from the selected template, scaled and
                             ' then rounded to one decimal place.
                             ImpositionState.TrimBottomMm = CSng(Math.Round(CSng(CDbl(ImpositionState.TemplateNamesB(Znaczniki_Paski.ListBox1.SelectedIndex + 1)) * ScaleFactor), 1))
-                            Opacity = CSng(Math.Round(CSng(CDbl(ImpositionState.TemplateNamesC(Znaczniki_Paski.ListBox1.SelectedIndex + 1)) * ScaleFactor), 1))
+                            ColorBarHeightMm = CSng(Math.Round(CSng(CDbl(ImpositionState.TemplateNamesC(Znaczniki_Paski.ListBox1.SelectedIndex + 1)) * ScaleFactor), 1))
 
                         Else
 
@@ -438,7 +438,7 @@ Namespace SettingsExport
 
                                 ImpositionState.TrimBottomMm = ImpositionState.MinimumMarginY - Znaczniki_Paski.nud_OdcieciePaska.Value - Znaczniki_Paski.nud_OdcieciePaska.Value
 
-                                Opacity = CSng(Math.Round(CSng(CDbl(ImpositionState.TemplateNamesC(Znaczniki_Paski.ListBox1.SelectedIndex + 1)) * ScaleFactor), 1))
+                                ColorBarHeightMm = CSng(Math.Round(CSng(CDbl(ImpositionState.TemplateNamesC(Znaczniki_Paski.ListBox1.SelectedIndex + 1)) * ScaleFactor), 1))
                             End If
 
                             ' With a cut of zero or more, the bar is cut to exactly the print
@@ -448,20 +448,20 @@ Namespace SettingsExport
 
                                 ImpositionState.TrimBottomMm = ImpositionState.MinimumMarginY
 
-                                Opacity = CSng(Math.Round(CSng(CDbl(ImpositionState.TemplateNamesC(Znaczniki_Paski.ListBox1.SelectedIndex + 1)) * ScaleFactor), 1))
+                                ColorBarHeightMm = CSng(Math.Round(CSng(CDbl(ImpositionState.TemplateNamesC(Znaczniki_Paski.ListBox1.SelectedIndex + 1)) * ScaleFactor), 1))
                             End If
                         End If
                     Else
                         ImpositionState.TrimBottomMm = 0
 
-                        Opacity = 0
+                        ColorBarHeightMm = 0
                     End If
 
                 Else
 
                     ImpositionState.TrimBottomMm = 0
 
-                    Opacity = 0
+                    ColorBarHeightMm = 0
                 End If
 
 
@@ -482,13 +482,13 @@ Namespace SettingsExport
                 ' A top bar adds its distance and height on top of the existing top offset. For
                 ' example, 3 + 8 + 6 = 17, which gives a GripperClearance of 9.
                 If Znaczniki_Paski.SB_PasekNaGorze.Value Then
-                    ImpositionState.ExtraOffsetLeft = (Znaczniki_Paski.nud_OdsuniecieBrodzikow.Value) + ImpositionState.ExtraOffsetTop + Opacity
+                    ImpositionState.ExtraOffsetLeft = (Znaczniki_Paski.nud_OdsuniecieBrodzikow.Value) + ImpositionState.ExtraOffsetTop + ColorBarHeightMm
                 Else
                     ImpositionState.ExtraOffsetLeft = ImpositionState.ExtraOffsetTop
                 End If
 
                 If Znaczniki_Paski.SB_PasekNaDole.Value Then
-                    ImpositionState.ExtraOffsetRight = (Znaczniki_Paski.nud_OdsuniecieBrodzikow.Value) + ImpositionState.ComputedBaseOffset + Opacity
+                    ImpositionState.ExtraOffsetRight = (Znaczniki_Paski.nud_OdsuniecieBrodzikow.Value) + ImpositionState.ComputedBaseOffset + ColorBarHeightMm
                 Else
                     ImpositionState.ExtraOffsetRight = ImpositionState.ComputedBaseOffset
                 End If

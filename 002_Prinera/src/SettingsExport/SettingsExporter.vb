@@ -209,7 +209,7 @@ Partial Module SettingsExporter
     Public EvenRightOffset As Single = 0.0F
     Public EvenTopOffset As Single = 0.0F
     Public EvenBottomOffset As Single = 0.0F
-    Public Opacity As Single = 0.0F
+    Public ColorBarHeightMm As Single = 0.0F
     ''' <summary>
     ''' One row of five labels, indexes (0, 0) to (0, 4).
     ''' </summary>

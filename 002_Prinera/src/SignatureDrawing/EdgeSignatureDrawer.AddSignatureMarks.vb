@@ -25,8 +25,8 @@ Partial Module EdgeSignatureDrawer
             ' top-only strip moves marks down; the bottom-only negative value is clamped to 0
             ' below.
             If Znaczniki_Paski.SB_PasekNaGorze.Value = False And Znaczniki_Paski.SB_PasekNaDole.Value = False Then SygnaturyDol = 0
-            If Znaczniki_Paski.SB_PasekNaGorze.Value = True And Znaczniki_Paski.SB_PasekNaDole.Value = False Then SygnaturyDol = SettingsExporter.Opacity + Convert.ToSingle(Znaczniki_Paski.nud_OdsuniecieBrodzikow.Value)
-            If Znaczniki_Paski.SB_PasekNaGorze.Value = False And Znaczniki_Paski.SB_PasekNaDole.Value = True Then SygnaturyDol = -(SettingsExporter.Opacity + Convert.ToSingle(Znaczniki_Paski.nud_OdsuniecieBrodzikow.Value))
+            If Znaczniki_Paski.SB_PasekNaGorze.Value = True And Znaczniki_Paski.SB_PasekNaDole.Value = False Then SygnaturyDol = SettingsExporter.ColorBarHeightMm + Convert.ToSingle(Znaczniki_Paski.nud_OdsuniecieBrodzikow.Value)
+            If Znaczniki_Paski.SB_PasekNaGorze.Value = False And Znaczniki_Paski.SB_PasekNaDole.Value = True Then SygnaturyDol = -(SettingsExporter.ColorBarHeightMm + Convert.ToSingle(Znaczniki_Paski.nud_OdsuniecieBrodzikow.Value))
             If SygnaturyDol < 0 Then SygnaturyDol = 0
             If Form_Glowna.ButtonX_ZnacznikiPaski.Checked = False Then SygnaturyDol = 0
             ' This writes the shared strip size, swapping width and height for 90/270 stacks. It

@@ -31,17 +31,17 @@ Partial Module EdgeSignatureDrawer
 
 
             ' With both bars on or both off, the offset stays at its initial 0. Only a single bar
-            ' moves the mark, by the bar distance plus Opacity.
+            ' moves the mark, by the bar distance plus ColorBarHeightMm.
             If My.Forms.Znaczniki_Paski.SB_PasekNaGorze.Value = False And My.Forms.Znaczniki_Paski.SB_PasekNaDole.Value = False Then
                 OffsetSygnatura = 0
             End If
 
             If My.Forms.Znaczniki_Paski.SB_PasekNaGorze.Value = True And My.Forms.Znaczniki_Paski.SB_PasekNaDole.Value = False Then
-                OffsetSygnatura = SettingsExport.SettingsExporter.Opacity + CType(My.Forms.Znaczniki_Paski.nud_OdsuniecieBrodzikow.Value, Single)
+                OffsetSygnatura = SettingsExport.SettingsExporter.ColorBarHeightMm + CType(My.Forms.Znaczniki_Paski.nud_OdsuniecieBrodzikow.Value, Single)
             End If
 
             If My.Forms.Znaczniki_Paski.SB_PasekNaGorze.Value = False And My.Forms.Znaczniki_Paski.SB_PasekNaDole.Value = True Then
-                OffsetSygnatura = -(SettingsExport.SettingsExporter.Opacity + CType(My.Forms.Znaczniki_Paski.nud_OdsuniecieBrodzikow.Value, Single))
+                OffsetSygnatura = -(SettingsExport.SettingsExporter.ColorBarHeightMm + CType(My.Forms.Znaczniki_Paski.nud_OdsuniecieBrodzikow.Value, Single))
             End If
 
             ' From here on the offset is never negative, whichever bar setting produced it.

@@ -23,11 +23,11 @@ Partial Module EdgeSignatureDrawer
 		End If
 
 		If Znaczniki_Paski.SB_PasekNaGorze.Value = True And Znaczniki_Paski.SB_PasekNaDole.Value = False Then
-			zaj0 = SettingsExporter.Opacity + (Znaczniki_Paski.nud_OdsuniecieBrodzikow.Value)
+			zaj0 = SettingsExporter.ColorBarHeightMm + (Znaczniki_Paski.nud_OdsuniecieBrodzikow.Value)
 		End If
 
 		If Znaczniki_Paski.SB_PasekNaGorze.Value = False And Znaczniki_Paski.SB_PasekNaDole.Value = True Then
-			zaj0 = -(SettingsExporter.Opacity + (Znaczniki_Paski.nud_OdsuniecieBrodzikow.Value))
+			zaj0 = -(SettingsExporter.ColorBarHeightMm + (Znaczniki_Paski.nud_OdsuniecieBrodzikow.Value))
 		End If
 
 		' A bottom-only strip gives a negative shift, which is clamped to zero here. Only a

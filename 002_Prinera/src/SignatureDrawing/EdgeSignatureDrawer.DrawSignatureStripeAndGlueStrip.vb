@@ -16,8 +16,8 @@ Partial Module EdgeSignatureDrawer
         Dim yTemp As Single
         Dim xx3 As Single
         If Not My.Forms.Znaczniki_Paski.SB_PasekNaGorze.Value And Not My.Forms.Znaczniki_Paski.SB_PasekNaDole.Value Then xx3 = 0
-        If My.Forms.Znaczniki_Paski.SB_PasekNaGorze.Value And Not My.Forms.Znaczniki_Paski.SB_PasekNaDole.Value Then xx3 = SettingsExporter.Opacity + CSng(My.Forms.Znaczniki_Paski.nud_OdsuniecieBrodzikow.Value)
-        If Not My.Forms.Znaczniki_Paski.SB_PasekNaGorze.Value And My.Forms.Znaczniki_Paski.SB_PasekNaDole.Value Then xx3 = -(SettingsExporter.Opacity + CSng(My.Forms.Znaczniki_Paski.nud_OdsuniecieBrodzikow.Value))
+        If My.Forms.Znaczniki_Paski.SB_PasekNaGorze.Value And Not My.Forms.Znaczniki_Paski.SB_PasekNaDole.Value Then xx3 = SettingsExporter.ColorBarHeightMm + CSng(My.Forms.Znaczniki_Paski.nud_OdsuniecieBrodzikow.Value)
+        If Not My.Forms.Znaczniki_Paski.SB_PasekNaGorze.Value And My.Forms.Znaczniki_Paski.SB_PasekNaDole.Value Then xx3 = -(SettingsExporter.ColorBarHeightMm + CSng(My.Forms.Znaczniki_Paski.nud_OdsuniecieBrodzikow.Value))
         ' A negative shift is never used, so the offset stays at zero or above.
         If xx3 < 0 Then xx3 = 0
         ' With strip marks switched off, the stripe is not moved.
@@ -131,8 +131,8 @@ Partial Module EdgeSignatureDrawer
             ' This must stay in step with the offset in DrawSignatureStripe, or the glue strip and
             ' stripe drift apart.
             If Not My.Forms.Znaczniki_Paski.SB_PasekNaGorze.Value And Not My.Forms.Znaczniki_Paski.SB_PasekNaDole.Value Then xx3 = 0
-            If My.Forms.Znaczniki_Paski.SB_PasekNaGorze.Value And Not My.Forms.Znaczniki_Paski.SB_PasekNaDole.Value Then xx3 = SettingsExporter.Opacity + CSng(My.Forms.Znaczniki_Paski.nud_OdsuniecieBrodzikow.Value)
-            If Not My.Forms.Znaczniki_Paski.SB_PasekNaGorze.Value And My.Forms.Znaczniki_Paski.SB_PasekNaDole.Value Then xx3 = -(SettingsExporter.Opacity + CSng(My.Forms.Znaczniki_Paski.nud_OdsuniecieBrodzikow.Value))
+            If My.Forms.Znaczniki_Paski.SB_PasekNaGorze.Value And Not My.Forms.Znaczniki_Paski.SB_PasekNaDole.Value Then xx3 = SettingsExporter.ColorBarHeightMm + CSng(My.Forms.Znaczniki_Paski.nud_OdsuniecieBrodzikow.Value)
+            If Not My.Forms.Znaczniki_Paski.SB_PasekNaGorze.Value And My.Forms.Znaczniki_Paski.SB_PasekNaDole.Value Then xx3 = -(SettingsExporter.ColorBarHeightMm + CSng(My.Forms.Znaczniki_Paski.nud_OdsuniecieBrodzikow.Value))
             If xx3 < 0 Then xx3 = 0
             If Not My.Forms.Form_Glowna.ButtonX_ZnacznikiPaski.Checked Then xx3 = 0
             If ImpositionState.StackIndex = 0 Or ImpositionState.StackIndex = 180 Then

@@ -265,10 +265,10 @@ Partial Module EdgeSignatureDrawer
                 Zz = 0
             End If
             If Znaczniki_Paski.SB_PasekNaGorze.Value = True And Znaczniki_Paski.SB_PasekNaDole.Value = False Then
-                Zz = SettingsExport.SettingsExporter.Opacity + CSng(Znaczniki_Paski.nud_OdsuniecieBrodzikow.Value)
+                Zz = SettingsExport.SettingsExporter.ColorBarHeightMm + CSng(Znaczniki_Paski.nud_OdsuniecieBrodzikow.Value)
             End If
             If Znaczniki_Paski.SB_PasekNaGorze.Value = False And Znaczniki_Paski.SB_PasekNaDole.Value = True Then
-                Zz = -(SettingsExport.SettingsExporter.Opacity + CSng(Znaczniki_Paski.nud_OdsuniecieBrodzikow.Value))
+                Zz = -(SettingsExport.SettingsExporter.ColorBarHeightMm + CSng(Znaczniki_Paski.nud_OdsuniecieBrodzikow.Value))
             End If
 
             ' Only a top-only strip shifts the rectangle. The negative value for a bottom-only

@@ -1045,7 +1045,7 @@ Koniec:
                     Dim marginesZnaczniki As Single = 0
                     If Form_Glowna.KeyPoint.Symbol = Form_Glowna.itemTop.Symbol Then
                         If Form_Glowna.ButtonX_ZnacznikiPaski.Checked = True And Znaczniki_Paski.SB_PasekNaGorze.Value = True Then
-                            pasek = SettingsExporter.Opacity + Znaczniki_Paski.nud_OdsuniecieBrodzikow.Value
+                            pasek = SettingsExporter.ColorBarHeightMm + Znaczniki_Paski.nud_OdsuniecieBrodzikow.Value
                         Else
                             pasek = 0
                         End If
@@ -1071,7 +1071,7 @@ Koniec:
                     If Form_Glowna.KeyPoint.Symbol = Form_Glowna.itemBottom.Symbol Then
                         If Form_Glowna.ButtonX_ZnacznikiPaski.Checked = True And Znaczniki_Paski.SB_PasekNaGorze.Value = True Then
                             'obsluga paska odsunięcia
-                            pasek = SettingsExporter.Opacity + Znaczniki_Paski.nud_OdsuniecieBrodzikow.Value
+                            pasek = SettingsExporter.ColorBarHeightMm + Znaczniki_Paski.nud_OdsuniecieBrodzikow.Value
                         Else
                             pasek = 0
                         End If
