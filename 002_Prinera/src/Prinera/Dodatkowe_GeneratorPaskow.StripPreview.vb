@@ -247,12 +247,12 @@ Partial Public Class Dodatkowe_GeneratorPaskow
             End If
         Next
 
-        ImpositionState.TrimBottomMm = ScaleFactor
+        ImpositionState.ColorBarLengthMm = ScaleFactor
         ' The full length is the pattern length times the repeat count, e.g. 92.124 × 21 =
         ' 1934.604, and replaces the value set just above.
-        ImpositionState.TrimBottomMm = nud_PaskiIloscStref.Value * ScaleFactor
+        ImpositionState.ColorBarLengthMm = nud_PaskiIloscStref.Value * ScaleFactor
 
-        Me.gp_Programowy.Text = "Długość rozwinięcia paska: " & Round(ImpositionState.TrimBottomMm * SettingsExporter.ScaleFactor, 1) & " mm / Pasek: " & Round(ScaleFactor * SettingsExporter.ScaleFactor, 2)
+        Me.gp_Programowy.Text = "Długość rozwinięcia paska: " & Round(ImpositionState.ColorBarLengthMm * SettingsExporter.ScaleFactor, 1) & " mm / Pasek: " & Round(ScaleFactor * SettingsExporter.ScaleFactor, 2)
         Me.Refresh()
     End Sub
 

@@ -127,25 +127,25 @@ My.Forms.Form_Glowna.ChB_PasekKontrolnyPlyty_I.Enabled Then
     Public Sub RysujPasekPelneSekwencje(ByVal poczatek_Y As Single)
         Dim Poy As Single, poy2 As Single
 
-        ' An odd count puts one sequence on the sheet centre and pairs outward one TrimTopMm step
+        ' An odd count puts one sequence on the sheet centre and pairs outward one ColorBarZoneWidthMm step
         ' at a time, e.g. 5 gives the centre plus 2 pairs. An even count straddles the centre,
         ' e.g. 4 draws at centre-T, centre, centre-2T and centre+T. A count of 0 draws nothing.
-        If ((ImpositionState.ActiveCellIndex Mod 2) = 1) Then
-            Poy = (ImpositionState.PaperWidthAdjust / 2) - (ImpositionState.TrimTopMm / 2) + My.Settings.MarginesLewy
+        If ((ImpositionState.ColorBarZoneCount Mod 2) = 1) Then
+            Poy = (ImpositionState.PaperWidthAdjust / 2) - (ImpositionState.ColorBarZoneWidthMm / 2) + My.Settings.MarginesLewy
             poy2 = Poy
             RysujSekwencje(Poy, poczatek_Y)
-            For i As Integer = 1 To CInt((ImpositionState.ActiveCellIndex - 1) / 2)
-                Poy = Poy - ImpositionState.TrimTopMm
-                poy2 = poy2 + ImpositionState.TrimTopMm
+            For i As Integer = 1 To CInt((ImpositionState.ColorBarZoneCount - 1) / 2)
+                Poy = Poy - ImpositionState.ColorBarZoneWidthMm
+                poy2 = poy2 + ImpositionState.ColorBarZoneWidthMm
                 RysujSekwencje(Poy, poczatek_Y)
                 RysujSekwencje(poy2, poczatek_Y)
             Next i
         Else
             Poy = (ImpositionState.PaperWidthAdjust / 2) + My.Settings.MarginesLewy
-            poy2 = (ImpositionState.PaperWidthAdjust / 2) - (ImpositionState.TrimTopMm) + My.Settings.MarginesLewy
-            For i As Integer = 1 To CInt(ImpositionState.ActiveCellIndex / 2)
-                poy2 = poy2 + ImpositionState.TrimTopMm
-                Poy = Poy - ImpositionState.TrimTopMm
+            poy2 = (ImpositionState.PaperWidthAdjust / 2) - (ImpositionState.ColorBarZoneWidthMm) + My.Settings.MarginesLewy
+            For i As Integer = 1 To CInt(ImpositionState.ColorBarZoneCount / 2)
+                poy2 = poy2 + ImpositionState.ColorBarZoneWidthMm
+                Poy = Poy - ImpositionState.ColorBarZoneWidthMm
                 RysujSekwencje(Poy, poczatek_Y)
                 RysujSekwencje(poy2, poczatek_Y)
             Next

@@ -20,22 +20,22 @@ Partial Public Class Znaczniki_Paski
             ValidateCheckedCubes()
 
             ' Both accumulators are reset, or repeated calls would add onto the previous result.
-            App.Geometry.ImpositionState.TrimTopMm = 0
+            App.Geometry.ImpositionState.ColorBarZoneWidthMm = 0
             App.Geometry.ImpositionState.SpreadIndex = 0
             ' Every ticked cube adds the same width, so this is count × width, e.g. 5 ticked × 6
             ' mm = 30 mm per zone.
-            If OptionCheckBox1.Checked Then App.Geometry.ImpositionState.TrimTopMm += nud_Paski_SzerokoscKostki.Value
-            If OptionCheckBox2.Checked Then App.Geometry.ImpositionState.TrimTopMm += nud_Paski_SzerokoscKostki.Value
-            If OptionCheckBox3.Checked Then App.Geometry.ImpositionState.TrimTopMm += nud_Paski_SzerokoscKostki.Value
-            If OptionCheckBox4.Checked Then App.Geometry.ImpositionState.TrimTopMm += nud_Paski_SzerokoscKostki.Value
-            If OptionCheckBox5.Checked Then App.Geometry.ImpositionState.TrimTopMm += nud_Paski_SzerokoscKostki.Value
-            If OptionCheckBox6.Checked Then App.Geometry.ImpositionState.TrimTopMm += nud_Paski_SzerokoscKostki.Value
-            If OptionCheckBox7.Checked Then App.Geometry.ImpositionState.TrimTopMm += nud_Paski_SzerokoscKostki.Value
-            If OptionCheckBox8.Checked Then App.Geometry.ImpositionState.TrimTopMm += nud_Paski_SzerokoscKostki.Value
-            If OptionCheckBox9.Checked Then App.Geometry.ImpositionState.TrimTopMm += nud_Paski_SzerokoscKostki.Value
-            If OptionCheckBox10.Checked Then App.Geometry.ImpositionState.TrimTopMm += nud_Paski_SzerokoscKostki.Value
-            If OptionCheckBox11.Checked Then App.Geometry.ImpositionState.TrimTopMm += nud_Paski_SzerokoscKostki.Value
-            If OptionCheckBox12.Checked Then App.Geometry.ImpositionState.TrimTopMm += nud_Paski_SzerokoscKostki.Value
+            If OptionCheckBox1.Checked Then App.Geometry.ImpositionState.ColorBarZoneWidthMm += nud_Paski_SzerokoscKostki.Value
+            If OptionCheckBox2.Checked Then App.Geometry.ImpositionState.ColorBarZoneWidthMm += nud_Paski_SzerokoscKostki.Value
+            If OptionCheckBox3.Checked Then App.Geometry.ImpositionState.ColorBarZoneWidthMm += nud_Paski_SzerokoscKostki.Value
+            If OptionCheckBox4.Checked Then App.Geometry.ImpositionState.ColorBarZoneWidthMm += nud_Paski_SzerokoscKostki.Value
+            If OptionCheckBox5.Checked Then App.Geometry.ImpositionState.ColorBarZoneWidthMm += nud_Paski_SzerokoscKostki.Value
+            If OptionCheckBox6.Checked Then App.Geometry.ImpositionState.ColorBarZoneWidthMm += nud_Paski_SzerokoscKostki.Value
+            If OptionCheckBox7.Checked Then App.Geometry.ImpositionState.ColorBarZoneWidthMm += nud_Paski_SzerokoscKostki.Value
+            If OptionCheckBox8.Checked Then App.Geometry.ImpositionState.ColorBarZoneWidthMm += nud_Paski_SzerokoscKostki.Value
+            If OptionCheckBox9.Checked Then App.Geometry.ImpositionState.ColorBarZoneWidthMm += nud_Paski_SzerokoscKostki.Value
+            If OptionCheckBox10.Checked Then App.Geometry.ImpositionState.ColorBarZoneWidthMm += nud_Paski_SzerokoscKostki.Value
+            If OptionCheckBox11.Checked Then App.Geometry.ImpositionState.ColorBarZoneWidthMm += nud_Paski_SzerokoscKostki.Value
+            If OptionCheckBox12.Checked Then App.Geometry.ImpositionState.ColorBarZoneWidthMm += nud_Paski_SzerokoscKostki.Value
 
             If OptionCheckBox1.Checked Then App.Geometry.ImpositionState.SpreadIndex += 1
             If OptionCheckBox2.Checked Then App.Geometry.ImpositionState.SpreadIndex += 1
@@ -98,15 +98,15 @@ Partial Public Class Znaczniki_Paski
 
 
             App.Geometry.ImpositionState.SafeAreaMargin = App.Geometry.ImpositionState.MinimumMarginY
-            App.Geometry.ImpositionState.TrimBottomMm = App.Geometry.ImpositionState.TrimTopMm
+            App.Geometry.ImpositionState.ColorBarLengthMm = App.Geometry.ImpositionState.ColorBarZoneWidthMm
             ' Convert.ToInt32 rounds a fractional value to the nearest integer, with halves going
             ' to the even one.
-            App.Geometry.ImpositionState.ActiveCellIndex = Convert.ToInt32(nud_IloscStref.Value)
+            App.Geometry.ImpositionState.ColorBarZoneCount = Convert.ToInt32(nud_IloscStref.Value)
             ' Strip length is zones × per-zone width, e.g. 10 × 30 mm = 300 mm.
-            App.Geometry.ImpositionState.TrimBottomMm = App.Geometry.ImpositionState.ActiveCellIndex * App.Geometry.ImpositionState.TrimTopMm
+            App.Geometry.ImpositionState.ColorBarLengthMm = App.Geometry.ImpositionState.ColorBarZoneCount * App.Geometry.ImpositionState.ColorBarZoneWidthMm
 
 
-            If App.Geometry.ImpositionState.ActiveCellIndex Mod 2 = 0 Then
+            If App.Geometry.ImpositionState.ColorBarZoneCount Mod 2 = 0 Then
                 _loadedFileName = My.Resources.ResourceStrings.txtParzysta
             Else
                 _loadedFileName = My.Resources.ResourceStrings.txtNieparzysta
@@ -115,18 +115,18 @@ Partial Public Class Znaczniki_Paski
             ' The percentage is rounded before the test, so 94.6 % counts as 95 % and passes.
             ' Math.Round takes halves to even, so 94.5 % becomes 94 % and fails. For example, 300
             ' mm against 310 mm gives 96.77 %, which rounds to 97 % and shows in black.
-            If Math.Round(App.Geometry.ImpositionState.TrimBottomMm / App.Geometry.ImpositionState.MinimumMarginY * 100) > 105 Or Math.Round(App.Geometry.ImpositionState.TrimBottomMm / App.Geometry.ImpositionState.MinimumMarginY * 100) < 95 Then
+            If Math.Round(App.Geometry.ImpositionState.ColorBarLengthMm / App.Geometry.ImpositionState.MinimumMarginY * 100) > 105 Or Math.Round(App.Geometry.ImpositionState.ColorBarLengthMm / App.Geometry.ImpositionState.MinimumMarginY * 100) < 95 Then
                 AlignGroupPanel.Style.TextColor = Color.Red
             Else
                 AlignGroupPanel.Style.TextColor = Color.Black
             End If
-            OffsetLabel.Text = My.Resources.ResourceStrings.txtIlosc_stref & ": " & App.Geometry.ImpositionState.ActiveCellIndex & ", " & My.Resources.ResourceStrings.txtSzerokosc_strefy & ": " & App.Geometry.ImpositionState.TrimTopMm & " mm"
-            AlignGroupPanel.Text = My.Resources.ResourceStrings.txtDlugosc_paska & ": " & App.Geometry.ImpositionState.TrimBottomMm & " (" & Math.Round(App.Geometry.ImpositionState.TrimBottomMm / App.Geometry.ImpositionState.MinimumMarginY * 100, 0) & "%)"
+            OffsetLabel.Text = My.Resources.ResourceStrings.txtIlosc_stref & ": " & App.Geometry.ImpositionState.ColorBarZoneCount & ", " & My.Resources.ResourceStrings.txtSzerokosc_strefy & ": " & App.Geometry.ImpositionState.ColorBarZoneWidthMm & " mm"
+            AlignGroupPanel.Text = My.Resources.ResourceStrings.txtDlugosc_paska & ": " & App.Geometry.ImpositionState.ColorBarLengthMm & " (" & Math.Round(App.Geometry.ImpositionState.ColorBarLengthMm / App.Geometry.ImpositionState.MinimumMarginY * 100, 0) & "%)"
 
             ' Repaints now so the new text and colour show at once.
             Refresh()
 
-        Else : App.Geometry.ImpositionState.TrimBottomMm = 0
+        Else : App.Geometry.ImpositionState.ColorBarLengthMm = 0
         End If
 
     End Sub

@@ -428,7 +428,7 @@ Namespace SettingsExport
 
                             ' Bar length and height come from the selected template, scaled and
                             ' then rounded to one decimal place.
-                            ImpositionState.TrimBottomMm = CSng(Math.Round(CSng(CDbl(ImpositionState.TemplateNamesB(Znaczniki_Paski.ListBox1.SelectedIndex + 1)) * ScaleFactor), 1))
+                            ImpositionState.ColorBarLengthMm = CSng(Math.Round(CSng(CDbl(ImpositionState.TemplateNamesB(Znaczniki_Paski.ListBox1.SelectedIndex + 1)) * ScaleFactor), 1))
                             ColorBarHeightMm = CSng(Math.Round(CSng(CDbl(ImpositionState.TemplateNamesC(Znaczniki_Paski.ListBox1.SelectedIndex + 1)) * ScaleFactor), 1))
 
                         Else
@@ -436,7 +436,7 @@ Namespace SettingsExport
                             If Znaczniki_Paski.nud_OdcieciePaska.Value < 0 Then
                                 'else odcięcie minusowe
 
-                                ImpositionState.TrimBottomMm = ImpositionState.MinimumMarginY - Znaczniki_Paski.nud_OdcieciePaska.Value - Znaczniki_Paski.nud_OdcieciePaska.Value
+                                ImpositionState.ColorBarLengthMm = ImpositionState.MinimumMarginY - Znaczniki_Paski.nud_OdcieciePaska.Value - Znaczniki_Paski.nud_OdcieciePaska.Value
 
                                 ColorBarHeightMm = CSng(Math.Round(CSng(CDbl(ImpositionState.TemplateNamesC(Znaczniki_Paski.ListBox1.SelectedIndex + 1)) * ScaleFactor), 1))
                             End If
@@ -446,20 +446,20 @@ Namespace SettingsExport
                             If Znaczniki_Paski.nud_OdcieciePaska.Value >= 0 Then
                                 'else odcięcie plusowe
 
-                                ImpositionState.TrimBottomMm = ImpositionState.MinimumMarginY
+                                ImpositionState.ColorBarLengthMm = ImpositionState.MinimumMarginY
 
                                 ColorBarHeightMm = CSng(Math.Round(CSng(CDbl(ImpositionState.TemplateNamesC(Znaczniki_Paski.ListBox1.SelectedIndex + 1)) * ScaleFactor), 1))
                             End If
                         End If
                     Else
-                        ImpositionState.TrimBottomMm = 0
+                        ImpositionState.ColorBarLengthMm = 0
 
                         ColorBarHeightMm = 0
                     End If
 
                 Else
 
-                    ImpositionState.TrimBottomMm = 0
+                    ImpositionState.ColorBarLengthMm = 0
 
                     ColorBarHeightMm = 0
                 End If
@@ -467,8 +467,8 @@ Namespace SettingsExport
 
                 ' A bar longer than the print width widens each side by half the excess. For
                 ' example, a bar of 520 over a width of 500 gives ScaleX = 10.
-                If ImpositionState.TrimBottomMm > ImpositionState.MinimumMarginY Then
-                    ImpositionState.ScaleX = (ImpositionState.TrimBottomMm - ImpositionState.MinimumMarginY) / 2
+                If ImpositionState.ColorBarLengthMm > ImpositionState.MinimumMarginY Then
+                    ImpositionState.ScaleX = (ImpositionState.ColorBarLengthMm - ImpositionState.MinimumMarginY) / 2
                 Else
                     ImpositionState.ScaleX = 0
                 End If

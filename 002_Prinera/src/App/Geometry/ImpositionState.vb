@@ -206,7 +206,7 @@ Partial Module ImpositionState
     Public CellWidthGrid(1, 1) As Single
     Public CellHeightGrid(1, 1) As Single
     Public CellLabelGrid(1, 1, 0) As String
-    Public ActiveCellIndex As Integer
+    Public ColorBarZoneCount As Integer
 
     Public StripOffsets(4) As Single
     Public NineCellOffsetsA(8) As Single
@@ -273,8 +273,8 @@ Partial Module ImpositionState
     Public SpreadIndex As Integer = 0
     Public TrimLeftMm As Single
     Public TrimRightMm As Single
-    Public TrimTopMm As Single
-    Public TrimBottomMm As Single
+    Public ColorBarZoneWidthMm As Single
+    Public ColorBarLengthMm As Single
     Public SafeAreaMargin As Single
     Public LastMessageText As String
     Public CropOffsetLeft As Single
