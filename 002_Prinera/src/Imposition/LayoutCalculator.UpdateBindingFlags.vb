@@ -8,7 +8,7 @@ Namespace Imposition
 Partial Module LayoutCalculator
     Public YPositions() As Integer
     ''' <summary>
-    ''' Adds the 12-page gap to MinimumMarginY. It adds on every call without resetting, so calling
+    ''' Adds the 12-page gap to PrintAreaWidth. It adds on every call without resetting, so calling
     ''' it twice for one layout adds the gap twice.
     ''' </summary>
     Public Sub ApplyGapOffset()
@@ -19,14 +19,14 @@ Partial Module LayoutCalculator
             If Mode = "KR" Or Mode = "V1416K" Then
 
                 If Form_Glowna.BI_4Powielone.Checked = True Or Form_Glowna.BI_StronyPowielone.Checked = True Or Form_Glowna.BI_KlejonaANA.Checked = True Or Form_Glowna.BI_ZeszytowaANA.Checked = True Then
-                    ImpositionState.MinimumMarginY = ImpositionState.MinimumMarginY
+                    ImpositionState.PrintAreaWidth = ImpositionState.PrintAreaWidth
                 Else
-                    ImpositionState.MinimumMarginY = ImpositionState.MinimumMarginY + Form_Opcje.NUD_Odstep12.Value
+                    ImpositionState.PrintAreaWidth = ImpositionState.PrintAreaWidth + Form_Opcje.NUD_Odstep12.Value
 
                 End If
 
             Else
-                ImpositionState.MinimumMarginY = ImpositionState.MinimumMarginY
+                ImpositionState.PrintAreaWidth = ImpositionState.PrintAreaWidth
             End If
 
         End If

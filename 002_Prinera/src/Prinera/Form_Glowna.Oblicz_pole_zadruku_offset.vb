@@ -18,11 +18,11 @@ Partial Public Class Form_Glowna
                 If rb_Centruj.Checked = True Then
                     If sb_RozmiarMakiety.Checked = False Then
                         ' Centres the layout vertically on the sheet. Example: paper 700,
-                        ' SpacingTop 600, MinimumMarginX 10, grip 12, offset 2 gives 50 - 10 - 12
+                        ' PrintAreaHeight 600, MinimumMarginX 10, grip 12, offset 2 gives 50 - 10 - 12
                         ' + 2 = 30. A negative result leaves nud_Centrowanie and ExtraGripMargin
                         ' at their previous values.
-                        If (Convert.ToSingle(NUD_RPapieru_Wys_I.Value) - ImpositionState.SpacingTop) / 2 - ImpositionState.MinimumMarginX - Convert.ToSingle(NUD_Lapki_I.Value) + ImpositionState.ComputedMarginOffset >= 0 Then
-                            nud_Centrowanie.Value = CDec((Convert.ToSingle(NUD_RPapieru_Wys_I.Value) - ImpositionState.SpacingTop) / 2 - ImpositionState.MinimumMarginX - Convert.ToSingle(NUD_Lapki_I.Value) + ImpositionState.ComputedMarginOffset)
+                        If (Convert.ToSingle(NUD_RPapieru_Wys_I.Value) - ImpositionState.PrintAreaHeight) / 2 - ImpositionState.MinimumMarginX - Convert.ToSingle(NUD_Lapki_I.Value) + ImpositionState.ComputedMarginOffset >= 0 Then
+                            nud_Centrowanie.Value = CDec((Convert.ToSingle(NUD_RPapieru_Wys_I.Value) - ImpositionState.PrintAreaHeight) / 2 - ImpositionState.MinimumMarginX - Convert.ToSingle(NUD_Lapki_I.Value) + ImpositionState.ComputedMarginOffset)
                             ImpositionState.ExtraGripMargin = Convert.ToSingle(nud_Centrowanie.Value)
                         End If
                     End If
@@ -31,8 +31,8 @@ Partial Public Class Form_Glowna
                         ' offset by one from the combo items. The value is scaled and rounded to
                         ' 0.1 mm.
                         Final_VPZ = CSng(Math.Round(CSng(CDbl(ImpositionState.TemplateHeightList(CB_template_I.SelectedIndex + 1)) * SettingsExporter.ScaleFactor), 1))
-                        If (Final_VPZ - ImpositionState.SpacingTop) / 2 >= 0 Then
-                            nud_Centrowanie.Value = CDec((Final_VPZ - ImpositionState.SpacingTop) / 2)
+                        If (Final_VPZ - ImpositionState.PrintAreaHeight) / 2 >= 0 Then
+                            nud_Centrowanie.Value = CDec((Final_VPZ - ImpositionState.PrintAreaHeight) / 2)
                             ImpositionState.ExtraGripMargin = Convert.ToSingle(nud_Centrowanie.Value)
                         End If
                     End If

@@ -110,9 +110,9 @@ Partial Public Class Form_PasekWykonaj
         ' only after the branch is chosen.
         TableHeight *= SettingsExporter.UnitScale
 
-        ' The strip length is SpacingTop minus the clearance at both ends. For example, 500 − (5 +
+        ' The strip length is PrintAreaHeight minus the clearance at both ends. For example, 500 − (5 +
         ' 10 + 3) × 2 = 464 before scaling. It is used as both width and height of the table.
-        Dim wysokosc_prostokata_opis As Single = (ImpositionState.SpacingTop - (LeftLabelOffset + najdluzszy_znacznik + 3) * 2) * SettingsExporter.UnitScale
+        Dim wysokosc_prostokata_opis As Single = (ImpositionState.PrintAreaHeight - (LeftLabelOffset + najdluzszy_znacznik + 3) * 2) * SettingsExporter.UnitScale
 
         If SettingsExporter.FontCache.Count > 0 Then
             My.Forms.Form_Kolor.ComboBoxEx2.DisplayMember = "Text"

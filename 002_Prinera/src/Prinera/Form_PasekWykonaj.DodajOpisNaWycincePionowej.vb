@@ -67,9 +67,9 @@ Partial Public Class Form_PasekWykonaj
         ' The strip starts below the label offset, the longest mark and a further 3 units of gap.
         TableHeight = My.Settings.MarginesGorny + App.Geometry.ImpositionState.PaperHeightAdjust - App.Geometry.ImpositionState.MinimumMarginX - LeftLabelOffset - najdluzszy_znacznik - 3
         TableHeight = TableHeight * SettingsExport.SettingsExporter.UnitScale
-        ' The same clearance is taken from both ends. Example: SpacingTop 300, offset 4, mark 8
+        ' The same clearance is taken from both ends. Example: PrintAreaHeight 300, offset 4, mark 8
         ' gives 300 - (4+8+3)*2 = 270 before scaling.
-        Dim tableSize As Single = App.Geometry.ImpositionState.SpacingTop - (LeftLabelOffset + najdluzszy_znacznik + 3) * 2
+        Dim tableSize As Single = App.Geometry.ImpositionState.PrintAreaHeight - (LeftLabelOffset + najdluzszy_znacznik + 3) * 2
         tableSize = tableSize * SettingsExport.SettingsExporter.UnitScale
         My.Forms.Form_Kolor.ComboBoxEx2.DataSource = New System.Windows.Forms.BindingSource(SettingsExport.SettingsExporter.FontCache, Nothing)
         My.Forms.Form_Kolor.ComboBoxEx2.DisplayMember = "NAZWA_KOLORU"

@@ -99,27 +99,27 @@ Partial Public Class Form_PasekWykonaj
                 For Zmienna_i_tekst = 1 To My.Forms.Znaczniki_Pasery.nud_PaseryLongBok.Value
                     ' Top edge.
                     RysujPaseryZnacznik _
-                    (My.Settings.MarginesGorny + ImpositionState.GripperClearance, My.Settings.MarginesLewy + ImpositionState.ScaleX + (Zmienna_i_tekst * (ImpositionState.MinimumMarginY / (Zmienna_j_tekst + 1))) - (ImpositionState.RowIndexA / 2),
+                    (My.Settings.MarginesGorny + ImpositionState.GripperClearance, My.Settings.MarginesLewy + ImpositionState.ScaleX + (Zmienna_i_tekst * (ImpositionState.PrintAreaWidth / (Zmienna_j_tekst + 1))) - (ImpositionState.RowIndexA / 2),
                      StringTable.StringTable.LookupString(6296))
 
                     ' Bottom edge, using the same horizontal positions as the top.
                     RysujPaseryZnacznik _
-                    (My.Settings.MarginesGorny + ImpositionState.PaperHeightAdjust - ImpositionState.MinimumMarginX - ImpositionState.RowIndexA, My.Settings.MarginesLewy + ImpositionState.ScaleX + (Zmienna_i_tekst * (ImpositionState.MinimumMarginY / (Zmienna_j_tekst + 1))) - ImpositionState.RowIndexA / 2,
+                    (My.Settings.MarginesGorny + ImpositionState.PaperHeightAdjust - ImpositionState.MinimumMarginX - ImpositionState.RowIndexA, My.Settings.MarginesLewy + ImpositionState.ScaleX + (Zmienna_i_tekst * (ImpositionState.PrintAreaWidth / (Zmienna_j_tekst + 1))) - ImpositionState.RowIndexA / 2,
                      StringTable.StringTable.LookupString(6296))
 
                 Next
             End If
 
             ' Same n + 1 spacing as the long edges, but it runs down the left and right edges over
-            ' SpacingTop.
+            ' PrintAreaHeight.
             If My.Forms.Znaczniki_Pasery.nud_PaseryShortBok.Value > 0 Then
                 Zmienna_j_tekst = My.Forms.Znaczniki_Pasery.nud_PaseryShortBok.Value
                 For Zmienna_i_tekst = 1 To My.Forms.Znaczniki_Pasery.nud_PaseryShortBok.Value
                     RysujPaseryZnacznik _
-                    (My.Settings.MarginesGorny + ImpositionState.GripperClearance + (Zmienna_i_tekst * (ImpositionState.SpacingTop / (Zmienna_j_tekst + 1))) - (ImpositionState.SheetIndexA / 2), My.Settings.MarginesLewy + ImpositionState.ScaleX, StringTable.StringTable.LookupString(90390))
+                    (My.Settings.MarginesGorny + ImpositionState.GripperClearance + (Zmienna_i_tekst * (ImpositionState.PrintAreaHeight / (Zmienna_j_tekst + 1))) - (ImpositionState.SheetIndexA / 2), My.Settings.MarginesLewy + ImpositionState.ScaleX, StringTable.StringTable.LookupString(90390))
 
                     RysujPaseryZnacznik _
-                    (My.Settings.MarginesGorny + ImpositionState.GripperClearance + (Zmienna_i_tekst * (ImpositionState.SpacingTop / (Zmienna_j_tekst + 1))) - (ImpositionState.SheetIndexA / 2), My.Settings.MarginesLewy + ImpositionState.PaperWidthAdjust - ImpositionState.SheetIndexA - ImpositionState.ScaleX, StringTable.StringTable.LookupString(90390))
+                    (My.Settings.MarginesGorny + ImpositionState.GripperClearance + (Zmienna_i_tekst * (ImpositionState.PrintAreaHeight / (Zmienna_j_tekst + 1))) - (ImpositionState.SheetIndexA / 2), My.Settings.MarginesLewy + ImpositionState.PaperWidthAdjust - ImpositionState.SheetIndexA - ImpositionState.ScaleX, StringTable.StringTable.LookupString(90390))
                 Next
             End If
         End If

@@ -69,9 +69,9 @@ Partial Public Class Form_PasekWykonaj
                 ' The length is fixed here; only the origin depends on the options below.
                 LengthX = My.Forms.Znaczniki_UCHIDA.UCHIDA_1el_DI_H_value(SettingsExporter.ConfigRevision)
                 If My.Forms.Znaczniki_UCHIDA.UCHIDA_1el_DI_H2_mp(SettingsExporter.ConfigRevision) = True Then
-                    ' Example: width 700 and MinimumMarginY 100 give 300 before the offsets are
+                    ' Example: width 700 and PrintAreaWidth 100 give 300 before the offsets are
                     ' added.
-                    MarkOriginX = (My.Forms.Form_Glowna.NUD_RPapieru_Szer_Cyfra.Value - ImpositionState.MinimumMarginY) / 2 + ImpositionState.SheetOffsetX + Spad + My.Forms.Form_Glowna.DI_X_Nieparzysta.Value
+                    MarkOriginX = (My.Forms.Form_Glowna.NUD_RPapieru_Szer_Cyfra.Value - ImpositionState.PrintAreaWidth) / 2 + ImpositionState.SheetOffsetX + Spad + My.Forms.Form_Glowna.DI_X_Nieparzysta.Value
                     If My.Forms.Form_Glowna.ButtonX_ZnacznikiMarginesy.Checked = True Then MarkOriginX += ImpositionState.MarkOffsetMargin
                 End If
                 If My.Forms.Znaczniki_UCHIDA.UCHIDA_1el_DI_H2_mp(SettingsExporter.ConfigRevision) = False Then MarkOriginX = My.Forms.Znaczniki_UCHIDA.UCHIDA_1el_DI_H2_value(SettingsExporter.ConfigRevision)
@@ -82,7 +82,7 @@ Partial Public Class Form_PasekWykonaj
                 If My.Forms.Znaczniki_UCHIDA.UCHIDA_1el_DI_H1_ml(SettingsExporter.ConfigRevision) = True Then
                     ' The origin is measured back from PaddingTop and LengthX is subtracted, so
                     ' the mark ends at that point. LengthX must be set before this line.
-                    MarkOriginX = SettingsExporter.PaddingTop - (My.Forms.Form_Glowna.NUD_RPapieru_Szer_Cyfra.Value - ImpositionState.MinimumMarginY) / 2 - ImpositionState.SheetOffsetX - Spad - LengthX
+                    MarkOriginX = SettingsExporter.PaddingTop - (My.Forms.Form_Glowna.NUD_RPapieru_Szer_Cyfra.Value - ImpositionState.PrintAreaWidth) / 2 - ImpositionState.SheetOffsetX - Spad - LengthX
                     If My.Forms.Form_Glowna.ButtonX_ZnacznikiMarginesy.Checked = True Then MarkOriginX -= ImpositionState.MarkOffsetMargin
                 End If
                 If My.Forms.Znaczniki_UCHIDA.UCHIDA_1el_DI_H1_ml(SettingsExporter.ConfigRevision) = False Then MarkOriginX = SettingsExporter.PaddingTop - My.Forms.Znaczniki_UCHIDA.UCHIDA_1el_DI_H1_value(SettingsExporter.ConfigRevision) - My.Forms.Znaczniki_UCHIDA.UCHIDA_1el_DI_H_value(SettingsExporter.ConfigRevision)

@@ -90,7 +90,7 @@ Partial Public Class Form_PasekWykonaj
 
                 If Znaczniki_UCHIDA.UCHIDA_2el_DI_H2_mp(SettingsExporter.ConfigRevision) = True Then
 
-                    MarkOriginX = CType(Form_Glowna.NUD_RPapieru_Szer_Cyfra.Value - ImpositionState.MinimumMarginY, Single) / 2 + ImpositionState.SheetOffsetX + Spad + Form_Glowna.DI_X_Nieparzysta.Value
+                    MarkOriginX = CType(Form_Glowna.NUD_RPapieru_Szer_Cyfra.Value - ImpositionState.PrintAreaWidth, Single) / 2 + ImpositionState.SheetOffsetX + Spad + Form_Glowna.DI_X_Nieparzysta.Value
                     'dodanie szerokoœci ramki
                     If Form_Glowna.ButtonX_ZnacznikiMarginesy.Checked = True Then MarkOriginX += ImpositionState.MarkOffsetMargin
 
@@ -109,7 +109,7 @@ Partial Public Class Form_PasekWykonaj
                 LengthX = CType(Znaczniki_UCHIDA.UCHIDA_2el_DI_H_value(SettingsExporter.ConfigRevision), Single)
 
                 If Znaczniki_UCHIDA.UCHIDA_2el_DI_H1_ml(SettingsExporter.ConfigRevision) = True Then
-                    MarkOriginX = CType(SettingsExporter.PaddingTop - (CType(Form_Glowna.NUD_RPapieru_Szer_Cyfra.Value, Single) - ImpositionState.MinimumMarginY) / 2 - ImpositionState.SheetOffsetX - Spad - LengthX, Single)
+                    MarkOriginX = CType(SettingsExporter.PaddingTop - (CType(Form_Glowna.NUD_RPapieru_Szer_Cyfra.Value, Single) - ImpositionState.PrintAreaWidth) / 2 - ImpositionState.SheetOffsetX - Spad - LengthX, Single)
                     'dodanie szerokoœci ramki
                     If Form_Glowna.ButtonX_ZnacznikiMarginesy.Checked = True Then MarkOriginX -= ImpositionState.MarkOffsetMargin
 

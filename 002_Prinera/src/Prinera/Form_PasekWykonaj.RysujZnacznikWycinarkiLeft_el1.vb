@@ -33,9 +33,9 @@ Partial Public Class Form_PasekWykonaj
                         If My.Forms.Form_Glowna.ButtonX_ZnacznikiPaski.Checked = True And My.Forms.Znaczniki_Paski.SB_PasekNaGorze.Value = True Then MarkOriginY = MarkOriginY + SettingsExporter.ColorBarHeightMm + CSng(My.Forms.Znaczniki_Paski.nud_OdsuniecieBrodzikow.Value)
 
                         ' SheetOffsetY and Spad are taken off twice, once at each end. For
-                        ' example, SpacingTop 300, offset 5 and Spad 3 give 300-5-3-5-3=284, and
+                        ' example, PrintAreaHeight 300, offset 5 and Spad 3 give 300-5-3-5-3=284, and
                         ' with MarkOffsetMargin 2 it becomes 280.
-                        LengthY = ImpositionState.SpacingTop - ImpositionState.SheetOffsetY - Spad - ImpositionState.SheetOffsetY - Spad
+                        LengthY = ImpositionState.PrintAreaHeight - ImpositionState.SheetOffsetY - Spad - ImpositionState.SheetOffsetY - Spad
                         If My.Forms.Form_Glowna.ButtonX_ZnacznikiMarginesy.Checked = True Then
                             LengthY = LengthY - (ImpositionState.MarkOffsetMargin) - (ImpositionState.MarkOffsetMargin)
                         End If

@@ -32,8 +32,8 @@ Partial Public Class Form_PasekWykonaj
                         If Form_Glowna.ButtonX_ZnacznikiPaski.Checked = True And Znaczniki_Paski.SB_PasekNaGorze.Value = True Then MarkOriginY = MarkOriginY + SettingsExporter.ColorBarHeightMm + Znaczniki_Paski.nud_OdsuniecieBrodzikow.Value
 
                         ' The sheet offset and bleed are taken off once per side. For example,
-                        ' SpacingTop 100, offset 5 and bleed 3 give 100-5-3-5-3 = 84.
-                        LengthY = ImpositionState.SpacingTop - ImpositionState.SheetOffsetY - Spad - ImpositionState.SheetOffsetY - Spad
+                        ' PrintAreaHeight 100, offset 5 and bleed 3 give 100-5-3-5-3 = 84.
+                        LengthY = ImpositionState.PrintAreaHeight - ImpositionState.SheetOffsetY - Spad - ImpositionState.SheetOffsetY - Spad
                         ' The margin is also removed from both sides. With a margin of 2, the 84
                         ' becomes 80.
                         If Form_Glowna.ButtonX_ZnacznikiMarginesy.Checked = True Then LengthY = LengthY - ImpositionState.MarkOffsetMargin - ImpositionState.MarkOffsetMargin

@@ -106,7 +106,7 @@ Partial Public Class Form_PasekWykonaj
                         ' Offset and bleed are taken off twice, once for each side of the sheet,
                         ' so the mark spans the area between both bleeds. With a 300 base, offset
                         ' 5 and bleed 3, LengthX is 300 - 5 - 3 - 5 - 3 = 284.
-                        LengthX = ImpositionState.MinimumMarginY - ImpositionState.SheetOffsetX - Spad - ImpositionState.SheetOffsetX - Spad
+                        LengthX = ImpositionState.PrintAreaWidth - ImpositionState.SheetOffsetX - Spad - ImpositionState.SheetOffsetX - Spad
                         If My.Forms.Form_Glowna.ButtonX_ZnacznikiMarginesy.Checked = True Then LengthX = LengthX - ImpositionState.MarkOffsetMargin - ImpositionState.MarkOffsetMargin
                     End If
                 End If
@@ -121,7 +121,7 @@ Partial Public Class Form_PasekWykonaj
             If Not My.Forms.Znaczniki_UCHIDA.UCHIDA_1el_SB_H1_value(SettingsExporter.ConfigRevision) = True Then         'DlX 
                 LengthX = My.Forms.Znaczniki_UCHIDA.UCHIDA_1el_DI_H_value(SettingsExporter.ConfigRevision)
                 If My.Forms.Znaczniki_UCHIDA.UCHIDA_1el_DI_H2_mp(SettingsExporter.ConfigRevision) = True Then
-                    MarkOriginX = SettingsExporter.PaddingTop - ((My.Forms.Form_Glowna.NUD_RPapieru_Szer_Cyfra.Value - ImpositionState.MinimumMarginY) / 2 + ImpositionState.SheetOffsetX + Spad) - LengthX + My.Forms.Form_Glowna.DI_X_Nieparzysta.Value
+                    MarkOriginX = SettingsExporter.PaddingTop - ((My.Forms.Form_Glowna.NUD_RPapieru_Szer_Cyfra.Value - ImpositionState.PrintAreaWidth) / 2 + ImpositionState.SheetOffsetX + Spad) - LengthX + My.Forms.Form_Glowna.DI_X_Nieparzysta.Value
                     If My.Forms.Form_Glowna.ButtonX_ZnacznikiMarginesy.Checked = True Then MarkOriginX -= ImpositionState.MarkOffsetMargin
                 End If
 
@@ -131,10 +131,10 @@ Partial Public Class Form_PasekWykonaj
 
             If Not My.Forms.Znaczniki_UCHIDA.UCHIDA_1el_SB_H2_value(SettingsExporter.ConfigRevision) = True Then
                 If My.Forms.Znaczniki_UCHIDA.UCHIDA_1el_DI_H1_ml(SettingsExporter.ConfigRevision) = True Then          'Delta 
-                    ' The start sits half the gap between sheet width and MinimumMarginY in from
-                    ' the edge, plus offset and bleed. With width 320, MinimumMarginY 300, offset
+                    ' The start sits half the gap between sheet width and PrintAreaWidth in from
+                    ' the edge, plus offset and bleed. With width 320, PrintAreaWidth 300, offset
                     ' 5 and bleed 3, the start is 10 + 5 + 3 = 18.
-                    MarkOriginX = (My.Forms.Form_Glowna.NUD_RPapieru_Szer_Cyfra.Value - ImpositionState.MinimumMarginY) / 2 + ImpositionState.SheetOffsetX + Spad
+                    MarkOriginX = (My.Forms.Form_Glowna.NUD_RPapieru_Szer_Cyfra.Value - ImpositionState.PrintAreaWidth) / 2 + ImpositionState.SheetOffsetX + Spad
                     If My.Forms.Form_Glowna.ButtonX_ZnacznikiMarginesy.Checked = True Then MarkOriginX += ImpositionState.MarkOffsetMargin 'Jeżeli margines to zwiększ 
                 End If      'Proste czyli WspX i DlX
 

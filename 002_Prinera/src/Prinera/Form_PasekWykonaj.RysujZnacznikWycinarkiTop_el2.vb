@@ -43,7 +43,7 @@ Namespace Prinera
                         End If
 
                         If My.Forms.Znaczniki_UCHIDA.UCHIDA_2el_DI_H1_ml(SettingsExport.SettingsExporter.ConfigRevision) = True Then
-                            LengthX = App.Geometry.ImpositionState.MinimumMarginY - App.Geometry.ImpositionState.SheetOffsetX - Spad - App.Geometry.ImpositionState.SheetOffsetX - Spad
+                            LengthX = App.Geometry.ImpositionState.PrintAreaWidth - App.Geometry.ImpositionState.SheetOffsetX - Spad - App.Geometry.ImpositionState.SheetOffsetX - Spad
 
                             If My.Forms.Form_Glowna.ButtonX_ZnacznikiMarginesy.Checked = True Then LengthX = LengthX - App.Geometry.ImpositionState.MarkOffsetMargin - App.Geometry.ImpositionState.MarkOffsetMargin
 
@@ -67,7 +67,7 @@ Namespace Prinera
                     'od Marginesu Prawego do Wstecz
                     If My.Forms.Znaczniki_UCHIDA.UCHIDA_2el_DI_H2_mp(SettingsExport.SettingsExporter.ConfigRevision) = True Then
                         'Centralnie X
-                        MarkOriginX = SettingsExport.SettingsExporter.PaddingTop - (((Convert.ToSingle(My.Forms.Form_Glowna.NUD_RPapieru_Szer_Cyfra.Value) - App.Geometry.ImpositionState.MinimumMarginY) / 2) + App.Geometry.ImpositionState.SheetOffsetX + Spad) - LengthX + Convert.ToSingle(My.Forms.Form_Glowna.DI_X_Nieparzysta.Value)
+                        MarkOriginX = SettingsExport.SettingsExporter.PaddingTop - (((Convert.ToSingle(My.Forms.Form_Glowna.NUD_RPapieru_Szer_Cyfra.Value) - App.Geometry.ImpositionState.PrintAreaWidth) / 2) + App.Geometry.ImpositionState.SheetOffsetX + Spad) - LengthX + Convert.ToSingle(My.Forms.Form_Glowna.DI_X_Nieparzysta.Value)
 
                         ' The margin shift is subtracted here, where the left-anchored branches
                         ' add it.
@@ -90,7 +90,7 @@ Namespace Prinera
 
                         ' Half the difference plus offset and bleed. For example, (500 - 300) / 2
                         ' + 5 + 3 = 108.
-                        MarkOriginX = (Convert.ToSingle(My.Forms.Form_Glowna.NUD_RPapieru_Szer_Cyfra.Value) - App.Geometry.ImpositionState.MinimumMarginY) / 2 + App.Geometry.ImpositionState.SheetOffsetX + Spad
+                        MarkOriginX = (Convert.ToSingle(My.Forms.Form_Glowna.NUD_RPapieru_Szer_Cyfra.Value) - App.Geometry.ImpositionState.PrintAreaWidth) / 2 + App.Geometry.ImpositionState.SheetOffsetX + Spad
 
                         If My.Forms.Form_Glowna.ButtonX_ZnacznikiMarginesy.Checked = True Then MarkOriginX += App.Geometry.ImpositionState.MarkOffsetMargin
                     End If

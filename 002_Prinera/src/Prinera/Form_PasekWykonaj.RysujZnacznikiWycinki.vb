@@ -82,9 +82,9 @@ Partial Public Class Form_PasekWykonaj
                 If My.Forms.Znaczniki_Wycinka.sb_ZnacznikPoleZadruku.Value Then
                     x = My.Settings.MarginesLewy + ImpositionState.CropOffsetLeft + (ImpositionState.ProcessedPageCount / 2 * PW) + (SettingsExporter.XPosition / 2)
                     ' In print-area mode the mark starts under the gripper clearance and spans
-                    ' SpacingTop, so the length setting is not used.
+                    ' PrintAreaHeight, so the length setting is not used.
                     y = My.Settings.MarginesGorny + ImpositionState.GripperClearance
-                    ImpositionState.SourcePage.Elements.Add(New Line((x) * SettingsExporter.UnitScale, (y) * SettingsExporter.UnitScale, (x) * SettingsExporter.UnitScale, (y + ImpositionState.SpacingTop) * SettingsExporter.UnitScale, CSng(My.Forms.Znaczniki_Wycinka.nud_WycinkaZnacznikiGrubosc.Value), My.Forms.Znaczniki_Wycinka.KZW))
+                    ImpositionState.SourcePage.Elements.Add(New Line((x) * SettingsExporter.UnitScale, (y) * SettingsExporter.UnitScale, (x) * SettingsExporter.UnitScale, (y + ImpositionState.PrintAreaHeight) * SettingsExporter.UnitScale, CSng(My.Forms.Znaczniki_Wycinka.nud_WycinkaZnacznikiGrubosc.Value), My.Forms.Znaczniki_Wycinka.KZW))
                 End If
             End If
         End If
@@ -98,11 +98,11 @@ Partial Public Class Form_PasekWykonaj
                     ImpositionState.SourcePage.Elements.Add(New Line((x - CSng(My.Forms.Znaczniki_Wycinka.nud_WycinkaZnacznikiDlugosc.Value / 2)) * SettingsExporter.UnitScale, (y) * SettingsExporter.UnitScale, (x + CSng(My.Forms.Znaczniki_Wycinka.nud_WycinkaZnacznikiDlugosc.Value / 2)) * SettingsExporter.UnitScale, y * SettingsExporter.UnitScale, CSng(My.Forms.Znaczniki_Wycinka.nud_WycinkaZnacznikiGrubosc.Value), My.Forms.Znaczniki_Wycinka.KZW))
                 End If
                 If My.Forms.Znaczniki_Wycinka.sb_ZnacznikPoleZadruku.Value Then
-                    ' The print-area horizontal mark starts at ScaleX and spans MinimumMarginY, so
+                    ' The print-area horizontal mark starts at ScaleX and spans PrintAreaWidth, so
                     ' the length setting is not used.
                     x = My.Settings.MarginesLewy + ImpositionState.ScaleX
                     y = My.Settings.MarginesGorny + ImpositionState.ExtraOffsetTop + (ImpositionState.RemainingPageCount / 2 * PH) + (SettingsExporter.StripHeightLimit / 2)
-                    ImpositionState.SourcePage.Elements.Add(New Line((x) * SettingsExporter.UnitScale, (y) * SettingsExporter.UnitScale, (x + ImpositionState.MinimumMarginY) * SettingsExporter.UnitScale, (y) * SettingsExporter.UnitScale, CSng(My.Forms.Znaczniki_Wycinka.nud_WycinkaZnacznikiGrubosc.Value), My.Forms.Znaczniki_Wycinka.KZW))
+                    ImpositionState.SourcePage.Elements.Add(New Line((x) * SettingsExporter.UnitScale, (y) * SettingsExporter.UnitScale, (x + ImpositionState.PrintAreaWidth) * SettingsExporter.UnitScale, (y) * SettingsExporter.UnitScale, CSng(My.Forms.Znaczniki_Wycinka.nud_WycinkaZnacznikiGrubosc.Value), My.Forms.Znaczniki_Wycinka.KZW))
                 End If
             End If
         End If

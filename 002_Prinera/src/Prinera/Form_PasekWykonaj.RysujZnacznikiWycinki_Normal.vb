@@ -57,9 +57,9 @@ Partial Public Class Form_PasekWykonaj
                     If ImpositionState.RemainingPageCount Mod 2 = 1 Then
                         WspX = (My.Settings.MarginesLewy + ImpositionState.CropOffsetLeft + (SettingsExporter.ColumnOffsets(CInt(ImpositionState.ProcessedPageCount / 2), Strona_p_n - 1) + SettingsExporter.ColumnWidths(CInt(ImpositionState.ProcessedPageCount / 2), Strona_p_n - 1))) * SettingsExporter.UnitScale
                         WspX = WspX + CSng((ImpositionState.CellWidthGrid(CInt(ImpositionState.ProcessedPageCount / 2), Strona_p_n - 1) + SettingsExporter.XPosition / 2) * SettingsExporter.UnitScale)
-                        ' An odd remaining count puts the mark halfway down SpacingTop, below the
+                        ' An odd remaining count puts the mark halfway down PrintAreaHeight, below the
                         ' top margin and gripper clearance.
-                        WspY = (My.Settings.MarginesGorny + ImpositionState.GripperClearance + ImpositionState.SpacingTop / 2) * SettingsExporter.UnitScale
+                        WspY = (My.Settings.MarginesGorny + ImpositionState.GripperClearance + ImpositionState.PrintAreaHeight / 2) * SettingsExporter.UnitScale
                         ImpositionState.SourcePage.Elements.Add(New Line(WspX, WspY - Decimal.Divide(My.Forms.Znaczniki_Wycinka.nud_WycinkaZnacznikiDlugosc.Value, 2) * SettingsExporter.UnitScale, WspX, WspY + Decimal.Divide(My.Forms.Znaczniki_Wycinka.nud_WycinkaZnacznikiDlugosc.Value, 2) * SettingsExporter.UnitScale, My.Forms.Znaczniki_Wycinka.nud_WycinkaZnacznikiGrubosc.Value, My.Forms.Znaczniki_Wycinka.KZW))
                     End If
                 End If
@@ -70,9 +70,9 @@ Partial Public Class Form_PasekWykonaj
                     ' In print-area mode, Y is kept unscaled here and scaled when the line is
                     ' built.
                     WspY = My.Settings.MarginesGorny + ImpositionState.GripperClearance
-                    ' This line spans the whole SpacingTop band. Only the thickness setting
+                    ' This line spans the whole PrintAreaHeight band. Only the thickness setting
                     ' applies, not the length.
-                    ImpositionState.SourcePage.Elements.Add(New Line(WspX, WspY * SettingsExporter.UnitScale, WspX, (WspY + ImpositionState.SpacingTop) * SettingsExporter.UnitScale, My.Forms.Znaczniki_Wycinka.nud_WycinkaZnacznikiGrubosc.Value, My.Forms.Znaczniki_Wycinka.KZW))
+                    ImpositionState.SourcePage.Elements.Add(New Line(WspX, WspY * SettingsExporter.UnitScale, WspX, (WspY + ImpositionState.PrintAreaHeight) * SettingsExporter.UnitScale, My.Forms.Znaczniki_Wycinka.nud_WycinkaZnacznikiGrubosc.Value, My.Forms.Znaczniki_Wycinka.KZW))
 
                 End If
             End If
@@ -89,7 +89,7 @@ Partial Public Class Form_PasekWykonaj
                     End If
                     If ImpositionState.ProcessedPageCount Mod 2 = 1 Then
                         'Zapisywanie 1 polowa prawy gorny
-                        WspX = (My.Settings.MarginesLewy + ImpositionState.ScaleX + ImpositionState.MinimumMarginY / 2) * SettingsExporter.UnitScale
+                        WspX = (My.Settings.MarginesLewy + ImpositionState.ScaleX + ImpositionState.PrintAreaWidth / 2) * SettingsExporter.UnitScale
                     End If
                     ' The row position is computed the same way for either parity. Only X depends
                     ' on it.
@@ -104,7 +104,7 @@ Partial Public Class Form_PasekWykonaj
                     WspX = My.Settings.MarginesLewy + ImpositionState.ScaleX
                     WspY = (My.Settings.MarginesGorny + ImpositionState.ExtraOffsetTop + (SettingsExporter.RowOffsets(CInt(ImpositionState.RemainingPageCount / 2), Strona_p_n - 1) + SettingsExporter.RowHeights(CInt(ImpositionState.RemainingPageCount / 2), Strona_p_n - 1))) * SettingsExporter.UnitScale
                     WspY = WspY + CSng((ImpositionState.CellHeightGrid(CInt(ImpositionState.RemainingPageCount / 2), Strona_p_n - 1) + SettingsExporter.StripHeightLimit / 2) * SettingsExporter.UnitScale)
-                    ImpositionState.SourcePage.Elements.Add(New Line(WspX * SettingsExporter.UnitScale, WspY, (WspX + ImpositionState.MinimumMarginY) * SettingsExporter.UnitScale, WspY, My.Forms.Znaczniki_Wycinka.nud_WycinkaZnacznikiGrubosc.Value, My.Forms.Znaczniki_Wycinka.KZW))
+                    ImpositionState.SourcePage.Elements.Add(New Line(WspX * SettingsExporter.UnitScale, WspY, (WspX + ImpositionState.PrintAreaWidth) * SettingsExporter.UnitScale, WspY, My.Forms.Znaczniki_Wycinka.nud_WycinkaZnacznikiGrubosc.Value, My.Forms.Znaczniki_Wycinka.KZW))
                 End If
 
             End If

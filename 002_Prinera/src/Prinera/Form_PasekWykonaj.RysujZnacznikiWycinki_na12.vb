@@ -58,8 +58,8 @@ Partial Public Class Form_PasekWykonaj
                         PozycjaY = My.Settings.MarginesGorny + ImpositionState.GripperClearance
 
                         ' Start and end share the same X, so the mark is vertical and runs down
-                        ' from PozycjaY by SpacingTop.
-                        ImpositionState.SourcePage.Elements.Add(New Line(PozycjaX * SettingsExporter.UnitScale, PozycjaY * SettingsExporter.UnitScale, PozycjaX * SettingsExporter.UnitScale, (PozycjaY + ImpositionState.SpacingTop) * SettingsExporter.UnitScale, Convert.ToSingle(Znaczniki_Wycinka.nud_WycinkaZnacznikiGrubosc.Value), Znaczniki_Wycinka.KZW))
+                        ' from PozycjaY by PrintAreaHeight.
+                        ImpositionState.SourcePage.Elements.Add(New Line(PozycjaX * SettingsExporter.UnitScale, PozycjaY * SettingsExporter.UnitScale, PozycjaX * SettingsExporter.UnitScale, (PozycjaY + ImpositionState.PrintAreaHeight) * SettingsExporter.UnitScale, Convert.ToSingle(Znaczniki_Wycinka.nud_WycinkaZnacznikiGrubosc.Value), Znaczniki_Wycinka.KZW))
 
                     End If
                     If CStr(Form_Glowna.DataGridView_Skladka_M.Item(StringTable.StringTable.LookupString(77348), Strona_p_n).Value) = StringTable.StringTable.LookupString(49028) Then
@@ -71,7 +71,7 @@ Partial Public Class Form_PasekWykonaj
                             PozycjaX = My.Settings.MarginesLewy + ImpositionState.CropOffsetLeft + (1 * PozycjaOffset) + Decimal.Divide(Form_Opcje.NUD_Odstep12.Value, 2)
                             PozycjaY = My.Settings.MarginesGorny + ImpositionState.GripperClearance
 
-                            ImpositionState.SourcePage.Elements.Add(New Line(PozycjaX * SettingsExporter.UnitScale, PozycjaY * SettingsExporter.UnitScale, PozycjaX * SettingsExporter.UnitScale, (PozycjaY + ImpositionState.SpacingTop) * SettingsExporter.UnitScale, Convert.ToSingle(Znaczniki_Wycinka.nud_WycinkaZnacznikiGrubosc.Value), Znaczniki_Wycinka.KZW))
+                            ImpositionState.SourcePage.Elements.Add(New Line(PozycjaX * SettingsExporter.UnitScale, PozycjaY * SettingsExporter.UnitScale, PozycjaX * SettingsExporter.UnitScale, (PozycjaY + ImpositionState.PrintAreaHeight) * SettingsExporter.UnitScale, Convert.ToSingle(Znaczniki_Wycinka.nud_WycinkaZnacznikiGrubosc.Value), Znaczniki_Wycinka.KZW))
 
                         End If
                         If Form_Glowna.rm_Marki.Symbol = Form_Glowna.BrandC.Symbol Then '/MC
@@ -79,7 +79,7 @@ Partial Public Class Form_PasekWykonaj
                             PozycjaX = My.Settings.MarginesLewy + ImpositionState.CropOffsetLeft + (2 * PozycjaOffset) + Decimal.Divide(Form_Opcje.NUD_Odstep12.Value, 2)
                             PozycjaY = My.Settings.MarginesGorny + ImpositionState.GripperClearance
 
-                            ImpositionState.SourcePage.Elements.Add(New Line(PozycjaX * SettingsExporter.UnitScale, PozycjaY * SettingsExporter.UnitScale, PozycjaX * SettingsExporter.UnitScale, (PozycjaY + ImpositionState.SpacingTop) * SettingsExporter.UnitScale, Convert.ToSingle(Znaczniki_Wycinka.nud_WycinkaZnacznikiGrubosc.Value), Znaczniki_Wycinka.KZW))
+                            ImpositionState.SourcePage.Elements.Add(New Line(PozycjaX * SettingsExporter.UnitScale, PozycjaY * SettingsExporter.UnitScale, PozycjaX * SettingsExporter.UnitScale, (PozycjaY + ImpositionState.PrintAreaHeight) * SettingsExporter.UnitScale, Convert.ToSingle(Znaczniki_Wycinka.nud_WycinkaZnacznikiGrubosc.Value), Znaczniki_Wycinka.KZW))
 
                         End If
 
@@ -94,7 +94,7 @@ Partial Public Class Form_PasekWykonaj
                         PozycjaX = My.Settings.MarginesLewy + ImpositionState.CropOffsetLeft + (1 * PozycjaOffset) + Decimal.Divide(Form_Opcje.NUD_Odstep12.Value, 2)
                         PozycjaY = My.Settings.MarginesGorny + ImpositionState.GripperClearance
 
-                        ImpositionState.SourcePage.Elements.Add(New Line(PozycjaX * SettingsExporter.UnitScale, PozycjaY * SettingsExporter.UnitScale, PozycjaX * SettingsExporter.UnitScale, (PozycjaY + ImpositionState.SpacingTop) * SettingsExporter.UnitScale, Convert.ToSingle(Znaczniki_Wycinka.nud_WycinkaZnacznikiGrubosc.Value), Znaczniki_Wycinka.KZW))
+                        ImpositionState.SourcePage.Elements.Add(New Line(PozycjaX * SettingsExporter.UnitScale, PozycjaY * SettingsExporter.UnitScale, PozycjaX * SettingsExporter.UnitScale, (PozycjaY + ImpositionState.PrintAreaHeight) * SettingsExporter.UnitScale, Convert.ToSingle(Znaczniki_Wycinka.nud_WycinkaZnacznikiGrubosc.Value), Znaczniki_Wycinka.KZW))
 
                     End If
                     If CStr(Form_Glowna.DataGridView_Skladka_M.Item(StringTable.StringTable.LookupString(77348), Strona_p_n).Value) = StringTable.StringTable.LookupString(49028) Then
@@ -104,7 +104,7 @@ Partial Public Class Form_PasekWykonaj
                             PozycjaX = My.Settings.MarginesLewy + ImpositionState.CropOffsetLeft + (2 * PozycjaOffset) + Decimal.Divide(Form_Opcje.NUD_Odstep12.Value, 2)
                             PozycjaY = My.Settings.MarginesGorny + ImpositionState.GripperClearance
 
-                            ImpositionState.SourcePage.Elements.Add(New Line(PozycjaX * SettingsExporter.UnitScale, PozycjaY * SettingsExporter.UnitScale, PozycjaX * SettingsExporter.UnitScale, (PozycjaY + ImpositionState.SpacingTop) * SettingsExporter.UnitScale, Convert.ToSingle(Znaczniki_Wycinka.nud_WycinkaZnacznikiGrubosc.Value), Znaczniki_Wycinka.KZW))
+                            ImpositionState.SourcePage.Elements.Add(New Line(PozycjaX * SettingsExporter.UnitScale, PozycjaY * SettingsExporter.UnitScale, PozycjaX * SettingsExporter.UnitScale, (PozycjaY + ImpositionState.PrintAreaHeight) * SettingsExporter.UnitScale, Convert.ToSingle(Znaczniki_Wycinka.nud_WycinkaZnacznikiGrubosc.Value), Znaczniki_Wycinka.KZW))
 
                         End If
                         If Form_Glowna.rm_Marki.Symbol = Form_Glowna.BrandC.Symbol Then '/MC
@@ -112,7 +112,7 @@ Partial Public Class Form_PasekWykonaj
                             PozycjaX = My.Settings.MarginesLewy + ImpositionState.CropOffsetLeft + (1 * PozycjaOffset) + Decimal.Divide(Form_Opcje.NUD_Odstep12.Value, 2)
                             PozycjaY = My.Settings.MarginesGorny + ImpositionState.GripperClearance
 
-                            ImpositionState.SourcePage.Elements.Add(New Line(PozycjaX * SettingsExporter.UnitScale, PozycjaY * SettingsExporter.UnitScale, PozycjaX * SettingsExporter.UnitScale, (PozycjaY + ImpositionState.SpacingTop) * SettingsExporter.UnitScale, Convert.ToSingle(Znaczniki_Wycinka.nud_WycinkaZnacznikiGrubosc.Value), Znaczniki_Wycinka.KZW))
+                            ImpositionState.SourcePage.Elements.Add(New Line(PozycjaX * SettingsExporter.UnitScale, PozycjaY * SettingsExporter.UnitScale, PozycjaX * SettingsExporter.UnitScale, (PozycjaY + ImpositionState.PrintAreaHeight) * SettingsExporter.UnitScale, Convert.ToSingle(Znaczniki_Wycinka.nud_WycinkaZnacznikiGrubosc.Value), Znaczniki_Wycinka.KZW))
 
                         End If
 

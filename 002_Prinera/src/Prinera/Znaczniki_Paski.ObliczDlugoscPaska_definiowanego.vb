@@ -97,7 +97,7 @@ Partial Public Class Znaczniki_Paski
             End If
 
 
-            App.Geometry.ImpositionState.SafeAreaMargin = App.Geometry.ImpositionState.MinimumMarginY
+            App.Geometry.ImpositionState.SafeAreaMargin = App.Geometry.ImpositionState.PrintAreaWidth
             App.Geometry.ImpositionState.ColorBarLengthMm = App.Geometry.ImpositionState.ColorBarZoneWidthMm
             ' Convert.ToInt32 rounds a fractional value to the nearest integer, with halves going
             ' to the even one.
@@ -115,13 +115,13 @@ Partial Public Class Znaczniki_Paski
             ' The percentage is rounded before the test, so 94.6 % counts as 95 % and passes.
             ' Math.Round takes halves to even, so 94.5 % becomes 94 % and fails. For example, 300
             ' mm against 310 mm gives 96.77 %, which rounds to 97 % and shows in black.
-            If Math.Round(App.Geometry.ImpositionState.ColorBarLengthMm / App.Geometry.ImpositionState.MinimumMarginY * 100) > 105 Or Math.Round(App.Geometry.ImpositionState.ColorBarLengthMm / App.Geometry.ImpositionState.MinimumMarginY * 100) < 95 Then
+            If Math.Round(App.Geometry.ImpositionState.ColorBarLengthMm / App.Geometry.ImpositionState.PrintAreaWidth * 100) > 105 Or Math.Round(App.Geometry.ImpositionState.ColorBarLengthMm / App.Geometry.ImpositionState.PrintAreaWidth * 100) < 95 Then
                 AlignGroupPanel.Style.TextColor = Color.Red
             Else
                 AlignGroupPanel.Style.TextColor = Color.Black
             End If
             OffsetLabel.Text = My.Resources.ResourceStrings.txtIlosc_stref & ": " & App.Geometry.ImpositionState.ColorBarZoneCount & ", " & My.Resources.ResourceStrings.txtSzerokosc_strefy & ": " & App.Geometry.ImpositionState.ColorBarZoneWidthMm & " mm"
-            AlignGroupPanel.Text = My.Resources.ResourceStrings.txtDlugosc_paska & ": " & App.Geometry.ImpositionState.ColorBarLengthMm & " (" & Math.Round(App.Geometry.ImpositionState.ColorBarLengthMm / App.Geometry.ImpositionState.MinimumMarginY * 100, 0) & "%)"
+            AlignGroupPanel.Text = My.Resources.ResourceStrings.txtDlugosc_paska & ": " & App.Geometry.ImpositionState.ColorBarLengthMm & " (" & Math.Round(App.Geometry.ImpositionState.ColorBarLengthMm / App.Geometry.ImpositionState.PrintAreaWidth * 100, 0) & "%)"
 
             ' Repaints now so the new text and colour show at once.
             Refresh()

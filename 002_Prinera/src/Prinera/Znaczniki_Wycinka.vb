@@ -349,7 +349,7 @@ Public Class Znaczniki_Wycinka
 
 
         If Form_Glowna.RB_TrybOffsetowy.Value = False AndAlso Form_Glowna.SB_PZ_CyfraPapier.Value = True Then 'jeżeli jest cyfrowa
-            uX = ImpositionState.MinimumMarginY - (ImpositionState.CropOffsetLeft * 2) - SettingsExporter.XPosition
+            uX = ImpositionState.PrintAreaWidth - (ImpositionState.CropOffsetLeft * 2) - SettingsExporter.XPosition
             NUD_WycinkaPionowa.Value = ((Form_Glowna.NUD_RPapieru_Szer_Cyfra.Value - uX) / 4) * 2
             ImpositionState.MarkLineWidth = CSng(NUD_WycinkaPionowa.Value)
 
@@ -377,7 +377,7 @@ Public Class Znaczniki_Wycinka
 
 
         If Form_Glowna.RB_TrybOffsetowy.Value = False AndAlso Form_Glowna.SB_PZ_CyfraPapier.Value = True Then 'jeżeli jest cyfrowa
-            uX = ImpositionState.SpacingTop - (ImpositionState.ComputedBaseOffset + ImpositionState.ExtraOffsetTop) - SettingsExporter.StripHeightLimit
+            uX = ImpositionState.PrintAreaHeight - (ImpositionState.ComputedBaseOffset + ImpositionState.ExtraOffsetTop) - SettingsExporter.StripHeightLimit
             nud_WycinkaPozioma.Value = ((Form_Glowna.NUD_RPapieru_Wys_Cyfra.Value - uX) / 4) * 2
 
             SettingsExporter.SaveSettings(My.Settings.Zestaw, False) ' False żeby nie zapisywał textboxa

@@ -266,7 +266,7 @@ Namespace SettingsExport
 
                         'pole zadruku calkowite
 
-                        ImpositionState.MinimumMarginY = SumH1 + (2 * ImpositionState.CropOffsetLeft) + XPosition
+                        ImpositionState.PrintAreaWidth = SumH1 + (2 * ImpositionState.CropOffsetLeft) + XPosition
 
 
                         'poszczegolne dlugosci poszczególnego arkusza
@@ -289,7 +289,7 @@ Namespace SettingsExport
                         Next ikk
 
                         'calkowita szerokosc pola zadruku
-                        ImpositionState.SpacingTop = SumL1 + (ImpositionState.ExtraOffsetTop + ImpositionState.ComputedBaseOffset) + StripHeightLimit
+                        ImpositionState.PrintAreaHeight = SumL1 + (ImpositionState.ExtraOffsetTop + ImpositionState.ComputedBaseOffset) + StripHeightLimit
 
                         ' When processing is cancelled, the spacing between repeated copies comes
                         ' from the colon-separated record in CellLabelGrid(0, 0, 0). A default
@@ -327,15 +327,15 @@ Namespace SettingsExport
                                     End If
 
                                     If rysujRozne Then
-                                        ImpositionState.MinimumMarginY = ImpositionState.MinimumMarginY
-                                        ImpositionState.SpacingTop = ImpositionState.SpacingTop + CSng(itablicaPar(1)) * (ImpositionState.PlateRowCount - 1)
+                                        ImpositionState.PrintAreaWidth = ImpositionState.PrintAreaWidth
+                                        ImpositionState.PrintAreaHeight = ImpositionState.PrintAreaHeight + CSng(itablicaPar(1)) * (ImpositionState.PlateRowCount - 1)
                                     Else
-                                        ImpositionState.MinimumMarginY = ImpositionState.MinimumMarginY + Math.Abs(CSng(itablicaPar(0)))
-                                        ImpositionState.SpacingTop = ImpositionState.SpacingTop + CSng(itablicaPar(1)) * (ImpositionState.PlateRowCount - 1)
+                                        ImpositionState.PrintAreaWidth = ImpositionState.PrintAreaWidth + Math.Abs(CSng(itablicaPar(0)))
+                                        ImpositionState.PrintAreaHeight = ImpositionState.PrintAreaHeight + CSng(itablicaPar(1)) * (ImpositionState.PlateRowCount - 1)
                                     End If
                                 Else
-                                    ImpositionState.MinimumMarginY = ImpositionState.MinimumMarginY + Math.Abs(CSng(itablicaPar(0)))
-                                    ImpositionState.SpacingTop = ImpositionState.SpacingTop + CSng(itablicaPar(1)) * (ImpositionState.PlateRowCount - 1)
+                                    ImpositionState.PrintAreaWidth = ImpositionState.PrintAreaWidth + Math.Abs(CSng(itablicaPar(0)))
+                                    ImpositionState.PrintAreaHeight = ImpositionState.PrintAreaHeight + CSng(itablicaPar(1)) * (ImpositionState.PlateRowCount - 1)
                                 End If
                             End If
                             ' Field 2 true is the mirror case along PlateColumnsCount. Width grows
@@ -361,15 +361,15 @@ Namespace SettingsExport
                                     End If
 
                                     If rysujRozne Then
-                                        ImpositionState.MinimumMarginY = ImpositionState.MinimumMarginY + CSng(itablicaPar(0)) * (ImpositionState.PlateColumnsCount - 1)
-                                        ImpositionState.SpacingTop = ImpositionState.SpacingTop
+                                        ImpositionState.PrintAreaWidth = ImpositionState.PrintAreaWidth + CSng(itablicaPar(0)) * (ImpositionState.PlateColumnsCount - 1)
+                                        ImpositionState.PrintAreaHeight = ImpositionState.PrintAreaHeight
                                     Else
-                                        ImpositionState.MinimumMarginY = ImpositionState.MinimumMarginY + CSng(itablicaPar(0)) * (ImpositionState.PlateColumnsCount - 1)
-                                        ImpositionState.SpacingTop = ImpositionState.SpacingTop + Math.Abs(CSng(itablicaPar(1)))
+                                        ImpositionState.PrintAreaWidth = ImpositionState.PrintAreaWidth + CSng(itablicaPar(0)) * (ImpositionState.PlateColumnsCount - 1)
+                                        ImpositionState.PrintAreaHeight = ImpositionState.PrintAreaHeight + Math.Abs(CSng(itablicaPar(1)))
                                     End If
                                 Else
-                                    ImpositionState.MinimumMarginY = ImpositionState.MinimumMarginY + CSng(itablicaPar(0)) * (ImpositionState.PlateColumnsCount - 1)
-                                    ImpositionState.SpacingTop = ImpositionState.SpacingTop + Math.Abs(CSng(itablicaPar(1)))
+                                    ImpositionState.PrintAreaWidth = ImpositionState.PrintAreaWidth + CSng(itablicaPar(0)) * (ImpositionState.PlateColumnsCount - 1)
+                                    ImpositionState.PrintAreaHeight = ImpositionState.PrintAreaHeight + Math.Abs(CSng(itablicaPar(1)))
                                 End If
                             End If
                         End If
@@ -384,8 +384,8 @@ Namespace SettingsExport
                         ' and OffsetY are derived back from the totals they leave.
                         SheetData.SummarizeAllGroups()
                         UpdateRanges()
-                        OffsetX = ImpositionState.MinimumMarginY - 2 * ImpositionState.CropOffsetLeft - XPosition
-                        OffsetY = ImpositionState.SpacingTop - (ImpositionState.ExtraOffsetTop + ImpositionState.ComputedBaseOffset) - StripHeightLimit
+                        OffsetX = ImpositionState.PrintAreaWidth - 2 * ImpositionState.CropOffsetLeft - XPosition
+                        OffsetY = ImpositionState.PrintAreaHeight - (ImpositionState.ExtraOffsetTop + ImpositionState.ComputedBaseOffset) - StripHeightLimit
                     End If
                 End If
 
@@ -396,17 +396,17 @@ Namespace SettingsExport
                     ' degrees the two swap. Any other StackIndex leaves both totals unchanged. For
                     ' example, 2 * 216 + 2 * 5 + 0 = 442.
                     If ImpositionState.StackIndex = 0 Or ImpositionState.StackIndex = 180 Then
-                        ImpositionState.MinimumMarginY = LayoutCalculator.CurrentMode * ImpositionState.GuideOffsetG + 2 * ImpositionState.CropOffsetLeft + XPosition
-                        ImpositionState.SpacingTop = LayoutCalculator.ColumnCount * ImpositionState.GuideOffsetH + (ImpositionState.ExtraOffsetTop + ImpositionState.ComputedBaseOffset) + StripHeightLimit
+                        ImpositionState.PrintAreaWidth = LayoutCalculator.CurrentMode * ImpositionState.GuideOffsetG + 2 * ImpositionState.CropOffsetLeft + XPosition
+                        ImpositionState.PrintAreaHeight = LayoutCalculator.ColumnCount * ImpositionState.GuideOffsetH + (ImpositionState.ExtraOffsetTop + ImpositionState.ComputedBaseOffset) + StripHeightLimit
                     End If
 
                     If ImpositionState.StackIndex = 90 Or ImpositionState.StackIndex = 270 Then
-                        ImpositionState.MinimumMarginY = LayoutCalculator.CurrentMode * ImpositionState.GuideOffsetH + 2 * ImpositionState.CropOffsetLeft + XPosition
-                        ImpositionState.SpacingTop = LayoutCalculator.ColumnCount * ImpositionState.GuideOffsetG + (ImpositionState.ComputedBaseOffset + ImpositionState.ExtraOffsetTop) + StripHeightLimit
+                        ImpositionState.PrintAreaWidth = LayoutCalculator.CurrentMode * ImpositionState.GuideOffsetH + 2 * ImpositionState.CropOffsetLeft + XPosition
+                        ImpositionState.PrintAreaHeight = LayoutCalculator.ColumnCount * ImpositionState.GuideOffsetG + (ImpositionState.ComputedBaseOffset + ImpositionState.ExtraOffsetTop) + StripHeightLimit
                     End If
 
-                    OffsetX = ImpositionState.MinimumMarginY - 2 * ImpositionState.CropOffsetLeft - XPosition
-                    OffsetY = ImpositionState.SpacingTop - (ImpositionState.ExtraOffsetTop + ImpositionState.ComputedBaseOffset) - StripHeightLimit
+                    OffsetX = ImpositionState.PrintAreaWidth - 2 * ImpositionState.CropOffsetLeft - XPosition
+                    OffsetY = ImpositionState.PrintAreaHeight - (ImpositionState.ExtraOffsetTop + ImpositionState.ComputedBaseOffset) - StripHeightLimit
                 End If
 
                 If ActiveSourceTab = "Płasko" Then
@@ -436,7 +436,7 @@ Namespace SettingsExport
                             If Znaczniki_Paski.nud_OdcieciePaska.Value < 0 Then
                                 'else odcięcie minusowe
 
-                                ImpositionState.ColorBarLengthMm = ImpositionState.MinimumMarginY - Znaczniki_Paski.nud_OdcieciePaska.Value - Znaczniki_Paski.nud_OdcieciePaska.Value
+                                ImpositionState.ColorBarLengthMm = ImpositionState.PrintAreaWidth - Znaczniki_Paski.nud_OdcieciePaska.Value - Znaczniki_Paski.nud_OdcieciePaska.Value
 
                                 ColorBarHeightMm = CSng(Math.Round(CSng(CDbl(ImpositionState.TemplateNamesC(Znaczniki_Paski.ListBox1.SelectedIndex + 1)) * ScaleFactor), 1))
                             End If
@@ -446,7 +446,7 @@ Namespace SettingsExport
                             If Znaczniki_Paski.nud_OdcieciePaska.Value >= 0 Then
                                 'else odcięcie plusowe
 
-                                ImpositionState.ColorBarLengthMm = ImpositionState.MinimumMarginY
+                                ImpositionState.ColorBarLengthMm = ImpositionState.PrintAreaWidth
 
                                 ColorBarHeightMm = CSng(Math.Round(CSng(CDbl(ImpositionState.TemplateNamesC(Znaczniki_Paski.ListBox1.SelectedIndex + 1)) * ScaleFactor), 1))
                             End If
@@ -467,8 +467,8 @@ Namespace SettingsExport
 
                 ' A bar longer than the print width widens each side by half the excess. For
                 ' example, a bar of 520 over a width of 500 gives ScaleX = 10.
-                If ImpositionState.ColorBarLengthMm > ImpositionState.MinimumMarginY Then
-                    ImpositionState.ScaleX = (ImpositionState.ColorBarLengthMm - ImpositionState.MinimumMarginY) / 2
+                If ImpositionState.ColorBarLengthMm > ImpositionState.PrintAreaWidth Then
+                    ImpositionState.ScaleX = (ImpositionState.ColorBarLengthMm - ImpositionState.PrintAreaWidth) / 2
                 Else
                     ImpositionState.ScaleX = 0
                 End If
@@ -520,10 +520,10 @@ Namespace SettingsExport
                 ImpositionState.CropOffsetLeft = ImpositionState.SheetOffsetX + ImpositionState.SideMarginMarkLength + ImpositionState.ScaleX + ImpositionState.DefaultScale
                 ImpositionState.ExtraOffsetTop = ImpositionState.SheetOffsetY + ImpositionState.PlateIndexB + ImpositionState.GripperClearance
                 ImpositionState.ComputedBaseOffset = ImpositionState.SheetOffsetY + ImpositionState.PlateIndexC + ImpositionState.MinimumMarginX
-                ' Final height is SpacingTop plus both bar clearances, and final width is
-                ' MinimumMarginY plus ScaleX on each side.
-                ImpositionState.PaperHeightAdjust = ImpositionState.SpacingTop + ImpositionState.GripperClearance + ImpositionState.MinimumMarginX
-                ImpositionState.PaperWidthAdjust = ImpositionState.MinimumMarginY + ImpositionState.ScaleX + ImpositionState.ScaleX
+                ' Final height is PrintAreaHeight plus both bar clearances, and final width is
+                ' PrintAreaWidth plus ScaleX on each side.
+                ImpositionState.PaperHeightAdjust = ImpositionState.PrintAreaHeight + ImpositionState.GripperClearance + ImpositionState.MinimumMarginX
+                ImpositionState.PaperWidthAdjust = ImpositionState.PrintAreaWidth + ImpositionState.ScaleX + ImpositionState.ScaleX
                 ImpositionState.ExtraOffsetBottom = ImpositionState.PaperHeightAdjust
 
                 ' Both option limits are capped at the final height.

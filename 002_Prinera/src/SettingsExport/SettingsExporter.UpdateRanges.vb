@@ -378,8 +378,8 @@ Partial Module SettingsExporter
 
         ' The maxima are seeded from format 1's pair, and the seeding must follow the clearing
         ' above. When format 1 is off, or the layout zeroed its pair, both maxima start at 0.
-        ImpositionState.MinimumMarginY = ImpositionState.SpacingBottom
-        ImpositionState.SpacingTop = ImpositionState.SpacingLeft
+        ImpositionState.PrintAreaWidth = ImpositionState.SpacingBottom
+        ImpositionState.PrintAreaHeight = ImpositionState.SpacingLeft
 
         ' Wyrównywanie formatu szerokości
         If ImpositionState.SpacingBottom > ImpositionState.SpacingRight And SheetData.Format2Enabled Then
@@ -521,59 +521,59 @@ Partial Module SettingsExporter
         End If
 
         ' Wyrównywanie formatu wysokości
-        If ImpositionState.MinimumMarginY < ImpositionState.SpacingRight Then
-            ' MinimumMarginY ends as the largest horizontal total over all formats, and SpacingTop
+        If ImpositionState.PrintAreaWidth < ImpositionState.SpacingRight Then
+            ' PrintAreaWidth ends as the largest horizontal total over all formats, and PrintAreaHeight
             ' as the largest vertical total. The two maxima are tracked independently, so they can
             ' come from different formats. The corrections P to AE are not part of these maxima.
             ' Disabled formats hold 0 and cannot win. If every format is off, both maxima stay 0.
-            ImpositionState.MinimumMarginY = ImpositionState.SpacingRight
+            ImpositionState.PrintAreaWidth = ImpositionState.SpacingRight
         End If
-        If ImpositionState.SpacingTop < ImpositionState.RegistrationOffsetA Then
-            ImpositionState.SpacingTop = ImpositionState.RegistrationOffsetA
-        End If
-
-        If ImpositionState.MinimumMarginY < ImpositionState.RegistrationOffsetB Then
-            ImpositionState.MinimumMarginY = ImpositionState.RegistrationOffsetB
-        End If
-        If ImpositionState.SpacingTop < ImpositionState.RegistrationOffsetC Then
-            ImpositionState.SpacingTop = ImpositionState.RegistrationOffsetC
+        If ImpositionState.PrintAreaHeight < ImpositionState.RegistrationOffsetA Then
+            ImpositionState.PrintAreaHeight = ImpositionState.RegistrationOffsetA
         End If
 
-        If ImpositionState.MinimumMarginY < ImpositionState.RegistrationOffsetD Then
-            ImpositionState.MinimumMarginY = ImpositionState.RegistrationOffsetD
+        If ImpositionState.PrintAreaWidth < ImpositionState.RegistrationOffsetB Then
+            ImpositionState.PrintAreaWidth = ImpositionState.RegistrationOffsetB
         End If
-        If ImpositionState.SpacingTop < ImpositionState.RegistrationOffsetE Then
-            ImpositionState.SpacingTop = ImpositionState.RegistrationOffsetE
-        End If
-
-        If ImpositionState.MinimumMarginY < ImpositionState.RegistrationOffsetF Then
-            ImpositionState.MinimumMarginY = ImpositionState.RegistrationOffsetF
-        End If
-        If ImpositionState.SpacingTop < ImpositionState.RegistrationOffsetG Then
-            ImpositionState.SpacingTop = ImpositionState.RegistrationOffsetG
+        If ImpositionState.PrintAreaHeight < ImpositionState.RegistrationOffsetC Then
+            ImpositionState.PrintAreaHeight = ImpositionState.RegistrationOffsetC
         End If
 
-        If ImpositionState.MinimumMarginY < ImpositionState.RegistrationOffsetH Then
-            ImpositionState.MinimumMarginY = ImpositionState.RegistrationOffsetH
+        If ImpositionState.PrintAreaWidth < ImpositionState.RegistrationOffsetD Then
+            ImpositionState.PrintAreaWidth = ImpositionState.RegistrationOffsetD
         End If
-        If ImpositionState.SpacingTop < ImpositionState.RegistrationOffsetI Then
-            ImpositionState.SpacingTop = ImpositionState.RegistrationOffsetI
-        End If
-
-        If ImpositionState.MinimumMarginY < ImpositionState.RegistrationOffsetJ Then
-            ImpositionState.MinimumMarginY = ImpositionState.RegistrationOffsetJ
-        End If
-        If ImpositionState.SpacingTop < ImpositionState.RegistrationOffsetK Then
-            ImpositionState.SpacingTop = ImpositionState.RegistrationOffsetK
+        If ImpositionState.PrintAreaHeight < ImpositionState.RegistrationOffsetE Then
+            ImpositionState.PrintAreaHeight = ImpositionState.RegistrationOffsetE
         End If
 
-        ' Format 8 is the last candidate, so after this step MinimumMarginY is final. SpacingTop
+        If ImpositionState.PrintAreaWidth < ImpositionState.RegistrationOffsetF Then
+            ImpositionState.PrintAreaWidth = ImpositionState.RegistrationOffsetF
+        End If
+        If ImpositionState.PrintAreaHeight < ImpositionState.RegistrationOffsetG Then
+            ImpositionState.PrintAreaHeight = ImpositionState.RegistrationOffsetG
+        End If
+
+        If ImpositionState.PrintAreaWidth < ImpositionState.RegistrationOffsetH Then
+            ImpositionState.PrintAreaWidth = ImpositionState.RegistrationOffsetH
+        End If
+        If ImpositionState.PrintAreaHeight < ImpositionState.RegistrationOffsetI Then
+            ImpositionState.PrintAreaHeight = ImpositionState.RegistrationOffsetI
+        End If
+
+        If ImpositionState.PrintAreaWidth < ImpositionState.RegistrationOffsetJ Then
+            ImpositionState.PrintAreaWidth = ImpositionState.RegistrationOffsetJ
+        End If
+        If ImpositionState.PrintAreaHeight < ImpositionState.RegistrationOffsetK Then
+            ImpositionState.PrintAreaHeight = ImpositionState.RegistrationOffsetK
+        End If
+
+        ' Format 8 is the last candidate, so after this step PrintAreaWidth is final. PrintAreaHeight
         ' becomes final on the next comparison.
-        If ImpositionState.MinimumMarginY < ImpositionState.RegistrationOffsetL Then
-            ImpositionState.MinimumMarginY = ImpositionState.RegistrationOffsetL
+        If ImpositionState.PrintAreaWidth < ImpositionState.RegistrationOffsetL Then
+            ImpositionState.PrintAreaWidth = ImpositionState.RegistrationOffsetL
         End If
-        If ImpositionState.SpacingTop < ImpositionState.RegistrationOffsetM Then
-            ImpositionState.SpacingTop = ImpositionState.RegistrationOffsetM
+        If ImpositionState.PrintAreaHeight < ImpositionState.RegistrationOffsetM Then
+            ImpositionState.PrintAreaHeight = ImpositionState.RegistrationOffsetM
         End If
     End Sub
 

@@ -287,8 +287,8 @@ Partial Module ImpositionState
     Public ExtraOffsetRight As Single
     Public GripperClearance As Single
     Public MinimumMarginX As Single
-    Public MinimumMarginY As Single
-    Public SpacingTop As Single
+    Public PrintAreaWidth As Single
+    Public PrintAreaHeight As Single
     Public SpacingBottom As Single
     Public SpacingLeft As Single
     Public SpacingRight As Single
