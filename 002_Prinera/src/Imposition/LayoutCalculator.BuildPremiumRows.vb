@@ -15,7 +15,7 @@ Partial Module LayoutCalculator
             slot = 0
             '
             ImpositionState.IsDoubleSidedOutput = False
-            ReDim ImpositionState.ColumnWidthsPx(GroupSize)
+            ReDim ImpositionState.GroupPageNumbers(GroupSize)
             ReDim ResultValues(GroupSize)
             '
             pageCount = lastPage - firstPage + 1 'Obsluga przegiecia+
@@ -72,37 +72,37 @@ Partial Module LayoutCalculator
                     Select Case GroupSize
                         Case Is = 16
                             For slot = 1 To 16
-                                ImpositionState.ColumnWidthsPx(slot) = Layout17(slot, groupNo)
+                                ImpositionState.GroupPageNumbers(slot) = Layout17(slot, groupNo)
                             Next
                         Case Is = 12
                             For slot = 1 To 12
-                                ImpositionState.ColumnWidthsPx(slot) = Layout13(slot, groupNo)
+                                ImpositionState.GroupPageNumbers(slot) = Layout13(slot, groupNo)
                             Next
                         Case Is = 8
                             For slot = 1 To 8
-                                ImpositionState.ColumnWidthsPx(slot) = EighthSpreadTable(slot, groupNo)
+                                ImpositionState.GroupPageNumbers(slot) = EighthSpreadTable(slot, groupNo)
                             Next
                         Case Is = 6
                             For slot = 1 To 6
-                                ImpositionState.ColumnWidthsPx(slot) = Layout7(slot, groupNo)
+                                ImpositionState.GroupPageNumbers(slot) = Layout7(slot, groupNo)
                             Next
                         Case Is = 4
                             For slot = 1 To 4
-                                ImpositionState.ColumnWidthsPx(slot) = Layout5(slot, groupNo)
+                                ImpositionState.GroupPageNumbers(slot) = Layout5(slot, groupNo)
                             Next
                         Case Is = 3
                             For slot = 1 To 3
-                                ImpositionState.ColumnWidthsPx(slot) = Layout4(slot, groupNo)
+                                ImpositionState.GroupPageNumbers(slot) = Layout4(slot, groupNo)
                             Next
                         Case Is = 2
                             For slot = 1 To 2
-                                ImpositionState.ColumnWidthsPx(slot) = HalfSpreadTable(slot, groupNo)
+                                ImpositionState.GroupPageNumbers(slot) = HalfSpreadTable(slot, groupNo)
                             Next
                         Case Is = 1
-                            ImpositionState.ColumnWidthsPx(1) = BaseValues(groupNo)
+                            ImpositionState.GroupPageNumbers(1) = BaseValues(groupNo)
                     End Select
                     '
-                    Array.Sort(ImpositionState.ColumnWidthsPx)
+                    Array.Sort(ImpositionState.GroupPageNumbers)
                     '
                     If ImpositionState.LayoutLabel = StringTable.StringTable.LookupString(6392) Then
                         For side = 1 To 2
@@ -114,7 +114,7 @@ Partial Module LayoutCalculator
                                 For target = 1 To GroupSize
                                     For source = 1 To GroupSize
                                         If slotOrder(source) = target Then
-                                            ResultValues(target) = ImpositionState.ColumnWidthsPx(source)
+                                            ResultValues(target) = ImpositionState.GroupPageNumbers(source)
                                         End If
                                     Next
                                 Next

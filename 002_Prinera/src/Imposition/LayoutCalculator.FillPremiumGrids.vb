@@ -13,7 +13,7 @@ Namespace Imposition
                 Dim tmp_id As Integer = 0
                 ImpositionState.IsDoubleSidedOutput = False
                 ' The arrays are 1-based up to GroupSize, and slot 0 is not filled.
-                ImpositionState.ColumnWidthsPx = New Integer(GroupSize) {}
+                ImpositionState.GroupPageNumbers = New Integer(GroupSize) {}
                 ResultValues = New Integer(GroupSize) {}
                 ' Inclusive page count, so pages 17 to 32 give 16.
                 Dim r_n_o As Integer = n_do - n_od + 1
@@ -54,43 +54,43 @@ Namespace Imposition
                 Next
 
                 ' Only column 1 of the table matching GroupSize is read. Any other size leaves all
-                ' widths at 0.
+                ' page numbers at 0.
                 Select Case GroupSize
                     Case 16
                         For tmp_id = 1 To 16
-                            ImpositionState.ColumnWidthsPx(tmp_id) = Layout17(tmp_id, 1)
+                            ImpositionState.GroupPageNumbers(tmp_id) = Layout17(tmp_id, 1)
                         Next
                     Case 12
                         For tmp_id = 1 To 12
-                            ImpositionState.ColumnWidthsPx(tmp_id) = Layout13(tmp_id, 1)
+                            ImpositionState.GroupPageNumbers(tmp_id) = Layout13(tmp_id, 1)
                         Next
                     Case 8
                         For tmp_id = 1 To 8
-                            ImpositionState.ColumnWidthsPx(tmp_id) = EighthSpreadTable(tmp_id, 1)
+                            ImpositionState.GroupPageNumbers(tmp_id) = EighthSpreadTable(tmp_id, 1)
                         Next
                     Case 6
                         For tmp_id = 1 To 6
-                            ImpositionState.ColumnWidthsPx(tmp_id) = Layout7(tmp_id, 1)
+                            ImpositionState.GroupPageNumbers(tmp_id) = Layout7(tmp_id, 1)
                         Next
                     Case 4
                         For tmp_id = 1 To 4
-                            ImpositionState.ColumnWidthsPx(tmp_id) = Layout5(tmp_id, 1)
+                            ImpositionState.GroupPageNumbers(tmp_id) = Layout5(tmp_id, 1)
                         Next
                     Case 3
                         For tmp_id = 1 To 3
-                            ImpositionState.ColumnWidthsPx(tmp_id) = Layout4(tmp_id, 1)
+                            ImpositionState.GroupPageNumbers(tmp_id) = Layout4(tmp_id, 1)
                         Next
                     Case 2
                         For tmp_id = 1 To 2
-                            ImpositionState.ColumnWidthsPx(tmp_id) = HalfSpreadTable(tmp_id, 1)
+                            ImpositionState.GroupPageNumbers(tmp_id) = HalfSpreadTable(tmp_id, 1)
                         Next
                     Case 1
-                        ImpositionState.ColumnWidthsPx(1) = BaseValues(1)
+                        ImpositionState.GroupPageNumbers(1) = BaseValues(1)
                 End Select
 
                 ' The sort covers slot 0 too, which stays 0 here. With non-negative values, slots
                 ' 1 to GroupSize end up ascending, so ranks replace the column-1 layout order.
-                Array.Sort(ImpositionState.ColumnWidthsPx)
+                Array.Sort(ImpositionState.GroupPageNumbers)
 
 
                 If ImpositionState.LayoutLabel = StringTable.StringTable.LookupString(6392) Then
@@ -101,7 +101,7 @@ Namespace Imposition
                             For j = 1 To GroupSize
                                 For k As Integer = 1 To GroupSize
                                     If z(k) = j Then
-                                        ResultValues(j) = ImpositionState.ColumnWidthsPx(k)
+                                        ResultValues(j) = ImpositionState.GroupPageNumbers(k)
                                     End If
                                 Next
                             Next

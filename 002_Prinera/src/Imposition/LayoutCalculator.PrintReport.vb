@@ -46,7 +46,7 @@ Partial Module LayoutCalculator
         ImpositionState.IsDoubleSidedOutput = False
         ' Both arrays get GroupSize + 1 elements, indices 0..GroupSize, because VB array bounds
         ' are inclusive.
-        ImpositionState.ColumnWidthsPx = New Integer(GroupSize) {}
+        ImpositionState.GroupPageNumbers = New Integer(GroupSize) {}
         ResultValues = New Integer(GroupSize) {}
         LastRowIndex = 0
         ' The binding-mode blocks below are separate Ifs, not ElseIf. Every checked mode runs, in

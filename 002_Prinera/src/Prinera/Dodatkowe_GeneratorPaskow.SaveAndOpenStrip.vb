@@ -161,8 +161,8 @@ Partial Public Class Dodatkowe_GeneratorPaskow
         Dim x As Integer
 
         If obrot180 = False Then
-            For z = 1 To ImpositionState.RowHeightsPx.Length - 1
-                x = ImpositionState.RowHeightsPx(z - 1)
+            For z = 1 To ImpositionState.ColorBarPatchIndices.Length - 1
+                x = ImpositionState.ColorBarPatchIndices(z - 1)
                 If x >= 0 And x <= 11 Then
                     ImpositionState.SourcePage.Elements.Add(New ceTe.DynamicPDF.PageElements.Rectangle(Poczatek_X, Poczatek_Y, NodeSng("nmUNSzerokoscKostki"), NodeSng("nmUNWysokoscKostki"), 0, CellColors(x)))
                     If NodeBol("bdRysujDolnePas") Then ImpositionState.SourcePage.Elements.Add(New ceTe.DynamicPDF.PageElements.Rectangle(Poczatek_X, Poczatek_Y + NodeSng("nmUNWysokoscKostki"), NodeSng("nmUNSzerokoscKostki"), NodeSng("nmUNWysokoscKostki"), 0, LowerCellColors(x)))
@@ -175,9 +175,9 @@ Partial Public Class Dodatkowe_GeneratorPaskow
         ' rows swap. With width 5 at X 10 and sequence 3, 7, patch 7 lands at 10 and patch 3 at
         ' 15.
         If obrot180 = True Then
-            lastIndex = ImpositionState.RowHeightsPx.Length - 1
+            lastIndex = ImpositionState.ColorBarPatchIndices.Length - 1
             For z = lastIndex To 1 Step -1
-                x = ImpositionState.RowHeightsPx(z - 1)
+                x = ImpositionState.ColorBarPatchIndices(z - 1)
                 If x >= 0 And x <= 11 Then
                     If NodeBol("bdRysujDolnePas") = False Then
                         ImpositionState.SourcePage.Elements.Add(New ceTe.DynamicPDF.PageElements.Rectangle(Poczatek_X, Poczatek_Y, NodeSng("nmUNSzerokoscKostki"), NodeSng("nmUNWysokoscKostki"), 0, CellColors(x)))

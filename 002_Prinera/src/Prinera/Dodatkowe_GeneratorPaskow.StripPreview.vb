@@ -205,7 +205,7 @@ Partial Public Class Dodatkowe_GeneratorPaskow
     ''' <summary>
     ''' Recomputes one pattern's length as OffsetX times the number of ticked patches, e.g. four
     ''' patches at 23.031 give 92.124, and lists the ticked patch indices in order in
-    ''' ImpositionState.RowHeightsPx.
+    ''' ImpositionState.ColorBarPatchIndices.
     ''' </summary>
     Public Sub ObliczDlugoscPaska_definiowanego()
         Me.ScaleFactor = 0
@@ -235,14 +235,14 @@ Partial Public Class Dodatkowe_GeneratorPaskow
         If CheckedStates(9) = True Then ImpositionState.SpreadIndex += 1
         If CheckedStates(10) = True Then ImpositionState.SpreadIndex += 1
         If CheckedStates(11) = True Then ImpositionState.SpreadIndex += 1
-        ReDim ImpositionState.RowHeightsPx(ImpositionState.SpreadIndex)
+        ReDim ImpositionState.ColorBarPatchIndices(ImpositionState.SpreadIndex)
 
         ' SpreadIndex now holds the count and is reused from zero as the write position, so
-        ' RowHeightsPx gets the ticked indices, e.g. 0, 1, 2, 3.
+        ' ColorBarPatchIndices gets the ticked indices, e.g. 0, 1, 2, 3.
         ImpositionState.SpreadIndex = 0
         For i As Integer = 0 To 11
             If CheckedStates(i) = True Then
-                ImpositionState.RowHeightsPx(ImpositionState.SpreadIndex) = i
+                ImpositionState.ColorBarPatchIndices(ImpositionState.SpreadIndex) = i
                 ImpositionState.SpreadIndex += 1
             End If
         Next

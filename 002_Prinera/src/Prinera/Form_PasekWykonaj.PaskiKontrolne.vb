@@ -46,7 +46,7 @@ My.Forms.Form_Glowna.ChB_PasekKontrolnyPlyty_I.Enabled Then
 
 #Region "Rysowanie sekwencji pasków"
     ''' <summary>
-    ''' Draws one patch per entry of RowHeightsPx, left to right from Poczatek_X. Coordinates come
+    ''' Draws one patch per entry of ColorBarPatchIndices, left to right from Poczatek_X. Coordinates come
     ''' in unscaled and are multiplied by UnitScale only when the rectangle is built.
     ''' </summary>
     Public Sub RysujSekwencje(ByVal Poczatek_X As Single, ByVal Poczatek_Y As Single)
@@ -54,23 +54,23 @@ My.Forms.Form_Glowna.ChB_PasekKontrolnyPlyty_I.Enabled Then
         Dim p As Integer
 
         Dim m As Integer = 0
-        For iIndex = 1 To ImpositionState.RowHeightsPx.Length
+        For iIndex = 1 To ImpositionState.ColorBarPatchIndices.Length
 
-            p = ImpositionState.RowHeightsPx(iIndex - 1)
+            p = ImpositionState.ColorBarPatchIndices(iIndex - 1)
             ' Only entries 1 to 12 pick a defined patch. Any other value draws nothing but still
             ' advances X below, leaving an empty slot of one patch width.
             If (p >= 1 And p <= 12) Then
 
                 ' Stored values are percentages; dividing by 100 gives the 0 to 1 range the colour
                 ' classes take, e.g. 40 becomes 0.4.
-                _cyanComponent = SettingsExporter.PatchCyanPercent(ImpositionState.RowHeightsPx(iIndex - 1)) / 100
-                _floatOffsetI = SettingsExporter.PatchMagentaPercent(ImpositionState.RowHeightsPx(iIndex - 1)) / 100
-                _floatOffsetJ = SettingsExporter.PatchYellowPercent(ImpositionState.RowHeightsPx(iIndex - 1)) / 100
-                _blackComponent = SettingsExporter.PatchBlackPercent(ImpositionState.RowHeightsPx(iIndex - 1)) / 100
-                _flagA = SettingsExporter.PatchIsSpot(ImpositionState.RowHeightsPx(iIndex - 1))
-                _pendingTextE = SettingsExporter.PatchSpotName(ImpositionState.RowHeightsPx(iIndex - 1))
+                _cyanComponent = SettingsExporter.PatchCyanPercent(ImpositionState.ColorBarPatchIndices(iIndex - 1)) / 100
+                _floatOffsetI = SettingsExporter.PatchMagentaPercent(ImpositionState.ColorBarPatchIndices(iIndex - 1)) / 100
+                _floatOffsetJ = SettingsExporter.PatchYellowPercent(ImpositionState.ColorBarPatchIndices(iIndex - 1)) / 100
+                _blackComponent = SettingsExporter.PatchBlackPercent(ImpositionState.ColorBarPatchIndices(iIndex - 1)) / 100
+                _flagA = SettingsExporter.PatchIsSpot(ImpositionState.ColorBarPatchIndices(iIndex - 1))
+                _pendingTextE = SettingsExporter.PatchSpotName(ImpositionState.ColorBarPatchIndices(iIndex - 1))
                 ' CByte throws if the stored tint is not a whole number from 0 to 255.
-                _byteValue = CByte(CStr(SettingsExporter.PatchSpotTint(ImpositionState.RowHeightsPx(iIndex - 1))))
+                _byteValue = CByte(CStr(SettingsExporter.PatchSpotTint(ImpositionState.ColorBarPatchIndices(iIndex - 1))))
 
                 Dim NowyKolor As ceTe.DynamicPDF.Color = Nothing
 

@@ -53,47 +53,47 @@ Partial Public Class Znaczniki_Paski
 
             ' The array is sized to the ticked count; with none ticked, an upper bound of -1 gives
             ' an empty array.
-            ReDim App.Geometry.ImpositionState.RowHeightsPx(App.Geometry.ImpositionState.SpreadIndex - 1)
+            ReDim App.Geometry.ImpositionState.ColorBarPatchIndices(App.Geometry.ImpositionState.SpreadIndex - 1)
             ' Starts at -1 so the first increment writes index 0; it ends at count - 1.
             App.Geometry.ImpositionState.SpreadIndex = -1
 
             ' The checks must follow the same boxes as the count above, or the writes would run
             ' past the array. Ticking cubes 2, 5 and 9 stores {2, 5, 9}.
             If OptionCheckBox1.Checked Then
-                App.Geometry.ImpositionState.SpreadIndex += 1 : App.Geometry.ImpositionState.RowHeightsPx(App.Geometry.ImpositionState.SpreadIndex) = 1
+                App.Geometry.ImpositionState.SpreadIndex += 1 : App.Geometry.ImpositionState.ColorBarPatchIndices(App.Geometry.ImpositionState.SpreadIndex) = 1
             End If
             If OptionCheckBox2.Checked Then
-                App.Geometry.ImpositionState.SpreadIndex += 1 : App.Geometry.ImpositionState.RowHeightsPx(App.Geometry.ImpositionState.SpreadIndex) = 2
+                App.Geometry.ImpositionState.SpreadIndex += 1 : App.Geometry.ImpositionState.ColorBarPatchIndices(App.Geometry.ImpositionState.SpreadIndex) = 2
             End If
             If OptionCheckBox3.Checked Then
-                App.Geometry.ImpositionState.SpreadIndex += 1 : App.Geometry.ImpositionState.RowHeightsPx(App.Geometry.ImpositionState.SpreadIndex) = 3
+                App.Geometry.ImpositionState.SpreadIndex += 1 : App.Geometry.ImpositionState.ColorBarPatchIndices(App.Geometry.ImpositionState.SpreadIndex) = 3
             End If
             If OptionCheckBox4.Checked Then
-                App.Geometry.ImpositionState.SpreadIndex += 1 : App.Geometry.ImpositionState.RowHeightsPx(App.Geometry.ImpositionState.SpreadIndex) = 4
+                App.Geometry.ImpositionState.SpreadIndex += 1 : App.Geometry.ImpositionState.ColorBarPatchIndices(App.Geometry.ImpositionState.SpreadIndex) = 4
             End If
             If OptionCheckBox5.Checked Then
-                App.Geometry.ImpositionState.SpreadIndex += 1 : App.Geometry.ImpositionState.RowHeightsPx(App.Geometry.ImpositionState.SpreadIndex) = 5
+                App.Geometry.ImpositionState.SpreadIndex += 1 : App.Geometry.ImpositionState.ColorBarPatchIndices(App.Geometry.ImpositionState.SpreadIndex) = 5
             End If
             If OptionCheckBox6.Checked Then
-                App.Geometry.ImpositionState.SpreadIndex += 1 : App.Geometry.ImpositionState.RowHeightsPx(App.Geometry.ImpositionState.SpreadIndex) = 6
+                App.Geometry.ImpositionState.SpreadIndex += 1 : App.Geometry.ImpositionState.ColorBarPatchIndices(App.Geometry.ImpositionState.SpreadIndex) = 6
             End If
             If OptionCheckBox7.Checked Then
-                App.Geometry.ImpositionState.SpreadIndex += 1 : App.Geometry.ImpositionState.RowHeightsPx(App.Geometry.ImpositionState.SpreadIndex) = 7
+                App.Geometry.ImpositionState.SpreadIndex += 1 : App.Geometry.ImpositionState.ColorBarPatchIndices(App.Geometry.ImpositionState.SpreadIndex) = 7
             End If
             If OptionCheckBox8.Checked Then
-                App.Geometry.ImpositionState.SpreadIndex += 1 : App.Geometry.ImpositionState.RowHeightsPx(App.Geometry.ImpositionState.SpreadIndex) = 8
+                App.Geometry.ImpositionState.SpreadIndex += 1 : App.Geometry.ImpositionState.ColorBarPatchIndices(App.Geometry.ImpositionState.SpreadIndex) = 8
             End If
             If OptionCheckBox9.Checked Then
-                App.Geometry.ImpositionState.SpreadIndex += 1 : App.Geometry.ImpositionState.RowHeightsPx(App.Geometry.ImpositionState.SpreadIndex) = 9
+                App.Geometry.ImpositionState.SpreadIndex += 1 : App.Geometry.ImpositionState.ColorBarPatchIndices(App.Geometry.ImpositionState.SpreadIndex) = 9
             End If
             If OptionCheckBox10.Checked Then
-                App.Geometry.ImpositionState.SpreadIndex += 1 : App.Geometry.ImpositionState.RowHeightsPx(App.Geometry.ImpositionState.SpreadIndex) = 10
+                App.Geometry.ImpositionState.SpreadIndex += 1 : App.Geometry.ImpositionState.ColorBarPatchIndices(App.Geometry.ImpositionState.SpreadIndex) = 10
             End If
             If OptionCheckBox11.Checked Then
-                App.Geometry.ImpositionState.SpreadIndex += 1 : App.Geometry.ImpositionState.RowHeightsPx(App.Geometry.ImpositionState.SpreadIndex) = 11
+                App.Geometry.ImpositionState.SpreadIndex += 1 : App.Geometry.ImpositionState.ColorBarPatchIndices(App.Geometry.ImpositionState.SpreadIndex) = 11
             End If
             If OptionCheckBox12.Checked Then
-                App.Geometry.ImpositionState.SpreadIndex += 1 : App.Geometry.ImpositionState.RowHeightsPx(App.Geometry.ImpositionState.SpreadIndex) = 12
+                App.Geometry.ImpositionState.SpreadIndex += 1 : App.Geometry.ImpositionState.ColorBarPatchIndices(App.Geometry.ImpositionState.SpreadIndex) = 12
             End If
 
 

@@ -195,8 +195,8 @@ Partial Module ImpositionState
     Public BlankCellText As String = StringTable.LookupString(6392)
 
     Public LayoutLabel As String
-    Public ColumnWidthsPx(16) As Integer
-    Public RowHeightsPx(12) As Integer
+    Public GroupPageNumbers(16) As Integer
+    Public ColorBarPatchIndices(12) As Integer
     Public ColorGrid(1, 1, 1) As System.Drawing.Color
     Public ScaleGrid(1, 1) As Single
     Public OffsetGrid(1, 1) As Single
