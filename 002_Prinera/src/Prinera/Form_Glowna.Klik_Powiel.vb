@@ -30,36 +30,36 @@ Partial Public Class Form_Glowna
             End If
 
             If RB_TrybOffsetowy.Value = True Then
-                ImpositionState.TrimRightMm = ImpositionState.ExtraOffsetTop + SettingsExporter.RowOffsets(y, wybrana_strona) + ZmianaPolozeniaWstęg + My.Settings.MarginesGorny
+                ImpositionState.PositionYMm = ImpositionState.ExtraOffsetTop + SettingsExporter.RowOffsets(y, wybrana_strona) + ZmianaPolozeniaWstęg + My.Settings.MarginesGorny
             Else
                 ' On side 0 the checked layout button picks the margin, and only DwustronnyPelnyC
-                ' uses the bottom margin. If no button is checked, TrimRightMm keeps its value
+                ' uses the bottom margin. If no button is checked, PositionYMm keeps its value
                 ' from the previous row or call. If several are checked, the last matching check
                 ' wins.
                 If wybrana_strona = 0 Then
                     If ButtonX_DwustronnyPelnyB.Checked = True Then
-                        ImpositionState.TrimRightMm = ImpositionState.ExtraOffsetTop + SettingsExporter.RowOffsets(y, wybrana_strona) + ZmianaPolozeniaWstęg + My.Settings.MarginesGorny
+                        ImpositionState.PositionYMm = ImpositionState.ExtraOffsetTop + SettingsExporter.RowOffsets(y, wybrana_strona) + ZmianaPolozeniaWstęg + My.Settings.MarginesGorny
                     End If
                     If ButtonX_DwustronnyPelnyC.Checked = True Then
-                        ImpositionState.TrimRightMm = ImpositionState.ExtraOffsetTop + SettingsExporter.RowOffsets(y, wybrana_strona) + ZmianaPolozeniaWstęg + My.Settings.MarginesDolny
+                        ImpositionState.PositionYMm = ImpositionState.ExtraOffsetTop + SettingsExporter.RowOffsets(y, wybrana_strona) + ZmianaPolozeniaWstęg + My.Settings.MarginesDolny
                     End If
                     If ButtonX_Jednostronny.Checked = True Then
-                        ImpositionState.TrimRightMm = ImpositionState.ExtraOffsetTop + SettingsExporter.RowOffsets(y, wybrana_strona) + ZmianaPolozeniaWstęg + My.Settings.MarginesGorny
+                        ImpositionState.PositionYMm = ImpositionState.ExtraOffsetTop + SettingsExporter.RowOffsets(y, wybrana_strona) + ZmianaPolozeniaWstęg + My.Settings.MarginesGorny
                     End If
                     If ButtonX_DwustronnyNiepelnyB.Checked = True Then
-                        ImpositionState.TrimRightMm = ImpositionState.ExtraOffsetTop + SettingsExporter.RowOffsets(y, wybrana_strona) + ZmianaPolozeniaWstęg + My.Settings.MarginesGorny
+                        ImpositionState.PositionYMm = ImpositionState.ExtraOffsetTop + SettingsExporter.RowOffsets(y, wybrana_strona) + ZmianaPolozeniaWstęg + My.Settings.MarginesGorny
                     End If
                     If ButtonX_DwustronnyNiepelnyC.Checked = True Then
-                        ImpositionState.TrimRightMm = ImpositionState.ExtraOffsetTop + SettingsExporter.RowOffsets(y, wybrana_strona) + ZmianaPolozeniaWstęg + My.Settings.MarginesGorny
+                        ImpositionState.PositionYMm = ImpositionState.ExtraOffsetTop + SettingsExporter.RowOffsets(y, wybrana_strona) + ZmianaPolozeniaWstęg + My.Settings.MarginesGorny
                     End If
                 Else
-                    ImpositionState.TrimRightMm = ImpositionState.ExtraOffsetTop + SettingsExporter.RowOffsets(y, wybrana_strona) + ZmianaPolozeniaWstęg + My.Settings.MarginesGorny
+                    ImpositionState.PositionYMm = ImpositionState.ExtraOffsetTop + SettingsExporter.RowOffsets(y, wybrana_strona) + ZmianaPolozeniaWstęg + My.Settings.MarginesGorny
                 End If
             End If
 
             ' The comparisons are strict, so a click exactly on a band edge hits nothing. Exit For
             ' keeps the first matching row.
-            If yKLIK > ImpositionState.TrimRightMm And yKLIK < ImpositionState.TrimRightMm + SettingsExporter.RowHeights(y, wybrana_strona) Then
+            If yKLIK > ImpositionState.PositionYMm And yKLIK < ImpositionState.PositionYMm + SettingsExporter.RowHeights(y, wybrana_strona) Then
                 wybrany_wiersz = y
                 Exit For
             Else

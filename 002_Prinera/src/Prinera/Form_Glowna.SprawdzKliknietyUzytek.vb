@@ -189,7 +189,7 @@ Partial Public Class Form_Glowna
 
     ''' <summary>
     ''' Returns the 1-based column whose horizontal span contains xKLIK, or 0 when none does or when
-    ''' PlateColumnsCount is below 1. yKLIK is not used. It also leaves ImpositionState.TrimLeftMm
+    ''' PlateColumnsCount is below 1. yKLIK is not used. It also leaves ImpositionState.PositionXMm
     ''' at the left edge of the last column tested.
     ''' </summary>
     Public Function SprawdzKliknietyUzytekNormalKolumna(ByVal xKLIK As Integer, ByVal yKLIK As Integer) As Integer
@@ -208,10 +208,10 @@ Partial Public Class Form_Glowna
 
             If RB_TrybOffsetowy.Value = True Then
                 ' In offset mode every column's left edge uses the left margin.
-                ImpositionState.TrimLeftMm = ImpositionState.CropOffsetLeft + SettingsExporter.ColumnOffsets(i, wybrana_strona) + offset + My.Settings.MarginesLewy
+                ImpositionState.PositionXMm = ImpositionState.CropOffsetLeft + SettingsExporter.ColumnOffsets(i, wybrana_strona) + offset + My.Settings.MarginesLewy
 
                 ' Exclusive bounds: left edge < xKLIK < left edge + ColumnWidths.
-                If xKLIK > ImpositionState.TrimLeftMm And xKLIK < ImpositionState.TrimLeftMm + SettingsExporter.ColumnWidths(i, wybrana_strona) Then
+                If xKLIK > ImpositionState.PositionXMm And xKLIK < ImpositionState.PositionXMm + SettingsExporter.ColumnWidths(i, wybrana_strona) Then
                     SprawdzKliknietyUzytekNormalKolumna = i
                     Exit For
                 Else
@@ -223,19 +223,19 @@ Partial Public Class Form_Glowna
                 If wybrana_strona = 0 Then
                     ' On side 0 only the DwustronnyPelnyB layout measures from the right margin.
                     ' If several buttons are checked, the last one checked here wins. If none is
-                    ' checked, TrimLeftMm keeps the value from the previous column or call.
-                    If ButtonX_DwustronnyPelnyB.Checked = True Then ImpositionState.TrimLeftMm = ImpositionState.CropOffsetLeft + SettingsExporter.ColumnOffsets(i, wybrana_strona) + offset + My.Settings.MarginesPrawy
-                    If ButtonX_DwustronnyPelnyC.Checked = True Then ImpositionState.TrimLeftMm = ImpositionState.CropOffsetLeft + SettingsExporter.ColumnOffsets(i, wybrana_strona) + offset + My.Settings.MarginesLewy
-                    If ButtonX_Jednostronny.Checked = True Then ImpositionState.TrimLeftMm = ImpositionState.CropOffsetLeft + SettingsExporter.ColumnOffsets(i, wybrana_strona) + offset + My.Settings.MarginesLewy
-                    If ButtonX_DwustronnyNiepelnyB.Checked = True Then ImpositionState.TrimLeftMm = ImpositionState.CropOffsetLeft + SettingsExporter.ColumnOffsets(i, wybrana_strona) + offset + My.Settings.MarginesLewy
-                    If ButtonX_DwustronnyNiepelnyC.Checked = True Then ImpositionState.TrimLeftMm = ImpositionState.CropOffsetLeft + SettingsExporter.ColumnOffsets(i, wybrana_strona) + offset + My.Settings.MarginesLewy
+                    ' checked, PositionXMm keeps the value from the previous column or call.
+                    If ButtonX_DwustronnyPelnyB.Checked = True Then ImpositionState.PositionXMm = ImpositionState.CropOffsetLeft + SettingsExporter.ColumnOffsets(i, wybrana_strona) + offset + My.Settings.MarginesPrawy
+                    If ButtonX_DwustronnyPelnyC.Checked = True Then ImpositionState.PositionXMm = ImpositionState.CropOffsetLeft + SettingsExporter.ColumnOffsets(i, wybrana_strona) + offset + My.Settings.MarginesLewy
+                    If ButtonX_Jednostronny.Checked = True Then ImpositionState.PositionXMm = ImpositionState.CropOffsetLeft + SettingsExporter.ColumnOffsets(i, wybrana_strona) + offset + My.Settings.MarginesLewy
+                    If ButtonX_DwustronnyNiepelnyB.Checked = True Then ImpositionState.PositionXMm = ImpositionState.CropOffsetLeft + SettingsExporter.ColumnOffsets(i, wybrana_strona) + offset + My.Settings.MarginesLewy
+                    If ButtonX_DwustronnyNiepelnyC.Checked = True Then ImpositionState.PositionXMm = ImpositionState.CropOffsetLeft + SettingsExporter.ColumnOffsets(i, wybrana_strona) + offset + My.Settings.MarginesLewy
                 Else
                     ' Every side other than 0 measures from the left margin regardless of layout.
-                    ImpositionState.TrimLeftMm = ImpositionState.CropOffsetLeft + SettingsExporter.ColumnOffsets(i, wybrana_strona) + offset + My.Settings.MarginesLewy
+                    ImpositionState.PositionXMm = ImpositionState.CropOffsetLeft + SettingsExporter.ColumnOffsets(i, wybrana_strona) + offset + My.Settings.MarginesLewy
 
                 End If
 
-                If xKLIK > ImpositionState.TrimLeftMm And xKLIK < ImpositionState.TrimLeftMm + SettingsExporter.ColumnWidths(i, wybrana_strona) Then
+                If xKLIK > ImpositionState.PositionXMm And xKLIK < ImpositionState.PositionXMm + SettingsExporter.ColumnWidths(i, wybrana_strona) Then
                     SprawdzKliknietyUzytekNormalKolumna = i
                     Exit For
                 Else

@@ -105,8 +105,8 @@ Partial Public Class Form_PasekWykonaj
         ' The gross mark starts its own length left of MarginesLewy + PaperWidthAdjust - ScaleX,
         ' so its right end sits exactly there.
         rzeczywista_pozycja_x = (My.Settings.MarginesLewy) + ImpositionState.PaperWidthAdjust - ImpositionState.ScaleX - CSng(Znaczniki_Brutto.nud_ZnacznikiBruttoDlugoscLP.Value)
-        ' TrimLeftMm is stored in shared state even when no net mark is drawn.
-        ImpositionState.TrimLeftMm = (My.Settings.MarginesLewy) + ImpositionState.PaperWidthAdjust - ImpositionState.ScaleX - CSng(Znaczniki_Netto.nud_ZnacznikiNettoDlugoscLP.Value)
+        ' PositionXMm is stored in shared state even when no net mark is drawn.
+        ImpositionState.PositionXMm = (My.Settings.MarginesLewy) + ImpositionState.PaperWidthAdjust - ImpositionState.ScaleX - CSng(Znaczniki_Netto.nud_ZnacznikiNettoDlugoscLP.Value)
 
 
         Dim b_ZBP As Boolean = False
@@ -161,7 +161,7 @@ Partial Public Class Form_PasekWykonaj
             rzeczywista_pozycja_y_pom = rzeczywista_pozycja_y + CSng(Form_Glowna.NUD_Sl_i.Value)
         End If
 
-        If b_ZNP = True AndAlso Form_Glowna.ButtonX_ZnacznikiNetto.Checked = True Then ImpositionState.SourcePage.Elements.Add(New ceTe.DynamicPDF.PageElements.Line((ImpositionState.TrimLeftMm) * SettingsExporter.UnitScale, (rzeczywista_pozycja_y_pom) * SettingsExporter.UnitScale, ((ImpositionState.TrimLeftMm) + CSng(Znaczniki_Netto.nud_ZnacznikiNettoDlugoscLP.Value)) * SettingsExporter.UnitScale, (rzeczywista_pozycja_y_pom) * SettingsExporter.UnitScale, CSng(Znaczniki_Netto.nud_ZnacznikiNettoGrubosc.Value), Znaczniki_Netto.LineColor))
+        If b_ZNP = True AndAlso Form_Glowna.ButtonX_ZnacznikiNetto.Checked = True Then ImpositionState.SourcePage.Elements.Add(New ceTe.DynamicPDF.PageElements.Line((ImpositionState.PositionXMm) * SettingsExporter.UnitScale, (rzeczywista_pozycja_y_pom) * SettingsExporter.UnitScale, ((ImpositionState.PositionXMm) + CSng(Znaczniki_Netto.nud_ZnacznikiNettoDlugoscLP.Value)) * SettingsExporter.UnitScale, (rzeczywista_pozycja_y_pom) * SettingsExporter.UnitScale, CSng(Znaczniki_Netto.nud_ZnacznikiNettoGrubosc.Value), Znaczniki_Netto.LineColor))
 
         ' Bottom edge of the strip. Odd rows are pulled up by the gross offset, mirroring the
         ' downward shift of even rows' top edge.
@@ -183,7 +183,7 @@ Partial Public Class Form_PasekWykonaj
             rzeczywista_pozycja_y_pom = rzeczywista_pozycja_y_pom - CSng(Form_Glowna.NUD_Sl_i.Value)
         End If
 
-        If b_ZNP = True AndAlso Form_Glowna.ButtonX_ZnacznikiNetto.Checked = True Then ImpositionState.SourcePage.Elements.Add(New ceTe.DynamicPDF.PageElements.Line((ImpositionState.TrimLeftMm) * SettingsExporter.UnitScale, (rzeczywista_pozycja_y_pom) * SettingsExporter.UnitScale, ((ImpositionState.TrimLeftMm) + CSng(Znaczniki_Netto.nud_ZnacznikiNettoDlugoscLP.Value)) * SettingsExporter.UnitScale, (rzeczywista_pozycja_y_pom) * SettingsExporter.UnitScale, CSng(Znaczniki_Netto.nud_ZnacznikiNettoGrubosc.Value), Znaczniki_Netto.LineColor))
+        If b_ZNP = True AndAlso Form_Glowna.ButtonX_ZnacznikiNetto.Checked = True Then ImpositionState.SourcePage.Elements.Add(New ceTe.DynamicPDF.PageElements.Line((ImpositionState.PositionXMm) * SettingsExporter.UnitScale, (rzeczywista_pozycja_y_pom) * SettingsExporter.UnitScale, ((ImpositionState.PositionXMm) + CSng(Znaczniki_Netto.nud_ZnacznikiNettoDlugoscLP.Value)) * SettingsExporter.UnitScale, (rzeczywista_pozycja_y_pom) * SettingsExporter.UnitScale, CSng(Znaczniki_Netto.nud_ZnacznikiNettoGrubosc.Value), Znaczniki_Netto.LineColor))
 
     End Sub
 

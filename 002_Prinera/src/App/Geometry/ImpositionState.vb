@@ -271,8 +271,8 @@ Partial Module ImpositionState
     Public SideOrderGrid(1, 1, 1, 1) As Integer
     Public SideIndexGrid(1, 1, 1, 1) As Integer
     Public SpreadIndex As Integer = 0
-    Public TrimLeftMm As Single
-    Public TrimRightMm As Single
+    Public PositionXMm As Single
+    Public PositionYMm As Single
     Public ColorBarZoneWidthMm As Single
     Public ColorBarLengthMm As Single
     Public SafeAreaMargin As Single
