@@ -22,16 +22,16 @@ Partial Module BindingRowFormatter
 
         If Form_Glowna.BI_4Powielone.Checked = True Then
 
-            ReDim LayoutCalculator.Layout5(4, pageCount \ 4)
+            ReDim LayoutCalculator.FourPageGroupTable(4, pageCount \ 4)
 
             ' Example: pageCount 16 gives 4 sheets, 1,2,15,16 on sheet 1 to 7,8,9,10 on sheet 4.
             ' With 18, pages 9 and 10 land on no sheet, since 18 \ 4 = 4.
             For iI = 1 To pageCount \ 4
 
-                LayoutCalculator.Layout5(1, iI) = 2 * iI - 2 + 1
-                LayoutCalculator.Layout5(2, iI) = 2 * iI - 2 + 2
-                LayoutCalculator.Layout5(3, iI) = pageCount - (2 * iI) + 1
-                LayoutCalculator.Layout5(4, iI) = pageCount - (2 * iI) + 2
+                LayoutCalculator.FourPageGroupTable(1, iI) = 2 * iI - 2 + 1
+                LayoutCalculator.FourPageGroupTable(2, iI) = 2 * iI - 2 + 2
+                LayoutCalculator.FourPageGroupTable(3, iI) = pageCount - (2 * iI) + 1
+                LayoutCalculator.FourPageGroupTable(4, iI) = pageCount - (2 * iI) + 2
 
             Next
 
@@ -39,26 +39,26 @@ Partial Module BindingRowFormatter
 
         End If
         ' These checks are independent. If several options are checked, the last one wins, because
-        ' ReDim discards Layout5 and nPakowP is overwritten. If none is checked, nPakowP stays 0
+        ' ReDim discards FourPageGroupTable and nPakowP is overwritten. If none is checked, nPakowP stays 0
         ' and no rows are added for firstPage of 1 or more.
         If Form_Glowna.BI_SzytoKlejona4.Checked = True Then
 
-            ReDim LayoutCalculator.Layout5(4, (pageCount - firstPage + 1) \ 4)
+            ReDim LayoutCalculator.FourPageGroupTable(4, (pageCount - firstPage + 1) \ 4)
 
 
             For iI = 1 To (pageCount - firstPage + 1) \ 4
-                LayoutCalculator.Layout5(1, iI) = 2 * iI - 2 + 0 + firstPage
-                LayoutCalculator.Layout5(2, iI) = 2 * iI - 2 + 1 + firstPage
-                LayoutCalculator.Layout5(3, iI) = pageCount - (2 * iI) + 1
-                LayoutCalculator.Layout5(4, iI) = pageCount - (2 * iI) + 2
+                LayoutCalculator.FourPageGroupTable(1, iI) = 2 * iI - 2 + 0 + firstPage
+                LayoutCalculator.FourPageGroupTable(2, iI) = 2 * iI - 2 + 1 + firstPage
+                LayoutCalculator.FourPageGroupTable(3, iI) = pageCount - (2 * iI) + 1
+                LayoutCalculator.FourPageGroupTable(4, iI) = pageCount - (2 * iI) + 2
             Next
 
             ' Example: firstPage 5, pageCount 20 gives (20 - 5 + 1) \ 4 = 4 sheets, from 5,6,19,20
-            ' on sheet 1 to 11,12,13,14 on sheet 4. The loop indexes Layout5 up to this count, and
-            ' Layout5 is sized by it.
+            ' on sheet 1 to 11,12,13,14 on sheet 4. The loop indexes FourPageGroupTable up to this count, and
+            ' FourPageGroupTable is sized by it.
             nPakowP = (pageCount - firstPage + 1) \ 4
 
-            ' Layout5 rows here already include firstPage, so the sheet loop must start at 1.
+            ' FourPageGroupTable rows here already include firstPage, so the sheet loop must start at 1.
             ' Starting at firstPage would skip sheets.
             LayoutCalculator.PageWidth = 1
 
@@ -68,15 +68,15 @@ Partial Module BindingRowFormatter
 
             ' Same formulas but pageCount \ 2 sheets, so the second half repeats the first with
             ' pairs swapped. For pageCount 8, sheet 1 is 1,2,7,8 and sheet 4 is 7,8,1,2.
-            ReDim LayoutCalculator.Layout5(4, pageCount \ 2)
+            ReDim LayoutCalculator.FourPageGroupTable(4, pageCount \ 2)
 
             For iI = 1 To pageCount \ 2
 
 
-                LayoutCalculator.Layout5(1, iI) = 2 * iI - 2 + 1
-                LayoutCalculator.Layout5(2, iI) = 2 * iI - 2 + 2
-                LayoutCalculator.Layout5(3, iI) = pageCount - (2 * iI) + 1
-                LayoutCalculator.Layout5(4, iI) = pageCount - (2 * iI) + 2
+                LayoutCalculator.FourPageGroupTable(1, iI) = 2 * iI - 2 + 1
+                LayoutCalculator.FourPageGroupTable(2, iI) = 2 * iI - 2 + 2
+                LayoutCalculator.FourPageGroupTable(3, iI) = pageCount - (2 * iI) + 1
+                LayoutCalculator.FourPageGroupTable(4, iI) = pageCount - (2 * iI) + 2
 
             Next
             nPakowP = pageCount \ 2
@@ -84,7 +84,7 @@ Partial Module BindingRowFormatter
         End If
 
 
-        ' sn is the sheet index into Layout5, not a page number. Outside the stitched-glued mode
+        ' sn is the sheet index into FourPageGroupTable, not a page number. Outside the stitched-glued mode
         ' it starts at firstPage, so earlier sheets are skipped.
         For sn = LayoutCalculator.PageWidth To nPakowP
             s = 1
@@ -136,16 +136,16 @@ Partial Module BindingRowFormatter
                         Case "Przodem labo Tyłem"
                             If s = 1 Then
                                 ' Colour rule kept in every case of both styles: a cell is Gold
-                                ' when it shows a page from Layout5 rows 1 or 2 and Goldenrod for
+                                ' when it shows a page from FourPageGroupTable rows 1 or 2 and Goldenrod for
                                 ' rows 3 or 4. Reordering pages in AppendPremiumRow must reorder
                                 ' these colours the same way.
                                 ApplyRowColors(Color.Goldenrod, Color.Gold, Color.Goldenrod, Color.Gold, Color.Gold, Color.Goldenrod, Color.Gold, Color.Goldenrod)
                                 AppendTurnoverRow(0, 0, 0, 0, 18, 18, 18, 18)
 
-                                ' The front row (s = 1) uses the outer pair, Layout5 rows 1 and 4
+                                ' The front row (s = 1) uses the outer pair, FourPageGroupTable rows 1 and 4
                                 ' (1 and 16 for a 16-page sheet 1). The back row (s = 2) uses rows
                                 ' 2 and 3 (2 and 15).
-                                AppendPremiumRow(LayoutCalculator.Layout5(4, sn), LayoutCalculator.Layout5(1, sn), LayoutCalculator.Layout5(4, sn), LayoutCalculator.Layout5(1, sn), LayoutCalculator.Layout5(1, sn), LayoutCalculator.Layout5(4, sn), LayoutCalculator.Layout5(1, sn), LayoutCalculator.Layout5(4, sn))
+                                AppendPremiumRow(LayoutCalculator.FourPageGroupTable(4, sn), LayoutCalculator.FourPageGroupTable(1, sn), LayoutCalculator.FourPageGroupTable(4, sn), LayoutCalculator.FourPageGroupTable(1, sn), LayoutCalculator.FourPageGroupTable(1, sn), LayoutCalculator.FourPageGroupTable(4, sn), LayoutCalculator.FourPageGroupTable(1, sn), LayoutCalculator.FourPageGroupTable(4, sn))
 
 
                                 Form_Glowna.DataGridView_Skladka_M("Filmy", Form_Glowna.DataGridView_Skladka_M.RowCount - 1).Value = "B1 " & My.Resources.ResourceStrings.skrotMB & My.Resources.ResourceStrings.skrotMC
@@ -157,7 +157,7 @@ Partial Module BindingRowFormatter
                                 ApplyRowColors(Color.Gold, Color.Goldenrod, Color.Gold, Color.Goldenrod, Color.Goldenrod, Color.Gold, Color.Goldenrod, Color.Gold)
                                 AppendTurnoverRow(0, 0, 0, 0, 18, 18, 18, 18)
 
-                                AppendPremiumRow(LayoutCalculator.Layout5(2, sn), LayoutCalculator.Layout5(3, sn), LayoutCalculator.Layout5(2, sn), LayoutCalculator.Layout5(3, sn), LayoutCalculator.Layout5(3, sn), LayoutCalculator.Layout5(2, sn), LayoutCalculator.Layout5(3, sn), LayoutCalculator.Layout5(2, sn))
+                                AppendPremiumRow(LayoutCalculator.FourPageGroupTable(2, sn), LayoutCalculator.FourPageGroupTable(3, sn), LayoutCalculator.FourPageGroupTable(2, sn), LayoutCalculator.FourPageGroupTable(3, sn), LayoutCalculator.FourPageGroupTable(3, sn), LayoutCalculator.FourPageGroupTable(2, sn), LayoutCalculator.FourPageGroupTable(3, sn), LayoutCalculator.FourPageGroupTable(2, sn))
 
 
                                 Form_Glowna.DataGridView_Skladka_M("Filmy", Form_Glowna.DataGridView_Skladka_M.RowCount - 1).Value = "B1 " & My.Resources.ResourceStrings.skrotMB & My.Resources.ResourceStrings.skrotMC
@@ -173,7 +173,7 @@ Partial Module BindingRowFormatter
 
                                 AppendTurnoverRow(18, 18, 18, 18, 0, 0, 0, 0)
 
-                                AppendPremiumRow(LayoutCalculator.Layout5(1, sn), LayoutCalculator.Layout5(4, sn), LayoutCalculator.Layout5(1, sn), LayoutCalculator.Layout5(4, sn), LayoutCalculator.Layout5(4, sn), LayoutCalculator.Layout5(1, sn), LayoutCalculator.Layout5(4, sn), LayoutCalculator.Layout5(1, sn))
+                                AppendPremiumRow(LayoutCalculator.FourPageGroupTable(1, sn), LayoutCalculator.FourPageGroupTable(4, sn), LayoutCalculator.FourPageGroupTable(1, sn), LayoutCalculator.FourPageGroupTable(4, sn), LayoutCalculator.FourPageGroupTable(4, sn), LayoutCalculator.FourPageGroupTable(1, sn), LayoutCalculator.FourPageGroupTable(4, sn), LayoutCalculator.FourPageGroupTable(1, sn))
 
                                 Form_Glowna.DataGridView_Skladka_M("Filmy", Form_Glowna.DataGridView_Skladka_M.RowCount - 1).Value = "B1 " & My.Resources.ResourceStrings.skrotMB & My.Resources.ResourceStrings.skrotMC
 
@@ -183,7 +183,7 @@ Partial Module BindingRowFormatter
                                 ApplyRowColors(Color.Goldenrod, Color.Gold, Color.Goldenrod, Color.Gold, Color.Gold, Color.Goldenrod, Color.Gold, Color.Goldenrod)
                                 AppendTurnoverRow(18, 18, 18, 18, 0, 0, 0, 0)
 
-                                AppendPremiumRow(LayoutCalculator.Layout5(3, sn), LayoutCalculator.Layout5(2, sn), LayoutCalculator.Layout5(3, sn), LayoutCalculator.Layout5(2, sn), LayoutCalculator.Layout5(2, sn), LayoutCalculator.Layout5(3, sn), LayoutCalculator.Layout5(2, sn), LayoutCalculator.Layout5(3, sn))
+                                AppendPremiumRow(LayoutCalculator.FourPageGroupTable(3, sn), LayoutCalculator.FourPageGroupTable(2, sn), LayoutCalculator.FourPageGroupTable(3, sn), LayoutCalculator.FourPageGroupTable(2, sn), LayoutCalculator.FourPageGroupTable(2, sn), LayoutCalculator.FourPageGroupTable(3, sn), LayoutCalculator.FourPageGroupTable(2, sn), LayoutCalculator.FourPageGroupTable(3, sn))
 
                                 Form_Glowna.DataGridView_Skladka_M("Filmy", Form_Glowna.DataGridView_Skladka_M.RowCount - 1).Value = "B1 " & My.Resources.ResourceStrings.skrotMB & My.Resources.ResourceStrings.skrotMC
                             End If
@@ -196,7 +196,7 @@ Partial Module BindingRowFormatter
                                 ApplyRowColors(Color.Goldenrod, Color.Gold, Color.Goldenrod, Color.Gold, Color.Goldenrod, Color.Gold, Color.Goldenrod, Color.Gold)
                                 AppendTurnoverRow(0, 0, 0, 0, 0, 0, 0, 0)
 
-                                AppendPremiumRow(LayoutCalculator.Layout5(4, sn), LayoutCalculator.Layout5(1, sn), LayoutCalculator.Layout5(4, sn), LayoutCalculator.Layout5(1, sn), LayoutCalculator.Layout5(4, sn), LayoutCalculator.Layout5(1, sn), LayoutCalculator.Layout5(4, sn), LayoutCalculator.Layout5(1, sn))
+                                AppendPremiumRow(LayoutCalculator.FourPageGroupTable(4, sn), LayoutCalculator.FourPageGroupTable(1, sn), LayoutCalculator.FourPageGroupTable(4, sn), LayoutCalculator.FourPageGroupTable(1, sn), LayoutCalculator.FourPageGroupTable(4, sn), LayoutCalculator.FourPageGroupTable(1, sn), LayoutCalculator.FourPageGroupTable(4, sn), LayoutCalculator.FourPageGroupTable(1, sn))
 
                                 Form_Glowna.DataGridView_Skladka_M("Filmy", Form_Glowna.DataGridView_Skladka_M.RowCount - 1).Value = "B1 " & My.Resources.ResourceStrings.skrotMB
 
@@ -206,7 +206,7 @@ Partial Module BindingRowFormatter
                                 ApplyRowColors(Color.Gold, Color.Goldenrod, Color.Gold, Color.Goldenrod, Color.Gold, Color.Goldenrod, Color.Gold, Color.Goldenrod)
                                 AppendTurnoverRow(0, 0, 0, 0, 0, 0, 0, 0)
 
-                                AppendPremiumRow(LayoutCalculator.Layout5(2, sn), LayoutCalculator.Layout5(3, sn), LayoutCalculator.Layout5(2, sn), LayoutCalculator.Layout5(3, sn), LayoutCalculator.Layout5(2, sn), LayoutCalculator.Layout5(3, sn), LayoutCalculator.Layout5(2, sn), LayoutCalculator.Layout5(3, sn))
+                                AppendPremiumRow(LayoutCalculator.FourPageGroupTable(2, sn), LayoutCalculator.FourPageGroupTable(3, sn), LayoutCalculator.FourPageGroupTable(2, sn), LayoutCalculator.FourPageGroupTable(3, sn), LayoutCalculator.FourPageGroupTable(2, sn), LayoutCalculator.FourPageGroupTable(3, sn), LayoutCalculator.FourPageGroupTable(2, sn), LayoutCalculator.FourPageGroupTable(3, sn))
 
                                 Form_Glowna.DataGridView_Skladka_M("Filmy", Form_Glowna.DataGridView_Skladka_M.RowCount - 1).Value = "B1 " & My.Resources.ResourceStrings.skrotMB
                             End If
@@ -225,7 +225,7 @@ Partial Module BindingRowFormatter
                                 ' instead uses 27 for the front and 91 for the back.
                                 AppendTurnoverRow(91, 27, 91, 27, 91, 27, 91, 27)
 
-                                AppendPremiumRow(LayoutCalculator.Layout5(4, sn), LayoutCalculator.Layout5(1, sn), LayoutCalculator.Layout5(4, sn), LayoutCalculator.Layout5(1, sn), LayoutCalculator.Layout5(1, sn), LayoutCalculator.Layout5(4, sn), LayoutCalculator.Layout5(1, sn), LayoutCalculator.Layout5(4, sn))
+                                AppendPremiumRow(LayoutCalculator.FourPageGroupTable(4, sn), LayoutCalculator.FourPageGroupTable(1, sn), LayoutCalculator.FourPageGroupTable(4, sn), LayoutCalculator.FourPageGroupTable(1, sn), LayoutCalculator.FourPageGroupTable(1, sn), LayoutCalculator.FourPageGroupTable(4, sn), LayoutCalculator.FourPageGroupTable(1, sn), LayoutCalculator.FourPageGroupTable(4, sn))
 
 
                                 Form_Glowna.DataGridView_Skladka_M("Filmy", Form_Glowna.DataGridView_Skladka_M.RowCount - 1).Value = "B1 " & My.Resources.ResourceStrings.skrotMB & My.Resources.ResourceStrings.skrotMC
@@ -237,7 +237,7 @@ Partial Module BindingRowFormatter
                                 ApplyRowColors(Color.Gold, Color.Goldenrod, Color.Gold, Color.Goldenrod, Color.Goldenrod, Color.Gold, Color.Goldenrod, Color.Gold)
                                 AppendTurnoverRow(91, 27, 91, 27, 91, 27, 91, 27)
 
-                                AppendPremiumRow(LayoutCalculator.Layout5(2, sn), LayoutCalculator.Layout5(3, sn), LayoutCalculator.Layout5(2, sn), LayoutCalculator.Layout5(3, sn), LayoutCalculator.Layout5(3, sn), LayoutCalculator.Layout5(2, sn), LayoutCalculator.Layout5(3, sn), LayoutCalculator.Layout5(2, sn))
+                                AppendPremiumRow(LayoutCalculator.FourPageGroupTable(2, sn), LayoutCalculator.FourPageGroupTable(3, sn), LayoutCalculator.FourPageGroupTable(2, sn), LayoutCalculator.FourPageGroupTable(3, sn), LayoutCalculator.FourPageGroupTable(3, sn), LayoutCalculator.FourPageGroupTable(2, sn), LayoutCalculator.FourPageGroupTable(3, sn), LayoutCalculator.FourPageGroupTable(2, sn))
 
 
                                 Form_Glowna.DataGridView_Skladka_M("Filmy", Form_Glowna.DataGridView_Skladka_M.RowCount - 1).Value = "B1 " & My.Resources.ResourceStrings.skrotMB & My.Resources.ResourceStrings.skrotMC
@@ -251,7 +251,7 @@ Partial Module BindingRowFormatter
 
                                 AppendTurnoverRow(27, 91, 27, 91, 27, 91, 27, 91)
 
-                                AppendPremiumRow(LayoutCalculator.Layout5(1, sn), LayoutCalculator.Layout5(4, sn), LayoutCalculator.Layout5(1, sn), LayoutCalculator.Layout5(4, sn), LayoutCalculator.Layout5(4, sn), LayoutCalculator.Layout5(1, sn), LayoutCalculator.Layout5(4, sn), LayoutCalculator.Layout5(1, sn))
+                                AppendPremiumRow(LayoutCalculator.FourPageGroupTable(1, sn), LayoutCalculator.FourPageGroupTable(4, sn), LayoutCalculator.FourPageGroupTable(1, sn), LayoutCalculator.FourPageGroupTable(4, sn), LayoutCalculator.FourPageGroupTable(4, sn), LayoutCalculator.FourPageGroupTable(1, sn), LayoutCalculator.FourPageGroupTable(4, sn), LayoutCalculator.FourPageGroupTable(1, sn))
 
                                 Form_Glowna.DataGridView_Skladka_M("Filmy", Form_Glowna.DataGridView_Skladka_M.RowCount - 1).Value = "B1 " & My.Resources.ResourceStrings.skrotMB & My.Resources.ResourceStrings.skrotMC
 
@@ -261,7 +261,7 @@ Partial Module BindingRowFormatter
                                 ApplyRowColors(Color.Goldenrod, Color.Gold, Color.Goldenrod, Color.Gold, Color.Gold, Color.Goldenrod, Color.Gold, Color.Goldenrod)
                                 AppendTurnoverRow(27, 91, 27, 91, 27, 91, 27, 91)
 
-                                AppendPremiumRow(LayoutCalculator.Layout5(3, sn), LayoutCalculator.Layout5(2, sn), LayoutCalculator.Layout5(3, sn), LayoutCalculator.Layout5(2, sn), LayoutCalculator.Layout5(2, sn), LayoutCalculator.Layout5(3, sn), LayoutCalculator.Layout5(2, sn), LayoutCalculator.Layout5(3, sn))
+                                AppendPremiumRow(LayoutCalculator.FourPageGroupTable(3, sn), LayoutCalculator.FourPageGroupTable(2, sn), LayoutCalculator.FourPageGroupTable(3, sn), LayoutCalculator.FourPageGroupTable(2, sn), LayoutCalculator.FourPageGroupTable(2, sn), LayoutCalculator.FourPageGroupTable(3, sn), LayoutCalculator.FourPageGroupTable(2, sn), LayoutCalculator.FourPageGroupTable(3, sn))
 
                                 Form_Glowna.DataGridView_Skladka_M("Filmy", Form_Glowna.DataGridView_Skladka_M.RowCount - 1).Value = "B1 " & My.Resources.ResourceStrings.skrotMB & My.Resources.ResourceStrings.skrotMC
                             End If
@@ -272,7 +272,7 @@ Partial Module BindingRowFormatter
                                 ApplyRowColors(Color.Gold, Color.Gold, Color.Gold, Color.Gold, Color.Goldenrod, Color.Goldenrod, Color.Goldenrod, Color.Goldenrod)
                                 AppendTurnoverRow(27, 27, 27, 27, 27, 27, 27, 27)
 
-                                AppendPremiumRow(LayoutCalculator.Layout5(1, sn), LayoutCalculator.Layout5(1, sn), LayoutCalculator.Layout5(1, sn), LayoutCalculator.Layout5(1, sn), LayoutCalculator.Layout5(4, sn), LayoutCalculator.Layout5(4, sn), LayoutCalculator.Layout5(4, sn), LayoutCalculator.Layout5(4, sn))
+                                AppendPremiumRow(LayoutCalculator.FourPageGroupTable(1, sn), LayoutCalculator.FourPageGroupTable(1, sn), LayoutCalculator.FourPageGroupTable(1, sn), LayoutCalculator.FourPageGroupTable(1, sn), LayoutCalculator.FourPageGroupTable(4, sn), LayoutCalculator.FourPageGroupTable(4, sn), LayoutCalculator.FourPageGroupTable(4, sn), LayoutCalculator.FourPageGroupTable(4, sn))
 
                                 Form_Glowna.DataGridView_Skladka_M("Filmy", Form_Glowna.DataGridView_Skladka_M.RowCount - 1).Value = "B1 " & My.Resources.ResourceStrings.skrotMB
 
@@ -282,7 +282,7 @@ Partial Module BindingRowFormatter
                                 ApplyRowColors(Color.Gold, Color.Gold, Color.Gold, Color.Gold, Color.Goldenrod, Color.Goldenrod, Color.Goldenrod, Color.Goldenrod)
                                 AppendTurnoverRow(91, 91, 91, 91, 91, 91, 91, 91)
 
-                                AppendPremiumRow(LayoutCalculator.Layout5(2, sn), LayoutCalculator.Layout5(2, sn), LayoutCalculator.Layout5(2, sn), LayoutCalculator.Layout5(2, sn), LayoutCalculator.Layout5(3, sn), LayoutCalculator.Layout5(3, sn), LayoutCalculator.Layout5(3, sn), LayoutCalculator.Layout5(3, sn))
+                                AppendPremiumRow(LayoutCalculator.FourPageGroupTable(2, sn), LayoutCalculator.FourPageGroupTable(2, sn), LayoutCalculator.FourPageGroupTable(2, sn), LayoutCalculator.FourPageGroupTable(2, sn), LayoutCalculator.FourPageGroupTable(3, sn), LayoutCalculator.FourPageGroupTable(3, sn), LayoutCalculator.FourPageGroupTable(3, sn), LayoutCalculator.FourPageGroupTable(3, sn))
 
                                 Form_Glowna.DataGridView_Skladka_M("Filmy", Form_Glowna.DataGridView_Skladka_M.RowCount - 1).Value = "B1 " & My.Resources.ResourceStrings.skrotMB
                             End If

@@ -5,7 +5,7 @@ Imports SettingsExport
 Namespace FramePrinter
 ''' <summary>
 ''' Adds rows to DataGridView_Skladka_M and matching rows to DataGridView_Obroty_M. Each routine
-''' also overwrites shared LayoutCalculator fields (LastRowIndex, PageWidth, BottomMargin, Layout5),
+''' also overwrites shared LayoutCalculator fields (LastRowIndex, PageWidth, BottomMargin, FourPageGroupTable),
 ''' and later readers see those values.
 ''' </summary>
 Module GridRowBuilder
@@ -230,7 +230,7 @@ Module GridRowBuilder
 
 
 	''' <summary>
-	''' Fills Layout5 with four page numbers per group for the checked option, then adds two rows
+	''' Fills FourPageGroupTable with four page numbers per group for the checked option, then adds two rows
 	''' per group, side 1 then side 2. Resets PageWidth, BottomMargin and LastRowIndex first.
 	''' </summary>
 	Public Sub BuildLayoutRows(firstPage As Integer, lastPage As Integer, signatureNumber As Integer, numberOnly As Boolean)
@@ -245,32 +245,32 @@ Module GridRowBuilder
 		Dim side As Integer = 0
 
 		If Form_Glowna.BI_4Powielone.Checked = True Then
-			' Layout5 has bounds 0..4 by 0..n, and index 0 is not filled in either dimension. Rows
+			' FourPageGroupTable has bounds 0..4 by 0..n, and index 0 is not filled in either dimension. Rows
 			' 1 and 2 count up from the front, rows 3 and 4 down from the back. For lastPage 16:
 			' group 1 is 1, 2, 15, 16 and group 4 is 7, 8, 9, 10.
-			LayoutCalculator.Layout5 = New Integer(4, lastPage \ 4) {}
+			LayoutCalculator.FourPageGroupTable = New Integer(4, lastPage \ 4) {}
 			For group = 1 To lastPage \ 4
-				LayoutCalculator.Layout5(1, group) = 2 * group - 2 + 1
-				LayoutCalculator.Layout5(2, group) = 2 * group - 2 + 2
+				LayoutCalculator.FourPageGroupTable(1, group) = 2 * group - 2 + 1
+				LayoutCalculator.FourPageGroupTable(2, group) = 2 * group - 2 + 2
 
-				LayoutCalculator.Layout5(3, group) = lastPage - 2 * group + 1
-				LayoutCalculator.Layout5(4, group) = lastPage - 2 * group + 2
+				LayoutCalculator.FourPageGroupTable(3, group) = lastPage - 2 * group + 1
+				LayoutCalculator.FourPageGroupTable(4, group) = lastPage - 2 * group + 2
 			Next
-			' The row loop reads Layout5 up to PageCount \ 4, so PageCount \ 4 must not exceed
+			' The row loop reads FourPageGroupTable up to PageCount \ 4, so PageCount \ 4 must not exceed
 			' lastPage \ 4.
 			lastGroup = LayoutCalculator.PageCount \ 4
 		End If
 
 		If Form_Glowna.BI_SzytoKlejona4.Checked = True Then
 			' The group count is the lastGroup computed below.
-			LayoutCalculator.Layout5 = New Integer(4, (lastPage - firstPage + 1) \ 4) {}
+			LayoutCalculator.FourPageGroupTable = New Integer(4, (lastPage - firstPage + 1) \ 4) {}
 			For group = 1 To (lastPage - firstPage + 1) \ 4
 				' For firstPage 5 and lastPage 12: group 1 is 5, 6, 11, 12, group 2 is 7, 8, 9,
 				' 10, and lastGroup is 8 \ 4 = 2.
-				LayoutCalculator.Layout5(1, group) = 2 * group - 2 + 0 + firstPage
-				LayoutCalculator.Layout5(2, group) = 2 * group - 2 + 1 + firstPage
-				LayoutCalculator.Layout5(3, group) = lastPage - 2 * group + 1
-				LayoutCalculator.Layout5(4, group) = lastPage - 2 * group + 2
+				LayoutCalculator.FourPageGroupTable(1, group) = 2 * group - 2 + 0 + firstPage
+				LayoutCalculator.FourPageGroupTable(2, group) = 2 * group - 2 + 1 + firstPage
+				LayoutCalculator.FourPageGroupTable(3, group) = lastPage - 2 * group + 1
+				LayoutCalculator.FourPageGroupTable(4, group) = lastPage - 2 * group + 2
 			Next
 			lastGroup = (lastPage - firstPage + 1) \ 4
 			' Only this option starts the group loop at 1. The other two start at firstPage,
@@ -280,14 +280,14 @@ Module GridRowBuilder
 
 		If Form_Glowna.BI_KartkiPowieloneK.Checked = True Then
 			' For lastPage 8 there are 4 groups: group 1 is 1, 2, 7, 8 and group 4 is 7, 8, 1, 2.
-			LayoutCalculator.Layout5 = New Integer(4, lastPage \ 2) {}
+			LayoutCalculator.FourPageGroupTable = New Integer(4, lastPage \ 2) {}
 			For group = 1 To lastPage \ 2
 
-				LayoutCalculator.Layout5(1, group) = 2 * group - 2 + 1
-				LayoutCalculator.Layout5(2, group) = 2 * group - 2 + 2
+				LayoutCalculator.FourPageGroupTable(1, group) = 2 * group - 2 + 1
+				LayoutCalculator.FourPageGroupTable(2, group) = 2 * group - 2 + 2
 
-				LayoutCalculator.Layout5(3, group) = lastPage - 2 * group + 1
-				LayoutCalculator.Layout5(4, group) = lastPage - 2 * group + 2
+				LayoutCalculator.FourPageGroupTable(3, group) = lastPage - 2 * group + 1
+				LayoutCalculator.FourPageGroupTable(4, group) = lastPage - 2 * group + 2
 
 			Next
 			lastGroup = lastPage \ 2
@@ -347,8 +347,8 @@ Module GridRowBuilder
 								.DataGridView_Skladka_M.Item(StringTable.StringTable.LookupString(49008), Form_Glowna.DataGridView_Skladka_M.RowCount - 1).Style.BackColor = Color.Goldenrod
 								.DataGridView_Skladka_M.Item(StringTable.StringTable.LookupString(49028), Form_Glowna.DataGridView_Skladka_M.RowCount - 1).Style.BackColor = Color.Gold
 
-								.DataGridView_Skladka_M.Item(StringTable.StringTable.LookupString(49008), Form_Glowna.DataGridView_Skladka_M.RowCount - 1).Value = LayoutCalculator.Layout5(4, group)
-								.DataGridView_Skladka_M.Item(StringTable.StringTable.LookupString(49028), Form_Glowna.DataGridView_Skladka_M.RowCount - 1).Value = LayoutCalculator.Layout5(1, group)
+								.DataGridView_Skladka_M.Item(StringTable.StringTable.LookupString(49008), Form_Glowna.DataGridView_Skladka_M.RowCount - 1).Value = LayoutCalculator.FourPageGroupTable(4, group)
+								.DataGridView_Skladka_M.Item(StringTable.StringTable.LookupString(49028), Form_Glowna.DataGridView_Skladka_M.RowCount - 1).Value = LayoutCalculator.FourPageGroupTable(1, group)
 								.DataGridView_Obroty_M.Item(StringTable.StringTable.LookupString(49008), Form_Glowna.DataGridView_Obroty_M.RowCount - 1).Value = 0
 								.DataGridView_Obroty_M.Item(StringTable.StringTable.LookupString(49028), Form_Glowna.DataGridView_Obroty_M.RowCount - 1).Value = 0
 							End If
@@ -356,8 +356,8 @@ Module GridRowBuilder
 								.DataGridView_Skladka_M.Item(StringTable.StringTable.LookupString(49008), Form_Glowna.DataGridView_Skladka_M.RowCount - 1).Style.BackColor = Color.Gold
 								.DataGridView_Skladka_M.Item(StringTable.StringTable.LookupString(49028), Form_Glowna.DataGridView_Skladka_M.RowCount - 1).Style.BackColor = Color.Goldenrod
 
-								.DataGridView_Skladka_M.Item(StringTable.StringTable.LookupString(49008), Form_Glowna.DataGridView_Skladka_M.RowCount - 1).Value = LayoutCalculator.Layout5(2, group)
-								.DataGridView_Skladka_M.Item(StringTable.StringTable.LookupString(49028), Form_Glowna.DataGridView_Skladka_M.RowCount - 1).Value = LayoutCalculator.Layout5(3, group)
+								.DataGridView_Skladka_M.Item(StringTable.StringTable.LookupString(49008), Form_Glowna.DataGridView_Skladka_M.RowCount - 1).Value = LayoutCalculator.FourPageGroupTable(2, group)
+								.DataGridView_Skladka_M.Item(StringTable.StringTable.LookupString(49028), Form_Glowna.DataGridView_Skladka_M.RowCount - 1).Value = LayoutCalculator.FourPageGroupTable(3, group)
 								.DataGridView_Obroty_M.Item(StringTable.StringTable.LookupString(49008), Form_Glowna.DataGridView_Obroty_M.RowCount - 1).Value = 0
 								.DataGridView_Obroty_M.Item(StringTable.StringTable.LookupString(49028), Form_Glowna.DataGridView_Obroty_M.RowCount - 1).Value = 0
 							End If
@@ -370,16 +370,16 @@ Module GridRowBuilder
 							If side = 1 Then
 								' The reverse of mode 76194: 1, 16 on side 1 and 15, 2 on side 2,
 								' with rotation 18 on both cells.
-								.DataGridView_Skladka_M.Item(StringTable.StringTable.LookupString(49008), Form_Glowna.DataGridView_Skladka_M.RowCount - 1).Value = LayoutCalculator.Layout5(1, group)
-								.DataGridView_Skladka_M.Item(StringTable.StringTable.LookupString(49028), Form_Glowna.DataGridView_Skladka_M.RowCount - 1).Value = LayoutCalculator.Layout5(4, group)
+								.DataGridView_Skladka_M.Item(StringTable.StringTable.LookupString(49008), Form_Glowna.DataGridView_Skladka_M.RowCount - 1).Value = LayoutCalculator.FourPageGroupTable(1, group)
+								.DataGridView_Skladka_M.Item(StringTable.StringTable.LookupString(49028), Form_Glowna.DataGridView_Skladka_M.RowCount - 1).Value = LayoutCalculator.FourPageGroupTable(4, group)
 								.DataGridView_Obroty_M.Item(StringTable.StringTable.LookupString(49008), Form_Glowna.DataGridView_Obroty_M.RowCount - 1).Value = 18
 								.DataGridView_Obroty_M.Item(StringTable.StringTable.LookupString(49028), Form_Glowna.DataGridView_Obroty_M.RowCount - 1).Value = 18
 							End If
 							If side = 2 Then
 								.DataGridView_Skladka_M.Item(StringTable.StringTable.LookupString(49008), Form_Glowna.DataGridView_Skladka_M.RowCount - 1).Style.BackColor = Color.Goldenrod
 								.DataGridView_Skladka_M.Item(StringTable.StringTable.LookupString(49028), Form_Glowna.DataGridView_Skladka_M.RowCount - 1).Style.BackColor = Color.Gold
-								.DataGridView_Skladka_M.Item(StringTable.StringTable.LookupString(49008), Form_Glowna.DataGridView_Skladka_M.RowCount - 1).Value = LayoutCalculator.Layout5(3, group)
-								.DataGridView_Skladka_M.Item(StringTable.StringTable.LookupString(49028), Form_Glowna.DataGridView_Skladka_M.RowCount - 1).Value = LayoutCalculator.Layout5(2, group)
+								.DataGridView_Skladka_M.Item(StringTable.StringTable.LookupString(49008), Form_Glowna.DataGridView_Skladka_M.RowCount - 1).Value = LayoutCalculator.FourPageGroupTable(3, group)
+								.DataGridView_Skladka_M.Item(StringTable.StringTable.LookupString(49028), Form_Glowna.DataGridView_Skladka_M.RowCount - 1).Value = LayoutCalculator.FourPageGroupTable(2, group)
 								.DataGridView_Obroty_M.Item(StringTable.StringTable.LookupString(49008), Form_Glowna.DataGridView_Obroty_M.RowCount - 1).Value = 18
 								.DataGridView_Obroty_M.Item(StringTable.StringTable.LookupString(49028), Form_Glowna.DataGridView_Obroty_M.RowCount - 1).Value = 18
 							End If
@@ -391,8 +391,8 @@ Module GridRowBuilder
 							If side = 1 Then
 								.DataGridView_Skladka_M.Item(StringTable.StringTable.LookupString(49008), Form_Glowna.DataGridView_Skladka_M.RowCount - 1).Style.BackColor = Color.Goldenrod
 								.DataGridView_Skladka_M.Item(StringTable.StringTable.LookupString(49028), Form_Glowna.DataGridView_Skladka_M.RowCount - 1).Style.BackColor = Color.Gold
-								.DataGridView_Skladka_M.Item(StringTable.StringTable.LookupString(49008), Form_Glowna.DataGridView_Skladka_M.RowCount - 1).Value = LayoutCalculator.Layout5(4, group)
-								.DataGridView_Skladka_M.Item(StringTable.StringTable.LookupString(49028), Form_Glowna.DataGridView_Skladka_M.RowCount - 1).Value = LayoutCalculator.Layout5(1, group)
+								.DataGridView_Skladka_M.Item(StringTable.StringTable.LookupString(49008), Form_Glowna.DataGridView_Skladka_M.RowCount - 1).Value = LayoutCalculator.FourPageGroupTable(4, group)
+								.DataGridView_Skladka_M.Item(StringTable.StringTable.LookupString(49028), Form_Glowna.DataGridView_Skladka_M.RowCount - 1).Value = LayoutCalculator.FourPageGroupTable(1, group)
 								.DataGridView_Obroty_M.Item(StringTable.StringTable.LookupString(49008), Form_Glowna.DataGridView_Obroty_M.RowCount - 1).Value = 0
 								.DataGridView_Obroty_M.Item(StringTable.StringTable.LookupString(49028), Form_Glowna.DataGridView_Obroty_M.RowCount - 1).Value = 0
 							End If
@@ -400,8 +400,8 @@ Module GridRowBuilder
 								.DataGridView_Skladka_M.Item(StringTable.StringTable.LookupString(49008), Form_Glowna.DataGridView_Skladka_M.RowCount - 1).Style.BackColor = Color.Gold
 								.DataGridView_Skladka_M.Item(StringTable.StringTable.LookupString(49028), Form_Glowna.DataGridView_Skladka_M.RowCount - 1).Style.BackColor = Color.Goldenrod
 
-								.DataGridView_Skladka_M.Item(StringTable.StringTable.LookupString(49008), Form_Glowna.DataGridView_Skladka_M.RowCount - 1).Value = LayoutCalculator.Layout5(2, group)
-								.DataGridView_Skladka_M.Item(StringTable.StringTable.LookupString(49028), Form_Glowna.DataGridView_Skladka_M.RowCount - 1).Value = LayoutCalculator.Layout5(3, group)
+								.DataGridView_Skladka_M.Item(StringTable.StringTable.LookupString(49008), Form_Glowna.DataGridView_Skladka_M.RowCount - 1).Value = LayoutCalculator.FourPageGroupTable(2, group)
+								.DataGridView_Skladka_M.Item(StringTable.StringTable.LookupString(49028), Form_Glowna.DataGridView_Skladka_M.RowCount - 1).Value = LayoutCalculator.FourPageGroupTable(3, group)
 								.DataGridView_Obroty_M.Item(StringTable.StringTable.LookupString(49008), Form_Glowna.DataGridView_Obroty_M.RowCount - 1).Value = 0
 								.DataGridView_Obroty_M.Item(StringTable.StringTable.LookupString(49028), Form_Glowna.DataGridView_Obroty_M.RowCount - 1).Value = 0
 							End If
@@ -410,16 +410,16 @@ Module GridRowBuilder
 							.DataGridView_Skladka_M.Item(StringTable.StringTable.LookupString(49008), Form_Glowna.DataGridView_Skladka_M.RowCount - 1).Style.BackColor = Color.Gold
 							.DataGridView_Skladka_M.Item(StringTable.StringTable.LookupString(49028), Form_Glowna.DataGridView_Skladka_M.RowCount - 1).Style.BackColor = Color.Goldenrod
 							If side = 1 Then
-								.DataGridView_Skladka_M.Item(StringTable.StringTable.LookupString(49008), Form_Glowna.DataGridView_Skladka_M.RowCount - 1).Value = LayoutCalculator.Layout5(1, group)
-								.DataGridView_Skladka_M.Item(StringTable.StringTable.LookupString(49028), Form_Glowna.DataGridView_Skladka_M.RowCount - 1).Value = LayoutCalculator.Layout5(4, group)
+								.DataGridView_Skladka_M.Item(StringTable.StringTable.LookupString(49008), Form_Glowna.DataGridView_Skladka_M.RowCount - 1).Value = LayoutCalculator.FourPageGroupTable(1, group)
+								.DataGridView_Skladka_M.Item(StringTable.StringTable.LookupString(49028), Form_Glowna.DataGridView_Skladka_M.RowCount - 1).Value = LayoutCalculator.FourPageGroupTable(4, group)
 								.DataGridView_Obroty_M.Item(StringTable.StringTable.LookupString(49008), Form_Glowna.DataGridView_Obroty_M.RowCount - 1).Value = 18
 								.DataGridView_Obroty_M.Item(StringTable.StringTable.LookupString(49028), Form_Glowna.DataGridView_Obroty_M.RowCount - 1).Value = 18
 							End If
 							If side = 2 Then
 								.DataGridView_Skladka_M.Item(StringTable.StringTable.LookupString(49008), Form_Glowna.DataGridView_Skladka_M.RowCount - 1).Style.BackColor = Color.Goldenrod
 								.DataGridView_Skladka_M.Item(StringTable.StringTable.LookupString(49028), Form_Glowna.DataGridView_Skladka_M.RowCount - 1).Style.BackColor = Color.Gold
-								.DataGridView_Skladka_M.Item(StringTable.StringTable.LookupString(49008), Form_Glowna.DataGridView_Skladka_M.RowCount - 1).Value = LayoutCalculator.Layout5(3, group)
-								.DataGridView_Skladka_M.Item(StringTable.StringTable.LookupString(49028), Form_Glowna.DataGridView_Skladka_M.RowCount - 1).Value = LayoutCalculator.Layout5(2, group)
+								.DataGridView_Skladka_M.Item(StringTable.StringTable.LookupString(49008), Form_Glowna.DataGridView_Skladka_M.RowCount - 1).Value = LayoutCalculator.FourPageGroupTable(3, group)
+								.DataGridView_Skladka_M.Item(StringTable.StringTable.LookupString(49028), Form_Glowna.DataGridView_Skladka_M.RowCount - 1).Value = LayoutCalculator.FourPageGroupTable(2, group)
 								.DataGridView_Obroty_M.Item(StringTable.StringTable.LookupString(49008), Form_Glowna.DataGridView_Obroty_M.RowCount - 1).Value = 18
 								.DataGridView_Obroty_M.Item(StringTable.StringTable.LookupString(49028), Form_Glowna.DataGridView_Obroty_M.RowCount - 1).Value = 18
 							End If
@@ -429,8 +429,8 @@ Module GridRowBuilder
 								.DataGridView_Skladka_M.Item(StringTable.StringTable.LookupString(49008), Form_Glowna.DataGridView_Skladka_M.RowCount - 1).Style.BackColor = Color.Goldenrod
 								.DataGridView_Skladka_M.Item(StringTable.StringTable.LookupString(49028), Form_Glowna.DataGridView_Skladka_M.RowCount - 1).Style.BackColor = Color.Gold
 
-								.DataGridView_Skladka_M.Item(StringTable.StringTable.LookupString(49008), Form_Glowna.DataGridView_Skladka_M.RowCount - 1).Value = LayoutCalculator.Layout5(4, group)
-								.DataGridView_Skladka_M.Item(StringTable.StringTable.LookupString(49028), Form_Glowna.DataGridView_Skladka_M.RowCount - 1).Value = LayoutCalculator.Layout5(1, group)
+								.DataGridView_Skladka_M.Item(StringTable.StringTable.LookupString(49008), Form_Glowna.DataGridView_Skladka_M.RowCount - 1).Value = LayoutCalculator.FourPageGroupTable(4, group)
+								.DataGridView_Skladka_M.Item(StringTable.StringTable.LookupString(49028), Form_Glowna.DataGridView_Skladka_M.RowCount - 1).Value = LayoutCalculator.FourPageGroupTable(1, group)
 								' Rotations 91 and 27 stay the same on both sides. Only the pages
 								' and colours change.
 								.DataGridView_Obroty_M.Item(StringTable.StringTable.LookupString(49008), Form_Glowna.DataGridView_Obroty_M.RowCount - 1).Value = 91
@@ -440,8 +440,8 @@ Module GridRowBuilder
 								.DataGridView_Skladka_M.Item(StringTable.StringTable.LookupString(49008), Form_Glowna.DataGridView_Skladka_M.RowCount - 1).Style.BackColor = Color.Gold
 								.DataGridView_Skladka_M.Item(StringTable.StringTable.LookupString(49028), Form_Glowna.DataGridView_Skladka_M.RowCount - 1).Style.BackColor = Color.Goldenrod
 
-								.DataGridView_Skladka_M.Item(StringTable.StringTable.LookupString(49008), Form_Glowna.DataGridView_Skladka_M.RowCount - 1).Value = LayoutCalculator.Layout5(2, group)
-								.DataGridView_Skladka_M.Item(StringTable.StringTable.LookupString(49028), Form_Glowna.DataGridView_Skladka_M.RowCount - 1).Value = LayoutCalculator.Layout5(3, group)
+								.DataGridView_Skladka_M.Item(StringTable.StringTable.LookupString(49008), Form_Glowna.DataGridView_Skladka_M.RowCount - 1).Value = LayoutCalculator.FourPageGroupTable(2, group)
+								.DataGridView_Skladka_M.Item(StringTable.StringTable.LookupString(49028), Form_Glowna.DataGridView_Skladka_M.RowCount - 1).Value = LayoutCalculator.FourPageGroupTable(3, group)
 								.DataGridView_Obroty_M.Item(StringTable.StringTable.LookupString(49008), Form_Glowna.DataGridView_Obroty_M.RowCount - 1).Value = 91
 								.DataGridView_Obroty_M.Item(StringTable.StringTable.LookupString(49028), Form_Glowna.DataGridView_Obroty_M.RowCount - 1).Value = 27
 							End If
@@ -452,8 +452,8 @@ Module GridRowBuilder
 							.DataGridView_Skladka_M.Item(StringTable.StringTable.LookupString(49008), Form_Glowna.DataGridView_Skladka_M.RowCount - 1).Style.BackColor = Color.Gold
 							.DataGridView_Skladka_M.Item(StringTable.StringTable.LookupString(49028), Form_Glowna.DataGridView_Skladka_M.RowCount - 1).Style.BackColor = Color.Goldenrod
 							If side = 1 Then
-								.DataGridView_Skladka_M.Item(StringTable.StringTable.LookupString(49008), Form_Glowna.DataGridView_Skladka_M.RowCount - 1).Value = LayoutCalculator.Layout5(1, group)
-								.DataGridView_Skladka_M.Item(StringTable.StringTable.LookupString(49028), Form_Glowna.DataGridView_Skladka_M.RowCount - 1).Value = LayoutCalculator.Layout5(4, group)
+								.DataGridView_Skladka_M.Item(StringTable.StringTable.LookupString(49008), Form_Glowna.DataGridView_Skladka_M.RowCount - 1).Value = LayoutCalculator.FourPageGroupTable(1, group)
+								.DataGridView_Skladka_M.Item(StringTable.StringTable.LookupString(49028), Form_Glowna.DataGridView_Skladka_M.RowCount - 1).Value = LayoutCalculator.FourPageGroupTable(4, group)
 								.DataGridView_Obroty_M.Item(StringTable.StringTable.LookupString(49008), Form_Glowna.DataGridView_Obroty_M.RowCount - 1).Value = 27
 								.DataGridView_Obroty_M.Item(StringTable.StringTable.LookupString(49028), Form_Glowna.DataGridView_Obroty_M.RowCount - 1).Value = 91
 							End If
@@ -461,8 +461,8 @@ Module GridRowBuilder
 								.DataGridView_Skladka_M.Item(StringTable.StringTable.LookupString(49008), Form_Glowna.DataGridView_Skladka_M.RowCount - 1).Style.BackColor = Color.Goldenrod
 								.DataGridView_Skladka_M.Item(StringTable.StringTable.LookupString(49028), Form_Glowna.DataGridView_Skladka_M.RowCount - 1).Style.BackColor = Color.Gold
 
-								.DataGridView_Skladka_M.Item(StringTable.StringTable.LookupString(49008), Form_Glowna.DataGridView_Skladka_M.RowCount - 1).Value = LayoutCalculator.Layout5(3, group)
-								.DataGridView_Skladka_M.Item(StringTable.StringTable.LookupString(49028), Form_Glowna.DataGridView_Skladka_M.RowCount - 1).Value = LayoutCalculator.Layout5(2, group)
+								.DataGridView_Skladka_M.Item(StringTable.StringTable.LookupString(49008), Form_Glowna.DataGridView_Skladka_M.RowCount - 1).Value = LayoutCalculator.FourPageGroupTable(3, group)
+								.DataGridView_Skladka_M.Item(StringTable.StringTable.LookupString(49028), Form_Glowna.DataGridView_Skladka_M.RowCount - 1).Value = LayoutCalculator.FourPageGroupTable(2, group)
 								.DataGridView_Obroty_M.Item(StringTable.StringTable.LookupString(49008), Form_Glowna.DataGridView_Obroty_M.RowCount - 1).Value = 27
 								.DataGridView_Obroty_M.Item(StringTable.StringTable.LookupString(49028), Form_Glowna.DataGridView_Obroty_M.RowCount - 1).Value = 91
 							End If

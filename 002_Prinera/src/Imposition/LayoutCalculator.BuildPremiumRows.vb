@@ -24,16 +24,16 @@ Partial Module LayoutCalculator
             ' unchanged.
             If FullSheets >= 1 Then
                 ' ReDim clears the tables from any previous call. CInt rounds to nearest with ties
-                ' to even, so 10 pages give CInt(2.5) = 2 columns in HalfSpreadTable.
+                ' to even, so 10 pages give CInt(2.5) = 2 columns in TwoPageGroupTable.
                 ReDim BaseValues(pageCount)
-                ReDim HalfSpreadTable(2, CInt(pageCount / 2.0#))
-                ReDim Layout4(3, CInt(pageCount / 3))
-                ReDim Layout5(4, CInt(pageCount / 4))
-                ReDim Layout7(6, CInt(pageCount / 6))
-                ReDim EighthSpreadTable(8, CInt(pageCount / 8))
-                ReDim Layout13(12, CInt(pageCount / 12))
-                ReDim Layout17(16, CInt(pageCount / 16))
-                ReDim Layout25(24, CInt(pageCount / 24))
+                ReDim TwoPageGroupTable(2, CInt(pageCount / 2.0#))
+                ReDim ThreePageGroupTable(3, CInt(pageCount / 3))
+                ReDim FourPageGroupTable(4, CInt(pageCount / 4))
+                ReDim SixPageGroupTable(6, CInt(pageCount / 6))
+                ReDim EightPageGroupTable(8, CInt(pageCount / 8))
+                ReDim TwelvePageGroupTable(12, CInt(pageCount / 12))
+                ReDim SixteenPageGroupTable(16, CInt(pageCount / 16))
+                ReDim TwentyFourPageGroupTable(24, CInt(pageCount / 24))
                 '
                 rowCount = 0
                 groupNo = 0
@@ -72,31 +72,31 @@ Partial Module LayoutCalculator
                     Select Case GroupSize
                         Case Is = 16
                             For slot = 1 To 16
-                                ImpositionState.GroupPageNumbers(slot) = Layout17(slot, groupNo)
+                                ImpositionState.GroupPageNumbers(slot) = SixteenPageGroupTable(slot, groupNo)
                             Next
                         Case Is = 12
                             For slot = 1 To 12
-                                ImpositionState.GroupPageNumbers(slot) = Layout13(slot, groupNo)
+                                ImpositionState.GroupPageNumbers(slot) = TwelvePageGroupTable(slot, groupNo)
                             Next
                         Case Is = 8
                             For slot = 1 To 8
-                                ImpositionState.GroupPageNumbers(slot) = EighthSpreadTable(slot, groupNo)
+                                ImpositionState.GroupPageNumbers(slot) = EightPageGroupTable(slot, groupNo)
                             Next
                         Case Is = 6
                             For slot = 1 To 6
-                                ImpositionState.GroupPageNumbers(slot) = Layout7(slot, groupNo)
+                                ImpositionState.GroupPageNumbers(slot) = SixPageGroupTable(slot, groupNo)
                             Next
                         Case Is = 4
                             For slot = 1 To 4
-                                ImpositionState.GroupPageNumbers(slot) = Layout5(slot, groupNo)
+                                ImpositionState.GroupPageNumbers(slot) = FourPageGroupTable(slot, groupNo)
                             Next
                         Case Is = 3
                             For slot = 1 To 3
-                                ImpositionState.GroupPageNumbers(slot) = Layout4(slot, groupNo)
+                                ImpositionState.GroupPageNumbers(slot) = ThreePageGroupTable(slot, groupNo)
                             Next
                         Case Is = 2
                             For slot = 1 To 2
-                                ImpositionState.GroupPageNumbers(slot) = HalfSpreadTable(slot, groupNo)
+                                ImpositionState.GroupPageNumbers(slot) = TwoPageGroupTable(slot, groupNo)
                             Next
                         Case Is = 1
                             ImpositionState.GroupPageNumbers(1) = BaseValues(groupNo)

@@ -21,14 +21,14 @@ Namespace Imposition
                 BaseValues = New Integer(r_n_o) {}
                 ' CInt rounds halves to even, so 16 pages give 5 columns for /3 and 3 for /6.
                 ' Tables use rows 1 to the group size, and row 0 stays unused.
-                HalfSpreadTable = New Integer(2, CInt(r_n_o / 2)) {}
-                Layout4 = New Integer(3, CInt(r_n_o / 3)) {}
-                Layout5 = New Integer(4, CInt(r_n_o / 4)) {}
-                Layout7 = New Integer(6, CInt(r_n_o / 6)) {}
-                EighthSpreadTable = New Integer(8, CInt(r_n_o / 8)) {}
-                Layout13 = New Integer(12, CInt(r_n_o / 12)) {}
-                Layout17 = New Integer(16, CInt(r_n_o / 16)) {}
-                Layout25 = New Integer(24, CInt(r_n_o / 24)) {}
+                TwoPageGroupTable = New Integer(2, CInt(r_n_o / 2)) {}
+                ThreePageGroupTable = New Integer(3, CInt(r_n_o / 3)) {}
+                FourPageGroupTable = New Integer(4, CInt(r_n_o / 4)) {}
+                SixPageGroupTable = New Integer(6, CInt(r_n_o / 6)) {}
+                EightPageGroupTable = New Integer(8, CInt(r_n_o / 8)) {}
+                TwelvePageGroupTable = New Integer(12, CInt(r_n_o / 12)) {}
+                SixteenPageGroupTable = New Integer(16, CInt(r_n_o / 16)) {}
+                TwentyFourPageGroupTable = New Integer(24, CInt(r_n_o / 24)) {}
                 tmp_id = 1
                 p_id_r = 0
 
@@ -58,31 +58,31 @@ Namespace Imposition
                 Select Case GroupSize
                     Case 16
                         For tmp_id = 1 To 16
-                            ImpositionState.GroupPageNumbers(tmp_id) = Layout17(tmp_id, 1)
+                            ImpositionState.GroupPageNumbers(tmp_id) = SixteenPageGroupTable(tmp_id, 1)
                         Next
                     Case 12
                         For tmp_id = 1 To 12
-                            ImpositionState.GroupPageNumbers(tmp_id) = Layout13(tmp_id, 1)
+                            ImpositionState.GroupPageNumbers(tmp_id) = TwelvePageGroupTable(tmp_id, 1)
                         Next
                     Case 8
                         For tmp_id = 1 To 8
-                            ImpositionState.GroupPageNumbers(tmp_id) = EighthSpreadTable(tmp_id, 1)
+                            ImpositionState.GroupPageNumbers(tmp_id) = EightPageGroupTable(tmp_id, 1)
                         Next
                     Case 6
                         For tmp_id = 1 To 6
-                            ImpositionState.GroupPageNumbers(tmp_id) = Layout7(tmp_id, 1)
+                            ImpositionState.GroupPageNumbers(tmp_id) = SixPageGroupTable(tmp_id, 1)
                         Next
                     Case 4
                         For tmp_id = 1 To 4
-                            ImpositionState.GroupPageNumbers(tmp_id) = Layout5(tmp_id, 1)
+                            ImpositionState.GroupPageNumbers(tmp_id) = FourPageGroupTable(tmp_id, 1)
                         Next
                     Case 3
                         For tmp_id = 1 To 3
-                            ImpositionState.GroupPageNumbers(tmp_id) = Layout4(tmp_id, 1)
+                            ImpositionState.GroupPageNumbers(tmp_id) = ThreePageGroupTable(tmp_id, 1)
                         Next
                     Case 2
                         For tmp_id = 1 To 2
-                            ImpositionState.GroupPageNumbers(tmp_id) = HalfSpreadTable(tmp_id, 1)
+                            ImpositionState.GroupPageNumbers(tmp_id) = TwoPageGroupTable(tmp_id, 1)
                         Next
                     Case 1
                         ImpositionState.GroupPageNumbers(1) = BaseValues(1)

@@ -236,7 +236,7 @@ Partial Module LayoutCalculator
             Dim groupNo As Integer = 1
             ' ReDim without Preserve discards earlier contents. For PageCount 42 the array is 5 ×
             ' 11 (indices 0..4 and 0..10).
-            ReDim Layout5(4, PageCount \ 4)
+            ReDim FourPageGroupTable(4, PageCount \ 4)
             If FullGroupCount > 1 Then
                 ' Each full group spans 4 × RowCount pages. With RowCount 2, group 3 covers pages
                 ' 17..24 and LastRowIndex is 16. The last full group is left for the block at the

@@ -61,15 +61,15 @@ Partial Friend Module LayoutCalculator
     Public FoldCount, BaseOffset, FullBlockItems, LastSheetIndex, BlockCount, CursorIndex As Integer 'indexy
 
     Public BaseValues(0) As Integer
-    Public HalfSpreadTable(2, 1) As Integer
-    Public Layout4(3, 1) As Integer
-    Public Layout5(4, 1) As Integer
-    Public Layout7(6, 1) As Integer
-    Public EighthSpreadTable(8, 1) As Integer
-    Public Layout13(12, 1) As Integer
-    Public Layout17(16, 1) As Integer
-    Public Layout25(24, 1) As Integer
-    Public Layout33(32, 1) As Integer
+    Public TwoPageGroupTable(2, 1) As Integer
+    Public ThreePageGroupTable(3, 1) As Integer
+    Public FourPageGroupTable(4, 1) As Integer
+    Public SixPageGroupTable(6, 1) As Integer
+    Public EightPageGroupTable(8, 1) As Integer
+    Public TwelvePageGroupTable(12, 1) As Integer
+    Public SixteenPageGroupTable(16, 1) As Integer
+    Public TwentyFourPageGroupTable(24, 1) As Integer
+    Public ThirtyTwoPageGroupTable(32, 1) As Integer
     Public LastRowIndex As Integer = 0
     Public HalfLayoutA(1, 1) As Integer
     Public HalfLayoutB(1, 1) As Integer

@@ -317,8 +317,8 @@ Namespace SignatureLayout
 
         ''' <summary>
         ''' Appends two rows for each position from LayoutCalculator.PageWidth up to the position
-        ''' count, taking pages from the Layout5 table built for the checked duplication option.
-        ''' Layout5 is indexed as (1 to 4, position), and row 0 is never used.
+        ''' count, taking pages from the FourPageGroupTable built for the checked duplication option.
+        ''' FourPageGroupTable is indexed as (1 to 4, position), and row 0 is never used.
         ''' </summary>
         Public Sub AddPagedSheets(startPage As Integer, endPage As Integer, signatureNumber As Integer, numberPositions As Boolean)
             ' startPage start
@@ -336,7 +336,7 @@ Namespace SignatureLayout
             LayoutCalculator.LastRowIndex = 0
 
 
-            ' These option blocks are separate Ifs, so the last checked one decides Layout5 and
+            ' These option blocks are separate Ifs, so the last checked one decides FourPageGroupTable and
             ' the count. With none checked, the count stays 0 and no rows are added for a positive
             ' startPage.
             If My.Forms.Form_Glowna.BI_4Powielone.Checked Then
@@ -344,12 +344,12 @@ Namespace SignatureLayout
                 ' pages: endPage 16 gives 1, 2, 15, 16 at position 1 and 3, 4, 13, 14 at position
                 ' 2. Page numbers do not shift with startPage, and positions below startPage keep
                 ' their default value.
-                ReDim LayoutCalculator.Layout5(4, endPage \ 4)
+                ReDim LayoutCalculator.FourPageGroupTable(4, endPage \ 4)
                 For Dom = startPage To endPage \ 4
-                    LayoutCalculator.Layout5(1, Dom) = 2 * Dom - 2 + 1
-                    LayoutCalculator.Layout5(2, Dom) = 2 * Dom - 2 + 2
-                    LayoutCalculator.Layout5(3, Dom) = endPage - 2 * Dom + 1
-                    LayoutCalculator.Layout5(4, Dom) = endPage - 2 * Dom + 2
+                    LayoutCalculator.FourPageGroupTable(1, Dom) = 2 * Dom - 2 + 1
+                    LayoutCalculator.FourPageGroupTable(2, Dom) = 2 * Dom - 2 + 2
+                    LayoutCalculator.FourPageGroupTable(3, Dom) = endPage - 2 * Dom + 1
+                    LayoutCalculator.FourPageGroupTable(4, Dom) = endPage - 2 * Dom + 2
                 Next
                 Ilosc4Powielone = endPage \ 4
             End If
@@ -358,12 +358,12 @@ Namespace SignatureLayout
                 ' The table is sized by the count that the row loop reads. Pages start at startPage:
                 ' startPage 5 and endPage 12 give 5, 6, 11, 12 and then 7, 8, 9, 10, with a count
                 ' of (12 - 5 + 1) \ 4 = 2.
-                ReDim LayoutCalculator.Layout5(4, (endPage - startPage + 1) \ 4)
+                ReDim LayoutCalculator.FourPageGroupTable(4, (endPage - startPage + 1) \ 4)
                 For Dom = 1 To (endPage - startPage + 1) \ 4
-                    LayoutCalculator.Layout5(1, Dom) = 2 * Dom - 2 + 0 + startPage
-                    LayoutCalculator.Layout5(2, Dom) = 2 * Dom - 2 + 1 + startPage
-                    LayoutCalculator.Layout5(3, Dom) = endPage - 2 * Dom + 1
-                    LayoutCalculator.Layout5(4, Dom) = endPage - 2 * Dom + 2
+                    LayoutCalculator.FourPageGroupTable(1, Dom) = 2 * Dom - 2 + 0 + startPage
+                    LayoutCalculator.FourPageGroupTable(2, Dom) = 2 * Dom - 2 + 1 + startPage
+                    LayoutCalculator.FourPageGroupTable(3, Dom) = endPage - 2 * Dom + 1
+                    LayoutCalculator.FourPageGroupTable(4, Dom) = endPage - 2 * Dom + 2
                 Next
                 Ilosc4Powielone = (endPage - startPage + 1) \ 4
                 LayoutCalculator.PageWidth = 1
@@ -373,12 +373,12 @@ Namespace SignatureLayout
                 ' There is one position per leaf pair. endPage 8 gives four positions: 1, 2, 7, 8,
                 ' then 3, 4, 5, 6. Positions 3 and 4 repeat these pages with the front and back
                 ' pairs swapped.
-                ReDim LayoutCalculator.Layout5(4, endPage \ 2)
+                ReDim LayoutCalculator.FourPageGroupTable(4, endPage \ 2)
                 For Dom = startPage To endPage \ 2
-                    LayoutCalculator.Layout5(1, Dom) = 2 * Dom - 2 + 1
-                    LayoutCalculator.Layout5(2, Dom) = 2 * Dom - 2 + 2
-                    LayoutCalculator.Layout5(3, Dom) = endPage - 2 * Dom + 1
-                    LayoutCalculator.Layout5(4, Dom) = endPage - 2 * Dom + 2
+                    LayoutCalculator.FourPageGroupTable(1, Dom) = 2 * Dom - 2 + 1
+                    LayoutCalculator.FourPageGroupTable(2, Dom) = 2 * Dom - 2 + 2
+                    LayoutCalculator.FourPageGroupTable(3, Dom) = endPage - 2 * Dom + 1
+                    LayoutCalculator.FourPageGroupTable(4, Dom) = endPage - 2 * Dom + 2
                 Next
                 Ilosc4Powielone = endPage \ 2
             End If
@@ -415,7 +415,7 @@ Namespace SignatureLayout
                     My.Forms.Form_Glowna.DataGridView_Skladka_M.Item(LookupString(77348), My.Forms.Form_Glowna.DataGridView_Skladka_M.RowCount - 1).Value = kN
 
                     ' In every branch of both mode blocks below, Gold marks the cells holding
-                    ' Layout5 rows 1 and 2 and Goldenrod those holding rows 3 and 4. The kN = 1
+                    ' FourPageGroupTable rows 1 and 2 and Goldenrod those holding rows 3 and 4. The kN = 1
                     ' row shows rows 1 and 4, and the kN = 2 row shows rows 2 and 3. Reorder the
                     ' colour and page arguments together.
                     If ImpositionState.BlankCellText = LookupString(6392) Then
@@ -423,26 +423,26 @@ Namespace SignatureLayout
                             Case LookupString(77282)
                                 If kN = 1 Then
                                     SetRowCellColors(Color.Goldenrod, Color.Gold, Color.Gold, Color.Goldenrod)
-                                    SetRowPages(LayoutCalculator.Layout5(4, NrPoz), LayoutCalculator.Layout5(1, NrPoz), LayoutCalculator.Layout5(1, NrPoz), LayoutCalculator.Layout5(4, NrPoz))
+                                    SetRowPages(LayoutCalculator.FourPageGroupTable(4, NrPoz), LayoutCalculator.FourPageGroupTable(1, NrPoz), LayoutCalculator.FourPageGroupTable(1, NrPoz), LayoutCalculator.FourPageGroupTable(4, NrPoz))
                                     SetTurnoverRowPages(91, 27, 91, 27)
                                     My.Forms.Form_Glowna.DataGridView_Skladka_M.Item(LookupString(76618), My.Forms.Form_Glowna.DataGridView_Skladka_M.RowCount - 1).Value = LookupString(77232) + My.Resources.ResourceStrings.skrotMB + My.Resources.ResourceStrings.skrotMC
                                 End If
                                 If kN = 2 Then
                                     SetRowCellColors(Color.Gold, Color.Goldenrod, Color.Goldenrod, Color.Gold)
-                                    SetRowPages(LayoutCalculator.Layout5(2, NrPoz), LayoutCalculator.Layout5(3, NrPoz), LayoutCalculator.Layout5(3, NrPoz), LayoutCalculator.Layout5(2, NrPoz))
+                                    SetRowPages(LayoutCalculator.FourPageGroupTable(2, NrPoz), LayoutCalculator.FourPageGroupTable(3, NrPoz), LayoutCalculator.FourPageGroupTable(3, NrPoz), LayoutCalculator.FourPageGroupTable(2, NrPoz))
                                     SetTurnoverRowPages(91, 27, 91, 27)
                                     My.Forms.Form_Glowna.DataGridView_Skladka_M.Item(LookupString(76618), My.Forms.Form_Glowna.DataGridView_Skladka_M.RowCount - 1).Value = LookupString(77232) + My.Resources.ResourceStrings.skrotMB + My.Resources.ResourceStrings.skrotMC
                                 End If
                             Case LookupString(77304)
                                 If kN = 1 Then
                                     SetRowCellColors(Color.Gold, Color.Goldenrod, Color.Goldenrod, Color.Gold)
-                                    SetRowPages(LayoutCalculator.Layout5(1, NrPoz), LayoutCalculator.Layout5(4, NrPoz), LayoutCalculator.Layout5(4, NrPoz), LayoutCalculator.Layout5(1, NrPoz))
+                                    SetRowPages(LayoutCalculator.FourPageGroupTable(1, NrPoz), LayoutCalculator.FourPageGroupTable(4, NrPoz), LayoutCalculator.FourPageGroupTable(4, NrPoz), LayoutCalculator.FourPageGroupTable(1, NrPoz))
                                     SetTurnoverRowPages(27, 91, 27, 91)
                                     My.Forms.Form_Glowna.DataGridView_Skladka_M.Item(LookupString(76618), My.Forms.Form_Glowna.DataGridView_Skladka_M.RowCount - 1).Value = LookupString(77232) + My.Resources.ResourceStrings.skrotMB + My.Resources.ResourceStrings.skrotMC
                                 End If
                                 If kN = 2 Then
                                     SetRowCellColors(Color.Goldenrod, Color.Gold, Color.Gold, Color.Goldenrod)
-                                    SetRowPages(LayoutCalculator.Layout5(3, NrPoz), LayoutCalculator.Layout5(2, NrPoz), LayoutCalculator.Layout5(2, NrPoz), LayoutCalculator.Layout5(3, NrPoz))
+                                    SetRowPages(LayoutCalculator.FourPageGroupTable(3, NrPoz), LayoutCalculator.FourPageGroupTable(2, NrPoz), LayoutCalculator.FourPageGroupTable(2, NrPoz), LayoutCalculator.FourPageGroupTable(3, NrPoz))
                                     SetTurnoverRowPages(27, 91, 27, 91)
                                     My.Forms.Form_Glowna.DataGridView_Skladka_M.Item(LookupString(76618), My.Forms.Form_Glowna.DataGridView_Skladka_M.RowCount - 1).Value = LookupString(77232) + My.Resources.ResourceStrings.skrotMB + My.Resources.ResourceStrings.skrotMC
                                 End If
@@ -450,13 +450,13 @@ Namespace SignatureLayout
                             Case LookupString(77326)
                                 If kN = 1 Then
                                     SetRowCellColors(Color.Gold, Color.Gold, Color.Goldenrod, Color.Goldenrod)
-                                    SetRowPages(LayoutCalculator.Layout5(1, NrPoz), LayoutCalculator.Layout5(1, NrPoz), LayoutCalculator.Layout5(4, NrPoz), LayoutCalculator.Layout5(4, NrPoz))
+                                    SetRowPages(LayoutCalculator.FourPageGroupTable(1, NrPoz), LayoutCalculator.FourPageGroupTable(1, NrPoz), LayoutCalculator.FourPageGroupTable(4, NrPoz), LayoutCalculator.FourPageGroupTable(4, NrPoz))
                                     SetTurnoverRowPages(27, 27, 27, 27)
                                     My.Forms.Form_Glowna.DataGridView_Skladka_M.Item(LookupString(76618), My.Forms.Form_Glowna.DataGridView_Skladka_M.RowCount - 1).Value = LookupString(77232) + My.Resources.ResourceStrings.skrotMB
                                 End If
                                 If kN = 2 Then
                                     SetRowCellColors(Color.Gold, Color.Gold, Color.Goldenrod, Color.Goldenrod)
-                                    SetRowPages(LayoutCalculator.Layout5(2, NrPoz), LayoutCalculator.Layout5(2, NrPoz), LayoutCalculator.Layout5(3, NrPoz), LayoutCalculator.Layout5(3, NrPoz))
+                                    SetRowPages(LayoutCalculator.FourPageGroupTable(2, NrPoz), LayoutCalculator.FourPageGroupTable(2, NrPoz), LayoutCalculator.FourPageGroupTable(3, NrPoz), LayoutCalculator.FourPageGroupTable(3, NrPoz))
                                     SetTurnoverRowPages(91, 91, 91, 91)
                                     My.Forms.Form_Glowna.DataGridView_Skladka_M.Item(LookupString(76618), My.Forms.Form_Glowna.DataGridView_Skladka_M.RowCount - 1).Value = LookupString(77232) + My.Resources.ResourceStrings.skrotMB
                                 End If
@@ -468,26 +468,26 @@ Namespace SignatureLayout
                             Case LookupString(77282)
                                 If kN = 1 Then
                                     SetRowCellColors(Color.Goldenrod, Color.Gold, Color.Gold, Color.Goldenrod)
-                                    SetRowPages(LayoutCalculator.Layout5(4, NrPoz), LayoutCalculator.Layout5(1, NrPoz), LayoutCalculator.Layout5(1, NrPoz), LayoutCalculator.Layout5(4, NrPoz))
+                                    SetRowPages(LayoutCalculator.FourPageGroupTable(4, NrPoz), LayoutCalculator.FourPageGroupTable(1, NrPoz), LayoutCalculator.FourPageGroupTable(1, NrPoz), LayoutCalculator.FourPageGroupTable(4, NrPoz))
                                     SetTurnoverRowPages(0, 0, 18, 18)
                                     My.Forms.Form_Glowna.DataGridView_Skladka_M.Item(LookupString(76618), My.Forms.Form_Glowna.DataGridView_Skladka_M.RowCount - 1).Value = LookupString(77232) + My.Resources.ResourceStrings.skrotMB + My.Resources.ResourceStrings.skrotMC
                                 End If
                                 If kN = 2 Then
                                     SetRowCellColors(Color.Gold, Color.Goldenrod, Color.Goldenrod, Color.Gold)
-                                    SetRowPages(LayoutCalculator.Layout5(2, NrPoz), LayoutCalculator.Layout5(3, NrPoz), LayoutCalculator.Layout5(3, NrPoz), LayoutCalculator.Layout5(2, NrPoz))
+                                    SetRowPages(LayoutCalculator.FourPageGroupTable(2, NrPoz), LayoutCalculator.FourPageGroupTable(3, NrPoz), LayoutCalculator.FourPageGroupTable(3, NrPoz), LayoutCalculator.FourPageGroupTable(2, NrPoz))
                                     SetTurnoverRowPages(0, 0, 18, 18)
                                     My.Forms.Form_Glowna.DataGridView_Skladka_M.Item(LookupString(76618), My.Forms.Form_Glowna.DataGridView_Skladka_M.RowCount - 1).Value = LookupString(77232) + My.Resources.ResourceStrings.skrotMB + My.Resources.ResourceStrings.skrotMC
                                 End If
                             Case LookupString(77304)
                                 If kN = 1 Then
                                     SetRowCellColors(Color.Gold, Color.Goldenrod, Color.Goldenrod, Color.Gold)
-                                    SetRowPages(LayoutCalculator.Layout5(1, NrPoz), LayoutCalculator.Layout5(4, NrPoz), LayoutCalculator.Layout5(4, NrPoz), LayoutCalculator.Layout5(1, NrPoz))
+                                    SetRowPages(LayoutCalculator.FourPageGroupTable(1, NrPoz), LayoutCalculator.FourPageGroupTable(4, NrPoz), LayoutCalculator.FourPageGroupTable(4, NrPoz), LayoutCalculator.FourPageGroupTable(1, NrPoz))
                                     SetTurnoverRowPages(18, 18, 0, 0)
                                     My.Forms.Form_Glowna.DataGridView_Skladka_M.Item(LookupString(76618), My.Forms.Form_Glowna.DataGridView_Skladka_M.RowCount - 1).Value = LookupString(77232) + My.Resources.ResourceStrings.skrotMB + My.Resources.ResourceStrings.skrotMC
                                 End If
                                 If kN = 2 Then
                                     SetRowCellColors(Color.Goldenrod, Color.Gold, Color.Gold, Color.Goldenrod)
-                                    SetRowPages(LayoutCalculator.Layout5(3, NrPoz), LayoutCalculator.Layout5(2, NrPoz), LayoutCalculator.Layout5(2, NrPoz), LayoutCalculator.Layout5(3, NrPoz))
+                                    SetRowPages(LayoutCalculator.FourPageGroupTable(3, NrPoz), LayoutCalculator.FourPageGroupTable(2, NrPoz), LayoutCalculator.FourPageGroupTable(2, NrPoz), LayoutCalculator.FourPageGroupTable(3, NrPoz))
                                     SetTurnoverRowPages(18, 18, 0, 0)
                                     My.Forms.Form_Glowna.DataGridView_Skladka_M.Item(LookupString(76618), My.Forms.Form_Glowna.DataGridView_Skladka_M.RowCount - 1).Value = LookupString(77232) + My.Resources.ResourceStrings.skrotMB + My.Resources.ResourceStrings.skrotMC
                                 End If
@@ -495,13 +495,13 @@ Namespace SignatureLayout
                             Case LookupString(77326)
                                 If kN = 1 Then
                                     SetRowCellColors(Color.Goldenrod, Color.Gold, Color.Goldenrod, Color.Gold)
-                                    SetRowPages(LayoutCalculator.Layout5(4, NrPoz), LayoutCalculator.Layout5(1, NrPoz), LayoutCalculator.Layout5(4, NrPoz), LayoutCalculator.Layout5(1, NrPoz))
+                                    SetRowPages(LayoutCalculator.FourPageGroupTable(4, NrPoz), LayoutCalculator.FourPageGroupTable(1, NrPoz), LayoutCalculator.FourPageGroupTable(4, NrPoz), LayoutCalculator.FourPageGroupTable(1, NrPoz))
                                     SetTurnoverRowPages(0, 0, 0, 0)
                                     My.Forms.Form_Glowna.DataGridView_Skladka_M.Item(LookupString(76618), My.Forms.Form_Glowna.DataGridView_Skladka_M.RowCount - 1).Value = LookupString(77232) + My.Resources.ResourceStrings.skrotMB
                                 End If
                                 If kN = 2 Then
                                     SetRowCellColors(Color.Gold, Color.Goldenrod, Color.Gold, Color.Goldenrod)
-                                    SetRowPages(LayoutCalculator.Layout5(2, NrPoz), LayoutCalculator.Layout5(3, NrPoz), LayoutCalculator.Layout5(2, NrPoz), LayoutCalculator.Layout5(3, NrPoz))
+                                    SetRowPages(LayoutCalculator.FourPageGroupTable(2, NrPoz), LayoutCalculator.FourPageGroupTable(3, NrPoz), LayoutCalculator.FourPageGroupTable(2, NrPoz), LayoutCalculator.FourPageGroupTable(3, NrPoz))
                                     SetTurnoverRowPages(0, 0, 0, 0)
                                     My.Forms.Form_Glowna.DataGridView_Skladka_M.Item(LookupString(76618), My.Forms.Form_Glowna.DataGridView_Skladka_M.RowCount - 1).Value = LookupString(77232) + My.Resources.ResourceStrings.skrotMB
                                 End If

@@ -14,28 +14,28 @@ Partial Module BindingColorizer
         Dim w As Integer = 0
 
         If Form_Glowna.BI_4Powielone.Checked Then
-            LayoutCalculator.Layout5 = New Integer(4, e \ 4) {}
+            LayoutCalculator.FourPageGroupTable = New Integer(4, e \ 4) {}
             For r = 1 To e \ 4
                 ' For e = 16 and r = 1 the values are 1, 2, 15 and 16, so each r pairs two front
                 ' pages with two back pages.
-                LayoutCalculator.Layout5(1, r) = 2 * r - 2 + 1
-                LayoutCalculator.Layout5(2, r) = 2 * r - 2 + 2
-                LayoutCalculator.Layout5(3, r) = e - 2 * r + 1
-                LayoutCalculator.Layout5(4, r) = e - 2 * r + 2
+                LayoutCalculator.FourPageGroupTable(1, r) = 2 * r - 2 + 1
+                LayoutCalculator.FourPageGroupTable(2, r) = 2 * r - 2 + 2
+                LayoutCalculator.FourPageGroupTable(3, r) = e - 2 * r + 1
+                LayoutCalculator.FourPageGroupTable(4, r) = e - 2 * r + 2
             Next
             o = e \ 4
         End If
         If Form_Glowna.BI_SzytoKlejona4.Checked Then  ' szyto-klejóna naokładkę
             ' This array is sized from d and e, so it holds the columns 1 to o that the loop
             ' below reads.
-            LayoutCalculator.Layout5 = New Integer(4, (e - d + 1) \ 4) {}
+            LayoutCalculator.FourPageGroupTable = New Integer(4, (e - d + 1) \ 4) {}
             For r = 1 To (e - d + 1) \ 4
                 ' Page values are offset by d. For example, with d = 3 and e = 18, r = 1 gives 3,
                 ' 4, 17 and 18, and o = (18 - 3 + 1) \ 4 = 4.
-                LayoutCalculator.Layout5(1, r) = 2 * r - 2 + 0 + d
-                LayoutCalculator.Layout5(2, r) = 2 * r - 2 + 1 + d
-                LayoutCalculator.Layout5(3, r) = e - 2 * r + 1
-                LayoutCalculator.Layout5(4, r) = e - 2 * r + 2
+                LayoutCalculator.FourPageGroupTable(1, r) = 2 * r - 2 + 0 + d
+                LayoutCalculator.FourPageGroupTable(2, r) = 2 * r - 2 + 1 + d
+                LayoutCalculator.FourPageGroupTable(3, r) = e - 2 * r + 1
+                LayoutCalculator.FourPageGroupTable(4, r) = e - 2 * r + 2
             Next
             o = (e - d + 1) \ 4
             ' In a sewn-and-glued cover layout the sheet group is the loop counter r, not the
@@ -44,14 +44,14 @@ Partial Module BindingColorizer
         End If
 
         ' The mode blocks run in order. If more than one mode is checked, the last one that runs
-        ' replaces Layout5 and o.
+        ' replaces FourPageGroupTable and o.
         If Form_Glowna.BI_KartkiPowieloneK.Checked Then
-            LayoutCalculator.Layout5 = New Integer(4, e \ 2) {}
+            LayoutCalculator.FourPageGroupTable = New Integer(4, e \ 2) {}
             For r = 1 To e \ 2
-                LayoutCalculator.Layout5(1, r) = 2 * r - 2 + 1
-                LayoutCalculator.Layout5(2, r) = 2 * r - 2 + 2
-                LayoutCalculator.Layout5(3, r) = e - 2 * r + 1
-                LayoutCalculator.Layout5(4, r) = e - 2 * r + 2
+                LayoutCalculator.FourPageGroupTable(1, r) = 2 * r - 2 + 1
+                LayoutCalculator.FourPageGroupTable(2, r) = 2 * r - 2 + 2
+                LayoutCalculator.FourPageGroupTable(3, r) = e - 2 * r + 1
+                LayoutCalculator.FourPageGroupTable(4, r) = e - 2 * r + 2
             Next
             o = e \ 2
         End If
@@ -98,9 +98,9 @@ Partial Module BindingColorizer
                     '  kolor slabszy
                     If w = 1 Then SetTurnoverRowValues(27, 27, 27, 27, 27, 27)
 
-                    ' The first row of a pair takes Layout5 rows 1 and 4, and the second takes
+                    ' The first row of a pair takes FourPageGroupTable rows 1 and 4, and the second takes
                     ' rows 2 and 3. For e = 16 and r = 1 the rows show 1|16 and then 2|15.
-                    SetRowValues(LayoutCalculator.Layout5(1, r), LayoutCalculator.Layout5(1, r), LayoutCalculator.Layout5(1, r), LayoutCalculator.Layout5(4, r), LayoutCalculator.Layout5(4, r), LayoutCalculator.Layout5(4, r))
+                    SetRowValues(LayoutCalculator.FourPageGroupTable(1, r), LayoutCalculator.FourPageGroupTable(1, r), LayoutCalculator.FourPageGroupTable(1, r), LayoutCalculator.FourPageGroupTable(4, r), LayoutCalculator.FourPageGroupTable(4, r), LayoutCalculator.FourPageGroupTable(4, r))
 
                 End If
 
@@ -109,7 +109,7 @@ Partial Module BindingColorizer
                     '  kolor slabszy
                     If w = 2 Then SetTurnoverRowValues(91, 91, 91, 91, 91, 91)
 
-                    SetRowValues(LayoutCalculator.Layout5(2, r), LayoutCalculator.Layout5(2, r), LayoutCalculator.Layout5(2, r), LayoutCalculator.Layout5(3, r), LayoutCalculator.Layout5(3, r), LayoutCalculator.Layout5(3, r))
+                    SetRowValues(LayoutCalculator.FourPageGroupTable(2, r), LayoutCalculator.FourPageGroupTable(2, r), LayoutCalculator.FourPageGroupTable(2, r), LayoutCalculator.FourPageGroupTable(3, r), LayoutCalculator.FourPageGroupTable(3, r), LayoutCalculator.FourPageGroupTable(3, r))
 
                 End If
 
