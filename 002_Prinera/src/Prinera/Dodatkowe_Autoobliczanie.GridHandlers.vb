@@ -131,7 +131,7 @@ Partial Public Class Dodatkowe_Autoobliczanie
         End If
         UsunWiersz.Enabled = True
     End Sub
-    Private Sub OnUsersChanged(sender As Object, e As EventArgs) Handles nud_Uzytki.ValueChanged
+    Private Sub OnUpsPerSheetChanged(sender As Object, e As EventArgs) Handles nud_Uzytki.ValueChanged
         UsagePerSheet = nud_Uzytki.Value
         Text = TitleText & UsagePerSheet
         ' CanUpdate keeps the result from being reset when this is not set.

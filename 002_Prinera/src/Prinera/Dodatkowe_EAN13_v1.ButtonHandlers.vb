@@ -67,7 +67,7 @@ Partial Public Class Dodatkowe_EAN13_v1
         End If
     End Sub
 
-    Private Sub OnCalculateClick(ByVal sender As Object, ByVal e As EventArgs) Handles nud_Skala.ValueChanged
+    Private Sub OnScaleChanged(ByVal sender As Object, ByVal e As EventArgs) Handles nud_Skala.ValueChanged
         Oblicz_kod()
     End Sub
 
@@ -271,11 +271,11 @@ Partial Public Class Dodatkowe_EAN13_v1
         Cursor.Current = Cursors.Default
     End Sub
 
-    Private Sub RecalculateOnDigitsChange(ByVal sender As Object, ByVal e As EventArgs) Handles Nud_MarginesLP.ValueChanged
+    Private Sub RecalculateOnMarginLeftRightChange(ByVal sender As Object, ByVal e As EventArgs) Handles Nud_MarginesLP.ValueChanged
         Oblicz_kod()
     End Sub
 
-    Private Sub RecalculateOnEan8Change(ByVal sender As Object, ByVal e As EventArgs) Handles Nud_MarginesGD.ValueChanged
+    Private Sub RecalculateOnMarginTopBottomChange(ByVal sender As Object, ByVal e As EventArgs) Handles Nud_MarginesGD.ValueChanged
         Oblicz_kod()
     End Sub
 
@@ -283,15 +283,15 @@ Partial Public Class Dodatkowe_EAN13_v1
         Oblicz_kod()
     End Sub
 
-    Private Sub RecalculateOnMarginLeftChange(ByVal sender As Object, ByVal e As EventArgs) Handles RB_5cyfr.CheckedChanged
+    Private Sub RecalculateOnFiveDigitsChange(ByVal sender As Object, ByVal e As EventArgs) Handles RB_5cyfr.CheckedChanged
         Oblicz_kod()
     End Sub
 
-    Private Sub RecalculateOnMarginTopChange(ByVal sender As Object, ByVal e As EventArgs) Handles RB_0cyfr.CheckedChanged
+    Private Sub RecalculateOnNoAddOnChange(ByVal sender As Object, ByVal e As EventArgs) Handles RB_0cyfr.CheckedChanged
         Oblicz_kod()
     End Sub
 
-    Private Sub RecalculateOnTextChange(ByVal sender As Object, ByVal e As EventArgs) Handles SB_EAN8.ValueChanged
+    Private Sub RecalculateOnEan8Toggle(ByVal sender As Object, ByVal e As EventArgs) Handles SB_EAN8.ValueChanged
         Oblicz_kod()
     End Sub
 
@@ -375,7 +375,7 @@ Partial Public Class Dodatkowe_EAN13_v1
         Return Result
     End Function
 
-    Private Sub RecalculateOnOptionChange(ByVal sender As Object, ByVal e As EventArgs) Handles TB_SingleCode.TextChanged
+    Private Sub RecalculateOnCodeTextChange(ByVal sender As Object, ByVal e As EventArgs) Handles TB_SingleCode.TextChanged
         Oblicz_kod()
     End Sub
 

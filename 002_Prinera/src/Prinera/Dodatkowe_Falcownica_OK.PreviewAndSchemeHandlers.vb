@@ -145,11 +145,11 @@ Partial Public Class Dodatkowe_Falcownica_OK
         Me.Refresh()
     End Sub
 
-    Private Sub OnFilePageChanged(sender As Object, e As EventArgs) Handles btn_PreviewTrue.CheckedChanged
+    Private Sub OnPreviewToggled(sender As Object, e As EventArgs) Handles btn_PreviewTrue.CheckedChanged
         GenerujPodglad(Convert.ToInt32(nud_Filepage.Value))
     End Sub
 
-    Private Sub OnPageRefreshClick(sender As Object, e As EventArgs) Handles btn_Wymiarowanie.CheckedChanged
+    Private Sub OnDimensionsToggled(sender As Object, e As EventArgs) Handles btn_Wymiarowanie.CheckedChanged
         GenerujPodglad(Convert.ToInt32(nud_Filepage.Value))
     End Sub
 
@@ -158,7 +158,7 @@ Partial Public Class Dodatkowe_Falcownica_OK
         Viewer.ShowVerticalScrollbar = btn_PaskiPrzewijania.Checked
     End Sub
 
-    Private Sub OnResetModesClick(sender As Object, e As EventArgs) Handles btn_SIATKA_I.CheckedChanged
+    Private Sub OnGridToggled(sender As Object, e As EventArgs) Handles btn_SIATKA_I.CheckedChanged
         'wyłączam pozostałe kursory zaznaczam tylko przesuwanie
         btn_Lupka.Checked = False
         btn_WorkMode.Checked = False
@@ -193,7 +193,7 @@ Partial Public Class Dodatkowe_Falcownica_OK
         Viewer.ZoomMode = ceTe.DynamicPDF.Viewer.Zoom.FitWidth
     End Sub
 
-    Private Sub OnZoomModeFitPageClick(sender As Object, e As EventArgs) Handles btn_ViewerWysokosc.Click
+    Private Sub OnZoomModeFitHeightClick(sender As Object, e As EventArgs) Handles btn_ViewerWysokosc.Click
         'ustawiam że przesuwanie
         btn_Lupka.Checked = False
         btn_WorkMode.Checked = False
@@ -234,7 +234,7 @@ Partial Public Class Dodatkowe_Falcownica_OK
         End Try
     End Sub
 
-    Private Sub OnZoomModeActualClick(sender As Object, e As EventArgs) Handles btn_ViewerFit.Click
+    Private Sub OnZoomModeFitPageClick(sender As Object, e As EventArgs) Handles btn_ViewerFit.Click
         'ustawiam że przesuwanie
         btn_Lupka.Checked = False
         btn_WorkMode.Checked = False
@@ -242,7 +242,7 @@ Partial Public Class Dodatkowe_Falcownica_OK
         Viewer.ZoomMode = ceTe.DynamicPDF.Viewer.Zoom.FitPage
     End Sub
 
-    Private Sub OnPageDisplayRefresh(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles nud_Filepage.ValueChanged
+    Private Sub OnFilePageChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles nud_Filepage.ValueChanged
 
         GenerujPodglad(Convert.ToInt32(nud_Filepage.Value))
 
@@ -264,7 +264,7 @@ Partial Public Class Dodatkowe_Falcownica_OK
 
     End Sub
 
-    Private Sub OnSchematicScaleChanged(sender As Object, e As EventArgs) Handles ZnacznikiFalcGrubosc.ValueChanged
+    Private Sub OnSchemeThicknessChanged(sender As Object, e As EventArgs) Handles ZnacznikiFalcGrubosc.ValueChanged
         If _isDirty Then
             ' Unlike the other scheme handlers, this value is not rounded before it is written.
             ConfigXml.GetElementsByTagName(CStr(sender.name))(ListaSchematow.SelectedIndex).InnerText = CStr(sender.value * SettingsExporter.UnitScale).ToString(InvariantCulture)

@@ -67,10 +67,10 @@ Partial Public Class Dodatkowe_GeneratorPaskow
     End Sub
 
     ''' <summary>
-    ''' Despite its name, this handles MouseUp. Only a right click relabels the two colour buttons
+    ''' Handles MouseUp on the cubes. Only a right click relabels the two colour buttons
     ''' with the cube's control name, which ties the menu to that cube.
     ''' </summary>
-    Private Sub OnColorButtonMouseDown (d As Object, e As MouseEventArgs) Handles OptionCheckBox9.MouseUp, OptionCheckBox8.MouseUp, OptionCheckBox7.MouseUp, OptionCheckBox12.MouseUp, OptionCheckBox11.MouseUp, OptionCheckBox10.MouseUp,
+    Private Sub OnCubeMouseUp (d As Object, e As MouseEventArgs) Handles OptionCheckBox9.MouseUp, OptionCheckBox8.MouseUp, OptionCheckBox7.MouseUp, OptionCheckBox12.MouseUp, OptionCheckBox11.MouseUp, OptionCheckBox10.MouseUp,
         OptionCheckBox3.MouseUp, OptionCheckBox2.MouseUp, OptionCheckBox1.MouseUp, OptionCheckBox6.MouseUp, OptionCheckBox5.MouseUp, OptionCheckBox4.MouseUp
 
         If e.Button = System.Windows.Forms.MouseButtons.Right Then

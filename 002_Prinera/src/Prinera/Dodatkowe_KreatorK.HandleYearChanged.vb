@@ -367,12 +367,12 @@ Partial Class Dodatkowe_KreatorK
     ''' _isDirty2 is true only while the button is held down, and the preview is redrawn on both
     ''' press and release.
     ''' </summary>
-    Private Sub HandleHorizontalAlignMouseDown(sender As Object, e As System.Windows.Forms.MouseEventArgs) Handles btn_PodgladDniRoku.MouseDown
+    Private Sub HandleDaysPreviewMouseDown(sender As Object, e As System.Windows.Forms.MouseEventArgs) Handles btn_PodgladDniRoku.MouseDown
         _isDirty2 = True
         Narysuj_podglad(False, _previewPage)
     End Sub
 
-    Private Sub HandleVerticalAlignMouseUp(sender As Object, e As System.Windows.Forms.MouseEventArgs) Handles btn_PodgladDniRoku.MouseUp
+    Private Sub HandleDaysPreviewMouseUp(sender As Object, e As System.Windows.Forms.MouseEventArgs) Handles btn_PodgladDniRoku.MouseUp
         _isDirty2 = False
         Narysuj_podglad(False, _previewPage)
     End Sub

@@ -95,7 +95,7 @@ Partial Public Class Dodatkowe_NakStary
     ''' Until IsInitialized is set, the switch is left untouched, but UpdatePageRangeState still
     ''' runs on every change.
     ''' </summary>
-    Private Sub ToggleSwitch_Click(d As Object, e As EventArgs) Handles II_Od_strony_0.ValueChanged, II_Od_strony_1.ValueChanged, II_Od_strony_2.ValueChanged, II_Od_strony_3.ValueChanged, II_Od_strony_4.ValueChanged, II_Od_strony_5.ValueChanged, II_Od_strony_6.ValueChanged, II_Od_strony_7.ValueChanged, II_Od_strony_8.ValueChanged, II_Od_strony_9.ValueChanged
+    Private Sub OnFromPageValueChanged(d As Object, e As EventArgs) Handles II_Od_strony_0.ValueChanged, II_Od_strony_1.ValueChanged, II_Od_strony_2.ValueChanged, II_Od_strony_3.ValueChanged, II_Od_strony_4.ValueChanged, II_Od_strony_5.ValueChanged, II_Od_strony_6.ValueChanged, II_Od_strony_7.ValueChanged, II_Od_strony_8.ValueChanged, II_Od_strony_9.ValueChanged
         If IsInitialized Then
             If FromInputs(Microsoft.VisualBasic.Right(CStr(d.Name), 1)).Value = FirstPageInputs(Microsoft.VisualBasic.Right(CStr(d.Name), 1)).Value Then
                 ExcludeSwitches(Microsoft.VisualBasic.Right(CStr(d.Name), 1)).Enabled = True

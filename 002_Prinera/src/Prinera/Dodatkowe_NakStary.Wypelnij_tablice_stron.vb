@@ -4,7 +4,7 @@ Namespace Prinera
 Partial Public Class Dodatkowe_NakStary
     Inherits DevComponents.DotNetBar.Office2007Form
 
-    Private Sub OnRangeCheckedChanged(sender As Object, e As EventArgs) Handles II_Do_strony_9.ValueChanged, II_Do_strony_8.ValueChanged, II_Do_strony_7.ValueChanged, II_Do_strony_6.ValueChanged, II_Do_strony_5.ValueChanged, II_Do_strony_4.ValueChanged, II_Do_strony_3.ValueChanged, II_Do_strony_2.ValueChanged, II_Do_strony_1.ValueChanged, II_Do_strony_0.ValueChanged
+    Private Sub OnToPageValueChanged(sender As Object, e As EventArgs) Handles II_Do_strony_9.ValueChanged, II_Do_strony_8.ValueChanged, II_Do_strony_7.ValueChanged, II_Do_strony_6.ValueChanged, II_Do_strony_5.ValueChanged, II_Do_strony_4.ValueChanged, II_Do_strony_3.ValueChanged, II_Do_strony_2.ValueChanged, II_Do_strony_1.ValueChanged, II_Do_strony_0.ValueChanged
         If IsInitialized Then
             ' The last character of the sender's name is the row digit 0–9, so each control only
             ' touches its own row. The repeat switch is enabled only when both range bounds are

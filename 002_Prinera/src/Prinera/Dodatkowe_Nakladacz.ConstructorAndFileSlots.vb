@@ -372,7 +372,7 @@ Partial Public Class Dodatkowe_Nakladacz
     ''' This handles the start-page spinner II_Od_strony_0. The new start page is stored for the
     ''' active slot, and the page table and preview are rebuilt.
     ''' </summary>
-    Private Sub HandleToPageChanged(d As Object, e As EventArgs) Handles II_Od_strony_0.ValueChanged
+    Private Sub HandleFromPageChanged(d As Object, e As EventArgs) Handles II_Od_strony_0.ValueChanged
         ' Writes made by load, open and clear happen while IsInitialized is False, so they do not
         ' reach the slot arrays or trigger a rebuild here.
         If IsInitialized = True Then

@@ -184,7 +184,7 @@ Partial Public Class Dodatkowe_Nakladacz
         RebuildPreview()
     End Sub
 
-    Private Sub OnRefreshPageCountClick(ByVal sender As Object, ByVal e As System.EventArgs) Handles _
+    Private Sub OnBaseMultiplierChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles _
         II_MnoznikBazowy.ValueChanged
         UpdatePageCount()
     End Sub
@@ -264,7 +264,7 @@ Partial Public Class Dodatkowe_Nakladacz
         Me.LabelX2.Enabled = II_MnoznikBazowy.Enabled
     End Sub
 
-    Private Sub OnRefreshClick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles _
+    Private Sub OnPreviewPageChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles _
         II_PokazStrone.ValueChanged
         RebuildPreview()
     End Sub

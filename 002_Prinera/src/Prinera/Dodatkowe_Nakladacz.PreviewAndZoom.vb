@@ -231,7 +231,7 @@ Zabezpieczenie:
         Viewer1.Visible = ButtonX_Wykonaj.Enabled
     End Sub
 
-    Private Sub ZoomOutSmallClick(sender As Object, e As EventArgs) Handles btn_ViewerFit.Click
+    Private Sub FitPageClick(sender As Object, e As EventArgs) Handles btn_ViewerFit.Click
         btn_Lupka.Checked = False
         btn_WorkMode.Checked = False
         Viewer1.WorkMode = O2S.Components.PDFView4NET.UserInteractiveWorkMode.Normal
@@ -242,7 +242,7 @@ Zabezpieczenie:
         Viewer1.Zoom = Viewer1.Zoom - 2
     End Sub
 
-    Private Sub FitPageClick(sender As Object, e As EventArgs) Handles btn_ViewerSzerokosc.Click
+    Private Sub FitWidthClick(sender As Object, e As EventArgs) Handles btn_ViewerSzerokosc.Click
         btn_Lupka.Checked = False
         btn_WorkMode.Checked = False
 
@@ -251,7 +251,7 @@ Zabezpieczenie:
         Viewer1.ZoomMode = O2S.Components.PDFView4NET.PDFZoomMode.FitWidth
     End Sub
 
-    Private Sub FitWidthClick(sender As Object, e As EventArgs) Handles btn_ViewerWysokosc.Click
+    Private Sub FitHeightClick(sender As Object, e As EventArgs) Handles btn_ViewerWysokosc.Click
         btn_Lupka.Checked = False
         btn_WorkMode.Checked = False
         Viewer1.WorkMode = O2S.Components.PDFView4NET.UserInteractiveWorkMode.Normal
@@ -282,7 +282,7 @@ Zabezpieczenie:
 
     End Sub
 
-    Private Sub ZoomOutLargeClick(sender As Object, e As EventArgs) Handles btn_Zoom500.Click
+    Private Sub ZoomOutClick(sender As Object, e As EventArgs) Handles btn_Zoom500.Click
 
         btn_Lupka.Checked = False
         btn_WorkMode.Checked = False
@@ -338,21 +338,21 @@ Zabezpieczenie:
         End If
     End Sub
 
-    Private Sub SizeValueChanged(sender As Object, e As EventArgs) Handles NUD_szerokosc_strony_NK.ValueChanged
+    Private Sub PageWidthValueChanged(sender As Object, e As EventArgs) Handles NUD_szerokosc_strony_NK.ValueChanged
         If IsInitialized = True Then
             Call RebuildPreview()
         End If
 
     End Sub
 
-    Private Sub SpacingValueChanged(sender As Object, e As EventArgs) Handles NUD_wysokosc_strony_NK.ValueChanged
+    Private Sub PageHeightValueChanged(sender As Object, e As EventArgs) Handles NUD_wysokosc_strony_NK.ValueChanged
         If IsInitialized = True Then
             Call RebuildPreview()
         End If
 
     End Sub
 
-    Private Sub OffsetValueChanged(sender As Object, e As EventArgs) Handles nud_Spad.ValueChanged
+    Private Sub BleedValueChanged(sender As Object, e As EventArgs) Handles nud_Spad.ValueChanged
         If IsInitialized = True Then
             Call RebuildPreview()
         End If

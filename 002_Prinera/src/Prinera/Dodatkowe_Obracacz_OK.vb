@@ -28,7 +28,7 @@ Public Class Dodatkowe_Obracacz_OK
     ''' Escape only raises a flag, which Obroc polls between pages. KeyPreview on the form lets the
     ''' key arrive here before the focused control.
     ''' </summary>
-    Private Sub KeyPressEventHandler(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles Me.KeyDown
+    Private Sub OnFormKeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles Me.KeyDown
         If e.KeyCode = Keys.Escape Then
             ESC_klawisz = True
         End If

@@ -90,7 +90,7 @@ Partial Class Dodatkowe_Oczkowator2
         End If
     End Sub
 
-    Private Sub OnRingOptionChanged(ByVal d As Object, ByVal e As EventArgs) Handles nud_GruboscMarkera.ValueChanged
+    Private Sub OnMarkerThicknessChanged(ByVal d As Object, ByVal e As EventArgs) Handles nud_GruboscMarkera.ValueChanged
         Narysuj_podglad()
     End Sub
 
@@ -104,11 +104,11 @@ Partial Class Dodatkowe_Oczkowator2
         Narysuj_podglad()
     End Sub
 
-    Private Sub OnEyeStyleChanged(ByVal d As Object, ByVal e As EventArgs) Handles nud_Odsuniecie.ValueChanged
+    Private Sub OnEyeOffsetChanged(ByVal d As Object, ByVal e As EventArgs) Handles nud_Odsuniecie.ValueChanged
         Narysuj_podglad()
     End Sub
 
-    Private Sub OnEyeSizeChanged(ByVal d As Object, ByVal e As EventArgs) Handles nud_Filepage.ValueChanged
+    Private Sub OnFilePageChanged(ByVal d As Object, ByVal e As EventArgs) Handles nud_Filepage.ValueChanged
         Narysuj_podglad()
     End Sub
 
@@ -206,7 +206,7 @@ Partial Class Dodatkowe_Oczkowator2
         Narysuj_podglad()
     End Sub
 
-    Private Sub OnDescriptionChanged(ByVal d As Object, ByVal e As EventArgs) Handles nud_StopienPisma.ValueChanged
+    Private Sub OnFontSizeChanged(ByVal d As Object, ByVal e As EventArgs) Handles nud_StopienPisma.ValueChanged
         Narysuj_podglad()
     End Sub
 
@@ -214,17 +214,17 @@ Partial Class Dodatkowe_Oczkowator2
     ''' The caption text is picked up when the box loses focus, not on every keystroke. It redraws
     ''' only while the own-caption switch is on.
     ''' </summary>
-    Private Sub OnOwnDescriptionChecked(ByVal d As Object, ByVal e As EventArgs) Handles tb_Opis.LostFocus
+    Private Sub OnDescriptionLostFocus(ByVal d As Object, ByVal e As EventArgs) Handles tb_Opis.LostFocus
         If sb_OpisWlasny.Value Then
             Narysuj_podglad()
         End If
     End Sub
 
-    Private Sub OnLabelTextChanged(ByVal d As Object, ByVal e As EventArgs) Handles sb_Bold.ValueChanged
+    Private Sub OnBoldToggled(ByVal d As Object, ByVal e As EventArgs) Handles sb_Bold.ValueChanged
         Narysuj_podglad()
     End Sub
 
-    Private Sub OnLabelPositionChanged(ByVal d As Object, ByVal e As EventArgs) Handles sb_SrodekOczka.ValueChanged
+    Private Sub OnCenterCrossToggled(ByVal d As Object, ByVal e As EventArgs) Handles sb_SrodekOczka.ValueChanged
         Narysuj_podglad()
     End Sub
 
@@ -240,7 +240,7 @@ Partial Class Dodatkowe_Oczkowator2
         If sb_SrodekOczka.Value Then Page.Elements.Add(New ceTe.DynamicPDF.PageElements.Line(x, y - r, x, y + r, kontur, kolor_kontur))
     End Sub
 
-    Private Sub OnCenterMarkChanged(ByVal d As Object, ByVal e As EventArgs) Handles nud_OdstepSrodkow.ValueChanged
+    Private Sub OnCenterSpacingChanged(ByVal d As Object, ByVal e As EventArgs) Handles nud_OdstepSrodkow.ValueChanged
         Narysuj_podglad()
     End Sub
 
@@ -372,19 +372,19 @@ Partial Class Dodatkowe_Oczkowator2
         Narysuj_podglad()
     End Sub
 
-    Private Sub OnGapChanged(ByVal d As Object, ByVal e As EventArgs) Handles sb_ZzPrawej.ValueChanged
+    Private Sub OnFromRightToggled(ByVal d As Object, ByVal e As EventArgs) Handles sb_ZzPrawej.ValueChanged
         Narysuj_podglad()
     End Sub
 
-    Private Sub OnAngleChanged(ByVal d As Object, ByVal e As EventArgs) Handles sb_ZDolu.ValueChanged
+    Private Sub OnFromBottomToggled(ByVal d As Object, ByVal e As EventArgs) Handles sb_ZDolu.ValueChanged
         Narysuj_podglad()
     End Sub
 
-    Private Sub OnStartAngleChanged(ByVal d As Object, ByVal e As EventArgs) Handles nud_ZakladkaLP.ValueChanged
+    Private Sub OnOverlapLeftRightChanged(ByVal d As Object, ByVal e As EventArgs) Handles nud_ZakladkaLP.ValueChanged
         Narysuj_podglad()
     End Sub
 
-    Private Sub OnSpacingChanged(ByVal d As Object, ByVal e As EventArgs) Handles nud_ZakladkaGD.ValueChanged
+    Private Sub OnOverlapTopBottomChanged(ByVal d As Object, ByVal e As EventArgs) Handles nud_ZakladkaGD.ValueChanged
         Narysuj_podglad()
     End Sub
 

@@ -153,13 +153,13 @@ Partial Public Class Dodatkowe_Oczkowator2
 
 #Region " Zdarzenia od VIEWERA "
 
-    Private Sub RefreshOnClosing(ByVal sender As Object, ByVal e As System.ComponentModel.CancelEventArgs) Handles OpenFileDialog1.FileOk
+    Private Sub RefreshOnFileOk(ByVal sender As Object, ByVal e As System.ComponentModel.CancelEventArgs) Handles OpenFileDialog1.FileOk
         Me.Refresh()
     End Sub
-    Private Sub RefreshOnResize(ByVal sender As Object, ByVal e As System.EventArgs) Handles OpenFileDialog1.Disposed
+    Private Sub RefreshOnDialogDisposed(ByVal sender As Object, ByVal e As System.EventArgs) Handles OpenFileDialog1.Disposed
         Me.Refresh()
     End Sub
-    Private Sub RefreshOnLoad(ByVal sender As Object, ByVal e As System.EventArgs) Handles ExpandablePanel5.Click
+    Private Sub RefreshOnPanel5Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles ExpandablePanel5.Click
         Me.Refresh()
     End Sub
 

@@ -93,7 +93,7 @@ Partial Public Class Dodatkowe_Renumerator
 
     End Sub
 
-    Private Sub BackupOrigin(sender As Object, e As EventArgs) Handles ButtonX_KopiujDoRamkiTekstowej.Click
+    Private Sub CopyMaskToTextFrame(sender As Object, e As EventArgs) Handles ButtonX_KopiujDoRamkiTekstowej.Click
 
         ' The text frame takes the strip's position and width. Its height stays as it is.
         _rtX(_rtIndex) = _pmX(_rtIndex)
@@ -209,7 +209,7 @@ Partial Public Class Dodatkowe_Renumerator
         End Try
     End Sub
 
-    Private Sub RestoreOrigin(sender As Object, e As EventArgs) Handles ButtonX_KopiujDoPaskaMaskujacego.Click
+    Private Sub CopyTextFrameToMask(sender As Object, e As EventArgs) Handles ButtonX_KopiujDoPaskaMaskujacego.Click
         ' The strip takes the text frame's position and width. Its height stays as it is.
         _pmX(_rtIndex) = _rtX(_rtIndex)
         _pmY(_rtIndex) = _rtY(_rtIndex)

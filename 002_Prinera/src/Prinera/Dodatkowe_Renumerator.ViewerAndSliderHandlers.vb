@@ -121,7 +121,7 @@ Partial Public Class Dodatkowe_Renumerator
         Viewer.ZoomMode = PDFZoomMode.FitPageWidth 'Dopasować szerokość
     End Sub
 
-    Private Sub ZoomToFitHeight(d As Object, ByVal e As EventArgs) Handles btn_ViewerFit.Click
+    Private Sub ZoomToFitPage(d As Object, ByVal e As EventArgs) Handles btn_ViewerFit.Click
         btn_Lupka.Checked = False
         btn_WorkMode.Checked = False
         Viewer.WorkMode = UserInteractiveWorkMode.Default
@@ -130,7 +130,7 @@ Partial Public Class Dodatkowe_Renumerator
         Viewer.ZoomMode = PDFZoomMode.FitPage 'Dopasować strony
     End Sub
 
-    Private Sub ZoomToFitPage(d As Object, ByVal e As EventArgs) Handles btn_ViewerWysokosc.Click
+    Private Sub ZoomToFitHeight(d As Object, ByVal e As EventArgs) Handles btn_ViewerWysokosc.Click
         btn_Lupka.Checked = False
         btn_WorkMode.Checked = False
         Viewer.WorkMode = UserInteractiveWorkMode.Default

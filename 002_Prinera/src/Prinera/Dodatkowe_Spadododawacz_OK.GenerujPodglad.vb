@@ -291,7 +291,7 @@ Partial Class Dodatkowe_Spadododawacz_OK
         Me.Refresh()
     End Sub
 
-    Private Sub OnToggleControlPanelClick(ByVal d As Object, ByVal e As EventArgs) Handles SpinnerProgress.VisibleChanged
+    Private Sub OnProgressSpinnerVisibleChanged(ByVal d As Object, ByVal e As EventArgs) Handles SpinnerProgress.VisibleChanged
 
         If SpinnerProgress.Visible = True Then
             ' While the spinner is visible, Escape no longer triggers BTB_Anuluj and the settings
@@ -315,28 +315,28 @@ Partial Class Dodatkowe_Spadododawacz_OK
         If SettingsExport.SettingsExporter.IsBorderVisible = False Then GenerujPodglad(nud_Filepage.Value)
     End Sub
 
-    Private Sub OnPageNumberChanged(ByVal d As Object, ByVal e As EventArgs) Handles NUD_SpadG.ValueChanged,
+    Private Sub OnBleedValueChanged(ByVal d As Object, ByVal e As EventArgs) Handles NUD_SpadG.ValueChanged,
 NUD_SpadD.ValueChanged, NUD_SpadL.ValueChanged, NUD_SpadP.ValueChanged
         ' This and the handlers below re-render the current page on every change, except while
         ' _isLoading is True.
         If _isLoading = False Then GenerujPodglad(nud_Filepage.Value)
     End Sub
 
-    Private Sub OnBleedLeftChanged(ByVal d As Object, ByVal e As EventArgs) Handles SB_SpadyNad.ValueChanged
+    Private Sub OnSpadyNadToggled(ByVal d As Object, ByVal e As EventArgs) Handles SB_SpadyNad.ValueChanged
         If _isLoading = False Then GenerujPodglad(nud_Filepage.Value)
     End Sub
 
-    Private Sub OnBleedTopChanged(ByVal d As Object, ByVal e As EventArgs) Handles NUD_OWD.ValueChanged, NUD_OWG.ValueChanged,
+    Private Sub OnOwValueChanged(ByVal d As Object, ByVal e As EventArgs) Handles NUD_OWD.ValueChanged, NUD_OWG.ValueChanged,
 NUD_OWL.ValueChanged, NUD_OWP.ValueChanged
         If _isLoading = False Then GenerujPodglad(nud_Filepage.Value)
     End Sub
 
-    Private Sub OnBleedRightChanged(ByVal d As Object, ByVal e As EventArgs) Handles NUD_SWD.ValueChanged, NUD_SWG.ValueChanged,
+    Private Sub OnSwValueChanged(ByVal d As Object, ByVal e As EventArgs) Handles NUD_SWD.ValueChanged, NUD_SWG.ValueChanged,
 NUD_SWL.ValueChanged, NUD_SWP.ValueChanged
         If _isLoading = False Then GenerujPodglad(nud_Filepage.Value)
     End Sub
 
-    Private Sub OnBleedBottomChanged(ByVal d As Object, ByVal e As EventArgs) Handles btn_PreviewTrue.CheckedChanged
+    Private Sub OnPreviewToggled(ByVal d As Object, ByVal e As EventArgs) Handles btn_PreviewTrue.CheckedChanged
         If _isLoading = False Then GenerujPodglad(nud_Filepage.Value)
     End Sub
 
@@ -345,7 +345,7 @@ NUD_SWL.ValueChanged, NUD_SWP.ValueChanged
         Viewer.ShowVerticalScrollbar = btn_PaskiPrzewijania.Checked
     End Sub
 
-    Private Sub OnSelectToolClick(ByVal d As Object, ByVal e As EventArgs) Handles btn_SIATKA_I.CheckedChanged
+    Private Sub OnGridToggled(ByVal d As Object, ByVal e As EventArgs) Handles btn_SIATKA_I.CheckedChanged
         ' Unchecking the loupe and pan buttons runs their handlers, which fall back to SelectText.
         ' The grid change then re-renders.
         btn_Lupka.Checked = False
@@ -425,7 +425,7 @@ NUD_SWL.ValueChanged, NUD_SWP.ValueChanged
         End Try
     End Sub
 
-    Private Sub OnZoomNoneModeClick(ByVal d As Object, ByVal e As EventArgs) Handles btn_ViewerFit.Click
+    Private Sub OnZoomFitPageClick(ByVal d As Object, ByVal e As EventArgs) Handles btn_ViewerFit.Click
         btn_Lupka.Checked = False
         btn_WorkMode.Checked = False
         Viewer.CursorMode = ceTe.DynamicPDF.Viewer.CursorMode.SelectText

@@ -372,7 +372,7 @@ Public Class Dodatkowe_Wydzielacz_OK
         TextBox_Zakres.Text = ""
         Button_Otworz.Text = My.Resources.ResourceStrings.txtOtworz
     End Sub
-    Private Sub ButtonCanvel_Click(ByVal sender As Object, ByVal e As EventArgs) Handles Me.Shown
+    Private Sub Dodatkowe_Wydzielacz_OK_Shown(ByVal sender As Object, ByVal e As EventArgs) Handles Me.Shown
 
         ' Form.Opacity takes values from 0 to 1, and anything above 1 is treated as fully opaque.
         ' DecorationsEnabled is turned off while the dialog is shown and turned back on in

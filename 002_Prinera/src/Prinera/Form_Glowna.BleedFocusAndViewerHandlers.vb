@@ -309,7 +309,7 @@ Partial Public Class Form_Glowna
     End Sub
 
 
-    Private Sub OnShowSkewsIChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btn_PokazSpadyI.CheckedChanged 'pokazywanie spadow
+    Private Sub OnShowBleedsIChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btn_PokazSpadyI.CheckedChanged 'pokazywanie spadow
         If btn_PokazSpadyI.Checked = True Then
             btn_PokazSpadyI.Symbol = StringTable.StringTable.LookupString(48718)
         End If
@@ -334,7 +334,7 @@ Partial Public Class Form_Glowna
         End If
     End Sub
 
-    Private Sub OnShowSkewsMChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btn_PokazSpadyM.CheckedChanged 'pokazywanie spadow
+    Private Sub OnShowBleedsMChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btn_PokazSpadyM.CheckedChanged 'pokazywanie spadow
         If btn_PokazSpadyM.Checked = True Then
             btn_PokazSpadyM.Symbol = StringTable.StringTable.LookupString(48718)
         End If

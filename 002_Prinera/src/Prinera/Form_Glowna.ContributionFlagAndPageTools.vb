@@ -151,7 +151,7 @@ Partial Public Class Form_Glowna
         SettingsExporter.IsBorderVisible = False
     End Sub
 
-    Private Sub RunPageAppend(d As Object, e As EventArgs) Handles ItemDodajSpady.Click
+    Private Sub RunAddBleeds(d As Object, e As EventArgs) Handles ItemDodajSpady.Click
         SettingsExporter.IsBorderVisible = True
         Dodatkowe_Spadododawacz_OK.NazwaPDFprzetwarzany = tabela.Item(6, tabela.CurrentRow.Index).Value
         Dodatkowe_Spadododawacz_OK.ButtonX_Otworz.Text = SettingsExporter.Abbreviate(Dodatkowe_Spadododawacz_OK.NazwaPDFprzetwarzany, 48)

@@ -131,7 +131,7 @@ Partial Public Class Form_Glowna
     ''' SpacingZMInput and are locked. When it is off, they are unlocked and take the colour of
     ''' NUD_HNetto_m.
     ''' </summary>
-    Private Sub OnEqualHeightsChanged(ByVal d As Object, ByVal e As DevComponents.DotNetBar.CheckBoxChangeEventArgs) Handles ChB_SpadyRowne_m.CheckedChanged
+    Private Sub OnEqualBleedsMChanged(ByVal d As Object, ByVal e As DevComponents.DotNetBar.CheckBoxChangeEventArgs) Handles ChB_SpadyRowne_m.CheckedChanged
         If ChB_SpadyRowne_m.Checked = True Then
             NUD_Sd_m.Enabled = False
             NUD_Sg_m.Enabled = False

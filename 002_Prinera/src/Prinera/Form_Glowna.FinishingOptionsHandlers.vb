@@ -437,7 +437,7 @@ Partial Public Class Form_Glowna
 
 	End Sub
 
-	Private Sub RedrawOnMarginChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles DI_X_Parzysta.ValueChanged
+	Private Sub OnEvenShiftXChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles DI_X_Parzysta.ValueChanged
 
 		'Sprawdza czy nie nastapi ponowne wywolanie funkcji z event'a
 		If ImpositionState.IsWatermarkEnabled And ImpositionState.IsSplitPages = False Then
@@ -448,7 +448,7 @@ Partial Public Class Form_Glowna
 
 	End Sub
 
-	Private Sub RedrawOnLapkiChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles DI_Y_Parzysta.ValueChanged
+	Private Sub OnEvenShiftYChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles DI_Y_Parzysta.ValueChanged
 
 		'Sprawdza czy nie nastapi ponowne wywolanie funkcji z event'a
 		If ImpositionState.IsWatermarkEnabled And ImpositionState.IsSplitPages = False Then

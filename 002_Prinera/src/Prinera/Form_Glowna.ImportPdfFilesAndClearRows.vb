@@ -6,7 +6,7 @@ Namespace Prinera
 Partial Public Class Form_Glowna
     Inherits DevComponents.DotNetBar.Office2007RibbonForm
 
-    Private Sub ImportPdfFilesClick(ByVal d As Object, ByVal e As EventArgs) Handles Item_ZamienPlik.Click
+    Private Sub ReplaceFileInAllRowsClick(ByVal d As Object, ByVal e As EventArgs) Handles Item_ZamienPlik.Click
         ' Both viewers stay disabled for the whole swap and are re-enabled both on the early
         ' return and at the end.
         Viewer1I.Enabled = False

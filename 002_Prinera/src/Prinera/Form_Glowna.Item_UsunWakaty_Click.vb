@@ -262,7 +262,7 @@ Partial Public Class Form_Glowna
     ''' Equal bleeds copy the left value into the other three spacing inputs and lock them.
     ''' Unchecking may discard per-column and per-row overrides.
     ''' </summary>
-    Private Sub HandleEqualDropsChanged(ByVal d As Object, ByVal e As DevComponents.DotNetBar.CheckBoxChangeEventArgs) Handles ChB_SpadyRowne_i.CheckedChanged
+    Private Sub OnEqualBleedsIChanged(ByVal d As Object, ByVal e As DevComponents.DotNetBar.CheckBoxChangeEventArgs) Handles ChB_SpadyRowne_i.CheckedChanged
 
 
         If Not ImpositionState.IsGripperSingleMode Then

@@ -23,7 +23,7 @@ Partial Public Class Form_Glowna
     ''' <summary>
     ''' Stores the pressed cell in the _DOWN fields, kept apart from the cell found on release.
     ''' </summary>
-    Private Sub OnGridMouseDown2(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles Viewer1I.MouseDown, Viewer2I.MouseDown
+    Private Sub OnViewerIMouseDown(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles Viewer1I.MouseDown, Viewer2I.MouseDown
         If Not btn_WorkMode_I.Checked And Not btn_Lupka_I.Checked Then
             If Not SettingsExport.SettingsExporter.IsLoading Then
                 If SettingsExport.SettingsExporter.ActiveSourceTab = StringTable.StringTable.LookupString(71346) Then
@@ -41,7 +41,7 @@ Partial Public Class Form_Glowna
         End If
     End Sub
 
-    Private Sub OnGridMouseUp(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles Viewer1M.MouseUp, Viewer2M.MouseUp
+    Private Sub OnViewerMMouseUp(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles Viewer1M.MouseUp, Viewer2M.MouseUp
 
         If Not btn_WorkMode_M.Checked And Not btn_Lupka_M.Checked Then
             ' These are zeroed first so a cell from an earlier release cannot pass the check

@@ -229,7 +229,7 @@ Partial Public Class Form_Glowna
 
     End Sub
 
-    Private Sub ToggleSelectedRowMark(d As Object, e As EventArgs) Handles btn_OffAll.Click
+    Private Sub KeepOnlySelectedRowMarked(d As Object, e As EventArgs) Handles btn_OffAll.Click
 
         ' This needs at least one selected cell in DataGridView_Skladka_M; the first one decides
         ' which row is kept.

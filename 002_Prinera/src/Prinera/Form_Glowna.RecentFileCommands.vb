@@ -92,7 +92,7 @@ Partial Public Class Form_Glowna
         If ImpositionState.RowsPerPage < nowa_ilosc_arkuszyF5 Then ImpositionState.ColumnsPerPage = 1
     End Sub
 
-    Private Sub HandleDroppedFileCommand(ByVal d As Object, ByVal e As System.EventArgs) Handles CMD_WczytajPlikzLastPDFFIle.Executed
+    Private Sub HandleRecentPdfCommand(ByVal d As Object, ByVal e As System.EventArgs) Handles CMD_WczytajPlikzLastPDFFIle.Executed
         Dim cmd As DevComponents.DotNetBar.ICommandSource = TryCast(d, DevComponents.DotNetBar.ICommandSource)
         If TypeOf cmd.CommandParameter Is String Then
             Dim tab() As String : tab = cmd.CommandParameter.Split("#")

@@ -180,7 +180,7 @@ Partial Public Class Form_Glowna
             End Try
         End If
     End Sub
-    Private Sub OnMultiSheetToggled(d As Object, e As EventArgs) Handles ButtonItem_NowaImpozycja2.Click, ButtonItem_NowaImpozycja3.Click
+    Private Sub OnNewImpositionClick(d As Object, e As EventArgs) Handles ButtonItem_NowaImpozycja2.Click, ButtonItem_NowaImpozycja3.Click
 
         Form_PasekWykonaj.NOWA_IMPOZYCJA()
 

@@ -11,7 +11,7 @@ Namespace Prinera
 Partial Public Class Form_Glowna
     Inherits DevComponents.DotNetBar.Office2007RibbonForm
 
-    Private Sub OnOpenPdfRowClick(ByVal d As Object, ByVal e As System.EventArgs) Handles ItemZmienRozmiar.Click
+    Private Sub OnResizeRowFileClick(ByVal d As Object, ByVal e As System.EventArgs) Handles ItemZmienRozmiar.Click
 
         SettingsExporter.IsBorderVisible = True
 

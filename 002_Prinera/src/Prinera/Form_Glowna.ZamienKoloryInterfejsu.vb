@@ -8,7 +8,7 @@ Partial Public Class Form_Glowna
     Inherits DevComponents.DotNetBar.Office2007RibbonForm
 
 #Region "EVENTS"
-    Private Sub OnSpacingCheckChanged(ByVal d As Object, ByVal e As System.EventArgs) Handles NUD_Sl_i.ValueChanged
+    Private Sub OnBleedLeftIChanged(ByVal d As Object, ByVal e As System.EventArgs) Handles NUD_Sl_i.ValueChanged
         Try
             If ChB_SpadyRowne_i.Checked = True Then
                 ' The flag is raised while the three copies are written, because each write fires
@@ -36,7 +36,7 @@ Partial Public Class Form_Glowna
         Catch ex As Exception
         End Try
     End Sub
-    Private Sub RefreshPreviewOnValueChange(ByVal d As Object, ByVal e As System.EventArgs) Handles NUD_Sp_i.ValueChanged
+    Private Sub OnBleedRightIChanged(ByVal d As Object, ByVal e As System.EventArgs) Handles NUD_Sp_i.ValueChanged
         Try
             ' In gripper single mode, changes to this side neither recalculate nor redraw. The
             ' wizard's Cancel path clears that mode.
@@ -58,7 +58,7 @@ Partial Public Class Form_Glowna
     ''' Runs on every ValueChanged of SpacingGIInput and follows the same rules as the
     ''' SpacingPIInput handler.
     ''' </summary>
-    Private Sub RefreshPreviewOnLeave(ByVal d As Object, ByVal e As System.EventArgs) Handles NUD_Sg_i.ValueChanged
+    Private Sub OnBleedTopIChanged(ByVal d As Object, ByVal e As System.EventArgs) Handles NUD_Sg_i.ValueChanged
         Try
             If App.Geometry.ImpositionState.IsGripperSingleMode = False Then
                 If ChB_SpadyRowne_i.Checked = False Then
@@ -75,7 +75,7 @@ Partial Public Class Form_Glowna
     ''' Runs on every ValueChanged of SpacingDIInput and follows the same rules as the
     ''' SpacingPIInput handler.
     ''' </summary>
-    Private Sub RefreshPreviewOnClick(ByVal d As Object, ByVal e As System.EventArgs) Handles NUD_Sd_i.ValueChanged
+    Private Sub OnBleedBottomIChanged(ByVal d As Object, ByVal e As System.EventArgs) Handles NUD_Sd_i.ValueChanged
         Try
             If App.Geometry.ImpositionState.IsGripperSingleMode = False Then
                 If ChB_SpadyRowne_i.Checked = False Then

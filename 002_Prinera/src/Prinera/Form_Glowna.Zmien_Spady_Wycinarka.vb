@@ -9,7 +9,7 @@ Namespace Prinera
 Partial Public Class Form_Glowna
     Inherits DevComponents.DotNetBar.Office2007RibbonForm
 
-    Private Sub OnCheckboxToggleRedraw(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles DI_X_Nieparzysta.ValueChanged
+    Private Sub OnOddShiftXChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles DI_X_Nieparzysta.ValueChanged
         ' Both handlers act only with the watermark on and split pages off, and they leave
         ' IsSplitPages False.
         If ImpositionState.IsWatermarkEnabled And Not ImpositionState.IsSplitPages Then
@@ -19,7 +19,7 @@ Partial Public Class Form_Glowna
         End If
     End Sub
 
-    Private Sub OnOptionToggleRedraw(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles DI_Y_Nieparzysta.ValueChanged
+    Private Sub OnOddShiftYChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles DI_Y_Nieparzysta.ValueChanged
         If ImpositionState.IsWatermarkEnabled And Not ImpositionState.IsSplitPages Then
             ImpositionState.IsSplitPages = True
             ImpositionState.IsSplitPages = False
@@ -31,7 +31,7 @@ Partial Public Class Form_Glowna
         Rysuj_ctp(False)
     End Sub
 
-    Private Sub OnPanelResizeRedraw(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles CB_template_cyfra.SelectedIndexChanged
+    Private Sub OnDigitalTemplateChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles CB_template_cyfra.SelectedIndexChanged
 
         Rysuj_ctp(False)
     End Sub
@@ -40,7 +40,7 @@ Partial Public Class Form_Glowna
         Rysuj_ctp(False)
     End Sub
 
-    Private Sub OnLayoutChangedRedraw(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles exp_OpcjeWykonczeniowe.Resize
+    Private Sub OnFinishingPanelResize(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles exp_OpcjeWykonczeniowe.Resize
 
         Rysuj_ctp(False)
     End Sub

@@ -66,7 +66,7 @@ Partial Public Class Form_Koryguj
 #Region "Podgląd PDF (O2S view)"
 
     ' Pokazuje kompletny PDF w programie o2s view
-    Private Sub OnFitZoomClicked(sender As System.Object, e As System.EventArgs) Handles btn_Wys.Click
+    Private Sub OnFitHeightClicked(sender As System.Object, e As System.EventArgs) Handles btn_Wys.Click
         Viewer.ZoomMode = O2S.Components.PDFView4NET.PDFZoomMode.FitHeight
         ' This copies the zoom the viewer computed for the fit mode into nud_Zoom. Its
         ' ValueChanged handler then writes the same value back to Viewer.Zoom.
@@ -218,7 +218,7 @@ Partial Public Class Form_Koryguj
 
 #Region "Podglad PDF"
 
-    Private Sub OnFitPageWidthClicked(sender As Object, e As EventArgs) Handles btn_Fit.Click
+    Private Sub OnFitPageClicked(sender As Object, e As EventArgs) Handles btn_Fit.Click
         ' FitPage is used here, while btn_Wys uses FitHeight.
         Viewer.ZoomMode = O2S.Components.PDFView4NET.PDFZoomMode.FitPage
         nud_Zoom.Value = Viewer.Zoom

@@ -7,7 +7,7 @@ Namespace Prinera
 ''' </summary>
 Public Class Form_NowyRozmiar
     ''' <summary>
-    ''' These fields are also used as loop variables in btn_OK_Click, so after OK they no longer
+    ''' These fields are also used as loop variables in OK_Button_Click, so after OK they no longer
     ''' hold the values the caller set.
     ''' </summary>
     Public biezacy_wiersz As Integer
@@ -32,7 +32,7 @@ Public Class Form_NowyRozmiar
     ''' This handler is bound to Cancel_Button, not OK. It writes no state, and the button's
     ''' DialogResult of Cancel is what the caller sees.
     ''' </summary>
-    Private Sub OK_Button_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Cancel_Button.Click
+    Private Sub Cancel_Button_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Cancel_Button.Click
         Me.Close()
     End Sub
     Sub Aktualizuj()
@@ -43,7 +43,7 @@ Public Class Form_NowyRozmiar
     ''' the trims over the chosen range. Mirroring reads values already written, so the order of the
     ''' blocks matters.
     ''' </summary>
-    Private Sub btn_OK_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles OK_Button.Click
+    Private Sub OK_Button_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles OK_Button.Click
         Call Aktualizuj()
         Dim nowaHNetto As Single = Form_Glowna.NUD_HNetto_i.Value
         Dim nowaVNetto As Single = Form_Glowna.NUD_VNetto_i.Value

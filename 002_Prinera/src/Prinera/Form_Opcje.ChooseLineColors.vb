@@ -258,7 +258,7 @@ Partial Public Class Form_Opcje
     ''' Uses the same redraw rule as after a colour change: only the active tab with its preview
     ''' toggle on.
     ''' </summary>
-    Private Sub RefreshPreviewOnInkChange(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles NUD_PolozenieNumeru.ValueChanged, NUD_PolozenieRamki.ValueChanged, NUD_PolozenieKodu.ValueChanged
+    Private Sub RefreshPreviewOnPositionChange(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles NUD_PolozenieNumeru.ValueChanged, NUD_PolozenieRamki.ValueChanged, NUD_PolozenieKodu.ValueChanged
 
         If SettingsExporter.ActiveSourceTab = "Znaczniki" And Form_Glowna.btn_PreviewTrueM.Checked = True Then
             Form_Glowna.Rysuj_ctp(False)
@@ -271,9 +271,9 @@ Partial Public Class Form_Opcje
     End Sub
 
     ''' <summary>
-    ''' Uses the same tab and toggle rule as RefreshPreviewOnInkChange.
+    ''' Uses the same tab and toggle rule as RefreshPreviewOnPositionChange.
     ''' </summary>
-    Private Sub RefreshPreviewOnInkSelect(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles SB_RysujRamkeZNazwa.ValueChanged
+    Private Sub RefreshPreviewOnFrameNameToggle(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles SB_RysujRamkeZNazwa.ValueChanged
 
         If SettingsExporter.ActiveSourceTab = "Znaczniki" And Form_Glowna.btn_PreviewTrueM.Checked = True Then
             Form_Glowna.Rysuj_ctp(False)

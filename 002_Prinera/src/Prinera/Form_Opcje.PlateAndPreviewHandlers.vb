@@ -95,7 +95,7 @@ Partial Public Class Form_Opcje
         End If
 
     End Sub
-    Private Sub RedrawCutMarksOnToggle(ByVal d As System.Object, ByVal e As System.EventArgs) Handles ZnacznikiCieciaGrubosc.ValueChanged
+    Private Sub RedrawOnCutMarkThicknessChanged(ByVal d As System.Object, ByVal e As System.EventArgs) Handles ZnacznikiCieciaGrubosc.ValueChanged
 
         If SettingsExport.SettingsExporter.ActiveSourceTab = "I" And App.Geometry.ImpositionState.IsGripperSingleMode And SB_KreatorDodajZnacznikiCiecia.Value = True Then
             My.Forms.Form_Glowna.Rysuj_ctp(False)
@@ -200,7 +200,7 @@ Partial Public Class Form_Opcje
         If chb_ZMP_P_R.Checked = True Then My.Forms.Form_Glowna.Rysuj_ctp(False)
 
     End Sub
-    Private Sub RedrawOnNormalLrChangedAgain(ByVal d As System.Object, ByVal e As System.EventArgs) Handles chb_ZMP_P_X.CheckedChanged
+    Private Sub RedrawOnPairedXChanged(ByVal d As System.Object, ByVal e As System.EventArgs) Handles chb_ZMP_P_X.CheckedChanged
 
         If chb_ZMP_P_X.Checked = True Then My.Forms.Form_Glowna.Rysuj_ctp(False)
 

@@ -263,7 +263,7 @@ Partial Class Generator_Zmiennej_Tekstowej
         Viewer2.ZoomMode = O2S.Components.PDFView4NET.PDFZoomMode.FitWidth
     End Sub
 
-    Private Sub ViewerZoomFitPage(ByVal d As Object, ByVal e As System.EventArgs) Handles btn_ViewerWysokosc.Click
+    Private Sub ViewerZoomFitHeight(ByVal d As Object, ByVal e As System.EventArgs) Handles btn_ViewerWysokosc.Click
         btn_WorkMode.Checked = False
         Viewer2.WorkMode = O2S.Components.PDFView4NET.UserInteractiveWorkMode.DefaultInteractiveMode
         Viewer2.Cursor = Cursors.Default
@@ -271,7 +271,7 @@ Partial Class Generator_Zmiennej_Tekstowej
         Viewer2.ZoomMode = O2S.Components.PDFView4NET.PDFZoomMode.FitHeight
     End Sub
 
-    Private Sub ViewerZoomOutSlightly(ByVal d As Object, ByVal e As System.EventArgs) Handles btn_ViewerFit.Click
+    Private Sub ViewerZoomFitVisible(ByVal d As Object, ByVal e As System.EventArgs) Handles btn_ViewerFit.Click
         btn_WorkMode.Checked = False
         Viewer2.WorkMode = O2S.Components.PDFView4NET.UserInteractiveWorkMode.DefaultInteractiveMode
         Viewer2.Cursor = Cursors.Default

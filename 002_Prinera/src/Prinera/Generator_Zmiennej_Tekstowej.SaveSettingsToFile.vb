@@ -56,7 +56,7 @@ Partial Public Class Generator_Zmiennej_Tekstowej
 
     End Sub
 
-    Private Sub OnViewerMouseMove(d As Object, e As System.Windows.Forms.MouseEventArgs) Handles Viewer2.MouseUp
+    Private Sub OnViewerMouseUp(d As Object, e As System.Windows.Forms.MouseEventArgs) Handles Viewer2.MouseUp
 
         DragCurrentY = CSng(Viewer2.ConvertScreenPointToPDFPoint(e.Location).Y)
 

@@ -7,7 +7,7 @@ Partial Public Class Form_Koryguj
     Inherits DevComponents.DotNetBar.Office2007Form
 
 
-    Private Sub OnFormShown(sender As Object, e As EventArgs) Handles Me.Load
+    Private Sub OnFormLoad(sender As Object, e As EventArgs) Handles Me.Load
         ' The form stays transparent and the viewer hidden while the page loads. The viewer is
         ' made visible only on the success path.
         Me.Opacity = 0

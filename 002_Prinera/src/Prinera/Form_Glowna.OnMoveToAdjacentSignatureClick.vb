@@ -40,7 +40,7 @@ Namespace Prinera
 Partial Public Class Form_Glowna
     Inherits DevComponents.DotNetBar.Office2007RibbonForm
 
-    Private Sub OnSkladkaCellChanged(ByVal d As Object, ByVal e As EventArgs) Handles btn_PrzerzucDoPoprzedniej_Wew.Click, btn_PrzerzucDoPoprzedniej_Zew.Click, btn_PrzerzucDoNastepnej_Wew.Click, btn_PrzerzucDoNastepnej_Zew.Click
+    Private Sub OnMoveToAdjacentSignatureClick(ByVal d As Object, ByVal e As EventArgs) Handles btn_PrzerzucDoPoprzedniej_Wew.Click, btn_PrzerzucDoPoprzedniej_Zew.Click, btn_PrzerzucDoNastepnej_Wew.Click, btn_PrzerzucDoNastepnej_Zew.Click
 
         ' The flag is held False while the sections are rebuilt and set True again after the page
         ' list is emitted.

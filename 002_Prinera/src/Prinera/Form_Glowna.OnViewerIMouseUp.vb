@@ -11,7 +11,7 @@ Partial Public Class Form_Glowna
     ''' Runs on MouseUp for both sheet previews. The sender is late-bound, so d.PointToClient and
     ''' d.Name are resolved at run time.
     ''' </summary>
-    Private Sub OnGridMouseDown(d As Object, e As MouseEventArgs) Handles Viewer1I.MouseUp, Viewer2I.MouseUp
+    Private Sub OnViewerIMouseUp(d As Object, e As MouseEventArgs) Handles Viewer1I.MouseUp, Viewer2I.MouseUp
 
         ' Clicks do nothing while the work-mode or magnifier toggle is on, or while IsLoading is
         ' set.
