@@ -137,7 +137,7 @@ Partial Module BindingRowFormatter
                             If s = 1 Then
                                 ' Colour rule kept in every case of both styles: a cell is Gold
                                 ' when it shows a page from FourPageGroupTable rows 1 or 2 and Goldenrod for
-                                ' rows 3 or 4. Reordering pages in AppendPremiumRow must reorder
+                                ' rows 3 or 4. Reordering pages in SetLastRowPages must reorder
                                 ' these colours the same way.
                                 ApplyRowColors(Color.Goldenrod, Color.Gold, Color.Goldenrod, Color.Gold, Color.Gold, Color.Goldenrod, Color.Gold, Color.Goldenrod)
                                 AppendTurnoverRow(0, 0, 0, 0, 18, 18, 18, 18)
@@ -145,7 +145,7 @@ Partial Module BindingRowFormatter
                                 ' The front row (s = 1) uses the outer pair, FourPageGroupTable rows 1 and 4
                                 ' (1 and 16 for a 16-page sheet 1). The back row (s = 2) uses rows
                                 ' 2 and 3 (2 and 15).
-                                AppendPremiumRow(LayoutCalculator.FourPageGroupTable(4, sn), LayoutCalculator.FourPageGroupTable(1, sn), LayoutCalculator.FourPageGroupTable(4, sn), LayoutCalculator.FourPageGroupTable(1, sn), LayoutCalculator.FourPageGroupTable(1, sn), LayoutCalculator.FourPageGroupTable(4, sn), LayoutCalculator.FourPageGroupTable(1, sn), LayoutCalculator.FourPageGroupTable(4, sn))
+                                SetLastRowPages(LayoutCalculator.FourPageGroupTable(4, sn), LayoutCalculator.FourPageGroupTable(1, sn), LayoutCalculator.FourPageGroupTable(4, sn), LayoutCalculator.FourPageGroupTable(1, sn), LayoutCalculator.FourPageGroupTable(1, sn), LayoutCalculator.FourPageGroupTable(4, sn), LayoutCalculator.FourPageGroupTable(1, sn), LayoutCalculator.FourPageGroupTable(4, sn))
 
 
                                 Form_Glowna.DataGridView_Skladka_M("Filmy", Form_Glowna.DataGridView_Skladka_M.RowCount - 1).Value = "B1 " & My.Resources.ResourceStrings.skrotMB & My.Resources.ResourceStrings.skrotMC
@@ -157,7 +157,7 @@ Partial Module BindingRowFormatter
                                 ApplyRowColors(Color.Gold, Color.Goldenrod, Color.Gold, Color.Goldenrod, Color.Goldenrod, Color.Gold, Color.Goldenrod, Color.Gold)
                                 AppendTurnoverRow(0, 0, 0, 0, 18, 18, 18, 18)
 
-                                AppendPremiumRow(LayoutCalculator.FourPageGroupTable(2, sn), LayoutCalculator.FourPageGroupTable(3, sn), LayoutCalculator.FourPageGroupTable(2, sn), LayoutCalculator.FourPageGroupTable(3, sn), LayoutCalculator.FourPageGroupTable(3, sn), LayoutCalculator.FourPageGroupTable(2, sn), LayoutCalculator.FourPageGroupTable(3, sn), LayoutCalculator.FourPageGroupTable(2, sn))
+                                SetLastRowPages(LayoutCalculator.FourPageGroupTable(2, sn), LayoutCalculator.FourPageGroupTable(3, sn), LayoutCalculator.FourPageGroupTable(2, sn), LayoutCalculator.FourPageGroupTable(3, sn), LayoutCalculator.FourPageGroupTable(3, sn), LayoutCalculator.FourPageGroupTable(2, sn), LayoutCalculator.FourPageGroupTable(3, sn), LayoutCalculator.FourPageGroupTable(2, sn))
 
 
                                 Form_Glowna.DataGridView_Skladka_M("Filmy", Form_Glowna.DataGridView_Skladka_M.RowCount - 1).Value = "B1 " & My.Resources.ResourceStrings.skrotMB & My.Resources.ResourceStrings.skrotMC
@@ -173,7 +173,7 @@ Partial Module BindingRowFormatter
 
                                 AppendTurnoverRow(18, 18, 18, 18, 0, 0, 0, 0)
 
-                                AppendPremiumRow(LayoutCalculator.FourPageGroupTable(1, sn), LayoutCalculator.FourPageGroupTable(4, sn), LayoutCalculator.FourPageGroupTable(1, sn), LayoutCalculator.FourPageGroupTable(4, sn), LayoutCalculator.FourPageGroupTable(4, sn), LayoutCalculator.FourPageGroupTable(1, sn), LayoutCalculator.FourPageGroupTable(4, sn), LayoutCalculator.FourPageGroupTable(1, sn))
+                                SetLastRowPages(LayoutCalculator.FourPageGroupTable(1, sn), LayoutCalculator.FourPageGroupTable(4, sn), LayoutCalculator.FourPageGroupTable(1, sn), LayoutCalculator.FourPageGroupTable(4, sn), LayoutCalculator.FourPageGroupTable(4, sn), LayoutCalculator.FourPageGroupTable(1, sn), LayoutCalculator.FourPageGroupTable(4, sn), LayoutCalculator.FourPageGroupTable(1, sn))
 
                                 Form_Glowna.DataGridView_Skladka_M("Filmy", Form_Glowna.DataGridView_Skladka_M.RowCount - 1).Value = "B1 " & My.Resources.ResourceStrings.skrotMB & My.Resources.ResourceStrings.skrotMC
 
@@ -183,7 +183,7 @@ Partial Module BindingRowFormatter
                                 ApplyRowColors(Color.Goldenrod, Color.Gold, Color.Goldenrod, Color.Gold, Color.Gold, Color.Goldenrod, Color.Gold, Color.Goldenrod)
                                 AppendTurnoverRow(18, 18, 18, 18, 0, 0, 0, 0)
 
-                                AppendPremiumRow(LayoutCalculator.FourPageGroupTable(3, sn), LayoutCalculator.FourPageGroupTable(2, sn), LayoutCalculator.FourPageGroupTable(3, sn), LayoutCalculator.FourPageGroupTable(2, sn), LayoutCalculator.FourPageGroupTable(2, sn), LayoutCalculator.FourPageGroupTable(3, sn), LayoutCalculator.FourPageGroupTable(2, sn), LayoutCalculator.FourPageGroupTable(3, sn))
+                                SetLastRowPages(LayoutCalculator.FourPageGroupTable(3, sn), LayoutCalculator.FourPageGroupTable(2, sn), LayoutCalculator.FourPageGroupTable(3, sn), LayoutCalculator.FourPageGroupTable(2, sn), LayoutCalculator.FourPageGroupTable(2, sn), LayoutCalculator.FourPageGroupTable(3, sn), LayoutCalculator.FourPageGroupTable(2, sn), LayoutCalculator.FourPageGroupTable(3, sn))
 
                                 Form_Glowna.DataGridView_Skladka_M("Filmy", Form_Glowna.DataGridView_Skladka_M.RowCount - 1).Value = "B1 " & My.Resources.ResourceStrings.skrotMB & My.Resources.ResourceStrings.skrotMC
                             End If
@@ -196,7 +196,7 @@ Partial Module BindingRowFormatter
                                 ApplyRowColors(Color.Goldenrod, Color.Gold, Color.Goldenrod, Color.Gold, Color.Goldenrod, Color.Gold, Color.Goldenrod, Color.Gold)
                                 AppendTurnoverRow(0, 0, 0, 0, 0, 0, 0, 0)
 
-                                AppendPremiumRow(LayoutCalculator.FourPageGroupTable(4, sn), LayoutCalculator.FourPageGroupTable(1, sn), LayoutCalculator.FourPageGroupTable(4, sn), LayoutCalculator.FourPageGroupTable(1, sn), LayoutCalculator.FourPageGroupTable(4, sn), LayoutCalculator.FourPageGroupTable(1, sn), LayoutCalculator.FourPageGroupTable(4, sn), LayoutCalculator.FourPageGroupTable(1, sn))
+                                SetLastRowPages(LayoutCalculator.FourPageGroupTable(4, sn), LayoutCalculator.FourPageGroupTable(1, sn), LayoutCalculator.FourPageGroupTable(4, sn), LayoutCalculator.FourPageGroupTable(1, sn), LayoutCalculator.FourPageGroupTable(4, sn), LayoutCalculator.FourPageGroupTable(1, sn), LayoutCalculator.FourPageGroupTable(4, sn), LayoutCalculator.FourPageGroupTable(1, sn))
 
                                 Form_Glowna.DataGridView_Skladka_M("Filmy", Form_Glowna.DataGridView_Skladka_M.RowCount - 1).Value = "B1 " & My.Resources.ResourceStrings.skrotMB
 
@@ -206,7 +206,7 @@ Partial Module BindingRowFormatter
                                 ApplyRowColors(Color.Gold, Color.Goldenrod, Color.Gold, Color.Goldenrod, Color.Gold, Color.Goldenrod, Color.Gold, Color.Goldenrod)
                                 AppendTurnoverRow(0, 0, 0, 0, 0, 0, 0, 0)
 
-                                AppendPremiumRow(LayoutCalculator.FourPageGroupTable(2, sn), LayoutCalculator.FourPageGroupTable(3, sn), LayoutCalculator.FourPageGroupTable(2, sn), LayoutCalculator.FourPageGroupTable(3, sn), LayoutCalculator.FourPageGroupTable(2, sn), LayoutCalculator.FourPageGroupTable(3, sn), LayoutCalculator.FourPageGroupTable(2, sn), LayoutCalculator.FourPageGroupTable(3, sn))
+                                SetLastRowPages(LayoutCalculator.FourPageGroupTable(2, sn), LayoutCalculator.FourPageGroupTable(3, sn), LayoutCalculator.FourPageGroupTable(2, sn), LayoutCalculator.FourPageGroupTable(3, sn), LayoutCalculator.FourPageGroupTable(2, sn), LayoutCalculator.FourPageGroupTable(3, sn), LayoutCalculator.FourPageGroupTable(2, sn), LayoutCalculator.FourPageGroupTable(3, sn))
 
                                 Form_Glowna.DataGridView_Skladka_M("Filmy", Form_Glowna.DataGridView_Skladka_M.RowCount - 1).Value = "B1 " & My.Resources.ResourceStrings.skrotMB
                             End If
@@ -225,7 +225,7 @@ Partial Module BindingRowFormatter
                                 ' instead uses 27 for the front and 91 for the back.
                                 AppendTurnoverRow(91, 27, 91, 27, 91, 27, 91, 27)
 
-                                AppendPremiumRow(LayoutCalculator.FourPageGroupTable(4, sn), LayoutCalculator.FourPageGroupTable(1, sn), LayoutCalculator.FourPageGroupTable(4, sn), LayoutCalculator.FourPageGroupTable(1, sn), LayoutCalculator.FourPageGroupTable(1, sn), LayoutCalculator.FourPageGroupTable(4, sn), LayoutCalculator.FourPageGroupTable(1, sn), LayoutCalculator.FourPageGroupTable(4, sn))
+                                SetLastRowPages(LayoutCalculator.FourPageGroupTable(4, sn), LayoutCalculator.FourPageGroupTable(1, sn), LayoutCalculator.FourPageGroupTable(4, sn), LayoutCalculator.FourPageGroupTable(1, sn), LayoutCalculator.FourPageGroupTable(1, sn), LayoutCalculator.FourPageGroupTable(4, sn), LayoutCalculator.FourPageGroupTable(1, sn), LayoutCalculator.FourPageGroupTable(4, sn))
 
 
                                 Form_Glowna.DataGridView_Skladka_M("Filmy", Form_Glowna.DataGridView_Skladka_M.RowCount - 1).Value = "B1 " & My.Resources.ResourceStrings.skrotMB & My.Resources.ResourceStrings.skrotMC
@@ -237,7 +237,7 @@ Partial Module BindingRowFormatter
                                 ApplyRowColors(Color.Gold, Color.Goldenrod, Color.Gold, Color.Goldenrod, Color.Goldenrod, Color.Gold, Color.Goldenrod, Color.Gold)
                                 AppendTurnoverRow(91, 27, 91, 27, 91, 27, 91, 27)
 
-                                AppendPremiumRow(LayoutCalculator.FourPageGroupTable(2, sn), LayoutCalculator.FourPageGroupTable(3, sn), LayoutCalculator.FourPageGroupTable(2, sn), LayoutCalculator.FourPageGroupTable(3, sn), LayoutCalculator.FourPageGroupTable(3, sn), LayoutCalculator.FourPageGroupTable(2, sn), LayoutCalculator.FourPageGroupTable(3, sn), LayoutCalculator.FourPageGroupTable(2, sn))
+                                SetLastRowPages(LayoutCalculator.FourPageGroupTable(2, sn), LayoutCalculator.FourPageGroupTable(3, sn), LayoutCalculator.FourPageGroupTable(2, sn), LayoutCalculator.FourPageGroupTable(3, sn), LayoutCalculator.FourPageGroupTable(3, sn), LayoutCalculator.FourPageGroupTable(2, sn), LayoutCalculator.FourPageGroupTable(3, sn), LayoutCalculator.FourPageGroupTable(2, sn))
 
 
                                 Form_Glowna.DataGridView_Skladka_M("Filmy", Form_Glowna.DataGridView_Skladka_M.RowCount - 1).Value = "B1 " & My.Resources.ResourceStrings.skrotMB & My.Resources.ResourceStrings.skrotMC
@@ -251,7 +251,7 @@ Partial Module BindingRowFormatter
 
                                 AppendTurnoverRow(27, 91, 27, 91, 27, 91, 27, 91)
 
-                                AppendPremiumRow(LayoutCalculator.FourPageGroupTable(1, sn), LayoutCalculator.FourPageGroupTable(4, sn), LayoutCalculator.FourPageGroupTable(1, sn), LayoutCalculator.FourPageGroupTable(4, sn), LayoutCalculator.FourPageGroupTable(4, sn), LayoutCalculator.FourPageGroupTable(1, sn), LayoutCalculator.FourPageGroupTable(4, sn), LayoutCalculator.FourPageGroupTable(1, sn))
+                                SetLastRowPages(LayoutCalculator.FourPageGroupTable(1, sn), LayoutCalculator.FourPageGroupTable(4, sn), LayoutCalculator.FourPageGroupTable(1, sn), LayoutCalculator.FourPageGroupTable(4, sn), LayoutCalculator.FourPageGroupTable(4, sn), LayoutCalculator.FourPageGroupTable(1, sn), LayoutCalculator.FourPageGroupTable(4, sn), LayoutCalculator.FourPageGroupTable(1, sn))
 
                                 Form_Glowna.DataGridView_Skladka_M("Filmy", Form_Glowna.DataGridView_Skladka_M.RowCount - 1).Value = "B1 " & My.Resources.ResourceStrings.skrotMB & My.Resources.ResourceStrings.skrotMC
 
@@ -261,7 +261,7 @@ Partial Module BindingRowFormatter
                                 ApplyRowColors(Color.Goldenrod, Color.Gold, Color.Goldenrod, Color.Gold, Color.Gold, Color.Goldenrod, Color.Gold, Color.Goldenrod)
                                 AppendTurnoverRow(27, 91, 27, 91, 27, 91, 27, 91)
 
-                                AppendPremiumRow(LayoutCalculator.FourPageGroupTable(3, sn), LayoutCalculator.FourPageGroupTable(2, sn), LayoutCalculator.FourPageGroupTable(3, sn), LayoutCalculator.FourPageGroupTable(2, sn), LayoutCalculator.FourPageGroupTable(2, sn), LayoutCalculator.FourPageGroupTable(3, sn), LayoutCalculator.FourPageGroupTable(2, sn), LayoutCalculator.FourPageGroupTable(3, sn))
+                                SetLastRowPages(LayoutCalculator.FourPageGroupTable(3, sn), LayoutCalculator.FourPageGroupTable(2, sn), LayoutCalculator.FourPageGroupTable(3, sn), LayoutCalculator.FourPageGroupTable(2, sn), LayoutCalculator.FourPageGroupTable(2, sn), LayoutCalculator.FourPageGroupTable(3, sn), LayoutCalculator.FourPageGroupTable(2, sn), LayoutCalculator.FourPageGroupTable(3, sn))
 
                                 Form_Glowna.DataGridView_Skladka_M("Filmy", Form_Glowna.DataGridView_Skladka_M.RowCount - 1).Value = "B1 " & My.Resources.ResourceStrings.skrotMB & My.Resources.ResourceStrings.skrotMC
                             End If
@@ -272,7 +272,7 @@ Partial Module BindingRowFormatter
                                 ApplyRowColors(Color.Gold, Color.Gold, Color.Gold, Color.Gold, Color.Goldenrod, Color.Goldenrod, Color.Goldenrod, Color.Goldenrod)
                                 AppendTurnoverRow(27, 27, 27, 27, 27, 27, 27, 27)
 
-                                AppendPremiumRow(LayoutCalculator.FourPageGroupTable(1, sn), LayoutCalculator.FourPageGroupTable(1, sn), LayoutCalculator.FourPageGroupTable(1, sn), LayoutCalculator.FourPageGroupTable(1, sn), LayoutCalculator.FourPageGroupTable(4, sn), LayoutCalculator.FourPageGroupTable(4, sn), LayoutCalculator.FourPageGroupTable(4, sn), LayoutCalculator.FourPageGroupTable(4, sn))
+                                SetLastRowPages(LayoutCalculator.FourPageGroupTable(1, sn), LayoutCalculator.FourPageGroupTable(1, sn), LayoutCalculator.FourPageGroupTable(1, sn), LayoutCalculator.FourPageGroupTable(1, sn), LayoutCalculator.FourPageGroupTable(4, sn), LayoutCalculator.FourPageGroupTable(4, sn), LayoutCalculator.FourPageGroupTable(4, sn), LayoutCalculator.FourPageGroupTable(4, sn))
 
                                 Form_Glowna.DataGridView_Skladka_M("Filmy", Form_Glowna.DataGridView_Skladka_M.RowCount - 1).Value = "B1 " & My.Resources.ResourceStrings.skrotMB
 
@@ -282,7 +282,7 @@ Partial Module BindingRowFormatter
                                 ApplyRowColors(Color.Gold, Color.Gold, Color.Gold, Color.Gold, Color.Goldenrod, Color.Goldenrod, Color.Goldenrod, Color.Goldenrod)
                                 AppendTurnoverRow(91, 91, 91, 91, 91, 91, 91, 91)
 
-                                AppendPremiumRow(LayoutCalculator.FourPageGroupTable(2, sn), LayoutCalculator.FourPageGroupTable(2, sn), LayoutCalculator.FourPageGroupTable(2, sn), LayoutCalculator.FourPageGroupTable(2, sn), LayoutCalculator.FourPageGroupTable(3, sn), LayoutCalculator.FourPageGroupTable(3, sn), LayoutCalculator.FourPageGroupTable(3, sn), LayoutCalculator.FourPageGroupTable(3, sn))
+                                SetLastRowPages(LayoutCalculator.FourPageGroupTable(2, sn), LayoutCalculator.FourPageGroupTable(2, sn), LayoutCalculator.FourPageGroupTable(2, sn), LayoutCalculator.FourPageGroupTable(2, sn), LayoutCalculator.FourPageGroupTable(3, sn), LayoutCalculator.FourPageGroupTable(3, sn), LayoutCalculator.FourPageGroupTable(3, sn), LayoutCalculator.FourPageGroupTable(3, sn))
 
                                 Form_Glowna.DataGridView_Skladka_M("Filmy", Form_Glowna.DataGridView_Skladka_M.RowCount - 1).Value = "B1 " & My.Resources.ResourceStrings.skrotMB
                             End If

@@ -42,8 +42,8 @@ Partial Module BindingRowFormatter
                 ApplyRowColors(Color.Gold, Color.Gold, Color.Gold, Color.Gold, Color.Gold, Color.Gold, Color.Gold, Color.Gold)
                 ' The front shows the odd page and the back the next even one, so nowaStr 3 gives
                 ' 3 and 4.
-                If nowaSt = 1 Then Call AppendPremiumRow(nowaStr, nowaStr, nowaStr, nowaStr, nowaStr, nowaStr, nowaStr, nowaStr)
-                If nowaSt = 2 Then Call AppendPremiumRow(nowaStr + 1, nowaStr + 1, nowaStr + 1, nowaStr + 1, nowaStr + 1, nowaStr + 1, nowaStr + 1, nowaStr + 1)
+                If nowaSt = 1 Then Call SetLastRowPages(nowaStr, nowaStr, nowaStr, nowaStr, nowaStr, nowaStr, nowaStr, nowaStr)
+                If nowaSt = 2 Then Call SetLastRowPages(nowaStr + 1, nowaStr + 1, nowaStr + 1, nowaStr + 1, nowaStr + 1, nowaStr + 1, nowaStr + 1, nowaStr + 1)
                 ' The blank-cell text picks the offset set: 18 and 0 here, 27 and 91 below. The
                 ' mode then decides whether front and back get opposite or identical values. If
                 ' neither text or no mode matches, no turnover row is appended and the fold label

@@ -63,7 +63,7 @@ Partial Module BindingRowFormatter
                 ApplyRowColors(Color.Gold, Color.Gold, Color.Gold, Color.Gold, Color.Gold, Color.Gold, Color.Gold, Color.Gold)
                 ' Width and height alternate across the eight cells, and the first four cells get
                 ' turnover 18.
-                AppendPremiumRow(Imposition.LayoutCalculator.PageWidth, Imposition.LayoutCalculator.PageHeight, Imposition.LayoutCalculator.PageWidth, Imposition.LayoutCalculator.PageHeight, Imposition.LayoutCalculator.PageHeight, Imposition.LayoutCalculator.PageWidth, Imposition.LayoutCalculator.PageHeight, Imposition.LayoutCalculator.PageWidth)
+                SetLastRowPages(Imposition.LayoutCalculator.PageWidth, Imposition.LayoutCalculator.PageHeight, Imposition.LayoutCalculator.PageWidth, Imposition.LayoutCalculator.PageHeight, Imposition.LayoutCalculator.PageHeight, Imposition.LayoutCalculator.PageWidth, Imposition.LayoutCalculator.PageHeight, Imposition.LayoutCalculator.PageWidth)
                 AppendTurnoverRow(18, 18, 18, 18, 0, 0, 0, 0)
 
             End If
@@ -72,13 +72,13 @@ Partial Module BindingRowFormatter
                 ApplyRowColors(Color.Gold, Color.Gold, Color.Gold, Color.Gold, Color.Gold, Color.Gold, Color.Gold, Color.Gold)
                 ' This is the mirror of the case above: height comes first and the turnover moves
                 ' to the last four cells.
-                AppendPremiumRow(Imposition.LayoutCalculator.PageHeight, Imposition.LayoutCalculator.PageWidth, Imposition.LayoutCalculator.PageHeight, Imposition.LayoutCalculator.PageWidth, Imposition.LayoutCalculator.PageWidth, Imposition.LayoutCalculator.PageHeight, Imposition.LayoutCalculator.PageWidth, Imposition.LayoutCalculator.PageHeight)
+                SetLastRowPages(Imposition.LayoutCalculator.PageHeight, Imposition.LayoutCalculator.PageWidth, Imposition.LayoutCalculator.PageHeight, Imposition.LayoutCalculator.PageWidth, Imposition.LayoutCalculator.PageWidth, Imposition.LayoutCalculator.PageHeight, Imposition.LayoutCalculator.PageWidth, Imposition.LayoutCalculator.PageHeight)
                 AppendTurnoverRow(0, 0, 0, 0, 18, 18, 18, 18)
             End If
 
             If Imposition.LayoutCalculator.Mode = StringTable.StringTable.LookupString(76936) Then
                 ApplyRowColors(Color.Gold, Color.Gold, Color.Gold, Color.Gold, Color.Gold, Color.Gold, Color.Gold, Color.Gold)
-                AppendPremiumRow(Imposition.LayoutCalculator.PageWidth, Imposition.LayoutCalculator.PageHeight, Imposition.LayoutCalculator.PageWidth, Imposition.LayoutCalculator.PageHeight, Imposition.LayoutCalculator.PageHeight, Imposition.LayoutCalculator.PageWidth, Imposition.LayoutCalculator.PageHeight, Imposition.LayoutCalculator.PageWidth)
+                SetLastRowPages(Imposition.LayoutCalculator.PageWidth, Imposition.LayoutCalculator.PageHeight, Imposition.LayoutCalculator.PageWidth, Imposition.LayoutCalculator.PageHeight, Imposition.LayoutCalculator.PageHeight, Imposition.LayoutCalculator.PageWidth, Imposition.LayoutCalculator.PageHeight, Imposition.LayoutCalculator.PageWidth)
                 AppendTurnoverRow(18, 18, 18, 18, 0, 0, 0, 0)
                 Form_Glowna.DataGridView_Skladka_M.Item(StringTable.StringTable.LookupString(76618), Form_Glowna.DataGridView_Skladka_M.RowCount - 1).Value = StringTable.StringTable.LookupString(77272) + My.Resources.ResourceStrings.skrotMB + My.Resources.ResourceStrings.skrotMC
 
@@ -89,16 +89,16 @@ Partial Module BindingRowFormatter
             ApplyRowColors(Color.Gold, Color.Gold, Color.Gold, Color.Gold, Color.Gold, Color.Gold, Color.Gold, Color.Gold)
             ' This branch fills the row whatever the mode. The two mode checks below write the
             ' same values again.
-            AppendPremiumRow(Imposition.LayoutCalculator.PageHeight, Imposition.LayoutCalculator.PageWidth, Imposition.LayoutCalculator.PageHeight, Imposition.LayoutCalculator.PageWidth, Imposition.LayoutCalculator.PageWidth, Imposition.LayoutCalculator.PageHeight, Imposition.LayoutCalculator.PageWidth, Imposition.LayoutCalculator.PageHeight)
+            SetLastRowPages(Imposition.LayoutCalculator.PageHeight, Imposition.LayoutCalculator.PageWidth, Imposition.LayoutCalculator.PageHeight, Imposition.LayoutCalculator.PageWidth, Imposition.LayoutCalculator.PageWidth, Imposition.LayoutCalculator.PageHeight, Imposition.LayoutCalculator.PageWidth, Imposition.LayoutCalculator.PageHeight)
             AppendTurnoverRow(91, 27, 91, 27, 91, 27, 91, 27)
             If Imposition.LayoutCalculator.Mode = StringTable.StringTable.LookupString(77154) Then
                 ApplyRowColors(Color.Gold, Color.Gold, Color.Gold, Color.Gold, Color.Gold, Color.Gold, Color.Gold, Color.Gold)
-                AppendPremiumRow(Imposition.LayoutCalculator.PageHeight, Imposition.LayoutCalculator.PageWidth, Imposition.LayoutCalculator.PageHeight, Imposition.LayoutCalculator.PageWidth, Imposition.LayoutCalculator.PageWidth, Imposition.LayoutCalculator.PageHeight, Imposition.LayoutCalculator.PageWidth, Imposition.LayoutCalculator.PageHeight)
+                SetLastRowPages(Imposition.LayoutCalculator.PageHeight, Imposition.LayoutCalculator.PageWidth, Imposition.LayoutCalculator.PageHeight, Imposition.LayoutCalculator.PageWidth, Imposition.LayoutCalculator.PageWidth, Imposition.LayoutCalculator.PageHeight, Imposition.LayoutCalculator.PageWidth, Imposition.LayoutCalculator.PageHeight)
                 AppendTurnoverRow(91, 27, 91, 27, 91, 27, 91, 27)
             End If
             If Imposition.LayoutCalculator.Mode = StringTable.StringTable.LookupString(77188) Then
                 ApplyRowColors(Color.Gold, Color.Gold, Color.Gold, Color.Gold, Color.Gold, Color.Gold, Color.Gold, Color.Gold)
-                AppendPremiumRow(Imposition.LayoutCalculator.PageHeight, Imposition.LayoutCalculator.PageWidth, Imposition.LayoutCalculator.PageHeight, Imposition.LayoutCalculator.PageWidth, Imposition.LayoutCalculator.PageWidth, Imposition.LayoutCalculator.PageHeight, Imposition.LayoutCalculator.PageWidth, Imposition.LayoutCalculator.PageHeight)
+                SetLastRowPages(Imposition.LayoutCalculator.PageHeight, Imposition.LayoutCalculator.PageWidth, Imposition.LayoutCalculator.PageHeight, Imposition.LayoutCalculator.PageWidth, Imposition.LayoutCalculator.PageWidth, Imposition.LayoutCalculator.PageHeight, Imposition.LayoutCalculator.PageWidth, Imposition.LayoutCalculator.PageHeight)
                 AppendTurnoverRow(91, 27, 91, 27, 91, 27, 91, 27)
             End If
         End If

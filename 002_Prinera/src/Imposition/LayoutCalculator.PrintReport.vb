@@ -54,44 +54,44 @@ Partial Module LayoutCalculator
         If Form_Glowna.BI_KlejonaANA.Checked Or Form_Glowna.BI_ZeszytowaANA.Checked Then
             RebuildOutputColumns()
             CalculateSheets(1, SettingsExporter.RowTotal)
-            BuildPremiumRows(1, SettingsExporter.RowTotal, 1, "Pdf ANA")
+            AddFullSignatureRowsAna(1, SettingsExporter.RowTotal, 1, "Pdf ANA")
             LastRowIndex = 0
             If IndexE > 0 Then
                 Select Case GroupSize
                     Case 16
                         ' The leftover page count is split into rows of 8, 4 and 2 pages. ByeCount
                         ' is reassigned before each call to the amount still to place. For
-                        ' example, 14 becomes 14 (signature row), then 6 (subscription row), then
-                        ' 2 (grid row), since 14 − 8 = 6 and 6 − 4 = 2.
+                        ' example, 14 becomes 14 (AddEightPageRows), then 6 (AddFourPageRows), then
+                        ' 2 (AddGridRow), since 14 − 8 = 6 and 6 − 4 = 2.
                         Select Case ByeCount
                             Case 14
                                 ByeCount = 14
-                                BindingRowFormatter.AddSignatureRow(1, 1, 1, 1, "Pdf ANA")
+                                BindingRowFormatter.AddEightPageRows(1, 1, 1, 1, "Pdf ANA")
                                 ByeCount = 6
-                                BindingRowFormatter.AddSubscriptionRow(1, 1, 1, 1, "Pdf ANA")
+                                BindingRowFormatter.AddFourPageRows(1, 1, 1, 1, "Pdf ANA")
                                 ByeCount = 2
                                 BindingRowFormatter.AddGridRow(1, 1, 1, 1, "Pdf ANA")
                             Case 12
                                 ByeCount = 12
-                                BindingRowFormatter.AddSignatureRow(1, 1, 1, 1, "Pdf ANA")
+                                BindingRowFormatter.AddEightPageRows(1, 1, 1, 1, "Pdf ANA")
                                 ByeCount = 4
-                                BindingRowFormatter.AddSubscriptionRow(1, 1, 1, 1, "Pdf ANA")
+                                BindingRowFormatter.AddFourPageRows(1, 1, 1, 1, "Pdf ANA")
                             Case 10
                                 ByeCount = 10
-                                BindingRowFormatter.AddSignatureRow(1, 1, 1, 1, "Pdf ANA")
+                                BindingRowFormatter.AddEightPageRows(1, 1, 1, 1, "Pdf ANA")
                                 ByeCount = 2
                                 BindingRowFormatter.AddGridRow(1, 1, 1, 1, "Pdf ANA")
                             Case 8
                                 ByeCount = 8
-                                BindingRowFormatter.AddSignatureRow(1, 1, 1, 1, "Pdf ANA")
+                                BindingRowFormatter.AddEightPageRows(1, 1, 1, 1, "Pdf ANA")
                             Case 6
                                 ByeCount = 6
-                                BindingRowFormatter.AddSubscriptionRow(1, 1, 1, 1, "Pdf ANA")
+                                BindingRowFormatter.AddFourPageRows(1, 1, 1, 1, "Pdf ANA")
                                 ByeCount = 2
                                 BindingRowFormatter.AddGridRow(1, 1, 1, 1, "Pdf ANA")
                             Case 4
                                 ByeCount = 4
-                                BindingRowFormatter.AddSubscriptionRow(1, 1, 1, 1, "Pdf ANA")
+                                BindingRowFormatter.AddFourPageRows(1, 1, 1, 1, "Pdf ANA")
                             Case 2
                                 ByeCount = 2
                                 BindingRowFormatter.AddGridRow(1, 1, 1, 1, "Pdf ANA")
@@ -106,15 +106,15 @@ Partial Module LayoutCalculator
                         ' left unchanged and the full RowTotal is passed.
                         Select Case ByeCount
                             Case 10
-                                BindingColorizer.FillPremiumRows(1, SettingsExporter.RowTotal, 1, 1, "Pdf ANA")
+                                BindingColorizer.AddTenPageRows(1, SettingsExporter.RowTotal, 1, 1, "Pdf ANA")
                             Case 8
-                                BindingColorizer.FillPremiumRows2(1, SettingsExporter.RowTotal, 1, 1, "Pdf ANA")
+                                BindingColorizer.AddEightPageRows(1, SettingsExporter.RowTotal, 1, 1, "Pdf ANA")
                             Case 6
                                 BindingColorizer.AppendSignatureRow2(1, SettingsExporter.RowTotal, 1, 1, "Pdf ANA")
                             Case 4
                                 BindingColorizer.AppendSignatureRow(1, SettingsExporter.RowTotal, 1, 1, "Pdf ANA")
                             Case 2
-                                BindingColorizer.AddSignatureRow(1, SettingsExporter.RowTotal, 1, 1, "Pdf ANA")
+                                BindingColorizer.AddTwoPageRows(1, SettingsExporter.RowTotal, 1, 1, "Pdf ANA")
                             Case 0
                                 ExtraSheets = 0
                                 ItemCount += ExtraSheets
@@ -149,7 +149,7 @@ Partial Module LayoutCalculator
             RebuildOutputColumns()
             Select Case GroupSize
                 Case 16 : BindingRowFormatter.FillGridRows()
-                Case 12 : BindingColorizer.FillAlternatingRounds()
+                Case 12 : BindingColorizer.AddDuplicatedPageRows()
                 Case 8 : LayoutBuilder.AddDuplicatedPageSheets()
                 Case 4 : GridRowBuilder.BuildPageRows()
                 Case Else
@@ -196,34 +196,34 @@ Partial Module LayoutCalculator
                 Select Case GroupSize
                     Case 16
                         If ItemKinds(itemNo) = 16 Then
-                            FillPremiumGrids(XPositions(itemNo), EndPositions(itemNo), ItemNumbers(itemNo), ItemNumbers(itemNo), "Do Resta szycia klejenia")
+                            AddFullSignatureRows(XPositions(itemNo), EndPositions(itemNo), ItemNumbers(itemNo), ItemNumbers(itemNo), "Do Resta szycia klejenia")
                         End If
-                        If ItemKinds(itemNo) = 8 Then BindingRowFormatter.AddSignatureRow(XPositions(itemNo), EndPositions(itemNo), ItemNumbers(itemNo) & My.Resources.ResourceStrings.skrotOkladkaNiekompletna & Labels(itemNo) & My.Resources.ResourceStrings.skrotOkladkaNiekompletna, ItemNumbers(itemNo), "Do Resta szycia klejenia")
-                        If ItemKinds(itemNo) = 4 Then BindingRowFormatter.AddSubscriptionRow(XPositions(itemNo), EndPositions(itemNo), ItemNumbers(itemNo) & My.Resources.ResourceStrings.skrotOkladkaNiekompletna & Labels(itemNo) & My.Resources.ResourceStrings.skrotOkladkaNiekompletna, ItemNumbers(itemNo), "Do Resta szycia klejenia")
+                        If ItemKinds(itemNo) = 8 Then BindingRowFormatter.AddEightPageRows(XPositions(itemNo), EndPositions(itemNo), ItemNumbers(itemNo) & My.Resources.ResourceStrings.skrotOkladkaNiekompletna & Labels(itemNo) & My.Resources.ResourceStrings.skrotOkladkaNiekompletna, ItemNumbers(itemNo), "Do Resta szycia klejenia")
+                        If ItemKinds(itemNo) = 4 Then BindingRowFormatter.AddFourPageRows(XPositions(itemNo), EndPositions(itemNo), ItemNumbers(itemNo) & My.Resources.ResourceStrings.skrotOkladkaNiekompletna & Labels(itemNo) & My.Resources.ResourceStrings.skrotOkladkaNiekompletna, ItemNumbers(itemNo), "Do Resta szycia klejenia")
                         If ItemKinds(itemNo) = 2 Then BindingRowFormatter.AddGridRow(XPositions(itemNo), EndPositions(itemNo), ItemNumbers(itemNo) & My.Resources.ResourceStrings.skrotOkladkaNiekompletna & Labels(itemNo) & My.Resources.ResourceStrings.skrotOkladkaNiekompletna, ItemNumbers(itemNo), "Do Resta szycia klejenia")
                     Case 12
                         If ItemKinds(itemNo) = 12 Then
-                            FillPremiumGrids(XPositions(itemNo), EndPositions(itemNo), ItemNumbers(itemNo), ItemNumbers(itemNo), "Do Resta szycia klejenia")
+                            AddFullSignatureRows(XPositions(itemNo), EndPositions(itemNo), ItemNumbers(itemNo), ItemNumbers(itemNo), "Do Resta szycia klejenia")
                         End If
-                        If ItemKinds(itemNo) = 10 Then BindingColorizer.FillPremiumRows(XPositions(itemNo), EndPositions(itemNo), ItemNumbers(itemNo) & My.Resources.ResourceStrings.skrotOkladkaNiekompletna & Labels(itemNo) & My.Resources.ResourceStrings.skrotOkladkaNiekompletna, ItemNumbers(itemNo), "Do Resta szycia klejenia")
-                        If ItemKinds(itemNo) = 8 Then BindingColorizer.FillPremiumRows2(XPositions(itemNo), EndPositions(itemNo), ItemNumbers(itemNo) & My.Resources.ResourceStrings.skrotOkladkaNiekompletna & Labels(itemNo) & My.Resources.ResourceStrings.skrotOkladkaNiekompletna, ItemNumbers(itemNo), "Do Resta szycia klejenia")
+                        If ItemKinds(itemNo) = 10 Then BindingColorizer.AddTenPageRows(XPositions(itemNo), EndPositions(itemNo), ItemNumbers(itemNo) & My.Resources.ResourceStrings.skrotOkladkaNiekompletna & Labels(itemNo) & My.Resources.ResourceStrings.skrotOkladkaNiekompletna, ItemNumbers(itemNo), "Do Resta szycia klejenia")
+                        If ItemKinds(itemNo) = 8 Then BindingColorizer.AddEightPageRows(XPositions(itemNo), EndPositions(itemNo), ItemNumbers(itemNo) & My.Resources.ResourceStrings.skrotOkladkaNiekompletna & Labels(itemNo) & My.Resources.ResourceStrings.skrotOkladkaNiekompletna, ItemNumbers(itemNo), "Do Resta szycia klejenia")
                         If ItemKinds(itemNo) = 6 Then BindingColorizer.AppendSignatureRow2(XPositions(itemNo), EndPositions(itemNo), ItemNumbers(itemNo) & My.Resources.ResourceStrings.skrotOkladkaNiekompletna & Labels(itemNo) & My.Resources.ResourceStrings.skrotOkladkaNiekompletna, ItemNumbers(itemNo), "Do Resta szycia klejenia")
                         If ItemKinds(itemNo) = 4 Then BindingColorizer.AppendSignatureRow(XPositions(itemNo), EndPositions(itemNo), ItemNumbers(itemNo) & My.Resources.ResourceStrings.skrotOkladkaNiekompletna & Labels(itemNo) & My.Resources.ResourceStrings.skrotOkladkaNiekompletna, ItemNumbers(itemNo), "Do Resta szycia klejenia")
-                        If ItemKinds(itemNo) = 2 Then BindingColorizer.AddSignatureRow(XPositions(itemNo), EndPositions(itemNo), ItemNumbers(itemNo) & My.Resources.ResourceStrings.skrotOkladkaNiekompletna & Labels(itemNo) & My.Resources.ResourceStrings.skrotOkladkaNiekompletna, ItemNumbers(itemNo), "Do Resta szycia klejenia")
+                        If ItemKinds(itemNo) = 2 Then BindingColorizer.AddTwoPageRows(XPositions(itemNo), EndPositions(itemNo), ItemNumbers(itemNo) & My.Resources.ResourceStrings.skrotOkladkaNiekompletna & Labels(itemNo) & My.Resources.ResourceStrings.skrotOkladkaNiekompletna, ItemNumbers(itemNo), "Do Resta szycia klejenia")
                     Case 8
                         If ItemKinds(itemNo) = 8 Then
-                            FillPremiumGrids(XPositions(itemNo), EndPositions(itemNo), ItemNumbers(itemNo), ItemNumbers(itemNo), "Do Resta szycia klejenia")
+                            AddFullSignatureRows(XPositions(itemNo), EndPositions(itemNo), ItemNumbers(itemNo), ItemNumbers(itemNo), "Do Resta szycia klejenia")
                         End If
                         If ItemKinds(itemNo) = 4 Then LayoutBuilder.AddSheetRows(XPositions(itemNo), EndPositions(itemNo), ItemNumbers(itemNo) & My.Resources.ResourceStrings.skrotOkladkaNiekompletna & Labels(itemNo) & My.Resources.ResourceStrings.skrotOkladkaNiekompletna, ItemNumbers(itemNo), "Do Resta szycia klejenia")
                         If ItemKinds(itemNo) = 2 Then LayoutBuilder.AddSingleSheetRows(XPositions(itemNo), EndPositions(itemNo), ItemNumbers(itemNo) & My.Resources.ResourceStrings.skrotOkladkaNiekompletna & Labels(itemNo) & My.Resources.ResourceStrings.skrotOkladkaNiekompletna, ItemNumbers(itemNo), "Do Resta szycia klejenia")
                     Case 4
                         If ItemKinds(itemNo) = 4 Then
-                            FillPremiumGrids(XPositions(itemNo), EndPositions(itemNo), ItemNumbers(itemNo), ItemNumbers(itemNo), "Do Resta szycia klejenia")
+                            AddFullSignatureRows(XPositions(itemNo), EndPositions(itemNo), ItemNumbers(itemNo), ItemNumbers(itemNo), "Do Resta szycia klejenia")
                         End If
                         If ItemKinds(itemNo) = 2 Then GridRowBuilder.AppendEntryRow(XPositions(itemNo), EndPositions(itemNo), ItemNumbers(itemNo) & My.Resources.ResourceStrings.skrotOkladkaNiekompletna & Labels(itemNo) & My.Resources.ResourceStrings.skrotOkladkaNiekompletna, ItemNumbers(itemNo), "Do Resta szycia klejenia")
                     Case 2
                         If ItemKinds(itemNo) = 2 Then
-                            FillPremiumGrids(XPositions(itemNo), EndPositions(itemNo), ItemNumbers(itemNo), ItemNumbers(itemNo), "Do Resta szycia klejenia")
+                            AddFullSignatureRows(XPositions(itemNo), EndPositions(itemNo), ItemNumbers(itemNo), ItemNumbers(itemNo), "Do Resta szycia klejenia")
                         End If
                     Case Else
                 End Select

@@ -310,28 +310,28 @@ Partial Module LayoutCalculator
                     ' An item whose kind equals the group size gets the full grid with its bare
                     ' number.
                     If ItemKinds(i) = 16 Then
-                        FillPremiumGrids(XPositions(i), YPositions(i), ItemNumbers(i), kolor, "0")
+                        AddFullSignatureRows(XPositions(i), YPositions(i), ItemNumbers(i), kolor, "0")
 
                     End If
 
                     If ItemKinds(i) = 8 Then
                         ' Smaller kinds get a packed text of number, "%", label and "|". For
                         ' example, number 5 with label "A" gives "5%A|".
-                        BindingRowFormatter.AddSignatureRow(XPositions(i), YPositions(i), ItemNumbers(i) & "%" & Labels(i) & "|", kolor, "0")
+                        BindingRowFormatter.AddEightPageRows(XPositions(i), YPositions(i), ItemNumbers(i) & "%" & Labels(i) & "|", kolor, "0")
                     End If
                     If ItemKinds(i) = 4 Then
 
-                        BindingRowFormatter.AddSubscriptionRow(XPositions(i), YPositions(i), ItemNumbers(i) & "%" & Labels(i) & "|", kolor, "0")
+                        BindingRowFormatter.AddFourPageRows(XPositions(i), YPositions(i), ItemNumbers(i) & "%" & Labels(i) & "|", kolor, "0")
                     End If
 
                 Case 12
                     If ItemKinds(i) = 12 Then
-                        FillPremiumGrids(XPositions(i), YPositions(i), ItemNumbers(i), kolor, "0")
+                        AddFullSignatureRows(XPositions(i), YPositions(i), ItemNumbers(i), kolor, "0")
 
                     End If
 
                     If ItemKinds(i) = 8 Then
-                        BindingColorizer.FillPremiumRows2(XPositions(i), YPositions(i), ItemNumbers(i) & "%" & Labels(i) & "|", kolor, "0")
+                        BindingColorizer.AddEightPageRows(XPositions(i), YPositions(i), ItemNumbers(i) & "%" & Labels(i) & "|", kolor, "0")
                     End If
 
                     If ItemKinds(i) = 4 Then
@@ -341,7 +341,7 @@ Partial Module LayoutCalculator
 
                 Case 8
                     If ItemKinds(i) = 8 Then
-                        FillPremiumGrids(XPositions(i), YPositions(i), ItemNumbers(i), kolor, "0")
+                        AddFullSignatureRows(XPositions(i), YPositions(i), ItemNumbers(i), kolor, "0")
 
                     End If
 
@@ -353,7 +353,7 @@ Partial Module LayoutCalculator
                 Case 4
 
                     If ItemKinds(i) = 4 Then
-                        FillPremiumGrids(XPositions(i), YPositions(i), ItemNumbers(i), kolor, "0")
+                        AddFullSignatureRows(XPositions(i), YPositions(i), ItemNumbers(i), kolor, "0")
 
                     End If
 

@@ -125,7 +125,7 @@ Partial Module BindingColorizer
         Next
     End Sub
 
-    Public Sub FillAlternatingRounds()
+    Public Sub AddDuplicatedPageRows()
         LayoutCalculator.PageWidth = 1
         LayoutCalculator.BottomMargin = LayoutCalculator.PageCount  'ilosc stron podwojnych
 

@@ -9,7 +9,7 @@ Partial Module BindingColorizer
     ''' DataGridView_Obroty_M, after setting the LayoutCalculator positions for the chosen binding
     ''' mode.
     ''' </summary>
-    Public Sub FillPremiumRows(d As Integer, e As Integer, i As String, k As String, o As String)
+    Public Sub AddTenPageRows(d As Integer, e As Integer, i As String, k As String, o As String)
 
         Dim j As Integer = 0
 

@@ -8,7 +8,7 @@ Partial Module BindingColorizer
     ''' DataGridView_Obroty_M. d is the 1-based position used for LastRowIndex and both highlight
     ''' calls.
     ''' </summary>
-    Public Sub AddSignatureRow(ByVal d As Integer, ByVal e As Integer, ByVal i As String, ByVal k As String, ByVal o As String)
+    Public Sub AddTwoPageRows(ByVal d As Integer, ByVal e As Integer, ByVal i As String, ByVal k As String, ByVal o As String)
         Dim r As Integer = 0
 
         LastRowIndex = d - 1

@@ -5,7 +5,7 @@ Namespace BindingLayout
         ''' Ustawia wskazane dane w ostatnim wierszu DataGridView_Skladka_M
         ''' Uzupełnia wskazane kolumny wartością d/e/i/k/o/r/s/w, a następnie kopiuje wszystkie do Imposition.LayoutCalculator.GridB
         ''' </summary>
-        Public Sub AppendPremiumRow(ByVal d As Integer, ByVal e As Integer, ByVal i As Integer, ByVal k As Integer, ByVal o As Integer, ByVal r As Integer, ByVal s As Integer, ByVal w As Integer)
+        Public Sub SetLastRowPages(ByVal d As Integer, ByVal e As Integer, ByVal i As Integer, ByVal k As Integer, ByVal o As Integer, ByVal r As Integer, ByVal s As Integer, ByVal w As Integer)
             ' The row index is recomputed as RowCount - 1 on every line. With an empty grid it is
             ' -1, and the first write throws ArgumentOutOfRangeException. A column name from the
             ' string table that matches no column also throws. In both cases GridB is left

@@ -5,7 +5,7 @@ Partial Module BindingColorizer
     ''' so both grids grow by two. Before that, it sets the eight LayoutCalculator page positions
     ''' for the checked binding style.
     ''' </summary>
-    Public Sub FillPremiumRows2(ByVal firstPage As Integer, ByVal lastPage As Integer, ByVal pagesText As String, ByVal sheetText As String, ByVal extraText As String)
+    Public Sub AddEightPageRows(ByVal firstPage As Integer, ByVal lastPage As Integer, ByVal pagesText As String, ByVal sheetText As String, ByVal extraText As String)
         Dim t As Integer = 0
         ' This offset shifts each position in the first branch so that it starts from firstPage
         ' rather than from page 1.

@@ -3,7 +3,7 @@ Imports App.Geometry
 Namespace Imposition
     Partial Module LayoutCalculator
 
-        Sub FillPremiumGrids(ByVal n_od As Integer, ByVal n_do As Integer, ByVal w As String, ByVal sh As String, ByVal maj As String)
+        Sub AddFullSignatureRows(ByVal n_od As Integer, ByVal n_do As Integer, ByVal w As String, ByVal sh As String, ByVal maj As String)
             'uzupełnianie tabeli stron
 
             If ImpositionState.IsWatermarkEnabled = True Then

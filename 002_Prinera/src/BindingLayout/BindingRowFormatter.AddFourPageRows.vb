@@ -8,7 +8,7 @@ Partial Module BindingRowFormatter
     ''' writes the row's cells and colours, and adds one turnover row. The page pairs come from d
     ''' and e, or from LayoutCalculator's counts when an ANA binding is checked.
     ''' </summary>
-    Public Sub AddSubscriptionRow(ByVal d As Integer, ByVal e As Integer, ByVal i As String, ByVal k As String, ByVal o As String)
+    Public Sub AddFourPageRows(ByVal d As Integer, ByVal e As Integer, ByVal i As String, ByVal k As String, ByVal o As String)
         Dim ii As Integer = 0
 
         If My.Forms.Form_Glowna.BI_KlejonaANA.Checked Or My.Forms.Form_Glowna.BI_ZeszytowaANA.Checked Then
@@ -80,29 +80,29 @@ Partial Module BindingRowFormatter
                 ' each neighbouring pair of the first four, for example 9, 8, 7, 10 becomes 8, 9,
                 ' 10, 7.
                 ApplyRowColors(Color.Goldenrod, Color.Gold, Color.Gold, Color.Goldenrod, Color.Gold, Color.Goldenrod, Color.Goldenrod, Color.Gold)
-                AppendPremiumRow(LayoutCalculator.LeftMargin, LayoutCalculator.PageHeight, LayoutCalculator.PageWidth, LayoutCalculator.RightMargin, LayoutCalculator.PageHeight, LayoutCalculator.LeftMargin, LayoutCalculator.RightMargin, LayoutCalculator.PageWidth)
+                SetLastRowPages(LayoutCalculator.LeftMargin, LayoutCalculator.PageHeight, LayoutCalculator.PageWidth, LayoutCalculator.RightMargin, LayoutCalculator.PageHeight, LayoutCalculator.LeftMargin, LayoutCalculator.RightMargin, LayoutCalculator.PageWidth)
                 AppendTurnoverRow(18, 18, 18, 18, 0, 0, 0, 0)
             End If
             If LayoutCalculator.Mode = StringTable.StringTable.LookupString(76754) Or LayoutCalculator.Mode = StringTable.StringTable.LookupString(76806) Or LayoutCalculator.Mode = StringTable.StringTable.LookupString(76998) Then
                 ApplyRowColors(Color.Gold, Color.Goldenrod, Color.Goldenrod, Color.Gold, Color.Goldenrod, Color.Gold, Color.Gold, Color.Goldenrod)
-                AppendPremiumRow(LayoutCalculator.PageWidth, LayoutCalculator.RightMargin, LayoutCalculator.LeftMargin, LayoutCalculator.PageHeight, LayoutCalculator.RightMargin, LayoutCalculator.PageWidth, LayoutCalculator.PageHeight, LayoutCalculator.LeftMargin)
+                SetLastRowPages(LayoutCalculator.PageWidth, LayoutCalculator.RightMargin, LayoutCalculator.LeftMargin, LayoutCalculator.PageHeight, LayoutCalculator.RightMargin, LayoutCalculator.PageWidth, LayoutCalculator.PageHeight, LayoutCalculator.LeftMargin)
                 AppendTurnoverRow(18, 18, 18, 18, 0, 0, 0, 0)
             End If
             If LayoutCalculator.Mode = StringTable.StringTable.LookupString(76832) Or LayoutCalculator.Mode = StringTable.StringTable.LookupString(76884) Or LayoutCalculator.Mode = StringTable.StringTable.LookupString(77024) Then
                 ApplyRowColors(Color.Gold, Color.Goldenrod, Color.Goldenrod, Color.Gold, Color.Goldenrod, Color.Gold, Color.Gold, Color.Goldenrod)
-                AppendPremiumRow(LayoutCalculator.PageHeight, LayoutCalculator.LeftMargin, LayoutCalculator.RightMargin, LayoutCalculator.PageWidth, LayoutCalculator.LeftMargin, LayoutCalculator.PageHeight, LayoutCalculator.PageWidth, LayoutCalculator.RightMargin)
+                SetLastRowPages(LayoutCalculator.PageHeight, LayoutCalculator.LeftMargin, LayoutCalculator.RightMargin, LayoutCalculator.PageWidth, LayoutCalculator.LeftMargin, LayoutCalculator.PageHeight, LayoutCalculator.PageWidth, LayoutCalculator.RightMargin)
                 AppendTurnoverRow(0, 0, 0, 0, 18, 18, 18, 18)
             End If
             If LayoutCalculator.Mode = StringTable.StringTable.LookupString(76858) Or LayoutCalculator.Mode = StringTable.StringTable.LookupString(76910) Then
                 ApplyRowColors(Color.Goldenrod, Color.Gold, Color.Gold, Color.Goldenrod, Color.Gold, Color.Goldenrod, Color.Goldenrod, Color.Gold)
-                AppendPremiumRow(LayoutCalculator.RightMargin, LayoutCalculator.PageWidth, LayoutCalculator.PageHeight, LayoutCalculator.LeftMargin, LayoutCalculator.PageWidth, LayoutCalculator.RightMargin, LayoutCalculator.LeftMargin, LayoutCalculator.PageHeight)
+                SetLastRowPages(LayoutCalculator.RightMargin, LayoutCalculator.PageWidth, LayoutCalculator.PageHeight, LayoutCalculator.LeftMargin, LayoutCalculator.PageWidth, LayoutCalculator.RightMargin, LayoutCalculator.LeftMargin, LayoutCalculator.PageHeight)
                 AppendTurnoverRow(0, 0, 0, 0, 18, 18, 18, 18)
             End If
             '''''''''''''''Skregi 2'''''''''''''''''
             If LayoutCalculator.Mode = StringTable.StringTable.LookupString(76936) Then
                 ' Here the last four pages reverse the first four instead of swapping pairs.
                 ApplyRowColors(Color.Goldenrod, Color.Gold, Color.Gold, Color.Goldenrod, Color.Goldenrod, Color.Gold, Color.Gold, Color.Goldenrod)
-                AppendPremiumRow(LayoutCalculator.LeftMargin, LayoutCalculator.PageHeight, LayoutCalculator.PageWidth, LayoutCalculator.RightMargin, LayoutCalculator.RightMargin, LayoutCalculator.PageWidth, LayoutCalculator.PageHeight, LayoutCalculator.LeftMargin)
+                SetLastRowPages(LayoutCalculator.LeftMargin, LayoutCalculator.PageHeight, LayoutCalculator.PageWidth, LayoutCalculator.RightMargin, LayoutCalculator.RightMargin, LayoutCalculator.PageWidth, LayoutCalculator.PageHeight, LayoutCalculator.LeftMargin)
                 AppendTurnoverRow(18, 18, 18, 18, 0, 0, 0, 0)
                 ' This overwrites the label set for every row with one that carries the extra
                 ' skrotMC suffix.
@@ -114,7 +114,7 @@ Partial Module BindingRowFormatter
                 ' Both halves list the same pages in the same order, and no turnover values are
                 ' set.
                 ApplyRowColors(Color.Gold, Color.Goldenrod, Color.Goldenrod, Color.Gold, Color.Gold, Color.Goldenrod, Color.Goldenrod, Color.Gold)
-                AppendPremiumRow(LayoutCalculator.PageHeight, LayoutCalculator.LeftMargin, LayoutCalculator.RightMargin, LayoutCalculator.PageWidth, LayoutCalculator.PageHeight, LayoutCalculator.LeftMargin, LayoutCalculator.RightMargin, LayoutCalculator.PageWidth)
+                SetLastRowPages(LayoutCalculator.PageHeight, LayoutCalculator.LeftMargin, LayoutCalculator.RightMargin, LayoutCalculator.PageWidth, LayoutCalculator.PageHeight, LayoutCalculator.LeftMargin, LayoutCalculator.RightMargin, LayoutCalculator.PageWidth)
                 AppendTurnoverRow(0, 0, 0, 0, 0, 0, 0, 0)
                 My.Forms.Form_Glowna.DataGridView_Skladka_M(StringTable.StringTable.LookupString(76618), My.Forms.Form_Glowna.DataGridView_Skladka_M.RowCount - 1).Value = StringTable.StringTable.LookupString(77262) + My.Resources.ResourceStrings.skrotMB
             End If
@@ -128,32 +128,32 @@ Partial Module BindingRowFormatter
                 ' These modes share the page orders of the matching folding modes and differ only
                 ' in the turnover values.
                 ApplyRowColors(Color.Goldenrod, Color.Gold, Color.Gold, Color.Goldenrod, Color.Gold, Color.Goldenrod, Color.Goldenrod, Color.Gold)
-                AppendPremiumRow(LayoutCalculator.RightMargin, LayoutCalculator.PageWidth, LayoutCalculator.PageHeight, LayoutCalculator.LeftMargin, LayoutCalculator.PageWidth, LayoutCalculator.RightMargin, LayoutCalculator.LeftMargin, LayoutCalculator.PageHeight)
+                SetLastRowPages(LayoutCalculator.RightMargin, LayoutCalculator.PageWidth, LayoutCalculator.PageHeight, LayoutCalculator.LeftMargin, LayoutCalculator.PageWidth, LayoutCalculator.RightMargin, LayoutCalculator.LeftMargin, LayoutCalculator.PageHeight)
                 AppendTurnoverRow(91, 27, 91, 27, 91, 27, 91, 27)
             End If
             If LayoutCalculator.Mode = StringTable.StringTable.LookupString(77076) Then
                 ApplyRowColors(Color.Gold, Color.Goldenrod, Color.Goldenrod, Color.Gold, Color.Goldenrod, Color.Gold, Color.Gold, Color.Goldenrod)
-                AppendPremiumRow(LayoutCalculator.PageHeight, LayoutCalculator.LeftMargin, LayoutCalculator.RightMargin, LayoutCalculator.PageWidth, LayoutCalculator.LeftMargin, LayoutCalculator.PageHeight, LayoutCalculator.PageWidth, LayoutCalculator.RightMargin)
+                SetLastRowPages(LayoutCalculator.PageHeight, LayoutCalculator.LeftMargin, LayoutCalculator.RightMargin, LayoutCalculator.PageWidth, LayoutCalculator.LeftMargin, LayoutCalculator.PageHeight, LayoutCalculator.PageWidth, LayoutCalculator.RightMargin)
                 AppendTurnoverRow(91, 27, 91, 27, 91, 27, 91, 27)
             End If
             If LayoutCalculator.Mode = StringTable.StringTable.LookupString(77102) Then
                 ApplyRowColors(Color.Gold, Color.Goldenrod, Color.Goldenrod, Color.Gold, Color.Goldenrod, Color.Gold, Color.Gold, Color.Goldenrod)
-                AppendPremiumRow(LayoutCalculator.PageHeight, LayoutCalculator.LeftMargin, LayoutCalculator.RightMargin, LayoutCalculator.PageWidth, LayoutCalculator.LeftMargin, LayoutCalculator.PageHeight, LayoutCalculator.PageWidth, LayoutCalculator.RightMargin)
+                SetLastRowPages(LayoutCalculator.PageHeight, LayoutCalculator.LeftMargin, LayoutCalculator.RightMargin, LayoutCalculator.PageWidth, LayoutCalculator.LeftMargin, LayoutCalculator.PageHeight, LayoutCalculator.PageWidth, LayoutCalculator.RightMargin)
                 AppendTurnoverRow(91, 27, 91, 27, 91, 27, 91, 27)
             End If
             If LayoutCalculator.Mode = StringTable.StringTable.LookupString(77128) Then
                 ApplyRowColors(Color.Goldenrod, Color.Gold, Color.Gold, Color.Goldenrod, Color.Gold, Color.Goldenrod, Color.Goldenrod, Color.Gold)
-                AppendPremiumRow(LayoutCalculator.RightMargin, LayoutCalculator.PageWidth, LayoutCalculator.PageHeight, LayoutCalculator.LeftMargin, LayoutCalculator.PageWidth, LayoutCalculator.RightMargin, LayoutCalculator.LeftMargin, LayoutCalculator.PageHeight)
+                SetLastRowPages(LayoutCalculator.RightMargin, LayoutCalculator.PageWidth, LayoutCalculator.PageHeight, LayoutCalculator.LeftMargin, LayoutCalculator.PageWidth, LayoutCalculator.RightMargin, LayoutCalculator.LeftMargin, LayoutCalculator.PageHeight)
                 AppendTurnoverRow(91, 27, 91, 27, 91, 27, 91, 27)
             End If
             If LayoutCalculator.Mode = StringTable.StringTable.LookupString(77154) Then
                 ApplyRowColors(Color.Gold, Color.Goldenrod, Color.Goldenrod, Color.Gold, Color.Goldenrod, Color.Gold, Color.Gold, Color.Goldenrod)
-                AppendPremiumRow(LayoutCalculator.PageHeight, LayoutCalculator.LeftMargin, LayoutCalculator.RightMargin, LayoutCalculator.PageWidth, LayoutCalculator.LeftMargin, LayoutCalculator.PageHeight, LayoutCalculator.PageWidth, LayoutCalculator.RightMargin)
+                SetLastRowPages(LayoutCalculator.PageHeight, LayoutCalculator.LeftMargin, LayoutCalculator.RightMargin, LayoutCalculator.PageWidth, LayoutCalculator.LeftMargin, LayoutCalculator.PageHeight, LayoutCalculator.PageWidth, LayoutCalculator.RightMargin)
                 AppendTurnoverRow(91, 27, 91, 27, 91, 27, 91, 27)
             End If
             If LayoutCalculator.Mode = StringTable.StringTable.LookupString(77188) Then
                 ApplyRowColors(Color.Goldenrod, Color.Gold, Color.Gold, Color.Goldenrod, Color.Gold, Color.Goldenrod, Color.Goldenrod, Color.Gold)
-                AppendPremiumRow(LayoutCalculator.RightMargin, LayoutCalculator.PageWidth, LayoutCalculator.PageHeight, LayoutCalculator.LeftMargin, LayoutCalculator.PageWidth, LayoutCalculator.RightMargin, LayoutCalculator.LeftMargin, LayoutCalculator.PageHeight)
+                SetLastRowPages(LayoutCalculator.RightMargin, LayoutCalculator.PageWidth, LayoutCalculator.PageHeight, LayoutCalculator.LeftMargin, LayoutCalculator.PageWidth, LayoutCalculator.RightMargin, LayoutCalculator.LeftMargin, LayoutCalculator.PageHeight)
                 AppendTurnoverRow(91, 27, 91, 27, 91, 27, 91, 27)
             End If
         End If

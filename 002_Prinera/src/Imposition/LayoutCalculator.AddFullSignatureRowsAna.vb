@@ -2,7 +2,7 @@ Imports App.Geometry
 
 Namespace Imposition
 Partial Module LayoutCalculator
-    Public Sub BuildPremiumRows(ByVal firstPage As Integer, ByVal lastPage As Integer, ByVal issueName As String, ByVal foldMode As String)
+    Public Sub AddFullSignatureRowsAna(ByVal firstPage As Integer, ByVal lastPage As Integer, ByVal issueName As String, ByVal foldMode As String)
         'UruchomPrzegiecia
         If ImpositionState.IsWatermarkEnabled Then
             Dim rowCount As Integer

@@ -8,7 +8,7 @@ Partial Module BindingRowFormatter
     ''' numbers only for the AOA, AWA and SzytoKlejona bindings. i and k are written into the new
     ''' row as given.
     ''' </summary>
-    Public Sub AddSignatureRow(d As Integer, e As Integer, i As String, k As String, o As String)
+    Public Sub AddEightPageRows(d As Integer, e As Integer, i As String, k As String, o As String)
 
         ' The binding blocks are separate Ifs, so if more than one box is checked, the later block
         ' overwrites the values. If none is checked, LayoutCalculator keeps whatever values it
@@ -90,34 +90,34 @@ Partial Module BindingRowFormatter
             Form_Glowna.DataGridView_Skladka_M.Item(lI, Form_Glowna.DataGridView_Skladka_M.RowCount - 1).Style.BackColor = Color.LightGray
         Next
 
-        ' Each Mode block passes the same eight page numbers to AppendPremiumRow in a different
+        ' Each Mode block passes the same eight page numbers to SetLastRowPages in a different
         ' order. ApplyRowColors runs first with the colours for those eight positions, and
         ' AppendTurnoverRow gets that mode's turning values.
         If ImpositionState.BlankCellText = "?" Then
 
             If LayoutCalculator.Mode = "?" Or LayoutCalculator.Mode = "?" Then
                 ApplyRowColors(Color.SteelBlue, Color.SkyBlue, Color.SkyBlue, Color.SteelBlue, Color.Gold, Color.Goldenrod, Color.Goldenrod, Color.Gold)
-                AppendPremiumRow(LayoutCalculator.LeftMargin, LayoutCalculator.BottomMargin, LayoutCalculator.TopMargin, LayoutCalculator.RightMargin, LayoutCalculator.PageHeight, LayoutCalculator.SheetCount, LayoutCalculator.RowOffset, LayoutCalculator.PageWidth)
+                SetLastRowPages(LayoutCalculator.LeftMargin, LayoutCalculator.BottomMargin, LayoutCalculator.TopMargin, LayoutCalculator.RightMargin, LayoutCalculator.PageHeight, LayoutCalculator.SheetCount, LayoutCalculator.RowOffset, LayoutCalculator.PageWidth)
                 AppendTurnoverRow(18, 18, 18, 18, 0, 0, 0, 0)
 
             End If
             If LayoutCalculator.Mode = "?" Or LayoutCalculator.Mode = "?" Then
 
                 ApplyRowColors(Color.Gold, Color.Goldenrod, Color.Goldenrod, Color.Gold, Color.SteelBlue, Color.SkyBlue, Color.SkyBlue, Color.SteelBlue)
-                AppendPremiumRow(LayoutCalculator.PageWidth, LayoutCalculator.RowOffset, LayoutCalculator.SheetCount, LayoutCalculator.PageHeight, LayoutCalculator.RightMargin, LayoutCalculator.TopMargin, LayoutCalculator.BottomMargin, LayoutCalculator.LeftMargin)
+                SetLastRowPages(LayoutCalculator.PageWidth, LayoutCalculator.RowOffset, LayoutCalculator.SheetCount, LayoutCalculator.PageHeight, LayoutCalculator.RightMargin, LayoutCalculator.TopMargin, LayoutCalculator.BottomMargin, LayoutCalculator.LeftMargin)
                 AppendTurnoverRow(18, 18, 18, 18, 0, 0, 0, 0)
 
             End If
             If LayoutCalculator.Mode = "?" Or LayoutCalculator.Mode = "?" Or LayoutCalculator.Mode = "?" Then
                 ApplyRowColors(Color.Gold, Color.Goldenrod, Color.Goldenrod, Color.Gold, Color.SteelBlue, Color.SkyBlue, Color.SkyBlue, Color.SteelBlue)
-                AppendPremiumRow(LayoutCalculator.PageHeight, LayoutCalculator.SheetCount, LayoutCalculator.RowOffset, LayoutCalculator.PageWidth, LayoutCalculator.LeftMargin, LayoutCalculator.BottomMargin, LayoutCalculator.TopMargin, LayoutCalculator.RightMargin)
+                SetLastRowPages(LayoutCalculator.PageHeight, LayoutCalculator.SheetCount, LayoutCalculator.RowOffset, LayoutCalculator.PageWidth, LayoutCalculator.LeftMargin, LayoutCalculator.BottomMargin, LayoutCalculator.TopMargin, LayoutCalculator.RightMargin)
                 AppendTurnoverRow(0, 0, 0, 0, 18, 18, 18, 18)
 
             End If
             If LayoutCalculator.Mode = "?" Or LayoutCalculator.Mode = "?" Then
 
                 ApplyRowColors(Color.SkyBlue, Color.SteelBlue, Color.SteelBlue, Color.SkyBlue, Color.Gold, Color.Goldenrod, Color.Goldenrod, Color.Gold)
-                AppendPremiumRow(LayoutCalculator.RightMargin, LayoutCalculator.TopMargin, LayoutCalculator.BottomMargin, LayoutCalculator.LeftMargin, LayoutCalculator.PageWidth, LayoutCalculator.RowOffset, LayoutCalculator.SheetCount, LayoutCalculator.PageHeight)
+                SetLastRowPages(LayoutCalculator.RightMargin, LayoutCalculator.TopMargin, LayoutCalculator.BottomMargin, LayoutCalculator.LeftMargin, LayoutCalculator.PageWidth, LayoutCalculator.RowOffset, LayoutCalculator.SheetCount, LayoutCalculator.PageHeight)
                 AppendTurnoverRow(0, 0, 0, 0, 18, 18, 18, 18)
             End If
 
@@ -125,7 +125,7 @@ Partial Module BindingRowFormatter
             If LayoutCalculator.Mode = "?" Then
 
                 ApplyRowColors(Color.SteelBlue, Color.SkyBlue, Color.Gold, Color.Goldenrod, Color.SteelBlue, Color.SkyBlue, Color.Gold, Color.Goldenrod)
-                AppendPremiumRow(LayoutCalculator.TopMargin, LayoutCalculator.RightMargin, LayoutCalculator.PageWidth, LayoutCalculator.RowOffset, LayoutCalculator.BottomMargin, LayoutCalculator.LeftMargin, LayoutCalculator.PageHeight, LayoutCalculator.SheetCount)
+                SetLastRowPages(LayoutCalculator.TopMargin, LayoutCalculator.RightMargin, LayoutCalculator.PageWidth, LayoutCalculator.RowOffset, LayoutCalculator.BottomMargin, LayoutCalculator.LeftMargin, LayoutCalculator.PageHeight, LayoutCalculator.SheetCount)
                 AppendTurnoverRow(18, 18, 18, 18, 0, 0, 0, 0)
 
                 ' This overwrites the label written above with the skrotMC suffix, so it must stay
@@ -137,14 +137,14 @@ Partial Module BindingRowFormatter
             If LayoutCalculator.Mode = "?" Then
 
                 ApplyRowColors(Color.Gold, Color.Goldenrod, Color.Goldenrod, Color.Gold, Color.SteelBlue, Color.SkyBlue, Color.SkyBlue, Color.SteelBlue)
-                AppendPremiumRow(LayoutCalculator.PageWidth, LayoutCalculator.RowOffset, LayoutCalculator.SheetCount, LayoutCalculator.PageHeight, LayoutCalculator.RightMargin, LayoutCalculator.TopMargin, LayoutCalculator.BottomMargin, LayoutCalculator.LeftMargin)
+                SetLastRowPages(LayoutCalculator.PageWidth, LayoutCalculator.RowOffset, LayoutCalculator.SheetCount, LayoutCalculator.PageHeight, LayoutCalculator.RightMargin, LayoutCalculator.TopMargin, LayoutCalculator.BottomMargin, LayoutCalculator.LeftMargin)
                 AppendTurnoverRow(18, 18, 18, 18, 0, 0, 0, 0)
 
             End If
             If LayoutCalculator.Mode = "?" Then
 
                 ApplyRowColors(Color.SkyBlue, Color.SteelBlue, Color.SteelBlue, Color.SkyBlue, Color.Gold, Color.Goldenrod, Color.Goldenrod, Color.Gold)
-                AppendPremiumRow(LayoutCalculator.RightMargin, LayoutCalculator.TopMargin, LayoutCalculator.BottomMargin, LayoutCalculator.LeftMargin, LayoutCalculator.PageHeight, LayoutCalculator.SheetCount, LayoutCalculator.RowOffset, LayoutCalculator.PageWidth)
+                SetLastRowPages(LayoutCalculator.RightMargin, LayoutCalculator.TopMargin, LayoutCalculator.BottomMargin, LayoutCalculator.LeftMargin, LayoutCalculator.PageHeight, LayoutCalculator.SheetCount, LayoutCalculator.RowOffset, LayoutCalculator.PageWidth)
                 AppendTurnoverRow(0, 0, 0, 0, 0, 0, 0, 0)
             End If
 
@@ -153,7 +153,7 @@ Partial Module BindingRowFormatter
             If LayoutCalculator.Mode = "?" Then
 
                 ApplyRowColors(Color.SkyBlue, Color.Gold, Color.Gold, Color.SkyBlue, Color.SteelBlue, Color.Goldenrod, Color.Goldenrod, Color.SteelBlue)
-                AppendPremiumRow(LayoutCalculator.RightMargin, LayoutCalculator.PageWidth, LayoutCalculator.PageHeight, LayoutCalculator.LeftMargin, LayoutCalculator.TopMargin, LayoutCalculator.RowOffset, LayoutCalculator.SheetCount, LayoutCalculator.BottomMargin)
+                SetLastRowPages(LayoutCalculator.RightMargin, LayoutCalculator.PageWidth, LayoutCalculator.PageHeight, LayoutCalculator.LeftMargin, LayoutCalculator.TopMargin, LayoutCalculator.RowOffset, LayoutCalculator.SheetCount, LayoutCalculator.BottomMargin)
                 AppendTurnoverRow(91, 27, 91, 27, 91, 27, 91, 27)
 
             End If
@@ -161,7 +161,7 @@ Partial Module BindingRowFormatter
             If LayoutCalculator.Mode = "?" Then
 
                 ApplyRowColors(Color.SteelBlue, Color.Goldenrod, Color.Goldenrod, Color.SteelBlue, Color.SkyBlue, Color.Gold, Color.Gold, Color.SkyBlue)
-                AppendPremiumRow(LayoutCalculator.BottomMargin, LayoutCalculator.SheetCount, LayoutCalculator.RowOffset, LayoutCalculator.TopMargin, LayoutCalculator.LeftMargin, LayoutCalculator.PageHeight, LayoutCalculator.PageWidth, LayoutCalculator.RightMargin)
+                SetLastRowPages(LayoutCalculator.BottomMargin, LayoutCalculator.SheetCount, LayoutCalculator.RowOffset, LayoutCalculator.TopMargin, LayoutCalculator.LeftMargin, LayoutCalculator.PageHeight, LayoutCalculator.PageWidth, LayoutCalculator.RightMargin)
                 AppendTurnoverRow(91, 27, 91, 27, 91, 27, 91, 27)
 
             End If
@@ -169,7 +169,7 @@ Partial Module BindingRowFormatter
             If LayoutCalculator.Mode = "?" Then
 
                 ApplyRowColors(Color.Gold, Color.SkyBlue, Color.SkyBlue, Color.Gold, Color.Goldenrod, Color.SteelBlue, Color.SteelBlue, Color.Goldenrod)
-                AppendPremiumRow(LayoutCalculator.PageHeight, LayoutCalculator.LeftMargin, LayoutCalculator.RightMargin, LayoutCalculator.PageWidth, LayoutCalculator.SheetCount, LayoutCalculator.BottomMargin, LayoutCalculator.TopMargin, LayoutCalculator.RowOffset)
+                SetLastRowPages(LayoutCalculator.PageHeight, LayoutCalculator.LeftMargin, LayoutCalculator.RightMargin, LayoutCalculator.PageWidth, LayoutCalculator.SheetCount, LayoutCalculator.BottomMargin, LayoutCalculator.TopMargin, LayoutCalculator.RowOffset)
                 AppendTurnoverRow(91, 27, 91, 27, 91, 27, 91, 27)
 
             End If
@@ -177,7 +177,7 @@ Partial Module BindingRowFormatter
             If LayoutCalculator.Mode = "?" Then
 
                 ApplyRowColors(Color.Goldenrod, Color.SteelBlue, Color.SteelBlue, Color.Goldenrod, Color.Gold, Color.SkyBlue, Color.SkyBlue, Color.Gold)
-                AppendPremiumRow(LayoutCalculator.RowOffset, LayoutCalculator.TopMargin, LayoutCalculator.BottomMargin, LayoutCalculator.SheetCount, LayoutCalculator.PageWidth, LayoutCalculator.RightMargin, LayoutCalculator.LeftMargin, LayoutCalculator.PageHeight)
+                SetLastRowPages(LayoutCalculator.RowOffset, LayoutCalculator.TopMargin, LayoutCalculator.BottomMargin, LayoutCalculator.SheetCount, LayoutCalculator.PageWidth, LayoutCalculator.RightMargin, LayoutCalculator.LeftMargin, LayoutCalculator.PageHeight)
                 AppendTurnoverRow(91, 27, 91, 27, 91, 27, 91, 27)
 
             End If
@@ -185,7 +185,7 @@ Partial Module BindingRowFormatter
             If LayoutCalculator.Mode = "?" Then
 
                 ApplyRowColors(Color.Gold, Color.SkyBlue, Color.SkyBlue, Color.Gold, Color.Goldenrod, Color.SteelBlue, Color.SteelBlue, Color.Goldenrod)
-                AppendPremiumRow(LayoutCalculator.PageHeight, LayoutCalculator.LeftMargin, LayoutCalculator.RightMargin, LayoutCalculator.PageWidth, LayoutCalculator.SheetCount, LayoutCalculator.BottomMargin, LayoutCalculator.TopMargin, LayoutCalculator.RowOffset)
+                SetLastRowPages(LayoutCalculator.PageHeight, LayoutCalculator.LeftMargin, LayoutCalculator.RightMargin, LayoutCalculator.PageWidth, LayoutCalculator.SheetCount, LayoutCalculator.BottomMargin, LayoutCalculator.TopMargin, LayoutCalculator.RowOffset)
                 AppendTurnoverRow(91, 27, 91, 27, 91, 27, 91, 27)
 
             End If
@@ -193,7 +193,7 @@ Partial Module BindingRowFormatter
             If LayoutCalculator.Mode = "?" Then
 
                 ApplyRowColors(Color.Goldenrod, Color.SteelBlue, Color.SteelBlue, Color.Goldenrod, Color.Gold, Color.SkyBlue, Color.SkyBlue, Color.Gold)
-                AppendPremiumRow(LayoutCalculator.RowOffset, LayoutCalculator.TopMargin, LayoutCalculator.BottomMargin, LayoutCalculator.SheetCount, LayoutCalculator.PageWidth, LayoutCalculator.RightMargin, LayoutCalculator.LeftMargin, LayoutCalculator.PageHeight)
+                SetLastRowPages(LayoutCalculator.RowOffset, LayoutCalculator.TopMargin, LayoutCalculator.BottomMargin, LayoutCalculator.SheetCount, LayoutCalculator.PageWidth, LayoutCalculator.RightMargin, LayoutCalculator.LeftMargin, LayoutCalculator.PageHeight)
                 AppendTurnoverRow(91, 27, 91, 27, 91, 27, 91, 27)
 
             End If
