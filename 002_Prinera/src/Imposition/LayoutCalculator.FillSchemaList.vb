@@ -384,7 +384,7 @@ Partial Module LayoutCalculator
                 End If
 
                 ' This runs whether or not sheets were calculated above.
-                SettingsExporter.RecalculateLabelLayout()
+                SettingsExporter.RecalculatePrintArea()
 
             End If
 

@@ -81,7 +81,7 @@ Public Class CustomMarksDialog
         ' is drawn.
         My.Forms.Form_Glowna.ButtonX_ZnacznikiUniversal.Checked = sb_UNIWERSALNY.Value
         ValuesLayoutPanel.Enabled = sb_UNIWERSALNY.Value
-        SettingsExporter.RecalculateLabelLayout()
+        SettingsExporter.RecalculatePrintArea()
         My.Forms.Form_Glowna.Rysuj_ctp(False)
         Me.Redraw()
     End Sub

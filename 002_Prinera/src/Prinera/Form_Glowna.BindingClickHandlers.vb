@@ -175,7 +175,7 @@ Partial Public Class Form_Glowna
         ' rebuilt. Only the checked state and captions change.
         If SettingsExporter.IsLoading = False Then
             If ImpositionState.IsWatermarkEnabled = True Then
-                SettingsExporter.RecalculateLabelLayout()
+                SettingsExporter.RecalculatePrintArea()
 
             End If
             LayoutCalculator.FillSchemaList(LayoutCalculator.GroupSize)
@@ -285,7 +285,7 @@ Partial Public Class Form_Glowna
 
         If SettingsExporter.IsLoading = False Then
             If ImpositionState.IsWatermarkEnabled = True Then
-                SettingsExporter.RecalculateLabelLayout()
+                SettingsExporter.RecalculatePrintArea()
 
             End If
             LayoutCalculator.FillSchemaList(LayoutCalculator.GroupSize)
@@ -371,7 +371,7 @@ Partial Public Class Form_Glowna
 
         If SettingsExporter.IsLoading = False Then
             If ImpositionState.IsWatermarkEnabled = True Then
-                SettingsExporter.RecalculateLabelLayout()
+                SettingsExporter.RecalculatePrintArea()
             End If
             LayoutCalculator.FillSchemaList(LayoutCalculator.GroupSize)
             CBox_SchematFalcowania.Focus()
@@ -457,7 +457,7 @@ Partial Public Class Form_Glowna
         End If
         If SettingsExporter.IsLoading = False Then
             If ImpositionState.IsWatermarkEnabled = True Then
-                SettingsExporter.RecalculateLabelLayout()
+                SettingsExporter.RecalculatePrintArea()
 
             End If
             LayoutCalculator.FillSchemaList(LayoutCalculator.GroupSize)

@@ -55,7 +55,7 @@ Partial Public Class Form_Glowna
         ' and renumbering are skipped.
         If Not SettingsExporter.IsLoading Then
             If ImpositionState.IsWatermarkEnabled Then
-                SettingsExporter.RecalculateLabelLayout()
+                SettingsExporter.RecalculatePrintArea()
             End If
             ' The schema list must be filled for the new group size before the page count is
             ' validated.
@@ -110,7 +110,7 @@ Partial Public Class Form_Glowna
 
         If Not SettingsExporter.IsLoading Then
             If ImpositionState.IsWatermarkEnabled Then
-                SettingsExporter.RecalculateLabelLayout()
+                SettingsExporter.RecalculatePrintArea()
             End If
 
             LayoutCalculator.FillSchemaList(LayoutCalculator.GroupSize)
@@ -208,7 +208,7 @@ Partial Public Class Form_Glowna
 
         If Not SettingsExporter.IsLoading Then
             If ImpositionState.IsWatermarkEnabled Then
-                SettingsExporter.RecalculateLabelLayout()
+                SettingsExporter.RecalculatePrintArea()
             End If
 
             LayoutCalculator.FillSchemaList(LayoutCalculator.GroupSize)
@@ -264,7 +264,7 @@ Partial Public Class Form_Glowna
 
                 ' Label layout is recalculated after the sheet calculation so it uses the new mode
                 ' and row total.
-                SettingsExporter.RecalculateLabelLayout()
+                SettingsExporter.RecalculatePrintArea()
 
                 If LayoutCalculator.ValidatePageCount() And Not SettingsExporter.IsLoading Then
                     LayoutCalculator.RefreshLayoutButtons(True)

@@ -114,7 +114,7 @@ Partial Public Class Form_Glowna
         If e.Button = MouseButtons.Left Then
             CustomMarksDialog.ShowDialog()
             ButtonX_ZnacznikiUniversal.Checked = CustomMarksDialog.sb_UNIWERSALNY.Value
-            SettingsExporter.RecalculateLabelLayout()
+            SettingsExporter.RecalculatePrintArea()
             tabela.Focus()
         End If
 
@@ -133,7 +133,7 @@ Partial Public Class Form_Glowna
         If e.Button = MouseButtons.Left Then
             Znaczniki_Netto.ShowDialog()
             ButtonX_ZnacznikiNetto.Checked = Znaczniki_Netto.sb_NETTO.Value
-            SettingsExporter.RecalculateLabelLayout()
+            SettingsExporter.RecalculatePrintArea()
             tabela.Focus()
         End If
 
@@ -143,7 +143,7 @@ Partial Public Class Form_Glowna
             Znaczniki_Netto.sb_NETTO.Value = Not Znaczniki_Netto.sb_NETTO.Value
             SettingsExporter.SaveNettoSettingsFile(My.Settings.Zestaw, False)
             ButtonX_ZnacznikiNetto.Checked = Znaczniki_Netto.sb_NETTO.Value
-            SettingsExporter.RecalculateLabelLayout()
+            SettingsExporter.RecalculatePrintArea()
             tabela.Focus()
         End If
     End Sub

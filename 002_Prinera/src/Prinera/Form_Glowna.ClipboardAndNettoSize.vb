@@ -265,7 +265,7 @@ Partial Public Class Form_Glowna
                 Cursor.Current = Cursors.WaitCursor
                 ' The layout is recalculated after the net size is stored, because the redraw and
                 ' the renumbering use it.
-                SettingsExporter.RecalculateLabelLayout()
+                SettingsExporter.RecalculatePrintArea()
                 Rysuj_ctp(False)
 
                 Przenumeruj()
@@ -312,7 +312,7 @@ Partial Public Class Form_Glowna
 
                     End If
 
-                    SettingsExporter.RecalculateLabelLayout()
+                    SettingsExporter.RecalculatePrintArea()
 
                     Rysuj_ctp(False)
 
@@ -361,7 +361,7 @@ Partial Public Class Form_Glowna
                         End If
                     End If
 
-                    SettingsExporter.RecalculateLabelLayout()
+                    SettingsExporter.RecalculatePrintArea()
                     Rysuj_ctp(False)
                     If SettingsExporter.IsLoading = False Then
                         Przenumeruj()
@@ -392,7 +392,7 @@ Partial Public Class Form_Glowna
 
 
                 Cursor.Current = Cursors.WaitCursor
-                SettingsExporter.RecalculateLabelLayout()
+                SettingsExporter.RecalculatePrintArea()
 
                 Rysuj_ctp(False)
 

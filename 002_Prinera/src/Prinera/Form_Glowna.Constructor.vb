@@ -139,7 +139,7 @@ Partial Public Class Form_Glowna
 
             SettingsExporter.UpdatePdfFileList()
 
-            SettingsExporter.RecalculateLabelLayout()
+            SettingsExporter.RecalculatePrintArea()
 
 
 

@@ -144,7 +144,7 @@ Partial Public Class Form_Glowna
             If SettingsExport.SettingsExporter.IsLoading = False Then
                 NUD_Sd_m.Value = NUD_Sz_m.Value
                 NUD_Sg_m.Value = NUD_Sz_m.Value
-                SettingsExport.SettingsExporter.RecalculateLabelLayout()
+                SettingsExport.SettingsExporter.RecalculatePrintArea()
             End If
         Else
             NUD_Sd_m.Enabled = True
@@ -153,7 +153,7 @@ Partial Public Class Form_Glowna
             Label_Dolny_m.Enabled = True
             NUD_Sd_m.BackColor = NUD_HNetto_m.BackColor
             NUD_Sg_m.BackColor = NUD_HNetto_m.BackColor
-            If SettingsExport.SettingsExporter.IsLoading = False Then SettingsExport.SettingsExporter.RecalculateLabelLayout()
+            If SettingsExport.SettingsExporter.IsLoading = False Then SettingsExport.SettingsExporter.RecalculatePrintArea()
         End If
 
     End Sub

@@ -25,7 +25,7 @@ Partial Public Class Form_Glowna
             ButtonX_ZnacznikiWycinka.Checked = Znaczniki_Wycinka.sb_WYCINKA.Value
             ' Cut marks are the only marks that trigger a label layout recalculation after a
             ' change.
-            SettingsExporter.RecalculateLabelLayout()
+            SettingsExporter.RecalculatePrintArea()
             tabela.Focus()
         End If
 
@@ -35,7 +35,7 @@ Partial Public Class Form_Glowna
             Znaczniki_Wycinka.sb_WYCINKA.Value = Not (Znaczniki_Wycinka.sb_WYCINKA.Value)
             SettingsExporter.SaveCutMarkSettings(My.Settings.Zestaw, False)
             ButtonX_ZnacznikiWycinka.Checked = Znaczniki_Wycinka.sb_WYCINKA.Value
-            SettingsExporter.RecalculateLabelLayout()
+            SettingsExporter.RecalculatePrintArea()
             tabela.Focus()
         End If
     End Sub

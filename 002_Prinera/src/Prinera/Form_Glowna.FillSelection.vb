@@ -55,7 +55,7 @@ Namespace Prinera
             End If
             ' This runs whether or not a selection existed.
             If ImpositionState.IsProcessingCanceled Then
-                SettingsExporter.RecalculateLabelLayout()
+                SettingsExporter.RecalculatePrintArea()
             End If
 
             Podsumuj_skladke_I()

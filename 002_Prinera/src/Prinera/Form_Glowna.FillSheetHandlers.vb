@@ -73,7 +73,7 @@ Partial Public Class Form_Glowna
         My.Forms.Znaczniki_Crop.sb_CROP.Value = False
         SettingsExport.SettingsExporter.SaveCropSettings(My.Settings.Zestaw, False)
 
-        SettingsExport.SettingsExporter.RecalculateLabelLayout()
+        SettingsExport.SettingsExporter.RecalculatePrintArea()
 
         zmiana_kolorow = False
 
@@ -96,7 +96,7 @@ Partial Public Class Form_Glowna
                     NUD_Sd_m.Enabled = False
                     SettingsExport.SettingsExporter.IsLoading = False
                 End If
-                SettingsExport.SettingsExporter.RecalculateLabelLayout()
+                SettingsExport.SettingsExporter.RecalculatePrintArea()
 
 
                 ' Layout is recalculated on every change, but the preview is redrawn only when the
@@ -112,7 +112,7 @@ Partial Public Class Form_Glowna
     Private Sub RedrawPreview(d As Object, e As EventArgs) Handles NUD_Sw_m.ValueChanged
         Try
             If SettingsExport.SettingsExporter.IsLoading = False Then
-                SettingsExport.SettingsExporter.RecalculateLabelLayout()
+                SettingsExport.SettingsExporter.RecalculatePrintArea()
                 If Imposition.LayoutCalculator.ValidatePageCount() Then
                     Rysuj_ctp(False)
                 End If
@@ -126,7 +126,7 @@ Partial Public Class Form_Glowna
                 ' With equal bleeds checked this input follows SpacingZMInput, whose handler
                 ' already recalculated and redrew, so nothing is done here.
                 If ChB_SpadyRowne_m.Checked = False Then
-                    SettingsExport.SettingsExporter.RecalculateLabelLayout()
+                    SettingsExport.SettingsExporter.RecalculatePrintArea()
                     If Imposition.LayoutCalculator.ValidatePageCount() Then
                         Rysuj_ctp(False)
                     End If
@@ -139,7 +139,7 @@ Partial Public Class Form_Glowna
         Try
             If SettingsExport.SettingsExporter.IsLoading = False Then
                 If ChB_SpadyRowne_m.Checked = False Then
-                    SettingsExport.SettingsExporter.RecalculateLabelLayout()
+                    SettingsExport.SettingsExporter.RecalculatePrintArea()
                     If Imposition.LayoutCalculator.ValidatePageCount() Then
                         Rysuj_ctp(False)
                     End If
@@ -222,7 +222,7 @@ Partial Public Class Form_Glowna
         End If
         ' A cancelled placement leaves the layout to be recalculated before it is summarised and
         ' redrawn.
-        If App.Geometry.ImpositionState.IsProcessingCanceled Then SettingsExport.SettingsExporter.RecalculateLabelLayout()
+        If App.Geometry.ImpositionState.IsProcessingCanceled Then SettingsExport.SettingsExporter.RecalculatePrintArea()
 
         Podsumuj_skladke_I()
         Przenumeruj()
@@ -240,7 +240,7 @@ Partial Public Class Form_Glowna
                 App.Geometry.ImpositionState.ActiveSheetIndex = poprzedniArkusz
             End If
         Next
-        If App.Geometry.ImpositionState.IsProcessingCanceled Then SettingsExport.SettingsExporter.RecalculateLabelLayout()
+        If App.Geometry.ImpositionState.IsProcessingCanceled Then SettingsExport.SettingsExporter.RecalculatePrintArea()
 
         Podsumuj_skladke_I()
         Przenumeruj()
@@ -258,7 +258,7 @@ Partial Public Class Form_Glowna
                 App.Geometry.ImpositionState.ActiveSheetIndex = poprzedniArkusz
             End If
         Next
-        If App.Geometry.ImpositionState.IsProcessingCanceled Then SettingsExport.SettingsExporter.RecalculateLabelLayout()
+        If App.Geometry.ImpositionState.IsProcessingCanceled Then SettingsExport.SettingsExporter.RecalculatePrintArea()
 
         Podsumuj_skladke_I()
         Przenumeruj()

@@ -336,7 +336,7 @@ Partial Public Class Form_Glowna
         ' The split uses the column and row chosen earlier. Every split action then refreshes in
         ' the same order: labels, both sheet views, numbering, drawing.
         Dzielenie_uzytka_kreator(ImpositionState.FoldCountHorizontal, wybrana_kolumna, wybrany_wiersz, SheetData.G_SprawdzUtworzPlikPomiarowy)
-        SettingsExporter.RecalculateLabelLayout()
+        SettingsExporter.RecalculatePrintArea()
         SheetData.DetectUsedGroups()
         SheetData.SummarizeAllGroups()
         Przenumeruj()
@@ -345,7 +345,7 @@ Partial Public Class Form_Glowna
 
     Private Sub OnSplitUsageDlClick(d As Object, e As EventArgs) Handles Btn_Podzielna3.Click
         Dzielenie_uzytkaDL_kreator(ImpositionState.FoldCountHorizontal, wybrana_kolumna, wybrany_wiersz, SheetData.G_SprawdzUtworzPlikPomiarowy)
-        SettingsExporter.RecalculateLabelLayout()
+        SettingsExporter.RecalculatePrintArea()
         SheetData.DetectUsedGroups()
         SheetData.SummarizeAllGroups()
         Przenumeruj()
@@ -354,7 +354,7 @@ Partial Public Class Form_Glowna
 
     Private Sub OnRemoveSplitClick(d As Object, e As EventArgs) Handles Btn_UsunPodzial.Click
         UsunPodzial_kreator(ImpositionState.FoldCountHorizontal, wybrana_kolumna, wybrany_wiersz, SheetData.G_SprawdzUtworzPlikPomiarowy)
-        SettingsExporter.RecalculateLabelLayout()
+        SettingsExporter.RecalculatePrintArea()
         SheetData.DetectUsedGroups()
         SheetData.SummarizeAllGroups()
         Przenumeruj()
@@ -372,7 +372,7 @@ Partial Public Class Form_Glowna
         Loop Until ImpositionState.ActiveSheetIndex > 10
 
         ImpositionState.ActiveSheetIndex = ktory_arkusz_kers_tmp
-        SettingsExporter.RecalculateLabelLayout()
+        SettingsExporter.RecalculatePrintArea()
         SheetData.DetectUsedGroups()
         SheetData.SummarizeAllGroups()
         Przenumeruj()

@@ -165,7 +165,7 @@ Partial Public Class Form_Glowna
             ButtonX_ZnacznikiBrutto.Checked = Znaczniki_Brutto.sb_BRUTTO.Value
 
             ' The left path saves nothing itself. It only mirrors the switch and recalculates.
-            SettingsExport.SettingsExporter.RecalculateLabelLayout()
+            SettingsExport.SettingsExporter.RecalculatePrintArea()
 
             tabela.Focus()
         End If
@@ -178,7 +178,7 @@ Partial Public Class Form_Glowna
             SettingsExport.SettingsExporter.SaveBruttoSettingsFile(My.Settings.Zestaw, False)
             ButtonX_ZnacznikiBrutto.Checked = Znaczniki_Brutto.sb_BRUTTO.Value
 
-            SettingsExport.SettingsExporter.RecalculateLabelLayout()
+            SettingsExport.SettingsExporter.RecalculatePrintArea()
 
             tabela.Focus()
         End If
@@ -194,7 +194,7 @@ Partial Public Class Form_Glowna
             Znaczniki_Pasery.ShowDialog()
             ButtonX_ZnacznikiPasery.Checked = Znaczniki_Pasery.sb_PASERY.Value
 
-            SettingsExport.SettingsExporter.RecalculateLabelLayout()
+            SettingsExport.SettingsExporter.RecalculatePrintArea()
 
             tabela.Focus()
         End If
@@ -205,7 +205,7 @@ Partial Public Class Form_Glowna
             SettingsExport.SettingsExporter.SavePaserSettings(My.Settings.Zestaw, False)
             ButtonX_ZnacznikiPasery.Checked = Znaczniki_Pasery.sb_PASERY.Value
 
-            SettingsExport.SettingsExporter.RecalculateLabelLayout()
+            SettingsExport.SettingsExporter.RecalculatePrintArea()
 
             tabela.Focus()
         End If
@@ -222,7 +222,7 @@ Partial Public Class Form_Glowna
             Znaczniki_BrutPas.ShowDialog()
             ButtonX_ZnacznikiPasery2.Checked = Znaczniki_BrutPas.sb_PASERY2.Value
 
-            SettingsExport.SettingsExporter.RecalculateLabelLayout()
+            SettingsExport.SettingsExporter.RecalculatePrintArea()
 
             tabela.Focus()
         End If
@@ -233,7 +233,7 @@ Partial Public Class Form_Glowna
             SettingsExport.SettingsExporter.SaveMarkSettings(My.Settings.Zestaw, False)
             ButtonX_ZnacznikiPasery2.Checked = Znaczniki_BrutPas.sb_PASERY2.Value
 
-            SettingsExport.SettingsExporter.RecalculateLabelLayout()
+            SettingsExport.SettingsExporter.RecalculatePrintArea()
 
             tabela.Focus()
         End If
@@ -249,7 +249,7 @@ Partial Public Class Form_Glowna
             Znaczniki_Opis.ShowDialog()
             ButtonX_ZnacznikiOpis.Checked = Znaczniki_Opis.sb_OPIS.Value
 
-            SettingsExport.SettingsExporter.RecalculateLabelLayout()
+            SettingsExport.SettingsExporter.RecalculatePrintArea()
 
             tabela.Focus()
         End If
@@ -260,7 +260,7 @@ Partial Public Class Form_Glowna
             SettingsExport.SettingsExporter.SaveSettings3(My.Settings.Zestaw, False)
             ButtonX_ZnacznikiOpis.Checked = Znaczniki_Opis.sb_OPIS.Value
 
-            SettingsExport.SettingsExporter.RecalculateLabelLayout()
+            SettingsExport.SettingsExporter.RecalculatePrintArea()
 
             tabela.Focus()
         End If
@@ -277,7 +277,7 @@ Partial Public Class Form_Glowna
             Znaczniki_Paski.ShowDialog()
             ButtonX_ZnacznikiPaski.Checked = Znaczniki_Paski.sb_PASKI.Value
 
-            SettingsExport.SettingsExporter.RecalculateLabelLayout()
+            SettingsExport.SettingsExporter.RecalculatePrintArea()
 
             tabela.Focus()
         End If
@@ -288,7 +288,7 @@ Partial Public Class Form_Glowna
             SettingsExport.SettingsExporter.SaveReductionSettings(My.Settings.Zestaw, False)
             ButtonX_ZnacznikiPaski.Checked = Znaczniki_Paski.sb_PASKI.Value
 
-            SettingsExport.SettingsExporter.RecalculateLabelLayout()
+            SettingsExport.SettingsExporter.RecalculatePrintArea()
 
             tabela.Focus()
         End If
@@ -305,7 +305,7 @@ Partial Public Class Form_Glowna
             Znaczniki_Marginesy.ShowDialog()
             ButtonX_ZnacznikiMarginesy.Checked = Znaczniki_Marginesy.sb_MARGINESY.Value
 
-            SettingsExport.SettingsExporter.RecalculateLabelLayout()
+            SettingsExport.SettingsExporter.RecalculatePrintArea()
 
             tabela.Focus()
         End If
@@ -316,7 +316,7 @@ Partial Public Class Form_Glowna
             SettingsExport.SettingsExporter.SaveMarginSettingsFile(My.Settings.Zestaw, False)
             ButtonX_ZnacznikiMarginesy.Checked = Znaczniki_Marginesy.sb_MARGINESY.Value
 
-            SettingsExport.SettingsExporter.RecalculateLabelLayout()
+            SettingsExport.SettingsExporter.RecalculatePrintArea()
 
             tabela.Focus()
         End If

@@ -181,7 +181,7 @@ Partial Public Class Form_Glowna
 
         btnWykonajSzablon.Visible = False
 
-        SettingsExporter.RecalculateLabelLayout()
+        SettingsExporter.RecalculatePrintArea()
 
         ' Or evaluates both flags. When either is set, both pages are activated. Otherwise only
         ' the middle page is switched off, and the cover flag is left as it was.

@@ -223,7 +223,7 @@ Partial Public Class Form_Glowna
 
         ' The label layout is recalculated from the new selection before the redraw below, which
         ' runs last so it sees the final checked state.
-        SettingsExporter.RecalculateLabelLayout()
+        SettingsExporter.RecalculatePrintArea()
 
 
         Rysuj_ctp(False)

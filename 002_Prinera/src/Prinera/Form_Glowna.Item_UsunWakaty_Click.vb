@@ -282,7 +282,7 @@ Partial Public Class Form_Glowna
                 NUD_Sd_i.Value = NUD_Sl_i.Value
                 NUD_Sg_i.Value = NUD_Sl_i.Value
                 NUD_Sp_i.Value = NUD_Sl_i.Value
-                SettingsExporter.RecalculateLabelLayout()
+                SettingsExporter.RecalculatePrintArea()
             Else
                 Dim CZYIJESTcoTILEtrue As Boolean = False
                 ' OutputPageCount and ImposedPageCount serve as loop counters here, so their
@@ -333,7 +333,7 @@ Partial Public Class Form_Glowna
                         Label_Gorny_i.Enabled = True
                         Label_Dolny_i.Enabled = True
                         LabelItemPS.Enabled = True
-                        SettingsExporter.RecalculateLabelLayout()
+                        SettingsExporter.RecalculatePrintArea()
                         Podsumuj_skladke_I_KreatorFalse()
                     Else
                         ' Declining puts the box back to checked, which keeps equal bleeds.
@@ -349,7 +349,7 @@ Partial Public Class Form_Glowna
                     Label_Gorny_i.Enabled = True
                     Label_Dolny_i.Enabled = True
                     LabelItemPS.Enabled = True
-                    SettingsExporter.RecalculateLabelLayout()
+                    SettingsExporter.RecalculatePrintArea()
                 End If
             End If
         End If

@@ -61,7 +61,7 @@ Partial Public Class Form_Glowna
         ImpositionState.IsWatermarkEnabled = True
         Oblicz_Obroty_i_Wyrownania_Na_Wzorze()
         Oblicz_Obroty_i_wyrownania()
-        SettingsExporter.RecalculateLabelLayout()
+        SettingsExporter.RecalculatePrintArea()
         ' Renumbering runs only on source tab "3" outside single gripper mode.
         If SettingsExporter.ActiveSourceTab = "3" And ImpositionState.IsGripperSingleMode = False Then
             Przenumeruj()

@@ -168,7 +168,7 @@ Partial Public Class Form_Glowna
 
         Podsumuj_skladke_I_KreatorFalse()
         Przenumeruj()
-        SettingsExporter.RecalculateLabelLayout()
+        SettingsExporter.RecalculatePrintArea()
         zmiana_kolorow = False
 
         Rysuj_ctp(True)
@@ -200,7 +200,7 @@ Partial Public Class Form_Glowna
             ImpositionState.ActiveSheetIndex = tmp_ktory_as
         End If
 
-        SettingsExporter.RecalculateLabelLayout()
+        SettingsExporter.RecalculatePrintArea()
         SheetData.SummarizeAllGroups()
         SheetData.DetectUsedGroups()
         Przenumeruj()

@@ -575,7 +575,7 @@ Partial Public Class Form_Glowna
             End If
         End If
 
-        SettingsExporter.RecalculateLabelLayout()
+        SettingsExporter.RecalculatePrintArea()
 
         SplashScreen1.ProgressBar_Splash1.Value += 2
         SettingsExporter.LoadSettings(SettingsExporter.BasePath & "\SPLASH.jpg")

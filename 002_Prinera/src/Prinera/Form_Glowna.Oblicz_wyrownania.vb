@@ -34,7 +34,7 @@ Partial Public Class Form_Glowna
                     If ButtonX_Jednostronny.Checked = True And ImpositionState.IsProcessingCanceled = True Then AktualizujWierszeKolumnyWykrojnik()
                     Przenumeruj()
 
-                    SettingsExporter.RecalculateLabelLayout()
+                    SettingsExporter.RecalculatePrintArea()
 
                     ' ReDim without Preserve discards the previous spacing and size values. Each
                     ' upper bound is twice the count, so 3 plate columns give indices 0 to 6. The

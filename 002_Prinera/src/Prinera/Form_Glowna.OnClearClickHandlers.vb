@@ -64,7 +64,7 @@ Partial Public Class Form_Glowna
 		Next
 
 		If ImpositionState.IsProcessingCanceled Then
-			SettingsExporter.RecalculateLabelLayout()
+			SettingsExporter.RecalculatePrintArea()
 		End If
 
 		Podsumuj_skladke_I()
@@ -90,7 +90,7 @@ Partial Public Class Form_Glowna
 		Next
 
 		If ImpositionState.IsProcessingCanceled Then
-			SettingsExporter.RecalculateLabelLayout()
+			SettingsExporter.RecalculatePrintArea()
 		End If
 
 		Podsumuj_skladke_I()
@@ -134,7 +134,7 @@ Partial Public Class Form_Glowna
 		ImpositionState.ActiveSheetIndex = Kolumna_temp
 
 		If ImpositionState.IsProcessingCanceled = True Then
-			SettingsExporter.RecalculateLabelLayout()
+			SettingsExporter.RecalculatePrintArea()
 		End If
 
 		Podsumuj_skladke_I()

@@ -200,7 +200,7 @@ Partial Public Class Form_Glowna
             ' cleared again further down.
             SettingsExporter.ActiveSourceTab = StringTable.StringTable.LookupString(71436)
             SettingsExporter.IsLoading = False
-            SettingsExporter.RecalculateLabelLayout()
+            SettingsExporter.RecalculatePrintArea()
 
             ' If the page count fails, the layout is not rebuilt and the panel keeps the
             ' DockStyle.None set at the start.

@@ -329,7 +329,7 @@ Partial Public Class Form_Glowna
                         End If
 
                         If IsProcessingCanceled = True Then
-                            RecalculateLabelLayout()
+                            RecalculatePrintArea()
                         End If
 
                         ' Summary, renumbering and redraw run in this order after every completed

@@ -218,7 +218,7 @@ Partial Public Class Form_Glowna
                 Oblicz_Obroty_i_Wyrownania_Na_Wzorze()
                 Oblicz_Obroty_i_wyrownania()
                 Podsumuj_skladke_I_KreatorFalse()
-                SettingsExporter.RecalculateLabelLayout()
+                SettingsExporter.RecalculatePrintArea()
                 Rysuj_ctp(False)
 
             End If

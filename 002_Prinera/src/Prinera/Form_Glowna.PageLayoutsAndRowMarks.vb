@@ -83,9 +83,9 @@ Partial Public Class Form_Glowna
         If Not SettingsExporter.IsLoading Then
             LayoutCalculator.FillSchemaList(LayoutCalculator.GroupSize)
             CBox_SchematFalcowania.Focus()
-            SettingsExporter.RecalculateLabelLayout()
+            SettingsExporter.RecalculatePrintArea()
 
-            ' IsLoading is read again after RecalculateLabelLayout, so the rebuild is skipped if
+            ' IsLoading is read again after RecalculatePrintArea, so the rebuild is skipped if
             ' loading is under way by then.
             If Not SettingsExporter.IsLoading Then
                 If LayoutCalculator.ValidatePageCount() = True Then
@@ -135,7 +135,7 @@ Partial Public Class Form_Glowna
         If Not SettingsExporter.IsLoading Then
             LayoutCalculator.FillSchemaList(LayoutCalculator.GroupSize)
             CBox_SchematFalcowania.Focus()
-            SettingsExporter.RecalculateLabelLayout()
+            SettingsExporter.RecalculatePrintArea()
 
             If Not SettingsExporter.IsLoading Then
                 If LayoutCalculator.ValidatePageCount() = True Then
@@ -185,7 +185,7 @@ Partial Public Class Form_Glowna
         If Not SettingsExporter.IsLoading Then
             LayoutCalculator.FillSchemaList(LayoutCalculator.GroupSize)
             CBox_SchematFalcowania.Focus()
-            SettingsExporter.RecalculateLabelLayout()
+            SettingsExporter.RecalculatePrintArea()
 
             If Not SettingsExporter.IsLoading Then
 

@@ -118,7 +118,7 @@ Partial Public Class Form_Glowna
                     SettingsExporter.IsLoading = False
                     ImpositionState.IsDoubleSidedOutput = True
                     SettingsExporter.UpdatePdfFileList()
-                    SettingsExporter.RecalculateLabelLayout()
+                    SettingsExporter.RecalculatePrintArea()
 
                     If LayoutCalculator.ValidatePageCount() Then
                         Zmien_skladke_M()

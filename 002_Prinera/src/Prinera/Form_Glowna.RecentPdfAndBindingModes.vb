@@ -290,7 +290,7 @@ Partial Public Class Form_Glowna
         ' layout itself.
         If Not SettingsExporter.IsLoading Then
             If ImpositionState.IsWatermarkEnabled Then
-                SettingsExporter.RecalculateLabelLayout()
+                SettingsExporter.RecalculatePrintArea()
             End If
 
             LayoutCalculator.FillSchemaList(LayoutCalculator.GroupSize)
@@ -346,7 +346,7 @@ Partial Public Class Form_Glowna
             CBox_SchematFalcowania.Focus()
             ' Unlike the two-page handler, labels are recalculated here whether or not
             ' watermarking is on.
-            SettingsExporter.RecalculateLabelLayout()
+            SettingsExporter.RecalculatePrintArea()
             If Not SettingsExporter.IsLoading AndAlso LayoutCalculator.ValidatePageCount() Then
                 ' The signature is rebuilt before the preview so the preview reflects the new
                 ' group size.
@@ -467,7 +467,7 @@ Partial Public Class Form_Glowna
 
         If Not SettingsExporter.IsLoading Then
             If ImpositionState.IsWatermarkEnabled Then
-                SettingsExporter.RecalculateLabelLayout()
+                SettingsExporter.RecalculatePrintArea()
             End If
 
             LayoutCalculator.FillSchemaList(LayoutCalculator.GroupSize)
@@ -565,7 +565,7 @@ Partial Public Class Form_Glowna
 
         If Not SettingsExporter.IsLoading Then
             If ImpositionState.IsWatermarkEnabled Then
-                SettingsExporter.RecalculateLabelLayout()
+                SettingsExporter.RecalculatePrintArea()
             End If
 
             LayoutCalculator.FillSchemaList(LayoutCalculator.GroupSize)

@@ -48,7 +48,7 @@ Partial Public Class Form_Glowna
 
                 Przenumeruj()
 
-                SettingsExporter.RecalculateLabelLayout()
+                SettingsExporter.RecalculatePrintArea()
 
                 ' ReDim without Preserve discards the old spacing values. An upper bound of n * 2
                 ' gives 2n + 1 slots, so 3 columns give indices 0 to 6.

@@ -30,7 +30,7 @@ Partial Public Class Form_Glowna
             Next
 
             If ImpositionState.IsProcessingCanceled Then
-                SettingsExporter.RecalculateLabelLayout()
+                SettingsExporter.RecalculatePrintArea()
             End If
 
             Podsumuj_skladke_I()

@@ -131,7 +131,7 @@ Partial Public Class Form_Glowna
         If SettingsExporter.IsLoading = False Then
             AktualizujObrot_0_90_I()
 
-            SettingsExporter.RecalculateLabelLayout()
+            SettingsExporter.RecalculatePrintArea()
             Rysuj_ctp(False)
             Przenumeruj()
         End If
@@ -318,7 +318,7 @@ Partial Public Class Form_Glowna
 
         If Rysuj Then Przenumeruj()
 
-        If Rysuj Then SettingsExporter.RecalculateLabelLayout()
+        If Rysuj Then SettingsExporter.RecalculatePrintArea()
 
         If Rysuj Then Rysuj_ctp(True)
 

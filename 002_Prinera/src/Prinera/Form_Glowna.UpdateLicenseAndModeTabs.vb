@@ -215,7 +215,7 @@ Partial Public Class Form_Glowna
             SB_PZ_CyfraPapier.Enabled = True
             RB_TrybOffsetowy.Enabled = True
 
-            SettingsExport.SettingsExporter.RecalculateLabelLayout()
+            SettingsExport.SettingsExporter.RecalculatePrintArea()
 
 
             ' The plate is redrawn only while its panel is docked Fill. When undocked, the panel
@@ -269,7 +269,7 @@ Partial Public Class Form_Glowna
             If App.Geometry.ImpositionState.PlateColumnsCount Mod 2 = 0 Then SettingsExport.SettingsExporter.IsLoadComplete = True Else SettingsExport.SettingsExporter.IsLoadComplete = False
             If App.Geometry.ImpositionState.PlateRowCount Mod 2 = 0 Then SettingsExport.SettingsExporter.IsDirty = True Else SettingsExport.SettingsExporter.IsDirty = False
 
-            SettingsExport.SettingsExporter.RecalculateLabelLayout()
+            SettingsExport.SettingsExporter.RecalculatePrintArea()
             ' And does not short-circuit, so Item(0, 0) is read even when the file list is empty.
             ' DGW_Arkusze must have at least one row and column.
             If InStr(DGW_Arkusze.Item(0, 0).Value, StringTable.StringTable.LookupString(110012)) > 0 And DGW_ListaPlikowI.RowCount > 0 Then
@@ -303,7 +303,7 @@ Partial Public Class Form_Glowna
 
 
             Podsumuj_skladke_I()
-            SettingsExport.SettingsExporter.RecalculateLabelLayout()
+            SettingsExport.SettingsExporter.RecalculatePrintArea()
             Rysuj_ctp(True)
             CMD_VieweryI_Fit.Execute()
             Split_MonoMulti.Panel2.Visible = False

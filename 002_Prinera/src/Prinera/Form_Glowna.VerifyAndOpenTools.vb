@@ -221,7 +221,7 @@ Partial Public Class Form_Glowna
             My.Forms.Znaczniki_UCHIDA.ShowDialog()
             ' The button mirrors the switch as the dialog left it. Nothing is saved here.
             ButtonX_ZnacznikiWycinarek.Checked = My.Forms.Znaczniki_UCHIDA.sb_UCHIDA.Value
-            SettingsExporter.RecalculateLabelLayout()
+            SettingsExporter.RecalculatePrintArea()
             ' Focus goes back to the file grid so keyboard work carries on there.
             tabela.Focus()
         End If
@@ -231,7 +231,7 @@ Partial Public Class Form_Glowna
             My.Forms.Znaczniki_UCHIDA.sb_UCHIDA.Value = Not My.Forms.Znaczniki_UCHIDA.sb_UCHIDA.Value
             SettingsExporter.SaveSettings(My.Settings.Zestaw, False)
             ButtonX_ZnacznikiWycinarek.Checked = My.Forms.Znaczniki_UCHIDA.sb_UCHIDA.Value
-            SettingsExporter.RecalculateLabelLayout()
+            SettingsExporter.RecalculatePrintArea()
             tabela.Focus()
         End If
     End Sub

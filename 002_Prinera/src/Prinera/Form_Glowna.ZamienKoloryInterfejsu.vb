@@ -25,7 +25,7 @@ Partial Public Class Form_Glowna
             End If
             ' This runs after the copies, so when the box is checked the layout sees all four
             ' sides equal. For example, LI = 3 gives G, D and P = 3 before recalculation.
-            SettingsExport.SettingsExporter.RecalculateLabelLayout()
+            SettingsExport.SettingsExporter.RecalculatePrintArea()
 
             ' With the box clear, a caller that set IsLoading can change many inputs and redraw
             ' once itself. With the box checked, the flag has already been reset to False above,
@@ -45,7 +45,7 @@ Partial Public Class Form_Glowna
                 ' recalculation and redraw. This handler stays passive so the layout is not
                 ' recalculated once per copied value.
                 If ChB_SpadyRowne_i.Checked = False Then
-                    SettingsExport.SettingsExporter.RecalculateLabelLayout()
+                    SettingsExport.SettingsExporter.RecalculatePrintArea()
                 End If
                 If ChB_SpadyRowne_i.Checked = False And SettingsExport.SettingsExporter.IsLoading = False Then
                     Rysuj_ctp(False)
@@ -62,7 +62,7 @@ Partial Public Class Form_Glowna
         Try
             If App.Geometry.ImpositionState.IsGripperSingleMode = False Then
                 If ChB_SpadyRowne_i.Checked = False Then
-                    SettingsExport.SettingsExporter.RecalculateLabelLayout()
+                    SettingsExport.SettingsExporter.RecalculatePrintArea()
                 End If
                 If ChB_SpadyRowne_i.Checked = False And SettingsExport.SettingsExporter.IsLoading = False Then
                     Rysuj_ctp(False)
@@ -79,7 +79,7 @@ Partial Public Class Form_Glowna
         Try
             If App.Geometry.ImpositionState.IsGripperSingleMode = False Then
                 If ChB_SpadyRowne_i.Checked = False Then
-                    SettingsExport.SettingsExporter.RecalculateLabelLayout()
+                    SettingsExport.SettingsExporter.RecalculatePrintArea()
                 End If
                 If ChB_SpadyRowne_i.Checked = False And SettingsExport.SettingsExporter.IsLoading = False Then
                     Rysuj_ctp(False)
@@ -386,7 +386,7 @@ Partial Public Class Form_Glowna
             ' Cancel leaves gripper single mode, so the side spacing handlers react to edits
             ' again. The layout is recalculated before the redraw so the preview matches.
             App.Geometry.ImpositionState.IsGripperSingleMode = False
-            SettingsExport.SettingsExporter.RecalculateLabelLayout()
+            SettingsExport.SettingsExporter.RecalculatePrintArea()
             Rysuj_ctp(True)
         End If
 

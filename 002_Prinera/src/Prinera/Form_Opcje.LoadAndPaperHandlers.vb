@@ -272,7 +272,7 @@ Partial Public Class Form_Opcje
     Private Sub RefreshPreview(ByVal d As Object, ByVal e As EventArgs) Handles NUD_Odstep12.ValueChanged
         ' The label layout is always recalculated. The preview is redrawn only for double-sided
         ' output on the "PL" tab with ButtonX_12 checked.
-        SettingsExporter.RecalculateLabelLayout()
+        SettingsExporter.RecalculatePrintArea()
 
         If ImpositionState.IsDoubleSidedOutput = True AndAlso (SettingsExporter.ActiveSourceTab = "PL" And Form_Glowna.ButtonX_12.Checked = True) Then
             Call Form_Glowna.Rysuj_ctp(False)

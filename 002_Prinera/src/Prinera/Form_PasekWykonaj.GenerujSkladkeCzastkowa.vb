@@ -95,7 +95,7 @@ Partial Public Class Form_PasekWykonaj
 
         ' The label layout must be recalculated after the mark switches change, or drawing would
         ' use the user's previous values.
-        Call SettingsExporter.RecalculateLabelLayout()
+        Call SettingsExporter.RecalculatePrintArea()
 
         ImpositionState.IsSplitPages = True
         Dim nazwapliku As String = ""
@@ -199,7 +199,7 @@ Nazwanowa:
 
                 My.Forms.Znaczniki_Pasery.nud_PaserySrednica.Value = zPSR
 
-                Call SettingsExporter.RecalculateLabelLayout()
+                Call SettingsExporter.RecalculatePrintArea()
                 Form_Glowna.sc_VieweryI.Visible = True
 
                 Me.Close()
@@ -253,7 +253,7 @@ Nazwanowa:
 
                     My.Forms.Znaczniki_Pasery.nud_PaserySrednica.Value = zPSR
 
-                    Call SettingsExporter.RecalculateLabelLayout()
+                    Call SettingsExporter.RecalculatePrintArea()
                     Form_Glowna.sc_VieweryI.Visible = True
 
                     Exit Sub
@@ -361,7 +361,7 @@ Nazwanowa:
 
         ' Recalculating after the restore makes the layout match the user's own mark settings
         ' again.
-        Call SettingsExporter.RecalculateLabelLayout()
+        Call SettingsExporter.RecalculatePrintArea()
         Form_Glowna.sc_VieweryI.Visible = True
         Cursor.Current = System.Windows.Forms.Cursors.Default
         Me.Close()

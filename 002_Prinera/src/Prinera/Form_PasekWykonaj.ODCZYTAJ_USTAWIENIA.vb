@@ -328,7 +328,7 @@ Partial Public Class Form_PasekWykonaj
                 ImpositionState.ActiveSheetIndex = 1
                 Form_Glowna.DGW_Arkusze(0, 0).Selected = True
 
-                SettingsExporter.RecalculateLabelLayout()
+                SettingsExporter.RecalculatePrintArea()
                 Form_Glowna.Przenumeruj()
                 Form_Glowna.Podsumuj_skladke_I()
                 ImpositionState.ActiveSheetIndex = 1
@@ -467,7 +467,7 @@ Partial Public Class Form_PasekWykonaj
                 LabelX1.Text = "Szukam ostatniej etykiety kolorów"
                 Form_Glowna.TableLayoutPanelFortyEight.Dock = DockStyle.None
 
-                SettingsExporter.RecalculateLabelLayout()
+                SettingsExporter.RecalculatePrintArea()
 
 
                 Form_Glowna.TableLayoutPanelFortyEight.Dock = DockStyle.None

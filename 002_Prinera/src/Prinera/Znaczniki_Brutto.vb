@@ -146,7 +146,7 @@ Public Class Znaczniki_Brutto
 		tlp_strony.Enabled = sb_BRUTTO.Value
 		Sb_NaArkuszuPierwszymB.Enabled = sb_BRUTTO.Value
 
-		SettingsExporter.RecalculateLabelLayout()
+		SettingsExporter.RecalculatePrintArea()
 		Me.Redraw()
 		My.Forms.Form_Glowna.Rysuj_ctp(False)
 
@@ -174,7 +174,7 @@ Public Class Znaczniki_Brutto
 		If sb_LPrGD.Value Then
 			nud_ZnacznikiBruttoDlugoscGD.Value = nud_ZnacznikiBruttoDlugoscLP.Value
 		Else
-			SettingsExporter.RecalculateLabelLayout()
+			SettingsExporter.RecalculatePrintArea()
 			My.Forms.Form_Glowna.Rysuj_ctp(False)
 		End If
 
@@ -210,7 +210,7 @@ Public Class Znaczniki_Brutto
 		Dim hadFocus As Boolean = nud_ZnacznikiBruttoDlugoscGD.ContainsFocus
 		nud_ZnacznikiBruttoDlugoscGD.Enabled = False
 
-		SettingsExporter.RecalculateLabelLayout()
+		SettingsExporter.RecalculatePrintArea()
 		My.Forms.Form_Glowna.Rysuj_ctp(False)
 
 		nud_ZnacznikiBruttoDlugoscGD.Enabled = True

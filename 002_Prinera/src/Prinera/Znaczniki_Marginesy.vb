@@ -175,7 +175,7 @@ Partial Public Class Znaczniki_Marginesy
     Private Sub sb_MARGINESY_ValueChanged(ByVal sender As Object, ByVal e As EventArgs) Handles sb_MARGINESY.ValueChanged
         My.Forms.Form_Glowna.ButtonX_ZnacznikiMarginesy.Checked = sb_MARGINESY.Value
         MarginLayout.Enabled = sb_MARGINESY.Value
-        SettingsExporter.RecalculateLabelLayout()
+        SettingsExporter.RecalculatePrintArea()
         My.Forms.Form_Glowna.Rysuj_ctp(False)
         Redraw()
 
@@ -241,7 +241,7 @@ Partial Public Class Znaczniki_Marginesy
         Else
             Me.sb_Spad_Zewnetrzne.Enabled = True
         End If
-        SettingsExporter.RecalculateLabelLayout()
+        SettingsExporter.RecalculatePrintArea()
         My.Forms.Form_Glowna.Rysuj_ctp(False)
         Me.nud_OdstepDodatkowy_nud.Enabled = True
         If hadFocus Then Me.nud_OdstepDodatkowy_nud.Focus()

@@ -146,7 +146,7 @@ Public Class Znaczniki_Netto
         Sb_NaArkuszuPierwszymN.Enabled = sb_NETTO.Value
 
         ' The layout is recalculated before the preview is redrawn.
-        SettingsExporter.RecalculateLabelLayout()
+        SettingsExporter.RecalculatePrintArea()
         Me.Redraw()
         My.Forms.Form_Glowna.Rysuj_ctp(False)
 
@@ -175,7 +175,7 @@ Public Class Znaczniki_Netto
         If sb_LPrGD.Value = True Then
             nud_ZnacznikiNettoDlugoscGD.Value = nud_ZnacznikiNettoDlugoscLP.Value
         Else
-            SettingsExporter.RecalculateLabelLayout()
+            SettingsExporter.RecalculatePrintArea()
             My.Forms.Form_Glowna.Rysuj_ctp(False)
         End If
         If sb_LPrGD.Value = True Then nud_ZnacznikiNettoDlugoscGD.Enabled = False
@@ -208,7 +208,7 @@ Public Class Znaczniki_Netto
     Private Sub nud_ZnacznikiNettoDlugoscGD_ValueChanged(sender As Object, e As EventArgs) Handles nud_ZnacznikiNettoDlugoscGD.ValueChanged
         Dim hadFocus As Boolean = nud_ZnacznikiNettoDlugoscGD.ContainsFocus
         nud_ZnacznikiNettoDlugoscGD.Enabled = False
-        SettingsExporter.RecalculateLabelLayout()
+        SettingsExporter.RecalculatePrintArea()
         My.Forms.Form_Glowna.Rysuj_ctp(False)
         nud_ZnacznikiNettoDlugoscGD.Enabled = True
         If hadFocus Then nud_ZnacznikiNettoDlugoscGD.Focus()

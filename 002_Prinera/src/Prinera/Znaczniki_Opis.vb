@@ -406,31 +406,31 @@ Public Class Znaczniki_Opis
     Private Sub Pt5Box_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Pt5Box.CheckedChanged
         SettingsExporter.MarginLeft = 5
         ' The layout is recalculated only when the description is placed at the side.
-        If chb_OpisNaBoku.Checked = True Then SettingsExporter.RecalculateLabelLayout()
+        If chb_OpisNaBoku.Checked = True Then SettingsExporter.RecalculatePrintArea()
         If Pt5Box.Checked = True Then My.Forms.Form_Glowna.Rysuj_ctp(False)
     End Sub
 
     Private Sub Pt10Box_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Pt10Box.CheckedChanged
         SettingsExporter.MarginLeft = 10
-        If chb_OpisNaBoku.Checked = True Then SettingsExporter.RecalculateLabelLayout()
+        If chb_OpisNaBoku.Checked = True Then SettingsExporter.RecalculatePrintArea()
         If Pt10Box.Checked = True Then My.Forms.Form_Glowna.Rysuj_ctp(False)
     End Sub
 
     Private Sub Pt7Box_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Pt7Box.CheckedChanged
         SettingsExporter.MarginLeft = 7
-        If chb_OpisNaBoku.Checked = True Then SettingsExporter.RecalculateLabelLayout()
+        If chb_OpisNaBoku.Checked = True Then SettingsExporter.RecalculatePrintArea()
         If Pt7Box.Checked = True Then My.Forms.Form_Glowna.Rysuj_ctp(False)
     End Sub
 
     Private Sub Pt12Box_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Pt12Box.CheckedChanged
         SettingsExporter.MarginLeft = 12
-        If chb_OpisNaBoku.Checked = True Then SettingsExporter.RecalculateLabelLayout()
+        If chb_OpisNaBoku.Checked = True Then SettingsExporter.RecalculatePrintArea()
         If Pt12Box.Checked = True Then My.Forms.Form_Glowna.Rysuj_ctp(False)
     End Sub
 
     Private Sub Pt14Box_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Pt14Box.CheckedChanged
         SettingsExporter.MarginLeft = 14
-        If chb_OpisNaBoku.Checked = True Then SettingsExporter.RecalculateLabelLayout()
+        If chb_OpisNaBoku.Checked = True Then SettingsExporter.RecalculatePrintArea()
         If Pt14Box.Checked = True Then My.Forms.Form_Glowna.Rysuj_ctp(False)
     End Sub
 
@@ -513,7 +513,7 @@ Public Class Znaczniki_Opis
         InkExpander.Enabled = sb_OPIS.Value
         TextExpander.Enabled = sb_OPIS.Value
         ' The text layout is recalculated before the redraw so the preview uses the new state.
-        SettingsExporter.RecalculateLabelLayout()
+        SettingsExporter.RecalculatePrintArea()
         My.Forms.Form_Glowna.Rysuj_ctp(False)
         Me.Redraw()
     End Sub
@@ -544,7 +544,7 @@ Public Class Znaczniki_Opis
             My.Forms.Form_Glowna.MyFontN = My.Forms.Form_Glowna.MyFontNormalC
         End If
 
-        SettingsExporter.RecalculateLabelLayout()
+        SettingsExporter.RecalculatePrintArea()
 
         If RB_Arial.Checked = True Then My.Forms.Form_Glowna.Rysuj_ctp(False)
     End Sub
@@ -561,7 +561,7 @@ Public Class Znaczniki_Opis
             My.Forms.Form_Glowna.MyFontB = My.Forms.Form_Glowna.MyFontBoldC
             My.Forms.Form_Glowna.MyFontN = My.Forms.Form_Glowna.MyFontNormalC
         End If
-        SettingsExporter.RecalculateLabelLayout()
+        SettingsExporter.RecalculatePrintArea()
         If RB_Courier.Checked = True Then My.Forms.Form_Glowna.Rysuj_ctp(False)
     End Sub
 
@@ -590,22 +590,22 @@ Public Class Znaczniki_Opis
     ''' old and the new button. The layout is therefore recalculated and redrawn twice.
     ''' </summary>
     Private Sub chb_OpisNaBoku_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles chb_OpisNaBoku.CheckedChanged
-        SettingsExporter.RecalculateLabelLayout()
+        SettingsExporter.RecalculatePrintArea()
         My.Forms.Form_Glowna.Rysuj_ctp(False)
     End Sub
 
     Private Sub chb_OpisNaGorze_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles chb_OpisNaGorze.CheckedChanged
-        SettingsExporter.RecalculateLabelLayout()
+        SettingsExporter.RecalculatePrintArea()
         My.Forms.Form_Glowna.Rysuj_ctp(False)
     End Sub
 
     Private Sub chb_OpisNaWPoziomej_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles chb_OpisNaWPoziomej.CheckedChanged
-        SettingsExporter.RecalculateLabelLayout()
+        SettingsExporter.RecalculatePrintArea()
         My.Forms.Form_Glowna.Rysuj_ctp(False)
     End Sub
 
     Private Sub chb_OpisNaWPionowej_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles chb_OpisNaWPionowej.CheckedChanged
-        SettingsExporter.RecalculateLabelLayout()
+        SettingsExporter.RecalculatePrintArea()
         My.Forms.Form_Glowna.Rysuj_ctp(False)
     End Sub
 

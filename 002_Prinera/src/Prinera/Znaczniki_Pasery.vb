@@ -133,7 +133,7 @@ Public Class Znaczniki_Pasery
         Me.btn_OK.Focus()
         Me.Redraw()
         ' The layout is recalculated before the redraw, so the preview uses it.
-        SettingsExporter.RecalculateLabelLayout()
+        SettingsExporter.RecalculatePrintArea()
         Form_Glowna.Rysuj_ctp(False)
     End Sub
     Private Sub sb_PaseryNarozneIKrawedziowe_ValueChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles sb_PaseryNarozneIKrawedziowe.ValueChanged
@@ -157,7 +157,7 @@ Public Class Znaczniki_Pasery
         ' again.
         Dim hadFocus As Boolean = nud_PaserySrednica.ContainsFocus
         nud_PaserySrednica.Enabled = False
-        SettingsExporter.RecalculateLabelLayout()
+        SettingsExporter.RecalculatePrintArea()
         Form_Glowna.Rysuj_ctp(False)
         nud_PaserySrednica.Enabled = True
         If hadFocus Then nud_PaserySrednica.Focus()

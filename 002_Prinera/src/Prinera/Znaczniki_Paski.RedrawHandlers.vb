@@ -5,7 +5,7 @@ Partial Class Znaczniki_Paski
 
     Private Sub OnRefreshClicked(ByVal d As Object, ByVal e As System.EventArgs) Handles SB_PasekNaDole.ValueChanged
 
-        SettingsExport.SettingsExporter.RecalculateLabelLayout()
+        SettingsExport.SettingsExporter.RecalculatePrintArea()
         My.Forms.Form_Glowna.Rysuj_ctp(False)
 
     End Sub
@@ -21,7 +21,7 @@ Partial Class Znaczniki_Paski
 
         ' The layout must be recalculated before the redraw, or the preview shows the old cell
         ' sizes.
-        SettingsExport.SettingsExporter.RecalculateLabelLayout()
+        SettingsExport.SettingsExporter.RecalculatePrintArea()
 
         My.Forms.Form_Glowna.Rysuj_ctp(False)
 
@@ -35,7 +35,7 @@ Partial Class Znaczniki_Paski
         Dim hadFocus As Boolean = nud_IloscStref.ContainsFocus
         nud_IloscStref.Enabled = False
 
-        SettingsExport.SettingsExporter.RecalculateLabelLayout()
+        SettingsExport.SettingsExporter.RecalculatePrintArea()
 
         My.Forms.Form_Glowna.Rysuj_ctp(False)
 

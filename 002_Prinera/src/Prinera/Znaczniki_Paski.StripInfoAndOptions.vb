@@ -74,7 +74,7 @@ Partial Public Class Znaczniki_Paski
         ' is enabled again at the end.
         Dim hadFocus As Boolean = nud_OdsuniecieBrodzikow.ContainsFocus
         nud_OdsuniecieBrodzikow.Enabled = False
-        SettingsExporter.RecalculateLabelLayout()
+        SettingsExporter.RecalculatePrintArea()
 
         If nud_OdsuniecieBrodzikow.Value < 0 Then
             nud_OdsuniecieBrodzikow.ForeColor = Color.Red
@@ -133,7 +133,7 @@ Partial Public Class Znaczniki_Paski
         End If
 
         Odswiez_kostki()
-        SettingsExporter.RecalculateLabelLayout()
+        SettingsExporter.RecalculatePrintArea()
         Form_Glowna.Rysuj_ctp(False)
     End Sub
 
@@ -150,7 +150,7 @@ Partial Public Class Znaczniki_Paski
         ' of 210.04 shows as 210 mm.
         UnitLabel.Text = My.Resources.ResourceStrings.txtSzerokosc & ": " & Math.Round(CSng(ImpositionState.TemplateNamesB(ListBox1.SelectedIndex + 1) * SettingsExporter.ScaleFactor), 1) & " mm" & My.Resources.ResourceStrings.txtWysokosc & ": " & Math.Round(CSng(ImpositionState.TemplateNamesC(ListBox1.SelectedIndex + 1) * SettingsExporter.ScaleFactor), 1) & " mm" & " Kolory: " & ImpositionState.TemplateNamesD(ListBox1.SelectedIndex + 1)
 
-        SettingsExporter.RecalculateLabelLayout()
+        SettingsExporter.RecalculatePrintArea()
         Form_Glowna.Rysuj_ctp(False)
     End Sub
 

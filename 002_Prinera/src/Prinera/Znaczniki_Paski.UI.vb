@@ -125,7 +125,7 @@ Partial Public Class Znaczniki_Paski
         End If
         ' Runs once, after every swatch is updated, rather than once per box. It must run before
         ' the sheet preview is redrawn, because the caller draws from the layout it produces.
-        SettingsExport.SettingsExporter.RecalculateLabelLayout()
+        SettingsExport.SettingsExporter.RecalculatePrintArea()
     End Sub
 
     ''' <summary>

@@ -157,7 +157,7 @@ Partial Public Class Znaczniki_Paski
                 Odswiez_kostki()
 
                 App.Geometry.ImpositionState.IsWatermarkEnabled = True
-                SettingsExport.SettingsExporter.RecalculateLabelLayout()
+                SettingsExport.SettingsExporter.RecalculatePrintArea()
                 Nazwa_pliku.Close()
             Catch ex As Exception
                 If Nazwa_pliku IsNot Nothing Then Nazwa_pliku.Close()
@@ -176,7 +176,7 @@ Partial Public Class Znaczniki_Paski
         Dim hadFocus As Boolean = nud_OdcieciePaska.ContainsFocus
         nud_OdcieciePaska.Enabled = False
         Form_Glowna.Rysuj_ctp(False)
-        SettingsExport.SettingsExporter.RecalculateLabelLayout()
+        SettingsExport.SettingsExporter.RecalculatePrintArea()
         nud_OdcieciePaska.Enabled = True
         If hadFocus Then nud_OdcieciePaska.Focus()
     End Sub
@@ -186,7 +186,7 @@ Partial Public Class Znaczniki_Paski
         ' kept when they are hidden.
         nud_OdcieciePaska.Visible = SB_PrzytnijPasek.Value
         SB_Wycentrowany.Visible = SB_PrzytnijPasek.Value
-        SettingsExport.SettingsExporter.RecalculateLabelLayout()
+        SettingsExport.SettingsExporter.RecalculatePrintArea()
         Form_Glowna.Rysuj_ctp(False)
     End Sub
 
@@ -225,7 +225,7 @@ Partial Public Class Znaczniki_Paski
         ' on or off does not leave it changed.
         Dim tmpAktualizacja_Checkbox_Strony As Boolean = App.Geometry.ImpositionState.IsWatermarkEnabled
         App.Geometry.ImpositionState.IsWatermarkEnabled = True
-        SettingsExport.SettingsExporter.RecalculateLabelLayout()
+        SettingsExport.SettingsExporter.RecalculatePrintArea()
         App.Geometry.ImpositionState.IsWatermarkEnabled = tmpAktualizacja_Checkbox_Strony
         Form_Glowna.Rysuj_ctp(False)
     End Sub
@@ -243,7 +243,7 @@ Partial Public Class Znaczniki_Paski
     End Sub
 
     Private Sub RefreshStripView(ByVal d As System.Object, ByVal e As System.EventArgs) Handles SB_PasekNaGorze.ValueChanged
-        SettingsExport.SettingsExporter.RecalculateLabelLayout()
+        SettingsExport.SettingsExporter.RecalculatePrintArea()
         Form_Glowna.Rysuj_ctp(False)
     End Sub
 End Class

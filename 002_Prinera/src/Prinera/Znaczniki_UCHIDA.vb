@@ -647,7 +647,7 @@ Public Class Znaczniki_UCHIDA
 
         Form_Glowna.Zmien_Spady_Wycinarka()
 
-        SettingsExporter.RecalculateLabelLayout()
+        SettingsExporter.RecalculatePrintArea()
 
         nud_OdstepKolumny.Enabled = True
         If hadFocus Then nud_OdstepKolumny.Focus()
@@ -662,7 +662,7 @@ Public Class Znaczniki_UCHIDA
 
         Form_Glowna.Zmien_Spady_Wycinarka()
 
-        SettingsExporter.RecalculateLabelLayout()
+        SettingsExporter.RecalculatePrintArea()
 
         nud_OdstepWiersze.Enabled = True
         If hadFocus Then nud_OdstepWiersze.Focus()
@@ -799,7 +799,7 @@ Public Class Znaczniki_UCHIDA
         ' Checked is set again from the switch after Zmien_Spady_Wycinarka, right before the
         ' layout is recalculated.
         Form_Glowna.ButtonX_ZnacznikiWycinarek.Checked = sb_UCHIDA.Value
-        SettingsExporter.RecalculateLabelLayout()
+        SettingsExporter.RecalculatePrintArea()
 
         If ImpositionState.IsWatermarkEnabled Then : Form_Glowna.tabela.Focus() : End If
         SettingsExporter.IsGridVisible = False

@@ -108,7 +108,7 @@ Public Class Znaczniki_Wycinka
         ' Reset on every load, so a save in an earlier session does not suppress the redraw on
         ' close.
         ClosedBySave = False
-        SettingsExporter.RecalculateLabelLayout()
+        SettingsExporter.RecalculatePrintArea()
     End Sub
     Private Sub Wycinka_Nowa_Shown(d As Object, e As EventArgs) Handles MyBase.Shown
 
@@ -204,7 +204,7 @@ Public Class Znaczniki_Wycinka
         Form_Glowna.ButtonX_ZnacznikiWycinka.Checked = sb_WYCINKA.Value
         TableCutOptions.Enabled = sb_WYCINKA.Value
         TableMarkers.Enabled = sb_WYCINKA.Value
-        Call SettingsExporter.RecalculateLabelLayout()
+        Call SettingsExporter.RecalculatePrintArea()
 
         NUD_WycinkaPionowa.Enabled = SettingsExporter.IsLoadComplete
         btn_WycinkaPionowaAuto.Enabled = SettingsExporter.IsLoadComplete
@@ -279,7 +279,7 @@ Public Class Znaczniki_Wycinka
             sb_DodajPasekKalibracyjny.Text = My.Resources.ResourceStrings.txtDodaj_pionowy_pasek_kontrolny & " - " & Math.Round(ImpositionState.LeftInnerMargin * SettingsExporter.ScaleFactor, 1) & " mm" & Math.Round(ImpositionState.RightInnerMargin * SettingsExporter.ScaleFactor, 1) & " mm"
         End If
 
-        Call SettingsExporter.RecalculateLabelLayout()
+        Call SettingsExporter.RecalculatePrintArea()
 
         Form_Glowna.Rysuj_ctp(False)
 
@@ -293,7 +293,7 @@ Public Class Znaczniki_Wycinka
         Dim hadFocus As Boolean = nud_WycinkaPozioma.ContainsFocus
         nud_WycinkaPozioma.Enabled = False
 
-        Call SettingsExporter.RecalculateLabelLayout()
+        Call SettingsExporter.RecalculatePrintArea()
 
         Form_Glowna.Rysuj_ctp(False)
 

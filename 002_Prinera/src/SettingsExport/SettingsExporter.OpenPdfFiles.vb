@@ -151,7 +151,7 @@ Partial Module SettingsExporter
 
                 UpdatePdfFileList()
 
-                RecalculateLabelLayout()
+                RecalculatePrintArea()
                 If LayoutCalculator.ValidatePageCount() Then
                     My.Forms.Form_Glowna.Zmien_skladke_M()
                     MarkUsedFiles()

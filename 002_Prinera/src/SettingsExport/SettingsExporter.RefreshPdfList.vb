@@ -84,7 +84,7 @@ Namespace SettingsExport
                         If My.Forms.Form_Glowna.NUD_HNetto_i.Value > My.Forms.Form_Glowna.NUD_VNetto_i.Value Then ImpositionState.DefaultCellText = StringTable.StringTable.LookupString(6296)
                         My.Forms.Form_Glowna.AktualizujRozmiaryUzytka_I()
                     End If
-                    RecalculateLabelLayout()
+                    RecalculatePrintArea()
                     My.Forms.Form_Glowna.ZmienMenu_DGW_ListaPlikow()
                     ' Kept True only for the duration of this call.
                     IsLoading = True

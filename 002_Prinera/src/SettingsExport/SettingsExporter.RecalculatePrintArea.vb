@@ -14,7 +14,7 @@ Namespace SettingsExport
         ''' additions are applied. The result goes to the window title and to the limits in
         ''' Form_Opcje.
         ''' </summary>
-        Public Sub RecalculateLabelLayout() 'Obliczanie pola zadruku
+        Public Sub RecalculatePrintArea() 'Obliczanie pola zadruku
 
             If ImpositionState.IsWatermarkEnabled Then
                 Dim Bruttolp As Integer = 0
