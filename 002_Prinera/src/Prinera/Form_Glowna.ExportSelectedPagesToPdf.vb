@@ -69,7 +69,7 @@ Partial Public Class Form_Glowna
         If e.Button = Windows.Forms.MouseButtons.Right Then
 
             Znaczniki_Redukcja.sb_REDUKCJA.Value = Not (Znaczniki_Redukcja.sb_REDUKCJA.Value)
-            SettingsExporter.SaveGeneralSettings(My.Settings.Zestaw, False)
+            SettingsExporter.SaveReductionSettings(My.Settings.Zestaw, False)
 
             ButtonX_ZnacznikiRedukcja.Checked = Znaczniki_Redukcja.sb_REDUKCJA.Value
 

@@ -63,9 +63,9 @@ Partial Public Class Form_Glowna
         My.Forms.Znaczniki_Pasery.sb_PASERY.Value = False
         SettingsExport.SettingsExporter.SavePaserSettings(My.Settings.Zestaw, False)
         My.Forms.Znaczniki_Paski.sb_PASKI.Value = False
-        SettingsExport.SettingsExporter.SaveReductionSettings(My.Settings.Zestaw, False)
+        SettingsExport.SettingsExporter.SaveStripeSettings(My.Settings.Zestaw, False)
         My.Forms.Znaczniki_Redukcja.sb_REDUKCJA.Value = False
-        SettingsExport.SettingsExporter.SaveGeneralSettings(My.Settings.Zestaw, False)
+        SettingsExport.SettingsExporter.SaveReductionSettings(My.Settings.Zestaw, False)
         My.Forms.Znaczniki_Sygnatura.sb_SYGNATURA.Value = False
         SettingsExport.SettingsExporter.SaveSignatureSettings(My.Settings.Zestaw, False)
         My.Forms.Znaczniki_Wycinka.sb_WYCINKA.Value = False

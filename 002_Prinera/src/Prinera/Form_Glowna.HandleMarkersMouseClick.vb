@@ -269,7 +269,7 @@ Partial Public Class Form_Glowna
 
     ''' <summary>
     ''' Same left/right scheme for the stripe marks. A right click saves through
-    ''' SaveReductionSettings.
+    ''' SaveStripeSettings.
     ''' </summary>
     Private Sub HandleStripeMarkersMouseClick(ByVal sender As Object, ByVal e As MouseEventArgs) Handles ButtonX_ZnacznikiPaski.MouseUp
 
@@ -285,7 +285,7 @@ Partial Public Class Form_Glowna
         If e.Button = Windows.Forms.MouseButtons.Right Then
             Znaczniki_Paski.sb_PASKI.Value = Not Znaczniki_Paski.sb_PASKI.Value
 
-            SettingsExport.SettingsExporter.SaveReductionSettings(My.Settings.Zestaw, False)
+            SettingsExport.SettingsExporter.SaveStripeSettings(My.Settings.Zestaw, False)
             ButtonX_ZnacznikiPaski.Checked = Znaczniki_Paski.sb_PASKI.Value
 
             SettingsExport.SettingsExporter.RecalculatePrintArea()

@@ -258,11 +258,11 @@ Partial Public Class Form_Glowna
         SettingsExporter.SavePaserSettings(My.Settings.Zestaw, True)
         SettingsExporter.SavePaserSettings(My.Settings.Zestaw, False)
 
+        SettingsExporter.SaveStripeSettings(My.Settings.Zestaw, True)
+        SettingsExporter.SaveStripeSettings(My.Settings.Zestaw, False)
+
         SettingsExporter.SaveReductionSettings(My.Settings.Zestaw, True)
         SettingsExporter.SaveReductionSettings(My.Settings.Zestaw, False)
-
-        SettingsExporter.SaveGeneralSettings(My.Settings.Zestaw, True)
-        SettingsExporter.SaveGeneralSettings(My.Settings.Zestaw, False)
 
         SettingsExporter.SaveSignatureSettings(My.Settings.Zestaw, True)
         SettingsExporter.SaveSignatureSettings(My.Settings.Zestaw, False)

@@ -465,13 +465,13 @@ Partial Public Class Form_Glowna
         SettingsExporter.SavePaserSettings(My.Settings.Zestaw, True)
         SettingsExporter.SavePaserSettings(My.Settings.Zestaw, False)
 
-        SettingsExporter.SaveReductionSettings(My.Settings.Zestaw, True)
-        SettingsExporter.SaveReductionSettings(My.Settings.Zestaw, False)
+        SettingsExporter.SaveStripeSettings(My.Settings.Zestaw, True)
+        SettingsExporter.SaveStripeSettings(My.Settings.Zestaw, False)
 
         SplashScreen1.ProgressBar_Splash1.Value += 1
 
-        SettingsExporter.SaveGeneralSettings(My.Settings.Zestaw, True)
-        SettingsExporter.SaveGeneralSettings(My.Settings.Zestaw, False)
+        SettingsExporter.SaveReductionSettings(My.Settings.Zestaw, True)
+        SettingsExporter.SaveReductionSettings(My.Settings.Zestaw, False)
         SettingsExporter.SaveSignatureSettings(My.Settings.Zestaw, True)
         SettingsExporter.SaveSignatureSettings(My.Settings.Zestaw, False)
         SettingsExporter.SaveSettings(My.Settings.Zestaw, True)

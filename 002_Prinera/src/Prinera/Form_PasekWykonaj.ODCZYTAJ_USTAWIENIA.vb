@@ -94,7 +94,7 @@ Partial Public Class Form_PasekWykonaj
 
             LabelX1.Text = "Zmieniam typ kameleonów w tablicy O"
             SettingsExporter.LoadStripeSettings(nazwa_pliku, False)
-            SettingsExporter.SaveReductionSettings(My.Settings.Zestaw, False)
+            SettingsExporter.SaveStripeSettings(My.Settings.Zestaw, False)
             ProgressBarX2.Value = 24
             ProgressBarX2.Text = ProgressBarX2.Value & " %"
 
@@ -118,7 +118,7 @@ Partial Public Class Form_PasekWykonaj
 
             LabelX1.Text = "Zmieniam typ kameleonów w tablicy S"
             SettingsExporter.LoadReductionMarks(nazwa_pliku, False)
-            SettingsExporter.SaveGeneralSettings(My.Settings.Zestaw, False)
+            SettingsExporter.SaveReductionSettings(My.Settings.Zestaw, False)
             ProgressBarX2.Value = 40
             ProgressBarX2.Text = ProgressBarX2.Value & " %"
 

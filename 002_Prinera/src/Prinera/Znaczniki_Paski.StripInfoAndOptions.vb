@@ -63,7 +63,7 @@ Partial Public Class Znaczniki_Paski
 
     Private Sub SaveSettingsAndClose(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btn_OK.Click
         ' The preset is saved before the dialog is marked confirmed and closed.
-        SettingsExporter.SaveReductionSettings(My.Settings.Zestaw, False)
+        SettingsExporter.SaveStripeSettings(My.Settings.Zestaw, False)
         _confirmed = True
         Close()
 

@@ -233,8 +233,8 @@ Partial Public Class Znaczniki_Paski
     Private Sub SaveStripSettingsAndClose(ByVal d As System.Object, ByVal e As System.EventArgs) Handles btn_ZapiszDomyslne.Click
         ' Both calls save the same set. They differ only in the second argument, and both run
         ' before the dialog closes.
-        SettingsExport.SettingsExporter.SaveReductionSettings(My.Settings.Zestaw, True)
-        SettingsExport.SettingsExporter.SaveReductionSettings(My.Settings.Zestaw, False)
+        SettingsExport.SettingsExporter.SaveStripeSettings(My.Settings.Zestaw, True)
+        SettingsExport.SettingsExporter.SaveStripeSettings(My.Settings.Zestaw, False)
 
         ' This is set only here. Closing through Cancel leaves it False, so a saved close can be
         ' told apart from a cancelled one.

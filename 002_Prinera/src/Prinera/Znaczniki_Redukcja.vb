@@ -84,7 +84,7 @@ Public Class Znaczniki_Redukcja
     End Sub
 
     Private Sub btn_OK_Click(sender As Object, e As EventArgs) Handles btn_OK.Click
-        SettingsExport.SettingsExporter.SaveGeneralSettings(My.Settings.Zestaw, False)
+        SettingsExport.SettingsExporter.SaveReductionSettings(My.Settings.Zestaw, False)
         ZZMIENNA_Zamykanie = True
         Close()
 
@@ -181,8 +181,8 @@ Public Class Znaczniki_Redukcja
 
     Private Sub Button_ZapiszZnaczniki_Domyslne_Click(sender As Object, e As EventArgs) Handles btn_ZapiszDomyslne.Click
         ' Saves with the flag True and then False, both before Close.
-        SettingsExport.SettingsExporter.SaveGeneralSettings(My.Settings.Zestaw, True)
-        SettingsExport.SettingsExporter.SaveGeneralSettings(My.Settings.Zestaw, False)
+        SettingsExport.SettingsExporter.SaveReductionSettings(My.Settings.Zestaw, True)
+        SettingsExport.SettingsExporter.SaveReductionSettings(My.Settings.Zestaw, False)
         ZZMIENNA_Zamykanie = True
         Close()
     End Sub

@@ -4,7 +4,7 @@ Namespace SettingsExport
 Partial Module SettingsExporter
 
 
-    Public Sub WriteReductionReport(sw As StreamWriter)
+    Public Sub WriteReductionSettings(sw As StreamWriter)
         sw.WriteLine("[ZNACZNIKI_REDUKCJA]")
         ' Major and minor are comma-joined, e.g. "PrineraVersion=2,1".
         sw.WriteLine("PrineraVersion=" & My.Application.Info.Version.Major & "," & My.Application.Info.Version.Minor)
@@ -47,7 +47,7 @@ Partial Module SettingsExporter
         sw.WriteLine(Znaczniki_Falcowanie.nud_ZnacznikFalcowanieDlugosc.Value.ToString(Globalization.CultureInfo.InvariantCulture) & "," & Znaczniki_Falcowanie.nud_ZnacznikFalcowanieGrubosc.Value.ToString(Globalization.CultureInfo.InvariantCulture) & "," & Znaczniki_Falcowanie.zFK_Spot & "," & Znaczniki_Falcowanie.zFK_C & "," & Znaczniki_Falcowanie.zFK_K & "," & Znaczniki_Falcowanie.zFK_M & "," & Znaczniki_Falcowanie.zFK_Y & "," & Znaczniki_Falcowanie.zFK_SpotName.Replace(",", "@@") & "," & Znaczniki_Falcowanie.zFK_SpotTinta & "," & Form_Glowna.ButtonX_ZnacznikiFalcowanie.Checked & "," & Znaczniki_Falcowanie.sb_ZLKnaObuStronach.Value)
     End Sub
 
-    Public Sub SaveReductionSettings(nr_konfiguracji As Integer, z_numerem As Boolean)
+    Public Sub SaveStripeSettings(nr_konfiguracji As Integer, z_numerem As Boolean)
 
         Dim plik As String = BasePath & "Ustawienia_Baner.ini"
 

@@ -148,7 +148,7 @@ Partial Module SettingsExporter
         d.WriteLine(My.Forms.Znaczniki_Crop.nud_CropTrimBox.Value.ToString(System.Globalization.CultureInfo.InvariantCulture) & ";" & _
                     My.Forms.Form_Glowna.ButtonX_ZnacznikiCrop.Checked)
     End Sub
-    Public Sub SaveGeneralSettings(ByVal d As Int32, ByVal e As Boolean)
+    Public Sub SaveReductionSettings(ByVal d As Int32, ByVal e As Boolean)
         Dim i As String
         i = BasePath + "uv_offset.inf"
         ' This follows the same naming rule, with its own prefix for offset presets.
@@ -156,7 +156,7 @@ Partial Module SettingsExporter
         Dim k = New System.IO.StreamWriter(i)
         Try
             Windows.Forms.Cursor.Current = Cursors.WaitCursor
-            WriteReductionReport(k)
+            WriteReductionSettings(k)
             Windows.Forms.Cursor.Current = Cursors.Default
         Catch ez As Exception
             ShowMessageDialog(Global.My.Resources.ResourceStrings.txtNie_mozna_zapisac_ustawien_do_pliku + StringTable.StringTable.LookupString(161674), Global.My.Resources.ResourceStrings.txtKomunikat, StringTable.StringTable.LookupString(40466), "", "", "!"c, False)

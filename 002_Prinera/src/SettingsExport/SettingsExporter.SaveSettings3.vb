@@ -16,7 +16,7 @@ Partial Module SettingsExporter
 
         Try
             System.Windows.Forms.Cursor.Current = System.Windows.Forms.Cursors.WaitCursor
-            WriteReport(k) 'zapis w pliku konfiguracyjnym
+            WriteDescriptionSettings(k) 'zapis w pliku konfiguracyjnym
             System.Windows.Forms.Cursor.Current = System.Windows.Forms.Cursors.Default
 
         Catch r As Exception

@@ -5,7 +5,7 @@ Namespace SettingsExport
         ''' position. Reordering, inserting or dropping a WriteLine shifts every later group. The
         ''' writer is neither flushed nor closed here; the caller owns it.
         ''' </summary>
-        Public Sub WriteReport(ByVal d As System.IO.StreamWriter)
+        Public Sub WriteDescriptionSettings(ByVal d As System.IO.StreamWriter)
             d.WriteLine("=== USTAWIENIA MARKI PROGRAMU ===")
             ' Major follows the word with no separator, and Minor comes after a semicolon, so
             ' version 2.4 gives "wersja2;4".
