@@ -360,7 +360,7 @@ Partial Module LayoutCalculator
                             End If
 
                             If SettingsExporter.RowTotal > 0 And SettingsExporter.RowTotal Mod 2 = 0 Then
-                                PrintReport()
+                                BuildSignatureGrid()
                             End If
 
                         End If
@@ -376,7 +376,7 @@ Partial Module LayoutCalculator
                         End If
 
                         If SettingsExporter.RowTotal > 0 And SettingsExporter.RowTotal Mod 2 = 0 Then
-                            PrintReport()
+                            BuildSignatureGrid()
                         End If
 
                     End If

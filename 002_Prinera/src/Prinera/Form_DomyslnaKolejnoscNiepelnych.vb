@@ -571,7 +571,7 @@ Public Class Form_DomyslnaKolejnoscNiepelnych
         ' odswiezenie gridu skladkamagazynowa, aby widział zmianę kolejności arkuszy
         Form_Glowna.DataGridView_Skladka_M.RowCount = 0
         LayoutCalculator.ComputeSheetLayout(LayoutCalculator.Mode)
-        LayoutCalculator.PrintReport()
+        LayoutCalculator.BuildSignatureGrid()
         Form_Glowna.DataGridView_Skladka_M.Focus()
         LayoutCalculator.RefreshLayoutButtons(True)
 

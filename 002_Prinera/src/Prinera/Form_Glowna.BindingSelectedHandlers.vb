@@ -250,7 +250,7 @@ Partial Public Class Form_Glowna
                             LayoutCalculator.CalculateSheets()
                         End If
                         If SettingsExporter.RowTotal Mod 2 = 0 Then
-                            LayoutCalculator.PrintReport()
+                            LayoutCalculator.BuildSignatureGrid()
                         End If
                     End If
                 Else
@@ -258,7 +258,7 @@ Partial Public Class Form_Glowna
                         LayoutCalculator.CalculateSheets()
                     End If
                     If SettingsExporter.RowTotal Mod 2 = 0 Then
-                        LayoutCalculator.PrintReport()
+                        LayoutCalculator.BuildSignatureGrid()
                     End If
                 End If
 

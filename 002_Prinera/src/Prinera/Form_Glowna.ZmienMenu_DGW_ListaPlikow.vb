@@ -142,7 +142,7 @@ Partial Public Class Form_Glowna
         LayoutCalculator.ComputeSheetLayout(LayoutCalculator.Mode)
         Me.DGW_ListaPlikowM.Visible = True
         LayoutCalculator.CalculateSheets()
-        LayoutCalculator.PrintReport()
+        LayoutCalculator.BuildSignatureGrid()
         DataGridView_Skladka_M.Focus()
 
     End Sub

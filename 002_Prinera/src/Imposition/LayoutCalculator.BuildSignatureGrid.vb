@@ -11,7 +11,7 @@ Partial Module LayoutCalculator
     ''' Sets the page group and fold count from the main window's toggle buttons, then builds sheet
     ''' rows for every checked binding mode. Last, it copies the rotation grid into ScratchGrid.
     ''' </summary>
-    Public Sub PrintReport()
+    Public Sub BuildSignatureGrid()
         ' These checks are independent Ifs, so if several buttons were checked the largest one
         ' tested last (16) wins. If none is checked, GroupSize keeps its previous value.
         If Form_Glowna.ButtonX_4.Checked Then
