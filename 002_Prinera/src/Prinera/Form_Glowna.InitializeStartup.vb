@@ -33,7 +33,7 @@ Partial Public Class Form_Glowna
 
         SplashScreen1.ProgressBar_Splash1.Value = SplashScreen1.ProgressBar_Splash1.Value + 1
 
-        SettingsExporter.LoadMarkLabels()
+        SettingsExporter.LoadJdfTemplates()
         SplashScreen1.ProgressBar_Splash1.Value = SplashScreen1.ProgressBar_Splash1.Value + 1
         SettingsExporter.LoadTemplates()
         SplashScreen1.ProgressBar_Splash1.Value = SplashScreen1.ProgressBar_Splash1.Value + 1

@@ -285,11 +285,11 @@ Partial Public Class Form_Glowna
                     itemy(i).SymbolSize = 12
 
                     ' All three menus share one click handler.
-                    AddHandler itemy(i).Click, AddressOf SettingsExport.SettingsExporter.OnPaperSizeChanged
+                    AddHandler itemy(i).Click, AddressOf SettingsExport.SettingsExporter.OnPaperSizeItemClick
 
-                    AddHandler itemm(i).Click, AddressOf SettingsExport.SettingsExporter.OnPaperSizeChanged
+                    AddHandler itemm(i).Click, AddressOf SettingsExport.SettingsExporter.OnPaperSizeItemClick
 
-                    AddHandler itemi(i).Click, AddressOf SettingsExport.SettingsExporter.OnPaperSizeChanged
+                    AddHandler itemi(i).Click, AddressOf SettingsExport.SettingsExporter.OnPaperSizeItemClick
 
 
                     ButtonX3_WykonajImpozycje.SubItems.Add(itemy(i))

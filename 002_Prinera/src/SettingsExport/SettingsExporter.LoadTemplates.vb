@@ -141,7 +141,7 @@ Partial Module SettingsExporter
     ''' Lists the files under \JDF that convert, with page-1 size and page-size name in the same
     ''' 1-based layout as the template arrays.
     ''' </summary>
-    Public Sub LoadMarkLabels()
+    Public Sub LoadJdfTemplates()
         Cursor.Current = Cursors.WaitCursor
         Directory.CreateDirectory(BasePath & "\JDF\") ' no folder of this name is made elsewhere: an empty one lists no files
         Dim Rozmiary_Plikow1 = New DirectoryInfo(BasePath & "\JDF\")

@@ -8,7 +8,7 @@ Partial Module SettingsExporter
 
     Public Producent As String
 
-    Public Sub OnPaperSizeChanged(ByVal d As Object, ByVal e As EventArgs)
+    Public Sub OnPaperSizeItemClick(ByVal d As Object, ByVal e As EventArgs)
         PaperName = CallByName(d, StringTable.StringTable.LookupString(44474), CallType.Get).ToString
         ' The paper name must end in a digit. 1 copies the size as read, 2 swaps width and height,
         ' and any other digit leaves the size fields untouched.
