@@ -292,7 +292,7 @@ Partial Public Class Form_PasekWykonaj
                 ProgressBarX2.Value = 67
                 ProgressBarX2.Text = ProgressBarX2.Value & " %"
                 LabelX1.Text = "Uzupełniam dane dla arkuszy"
-                SheetFileLoader.LoadUserCounts(nazwa_pliku)
+                SheetFileLoader.LoadUpsGridSize(nazwa_pliku)
 
                 ProgressBarX2.Value = 68
                 ProgressBarX2.Text = ProgressBarX2.Value & " %"
@@ -451,7 +451,7 @@ Partial Public Class Form_PasekWykonaj
                 LabelX1.Text = "Szukam ostatniej etykiety kolorów"
                 Form_Glowna.TableLayoutPanelFortyEight.Dock = DockStyle.None
 
-                SheetFileLoader.LoadPremiumGrid(nazwa_pliku)
+                SheetFileLoader.LoadSignatureGrid(nazwa_pliku)
 
                 ProgressBarX2.Value = 92
                 ProgressBarX2.Text = ProgressBarX2.Value & " %"

@@ -164,7 +164,7 @@ Namespace Prinera.SheetFiles
         ''' Needs version 35 or later. It restores only the column and row counts from their own
         ''' section.
         ''' </summary>
-        Sub LoadUserCounts(ByVal plik As String)
+        Sub LoadUpsGridSize(ByVal plik As String)
             If CInt(SettingsExporter.CurrentStatus + SettingsExporter.ImportFolder) >= 35 Then
                 Dim objReader As New System.IO.StreamReader(plik)
                 Dim zpr As String = ""
@@ -1026,7 +1026,7 @@ Namespace Prinera.SheetFiles
             Loop
 
             ' This count is read only to step past its line. The loop below takes rows and columns
-            ' from the grid itself, so LoadPremiumGrid must have sized the grid already.
+            ' from the grid itself, so LoadSignatureGrid must have sized the grid already.
             Dim wiersze As Integer = objReader.ReadLine
 
             For i = 0 To Form_Glowna.DataGridView_Skladka_M.RowCount - 1
@@ -1058,7 +1058,7 @@ Namespace Prinera.SheetFiles
         ''' Loads the M layout grid, the rotation grid, the rows to flag, and the spacing and brand
         ''' options.
         ''' </summary>
-        Sub LoadPremiumGrid(ByVal plik As String)
+        Sub LoadSignatureGrid(ByVal plik As String)
             Dim objReader As New System.IO.StreamReader(plik)
             Dim zpr As String = ""
             Dim k As Integer = 1
