@@ -612,27 +612,27 @@ Partial Module StripDrawer
                 If Form_Glowna.SB_PZ_CyfraPapier.Value = True Then
 
                     If SettingsExporter.ActiveSourceTab = StringTable.StringTable.LookupString(71346) And ImpositionState.IsGripperSingleMode = False Then
-                        DrawStripSide(d)
+                        DrawPrintAreaWidthsI(d)
                     End If
 
                     If SettingsExporter.ActiveSourceTab = StringTable.StringTable.LookupString(71346) And ImpositionState.IsGripperSingleMode = True Then
-                        DrawPaperLayout(d)
+                        DrawPrintAreaWidthsISingleGrip(d)
                     End If
 
                     If SettingsExporter.ActiveSourceTab = StringTable.StringTable.LookupString(71346) And ImpositionState.IsGripperSingleMode = False Then
-                        DrawStrip(d)
+                        DrawPrintAreaHeightsI(d)
                     End If
 
                     If SettingsExporter.ActiveSourceTab = StringTable.StringTable.LookupString(71346) And ImpositionState.IsGripperSingleMode = True Then
-                        DrawStripGuides()
+                        DrawPrintAreaHeightsISingleGrip()
                     End If
 
                     If SettingsExporter.ActiveSourceTab = StringTable.StringTable.LookupString(71436) Then
-                        DrawStrips(d)
+                        DrawPrintAreaWidthsM(d)
                     End If
 
                     If SettingsExporter.ActiveSourceTab = StringTable.StringTable.LookupString(71436) Then
-                        DrawSheetLayout()
+                        DrawPrintAreaHeightsM()
                     End If
                 End If
 
@@ -640,27 +640,27 @@ Partial Module StripDrawer
                 ' This call list is the same one used in offset mode with sb_PokazujArkusz off.
                 If Form_Glowna.SB_PZ_CyfraPapier.Value = False Then
                     If SettingsExporter.ActiveSourceTab = StringTable.StringTable.LookupString(71346) And ImpositionState.IsGripperSingleMode = False Then
-                        DrawStripRulers(d)
+                        DrawWidthsI(d)
                     End If
 
                     If SettingsExporter.ActiveSourceTab = StringTable.StringTable.LookupString(71346) And ImpositionState.IsGripperSingleMode = False Then
-                        DrawSide(d)
+                        DrawHeightsI(d)
                     End If
 
                     If SettingsExporter.ActiveSourceTab = StringTable.StringTable.LookupString(71346) And ImpositionState.IsGripperSingleMode = True Then
-                        DrawStripLayout()
+                        DrawWidthsISingleGrip()
                     End If
 
                     If SettingsExporter.ActiveSourceTab = StringTable.StringTable.LookupString(71346) And ImpositionState.IsGripperSingleMode = True Then
-                        DrawStrips()
+                        DrawHeightsISingleGrip()
                     End If
 
                     If SettingsExporter.ActiveSourceTab = StringTable.StringTable.LookupString(71436) Then
-                        DrawLabels(d)
+                        DrawWidthsM(d)
                     End If
 
                     If SettingsExporter.ActiveSourceTab = StringTable.StringTable.LookupString(71436) Then
-                        DrawProfile()
+                        DrawHeightsM()
                     End If
                 End If
             End If
@@ -670,55 +670,55 @@ Partial Module StripDrawer
                 If Form_Glowna.sb_PokazujArkusz.Value = True Then
 
                     ' With the sheet view on in offset mode, the 71346 tab calls a different pair
-                    ' for each gripper mode. The 71436 tab calls DrawLabelSheet and then
-                    ' DrawStripLayout, both with d.
+                    ' for each gripper mode. The 71436 tab calls DrawSheetWidthsM and then
+                    ' DrawSheetHeightsM, both with d.
                     If SettingsExporter.ActiveSourceTab = StringTable.StringTable.LookupString(71346) And ImpositionState.IsGripperSingleMode = False Then
-                        DrawStrip2(d)
+                        DrawSheetWidthsI(d)
                     End If
 
                     If SettingsExporter.ActiveSourceTab = StringTable.StringTable.LookupString(71346) And ImpositionState.IsGripperSingleMode = False Then
-                        DrawSideRulers(d)
+                        DrawSheetHeightsI(d)
                     End If
                     If SettingsExporter.ActiveSourceTab = StringTable.StringTable.LookupString(71346) And ImpositionState.IsGripperSingleMode = True Then
-                        DrawPlateGuides(d)
+                        DrawSheetWidthsISingleGrip(d)
                     End If
 
                     If SettingsExporter.ActiveSourceTab = StringTable.StringTable.LookupString(71346) And ImpositionState.IsGripperSingleMode = True Then
-                        DrawPrintLayout(d)
+                        DrawSheetHeightsISingleGrip(d)
                     End If
 
                     If SettingsExporter.ActiveSourceTab = StringTable.StringTable.LookupString(71436) Then
-                        DrawLabelSheet(d)
+                        DrawSheetWidthsM(d)
                     End If
                     If SettingsExporter.ActiveSourceTab = StringTable.StringTable.LookupString(71436) Then
-                        DrawStripLayout(d)
+                        DrawSheetHeightsM(d)
                     End If
 
                 End If
 
                 If Form_Glowna.sb_PokazujArkusz.Value = False Then
                     If SettingsExporter.ActiveSourceTab = StringTable.StringTable.LookupString(71346) And ImpositionState.IsGripperSingleMode = False Then
-                        DrawStripRulers(d)
+                        DrawWidthsI(d)
                     End If
 
                     If SettingsExporter.ActiveSourceTab = StringTable.StringTable.LookupString(71346) And ImpositionState.IsGripperSingleMode = False Then
-                        DrawSide(d)
+                        DrawHeightsI(d)
                     End If
 
                     If SettingsExporter.ActiveSourceTab = StringTable.StringTable.LookupString(71346) And ImpositionState.IsGripperSingleMode = True Then
-                        DrawStripLayout()
+                        DrawWidthsISingleGrip()
                     End If
 
                     If SettingsExporter.ActiveSourceTab = StringTable.StringTable.LookupString(71346) And ImpositionState.IsGripperSingleMode = True Then
-                        DrawStrips()
+                        DrawHeightsISingleGrip()
                     End If
 
                     If SettingsExporter.ActiveSourceTab = StringTable.StringTable.LookupString(71436) Then
-                        DrawLabels(d)
+                        DrawWidthsM(d)
                     End If
 
                     If SettingsExporter.ActiveSourceTab = StringTable.StringTable.LookupString(71436) Then
-                        DrawProfile()
+                        DrawHeightsM()
                     End If
                 End If
             End If

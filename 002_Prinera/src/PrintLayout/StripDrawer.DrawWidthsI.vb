@@ -4,7 +4,7 @@ Imports SettingsExport
 Namespace PrintLayout
 Partial Module StripDrawer
 
-    Public Sub DrawStripRulers(ByVal d As Integer)
+    Public Sub DrawWidthsI(ByVal d As Integer)
 
         If (My.Forms.Znaczniki_Paski.SB_PasekNaGorze.Value And My.Forms.Znaczniki_Paski.sb_PASKI.Value) Then
             ' d is 1-based; every grid below is read at d - 1, so d = 0 throws

@@ -3,7 +3,7 @@ Imports Imposition
 
 Namespace PrintLayout
 Partial Module StripDrawer
-    Public Sub DrawSheetLayout()
+    Public Sub DrawPrintAreaHeightsM()
 
         BaseX = BaseY + ImpositionState.ScaleX + ImpositionState.SheetOffsetX + ImpositionState.SideMarginMarkLength + 10 + 7
         Dim d As Single = 0

@@ -9,7 +9,7 @@ Partial Module StripDrawer
     ''' 1 also indexes CellWidthGrid. Inputs come from the open forms, and the module fields
     ''' CurrentY, BaseX, RightSpacing, LeftSpacing and _pageWidth are overwritten.
     ''' </summary>
-    Public Sub DrawLabelSheet(ByVal d As Integer)
+    Public Sub DrawSheetWidthsM(ByVal d As Integer)
 
         ' The top row sits below the strip block only when both the top-strip and strips switches
         ' are on; otherwise ColorBarHeightMm and the strip offset are left out. Example: margin 10, ColorBarHeightMm

@@ -10,7 +10,7 @@ Partial Module StripDrawer
     ''' The second does the same from the far edge, adding margins and per-plate angle offsets. The
     ''' third splits the top and bottom stacks into their parts.
     ''' </summary>
-    Public Sub DrawStrip(ByVal d As Integer)
+    Public Sub DrawPrintAreaHeightsI(ByVal d As Integer)
 
         ' First column, 17 units beyond the scaled sheet offset and frame margin.
         BaseX = BaseY + ImpositionState.ScaleX + ImpositionState.SheetOffsetX + ImpositionState.SideMarginMarkLength + 10 + 7

@@ -7,7 +7,7 @@ Partial Module StripDrawer
     ''' is read from the open forms and settings. The method leaves CurrentY, BaseX, RightSpacing,
     ''' LeftSpacing and _pageWidth changed.
     ''' </summary>
-    Public Sub DrawStrips(ByVal d As Integer) 'Pasek, Plandeka
+    Public Sub DrawPrintAreaWidthsM(ByVal d As Integer) 'Pasek, Plandeka
         'POZIOM GORNY
         If My.Forms.Znaczniki_Paski.SB_PasekNaGorze.Value = True And My.Forms.Znaczniki_Paski.sb_PASKI.Value = True Then
             ' With both the top strip and the strips switch on, the row moves down by ColorBarHeightMm plus

@@ -10,7 +10,7 @@ Partial Module StripDrawer
     ''' BottomOffset, TopMargin and BottomMargin are only read here, so they must be set before the
     ''' call.
     ''' </summary>
-    Public Sub DrawSide(ByVal d As Integer) 'sloty z biekami
+    Public Sub DrawHeightsI(ByVal d As Integer) 'sloty z biekami
 
         BaseX = BaseY + ImpositionState.ScaleX + ImpositionState.SheetOffsetX + ImpositionState.SideMarginMarkLength + 10 + 7
 

@@ -6,7 +6,7 @@ Partial Module StripDrawer
     ''' rulers. d takes the values 1 or 2 and, together with the brand, chooses where the 12-page
     ''' gap falls.
     ''' </summary>
-    Public Sub DrawLabels(d As Integer)
+    Public Sub DrawWidthsM(d As Integer)
         Dim y As Single
         Dim w As Single
         Dim s As Integer

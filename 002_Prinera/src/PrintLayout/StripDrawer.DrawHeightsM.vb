@@ -3,7 +3,7 @@ Namespace PrintLayout
 Partial Module StripDrawer
 
 
-    Public Sub DrawProfile()
+    Public Sub DrawHeightsM()
         BaseX = BaseY + App.Geometry.ImpositionState.ScaleX + App.Geometry.ImpositionState.SheetOffsetX + App.Geometry.ImpositionState.SideMarginMarkLength + 10 + 7
         ' This is reset on every call so the overall height covers only this sheet's rows.
         Dim WysTabChartL As Single = 0

@@ -6,7 +6,7 @@ Imports SettingsExport
 
 Namespace PrintLayout
 Partial Module StripDrawer
-    Public Sub DrawPaperLayout(d As Integer)
+    Public Sub DrawPrintAreaWidthsISingleGrip(d As Integer)
         If Znaczniki_Paski.SB_PasekNaGorze.Value And Znaczniki_Paski.sb_PASKI.Value Then
             ' When the top bar is shown, its thickness and the offset setting push the top ruler
             ' row down past it.

@@ -9,7 +9,7 @@ Partial Module StripDrawer
     ''' Draws the rulers and trim marks for one side of the sheet. d selects column d - 1 of the
     ''' per-side grids, and the centre offset marks at the end are drawn only when d is 1 or 2.
     ''' </summary>
-    Public Sub DrawStripSide(d As Integer)
+    Public Sub DrawPrintAreaWidthsI(d As Integer)
 
         'GORA
         If Znaczniki_Paski.SB_PasekNaGorze.Value And Znaczniki_Paski.sb_PASKI.Value Then

@@ -8,7 +8,7 @@ Namespace PrintLayout
         ''' <summary>
         ''' d picks the mark options: 1 for press, 2 for proof. The rulers are drawn for any d.
         ''' </summary>
-        Public Sub DrawPrintLayout(d As Integer) 'd=1 ZMP DRUKU,
+        Public Sub DrawSheetHeightsISingleGrip(d As Integer) 'd=1 ZMP DRUKU,
 
             Dim MARGINES_DOLNY As Single = My.Settings.MarginesDolny
 

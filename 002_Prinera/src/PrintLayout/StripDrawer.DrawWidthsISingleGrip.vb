@@ -1,7 +1,7 @@
 Namespace PrintLayout
 Partial Module StripDrawer
 
-    Public Sub DrawStripLayout()
+    Public Sub DrawWidthsISingleGrip()
 
     '*** ROWEROWE
 

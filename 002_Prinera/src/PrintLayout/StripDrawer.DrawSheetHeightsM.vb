@@ -5,7 +5,7 @@ Partial Module StripDrawer
     ''' BottomMargin). It leaves BaseX, CurrentY, CurrentAngleOffset, NextAngleOffset and
     ''' _pageHeight changed. d selects which side's paper-size marks are drawn.
     ''' </summary>
-    Public Sub DrawStripLayout(d As Integer)
+    Public Sub DrawSheetHeightsM(d As Integer)
 
         Dim dolny_marg As Single = My.Settings.MarginesDolny
         ' sb_PoleZadruku replaces the saved bottom margin with the form's NUD_MarginesDolny_I.

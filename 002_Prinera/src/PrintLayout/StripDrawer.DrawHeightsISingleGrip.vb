@@ -8,7 +8,7 @@ Partial Module StripDrawer
     ''' CurrentY is assigned only before the bottom breakdown, so the earlier calls use the value it
     ''' already holds.
     ''' </summary>
-    Public Sub DrawStrips()
+    Public Sub DrawHeightsISingleGrip()
         BaseX = BaseY + ImpositionState.ScaleX + ImpositionState.SheetOffsetX + ImpositionState.SideMarginMarkLength + 10 + 7
 
         Dim bruttoNaSlupach As Single = 0

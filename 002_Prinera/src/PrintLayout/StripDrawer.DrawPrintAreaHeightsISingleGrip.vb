@@ -5,7 +5,7 @@ Partial Module StripDrawer
 	''' the right, then a column that splits the top and bottom offsets into their parts. Every
 	''' ruler uses the same table string.
 	''' </summary>
-	Public Sub DrawStripGuides()
+	Public Sub DrawPrintAreaHeightsISingleGrip()
 		BaseX = BaseY + App.Geometry.ImpositionState.ScaleX + App.Geometry.ImpositionState.SheetOffsetX + App.Geometry.ImpositionState.SideMarginMarkLength + 10 + 7
 		' Running total of strip heights, filled by the first loop and reused by the inner rulers
 		' of both columns. It stays 0 when StripCount is below 1.

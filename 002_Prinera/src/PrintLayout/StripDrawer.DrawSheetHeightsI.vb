@@ -10,7 +10,7 @@ Partial Module StripDrawer
     ''' method overwrites the module fields BaseX, CurrentY, MiddleLabelY, CurrentAngleOffset and
     ''' NextAngleOffset, so nothing may rely on their values from before the call.
     ''' </summary>
-    Public Sub DrawSideRulers(ByVal d As Integer)
+    Public Sub DrawSheetHeightsI(ByVal d As Integer)
 
         Dim marginesdolny As Single = My.Settings.MarginesDolny
         ' When sb_PoleZadruku is checked, the bottom margin typed on the form replaces the saved

@@ -1,7 +1,7 @@
 Namespace PrintLayout
 Partial Module StripDrawer
 
-    Public Sub DrawPlateGuides(ByVal d As Integer)
+    Public Sub DrawSheetWidthsISingleGrip(ByVal d As Integer)
         If My.Forms.Znaczniki_Paski.SB_PasekNaGorze.Value = True And My.Forms.Znaczniki_Paski.sb_PASKI.Value = True Then
             ' The top strip allowance counts only when both the top strip and strips in general
             ' are switched on.

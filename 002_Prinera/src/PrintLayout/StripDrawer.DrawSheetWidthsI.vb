@@ -7,7 +7,7 @@ Namespace PrintLayout
         ''' <summary>
         ''' d is the 1-based sheet column. Every grid lookup below uses d - 1.
         ''' </summary>
-        Public Sub DrawStrip2(ByVal d As Integer)
+        Public Sub DrawSheetWidthsI(ByVal d As Integer)
 
             If ((Znaczniki_Paski.SB_PasekNaGorze.Value) And (Znaczniki_Paski.sb_PASKI.Value)) Then
                 CurrentY = My.Settings.MarginesGorny + SettingsExporter.ColorBarHeightMm + Convert.ToSingle(Znaczniki_Paski.nud_OdsuniecieBrodzikow.Value) + ImpositionState.SheetOffsetY + ImpositionState.PlateIndexB + 10 + 7
