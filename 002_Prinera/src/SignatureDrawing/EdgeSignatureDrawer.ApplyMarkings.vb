@@ -75,10 +75,10 @@ Partial Module EdgeSignatureDrawer
                 DrawEdgeSignaturesTypeC(d, e)
             End If
             If Imposition.LayoutCalculator.Mode = StringTable.StringTable.LookupString(76530) Then
-                DrawSignaturesForBrandB(d, i, k)
+                DrawPairedColumnStripes(d, i, k)
             End If
             If Imposition.LayoutCalculator.Mode = StringTable.StringTable.LookupString(76574) Then
-                DrawSignaturesForBrandC(d, i, k)
+                DrawPairedColumnStripesMirrored(d, i, k)
             End If
             ' This mode key is also used in ApplyStandardMarkings, where it calls
             ' DrawEdgeSignaturesSecond. The routine run for this mode therefore depends on

@@ -15,13 +15,13 @@ Partial Module EdgeSignatureDrawer
     ''' <summary>
     ''' rysowanie zanaczników do sprawdzania orientacji i poprawności odwzorowania stron
     ''' </summary>
-    ''' <param name="X">Pozycja na osi X</param>
-    ''' <param name="Y">Pozycja na osi Y</param>
-    Public Sub DrawEdgeSignature2(ByVal X As Integer, ByVal Y As Integer, ByVal Tryb As String)
+    ''' <param name="signatureNumber">Numer sygnatury, przekazywany do AddSignatureMarks</param>
+    ''' <param name="signatureCount">Liczba sygnatur, przekazywana do AddSignatureMarks</param>
+    Public Sub DrawEdgeSignature2(ByVal signatureNumber As Integer, ByVal signatureCount As Integer, ByVal layoutMode As String)
         'Przypadek 1-odbite w poziomie i pionie
-        If Tryb = StringTable.StringTable.LookupString(77252) Then
+        If layoutMode = StringTable.StringTable.LookupString(77252) Then
 
-            ' Tryb must equal one of the three string-table entries exactly. Any other value draws
+            ' layoutMode must equal one of the three string-table entries exactly. Any other value draws
             ' no strips and no marks. Each strip here is drawn twice, once shifted by minus and
             ' once by plus half of StripHeightLimit. With a limit of 10 the shifts are -5 and 5.
             ' The VB "/" operator yields a Double, so a limit of 7 gives -3.5 and 3.5.
@@ -30,7 +30,7 @@ Partial Module EdgeSignatureDrawer
 
         End If
         'Przypadek 2-odbite tylko w pionie
-        If Tryb = StringTable.StringTable.LookupString(77262) Then
+        If layoutMode = StringTable.StringTable.LookupString(77262) Then
 
 
             ' This mode adds edge-1 strips to the edge-2 strips of case 1, each again at both
@@ -44,7 +44,7 @@ Partial Module EdgeSignatureDrawer
 
         End If
         'Przypadek 3-odbite tylko w poziomie
-        If Tryb = StringTable.StringTable.LookupString(77272) Then
+        If layoutMode = StringTable.StringTable.LookupString(77272) Then
 
             ' This mode draws strips on all four edges 1 to 4, at both half-height shifts.
             DrawStripRectangle(1, 1, -SettingsExporter.StripHeightLimit / 2)
@@ -59,40 +59,40 @@ Partial Module EdgeSignatureDrawer
 
         End If
 
-        ' The strips above ignore this switch and depend only on Tryb. Only the marks depend on
+        ' The strips above ignore this switch and depend only on layoutMode. Only the marks depend on
         ' it: off uses AddSignatureMarks and on uses DrawSignatureMark. The two blocks test
         ' opposite values of the switch. All settings are read from the default instance of
         ' Znaczniki_Sygnatura at each test, so the form's current state decides what is drawn.
         If My.Forms.Znaczniki_Sygnatura.sb_SygnaturaNaKrawedzi.Value = False Then
 
             'Przypadek 1-odbite w poziomie i pionie
-            If Tryb = StringTable.StringTable.LookupString(77252) Then
-                ' X and Y are passed in parentheses, so even if the parameter were ByRef the
+            If layoutMode = StringTable.StringTable.LookupString(77252) Then
+                ' signatureNumber and signatureCount are passed in parentheses, so even if the parameter were ByRef the
                 ' callee gets a copy and cannot change them here. In this branch the True flag
                 ' always goes with rotation 180 and False with rotation 0. Edges 2 and 4 get the
                 ' rotated form, edges 1 and 3 the upright one.
-                AddSignatureMarks((X), (Y), 2, 1, True, My.Forms.Znaczniki_Sygnatura.SignatureSource, 0, 0, 180)
+                AddSignatureMarks((signatureNumber), (signatureCount), 2, 1, True, My.Forms.Znaczniki_Sygnatura.SignatureSource, 0, 0, 180)
 
             End If
             'Przypadek 2-odbite tylko w pionie
-            If Tryb = StringTable.StringTable.LookupString(77262) Then
+            If layoutMode = StringTable.StringTable.LookupString(77262) Then
 
 
                 ' This mode adds an upright edge-1 mark to the rotated edge-2 mark of case 1.
-                AddSignatureMarks((X), (Y), 2, 1, True, My.Forms.Znaczniki_Sygnatura.SignatureSource, 0, 0, 180)
+                AddSignatureMarks((signatureNumber), (signatureCount), 2, 1, True, My.Forms.Znaczniki_Sygnatura.SignatureSource, 0, 0, 180)
 
-                AddSignatureMarks((X), (Y), 1, 1, False, My.Forms.Znaczniki_Sygnatura.SignatureSource, 0, 0, 0)
+                AddSignatureMarks((signatureNumber), (signatureCount), 1, 1, False, My.Forms.Znaczniki_Sygnatura.SignatureSource, 0, 0, 0)
 
             End If
             'Przypadek 3-odbite tylko w poziomie
-            If Tryb = StringTable.StringTable.LookupString(77272) Then
+            If layoutMode = StringTable.StringTable.LookupString(77272) Then
 
                 ' This mode places marks on edges 1 to 4, alternating upright and rotated by 180.
-                AddSignatureMarks((X), (Y), 1, 1, False, My.Forms.Znaczniki_Sygnatura.SignatureSource, 0, 0, 0)
+                AddSignatureMarks((signatureNumber), (signatureCount), 1, 1, False, My.Forms.Znaczniki_Sygnatura.SignatureSource, 0, 0, 0)
 
-                AddSignatureMarks((X), (Y), 2, 1, True, My.Forms.Znaczniki_Sygnatura.SignatureSource, 0, 0, 180)
-                AddSignatureMarks((X), (Y), 3, 1, False, My.Forms.Znaczniki_Sygnatura.SignatureSource, 0, 0, 0)
-                AddSignatureMarks((X), (Y), 4, 1, True, My.Forms.Znaczniki_Sygnatura.SignatureSource, 0, 0, 180)
+                AddSignatureMarks((signatureNumber), (signatureCount), 2, 1, True, My.Forms.Znaczniki_Sygnatura.SignatureSource, 0, 0, 180)
+                AddSignatureMarks((signatureNumber), (signatureCount), 3, 1, False, My.Forms.Znaczniki_Sygnatura.SignatureSource, 0, 0, 0)
+                AddSignatureMarks((signatureNumber), (signatureCount), 4, 1, True, My.Forms.Znaczniki_Sygnatura.SignatureSource, 0, 0, 180)
 
             End If
         End If
@@ -102,7 +102,7 @@ Partial Module EdgeSignatureDrawer
 
 
             'Przypadek 1-odbite w poziomie i pionie
-            If Tryb = StringTable.StringTable.LookupString(77252) Then
+            If layoutMode = StringTable.StringTable.LookupString(77252) Then
 
 
                 ' RadioSg or RadioSgd gates the edge-1 marks. RadioSd or RadioSgd gates the marks
@@ -111,18 +111,18 @@ Partial Module EdgeSignatureDrawer
                 If My.Forms.Znaczniki_Sygnatura.RadioSg.Checked = True Or My.Forms.Znaczniki_Sygnatura.RadioSgd.Checked Then
                     ' Each edge gets a pair of marks: second argument 1 always comes with False
                     ' and 2 always with True. Keep that pairing when adding an edge.
-                    DrawSignatureMark((X), (Y), 1, 1, False, My.Forms.Znaczniki_Sygnatura.SignatureSource, 0, 0, 270)
+                    DrawSignatureMark((signatureNumber), (signatureCount), 1, 1, False, My.Forms.Znaczniki_Sygnatura.SignatureSource, 0, 0, 270)
                 End If
                 If My.Forms.Znaczniki_Sygnatura.RadioSg.Checked = True Or My.Forms.Znaczniki_Sygnatura.RadioSgd.Checked Then
-                    DrawSignatureMark((X), (Y), 1, 2, True, My.Forms.Znaczniki_Sygnatura.SignatureSource, 0, 0, 270)
+                    DrawSignatureMark((signatureNumber), (signatureCount), 1, 2, True, My.Forms.Znaczniki_Sygnatura.SignatureSource, 0, 0, 270)
 
                 End If
 
                 If My.Forms.Znaczniki_Sygnatura.RadioSd.Checked = True Or My.Forms.Znaczniki_Sygnatura.RadioSgd.Checked Then
-                    DrawSignatureMark((X), (Y), 0, 1, False, My.Forms.Znaczniki_Sygnatura.SignatureSource, 0, 0, 270)
+                    DrawSignatureMark((signatureNumber), (signatureCount), 0, 1, False, My.Forms.Znaczniki_Sygnatura.SignatureSource, 0, 0, 270)
                 End If
                 If My.Forms.Znaczniki_Sygnatura.RadioSd.Checked = True Or My.Forms.Znaczniki_Sygnatura.RadioSgd.Checked Then
-                    DrawSignatureMark((X), (Y), 0, 2, True, My.Forms.Znaczniki_Sygnatura.SignatureSource, 0, 0, 270)
+                    DrawSignatureMark((signatureNumber), (signatureCount), 0, 2, True, My.Forms.Znaczniki_Sygnatura.SignatureSource, 0, 0, 270)
 
                 End If
 
@@ -132,19 +132,19 @@ Partial Module EdgeSignatureDrawer
                 If SettingsExporter.XPosition > 0 Then
 
                     If My.Forms.Znaczniki_Sygnatura.RadioSd.Checked = True Or My.Forms.Znaczniki_Sygnatura.RadioSgd.Checked Then
-                        DrawSignatureMark((X), (Y), 2, 1, False, My.Forms.Znaczniki_Sygnatura.SignatureSource, -SettingsExporter.XPosition / 2, 0, 90)
+                        DrawSignatureMark((signatureNumber), (signatureCount), 2, 1, False, My.Forms.Znaczniki_Sygnatura.SignatureSource, -SettingsExporter.XPosition / 2, 0, 90)
                     End If
                     If My.Forms.Znaczniki_Sygnatura.RadioSd.Checked = True Or My.Forms.Znaczniki_Sygnatura.RadioSgd.Checked Then
-                        DrawSignatureMark((X), (Y), 2, 2, True, My.Forms.Znaczniki_Sygnatura.SignatureSource, SettingsExporter.XPosition / 2, 0, 270)
+                        DrawSignatureMark((signatureNumber), (signatureCount), 2, 2, True, My.Forms.Znaczniki_Sygnatura.SignatureSource, SettingsExporter.XPosition / 2, 0, 270)
                     End If
 
 
                     If My.Forms.Znaczniki_Sygnatura.RadioSd.Checked = True Or My.Forms.Znaczniki_Sygnatura.RadioSgd.Checked Then
-                        DrawSignatureMark((X), (Y), 2, 1, False, My.Forms.Znaczniki_Sygnatura.SignatureSource, SettingsExporter.XPosition / 2, 0, 270)
+                        DrawSignatureMark((signatureNumber), (signatureCount), 2, 1, False, My.Forms.Znaczniki_Sygnatura.SignatureSource, SettingsExporter.XPosition / 2, 0, 270)
                     End If
 
                     If My.Forms.Znaczniki_Sygnatura.RadioSd.Checked = True Or My.Forms.Znaczniki_Sygnatura.RadioSgd.Checked Then
-                        DrawSignatureMark((X), (Y), 2, 2, True, My.Forms.Znaczniki_Sygnatura.SignatureSource, -SettingsExporter.XPosition / 2, 0, 90)
+                        DrawSignatureMark((signatureNumber), (signatureCount), 2, 2, True, My.Forms.Znaczniki_Sygnatura.SignatureSource, -SettingsExporter.XPosition / 2, 0, 90)
                     End If
 
 
@@ -156,11 +156,11 @@ Partial Module EdgeSignatureDrawer
                     ' at +4 rotated 270 and the second at -4 rotated 90. At zero both sit at
                     ' offset 0.
                     If My.Forms.Znaczniki_Sygnatura.RadioSd.Checked = True Or My.Forms.Znaczniki_Sygnatura.RadioSgd.Checked Then
-                        DrawSignatureMark((X), (Y), 2, 1, False, My.Forms.Znaczniki_Sygnatura.SignatureSource, -SettingsExporter.XPosition / 2, 0, 270)
+                        DrawSignatureMark((signatureNumber), (signatureCount), 2, 1, False, My.Forms.Znaczniki_Sygnatura.SignatureSource, -SettingsExporter.XPosition / 2, 0, 270)
                     End If
 
                     If My.Forms.Znaczniki_Sygnatura.RadioSd.Checked = True Or My.Forms.Znaczniki_Sygnatura.RadioSgd.Checked Then
-                        DrawSignatureMark((X), (Y), 2, 2, True, My.Forms.Znaczniki_Sygnatura.SignatureSource, SettingsExporter.XPosition / 2, 0, 90)
+                        DrawSignatureMark((signatureNumber), (signatureCount), 2, 2, True, My.Forms.Znaczniki_Sygnatura.SignatureSource, SettingsExporter.XPosition / 2, 0, 90)
                     End If
 
 
@@ -170,52 +170,52 @@ Partial Module EdgeSignatureDrawer
                 ' Edge-4 marks are drawn here in every mode and after either XPosition branch,
                 ' always rotated 90, even though case 1 draws no edge-4 strip.
                 If My.Forms.Znaczniki_Sygnatura.RadioSd.Checked = True Or My.Forms.Znaczniki_Sygnatura.RadioSgd.Checked Then
-                    DrawSignatureMark((X), (Y), 4, 1, False, My.Forms.Znaczniki_Sygnatura.SignatureSource, 0, 0, 90)
+                    DrawSignatureMark((signatureNumber), (signatureCount), 4, 1, False, My.Forms.Znaczniki_Sygnatura.SignatureSource, 0, 0, 90)
                 End If
                 If My.Forms.Znaczniki_Sygnatura.RadioSd.Checked = True Or My.Forms.Znaczniki_Sygnatura.RadioSgd.Checked Then
-                    DrawSignatureMark((X), (Y), 4, 2, True, My.Forms.Znaczniki_Sygnatura.SignatureSource, 0, 0, 90)
+                    DrawSignatureMark((signatureNumber), (signatureCount), 4, 2, True, My.Forms.Znaczniki_Sygnatura.SignatureSource, 0, 0, 90)
                 End If
 
 
             End If
             'Przypadek 2-odbite tylko w pionie
-            If Tryb = StringTable.StringTable.LookupString(77262) Then
+            If layoutMode = StringTable.StringTable.LookupString(77262) Then
 
 
                 ' With the switch on, this block draws exactly the same marks as case 1. Modes 1
                 ' and 2 differ only in their strips and in the marks of the switch-off branch.
                 If My.Forms.Znaczniki_Sygnatura.RadioSg.Checked = True Or My.Forms.Znaczniki_Sygnatura.RadioSgd.Checked Then
-                    DrawSignatureMark((X), (Y), 1, 1, False, My.Forms.Znaczniki_Sygnatura.SignatureSource, 0, 0, 270)
+                    DrawSignatureMark((signatureNumber), (signatureCount), 1, 1, False, My.Forms.Znaczniki_Sygnatura.SignatureSource, 0, 0, 270)
                 End If
                 If My.Forms.Znaczniki_Sygnatura.RadioSg.Checked = True Or My.Forms.Znaczniki_Sygnatura.RadioSgd.Checked Then
-                    DrawSignatureMark((X), (Y), 1, 2, True, My.Forms.Znaczniki_Sygnatura.SignatureSource, 0, 0, 270)
+                    DrawSignatureMark((signatureNumber), (signatureCount), 1, 2, True, My.Forms.Znaczniki_Sygnatura.SignatureSource, 0, 0, 270)
 
                 End If
 
                 If My.Forms.Znaczniki_Sygnatura.RadioSd.Checked = True Or My.Forms.Znaczniki_Sygnatura.RadioSgd.Checked Then
-                    DrawSignatureMark((X), (Y), 0, 1, False, My.Forms.Znaczniki_Sygnatura.SignatureSource, 0, 0, 270)
+                    DrawSignatureMark((signatureNumber), (signatureCount), 0, 1, False, My.Forms.Znaczniki_Sygnatura.SignatureSource, 0, 0, 270)
                 End If
                 If My.Forms.Znaczniki_Sygnatura.RadioSd.Checked = True Or My.Forms.Znaczniki_Sygnatura.RadioSgd.Checked Then
-                    DrawSignatureMark((X), (Y), 0, 2, True, My.Forms.Znaczniki_Sygnatura.SignatureSource, 0, 0, 270)
+                    DrawSignatureMark((signatureNumber), (signatureCount), 0, 2, True, My.Forms.Znaczniki_Sygnatura.SignatureSource, 0, 0, 270)
 
                 End If
 
                 If SettingsExporter.XPosition > 0 Then
 
                     If My.Forms.Znaczniki_Sygnatura.RadioSd.Checked = True Or My.Forms.Znaczniki_Sygnatura.RadioSgd.Checked Then
-                        DrawSignatureMark((X), (Y), 2, 1, False, My.Forms.Znaczniki_Sygnatura.SignatureSource, -SettingsExporter.XPosition / 2, 0, 90)
+                        DrawSignatureMark((signatureNumber), (signatureCount), 2, 1, False, My.Forms.Znaczniki_Sygnatura.SignatureSource, -SettingsExporter.XPosition / 2, 0, 90)
                     End If
                     If My.Forms.Znaczniki_Sygnatura.RadioSd.Checked = True Or My.Forms.Znaczniki_Sygnatura.RadioSgd.Checked Then
-                        DrawSignatureMark((X), (Y), 2, 2, True, My.Forms.Znaczniki_Sygnatura.SignatureSource, SettingsExporter.XPosition / 2, 0, 270)
+                        DrawSignatureMark((signatureNumber), (signatureCount), 2, 2, True, My.Forms.Znaczniki_Sygnatura.SignatureSource, SettingsExporter.XPosition / 2, 0, 270)
                     End If
 
 
                     If My.Forms.Znaczniki_Sygnatura.RadioSd.Checked = True Or My.Forms.Znaczniki_Sygnatura.RadioSgd.Checked Then
-                        DrawSignatureMark((X), (Y), 2, 1, False, My.Forms.Znaczniki_Sygnatura.SignatureSource, SettingsExporter.XPosition / 2, 0, 270)
+                        DrawSignatureMark((signatureNumber), (signatureCount), 2, 1, False, My.Forms.Znaczniki_Sygnatura.SignatureSource, SettingsExporter.XPosition / 2, 0, 270)
                     End If
 
                     If My.Forms.Znaczniki_Sygnatura.RadioSd.Checked = True Or My.Forms.Znaczniki_Sygnatura.RadioSgd.Checked Then
-                        DrawSignatureMark((X), (Y), 2, 2, True, My.Forms.Znaczniki_Sygnatura.SignatureSource, -SettingsExporter.XPosition / 2, 0, 90)
+                        DrawSignatureMark((signatureNumber), (signatureCount), 2, 2, True, My.Forms.Znaczniki_Sygnatura.SignatureSource, -SettingsExporter.XPosition / 2, 0, 90)
                     End If
 
 
@@ -223,11 +223,11 @@ Partial Module EdgeSignatureDrawer
 
 
                     If My.Forms.Znaczniki_Sygnatura.RadioSd.Checked = True Or My.Forms.Znaczniki_Sygnatura.RadioSgd.Checked Then
-                        DrawSignatureMark((X), (Y), 2, 1, False, My.Forms.Znaczniki_Sygnatura.SignatureSource, -SettingsExporter.XPosition / 2, 0, 270)
+                        DrawSignatureMark((signatureNumber), (signatureCount), 2, 1, False, My.Forms.Znaczniki_Sygnatura.SignatureSource, -SettingsExporter.XPosition / 2, 0, 270)
                     End If
 
                     If My.Forms.Znaczniki_Sygnatura.RadioSd.Checked = True Or My.Forms.Znaczniki_Sygnatura.RadioSgd.Checked Then
-                        DrawSignatureMark((X), (Y), 2, 2, True, My.Forms.Znaczniki_Sygnatura.SignatureSource, SettingsExporter.XPosition / 2, 0, 90)
+                        DrawSignatureMark((signatureNumber), (signatureCount), 2, 2, True, My.Forms.Znaczniki_Sygnatura.SignatureSource, SettingsExporter.XPosition / 2, 0, 90)
                     End If
 
 
@@ -235,59 +235,59 @@ Partial Module EdgeSignatureDrawer
 
 
                 If My.Forms.Znaczniki_Sygnatura.RadioSd.Checked = True Or My.Forms.Znaczniki_Sygnatura.RadioSgd.Checked Then
-                    DrawSignatureMark((X), (Y), 4, 1, False, My.Forms.Znaczniki_Sygnatura.SignatureSource, 0, 0, 90)
+                    DrawSignatureMark((signatureNumber), (signatureCount), 4, 1, False, My.Forms.Znaczniki_Sygnatura.SignatureSource, 0, 0, 90)
                 End If
                 If My.Forms.Znaczniki_Sygnatura.RadioSd.Checked = True Or My.Forms.Znaczniki_Sygnatura.RadioSgd.Checked Then
-                    DrawSignatureMark((X), (Y), 4, 2, True, My.Forms.Znaczniki_Sygnatura.SignatureSource, 0, 0, 90)
+                    DrawSignatureMark((signatureNumber), (signatureCount), 4, 2, True, My.Forms.Znaczniki_Sygnatura.SignatureSource, 0, 0, 90)
                 End If
 
 
             End If
             'Przypadek 3-odbite tylko w poziomie
-            If Tryb = StringTable.StringTable.LookupString(77272) Then
+            If layoutMode = StringTable.StringTable.LookupString(77272) Then
 
 
                 ' Case 3 is the only mode that adds edge-3 marks with the switch on. They are
                 ' gated together with edge 1 by RadioSg or RadioSgd, not by RadioSd.
                 If My.Forms.Znaczniki_Sygnatura.RadioSg.Checked = True Or My.Forms.Znaczniki_Sygnatura.RadioSgd.Checked Then
-                    DrawSignatureMark((X), (Y), 1, 1, False, My.Forms.Znaczniki_Sygnatura.SignatureSource, 0, 0, 270)
+                    DrawSignatureMark((signatureNumber), (signatureCount), 1, 1, False, My.Forms.Znaczniki_Sygnatura.SignatureSource, 0, 0, 270)
                 End If
                 If My.Forms.Znaczniki_Sygnatura.RadioSg.Checked = True Or My.Forms.Znaczniki_Sygnatura.RadioSgd.Checked Then
-                    DrawSignatureMark((X), (Y), 1, 2, True, My.Forms.Znaczniki_Sygnatura.SignatureSource, 0, 0, 270)
+                    DrawSignatureMark((signatureNumber), (signatureCount), 1, 2, True, My.Forms.Znaczniki_Sygnatura.SignatureSource, 0, 0, 270)
 
                 End If
                 If My.Forms.Znaczniki_Sygnatura.RadioSg.Checked = True Or My.Forms.Znaczniki_Sygnatura.RadioSgd.Checked Then
-                    DrawSignatureMark((X), (Y), 3, 1, False, My.Forms.Znaczniki_Sygnatura.SignatureSource, 0, 0, 270)
+                    DrawSignatureMark((signatureNumber), (signatureCount), 3, 1, False, My.Forms.Znaczniki_Sygnatura.SignatureSource, 0, 0, 270)
                 End If
                 If My.Forms.Znaczniki_Sygnatura.RadioSg.Checked = True Or My.Forms.Znaczniki_Sygnatura.RadioSgd.Checked Then
-                    DrawSignatureMark((X), (Y), 3, 2, True, My.Forms.Znaczniki_Sygnatura.SignatureSource, 0, 0, 270)
+                    DrawSignatureMark((signatureNumber), (signatureCount), 3, 2, True, My.Forms.Znaczniki_Sygnatura.SignatureSource, 0, 0, 270)
 
                 End If
 
                 If My.Forms.Znaczniki_Sygnatura.RadioSd.Checked = True Or My.Forms.Znaczniki_Sygnatura.RadioSgd.Checked Then
-                    DrawSignatureMark((X), (Y), 0, 1, False, My.Forms.Znaczniki_Sygnatura.SignatureSource, 0, 0, 270)
+                    DrawSignatureMark((signatureNumber), (signatureCount), 0, 1, False, My.Forms.Znaczniki_Sygnatura.SignatureSource, 0, 0, 270)
                 End If
                 If My.Forms.Znaczniki_Sygnatura.RadioSd.Checked = True Or My.Forms.Znaczniki_Sygnatura.RadioSgd.Checked Then
-                    DrawSignatureMark((X), (Y), 0, 2, True, My.Forms.Znaczniki_Sygnatura.SignatureSource, 0, 0, 270)
+                    DrawSignatureMark((signatureNumber), (signatureCount), 0, 2, True, My.Forms.Znaczniki_Sygnatura.SignatureSource, 0, 0, 270)
 
                 End If
 
                 If SettingsExporter.XPosition > 0 Then
 
                     If My.Forms.Znaczniki_Sygnatura.RadioSd.Checked = True Or My.Forms.Znaczniki_Sygnatura.RadioSgd.Checked Then
-                        DrawSignatureMark((X), (Y), 2, 1, False, My.Forms.Znaczniki_Sygnatura.SignatureSource, -SettingsExporter.XPosition / 2, 0, 90)
+                        DrawSignatureMark((signatureNumber), (signatureCount), 2, 1, False, My.Forms.Znaczniki_Sygnatura.SignatureSource, -SettingsExporter.XPosition / 2, 0, 90)
                     End If
                     If My.Forms.Znaczniki_Sygnatura.RadioSd.Checked = True Or My.Forms.Znaczniki_Sygnatura.RadioSgd.Checked Then
-                        DrawSignatureMark((X), (Y), 2, 2, True, My.Forms.Znaczniki_Sygnatura.SignatureSource, SettingsExporter.XPosition / 2, 0, 270)
+                        DrawSignatureMark((signatureNumber), (signatureCount), 2, 2, True, My.Forms.Znaczniki_Sygnatura.SignatureSource, SettingsExporter.XPosition / 2, 0, 270)
                     End If
 
 
                     If My.Forms.Znaczniki_Sygnatura.RadioSd.Checked = True Or My.Forms.Znaczniki_Sygnatura.RadioSgd.Checked Then
-                        DrawSignatureMark((X), (Y), 2, 1, False, My.Forms.Znaczniki_Sygnatura.SignatureSource, SettingsExporter.XPosition / 2, 0, 270)
+                        DrawSignatureMark((signatureNumber), (signatureCount), 2, 1, False, My.Forms.Znaczniki_Sygnatura.SignatureSource, SettingsExporter.XPosition / 2, 0, 270)
                     End If
 
                     If My.Forms.Znaczniki_Sygnatura.RadioSd.Checked = True Or My.Forms.Znaczniki_Sygnatura.RadioSgd.Checked Then
-                        DrawSignatureMark((X), (Y), 2, 2, True, My.Forms.Znaczniki_Sygnatura.SignatureSource, -SettingsExporter.XPosition / 2, 0, 90)
+                        DrawSignatureMark((signatureNumber), (signatureCount), 2, 2, True, My.Forms.Znaczniki_Sygnatura.SignatureSource, -SettingsExporter.XPosition / 2, 0, 90)
                     End If
 
 
@@ -295,11 +295,11 @@ Partial Module EdgeSignatureDrawer
 
 
                     If My.Forms.Znaczniki_Sygnatura.RadioSd.Checked = True Or My.Forms.Znaczniki_Sygnatura.RadioSgd.Checked Then
-                        DrawSignatureMark((X), (Y), 2, 1, False, My.Forms.Znaczniki_Sygnatura.SignatureSource, -SettingsExporter.XPosition / 2, 0, 270)
+                        DrawSignatureMark((signatureNumber), (signatureCount), 2, 1, False, My.Forms.Znaczniki_Sygnatura.SignatureSource, -SettingsExporter.XPosition / 2, 0, 270)
                     End If
 
                     If My.Forms.Znaczniki_Sygnatura.RadioSd.Checked = True Or My.Forms.Znaczniki_Sygnatura.RadioSgd.Checked Then
-                        DrawSignatureMark((X), (Y), 2, 2, True, My.Forms.Znaczniki_Sygnatura.SignatureSource, SettingsExporter.XPosition / 2, 0, 90)
+                        DrawSignatureMark((signatureNumber), (signatureCount), 2, 2, True, My.Forms.Znaczniki_Sygnatura.SignatureSource, SettingsExporter.XPosition / 2, 0, 90)
                     End If
 
 
@@ -307,10 +307,10 @@ Partial Module EdgeSignatureDrawer
 
 
                 If My.Forms.Znaczniki_Sygnatura.RadioSd.Checked = True Or My.Forms.Znaczniki_Sygnatura.RadioSgd.Checked Then
-                    DrawSignatureMark((X), (Y), 4, 1, False, My.Forms.Znaczniki_Sygnatura.SignatureSource, 0, 0, 90)
+                    DrawSignatureMark((signatureNumber), (signatureCount), 4, 1, False, My.Forms.Znaczniki_Sygnatura.SignatureSource, 0, 0, 90)
                 End If
                 If My.Forms.Znaczniki_Sygnatura.RadioSd.Checked = True Or My.Forms.Znaczniki_Sygnatura.RadioSgd.Checked Then
-                    DrawSignatureMark((X), (Y), 4, 2, True, My.Forms.Znaczniki_Sygnatura.SignatureSource, 0, 0, 90)
+                    DrawSignatureMark((signatureNumber), (signatureCount), 4, 2, True, My.Forms.Znaczniki_Sygnatura.SignatureSource, 0, 0, 90)
                 End If
 
 

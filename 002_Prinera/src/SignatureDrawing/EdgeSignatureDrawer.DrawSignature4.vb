@@ -1,11 +1,11 @@
 Namespace SignatureDrawing
     Partial Module EdgeSignatureDrawer
         ''' <summary>
-        ''' Draws glue strips and signature marks for the given column and row. Only "GOY", "GOW"
+        ''' Draws glue strips and signature marks for the given signature number and count. Only "GOY", "GOW"
         ''' and "GOWZ" draw anything; any other foldType, including an empty string, leaves the
         ''' sheet unchanged.
         ''' </summary>
-        Public Sub DrawSignature4(column As Int32, row As Int32, foldType As String)
+        Public Sub DrawSignature4(signatureNumber As Int32, signatureCount As Int32, foldType As String)
             'Grzbiety____________
             If foldType = "GOY" Then
                 ' Glue strips are drawn whatever the edge setting is. Their positions match the
@@ -31,17 +31,17 @@ Namespace SignatureDrawing
                 If foldType = "GOY" Then
                     ' Off the edge, the Boolean and the angle go together: False with 90 and True
                     ' with 270. Row 1 always uses False/90 and row 2 True/270.
-                    DrawSignatureMark(column, row, 3, 2, True, My.Forms.Znaczniki_Sygnatura.SignatureSource, 0, 0, 270) 'Grzbiety
+                    DrawSignatureMark(signatureNumber, signatureCount, 3, 2, True, My.Forms.Znaczniki_Sygnatura.SignatureSource, 0, 0, 270) 'Grzbiety
                 End If
                 If foldType = "GOW" Then
-                    DrawSignatureMark(column, row, 3, 1, False, My.Forms.Znaczniki_Sygnatura.SignatureSource, 0, 0, 90) 'Grzbiety
-                    DrawSignatureMark(column, row, 3, 2, True, My.Forms.Znaczniki_Sygnatura.SignatureSource, 0, 0, 270) 'Grzbiety
+                    DrawSignatureMark(signatureNumber, signatureCount, 3, 1, False, My.Forms.Znaczniki_Sygnatura.SignatureSource, 0, 0, 90) 'Grzbiety
+                    DrawSignatureMark(signatureNumber, signatureCount, 3, 2, True, My.Forms.Znaczniki_Sygnatura.SignatureSource, 0, 0, 270) 'Grzbiety
                 End If
                 If foldType = "GOWZ" Then
-                    DrawSignatureMark(column, row, 3, 1, False, My.Forms.Znaczniki_Sygnatura.SignatureSource, 0, 0, 90) 'Grzbiety
-                    DrawSignatureMark(column, row, 1, 1, False, My.Forms.Znaczniki_Sygnatura.SignatureSource, 0, 0, 90) 'Grzbiety
-                    DrawSignatureMark(column, row, 1, 2, True, My.Forms.Znaczniki_Sygnatura.SignatureSource, 0, 0, 270) 'Grzbiety
-                    DrawSignatureMark(column, row, 3, 2, True, My.Forms.Znaczniki_Sygnatura.SignatureSource, 0, 0, 270) 'Grzbiety
+                    DrawSignatureMark(signatureNumber, signatureCount, 3, 1, False, My.Forms.Znaczniki_Sygnatura.SignatureSource, 0, 0, 90) 'Grzbiety
+                    DrawSignatureMark(signatureNumber, signatureCount, 1, 1, False, My.Forms.Znaczniki_Sygnatura.SignatureSource, 0, 0, 90) 'Grzbiety
+                    DrawSignatureMark(signatureNumber, signatureCount, 1, 2, True, My.Forms.Znaczniki_Sygnatura.SignatureSource, 0, 0, 270) 'Grzbiety
+                    DrawSignatureMark(signatureNumber, signatureCount, 3, 2, True, My.Forms.Znaczniki_Sygnatura.SignatureSource, 0, 0, 270) 'Grzbiety
                 End If
             End If
             'Grzbiety____________
@@ -55,37 +55,37 @@ Namespace SignatureDrawing
                     If My.Forms.Znaczniki_Sygnatura.RadioSd.Checked Or My.Forms.Znaczniki_Sygnatura.RadioSgd.Checked Then
                         ' In GOY, row 1 gets marks only in columns 3 and 4, both at 180. GOW and
                         ' GOWZ mark all four columns.
-                        AddSignatureMarks(column, row, 3, 1, True, My.Forms.Znaczniki_Sygnatura.SignatureSource, 0, 0, 180)
+                        AddSignatureMarks(signatureNumber, signatureCount, 3, 1, True, My.Forms.Znaczniki_Sygnatura.SignatureSource, 0, 0, 180)
                     End If
                     If My.Forms.Znaczniki_Sygnatura.RadioSd.Checked Or My.Forms.Znaczniki_Sygnatura.RadioSgd.Checked Then
-                        AddSignatureMarks(column, row, 4, 1, False, My.Forms.Znaczniki_Sygnatura.SignatureSource, 0, 0, 180)
+                        AddSignatureMarks(signatureNumber, signatureCount, 4, 1, False, My.Forms.Znaczniki_Sygnatura.SignatureSource, 0, 0, 180)
                     End If
                     If My.Forms.Znaczniki_Sygnatura.RadioSg.Checked Or My.Forms.Znaczniki_Sygnatura.RadioSgd.Checked Then
                         ' Along the edges the Boolean follows the column: True for columns 1 and
                         ' 3, False for 2 and 4. In all three fold types, row 0 marks sit at angle
                         ' 0 and row 2 marks at 180.
-                        AddSignatureMarks(column, row, 1, 0, True, My.Forms.Znaczniki_Sygnatura.SignatureSource, 0, 0, 0)
+                        AddSignatureMarks(signatureNumber, signatureCount, 1, 0, True, My.Forms.Znaczniki_Sygnatura.SignatureSource, 0, 0, 0)
                     End If
                     If My.Forms.Znaczniki_Sygnatura.RadioSg.Checked Or My.Forms.Znaczniki_Sygnatura.RadioSgd.Checked Then
-                        AddSignatureMarks(column, row, 2, 0, False, My.Forms.Znaczniki_Sygnatura.SignatureSource, 0, 0, 0)
+                        AddSignatureMarks(signatureNumber, signatureCount, 2, 0, False, My.Forms.Znaczniki_Sygnatura.SignatureSource, 0, 0, 0)
                     End If
                     If My.Forms.Znaczniki_Sygnatura.RadioSg.Checked Or My.Forms.Znaczniki_Sygnatura.RadioSgd.Checked Then
-                        AddSignatureMarks(column, row, 3, 0, True, My.Forms.Znaczniki_Sygnatura.SignatureSource, 0, 0, 0)
+                        AddSignatureMarks(signatureNumber, signatureCount, 3, 0, True, My.Forms.Znaczniki_Sygnatura.SignatureSource, 0, 0, 0)
                     End If
                     If My.Forms.Znaczniki_Sygnatura.RadioSg.Checked Or My.Forms.Znaczniki_Sygnatura.RadioSgd.Checked Then
-                        AddSignatureMarks(column, row, 4, 0, False, My.Forms.Znaczniki_Sygnatura.SignatureSource, 0, 0, 0)
+                        AddSignatureMarks(signatureNumber, signatureCount, 4, 0, False, My.Forms.Znaczniki_Sygnatura.SignatureSource, 0, 0, 0)
                     End If
                     If My.Forms.Znaczniki_Sygnatura.RadioSg.Checked Or My.Forms.Znaczniki_Sygnatura.RadioSgd.Checked Then
-                        AddSignatureMarks(column, row, 1, 2, True, My.Forms.Znaczniki_Sygnatura.SignatureSource, 0, 0, 180)
+                        AddSignatureMarks(signatureNumber, signatureCount, 1, 2, True, My.Forms.Znaczniki_Sygnatura.SignatureSource, 0, 0, 180)
                     End If
                     If My.Forms.Znaczniki_Sygnatura.RadioSg.Checked Or My.Forms.Znaczniki_Sygnatura.RadioSgd.Checked Then
-                        AddSignatureMarks(column, row, 2, 2, False, My.Forms.Znaczniki_Sygnatura.SignatureSource, 0, 0, 180)
+                        AddSignatureMarks(signatureNumber, signatureCount, 2, 2, False, My.Forms.Znaczniki_Sygnatura.SignatureSource, 0, 0, 180)
                     End If
                     If My.Forms.Znaczniki_Sygnatura.RadioSg.Checked Or My.Forms.Znaczniki_Sygnatura.RadioSgd.Checked Then
-                        AddSignatureMarks(column, row, 3, 2, True, My.Forms.Znaczniki_Sygnatura.SignatureSource, 0, 0, 180)
+                        AddSignatureMarks(signatureNumber, signatureCount, 3, 2, True, My.Forms.Znaczniki_Sygnatura.SignatureSource, 0, 0, 180)
                     End If
                     If My.Forms.Znaczniki_Sygnatura.RadioSg.Checked Or My.Forms.Znaczniki_Sygnatura.RadioSgd.Checked Then
-                        AddSignatureMarks(column, row, 4, 2, False, My.Forms.Znaczniki_Sygnatura.SignatureSource, 0, 0, 180)
+                        AddSignatureMarks(signatureNumber, signatureCount, 4, 2, False, My.Forms.Znaczniki_Sygnatura.SignatureSource, 0, 0, 180)
                     End If
                 End If
                 If foldType = "GOW" Then
@@ -93,40 +93,40 @@ Namespace SignatureDrawing
                     If My.Forms.Znaczniki_Sygnatura.RadioSd.Checked Or My.Forms.Znaczniki_Sygnatura.RadioSgd.Checked Then
                         ' In GOW the row 1 angles for columns 1 to 4 are 180, 0, 0, 180. Only row
                         ' 1 differs between fold types; rows 0 and 2 are the same in all three.
-                        AddSignatureMarks(column, row, 1, 1, True, My.Forms.Znaczniki_Sygnatura.SignatureSource, 0, 0, 180)
+                        AddSignatureMarks(signatureNumber, signatureCount, 1, 1, True, My.Forms.Znaczniki_Sygnatura.SignatureSource, 0, 0, 180)
                     End If
                     If My.Forms.Znaczniki_Sygnatura.RadioSd.Checked Or My.Forms.Znaczniki_Sygnatura.RadioSgd.Checked Then
-                        AddSignatureMarks(column, row, 2, 1, False, My.Forms.Znaczniki_Sygnatura.SignatureSource, 0, 0, 0)
+                        AddSignatureMarks(signatureNumber, signatureCount, 2, 1, False, My.Forms.Znaczniki_Sygnatura.SignatureSource, 0, 0, 0)
                     End If
                     If My.Forms.Znaczniki_Sygnatura.RadioSd.Checked Or My.Forms.Znaczniki_Sygnatura.RadioSgd.Checked Then
-                        AddSignatureMarks(column, row, 3, 1, True, My.Forms.Znaczniki_Sygnatura.SignatureSource, 0, 0, 0)
+                        AddSignatureMarks(signatureNumber, signatureCount, 3, 1, True, My.Forms.Znaczniki_Sygnatura.SignatureSource, 0, 0, 0)
                     End If
                     If My.Forms.Znaczniki_Sygnatura.RadioSd.Checked Or My.Forms.Znaczniki_Sygnatura.RadioSgd.Checked Then
-                        AddSignatureMarks(column, row, 4, 1, False, My.Forms.Znaczniki_Sygnatura.SignatureSource, 0, 0, 180)
+                        AddSignatureMarks(signatureNumber, signatureCount, 4, 1, False, My.Forms.Znaczniki_Sygnatura.SignatureSource, 0, 0, 180)
                     End If
                     If My.Forms.Znaczniki_Sygnatura.RadioSg.Checked Or My.Forms.Znaczniki_Sygnatura.RadioSgd.Checked Then
-                        AddSignatureMarks(column, row, 1, 0, True, My.Forms.Znaczniki_Sygnatura.SignatureSource, 0, 0, 0)
+                        AddSignatureMarks(signatureNumber, signatureCount, 1, 0, True, My.Forms.Znaczniki_Sygnatura.SignatureSource, 0, 0, 0)
                     End If
                     If My.Forms.Znaczniki_Sygnatura.RadioSg.Checked Or My.Forms.Znaczniki_Sygnatura.RadioSgd.Checked Then
-                        AddSignatureMarks(column, row, 2, 0, False, My.Forms.Znaczniki_Sygnatura.SignatureSource, 0, 0, 0)
+                        AddSignatureMarks(signatureNumber, signatureCount, 2, 0, False, My.Forms.Znaczniki_Sygnatura.SignatureSource, 0, 0, 0)
                     End If
                     If My.Forms.Znaczniki_Sygnatura.RadioSg.Checked Or My.Forms.Znaczniki_Sygnatura.RadioSgd.Checked Then
-                        AddSignatureMarks(column, row, 3, 0, True, My.Forms.Znaczniki_Sygnatura.SignatureSource, 0, 0, 0)
+                        AddSignatureMarks(signatureNumber, signatureCount, 3, 0, True, My.Forms.Znaczniki_Sygnatura.SignatureSource, 0, 0, 0)
                     End If
                     If My.Forms.Znaczniki_Sygnatura.RadioSg.Checked Or My.Forms.Znaczniki_Sygnatura.RadioSgd.Checked Then
-                        AddSignatureMarks(column, row, 4, 0, False, My.Forms.Znaczniki_Sygnatura.SignatureSource, 0, 0, 0)
+                        AddSignatureMarks(signatureNumber, signatureCount, 4, 0, False, My.Forms.Znaczniki_Sygnatura.SignatureSource, 0, 0, 0)
                     End If
                     If My.Forms.Znaczniki_Sygnatura.RadioSg.Checked Or My.Forms.Znaczniki_Sygnatura.RadioSgd.Checked Then
-                        AddSignatureMarks(column, row, 1, 2, True, My.Forms.Znaczniki_Sygnatura.SignatureSource, 0, 0, 180)
+                        AddSignatureMarks(signatureNumber, signatureCount, 1, 2, True, My.Forms.Znaczniki_Sygnatura.SignatureSource, 0, 0, 180)
                     End If
                     If My.Forms.Znaczniki_Sygnatura.RadioSg.Checked Or My.Forms.Znaczniki_Sygnatura.RadioSgd.Checked Then
-                        AddSignatureMarks(column, row, 2, 2, False, My.Forms.Znaczniki_Sygnatura.SignatureSource, 0, 0, 180)
+                        AddSignatureMarks(signatureNumber, signatureCount, 2, 2, False, My.Forms.Znaczniki_Sygnatura.SignatureSource, 0, 0, 180)
                     End If
                     If My.Forms.Znaczniki_Sygnatura.RadioSg.Checked Or My.Forms.Znaczniki_Sygnatura.RadioSgd.Checked Then
-                        AddSignatureMarks(column, row, 3, 2, True, My.Forms.Znaczniki_Sygnatura.SignatureSource, 0, 0, 180)
+                        AddSignatureMarks(signatureNumber, signatureCount, 3, 2, True, My.Forms.Znaczniki_Sygnatura.SignatureSource, 0, 0, 180)
                     End If
                     If My.Forms.Znaczniki_Sygnatura.RadioSg.Checked Or My.Forms.Znaczniki_Sygnatura.RadioSgd.Checked Then
-                        AddSignatureMarks(column, row, 4, 2, False, My.Forms.Znaczniki_Sygnatura.SignatureSource, 0, 0, 180)
+                        AddSignatureMarks(signatureNumber, signatureCount, 4, 2, False, My.Forms.Znaczniki_Sygnatura.SignatureSource, 0, 0, 180)
                     End If
                 End If
                 If foldType = "GOWZ" Then
@@ -134,40 +134,40 @@ Namespace SignatureDrawing
                     If My.Forms.Znaczniki_Sygnatura.RadioSd.Checked Or My.Forms.Znaczniki_Sygnatura.RadioSgd.Checked Then
                         ' In GOWZ the row 1 angles for columns 1 to 4 are 0, 180, 0, 180. This
                         ' differs from GOW in columns 1 and 2.
-                        AddSignatureMarks(column, row, 1, 1, True, My.Forms.Znaczniki_Sygnatura.SignatureSource, 0, 0, 0)
+                        AddSignatureMarks(signatureNumber, signatureCount, 1, 1, True, My.Forms.Znaczniki_Sygnatura.SignatureSource, 0, 0, 0)
                     End If
                     If My.Forms.Znaczniki_Sygnatura.RadioSd.Checked Or My.Forms.Znaczniki_Sygnatura.RadioSgd.Checked Then
-                        AddSignatureMarks(column, row, 2, 1, False, My.Forms.Znaczniki_Sygnatura.SignatureSource, 0, 0, 180)
+                        AddSignatureMarks(signatureNumber, signatureCount, 2, 1, False, My.Forms.Znaczniki_Sygnatura.SignatureSource, 0, 0, 180)
                     End If
                     If My.Forms.Znaczniki_Sygnatura.RadioSd.Checked Or My.Forms.Znaczniki_Sygnatura.RadioSgd.Checked Then
-                        AddSignatureMarks(column, row, 3, 1, True, My.Forms.Znaczniki_Sygnatura.SignatureSource, 0, 0, 0)
+                        AddSignatureMarks(signatureNumber, signatureCount, 3, 1, True, My.Forms.Znaczniki_Sygnatura.SignatureSource, 0, 0, 0)
                     End If
                     If My.Forms.Znaczniki_Sygnatura.RadioSd.Checked Or My.Forms.Znaczniki_Sygnatura.RadioSgd.Checked Then
-                        AddSignatureMarks(column, row, 4, 1, False, My.Forms.Znaczniki_Sygnatura.SignatureSource, 0, 0, 180)
+                        AddSignatureMarks(signatureNumber, signatureCount, 4, 1, False, My.Forms.Znaczniki_Sygnatura.SignatureSource, 0, 0, 180)
                     End If
                     If My.Forms.Znaczniki_Sygnatura.RadioSg.Checked Or My.Forms.Znaczniki_Sygnatura.RadioSgd.Checked Then
-                        AddSignatureMarks(column, row, 1, 0, True, My.Forms.Znaczniki_Sygnatura.SignatureSource, 0, 0, 0)
+                        AddSignatureMarks(signatureNumber, signatureCount, 1, 0, True, My.Forms.Znaczniki_Sygnatura.SignatureSource, 0, 0, 0)
                     End If
                     If My.Forms.Znaczniki_Sygnatura.RadioSg.Checked Or My.Forms.Znaczniki_Sygnatura.RadioSgd.Checked Then
-                        AddSignatureMarks(column, row, 2, 0, False, My.Forms.Znaczniki_Sygnatura.SignatureSource, 0, 0, 0)
+                        AddSignatureMarks(signatureNumber, signatureCount, 2, 0, False, My.Forms.Znaczniki_Sygnatura.SignatureSource, 0, 0, 0)
                     End If
                     If My.Forms.Znaczniki_Sygnatura.RadioSg.Checked Or My.Forms.Znaczniki_Sygnatura.RadioSgd.Checked Then
-                        AddSignatureMarks(column, row, 3, 0, True, My.Forms.Znaczniki_Sygnatura.SignatureSource, 0, 0, 0)
+                        AddSignatureMarks(signatureNumber, signatureCount, 3, 0, True, My.Forms.Znaczniki_Sygnatura.SignatureSource, 0, 0, 0)
                     End If
                     If My.Forms.Znaczniki_Sygnatura.RadioSg.Checked Or My.Forms.Znaczniki_Sygnatura.RadioSgd.Checked Then
-                        AddSignatureMarks(column, row, 4, 0, False, My.Forms.Znaczniki_Sygnatura.SignatureSource, 0, 0, 0)
+                        AddSignatureMarks(signatureNumber, signatureCount, 4, 0, False, My.Forms.Znaczniki_Sygnatura.SignatureSource, 0, 0, 0)
                     End If
                     If My.Forms.Znaczniki_Sygnatura.RadioSg.Checked Or My.Forms.Znaczniki_Sygnatura.RadioSgd.Checked Then
-                        AddSignatureMarks(column, row, 1, 2, True, My.Forms.Znaczniki_Sygnatura.SignatureSource, 0, 0, 180)
+                        AddSignatureMarks(signatureNumber, signatureCount, 1, 2, True, My.Forms.Znaczniki_Sygnatura.SignatureSource, 0, 0, 180)
                     End If
                     If My.Forms.Znaczniki_Sygnatura.RadioSg.Checked Or My.Forms.Znaczniki_Sygnatura.RadioSgd.Checked Then
-                        AddSignatureMarks(column, row, 2, 2, False, My.Forms.Znaczniki_Sygnatura.SignatureSource, 0, 0, 180)
+                        AddSignatureMarks(signatureNumber, signatureCount, 2, 2, False, My.Forms.Znaczniki_Sygnatura.SignatureSource, 0, 0, 180)
                     End If
                     If My.Forms.Znaczniki_Sygnatura.RadioSg.Checked Or My.Forms.Znaczniki_Sygnatura.RadioSgd.Checked Then
-                        AddSignatureMarks(column, row, 3, 2, True, My.Forms.Znaczniki_Sygnatura.SignatureSource, 0, 0, 180)
+                        AddSignatureMarks(signatureNumber, signatureCount, 3, 2, True, My.Forms.Znaczniki_Sygnatura.SignatureSource, 0, 0, 180)
                     End If
                     If My.Forms.Znaczniki_Sygnatura.RadioSg.Checked Or My.Forms.Znaczniki_Sygnatura.RadioSgd.Checked Then
-                        AddSignatureMarks(column, row, 4, 2, False, My.Forms.Znaczniki_Sygnatura.SignatureSource, 0, 0, 180)
+                        AddSignatureMarks(signatureNumber, signatureCount, 4, 2, False, My.Forms.Znaczniki_Sygnatura.SignatureSource, 0, 0, 180)
                     End If
                 End If
             End If

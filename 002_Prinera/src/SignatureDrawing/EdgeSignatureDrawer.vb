@@ -72,7 +72,7 @@ Partial Module EdgeSignatureDrawer
                 Case 8
                     DrawAllMarks(LG, odstepTotal, roznicaOdstepow1, roznicaOdstepow2)
                 Case 12
-                    PlaceLabels(LG, odstepTotal)
+                    DrawTwelveGroupSignatureMarks(LG, odstepTotal)
                 Case 16
                     DispatchMarkers(LG, odstepTotal, roznicaOdstepow1, roznicaOdstepow2)
             End Select

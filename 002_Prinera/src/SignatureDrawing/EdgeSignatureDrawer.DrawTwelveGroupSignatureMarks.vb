@@ -8,7 +8,7 @@ Partial Module EdgeSignatureDrawer
     ''' <summary>
     ''' Rysowanie składek marginesowych z podpisami
     ''' </summary>
-    Public Sub PlaceLabels(Strona As Integer, NrSygnatury As Integer)
+    Public Sub DrawTwelveGroupSignatureMarks(Strona As Integer, NrSygnatury As Integer)
 
         ' Everything below runs only when the cell in the looked-up column, at row Strona * 2 - 1,
         ' equals the looked-up prefix joined with skrotMB or with skrotMC. Any other value leaves

@@ -6,7 +6,7 @@ Partial Module EdgeSignatureDrawer
     ''' = 1 gives row 5. Nothing is drawn unless sb_SygnaturaNaKrawedzi is on and the selected brand
     ''' symbol equals BrandB or BrandC. Any other brand draws nothing.
     ''' </summary>
-    Sub DrawSignaturesForBrandB(ByVal d As Integer, ByVal e As Integer, ByVal i As Integer)
+    Sub DrawPairedColumnStripes(ByVal d As Integer, ByVal e As Integer, ByVal i As Integer)
 
         Dim qq As Integer
         ' qq is the count of incomplete sections left after cutting in the current set.
@@ -82,14 +82,14 @@ Partial Module EdgeSignatureDrawer
     End Sub
 
     ''' <summary>
-    ''' This method draws the same stripe sets as DrawSignaturesForBrandB, with the two brand
+    ''' This method draws the same stripe sets as DrawPairedColumnStripes, with the two brand
     ''' branches exchanged. Its BrandB branch matches that method's BrandC branch, and the reverse.
     ''' A layout change has to be kept in step across both methods.
     ''' </summary>
-    Sub DrawSignaturesForBrandC(ByVal d As Integer, ByVal e As Integer, ByVal i As Integer)
+    Sub DrawPairedColumnStripesMirrored(ByVal d As Integer, ByVal e As Integer, ByVal i As Integer)
 
         Dim qq As Integer
-        ' qq is read from the same current-set counter as in DrawSignaturesForBrandB, so both
+        ' qq is read from the same current-set counter as in DrawPairedColumnStripes, so both
         ' methods shift columns identically.
         qq = Form_PasekWykonaj.Licznik_niepelnych_F_po_rozcięciu_D2P(Form_PasekWykonaj.licznik_niepelnych_F_po_rozcięciu_D2P_aktualnykomplet)
         If Znaczniki_Sygnatura.sb_SygnaturaNaKrawedzi.Value = True Then
