@@ -25,27 +25,27 @@ Partial Module StripDrawer
 
                 ' In digital mode d = 1 takes the first SettingsExporter set and any other d takes
                 ' the second, so each side carries its own four margins.
-                If d = 1 Then BaseOffset = SettingsExporter.OddTopOffset
-                If d <> 1 Then BaseOffset = SettingsExporter.EvenTopOffset
+                If d = 1 Then PageMarginTop = SettingsExporter.OddTopOffset
+                If d <> 1 Then PageMarginTop = SettingsExporter.EvenTopOffset
 
-                If d = 1 Then BottomOffset = SettingsExporter.OddBottomOffset
-                If d <> 1 Then BottomOffset = SettingsExporter.EvenBottomOffset
+                If d = 1 Then PageMarginBottom = SettingsExporter.OddBottomOffset
+                If d <> 1 Then PageMarginBottom = SettingsExporter.EvenBottomOffset
 
-                If d = 1 Then BaseY = SettingsExporter.OddLeftOffset
-                If d <> 1 Then BaseY = SettingsExporter.EvenLeftOffset
+                If d = 1 Then PageMarginLeft = SettingsExporter.OddLeftOffset
+                If d <> 1 Then PageMarginLeft = SettingsExporter.EvenLeftOffset
 
-                If d = 1 Then ExtraWidth = SettingsExporter.OddRightOffset
-                If d <> 1 Then ExtraWidth = SettingsExporter.EvenRightOffset
+                If d = 1 Then PageMarginRight = SettingsExporter.OddRightOffset
+                If d <> 1 Then PageMarginRight = SettingsExporter.EvenRightOffset
 
             End If
 
             ' Offset mode ignores d, so both sides get the same four margins from My.Settings. The
             ' two mode checks test the same switch, so exactly one of these blocks runs.
             If Form_Glowna.RB_TrybOffsetowy.Value = True Then
-                BaseOffset = My.Settings.MarginesGorny
-                BottomOffset = My.Settings.MarginesDolny
-                BaseY = My.Settings.MarginesLewy
-                ExtraWidth = My.Settings.MarginesPrawy
+                PageMarginTop = My.Settings.MarginesGorny
+                PageMarginBottom = My.Settings.MarginesDolny
+                PageMarginLeft = My.Settings.MarginesLewy
+                PageMarginRight = My.Settings.MarginesPrawy
             End If
 
             ' Each corner margin picks one of four controls from the rotation stored in

@@ -6,13 +6,13 @@ Partial Module StripDrawer
 
 #Region "Poziome"
     ''' <summary>
-    ''' d is the 1-based side number, and every grid is indexed with d - 1. BaseY, BaseOffset,
-    ''' BottomOffset, TopMargin and BottomMargin are only read here, so they must be set before the
+    ''' d is the 1-based side number, and every grid is indexed with d - 1. PageMarginLeft, PageMarginTop,
+    ''' PageMarginBottom, TopMargin and BottomMargin are only read here, so they must be set before the
     ''' call.
     ''' </summary>
     Public Sub DrawHeightsI(ByVal d As Integer) 'sloty z biekami
 
-        BaseX = BaseY + ImpositionState.ScaleX + ImpositionState.SheetOffsetX + ImpositionState.SideMarginMarkLength + 10 + 7
+        BaseX = PageMarginLeft + ImpositionState.ScaleX + ImpositionState.SheetOffsetX + ImpositionState.SideMarginMarkLength + 10 + 7
 
         Dim Odsunecie As Single = 0
 
@@ -20,9 +20,9 @@ Partial Module StripDrawer
         ' on. The same sum repeats in every top and overall ruler, so the copies must change
         ' together to stay aligned.
         If Znaczniki_Paski.SB_PasekNaGorze.Value And Znaczniki_Paski.sb_PASKI.Value Then
-            DrawVerticalRuler("3", BaseX, 0, BaseOffset + SettingsExporter.ColorBarHeightMm + Convert.ToSingle(Znaczniki_Paski.nud_OdsuniecieBrodzikow.Value) + ImpositionState.SheetOffsetY + ImpositionState.PlateIndexB)
+            DrawVerticalRuler("3", BaseX, 0, PageMarginTop + SettingsExporter.ColorBarHeightMm + Convert.ToSingle(Znaczniki_Paski.nud_OdsuniecieBrodzikow.Value) + ImpositionState.SheetOffsetY + ImpositionState.PlateIndexB)
         Else
-            DrawVerticalRuler("3", BaseX, 0, BaseOffset + ImpositionState.SheetOffsetY + ImpositionState.PlateIndexB)
+            DrawVerticalRuler("3", BaseX, 0, PageMarginTop + ImpositionState.SheetOffsetY + ImpositionState.PlateIndexB)
         End If
 
         For i = 1 To ImpositionState.PlateRowCount Step 1
@@ -44,17 +44,17 @@ Partial Module StripDrawer
         Next
 
         If Znaczniki_Paski.SB_PasekNaDole.Value And Znaczniki_Paski.sb_PASKI.Value Then
-            DrawVerticalRuler("3", BaseX, CurrentY, BottomOffset + ImpositionState.SheetOffsetY + SettingsExporter.ColorBarHeightMm + Convert.ToSingle(Znaczniki_Paski.nud_OdsuniecieBrodzikow.Value) + ImpositionState.PlateIndexB)
+            DrawVerticalRuler("3", BaseX, CurrentY, PageMarginBottom + ImpositionState.SheetOffsetY + SettingsExporter.ColorBarHeightMm + Convert.ToSingle(Znaczniki_Paski.nud_OdsuniecieBrodzikow.Value) + ImpositionState.PlateIndexB)
         Else
-            DrawVerticalRuler("3", BaseX, CurrentY, BottomOffset + ImpositionState.SheetOffsetY + ImpositionState.PlateIndexB)
+            DrawVerticalRuler("3", BaseX, CurrentY, PageMarginBottom + ImpositionState.SheetOffsetY + ImpositionState.PlateIndexB)
         End If
 
         If Znaczniki_Paski.SB_PasekNaGorze.Value And Znaczniki_Paski.sb_PASKI.Value Then
             ' A second ruler, 6 units right, spans all strips plus StripHeightLimit, starting
             ' below the top offset.
-            DrawVerticalRuler("3", BaseX + 6, BaseOffset + SettingsExporter.ColorBarHeightMm + Convert.ToSingle(Znaczniki_Paski.nud_OdsuniecieBrodzikow.Value) + ImpositionState.SheetOffsetY + ImpositionState.PlateIndexB, Odsunecie + SettingsExporter.StripHeightLimit)
+            DrawVerticalRuler("3", BaseX + 6, PageMarginTop + SettingsExporter.ColorBarHeightMm + Convert.ToSingle(Znaczniki_Paski.nud_OdsuniecieBrodzikow.Value) + ImpositionState.SheetOffsetY + ImpositionState.PlateIndexB, Odsunecie + SettingsExporter.StripHeightLimit)
         Else
-            DrawVerticalRuler("3", BaseX + 6, BaseOffset + ImpositionState.SheetOffsetY + ImpositionState.PlateIndexB, Odsunecie + SettingsExporter.StripHeightLimit)
+            DrawVerticalRuler("3", BaseX + 6, PageMarginTop + ImpositionState.SheetOffsetY + ImpositionState.PlateIndexB, Odsunecie + SettingsExporter.StripHeightLimit)
         End If
 
         If ImpositionState.CellHeightGrid(ImpositionState.PlateRowCount \ 2, d - 1) > 0 And SettingsExporter.StripHeightLimit > 0 Then
@@ -66,12 +66,12 @@ Partial Module StripDrawer
 
         ' The second column is measured back from PaperWidthAdjust, using 10 + 13 where the first
         ' column uses 10 + 7.
-        BaseX = BaseY + ImpositionState.PaperWidthAdjust - ImpositionState.ScaleX - ImpositionState.SheetOffsetX - ImpositionState.SideMarginMarkLength - 10 - 13
+        BaseX = PageMarginLeft + ImpositionState.PaperWidthAdjust - ImpositionState.ScaleX - ImpositionState.SheetOffsetX - ImpositionState.SideMarginMarkLength - 10 - 13
 
         If Znaczniki_Paski.SB_PasekNaGorze.Value And Znaczniki_Paski.sb_PASKI.Value Then
-            DrawVerticalRuler("3", BaseX, 0, BaseOffset + SettingsExporter.ColorBarHeightMm + Convert.ToSingle(Znaczniki_Paski.nud_OdsuniecieBrodzikow.Value) + ImpositionState.SheetOffsetY + ImpositionState.PlateIndexB + TopMargin)
+            DrawVerticalRuler("3", BaseX, 0, PageMarginTop + SettingsExporter.ColorBarHeightMm + Convert.ToSingle(Znaczniki_Paski.nud_OdsuniecieBrodzikow.Value) + ImpositionState.SheetOffsetY + ImpositionState.PlateIndexB + TopMargin)
         Else
-            DrawVerticalRuler("3", BaseX, 0, BaseOffset + ImpositionState.SheetOffsetY + ImpositionState.PlateIndexB + TopMargin)
+            DrawVerticalRuler("3", BaseX, 0, PageMarginTop + ImpositionState.SheetOffsetY + ImpositionState.PlateIndexB + TopMargin)
         End If
 
         ' The loop stops at PlateRowCount - 1 because each pass reads strip i + 1. The last strip's
@@ -121,23 +121,23 @@ Partial Module StripDrawer
 
         DrawVerticalRuler("3", BaseX, CurrentY, ImpositionState.OffsetGrid(ImpositionState.PlateRowCount, d - 1))
         If Znaczniki_Paski.SB_PasekNaDole.Value And Znaczniki_Paski.sb_PASKI.Value Then
-            DrawVerticalRuler("3", BaseX, CurrentY, BottomMargin + ImpositionState.CellHeightGrid(ImpositionState.PlateRowCount, d - 1) + BottomOffset + SettingsExporter.ColorBarHeightMm + Convert.ToSingle(Znaczniki_Paski.nud_OdsuniecieBrodzikow.Value) + ImpositionState.SheetOffsetY + ImpositionState.PlateIndexC)
+            DrawVerticalRuler("3", BaseX, CurrentY, BottomMargin + ImpositionState.CellHeightGrid(ImpositionState.PlateRowCount, d - 1) + PageMarginBottom + SettingsExporter.ColorBarHeightMm + Convert.ToSingle(Znaczniki_Paski.nud_OdsuniecieBrodzikow.Value) + ImpositionState.SheetOffsetY + ImpositionState.PlateIndexC)
         Else
-            DrawVerticalRuler("3", BaseX, CurrentY, BottomMargin + ImpositionState.CellHeightGrid(ImpositionState.PlateRowCount, d - 1) + BottomOffset + ImpositionState.SheetOffsetY + ImpositionState.PlateIndexC)
+            DrawVerticalRuler("3", BaseX, CurrentY, BottomMargin + ImpositionState.CellHeightGrid(ImpositionState.PlateRowCount, d - 1) + PageMarginBottom + ImpositionState.SheetOffsetY + ImpositionState.PlateIndexC)
         End If
 
 
         If Znaczniki_Paski.SB_PasekNaGorze.Value And Znaczniki_Paski.sb_PASKI.Value Then
             ' This is the same overall length with both margins removed, for example 215 - 8 - 8 =
             ' 199, and it starts TopMargin lower.
-            DrawVerticalRuler("3", BaseX + 6, BaseOffset + SettingsExporter.ColorBarHeightMm + Convert.ToSingle(Znaczniki_Paski.nud_OdsuniecieBrodzikow.Value) + ImpositionState.SheetOffsetY + ImpositionState.PlateIndexB + TopMargin, Odsunecie + SettingsExporter.StripHeightLimit - TopMargin - BottomMargin)
+            DrawVerticalRuler("3", BaseX + 6, PageMarginTop + SettingsExporter.ColorBarHeightMm + Convert.ToSingle(Znaczniki_Paski.nud_OdsuniecieBrodzikow.Value) + ImpositionState.SheetOffsetY + ImpositionState.PlateIndexB + TopMargin, Odsunecie + SettingsExporter.StripHeightLimit - TopMargin - BottomMargin)
         Else
-            DrawVerticalRuler("3", BaseX + 6, BaseOffset + ImpositionState.SheetOffsetY + ImpositionState.PlateIndexB + TopMargin, Odsunecie + SettingsExporter.StripHeightLimit - TopMargin - BottomMargin)
+            DrawVerticalRuler("3", BaseX + 6, PageMarginTop + ImpositionState.SheetOffsetY + ImpositionState.PlateIndexB + TopMargin, Odsunecie + SettingsExporter.StripHeightLimit - TopMargin - BottomMargin)
         End If
 
         ' The third column sits 20 units right of the first and splits the top and bottom offsets
         ' into their parts. Any part that is zero is skipped.
-        BaseX = BaseY + ImpositionState.ScaleX + ImpositionState.SheetOffsetX + ImpositionState.SideMarginMarkLength + 10 + 27
+        BaseX = PageMarginLeft + ImpositionState.ScaleX + ImpositionState.SheetOffsetX + ImpositionState.SideMarginMarkLength + 10 + 27
 
         If Znaczniki_Paski.SB_PasekNaGorze.Value And Znaczniki_Paski.sb_PASKI.Value And SettingsExporter.ColorBarHeightMm > 0 Then
             DrawVerticalRuler("3", BaseX, 0, SettingsExporter.ColorBarHeightMm)
@@ -152,9 +152,9 @@ Partial Module StripDrawer
         If Znaczniki_Paski.SB_PasekNaDole.Value And Znaczniki_Paski.sb_PASKI.Value Then
             ' CurrentY moves to where the bottom stack begins. For example, 500 - (10 + 5 + 3) =
             ' 482. The bottom parts are then drawn in the reverse order of the top ones.
-            CurrentY = ImpositionState.PaperHeightAdjust - (BottomOffset + ImpositionState.SheetOffsetY + ImpositionState.PlateIndexC + SettingsExporter.ColorBarHeightMm + Convert.ToSingle(Znaczniki_Paski.nud_OdsuniecieBrodzikow.Value))
+            CurrentY = ImpositionState.PaperHeightAdjust - (PageMarginBottom + ImpositionState.SheetOffsetY + ImpositionState.PlateIndexC + SettingsExporter.ColorBarHeightMm + Convert.ToSingle(Znaczniki_Paski.nud_OdsuniecieBrodzikow.Value))
         Else
-            CurrentY = ImpositionState.PaperHeightAdjust - (BottomOffset + ImpositionState.SheetOffsetY + ImpositionState.PlateIndexC)
+            CurrentY = ImpositionState.PaperHeightAdjust - (PageMarginBottom + ImpositionState.SheetOffsetY + ImpositionState.PlateIndexC)
         End If
 
         If ImpositionState.PlateIndexC > 0 Then DrawVerticalRuler("3", BaseX, CurrentY, ImpositionState.PlateIndexC)

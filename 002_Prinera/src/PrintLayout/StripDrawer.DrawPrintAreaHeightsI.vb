@@ -13,7 +13,7 @@ Partial Module StripDrawer
     Public Sub DrawPrintAreaHeightsI(ByVal d As Integer)
 
         ' First column, 17 units beyond the scaled sheet offset and frame margin.
-        BaseX = BaseY + ImpositionState.ScaleX + ImpositionState.SheetOffsetX + ImpositionState.SideMarginMarkLength + 10 + 7
+        BaseX = PageMarginLeft + ImpositionState.ScaleX + ImpositionState.SheetOffsetX + ImpositionState.SideMarginMarkLength + 10 + 7
 
         Dim aktualna_wysokosc As Single = 0
 
@@ -21,9 +21,9 @@ Partial Module StripDrawer
         ' SettingsExporter.ColorBarHeightMm and the nud_OdsuniecieBrodzikow spacing to the top segment,
         ' which starts at y = 0.
         If My.Forms.Znaczniki_Paski.SB_PasekNaGorze.Value And My.Forms.Znaczniki_Paski.sb_PASKI.Value Then
-            DrawVerticalRuler(StringTable.StringTable.LookupString(56918), BaseX, 0, BaseOffset + SettingsExporter.ColorBarHeightMm + System.Convert.ToSingle(My.Forms.Znaczniki_Paski.nud_OdsuniecieBrodzikow.Value) + ImpositionState.SheetOffsetY + ImpositionState.PlateIndexB)
+            DrawVerticalRuler(StringTable.StringTable.LookupString(56918), BaseX, 0, PageMarginTop + SettingsExporter.ColorBarHeightMm + System.Convert.ToSingle(My.Forms.Znaczniki_Paski.nud_OdsuniecieBrodzikow.Value) + ImpositionState.SheetOffsetY + ImpositionState.PlateIndexB)
         Else
-            DrawVerticalRuler(StringTable.StringTable.LookupString(56918), BaseX, 0, BaseOffset + ImpositionState.SheetOffsetY + ImpositionState.PlateIndexB)
+            DrawVerticalRuler(StringTable.StringTable.LookupString(56918), BaseX, 0, PageMarginTop + ImpositionState.SheetOffsetY + ImpositionState.PlateIndexB)
         End If
 
         For k As Integer = 1 To ImpositionState.PlateRowCount
@@ -51,15 +51,15 @@ Partial Module StripDrawer
         Next
 
         If My.Forms.Znaczniki_Paski.SB_PasekNaDole.Value And My.Forms.Znaczniki_Paski.sb_PASKI.Value Then
-            DrawVerticalRuler(StringTable.StringTable.LookupString(56918), BaseX, CurrentY, BottomOffset + ImpositionState.SheetOffsetY + SettingsExporter.ColorBarHeightMm + System.Convert.ToSingle(My.Forms.Znaczniki_Paski.nud_OdsuniecieBrodzikow.Value) + ImpositionState.PlateIndexB)
+            DrawVerticalRuler(StringTable.StringTable.LookupString(56918), BaseX, CurrentY, PageMarginBottom + ImpositionState.SheetOffsetY + SettingsExporter.ColorBarHeightMm + System.Convert.ToSingle(My.Forms.Znaczniki_Paski.nud_OdsuniecieBrodzikow.Value) + ImpositionState.PlateIndexB)
         Else
-            DrawVerticalRuler(StringTable.StringTable.LookupString(56918), BaseX, CurrentY, BottomOffset + ImpositionState.SheetOffsetY + ImpositionState.PlateIndexB)
+            DrawVerticalRuler(StringTable.StringTable.LookupString(56918), BaseX, CurrentY, PageMarginBottom + ImpositionState.SheetOffsetY + ImpositionState.PlateIndexB)
         End If
 
         If My.Forms.Znaczniki_Paski.SB_PasekNaGorze.Value And My.Forms.Znaczniki_Paski.sb_PASKI.Value Then
-            DrawVerticalRuler(StringTable.StringTable.LookupString(56918), BaseX + 6, BaseOffset + SettingsExporter.ColorBarHeightMm + System.Convert.ToSingle(My.Forms.Znaczniki_Paski.nud_OdsuniecieBrodzikow.Value) + ImpositionState.SheetOffsetY + ImpositionState.PlateIndexB, aktualna_wysokosc + SettingsExporter.StripHeightLimit)
+            DrawVerticalRuler(StringTable.StringTable.LookupString(56918), BaseX + 6, PageMarginTop + SettingsExporter.ColorBarHeightMm + System.Convert.ToSingle(My.Forms.Znaczniki_Paski.nud_OdsuniecieBrodzikow.Value) + ImpositionState.SheetOffsetY + ImpositionState.PlateIndexB, aktualna_wysokosc + SettingsExporter.StripHeightLimit)
         Else
-            DrawVerticalRuler(StringTable.StringTable.LookupString(56918), BaseX + 6, BaseOffset + ImpositionState.SheetOffsetY + ImpositionState.PlateIndexB, aktualna_wysokosc + SettingsExporter.StripHeightLimit)
+            DrawVerticalRuler(StringTable.StringTable.LookupString(56918), BaseX + 6, PageMarginTop + ImpositionState.SheetOffsetY + ImpositionState.PlateIndexB, aktualna_wysokosc + SettingsExporter.StripHeightLimit)
         End If
 
         ' The same middle row that set MiddleLabelY above: 5 copies read row 2 and 7 copies read
@@ -70,12 +70,12 @@ Partial Module StripDrawer
 
         ' Mirrors the first column from the far side: the same terms are subtracted from
         ' PaperWidthAdjust, 23 units in.
-        BaseX = BaseY + ImpositionState.PaperWidthAdjust - ImpositionState.ScaleX - ImpositionState.SheetOffsetX - ImpositionState.SideMarginMarkLength - 10 - 13
+        BaseX = PageMarginLeft + ImpositionState.PaperWidthAdjust - ImpositionState.ScaleX - ImpositionState.SheetOffsetX - ImpositionState.SideMarginMarkLength - 10 - 13
 
         If My.Forms.Znaczniki_Paski.SB_PasekNaGorze.Value And My.Forms.Znaczniki_Paski.sb_PASKI.Value Then
-            DrawVerticalRuler(StringTable.StringTable.LookupString(56918), BaseX, 0, BaseOffset + SettingsExporter.ColorBarHeightMm + System.Convert.ToSingle(My.Forms.Znaczniki_Paski.nud_OdsuniecieBrodzikow.Value) + ImpositionState.SheetOffsetY + ImpositionState.PlateIndexB + TopMargin)
+            DrawVerticalRuler(StringTable.StringTable.LookupString(56918), BaseX, 0, PageMarginTop + SettingsExporter.ColorBarHeightMm + System.Convert.ToSingle(My.Forms.Znaczniki_Paski.nud_OdsuniecieBrodzikow.Value) + ImpositionState.SheetOffsetY + ImpositionState.PlateIndexB + TopMargin)
         Else
-            DrawVerticalRuler(StringTable.StringTable.LookupString(56918), BaseX, 0, BaseOffset + ImpositionState.SheetOffsetY + ImpositionState.PlateIndexB + TopMargin)
+            DrawVerticalRuler(StringTable.StringTable.LookupString(56918), BaseX, 0, PageMarginTop + ImpositionState.SheetOffsetY + ImpositionState.PlateIndexB + TopMargin)
         End If
 
         ' Walks adjacent pairs of copies, so it stops one short of PlateRowCount; the last copy's
@@ -128,24 +128,24 @@ Partial Module StripDrawer
         If My.Forms.Znaczniki_Paski.SB_PasekNaDole.Value And My.Forms.Znaczniki_Paski.sb_PASKI.Value Then
             ' This bottom segment also takes BottomMargin and the last copy's cell height, and
             ' ends with PlateIndexC rather than PlateIndexB.
-            DrawVerticalRuler(StringTable.StringTable.LookupString(56918), BaseX, CurrentY, BottomMargin + ImpositionState.CellHeightGrid(ImpositionState.PlateRowCount, d - 1) + BottomOffset + SettingsExporter.ColorBarHeightMm + System.Convert.ToSingle(My.Forms.Znaczniki_Paski.nud_OdsuniecieBrodzikow.Value) + ImpositionState.SheetOffsetY + ImpositionState.PlateIndexC)
+            DrawVerticalRuler(StringTable.StringTable.LookupString(56918), BaseX, CurrentY, BottomMargin + ImpositionState.CellHeightGrid(ImpositionState.PlateRowCount, d - 1) + PageMarginBottom + SettingsExporter.ColorBarHeightMm + System.Convert.ToSingle(My.Forms.Znaczniki_Paski.nud_OdsuniecieBrodzikow.Value) + ImpositionState.SheetOffsetY + ImpositionState.PlateIndexC)
         Else
-            DrawVerticalRuler(StringTable.StringTable.LookupString(56918), BaseX, CurrentY, BottomMargin + ImpositionState.CellHeightGrid(ImpositionState.PlateRowCount, d - 1) + BottomOffset + ImpositionState.SheetOffsetY + ImpositionState.PlateIndexC)
+            DrawVerticalRuler(StringTable.StringTable.LookupString(56918), BaseX, CurrentY, BottomMargin + ImpositionState.CellHeightGrid(ImpositionState.PlateRowCount, d - 1) + PageMarginBottom + ImpositionState.SheetOffsetY + ImpositionState.PlateIndexC)
         End If
 
         If My.Forms.Znaczniki_Paski.SB_PasekNaGorze.Value And My.Forms.Znaczniki_Paski.sb_PASKI.Value Then
             ' Overall height between the margins: the first column's total less TopMargin and
             ' BottomMargin.
-            DrawVerticalRuler(StringTable.StringTable.LookupString(56918), BaseX + 6, BaseOffset + SettingsExporter.ColorBarHeightMm + System.Convert.ToSingle(My.Forms.Znaczniki_Paski.nud_OdsuniecieBrodzikow.Value) + ImpositionState.SheetOffsetY + ImpositionState.PlateIndexB + TopMargin, aktualna_wysokosc + SettingsExporter.StripHeightLimit - TopMargin - BottomMargin)
+            DrawVerticalRuler(StringTable.StringTable.LookupString(56918), BaseX + 6, PageMarginTop + SettingsExporter.ColorBarHeightMm + System.Convert.ToSingle(My.Forms.Znaczniki_Paski.nud_OdsuniecieBrodzikow.Value) + ImpositionState.SheetOffsetY + ImpositionState.PlateIndexB + TopMargin, aktualna_wysokosc + SettingsExporter.StripHeightLimit - TopMargin - BottomMargin)
         Else
-            DrawVerticalRuler(StringTable.StringTable.LookupString(56918), BaseX + 6, BaseOffset + ImpositionState.SheetOffsetY + ImpositionState.PlateIndexB + TopMargin, aktualna_wysokosc + SettingsExporter.StripHeightLimit - TopMargin - BottomMargin)
+            DrawVerticalRuler(StringTable.StringTable.LookupString(56918), BaseX + 6, PageMarginTop + ImpositionState.SheetOffsetY + ImpositionState.PlateIndexB + TopMargin, aktualna_wysokosc + SettingsExporter.StripHeightLimit - TopMargin - BottomMargin)
         End If
 
         ' Third column, 37 units in, itemising the stacks. Zero-length parts are skipped, except
-        ' BaseOffset and BottomOffset.
-        BaseX = BaseY + ImpositionState.ScaleX + ImpositionState.SheetOffsetX + ImpositionState.SideMarginMarkLength + 10 + 27
+        ' PageMarginTop and PageMarginBottom.
+        BaseX = PageMarginLeft + ImpositionState.ScaleX + ImpositionState.SheetOffsetX + ImpositionState.SideMarginMarkLength + 10 + 27
 
-        DrawVerticalRuler(StringTable.StringTable.LookupString(56918), BaseX, 0, BaseOffset)
+        DrawVerticalRuler(StringTable.StringTable.LookupString(56918), BaseX, 0, PageMarginTop)
 
         If My.Forms.Znaczniki_Paski.SB_PasekNaGorze.Value And My.Forms.Znaczniki_Paski.sb_PASKI.Value And SettingsExporter.ColorBarHeightMm > 0 Then
             DrawVerticalRuler(StringTable.StringTable.LookupString(56918), BaseX, CurrentY, SettingsExporter.ColorBarHeightMm)
@@ -165,14 +165,14 @@ Partial Module StripDrawer
 
         If My.Forms.Znaczniki_Paski.SB_PasekNaDole.Value And My.Forms.Znaczniki_Paski.sb_PASKI.Value Then
             ' Restarts at the paper height minus the whole bottom stack, so the parts drawn below
-            ' end at the paper edge. A height of 700 with BottomOffset 10, SheetOffsetY 5 and
+            ' end at the paper edge. A height of 700 with PageMarginBottom 10, SheetOffsetY 5 and
             ' PlateIndexC 3 gives 682, and 682 + 3 + 5 + 10 = 700.
-            CurrentY = System.Convert.ToSingle(My.Forms.Form_Glowna.NUD_RPapieru_Wys_Cyfra.Value) - (BottomOffset + ImpositionState.SheetOffsetY + ImpositionState.PlateIndexC + SettingsExporter.ColorBarHeightMm + System.Convert.ToSingle(My.Forms.Znaczniki_Paski.nud_OdsuniecieBrodzikow.Value))
+            CurrentY = System.Convert.ToSingle(My.Forms.Form_Glowna.NUD_RPapieru_Wys_Cyfra.Value) - (PageMarginBottom + ImpositionState.SheetOffsetY + ImpositionState.PlateIndexC + SettingsExporter.ColorBarHeightMm + System.Convert.ToSingle(My.Forms.Znaczniki_Paski.nud_OdsuniecieBrodzikow.Value))
         Else
-            CurrentY = System.Convert.ToSingle(My.Forms.Form_Glowna.NUD_RPapieru_Wys_Cyfra.Value) - (BottomOffset + ImpositionState.SheetOffsetY + ImpositionState.PlateIndexC)
+            CurrentY = System.Convert.ToSingle(My.Forms.Form_Glowna.NUD_RPapieru_Wys_Cyfra.Value) - (PageMarginBottom + ImpositionState.SheetOffsetY + ImpositionState.PlateIndexC)
         End If
 
-        ' Bottom parts are drawn in the reverse order of the top ones, ending with BottomOffset.
+        ' Bottom parts are drawn in the reverse order of the top ones, ending with PageMarginBottom.
         If ImpositionState.PlateIndexC > 0 Then
             DrawVerticalRuler(StringTable.StringTable.LookupString(56918), BaseX, CurrentY, ImpositionState.PlateIndexC)
         End If
@@ -189,7 +189,7 @@ Partial Module StripDrawer
             DrawVerticalRuler(StringTable.StringTable.LookupString(56918), BaseX, CurrentY, SettingsExporter.ColorBarHeightMm)
         End If
 
-        DrawVerticalRuler(StringTable.StringTable.LookupString(56918), BaseX, CurrentY, BottomOffset)
+        DrawVerticalRuler(StringTable.StringTable.LookupString(56918), BaseX, CurrentY, PageMarginBottom)
 
     End Sub
 

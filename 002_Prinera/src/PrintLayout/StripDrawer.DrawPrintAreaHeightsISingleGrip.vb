@@ -6,7 +6,7 @@ Partial Module StripDrawer
 	''' ruler uses the same table string.
 	''' </summary>
 	Public Sub DrawPrintAreaHeightsISingleGrip()
-		BaseX = BaseY + App.Geometry.ImpositionState.ScaleX + App.Geometry.ImpositionState.SheetOffsetX + App.Geometry.ImpositionState.SideMarginMarkLength + 10 + 7
+		BaseX = PageMarginLeft + App.Geometry.ImpositionState.ScaleX + App.Geometry.ImpositionState.SheetOffsetX + App.Geometry.ImpositionState.SideMarginMarkLength + 10 + 7
 		' Running total of strip heights, filled by the first loop and reused by the inner rulers
 		' of both columns. It stays 0 when StripCount is below 1.
 		Dim Margines_Dolny As Single = 0
@@ -14,9 +14,9 @@ Partial Module StripDrawer
 		' switches are on. The same test repeats for every top-side ruler, and all copies must
 		' stay in step.
 		If My.Forms.Znaczniki_Paski.SB_PasekNaGorze.Value And My.Forms.Znaczniki_Paski.sb_PASKI.Value Then
-			DrawVerticalRuler(StringTable.StringTable.LookupString(56918), BaseX, 0, BaseOffset + SettingsExport.SettingsExporter.ColorBarHeightMm + Convert.ToSingle(My.Forms.Znaczniki_Paski.nud_OdsuniecieBrodzikow.Value) + App.Geometry.ImpositionState.SheetOffsetY + App.Geometry.ImpositionState.PlateIndexB)
+			DrawVerticalRuler(StringTable.StringTable.LookupString(56918), BaseX, 0, PageMarginTop + SettingsExport.SettingsExporter.ColorBarHeightMm + Convert.ToSingle(My.Forms.Znaczniki_Paski.nud_OdsuniecieBrodzikow.Value) + App.Geometry.ImpositionState.SheetOffsetY + App.Geometry.ImpositionState.PlateIndexB)
 		Else
-			DrawVerticalRuler(StringTable.StringTable.LookupString(56918), BaseX, 0, BaseOffset + App.Geometry.ImpositionState.SheetOffsetY + App.Geometry.ImpositionState.PlateIndexB)
+			DrawVerticalRuler(StringTable.StringTable.LookupString(56918), BaseX, 0, PageMarginTop + App.Geometry.ImpositionState.SheetOffsetY + App.Geometry.ImpositionState.PlateIndexB)
 		End If
 		For D1 = 1 To StripCount
 			DrawVerticalRuler(StringTable.StringTable.LookupString(56918), BaseX, CurrentY, My.Forms.Form_PasekWykonaj.virt_BruttoV)
@@ -28,24 +28,24 @@ Partial Module StripDrawer
 			Margines_Dolny = Margines_Dolny + My.Forms.Form_PasekWykonaj.virt_BruttoV
 		Next D1
 		If My.Forms.Znaczniki_Paski.SB_PasekNaDole.Value And My.Forms.Znaczniki_Paski.sb_PASKI.Value Then
-			DrawVerticalRuler(StringTable.StringTable.LookupString(56918), BaseX, CurrentY, BottomOffset + App.Geometry.ImpositionState.SheetOffsetY + SettingsExport.SettingsExporter.ColorBarHeightMm + Convert.ToSingle(My.Forms.Znaczniki_Paski.nud_OdsuniecieBrodzikow.Value) + App.Geometry.ImpositionState.PlateIndexB)
+			DrawVerticalRuler(StringTable.StringTable.LookupString(56918), BaseX, CurrentY, PageMarginBottom + App.Geometry.ImpositionState.SheetOffsetY + SettingsExport.SettingsExporter.ColorBarHeightMm + Convert.ToSingle(My.Forms.Znaczniki_Paski.nud_OdsuniecieBrodzikow.Value) + App.Geometry.ImpositionState.PlateIndexB)
 		Else
-			DrawVerticalRuler(StringTable.StringTable.LookupString(56918), BaseX, CurrentY, BottomOffset + App.Geometry.ImpositionState.SheetOffsetY + App.Geometry.ImpositionState.PlateIndexB)
+			DrawVerticalRuler(StringTable.StringTable.LookupString(56918), BaseX, CurrentY, PageMarginBottom + App.Geometry.ImpositionState.SheetOffsetY + App.Geometry.ImpositionState.PlateIndexB)
 		End If
 		' The inner ruler, 6 to the right, starts at the length of the top segment above, so its
 		' start must track that length. It spans all strips plus StripHeightLimit.
 		If My.Forms.Znaczniki_Paski.SB_PasekNaGorze.Value And My.Forms.Znaczniki_Paski.sb_PASKI.Value Then
-			DrawVerticalRuler(StringTable.StringTable.LookupString(56918), BaseX + 6, BaseOffset + SettingsExport.SettingsExporter.ColorBarHeightMm + Convert.ToSingle(My.Forms.Znaczniki_Paski.nud_OdsuniecieBrodzikow.Value) + App.Geometry.ImpositionState.SheetOffsetY + App.Geometry.ImpositionState.PlateIndexB, Margines_Dolny + SettingsExport.SettingsExporter.StripHeightLimit)
+			DrawVerticalRuler(StringTable.StringTable.LookupString(56918), BaseX + 6, PageMarginTop + SettingsExport.SettingsExporter.ColorBarHeightMm + Convert.ToSingle(My.Forms.Znaczniki_Paski.nud_OdsuniecieBrodzikow.Value) + App.Geometry.ImpositionState.SheetOffsetY + App.Geometry.ImpositionState.PlateIndexB, Margines_Dolny + SettingsExport.SettingsExporter.StripHeightLimit)
 		Else
-			DrawVerticalRuler(StringTable.StringTable.LookupString(56918), BaseX + 6, BaseOffset + App.Geometry.ImpositionState.SheetOffsetY + App.Geometry.ImpositionState.PlateIndexB, Margines_Dolny + SettingsExport.SettingsExporter.StripHeightLimit)
+			DrawVerticalRuler(StringTable.StringTable.LookupString(56918), BaseX + 6, PageMarginTop + App.Geometry.ImpositionState.SheetOffsetY + App.Geometry.ImpositionState.PlateIndexB, Margines_Dolny + SettingsExport.SettingsExporter.StripHeightLimit)
 		End If
 		' Mirrors the left column, measured back from PaperWidthAdjust with the same offsets, but
 		' with 13 instead of 7.
-		BaseX = BaseY + App.Geometry.ImpositionState.PaperWidthAdjust - App.Geometry.ImpositionState.ScaleX - App.Geometry.ImpositionState.SheetOffsetX - App.Geometry.ImpositionState.SideMarginMarkLength - 10 - 13
+		BaseX = PageMarginLeft + App.Geometry.ImpositionState.PaperWidthAdjust - App.Geometry.ImpositionState.ScaleX - App.Geometry.ImpositionState.SheetOffsetX - App.Geometry.ImpositionState.SideMarginMarkLength - 10 - 13
 		If My.Forms.Znaczniki_Paski.SB_PasekNaGorze.Value And My.Forms.Znaczniki_Paski.sb_PASKI.Value Then
-			DrawVerticalRuler(StringTable.StringTable.LookupString(56918), BaseX, 0, BaseOffset + SettingsExport.SettingsExporter.ColorBarHeightMm + Convert.ToSingle(My.Forms.Znaczniki_Paski.nud_OdsuniecieBrodzikow.Value) + App.Geometry.ImpositionState.SheetOffsetY + App.Geometry.ImpositionState.PlateIndexB + TopMargin)
+			DrawVerticalRuler(StringTable.StringTable.LookupString(56918), BaseX, 0, PageMarginTop + SettingsExport.SettingsExporter.ColorBarHeightMm + Convert.ToSingle(My.Forms.Znaczniki_Paski.nud_OdsuniecieBrodzikow.Value) + App.Geometry.ImpositionState.SheetOffsetY + App.Geometry.ImpositionState.PlateIndexB + TopMargin)
 		Else
-			DrawVerticalRuler(StringTable.StringTable.LookupString(56918), BaseX, 0, BaseOffset + App.Geometry.ImpositionState.SheetOffsetY + App.Geometry.ImpositionState.PlateIndexB + TopMargin)
+			DrawVerticalRuler(StringTable.StringTable.LookupString(56918), BaseX, 0, PageMarginTop + App.Geometry.ImpositionState.SheetOffsetY + App.Geometry.ImpositionState.PlateIndexB + TopMargin)
 		End If
 		' Each strip is shortened by both angle offsets and followed by a gap of their sum, so
 		' each pair still totals virt_BruttoV. For 100 with NUD_Sl_i at 3, that is 94 + 6. Only
@@ -66,21 +66,21 @@ Partial Module StripDrawer
 		DrawVerticalRuler(StringTable.StringTable.LookupString(56918), BaseX, CurrentY, My.Forms.Form_PasekWykonaj.virt_BruttoV - NextAngleOffset - CurrentAngleOffset)
 		If My.Forms.Znaczniki_Paski.SB_PasekNaDole.Value And My.Forms.Znaczniki_Paski.sb_PASKI.Value Then
 			' The bottom side adds PlateIndexC where the top side adds PlateIndexB.
-			DrawVerticalRuler(StringTable.StringTable.LookupString(56918), BaseX, CurrentY, BottomMargin + BottomOffset + SettingsExport.SettingsExporter.ColorBarHeightMm + Convert.ToSingle(My.Forms.Znaczniki_Paski.nud_OdsuniecieBrodzikow.Value) + App.Geometry.ImpositionState.SheetOffsetY + App.Geometry.ImpositionState.PlateIndexC)
+			DrawVerticalRuler(StringTable.StringTable.LookupString(56918), BaseX, CurrentY, BottomMargin + PageMarginBottom + SettingsExport.SettingsExporter.ColorBarHeightMm + Convert.ToSingle(My.Forms.Znaczniki_Paski.nud_OdsuniecieBrodzikow.Value) + App.Geometry.ImpositionState.SheetOffsetY + App.Geometry.ImpositionState.PlateIndexC)
 		Else
-			DrawVerticalRuler(StringTable.StringTable.LookupString(56918), BaseX, CurrentY, BottomMargin + BottomOffset + App.Geometry.ImpositionState.SheetOffsetY + App.Geometry.ImpositionState.PlateIndexC)
+			DrawVerticalRuler(StringTable.StringTable.LookupString(56918), BaseX, CurrentY, BottomMargin + PageMarginBottom + App.Geometry.ImpositionState.SheetOffsetY + App.Geometry.ImpositionState.PlateIndexC)
 		End If
 		If My.Forms.Znaczniki_Paski.SB_PasekNaGorze.Value And My.Forms.Znaczniki_Paski.sb_PASKI.Value Then
 			' Shifted down by TopMargin and shortened by both margins to match the inset strips of
 			' this column.
-			DrawVerticalRuler(StringTable.StringTable.LookupString(56918), BaseX + 6, BaseOffset + SettingsExport.SettingsExporter.ColorBarHeightMm + Convert.ToSingle(My.Forms.Znaczniki_Paski.nud_OdsuniecieBrodzikow.Value) + App.Geometry.ImpositionState.SheetOffsetY + App.Geometry.ImpositionState.PlateIndexB + TopMargin, Margines_Dolny + SettingsExport.SettingsExporter.StripHeightLimit - TopMargin - BottomMargin)
+			DrawVerticalRuler(StringTable.StringTable.LookupString(56918), BaseX + 6, PageMarginTop + SettingsExport.SettingsExporter.ColorBarHeightMm + Convert.ToSingle(My.Forms.Znaczniki_Paski.nud_OdsuniecieBrodzikow.Value) + App.Geometry.ImpositionState.SheetOffsetY + App.Geometry.ImpositionState.PlateIndexB + TopMargin, Margines_Dolny + SettingsExport.SettingsExporter.StripHeightLimit - TopMargin - BottomMargin)
 		Else
-			DrawVerticalRuler(StringTable.StringTable.LookupString(56918), BaseX + 6, BaseOffset + App.Geometry.ImpositionState.SheetOffsetY + App.Geometry.ImpositionState.PlateIndexB + TopMargin, Margines_Dolny + SettingsExport.SettingsExporter.StripHeightLimit - TopMargin - BottomMargin)
+			DrawVerticalRuler(StringTable.StringTable.LookupString(56918), BaseX + 6, PageMarginTop + App.Geometry.ImpositionState.SheetOffsetY + App.Geometry.ImpositionState.PlateIndexB + TopMargin, Margines_Dolny + SettingsExport.SettingsExporter.StripHeightLimit - TopMargin - BottomMargin)
 		End If
-		BaseX = BaseY + App.Geometry.ImpositionState.ScaleX + App.Geometry.ImpositionState.SheetOffsetX + App.Geometry.ImpositionState.SideMarginMarkLength + 10 + 27
+		BaseX = PageMarginLeft + App.Geometry.ImpositionState.ScaleX + App.Geometry.ImpositionState.SheetOffsetX + App.Geometry.ImpositionState.SideMarginMarkLength + 10 + 27
 		' Draws the top stack piece by piece, in the order the other columns sum it. The optional
 		' pieces are skipped when zero or less.
-		DrawVerticalRuler(StringTable.StringTable.LookupString(56918), BaseX, 0, BaseOffset)
+		DrawVerticalRuler(StringTable.StringTable.LookupString(56918), BaseX, 0, PageMarginTop)
 		If My.Forms.Znaczniki_Paski.SB_PasekNaGorze.Value And My.Forms.Znaczniki_Paski.sb_PASKI.Value And SettingsExport.SettingsExporter.ColorBarHeightMm > 0 Then
 			DrawVerticalRuler(StringTable.StringTable.LookupString(56918), BaseX, CurrentY, SettingsExport.SettingsExporter.ColorBarHeightMm)
 		End If
@@ -95,11 +95,11 @@ Partial Module StripDrawer
 		End If
 		If My.Forms.Znaczniki_Paski.SB_PasekNaDole.Value And My.Forms.Znaczniki_Paski.sb_PASKI.Value Then
 			' The pieces drawn below add up to exactly this subtracted amount, in reverse order of
-			' the top stack. A height of 700 with BottomOffset 10, SheetOffsetY 5 and PlateIndexC
+			' the top stack. A height of 700 with PageMarginBottom 10, SheetOffsetY 5 and PlateIndexC
 			' 3 gives 682.
-			CurrentY = Convert.ToSingle(My.Forms.Form_Glowna.NUD_RPapieru_Wys_Cyfra.Value) - (BottomOffset + App.Geometry.ImpositionState.SheetOffsetY + App.Geometry.ImpositionState.PlateIndexC + SettingsExport.SettingsExporter.ColorBarHeightMm + Convert.ToSingle(My.Forms.Znaczniki_Paski.nud_OdsuniecieBrodzikow.Value))
+			CurrentY = Convert.ToSingle(My.Forms.Form_Glowna.NUD_RPapieru_Wys_Cyfra.Value) - (PageMarginBottom + App.Geometry.ImpositionState.SheetOffsetY + App.Geometry.ImpositionState.PlateIndexC + SettingsExport.SettingsExporter.ColorBarHeightMm + Convert.ToSingle(My.Forms.Znaczniki_Paski.nud_OdsuniecieBrodzikow.Value))
 		Else
-			CurrentY = Convert.ToSingle(My.Forms.Form_Glowna.NUD_RPapieru_Wys_Cyfra.Value) - (BottomOffset + App.Geometry.ImpositionState.SheetOffsetY + App.Geometry.ImpositionState.PlateIndexC)
+			CurrentY = Convert.ToSingle(My.Forms.Form_Glowna.NUD_RPapieru_Wys_Cyfra.Value) - (PageMarginBottom + App.Geometry.ImpositionState.SheetOffsetY + App.Geometry.ImpositionState.PlateIndexC)
 		End If
 		If App.Geometry.ImpositionState.PlateIndexC > 0 Then
 			DrawVerticalRuler(StringTable.StringTable.LookupString(56918), BaseX, CurrentY, App.Geometry.ImpositionState.PlateIndexC)
@@ -113,7 +113,7 @@ Partial Module StripDrawer
 		If My.Forms.Znaczniki_Paski.SB_PasekNaDole.Value And My.Forms.Znaczniki_Paski.sb_PASKI.Value And SettingsExport.SettingsExporter.ColorBarHeightMm > 0 Then
 			DrawVerticalRuler(StringTable.StringTable.LookupString(56918), BaseX, CurrentY, SettingsExport.SettingsExporter.ColorBarHeightMm)
 		End If
-		DrawVerticalRuler(StringTable.StringTable.LookupString(56918), BaseX, CurrentY, BottomOffset)
+		DrawVerticalRuler(StringTable.StringTable.LookupString(56918), BaseX, CurrentY, PageMarginBottom)
 	End Sub
 End Module
 End Namespace

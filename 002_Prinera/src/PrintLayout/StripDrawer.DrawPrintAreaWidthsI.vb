@@ -16,17 +16,17 @@ Partial Module StripDrawer
             ' The top strip is pushed down past the colour bar (ColorBarHeightMm plus
             ' nud_OdsuniecieBrodzikow) only when both SB_PasekNaGorze and sb_PASKI are on.
             ' Otherwise it sits 10 + 7 below the sheet offset.
-            CurrentY = BaseOffset + SettingsExporter.ColorBarHeightMm + CSng(Znaczniki_Paski.nud_OdsuniecieBrodzikow.Value) _
+            CurrentY = PageMarginTop + SettingsExporter.ColorBarHeightMm + CSng(Znaczniki_Paski.nud_OdsuniecieBrodzikow.Value) _
             + ImpositionState.SheetOffsetY + ImpositionState.PlateIndexB + 10 + 7
         Else
-            CurrentY = BaseOffset + ImpositionState.SheetOffsetY + ImpositionState.PlateIndexB + 10 + 7
+            CurrentY = PageMarginTop + ImpositionState.SheetOffsetY + ImpositionState.PlateIndexB + 10 + 7
         End If
 
         Dim Temp_A4 As Single = 0
 
         ' Leading span from x = 0 up to the first column.
         DrawHorizontalRuler(StringTable.StringTable.LookupString(56918), 0, CurrentY,
-                      BaseY + ImpositionState.ScaleX + ImpositionState.SheetOffsetX + ImpositionState.SideMarginMarkLength)
+                      PageMarginLeft + ImpositionState.ScaleX + ImpositionState.SheetOffsetX + ImpositionState.SideMarginMarkLength)
 
         For i As Integer = 1 To ImpositionState.PlateColumnsCount
 
@@ -51,11 +51,11 @@ Partial Module StripDrawer
         Next i
 
         DrawHorizontalRuler(StringTable.StringTable.LookupString(56918), BaseX, CurrentY,
-                      ExtraWidth + ImpositionState.ScaleX + ImpositionState.SheetOffsetX + ImpositionState.SideMarginMarkLength)
+                      PageMarginRight + ImpositionState.ScaleX + ImpositionState.SheetOffsetX + ImpositionState.SideMarginMarkLength)
         ' Overall ruler, 6 units below the column rulers, spanning the summed columns plus
         ' XPosition.
         DrawHorizontalRuler(StringTable.StringTable.LookupString(56918),
-                      BaseY + ImpositionState.ScaleX + ImpositionState.SheetOffsetX + ImpositionState.SideMarginMarkLength,
+                      PageMarginLeft + ImpositionState.ScaleX + ImpositionState.SheetOffsetX + ImpositionState.SideMarginMarkLength,
                       CurrentY + 6, Temp_A4 + SettingsExporter.XPosition)
         ' The middle column is the same one whose extras set _indentWidth above, so 5 columns
         ' read column 2 and 7 columns read column 3.
@@ -65,7 +65,7 @@ Partial Module StripDrawer
         End If
 
         'DOL
-        CurrentY = BaseOffset + ImpositionState.PaperHeightAdjust - ImpositionState.SheetOffsetY - ImpositionState.PlateIndexC - 10 - 13
+        CurrentY = PageMarginTop + ImpositionState.PaperHeightAdjust - ImpositionState.SheetOffsetY - ImpositionState.PlateIndexC - 10 - 13
         ' The bottom strip moves up by the colour bar only when both SB_PasekNaDole and sb_PASKI
         ' are on.
         If Znaczniki_Paski.SB_PasekNaDole.Value And Znaczniki_Paski.sb_PASKI.Value Then
@@ -73,7 +73,7 @@ Partial Module StripDrawer
         End If
 
         DrawHorizontalRuler(StringTable.StringTable.LookupString(56918), 0, CurrentY,
-                      BaseY + ImpositionState.ScaleX + ImpositionState.SheetOffsetX + ImpositionState.SideMarginMarkLength + BottomMargin3)
+                      PageMarginLeft + ImpositionState.ScaleX + ImpositionState.SheetOffsetX + ImpositionState.SideMarginMarkLength + BottomMargin3)
         For i As Integer = 1 To ImpositionState.PlateColumnsCount - 1
             ' The rotation of column i (0, 90, 180 or 270) picks which spacing lies on its right:
             ' 180 swaps the left and right values, and 90 and 270 use Sg and Sd. Any other angle
@@ -132,18 +132,18 @@ Partial Module StripDrawer
         End If
         ' RightSpacing now holds the value set for the rotation of column PlateColumnsCount.
         DrawHorizontalRuler(StringTable.StringTable.LookupString(56918), BaseX, CurrentY,
-                      RightSpacing + ImpositionState.CellWidthGrid(ImpositionState.PlateColumnsCount, d - 1) + ExtraWidth _
+                      RightSpacing + ImpositionState.CellWidthGrid(ImpositionState.PlateColumnsCount, d - 1) + PageMarginRight _
                       + ImpositionState.ScaleX + ImpositionState.SheetOffsetX + ImpositionState.SideMarginMarkLength)
         ' Starts after BottomMargin3 and is shortened by BottomMargin3 + BottomMargin2 so it
         ' matches the bottom layout.
         DrawHorizontalRuler(StringTable.StringTable.LookupString(56918),
-                      BaseY + ImpositionState.ScaleX + ImpositionState.SheetOffsetX + ImpositionState.SideMarginMarkLength + BottomMargin3,
+                      PageMarginLeft + ImpositionState.ScaleX + ImpositionState.SheetOffsetX + ImpositionState.SideMarginMarkLength + BottomMargin3,
                       CurrentY + 6, Temp_A4 - BottomMargin3 - BottomMargin2 + SettingsExporter.XPosition)
 
-        CurrentY = BaseOffset + SettingsExporter.ColorBarHeightMm + CSng(Znaczniki_Paski.nud_OdsuniecieBrodzikow.Value) _
+        CurrentY = PageMarginTop + SettingsExporter.ColorBarHeightMm + CSng(Znaczniki_Paski.nud_OdsuniecieBrodzikow.Value) _
         + ImpositionState.SheetOffsetY + ImpositionState.PlateIndexB + 10 + 15
 
-        DrawHorizontalRuler(StringTable.StringTable.LookupString(56918), 0, CurrentY + 12, BaseY)
+        DrawHorizontalRuler(StringTable.StringTable.LookupString(56918), 0, CurrentY + 12, PageMarginLeft)
         If ImpositionState.ScaleX > 0 Then
             DrawHorizontalRuler(StringTable.StringTable.LookupString(56918), BaseX, CurrentY, ImpositionState.ScaleX)
         End If
@@ -155,9 +155,9 @@ Partial Module StripDrawer
         End If
 
         ' Restarts at the right edge. The right margin parts are drawn in the reverse order of the
-        ' left ones, so they mirror it. Example: width 700, ExtraWidth 5, SheetOffsetX 3,
+        ' left ones, so they mirror it. Example: width 700, PageMarginRight 5, SheetOffsetX 3,
         ' SplitWidth 2, ScaleX 10 gives BaseX = 680.
-        BaseX = CSng(Form_Glowna.NUD_RPapieru_Szer_Cyfra.Value) - (ExtraWidth + ImpositionState.SheetOffsetX + ImpositionState.SideMarginMarkLength + ImpositionState.ScaleX)
+        BaseX = CSng(Form_Glowna.NUD_RPapieru_Szer_Cyfra.Value) - (PageMarginRight + ImpositionState.SheetOffsetX + ImpositionState.SideMarginMarkLength + ImpositionState.ScaleX)
         If ImpositionState.SideMarginMarkLength > 0 Then
             DrawHorizontalRuler(StringTable.StringTable.LookupString(56918), BaseX, CurrentY, ImpositionState.SideMarginMarkLength)
         End If
@@ -167,7 +167,7 @@ Partial Module StripDrawer
         If ImpositionState.ScaleX > 0 Then
             DrawHorizontalRuler(StringTable.StringTable.LookupString(56918), BaseX, CurrentY, ImpositionState.ScaleX)
         End If
-        DrawHorizontalRuler(StringTable.StringTable.LookupString(56918), BaseX, CurrentY, ExtraWidth)
+        DrawHorizontalRuler(StringTable.StringTable.LookupString(56918), BaseX, CurrentY, PageMarginRight)
 
         ' Offset marks centred on the sheet, 2.5 in from each edge. A positive value is drawn from
         ' the centre onward and a negative value ends at the centre, both |value| long. For

@@ -10,9 +10,9 @@ Partial Module StripDrawer
         If Znaczniki_Paski.SB_PasekNaGorze.Value And Znaczniki_Paski.sb_PASKI.Value Then
             ' When the top bar is shown, its thickness and the offset setting push the top ruler
             ' row down past it.
-            CurrentY = BaseOffset + SettingsExporter.ColorBarHeightMm + Convert.ToSingle(Znaczniki_Paski.nud_OdsuniecieBrodzikow.Value) + ImpositionState.SheetOffsetY + ImpositionState.PlateIndexB + 10 + 7
+            CurrentY = PageMarginTop + SettingsExporter.ColorBarHeightMm + Convert.ToSingle(Znaczniki_Paski.nud_OdsuniecieBrodzikow.Value) + ImpositionState.SheetOffsetY + ImpositionState.PlateIndexB + 10 + 7
         Else
-            CurrentY = BaseOffset + ImpositionState.SheetOffsetY + ImpositionState.PlateIndexB + 10 + 7
+            CurrentY = PageMarginTop + ImpositionState.SheetOffsetY + ImpositionState.PlateIndexB + 10 + 7
         End If
         Dim WB As Single
 
@@ -21,7 +21,7 @@ Partial Module StripDrawer
         WB = 0
 
         '----------------------------------- 1 -----------------------------------
-        DrawHorizontalRuler("ObszarRysowania", 0, CurrentY, BaseY + ImpositionState.ScaleX + ImpositionState.SheetOffsetX + ImpositionState.SideMarginMarkLength)
+        DrawHorizontalRuler("ObszarRysowania", 0, CurrentY, PageMarginLeft + ImpositionState.ScaleX + ImpositionState.SheetOffsetX + ImpositionState.SideMarginMarkLength)
 
         '----------------------------------- 2 -----------------------------------
         For i As Integer = 1 To StripCount2
@@ -33,15 +33,15 @@ Partial Module StripDrawer
             WB += Form_PasekWykonaj.virt_BruttoH
         Next
 
-        DrawHorizontalRuler("ObszarRysowania", BaseX, CurrentY, ExtraWidth + ImpositionState.ScaleX + ImpositionState.SheetOffsetX + ImpositionState.SideMarginMarkLength)
-        DrawHorizontalRuler("ObszarRysowania", BaseY + ImpositionState.ScaleX + ImpositionState.SheetOffsetX + ImpositionState.SideMarginMarkLength, CurrentY + 6, WB + SettingsExporter.XPosition)
+        DrawHorizontalRuler("ObszarRysowania", BaseX, CurrentY, PageMarginRight + ImpositionState.ScaleX + ImpositionState.SheetOffsetX + ImpositionState.SideMarginMarkLength)
+        DrawHorizontalRuler("ObszarRysowania", PageMarginLeft + ImpositionState.ScaleX + ImpositionState.SheetOffsetX + ImpositionState.SideMarginMarkLength, CurrentY + 6, WB + SettingsExporter.XPosition)
 
         '----------------------------------- 3 -----------------------------------
-        CurrentY = BaseOffset + ImpositionState.PaperHeightAdjust - ImpositionState.SheetOffsetY - ImpositionState.PlateIndexC - 10 - 13
+        CurrentY = PageMarginTop + ImpositionState.PaperHeightAdjust - ImpositionState.SheetOffsetY - ImpositionState.PlateIndexC - 10 - 13
         ' When the bottom bar is shown, the bottom row moves up by the same two amounts.
         If Znaczniki_Paski.SB_PasekNaDole.Value And Znaczniki_Paski.sb_PASKI.Value Then CurrentY = CurrentY - SettingsExporter.ColorBarHeightMm - Convert.ToSingle(Znaczniki_Paski.nud_OdsuniecieBrodzikow.Value)
 
-        DrawHorizontalRuler("ObszarRysowania", 0, CurrentY, BaseY + ImpositionState.ScaleX + ImpositionState.SheetOffsetX + ImpositionState.SideMarginMarkLength + BottomMargin3)
+        DrawHorizontalRuler("ObszarRysowania", 0, CurrentY, PageMarginLeft + ImpositionState.ScaleX + ImpositionState.SheetOffsetX + ImpositionState.SideMarginMarkLength + BottomMargin3)
 
 
         '----------------------------------- 4 -----------------------------------
@@ -64,13 +64,13 @@ Partial Module StripDrawer
         ' spacings, set before the loop even when there is only one strip.
         DrawHorizontalRuler("ObszarRysowania", BaseX, CurrentY, Form_PasekWykonaj.virt_BruttoH - RightSpacing - LeftSpacing)
         ' CellWidthGrid is indexed with d - 1, so d is 1-based.
-        DrawHorizontalRuler("ObszarRysowania", BaseX, CurrentY, RightSpacing + ImpositionState.CellWidthGrid(ImpositionState.PlateColumnsCount, d - 1) + ExtraWidth + ImpositionState.ScaleX + ImpositionState.SheetOffsetX + ImpositionState.SideMarginMarkLength)
+        DrawHorizontalRuler("ObszarRysowania", BaseX, CurrentY, RightSpacing + ImpositionState.CellWidthGrid(ImpositionState.PlateColumnsCount, d - 1) + PageMarginRight + ImpositionState.ScaleX + ImpositionState.SheetOffsetX + ImpositionState.SideMarginMarkLength)
 
-        DrawHorizontalRuler("ObszarRysowania", BaseY + ImpositionState.ScaleX + ImpositionState.SheetOffsetX + ImpositionState.SideMarginMarkLength + BottomMargin3, CurrentY + 6, WB - BottomMargin3 - BottomMargin2 + SettingsExporter.XPosition)
+        DrawHorizontalRuler("ObszarRysowania", PageMarginLeft + ImpositionState.ScaleX + ImpositionState.SheetOffsetX + ImpositionState.SideMarginMarkLength + BottomMargin3, CurrentY + 6, WB - BottomMargin3 - BottomMargin2 + SettingsExporter.XPosition)
 
         '----------------------------------- Ramki -----------------------------------
-        CurrentY = BaseOffset + SettingsExporter.ColorBarHeightMm + Convert.ToSingle(Znaczniki_Paski.nud_OdsuniecieBrodzikow.Value) + ImpositionState.SheetOffsetY + ImpositionState.PlateIndexB + 10 + 15
-        DrawHorizontalRuler("ObszarRysowania", 0, CurrentY + 12, BaseY)
+        CurrentY = PageMarginTop + SettingsExporter.ColorBarHeightMm + Convert.ToSingle(Znaczniki_Paski.nud_OdsuniecieBrodzikow.Value) + ImpositionState.SheetOffsetY + ImpositionState.PlateIndexB + 10 + 15
+        DrawHorizontalRuler("ObszarRysowania", 0, CurrentY + 12, PageMarginLeft)
 
         ' Zero or negative widths are skipped, so no empty ruler segment is drawn.
         If ImpositionState.ScaleX > 0 Then DrawHorizontalRuler("ObszarRysowania", BaseX, CurrentY, ImpositionState.ScaleX)
@@ -79,13 +79,13 @@ Partial Module StripDrawer
 
         ' BaseX is a module field, so this value is still in place when the next call draws its
         ' strip rulers. A paper width of 1000 with widths 20 + 10 + 5 + 15 gives 950.
-        BaseX = Convert.ToSingle(Form_Glowna.NUD_RPapieru_Szer_Cyfra.Value) - (ExtraWidth + ImpositionState.SheetOffsetX + ImpositionState.SideMarginMarkLength + ImpositionState.ScaleX)
+        BaseX = Convert.ToSingle(Form_Glowna.NUD_RPapieru_Szer_Cyfra.Value) - (PageMarginRight + ImpositionState.SheetOffsetX + ImpositionState.SideMarginMarkLength + ImpositionState.ScaleX)
         ' The right side draws the same parts as the left side in reverse order, mirroring it.
         If ImpositionState.SideMarginMarkLength > 0 Then DrawHorizontalRuler("ObszarRysowania", BaseX, CurrentY, ImpositionState.SideMarginMarkLength)
         If ImpositionState.SheetOffsetX > 0 Then DrawHorizontalRuler("ObszarRysowania", BaseX, CurrentY, ImpositionState.SheetOffsetX)
         If ImpositionState.ScaleX > 0 Then DrawHorizontalRuler("ObszarRysowania", BaseX, CurrentY, ImpositionState.ScaleX)
 
-        DrawHorizontalRuler("ObszarRysowania", BaseX, CurrentY, ExtraWidth)
+        DrawHorizontalRuler("ObszarRysowania", BaseX, CurrentY, PageMarginRight)
 
         ' d = 1 uses the DI_*_Nieparzysta values and d = 2 the DI_*_Parzysta ones. Any other d
         ' draws no centre-offset rulers.

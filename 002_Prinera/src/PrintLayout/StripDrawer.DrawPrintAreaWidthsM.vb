@@ -13,13 +13,13 @@ Partial Module StripDrawer
             ' With both the top strip and the strips switch on, the row moves down by ColorBarHeightMm plus
             ' nud_OdsuniecieBrodzikow. Otherwise it stays at the base position. Both branches add
             ' 10 + 7.
-            CurrentY = BaseOffset + SettingsExport.SettingsExporter.ColorBarHeightMm + Convert.ToSingle(My.Forms.Znaczniki_Paski.nud_OdsuniecieBrodzikow.Value) + App.Geometry.ImpositionState.SheetOffsetY + App.Geometry.ImpositionState.PlateIndexB + 10 + 7
+            CurrentY = PageMarginTop + SettingsExport.SettingsExporter.ColorBarHeightMm + Convert.ToSingle(My.Forms.Znaczniki_Paski.nud_OdsuniecieBrodzikow.Value) + App.Geometry.ImpositionState.SheetOffsetY + App.Geometry.ImpositionState.PlateIndexB + 10 + 7
         Else
-            CurrentY = BaseOffset + App.Geometry.ImpositionState.SheetOffsetY + App.Geometry.ImpositionState.PlateIndexB + 10 + 7
+            CurrentY = PageMarginTop + App.Geometry.ImpositionState.SheetOffsetY + App.Geometry.ImpositionState.PlateIndexB + 10 + 7
         End If
         Dim Dodatek As Single
         Dim lf As Single = 0
-        DrawHorizontalRuler(My.Settings.kolor_TLO, 0, CurrentY, BaseY + App.Geometry.ImpositionState.ScaleX + App.Geometry.ImpositionState.SheetOffsetX + App.Geometry.ImpositionState.SideMarginMarkLength)
+        DrawHorizontalRuler(My.Settings.kolor_TLO, 0, CurrentY, PageMarginLeft + App.Geometry.ImpositionState.ScaleX + App.Geometry.ImpositionState.SheetOffsetX + App.Geometry.ImpositionState.SideMarginMarkLength)
         For ii As Integer = 1 To Imposition.LayoutCalculator.CurrentMode
             DrawHorizontalRuler(My.Settings.kolor_TLO, BaseX, CurrentY, App.Geometry.ImpositionState.StripWidth)
             ' The extra NUD_Odstep12 gap follows one strip only. For d = 1 that is ii = 2 in DRUK
@@ -52,7 +52,7 @@ Partial Module StripDrawer
             End If
             lf = lf + App.Geometry.ImpositionState.StripWidth
         Next
-        DrawHorizontalRuler(My.Settings.kolor_TLO, BaseX, CurrentY, ExtraWidth + App.Geometry.ImpositionState.ScaleX + App.Geometry.ImpositionState.SheetOffsetX + App.Geometry.ImpositionState.SideMarginMarkLength)
+        DrawHorizontalRuler(My.Settings.kolor_TLO, BaseX, CurrentY, PageMarginRight + App.Geometry.ImpositionState.ScaleX + App.Geometry.ImpositionState.SheetOffsetX + App.Geometry.ImpositionState.SideMarginMarkLength)
 
         ' Unlike the gaps in the loop, this depends only on ButtonX_12 and the mode, not on d or
         ' the brand.
@@ -66,18 +66,18 @@ Partial Module StripDrawer
         ' The x here equals the length of the leading segment drawn from 0, so the second row, 6
         ' lower, starts at that segment's end. With CurrentMode 4, StripWidth 50, XPosition 3 and
         ' NUD_Odstep12 2, the length is 200 + 3 + 2 = 205.
-        DrawHorizontalRuler(My.Settings.kolor_TLO, BaseY + App.Geometry.ImpositionState.ScaleX + App.Geometry.ImpositionState.SheetOffsetX + App.Geometry.ImpositionState.SideMarginMarkLength, CurrentY + 6, lf + SettingsExport.SettingsExporter.XPosition + Dodatek)
+        DrawHorizontalRuler(My.Settings.kolor_TLO, PageMarginLeft + App.Geometry.ImpositionState.ScaleX + App.Geometry.ImpositionState.SheetOffsetX + App.Geometry.ImpositionState.SideMarginMarkLength, CurrentY + 6, lf + SettingsExport.SettingsExporter.XPosition + Dodatek)
 
         ' The bottom row mirrors the top one. The sheet offset and PlateIndexC are subtracted from
         ' PaperHeightAdjust, and 10 + 13 is taken off instead of adding 10 + 7.
-        CurrentY = BaseOffset + App.Geometry.ImpositionState.PaperHeightAdjust - App.Geometry.ImpositionState.SheetOffsetY - App.Geometry.ImpositionState.PlateIndexC - 10 - 13
+        CurrentY = PageMarginTop + App.Geometry.ImpositionState.PaperHeightAdjust - App.Geometry.ImpositionState.SheetOffsetY - App.Geometry.ImpositionState.PlateIndexC - 10 - 13
         'POZIOM DOLNA KRAWEDŹ
         If My.Forms.Znaczniki_Paski.SB_PasekNaDole.Value = True And My.Forms.Znaczniki_Paski.sb_PASKI.Value = True Then
             ' Moves the row up by the same amount the top row moves down.
             CurrentY = CurrentY - SettingsExport.SettingsExporter.ColorBarHeightMm - Convert.ToSingle(My.Forms.Znaczniki_Paski.nud_OdsuniecieBrodzikow.Value)
         End If
 
-        DrawHorizontalRuler(My.Settings.kolor_TLO, 0, CurrentY, BaseY + App.Geometry.ImpositionState.ScaleX + App.Geometry.ImpositionState.SheetOffsetX + App.Geometry.ImpositionState.SideMarginMarkLength + BottomMargin3)
+        DrawHorizontalRuler(My.Settings.kolor_TLO, 0, CurrentY, PageMarginLeft + App.Geometry.ImpositionState.ScaleX + App.Geometry.ImpositionState.SheetOffsetX + App.Geometry.ImpositionState.SideMarginMarkLength + BottomMargin3)
 
         Dim Poczotkowa_Naddatki As Integer = 0
         Dim Koncowa_Naddatki As Integer = 0
@@ -256,19 +256,19 @@ Partial Module StripDrawer
         ' reuses the width chosen for the last ii.
         If My.Forms.Form_Glowna.ButtonX_2.Checked = False Then
             DrawHorizontalRuler(My.Settings.kolor_TLO, BaseX, CurrentY, _pageWidth)
-            DrawHorizontalRuler(My.Settings.kolor_TLO, BaseX, CurrentY, BottomMargin2 + ExtraWidth + App.Geometry.ImpositionState.ScaleX + App.Geometry.ImpositionState.SheetOffsetX + App.Geometry.ImpositionState.SideMarginMarkLength)
+            DrawHorizontalRuler(My.Settings.kolor_TLO, BaseX, CurrentY, BottomMargin2 + PageMarginRight + App.Geometry.ImpositionState.ScaleX + App.Geometry.ImpositionState.SheetOffsetX + App.Geometry.ImpositionState.SideMarginMarkLength)
             ' The length reuses lf from the top loop, so the bottom bar covers the same strip
             ' count as the top one. The bottom loop never changes lf, so without the top loop it
             ' would stay 0.
-            DrawHorizontalRuler(My.Settings.kolor_TLO, BaseY + App.Geometry.ImpositionState.ScaleX + App.Geometry.ImpositionState.SheetOffsetX + App.Geometry.ImpositionState.SideMarginMarkLength + BottomMargin3, CurrentY + 6, lf - BottomMargin3 - BottomMargin2 + SettingsExport.SettingsExporter.XPosition + Dodatek)
+            DrawHorizontalRuler(My.Settings.kolor_TLO, PageMarginLeft + App.Geometry.ImpositionState.ScaleX + App.Geometry.ImpositionState.SheetOffsetX + App.Geometry.ImpositionState.SideMarginMarkLength + BottomMargin3, CurrentY + 6, lf - BottomMargin3 - BottomMargin2 + SettingsExport.SettingsExporter.XPosition + Dodatek)
         Else
-            DrawHorizontalRuler(My.Settings.kolor_TLO, BaseX, CurrentY, BottomMargin2 + ExtraWidth + App.Geometry.ImpositionState.ScaleX + App.Geometry.ImpositionState.SheetOffsetX + App.Geometry.ImpositionState.SideMarginMarkLength)
-            DrawHorizontalRuler(My.Settings.kolor_TLO, BaseY + App.Geometry.ImpositionState.ScaleX + App.Geometry.ImpositionState.SheetOffsetX + App.Geometry.ImpositionState.SideMarginMarkLength + BottomMargin3, CurrentY + 6, lf - BottomMargin3 - BottomMargin2 + SettingsExport.SettingsExporter.XPosition + Dodatek)
+            DrawHorizontalRuler(My.Settings.kolor_TLO, BaseX, CurrentY, BottomMargin2 + PageMarginRight + App.Geometry.ImpositionState.ScaleX + App.Geometry.ImpositionState.SheetOffsetX + App.Geometry.ImpositionState.SideMarginMarkLength)
+            DrawHorizontalRuler(My.Settings.kolor_TLO, PageMarginLeft + App.Geometry.ImpositionState.ScaleX + App.Geometry.ImpositionState.SheetOffsetX + App.Geometry.ImpositionState.SideMarginMarkLength + BottomMargin3, CurrentY + 6, lf - BottomMargin3 - BottomMargin2 + SettingsExport.SettingsExporter.XPosition + Dodatek)
         End If
         ' This row always includes ColorBarHeightMm and nud_OdsuniecieBrodzikow, whether or not the top
         ' strip is on, and adds 10 + 15.
-        CurrentY = BaseOffset + SettingsExport.SettingsExporter.ColorBarHeightMm + Convert.ToSingle(My.Forms.Znaczniki_Paski.nud_OdsuniecieBrodzikow.Value) + App.Geometry.ImpositionState.SheetOffsetY + App.Geometry.ImpositionState.PlateIndexB + 10 + 15
-        DrawHorizontalRuler(My.Settings.kolor_TLO, 0, CurrentY + 12, BaseY)
+        CurrentY = PageMarginTop + SettingsExport.SettingsExporter.ColorBarHeightMm + Convert.ToSingle(My.Forms.Znaczniki_Paski.nud_OdsuniecieBrodzikow.Value) + App.Geometry.ImpositionState.SheetOffsetY + App.Geometry.ImpositionState.PlateIndexB + 10 + 15
+        DrawHorizontalRuler(My.Settings.kolor_TLO, 0, CurrentY + 12, PageMarginLeft)
 
         ' Each left margin segment is drawn only when its width is positive. Zero or negative
         ' widths are skipped.
@@ -283,9 +283,9 @@ Partial Module StripDrawer
         End If
 
         ' BaseX is moved so the right-hand segments, drawn in reverse order, span exactly up to
-        ' the paper width. Width 1020 with ExtraWidth 10, SheetOffsetX 5, SheetMarginX 3 and
+        ' the paper width. Width 1020 with PageMarginRight 10, SheetOffsetX 5, SheetMarginX 3 and
         ' ScaleX 2 gives BaseX 1000. BaseX keeps this value after the method returns.
-        BaseX = Convert.ToSingle(My.Forms.Form_Glowna.NUD_RPapieru_Szer_Cyfra.Value) - (ExtraWidth + App.Geometry.ImpositionState.SheetOffsetX + App.Geometry.ImpositionState.SideMarginMarkLength + App.Geometry.ImpositionState.ScaleX)
+        BaseX = Convert.ToSingle(My.Forms.Form_Glowna.NUD_RPapieru_Szer_Cyfra.Value) - (PageMarginRight + App.Geometry.ImpositionState.SheetOffsetX + App.Geometry.ImpositionState.SideMarginMarkLength + App.Geometry.ImpositionState.ScaleX)
         If App.Geometry.ImpositionState.SideMarginMarkLength > 0 Then
             DrawHorizontalRuler(My.Settings.kolor_TLO, BaseX, CurrentY, App.Geometry.ImpositionState.SideMarginMarkLength)
         End If
@@ -295,7 +295,7 @@ Partial Module StripDrawer
         If App.Geometry.ImpositionState.ScaleX > 0 Then
             DrawHorizontalRuler(My.Settings.kolor_TLO, BaseX, CurrentY, App.Geometry.ImpositionState.ScaleX)
         End If
-        DrawHorizontalRuler(My.Settings.kolor_TLO, BaseX, CurrentY, ExtraWidth)
+        DrawHorizontalRuler(My.Settings.kolor_TLO, BaseX, CurrentY, PageMarginRight)
 
         'Poziom Góra strona A
 

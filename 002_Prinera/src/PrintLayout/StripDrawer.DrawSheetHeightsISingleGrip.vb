@@ -65,7 +65,7 @@ Namespace PrintLayout
             Dim tmp_markH As Single = CurrentY
 
             'TOP
-            BaseX = BaseY + ImpositionState.PaperWidthAdjust - ImpositionState.ScaleX - ImpositionState.SheetOffsetX - ImpositionState.SideMarginMarkLength - 10 - 13
+            BaseX = PageMarginLeft + ImpositionState.PaperWidthAdjust - ImpositionState.ScaleX - ImpositionState.SheetOffsetX - ImpositionState.SideMarginMarkLength - 10 - 13
 
             If Znaczniki_Paski.SB_PasekNaGorze.Value = True And Znaczniki_Paski.sb_PASKI.Value = True Then
                 DrawVerticalRuler(StringTable.StringTable.LookupString(56918), BaseX, 0, My.Settings.MarginesGorny + SettingsExporter.ColorBarHeightMm + Znaczniki_Paski.nud_OdsuniecieBrodzikow.Value + ImpositionState.SheetOffsetY + ImpositionState.PlateIndexB + TopMargin)
@@ -114,8 +114,8 @@ Namespace PrintLayout
 
             '############### PASKI ###########################################
             BaseX = My.Settings.MarginesLewy + ImpositionState.ScaleX + ImpositionState.SheetOffsetX + ImpositionState.SideMarginMarkLength + 10 + 27
-            DrawVerticalRuler(StringTable.StringTable.LookupString(56918), BaseX, 0, BaseOffset)
-            ' Zero-height pieces are skipped. Going down from BaseOffset, the top pieces run
+            DrawVerticalRuler(StringTable.StringTable.LookupString(56918), BaseX, 0, PageMarginTop)
+            ' Zero-height pieces are skipped. Going down from PageMarginTop, the top pieces run
             ' ColorBarHeightMm, gap, SheetOffsetY, PlateIndexB.
             If Znaczniki_Paski.SB_PasekNaGorze.Value = True And Znaczniki_Paski.sb_PASKI.Value = True And SettingsExporter.ColorBarHeightMm > 0 Then
                 DrawVerticalRuler(StringTable.StringTable.LookupString(56918), BaseX, CurrentY, SettingsExporter.ColorBarHeightMm)
@@ -151,7 +151,7 @@ Namespace PrintLayout
             DrawVerticalRuler(StringTable.StringTable.LookupString(56918), BaseX, CurrentY, MARGINES_DOLNY)
 
             'OFFSET?
-            BaseX = BaseY + ImpositionState.ScaleX + ImpositionState.SheetOffsetX + ImpositionState.SideMarginMarkLength + 10 + 36
+            BaseX = PageMarginLeft + ImpositionState.ScaleX + ImpositionState.SheetOffsetX + ImpositionState.SideMarginMarkLength + 10 + 36
 
             ' This column measures from the top of the sheet, apart from the strip chain.
             CurrentY = 0
@@ -175,12 +175,12 @@ Namespace PrintLayout
             If Znaczniki_Paski.SB_PasekNaGorze.Value = True And Znaczniki_Paski.sb_PASKI.Value = True Then
 
 
-                DrawVerticalRuler(StringTable.StringTable.LookupString(56918), BaseX, CurrentY, BaseOffset - dh_max + SettingsExporter.ColorBarHeightMm + Znaczniki_Paski.nud_OdsuniecieBrodzikow.Value - Form_Glowna.NUD_Lapki_I.Value - Form_Glowna.NUD_MarginesDolny_I.Value - (Form_Glowna.NUD_RPlyty_Wys_I.Value - Form_Glowna.NUD_RPapieru_Wys_I.Value - Form_Glowna.NUD_MarginesDolny_I.Value - (Form_Glowna.NUD_MarginesDolny_I.Value - Form_Glowna.NUD_Lapki_I.Value)))
+                DrawVerticalRuler(StringTable.StringTable.LookupString(56918), BaseX, CurrentY, PageMarginTop - dh_max + SettingsExporter.ColorBarHeightMm + Znaczniki_Paski.nud_OdsuniecieBrodzikow.Value - Form_Glowna.NUD_Lapki_I.Value - Form_Glowna.NUD_MarginesDolny_I.Value - (Form_Glowna.NUD_RPlyty_Wys_I.Value - Form_Glowna.NUD_RPapieru_Wys_I.Value - Form_Glowna.NUD_MarginesDolny_I.Value - (Form_Glowna.NUD_MarginesDolny_I.Value - Form_Glowna.NUD_Lapki_I.Value)))
 
             Else
 
 
-                DrawVerticalRuler(StringTable.StringTable.LookupString(56918), BaseX, CurrentY, BaseOffset - dh_max - Form_Glowna.NUD_Lapki_I.Value - Form_Glowna.NUD_MarginesDolny_I.Value - (Form_Glowna.NUD_RPlyty_Wys_I.Value - Form_Glowna.NUD_RPapieru_Wys_I.Value - Form_Glowna.NUD_MarginesDolny_I.Value - (Form_Glowna.NUD_MarginesDolny_I.Value - Form_Glowna.NUD_Lapki_I.Value)))
+                DrawVerticalRuler(StringTable.StringTable.LookupString(56918), BaseX, CurrentY, PageMarginTop - dh_max - Form_Glowna.NUD_Lapki_I.Value - Form_Glowna.NUD_MarginesDolny_I.Value - (Form_Glowna.NUD_RPlyty_Wys_I.Value - Form_Glowna.NUD_RPapieru_Wys_I.Value - Form_Glowna.NUD_MarginesDolny_I.Value - (Form_Glowna.NUD_MarginesDolny_I.Value - Form_Glowna.NUD_Lapki_I.Value)))
 
             End If
 

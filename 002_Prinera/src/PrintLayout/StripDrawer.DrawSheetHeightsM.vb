@@ -1,7 +1,7 @@
 Namespace PrintLayout
 Partial Module StripDrawer
     ''' <summary>
-    ''' Draws the vertical rulers for PageIndex using module state (BaseY, BaseOffset, TopMargin,
+    ''' Draws the vertical rulers for PageIndex using module state (PageMarginLeft, PageMarginTop, TopMargin,
     ''' BottomMargin). It leaves BaseX, CurrentY, CurrentAngleOffset, NextAngleOffset and
     ''' _pageHeight changed. d selects which side's paper-size marks are drawn.
     ''' </summary>
@@ -64,13 +64,13 @@ Partial Module StripDrawer
         Dim hor_N As Single = CurrentY
 
         ' This column mirrors the first: the margin, offset and grip terms are subtracted from
-        ' BaseY + PaperWidthAdjust instead of added, with 13 in place of 7.
-        BaseX = BaseY + App.Geometry.ImpositionState.PaperWidthAdjust - App.Geometry.ImpositionState.ScaleX - App.Geometry.ImpositionState.SheetOffsetX - App.Geometry.ImpositionState.SideMarginMarkLength - 10 - 13
+        ' PageMarginLeft + PaperWidthAdjust instead of added, with 13 in place of 7.
+        BaseX = PageMarginLeft + App.Geometry.ImpositionState.PaperWidthAdjust - App.Geometry.ImpositionState.ScaleX - App.Geometry.ImpositionState.SheetOffsetX - App.Geometry.ImpositionState.SideMarginMarkLength - 10 - 13
 
         If My.Forms.Znaczniki_Paski.SB_PasekNaGorze.Value = True And My.Forms.Znaczniki_Paski.sb_PASKI.Value = True Then
-            DrawVerticalRuler(StringTable.StringTable.LookupString(56918), BaseX, 0, BaseOffset + SettingsExport.SettingsExporter.ColorBarHeightMm + System.Convert.ToSingle(My.Forms.Znaczniki_Paski.nud_OdsuniecieBrodzikow.Value) + App.Geometry.ImpositionState.SheetOffsetY + App.Geometry.ImpositionState.PlateIndexB + TopMargin)
+            DrawVerticalRuler(StringTable.StringTable.LookupString(56918), BaseX, 0, PageMarginTop + SettingsExport.SettingsExporter.ColorBarHeightMm + System.Convert.ToSingle(My.Forms.Znaczniki_Paski.nud_OdsuniecieBrodzikow.Value) + App.Geometry.ImpositionState.SheetOffsetY + App.Geometry.ImpositionState.PlateIndexB + TopMargin)
         Else
-            DrawVerticalRuler(StringTable.StringTable.LookupString(56918), BaseX, 0, BaseOffset + App.Geometry.ImpositionState.SheetOffsetY + App.Geometry.ImpositionState.PlateIndexB + TopMargin)
+            DrawVerticalRuler(StringTable.StringTable.LookupString(56918), BaseX, 0, PageMarginTop + App.Geometry.ImpositionState.SheetOffsetY + App.Geometry.ImpositionState.PlateIndexB + TopMargin)
         End If
 
 
@@ -212,15 +212,15 @@ Partial Module StripDrawer
         If My.Forms.Znaczniki_Paski.SB_PasekNaGorze.Value = True And My.Forms.Znaczniki_Paski.sb_PASKI.Value = True Then
             ' This span starts after TopMargin and is shortened by TopMargin and BottomMargin. For
             ' example, akum_dol 400, limit 10 and margins of 15 and 5 give 390.
-            DrawVerticalRuler(StringTable.StringTable.LookupString(56918), BaseX + 6, BaseOffset + SettingsExport.SettingsExporter.ColorBarHeightMm + System.Convert.ToSingle(My.Forms.Znaczniki_Paski.nud_OdsuniecieBrodzikow.Value) + App.Geometry.ImpositionState.SheetOffsetY + App.Geometry.ImpositionState.PlateIndexB + TopMargin, akum_dol + SettingsExport.SettingsExporter.StripHeightLimit - TopMargin - BottomMargin)
+            DrawVerticalRuler(StringTable.StringTable.LookupString(56918), BaseX + 6, PageMarginTop + SettingsExport.SettingsExporter.ColorBarHeightMm + System.Convert.ToSingle(My.Forms.Znaczniki_Paski.nud_OdsuniecieBrodzikow.Value) + App.Geometry.ImpositionState.SheetOffsetY + App.Geometry.ImpositionState.PlateIndexB + TopMargin, akum_dol + SettingsExport.SettingsExporter.StripHeightLimit - TopMargin - BottomMargin)
         Else
-            DrawVerticalRuler(StringTable.StringTable.LookupString(56918), BaseX + 6, BaseOffset + App.Geometry.ImpositionState.SheetOffsetY + App.Geometry.ImpositionState.PlateIndexB + TopMargin, akum_dol + SettingsExport.SettingsExporter.StripHeightLimit - TopMargin - BottomMargin)
+            DrawVerticalRuler(StringTable.StringTable.LookupString(56918), BaseX + 6, PageMarginTop + App.Geometry.ImpositionState.SheetOffsetY + App.Geometry.ImpositionState.PlateIndexB + TopMargin, akum_dol + SettingsExport.SettingsExporter.StripHeightLimit - TopMargin - BottomMargin)
         End If
 
         ' The third column gives each margin component its own segment, and any component that is
-        ' zero is skipped. BaseOffset and dolny_marg are the exceptions and are always drawn.
+        ' zero is skipped. PageMarginTop and dolny_marg are the exceptions and are always drawn.
         BaseX = My.Settings.MarginesLewy + App.Geometry.ImpositionState.ScaleX + App.Geometry.ImpositionState.SheetOffsetX + App.Geometry.ImpositionState.SideMarginMarkLength + 10 + 27
-        DrawVerticalRuler(StringTable.StringTable.LookupString(56918), BaseX, 0, BaseOffset)
+        DrawVerticalRuler(StringTable.StringTable.LookupString(56918), BaseX, 0, PageMarginTop)
 
 
         '-----------------------------------------------------------------------------------------------------------------------------
@@ -255,7 +255,7 @@ Partial Module StripDrawer
 
         DrawVerticalRuler(StringTable.StringTable.LookupString(56918), BaseX, CurrentY, dolny_marg)
         '-----------------------------------------------------------------------------------------------------------------------------
-        BaseX = BaseY + App.Geometry.ImpositionState.ScaleX + App.Geometry.ImpositionState.SheetOffsetX + App.Geometry.ImpositionState.SideMarginMarkLength + 10 + 36
+        BaseX = PageMarginLeft + App.Geometry.ImpositionState.ScaleX + App.Geometry.ImpositionState.SheetOffsetX + App.Geometry.ImpositionState.SideMarginMarkLength + 10 + 36
 
 
         CurrentY = 0
@@ -273,13 +273,13 @@ Partial Module StripDrawer
         DrawVerticalRuler(StringTable.StringTable.LookupString(56918), BaseX, CurrentY, CSng(My.Forms.Form_Glowna.NUD_Lapki_I.Value))
 
         If My.Forms.Znaczniki_Paski.SB_PasekNaGorze.Value = True And My.Forms.Znaczniki_Paski.sb_PASKI.Value = True Then
-            ' The remaining height is BaseOffset less V_lengthA, Lapki, the bottom margin and the
+            ' The remaining height is PageMarginTop less V_lengthA, Lapki, the bottom margin and the
             ' plate-minus-paper term, with the top-strip amounts added back when that strip is on.
             ' These terms read NUD_MarginesDolny_I directly, not dolny_marg, so sb_PoleZadruku
             ' does not change them.
-            DrawVerticalRuler(StringTable.StringTable.LookupString(56918), BaseX, CurrentY, BaseOffset - V_lengthA + SettingsExport.SettingsExporter.ColorBarHeightMm + System.Convert.ToSingle(My.Forms.Znaczniki_Paski.nud_OdsuniecieBrodzikow.Value) - CSng(My.Forms.Form_Glowna.NUD_Lapki_I.Value) - CSng(My.Forms.Form_Glowna.NUD_MarginesDolny_I.Value) - CSng(My.Forms.Form_Glowna.NUD_RPlyty_Wys_I.Value - My.Forms.Form_Glowna.NUD_RPapieru_Wys_I.Value - My.Forms.Form_Glowna.NUD_MarginesDolny_I.Value - (My.Forms.Form_Glowna.NUD_MarginesDolny_I.Value - My.Forms.Form_Glowna.NUD_Lapki_I.Value)))
+            DrawVerticalRuler(StringTable.StringTable.LookupString(56918), BaseX, CurrentY, PageMarginTop - V_lengthA + SettingsExport.SettingsExporter.ColorBarHeightMm + System.Convert.ToSingle(My.Forms.Znaczniki_Paski.nud_OdsuniecieBrodzikow.Value) - CSng(My.Forms.Form_Glowna.NUD_Lapki_I.Value) - CSng(My.Forms.Form_Glowna.NUD_MarginesDolny_I.Value) - CSng(My.Forms.Form_Glowna.NUD_RPlyty_Wys_I.Value - My.Forms.Form_Glowna.NUD_RPapieru_Wys_I.Value - My.Forms.Form_Glowna.NUD_MarginesDolny_I.Value - (My.Forms.Form_Glowna.NUD_MarginesDolny_I.Value - My.Forms.Form_Glowna.NUD_Lapki_I.Value)))
         Else
-            DrawVerticalRuler(StringTable.StringTable.LookupString(56918), BaseX, CurrentY, BaseOffset - V_lengthA - CSng(My.Forms.Form_Glowna.NUD_Lapki_I.Value) - CSng(My.Forms.Form_Glowna.NUD_MarginesDolny_I.Value) - CSng(My.Forms.Form_Glowna.NUD_RPlyty_Wys_I.Value - My.Forms.Form_Glowna.NUD_RPapieru_Wys_I.Value - My.Forms.Form_Glowna.NUD_MarginesDolny_I.Value - (My.Forms.Form_Glowna.NUD_MarginesDolny_I.Value - My.Forms.Form_Glowna.NUD_Lapki_I.Value)))
+            DrawVerticalRuler(StringTable.StringTable.LookupString(56918), BaseX, CurrentY, PageMarginTop - V_lengthA - CSng(My.Forms.Form_Glowna.NUD_Lapki_I.Value) - CSng(My.Forms.Form_Glowna.NUD_MarginesDolny_I.Value) - CSng(My.Forms.Form_Glowna.NUD_RPlyty_Wys_I.Value - My.Forms.Form_Glowna.NUD_RPapieru_Wys_I.Value - My.Forms.Form_Glowna.NUD_MarginesDolny_I.Value - (My.Forms.Form_Glowna.NUD_MarginesDolny_I.Value - My.Forms.Form_Glowna.NUD_Lapki_I.Value)))
         End If
 
         Dim V_lengthB As Single = 0

@@ -277,20 +277,20 @@ Partial Module StripDrawer
             DrawHorizontalRuler(StringTable.StringTable.LookupString(56918), BaseX, CurrentY, _pageWidth)
 
             ' Closing segment on the right edge.
-            DrawHorizontalRuler(StringTable.StringTable.LookupString(56918), BaseX, CurrentY, BottomMargin2 + ExtraWidth + ImpositionState.ScaleX + ImpositionState.SheetOffsetX + ImpositionState.SideMarginMarkLength)
+            DrawHorizontalRuler(StringTable.StringTable.LookupString(56918), BaseX, CurrentY, BottomMargin2 + PageMarginRight + ImpositionState.ScaleX + ImpositionState.SheetOffsetX + ImpositionState.SideMarginMarkLength)
 
             ' Starts BottomMargin3 further right than the top dimension line, and its length drops
             ' BottomMargin3 and BottomMargin2 from Sadd.
             DrawHorizontalRuler(StringTable.StringTable.LookupString(56918), My.Settings.MarginesLewy + ImpositionState.ScaleX + ImpositionState.SheetOffsetX + ImpositionState.SideMarginMarkLength + BottomMargin3, CurrentY + 6.0!, Sadd - BottomMargin3 - BottomMargin2 + SettingsExporter.XPosition + ZapasNaObciecie)
         Else
-            DrawHorizontalRuler(StringTable.StringTable.LookupString(56918), BaseX, CurrentY, BottomMargin2 + ExtraWidth + ImpositionState.ScaleX + ImpositionState.SheetOffsetX + ImpositionState.SideMarginMarkLength)
+            DrawHorizontalRuler(StringTable.StringTable.LookupString(56918), BaseX, CurrentY, BottomMargin2 + PageMarginRight + ImpositionState.ScaleX + ImpositionState.SheetOffsetX + ImpositionState.SideMarginMarkLength)
 
 
             DrawHorizontalRuler(StringTable.StringTable.LookupString(56918), My.Settings.MarginesLewy + ImpositionState.ScaleX + ImpositionState.SheetOffsetX + ImpositionState.SideMarginMarkLength + BottomMargin3, CurrentY + 6.0!, Sadd - BottomMargin3 - BottomMargin2 + SettingsExporter.XPosition + ZapasNaObciecie)
         End If
         ' Info-block row. Unlike the top row, ColorBarHeightMm and the strip offset are added regardless of
         ' the strip switches; together with the 12 added below, the fixed part is 25 + 12 = 37.
-        CurrentY = BaseOffset + SettingsExporter.ColorBarHeightMm + Convert.ToSingle(My.Forms.Znaczniki_Paski.nud_OdsuniecieBrodzikow.Value) + ImpositionState.SheetOffsetY + ImpositionState.PlateIndexB + 10 + 15.0!
+        CurrentY = PageMarginTop + SettingsExporter.ColorBarHeightMm + Convert.ToSingle(My.Forms.Znaczniki_Paski.nud_OdsuniecieBrodzikow.Value) + ImpositionState.SheetOffsetY + ImpositionState.PlateIndexB + 10 + 15.0!
 
         BaseX = 0.0!
         CurrentY += 12.0!
@@ -312,7 +312,7 @@ Partial Module StripDrawer
         ' Plate overhang on each side, e.g. (1030 - 1000) / 2 = 15.
         DrawHorizontalRuler(StringTable.StringTable.LookupString(56918), BaseX, CurrentY, Convert.ToSingle((My.Forms.Form_Glowna.NUD_RPlyty_Szer_I.Value - My.Forms.Form_Glowna.NUD_RPapieru_Szer_I.Value) / 2))
 
-        DrawHorizontalRuler(StringTable.StringTable.LookupString(56918), BaseX, CurrentY, BaseY - Convert.ToSingle((My.Forms.Form_Glowna.NUD_RPlyty_Szer_I.Value - My.Forms.Form_Glowna.NUD_RPapieru_Szer_I.Value) / 2) - Xprim)
+        DrawHorizontalRuler(StringTable.StringTable.LookupString(56918), BaseX, CurrentY, PageMarginLeft - Convert.ToSingle((My.Forms.Form_Glowna.NUD_RPlyty_Szer_I.Value - My.Forms.Form_Glowna.NUD_RPapieru_Szer_I.Value) / 2) - Xprim)
 
         ' Zero or negative edge parts are skipped.
         If ImpositionState.ScaleX > 0.0! Then
@@ -332,9 +332,9 @@ Partial Module StripDrawer
         ' 4) = 1068. The full width is Final_HPZ when sb_RozmiarMakiety is on, otherwise the plate
         ' width.
         If My.Forms.Form_Glowna.sb_RozmiarMakiety.Checked = True Then
-            BaseX = My.Forms.Form_Glowna.Final_HPZ - (ExtraWidth + ImpositionState.SheetOffsetX + ImpositionState.SideMarginMarkLength + ImpositionState.ScaleX)
+            BaseX = My.Forms.Form_Glowna.Final_HPZ - (PageMarginRight + ImpositionState.SheetOffsetX + ImpositionState.SideMarginMarkLength + ImpositionState.ScaleX)
         End If
-        If My.Forms.Form_Glowna.sb_RozmiarMakiety.Checked = False Then BaseX = Convert.ToSingle(My.Forms.Form_Glowna.NUD_RPlyty_Szer_I.Value) - (ExtraWidth + ImpositionState.SheetOffsetX + ImpositionState.SideMarginMarkLength + ImpositionState.ScaleX)
+        If My.Forms.Form_Glowna.sb_RozmiarMakiety.Checked = False Then BaseX = Convert.ToSingle(My.Forms.Form_Glowna.NUD_RPlyty_Szer_I.Value) - (PageMarginRight + ImpositionState.SheetOffsetX + ImpositionState.SideMarginMarkLength + ImpositionState.ScaleX)
 
         ' The right side mirrors the left: the same parts in reverse order, ending with Xprim.
         If ImpositionState.SideMarginMarkLength > 0 Then
@@ -350,7 +350,7 @@ Partial Module StripDrawer
             DrawHorizontalRuler(StringTable.StringTable.LookupString(56918), BaseX, CurrentY, ImpositionState.ScaleX)
         End If
 
-        DrawHorizontalRuler(StringTable.StringTable.LookupString(56918), BaseX, CurrentY, BaseY - Convert.ToSingle((My.Forms.Form_Glowna.NUD_RPlyty_Szer_I.Value - My.Forms.Form_Glowna.NUD_RPapieru_Szer_I.Value) / 2) - Xprim)
+        DrawHorizontalRuler(StringTable.StringTable.LookupString(56918), BaseX, CurrentY, PageMarginLeft - Convert.ToSingle((My.Forms.Form_Glowna.NUD_RPlyty_Szer_I.Value - My.Forms.Form_Glowna.NUD_RPapieru_Szer_I.Value) / 2) - Xprim)
         DrawHorizontalRuler(StringTable.StringTable.LookupString(56918), BaseX, CurrentY, Convert.ToSingle((My.Forms.Form_Glowna.NUD_RPlyty_Szer_I.Value - My.Forms.Form_Glowna.NUD_RPapieru_Szer_I.Value) / 2))
 
         If Xprim > 0.0! Then

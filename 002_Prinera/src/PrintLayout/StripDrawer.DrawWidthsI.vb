@@ -9,12 +9,12 @@ Partial Module StripDrawer
         If (My.Forms.Znaczniki_Paski.SB_PasekNaGorze.Value And My.Forms.Znaczniki_Paski.sb_PASKI.Value) Then
             ' d is 1-based; every grid below is read at d - 1, so d = 0 throws
             ' IndexOutOfRangeException.
-            CurrentY = BaseOffset + SettingsExporter.ColorBarHeightMm + System.Convert.ToSingle(My.Forms.Znaczniki_Paski.nud_OdsuniecieBrodzikow.Value) + ImpositionState.SheetOffsetY + ImpositionState.PlateIndexB + TopMargin + 7
+            CurrentY = PageMarginTop + SettingsExporter.ColorBarHeightMm + System.Convert.ToSingle(My.Forms.Znaczniki_Paski.nud_OdsuniecieBrodzikow.Value) + ImpositionState.SheetOffsetY + ImpositionState.PlateIndexB + TopMargin + 7
         Else
-            CurrentY = BaseOffset + ImpositionState.SheetOffsetY + ImpositionState.PlateIndexB + TopMargin + 7
+            CurrentY = PageMarginTop + ImpositionState.SheetOffsetY + ImpositionState.PlateIndexB + TopMargin + 7
         End If
 
-        DrawHorizontalRuler(StringTable.StringTable.LookupString(56918), 0, CurrentY, BaseY + ImpositionState.ScaleX + ImpositionState.SheetOffsetX + ImpositionState.SideMarginMarkLength)
+        DrawHorizontalRuler(StringTable.StringTable.LookupString(56918), 0, CurrentY, PageMarginLeft + ImpositionState.ScaleX + ImpositionState.SheetOffsetX + ImpositionState.SideMarginMarkLength)
         Dim x0 As Single = 0
         Dim i As Integer
         For i = 1 To ImpositionState.PlateColumnsCount
@@ -28,18 +28,18 @@ Partial Module StripDrawer
 
         Next
 
-        DrawHorizontalRuler(StringTable.StringTable.LookupString(56918), BaseX, CurrentY, ExtraWidth + ImpositionState.ScaleX + ImpositionState.SheetOffsetX + ImpositionState.SideMarginMarkLength)
+        DrawHorizontalRuler(StringTable.StringTable.LookupString(56918), BaseX, CurrentY, PageMarginRight + ImpositionState.ScaleX + ImpositionState.SheetOffsetX + ImpositionState.SideMarginMarkLength)
 
-        DrawHorizontalRuler(StringTable.StringTable.LookupString(56918), BaseY + ImpositionState.ScaleX + ImpositionState.SheetOffsetX + ImpositionState.SideMarginMarkLength, CurrentY + 6, x0 + SettingsExporter.XPosition)
+        DrawHorizontalRuler(StringTable.StringTable.LookupString(56918), PageMarginLeft + ImpositionState.ScaleX + ImpositionState.SheetOffsetX + ImpositionState.SideMarginMarkLength, CurrentY + 6, x0 + SettingsExporter.XPosition)
         ' The same middle column that set _indentWidth above: 7 columns read column 3 and 5
         ' read column 2.
         If ImpositionState.CellWidthGrid(ImpositionState.PlateColumnsCount \ 2, d - 1) > 0 And SettingsExporter.XPosition > 0 Then DrawHorizontalRuler(StringTable.StringTable.LookupString(56918), _indentWidth, CurrentY - 12, ImpositionState.CellWidthGrid(ImpositionState.PlateColumnsCount \ 2, d - 1) + SettingsExporter.XPosition)
         ' The bottom strip is measured up from the adjusted paper height; when the bottom bar is
         ' on, it moves further up by the bar and the nudge spacing.
-        CurrentY = BaseOffset + ImpositionState.PaperHeightAdjust - ImpositionState.SheetOffsetY - ImpositionState.PlateIndexC - 10 - 13
+        CurrentY = PageMarginTop + ImpositionState.PaperHeightAdjust - ImpositionState.SheetOffsetY - ImpositionState.PlateIndexC - 10 - 13
         If (My.Forms.Znaczniki_Paski.SB_PasekNaDole.Value And My.Forms.Znaczniki_Paski.sb_PASKI.Value) Then CurrentY = CurrentY - SettingsExporter.ColorBarHeightMm - System.Convert.ToSingle(My.Forms.Znaczniki_Paski.nud_OdsuniecieBrodzikow.Value)
 
-        DrawHorizontalRuler(StringTable.StringTable.LookupString(56918), 0, CurrentY, BaseY + ImpositionState.ScaleX + ImpositionState.SheetOffsetX + ImpositionState.SideMarginMarkLength + BottomMargin3)
+        DrawHorizontalRuler(StringTable.StringTable.LookupString(56918), 0, CurrentY, PageMarginLeft + ImpositionState.ScaleX + ImpositionState.SheetOffsetX + ImpositionState.SideMarginMarkLength + BottomMargin3)
         ' Each step pairs column i with i + 1, so the last column is drawn after the loop. A
         ' single column skips the loop.
         For i = 1 To ImpositionState.PlateColumnsCount - 1
@@ -70,18 +70,18 @@ Partial Module StripDrawer
         If ImpositionState.CutMarkFlagGrid(ImpositionState.PlateColumnsCount, ImpositionState.PlateRowCount, ImpositionState.ActiveSheetIndex, d - 1) = 180 Then RightSpacing = My.Forms.Form_PasekWykonaj.NUD_Sl_i_Value
         If ImpositionState.CutMarkFlagGrid(ImpositionState.PlateColumnsCount, ImpositionState.PlateRowCount, ImpositionState.ActiveSheetIndex, d - 1) = 90 Then RightSpacing = My.Forms.Form_PasekWykonaj.NUD_Sg_i_Value
         If ImpositionState.CutMarkFlagGrid(ImpositionState.PlateColumnsCount, ImpositionState.PlateRowCount, ImpositionState.ActiveSheetIndex, d - 1) = 270 Then RightSpacing = My.Forms.Form_PasekWykonaj.NUD_Sd_i_Value
-        DrawHorizontalRuler(StringTable.StringTable.LookupString(56918), BaseX, CurrentY, RightSpacing + ImpositionState.CellWidthGrid(ImpositionState.PlateColumnsCount, d - 1) + ExtraWidth + ImpositionState.ScaleX + ImpositionState.SheetOffsetX + ImpositionState.SideMarginMarkLength)
+        DrawHorizontalRuler(StringTable.StringTable.LookupString(56918), BaseX, CurrentY, RightSpacing + ImpositionState.CellWidthGrid(ImpositionState.PlateColumnsCount, d - 1) + PageMarginRight + ImpositionState.ScaleX + ImpositionState.SheetOffsetX + ImpositionState.SideMarginMarkLength)
 
-        DrawHorizontalRuler(StringTable.StringTable.LookupString(56918), BaseY + ImpositionState.ScaleX + ImpositionState.SheetOffsetX + ImpositionState.SideMarginMarkLength + BottomMargin3, CurrentY + 6, x0 - BottomMargin3 - BottomMargin2 + SettingsExporter.XPosition)
+        DrawHorizontalRuler(StringTable.StringTable.LookupString(56918), PageMarginLeft + ImpositionState.ScaleX + ImpositionState.SheetOffsetX + ImpositionState.SideMarginMarkLength + BottomMargin3, CurrentY + 6, x0 - BottomMargin3 - BottomMargin2 + SettingsExporter.XPosition)
         ' This row always includes the bar offset, whether or not the top bar is enabled.
-        CurrentY = BaseOffset + SettingsExporter.ColorBarHeightMm + System.Convert.ToSingle(My.Forms.Znaczniki_Paski.nud_OdsuniecieBrodzikow.Value) + ImpositionState.SheetOffsetY + ImpositionState.PlateIndexB + 10 + 25
+        CurrentY = PageMarginTop + SettingsExporter.ColorBarHeightMm + System.Convert.ToSingle(My.Forms.Znaczniki_Paski.nud_OdsuniecieBrodzikow.Value) + ImpositionState.SheetOffsetY + ImpositionState.PlateIndexB + 10 + 25
 
         If ImpositionState.ScaleX > 0 Then DrawHorizontalRuler(StringTable.StringTable.LookupString(56918), 0, CurrentY, ImpositionState.ScaleX)
         If ImpositionState.SheetOffsetX > 0 Then DrawHorizontalRuler(StringTable.StringTable.LookupString(56918), BaseX, CurrentY, ImpositionState.SheetOffsetX)
         If ImpositionState.SideMarginMarkLength > 0 Then DrawHorizontalRuler(StringTable.StringTable.LookupString(56918), BaseX, CurrentY, ImpositionState.SideMarginMarkLength)
         ' BaseX is moved to mirror the left markers from the right paper edge. It stays changed
         ' after this call.
-        BaseX = ImpositionState.PaperWidthAdjust - (ExtraWidth + ImpositionState.SheetOffsetX + ImpositionState.SideMarginMarkLength + ImpositionState.ScaleX)
+        BaseX = ImpositionState.PaperWidthAdjust - (PageMarginRight + ImpositionState.SheetOffsetX + ImpositionState.SideMarginMarkLength + ImpositionState.ScaleX)
         ' These are drawn in reverse order, so the right side reads as a mirror image of the left.
         If ImpositionState.SideMarginMarkLength > 0 Then DrawHorizontalRuler(StringTable.StringTable.LookupString(56918), BaseX, CurrentY, ImpositionState.SideMarginMarkLength)
         If ImpositionState.SheetOffsetX > 0 Then DrawHorizontalRuler(StringTable.StringTable.LookupString(56918), BaseX, CurrentY, ImpositionState.SheetOffsetX)

@@ -9,16 +9,16 @@ Partial Module StripDrawer
     If My.Forms.Znaczniki_Paski.SB_PasekNaGorze.Value And My.Forms.Znaczniki_Paski.sb_PASKI.Value = True Then
         ' The offset and spacing are added only when the top strip and strips are both switched
         ' on.
-        CurrentY = BaseOffset + SettingsExport.SettingsExporter.ColorBarHeightMm + CSng(My.Forms.Znaczniki_Paski.nud_OdsuniecieBrodzikow.Value) + App.Geometry.ImpositionState.SheetOffsetY + App.Geometry.ImpositionState.PlateIndexB + TopMargin + 7
+        CurrentY = PageMarginTop + SettingsExport.SettingsExporter.ColorBarHeightMm + CSng(My.Forms.Znaczniki_Paski.nud_OdsuniecieBrodzikow.Value) + App.Geometry.ImpositionState.SheetOffsetY + App.Geometry.ImpositionState.PlateIndexB + TopMargin + 7
     Else
-        CurrentY = BaseOffset + App.Geometry.ImpositionState.SheetOffsetY + App.Geometry.ImpositionState.PlateIndexB + TopMargin + 7
+        CurrentY = PageMarginTop + App.Geometry.ImpositionState.SheetOffsetY + App.Geometry.ImpositionState.PlateIndexB + TopMargin + 7
     End If
 
     Dim i As Integer
     Dim pozycjaY As Single = 0
     '***************GORNE PASKI
     'GORA POD INDEKS
-        DrawHorizontalRuler("5918", 0, CurrentY, BaseY + App.Geometry.ImpositionState.ScaleX + App.Geometry.ImpositionState.SheetOffsetX + App.Geometry.ImpositionState.SideMarginMarkLength)
+        DrawHorizontalRuler("5918", 0, CurrentY, PageMarginLeft + App.Geometry.ImpositionState.ScaleX + App.Geometry.ImpositionState.SheetOffsetX + App.Geometry.ImpositionState.SideMarginMarkLength)
         'paska krojcza
         For i = 1 To StripCount2
             DrawHorizontalRuler("5918", BaseX, CurrentY, My.Forms.Form_PasekWykonaj.virt_BruttoH)
@@ -33,12 +33,12 @@ Partial Module StripDrawer
             pozycjaY += My.Forms.Form_PasekWykonaj.virt_BruttoH
         Next
     'PASEK BOCZNY PRAWY
-    DrawHorizontalRuler("5918", BaseX, CurrentY, ExtraWidth + App.Geometry.ImpositionState.ScaleX + App.Geometry.ImpositionState.SheetOffsetX + App.Geometry.ImpositionState.SideMarginMarkLength)
+    DrawHorizontalRuler("5918", BaseX, CurrentY, PageMarginRight + App.Geometry.ImpositionState.ScaleX + App.Geometry.ImpositionState.SheetOffsetX + App.Geometry.ImpositionState.SideMarginMarkLength)
     'PASEK BOCZNY LEWY
-    DrawHorizontalRuler("5918", BaseY + App.Geometry.ImpositionState.ScaleX + App.Geometry.ImpositionState.SheetOffsetX + App.Geometry.ImpositionState.SideMarginMarkLength, CurrentY + 6, pozycjaY + SettingsExport.SettingsExporter.XPosition)
+    DrawHorizontalRuler("5918", PageMarginLeft + App.Geometry.ImpositionState.ScaleX + App.Geometry.ImpositionState.SheetOffsetX + App.Geometry.ImpositionState.SideMarginMarkLength, CurrentY + 6, pozycjaY + SettingsExport.SettingsExporter.XPosition)
 
     'DOLNA KRAWEDZ Papieru
-    CurrentY = BaseOffset + App.Geometry.ImpositionState.PaperHeightAdjust - App.Geometry.ImpositionState.SheetOffsetY - App.Geometry.ImpositionState.PlateIndexC - 10 - 13
+    CurrentY = PageMarginTop + App.Geometry.ImpositionState.PaperHeightAdjust - App.Geometry.ImpositionState.SheetOffsetY - App.Geometry.ImpositionState.PlateIndexC - 10 - 13
     If My.Forms.Znaczniki_Paski.SB_PasekNaDole.Value And My.Forms.Znaczniki_Paski.sb_PASKI.Value Then
         ' This moves the bottom strip up by the same amount the top strip moves down when strips
         ' are enabled.
@@ -47,7 +47,7 @@ Partial Module StripDrawer
 
     '***************DOLNE PASKI
     'DOL POD INDEKS
-        DrawHorizontalRuler("5918", 0, CurrentY, BaseY + App.Geometry.ImpositionState.ScaleX + App.Geometry.ImpositionState.SheetOffsetX + App.Geometry.ImpositionState.SideMarginMarkLength + BottomMargin3)
+        DrawHorizontalRuler("5918", 0, CurrentY, PageMarginLeft + App.Geometry.ImpositionState.ScaleX + App.Geometry.ImpositionState.SheetOffsetX + App.Geometry.ImpositionState.SideMarginMarkLength + BottomMargin3)
         'paska krojcza
         RightSpacing = CSng(My.Forms.Form_Glowna.NUD_Sl_i.Value)
         LeftSpacing = CSng(My.Forms.Form_Glowna.NUD_Sl_i.Value)
@@ -68,13 +68,13 @@ Partial Module StripDrawer
     ' With StripCount2 of 1 or less, the loop is skipped and the spacings set before it are used.
     DrawHorizontalRuler("5918", BaseX, CurrentY, My.Forms.Form_PasekWykonaj.virt_BruttoH - RightSpacing - LeftSpacing)
     'PASEK BOCZNY PRAWY
-    DrawHorizontalRuler("5918", BaseX, CurrentY, RightSpacing + ExtraWidth + App.Geometry.ImpositionState.ScaleX + App.Geometry.ImpositionState.SheetOffsetX + App.Geometry.ImpositionState.SideMarginMarkLength)
+    DrawHorizontalRuler("5918", BaseX, CurrentY, RightSpacing + PageMarginRight + App.Geometry.ImpositionState.ScaleX + App.Geometry.ImpositionState.SheetOffsetX + App.Geometry.ImpositionState.SideMarginMarkLength)
     'PASEK BOCZNY LEWY
-    DrawHorizontalRuler("5918", BaseY + App.Geometry.ImpositionState.ScaleX + App.Geometry.ImpositionState.SheetOffsetX + App.Geometry.ImpositionState.SideMarginMarkLength + BottomMargin3, CurrentY + 6, pozycjaY - BottomMargin3 - BottomMargin2 + SettingsExport.SettingsExporter.XPosition)
+    DrawHorizontalRuler("5918", PageMarginLeft + App.Geometry.ImpositionState.ScaleX + App.Geometry.ImpositionState.SheetOffsetX + App.Geometry.ImpositionState.SideMarginMarkLength + BottomMargin3, CurrentY + 6, pozycjaY - BottomMargin3 - BottomMargin2 + SettingsExport.SettingsExporter.XPosition)
 
 
     '***************NASTEPNY KRAWEDZ BRZEGU-----------------------
-    CurrentY = BaseOffset + SettingsExport.SettingsExporter.ColorBarHeightMm + CSng(My.Forms.Znaczniki_Paski.nud_OdsuniecieBrodzikow.Value) + App.Geometry.ImpositionState.SheetOffsetY + App.Geometry.ImpositionState.PlateIndexB + 10 + 25
+    CurrentY = PageMarginTop + SettingsExport.SettingsExporter.ColorBarHeightMm + CSng(My.Forms.Znaczniki_Paski.nud_OdsuniecieBrodzikow.Value) + App.Geometry.ImpositionState.SheetOffsetY + App.Geometry.ImpositionState.PlateIndexB + 10 + 25
     'notatnik na brzegu
     If App.Geometry.ImpositionState.ScaleX > 0 Then DrawHorizontalRuler("5918", 0, CurrentY, App.Geometry.ImpositionState.ScaleX)
     'pasek lewy
@@ -83,7 +83,7 @@ Partial Module StripDrawer
     If App.Geometry.ImpositionState.SideMarginMarkLength > 0 Then DrawHorizontalRuler("5918", BaseX, CurrentY, App.Geometry.ImpositionState.SideMarginMarkLength)
     ' BaseX moves to the right edge: paper width less the four right-side widths. For example,
     ' 1000 − (10 + 5 + 5 + 5) = 975.
-    BaseX = App.Geometry.ImpositionState.PaperWidthAdjust - (ExtraWidth + App.Geometry.ImpositionState.SheetOffsetX + App.Geometry.ImpositionState.SideMarginMarkLength + App.Geometry.ImpositionState.ScaleX)
+    BaseX = App.Geometry.ImpositionState.PaperWidthAdjust - (PageMarginRight + App.Geometry.ImpositionState.SheetOffsetX + App.Geometry.ImpositionState.SideMarginMarkLength + App.Geometry.ImpositionState.ScaleX)
     'pasek gorny krojczy
     If App.Geometry.ImpositionState.SideMarginMarkLength > 0 Then DrawHorizontalRuler("5918", BaseX, CurrentY, App.Geometry.ImpositionState.SideMarginMarkLength)
     'pasek gorny krojczy

@@ -16,13 +16,13 @@ Partial Module StripDrawer
         If My.Forms.Znaczniki_Paski.SB_PasekNaGorze.Value And My.Forms.Znaczniki_Paski.sb_PASKI.Value Then
             ' The top row moves down by the bar height and the bar offset only when the top bar
             ' and the bars are both switched on. The constant 10 + 7 is added in both branches.
-            CurrentY = BaseOffset + SettingsExport.SettingsExporter.ColorBarHeightMm + My.Forms.Znaczniki_Paski.nud_OdsuniecieBrodzikow.Value + App.Geometry.ImpositionState.SheetOffsetY + App.Geometry.ImpositionState.PlateIndexB + 10 + 7
+            CurrentY = PageMarginTop + SettingsExport.SettingsExporter.ColorBarHeightMm + My.Forms.Znaczniki_Paski.nud_OdsuniecieBrodzikow.Value + App.Geometry.ImpositionState.SheetOffsetY + App.Geometry.ImpositionState.PlateIndexB + 10 + 7
         Else
-            CurrentY = BaseOffset + App.Geometry.ImpositionState.SheetOffsetY + App.Geometry.ImpositionState.PlateIndexB + 10 + 7
+            CurrentY = PageMarginTop + App.Geometry.ImpositionState.SheetOffsetY + App.Geometry.ImpositionState.PlateIndexB + 10 + 7
         End If
 
         'Granice składek w marginesach APS dla HI
-        DrawHorizontalRuler(StringTable.StringTable.LookupString(56918), 0, CurrentY, BaseY + App.Geometry.ImpositionState.ScaleX + App.Geometry.ImpositionState.SheetOffsetX + App.Geometry.ImpositionState.SideMarginMarkLength)
+        DrawHorizontalRuler(StringTable.StringTable.LookupString(56918), 0, CurrentY, PageMarginLeft + App.Geometry.ImpositionState.ScaleX + App.Geometry.ImpositionState.SheetOffsetX + App.Geometry.ImpositionState.SideMarginMarkLength)
 
         For i1 As Integer = 1 To Imposition.LayoutCalculator.CurrentMode
             DrawHorizontalRuler(StringTable.StringTable.LookupString(56918), BaseX, CurrentY, App.Geometry.ImpositionState.StripWidth)
@@ -58,7 +58,7 @@ Partial Module StripDrawer
             y = y + App.Geometry.ImpositionState.StripWidth
         Next
 
-        DrawHorizontalRuler(StringTable.StringTable.LookupString(56918), BaseX, CurrentY, ExtraWidth + App.Geometry.ImpositionState.ScaleX + App.Geometry.ImpositionState.SheetOffsetX + App.Geometry.ImpositionState.SideMarginMarkLength)
+        DrawHorizontalRuler(StringTable.StringTable.LookupString(56918), BaseX, CurrentY, PageMarginRight + App.Geometry.ImpositionState.ScaleX + App.Geometry.ImpositionState.SheetOffsetX + App.Geometry.ImpositionState.SideMarginMarkLength)
 
         'Granice składek w marginesach APS dla NI
         If My.Forms.Form_Glowna.ButtonX_12.Checked _
@@ -73,15 +73,15 @@ Partial Module StripDrawer
 
         ' This line sits 6 below the labels and starts after the left margin block. Its span is y
         ' + XPosition + w. For example, 200 + 8 + 12 = 220.
-        DrawHorizontalRuler(StringTable.StringTable.LookupString(56918), BaseY + App.Geometry.ImpositionState.ScaleX + App.Geometry.ImpositionState.SheetOffsetX + App.Geometry.ImpositionState.SideMarginMarkLength, CurrentY + 6, y + SettingsExport.SettingsExporter.XPosition + w)
+        DrawHorizontalRuler(StringTable.StringTable.LookupString(56918), PageMarginLeft + App.Geometry.ImpositionState.ScaleX + App.Geometry.ImpositionState.SheetOffsetX + App.Geometry.ImpositionState.SideMarginMarkLength, CurrentY + 6, y + SettingsExport.SettingsExporter.XPosition + w)
 
         ' The bottom row mirrors the top one, measured up from PaperHeightAdjust. Its bar offset
         ' is subtracted only when the bottom bar and the bars are both on.
-        CurrentY = BaseOffset + App.Geometry.ImpositionState.PaperHeightAdjust - App.Geometry.ImpositionState.SheetOffsetY - App.Geometry.ImpositionState.PlateIndexC - 10 - 13
+        CurrentY = PageMarginTop + App.Geometry.ImpositionState.PaperHeightAdjust - App.Geometry.ImpositionState.SheetOffsetY - App.Geometry.ImpositionState.PlateIndexC - 10 - 13
         If My.Forms.Znaczniki_Paski.SB_PasekNaDole.Value And My.Forms.Znaczniki_Paski.sb_PASKI.Value Then
             CurrentY = CurrentY - SettingsExport.SettingsExporter.ColorBarHeightMm - My.Forms.Znaczniki_Paski.nud_OdsuniecieBrodzikow.Value
         End If
-        DrawHorizontalRuler(StringTable.StringTable.LookupString(56918), 0, CurrentY, BaseY + App.Geometry.ImpositionState.ScaleX + App.Geometry.ImpositionState.SheetOffsetX + App.Geometry.ImpositionState.SideMarginMarkLength + BottomMargin3)
+        DrawHorizontalRuler(StringTable.StringTable.LookupString(56918), 0, CurrentY, PageMarginLeft + App.Geometry.ImpositionState.ScaleX + App.Geometry.ImpositionState.SheetOffsetX + App.Geometry.ImpositionState.SideMarginMarkLength + BottomMargin3)
 
         ' A later checked button overrides an earlier one, giving the range c..s: 2 and 4 pages
         ' give 1..1, 8 gives 3..3, 12 gives 4..5 and 16 gives 5..7. With none checked, c = s = 0
@@ -251,21 +251,21 @@ Partial Module StripDrawer
         If Not My.Forms.Form_Glowna.ButtonX_2.Checked Then
 
             DrawHorizontalRuler(StringTable.StringTable.LookupString(56918), BaseX, CurrentY, _pageWidth)
-            DrawHorizontalRuler(StringTable.StringTable.LookupString(56918), BaseX, CurrentY, BottomMargin2 + ExtraWidth + App.Geometry.ImpositionState.ScaleX + App.Geometry.ImpositionState.SheetOffsetX + App.Geometry.ImpositionState.SideMarginMarkLength)
+            DrawHorizontalRuler(StringTable.StringTable.LookupString(56918), BaseX, CurrentY, BottomMargin2 + PageMarginRight + App.Geometry.ImpositionState.ScaleX + App.Geometry.ImpositionState.SheetOffsetX + App.Geometry.ImpositionState.SideMarginMarkLength)
             ' This line starts BottomMargin3 further right than the top line. It is shortened by
             ' BottomMargin3 + BottomMargin2 so the two margin rulers are not counted twice.
-            DrawHorizontalRuler(StringTable.StringTable.LookupString(56918), BaseY + App.Geometry.ImpositionState.ScaleX + App.Geometry.ImpositionState.SheetOffsetX + App.Geometry.ImpositionState.SideMarginMarkLength + BottomMargin3, CurrentY + 6, y - BottomMargin3 - BottomMargin2 + SettingsExport.SettingsExporter.XPosition + w)
+            DrawHorizontalRuler(StringTable.StringTable.LookupString(56918), PageMarginLeft + App.Geometry.ImpositionState.ScaleX + App.Geometry.ImpositionState.SheetOffsetX + App.Geometry.ImpositionState.SideMarginMarkLength + BottomMargin3, CurrentY + 6, y - BottomMargin3 - BottomMargin2 + SettingsExport.SettingsExporter.XPosition + w)
 
         Else
 
             ' With 2 pages, the repeated _pageWidth ruler is left out.
-            DrawHorizontalRuler(StringTable.StringTable.LookupString(56918), BaseX, CurrentY, BottomMargin2 + ExtraWidth + App.Geometry.ImpositionState.ScaleX + App.Geometry.ImpositionState.SheetOffsetX + App.Geometry.ImpositionState.SideMarginMarkLength)
-            DrawHorizontalRuler(StringTable.StringTable.LookupString(56918), BaseY + App.Geometry.ImpositionState.ScaleX + App.Geometry.ImpositionState.SheetOffsetX + App.Geometry.ImpositionState.SideMarginMarkLength + BottomMargin3, CurrentY + 6, y - BottomMargin3 - BottomMargin2 + SettingsExport.SettingsExporter.XPosition + w)
+            DrawHorizontalRuler(StringTable.StringTable.LookupString(56918), BaseX, CurrentY, BottomMargin2 + PageMarginRight + App.Geometry.ImpositionState.ScaleX + App.Geometry.ImpositionState.SheetOffsetX + App.Geometry.ImpositionState.SideMarginMarkLength)
+            DrawHorizontalRuler(StringTable.StringTable.LookupString(56918), PageMarginLeft + App.Geometry.ImpositionState.ScaleX + App.Geometry.ImpositionState.SheetOffsetX + App.Geometry.ImpositionState.SideMarginMarkLength + BottomMargin3, CurrentY + 6, y - BottomMargin3 - BottomMargin2 + SettingsExport.SettingsExporter.XPosition + w)
         End If
 
         ' Unlike the first row, this row always includes the bar height and offset, whatever the
         ' switches. With 10 + 15 + 12 it lies 20 below the top labels.
-        CurrentY = BaseOffset + SettingsExport.SettingsExporter.ColorBarHeightMm + My.Forms.Znaczniki_Paski.nud_OdsuniecieBrodzikow.Value + App.Geometry.ImpositionState.SheetOffsetY + App.Geometry.ImpositionState.PlateIndexB + 10 + 15
+        CurrentY = PageMarginTop + SettingsExport.SettingsExporter.ColorBarHeightMm + My.Forms.Znaczniki_Paski.nud_OdsuniecieBrodzikow.Value + App.Geometry.ImpositionState.SheetOffsetY + App.Geometry.ImpositionState.PlateIndexB + 10 + 15
         CurrentY = CurrentY + 12
 
 
@@ -285,10 +285,10 @@ Partial Module StripDrawer
             DrawHorizontalRuler(StringTable.StringTable.LookupString(56918), BaseX, CurrentY, App.Geometry.ImpositionState.SideMarginMarkLength)
         End If
 
-        ' The right group is drawn in reverse order. For example, with width 1000, ExtraWidth 5,
+        ' The right group is drawn in reverse order. For example, with width 1000, PageMarginRight 5,
         ' SheetOffsetX 10, MarginWidth 15 and ScaleX 20, BaseX is 950. The widths then add up to
-        ' 995, which leaves ExtraWidth at the far edge.
-        BaseX = App.Geometry.ImpositionState.PaperWidthAdjust - (ExtraWidth + App.Geometry.ImpositionState.SheetOffsetX + App.Geometry.ImpositionState.SideMarginMarkLength + App.Geometry.ImpositionState.ScaleX)
+        ' 995, which leaves PageMarginRight at the far edge.
+        BaseX = App.Geometry.ImpositionState.PaperWidthAdjust - (PageMarginRight + App.Geometry.ImpositionState.SheetOffsetX + App.Geometry.ImpositionState.SideMarginMarkLength + App.Geometry.ImpositionState.ScaleX)
         If App.Geometry.ImpositionState.SideMarginMarkLength > 0 Then
             DrawHorizontalRuler(StringTable.StringTable.LookupString(56918), BaseX, CurrentY, App.Geometry.ImpositionState.SideMarginMarkLength)
         End If

@@ -42,10 +42,10 @@ Partial Module StripDrawer
     Private BottomMargin As Single = 0
     Private _indentWidth As Single = 0
     Private MiddleLabelY As Single = 0
-    Private BaseOffset As Single = 0
-    Private BottomOffset As Single = 0
-    Private BaseY As Single = 0
-    Private ExtraWidth As Single = 0
+    Private PageMarginTop As Single = 0
+    Private PageMarginBottom As Single = 0
+    Private PageMarginLeft As Single = 0
+    Private PageMarginRight As Single = 0
     ''' <summary>
     ''' This is the only field visible outside the module.
     ''' </summary>
