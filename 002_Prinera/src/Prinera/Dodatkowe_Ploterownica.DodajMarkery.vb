@@ -18,148 +18,148 @@ Partial Public Class Dodatkowe_Ploterownica
     ''' </summary>
     Sub DodajMarkery(ByVal MyPage As ceTe.DynamicPDF.Page)
 
-        _halfLineWidth = ReadFloat(StringResources.StringTable.LookupString(64414)) / 2F
+        _halfLineWidth = ReadFloat(StringTable.StringTable.LookupString(64414)) / 2F
         ' Offset that centres a square, whose side is the 64414 value, inside a span of
         ' _marginOffset. Example: _marginOffset 10 and a value of 2 give (10 − 2) / 2 = 4, so the
         ' square covers 4..6 of the span. Every type-6182 square is placed at its cell origin plus
         ' this offset.
-        _innerMarkerOffset = (_marginOffset - ReadFloat(StringResources.StringTable.LookupString(64414))) / 2F
+        _innerMarkerOffset = (_marginOffset - ReadFloat(StringTable.StringTable.LookupString(64414))) / 2F
 
 
         ' Type 6196 draws only this frame. None of the count-driven sections below has a 6196
         ' branch.
-        If ReadString(StringResources.StringTable.LookupString(67694)) = StringResources.StringTable.LookupString(6196) Then
+        If ReadString(StringTable.StringTable.LookupString(67694)) = StringTable.StringTable.LookupString(6196) Then
 
             ' VB applies Not before And, and And before Or, so this reads (ReadBool(...) And Not
             ' _isAutoFit) Or _isAutoFit. That is true whenever auto-fit is on or the setting is
             ' true. Every underlay below uses the same test. And and Or do not short-circuit, so
             ' ReadBool runs on every evaluation either way.
-            If ReadBool(StringResources.StringTable.LookupString(64856)) And Not _isAutoFit Or _isAutoFit Then
+            If ReadBool(StringTable.StringTable.LookupString(64856)) And Not _isAutoFit Or _isAutoFit Then
 
-                MyPage.Elements.Add(New ceTe.DynamicPDF.PageElements.Rectangle(ReadFloat(StringResources.StringTable.LookupString(65434)) + _markerSizeRounded / 2, ReadFloat(StringResources.StringTable.LookupString(65586)) + _markerSizeRounded / 2, _marginOffset + ReadFloat(StringResources.StringTable.LookupString(65668)) + _elementWidth + ReadFloat(StringResources.StringTable.LookupString(65668)), _marginOffset + ReadFloat(StringResources.StringTable.LookupString(65728)) + _columnCount + ReadFloat(StringResources.StringTable.LookupString(65728)), MarkerKolorOB, ReadFloat(StringResources.StringTable.LookupString(64376))))
+                MyPage.Elements.Add(New ceTe.DynamicPDF.PageElements.Rectangle(ReadFloat(StringTable.StringTable.LookupString(65434)) + _markerSizeRounded / 2, ReadFloat(StringTable.StringTable.LookupString(65586)) + _markerSizeRounded / 2, _marginOffset + ReadFloat(StringTable.StringTable.LookupString(65668)) + _elementWidth + ReadFloat(StringTable.StringTable.LookupString(65668)), _marginOffset + ReadFloat(StringTable.StringTable.LookupString(65728)) + _columnCount + ReadFloat(StringTable.StringTable.LookupString(65728)), MarkerKolorOB, ReadFloat(StringTable.StringTable.LookupString(64376))))
 
             End If
 
-            MyPage.Elements.Add(New ceTe.DynamicPDF.PageElements.Rectangle(ReadFloat(StringResources.StringTable.LookupString(65434)) + _markerSizeRounded / 2, ReadFloat(StringResources.StringTable.LookupString(65586)) + _markerSizeRounded / 2, _marginOffset + ReadFloat(StringResources.StringTable.LookupString(65668)) + _elementWidth + ReadFloat(StringResources.StringTable.LookupString(65668)), _marginOffset + ReadFloat(StringResources.StringTable.LookupString(65728)) + _columnCount + ReadFloat(StringResources.StringTable.LookupString(65728)), MarkerKolor, ReadFloat(StringResources.StringTable.LookupString(64414))))
+            MyPage.Elements.Add(New ceTe.DynamicPDF.PageElements.Rectangle(ReadFloat(StringTable.StringTable.LookupString(65434)) + _markerSizeRounded / 2, ReadFloat(StringTable.StringTable.LookupString(65586)) + _markerSizeRounded / 2, _marginOffset + ReadFloat(StringTable.StringTable.LookupString(65668)) + _elementWidth + ReadFloat(StringTable.StringTable.LookupString(65668)), _marginOffset + ReadFloat(StringTable.StringTable.LookupString(65728)) + _columnCount + ReadFloat(StringTable.StringTable.LookupString(65728)), MarkerKolor, ReadFloat(StringTable.StringTable.LookupString(64414))))
 
         End If
 
-        If ReadInt(StringResources.StringTable.LookupString(64452)) >= 1 Then
+        If ReadInt(StringTable.StringTable.LookupString(64452)) >= 1 Then
 
-            If ReadString(StringResources.StringTable.LookupString(67694)) = StringResources.StringTable.LookupString(2992) Or ReadString(StringResources.StringTable.LookupString(67694)) = StringResources.StringTable.LookupString(56930) Or ReadString(StringResources.StringTable.LookupString(67694)) = StringResources.StringTable.LookupString(6182) Then
+            If ReadString(StringTable.StringTable.LookupString(67694)) = StringTable.StringTable.LookupString(2992) Or ReadString(StringTable.StringTable.LookupString(67694)) = StringTable.StringTable.LookupString(56930) Or ReadString(StringTable.StringTable.LookupString(67694)) = StringTable.StringTable.LookupString(6182) Then
 
-                If ReadBool(StringResources.StringTable.LookupString(64856)) And Not _isAutoFit Or _isAutoFit Then
+                If ReadBool(StringTable.StringTable.LookupString(64856)) And Not _isAutoFit Or _isAutoFit Then
 
-                    MyPage.Elements.Add(New ceTe.DynamicPDF.PageElements.Rectangle(ReadFloat(StringResources.StringTable.LookupString(65434)), ReadFloat(StringResources.StringTable.LookupString(65586)), _markerSizeRounded, _markerSizeRounded, 0F, MarkerKolorOB))
+                    MyPage.Elements.Add(New ceTe.DynamicPDF.PageElements.Rectangle(ReadFloat(StringTable.StringTable.LookupString(65434)), ReadFloat(StringTable.StringTable.LookupString(65586)), _markerSizeRounded, _markerSizeRounded, 0F, MarkerKolorOB))
 
                 End If
 
-                If ReadString(StringResources.StringTable.LookupString(67694)) = StringResources.StringTable.LookupString(2992) Then
+                If ReadString(StringTable.StringTable.LookupString(67694)) = StringTable.StringTable.LookupString(2992) Then
 
                     ' Corner mark for type 2992 in the base cell. The path starts at (x + s, y),
                     ' goes to (x + s, y + s), then to (x, y + s). The final False leaves the path
                     ' open, so only those two edges are drawn.
-                    Dim Path As New ceTe.DynamicPDF.PageElements.Path(ReadFloat(StringResources.StringTable.LookupString(65434)) + _markerSizeRounded, ReadFloat(StringResources.StringTable.LookupString(65586)), MarkerKolor, Nothing, ReadFloat(StringResources.StringTable.LookupString(64414)), ceTe.DynamicPDF.LineStyle.Solid, False)
+                    Dim Path As New ceTe.DynamicPDF.PageElements.Path(ReadFloat(StringTable.StringTable.LookupString(65434)) + _markerSizeRounded, ReadFloat(StringTable.StringTable.LookupString(65586)), MarkerKolor, Nothing, ReadFloat(StringTable.StringTable.LookupString(64414)), ceTe.DynamicPDF.LineStyle.Solid, False)
 
-                    Path.SubPaths.Add(New ceTe.DynamicPDF.PageElements.LineSubPath(ReadFloat(StringResources.StringTable.LookupString(65434)) + _markerSizeRounded, ReadFloat(StringResources.StringTable.LookupString(65586)) + _markerSizeRounded))
+                    Path.SubPaths.Add(New ceTe.DynamicPDF.PageElements.LineSubPath(ReadFloat(StringTable.StringTable.LookupString(65434)) + _markerSizeRounded, ReadFloat(StringTable.StringTable.LookupString(65586)) + _markerSizeRounded))
 
-                    Path.SubPaths.Add(New ceTe.DynamicPDF.PageElements.LineSubPath(ReadFloat(StringResources.StringTable.LookupString(65434)), ReadFloat(StringResources.StringTable.LookupString(65586)) + _markerSizeRounded))
+                    Path.SubPaths.Add(New ceTe.DynamicPDF.PageElements.LineSubPath(ReadFloat(StringTable.StringTable.LookupString(65434)), ReadFloat(StringTable.StringTable.LookupString(65586)) + _markerSizeRounded))
 
                     MyPage.Elements.Add(Path)
 
                 End If
 
-                If ReadString(StringResources.StringTable.LookupString(67694)) = StringResources.StringTable.LookupString(56930) Then
+                If ReadString(StringTable.StringTable.LookupString(67694)) = StringTable.StringTable.LookupString(56930) Then
 
                     ' Type 56930 traces the other two edges: (x, y + s) to (x, y) to (x + s, y).
                     ' Its corner sits at the cell origin, while the 2992 corner sits at the
                     ' opposite cell corner.
-                    Dim Path As New ceTe.DynamicPDF.PageElements.Path(ReadFloat(StringResources.StringTable.LookupString(65434)), ReadFloat(StringResources.StringTable.LookupString(65586)) + _markerSizeRounded, MarkerKolor, Nothing, ReadFloat(StringResources.StringTable.LookupString(64414)), ceTe.DynamicPDF.LineStyle.Solid, False)
+                    Dim Path As New ceTe.DynamicPDF.PageElements.Path(ReadFloat(StringTable.StringTable.LookupString(65434)), ReadFloat(StringTable.StringTable.LookupString(65586)) + _markerSizeRounded, MarkerKolor, Nothing, ReadFloat(StringTable.StringTable.LookupString(64414)), ceTe.DynamicPDF.LineStyle.Solid, False)
 
-                    Path.SubPaths.Add(New ceTe.DynamicPDF.PageElements.LineSubPath(ReadFloat(StringResources.StringTable.LookupString(65434)), ReadFloat(StringResources.StringTable.LookupString(65586))))
+                    Path.SubPaths.Add(New ceTe.DynamicPDF.PageElements.LineSubPath(ReadFloat(StringTable.StringTable.LookupString(65434)), ReadFloat(StringTable.StringTable.LookupString(65586))))
 
-                    Path.SubPaths.Add(New ceTe.DynamicPDF.PageElements.LineSubPath(ReadFloat(StringResources.StringTable.LookupString(65434)) + _markerSizeRounded, ReadFloat(StringResources.StringTable.LookupString(65586))))
+                    Path.SubPaths.Add(New ceTe.DynamicPDF.PageElements.LineSubPath(ReadFloat(StringTable.StringTable.LookupString(65434)) + _markerSizeRounded, ReadFloat(StringTable.StringTable.LookupString(65586))))
 
                     MyPage.Elements.Add(Path)
 
                 End If
 
-                If ReadString(StringResources.StringTable.LookupString(67694)) = StringResources.StringTable.LookupString(6182) Then
+                If ReadString(StringTable.StringTable.LookupString(67694)) = StringTable.StringTable.LookupString(6182) Then
 
-                    MyPage.Elements.Add(New ceTe.DynamicPDF.PageElements.Rectangle(ReadFloat(StringResources.StringTable.LookupString(65434)) + _innerMarkerOffset, ReadFloat(StringResources.StringTable.LookupString(65586)) + _innerMarkerOffset, ReadFloat(StringResources.StringTable.LookupString(64414)), ReadFloat(StringResources.StringTable.LookupString(64414)), 0F, MarkerKolor))
+                    MyPage.Elements.Add(New ceTe.DynamicPDF.PageElements.Rectangle(ReadFloat(StringTable.StringTable.LookupString(65434)) + _innerMarkerOffset, ReadFloat(StringTable.StringTable.LookupString(65586)) + _innerMarkerOffset, ReadFloat(StringTable.StringTable.LookupString(64414)), ReadFloat(StringTable.StringTable.LookupString(64414)), 0F, MarkerKolor))
 
                 End If
 
             End If
 
-            If ReadString(StringResources.StringTable.LookupString(67694)) = StringResources.StringTable.LookupString(67760) Then
+            If ReadString(StringTable.StringTable.LookupString(67694)) = StringTable.StringTable.LookupString(67760) Then
 
-                If ReadBool(StringResources.StringTable.LookupString(64856)) And Not _isAutoFit Or _isAutoFit Then
+                If ReadBool(StringTable.StringTable.LookupString(64856)) And Not _isAutoFit Or _isAutoFit Then
 
-                    MyPage.Elements.Add(New ceTe.DynamicPDF.PageElements.Circle(ReadFloat(StringResources.StringTable.LookupString(65434)) + _markerSizeRounded / 2, ReadFloat(StringResources.StringTable.LookupString(65586)) + _markerSizeRounded / 2, _markerSizeRounded / 2, MarkerKolorOB, MarkerKolorOB, 0F))
+                    MyPage.Elements.Add(New ceTe.DynamicPDF.PageElements.Circle(ReadFloat(StringTable.StringTable.LookupString(65434)) + _markerSizeRounded / 2, ReadFloat(StringTable.StringTable.LookupString(65586)) + _markerSizeRounded / 2, _markerSizeRounded / 2, MarkerKolorOB, MarkerKolorOB, 0F))
 
                 End If
 
-                MyPage.Elements.Add(New ceTe.DynamicPDF.PageElements.Circle(ReadFloat(StringResources.StringTable.LookupString(65434)) + _markerSizeRounded / 2, ReadFloat(StringResources.StringTable.LookupString(65586)) + _markerSizeRounded / 2, ReadFloat(StringResources.StringTable.LookupString(64414)) / 2F, MarkerKolor, MarkerKolor, 0F))
+                MyPage.Elements.Add(New ceTe.DynamicPDF.PageElements.Circle(ReadFloat(StringTable.StringTable.LookupString(65434)) + _markerSizeRounded / 2, ReadFloat(StringTable.StringTable.LookupString(65586)) + _markerSizeRounded / 2, ReadFloat(StringTable.StringTable.LookupString(64414)) / 2F, MarkerKolor, MarkerKolor, 0F))
 
             End If
 
         End If
 
-        If ReadInt(StringResources.StringTable.LookupString(64452)) > 1 Then
+        If ReadInt(StringTable.StringTable.LookupString(64452)) > 1 Then
 
-            If ReadString(StringResources.StringTable.LookupString(67694)) = StringResources.StringTable.LookupString(2992) Or ReadString(StringResources.StringTable.LookupString(67694)) = StringResources.StringTable.LookupString(6182) Then
+            If ReadString(StringTable.StringTable.LookupString(67694)) = StringTable.StringTable.LookupString(2992) Or ReadString(StringTable.StringTable.LookupString(67694)) = StringTable.StringTable.LookupString(6182) Then
 
-                If ReadBool(StringResources.StringTable.LookupString(64856)) And Not _isAutoFit Or _isAutoFit Then
+                If ReadBool(StringTable.StringTable.LookupString(64856)) And Not _isAutoFit Or _isAutoFit Then
 
                     ' The X-shifted position is base X + _marginOffset + 2 × the 65668 value +
                     ' _elementWidth. The Y-shifted position is base Y + _marginOffset + 2 × the
                     ' 65728 value + _columnCount. Both sums are written out in full in every
                     ' element that uses them, so editing one copy moves only that piece of the
                     ' mark.
-                    MyPage.Elements.Add(New ceTe.DynamicPDF.PageElements.Rectangle(ReadFloat(StringResources.StringTable.LookupString(65434)) + _marginOffset + ReadFloat(StringResources.StringTable.LookupString(65668)) + _elementWidth + ReadFloat(StringResources.StringTable.LookupString(65668)), ReadFloat(StringResources.StringTable.LookupString(65586)), _markerSizeRounded, _markerSizeRounded, 0F, MarkerKolorOB))
+                    MyPage.Elements.Add(New ceTe.DynamicPDF.PageElements.Rectangle(ReadFloat(StringTable.StringTable.LookupString(65434)) + _marginOffset + ReadFloat(StringTable.StringTable.LookupString(65668)) + _elementWidth + ReadFloat(StringTable.StringTable.LookupString(65668)), ReadFloat(StringTable.StringTable.LookupString(65586)), _markerSizeRounded, _markerSizeRounded, 0F, MarkerKolorOB))
 
                 End If
 
-                If ReadString(StringResources.StringTable.LookupString(67694)) = StringResources.StringTable.LookupString(2992) Then
+                If ReadString(StringTable.StringTable.LookupString(67694)) = StringTable.StringTable.LookupString(2992) Then
 
                     ' In the X-shifted cell, the 2992 path goes (x, y) → (x, y + s) → (x + s, y +
                     ' s). This makes it the mirror image of the base-cell corner.
-                    Dim Path As New ceTe.DynamicPDF.PageElements.Path(ReadFloat(StringResources.StringTable.LookupString(65434)) + _marginOffset + ReadFloat(StringResources.StringTable.LookupString(65668)) + _elementWidth + ReadFloat(StringResources.StringTable.LookupString(65668)), ReadFloat(StringResources.StringTable.LookupString(65586)), MarkerKolor, Nothing, ReadFloat(StringResources.StringTable.LookupString(64414)), ceTe.DynamicPDF.LineStyle.Solid, False)
+                    Dim Path As New ceTe.DynamicPDF.PageElements.Path(ReadFloat(StringTable.StringTable.LookupString(65434)) + _marginOffset + ReadFloat(StringTable.StringTable.LookupString(65668)) + _elementWidth + ReadFloat(StringTable.StringTable.LookupString(65668)), ReadFloat(StringTable.StringTable.LookupString(65586)), MarkerKolor, Nothing, ReadFloat(StringTable.StringTable.LookupString(64414)), ceTe.DynamicPDF.LineStyle.Solid, False)
 
-                    Path.SubPaths.Add(New ceTe.DynamicPDF.PageElements.LineSubPath(ReadFloat(StringResources.StringTable.LookupString(65434)) + _marginOffset + ReadFloat(StringResources.StringTable.LookupString(65668)) + _elementWidth + ReadFloat(StringResources.StringTable.LookupString(65668)), ReadFloat(StringResources.StringTable.LookupString(65586)) + _markerSizeRounded))
+                    Path.SubPaths.Add(New ceTe.DynamicPDF.PageElements.LineSubPath(ReadFloat(StringTable.StringTable.LookupString(65434)) + _marginOffset + ReadFloat(StringTable.StringTable.LookupString(65668)) + _elementWidth + ReadFloat(StringTable.StringTable.LookupString(65668)), ReadFloat(StringTable.StringTable.LookupString(65586)) + _markerSizeRounded))
 
-                    Path.SubPaths.Add(New ceTe.DynamicPDF.PageElements.LineSubPath(ReadFloat(StringResources.StringTable.LookupString(65434)) + _marginOffset + ReadFloat(StringResources.StringTable.LookupString(65668)) + _elementWidth + ReadFloat(StringResources.StringTable.LookupString(65668)) + _markerSizeRounded, ReadFloat(StringResources.StringTable.LookupString(65586)) + _markerSizeRounded))
+                    Path.SubPaths.Add(New ceTe.DynamicPDF.PageElements.LineSubPath(ReadFloat(StringTable.StringTable.LookupString(65434)) + _marginOffset + ReadFloat(StringTable.StringTable.LookupString(65668)) + _elementWidth + ReadFloat(StringTable.StringTable.LookupString(65668)) + _markerSizeRounded, ReadFloat(StringTable.StringTable.LookupString(65586)) + _markerSizeRounded))
 
                     MyPage.Elements.Add(Path)
 
                 End If
 
-                If ReadString(StringResources.StringTable.LookupString(67694)) = StringResources.StringTable.LookupString(6182) Then
+                If ReadString(StringTable.StringTable.LookupString(67694)) = StringTable.StringTable.LookupString(6182) Then
 
-                    MyPage.Elements.Add(New ceTe.DynamicPDF.PageElements.Rectangle(ReadFloat(StringResources.StringTable.LookupString(65434)) + _marginOffset + ReadFloat(StringResources.StringTable.LookupString(65668)) + _elementWidth + ReadFloat(StringResources.StringTable.LookupString(65668)) + _innerMarkerOffset, ReadFloat(StringResources.StringTable.LookupString(65586)) + _innerMarkerOffset, ReadFloat(StringResources.StringTable.LookupString(64414)), ReadFloat(StringResources.StringTable.LookupString(64414)), 0F, MarkerKolor))
+                    MyPage.Elements.Add(New ceTe.DynamicPDF.PageElements.Rectangle(ReadFloat(StringTable.StringTable.LookupString(65434)) + _marginOffset + ReadFloat(StringTable.StringTable.LookupString(65668)) + _elementWidth + ReadFloat(StringTable.StringTable.LookupString(65668)) + _innerMarkerOffset, ReadFloat(StringTable.StringTable.LookupString(65586)) + _innerMarkerOffset, ReadFloat(StringTable.StringTable.LookupString(64414)), ReadFloat(StringTable.StringTable.LookupString(64414)), 0F, MarkerKolor))
 
                 End If
 
             End If
 
-            If ReadString(StringResources.StringTable.LookupString(67694)) = StringResources.StringTable.LookupString(56930) Then
+            If ReadString(StringTable.StringTable.LookupString(67694)) = StringTable.StringTable.LookupString(56930) Then
 
-                If ReadBool(StringResources.StringTable.LookupString(64856)) And Not _isAutoFit Or _isAutoFit Then
+                If ReadBool(StringTable.StringTable.LookupString(64856)) And Not _isAutoFit Or _isAutoFit Then
 
                     ' For type 56930, the X-shifted underlay and path start are pulled back by the
                     ' 64376 value. The other types at this position do not subtract it.
-                    MyPage.Elements.Add(New ceTe.DynamicPDF.PageElements.Rectangle(ReadFloat(StringResources.StringTable.LookupString(65434)) + _marginOffset + ReadFloat(StringResources.StringTable.LookupString(65668)) + _elementWidth + ReadFloat(StringResources.StringTable.LookupString(65668)) - ReadFloat(StringResources.StringTable.LookupString(64376)), ReadFloat(StringResources.StringTable.LookupString(65586)), _markerSizeRounded, _markerSizeRounded, 0F, MarkerKolorOB))
+                    MyPage.Elements.Add(New ceTe.DynamicPDF.PageElements.Rectangle(ReadFloat(StringTable.StringTable.LookupString(65434)) + _marginOffset + ReadFloat(StringTable.StringTable.LookupString(65668)) + _elementWidth + ReadFloat(StringTable.StringTable.LookupString(65668)) - ReadFloat(StringTable.StringTable.LookupString(64376)), ReadFloat(StringTable.StringTable.LookupString(65586)), _markerSizeRounded, _markerSizeRounded, 0F, MarkerKolorOB))
 
                 End If
 
-                If ReadString(StringResources.StringTable.LookupString(67694)) = StringResources.StringTable.LookupString(56930) Then
+                If ReadString(StringTable.StringTable.LookupString(67694)) = StringTable.StringTable.LookupString(56930) Then
 
-                    Dim Path As New ceTe.DynamicPDF.PageElements.Path(ReadFloat(StringResources.StringTable.LookupString(65434)) + _marginOffset + ReadFloat(StringResources.StringTable.LookupString(65668)) + _elementWidth + ReadFloat(StringResources.StringTable.LookupString(65668)) - ReadFloat(StringResources.StringTable.LookupString(64376)), ReadFloat(StringResources.StringTable.LookupString(65586)), MarkerKolor, Nothing, ReadFloat(StringResources.StringTable.LookupString(64414)), ceTe.DynamicPDF.LineStyle.Solid, False)
+                    Dim Path As New ceTe.DynamicPDF.PageElements.Path(ReadFloat(StringTable.StringTable.LookupString(65434)) + _marginOffset + ReadFloat(StringTable.StringTable.LookupString(65668)) + _elementWidth + ReadFloat(StringTable.StringTable.LookupString(65668)) - ReadFloat(StringTable.StringTable.LookupString(64376)), ReadFloat(StringTable.StringTable.LookupString(65586)), MarkerKolor, Nothing, ReadFloat(StringTable.StringTable.LookupString(64414)), ceTe.DynamicPDF.LineStyle.Solid, False)
 
-                    Path.SubPaths.Add(New ceTe.DynamicPDF.PageElements.LineSubPath(ReadFloat(StringResources.StringTable.LookupString(65434)) + _marginOffset + ReadFloat(StringResources.StringTable.LookupString(65668)) + _elementWidth + ReadFloat(StringResources.StringTable.LookupString(65668)) - ReadFloat(StringResources.StringTable.LookupString(64376)) + _markerSizeRounded, ReadFloat(StringResources.StringTable.LookupString(65586))))
+                    Path.SubPaths.Add(New ceTe.DynamicPDF.PageElements.LineSubPath(ReadFloat(StringTable.StringTable.LookupString(65434)) + _marginOffset + ReadFloat(StringTable.StringTable.LookupString(65668)) + _elementWidth + ReadFloat(StringTable.StringTable.LookupString(65668)) - ReadFloat(StringTable.StringTable.LookupString(64376)) + _markerSizeRounded, ReadFloat(StringTable.StringTable.LookupString(65586))))
 
-                    Path.SubPaths.Add(New ceTe.DynamicPDF.PageElements.LineSubPath(ReadFloat(StringResources.StringTable.LookupString(65434)) + _marginOffset + ReadFloat(StringResources.StringTable.LookupString(65668)) + _elementWidth + ReadFloat(StringResources.StringTable.LookupString(65668)) - ReadFloat(StringResources.StringTable.LookupString(64376)) + _markerSizeRounded, ReadFloat(StringResources.StringTable.LookupString(65586)) + _markerSizeRounded))
+                    Path.SubPaths.Add(New ceTe.DynamicPDF.PageElements.LineSubPath(ReadFloat(StringTable.StringTable.LookupString(65434)) + _marginOffset + ReadFloat(StringTable.StringTable.LookupString(65668)) + _elementWidth + ReadFloat(StringTable.StringTable.LookupString(65668)) - ReadFloat(StringTable.StringTable.LookupString(64376)) + _markerSizeRounded, ReadFloat(StringTable.StringTable.LookupString(65586)) + _markerSizeRounded))
 
                     MyPage.Elements.Add(Path)
 
@@ -167,66 +167,66 @@ Partial Public Class Dodatkowe_Ploterownica
 
             End If
 
-            If ReadString(StringResources.StringTable.LookupString(67694)) = StringResources.StringTable.LookupString(67760) Then
+            If ReadString(StringTable.StringTable.LookupString(67694)) = StringTable.StringTable.LookupString(67760) Then
 
-                If ReadBool(StringResources.StringTable.LookupString(64856)) And Not _isAutoFit Or _isAutoFit Then
+                If ReadBool(StringTable.StringTable.LookupString(64856)) And Not _isAutoFit Or _isAutoFit Then
 
-                    MyPage.Elements.Add(New ceTe.DynamicPDF.PageElements.Circle(ReadFloat(StringResources.StringTable.LookupString(65434)) + _marginOffset + ReadFloat(StringResources.StringTable.LookupString(65668)) + _elementWidth + ReadFloat(StringResources.StringTable.LookupString(65668)) + _markerSizeRounded / 2, ReadFloat(StringResources.StringTable.LookupString(65586)) + _markerSizeRounded / 2, _markerSizeRounded / 2, MarkerKolorOB, MarkerKolorOB, 0F))
+                    MyPage.Elements.Add(New ceTe.DynamicPDF.PageElements.Circle(ReadFloat(StringTable.StringTable.LookupString(65434)) + _marginOffset + ReadFloat(StringTable.StringTable.LookupString(65668)) + _elementWidth + ReadFloat(StringTable.StringTable.LookupString(65668)) + _markerSizeRounded / 2, ReadFloat(StringTable.StringTable.LookupString(65586)) + _markerSizeRounded / 2, _markerSizeRounded / 2, MarkerKolorOB, MarkerKolorOB, 0F))
 
                 End If
 
-                MyPage.Elements.Add(New ceTe.DynamicPDF.PageElements.Circle(ReadFloat(StringResources.StringTable.LookupString(65434)) + _marginOffset + ReadFloat(StringResources.StringTable.LookupString(65668)) + _elementWidth + ReadFloat(StringResources.StringTable.LookupString(65668)) + _markerSizeRounded / 2, ReadFloat(StringResources.StringTable.LookupString(65586)) + _markerSizeRounded / 2, ReadFloat(StringResources.StringTable.LookupString(64414)) / 2F, MarkerKolor, MarkerKolor, 0F))
+                MyPage.Elements.Add(New ceTe.DynamicPDF.PageElements.Circle(ReadFloat(StringTable.StringTable.LookupString(65434)) + _marginOffset + ReadFloat(StringTable.StringTable.LookupString(65668)) + _elementWidth + ReadFloat(StringTable.StringTable.LookupString(65668)) + _markerSizeRounded / 2, ReadFloat(StringTable.StringTable.LookupString(65586)) + _markerSizeRounded / 2, ReadFloat(StringTable.StringTable.LookupString(64414)) / 2F, MarkerKolor, MarkerKolor, 0F))
 
             End If
 
         End If
 
 
-        If ReadInt(StringResources.StringTable.LookupString(64492)) >= 1 Then
+        If ReadInt(StringTable.StringTable.LookupString(64492)) >= 1 Then
 
-            If ReadString(StringResources.StringTable.LookupString(67694)) = StringResources.StringTable.LookupString(2992) Or ReadString(StringResources.StringTable.LookupString(67694)) = StringResources.StringTable.LookupString(6182) Then
+            If ReadString(StringTable.StringTable.LookupString(67694)) = StringTable.StringTable.LookupString(2992) Or ReadString(StringTable.StringTable.LookupString(67694)) = StringTable.StringTable.LookupString(6182) Then
 
-                If ReadBool(StringResources.StringTable.LookupString(64856)) And Not _isAutoFit Or _isAutoFit Then
+                If ReadBool(StringTable.StringTable.LookupString(64856)) And Not _isAutoFit Or _isAutoFit Then
 
-                    MyPage.Elements.Add(New ceTe.DynamicPDF.PageElements.Rectangle(ReadFloat(StringResources.StringTable.LookupString(65434)), ReadFloat(StringResources.StringTable.LookupString(65586)) + _marginOffset + ReadFloat(StringResources.StringTable.LookupString(65728)) + _columnCount + ReadFloat(StringResources.StringTable.LookupString(65728)), _markerSizeRounded, _markerSizeRounded, 0F, MarkerKolorOB))
+                    MyPage.Elements.Add(New ceTe.DynamicPDF.PageElements.Rectangle(ReadFloat(StringTable.StringTable.LookupString(65434)), ReadFloat(StringTable.StringTable.LookupString(65586)) + _marginOffset + ReadFloat(StringTable.StringTable.LookupString(65728)) + _columnCount + ReadFloat(StringTable.StringTable.LookupString(65728)), _markerSizeRounded, _markerSizeRounded, 0F, MarkerKolorOB))
 
                 End If
 
-                If ReadString(StringResources.StringTable.LookupString(67694)) = StringResources.StringTable.LookupString(2992) Then
+                If ReadString(StringTable.StringTable.LookupString(67694)) = StringTable.StringTable.LookupString(2992) Then
 
-                    Dim Path As New ceTe.DynamicPDF.PageElements.Path(ReadFloat(StringResources.StringTable.LookupString(65434)), ReadFloat(StringResources.StringTable.LookupString(65586)) + _marginOffset + ReadFloat(StringResources.StringTable.LookupString(65728)) + _columnCount + ReadFloat(StringResources.StringTable.LookupString(65728)), MarkerKolor, Nothing, ReadFloat(StringResources.StringTable.LookupString(64414)), ceTe.DynamicPDF.LineStyle.Solid, False)
+                    Dim Path As New ceTe.DynamicPDF.PageElements.Path(ReadFloat(StringTable.StringTable.LookupString(65434)), ReadFloat(StringTable.StringTable.LookupString(65586)) + _marginOffset + ReadFloat(StringTable.StringTable.LookupString(65728)) + _columnCount + ReadFloat(StringTable.StringTable.LookupString(65728)), MarkerKolor, Nothing, ReadFloat(StringTable.StringTable.LookupString(64414)), ceTe.DynamicPDF.LineStyle.Solid, False)
 
-                    Path.SubPaths.Add(New ceTe.DynamicPDF.PageElements.LineSubPath(ReadFloat(StringResources.StringTable.LookupString(65434)) + _markerSizeRounded, ReadFloat(StringResources.StringTable.LookupString(65586)) + _marginOffset + ReadFloat(StringResources.StringTable.LookupString(65728)) + _columnCount + ReadFloat(StringResources.StringTable.LookupString(65728))))
+                    Path.SubPaths.Add(New ceTe.DynamicPDF.PageElements.LineSubPath(ReadFloat(StringTable.StringTable.LookupString(65434)) + _markerSizeRounded, ReadFloat(StringTable.StringTable.LookupString(65586)) + _marginOffset + ReadFloat(StringTable.StringTable.LookupString(65728)) + _columnCount + ReadFloat(StringTable.StringTable.LookupString(65728))))
 
-                    Path.SubPaths.Add(New ceTe.DynamicPDF.PageElements.LineSubPath(ReadFloat(StringResources.StringTable.LookupString(65434)) + _markerSizeRounded, ReadFloat(StringResources.StringTable.LookupString(65586)) + _marginOffset + ReadFloat(StringResources.StringTable.LookupString(65728)) + _columnCount + ReadFloat(StringResources.StringTable.LookupString(65728)) + _markerSizeRounded))
+                    Path.SubPaths.Add(New ceTe.DynamicPDF.PageElements.LineSubPath(ReadFloat(StringTable.StringTable.LookupString(65434)) + _markerSizeRounded, ReadFloat(StringTable.StringTable.LookupString(65586)) + _marginOffset + ReadFloat(StringTable.StringTable.LookupString(65728)) + _columnCount + ReadFloat(StringTable.StringTable.LookupString(65728)) + _markerSizeRounded))
 
                     MyPage.Elements.Add(Path)
 
                 End If
 
-                If ReadString(StringResources.StringTable.LookupString(67694)) = StringResources.StringTable.LookupString(6182) Then
+                If ReadString(StringTable.StringTable.LookupString(67694)) = StringTable.StringTable.LookupString(6182) Then
 
-                    MyPage.Elements.Add(New ceTe.DynamicPDF.PageElements.Rectangle(ReadFloat(StringResources.StringTable.LookupString(65434)) + _innerMarkerOffset, ReadFloat(StringResources.StringTable.LookupString(65586)) + _marginOffset + ReadFloat(StringResources.StringTable.LookupString(65728)) + _columnCount + ReadFloat(StringResources.StringTable.LookupString(65728)) + _innerMarkerOffset, ReadFloat(StringResources.StringTable.LookupString(64414)), ReadFloat(StringResources.StringTable.LookupString(64414)), 0F, MarkerKolor))
+                    MyPage.Elements.Add(New ceTe.DynamicPDF.PageElements.Rectangle(ReadFloat(StringTable.StringTable.LookupString(65434)) + _innerMarkerOffset, ReadFloat(StringTable.StringTable.LookupString(65586)) + _marginOffset + ReadFloat(StringTable.StringTable.LookupString(65728)) + _columnCount + ReadFloat(StringTable.StringTable.LookupString(65728)) + _innerMarkerOffset, ReadFloat(StringTable.StringTable.LookupString(64414)), ReadFloat(StringTable.StringTable.LookupString(64414)), 0F, MarkerKolor))
 
                 End If
 
             End If
 
-            If ReadString(StringResources.StringTable.LookupString(67694)) = StringResources.StringTable.LookupString(56930) Then
+            If ReadString(StringTable.StringTable.LookupString(67694)) = StringTable.StringTable.LookupString(56930) Then
 
-                If ReadBool(StringResources.StringTable.LookupString(64856)) And Not _isAutoFit Or _isAutoFit Then
+                If ReadBool(StringTable.StringTable.LookupString(64856)) And Not _isAutoFit Or _isAutoFit Then
 
-                    MyPage.Elements.Add(New ceTe.DynamicPDF.PageElements.Rectangle(ReadFloat(StringResources.StringTable.LookupString(65434)), ReadFloat(StringResources.StringTable.LookupString(65586)) + _marginOffset + ReadFloat(StringResources.StringTable.LookupString(65728)) + _columnCount + ReadFloat(StringResources.StringTable.LookupString(65728)) - ReadFloat(StringResources.StringTable.LookupString(64376)), _markerSizeRounded, _markerSizeRounded, 0F, MarkerKolorOB))
+                    MyPage.Elements.Add(New ceTe.DynamicPDF.PageElements.Rectangle(ReadFloat(StringTable.StringTable.LookupString(65434)), ReadFloat(StringTable.StringTable.LookupString(65586)) + _marginOffset + ReadFloat(StringTable.StringTable.LookupString(65728)) + _columnCount + ReadFloat(StringTable.StringTable.LookupString(65728)) - ReadFloat(StringTable.StringTable.LookupString(64376)), _markerSizeRounded, _markerSizeRounded, 0F, MarkerKolorOB))
 
                 End If
 
-                If ReadString(StringResources.StringTable.LookupString(67694)) = StringResources.StringTable.LookupString(56930) Then
+                If ReadString(StringTable.StringTable.LookupString(67694)) = StringTable.StringTable.LookupString(56930) Then
 
-                    Dim Path As New ceTe.DynamicPDF.PageElements.Path(ReadFloat(StringResources.StringTable.LookupString(65434)), ReadFloat(StringResources.StringTable.LookupString(65586)) + _marginOffset + ReadFloat(StringResources.StringTable.LookupString(65728)) + _columnCount + ReadFloat(StringResources.StringTable.LookupString(65728)) - ReadFloat(StringResources.StringTable.LookupString(64376)), MarkerKolor, Nothing, ReadFloat(StringResources.StringTable.LookupString(64414)), ceTe.DynamicPDF.LineStyle.Solid, False)
+                    Dim Path As New ceTe.DynamicPDF.PageElements.Path(ReadFloat(StringTable.StringTable.LookupString(65434)), ReadFloat(StringTable.StringTable.LookupString(65586)) + _marginOffset + ReadFloat(StringTable.StringTable.LookupString(65728)) + _columnCount + ReadFloat(StringTable.StringTable.LookupString(65728)) - ReadFloat(StringTable.StringTable.LookupString(64376)), MarkerKolor, Nothing, ReadFloat(StringTable.StringTable.LookupString(64414)), ceTe.DynamicPDF.LineStyle.Solid, False)
 
-                    Path.SubPaths.Add(New ceTe.DynamicPDF.PageElements.LineSubPath(ReadFloat(StringResources.StringTable.LookupString(65434)), ReadFloat(StringResources.StringTable.LookupString(65586)) + _marginOffset + ReadFloat(StringResources.StringTable.LookupString(65728)) + _columnCount + ReadFloat(StringResources.StringTable.LookupString(65728)) - ReadFloat(StringResources.StringTable.LookupString(64376)) + _markerSizeRounded))
+                    Path.SubPaths.Add(New ceTe.DynamicPDF.PageElements.LineSubPath(ReadFloat(StringTable.StringTable.LookupString(65434)), ReadFloat(StringTable.StringTable.LookupString(65586)) + _marginOffset + ReadFloat(StringTable.StringTable.LookupString(65728)) + _columnCount + ReadFloat(StringTable.StringTable.LookupString(65728)) - ReadFloat(StringTable.StringTable.LookupString(64376)) + _markerSizeRounded))
 
-                    Path.SubPaths.Add(New ceTe.DynamicPDF.PageElements.LineSubPath(ReadFloat(StringResources.StringTable.LookupString(65434)) + _markerSizeRounded, ReadFloat(StringResources.StringTable.LookupString(65586)) + _marginOffset + ReadFloat(StringResources.StringTable.LookupString(65728)) + _columnCount + ReadFloat(StringResources.StringTable.LookupString(65728)) - ReadFloat(StringResources.StringTable.LookupString(64376)) + _markerSizeRounded))
+                    Path.SubPaths.Add(New ceTe.DynamicPDF.PageElements.LineSubPath(ReadFloat(StringTable.StringTable.LookupString(65434)) + _markerSizeRounded, ReadFloat(StringTable.StringTable.LookupString(65586)) + _marginOffset + ReadFloat(StringTable.StringTable.LookupString(65728)) + _columnCount + ReadFloat(StringTable.StringTable.LookupString(65728)) - ReadFloat(StringTable.StringTable.LookupString(64376)) + _markerSizeRounded))
 
                     MyPage.Elements.Add(Path)
 
@@ -234,68 +234,68 @@ Partial Public Class Dodatkowe_Ploterownica
 
             End If
 
-            If ReadString(StringResources.StringTable.LookupString(67694)) = StringResources.StringTable.LookupString(67760) Then
+            If ReadString(StringTable.StringTable.LookupString(67694)) = StringTable.StringTable.LookupString(67760) Then
 
-                If ReadBool(StringResources.StringTable.LookupString(64856)) And Not _isAutoFit Or _isAutoFit Then
+                If ReadBool(StringTable.StringTable.LookupString(64856)) And Not _isAutoFit Or _isAutoFit Then
 
-                    MyPage.Elements.Add(New ceTe.DynamicPDF.PageElements.Circle(ReadFloat(StringResources.StringTable.LookupString(65434)) + _markerSizeRounded / 2, ReadFloat(StringResources.StringTable.LookupString(65586)) + _marginOffset + ReadFloat(StringResources.StringTable.LookupString(65728)) + _columnCount + ReadFloat(StringResources.StringTable.LookupString(65728)) + _markerSizeRounded / 2, _markerSizeRounded / 2, MarkerKolorOB, MarkerKolorOB, 0F))
+                    MyPage.Elements.Add(New ceTe.DynamicPDF.PageElements.Circle(ReadFloat(StringTable.StringTable.LookupString(65434)) + _markerSizeRounded / 2, ReadFloat(StringTable.StringTable.LookupString(65586)) + _marginOffset + ReadFloat(StringTable.StringTable.LookupString(65728)) + _columnCount + ReadFloat(StringTable.StringTable.LookupString(65728)) + _markerSizeRounded / 2, _markerSizeRounded / 2, MarkerKolorOB, MarkerKolorOB, 0F))
 
                 End If
 
-                MyPage.Elements.Add(New ceTe.DynamicPDF.PageElements.Circle(ReadFloat(StringResources.StringTable.LookupString(65434)) + _markerSizeRounded / 2, ReadFloat(StringResources.StringTable.LookupString(65586)) + _marginOffset + ReadFloat(StringResources.StringTable.LookupString(65728)) + _columnCount + ReadFloat(StringResources.StringTable.LookupString(65728)) + _markerSizeRounded / 2, ReadFloat(StringResources.StringTable.LookupString(64414)) / 2F, MarkerKolor, MarkerKolor, 0F))
+                MyPage.Elements.Add(New ceTe.DynamicPDF.PageElements.Circle(ReadFloat(StringTable.StringTable.LookupString(65434)) + _markerSizeRounded / 2, ReadFloat(StringTable.StringTable.LookupString(65586)) + _marginOffset + ReadFloat(StringTable.StringTable.LookupString(65728)) + _columnCount + ReadFloat(StringTable.StringTable.LookupString(65728)) + _markerSizeRounded / 2, ReadFloat(StringTable.StringTable.LookupString(64414)) / 2F, MarkerKolor, MarkerKolor, 0F))
 
 
             End If
 
         End If
 
-        If ReadInt(StringResources.StringTable.LookupString(64492)) > 1 Then
+        If ReadInt(StringTable.StringTable.LookupString(64492)) > 1 Then
 
-            If ReadString(StringResources.StringTable.LookupString(67694)) = StringResources.StringTable.LookupString(2992) Or ReadString(StringResources.StringTable.LookupString(67694)) = StringResources.StringTable.LookupString(6182) Then
+            If ReadString(StringTable.StringTable.LookupString(67694)) = StringTable.StringTable.LookupString(2992) Or ReadString(StringTable.StringTable.LookupString(67694)) = StringTable.StringTable.LookupString(6182) Then
 
-                If ReadBool(StringResources.StringTable.LookupString(64856)) And Not _isAutoFit Or _isAutoFit Then
+                If ReadBool(StringTable.StringTable.LookupString(64856)) And Not _isAutoFit Or _isAutoFit Then
 
-                    MyPage.Elements.Add(New ceTe.DynamicPDF.PageElements.Rectangle(ReadFloat(StringResources.StringTable.LookupString(65434)) + _marginOffset + ReadFloat(StringResources.StringTable.LookupString(65668)) + _elementWidth + ReadFloat(StringResources.StringTable.LookupString(65668)), ReadFloat(StringResources.StringTable.LookupString(65586)) + _marginOffset + ReadFloat(StringResources.StringTable.LookupString(65728)) + _columnCount + ReadFloat(StringResources.StringTable.LookupString(65728)), _markerSizeRounded, _markerSizeRounded, 0F, MarkerKolorOB))
+                    MyPage.Elements.Add(New ceTe.DynamicPDF.PageElements.Rectangle(ReadFloat(StringTable.StringTable.LookupString(65434)) + _marginOffset + ReadFloat(StringTable.StringTable.LookupString(65668)) + _elementWidth + ReadFloat(StringTable.StringTable.LookupString(65668)), ReadFloat(StringTable.StringTable.LookupString(65586)) + _marginOffset + ReadFloat(StringTable.StringTable.LookupString(65728)) + _columnCount + ReadFloat(StringTable.StringTable.LookupString(65728)), _markerSizeRounded, _markerSizeRounded, 0F, MarkerKolorOB))
 
                 End If
 
-                If ReadString(StringResources.StringTable.LookupString(67694)) = StringResources.StringTable.LookupString(2992) Then
+                If ReadString(StringTable.StringTable.LookupString(67694)) = StringTable.StringTable.LookupString(2992) Then
 
-                    Dim Path As New ceTe.DynamicPDF.PageElements.Path(ReadFloat(StringResources.StringTable.LookupString(65434)) + _marginOffset + ReadFloat(StringResources.StringTable.LookupString(65668)) + _elementWidth + ReadFloat(StringResources.StringTable.LookupString(65668)), ReadFloat(StringResources.StringTable.LookupString(65586)) + _marginOffset + ReadFloat(StringResources.StringTable.LookupString(65728)) + _columnCount + ReadFloat(StringResources.StringTable.LookupString(65728)) + _markerSizeRounded, MarkerKolor, Nothing, ReadFloat(StringResources.StringTable.LookupString(64414)), ceTe.DynamicPDF.LineStyle.Solid, False)
+                    Dim Path As New ceTe.DynamicPDF.PageElements.Path(ReadFloat(StringTable.StringTable.LookupString(65434)) + _marginOffset + ReadFloat(StringTable.StringTable.LookupString(65668)) + _elementWidth + ReadFloat(StringTable.StringTable.LookupString(65668)), ReadFloat(StringTable.StringTable.LookupString(65586)) + _marginOffset + ReadFloat(StringTable.StringTable.LookupString(65728)) + _columnCount + ReadFloat(StringTable.StringTable.LookupString(65728)) + _markerSizeRounded, MarkerKolor, Nothing, ReadFloat(StringTable.StringTable.LookupString(64414)), ceTe.DynamicPDF.LineStyle.Solid, False)
 
-                    Path.SubPaths.Add(New ceTe.DynamicPDF.PageElements.LineSubPath(ReadFloat(StringResources.StringTable.LookupString(65434)) + _marginOffset + ReadFloat(StringResources.StringTable.LookupString(65668)) + _elementWidth + ReadFloat(StringResources.StringTable.LookupString(65668)), ReadFloat(StringResources.StringTable.LookupString(65586)) + _marginOffset + ReadFloat(StringResources.StringTable.LookupString(65728)) + _columnCount + ReadFloat(StringResources.StringTable.LookupString(65728))))
+                    Path.SubPaths.Add(New ceTe.DynamicPDF.PageElements.LineSubPath(ReadFloat(StringTable.StringTable.LookupString(65434)) + _marginOffset + ReadFloat(StringTable.StringTable.LookupString(65668)) + _elementWidth + ReadFloat(StringTable.StringTable.LookupString(65668)), ReadFloat(StringTable.StringTable.LookupString(65586)) + _marginOffset + ReadFloat(StringTable.StringTable.LookupString(65728)) + _columnCount + ReadFloat(StringTable.StringTable.LookupString(65728))))
 
-                    Path.SubPaths.Add(New ceTe.DynamicPDF.PageElements.LineSubPath(ReadFloat(StringResources.StringTable.LookupString(65434)) + _marginOffset + ReadFloat(StringResources.StringTable.LookupString(65668)) + _elementWidth + ReadFloat(StringResources.StringTable.LookupString(65668)) + _markerSizeRounded, ReadFloat(StringResources.StringTable.LookupString(65586)) + _marginOffset + ReadFloat(StringResources.StringTable.LookupString(65728)) + _columnCount + ReadFloat(StringResources.StringTable.LookupString(65728))))
+                    Path.SubPaths.Add(New ceTe.DynamicPDF.PageElements.LineSubPath(ReadFloat(StringTable.StringTable.LookupString(65434)) + _marginOffset + ReadFloat(StringTable.StringTable.LookupString(65668)) + _elementWidth + ReadFloat(StringTable.StringTable.LookupString(65668)) + _markerSizeRounded, ReadFloat(StringTable.StringTable.LookupString(65586)) + _marginOffset + ReadFloat(StringTable.StringTable.LookupString(65728)) + _columnCount + ReadFloat(StringTable.StringTable.LookupString(65728))))
 
                     MyPage.Elements.Add(Path)
 
                 End If
 
-                If ReadString(StringResources.StringTable.LookupString(67694)) = StringResources.StringTable.LookupString(6182) Then
+                If ReadString(StringTable.StringTable.LookupString(67694)) = StringTable.StringTable.LookupString(6182) Then
 
-                    MyPage.Elements.Add(New ceTe.DynamicPDF.PageElements.Rectangle(ReadFloat(StringResources.StringTable.LookupString(65434)) + _marginOffset + ReadFloat(StringResources.StringTable.LookupString(65668)) + _elementWidth + ReadFloat(StringResources.StringTable.LookupString(65668)) + _innerMarkerOffset, ReadFloat(StringResources.StringTable.LookupString(65586)) + _marginOffset + ReadFloat(StringResources.StringTable.LookupString(65728)) + _columnCount + ReadFloat(StringResources.StringTable.LookupString(65728)) + _innerMarkerOffset, ReadFloat(StringResources.StringTable.LookupString(64414)), ReadFloat(StringResources.StringTable.LookupString(64414)), 0F, MarkerKolor))
+                    MyPage.Elements.Add(New ceTe.DynamicPDF.PageElements.Rectangle(ReadFloat(StringTable.StringTable.LookupString(65434)) + _marginOffset + ReadFloat(StringTable.StringTable.LookupString(65668)) + _elementWidth + ReadFloat(StringTable.StringTable.LookupString(65668)) + _innerMarkerOffset, ReadFloat(StringTable.StringTable.LookupString(65586)) + _marginOffset + ReadFloat(StringTable.StringTable.LookupString(65728)) + _columnCount + ReadFloat(StringTable.StringTable.LookupString(65728)) + _innerMarkerOffset, ReadFloat(StringTable.StringTable.LookupString(64414)), ReadFloat(StringTable.StringTable.LookupString(64414)), 0F, MarkerKolor))
 
                 End If
 
             End If
 
-            If ReadString(StringResources.StringTable.LookupString(67694)) = StringResources.StringTable.LookupString(56930) Then
+            If ReadString(StringTable.StringTable.LookupString(67694)) = StringTable.StringTable.LookupString(56930) Then
 
-                If ReadBool(StringResources.StringTable.LookupString(64856)) And Not _isAutoFit Or _isAutoFit Then
+                If ReadBool(StringTable.StringTable.LookupString(64856)) And Not _isAutoFit Or _isAutoFit Then
 
-                    MyPage.Elements.Add(New ceTe.DynamicPDF.PageElements.Rectangle(ReadFloat(StringResources.StringTable.LookupString(65434)) + _marginOffset + ReadFloat(StringResources.StringTable.LookupString(65668)) + _elementWidth + ReadFloat(StringResources.StringTable.LookupString(65668)) - ReadFloat(StringResources.StringTable.LookupString(64376)), ReadFloat(StringResources.StringTable.LookupString(65586)) + _marginOffset + ReadFloat(StringResources.StringTable.LookupString(65728)) + _columnCount + ReadFloat(StringResources.StringTable.LookupString(65728)) - ReadFloat(StringResources.StringTable.LookupString(64376)), _markerSizeRounded, _markerSizeRounded, 0F, MarkerKolorOB))
+                    MyPage.Elements.Add(New ceTe.DynamicPDF.PageElements.Rectangle(ReadFloat(StringTable.StringTable.LookupString(65434)) + _marginOffset + ReadFloat(StringTable.StringTable.LookupString(65668)) + _elementWidth + ReadFloat(StringTable.StringTable.LookupString(65668)) - ReadFloat(StringTable.StringTable.LookupString(64376)), ReadFloat(StringTable.StringTable.LookupString(65586)) + _marginOffset + ReadFloat(StringTable.StringTable.LookupString(65728)) + _columnCount + ReadFloat(StringTable.StringTable.LookupString(65728)) - ReadFloat(StringTable.StringTable.LookupString(64376)), _markerSizeRounded, _markerSizeRounded, 0F, MarkerKolorOB))
 
                 End If
 
-                If ReadString(StringResources.StringTable.LookupString(67694)) = StringResources.StringTable.LookupString(56930) Then
+                If ReadString(StringTable.StringTable.LookupString(67694)) = StringTable.StringTable.LookupString(56930) Then
 
-                    Dim Path As New ceTe.DynamicPDF.PageElements.Path(ReadFloat(StringResources.StringTable.LookupString(65434)) + _marginOffset + ReadFloat(StringResources.StringTable.LookupString(65668)) + _elementWidth + ReadFloat(StringResources.StringTable.LookupString(65668)), ReadFloat(StringResources.StringTable.LookupString(65586)) + _marginOffset + ReadFloat(StringResources.StringTable.LookupString(65728)) + _columnCount + ReadFloat(StringResources.StringTable.LookupString(65728)) - ReadFloat(StringResources.StringTable.LookupString(64376)), MarkerKolor, Nothing, ReadFloat(StringResources.StringTable.LookupString(64414)), ceTe.DynamicPDF.LineStyle.Solid, False)
+                    Dim Path As New ceTe.DynamicPDF.PageElements.Path(ReadFloat(StringTable.StringTable.LookupString(65434)) + _marginOffset + ReadFloat(StringTable.StringTable.LookupString(65668)) + _elementWidth + ReadFloat(StringTable.StringTable.LookupString(65668)), ReadFloat(StringTable.StringTable.LookupString(65586)) + _marginOffset + ReadFloat(StringTable.StringTable.LookupString(65728)) + _columnCount + ReadFloat(StringTable.StringTable.LookupString(65728)) - ReadFloat(StringTable.StringTable.LookupString(64376)), MarkerKolor, Nothing, ReadFloat(StringTable.StringTable.LookupString(64414)), ceTe.DynamicPDF.LineStyle.Solid, False)
 
-                    Path.SubPaths.Add(New ceTe.DynamicPDF.PageElements.LineSubPath(ReadFloat(StringResources.StringTable.LookupString(65434)) + _marginOffset + ReadFloat(StringResources.StringTable.LookupString(65668)) + _elementWidth + ReadFloat(StringResources.StringTable.LookupString(65668)), ReadFloat(StringResources.StringTable.LookupString(65586)) + _marginOffset + ReadFloat(StringResources.StringTable.LookupString(65728)) + _columnCount + ReadFloat(StringResources.StringTable.LookupString(65728)) - ReadFloat(StringResources.StringTable.LookupString(64376)) + _markerSizeRounded))
+                    Path.SubPaths.Add(New ceTe.DynamicPDF.PageElements.LineSubPath(ReadFloat(StringTable.StringTable.LookupString(65434)) + _marginOffset + ReadFloat(StringTable.StringTable.LookupString(65668)) + _elementWidth + ReadFloat(StringTable.StringTable.LookupString(65668)), ReadFloat(StringTable.StringTable.LookupString(65586)) + _marginOffset + ReadFloat(StringTable.StringTable.LookupString(65728)) + _columnCount + ReadFloat(StringTable.StringTable.LookupString(65728)) - ReadFloat(StringTable.StringTable.LookupString(64376)) + _markerSizeRounded))
 
                     ' The last point is one cell to the left of the path start. This corner
                     ' therefore extends leftward, while the other 56930 corners extend rightward.
-                    Path.SubPaths.Add(New ceTe.DynamicPDF.PageElements.LineSubPath(ReadFloat(StringResources.StringTable.LookupString(65434)) + _marginOffset + ReadFloat(StringResources.StringTable.LookupString(65668)) + _elementWidth + ReadFloat(StringResources.StringTable.LookupString(65668)) - _markerSizeRounded, ReadFloat(StringResources.StringTable.LookupString(65586)) + _marginOffset + ReadFloat(StringResources.StringTable.LookupString(65728)) + _columnCount + ReadFloat(StringResources.StringTable.LookupString(65728)) - ReadFloat(StringResources.StringTable.LookupString(64376)) + _markerSizeRounded))
+                    Path.SubPaths.Add(New ceTe.DynamicPDF.PageElements.LineSubPath(ReadFloat(StringTable.StringTable.LookupString(65434)) + _marginOffset + ReadFloat(StringTable.StringTable.LookupString(65668)) + _elementWidth + ReadFloat(StringTable.StringTable.LookupString(65668)) - _markerSizeRounded, ReadFloat(StringTable.StringTable.LookupString(65586)) + _marginOffset + ReadFloat(StringTable.StringTable.LookupString(65728)) + _columnCount + ReadFloat(StringTable.StringTable.LookupString(65728)) - ReadFloat(StringTable.StringTable.LookupString(64376)) + _markerSizeRounded))
 
                     MyPage.Elements.Add(Path)
 
@@ -303,15 +303,15 @@ Partial Public Class Dodatkowe_Ploterownica
 
             End If
 
-            If ReadString(StringResources.StringTable.LookupString(67694)) = StringResources.StringTable.LookupString(67760) Then
+            If ReadString(StringTable.StringTable.LookupString(67694)) = StringTable.StringTable.LookupString(67760) Then
 
-                If ReadBool(StringResources.StringTable.LookupString(64856)) And Not _isAutoFit Or _isAutoFit Then
+                If ReadBool(StringTable.StringTable.LookupString(64856)) And Not _isAutoFit Or _isAutoFit Then
 
-                    MyPage.Elements.Add(New ceTe.DynamicPDF.PageElements.Circle(ReadFloat(StringResources.StringTable.LookupString(65434)) + _marginOffset + ReadFloat(StringResources.StringTable.LookupString(65668)) + _elementWidth + ReadFloat(StringResources.StringTable.LookupString(65668)) + _markerSizeRounded / 2, ReadFloat(StringResources.StringTable.LookupString(65586)) + _marginOffset + ReadFloat(StringResources.StringTable.LookupString(65728)) + _columnCount + ReadFloat(StringResources.StringTable.LookupString(65728)) + _markerSizeRounded / 2, _markerSizeRounded / 2, MarkerKolorOB, MarkerKolorOB, 0F))
+                    MyPage.Elements.Add(New ceTe.DynamicPDF.PageElements.Circle(ReadFloat(StringTable.StringTable.LookupString(65434)) + _marginOffset + ReadFloat(StringTable.StringTable.LookupString(65668)) + _elementWidth + ReadFloat(StringTable.StringTable.LookupString(65668)) + _markerSizeRounded / 2, ReadFloat(StringTable.StringTable.LookupString(65586)) + _marginOffset + ReadFloat(StringTable.StringTable.LookupString(65728)) + _columnCount + ReadFloat(StringTable.StringTable.LookupString(65728)) + _markerSizeRounded / 2, _markerSizeRounded / 2, MarkerKolorOB, MarkerKolorOB, 0F))
 
                 End If
 
-                MyPage.Elements.Add(New ceTe.DynamicPDF.PageElements.Circle(ReadFloat(StringResources.StringTable.LookupString(65434)) + _marginOffset + ReadFloat(StringResources.StringTable.LookupString(65668)) + _elementWidth + ReadFloat(StringResources.StringTable.LookupString(65668)) + _markerSizeRounded / 2, ReadFloat(StringResources.StringTable.LookupString(65586)) + _marginOffset + ReadFloat(StringResources.StringTable.LookupString(65728)) + _columnCount + ReadFloat(StringResources.StringTable.LookupString(65728)) + _markerSizeRounded / 2, ReadFloat(StringResources.StringTable.LookupString(64414)) / 2F, MarkerKolor, MarkerKolor, 0F))
+                MyPage.Elements.Add(New ceTe.DynamicPDF.PageElements.Circle(ReadFloat(StringTable.StringTable.LookupString(65434)) + _marginOffset + ReadFloat(StringTable.StringTable.LookupString(65668)) + _elementWidth + ReadFloat(StringTable.StringTable.LookupString(65668)) + _markerSizeRounded / 2, ReadFloat(StringTable.StringTable.LookupString(65586)) + _marginOffset + ReadFloat(StringTable.StringTable.LookupString(65728)) + _columnCount + ReadFloat(StringTable.StringTable.LookupString(65728)) + _markerSizeRounded / 2, ReadFloat(StringTable.StringTable.LookupString(64414)) / 2F, MarkerKolor, MarkerKolor, 0F))
 
             End If
 
@@ -319,96 +319,96 @@ Partial Public Class Dodatkowe_Ploterownica
 
         Dim licz_side As Integer = 0
 
-        If ReadInt(StringResources.StringTable.LookupString(64492)) > 2 Then
+        If ReadInt(StringTable.StringTable.LookupString(64492)) > 2 Then
 
-            For licz_side = 1 To ReadInt(StringResources.StringTable.LookupString(64492)) - 2
+            For licz_side = 1 To ReadInt(StringTable.StringTable.LookupString(64492)) - 2
 
-                If ReadString(StringResources.StringTable.LookupString(67694)) = StringResources.StringTable.LookupString(2992) Then
+                If ReadString(StringTable.StringTable.LookupString(67694)) = StringTable.StringTable.LookupString(2992) Then
 
                     If sb_PosrednieKrotkie.Value = False Then
 
-                        If ReadBool(StringResources.StringTable.LookupString(64856)) And Not _isAutoFit Or _isAutoFit Then
+                        If ReadBool(StringTable.StringTable.LookupString(64856)) And Not _isAutoFit Or _isAutoFit Then
 
-                            MyPage.Elements.Add(New ceTe.DynamicPDF.PageElements.Rectangle(ReadFloat(StringResources.StringTable.LookupString(65434)) + _bottomMargin * licz_side + _markerSizeRounded / 2, ReadFloat(StringResources.StringTable.LookupString(65586)) + _marginOffset + ReadFloat(StringResources.StringTable.LookupString(65728)) + _columnCount + ReadFloat(StringResources.StringTable.LookupString(65728)), _markerSizeRounded, _markerSizeRounded, 0F, MarkerKolorOB))
+                            MyPage.Elements.Add(New ceTe.DynamicPDF.PageElements.Rectangle(ReadFloat(StringTable.StringTable.LookupString(65434)) + _bottomMargin * licz_side + _markerSizeRounded / 2, ReadFloat(StringTable.StringTable.LookupString(65586)) + _marginOffset + ReadFloat(StringTable.StringTable.LookupString(65728)) + _columnCount + ReadFloat(StringTable.StringTable.LookupString(65728)), _markerSizeRounded, _markerSizeRounded, 0F, MarkerKolorOB))
 
                         End If
 
-                        MyPage.Elements.Add(New ceTe.DynamicPDF.PageElements.Line(ReadFloat(StringResources.StringTable.LookupString(65434)) + _bottomMargin * licz_side + _markerSizeRounded / 2, ReadFloat(StringResources.StringTable.LookupString(65586)) + _marginOffset + ReadFloat(StringResources.StringTable.LookupString(65728)) + _columnCount + ReadFloat(StringResources.StringTable.LookupString(65728)), ReadFloat(StringResources.StringTable.LookupString(65434)) + _bottomMargin * licz_side + _markerSizeRounded + _markerSizeRounded / 2, ReadFloat(StringResources.StringTable.LookupString(65586)) + _marginOffset + ReadFloat(StringResources.StringTable.LookupString(65728)) + _columnCount + ReadFloat(StringResources.StringTable.LookupString(65728)), ReadFloat(StringResources.StringTable.LookupString(64414)), MarkerKolor))
+                        MyPage.Elements.Add(New ceTe.DynamicPDF.PageElements.Line(ReadFloat(StringTable.StringTable.LookupString(65434)) + _bottomMargin * licz_side + _markerSizeRounded / 2, ReadFloat(StringTable.StringTable.LookupString(65586)) + _marginOffset + ReadFloat(StringTable.StringTable.LookupString(65728)) + _columnCount + ReadFloat(StringTable.StringTable.LookupString(65728)), ReadFloat(StringTable.StringTable.LookupString(65434)) + _bottomMargin * licz_side + _markerSizeRounded + _markerSizeRounded / 2, ReadFloat(StringTable.StringTable.LookupString(65586)) + _marginOffset + ReadFloat(StringTable.StringTable.LookupString(65728)) + _columnCount + ReadFloat(StringTable.StringTable.LookupString(65728)), ReadFloat(StringTable.StringTable.LookupString(64414)), MarkerKolor))
 
                     End If
 
                     If sb_PosrednieKrotkie.Value = True Then
 
-                        If ReadBool(StringResources.StringTable.LookupString(64856)) And Not _isAutoFit Or _isAutoFit Then
+                        If ReadBool(StringTable.StringTable.LookupString(64856)) And Not _isAutoFit Or _isAutoFit Then
 
-                            MyPage.Elements.Add(New ceTe.DynamicPDF.PageElements.Rectangle(ReadFloat(StringResources.StringTable.LookupString(65434)) + _bottomMargin * licz_side, ReadFloat(StringResources.StringTable.LookupString(65586)) + _marginOffset + ReadFloat(StringResources.StringTable.LookupString(65728)) + _columnCount + ReadFloat(StringResources.StringTable.LookupString(65728)), 2 * _markerSizeRounded, _markerSizeRounded, 0F, MarkerKolorOB))
+                            MyPage.Elements.Add(New ceTe.DynamicPDF.PageElements.Rectangle(ReadFloat(StringTable.StringTable.LookupString(65434)) + _bottomMargin * licz_side, ReadFloat(StringTable.StringTable.LookupString(65586)) + _marginOffset + ReadFloat(StringTable.StringTable.LookupString(65728)) + _columnCount + ReadFloat(StringTable.StringTable.LookupString(65728)), 2 * _markerSizeRounded, _markerSizeRounded, 0F, MarkerKolorOB))
 
                         End If
 
-                        MyPage.Elements.Add(New ceTe.DynamicPDF.PageElements.Line(ReadFloat(StringResources.StringTable.LookupString(65434)) + _bottomMargin * licz_side, ReadFloat(StringResources.StringTable.LookupString(65586)) + _marginOffset + ReadFloat(StringResources.StringTable.LookupString(65728)) + _columnCount + ReadFloat(StringResources.StringTable.LookupString(65728)), ReadFloat(StringResources.StringTable.LookupString(65434)) + _bottomMargin * licz_side + _markerSizeRounded + _markerSizeRounded, ReadFloat(StringResources.StringTable.LookupString(65586)) + _marginOffset + ReadFloat(StringResources.StringTable.LookupString(65728)) + _columnCount + ReadFloat(StringResources.StringTable.LookupString(65728)), ReadFloat(StringResources.StringTable.LookupString(64414)), MarkerKolor))
+                        MyPage.Elements.Add(New ceTe.DynamicPDF.PageElements.Line(ReadFloat(StringTable.StringTable.LookupString(65434)) + _bottomMargin * licz_side, ReadFloat(StringTable.StringTable.LookupString(65586)) + _marginOffset + ReadFloat(StringTable.StringTable.LookupString(65728)) + _columnCount + ReadFloat(StringTable.StringTable.LookupString(65728)), ReadFloat(StringTable.StringTable.LookupString(65434)) + _bottomMargin * licz_side + _markerSizeRounded + _markerSizeRounded, ReadFloat(StringTable.StringTable.LookupString(65586)) + _marginOffset + ReadFloat(StringTable.StringTable.LookupString(65728)) + _columnCount + ReadFloat(StringTable.StringTable.LookupString(65728)), ReadFloat(StringTable.StringTable.LookupString(64414)), MarkerKolor))
 
                     End If
 
                     ' The tick spans s from the bar's Y, at the same X as the bar centre. It is
                     ' added whichever bar width was chosen.
-                    MyPage.Elements.Add(New ceTe.DynamicPDF.PageElements.Line(ReadFloat(StringResources.StringTable.LookupString(65434)) + _bottomMargin * licz_side + _markerSizeRounded, ReadFloat(StringResources.StringTable.LookupString(65586)) + _marginOffset + ReadFloat(StringResources.StringTable.LookupString(65728)) + _columnCount + ReadFloat(StringResources.StringTable.LookupString(65728)), ReadFloat(StringResources.StringTable.LookupString(65434)) + _bottomMargin * licz_side + _markerSizeRounded, ReadFloat(StringResources.StringTable.LookupString(65586)) + _marginOffset + ReadFloat(StringResources.StringTable.LookupString(65728)) + _columnCount + ReadFloat(StringResources.StringTable.LookupString(65728)) + _markerSizeRounded, ReadFloat(StringResources.StringTable.LookupString(64414)), MarkerKolor))
+                    MyPage.Elements.Add(New ceTe.DynamicPDF.PageElements.Line(ReadFloat(StringTable.StringTable.LookupString(65434)) + _bottomMargin * licz_side + _markerSizeRounded, ReadFloat(StringTable.StringTable.LookupString(65586)) + _marginOffset + ReadFloat(StringTable.StringTable.LookupString(65728)) + _columnCount + ReadFloat(StringTable.StringTable.LookupString(65728)), ReadFloat(StringTable.StringTable.LookupString(65434)) + _bottomMargin * licz_side + _markerSizeRounded, ReadFloat(StringTable.StringTable.LookupString(65586)) + _marginOffset + ReadFloat(StringTable.StringTable.LookupString(65728)) + _columnCount + ReadFloat(StringTable.StringTable.LookupString(65728)) + _markerSizeRounded, ReadFloat(StringTable.StringTable.LookupString(64414)), MarkerKolor))
 
                 End If
 
-                If ReadString(StringResources.StringTable.LookupString(67694)) = StringResources.StringTable.LookupString(56930) Then
+                If ReadString(StringTable.StringTable.LookupString(67694)) = StringTable.StringTable.LookupString(56930) Then
 
                     If sb_PosrednieKrotkie.Value = False Then
 
-                        If ReadBool(StringResources.StringTable.LookupString(64856)) And Not _isAutoFit Or _isAutoFit Then
+                        If ReadBool(StringTable.StringTable.LookupString(64856)) And Not _isAutoFit Or _isAutoFit Then
 
-                            MyPage.Elements.Add(New ceTe.DynamicPDF.PageElements.Rectangle(ReadFloat(StringResources.StringTable.LookupString(65434)) + _bottomMargin * licz_side - _markerSizeRounded / 2, ReadFloat(StringResources.StringTable.LookupString(65586)) + _marginOffset + ReadFloat(StringResources.StringTable.LookupString(65728)) + _columnCount + ReadFloat(StringResources.StringTable.LookupString(65728)) - _markerSizeRounded, _markerSizeRounded, _markerSizeRounded, 0F, MarkerKolorOB))
+                            MyPage.Elements.Add(New ceTe.DynamicPDF.PageElements.Rectangle(ReadFloat(StringTable.StringTable.LookupString(65434)) + _bottomMargin * licz_side - _markerSizeRounded / 2, ReadFloat(StringTable.StringTable.LookupString(65586)) + _marginOffset + ReadFloat(StringTable.StringTable.LookupString(65728)) + _columnCount + ReadFloat(StringTable.StringTable.LookupString(65728)) - _markerSizeRounded, _markerSizeRounded, _markerSizeRounded, 0F, MarkerKolorOB))
 
                         End If
 
-                        MyPage.Elements.Add(New ceTe.DynamicPDF.PageElements.Line(ReadFloat(StringResources.StringTable.LookupString(65434)) + _bottomMargin * licz_side - _markerSizeRounded / 2, ReadFloat(StringResources.StringTable.LookupString(65586)) + _marginOffset + ReadFloat(StringResources.StringTable.LookupString(65728)) + _columnCount + ReadFloat(StringResources.StringTable.LookupString(65728)), ReadFloat(StringResources.StringTable.LookupString(65434)) + _bottomMargin * licz_side + _markerSizeRounded / 2, ReadFloat(StringResources.StringTable.LookupString(65586)) + _marginOffset + ReadFloat(StringResources.StringTable.LookupString(65728)) + _columnCount + ReadFloat(StringResources.StringTable.LookupString(65728)), ReadFloat(StringResources.StringTable.LookupString(64414)), MarkerKolor))
+                        MyPage.Elements.Add(New ceTe.DynamicPDF.PageElements.Line(ReadFloat(StringTable.StringTable.LookupString(65434)) + _bottomMargin * licz_side - _markerSizeRounded / 2, ReadFloat(StringTable.StringTable.LookupString(65586)) + _marginOffset + ReadFloat(StringTable.StringTable.LookupString(65728)) + _columnCount + ReadFloat(StringTable.StringTable.LookupString(65728)), ReadFloat(StringTable.StringTable.LookupString(65434)) + _bottomMargin * licz_side + _markerSizeRounded / 2, ReadFloat(StringTable.StringTable.LookupString(65586)) + _marginOffset + ReadFloat(StringTable.StringTable.LookupString(65728)) + _columnCount + ReadFloat(StringTable.StringTable.LookupString(65728)), ReadFloat(StringTable.StringTable.LookupString(64414)), MarkerKolor))
 
                     End If
 
                     If sb_PosrednieKrotkie.Value = True Then
 
-                        If ReadBool(StringResources.StringTable.LookupString(64856)) And Not _isAutoFit Or _isAutoFit Then
+                        If ReadBool(StringTable.StringTable.LookupString(64856)) And Not _isAutoFit Or _isAutoFit Then
 
-                            MyPage.Elements.Add(New ceTe.DynamicPDF.PageElements.Rectangle(ReadFloat(StringResources.StringTable.LookupString(65434)) + _bottomMargin * licz_side - _markerSizeRounded, ReadFloat(StringResources.StringTable.LookupString(65586)) + _marginOffset + ReadFloat(StringResources.StringTable.LookupString(65728)) + _columnCount + ReadFloat(StringResources.StringTable.LookupString(65728)) - _markerSizeRounded, 2 * _markerSizeRounded, _markerSizeRounded, 0F, MarkerKolorOB))
+                            MyPage.Elements.Add(New ceTe.DynamicPDF.PageElements.Rectangle(ReadFloat(StringTable.StringTable.LookupString(65434)) + _bottomMargin * licz_side - _markerSizeRounded, ReadFloat(StringTable.StringTable.LookupString(65586)) + _marginOffset + ReadFloat(StringTable.StringTable.LookupString(65728)) + _columnCount + ReadFloat(StringTable.StringTable.LookupString(65728)) - _markerSizeRounded, 2 * _markerSizeRounded, _markerSizeRounded, 0F, MarkerKolorOB))
 
                         End If
 
-                        MyPage.Elements.Add(New ceTe.DynamicPDF.PageElements.Line(ReadFloat(StringResources.StringTable.LookupString(65434)) + _bottomMargin * licz_side - _markerSizeRounded, ReadFloat(StringResources.StringTable.LookupString(65586)) + _marginOffset + ReadFloat(StringResources.StringTable.LookupString(65728)) + _columnCount + ReadFloat(StringResources.StringTable.LookupString(65728)), ReadFloat(StringResources.StringTable.LookupString(65434)) + _bottomMargin * licz_side + _markerSizeRounded, ReadFloat(StringResources.StringTable.LookupString(65586)) + _marginOffset + ReadFloat(StringResources.StringTable.LookupString(65728)) + _columnCount + ReadFloat(StringResources.StringTable.LookupString(65728)), ReadFloat(StringResources.StringTable.LookupString(64414)), MarkerKolor))
+                        MyPage.Elements.Add(New ceTe.DynamicPDF.PageElements.Line(ReadFloat(StringTable.StringTable.LookupString(65434)) + _bottomMargin * licz_side - _markerSizeRounded, ReadFloat(StringTable.StringTable.LookupString(65586)) + _marginOffset + ReadFloat(StringTable.StringTable.LookupString(65728)) + _columnCount + ReadFloat(StringTable.StringTable.LookupString(65728)), ReadFloat(StringTable.StringTable.LookupString(65434)) + _bottomMargin * licz_side + _markerSizeRounded, ReadFloat(StringTable.StringTable.LookupString(65586)) + _marginOffset + ReadFloat(StringTable.StringTable.LookupString(65728)) + _columnCount + ReadFloat(StringTable.StringTable.LookupString(65728)), ReadFloat(StringTable.StringTable.LookupString(64414)), MarkerKolor))
 
                     End If
 
-                    MyPage.Elements.Add(New ceTe.DynamicPDF.PageElements.Line(ReadFloat(StringResources.StringTable.LookupString(65434)) + _bottomMargin * licz_side, ReadFloat(StringResources.StringTable.LookupString(65586)) + _marginOffset + ReadFloat(StringResources.StringTable.LookupString(65728)) + _columnCount + ReadFloat(StringResources.StringTable.LookupString(65728)) - _markerSizeRounded, ReadFloat(StringResources.StringTable.LookupString(65434)) + _bottomMargin * licz_side, ReadFloat(StringResources.StringTable.LookupString(65586)) + _marginOffset + ReadFloat(StringResources.StringTable.LookupString(65728)) + _columnCount + ReadFloat(StringResources.StringTable.LookupString(65728)), ReadFloat(StringResources.StringTable.LookupString(64414)), MarkerKolor))
+                    MyPage.Elements.Add(New ceTe.DynamicPDF.PageElements.Line(ReadFloat(StringTable.StringTable.LookupString(65434)) + _bottomMargin * licz_side, ReadFloat(StringTable.StringTable.LookupString(65586)) + _marginOffset + ReadFloat(StringTable.StringTable.LookupString(65728)) + _columnCount + ReadFloat(StringTable.StringTable.LookupString(65728)) - _markerSizeRounded, ReadFloat(StringTable.StringTable.LookupString(65434)) + _bottomMargin * licz_side, ReadFloat(StringTable.StringTable.LookupString(65586)) + _marginOffset + ReadFloat(StringTable.StringTable.LookupString(65728)) + _columnCount + ReadFloat(StringTable.StringTable.LookupString(65728)), ReadFloat(StringTable.StringTable.LookupString(64414)), MarkerKolor))
 
                 End If
 
-                If ReadString(StringResources.StringTable.LookupString(67694)) = StringResources.StringTable.LookupString(6182) Then
+                If ReadString(StringTable.StringTable.LookupString(67694)) = StringTable.StringTable.LookupString(6182) Then
 
-                    If ReadBool(StringResources.StringTable.LookupString(64856)) And Not _isAutoFit Or _isAutoFit Then
+                    If ReadBool(StringTable.StringTable.LookupString(64856)) And Not _isAutoFit Or _isAutoFit Then
 
                         ' For type 6182, the intermediate underlay cell starts at step × i with no
                         ' half-cell shift, unlike the 2992 bars. The inner square is offset by
                         ' _innerMarkerOffset within that cell.
-                        MyPage.Elements.Add(New ceTe.DynamicPDF.PageElements.Rectangle(ReadFloat(StringResources.StringTable.LookupString(65434)) + _bottomMargin * licz_side, ReadFloat(StringResources.StringTable.LookupString(65586)) + _marginOffset + ReadFloat(StringResources.StringTable.LookupString(65728)) + _columnCount + ReadFloat(StringResources.StringTable.LookupString(65728)), _markerSizeRounded, _markerSizeRounded, 0F, MarkerKolorOB))
+                        MyPage.Elements.Add(New ceTe.DynamicPDF.PageElements.Rectangle(ReadFloat(StringTable.StringTable.LookupString(65434)) + _bottomMargin * licz_side, ReadFloat(StringTable.StringTable.LookupString(65586)) + _marginOffset + ReadFloat(StringTable.StringTable.LookupString(65728)) + _columnCount + ReadFloat(StringTable.StringTable.LookupString(65728)), _markerSizeRounded, _markerSizeRounded, 0F, MarkerKolorOB))
 
                     End If
 
-                    MyPage.Elements.Add(New ceTe.DynamicPDF.PageElements.Rectangle(ReadFloat(StringResources.StringTable.LookupString(65434)) + _bottomMargin * licz_side + _innerMarkerOffset, ReadFloat(StringResources.StringTable.LookupString(65586)) + _marginOffset + ReadFloat(StringResources.StringTable.LookupString(65728)) + _columnCount + ReadFloat(StringResources.StringTable.LookupString(65728)) + _innerMarkerOffset, ReadFloat(StringResources.StringTable.LookupString(64414)), ReadFloat(StringResources.StringTable.LookupString(64414)), 0F, MarkerKolor))
+                    MyPage.Elements.Add(New ceTe.DynamicPDF.PageElements.Rectangle(ReadFloat(StringTable.StringTable.LookupString(65434)) + _bottomMargin * licz_side + _innerMarkerOffset, ReadFloat(StringTable.StringTable.LookupString(65586)) + _marginOffset + ReadFloat(StringTable.StringTable.LookupString(65728)) + _columnCount + ReadFloat(StringTable.StringTable.LookupString(65728)) + _innerMarkerOffset, ReadFloat(StringTable.StringTable.LookupString(64414)), ReadFloat(StringTable.StringTable.LookupString(64414)), 0F, MarkerKolor))
 
                 End If
 
-                If ReadString(StringResources.StringTable.LookupString(67694)) = StringResources.StringTable.LookupString(67760) Then
+                If ReadString(StringTable.StringTable.LookupString(67694)) = StringTable.StringTable.LookupString(67760) Then
 
-                    If ReadBool(StringResources.StringTable.LookupString(64856)) And Not _isAutoFit Or _isAutoFit Then
+                    If ReadBool(StringTable.StringTable.LookupString(64856)) And Not _isAutoFit Or _isAutoFit Then
 
-                        MyPage.Elements.Add(New ceTe.DynamicPDF.PageElements.Circle(ReadFloat(StringResources.StringTable.LookupString(65434)) + _bottomMargin * licz_side + _markerSizeRounded / 2, ReadFloat(StringResources.StringTable.LookupString(65586)) + _marginOffset + ReadFloat(StringResources.StringTable.LookupString(65728)) + _columnCount + ReadFloat(StringResources.StringTable.LookupString(65728)) + _markerSizeRounded / 2, _markerSizeRounded / 2, MarkerKolorOB, MarkerKolorOB, 0F))
+                        MyPage.Elements.Add(New ceTe.DynamicPDF.PageElements.Circle(ReadFloat(StringTable.StringTable.LookupString(65434)) + _bottomMargin * licz_side + _markerSizeRounded / 2, ReadFloat(StringTable.StringTable.LookupString(65586)) + _marginOffset + ReadFloat(StringTable.StringTable.LookupString(65728)) + _columnCount + ReadFloat(StringTable.StringTable.LookupString(65728)) + _markerSizeRounded / 2, _markerSizeRounded / 2, MarkerKolorOB, MarkerKolorOB, 0F))
 
                     End If
 
-                    MyPage.Elements.Add(New ceTe.DynamicPDF.PageElements.Circle(ReadFloat(StringResources.StringTable.LookupString(65434)) + _bottomMargin * licz_side + _markerSizeRounded / 2, ReadFloat(StringResources.StringTable.LookupString(65586)) + _marginOffset + ReadFloat(StringResources.StringTable.LookupString(65728)) + _columnCount + ReadFloat(StringResources.StringTable.LookupString(65728)) + _markerSizeRounded / 2, ReadFloat(StringResources.StringTable.LookupString(64414)) / 2F, MarkerKolor, MarkerKolor, 0F))
+                    MyPage.Elements.Add(New ceTe.DynamicPDF.PageElements.Circle(ReadFloat(StringTable.StringTable.LookupString(65434)) + _bottomMargin * licz_side + _markerSizeRounded / 2, ReadFloat(StringTable.StringTable.LookupString(65586)) + _marginOffset + ReadFloat(StringTable.StringTable.LookupString(65728)) + _columnCount + ReadFloat(StringTable.StringTable.LookupString(65728)) + _markerSizeRounded / 2, ReadFloat(StringTable.StringTable.LookupString(64414)) / 2F, MarkerKolor, MarkerKolor, 0F))
 
                 End If
 
@@ -416,94 +416,94 @@ Partial Public Class Dodatkowe_Ploterownica
 
         End If
 
-        If ReadInt(StringResources.StringTable.LookupString(64452)) > 2 Then
+        If ReadInt(StringTable.StringTable.LookupString(64452)) > 2 Then
 
-            For licz_side = 1 To ReadInt(StringResources.StringTable.LookupString(64452)) - 2
+            For licz_side = 1 To ReadInt(StringTable.StringTable.LookupString(64452)) - 2
 
-                If ReadString(StringResources.StringTable.LookupString(67694)) = StringResources.StringTable.LookupString(2992) Then
+                If ReadString(StringTable.StringTable.LookupString(67694)) = StringTable.StringTable.LookupString(2992) Then
 
-                    If ReadBool(StringResources.StringTable.LookupString(65204)) = False Then
+                    If ReadBool(StringTable.StringTable.LookupString(65204)) = False Then
 
-                        If ReadBool(StringResources.StringTable.LookupString(64856)) And Not _isAutoFit Or _isAutoFit Then
+                        If ReadBool(StringTable.StringTable.LookupString(64856)) And Not _isAutoFit Or _isAutoFit Then
 
                             ' Intermediates on this row are spaced by _horizontalStep, and those
                             ' on the Y-shifted row by _bottomMargin. The two rows are spaced
                             ' independently.
-                            MyPage.Elements.Add(New ceTe.DynamicPDF.PageElements.Rectangle(ReadFloat(StringResources.StringTable.LookupString(65434)) + _horizontalStep * licz_side + _markerSizeRounded / 2, ReadFloat(StringResources.StringTable.LookupString(65586)), _markerSizeRounded, _markerSizeRounded, 0F, MarkerKolorOB))
+                            MyPage.Elements.Add(New ceTe.DynamicPDF.PageElements.Rectangle(ReadFloat(StringTable.StringTable.LookupString(65434)) + _horizontalStep * licz_side + _markerSizeRounded / 2, ReadFloat(StringTable.StringTable.LookupString(65586)), _markerSizeRounded, _markerSizeRounded, 0F, MarkerKolorOB))
 
                         End If
 
-                        MyPage.Elements.Add(New ceTe.DynamicPDF.PageElements.Line(ReadFloat(StringResources.StringTable.LookupString(65434)) + _horizontalStep * licz_side + _markerSizeRounded / 2, ReadFloat(StringResources.StringTable.LookupString(65586)) + _markerSizeRounded, ReadFloat(StringResources.StringTable.LookupString(65434)) + _horizontalStep * licz_side + _markerSizeRounded + _markerSizeRounded / 2, ReadFloat(StringResources.StringTable.LookupString(65586)) + _markerSizeRounded, ReadFloat(StringResources.StringTable.LookupString(64414)), MarkerKolor))
+                        MyPage.Elements.Add(New ceTe.DynamicPDF.PageElements.Line(ReadFloat(StringTable.StringTable.LookupString(65434)) + _horizontalStep * licz_side + _markerSizeRounded / 2, ReadFloat(StringTable.StringTable.LookupString(65586)) + _markerSizeRounded, ReadFloat(StringTable.StringTable.LookupString(65434)) + _horizontalStep * licz_side + _markerSizeRounded + _markerSizeRounded / 2, ReadFloat(StringTable.StringTable.LookupString(65586)) + _markerSizeRounded, ReadFloat(StringTable.StringTable.LookupString(64414)), MarkerKolor))
 
                     End If
 
-                    If ReadBool(StringResources.StringTable.LookupString(65204)) = True Then
+                    If ReadBool(StringTable.StringTable.LookupString(65204)) = True Then
 
-                        If ReadBool(StringResources.StringTable.LookupString(64856)) And Not _isAutoFit Or _isAutoFit Then
+                        If ReadBool(StringTable.StringTable.LookupString(64856)) And Not _isAutoFit Or _isAutoFit Then
 
-                            MyPage.Elements.Add(New ceTe.DynamicPDF.PageElements.Rectangle(ReadFloat(StringResources.StringTable.LookupString(65434)) + _horizontalStep * licz_side, ReadFloat(StringResources.StringTable.LookupString(65586)), 2 * _markerSizeRounded, _markerSizeRounded, 0F, MarkerKolorOB))
+                            MyPage.Elements.Add(New ceTe.DynamicPDF.PageElements.Rectangle(ReadFloat(StringTable.StringTable.LookupString(65434)) + _horizontalStep * licz_side, ReadFloat(StringTable.StringTable.LookupString(65586)), 2 * _markerSizeRounded, _markerSizeRounded, 0F, MarkerKolorOB))
 
                         End If
 
-                        MyPage.Elements.Add(New ceTe.DynamicPDF.PageElements.Line(ReadFloat(StringResources.StringTable.LookupString(65434)) + _horizontalStep * licz_side, ReadFloat(StringResources.StringTable.LookupString(65586)) + _markerSizeRounded, ReadFloat(StringResources.StringTable.LookupString(65434)) + _horizontalStep * licz_side + _markerSizeRounded + _markerSizeRounded, ReadFloat(StringResources.StringTable.LookupString(65586)) + _markerSizeRounded, ReadFloat(StringResources.StringTable.LookupString(64414)), MarkerKolor))
+                        MyPage.Elements.Add(New ceTe.DynamicPDF.PageElements.Line(ReadFloat(StringTable.StringTable.LookupString(65434)) + _horizontalStep * licz_side, ReadFloat(StringTable.StringTable.LookupString(65586)) + _markerSizeRounded, ReadFloat(StringTable.StringTable.LookupString(65434)) + _horizontalStep * licz_side + _markerSizeRounded + _markerSizeRounded, ReadFloat(StringTable.StringTable.LookupString(65586)) + _markerSizeRounded, ReadFloat(StringTable.StringTable.LookupString(64414)), MarkerKolor))
 
                     End If
 
-                    MyPage.Elements.Add(New ceTe.DynamicPDF.PageElements.Line(ReadFloat(StringResources.StringTable.LookupString(65434)) + _horizontalStep * licz_side + _markerSizeRounded, ReadFloat(StringResources.StringTable.LookupString(65586)), ReadFloat(StringResources.StringTable.LookupString(65434)) + _horizontalStep * licz_side + _markerSizeRounded, ReadFloat(StringResources.StringTable.LookupString(65586)) + _markerSizeRounded, ReadFloat(StringResources.StringTable.LookupString(64414)), MarkerKolor))
+                    MyPage.Elements.Add(New ceTe.DynamicPDF.PageElements.Line(ReadFloat(StringTable.StringTable.LookupString(65434)) + _horizontalStep * licz_side + _markerSizeRounded, ReadFloat(StringTable.StringTable.LookupString(65586)), ReadFloat(StringTable.StringTable.LookupString(65434)) + _horizontalStep * licz_side + _markerSizeRounded, ReadFloat(StringTable.StringTable.LookupString(65586)) + _markerSizeRounded, ReadFloat(StringTable.StringTable.LookupString(64414)), MarkerKolor))
 
                 End If
 
-                If ReadString(StringResources.StringTable.LookupString(67694)) = StringResources.StringTable.LookupString(56930) Then
+                If ReadString(StringTable.StringTable.LookupString(67694)) = StringTable.StringTable.LookupString(56930) Then
 
-                    If ReadBool(StringResources.StringTable.LookupString(65204)) = False Then
+                    If ReadBool(StringTable.StringTable.LookupString(65204)) = False Then
 
-                        If ReadBool(StringResources.StringTable.LookupString(64856)) And Not _isAutoFit Or _isAutoFit Then
+                        If ReadBool(StringTable.StringTable.LookupString(64856)) And Not _isAutoFit Or _isAutoFit Then
 
-                            MyPage.Elements.Add(New ceTe.DynamicPDF.PageElements.Rectangle(ReadFloat(StringResources.StringTable.LookupString(65434)) + _horizontalStep * licz_side - _markerSizeRounded / 2, ReadFloat(StringResources.StringTable.LookupString(65586)), _markerSizeRounded, _markerSizeRounded, 0F, MarkerKolorOB))
-
-                        End If
-
-                        MyPage.Elements.Add(New ceTe.DynamicPDF.PageElements.Line(ReadFloat(StringResources.StringTable.LookupString(65434)) + _horizontalStep * licz_side - _markerSizeRounded / 2, ReadFloat(StringResources.StringTable.LookupString(65586)), ReadFloat(StringResources.StringTable.LookupString(65434)) + _horizontalStep * licz_side + _markerSizeRounded / 2, ReadFloat(StringResources.StringTable.LookupString(65586)), ReadFloat(StringResources.StringTable.LookupString(64414)), MarkerKolor))
-
-                    End If
-
-                    If ReadBool(StringResources.StringTable.LookupString(65204)) = True Then
-
-                        If ReadBool(StringResources.StringTable.LookupString(64856)) And Not _isAutoFit Or _isAutoFit Then
-
-                            MyPage.Elements.Add(New ceTe.DynamicPDF.PageElements.Rectangle(ReadFloat(StringResources.StringTable.LookupString(65434)) + _horizontalStep * licz_side - _markerSizeRounded, ReadFloat(StringResources.StringTable.LookupString(65586)), 2 * _markerSizeRounded, _markerSizeRounded, 0F, MarkerKolorOB))
+                            MyPage.Elements.Add(New ceTe.DynamicPDF.PageElements.Rectangle(ReadFloat(StringTable.StringTable.LookupString(65434)) + _horizontalStep * licz_side - _markerSizeRounded / 2, ReadFloat(StringTable.StringTable.LookupString(65586)), _markerSizeRounded, _markerSizeRounded, 0F, MarkerKolorOB))
 
                         End If
 
-                        MyPage.Elements.Add(New ceTe.DynamicPDF.PageElements.Line(ReadFloat(StringResources.StringTable.LookupString(65434)) + _horizontalStep * licz_side - _markerSizeRounded, ReadFloat(StringResources.StringTable.LookupString(65586)), ReadFloat(StringResources.StringTable.LookupString(65434)) + _horizontalStep * licz_side + _markerSizeRounded, ReadFloat(StringResources.StringTable.LookupString(65586)), ReadFloat(StringResources.StringTable.LookupString(64414)), MarkerKolor))
+                        MyPage.Elements.Add(New ceTe.DynamicPDF.PageElements.Line(ReadFloat(StringTable.StringTable.LookupString(65434)) + _horizontalStep * licz_side - _markerSizeRounded / 2, ReadFloat(StringTable.StringTable.LookupString(65586)), ReadFloat(StringTable.StringTable.LookupString(65434)) + _horizontalStep * licz_side + _markerSizeRounded / 2, ReadFloat(StringTable.StringTable.LookupString(65586)), ReadFloat(StringTable.StringTable.LookupString(64414)), MarkerKolor))
 
                     End If
 
-                    MyPage.Elements.Add(New ceTe.DynamicPDF.PageElements.Line(ReadFloat(StringResources.StringTable.LookupString(65434)) + _horizontalStep * licz_side, ReadFloat(StringResources.StringTable.LookupString(65586)), ReadFloat(StringResources.StringTable.LookupString(65434)) + _horizontalStep * licz_side, ReadFloat(StringResources.StringTable.LookupString(65586)) + _markerSizeRounded, ReadFloat(StringResources.StringTable.LookupString(64414)), MarkerKolor))
+                    If ReadBool(StringTable.StringTable.LookupString(65204)) = True Then
+
+                        If ReadBool(StringTable.StringTable.LookupString(64856)) And Not _isAutoFit Or _isAutoFit Then
+
+                            MyPage.Elements.Add(New ceTe.DynamicPDF.PageElements.Rectangle(ReadFloat(StringTable.StringTable.LookupString(65434)) + _horizontalStep * licz_side - _markerSizeRounded, ReadFloat(StringTable.StringTable.LookupString(65586)), 2 * _markerSizeRounded, _markerSizeRounded, 0F, MarkerKolorOB))
+
+                        End If
+
+                        MyPage.Elements.Add(New ceTe.DynamicPDF.PageElements.Line(ReadFloat(StringTable.StringTable.LookupString(65434)) + _horizontalStep * licz_side - _markerSizeRounded, ReadFloat(StringTable.StringTable.LookupString(65586)), ReadFloat(StringTable.StringTable.LookupString(65434)) + _horizontalStep * licz_side + _markerSizeRounded, ReadFloat(StringTable.StringTable.LookupString(65586)), ReadFloat(StringTable.StringTable.LookupString(64414)), MarkerKolor))
+
+                    End If
+
+                    MyPage.Elements.Add(New ceTe.DynamicPDF.PageElements.Line(ReadFloat(StringTable.StringTable.LookupString(65434)) + _horizontalStep * licz_side, ReadFloat(StringTable.StringTable.LookupString(65586)), ReadFloat(StringTable.StringTable.LookupString(65434)) + _horizontalStep * licz_side, ReadFloat(StringTable.StringTable.LookupString(65586)) + _markerSizeRounded, ReadFloat(StringTable.StringTable.LookupString(64414)), MarkerKolor))
 
                 End If
 
-                If ReadString(StringResources.StringTable.LookupString(67694)) = StringResources.StringTable.LookupString(6182) Then
+                If ReadString(StringTable.StringTable.LookupString(67694)) = StringTable.StringTable.LookupString(6182) Then
 
-                    If ReadBool(StringResources.StringTable.LookupString(64856)) And Not _isAutoFit Or _isAutoFit Then
+                    If ReadBool(StringTable.StringTable.LookupString(64856)) And Not _isAutoFit Or _isAutoFit Then
 
-                        MyPage.Elements.Add(New ceTe.DynamicPDF.PageElements.Rectangle(ReadFloat(StringResources.StringTable.LookupString(65434)) + _horizontalStep * licz_side, ReadFloat(StringResources.StringTable.LookupString(65586)), _markerSizeRounded, _markerSizeRounded, 0F, MarkerKolorOB))
+                        MyPage.Elements.Add(New ceTe.DynamicPDF.PageElements.Rectangle(ReadFloat(StringTable.StringTable.LookupString(65434)) + _horizontalStep * licz_side, ReadFloat(StringTable.StringTable.LookupString(65586)), _markerSizeRounded, _markerSizeRounded, 0F, MarkerKolorOB))
 
                     End If
 
-                    MyPage.Elements.Add(New ceTe.DynamicPDF.PageElements.Rectangle(ReadFloat(StringResources.StringTable.LookupString(65434)) + _horizontalStep * licz_side + _innerMarkerOffset, ReadFloat(StringResources.StringTable.LookupString(65586)) + _innerMarkerOffset, ReadFloat(StringResources.StringTable.LookupString(64414)), ReadFloat(StringResources.StringTable.LookupString(64414)), 0F, MarkerKolor))
+                    MyPage.Elements.Add(New ceTe.DynamicPDF.PageElements.Rectangle(ReadFloat(StringTable.StringTable.LookupString(65434)) + _horizontalStep * licz_side + _innerMarkerOffset, ReadFloat(StringTable.StringTable.LookupString(65586)) + _innerMarkerOffset, ReadFloat(StringTable.StringTable.LookupString(64414)), ReadFloat(StringTable.StringTable.LookupString(64414)), 0F, MarkerKolor))
 
                 End If
 
-                If ReadString(StringResources.StringTable.LookupString(67694)) = StringResources.StringTable.LookupString(67760) Then
+                If ReadString(StringTable.StringTable.LookupString(67694)) = StringTable.StringTable.LookupString(67760) Then
 
-                    If ReadBool(StringResources.StringTable.LookupString(64856)) And Not _isAutoFit Or _isAutoFit Then
+                    If ReadBool(StringTable.StringTable.LookupString(64856)) And Not _isAutoFit Or _isAutoFit Then
 
-                        MyPage.Elements.Add(New ceTe.DynamicPDF.PageElements.Circle(ReadFloat(StringResources.StringTable.LookupString(65434)) + _horizontalStep * licz_side + _markerSizeRounded / 2, ReadFloat(StringResources.StringTable.LookupString(65586)) + _markerSizeRounded / 2, _markerSizeRounded / 2, MarkerKolorOB, MarkerKolorOB, 0F))
+                        MyPage.Elements.Add(New ceTe.DynamicPDF.PageElements.Circle(ReadFloat(StringTable.StringTable.LookupString(65434)) + _horizontalStep * licz_side + _markerSizeRounded / 2, ReadFloat(StringTable.StringTable.LookupString(65586)) + _markerSizeRounded / 2, _markerSizeRounded / 2, MarkerKolorOB, MarkerKolorOB, 0F))
 
                     End If
 
-                    MyPage.Elements.Add(New ceTe.DynamicPDF.PageElements.Circle(ReadFloat(StringResources.StringTable.LookupString(65434)) + _horizontalStep * licz_side + _markerSizeRounded / 2, ReadFloat(StringResources.StringTable.LookupString(65586)) + _markerSizeRounded / 2, ReadFloat(StringResources.StringTable.LookupString(64414)) / 2F, MarkerKolor, MarkerKolor, 0F))
+                    MyPage.Elements.Add(New ceTe.DynamicPDF.PageElements.Circle(ReadFloat(StringTable.StringTable.LookupString(65434)) + _horizontalStep * licz_side + _markerSizeRounded / 2, ReadFloat(StringTable.StringTable.LookupString(65586)) + _markerSizeRounded / 2, ReadFloat(StringTable.StringTable.LookupString(64414)) / 2F, MarkerKolor, MarkerKolor, 0F))
 
                 End If
 
@@ -517,31 +517,31 @@ Partial Public Class Dodatkowe_Ploterownica
         ' _pageLength 1000, base Y 20, _marginOffset 10 and s 6, type 56930 runs 48..952 and the
         ' others run 42..958. A type that matches none of the four branches gets no line even when
         ' this option is true.
-        If ReadBool(StringResources.StringTable.LookupString(64662)) Then
+        If ReadBool(StringTable.StringTable.LookupString(64662)) Then
 
-            _guideLineWidth = ReadFloat(StringResources.StringTable.LookupString(64618))
+            _guideLineWidth = ReadFloat(StringTable.StringTable.LookupString(64618))
 
-            If ReadString(StringResources.StringTable.LookupString(67694)) = StringResources.StringTable.LookupString(56930) Then
+            If ReadString(StringTable.StringTable.LookupString(67694)) = StringTable.StringTable.LookupString(56930) Then
 
-                MyPage.Elements.Add(New ceTe.DynamicPDF.PageElements.Line(ReadFloat(StringResources.StringTable.LookupString(65434)), ReadFloat(StringResources.StringTable.LookupString(65586)) + _marginOffset + _markerSizeRounded + _markerSizeRounded + _markerSizeRounded, ReadFloat(StringResources.StringTable.LookupString(65434)), _printPaperHeight - ReadFloat(StringResources.StringTable.LookupString(65586)) - _marginOffset - _markerSizeRounded - _markerSizeRounded - _markerSizeRounded, _guideLineWidth, MarkerKolor))
-
-            End If
-
-            If ReadString(StringResources.StringTable.LookupString(67694)) = StringResources.StringTable.LookupString(2992) Then
-
-                MyPage.Elements.Add(New ceTe.DynamicPDF.PageElements.Line(ReadFloat(StringResources.StringTable.LookupString(65434)) + _guideLineWidth / 2F, ReadFloat(StringResources.StringTable.LookupString(65586)) + _marginOffset + _markerSizeRounded + _markerSizeRounded, ReadFloat(StringResources.StringTable.LookupString(65434)) + _guideLineWidth / 2F, _printPaperHeight - ReadFloat(StringResources.StringTable.LookupString(65586)) - _marginOffset - _markerSizeRounded - _markerSizeRounded, _guideLineWidth, MarkerKolor))
+                MyPage.Elements.Add(New ceTe.DynamicPDF.PageElements.Line(ReadFloat(StringTable.StringTable.LookupString(65434)), ReadFloat(StringTable.StringTable.LookupString(65586)) + _marginOffset + _markerSizeRounded + _markerSizeRounded + _markerSizeRounded, ReadFloat(StringTable.StringTable.LookupString(65434)), _printPaperHeight - ReadFloat(StringTable.StringTable.LookupString(65586)) - _marginOffset - _markerSizeRounded - _markerSizeRounded - _markerSizeRounded, _guideLineWidth, MarkerKolor))
 
             End If
 
-            If ReadString(StringResources.StringTable.LookupString(67694)) = StringResources.StringTable.LookupString(6182) Then
+            If ReadString(StringTable.StringTable.LookupString(67694)) = StringTable.StringTable.LookupString(2992) Then
 
-                MyPage.Elements.Add(New ceTe.DynamicPDF.PageElements.Line(ReadFloat(StringResources.StringTable.LookupString(65434)) + _markerSizeRounded / 2, ReadFloat(StringResources.StringTable.LookupString(65586)) + _marginOffset + _markerSizeRounded + _markerSizeRounded, ReadFloat(StringResources.StringTable.LookupString(65434)) + _markerSizeRounded / 2, _printPaperHeight - ReadFloat(StringResources.StringTable.LookupString(65586)) - _marginOffset - _markerSizeRounded - _markerSizeRounded, _guideLineWidth, MarkerKolor))
+                MyPage.Elements.Add(New ceTe.DynamicPDF.PageElements.Line(ReadFloat(StringTable.StringTable.LookupString(65434)) + _guideLineWidth / 2F, ReadFloat(StringTable.StringTable.LookupString(65586)) + _marginOffset + _markerSizeRounded + _markerSizeRounded, ReadFloat(StringTable.StringTable.LookupString(65434)) + _guideLineWidth / 2F, _printPaperHeight - ReadFloat(StringTable.StringTable.LookupString(65586)) - _marginOffset - _markerSizeRounded - _markerSizeRounded, _guideLineWidth, MarkerKolor))
 
             End If
 
-            If ReadString(StringResources.StringTable.LookupString(67694)) = StringResources.StringTable.LookupString(67760) Then
+            If ReadString(StringTable.StringTable.LookupString(67694)) = StringTable.StringTable.LookupString(6182) Then
 
-                MyPage.Elements.Add(New ceTe.DynamicPDF.PageElements.Line(ReadFloat(StringResources.StringTable.LookupString(65434)) + _markerSizeRounded / 2, ReadFloat(StringResources.StringTable.LookupString(65586)) + _marginOffset + _markerSizeRounded + _markerSizeRounded, ReadFloat(StringResources.StringTable.LookupString(65434)) + _markerSizeRounded / 2, _printPaperHeight - ReadFloat(StringResources.StringTable.LookupString(65586)) - _marginOffset - _markerSizeRounded - _markerSizeRounded, _guideLineWidth, MarkerKolor))
+                MyPage.Elements.Add(New ceTe.DynamicPDF.PageElements.Line(ReadFloat(StringTable.StringTable.LookupString(65434)) + _markerSizeRounded / 2, ReadFloat(StringTable.StringTable.LookupString(65586)) + _marginOffset + _markerSizeRounded + _markerSizeRounded, ReadFloat(StringTable.StringTable.LookupString(65434)) + _markerSizeRounded / 2, _printPaperHeight - ReadFloat(StringTable.StringTable.LookupString(65586)) - _marginOffset - _markerSizeRounded - _markerSizeRounded, _guideLineWidth, MarkerKolor))
+
+            End If
+
+            If ReadString(StringTable.StringTable.LookupString(67694)) = StringTable.StringTable.LookupString(67760) Then
+
+                MyPage.Elements.Add(New ceTe.DynamicPDF.PageElements.Line(ReadFloat(StringTable.StringTable.LookupString(65434)) + _markerSizeRounded / 2, ReadFloat(StringTable.StringTable.LookupString(65586)) + _marginOffset + _markerSizeRounded + _markerSizeRounded, ReadFloat(StringTable.StringTable.LookupString(65434)) + _markerSizeRounded / 2, _printPaperHeight - ReadFloat(StringTable.StringTable.LookupString(65586)) - _marginOffset - _markerSizeRounded - _markerSizeRounded, _guideLineWidth, MarkerKolor))
 
             End If
 

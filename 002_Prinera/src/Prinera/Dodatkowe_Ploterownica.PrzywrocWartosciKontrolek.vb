@@ -70,7 +70,7 @@ Partial Class Dodatkowe_Ploterownica
         nud_MPDF_Y.Value = ReadFloat("PLOTE_MPDF_Y") * SettingsExport.SettingsExporter.ScaleFactor
 
         chb_Optymalizacja.Checked = ReadBool("PLOTE_OPTYMALIZACJA")
-        ExPanelObroty.TitleText = StringResources.StringTable.LookupString(68454) & ReadInt("PLOTE_ROT_IN") & StringResources.StringTable.LookupString(68488) & ReadInt("PLOTE_ROT_OUT") & StringResources.StringTable.LookupString(68500)
+        ExPanelObroty.TitleText = StringTable.StringTable.LookupString(68454) & ReadInt("PLOTE_ROT_IN") & StringTable.StringTable.LookupString(68488) & ReadInt("PLOTE_ROT_OUT") & StringTable.StringTable.LookupString(68500)
         DodajOpisExPanelSkalowanie()
 
         ' Only the label of the stored style is enabled. The short-intermediate switch is
@@ -182,7 +182,7 @@ Partial Class Dodatkowe_Ploterownica
                 If rbIn90.Checked = True Then xmlInterface.GetElementsByTagName("PLOTE_ROT_IN")(0).InnerText = "90"
                 If rbIn180.Checked = True Then xmlInterface.GetElementsByTagName("PLOTE_ROT_IN")(0).InnerText = "180"
                 If rbIn270.Checked = True Then xmlInterface.GetElementsByTagName("PLOTE_ROT_IN")(0).InnerText = "270"
-                ExPanelObroty.TitleText = StringResources.StringTable.LookupString(68454) & ReadInt("PLOTE_ROT_IN") & StringResources.StringTable.LookupString(68488) & ReadInt("PLOTE_ROT_OUT") & StringResources.StringTable.LookupString(68500)
+                ExPanelObroty.TitleText = StringTable.StringTable.LookupString(68454) & ReadInt("PLOTE_ROT_IN") & StringTable.StringTable.LookupString(68488) & ReadInt("PLOTE_ROT_OUT") & StringTable.StringTable.LookupString(68500)
                 Narysuj_podglad()
                 Exit Sub
             End If
@@ -198,7 +198,7 @@ Partial Class Dodatkowe_Ploterownica
                 If rbOut90.Checked = True Then xmlInterface.GetElementsByTagName("PLOTE_ROT_OUT")(0).InnerText = "90"
                 If rbOut180.Checked = True Then xmlInterface.GetElementsByTagName("PLOTE_ROT_OUT")(0).InnerText = "180"
                 If rbOut270.Checked = True Then xmlInterface.GetElementsByTagName("PLOTE_ROT_OUT")(0).InnerText = "270"
-                ExPanelObroty.TitleText = StringResources.StringTable.LookupString(68454) & ReadInt("PLOTE_ROT_IN") & StringResources.StringTable.LookupString(68488) & ReadInt("PLOTE_ROT_OUT") & StringResources.StringTable.LookupString(68500)
+                ExPanelObroty.TitleText = StringTable.StringTable.LookupString(68454) & ReadInt("PLOTE_ROT_IN") & StringTable.StringTable.LookupString(68488) & ReadInt("PLOTE_ROT_OUT") & StringTable.StringTable.LookupString(68500)
                 Narysuj_podglad()
                 Exit Sub
             End If
@@ -235,28 +235,28 @@ Partial Class Dodatkowe_Ploterownica
         ' Percentage mode takes precedence over the millimetre and proportional descriptions.
         If sb_Procentowo.Value = True Then
             ' Math.Round to one decimal rounds midpoints to even, so 12.25 shows as 12.2.
-            ExPanelSkalowanie.TitleText = StringResources.StringTable.LookupString(68516) & Math.Round(nud_ProcentSzerokosc.Value, 1) & StringResources.StringTable.LookupString(68556) & Math.Round(nud_ProcentWysokosc.Value, 1) & StringResources.StringTable.LookupString(41560)
+            ExPanelSkalowanie.TitleText = StringTable.StringTable.LookupString(68516) & Math.Round(nud_ProcentSzerokosc.Value, 1) & StringTable.StringTable.LookupString(68556) & Math.Round(nud_ProcentWysokosc.Value, 1) & StringTable.StringTable.LookupString(41560)
             Exit Sub
         End If
         ' When both proportional switches are on, no branch matches and the title keeps its
         ' previous text. The handlers never leave the document in that state.
         If sb_PropSzerokosc.Value = False And sb_PropWysokosc.Value = False Then
-            ExPanelSkalowanie.TitleText = StringResources.StringTable.LookupString(68516) & Math.Round(nud_SzerokoscWartosc.Value, 1) & StringResources.StringTable.LookupString(68568) & Math.Round(nud_WysokoscWartosc.Value, 1) & " mm"
+            ExPanelSkalowanie.TitleText = StringTable.StringTable.LookupString(68516) & Math.Round(nud_SzerokoscWartosc.Value, 1) & StringTable.StringTable.LookupString(68568) & Math.Round(nud_WysokoscWartosc.Value, 1) & " mm"
         End If
         If sb_PropSzerokosc.Value = False And sb_PropWysokosc.Value = True Then
-            ExPanelSkalowanie.TitleText = StringResources.StringTable.LookupString(68516) & Math.Round(nud_SzerokoscWartosc.Value, 1) & StringResources.StringTable.LookupString(68584)
+            ExPanelSkalowanie.TitleText = StringTable.StringTable.LookupString(68516) & Math.Round(nud_SzerokoscWartosc.Value, 1) & StringTable.StringTable.LookupString(68584)
         End If
         If sb_PropSzerokosc.Value = True And sb_PropWysokosc.Value = False Then
-            ExPanelSkalowanie.TitleText = StringResources.StringTable.LookupString(68610) & Math.Round(nud_WysokoscWartosc.Value, 1) & " mm"
+            ExPanelSkalowanie.TitleText = StringTable.StringTable.LookupString(68610) & Math.Round(nud_WysokoscWartosc.Value, 1) & " mm"
         End If
     End Sub
     Sub DodajOpisExPanelMarker()
         ' The marker summary uses the style as stored in the document and the two counts as
         ' currently shown in the controls.
-        ExPanelMarker.TitleText = StringResources.StringTable.LookupString(68666) & ReadString("PLOTE_MARKER_STYL") & StringResources.StringTable.LookupString(68686) & nud_LiczbaOsXGorna.Value & StringResources.StringTable.LookupString(43360) & nud_LiczbaOsXDolna.Value
+        ExPanelMarker.TitleText = StringTable.StringTable.LookupString(68666) & ReadString("PLOTE_MARKER_STYL") & StringTable.StringTable.LookupString(68686) & nud_LiczbaOsXGorna.Value & StringTable.StringTable.LookupString(43360) & nud_LiczbaOsXDolna.Value
     End Sub
     Sub DodajOpisExPanelMarginesy()
-        ExPanelMarginesy.TitleText = StringResources.StringTable.LookupString(68696) & Math.Round(nud_MarginesCzolowy.Value, 1) & StringResources.StringTable.LookupString(68686) & Math.Round(nud_MarginesTylny.Value, 1) & StringResources.StringTable.LookupString(68686) & Math.Round(nud_MarginesLewyPrawy.Value, 1) & StringResources.StringTable.LookupString(68686) & Math.Round(nud_MPDF_X.Value, 1) & StringResources.StringTable.LookupString(68686) & Math.Round(nud_MPDF_Y.Value, 1)
+        ExPanelMarginesy.TitleText = StringTable.StringTable.LookupString(68696) & Math.Round(nud_MarginesCzolowy.Value, 1) & StringTable.StringTable.LookupString(68686) & Math.Round(nud_MarginesTylny.Value, 1) & StringTable.StringTable.LookupString(68686) & Math.Round(nud_MarginesLewyPrawy.Value, 1) & StringTable.StringTable.LookupString(68686) & Math.Round(nud_MPDF_X.Value, 1) & StringTable.StringTable.LookupString(68686) & Math.Round(nud_MPDF_Y.Value, 1)
     End Sub
     Private Sub OnProportionalHeightChanged(sender As Object, e As EventArgs) Handles sb_PropWysokosc.ValueChanged
         If _isUpdating = False Then

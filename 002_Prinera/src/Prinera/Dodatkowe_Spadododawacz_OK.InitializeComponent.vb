@@ -139,10 +139,10 @@ Partial Public Class Dodatkowe_Spadododawacz_OK
         Me.SuspendLayout()
         ' DefaultExt is appended when the user types a file name without an extension in the open
         ' dialog.
-        OpenFileDialog1.DefaultExt = StringResources.StringTable.LookupString(38750)
-        resources.ApplyResources(OpenFileDialog1, StringResources.StringTable.LookupString(43132))
-        resources.ApplyResources(TextBox1, StringResources.StringTable.LookupString(47262))
-        TextBox1.Name = StringResources.StringTable.LookupString(47262)
+        OpenFileDialog1.DefaultExt = StringTable.StringTable.LookupString(38750)
+        resources.ApplyResources(OpenFileDialog1, StringTable.StringTable.LookupString(43132))
+        resources.ApplyResources(TextBox1, StringTable.StringTable.LookupString(47262))
+        TextBox1.Name = StringTable.StringTable.LookupString(47262)
         Button_DodajSpady.AccessibleRole = System.Windows.Forms.AccessibleRole.PushButton
         Button_DodajSpady.BackColor = System.Drawing.Color.Transparent
         Button_DodajSpady.Checked = True
@@ -150,8 +150,8 @@ Partial Public Class Dodatkowe_Spadododawacz_OK
         ' The key passed to ApplyResources, not the Name, selects which "key.Property" entries in
         ' the .resx are applied. The same lookup feeds Name on the next line, so for each control
         ' the key and the Name stay equal.
-        resources.ApplyResources(Button_DodajSpady, StringResources.StringTable.LookupString(110110))
-        Button_DodajSpady.Name = StringResources.StringTable.LookupString(110110)
+        resources.ApplyResources(Button_DodajSpady, StringTable.StringTable.LookupString(110110))
+        Button_DodajSpady.Name = StringTable.StringTable.LookupString(110110)
         Button_DodajSpady.Style = DevComponents.DotNetBar.eDotNetBarStyle.StyleManagerControlled
         ' As in every dark group panel here, CanvasColor matches BackColor, so the area painted
         ' around the panel's frame blends with its fill.
@@ -160,9 +160,9 @@ Partial Public Class Dodatkowe_Spadododawacz_OK
         GroupPanel1.ColorSchemeStyle = DevComponents.DotNetBar.eDotNetBarStyle.StyleManagerControlled
         GroupPanel1.Controls.Add(TableLayoutPanel5)
         GroupPanel1.DisabledBackColor = System.Drawing.Color.Empty
-        resources.ApplyResources(GroupPanel1, StringResources.StringTable.LookupString(40538))
+        resources.ApplyResources(GroupPanel1, StringTable.StringTable.LookupString(40538))
         GroupPanel1.DrawTitleBox = False
-        GroupPanel1.Name = StringResources.StringTable.LookupString(40538)
+        GroupPanel1.Name = StringTable.StringTable.LookupString(40538)
         GroupPanel1.Style.BackColorGradientAngle = 90
         GroupPanel1.Style.BorderBottom = DevComponents.DotNetBar.eStyleBorderType.Solid
         GroupPanel1.Style.BorderBottomWidth = 1
@@ -180,41 +180,41 @@ Partial Public Class Dodatkowe_Spadododawacz_OK
         GroupPanel1.Style.TextLineAlignment = DevComponents.DotNetBar.eStyleTextAlignment.Near
         GroupPanel1.StyleMouseDown.CornerType = DevComponents.DotNetBar.eCornerType.Square
         GroupPanel1.StyleMouseOver.CornerType = DevComponents.DotNetBar.eCornerType.Square
-        resources.ApplyResources(TableLayoutPanel5, StringResources.StringTable.LookupString(38036))
+        resources.ApplyResources(TableLayoutPanel5, StringTable.StringTable.LookupString(38036))
         TableLayoutPanel5.Controls.Add(ButtonX_Otworz, 0, 0)
         TableLayoutPanel5.Controls.Add(TableLayoutPanel21, 0, 1)
-        TableLayoutPanel5.Name = StringResources.StringTable.LookupString(38036)
+        TableLayoutPanel5.Name = StringTable.StringTable.LookupString(38036)
         ButtonX_Otworz.AccessibleRole = System.Windows.Forms.AccessibleRole.PushButton
         ButtonX_Otworz.BackColor = System.Drawing.Color.Transparent
         ButtonX_Otworz.Checked = True
         ButtonX_Otworz.ColorTable = DevComponents.DotNetBar.eButtonColor.Flat
-        resources.ApplyResources(ButtonX_Otworz, StringResources.StringTable.LookupString(51212))
-        ButtonX_Otworz.Name = StringResources.StringTable.LookupString(51212)
+        resources.ApplyResources(ButtonX_Otworz, StringTable.StringTable.LookupString(51212))
+        ButtonX_Otworz.Name = StringTable.StringTable.LookupString(51212)
         ButtonX_Otworz.Style = DevComponents.DotNetBar.eDotNetBarStyle.StyleManagerControlled
-        resources.ApplyResources(TableLayoutPanel21, StringResources.StringTable.LookupString(62676))
+        resources.ApplyResources(TableLayoutPanel21, StringTable.StringTable.LookupString(62676))
         TableLayoutPanel21.Controls.Add(nud_Filepage, 2, 0)
         TableLayoutPanel21.Controls.Add(LabelX10, 1, 0)
-        TableLayoutPanel21.Name = StringResources.StringTable.LookupString(62676)
-        resources.ApplyResources(nud_Filepage, StringResources.StringTable.LookupString(51416))
+        TableLayoutPanel21.Name = StringTable.StringTable.LookupString(62676)
+        resources.ApplyResources(nud_Filepage, StringTable.StringTable.LookupString(51416))
         ' Pages are numbered from 1, and 0 cannot be entered. Pages beyond 1000 cannot be chosen
         ' with this spinner.
         nud_Filepage.Maximum = New Decimal(New Integer() {1000, 0, 0, 0})
         nud_Filepage.Minimum = New Decimal(New Integer() {1, 0, 0, 0})
-        nud_Filepage.Name = StringResources.StringTable.LookupString(51416)
+        nud_Filepage.Name = StringTable.StringTable.LookupString(51416)
         nud_Filepage.Value = New Decimal(New Integer() {1, 0, 0, 0})
-        resources.ApplyResources(LabelX10, StringResources.StringTable.LookupString(55074))
+        resources.ApplyResources(LabelX10, StringTable.StringTable.LookupString(55074))
         LabelX10.BackgroundStyle.CornerType = DevComponents.DotNetBar.eCornerType.Square
-        LabelX10.Name = StringResources.StringTable.LookupString(55074)
+        LabelX10.Name = StringTable.StringTable.LookupString(55074)
         LabelX10.Style = DevComponents.DotNetBar.eDotNetBarStyle.StyleManagerControlled
         LabelX10.TextAlignment = System.Drawing.StringAlignment.Far
         SB_SpadyNad.BackColor = System.Drawing.Color.Transparent
         SB_SpadyNad.BackgroundStyle.CornerType = DevComponents.DotNetBar.eCornerType.Square
         SB_SpadyNad.Cursor = System.Windows.Forms.Cursors.Hand
-        resources.ApplyResources(SB_SpadyNad, StringResources.StringTable.LookupString(110148))
-        SB_SpadyNad.Name = StringResources.StringTable.LookupString(110148)
+        resources.ApplyResources(SB_SpadyNad, StringTable.StringTable.LookupString(110148))
+        SB_SpadyNad.Name = StringTable.StringTable.LookupString(110148)
         SB_SpadyNad.ReadOnlyMarkerColor = System.Drawing.Color.Empty
         SB_SpadyNad.Style = DevComponents.DotNetBar.eDotNetBarStyle.StyleManagerControlled
-        resources.ApplyResources(TableLayoutPanel2, StringResources.StringTable.LookupString(37410))
+        resources.ApplyResources(TableLayoutPanel2, StringTable.StringTable.LookupString(37410))
         ' The three edge groups share one grid pattern. Columns 2 and 4 hold the spinners, columns
         ' 1 and 3 their labels, and rows 0 and 1 take two spinners each. Column 0 is empty.
         ' TableLayoutPanel11 and TableLayoutPanel9 use the same cells for their D, G, L and P
@@ -227,7 +227,7 @@ Partial Public Class Dodatkowe_Spadododawacz_OK
         TableLayoutPanel2.Controls.Add(DropLabelEight, 1, 1)
         TableLayoutPanel2.Controls.Add(DropLabelSeven, 3, 0)
         TableLayoutPanel2.Controls.Add(DropLabelSix, 1, 0)
-        TableLayoutPanel2.Name = StringResources.StringTable.LookupString(37410)
+        TableLayoutPanel2.Name = StringTable.StringTable.LookupString(37410)
         NUD_OWD.DecimalPlaces = 1
         ' A Decimal is built from four Int32 parts: low, mid, high and flags, with bits 16 to 23
         ' of the flags holding the scale. 65536 is 1 shifted left by 16, so the scale is 1 and the
@@ -235,47 +235,47 @@ Partial Public Class Dodatkowe_Spadododawacz_OK
         ' the spinner by one tenth. The same encoding appears on every spinner in the three edge
         ' groups.
         NUD_OWD.Increment = New Decimal(New Integer() {1, 0, 0, 65536})
-        resources.ApplyResources(NUD_OWD, StringResources.StringTable.LookupString(110174))
+        resources.ApplyResources(NUD_OWD, StringTable.StringTable.LookupString(110174))
         ' Neither Minimum nor Value is set for this group of four. Each keeps the default floor of
         ' 0 and starts at 0.
         NUD_OWD.Maximum = New Decimal(New Integer() {1000, 0, 0, 0})
-        NUD_OWD.Name = StringResources.StringTable.LookupString(110174)
+        NUD_OWD.Name = StringTable.StringTable.LookupString(110174)
         NUD_OWG.DecimalPlaces = 1
         NUD_OWG.Increment = New Decimal(New Integer() {1, 0, 0, 65536})
-        resources.ApplyResources(NUD_OWG, StringResources.StringTable.LookupString(110192))
+        resources.ApplyResources(NUD_OWG, StringTable.StringTable.LookupString(110192))
         NUD_OWG.Maximum = New Decimal(New Integer() {1000, 0, 0, 0})
-        NUD_OWG.Name = StringResources.StringTable.LookupString(110192)
+        NUD_OWG.Name = StringTable.StringTable.LookupString(110192)
         NUD_OWL.DecimalPlaces = 1
         NUD_OWL.Increment = New Decimal(New Integer() {1, 0, 0, 65536})
-        resources.ApplyResources(NUD_OWL, StringResources.StringTable.LookupString(62030))
+        resources.ApplyResources(NUD_OWL, StringTable.StringTable.LookupString(62030))
         NUD_OWL.Maximum = New Decimal(New Integer() {1000, 0, 0, 0})
-        NUD_OWL.Name = StringResources.StringTable.LookupString(62030)
+        NUD_OWL.Name = StringTable.StringTable.LookupString(62030)
         NUD_OWP.DecimalPlaces = 1
         NUD_OWP.Increment = New Decimal(New Integer() {1, 0, 0, 65536})
-        resources.ApplyResources(NUD_OWP, StringResources.StringTable.LookupString(110210))
+        resources.ApplyResources(NUD_OWP, StringTable.StringTable.LookupString(110210))
         NUD_OWP.Maximum = New Decimal(New Integer() {1000, 0, 0, 0})
-        NUD_OWP.Name = StringResources.StringTable.LookupString(110210)
-        resources.ApplyResources(DropLabelNine, StringResources.StringTable.LookupString(41362))
+        NUD_OWP.Name = StringTable.StringTable.LookupString(110210)
+        resources.ApplyResources(DropLabelNine, StringTable.StringTable.LookupString(41362))
         DropLabelNine.BackgroundStyle.CornerType = DevComponents.DotNetBar.eCornerType.Square
-        DropLabelNine.Name = StringResources.StringTable.LookupString(41362)
+        DropLabelNine.Name = StringTable.StringTable.LookupString(41362)
         DropLabelNine.Style = DevComponents.DotNetBar.eDotNetBarStyle.StyleManagerControlled
         DropLabelNine.TextAlignment = System.Drawing.StringAlignment.Far
         DropLabelNine.TextLineAlignment = System.Drawing.StringAlignment.Far
-        resources.ApplyResources(DropLabelEight, StringResources.StringTable.LookupString(40878))
+        resources.ApplyResources(DropLabelEight, StringTable.StringTable.LookupString(40878))
         DropLabelEight.BackgroundStyle.CornerType = DevComponents.DotNetBar.eCornerType.Square
-        DropLabelEight.Name = StringResources.StringTable.LookupString(40878)
+        DropLabelEight.Name = StringTable.StringTable.LookupString(40878)
         DropLabelEight.Style = DevComponents.DotNetBar.eDotNetBarStyle.StyleManagerControlled
         DropLabelEight.TextAlignment = System.Drawing.StringAlignment.Far
         DropLabelEight.TextLineAlignment = System.Drawing.StringAlignment.Far
-        resources.ApplyResources(DropLabelSeven, StringResources.StringTable.LookupString(40870))
+        resources.ApplyResources(DropLabelSeven, StringTable.StringTable.LookupString(40870))
         DropLabelSeven.BackgroundStyle.CornerType = DevComponents.DotNetBar.eCornerType.Square
-        DropLabelSeven.Name = StringResources.StringTable.LookupString(40870)
+        DropLabelSeven.Name = StringTable.StringTable.LookupString(40870)
         DropLabelSeven.Style = DevComponents.DotNetBar.eDotNetBarStyle.StyleManagerControlled
         DropLabelSeven.TextAlignment = System.Drawing.StringAlignment.Far
         DropLabelSeven.TextLineAlignment = System.Drawing.StringAlignment.Far
-        resources.ApplyResources(DropLabelSix, StringResources.StringTable.LookupString(40894))
+        resources.ApplyResources(DropLabelSix, StringTable.StringTable.LookupString(40894))
         DropLabelSix.BackgroundStyle.CornerType = DevComponents.DotNetBar.eCornerType.Square
-        DropLabelSix.Name = StringResources.StringTable.LookupString(40894)
+        DropLabelSix.Name = StringTable.StringTable.LookupString(40894)
         DropLabelSix.Style = DevComponents.DotNetBar.eDotNetBarStyle.StyleManagerControlled
         DropLabelSix.TextAlignment = System.Drawing.StringAlignment.Far
         DropLabelSix.TextLineAlignment = System.Drawing.StringAlignment.Far
@@ -284,9 +284,9 @@ Partial Public Class Dodatkowe_Spadododawacz_OK
         GroupPanel2.ColorSchemeStyle = DevComponents.DotNetBar.eDotNetBarStyle.StyleManagerControlled
         GroupPanel2.Controls.Add(tlp_ZakresStron)
         GroupPanel2.DisabledBackColor = System.Drawing.Color.Empty
-        resources.ApplyResources(GroupPanel2, StringResources.StringTable.LookupString(37448))
+        resources.ApplyResources(GroupPanel2, StringTable.StringTable.LookupString(37448))
         GroupPanel2.DrawTitleBox = False
-        GroupPanel2.Name = StringResources.StringTable.LookupString(37448)
+        GroupPanel2.Name = StringTable.StringTable.LookupString(37448)
         GroupPanel2.Style.BackColorGradientAngle = 90
         GroupPanel2.Style.BorderBottom = DevComponents.DotNetBar.eStyleBorderType.Solid
         GroupPanel2.Style.BorderBottomWidth = 1
@@ -304,65 +304,65 @@ Partial Public Class Dodatkowe_Spadododawacz_OK
         GroupPanel2.Style.TextLineAlignment = DevComponents.DotNetBar.eStyleTextAlignment.Near
         GroupPanel2.StyleMouseDown.CornerType = DevComponents.DotNetBar.eCornerType.Square
         GroupPanel2.StyleMouseOver.CornerType = DevComponents.DotNetBar.eCornerType.Square
-        resources.ApplyResources(tlp_ZakresStron, StringResources.StringTable.LookupString(47708))
+        resources.ApplyResources(tlp_ZakresStron, StringTable.StringTable.LookupString(47708))
         ' From top to bottom: the range switch is in row 0, the range text box in row 1 and the
         ' label in row 2.
         tlp_ZakresStron.Controls.Add(LabelX1, 0, 2)
         tlp_ZakresStron.Controls.Add(TextBox_Zakres, 0, 1)
         tlp_ZakresStron.Controls.Add(SB_ZakresStron, 0, 0)
-        tlp_ZakresStron.Name = StringResources.StringTable.LookupString(47708)
-        resources.ApplyResources(LabelX1, StringResources.StringTable.LookupString(37514))
+        tlp_ZakresStron.Name = StringTable.StringTable.LookupString(47708)
+        resources.ApplyResources(LabelX1, StringTable.StringTable.LookupString(37514))
         LabelX1.BackgroundStyle.CornerType = DevComponents.DotNetBar.eCornerType.Square
-        LabelX1.Name = StringResources.StringTable.LookupString(37514)
+        LabelX1.Name = StringTable.StringTable.LookupString(37514)
         LabelX1.Style = DevComponents.DotNetBar.eDotNetBarStyle.StyleManagerControlled
         LabelX1.TextLineAlignment = System.Drawing.StringAlignment.Near
         ' WordWrap lets the label's text wrap onto more lines within its cell instead of running
         ' past it.
         LabelX1.WordWrap = True
         TextBox_Zakres.BackColor = System.Drawing.Color.White
-        TextBox_Zakres.Border.Class = StringResources.StringTable.LookupString(41828)
+        TextBox_Zakres.Border.Class = StringTable.StringTable.LookupString(41828)
         TextBox_Zakres.Border.CornerType = DevComponents.DotNetBar.eCornerType.Square
         ' DisabledBackColor equals BackColor, so the range box keeps its white background when
         ' disabled.
         TextBox_Zakres.DisabledBackColor = System.Drawing.Color.White
-        resources.ApplyResources(TextBox_Zakres, StringResources.StringTable.LookupString(61716))
+        resources.ApplyResources(TextBox_Zakres, StringTable.StringTable.LookupString(61716))
         TextBox_Zakres.ForeColor = System.Drawing.Color.Black
-        TextBox_Zakres.Name = StringResources.StringTable.LookupString(61716)
+        TextBox_Zakres.Name = StringTable.StringTable.LookupString(61716)
         SB_ZakresStron.BackColor = System.Drawing.Color.Transparent
         SB_ZakresStron.BackgroundStyle.CornerType = DevComponents.DotNetBar.eCornerType.Square
         SB_ZakresStron.Cursor = System.Windows.Forms.Cursors.Hand
-        resources.ApplyResources(SB_ZakresStron, StringResources.StringTable.LookupString(61748))
-        SB_ZakresStron.Name = StringResources.StringTable.LookupString(61748)
+        resources.ApplyResources(SB_ZakresStron, StringTable.StringTable.LookupString(61748))
+        SB_ZakresStron.Name = StringTable.StringTable.LookupString(61748)
         SB_ZakresStron.ReadOnlyMarkerColor = System.Drawing.Color.Empty
         SB_ZakresStron.Style = DevComponents.DotNetBar.eDotNetBarStyle.StyleManagerControlled
         ChB_Optymalizacja.BackColor = System.Drawing.Color.Transparent
         ChB_Optymalizacja.BackgroundStyle.CornerType = DevComponents.DotNetBar.eCornerType.Square
         ChB_Optymalizacja.Cursor = System.Windows.Forms.Cursors.Hand
-        resources.ApplyResources(ChB_Optymalizacja, StringResources.StringTable.LookupString(51244))
-        ChB_Optymalizacja.Name = StringResources.StringTable.LookupString(51244)
+        resources.ApplyResources(ChB_Optymalizacja, StringTable.StringTable.LookupString(51244))
+        ChB_Optymalizacja.Name = StringTable.StringTable.LookupString(51244)
         ChB_Optymalizacja.ReadOnlyMarkerColor = System.Drawing.Color.Empty
         ChB_Optymalizacja.Style = DevComponents.DotNetBar.eDotNetBarStyle.StyleManagerControlled
         MainTableLayoutPanel.BackColor = System.Drawing.Color.LightGray
-        resources.ApplyResources(MainTableLayoutPanel, StringResources.StringTable.LookupString(44296))
+        resources.ApplyResources(MainTableLayoutPanel, StringTable.StringTable.LookupString(44296))
         MainTableLayoutPanel.Controls.Add(SpinnerProgress, 1, 1)
-        MainTableLayoutPanel.Name = StringResources.StringTable.LookupString(44296)
+        MainTableLayoutPanel.Name = StringTable.StringTable.LookupString(44296)
         SpinnerProgress.BackColor = System.Drawing.Color.Transparent
         SpinnerProgress.BackgroundStyle.BackColor = System.Drawing.Color.Transparent
         SpinnerProgress.BackgroundStyle.BackColor2 = System.Drawing.Color.Transparent
         SpinnerProgress.BackgroundStyle.CornerType = DevComponents.DotNetBar.eCornerType.Square
         ' The wait cursor appears whenever the pointer is over the progress spinner.
         SpinnerProgress.Cursor = System.Windows.Forms.Cursors.WaitCursor
-        resources.ApplyResources(SpinnerProgress, StringResources.StringTable.LookupString(44306))
-        SpinnerProgress.Name = StringResources.StringTable.LookupString(44306)
+        resources.ApplyResources(SpinnerProgress, StringTable.StringTable.LookupString(44306))
+        SpinnerProgress.Name = StringTable.StringTable.LookupString(44306)
         SpinnerProgress.PieBorderDark = System.Drawing.Color.Transparent
         SpinnerProgress.PieBorderLight = System.Drawing.Color.Transparent
         SpinnerProgress.ProgressBarType = DevComponents.DotNetBar.eCircularProgressType.Donut
         SpinnerProgress.ProgressColor = System.Drawing.Color.Gray
         SpinnerProgress.ProgressTextColor = System.Drawing.Color.Black
-        SpinnerProgress.ProgressTextFormat = StringResources.StringTable.LookupString(44314)
+        SpinnerProgress.ProgressTextFormat = StringTable.StringTable.LookupString(44314)
         SpinnerProgress.ProgressTextVisible = True
         SpinnerProgress.Style = DevComponents.DotNetBar.eDotNetBarStyle.OfficeXP
-        resources.ApplyResources(TableLayoutPanel6, StringResources.StringTable.LookupString(42380))
+        resources.ApplyResources(TableLayoutPanel6, StringTable.StringTable.LookupString(42380))
         ' Rows 3 and 4 of this table stay empty. The group panels take rows 0 and 1, the
         ' optimisation switch row 2, the edge settings row 5 and the button row row 6.
         TableLayoutPanel6.Controls.Add(GroupPanel6, 0, 5)
@@ -370,7 +370,7 @@ Partial Public Class Dodatkowe_Spadododawacz_OK
         TableLayoutPanel6.Controls.Add(GroupPanel1, 0, 0)
         TableLayoutPanel6.Controls.Add(GroupPanel2, 0, 1)
         TableLayoutPanel6.Controls.Add(ChB_Optymalizacja, 0, 2)
-        TableLayoutPanel6.Name = StringResources.StringTable.LookupString(42380)
+        TableLayoutPanel6.Name = StringTable.StringTable.LookupString(42380)
         ' This panel uses a light fill, unlike the dark group panels around it. Like GP_Viewer, it
         ' turns its border orange while the pointer is over it.
         GroupPanel6.BackColor = System.Drawing.Color.FromArgb(239, 239, 242)
@@ -380,9 +380,9 @@ Partial Public Class Dodatkowe_Spadododawacz_OK
         GroupPanel6.Controls.Add(SecondExpandablePanel)
         GroupPanel6.Controls.Add(ThirdExpandablePanel)
         GroupPanel6.DisabledBackColor = System.Drawing.Color.Empty
-        resources.ApplyResources(GroupPanel6, StringResources.StringTable.LookupString(43744))
+        resources.ApplyResources(GroupPanel6, StringTable.StringTable.LookupString(43744))
         GroupPanel6.DrawTitleBox = False
-        GroupPanel6.Name = StringResources.StringTable.LookupString(43744)
+        GroupPanel6.Name = StringTable.StringTable.LookupString(43744)
         GroupPanel6.Style.BackColorGradientAngle = 90
         GroupPanel6.Style.BorderBottom = DevComponents.DotNetBar.eStyleBorderType.Solid
         GroupPanel6.Style.BorderBottomWidth = 1
@@ -406,7 +406,7 @@ Partial Public Class Dodatkowe_Spadododawacz_OK
         FirstExpandablePanel.ColorSchemeStyle = DevComponents.DotNetBar.eDotNetBarStyle.StyleManagerControlled
         FirstExpandablePanel.Controls.Add(TableLayoutPanel10)
         FirstExpandablePanel.DisabledBackColor = System.Drawing.Color.Empty
-        resources.ApplyResources(FirstExpandablePanel, StringResources.StringTable.LookupString(70614))
+        resources.ApplyResources(FirstExpandablePanel, StringTable.StringTable.LookupString(70614))
         ' This group starts collapsed, and HideControlsWhenCollapsed hides its spinners and the
         ' switch below them. Their values, 3.0 on each spinner, still stand and can be read while
         ' hidden. The second and third panels do not set Expanded here.
@@ -417,7 +417,7 @@ Partial Public Class Dodatkowe_Spadododawacz_OK
         FirstExpandablePanel.ExpandedBounds = New System.Drawing.Rectangle(5, 82, 385, 143)
         FirstExpandablePanel.ExpandOnTitleClick = True
         FirstExpandablePanel.HideControlsWhenCollapsed = True
-        FirstExpandablePanel.Name = StringResources.StringTable.LookupString(70614)
+        FirstExpandablePanel.Name = StringTable.StringTable.LookupString(70614)
         FirstExpandablePanel.Style.Alignment = System.Drawing.StringAlignment.Center
         FirstExpandablePanel.Style.BackColor1.ColorSchemePart = DevComponents.DotNetBar.eColorSchemePart.PanelBackground
         FirstExpandablePanel.Style.Border = DevComponents.DotNetBar.eBorderType.SingleLine
@@ -430,13 +430,13 @@ Partial Public Class Dodatkowe_Spadododawacz_OK
         FirstExpandablePanel.TitleStyle.BorderColor.ColorSchemePart = DevComponents.DotNetBar.eColorSchemePart.PanelBorder
         FirstExpandablePanel.TitleStyle.ForeColor.ColorSchemePart = DevComponents.DotNetBar.eColorSchemePart.PanelText
         FirstExpandablePanel.TitleStyle.GradientAngle = 90
-        resources.ApplyResources(TableLayoutPanel10, StringResources.StringTable.LookupString(37474))
+        resources.ApplyResources(TableLayoutPanel10, StringTable.StringTable.LookupString(37474))
         TableLayoutPanel10.Controls.Add(TableLayoutPanel11, 0, 0)
         ' SB_SpadyNad sits in row 1, under the four spinners in row 0, inside the collapsed first
         ' panel. It stays out of sight until that panel is expanded.
         TableLayoutPanel10.Controls.Add(SB_SpadyNad, 0, 1)
-        TableLayoutPanel10.Name = StringResources.StringTable.LookupString(37474)
-        resources.ApplyResources(TableLayoutPanel11, StringResources.StringTable.LookupString(37764))
+        TableLayoutPanel10.Name = StringTable.StringTable.LookupString(37474)
+        resources.ApplyResources(TableLayoutPanel11, StringTable.StringTable.LookupString(37764))
         TableLayoutPanel11.Controls.Add(NUD_SpadD, 4, 1)
         TableLayoutPanel11.Controls.Add(NUD_SpadG, 2, 1)
         TableLayoutPanel11.Controls.Add(NUD_SpadL, 2, 0)
@@ -445,54 +445,54 @@ Partial Public Class Dodatkowe_Spadododawacz_OK
         TableLayoutPanel11.Controls.Add(LabelX7, 1, 1)
         TableLayoutPanel11.Controls.Add(LabelX8, 3, 0)
         TableLayoutPanel11.Controls.Add(LabelX9, 1, 0)
-        TableLayoutPanel11.Name = StringResources.StringTable.LookupString(37764)
+        TableLayoutPanel11.Name = StringTable.StringTable.LookupString(37764)
         NUD_SpadD.DecimalPlaces = 1
         NUD_SpadD.Increment = New Decimal(New Integer() {1, 0, 0, 65536})
-        resources.ApplyResources(NUD_SpadD, StringResources.StringTable.LookupString(110228))
+        resources.ApplyResources(NUD_SpadD, StringTable.StringTable.LookupString(110228))
         NUD_SpadD.Maximum = New Decimal(New Integer() {1000, 0, 0, 0})
-        NUD_SpadD.Name = StringResources.StringTable.LookupString(110228)
+        NUD_SpadD.Name = StringTable.StringTable.LookupString(110228)
         ' {3,0,0,0} has scale 0, so this is exactly 3. That lies within the default floor of 0 and
         ' the Maximum of 1000 set above. All four spinners in this group start at 3.0.
         NUD_SpadD.Value = New Decimal(New Integer() {3, 0, 0, 0})
         NUD_SpadG.DecimalPlaces = 1
         NUD_SpadG.Increment = New Decimal(New Integer() {1, 0, 0, 65536})
-        resources.ApplyResources(NUD_SpadG, StringResources.StringTable.LookupString(110250))
+        resources.ApplyResources(NUD_SpadG, StringTable.StringTable.LookupString(110250))
         NUD_SpadG.Maximum = New Decimal(New Integer() {1000, 0, 0, 0})
-        NUD_SpadG.Name = StringResources.StringTable.LookupString(110250)
+        NUD_SpadG.Name = StringTable.StringTable.LookupString(110250)
         NUD_SpadG.Value = New Decimal(New Integer() {3, 0, 0, 0})
         NUD_SpadL.DecimalPlaces = 1
         NUD_SpadL.Increment = New Decimal(New Integer() {1, 0, 0, 65536})
-        resources.ApplyResources(NUD_SpadL, StringResources.StringTable.LookupString(110272))
+        resources.ApplyResources(NUD_SpadL, StringTable.StringTable.LookupString(110272))
         NUD_SpadL.Maximum = New Decimal(New Integer() {1000, 0, 0, 0})
-        NUD_SpadL.Name = StringResources.StringTable.LookupString(110272)
+        NUD_SpadL.Name = StringTable.StringTable.LookupString(110272)
         NUD_SpadL.Value = New Decimal(New Integer() {3, 0, 0, 0})
         NUD_SpadP.DecimalPlaces = 1
         NUD_SpadP.Increment = New Decimal(New Integer() {1, 0, 0, 65536})
-        resources.ApplyResources(NUD_SpadP, StringResources.StringTable.LookupString(110294))
+        resources.ApplyResources(NUD_SpadP, StringTable.StringTable.LookupString(110294))
         NUD_SpadP.Maximum = New Decimal(New Integer() {1000, 0, 0, 0})
-        NUD_SpadP.Name = StringResources.StringTable.LookupString(110294)
+        NUD_SpadP.Name = StringTable.StringTable.LookupString(110294)
         NUD_SpadP.Value = New Decimal(New Integer() {3, 0, 0, 0})
-        resources.ApplyResources(LabelX6, StringResources.StringTable.LookupString(42654))
+        resources.ApplyResources(LabelX6, StringTable.StringTable.LookupString(42654))
         LabelX6.BackgroundStyle.CornerType = DevComponents.DotNetBar.eCornerType.Square
-        LabelX6.Name = StringResources.StringTable.LookupString(42654)
+        LabelX6.Name = StringTable.StringTable.LookupString(42654)
         LabelX6.Style = DevComponents.DotNetBar.eDotNetBarStyle.StyleManagerControlled
         LabelX6.TextAlignment = System.Drawing.StringAlignment.Far
         LabelX6.TextLineAlignment = System.Drawing.StringAlignment.Far
-        resources.ApplyResources(LabelX7, StringResources.StringTable.LookupString(57612))
+        resources.ApplyResources(LabelX7, StringTable.StringTable.LookupString(57612))
         LabelX7.BackgroundStyle.CornerType = DevComponents.DotNetBar.eCornerType.Square
-        LabelX7.Name = StringResources.StringTable.LookupString(57612)
+        LabelX7.Name = StringTable.StringTable.LookupString(57612)
         LabelX7.Style = DevComponents.DotNetBar.eDotNetBarStyle.StyleManagerControlled
         LabelX7.TextAlignment = System.Drawing.StringAlignment.Far
         LabelX7.TextLineAlignment = System.Drawing.StringAlignment.Far
-        resources.ApplyResources(LabelX8, StringResources.StringTable.LookupString(42418))
+        resources.ApplyResources(LabelX8, StringTable.StringTable.LookupString(42418))
         LabelX8.BackgroundStyle.CornerType = DevComponents.DotNetBar.eCornerType.Square
-        LabelX8.Name = StringResources.StringTable.LookupString(42418)
+        LabelX8.Name = StringTable.StringTable.LookupString(42418)
         LabelX8.Style = DevComponents.DotNetBar.eDotNetBarStyle.StyleManagerControlled
         LabelX8.TextAlignment = System.Drawing.StringAlignment.Far
         LabelX8.TextLineAlignment = System.Drawing.StringAlignment.Far
-        resources.ApplyResources(LabelX9, StringResources.StringTable.LookupString(52150))
+        resources.ApplyResources(LabelX9, StringTable.StringTable.LookupString(52150))
         LabelX9.BackgroundStyle.CornerType = DevComponents.DotNetBar.eCornerType.Square
-        LabelX9.Name = StringResources.StringTable.LookupString(52150)
+        LabelX9.Name = StringTable.StringTable.LookupString(52150)
         LabelX9.Style = DevComponents.DotNetBar.eDotNetBarStyle.StyleManagerControlled
         LabelX9.TextAlignment = System.Drawing.StringAlignment.Far
         LabelX9.TextLineAlignment = System.Drawing.StringAlignment.Far
@@ -501,10 +501,10 @@ Partial Public Class Dodatkowe_Spadododawacz_OK
         SecondExpandablePanel.ColorSchemeStyle = DevComponents.DotNetBar.eDotNetBarStyle.StyleManagerControlled
         SecondExpandablePanel.Controls.Add(TableLayoutPanel8)
         SecondExpandablePanel.DisabledBackColor = System.Drawing.Color.Empty
-        resources.ApplyResources(SecondExpandablePanel, StringResources.StringTable.LookupString(91784))
+        resources.ApplyResources(SecondExpandablePanel, StringTable.StringTable.LookupString(91784))
         SecondExpandablePanel.ExpandOnTitleClick = True
         SecondExpandablePanel.HideControlsWhenCollapsed = True
-        SecondExpandablePanel.Name = StringResources.StringTable.LookupString(91784)
+        SecondExpandablePanel.Name = StringTable.StringTable.LookupString(91784)
         SecondExpandablePanel.Style.Alignment = System.Drawing.StringAlignment.Center
         SecondExpandablePanel.Style.BackColor1.ColorSchemePart = DevComponents.DotNetBar.eColorSchemePart.PanelBackground
         SecondExpandablePanel.Style.Border = DevComponents.DotNetBar.eBorderType.SingleLine
@@ -517,10 +517,10 @@ Partial Public Class Dodatkowe_Spadododawacz_OK
         SecondExpandablePanel.TitleStyle.BorderColor.ColorSchemePart = DevComponents.DotNetBar.eColorSchemePart.PanelBorder
         SecondExpandablePanel.TitleStyle.ForeColor.ColorSchemePart = DevComponents.DotNetBar.eColorSchemePart.PanelText
         SecondExpandablePanel.TitleStyle.GradientAngle = 90
-        resources.ApplyResources(TableLayoutPanel8, StringResources.StringTable.LookupString(37998))
+        resources.ApplyResources(TableLayoutPanel8, StringTable.StringTable.LookupString(37998))
         TableLayoutPanel8.Controls.Add(TableLayoutPanel9, 0, 0)
-        TableLayoutPanel8.Name = StringResources.StringTable.LookupString(37998)
-        resources.ApplyResources(TableLayoutPanel9, StringResources.StringTable.LookupString(38074))
+        TableLayoutPanel8.Name = StringTable.StringTable.LookupString(37998)
+        resources.ApplyResources(TableLayoutPanel9, StringTable.StringTable.LookupString(38074))
         TableLayoutPanel9.Controls.Add(NUD_SWD, 4, 1)
         TableLayoutPanel9.Controls.Add(NUD_SWG, 2, 1)
         TableLayoutPanel9.Controls.Add(NUD_SWL, 2, 0)
@@ -529,59 +529,59 @@ Partial Public Class Dodatkowe_Spadododawacz_OK
         TableLayoutPanel9.Controls.Add(LabelX3, 1, 1)
         TableLayoutPanel9.Controls.Add(LabelX4, 3, 0)
         TableLayoutPanel9.Controls.Add(LabelX5, 1, 0)
-        TableLayoutPanel9.Name = StringResources.StringTable.LookupString(38074)
+        TableLayoutPanel9.Name = StringTable.StringTable.LookupString(38074)
         NUD_SWD.DecimalPlaces = 1
         NUD_SWD.Increment = New Decimal(New Integer() {1, 0, 0, 65536})
-        resources.ApplyResources(NUD_SWD, StringResources.StringTable.LookupString(110316))
+        resources.ApplyResources(NUD_SWD, StringTable.StringTable.LookupString(110316))
         NUD_SWD.Maximum = New Decimal(New Integer() {1000, 0, 0, 0})
         ' Minimum is 0.1, in the same encoding as the increment, so this spinner and its three
         ' siblings can never hold zero. The other two edge groups keep the default floor of 0.
         ' Value is also 0.1, so these four start at their lowest allowed value.
         NUD_SWD.Minimum = New Decimal(New Integer() {1, 0, 0, 65536})
-        NUD_SWD.Name = StringResources.StringTable.LookupString(110316)
+        NUD_SWD.Name = StringTable.StringTable.LookupString(110316)
         NUD_SWD.Value = New Decimal(New Integer() {1, 0, 0, 65536})
         NUD_SWG.DecimalPlaces = 1
         NUD_SWG.Increment = New Decimal(New Integer() {1, 0, 0, 65536})
-        resources.ApplyResources(NUD_SWG, StringResources.StringTable.LookupString(110334))
+        resources.ApplyResources(NUD_SWG, StringTable.StringTable.LookupString(110334))
         NUD_SWG.Maximum = New Decimal(New Integer() {1000, 0, 0, 0})
         NUD_SWG.Minimum = New Decimal(New Integer() {1, 0, 0, 65536})
-        NUD_SWG.Name = StringResources.StringTable.LookupString(110334)
+        NUD_SWG.Name = StringTable.StringTable.LookupString(110334)
         NUD_SWG.Value = New Decimal(New Integer() {1, 0, 0, 65536})
         NUD_SWL.DecimalPlaces = 1
         NUD_SWL.Increment = New Decimal(New Integer() {1, 0, 0, 65536})
-        resources.ApplyResources(NUD_SWL, StringResources.StringTable.LookupString(62012))
+        resources.ApplyResources(NUD_SWL, StringTable.StringTable.LookupString(62012))
         NUD_SWL.Maximum = New Decimal(New Integer() {1000, 0, 0, 0})
         NUD_SWL.Minimum = New Decimal(New Integer() {1, 0, 0, 65536})
-        NUD_SWL.Name = StringResources.StringTable.LookupString(62012)
+        NUD_SWL.Name = StringTable.StringTable.LookupString(62012)
         NUD_SWL.Value = New Decimal(New Integer() {1, 0, 0, 65536})
         NUD_SWP.DecimalPlaces = 1
         NUD_SWP.Increment = New Decimal(New Integer() {1, 0, 0, 65536})
-        resources.ApplyResources(NUD_SWP, StringResources.StringTable.LookupString(110352))
+        resources.ApplyResources(NUD_SWP, StringTable.StringTable.LookupString(110352))
         NUD_SWP.Maximum = New Decimal(New Integer() {1000, 0, 0, 0})
         NUD_SWP.Minimum = New Decimal(New Integer() {1, 0, 0, 65536})
-        NUD_SWP.Name = StringResources.StringTable.LookupString(110352)
+        NUD_SWP.Name = StringTable.StringTable.LookupString(110352)
         NUD_SWP.Value = New Decimal(New Integer() {1, 0, 0, 65536})
-        resources.ApplyResources(LabelX2, StringResources.StringTable.LookupString(37126))
+        resources.ApplyResources(LabelX2, StringTable.StringTable.LookupString(37126))
         LabelX2.BackgroundStyle.CornerType = DevComponents.DotNetBar.eCornerType.Square
-        LabelX2.Name = StringResources.StringTable.LookupString(37126)
+        LabelX2.Name = StringTable.StringTable.LookupString(37126)
         LabelX2.Style = DevComponents.DotNetBar.eDotNetBarStyle.StyleManagerControlled
         LabelX2.TextAlignment = System.Drawing.StringAlignment.Far
         LabelX2.TextLineAlignment = System.Drawing.StringAlignment.Far
-        resources.ApplyResources(LabelX3, StringResources.StringTable.LookupString(37178))
+        resources.ApplyResources(LabelX3, StringTable.StringTable.LookupString(37178))
         LabelX3.BackgroundStyle.CornerType = DevComponents.DotNetBar.eCornerType.Square
-        LabelX3.Name = StringResources.StringTable.LookupString(37178)
+        LabelX3.Name = StringTable.StringTable.LookupString(37178)
         LabelX3.Style = DevComponents.DotNetBar.eDotNetBarStyle.StyleManagerControlled
         LabelX3.TextAlignment = System.Drawing.StringAlignment.Far
         LabelX3.TextLineAlignment = System.Drawing.StringAlignment.Far
-        resources.ApplyResources(LabelX4, StringResources.StringTable.LookupString(37322))
+        resources.ApplyResources(LabelX4, StringTable.StringTable.LookupString(37322))
         LabelX4.BackgroundStyle.CornerType = DevComponents.DotNetBar.eCornerType.Square
-        LabelX4.Name = StringResources.StringTable.LookupString(37322)
+        LabelX4.Name = StringTable.StringTable.LookupString(37322)
         LabelX4.Style = DevComponents.DotNetBar.eDotNetBarStyle.StyleManagerControlled
         LabelX4.TextAlignment = System.Drawing.StringAlignment.Far
         LabelX4.TextLineAlignment = System.Drawing.StringAlignment.Far
-        resources.ApplyResources(LabelX5, StringResources.StringTable.LookupString(42570))
+        resources.ApplyResources(LabelX5, StringTable.StringTable.LookupString(42570))
         LabelX5.BackgroundStyle.CornerType = DevComponents.DotNetBar.eCornerType.Square
-        LabelX5.Name = StringResources.StringTable.LookupString(42570)
+        LabelX5.Name = StringTable.StringTable.LookupString(42570)
         LabelX5.Style = DevComponents.DotNetBar.eDotNetBarStyle.StyleManagerControlled
         LabelX5.TextAlignment = System.Drawing.StringAlignment.Far
         LabelX5.TextLineAlignment = System.Drawing.StringAlignment.Far
@@ -590,10 +590,10 @@ Partial Public Class Dodatkowe_Spadododawacz_OK
         ThirdExpandablePanel.ColorSchemeStyle = DevComponents.DotNetBar.eDotNetBarStyle.StyleManagerControlled
         ThirdExpandablePanel.Controls.Add(TableLayoutPanel7)
         ThirdExpandablePanel.DisabledBackColor = System.Drawing.Color.Empty
-        resources.ApplyResources(ThirdExpandablePanel, StringResources.StringTable.LookupString(110370))
+        resources.ApplyResources(ThirdExpandablePanel, StringTable.StringTable.LookupString(110370))
         ThirdExpandablePanel.ExpandOnTitleClick = True
         ThirdExpandablePanel.HideControlsWhenCollapsed = True
-        ThirdExpandablePanel.Name = StringResources.StringTable.LookupString(110370)
+        ThirdExpandablePanel.Name = StringTable.StringTable.LookupString(110370)
         ThirdExpandablePanel.Style.Alignment = System.Drawing.StringAlignment.Center
         ThirdExpandablePanel.Style.BackColor1.ColorSchemePart = DevComponents.DotNetBar.eColorSchemePart.PanelBackground
         ThirdExpandablePanel.Style.Border = DevComponents.DotNetBar.eBorderType.SingleLine
@@ -606,14 +606,14 @@ Partial Public Class Dodatkowe_Spadododawacz_OK
         ThirdExpandablePanel.TitleStyle.BorderColor.ColorSchemePart = DevComponents.DotNetBar.eColorSchemePart.PanelBorder
         ThirdExpandablePanel.TitleStyle.ForeColor.ColorSchemePart = DevComponents.DotNetBar.eColorSchemePart.PanelText
         ThirdExpandablePanel.TitleStyle.GradientAngle = 90
-        resources.ApplyResources(TableLayoutPanel7, StringResources.StringTable.LookupString(37650))
+        resources.ApplyResources(TableLayoutPanel7, StringTable.StringTable.LookupString(37650))
         TableLayoutPanel7.Controls.Add(TableLayoutPanel2, 0, 0)
-        TableLayoutPanel7.Name = StringResources.StringTable.LookupString(37650)
-        resources.ApplyResources(TableLayoutPanel12, StringResources.StringTable.LookupString(41896))
+        TableLayoutPanel7.Name = StringTable.StringTable.LookupString(37650)
+        resources.ApplyResources(TableLayoutPanel12, StringTable.StringTable.LookupString(41896))
         ' Cancel takes column 0 and the apply button column 1, so Cancel appears on the left.
         TableLayoutPanel12.Controls.Add(Button_DodajSpady, 1, 0)
         TableLayoutPanel12.Controls.Add(BTB_Anuluj, 0, 0)
-        TableLayoutPanel12.Name = StringResources.StringTable.LookupString(41896)
+        TableLayoutPanel12.Name = StringTable.StringTable.LookupString(41896)
         BTB_Anuluj.AccessibleRole = System.Windows.Forms.AccessibleRole.PushButton
         BTB_Anuluj.BackColor = System.Drawing.Color.Transparent
         BTB_Anuluj.Checked = True
@@ -623,22 +623,22 @@ Partial Public Class Dodatkowe_Spadododawacz_OK
         ' Button_DodajSpady has no DialogResult here, so clicking it does not close the dialog by
         ' itself.
         BTB_Anuluj.DialogResult = System.Windows.Forms.DialogResult.Cancel
-        resources.ApplyResources(BTB_Anuluj, StringResources.StringTable.LookupString(44324))
-        BTB_Anuluj.Name = StringResources.StringTable.LookupString(44324)
+        resources.ApplyResources(BTB_Anuluj, StringTable.StringTable.LookupString(44324))
+        BTB_Anuluj.Name = StringTable.StringTable.LookupString(44324)
         BTB_Anuluj.Style = DevComponents.DotNetBar.eDotNetBarStyle.StyleManagerControlled
         BTB_Anuluj.SymbolSize = 15.0!
-        resources.ApplyResources(TableLayoutPanel1, StringResources.StringTable.LookupString(36990))
+        resources.ApplyResources(TableLayoutPanel1, StringTable.StringTable.LookupString(36990))
         ' The preview takes column 0 and the settings panel column 1.
         TableLayoutPanel1.Controls.Add(GP_Viewer, 0, 0)
         TableLayoutPanel1.Controls.Add(Panel1, 1, 0)
-        TableLayoutPanel1.Name = StringResources.StringTable.LookupString(36990)
+        TableLayoutPanel1.Name = StringTable.StringTable.LookupString(36990)
         GP_Viewer.BackColor = System.Drawing.Color.FromArgb(45, 45, 48)
         GP_Viewer.CanvasColor = System.Drawing.Color.FromArgb(45, 45, 48)
         GP_Viewer.Controls.Add(Panel2)
         GP_Viewer.DisabledBackColor = System.Drawing.Color.Empty
-        resources.ApplyResources(GP_Viewer, StringResources.StringTable.LookupString(42056))
+        resources.ApplyResources(GP_Viewer, StringTable.StringTable.LookupString(42056))
         GP_Viewer.DrawTitleBox = False
-        GP_Viewer.Name = StringResources.StringTable.LookupString(42056)
+        GP_Viewer.Name = StringTable.StringTable.LookupString(42056)
         GP_Viewer.Style.BackColorGradientAngle = 90
         GP_Viewer.Style.BorderBottom = DevComponents.DotNetBar.eStyleBorderType.Solid
         GP_Viewer.Style.BorderBottomWidth = 1
@@ -659,13 +659,13 @@ Partial Public Class Dodatkowe_Spadododawacz_OK
         GP_Viewer.StyleMouseOver.CornerType = DevComponents.DotNetBar.eCornerType.Square
         Panel2.BackColor = System.Drawing.Color.FromArgb(243, 242, 241)
         Panel2.Controls.Add(TableLayoutPanel4)
-        resources.ApplyResources(Panel2, StringResources.StringTable.LookupString(42078))
-        Panel2.Name = StringResources.StringTable.LookupString(42078)
-        resources.ApplyResources(TableLayoutPanel4, StringResources.StringTable.LookupString(38398))
+        resources.ApplyResources(Panel2, StringTable.StringTable.LookupString(42078))
+        Panel2.Name = StringTable.StringTable.LookupString(42078)
+        resources.ApplyResources(TableLayoutPanel4, StringTable.StringTable.LookupString(38398))
         TableLayoutPanel4.Controls.Add(tlp_ZoomViewerI, 0, 0)
         TableLayoutPanel4.Controls.Add(Viewer, 0, 1)
-        TableLayoutPanel4.Name = StringResources.StringTable.LookupString(38398)
-        resources.ApplyResources(tlp_ZoomViewerI, StringResources.StringTable.LookupString(62716))
+        TableLayoutPanel4.Name = StringTable.StringTable.LookupString(38398)
+        resources.ApplyResources(tlp_ZoomViewerI, StringTable.StringTable.LookupString(62716))
         ' The cell, not the add order, sets each button's position. Column 0 stays empty and
         ' buttons fill columns 1 to 11. btn_SIATKA_I (column 9) sits to the left of
         ' btn_PaskiPrzewijania (column 10) although it is added after it.
@@ -680,89 +680,89 @@ Partial Public Class Dodatkowe_Spadododawacz_OK
         tlp_ZoomViewerI.Controls.Add(btn_PaskiPrzewijania, 10, 0)
         tlp_ZoomViewerI.Controls.Add(btn_SIATKA_I, 9, 0)
         tlp_ZoomViewerI.Controls.Add(btn_PreviewTrue, 11, 0)
-        tlp_ZoomViewerI.Name = StringResources.StringTable.LookupString(62716)
+        tlp_ZoomViewerI.Name = StringTable.StringTable.LookupString(62716)
         btn_ViewerSzerokosc.AccessibleRole = System.Windows.Forms.AccessibleRole.PushButton
         btn_ViewerSzerokosc.AntiAlias = True
         btn_ViewerSzerokosc.ColorTable = DevComponents.DotNetBar.eButtonColor.Flat
         btn_ViewerSzerokosc.Cursor = System.Windows.Forms.Cursors.Hand
-        resources.ApplyResources(btn_ViewerSzerokosc, StringResources.StringTable.LookupString(48920))
+        resources.ApplyResources(btn_ViewerSzerokosc, StringTable.StringTable.LookupString(48920))
         btn_ViewerSzerokosc.FocusCuesEnabled = False
         btn_ViewerSzerokosc.Image = My.Resources.Resources.ZoomWidth24
         btn_ViewerSzerokosc.ImageAlt = My.Resources.Resources.ZoomWidth24al
-        btn_ViewerSzerokosc.Name = StringResources.StringTable.LookupString(48920)
+        btn_ViewerSzerokosc.Name = StringTable.StringTable.LookupString(48920)
         btn_ViewerSzerokosc.ShowSubItems = False
         btn_ViewerSzerokosc.Style = DevComponents.DotNetBar.eDotNetBarStyle.StyleManagerControlled
         btn_ViewerSzerokosc.SymbolSize = 12.0!
         ' GetString returns Nothing when the key is missing from the .resx, and the button then
         ' gets no tooltip instead of raising an error.
-        ToolTip1.SetToolTip(btn_ViewerSzerokosc, resources.GetString(StringResources.StringTable.LookupString(62750)))
+        ToolTip1.SetToolTip(btn_ViewerSzerokosc, resources.GetString(StringTable.StringTable.LookupString(62750)))
         btn_ViewerFit.AccessibleRole = System.Windows.Forms.AccessibleRole.PushButton
         btn_ViewerFit.AntiAlias = True
         btn_ViewerFit.ColorTable = DevComponents.DotNetBar.eButtonColor.Flat
         btn_ViewerFit.Cursor = System.Windows.Forms.Cursors.Hand
-        resources.ApplyResources(btn_ViewerFit, StringResources.StringTable.LookupString(48844))
+        resources.ApplyResources(btn_ViewerFit, StringTable.StringTable.LookupString(48844))
         btn_ViewerFit.FocusCuesEnabled = False
         btn_ViewerFit.Image = My.Resources.Resources.ZoomFit24
         btn_ViewerFit.ImageAlt = My.Resources.Resources.ZoomFit24al
-        btn_ViewerFit.Name = StringResources.StringTable.LookupString(48844)
+        btn_ViewerFit.Name = StringTable.StringTable.LookupString(48844)
         ' The four one-shot zoom buttons (fit, 100, plus, minus) get a rounded shape. The width
         ' and height buttons keep the default shape.
         btn_ViewerFit.Shape = New DevComponents.DotNetBar.RoundRectangleShapeDescriptor()
         btn_ViewerFit.Style = DevComponents.DotNetBar.eDotNetBarStyle.StyleManagerControlled
         btn_ViewerFit.SymbolSize = 12.0!
-        ToolTip1.SetToolTip(btn_ViewerFit, resources.GetString(StringResources.StringTable.LookupString(62808)))
+        ToolTip1.SetToolTip(btn_ViewerFit, resources.GetString(StringTable.StringTable.LookupString(62808)))
         btn_ViewerWysokosc.AccessibleRole = System.Windows.Forms.AccessibleRole.CheckButton
         btn_ViewerWysokosc.AntiAlias = True
         btn_ViewerWysokosc.ColorTable = DevComponents.DotNetBar.eButtonColor.Flat
         btn_ViewerWysokosc.Cursor = System.Windows.Forms.Cursors.Hand
-        resources.ApplyResources(btn_ViewerWysokosc, StringResources.StringTable.LookupString(48880))
+        resources.ApplyResources(btn_ViewerWysokosc, StringTable.StringTable.LookupString(48880))
         btn_ViewerWysokosc.FocusCuesEnabled = False
         btn_ViewerWysokosc.Image = My.Resources.Resources.ZoomHeight24
         btn_ViewerWysokosc.ImageAlt = My.Resources.Resources.ZoomHeight24al
-        btn_ViewerWysokosc.Name = StringResources.StringTable.LookupString(48880)
+        btn_ViewerWysokosc.Name = StringTable.StringTable.LookupString(48880)
         btn_ViewerWysokosc.ShowSubItems = False
         btn_ViewerWysokosc.Style = DevComponents.DotNetBar.eDotNetBarStyle.StyleManagerControlled
         btn_ViewerWysokosc.SymbolSize = 12.0!
-        ToolTip1.SetToolTip(btn_ViewerWysokosc, resources.GetString(StringResources.StringTable.LookupString(62854)))
+        ToolTip1.SetToolTip(btn_ViewerWysokosc, resources.GetString(StringTable.StringTable.LookupString(62854)))
         btn_Zoom100.AccessibleRole = System.Windows.Forms.AccessibleRole.PushButton
         btn_Zoom100.AntiAlias = True
         btn_Zoom100.ColorTable = DevComponents.DotNetBar.eButtonColor.Flat
         btn_Zoom100.Cursor = System.Windows.Forms.Cursors.Hand
-        resources.ApplyResources(btn_Zoom100, StringResources.StringTable.LookupString(48754))
+        resources.ApplyResources(btn_Zoom100, StringTable.StringTable.LookupString(48754))
         btn_Zoom100.FocusCuesEnabled = False
         btn_Zoom100.Image = My.Resources.Resources.Zomm100
         btn_Zoom100.ImageAlt = My.Resources.Resources.Zomm100al
-        btn_Zoom100.Name = StringResources.StringTable.LookupString(48754)
+        btn_Zoom100.Name = StringTable.StringTable.LookupString(48754)
         btn_Zoom100.Shape = New DevComponents.DotNetBar.RoundRectangleShapeDescriptor()
         btn_Zoom100.Style = DevComponents.DotNetBar.eDotNetBarStyle.StyleManagerControlled
         btn_Zoom100.SymbolSize = 12.0!
-        ToolTip1.SetToolTip(btn_Zoom100, resources.GetString(StringResources.StringTable.LookupString(62910)))
+        ToolTip1.SetToolTip(btn_Zoom100, resources.GetString(StringTable.StringTable.LookupString(62910)))
         btn_ZoomPlus30.AccessibleRole = System.Windows.Forms.AccessibleRole.PushButton
         btn_ZoomPlus30.AntiAlias = True
         btn_ZoomPlus30.ColorTable = DevComponents.DotNetBar.eButtonColor.Flat
         btn_ZoomPlus30.Cursor = System.Windows.Forms.Cursors.Hand
-        resources.ApplyResources(btn_ZoomPlus30, StringResources.StringTable.LookupString(62952))
+        resources.ApplyResources(btn_ZoomPlus30, StringTable.StringTable.LookupString(62952))
         btn_ZoomPlus30.FocusCuesEnabled = False
         btn_ZoomPlus30.Image = My.Resources.Resources.ZoomIn24
         btn_ZoomPlus30.ImageAlt = My.Resources.Resources.ZoomIn24al
-        btn_ZoomPlus30.Name = StringResources.StringTable.LookupString(62952)
+        btn_ZoomPlus30.Name = StringTable.StringTable.LookupString(62952)
         btn_ZoomPlus30.Shape = New DevComponents.DotNetBar.RoundRectangleShapeDescriptor()
         btn_ZoomPlus30.Style = DevComponents.DotNetBar.eDotNetBarStyle.StyleManagerControlled
         btn_ZoomPlus30.SymbolSize = 12.0!
-        ToolTip1.SetToolTip(btn_ZoomPlus30, resources.GetString(StringResources.StringTable.LookupString(62984)))
+        ToolTip1.SetToolTip(btn_ZoomPlus30, resources.GetString(StringTable.StringTable.LookupString(62984)))
         btn_ZoomMinus30.AccessibleRole = System.Windows.Forms.AccessibleRole.PushButton
         btn_ZoomMinus30.AntiAlias = True
         btn_ZoomMinus30.ColorTable = DevComponents.DotNetBar.eButtonColor.Flat
         btn_ZoomMinus30.Cursor = System.Windows.Forms.Cursors.Hand
-        resources.ApplyResources(btn_ZoomMinus30, StringResources.StringTable.LookupString(63032))
+        resources.ApplyResources(btn_ZoomMinus30, StringTable.StringTable.LookupString(63032))
         btn_ZoomMinus30.FocusCuesEnabled = False
         btn_ZoomMinus30.Image = My.Resources.Resources.ZoomOut24
         btn_ZoomMinus30.ImageAlt = My.Resources.Resources.ZoomOut24al
-        btn_ZoomMinus30.Name = StringResources.StringTable.LookupString(63032)
+        btn_ZoomMinus30.Name = StringTable.StringTable.LookupString(63032)
         btn_ZoomMinus30.Shape = New DevComponents.DotNetBar.RoundRectangleShapeDescriptor()
         btn_ZoomMinus30.Style = DevComponents.DotNetBar.eDotNetBarStyle.StyleManagerControlled
         btn_ZoomMinus30.SymbolSize = 12.0!
-        ToolTip1.SetToolTip(btn_ZoomMinus30, resources.GetString(StringResources.StringTable.LookupString(63066)))
+        ToolTip1.SetToolTip(btn_ZoomMinus30, resources.GetString(StringTable.StringTable.LookupString(63066)))
         btn_WorkMode.AccessibleRole = System.Windows.Forms.AccessibleRole.PushButton
         btn_WorkMode.AntiAlias = True
         ' AutoCheckOnClick flips Checked on every click, so this button works as an on/off switch
@@ -771,71 +771,71 @@ Partial Public Class Dodatkowe_Spadododawacz_OK
         btn_WorkMode.AutoCheckOnClick = True
         btn_WorkMode.ColorTable = DevComponents.DotNetBar.eButtonColor.Flat
         btn_WorkMode.Cursor = System.Windows.Forms.Cursors.Hand
-        resources.ApplyResources(btn_WorkMode, StringResources.StringTable.LookupString(48650))
+        resources.ApplyResources(btn_WorkMode, StringTable.StringTable.LookupString(48650))
         btn_WorkMode.FocusCuesEnabled = False
         btn_WorkMode.Image = My.Resources.Resources.ZoomHand24
         btn_WorkMode.ImageAlt = My.Resources.Resources.ZoomHand24al
-        btn_WorkMode.Name = StringResources.StringTable.LookupString(48650)
+        btn_WorkMode.Name = StringTable.StringTable.LookupString(48650)
         btn_WorkMode.Style = DevComponents.DotNetBar.eDotNetBarStyle.StyleManagerControlled
         btn_WorkMode.SymbolSize = 12.0!
-        ToolTip1.SetToolTip(btn_WorkMode, resources.GetString(StringResources.StringTable.LookupString(69204)))
+        ToolTip1.SetToolTip(btn_WorkMode, resources.GetString(StringTable.StringTable.LookupString(69204)))
         btn_Lupka.AccessibleRole = System.Windows.Forms.AccessibleRole.PushButton
         btn_Lupka.AntiAlias = True
         btn_Lupka.AutoCheckOnClick = True
         btn_Lupka.ColorTable = DevComponents.DotNetBar.eButtonColor.Flat
         btn_Lupka.Cursor = System.Windows.Forms.Cursors.Hand
-        resources.ApplyResources(btn_Lupka, StringResources.StringTable.LookupString(48628))
+        resources.ApplyResources(btn_Lupka, StringTable.StringTable.LookupString(48628))
         btn_Lupka.FocusCuesEnabled = False
         ' Unlike the other toolbar buttons, this normal image comes from the form's .resx, while
         ' its alternate image still comes from My.Resources. Replacing this icon means editing the
         ' .resx entry, not the project resources.
-        btn_Lupka.Image = CType(resources.GetObject(StringResources.StringTable.LookupString(63116)), System.Drawing.Image)
+        btn_Lupka.Image = CType(resources.GetObject(StringTable.StringTable.LookupString(63116)), System.Drawing.Image)
         btn_Lupka.ImageAlt = My.Resources.Resources.Zooming24al
-        btn_Lupka.Name = StringResources.StringTable.LookupString(48628)
+        btn_Lupka.Name = StringTable.StringTable.LookupString(48628)
         btn_Lupka.Style = DevComponents.DotNetBar.eDotNetBarStyle.StyleManagerControlled
         btn_Lupka.SymbolSize = 12.0!
-        ToolTip1.SetToolTip(btn_Lupka, resources.GetString(StringResources.StringTable.LookupString(69248)))
+        ToolTip1.SetToolTip(btn_Lupka, resources.GetString(StringTable.StringTable.LookupString(69248)))
         btn_PaskiPrzewijania.AccessibleRole = System.Windows.Forms.AccessibleRole.PushButton
         btn_PaskiPrzewijania.AntiAlias = True
         btn_PaskiPrzewijania.AutoCheckOnClick = True
         btn_PaskiPrzewijania.ColorTable = DevComponents.DotNetBar.eButtonColor.Flat
         btn_PaskiPrzewijania.Cursor = System.Windows.Forms.Cursors.Hand
-        resources.ApplyResources(btn_PaskiPrzewijania, StringResources.StringTable.LookupString(63150))
+        resources.ApplyResources(btn_PaskiPrzewijania, StringTable.StringTable.LookupString(63150))
         btn_PaskiPrzewijania.FocusCuesEnabled = False
         btn_PaskiPrzewijania.Image = My.Resources.Resources.Zoom_Scroll24_3
         btn_PaskiPrzewijania.ImageAlt = My.Resources.Resources.Zoom_Scroll24_3al
-        btn_PaskiPrzewijania.Name = StringResources.StringTable.LookupString(63150)
+        btn_PaskiPrzewijania.Name = StringTable.StringTable.LookupString(63150)
         btn_PaskiPrzewijania.Style = DevComponents.DotNetBar.eDotNetBarStyle.StyleManagerControlled
         btn_PaskiPrzewijania.SymbolSize = 12.0!
-        ToolTip1.SetToolTip(btn_PaskiPrzewijania, resources.GetString(StringResources.StringTable.LookupString(63194)))
+        ToolTip1.SetToolTip(btn_PaskiPrzewijania, resources.GetString(StringTable.StringTable.LookupString(63194)))
         btn_SIATKA_I.AccessibleRole = System.Windows.Forms.AccessibleRole.PushButton
         btn_SIATKA_I.AntiAlias = True
         btn_SIATKA_I.AutoCheckOnClick = True
         btn_SIATKA_I.ColorTable = DevComponents.DotNetBar.eButtonColor.Flat
         btn_SIATKA_I.Cursor = System.Windows.Forms.Cursors.Hand
-        resources.ApplyResources(btn_SIATKA_I, StringResources.StringTable.LookupString(69286))
+        resources.ApplyResources(btn_SIATKA_I, StringTable.StringTable.LookupString(69286))
         btn_SIATKA_I.FocusCuesEnabled = False
         btn_SIATKA_I.Image = My.Resources.Resources.grid24
         btn_SIATKA_I.ImageAlt = My.Resources.Resources.grid24al
-        btn_SIATKA_I.Name = StringResources.StringTable.LookupString(69286)
+        btn_SIATKA_I.Name = StringTable.StringTable.LookupString(69286)
         btn_SIATKA_I.Style = DevComponents.DotNetBar.eDotNetBarStyle.StyleManagerControlled
         btn_SIATKA_I.SymbolSize = 12.0!
-        ToolTip1.SetToolTip(btn_SIATKA_I, resources.GetString(StringResources.StringTable.LookupString(69314)))
+        ToolTip1.SetToolTip(btn_SIATKA_I, resources.GetString(StringTable.StringTable.LookupString(69314)))
         btn_PreviewTrue.AccessibleRole = System.Windows.Forms.AccessibleRole.PushButton
         btn_PreviewTrue.AntiAlias = True
         btn_PreviewTrue.AutoCheckOnClick = True
         btn_PreviewTrue.ColorTable = DevComponents.DotNetBar.eButtonColor.Flat
         btn_PreviewTrue.Cursor = System.Windows.Forms.Cursors.Hand
-        resources.ApplyResources(btn_PreviewTrue, StringResources.StringTable.LookupString(48684))
+        resources.ApplyResources(btn_PreviewTrue, StringTable.StringTable.LookupString(48684))
         btn_PreviewTrue.FocusCuesEnabled = False
         btn_PreviewTrue.ImageAlt = My.Resources.Resources.Eye24al
-        btn_PreviewTrue.Name = StringResources.StringTable.LookupString(48684)
+        btn_PreviewTrue.Name = StringTable.StringTable.LookupString(48684)
         btn_PreviewTrue.Style = DevComponents.DotNetBar.eDotNetBarStyle.StyleManagerControlled
         btn_PreviewTrue.SymbolSize = 13.0!
-        ToolTip1.SetToolTip(btn_PreviewTrue, resources.GetString(StringResources.StringTable.LookupString(69358)))
+        ToolTip1.SetToolTip(btn_PreviewTrue, resources.GetString(StringTable.StringTable.LookupString(69358)))
         ' Measurements shown by the viewer are in millimetres.
         Viewer.DisplayUnit = ceTe.DynamicPDF.Viewer.Units.Millimeters
-        resources.ApplyResources(Viewer, StringResources.StringTable.LookupString(42094))
+        resources.ApplyResources(Viewer, StringTable.StringTable.LookupString(42094))
         Viewer.FocusBorderColor = System.Drawing.Color.Transparent
         ' A zero width and a transparent colour leave no visible focus frame around the viewer.
         Viewer.FocusBorderWidth = 0
@@ -846,7 +846,7 @@ Partial Public Class Dodatkowe_Spadododawacz_OK
         Viewer.InitialPageMode = New ceTe.DynamicPDF.Viewer.PageDisplayMode?(ceTe.DynamicPDF.Viewer.PageDisplayMode.SinglePage)
         Viewer.InitialVisibleNavigationPane = New ceTe.DynamicPDF.Viewer.NavigationPane?(ceTe.DynamicPDF.Viewer.NavigationPane.None)
         Viewer.InitialZoomMode = New ceTe.DynamicPDF.Viewer.Zoom?(ceTe.DynamicPDF.Viewer.Zoom.FitPage)
-        Viewer.Name = StringResources.StringTable.LookupString(42094)
+        Viewer.Name = StringTable.StringTable.LookupString(42094)
         Viewer.NavigationPanelWidth = 245
         Viewer.RightToLeftText = Nothing
         Viewer.ShowBookmarkIcon = False
@@ -862,19 +862,19 @@ Partial Public Class Dodatkowe_Spadododawacz_OK
         Viewer.TextSelectionColor = System.Drawing.Color.Empty
         Viewer.VisibleNavigationPane = ceTe.DynamicPDF.Viewer.NavigationPane.None
         Panel1.Controls.Add(TableLayoutPanel6)
-        resources.ApplyResources(Panel1, StringResources.StringTable.LookupString(38622))
-        Panel1.Name = StringResources.StringTable.LookupString(38622)
+        resources.ApplyResources(Panel1, StringTable.StringTable.LookupString(38622))
+        Panel1.Name = StringTable.StringTable.LookupString(38622)
         ' AutoScaleMode None turns off font and DPI scaling. Sizes and positions from the
         ' resources are used as stored, whatever the system scaling.
         Me.AutoScaleMode = System.Windows.Forms.AutoScaleMode.None
         Me.BottomLeftCornerSize = 0
         Me.BottomRightCornerSize = 0
         Me.CancelButton = BTB_Anuluj
-        Me.CaptionFont = New System.Drawing.Font(StringResources.StringTable.LookupString(37532), 9.0!)
+        Me.CaptionFont = New System.Drawing.Font(StringTable.StringTable.LookupString(37532), 9.0!)
         ' The form's own properties are read under a different key than the one later assigned to
         ' Name. Changing the Name lookup therefore does not change which resources the form
         ' receives.
-        resources.ApplyResources(Me, StringResources.StringTable.LookupString(36450))
+        resources.ApplyResources(Me, StringTable.StringTable.LookupString(36450))
         Me.Controls.Add(TableLayoutPanel1)
         ' Controls added later sit further back in the z-order. TableLayoutPanel1 is therefore in
         ' front of MainTableLayoutPanel, which holds the progress spinner. Swapping these two Add
@@ -888,11 +888,11 @@ Partial Public Class Dodatkowe_Spadododawacz_OK
         ' form-level key handling sees keys pressed in any spinner or text box.
         Me.KeyPreview = True
         Me.MinimizeBox = False
-        Me.Name = StringResources.StringTable.LookupString(110380)
+        Me.Name = StringTable.StringTable.LookupString(110380)
         Me.ShowIcon = False
         Me.ShowInTaskbar = False
         Me.SizeGripStyle = System.Windows.Forms.SizeGripStyle.Show
-        Me.TitleText = StringResources.StringTable.LookupString(110436)
+        Me.TitleText = StringTable.StringTable.LookupString(110436)
         Me.TopLeftCornerSize = 0
         Me.TopRightCornerSize = 0
         ' Layout resumes with False, so no pass runs as each container resumes. PerformLayout is

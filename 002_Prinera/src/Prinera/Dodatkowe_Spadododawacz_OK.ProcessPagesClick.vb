@@ -23,7 +23,7 @@ Partial Class Dodatkowe_Spadododawacz_OK
         '____________Dodawanie spadow_____________________
         '###################################################
 
-        Do While Not App.Geometry.ImpositionState.TryPrepareOutputFile(IO.Path.GetDirectoryName(NazwaPDFprzetwarzany) & StringResources.StringTable.LookupString(43462) & IO.Path.GetFileNameWithoutExtension(NazwaPDFprzetwarzany) & SettingsExport.SettingsExporter.OutputFileSuffix & StringResources.StringTable.LookupString(43468))
+        Do While Not App.Geometry.ImpositionState.TryPrepareOutputFile(IO.Path.GetDirectoryName(NazwaPDFprzetwarzany) & StringTable.StringTable.LookupString(43462) & IO.Path.GetFileNameWithoutExtension(NazwaPDFprzetwarzany) & SettingsExport.SettingsExporter.OutputFileSuffix & StringTable.StringTable.LookupString(43468))
 
             If App.Geometry.ImpositionState.IsOutputFileLocked = True Then Exit Sub
 
@@ -40,15 +40,15 @@ Partial Class Dodatkowe_Spadododawacz_OK
 
             ' An empty range while the range switch is on aborts with a prompt and writes nothing.
             If TextBox_Zakres.Text.Length = 0 Then
-                SettingsExport.SettingsExporter.ShowMessageDialog(My.Resources.ResourceStrings.txtPodaj_numery_stron_do_przetworzenia, My.Resources.ResourceStrings.txtKomunikat, StringResources.StringTable.LookupString(40466), "", "", "?"c, False)
+                SettingsExport.SettingsExporter.ShowMessageDialog(My.Resources.ResourceStrings.txtPodaj_numery_stron_do_przetworzenia, My.Resources.ResourceStrings.txtKomunikat, StringTable.StringTable.LookupString(40466), "", "", "?"c, False)
                 Exit Sub
             End If
 
             For ix = 1 To TextBox_Zakres.Text.Length
                 ' Every character of the range text must match one of the allowed strings. The
                 ' first character that matches none is shown in the message and stops the handler.
-                If Mid(TextBox_Zakres.Text, ix, 1) <> StringResources.StringTable.LookupString(49008) And Mid(TextBox_Zakres.Text, ix, 1) <> StringResources.StringTable.LookupString(49028) And Mid(TextBox_Zakres.Text, ix, 1) <> StringResources.StringTable.LookupString(49048) And Mid(TextBox_Zakres.Text, ix, 1) <> StringResources.StringTable.LookupString(49068) And Mid(TextBox_Zakres.Text, ix, 1) <> StringResources.StringTable.LookupString(49088) And Mid(TextBox_Zakres.Text, ix, 1) <> StringResources.StringTable.LookupString(49108) And Mid(TextBox_Zakres.Text, ix, 1) <> StringResources.StringTable.LookupString(49128) And Mid(TextBox_Zakres.Text, ix, 1) <> StringResources.StringTable.LookupString(49148) And Mid(TextBox_Zakres.Text, ix, 1) <> StringResources.StringTable.LookupString(55376) And Mid(TextBox_Zakres.Text, ix, 1) <> StringResources.StringTable.LookupString(43630) And Mid(TextBox_Zakres.Text, ix, 1) <> StringResources.StringTable.LookupString(40474) And Mid(TextBox_Zakres.Text, ix, 1) <> StringResources.StringTable.LookupString(40490) And Mid(TextBox_Zakres.Text, ix, 1) <> StringResources.StringTable.LookupString(39170) Then
-                    SettingsExport.SettingsExporter.ShowMessageDialog(My.Resources.ResourceStrings.txtNiedozwolony_znak_w_definicji_zakresu & StringResources.StringTable.LookupString(40474) & Mid(TextBox_Zakres.Text, ix, 1), My.Resources.ResourceStrings.txtKomunikat, StringResources.StringTable.LookupString(40466), "", "", "!"c, False)
+                If Mid(TextBox_Zakres.Text, ix, 1) <> StringTable.StringTable.LookupString(49008) And Mid(TextBox_Zakres.Text, ix, 1) <> StringTable.StringTable.LookupString(49028) And Mid(TextBox_Zakres.Text, ix, 1) <> StringTable.StringTable.LookupString(49048) And Mid(TextBox_Zakres.Text, ix, 1) <> StringTable.StringTable.LookupString(49068) And Mid(TextBox_Zakres.Text, ix, 1) <> StringTable.StringTable.LookupString(49088) And Mid(TextBox_Zakres.Text, ix, 1) <> StringTable.StringTable.LookupString(49108) And Mid(TextBox_Zakres.Text, ix, 1) <> StringTable.StringTable.LookupString(49128) And Mid(TextBox_Zakres.Text, ix, 1) <> StringTable.StringTable.LookupString(49148) And Mid(TextBox_Zakres.Text, ix, 1) <> StringTable.StringTable.LookupString(55376) And Mid(TextBox_Zakres.Text, ix, 1) <> StringTable.StringTable.LookupString(43630) And Mid(TextBox_Zakres.Text, ix, 1) <> StringTable.StringTable.LookupString(40474) And Mid(TextBox_Zakres.Text, ix, 1) <> StringTable.StringTable.LookupString(40490) And Mid(TextBox_Zakres.Text, ix, 1) <> StringTable.StringTable.LookupString(39170) Then
+                    SettingsExport.SettingsExporter.ShowMessageDialog(My.Resources.ResourceStrings.txtNiedozwolony_znak_w_definicji_zakresu & StringTable.StringTable.LookupString(40474) & Mid(TextBox_Zakres.Text, ix, 1), My.Resources.ResourceStrings.txtKomunikat, StringTable.StringTable.LookupString(40466), "", "", "!"c, False)
                     Exit Sub
                 End If
             Next
@@ -131,7 +131,7 @@ Partial Class Dodatkowe_Spadododawacz_OK
         ' this message.
         If ChB_Optymalizacja.Value = True AndAlso My.Forms.Form_Glowna.Komunikat_sb_Optymalizacja = True Then
 
-            If SettingsExport.SettingsExporter.ShowMessageDialog(My.Resources.ResourceStrings.txtKomunikatOptymalizacjaON, My.Resources.ResourceStrings.txtOstrzezenie, "", "", StringResources.StringTable.LookupString(40466), "?"c, True) = MsgBoxResult.Cancel Then
+            If SettingsExport.SettingsExporter.ShowMessageDialog(My.Resources.ResourceStrings.txtKomunikatOptymalizacjaON, My.Resources.ResourceStrings.txtOstrzezenie, "", "", StringTable.StringTable.LookupString(40466), "?"c, True) = MsgBoxResult.Cancel Then
                 ' If the suppress box is ticked, this warning is turned off for later changes,
                 ' whether the user confirms or cancels.
                 If My.Forms.DialogForm.ChB_NiePokazujKomunikatu.Checked = True Then

@@ -17,7 +17,7 @@ Partial Public Class Form_Autoobliczanie
         Me.TableLayoutPanel4.Enabled = False
         Me.TableLayoutPanel10.Enabled = False
 
-        Me.LabelStatus.Text = StringResources.StringTable.LookupString(38968)
+        Me.LabelStatus.Text = StringTable.StringTable.LookupString(38968)
         DGWX.ColumnCount = 3
 
 
@@ -30,7 +30,7 @@ Partial Public Class Form_Autoobliczanie
         ReDim NakladyPrac(maxwierszy)
         maxnaklad = 0
 
-        minnaklad = CInt(Me.DGWX.Item(StringResources.StringTable.LookupString(37618), 0).Value)
+        minnaklad = CInt(Me.DGWX.Item(StringTable.StringTable.LookupString(37618), 0).Value)
         CostTotal = 0
 
         'Jezeli jest ustawione minimalny naklad na NWD to wyliczamy NWD.
@@ -45,7 +45,7 @@ Partial Public Class Form_Autoobliczanie
         MinimalnaIloscArkuszy = System.Math.Ceiling(maxwierszy / UsagePerSheet)
 
         Allowed = False
-        Me.LabelX4.Text = StringResources.StringTable.LookupString(39108) & MinimalnaIloscArkuszy & StringResources.StringTable.LookupString(39170) & NUD_IloscArkuszy.Maximum & StringResources.StringTable.LookupString(39176)
+        Me.LabelX4.Text = StringTable.StringTable.LookupString(39108) & MinimalnaIloscArkuszy & StringTable.StringTable.LookupString(39170) & NUD_IloscArkuszy.Maximum & StringTable.StringTable.LookupString(39176)
         Me.Refresh()
         ' Minimum is set before Value because NumericUpDown rejects a Value below its Minimum.
         Me.NUD_IloscArkuszy.Minimum = MinimalnaIloscArkuszy
@@ -72,10 +72,10 @@ Partial Public Class Form_Autoobliczanie
 
         For i = 0 To DGWKoszt.RowCount - 1
             ' Rows keep this placeholder until computed, and the minimum search skips them.
-            DGWKoszt.Item(0, i).Value = StringResources.StringTable.LookupString(39184)
-            DGWKoszt.Rows(i).HeaderCell.Value = StringResources.StringTable.LookupString(39190) & i + MinimalnaIloscArkuszy
+            DGWKoszt.Item(0, i).Value = StringTable.StringTable.LookupString(39184)
+            DGWKoszt.Rows(i).HeaderCell.Value = StringTable.StringTable.LookupString(39190) & i + MinimalnaIloscArkuszy
         Next
-        DGWKoszt.Rows(0).HeaderCell.Value = StringResources.StringTable.LookupString(39212) & MinimalnaIloscArkuszy
+        DGWKoszt.Rows(0).HeaderCell.Value = StringTable.StringTable.LookupString(39212) & MinimalnaIloscArkuszy
         Oblicz(MinimalnaIloscArkuszy)
 
         Dim ile As Integer = 1
@@ -113,7 +113,7 @@ Partial Public Class Form_Autoobliczanie
 
                 For k = 0 To Me.DGWKoszt.Rows.Count - 1
                     DGWKoszt.Item(0, k).Selected = False
-                    If CStr(DGWKoszt.Item(0, k).Value) <> StringResources.StringTable.LookupString(39184) Then
+                    If CStr(DGWKoszt.Item(0, k).Value) <> StringTable.StringTable.LookupString(39184) Then
                         ' Strict less-than keeps the earliest row on ties, which is the fewest
                         ' sheets.
                         If DGWKoszt.Item(0, k).Value < minimalny Then
@@ -166,7 +166,7 @@ Partial Public Class Form_Autoobliczanie
 
                 For k = 0 To Me.DGWKoszt.Rows.Count - 1
                     DGWKoszt.Item(0, k).Selected = False
-                    If CStr(DGWKoszt.Item(0, k).Value) <> StringResources.StringTable.LookupString(39184) Then
+                    If CStr(DGWKoszt.Item(0, k).Value) <> StringTable.StringTable.LookupString(39184) Then
                         If DGWKoszt.Item(0, k).Value < minimalny Then
                             minimalny = CSng(DGWKoszt.Item(0, k).Value)
                             indeks = k

@@ -61,7 +61,7 @@ Partial Public Class Form_Glowna
         ' restored at the end.
         Dim Strona As Integer = App.Geometry.ImpositionState.ActiveSheetIndex
         ' Both of these modes touch only side 0. Side 1 keeps the defaults from ReDim.
-        If SettingsExport.SettingsExporter.PendingAction = StringResources.StringTable.LookupString(90372) Or SettingsExport.SettingsExporter.PendingAction = StringResources.StringTable.LookupString(73060) Then
+        If SettingsExport.SettingsExporter.PendingAction = StringTable.StringTable.LookupString(90372) Or SettingsExport.SettingsExporter.PendingAction = StringTable.StringTable.LookupString(73060) Then
             For App.Geometry.ImpositionState.ActiveSheetIndex = 1 To DGW_Arkusze.ColumnCount
                 For YY As Integer = 1 To App.Geometry.ImpositionState.PlateColumnsCount
                     For XX As Integer = 1 To App.Geometry.ImpositionState.PlateRowCount
@@ -88,7 +88,7 @@ Partial Public Class Form_Glowna
             Next
         End If
         ' This mode copies side 0 and side 1 in lockstep at the same row positions.
-        If SettingsExport.SettingsExporter.PendingAction = StringResources.StringTable.LookupString(73024) Then
+        If SettingsExport.SettingsExporter.PendingAction = StringTable.StringTable.LookupString(73024) Then
             For App.Geometry.ImpositionState.ActiveSheetIndex = 1 To DGW_Arkusze.ColumnCount
                 For YY As Integer = 1 To App.Geometry.ImpositionState.PlateColumnsCount
                     For XX As Integer = 1 To App.Geometry.ImpositionState.PlateRowCount
@@ -127,7 +127,7 @@ Partial Public Class Form_Glowna
         End If
         ' Split mode handles side 0 only. The first half of the rows stays anchored at the top and
         ' the second half at the bottom, so new or dropped rows land in the middle.
-        If SettingsExport.SettingsExporter.PendingAction = StringResources.StringTable.LookupString(73048) Then
+        If SettingsExport.SettingsExporter.PendingAction = StringTable.StringTable.LookupString(73048) Then
             For App.Geometry.ImpositionState.ActiveSheetIndex = 1 To DGW_Arkusze.ColumnCount
                 For YY As Integer = 1 To App.Geometry.ImpositionState.PlateColumnsCount
                     ' Integer division puts the middle row of an odd count in the bottom half; for
@@ -176,7 +176,7 @@ Partial Public Class Form_Glowna
         End If
         ' Side 0 is refilled from the top as in the first modes. Side 1 is refilled separately
         ' from the bottom up.
-        If SettingsExport.SettingsExporter.PendingAction = StringResources.StringTable.LookupString(73036) Then
+        If SettingsExport.SettingsExporter.PendingAction = StringTable.StringTable.LookupString(73036) Then
             For App.Geometry.ImpositionState.ActiveSheetIndex = 1 To DGW_Arkusze.ColumnCount
                 For YY As Integer = 1 To App.Geometry.ImpositionState.PlateColumnsCount
                     For XX As Integer = 1 To App.Geometry.ImpositionState.PlateRowCount

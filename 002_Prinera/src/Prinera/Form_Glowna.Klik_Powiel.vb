@@ -326,7 +326,7 @@ Partial Public Class Form_Glowna
     Private Sub ToggleViewerWorkMode2(sender As Object, e As EventArgs) Handles btn_WorkMode_I.Click, btn_WorkMode_M.Click
         ' Both buttons share this handler. The sender is identified by a property read through
         ' CallByName, and the property name and expected values come from the string table.
-        If CallByName(sender, StringResources.StringTable.LookupString(44474), CallType.Get) = StringResources.StringTable.LookupString(114196) Then
+        If CallByName(sender, StringTable.StringTable.LookupString(44474), CallType.Get) = StringTable.StringTable.LookupString(114196) Then
             If btn_WorkMode_I.Checked = True Then
                 btn_Lupka_I.Checked = False
                 Viewer1I.WorkMode = O2S.Components.PDFView4NET.UserInteractiveWorkMode.PanAndScan
@@ -342,7 +342,7 @@ Partial Public Class Form_Glowna
                 DGW_ListaPlikowI.Enabled = True
             End If
         End If
-        If CallByName(sender, StringResources.StringTable.LookupString(44474), CallType.Get) = StringResources.StringTable.LookupString(119008) Then
+        If CallByName(sender, StringTable.StringTable.LookupString(44474), CallType.Get) = StringTable.StringTable.LookupString(119008) Then
             If btn_WorkMode_M.Checked = True Then
                 btn_Lupka_M.Checked = False
                 Viewer1M.WorkMode = O2S.Components.PDFView4NET.UserInteractiveWorkMode.PanAndScan

@@ -277,7 +277,7 @@ Partial Public Class Form_Glowna
         For ImpositionState.ActiveSheetIndex = 1 To DGW_Arkusze.ColumnCount
 
             If ImpositionState.ArrangementFlags(ImpositionState.ActiveSheetIndex) Then
-                DGW_Arkusze(ImpositionState.ActiveSheetIndex - 1, 0).Value = ImpositionState.ActiveSheetIndex & StringResources.StringTable.LookupString(110012)
+                DGW_Arkusze(ImpositionState.ActiveSheetIndex - 1, 0).Value = ImpositionState.ActiveSheetIndex & StringTable.StringTable.LookupString(110012)
                 DGW_Arkusze.Columns(ImpositionState.ActiveSheetIndex - 1).DefaultCellStyle.Font = fontArkuszArialPogrubiony
                 SettingsExporter.MergeCount += 1
             End If

@@ -37,12 +37,12 @@ Partial Public Class Form_PasekWykonaj
     ''' enabled position that has room.
     ''' </summary>
     Sub DodajOpis()
-        If SettingsExport.SettingsExporter.ActiveSourceTab = StringResources.StringTable.LookupString(71346) Then
+        If SettingsExport.SettingsExporter.ActiveSourceTab = StringTable.StringTable.LookupString(71346) Then
             App.Geometry.ImpositionState.StripWidth = App.Geometry.ImpositionState.GuideOffsetG
             App.Geometry.ImpositionState.StripHeight = App.Geometry.ImpositionState.GuideOffsetH
         End If
 
-        If SettingsExport.SettingsExporter.ActiveSourceTab = StringResources.StringTable.LookupString(71436) Then
+        If SettingsExport.SettingsExporter.ActiveSourceTab = StringTable.StringTable.LookupString(71436) Then
             ' Only angles of 0, 90, 180 and 270 change the strip size. For any other value the
             ' previous StripWidth and StripHeight are kept.
             If (Imposition.LayoutCalculator.HalfLayoutA(1, 1) = 0 Or Imposition.LayoutCalculator.HalfLayoutA(1, 1) = 180) Then

@@ -89,10 +89,10 @@ Partial Public Class Form_PasekWykonaj
             Dim _label As String = ""
             ' Only these four cell values select a rotation suffix. Any other value leaves _label
             ' empty, so the label shows only the number.
-            If My.Forms.Form_Glowna.DataGridView_Obroty_M.Item(_kolumna + 4, arkusz).Value = 0 Then _label = StringResources.StringTable.LookupString(112488)
-            If My.Forms.Form_Glowna.DataGridView_Obroty_M.Item(_kolumna + 4, arkusz).Value = 18 Then _label = StringResources.StringTable.LookupString(112498)
-            If My.Forms.Form_Glowna.DataGridView_Obroty_M.Item(_kolumna + 4, arkusz).Value = 91 Then _label = StringResources.StringTable.LookupString(112512)
-            If My.Forms.Form_Glowna.DataGridView_Obroty_M.Item(_kolumna + 4, arkusz).Value = 27 Then _label = StringResources.StringTable.LookupString(112524)
+            If My.Forms.Form_Glowna.DataGridView_Obroty_M.Item(_kolumna + 4, arkusz).Value = 0 Then _label = StringTable.StringTable.LookupString(112488)
+            If My.Forms.Form_Glowna.DataGridView_Obroty_M.Item(_kolumna + 4, arkusz).Value = 18 Then _label = StringTable.StringTable.LookupString(112498)
+            If My.Forms.Form_Glowna.DataGridView_Obroty_M.Item(_kolumna + 4, arkusz).Value = 91 Then _label = StringTable.StringTable.LookupString(112512)
+            If My.Forms.Form_Glowna.DataGridView_Obroty_M.Item(_kolumna + 4, arkusz).Value = 27 Then _label = StringTable.StringTable.LookupString(112524)
 
             'LABEL
             If My.Forms.Form_Glowna.DataGridView_Skladka_M.Item(_kolumna + 4, arkusz).Value > 0 Then
@@ -395,10 +395,10 @@ Partial Public Class Form_PasekWykonaj
 
             Dim _opis As String
             Dim _label As String = ""
-            If My.Forms.Form_Glowna.DataGridView_Obroty_M.Item(_kolumna + 4, arkusz).Value = 0 Then _label = StringResources.StringTable.LookupString(112488)
-            If My.Forms.Form_Glowna.DataGridView_Obroty_M.Item(_kolumna + 4, arkusz).Value = 18 Then _label = StringResources.StringTable.LookupString(112498)
-            If My.Forms.Form_Glowna.DataGridView_Obroty_M.Item(_kolumna + 4, arkusz).Value = 91 Then _label = StringResources.StringTable.LookupString(112512)
-            If My.Forms.Form_Glowna.DataGridView_Obroty_M.Item(_kolumna + 4, arkusz).Value = 27 Then _label = StringResources.StringTable.LookupString(112524)
+            If My.Forms.Form_Glowna.DataGridView_Obroty_M.Item(_kolumna + 4, arkusz).Value = 0 Then _label = StringTable.StringTable.LookupString(112488)
+            If My.Forms.Form_Glowna.DataGridView_Obroty_M.Item(_kolumna + 4, arkusz).Value = 18 Then _label = StringTable.StringTable.LookupString(112498)
+            If My.Forms.Form_Glowna.DataGridView_Obroty_M.Item(_kolumna + 4, arkusz).Value = 91 Then _label = StringTable.StringTable.LookupString(112512)
+            If My.Forms.Form_Glowna.DataGridView_Obroty_M.Item(_kolumna + 4, arkusz).Value = 27 Then _label = StringTable.StringTable.LookupString(112524)
 
             'LABEL
             If My.Forms.Form_Glowna.DataGridView_Skladka_M.Item(_kolumna + 4, arkusz).Value > 0 Then
@@ -436,7 +436,7 @@ Partial Public Class Form_PasekWykonaj
         End If
 
         ' This runs for both branches, so every call appends another entry to the summary.
-        _pageDescription += App.Geometry.ImpositionState.PagesPerSheet & StringResources.StringTable.LookupString(39972)
+        _pageDescription += App.Geometry.ImpositionState.PagesPerSheet & StringTable.StringTable.LookupString(39972)
 
     End Sub
 

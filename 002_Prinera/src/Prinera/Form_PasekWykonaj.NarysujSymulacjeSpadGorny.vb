@@ -13,7 +13,7 @@ Imports System.Drawing.Printing
 Imports PrineraLicenseService
 Imports App.Geometry
 Imports SettingsExport
-Imports StringResources
+Imports StringTable
 
 Namespace Prinera
 Partial Public Class Form_PasekWykonaj

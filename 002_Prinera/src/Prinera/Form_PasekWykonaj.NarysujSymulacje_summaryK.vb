@@ -77,7 +77,7 @@ Partial Public Class Form_PasekWykonaj
         If kolumna Mod 2 = 1 Then xd = 0
 
         If szereg_temp = 1 And KeyHandling.SheetData.A1_jest Then
-            Dim ss As String = KeyHandling.SheetData.TYP_plyty + StringResources.StringTable.LookupString(49008)
+            Dim ss As String = KeyHandling.SheetData.TYP_plyty + StringTable.StringTable.LookupString(49008)
 
             Rect_Brutto = New DynamicPDF.PageElements.Rectangle(_floatOffsetD + xd, _floatOffsetE + yd, (KeyHandling.SheetData.Wys_plyty_A1 + 2 * Form_Glowna.NUD_Sl_i.Value) * SettingsExport.SettingsExporter.UnitScale, (KeyHandling.SheetData.Szer_plyty_A1 + 2 * Form_Glowna.NUD_Sl_i.Value) * SettingsExport.SettingsExporter.UnitScale, form_Opcje.K_sum_b, Nothing, form_Opcje.Nud_BruttoLineSize.Value, form_Opcje.BStyle)
             If form_Opcje.SB_RysujBruttoLine.Value Then App.Geometry.ImpositionState.SourcePage.Elements.Add(Rect_Brutto)
@@ -86,42 +86,42 @@ Partial Public Class Form_PasekWykonaj
         ' for 1 or 3 and the swapped order for 2. Format 1 checks A1_jest instead of A_jest and
         ' has a single order.
         If szereg_temp = 2 And A_jest Then
-            Dim ss As String = KeyHandling.SheetData.TYP_plyty + StringResources.StringTable.LookupString(49028)
+            Dim ss As String = KeyHandling.SheetData.TYP_plyty + StringTable.StringTable.LookupString(49028)
             If KeyHandling.SheetData.A_polozenie = 1 Then Rect_Brutto = New DynamicPDF.PageElements.Rectangle(_floatOffsetD + xd, _floatOffsetE + yd, (KeyHandling.SheetData.Wys_plyty_A2 + 2 * Form_Glowna.NUD_Sl_i.Value) * SettingsExport.SettingsExporter.UnitScale, (KeyHandling.SheetData.Szer_plyty_A2 + 2 * Form_Glowna.NUD_Sl_i.Value) * SettingsExport.SettingsExporter.UnitScale, form_Opcje.K_sum_b, Nothing, form_Opcje.Nud_BruttoLineSize.Value, form_Opcje.BStyle)
             If form_Opcje.SB_RysujBruttoLine.Value Then App.Geometry.ImpositionState.SourcePage.Elements.Add(Rect_Brutto)
         End If
         If szereg_temp = 3 And A_jest Then
-            Dim ss As String = KeyHandling.SheetData.TYP_plyty + StringResources.StringTable.LookupString(49048)
+            Dim ss As String = KeyHandling.SheetData.TYP_plyty + StringTable.StringTable.LookupString(49048)
             If KeyHandling.SheetData.A_polozenie = 3 Or KeyHandling.SheetData.A_polozenie = 1 Then Rect_Brutto = New DynamicPDF.PageElements.Rectangle(_floatOffsetD + xd, _floatOffsetE + yd, (KeyHandling.SheetData.Wys_plyty_A3 + 2 * Form_Glowna.NUD_Sl_i.Value) * SettingsExport.SettingsExporter.UnitScale, (KeyHandling.SheetData.Szer_plyty_A3 + 2 * Form_Glowna.NUD_Sl_i.Value) * SettingsExport.SettingsExporter.UnitScale, form_Opcje.K_sum_b, Nothing, form_Opcje.Nud_BruttoLineSize.Value, form_Opcje.BStyle)
             If KeyHandling.SheetData.A_polozenie = 2 Then Rect_Brutto = New DynamicPDF.PageElements.Rectangle(_floatOffsetD + xd, _floatOffsetE + yd, (KeyHandling.SheetData.Szer_plyty_A3 + 2 * Form_Glowna.NUD_Sl_i.Value) * SettingsExport.SettingsExporter.UnitScale, (KeyHandling.SheetData.Wys_plyty_A3 + 2 * Form_Glowna.NUD_Sl_i.Value) * SettingsExport.SettingsExporter.UnitScale, form_Opcje.K_sum_b, Nothing, form_Opcje.Nud_BruttoLineSize.Value, form_Opcje.BStyle)
             If form_Opcje.SB_RysujBruttoLine.Value Then App.Geometry.ImpositionState.SourcePage.Elements.Add(Rect_Brutto)
         End If
         If szereg_temp = 4 And A_jest Then
-            Dim ss As String = KeyHandling.SheetData.TYP_plyty + StringResources.StringTable.LookupString(49068)
+            Dim ss As String = KeyHandling.SheetData.TYP_plyty + StringTable.StringTable.LookupString(49068)
             If KeyHandling.SheetData.A_polozenie = 3 Or KeyHandling.SheetData.A_polozenie = 1 Then Rect_Brutto = New DynamicPDF.PageElements.Rectangle(_floatOffsetD + xd, _floatOffsetE + yd, (KeyHandling.SheetData.Wys_plyty_A4 + 2 * Form_Glowna.NUD_Sl_i.Value) * SettingsExport.SettingsExporter.UnitScale, (KeyHandling.SheetData.Szer_plyty_A4 + 2 * Form_Glowna.NUD_Sl_i.Value) * SettingsExport.SettingsExporter.UnitScale, form_Opcje.K_sum_b, Nothing, form_Opcje.Nud_BruttoLineSize.Value, form_Opcje.BStyle)
             If KeyHandling.SheetData.A_polozenie = 2 Then Rect_Brutto = New DynamicPDF.PageElements.Rectangle(_floatOffsetD + xd, _floatOffsetE + yd, (KeyHandling.SheetData.Szer_plyty_A4 + 2 * Form_Glowna.NUD_Sl_i.Value) * SettingsExport.SettingsExporter.UnitScale, (KeyHandling.SheetData.Wys_plyty_A4 + 2 * Form_Glowna.NUD_Sl_i.Value) * SettingsExport.SettingsExporter.UnitScale, form_Opcje.K_sum_b, Nothing, form_Opcje.Nud_BruttoLineSize.Value, form_Opcje.BStyle)
             If form_Opcje.SB_RysujBruttoLine.Value Then App.Geometry.ImpositionState.SourcePage.Elements.Add(Rect_Brutto)
         End If
         If szereg_temp = 5 And A_jest Then
-            Dim ss As String = KeyHandling.SheetData.TYP_plyty + StringResources.StringTable.LookupString(49088)
+            Dim ss As String = KeyHandling.SheetData.TYP_plyty + StringTable.StringTable.LookupString(49088)
             If KeyHandling.SheetData.A_polozenie = 3 Or KeyHandling.SheetData.A_polozenie = 1 Then Rect_Brutto = New DynamicPDF.PageElements.Rectangle(_floatOffsetD + xd, _floatOffsetE + yd, (KeyHandling.SheetData.Wys_plyty_A5 + 2 * Form_Glowna.NUD_Sl_i.Value) * SettingsExport.SettingsExporter.UnitScale, (KeyHandling.SheetData.Szer_plyty_A5 + 2 * Form_Glowna.NUD_Sl_i.Value) * SettingsExport.SettingsExporter.UnitScale, form_Opcje.K_sum_b, Nothing, form_Opcje.Nud_BruttoLineSize.Value, form_Opcje.BStyle)
             If KeyHandling.SheetData.A_polozenie = 2 Then Rect_Brutto = New DynamicPDF.PageElements.Rectangle(_floatOffsetD + xd, _floatOffsetE + yd, (KeyHandling.SheetData.Szer_plyty_A5 + 2 * Form_Glowna.NUD_Sl_i.Value) * SettingsExport.SettingsExporter.UnitScale, (KeyHandling.SheetData.Wys_plyty_A5 + 2 * Form_Glowna.NUD_Sl_i.Value) * SettingsExport.SettingsExporter.UnitScale, form_Opcje.K_sum_b, Nothing, form_Opcje.Nud_BruttoLineSize.Value, form_Opcje.BStyle)
             If form_Opcje.SB_RysujBruttoLine.Value Then App.Geometry.ImpositionState.SourcePage.Elements.Add(Rect_Brutto)
         End If
         If szereg_temp = 6 And A_jest Then
-            Dim ss As String = KeyHandling.SheetData.TYP_plyty + StringResources.StringTable.LookupString(49108)
+            Dim ss As String = KeyHandling.SheetData.TYP_plyty + StringTable.StringTable.LookupString(49108)
             If KeyHandling.SheetData.A_polozenie = 3 Or KeyHandling.SheetData.A_polozenie = 1 Then Rect_Brutto = New DynamicPDF.PageElements.Rectangle(_floatOffsetD + xd, _floatOffsetE + yd, (KeyHandling.SheetData.Wys_plyty_A6 + 2 * Form_Glowna.NUD_Sl_i.Value) * SettingsExport.SettingsExporter.UnitScale, (KeyHandling.SheetData.Szer_plyty_A6 + 2 * Form_Glowna.NUD_Sl_i.Value) * SettingsExport.SettingsExporter.UnitScale, form_Opcje.K_sum_b, Nothing, form_Opcje.Nud_BruttoLineSize.Value, form_Opcje.BStyle)
             If KeyHandling.SheetData.A_polozenie = 2 Then Rect_Brutto = New DynamicPDF.PageElements.Rectangle(_floatOffsetD + xd, _floatOffsetE + yd, (KeyHandling.SheetData.Szer_plyty_A6 + 2 * Form_Glowna.NUD_Sl_i.Value) * SettingsExport.SettingsExporter.UnitScale, (KeyHandling.SheetData.Wys_plyty_A6 + 2 * Form_Glowna.NUD_Sl_i.Value) * SettingsExport.SettingsExporter.UnitScale, form_Opcje.K_sum_b, Nothing, form_Opcje.Nud_BruttoLineSize.Value, form_Opcje.BStyle)
             If form_Opcje.SB_RysujBruttoLine.Value Then App.Geometry.ImpositionState.SourcePage.Elements.Add(Rect_Brutto)
         End If
         If szereg_temp = 7 And A_jest Then
-            Dim ss As String = KeyHandling.SheetData.TYP_plyty + StringResources.StringTable.LookupString(49128)
+            Dim ss As String = KeyHandling.SheetData.TYP_plyty + StringTable.StringTable.LookupString(49128)
             If KeyHandling.SheetData.A_polozenie = 3 Or KeyHandling.SheetData.A_polozenie = 1 Then Rect_Brutto = New DynamicPDF.PageElements.Rectangle(_floatOffsetD + xd, _floatOffsetE + yd, (KeyHandling.SheetData.Wys_plyty_A7 + 2 * Form_Glowna.NUD_Sl_i.Value) * SettingsExport.SettingsExporter.UnitScale, (KeyHandling.SheetData.Szer_plyty_A7 + 2 * Form_Glowna.NUD_Sl_i.Value) * SettingsExport.SettingsExporter.UnitScale, form_Opcje.K_sum_b, Nothing, form_Opcje.Nud_BruttoLineSize.Value, form_Opcje.BStyle)
             If KeyHandling.SheetData.A_polozenie = 2 Then Rect_Brutto = New DynamicPDF.PageElements.Rectangle(_floatOffsetD + xd, _floatOffsetE + yd, (KeyHandling.SheetData.Szer_plyty_A7 + 2 * Form_Glowna.NUD_Sl_i.Value) * SettingsExport.SettingsExporter.UnitScale, (KeyHandling.SheetData.Wys_plyty_A7 + 2 * Form_Glowna.NUD_Sl_i.Value) * SettingsExport.SettingsExporter.UnitScale, form_Opcje.K_sum_b, Nothing, form_Opcje.Nud_BruttoLineSize.Value, form_Opcje.BStyle)
             If form_Opcje.SB_RysujBruttoLine.Value Then App.Geometry.ImpositionState.SourcePage.Elements.Add(Rect_Brutto)
         End If
         If szereg_temp = 8 And A_jest Then
-            Dim ss As String = KeyHandling.SheetData.TYP_plyty + StringResources.StringTable.LookupString(94492)
+            Dim ss As String = KeyHandling.SheetData.TYP_plyty + StringTable.StringTable.LookupString(94492)
             If KeyHandling.SheetData.A_polozenie = 3 Or KeyHandling.SheetData.A_polozenie = 1 Then Rect_Brutto = New DynamicPDF.PageElements.Rectangle(_floatOffsetD + xd, _floatOffsetE + yd, (KeyHandling.SheetData.Szer_plyty_DL + 2 * Form_Glowna.NUD_Sl_i.Value) * SettingsExport.SettingsExporter.UnitScale, (KeyHandling.SheetData.Wys_plyty_DL + 2 * Form_Glowna.NUD_Sl_i.Value) * SettingsExport.SettingsExporter.UnitScale, form_Opcje.K_sum_b, Nothing, form_Opcje.Nud_BruttoLineSize.Value, form_Opcje.BStyle)
             If KeyHandling.SheetData.A_polozenie = 2 Then Rect_Brutto = New DynamicPDF.PageElements.Rectangle(_floatOffsetD + xd, _floatOffsetE + yd, (KeyHandling.SheetData.Wys_plyty_DL + 2 * Form_Glowna.NUD_Sl_i.Value) * SettingsExport.SettingsExporter.UnitScale, (KeyHandling.SheetData.Szer_plyty_DL + 2 * Form_Glowna.NUD_Sl_i.Value) * SettingsExport.SettingsExporter.UnitScale, form_Opcje.K_sum_b, Nothing, form_Opcje.Nud_BruttoLineSize.Value, form_Opcje.BStyle)
             If form_Opcje.SB_RysujBruttoLine.Value Then App.Geometry.ImpositionState.SourcePage.Elements.Add(Rect_Brutto)
@@ -228,7 +228,7 @@ Partial Public Class Form_PasekWykonaj
                 tr1.CellDefault.Border.LineStyle = DynamicPDF.LineStyle.None
                 ' The caption joins the file name from column 2 with the value in column 1 of the
                 ' same row. Both cells must hold a value.
-                tr.Cells.Add(Path.GetFileNameWithoutExtension(form_Glowna.DGW_ListaPlikowI(2, App.Geometry.ImpositionState.PagesPerSheet - 1).Value.ToString) & StringResources.StringTable.LookupString(43368) & form_Glowna.DGW_ListaPlikowI(1, App.Geometry.ImpositionState.PagesPerSheet - 1).Value.ToString & StringResources.StringTable.LookupString(39978))
+                tr.Cells.Add(Path.GetFileNameWithoutExtension(form_Glowna.DGW_ListaPlikowI(2, App.Geometry.ImpositionState.PagesPerSheet - 1).Value.ToString) & StringTable.StringTable.LookupString(43368) & form_Glowna.DGW_ListaPlikowI(1, App.Geometry.ImpositionState.PagesPerSheet - 1).Value.ToString & StringTable.StringTable.LookupString(39978))
 
                 Dim T_1 As DynamicPDF.PageElements.Table2 = Nothing
                 ' Same anchor and size-swap rule as the number label, so the caption box covers

@@ -243,7 +243,7 @@ Partial Public Class Form_PasekWykonaj
                 WierszNazwa.CellDefault.Border.LineStyle = LineStyle.None
                 ' The caption is the file name without its extension from column 2, joined to the
                 ' column 1 value of the same row.
-                WierszNazwa.Cells.Add(System.IO.Path.GetFileNameWithoutExtension(Form_Glowna.DGW_ListaPlikowM(2, ImpositionState.PagesPerSheet - 1).Value.ToString()) & StringResources.StringTable.LookupString(43368) & Form_Glowna.DGW_ListaPlikowM(1, ImpositionState.PagesPerSheet - 1).Value.ToString() & StringResources.StringTable.LookupString(39978))
+                WierszNazwa.Cells.Add(System.IO.Path.GetFileNameWithoutExtension(Form_Glowna.DGW_ListaPlikowM(2, ImpositionState.PagesPerSheet - 1).Value.ToString()) & StringTable.StringTable.LookupString(43368) & Form_Glowna.DGW_ListaPlikowM(1, ImpositionState.PagesPerSheet - 1).Value.ToString() & StringTable.StringTable.LookupString(39978))
 
                 ' The borderless outer table covers RectM from the same anchor corner as the
                 ' number. It only positions the framed caption inside its single cell.

@@ -7,7 +7,7 @@ Partial Public Class Form_PasekWykonaj
 
         Nazwa_pliku = System.IO.Path.GetDirectoryName(App.Geometry.ImpositionState.LastErrorCode)
 
-        If SettingsExport.SettingsExporter.ActiveSourceTab = StringResources.StringTable.LookupString(71346) Then
+        If SettingsExport.SettingsExporter.ActiveSourceTab = StringTable.StringTable.LookupString(71346) Then
             If Form_LaczeniePlikow.ChB_A.Checked And Form_Glowna.ButtonX_Jednostronny.Checked Then
                 Nazwa_pliku = System.IO.Path.GetDirectoryName(App.Geometry.ImpositionState.LastErrorCode)
             End If
@@ -17,11 +17,11 @@ Partial Public Class Form_PasekWykonaj
             End If
         End If
 
-        If SettingsExport.SettingsExporter.ActiveSourceTab = StringResources.StringTable.LookupString(71436) Then
-            If Form_LaczeniePlikow.ChB_A.Checked And CStr(Form_Glowna.DataGridView_Skladka_M(StringResources.StringTable.LookupString(77348), _countC).Value) = StringResources.StringTable.LookupString(77364) And Form_Glowna.ChB_Cyfra_DodajParzysta.Value Then
-                Nazwa_pliku = SettingsExport.SettingsExporter.BasePath + StringResources.StringTable.LookupString(73234)
+        If SettingsExport.SettingsExporter.ActiveSourceTab = StringTable.StringTable.LookupString(71436) Then
+            If Form_LaczeniePlikow.ChB_A.Checked And CStr(Form_Glowna.DataGridView_Skladka_M(StringTable.StringTable.LookupString(77348), _countC).Value) = StringTable.StringTable.LookupString(77364) And Form_Glowna.ChB_Cyfra_DodajParzysta.Value Then
+                Nazwa_pliku = SettingsExport.SettingsExporter.BasePath + StringTable.StringTable.LookupString(73234)
             End If
-            If Form_LaczeniePlikow.ChB_A.Checked And CStr(Form_Glowna.DataGridView_Skladka_M(StringResources.StringTable.LookupString(77348), _countC).Value) = StringResources.StringTable.LookupString(77364) And Not Form_Glowna.ChB_Cyfra_DodajParzysta.Value Then
+            If Form_LaczeniePlikow.ChB_A.Checked And CStr(Form_Glowna.DataGridView_Skladka_M(StringTable.StringTable.LookupString(77348), _countC).Value) = StringTable.StringTable.LookupString(77364) And Not Form_Glowna.ChB_Cyfra_DodajParzysta.Value Then
                 Nazwa_pliku = System.IO.Path.GetDirectoryName(App.Geometry.ImpositionState.LastErrorCode)
             End If
         End If
@@ -37,81 +37,81 @@ Partial Public Class Form_PasekWykonaj
 
         ' LanguageCode is written to shared settings and is not reset here, so it carries into
         ' later calls. It must be set before the names below, because every name appends it.
-        If SettingsExport.SettingsExporter.ActiveSourceTab = StringResources.StringTable.LookupString(71436) And Imposition.LayoutCalculator.ForceSecondaryGrid Then
-            SettingsExport.SettingsExporter.LanguageCode = StringResources.StringTable.LookupString(112354)
+        If SettingsExport.SettingsExporter.ActiveSourceTab = StringTable.StringTable.LookupString(71436) And Imposition.LayoutCalculator.ForceSecondaryGrid Then
+            SettingsExport.SettingsExporter.LanguageCode = StringTable.StringTable.LookupString(112354)
         End If
 
-        If SettingsExport.SettingsExporter.ActiveSourceTab = StringResources.StringTable.LookupString(71346) And SettingsExport.SettingsExporter.ErrorLevelSetting = StringResources.StringTable.LookupString(111862) Then
-            SettingsExport.SettingsExporter.LanguageCode = StringResources.StringTable.LookupString(112354)
+        If SettingsExport.SettingsExporter.ActiveSourceTab = StringTable.StringTable.LookupString(71346) And SettingsExport.SettingsExporter.ErrorLevelSetting = StringTable.StringTable.LookupString(111862) Then
+            SettingsExport.SettingsExporter.LanguageCode = StringTable.StringTable.LookupString(112354)
         End If
 
-        If SettingsExport.SettingsExporter.ActiveSourceTab = StringResources.StringTable.LookupString(71346) And SettingsExport.SettingsExporter.ErrorLevelSetting = StringResources.StringTable.LookupString(111748) Then
-            SettingsExport.SettingsExporter.LanguageCode = StringResources.StringTable.LookupString(112354)
+        If SettingsExport.SettingsExporter.ActiveSourceTab = StringTable.StringTable.LookupString(71346) And SettingsExport.SettingsExporter.ErrorLevelSetting = StringTable.StringTable.LookupString(111748) Then
+            SettingsExport.SettingsExporter.LanguageCode = StringTable.StringTable.LookupString(112354)
         End If
 
         Dim Nazwa_arkusza_solo As String = ""
 
         ' fraza2 is a public field set only on this tab. On the other tab it keeps whatever the
         ' previous call left in it.
-        If SettingsExport.SettingsExporter.ActiveSourceTab = StringResources.StringTable.LookupString(71436) Then
-            If strona_arkusza <> StringResources.StringTable.LookupString(77364) Then
+        If SettingsExport.SettingsExporter.ActiveSourceTab = StringTable.StringTable.LookupString(71436) Then
+            If strona_arkusza <> StringTable.StringTable.LookupString(77364) Then
                 If Form_Opcje.SB_fraza2.Value = True Then
-                    fraza2 = StringResources.StringTable.LookupString(64308) + oznaczenie_skladki
+                    fraza2 = StringTable.StringTable.LookupString(64308) + oznaczenie_skladki
                 Else
                     fraza2 = ""
                 End If
 
                 ' The parameters are ByVal, so stripping these tokens changes only the local
                 ' copies and not the caller's strings.
-                nr_skladki_txt = nr_skladki_txt.Replace(StringResources.StringTable.LookupString(44386), "")
-                nr_skladki_txt = nr_skladki_txt.Replace(StringResources.StringTable.LookupString(39978), "")
-                nr_arkusza_solo_txt = nr_arkusza_solo_txt.Replace(StringResources.StringTable.LookupString(44386), "")
-                nr_arkusza_solo_txt = nr_arkusza_solo_txt.Replace(StringResources.StringTable.LookupString(39978), "")
+                nr_skladki_txt = nr_skladki_txt.Replace(StringTable.StringTable.LookupString(44386), "")
+                nr_skladki_txt = nr_skladki_txt.Replace(StringTable.StringTable.LookupString(39978), "")
+                nr_arkusza_solo_txt = nr_arkusza_solo_txt.Replace(StringTable.StringTable.LookupString(44386), "")
+                nr_arkusza_solo_txt = nr_arkusza_solo_txt.Replace(StringTable.StringTable.LookupString(39978), "")
 
-                App.Geometry.ImpositionState.OutputDirectory = Nazwa_pliku & StringResources.StringTable.LookupString(43462) & System.IO.Path.GetFileNameWithoutExtension(App.Geometry.ImpositionState.LastErrorCode) & fraza2 & StringResources.StringTable.LookupString(64308) & nr_skladki_txt & Strings.Left(My.Resources.ResourceStrings.txtArkusz, 1).ToUpper & nr_arkusza_solo_txt & My.Resources.ResourceStrings.txtS.ToLower & strona_arkusza & SettingsExport.SettingsExporter.LanguageCode & StringResources.StringTable.LookupString(43468)
+                App.Geometry.ImpositionState.OutputDirectory = Nazwa_pliku & StringTable.StringTable.LookupString(43462) & System.IO.Path.GetFileNameWithoutExtension(App.Geometry.ImpositionState.LastErrorCode) & fraza2 & StringTable.StringTable.LookupString(64308) & nr_skladki_txt & Strings.Left(My.Resources.ResourceStrings.txtArkusz, 1).ToUpper & nr_arkusza_solo_txt & My.Resources.ResourceStrings.txtS.ToLower & strona_arkusza & SettingsExport.SettingsExporter.LanguageCode & StringTable.StringTable.LookupString(43468)
             ElseIf Form_Glowna.ChB_Cyfra_DodajParzysta.Enabled And Form_Glowna.ChB_Cyfra_DodajParzysta.Value Then
                 If Form_Opcje.SB_fraza2.Value = True Then
-                    fraza2 = StringResources.StringTable.LookupString(64308) + oznaczenie_skladki
+                    fraza2 = StringTable.StringTable.LookupString(64308) + oznaczenie_skladki
                 Else
                     fraza2 = ""
                 End If
 
-                nr_skladki_txt = nr_skladki_txt.Replace(StringResources.StringTable.LookupString(44386), "")
-                nr_skladki_txt = nr_skladki_txt.Replace(StringResources.StringTable.LookupString(39978), "")
-                nr_arkusza_solo_txt = nr_arkusza_solo_txt.Replace(StringResources.StringTable.LookupString(44386), "")
-                nr_arkusza_solo_txt = nr_arkusza_solo_txt.Replace(StringResources.StringTable.LookupString(39978), "")
-                nr_arkusza_solo_txt = nr_arkusza_solo_txt.Replace(StringResources.StringTable.LookupString(39972), "")
+                nr_skladki_txt = nr_skladki_txt.Replace(StringTable.StringTable.LookupString(44386), "")
+                nr_skladki_txt = nr_skladki_txt.Replace(StringTable.StringTable.LookupString(39978), "")
+                nr_arkusza_solo_txt = nr_arkusza_solo_txt.Replace(StringTable.StringTable.LookupString(44386), "")
+                nr_arkusza_solo_txt = nr_arkusza_solo_txt.Replace(StringTable.StringTable.LookupString(39978), "")
+                nr_arkusza_solo_txt = nr_arkusza_solo_txt.Replace(StringTable.StringTable.LookupString(39972), "")
 
 
-                App.Geometry.ImpositionState.OutputDirectory = Nazwa_pliku & StringResources.StringTable.LookupString(43462) & System.IO.Path.GetFileNameWithoutExtension(App.Geometry.ImpositionState.LastErrorCode) & fraza2 & StringResources.StringTable.LookupString(64308) & nr_skladki_txt & Strings.Left(My.Resources.ResourceStrings.txtArkusz, 1).ToUpper & nr_arkusza_solo_txt & My.Resources.ResourceStrings.txtS.ToLower & CStr(aktualna) & SettingsExport.SettingsExporter.LanguageCode & StringResources.StringTable.LookupString(43468)
+                App.Geometry.ImpositionState.OutputDirectory = Nazwa_pliku & StringTable.StringTable.LookupString(43462) & System.IO.Path.GetFileNameWithoutExtension(App.Geometry.ImpositionState.LastErrorCode) & fraza2 & StringTable.StringTable.LookupString(64308) & nr_skladki_txt & Strings.Left(My.Resources.ResourceStrings.txtArkusz, 1).ToUpper & nr_arkusza_solo_txt & My.Resources.ResourceStrings.txtS.ToLower & CStr(aktualna) & SettingsExport.SettingsExporter.LanguageCode & StringTable.StringTable.LookupString(43468)
             Else
                 If Form_Opcje.SB_fraza2.Value = True Then
-                    fraza2 = StringResources.StringTable.LookupString(64308) + oznaczenie_skladki
+                    fraza2 = StringTable.StringTable.LookupString(64308) + oznaczenie_skladki
                 Else
                     fraza2 = ""
                 End If
 
-                nr_skladki_txt = nr_skladki_txt.Replace(StringResources.StringTable.LookupString(44386), "")
-                nr_skladki_txt = nr_skladki_txt.Replace(StringResources.StringTable.LookupString(39978), "")
-                nr_arkusza_solo_txt = nr_arkusza_solo_txt.Replace(StringResources.StringTable.LookupString(44386), "")
-                nr_arkusza_solo_txt = nr_arkusza_solo_txt.Replace(StringResources.StringTable.LookupString(39978), "")
-                nr_arkusza_solo_txt = nr_arkusza_solo_txt.Replace(StringResources.StringTable.LookupString(39972), "")
+                nr_skladki_txt = nr_skladki_txt.Replace(StringTable.StringTable.LookupString(44386), "")
+                nr_skladki_txt = nr_skladki_txt.Replace(StringTable.StringTable.LookupString(39978), "")
+                nr_arkusza_solo_txt = nr_arkusza_solo_txt.Replace(StringTable.StringTable.LookupString(44386), "")
+                nr_arkusza_solo_txt = nr_arkusza_solo_txt.Replace(StringTable.StringTable.LookupString(39978), "")
+                nr_arkusza_solo_txt = nr_arkusza_solo_txt.Replace(StringTable.StringTable.LookupString(39972), "")
 
-                App.Geometry.ImpositionState.OutputDirectory = Nazwa_pliku & StringResources.StringTable.LookupString(43462) & System.IO.Path.GetFileNameWithoutExtension(App.Geometry.ImpositionState.LastErrorCode) & fraza2 & StringResources.StringTable.LookupString(64308) & nr_skladki_txt & Strings.Left(My.Resources.ResourceStrings.txtArkusz, 1).ToUpper & nr_arkusza_solo_txt & SettingsExport.SettingsExporter.LanguageCode & StringResources.StringTable.LookupString(43468)
+                App.Geometry.ImpositionState.OutputDirectory = Nazwa_pliku & StringTable.StringTable.LookupString(43462) & System.IO.Path.GetFileNameWithoutExtension(App.Geometry.ImpositionState.LastErrorCode) & fraza2 & StringTable.StringTable.LookupString(64308) & nr_skladki_txt & Strings.Left(My.Resources.ResourceStrings.txtArkusz, 1).ToUpper & nr_arkusza_solo_txt & SettingsExport.SettingsExporter.LanguageCode & StringTable.StringTable.LookupString(43468)
             End If
 
             ' TemplateName always uses the source folder, not Nazwa_pliku, and never carries a
             ' side suffix.
-            App.Geometry.ImpositionState.TemplateName = System.IO.Path.GetDirectoryName(App.Geometry.ImpositionState.LastErrorCode) & StringResources.StringTable.LookupString(43462) & System.IO.Path.GetFileNameWithoutExtension(App.Geometry.ImpositionState.LastErrorCode) & fraza2 & StringResources.StringTable.LookupString(64308) & nr_skladki_txt & Strings.Left(My.Resources.ResourceStrings.txtArkusz, 1).ToUpper & nr_arkusza_solo_txt & SettingsExport.SettingsExporter.LanguageCode & StringResources.StringTable.LookupString(43468)
+            App.Geometry.ImpositionState.TemplateName = System.IO.Path.GetDirectoryName(App.Geometry.ImpositionState.LastErrorCode) & StringTable.StringTable.LookupString(43462) & System.IO.Path.GetFileNameWithoutExtension(App.Geometry.ImpositionState.LastErrorCode) & fraza2 & StringTable.StringTable.LookupString(64308) & nr_skladki_txt & Strings.Left(My.Resources.ResourceStrings.txtArkusz, 1).ToUpper & nr_arkusza_solo_txt & SettingsExport.SettingsExporter.LanguageCode & StringTable.StringTable.LookupString(43468)
 
 
 
         End If
 
 
-        If SettingsExport.SettingsExporter.ActiveSourceTab = StringResources.StringTable.LookupString(71346) Then
+        If SettingsExport.SettingsExporter.ActiveSourceTab = StringTable.StringTable.LookupString(71346) Then
 
-            If SettingsExport.SettingsExporter.ErrorLevelSetting = StringResources.StringTable.LookupString(111610) Or SettingsExport.SettingsExporter.ErrorLevelSetting = StringResources.StringTable.LookupString(111862) Or SettingsExport.SettingsExporter.ErrorLevelSetting = StringResources.StringTable.LookupString(111772) Then
+            If SettingsExport.SettingsExporter.ErrorLevelSetting = StringTable.StringTable.LookupString(111610) Or SettingsExport.SettingsExporter.ErrorLevelSetting = StringTable.StringTable.LookupString(111862) Or SettingsExport.SettingsExporter.ErrorLevelSetting = StringTable.StringTable.LookupString(111772) Then
 
 
                 ' Full duplex always gets a side suffix. Partial duplex gets one only when the
@@ -131,7 +131,7 @@ Partial Public Class Form_PasekWykonaj
 
             End If
 
-            If SettingsExport.SettingsExporter.ErrorLevelSetting = StringResources.StringTable.LookupString(25860) Or SettingsExport.SettingsExporter.ErrorLevelSetting = StringResources.StringTable.LookupString(111748) Then
+            If SettingsExport.SettingsExporter.ErrorLevelSetting = StringTable.StringTable.LookupString(25860) Or SettingsExport.SettingsExporter.ErrorLevelSetting = StringTable.StringTable.LookupString(111748) Then
 
 
                 If KeyHandling.SheetData.DoubleSided Or KeyHandling.SheetData.Mirrored Then
@@ -156,17 +156,17 @@ Partial Public Class Form_PasekWykonaj
                 ' Worked example with LicznikKompletow = 3 and aktualna = 2 in full duplex: the
                 ' name ends with the upper-cased first letter of txtArkusz, then "3", then
                 ' lower-cased txtS, then "2", then LanguageCode and the closing token.
-                App.Geometry.ImpositionState.OutputDirectory = Nazwa_pliku & StringResources.StringTable.LookupString(43462) & System.IO.Path.GetFileNameWithoutExtension(StronaNaPierwszymZajetymUzytyku(App.Geometry.ImpositionState.ActiveSheetIndex)) & fraza2 & StringResources.StringTable.LookupString(64308) & Strings.Left(My.Resources.ResourceStrings.txtArkusz, 1).ToUpper & LicznikKompletow & Nazwa_arkusza_solo & SettingsExport.SettingsExporter.LanguageCode & StringResources.StringTable.LookupString(43468)
+                App.Geometry.ImpositionState.OutputDirectory = Nazwa_pliku & StringTable.StringTable.LookupString(43462) & System.IO.Path.GetFileNameWithoutExtension(StronaNaPierwszymZajetymUzytyku(App.Geometry.ImpositionState.ActiveSheetIndex)) & fraza2 & StringTable.StringTable.LookupString(64308) & Strings.Left(My.Resources.ResourceStrings.txtArkusz, 1).ToUpper & LicznikKompletow & Nazwa_arkusza_solo & SettingsExport.SettingsExporter.LanguageCode & StringTable.StringTable.LookupString(43468)
                 ' The template name leaves out Nazwa_arkusza_solo, so both sides of one set map to
                 ' the same template.
-                App.Geometry.ImpositionState.TemplateName = Nazwa_pliku & StringResources.StringTable.LookupString(43462) & System.IO.Path.GetFileNameWithoutExtension(StronaNaPierwszymZajetymUzytyku(App.Geometry.ImpositionState.ActiveSheetIndex)) & fraza2 & StringResources.StringTable.LookupString(64308) & Strings.Left(My.Resources.ResourceStrings.txtArkusz, 1).ToUpper & LicznikKompletow & SettingsExport.SettingsExporter.LanguageCode & StringResources.StringTable.LookupString(43468)
+                App.Geometry.ImpositionState.TemplateName = Nazwa_pliku & StringTable.StringTable.LookupString(43462) & System.IO.Path.GetFileNameWithoutExtension(StronaNaPierwszymZajetymUzytyku(App.Geometry.ImpositionState.ActiveSheetIndex)) & fraza2 & StringTable.StringTable.LookupString(64308) & Strings.Left(My.Resources.ResourceStrings.txtArkusz, 1).ToUpper & LicznikKompletow & SettingsExport.SettingsExporter.LanguageCode & StringTable.StringTable.LookupString(43468)
 
 
             Else
 
 
-                App.Geometry.ImpositionState.OutputDirectory = Nazwa_pliku & StringResources.StringTable.LookupString(43462) & System.IO.Path.GetFileNameWithoutExtension(App.Geometry.ImpositionState.LastErrorCode) & fraza2 & StringResources.StringTable.LookupString(64308) & Strings.Left(My.Resources.ResourceStrings.txtArkusz, 1).ToUpper & LicznikKompletow & Nazwa_arkusza_solo & SettingsExport.SettingsExporter.LanguageCode & StringResources.StringTable.LookupString(43468)
-                App.Geometry.ImpositionState.TemplateName = Nazwa_pliku & StringResources.StringTable.LookupString(43462) & System.IO.Path.GetFileNameWithoutExtension(App.Geometry.ImpositionState.LastErrorCode) & fraza2 & StringResources.StringTable.LookupString(64308) & Strings.Left(My.Resources.ResourceStrings.txtArkusz, 1).ToUpper & LicznikKompletow & SettingsExport.SettingsExporter.LanguageCode & StringResources.StringTable.LookupString(43468)
+                App.Geometry.ImpositionState.OutputDirectory = Nazwa_pliku & StringTable.StringTable.LookupString(43462) & System.IO.Path.GetFileNameWithoutExtension(App.Geometry.ImpositionState.LastErrorCode) & fraza2 & StringTable.StringTable.LookupString(64308) & Strings.Left(My.Resources.ResourceStrings.txtArkusz, 1).ToUpper & LicznikKompletow & Nazwa_arkusza_solo & SettingsExport.SettingsExporter.LanguageCode & StringTable.StringTable.LookupString(43468)
+                App.Geometry.ImpositionState.TemplateName = Nazwa_pliku & StringTable.StringTable.LookupString(43462) & System.IO.Path.GetFileNameWithoutExtension(App.Geometry.ImpositionState.LastErrorCode) & fraza2 & StringTable.StringTable.LookupString(64308) & Strings.Left(My.Resources.ResourceStrings.txtArkusz, 1).ToUpper & LicznikKompletow & SettingsExport.SettingsExporter.LanguageCode & StringTable.StringTable.LookupString(43468)
 
             End If
 

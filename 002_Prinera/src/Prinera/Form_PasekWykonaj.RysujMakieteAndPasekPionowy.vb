@@ -178,7 +178,7 @@ Partial Public Class Form_PasekWykonaj
             ' midway through a cell. For example, 3 / 2 = 1.5 cells.
             Dim szerokoscx As Single = (My.Settings.MarginesLewy + ImpositionState.CropOffsetLeft + LiczbaWykWzglWDol / 2 * ImpositionState.StripWidth + SettingsExporter.XPosition / 2) * SettingsExporter.UnitScale
 
-            Dim pagecontent_test As ceTe.DynamicPDF.Merger.ImportedPageContents = New ceTe.DynamicPDF.Merger.ImportedPageContents(SettingsExporter.BasePath & StringResources.StringTable.LookupString(73652), 1)
+            Dim pagecontent_test As ceTe.DynamicPDF.Merger.ImportedPageContents = New ceTe.DynamicPDF.Merger.ImportedPageContents(SettingsExporter.BasePath & StringTable.StringTable.LookupString(73652), 1)
 
 
             Dim nadmiar As Single
@@ -298,7 +298,7 @@ Partial Public Class Form_PasekWykonaj
             Dim schowek2 As Single = (ImpositionState.CellWidthGrid(ImpositionState.ProcessedPageCount / 2, Strona_p_n - 1) + SettingsExporter.XPosition / 2) * SettingsExporter.UnitScale
             szerokoscx = szerokoscx + schowek2
 
-            Dim pagecontent_test As ceTe.DynamicPDF.Merger.ImportedPageContents = New ceTe.DynamicPDF.Merger.ImportedPageContents(SettingsExporter.BasePath & StringResources.StringTable.LookupString(73652), 1)
+            Dim pagecontent_test As ceTe.DynamicPDF.Merger.ImportedPageContents = New ceTe.DynamicPDF.Merger.ImportedPageContents(SettingsExporter.BasePath & StringTable.StringTable.LookupString(73652), 1)
 
 
             Dim nadmiar As Single

@@ -212,7 +212,7 @@ Partial Public Class Form_PasekWykonaj
     ''' </summary>
     Sub RysujPasekPionowy(ByVal Strona_p_n As Integer)
 
-        If (SettingsExporter.ActiveSourceTab = StringResources.StringTable.LookupString(71346) And ImpositionState.IsGripperSingleMode = False) Then
+        If (SettingsExporter.ActiveSourceTab = StringTable.StringTable.LookupString(71346) And ImpositionState.IsGripperSingleMode = False) Then
             RysujPasekPionowy_Normal(Strona_p_n)
         Else
             RysujPasekPionowy_MultiKreator(Strona_p_n)

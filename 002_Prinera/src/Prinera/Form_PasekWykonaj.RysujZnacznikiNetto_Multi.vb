@@ -30,7 +30,7 @@ Partial Public Class Form_PasekWykonaj
 
 
         ' This tab takes the strip size straight from GuideOffsetG/H with no rotation check.
-        If SettingsExporter.ActiveSourceTab = StringResources.StringTable.LookupString(71346) Then
+        If SettingsExporter.ActiveSourceTab = StringTable.StringTable.LookupString(71346) Then
 
             ImpositionState.StripWidth = ImpositionState.GuideOffsetG
             ImpositionState.StripHeight = ImpositionState.GuideOffsetH
@@ -54,7 +54,7 @@ Partial Public Class Form_PasekWykonaj
         End If
 
 
-        If SettingsExporter.ActiveSourceTab = StringResources.StringTable.LookupString(71436) Then
+        If SettingsExporter.ActiveSourceTab = StringTable.StringTable.LookupString(71436) Then
 
             ' Only the angles 0, 180, 90 and 270 update the strip size and centre offsets. At 90
             ' and 270, width and height trade places along with the E and F offsets.
@@ -108,17 +108,17 @@ Partial Public Class Form_PasekWykonaj
 
                 ' A column count of 0 draws nothing.
                 For k = 1 To ImpositionState.ProcessedPageCount
-                    If SettingsExporter.ActiveSourceTab = StringResources.StringTable.LookupString(71436) Then
+                    If SettingsExporter.ActiveSourceTab = StringTable.StringTable.LookupString(71436) Then
                         ' The gap after a group (NUD_Odstep12) is only worked out for group size
                         ' 12. Other group sizes fall through to the XPosition half-split in the
                         ' ElseIf further down.
                         If LayoutCalculator.GroupSize = 12 Then
-                            If LayoutCalculator.Mode = StringResources.StringTable.LookupString(76062) Then
+                            If LayoutCalculator.Mode = StringTable.StringTable.LookupString(76062) Then
 
                                 ' For these two binding types in mode 76062, the gap shifts
                                 ' columns 3 and up. Columns 1 and 2 stay unshifted.
-                                If CStr(Form_Glowna.DataGridView_Skladka_M(StringResources.StringTable.LookupString(77348), Strona_p_n).Value) = StringResources.StringTable.LookupString(49008) _
-                                    Or CStr(Form_Glowna.DataGridView_Skladka_M(StringResources.StringTable.LookupString(77348), Strona_p_n).Value) = StringResources.StringTable.LookupString(77364) Then
+                                If CStr(Form_Glowna.DataGridView_Skladka_M(StringTable.StringTable.LookupString(77348), Strona_p_n).Value) = StringTable.StringTable.LookupString(49008) _
+                                    Or CStr(Form_Glowna.DataGridView_Skladka_M(StringTable.StringTable.LookupString(77348), Strona_p_n).Value) = StringTable.StringTable.LookupString(77364) Then
 
                                     If k > 2 Then
                                         s_Przesun_Grupuj_SmallN_kar_NB = System.Convert.ToSingle(Form_Opcje.NUD_Odstep12.Value)
@@ -134,7 +134,7 @@ Partial Public Class Form_PasekWykonaj
                                 ' For binding 49028 the gap depends on the brand. BrandB shifts
                                 ' from column 2 and BrandC from column 3. Any other brand leaves
                                 ' the shift unchanged.
-                                If CStr(Form_Glowna.DataGridView_Skladka_M(StringResources.StringTable.LookupString(77348), Strona_p_n).Value) = StringResources.StringTable.LookupString(49028) Then
+                                If CStr(Form_Glowna.DataGridView_Skladka_M(StringTable.StringTable.LookupString(77348), Strona_p_n).Value) = StringTable.StringTable.LookupString(49028) Then
                                     If Form_Glowna.rm_Marki.Symbol = Form_Glowna.BrandB.Symbol Then
 
                                         If k = 1 Then
@@ -162,10 +162,10 @@ Partial Public Class Form_PasekWykonaj
                             ' Mode 76088 mirrors mode 76062. Here bindings 49008/77364 shift from
                             ' column 2, and for binding 49028 BrandB shifts from column 3 and
                             ' BrandC from column 2.
-                            If LayoutCalculator.Mode = StringResources.StringTable.LookupString(76088) Then
+                            If LayoutCalculator.Mode = StringTable.StringTable.LookupString(76088) Then
 
-                                If CStr(Form_Glowna.DataGridView_Skladka_M(StringResources.StringTable.LookupString(77348), Strona_p_n).Value) = StringResources.StringTable.LookupString(49008) _
-                                    Or CStr(Form_Glowna.DataGridView_Skladka_M(StringResources.StringTable.LookupString(77348), Strona_p_n).Value) = StringResources.StringTable.LookupString(77364) Then
+                                If CStr(Form_Glowna.DataGridView_Skladka_M(StringTable.StringTable.LookupString(77348), Strona_p_n).Value) = StringTable.StringTable.LookupString(49008) _
+                                    Or CStr(Form_Glowna.DataGridView_Skladka_M(StringTable.StringTable.LookupString(77348), Strona_p_n).Value) = StringTable.StringTable.LookupString(77364) Then
                                     If k = 1 Then
                                         s_Przesun_Grupuj_SmallN_kar_NB = 0
                                     End If
@@ -174,7 +174,7 @@ Partial Public Class Form_PasekWykonaj
                                     End If
                                 End If
 
-                                If CStr(Form_Glowna.DataGridView_Skladka_M(StringResources.StringTable.LookupString(77348), Strona_p_n).Value) = StringResources.StringTable.LookupString(49028) Then
+                                If CStr(Form_Glowna.DataGridView_Skladka_M(StringTable.StringTable.LookupString(77348), Strona_p_n).Value) = StringTable.StringTable.LookupString(49028) Then
                                     If Form_Glowna.rm_Marki.Symbol = Form_Glowna.BrandB.Symbol Then
                                         If k > 2 Then
                                             s_Przesun_Grupuj_SmallN_kar_NB = System.Convert.ToSingle(Form_Opcje.NUD_Odstep12.Value)
@@ -201,8 +201,8 @@ Partial Public Class Form_PasekWykonaj
 
                             ' In any other mode the shift is 0 for every column whose binding cell
                             ' matches one of the three values.
-                            If LayoutCalculator.Mode <> StringResources.StringTable.LookupString(76088) And LayoutCalculator.Mode <> StringResources.StringTable.LookupString(76062) Then
-                                If CStr(Form_Glowna.DataGridView_Skladka_M(StringResources.StringTable.LookupString(77348), Strona_p_n).Value) = StringResources.StringTable.LookupString(49028) Then
+                            If LayoutCalculator.Mode <> StringTable.StringTable.LookupString(76088) And LayoutCalculator.Mode <> StringTable.StringTable.LookupString(76062) Then
+                                If CStr(Form_Glowna.DataGridView_Skladka_M(StringTable.StringTable.LookupString(77348), Strona_p_n).Value) = StringTable.StringTable.LookupString(49028) Then
                                     If k > 2 Then
                                         s_Przesun_Grupuj_SmallN_kar_NB = 0
                                     End If
@@ -213,8 +213,8 @@ Partial Public Class Form_PasekWykonaj
                                 End If
 
 
-                                If CStr(Form_Glowna.DataGridView_Skladka_M(StringResources.StringTable.LookupString(77348), Strona_p_n).Value) = StringResources.StringTable.LookupString(49008) _
-                                        Or CStr(Form_Glowna.DataGridView_Skladka_M(StringResources.StringTable.LookupString(77348), Strona_p_n).Value) = StringResources.StringTable.LookupString(77364) Then
+                                If CStr(Form_Glowna.DataGridView_Skladka_M(StringTable.StringTable.LookupString(77348), Strona_p_n).Value) = StringTable.StringTable.LookupString(49008) _
+                                        Or CStr(Form_Glowna.DataGridView_Skladka_M(StringTable.StringTable.LookupString(77348), Strona_p_n).Value) = StringTable.StringTable.LookupString(77364) Then
                                     If k = 1 Then
                                         s_Przesun_Grupuj_SmallN_kar_NB = 0
                                     End If
@@ -248,7 +248,7 @@ Partial Public Class Form_PasekWykonaj
                     End If
 
                     ' The other tab uses only the XPosition half-split, never NUD_Odstep12.
-                    If SettingsExporter.ActiveSourceTab = StringResources.StringTable.LookupString(71346) Then
+                    If SettingsExporter.ActiveSourceTab = StringTable.StringTable.LookupString(71346) Then
                         If SettingsExporter.XPosition > 0 Then
                             If k <= ImpositionState.ProcessedPageCount / 2 Then
                                 s_Przesun_Grupuj_SmallN_kar_NB = 0

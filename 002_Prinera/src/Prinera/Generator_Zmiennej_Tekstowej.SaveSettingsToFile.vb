@@ -9,7 +9,7 @@ Partial Public Class Generator_Zmiennej_Tekstowej
 
     Private Sub SaveSettingsToFile(d As Object, e As System.EventArgs) Handles ButtonX_Zapisz.Click
 
-    Dim HandleFileName As String = SettingsExport.SettingsExporter.BasePath + StringResources.StringTable.LookupString(87324)
+    Dim HandleFileName As String = SettingsExport.SettingsExporter.BasePath + StringTable.StringTable.LookupString(87324)
     Dim PlikUstawien As New System.IO.StreamWriter(HandleFileName)
 
         Try
@@ -37,7 +37,7 @@ Partial Public Class Generator_Zmiennej_Tekstowej
             Cursor.Current = Cursors.Default
 
         Catch ex As Exception
-            SettingsExport.SettingsExporter.ShowMessageDialog(My.Resources.ResourceStrings.txtNie_mozna_zapisac_ustawien_do_pliku + StringResources.StringTable.LookupString(87446), My.Resources.ResourceStrings.txtKomunikat, StringResources.StringTable.LookupString(40466), "", "", "!"c, False)
+            SettingsExport.SettingsExporter.ShowMessageDialog(My.Resources.ResourceStrings.txtNie_mozna_zapisac_ustawien_do_pliku + StringTable.StringTable.LookupString(87446), My.Resources.ResourceStrings.txtKomunikat, StringTable.StringTable.LookupString(40466), "", "", "!"c, False)
         End Try
 
         ' Reached after success and after a caught write error alike.

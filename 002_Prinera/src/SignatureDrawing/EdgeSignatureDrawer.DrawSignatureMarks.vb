@@ -9,7 +9,7 @@ Partial Module EdgeSignatureDrawer
     Public Sub DrawSignatureMarks(ByVal d As Integer, ByVal e As Integer)
         ' Both sides of And are always evaluated, so both lookups run even when the first
         ' comparison fails.
-        If App.Geometry.ImpositionState.BlankCellText = StringData.StringTable.LookupString(6392) And Imposition.LayoutCalculator.Mode = StringData.StringTable.LookupString(76194) Then
+        If App.Geometry.ImpositionState.BlankCellText = StringTable.StringTable.LookupString(6392) And Imposition.LayoutCalculator.Mode = StringTable.StringTable.LookupString(76194) Then
             ' The two strips sit symmetrically about the spine centre. For example, an XPosition
             ' of 10 gives offsets of -5 and 5.
             DrawGlueStrip(1, 1, -SettingsExport.SettingsExporter.XPosition / 2)
@@ -37,7 +37,7 @@ Partial Module EdgeSignatureDrawer
         End If
         ' This mode mirrors the one above. The off-edge mark turns 90 instead of 270 with the flag
         ' False, and RadioSg and RadioSd swap which pair gets rotation 180 and which gets 0.
-        If App.Geometry.ImpositionState.BlankCellText = StringData.StringTable.LookupString(6392) And Imposition.LayoutCalculator.Mode = StringData.StringTable.LookupString(76204) Then
+        If App.Geometry.ImpositionState.BlankCellText = StringTable.StringTable.LookupString(6392) And Imposition.LayoutCalculator.Mode = StringTable.StringTable.LookupString(76204) Then
             DrawGlueStrip(1, 1, -SettingsExport.SettingsExporter.XPosition / 2)
             DrawGlueStrip(1, 1, SettingsExport.SettingsExporter.XPosition / 2)
             If Not My.Forms.Znaczniki_Sygnatura.sb_SygnaturaNaKrawedzi.Value Then
@@ -58,7 +58,7 @@ Partial Module EdgeSignatureDrawer
         End If
         ' This style repeats the block for style 6392 line for line, so a change to one must be
         ' copied to the other.
-        If App.Geometry.ImpositionState.BlankCellText = StringData.StringTable.LookupString(6296) And Imposition.LayoutCalculator.Mode = StringData.StringTable.LookupString(76194) Then
+        If App.Geometry.ImpositionState.BlankCellText = StringTable.StringTable.LookupString(6296) And Imposition.LayoutCalculator.Mode = StringTable.StringTable.LookupString(76194) Then
             DrawGlueStrip(1, 1, -SettingsExport.SettingsExporter.XPosition / 2)
             DrawGlueStrip(1, 1, SettingsExport.SettingsExporter.XPosition / 2)
             If Not My.Forms.Znaczniki_Sygnatura.sb_SygnaturaNaKrawedzi.Value Then
@@ -78,7 +78,7 @@ Partial Module EdgeSignatureDrawer
             End If
         End If
         ' This style repeats the second mode's block line for line, so both must be kept in step.
-        If App.Geometry.ImpositionState.BlankCellText = StringData.StringTable.LookupString(6296) And Imposition.LayoutCalculator.Mode = StringData.StringTable.LookupString(76204) Then
+        If App.Geometry.ImpositionState.BlankCellText = StringTable.StringTable.LookupString(6296) And Imposition.LayoutCalculator.Mode = StringTable.StringTable.LookupString(76204) Then
             DrawGlueStrip(1, 1, -SettingsExport.SettingsExporter.XPosition / 2)
             DrawGlueStrip(1, 1, SettingsExport.SettingsExporter.XPosition / 2)
             If Not My.Forms.Znaczniki_Sygnatura.sb_SygnaturaNaKrawedzi.Value Then
