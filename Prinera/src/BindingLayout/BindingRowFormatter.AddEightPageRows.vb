@@ -15,45 +15,45 @@ Partial Module BindingRowFormatter
         ' already held.
         If Form_Glowna.BI_KlejonaANA.Checked = True Or Form_Glowna.BI_ZeszytowaANA.Checked = True Then
             ' For these bindings the row's eight page numbers come from the book's middle, not
-            ' from d and e. LastRowIndex is added once, to PageWidth; the rest chain from it.
-            ' Example: PageCount 32, ByeCount 0, LastRowIndex 0 gives PageWidth 17, PageHeight 18,
-            ' LeftMargin 19, RightMargin 20, counting upward, and RowOffset 16, SheetCount 15,
-            ' BottomMargin 14, TopMargin 13, counting downward.
-            LayoutCalculator.PageWidth = (LayoutCalculator.PageCount / 2) - (LayoutCalculator.ByeCount / 2) + 1 + LayoutCalculator.LastRowIndex
-            LayoutCalculator.RowOffset = LayoutCalculator.PageWidth + LayoutCalculator.ByeCount - 1
+            ' from d and e. LastRowIndex is added once, to PageSlot1; the rest chain from it.
+            ' Example: PageCount 32, ByeCount 0, LastRowIndex 0 gives PageSlot1 17, PageSlot2 18,
+            ' PageSlot3 19, PageSlot4 20, counting upward, and PageSlot8 16, PageSlot7 15,
+            ' PageSlot6 14, PageSlot5 13, counting downward.
+            LayoutCalculator.PageSlot1 = (LayoutCalculator.PageCount / 2) - (LayoutCalculator.ByeCount / 2) + 1 + LayoutCalculator.LastRowIndex
+            LayoutCalculator.PageSlot8 = LayoutCalculator.PageSlot1 + LayoutCalculator.ByeCount - 1
 
-            LayoutCalculator.PageHeight = LayoutCalculator.PageWidth + 1
-            LayoutCalculator.LeftMargin = LayoutCalculator.PageHeight + 1
-            LayoutCalculator.RightMargin = LayoutCalculator.LeftMargin + 1
+            LayoutCalculator.PageSlot2 = LayoutCalculator.PageSlot1 + 1
+            LayoutCalculator.PageSlot3 = LayoutCalculator.PageSlot2 + 1
+            LayoutCalculator.PageSlot4 = LayoutCalculator.PageSlot3 + 1
 
-            LayoutCalculator.SheetCount = LayoutCalculator.RowOffset - 1
-            LayoutCalculator.BottomMargin = LayoutCalculator.SheetCount - 1
-            LayoutCalculator.TopMargin = LayoutCalculator.BottomMargin - 1
+            LayoutCalculator.PageSlot7 = LayoutCalculator.PageSlot8 - 1
+            LayoutCalculator.PageSlot6 = LayoutCalculator.PageSlot7 - 1
+            LayoutCalculator.PageSlot5 = LayoutCalculator.PageSlot6 - 1
         End If
 
         ' Eight consecutive pages starting at d, so d 9 gives 9 through 16. e is not used for this
         ' binding.
         If Form_Glowna.BI_KlejonaAOA.Checked = True Then
-            LayoutCalculator.PageWidth = 1 + d - 1
-            LayoutCalculator.PageHeight = 2 + d - 1
-            LayoutCalculator.LeftMargin = 3 + d - 1
-            LayoutCalculator.RightMargin = 4 + d - 1
-            LayoutCalculator.TopMargin = 5 + d - 1
-            LayoutCalculator.BottomMargin = 6 + d - 1
-            LayoutCalculator.SheetCount = 7 + d - 1
-            LayoutCalculator.RowOffset = 8 + d - 1
+            LayoutCalculator.PageSlot1 = 1 + d - 1
+            LayoutCalculator.PageSlot2 = 2 + d - 1
+            LayoutCalculator.PageSlot3 = 3 + d - 1
+            LayoutCalculator.PageSlot4 = 4 + d - 1
+            LayoutCalculator.PageSlot5 = 5 + d - 1
+            LayoutCalculator.PageSlot6 = 6 + d - 1
+            LayoutCalculator.PageSlot7 = 7 + d - 1
+            LayoutCalculator.PageSlot8 = 8 + d - 1
         End If
         ' The first four pages count up from d and the last four count down to e. Example: d 1, e
         ' 16 gives 1, 2, 3, 4 and 13, 14, 15, 16.
         If Form_Glowna.BI_ZeszytowaAWA.Checked = True Or Form_Glowna.BI_SzytoKlejona.Checked = True Then
-            LayoutCalculator.PageWidth = d
-            LayoutCalculator.PageHeight = d + 1
-            LayoutCalculator.LeftMargin = d + 2
-            LayoutCalculator.RightMargin = d + 3
-            LayoutCalculator.TopMargin = e - 3
-            LayoutCalculator.BottomMargin = e - 2
-            LayoutCalculator.SheetCount = e - 1
-            LayoutCalculator.RowOffset = e
+            LayoutCalculator.PageSlot1 = d
+            LayoutCalculator.PageSlot2 = d + 1
+            LayoutCalculator.PageSlot3 = d + 2
+            LayoutCalculator.PageSlot4 = d + 3
+            LayoutCalculator.PageSlot5 = e - 3
+            LayoutCalculator.PageSlot6 = e - 2
+            LayoutCalculator.PageSlot7 = e - 1
+            LayoutCalculator.PageSlot8 = e
         End If
 
         Dim lI As Integer = 0
@@ -97,27 +97,27 @@ Partial Module BindingRowFormatter
 
             If LayoutCalculator.Mode = "?" Or LayoutCalculator.Mode = "?" Then
                 ApplyRowColors(Color.SteelBlue, Color.SkyBlue, Color.SkyBlue, Color.SteelBlue, Color.Gold, Color.Goldenrod, Color.Goldenrod, Color.Gold)
-                SetLastRowPages(LayoutCalculator.LeftMargin, LayoutCalculator.BottomMargin, LayoutCalculator.TopMargin, LayoutCalculator.RightMargin, LayoutCalculator.PageHeight, LayoutCalculator.SheetCount, LayoutCalculator.RowOffset, LayoutCalculator.PageWidth)
+                SetLastRowPages(LayoutCalculator.PageSlot3, LayoutCalculator.PageSlot6, LayoutCalculator.PageSlot5, LayoutCalculator.PageSlot4, LayoutCalculator.PageSlot2, LayoutCalculator.PageSlot7, LayoutCalculator.PageSlot8, LayoutCalculator.PageSlot1)
                 AppendTurnoverRow(18, 18, 18, 18, 0, 0, 0, 0)
 
             End If
             If LayoutCalculator.Mode = "?" Or LayoutCalculator.Mode = "?" Then
 
                 ApplyRowColors(Color.Gold, Color.Goldenrod, Color.Goldenrod, Color.Gold, Color.SteelBlue, Color.SkyBlue, Color.SkyBlue, Color.SteelBlue)
-                SetLastRowPages(LayoutCalculator.PageWidth, LayoutCalculator.RowOffset, LayoutCalculator.SheetCount, LayoutCalculator.PageHeight, LayoutCalculator.RightMargin, LayoutCalculator.TopMargin, LayoutCalculator.BottomMargin, LayoutCalculator.LeftMargin)
+                SetLastRowPages(LayoutCalculator.PageSlot1, LayoutCalculator.PageSlot8, LayoutCalculator.PageSlot7, LayoutCalculator.PageSlot2, LayoutCalculator.PageSlot4, LayoutCalculator.PageSlot5, LayoutCalculator.PageSlot6, LayoutCalculator.PageSlot3)
                 AppendTurnoverRow(18, 18, 18, 18, 0, 0, 0, 0)
 
             End If
             If LayoutCalculator.Mode = "?" Or LayoutCalculator.Mode = "?" Or LayoutCalculator.Mode = "?" Then
                 ApplyRowColors(Color.Gold, Color.Goldenrod, Color.Goldenrod, Color.Gold, Color.SteelBlue, Color.SkyBlue, Color.SkyBlue, Color.SteelBlue)
-                SetLastRowPages(LayoutCalculator.PageHeight, LayoutCalculator.SheetCount, LayoutCalculator.RowOffset, LayoutCalculator.PageWidth, LayoutCalculator.LeftMargin, LayoutCalculator.BottomMargin, LayoutCalculator.TopMargin, LayoutCalculator.RightMargin)
+                SetLastRowPages(LayoutCalculator.PageSlot2, LayoutCalculator.PageSlot7, LayoutCalculator.PageSlot8, LayoutCalculator.PageSlot1, LayoutCalculator.PageSlot3, LayoutCalculator.PageSlot6, LayoutCalculator.PageSlot5, LayoutCalculator.PageSlot4)
                 AppendTurnoverRow(0, 0, 0, 0, 18, 18, 18, 18)
 
             End If
             If LayoutCalculator.Mode = "?" Or LayoutCalculator.Mode = "?" Then
 
                 ApplyRowColors(Color.SkyBlue, Color.SteelBlue, Color.SteelBlue, Color.SkyBlue, Color.Gold, Color.Goldenrod, Color.Goldenrod, Color.Gold)
-                SetLastRowPages(LayoutCalculator.RightMargin, LayoutCalculator.TopMargin, LayoutCalculator.BottomMargin, LayoutCalculator.LeftMargin, LayoutCalculator.PageWidth, LayoutCalculator.RowOffset, LayoutCalculator.SheetCount, LayoutCalculator.PageHeight)
+                SetLastRowPages(LayoutCalculator.PageSlot4, LayoutCalculator.PageSlot5, LayoutCalculator.PageSlot6, LayoutCalculator.PageSlot3, LayoutCalculator.PageSlot1, LayoutCalculator.PageSlot8, LayoutCalculator.PageSlot7, LayoutCalculator.PageSlot2)
                 AppendTurnoverRow(0, 0, 0, 0, 18, 18, 18, 18)
             End If
 
@@ -125,7 +125,7 @@ Partial Module BindingRowFormatter
             If LayoutCalculator.Mode = "?" Then
 
                 ApplyRowColors(Color.SteelBlue, Color.SkyBlue, Color.Gold, Color.Goldenrod, Color.SteelBlue, Color.SkyBlue, Color.Gold, Color.Goldenrod)
-                SetLastRowPages(LayoutCalculator.TopMargin, LayoutCalculator.RightMargin, LayoutCalculator.PageWidth, LayoutCalculator.RowOffset, LayoutCalculator.BottomMargin, LayoutCalculator.LeftMargin, LayoutCalculator.PageHeight, LayoutCalculator.SheetCount)
+                SetLastRowPages(LayoutCalculator.PageSlot5, LayoutCalculator.PageSlot4, LayoutCalculator.PageSlot1, LayoutCalculator.PageSlot8, LayoutCalculator.PageSlot6, LayoutCalculator.PageSlot3, LayoutCalculator.PageSlot2, LayoutCalculator.PageSlot7)
                 AppendTurnoverRow(18, 18, 18, 18, 0, 0, 0, 0)
 
                 ' This overwrites the label written above with the skrotMC suffix, so it must stay
@@ -137,14 +137,14 @@ Partial Module BindingRowFormatter
             If LayoutCalculator.Mode = "?" Then
 
                 ApplyRowColors(Color.Gold, Color.Goldenrod, Color.Goldenrod, Color.Gold, Color.SteelBlue, Color.SkyBlue, Color.SkyBlue, Color.SteelBlue)
-                SetLastRowPages(LayoutCalculator.PageWidth, LayoutCalculator.RowOffset, LayoutCalculator.SheetCount, LayoutCalculator.PageHeight, LayoutCalculator.RightMargin, LayoutCalculator.TopMargin, LayoutCalculator.BottomMargin, LayoutCalculator.LeftMargin)
+                SetLastRowPages(LayoutCalculator.PageSlot1, LayoutCalculator.PageSlot8, LayoutCalculator.PageSlot7, LayoutCalculator.PageSlot2, LayoutCalculator.PageSlot4, LayoutCalculator.PageSlot5, LayoutCalculator.PageSlot6, LayoutCalculator.PageSlot3)
                 AppendTurnoverRow(18, 18, 18, 18, 0, 0, 0, 0)
 
             End If
             If LayoutCalculator.Mode = "?" Then
 
                 ApplyRowColors(Color.SkyBlue, Color.SteelBlue, Color.SteelBlue, Color.SkyBlue, Color.Gold, Color.Goldenrod, Color.Goldenrod, Color.Gold)
-                SetLastRowPages(LayoutCalculator.RightMargin, LayoutCalculator.TopMargin, LayoutCalculator.BottomMargin, LayoutCalculator.LeftMargin, LayoutCalculator.PageHeight, LayoutCalculator.SheetCount, LayoutCalculator.RowOffset, LayoutCalculator.PageWidth)
+                SetLastRowPages(LayoutCalculator.PageSlot4, LayoutCalculator.PageSlot5, LayoutCalculator.PageSlot6, LayoutCalculator.PageSlot3, LayoutCalculator.PageSlot2, LayoutCalculator.PageSlot7, LayoutCalculator.PageSlot8, LayoutCalculator.PageSlot1)
                 AppendTurnoverRow(0, 0, 0, 0, 0, 0, 0, 0)
             End If
 
@@ -153,7 +153,7 @@ Partial Module BindingRowFormatter
             If LayoutCalculator.Mode = "?" Then
 
                 ApplyRowColors(Color.SkyBlue, Color.Gold, Color.Gold, Color.SkyBlue, Color.SteelBlue, Color.Goldenrod, Color.Goldenrod, Color.SteelBlue)
-                SetLastRowPages(LayoutCalculator.RightMargin, LayoutCalculator.PageWidth, LayoutCalculator.PageHeight, LayoutCalculator.LeftMargin, LayoutCalculator.TopMargin, LayoutCalculator.RowOffset, LayoutCalculator.SheetCount, LayoutCalculator.BottomMargin)
+                SetLastRowPages(LayoutCalculator.PageSlot4, LayoutCalculator.PageSlot1, LayoutCalculator.PageSlot2, LayoutCalculator.PageSlot3, LayoutCalculator.PageSlot5, LayoutCalculator.PageSlot8, LayoutCalculator.PageSlot7, LayoutCalculator.PageSlot6)
                 AppendTurnoverRow(91, 27, 91, 27, 91, 27, 91, 27)
 
             End If
@@ -161,7 +161,7 @@ Partial Module BindingRowFormatter
             If LayoutCalculator.Mode = "?" Then
 
                 ApplyRowColors(Color.SteelBlue, Color.Goldenrod, Color.Goldenrod, Color.SteelBlue, Color.SkyBlue, Color.Gold, Color.Gold, Color.SkyBlue)
-                SetLastRowPages(LayoutCalculator.BottomMargin, LayoutCalculator.SheetCount, LayoutCalculator.RowOffset, LayoutCalculator.TopMargin, LayoutCalculator.LeftMargin, LayoutCalculator.PageHeight, LayoutCalculator.PageWidth, LayoutCalculator.RightMargin)
+                SetLastRowPages(LayoutCalculator.PageSlot6, LayoutCalculator.PageSlot7, LayoutCalculator.PageSlot8, LayoutCalculator.PageSlot5, LayoutCalculator.PageSlot3, LayoutCalculator.PageSlot2, LayoutCalculator.PageSlot1, LayoutCalculator.PageSlot4)
                 AppendTurnoverRow(91, 27, 91, 27, 91, 27, 91, 27)
 
             End If
@@ -169,7 +169,7 @@ Partial Module BindingRowFormatter
             If LayoutCalculator.Mode = "?" Then
 
                 ApplyRowColors(Color.Gold, Color.SkyBlue, Color.SkyBlue, Color.Gold, Color.Goldenrod, Color.SteelBlue, Color.SteelBlue, Color.Goldenrod)
-                SetLastRowPages(LayoutCalculator.PageHeight, LayoutCalculator.LeftMargin, LayoutCalculator.RightMargin, LayoutCalculator.PageWidth, LayoutCalculator.SheetCount, LayoutCalculator.BottomMargin, LayoutCalculator.TopMargin, LayoutCalculator.RowOffset)
+                SetLastRowPages(LayoutCalculator.PageSlot2, LayoutCalculator.PageSlot3, LayoutCalculator.PageSlot4, LayoutCalculator.PageSlot1, LayoutCalculator.PageSlot7, LayoutCalculator.PageSlot6, LayoutCalculator.PageSlot5, LayoutCalculator.PageSlot8)
                 AppendTurnoverRow(91, 27, 91, 27, 91, 27, 91, 27)
 
             End If
@@ -177,7 +177,7 @@ Partial Module BindingRowFormatter
             If LayoutCalculator.Mode = "?" Then
 
                 ApplyRowColors(Color.Goldenrod, Color.SteelBlue, Color.SteelBlue, Color.Goldenrod, Color.Gold, Color.SkyBlue, Color.SkyBlue, Color.Gold)
-                SetLastRowPages(LayoutCalculator.RowOffset, LayoutCalculator.TopMargin, LayoutCalculator.BottomMargin, LayoutCalculator.SheetCount, LayoutCalculator.PageWidth, LayoutCalculator.RightMargin, LayoutCalculator.LeftMargin, LayoutCalculator.PageHeight)
+                SetLastRowPages(LayoutCalculator.PageSlot8, LayoutCalculator.PageSlot5, LayoutCalculator.PageSlot6, LayoutCalculator.PageSlot7, LayoutCalculator.PageSlot1, LayoutCalculator.PageSlot4, LayoutCalculator.PageSlot3, LayoutCalculator.PageSlot2)
                 AppendTurnoverRow(91, 27, 91, 27, 91, 27, 91, 27)
 
             End If
@@ -185,7 +185,7 @@ Partial Module BindingRowFormatter
             If LayoutCalculator.Mode = "?" Then
 
                 ApplyRowColors(Color.Gold, Color.SkyBlue, Color.SkyBlue, Color.Gold, Color.Goldenrod, Color.SteelBlue, Color.SteelBlue, Color.Goldenrod)
-                SetLastRowPages(LayoutCalculator.PageHeight, LayoutCalculator.LeftMargin, LayoutCalculator.RightMargin, LayoutCalculator.PageWidth, LayoutCalculator.SheetCount, LayoutCalculator.BottomMargin, LayoutCalculator.TopMargin, LayoutCalculator.RowOffset)
+                SetLastRowPages(LayoutCalculator.PageSlot2, LayoutCalculator.PageSlot3, LayoutCalculator.PageSlot4, LayoutCalculator.PageSlot1, LayoutCalculator.PageSlot7, LayoutCalculator.PageSlot6, LayoutCalculator.PageSlot5, LayoutCalculator.PageSlot8)
                 AppendTurnoverRow(91, 27, 91, 27, 91, 27, 91, 27)
 
             End If
@@ -193,7 +193,7 @@ Partial Module BindingRowFormatter
             If LayoutCalculator.Mode = "?" Then
 
                 ApplyRowColors(Color.Goldenrod, Color.SteelBlue, Color.SteelBlue, Color.Goldenrod, Color.Gold, Color.SkyBlue, Color.SkyBlue, Color.Gold)
-                SetLastRowPages(LayoutCalculator.RowOffset, LayoutCalculator.TopMargin, LayoutCalculator.BottomMargin, LayoutCalculator.SheetCount, LayoutCalculator.PageWidth, LayoutCalculator.RightMargin, LayoutCalculator.LeftMargin, LayoutCalculator.PageHeight)
+                SetLastRowPages(LayoutCalculator.PageSlot8, LayoutCalculator.PageSlot5, LayoutCalculator.PageSlot6, LayoutCalculator.PageSlot7, LayoutCalculator.PageSlot1, LayoutCalculator.PageSlot4, LayoutCalculator.PageSlot3, LayoutCalculator.PageSlot2)
                 AppendTurnoverRow(91, 27, 91, 27, 91, 27, 91, 27)
 
             End If

@@ -12,32 +12,32 @@ Partial Module BindingRowFormatter
         Dim ii As Integer = 0
 
         If My.Forms.Form_Glowna.BI_KlejonaANA.Checked Or My.Forms.Form_Glowna.BI_ZeszytowaANA.Checked Then
-            ' Each value builds on the one before, so PageHeight must follow PageWidth and
-            ' LeftMargin must follow RightMargin. With PageCount 16, ByeCount 4 and LastRowIndex 0
-            ' this gives PageWidth 7, RightMargin 10, PageHeight 8 and LeftMargin 9.
-            LayoutCalculator.PageWidth = ((LayoutCalculator.PageCount / 2) - (LayoutCalculator.ByeCount / 2)) + 1 + LayoutCalculator.LastRowIndex
-            LayoutCalculator.RightMargin = LayoutCalculator.PageWidth + LayoutCalculator.ByeCount - 1
-            LayoutCalculator.PageHeight = LayoutCalculator.PageWidth + 1
-            LayoutCalculator.LeftMargin = LayoutCalculator.RightMargin - 1
+            ' Each value builds on the one before, so PageSlot2 must follow PageSlot1 and
+            ' PageSlot3 must follow PageSlot4. With PageCount 16, ByeCount 4 and LastRowIndex 0
+            ' this gives PageSlot1 7, PageSlot4 10, PageSlot2 8 and PageSlot3 9.
+            LayoutCalculator.PageSlot1 = ((LayoutCalculator.PageCount / 2) - (LayoutCalculator.ByeCount / 2)) + 1 + LayoutCalculator.LastRowIndex
+            LayoutCalculator.PageSlot4 = LayoutCalculator.PageSlot1 + LayoutCalculator.ByeCount - 1
+            LayoutCalculator.PageSlot2 = LayoutCalculator.PageSlot1 + 1
+            LayoutCalculator.PageSlot3 = LayoutCalculator.PageSlot4 - 1
         End If
 
         ' The binding checks are separate Ifs, so when more than one is checked, the later block
         ' overwrites the earlier values.
         If My.Forms.Form_Glowna.BI_KlejonaAOA.Checked Then
             ' Four consecutive pages starting at d. With d = 5 this gives 5, 6, 7, 8.
-            LayoutCalculator.PageWidth = 1 + d - 1
-            LayoutCalculator.PageHeight = 2 + d - 1
-            LayoutCalculator.LeftMargin = 3 + d - 1
-            LayoutCalculator.RightMargin = 4 + d - 1
+            LayoutCalculator.PageSlot1 = 1 + d - 1
+            LayoutCalculator.PageSlot2 = 2 + d - 1
+            LayoutCalculator.PageSlot3 = 3 + d - 1
+            LayoutCalculator.PageSlot4 = 4 + d - 1
         End If
 
         If My.Forms.Form_Glowna.BI_ZeszytowaAWA.Checked Or My.Forms.Form_Glowna.BI_SzytoKlejona.Checked Then   'Zeszytowana, szywo-klejona
             ' This is a pair from the front (d, d+1) and a pair from the back (e-1, e). With d = 1
             ' and e = 16 this gives 1, 2, 15, 16.
-            LayoutCalculator.PageWidth = d
-            LayoutCalculator.PageHeight = d + 1
-            LayoutCalculator.LeftMargin = e - 1
-            LayoutCalculator.RightMargin = e
+            LayoutCalculator.PageSlot1 = d
+            LayoutCalculator.PageSlot2 = d + 1
+            LayoutCalculator.PageSlot3 = e - 1
+            LayoutCalculator.PageSlot4 = e
         End If
 
         ' Both grids grow together. Every write below addresses RowCount - 1, so this must come
@@ -74,35 +74,35 @@ Partial Module BindingRowFormatter
         If App.Geometry.ImpositionState.BlankCellText = StringTable.StringTable.LookupString(6392) Then
             '''''''''''''''Skregi 1''''''''''''''''''
             If LayoutCalculator.Mode = StringTable.StringTable.LookupString(76728) Or LayoutCalculator.Mode = StringTable.StringTable.LookupString(76780) Then
-                ' The colour list runs in step with the page list. PageWidth and PageHeight are
-                ' always Gold, and LeftMargin and RightMargin are always Goldenrod. When a mode's
+                ' The colour list runs in step with the page list. PageSlot1 and PageSlot2 are
+                ' always Gold, and PageSlot3 and PageSlot4 are always Goldenrod. When a mode's
                 ' page order changes, reorder its colours the same way. The last four pages swap
                 ' each neighbouring pair of the first four, for example 9, 8, 7, 10 becomes 8, 9,
                 ' 10, 7.
                 ApplyRowColors(Color.Goldenrod, Color.Gold, Color.Gold, Color.Goldenrod, Color.Gold, Color.Goldenrod, Color.Goldenrod, Color.Gold)
-                SetLastRowPages(LayoutCalculator.LeftMargin, LayoutCalculator.PageHeight, LayoutCalculator.PageWidth, LayoutCalculator.RightMargin, LayoutCalculator.PageHeight, LayoutCalculator.LeftMargin, LayoutCalculator.RightMargin, LayoutCalculator.PageWidth)
+                SetLastRowPages(LayoutCalculator.PageSlot3, LayoutCalculator.PageSlot2, LayoutCalculator.PageSlot1, LayoutCalculator.PageSlot4, LayoutCalculator.PageSlot2, LayoutCalculator.PageSlot3, LayoutCalculator.PageSlot4, LayoutCalculator.PageSlot1)
                 AppendTurnoverRow(18, 18, 18, 18, 0, 0, 0, 0)
             End If
             If LayoutCalculator.Mode = StringTable.StringTable.LookupString(76754) Or LayoutCalculator.Mode = StringTable.StringTable.LookupString(76806) Or LayoutCalculator.Mode = StringTable.StringTable.LookupString(76998) Then
                 ApplyRowColors(Color.Gold, Color.Goldenrod, Color.Goldenrod, Color.Gold, Color.Goldenrod, Color.Gold, Color.Gold, Color.Goldenrod)
-                SetLastRowPages(LayoutCalculator.PageWidth, LayoutCalculator.RightMargin, LayoutCalculator.LeftMargin, LayoutCalculator.PageHeight, LayoutCalculator.RightMargin, LayoutCalculator.PageWidth, LayoutCalculator.PageHeight, LayoutCalculator.LeftMargin)
+                SetLastRowPages(LayoutCalculator.PageSlot1, LayoutCalculator.PageSlot4, LayoutCalculator.PageSlot3, LayoutCalculator.PageSlot2, LayoutCalculator.PageSlot4, LayoutCalculator.PageSlot1, LayoutCalculator.PageSlot2, LayoutCalculator.PageSlot3)
                 AppendTurnoverRow(18, 18, 18, 18, 0, 0, 0, 0)
             End If
             If LayoutCalculator.Mode = StringTable.StringTable.LookupString(76832) Or LayoutCalculator.Mode = StringTable.StringTable.LookupString(76884) Or LayoutCalculator.Mode = StringTable.StringTable.LookupString(77024) Then
                 ApplyRowColors(Color.Gold, Color.Goldenrod, Color.Goldenrod, Color.Gold, Color.Goldenrod, Color.Gold, Color.Gold, Color.Goldenrod)
-                SetLastRowPages(LayoutCalculator.PageHeight, LayoutCalculator.LeftMargin, LayoutCalculator.RightMargin, LayoutCalculator.PageWidth, LayoutCalculator.LeftMargin, LayoutCalculator.PageHeight, LayoutCalculator.PageWidth, LayoutCalculator.RightMargin)
+                SetLastRowPages(LayoutCalculator.PageSlot2, LayoutCalculator.PageSlot3, LayoutCalculator.PageSlot4, LayoutCalculator.PageSlot1, LayoutCalculator.PageSlot3, LayoutCalculator.PageSlot2, LayoutCalculator.PageSlot1, LayoutCalculator.PageSlot4)
                 AppendTurnoverRow(0, 0, 0, 0, 18, 18, 18, 18)
             End If
             If LayoutCalculator.Mode = StringTable.StringTable.LookupString(76858) Or LayoutCalculator.Mode = StringTable.StringTable.LookupString(76910) Then
                 ApplyRowColors(Color.Goldenrod, Color.Gold, Color.Gold, Color.Goldenrod, Color.Gold, Color.Goldenrod, Color.Goldenrod, Color.Gold)
-                SetLastRowPages(LayoutCalculator.RightMargin, LayoutCalculator.PageWidth, LayoutCalculator.PageHeight, LayoutCalculator.LeftMargin, LayoutCalculator.PageWidth, LayoutCalculator.RightMargin, LayoutCalculator.LeftMargin, LayoutCalculator.PageHeight)
+                SetLastRowPages(LayoutCalculator.PageSlot4, LayoutCalculator.PageSlot1, LayoutCalculator.PageSlot2, LayoutCalculator.PageSlot3, LayoutCalculator.PageSlot1, LayoutCalculator.PageSlot4, LayoutCalculator.PageSlot3, LayoutCalculator.PageSlot2)
                 AppendTurnoverRow(0, 0, 0, 0, 18, 18, 18, 18)
             End If
             '''''''''''''''Skregi 2'''''''''''''''''
             If LayoutCalculator.Mode = StringTable.StringTable.LookupString(76936) Then
                 ' Here the last four pages reverse the first four instead of swapping pairs.
                 ApplyRowColors(Color.Goldenrod, Color.Gold, Color.Gold, Color.Goldenrod, Color.Goldenrod, Color.Gold, Color.Gold, Color.Goldenrod)
-                SetLastRowPages(LayoutCalculator.LeftMargin, LayoutCalculator.PageHeight, LayoutCalculator.PageWidth, LayoutCalculator.RightMargin, LayoutCalculator.RightMargin, LayoutCalculator.PageWidth, LayoutCalculator.PageHeight, LayoutCalculator.LeftMargin)
+                SetLastRowPages(LayoutCalculator.PageSlot3, LayoutCalculator.PageSlot2, LayoutCalculator.PageSlot1, LayoutCalculator.PageSlot4, LayoutCalculator.PageSlot4, LayoutCalculator.PageSlot1, LayoutCalculator.PageSlot2, LayoutCalculator.PageSlot3)
                 AppendTurnoverRow(18, 18, 18, 18, 0, 0, 0, 0)
                 ' This overwrites the label set for every row with one that carries the extra
                 ' skrotMC suffix.
@@ -114,7 +114,7 @@ Partial Module BindingRowFormatter
                 ' Both halves list the same pages in the same order, and no turnover values are
                 ' set.
                 ApplyRowColors(Color.Gold, Color.Goldenrod, Color.Goldenrod, Color.Gold, Color.Gold, Color.Goldenrod, Color.Goldenrod, Color.Gold)
-                SetLastRowPages(LayoutCalculator.PageHeight, LayoutCalculator.LeftMargin, LayoutCalculator.RightMargin, LayoutCalculator.PageWidth, LayoutCalculator.PageHeight, LayoutCalculator.LeftMargin, LayoutCalculator.RightMargin, LayoutCalculator.PageWidth)
+                SetLastRowPages(LayoutCalculator.PageSlot2, LayoutCalculator.PageSlot3, LayoutCalculator.PageSlot4, LayoutCalculator.PageSlot1, LayoutCalculator.PageSlot2, LayoutCalculator.PageSlot3, LayoutCalculator.PageSlot4, LayoutCalculator.PageSlot1)
                 AppendTurnoverRow(0, 0, 0, 0, 0, 0, 0, 0)
                 My.Forms.Form_Glowna.DataGridView_Skladka_M(StringTable.StringTable.LookupString(76618), My.Forms.Form_Glowna.DataGridView_Skladka_M.RowCount - 1).Value = StringTable.StringTable.LookupString(77262) + My.Resources.ResourceStrings.skrotMB
             End If
@@ -128,32 +128,32 @@ Partial Module BindingRowFormatter
                 ' These modes share the page orders of the matching folding modes and differ only
                 ' in the turnover values.
                 ApplyRowColors(Color.Goldenrod, Color.Gold, Color.Gold, Color.Goldenrod, Color.Gold, Color.Goldenrod, Color.Goldenrod, Color.Gold)
-                SetLastRowPages(LayoutCalculator.RightMargin, LayoutCalculator.PageWidth, LayoutCalculator.PageHeight, LayoutCalculator.LeftMargin, LayoutCalculator.PageWidth, LayoutCalculator.RightMargin, LayoutCalculator.LeftMargin, LayoutCalculator.PageHeight)
+                SetLastRowPages(LayoutCalculator.PageSlot4, LayoutCalculator.PageSlot1, LayoutCalculator.PageSlot2, LayoutCalculator.PageSlot3, LayoutCalculator.PageSlot1, LayoutCalculator.PageSlot4, LayoutCalculator.PageSlot3, LayoutCalculator.PageSlot2)
                 AppendTurnoverRow(91, 27, 91, 27, 91, 27, 91, 27)
             End If
             If LayoutCalculator.Mode = StringTable.StringTable.LookupString(77076) Then
                 ApplyRowColors(Color.Gold, Color.Goldenrod, Color.Goldenrod, Color.Gold, Color.Goldenrod, Color.Gold, Color.Gold, Color.Goldenrod)
-                SetLastRowPages(LayoutCalculator.PageHeight, LayoutCalculator.LeftMargin, LayoutCalculator.RightMargin, LayoutCalculator.PageWidth, LayoutCalculator.LeftMargin, LayoutCalculator.PageHeight, LayoutCalculator.PageWidth, LayoutCalculator.RightMargin)
+                SetLastRowPages(LayoutCalculator.PageSlot2, LayoutCalculator.PageSlot3, LayoutCalculator.PageSlot4, LayoutCalculator.PageSlot1, LayoutCalculator.PageSlot3, LayoutCalculator.PageSlot2, LayoutCalculator.PageSlot1, LayoutCalculator.PageSlot4)
                 AppendTurnoverRow(91, 27, 91, 27, 91, 27, 91, 27)
             End If
             If LayoutCalculator.Mode = StringTable.StringTable.LookupString(77102) Then
                 ApplyRowColors(Color.Gold, Color.Goldenrod, Color.Goldenrod, Color.Gold, Color.Goldenrod, Color.Gold, Color.Gold, Color.Goldenrod)
-                SetLastRowPages(LayoutCalculator.PageHeight, LayoutCalculator.LeftMargin, LayoutCalculator.RightMargin, LayoutCalculator.PageWidth, LayoutCalculator.LeftMargin, LayoutCalculator.PageHeight, LayoutCalculator.PageWidth, LayoutCalculator.RightMargin)
+                SetLastRowPages(LayoutCalculator.PageSlot2, LayoutCalculator.PageSlot3, LayoutCalculator.PageSlot4, LayoutCalculator.PageSlot1, LayoutCalculator.PageSlot3, LayoutCalculator.PageSlot2, LayoutCalculator.PageSlot1, LayoutCalculator.PageSlot4)
                 AppendTurnoverRow(91, 27, 91, 27, 91, 27, 91, 27)
             End If
             If LayoutCalculator.Mode = StringTable.StringTable.LookupString(77128) Then
                 ApplyRowColors(Color.Goldenrod, Color.Gold, Color.Gold, Color.Goldenrod, Color.Gold, Color.Goldenrod, Color.Goldenrod, Color.Gold)
-                SetLastRowPages(LayoutCalculator.RightMargin, LayoutCalculator.PageWidth, LayoutCalculator.PageHeight, LayoutCalculator.LeftMargin, LayoutCalculator.PageWidth, LayoutCalculator.RightMargin, LayoutCalculator.LeftMargin, LayoutCalculator.PageHeight)
+                SetLastRowPages(LayoutCalculator.PageSlot4, LayoutCalculator.PageSlot1, LayoutCalculator.PageSlot2, LayoutCalculator.PageSlot3, LayoutCalculator.PageSlot1, LayoutCalculator.PageSlot4, LayoutCalculator.PageSlot3, LayoutCalculator.PageSlot2)
                 AppendTurnoverRow(91, 27, 91, 27, 91, 27, 91, 27)
             End If
             If LayoutCalculator.Mode = StringTable.StringTable.LookupString(77154) Then
                 ApplyRowColors(Color.Gold, Color.Goldenrod, Color.Goldenrod, Color.Gold, Color.Goldenrod, Color.Gold, Color.Gold, Color.Goldenrod)
-                SetLastRowPages(LayoutCalculator.PageHeight, LayoutCalculator.LeftMargin, LayoutCalculator.RightMargin, LayoutCalculator.PageWidth, LayoutCalculator.LeftMargin, LayoutCalculator.PageHeight, LayoutCalculator.PageWidth, LayoutCalculator.RightMargin)
+                SetLastRowPages(LayoutCalculator.PageSlot2, LayoutCalculator.PageSlot3, LayoutCalculator.PageSlot4, LayoutCalculator.PageSlot1, LayoutCalculator.PageSlot3, LayoutCalculator.PageSlot2, LayoutCalculator.PageSlot1, LayoutCalculator.PageSlot4)
                 AppendTurnoverRow(91, 27, 91, 27, 91, 27, 91, 27)
             End If
             If LayoutCalculator.Mode = StringTable.StringTable.LookupString(77188) Then
                 ApplyRowColors(Color.Goldenrod, Color.Gold, Color.Gold, Color.Goldenrod, Color.Gold, Color.Goldenrod, Color.Goldenrod, Color.Gold)
-                SetLastRowPages(LayoutCalculator.RightMargin, LayoutCalculator.PageWidth, LayoutCalculator.PageHeight, LayoutCalculator.LeftMargin, LayoutCalculator.PageWidth, LayoutCalculator.RightMargin, LayoutCalculator.LeftMargin, LayoutCalculator.PageHeight)
+                SetLastRowPages(LayoutCalculator.PageSlot4, LayoutCalculator.PageSlot1, LayoutCalculator.PageSlot2, LayoutCalculator.PageSlot3, LayoutCalculator.PageSlot1, LayoutCalculator.PageSlot4, LayoutCalculator.PageSlot3, LayoutCalculator.PageSlot2)
                 AppendTurnoverRow(91, 27, 91, 27, 91, 27, 91, 27)
             End If
         End If

@@ -7,7 +7,7 @@ Namespace BindingLayout
 Partial Module BindingRowFormatter
     ''' <summary>
     ''' Adds two grid rows per sheet (s = 1 front, s = 2 back) for each sheet from
-    ''' LayoutCalculator.PageWidth to the computed sheet count. It appends to the grids without
+    ''' LayoutCalculator.PageSlot1 to the computed sheet count. It appends to the grids without
     ''' clearing them, so Lp and Page numbering continue from rows already present.
     ''' </summary>
     Public Sub BuildSheetRows(firstPage As Integer, pageCount As Integer, labelNumber As Integer, numberOnly As Boolean)
@@ -17,8 +17,8 @@ Partial Module BindingRowFormatter
         Dim iI As Integer = 0
         Dim s As Integer = 0
         Dim sn As Integer = 0
-        LayoutCalculator.PageWidth = firstPage
-        LayoutCalculator.BottomMargin = pageCount
+        LayoutCalculator.PageSlot1 = firstPage
+        LayoutCalculator.PageSlot6 = pageCount
 
         If Form_Glowna.BI_4Powielone.Checked = True Then
 
@@ -60,7 +60,7 @@ Partial Module BindingRowFormatter
 
             ' FourPageGroupTable rows here already include firstPage, so the sheet loop must start at 1.
             ' Starting at firstPage would skip sheets.
-            LayoutCalculator.PageWidth = 1
+            LayoutCalculator.PageSlot1 = 1
 
 
         End If
@@ -86,7 +86,7 @@ Partial Module BindingRowFormatter
 
         ' sn is the sheet index into FourPageGroupTable, not a page number. Outside the stitched-glued mode
         ' it starts at firstPage, so earlier sheets are skipped.
-        For sn = LayoutCalculator.PageWidth To nPakowP
+        For sn = LayoutCalculator.PageSlot1 To nPakowP
             s = 1
             Do
                 ' Both grids grow together so their row indexes stay aligned. Every write below

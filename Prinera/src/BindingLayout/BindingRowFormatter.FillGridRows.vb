@@ -9,13 +9,13 @@ Partial Module BindingRowFormatter
     Sub FillGridRows()
         Imposition.LayoutCalculator.LastRowIndex = 0
 
-        Imposition.LayoutCalculator.PageWidth = 1
-        ' The shared PageWidth and BottomMargin fields are overwritten with 1 and PageCount to
+        Imposition.LayoutCalculator.PageSlot1 = 1
+        ' The shared PageSlot1 and PageSlot6 fields are overwritten with 1 and PageCount to
         ' serve as loop bounds, so later readers see these values.
-        Imposition.LayoutCalculator.BottomMargin = Imposition.LayoutCalculator.PageCount
+        Imposition.LayoutCalculator.PageSlot6 = Imposition.LayoutCalculator.PageCount
         ' Only odd page numbers are visited, so PageCount 8 yields 1, 3, 5, 7 and eight rows. With
         ' an odd count such as 7, the last back row gets page 8. PageCount below 1 adds nothing.
-        For nowaStr As Integer = Imposition.LayoutCalculator.PageWidth To Imposition.LayoutCalculator.BottomMargin Step 2
+        For nowaStr As Integer = Imposition.LayoutCalculator.PageSlot1 To Imposition.LayoutCalculator.PageSlot6 Step 2
             ' dla każdej strony broszury
             For nowaSt As Integer = 1 To 2
 

@@ -13,16 +13,16 @@ Partial Module BindingRowFormatter
 
         'wyrównaj sekwencję
         If Form_Glowna.BI_KlejonaANA.Checked = True Then
-            ' Example: PageCount 16, first row gives PageWidth 8 and PageHeight 9; the second row
+            ' Example: PageCount 16, first row gives PageSlot1 8 and PageSlot2 9; the second row
             ' gives 9 and 10. If neither binding box is checked, the previous pair stays in use.
-            Imposition.LayoutCalculator.PageWidth = (Imposition.LayoutCalculator.PageCount / 2) + Imposition.LayoutCalculator.LastRowIndex
-            Imposition.LayoutCalculator.PageHeight = Imposition.LayoutCalculator.PageWidth + 1
+            Imposition.LayoutCalculator.PageSlot1 = (Imposition.LayoutCalculator.PageCount / 2) + Imposition.LayoutCalculator.LastRowIndex
+            Imposition.LayoutCalculator.PageSlot2 = Imposition.LayoutCalculator.PageSlot1 + 1
         End If
 
         If Form_Glowna.BI_KlejonaAOA.Checked = True Then
             ' Example: d = 3 gives the pair 3 and 4.
-            Imposition.LayoutCalculator.PageWidth = 1 + Imposition.LayoutCalculator.LastRowIndex
-            Imposition.LayoutCalculator.PageHeight = 2 + Imposition.LayoutCalculator.LastRowIndex
+            Imposition.LayoutCalculator.PageSlot1 = 1 + Imposition.LayoutCalculator.LastRowIndex
+            Imposition.LayoutCalculator.PageSlot2 = 2 + Imposition.LayoutCalculator.LastRowIndex
         End If
 
         ' Both grids grow together so their rows stay aligned by index. After this, RowCount - 1
@@ -63,7 +63,7 @@ Partial Module BindingRowFormatter
                 ApplyRowColors(Color.Gold, Color.Gold, Color.Gold, Color.Gold, Color.Gold, Color.Gold, Color.Gold, Color.Gold)
                 ' Width and height alternate across the eight cells, and the first four cells get
                 ' turnover 18.
-                SetLastRowPages(Imposition.LayoutCalculator.PageWidth, Imposition.LayoutCalculator.PageHeight, Imposition.LayoutCalculator.PageWidth, Imposition.LayoutCalculator.PageHeight, Imposition.LayoutCalculator.PageHeight, Imposition.LayoutCalculator.PageWidth, Imposition.LayoutCalculator.PageHeight, Imposition.LayoutCalculator.PageWidth)
+                SetLastRowPages(Imposition.LayoutCalculator.PageSlot1, Imposition.LayoutCalculator.PageSlot2, Imposition.LayoutCalculator.PageSlot1, Imposition.LayoutCalculator.PageSlot2, Imposition.LayoutCalculator.PageSlot2, Imposition.LayoutCalculator.PageSlot1, Imposition.LayoutCalculator.PageSlot2, Imposition.LayoutCalculator.PageSlot1)
                 AppendTurnoverRow(18, 18, 18, 18, 0, 0, 0, 0)
 
             End If
@@ -72,13 +72,13 @@ Partial Module BindingRowFormatter
                 ApplyRowColors(Color.Gold, Color.Gold, Color.Gold, Color.Gold, Color.Gold, Color.Gold, Color.Gold, Color.Gold)
                 ' This is the mirror of the case above: height comes first and the turnover moves
                 ' to the last four cells.
-                SetLastRowPages(Imposition.LayoutCalculator.PageHeight, Imposition.LayoutCalculator.PageWidth, Imposition.LayoutCalculator.PageHeight, Imposition.LayoutCalculator.PageWidth, Imposition.LayoutCalculator.PageWidth, Imposition.LayoutCalculator.PageHeight, Imposition.LayoutCalculator.PageWidth, Imposition.LayoutCalculator.PageHeight)
+                SetLastRowPages(Imposition.LayoutCalculator.PageSlot2, Imposition.LayoutCalculator.PageSlot1, Imposition.LayoutCalculator.PageSlot2, Imposition.LayoutCalculator.PageSlot1, Imposition.LayoutCalculator.PageSlot1, Imposition.LayoutCalculator.PageSlot2, Imposition.LayoutCalculator.PageSlot1, Imposition.LayoutCalculator.PageSlot2)
                 AppendTurnoverRow(0, 0, 0, 0, 18, 18, 18, 18)
             End If
 
             If Imposition.LayoutCalculator.Mode = StringTable.StringTable.LookupString(76936) Then
                 ApplyRowColors(Color.Gold, Color.Gold, Color.Gold, Color.Gold, Color.Gold, Color.Gold, Color.Gold, Color.Gold)
-                SetLastRowPages(Imposition.LayoutCalculator.PageWidth, Imposition.LayoutCalculator.PageHeight, Imposition.LayoutCalculator.PageWidth, Imposition.LayoutCalculator.PageHeight, Imposition.LayoutCalculator.PageHeight, Imposition.LayoutCalculator.PageWidth, Imposition.LayoutCalculator.PageHeight, Imposition.LayoutCalculator.PageWidth)
+                SetLastRowPages(Imposition.LayoutCalculator.PageSlot1, Imposition.LayoutCalculator.PageSlot2, Imposition.LayoutCalculator.PageSlot1, Imposition.LayoutCalculator.PageSlot2, Imposition.LayoutCalculator.PageSlot2, Imposition.LayoutCalculator.PageSlot1, Imposition.LayoutCalculator.PageSlot2, Imposition.LayoutCalculator.PageSlot1)
                 AppendTurnoverRow(18, 18, 18, 18, 0, 0, 0, 0)
                 Form_Glowna.DataGridView_Skladka_M.Item(StringTable.StringTable.LookupString(76618), Form_Glowna.DataGridView_Skladka_M.RowCount - 1).Value = StringTable.StringTable.LookupString(77272) + My.Resources.ResourceStrings.skrotMB + My.Resources.ResourceStrings.skrotMC
 
@@ -89,16 +89,16 @@ Partial Module BindingRowFormatter
             ApplyRowColors(Color.Gold, Color.Gold, Color.Gold, Color.Gold, Color.Gold, Color.Gold, Color.Gold, Color.Gold)
             ' This branch fills the row whatever the mode. The two mode checks below write the
             ' same values again.
-            SetLastRowPages(Imposition.LayoutCalculator.PageHeight, Imposition.LayoutCalculator.PageWidth, Imposition.LayoutCalculator.PageHeight, Imposition.LayoutCalculator.PageWidth, Imposition.LayoutCalculator.PageWidth, Imposition.LayoutCalculator.PageHeight, Imposition.LayoutCalculator.PageWidth, Imposition.LayoutCalculator.PageHeight)
+            SetLastRowPages(Imposition.LayoutCalculator.PageSlot2, Imposition.LayoutCalculator.PageSlot1, Imposition.LayoutCalculator.PageSlot2, Imposition.LayoutCalculator.PageSlot1, Imposition.LayoutCalculator.PageSlot1, Imposition.LayoutCalculator.PageSlot2, Imposition.LayoutCalculator.PageSlot1, Imposition.LayoutCalculator.PageSlot2)
             AppendTurnoverRow(91, 27, 91, 27, 91, 27, 91, 27)
             If Imposition.LayoutCalculator.Mode = StringTable.StringTable.LookupString(77154) Then
                 ApplyRowColors(Color.Gold, Color.Gold, Color.Gold, Color.Gold, Color.Gold, Color.Gold, Color.Gold, Color.Gold)
-                SetLastRowPages(Imposition.LayoutCalculator.PageHeight, Imposition.LayoutCalculator.PageWidth, Imposition.LayoutCalculator.PageHeight, Imposition.LayoutCalculator.PageWidth, Imposition.LayoutCalculator.PageWidth, Imposition.LayoutCalculator.PageHeight, Imposition.LayoutCalculator.PageWidth, Imposition.LayoutCalculator.PageHeight)
+                SetLastRowPages(Imposition.LayoutCalculator.PageSlot2, Imposition.LayoutCalculator.PageSlot1, Imposition.LayoutCalculator.PageSlot2, Imposition.LayoutCalculator.PageSlot1, Imposition.LayoutCalculator.PageSlot1, Imposition.LayoutCalculator.PageSlot2, Imposition.LayoutCalculator.PageSlot1, Imposition.LayoutCalculator.PageSlot2)
                 AppendTurnoverRow(91, 27, 91, 27, 91, 27, 91, 27)
             End If
             If Imposition.LayoutCalculator.Mode = StringTable.StringTable.LookupString(77188) Then
                 ApplyRowColors(Color.Gold, Color.Gold, Color.Gold, Color.Gold, Color.Gold, Color.Gold, Color.Gold, Color.Gold)
-                SetLastRowPages(Imposition.LayoutCalculator.PageHeight, Imposition.LayoutCalculator.PageWidth, Imposition.LayoutCalculator.PageHeight, Imposition.LayoutCalculator.PageWidth, Imposition.LayoutCalculator.PageWidth, Imposition.LayoutCalculator.PageHeight, Imposition.LayoutCalculator.PageWidth, Imposition.LayoutCalculator.PageHeight)
+                SetLastRowPages(Imposition.LayoutCalculator.PageSlot2, Imposition.LayoutCalculator.PageSlot1, Imposition.LayoutCalculator.PageSlot2, Imposition.LayoutCalculator.PageSlot1, Imposition.LayoutCalculator.PageSlot1, Imposition.LayoutCalculator.PageSlot2, Imposition.LayoutCalculator.PageSlot1, Imposition.LayoutCalculator.PageSlot2)
                 AppendTurnoverRow(91, 27, 91, 27, 91, 27, 91, 27)
             End If
         End If

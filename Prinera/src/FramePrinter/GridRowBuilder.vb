@@ -5,7 +5,7 @@ Imports SettingsExport
 Namespace FramePrinter
 ''' <summary>
 ''' Adds rows to DataGridView_Skladka_M and matching rows to DataGridView_Obroty_M. Each routine
-''' also overwrites shared LayoutCalculator fields (LastRowIndex, PageWidth, BottomMargin, FourPageGroupTable),
+''' also overwrites shared LayoutCalculator fields (LastRowIndex, PageSlot1, PageSlot6, FourPageGroupTable),
 ''' and later readers see those values.
 ''' </summary>
 Module GridRowBuilder
@@ -130,20 +130,20 @@ Module GridRowBuilder
 #Region "Funkcja formatu indeksu"
 
 	''' <summary>
-	''' Adds one row per step of 2 from PageWidth to BottomMargin. If PageWidth is greater than
-	''' BottomMargin, no row is added.
+	''' Adds one row per step of 2 from PageSlot1 to PageSlot6. If PageSlot1 is greater than
+	''' PageSlot6, no row is added.
 	''' </summary>
 	Public Sub AppendGluedRows()
 		If Form_Glowna.BI_KlejonaANA.Checked = True Then
-			' With this option the range is a single step. PageCount 16 gives PageWidth 8 and
-			' BottomMargin 9. CInt rounds halves to even, so PageCount 9 gives 4 and PageCount 11
+			' With this option the range is a single step. PageCount 16 gives PageSlot1 8 and
+			' PageSlot6 9. CInt rounds halves to even, so PageCount 9 gives 4 and PageCount 11
 			' gives 6. Without this option the current field values are used.
-			LayoutCalculator.PageWidth = CInt(LayoutCalculator.PageCount / 2)
-			LayoutCalculator.BottomMargin = LayoutCalculator.PageWidth + 1
+			LayoutCalculator.PageSlot1 = CInt(LayoutCalculator.PageCount / 2)
+			LayoutCalculator.PageSlot6 = LayoutCalculator.PageSlot1 + 1
 		End If
 		Dim page As Integer = 0
 		Dim column As Integer = 0
-		For page = LayoutCalculator.PageWidth To LayoutCalculator.BottomMargin Step 2
+		For page = LayoutCalculator.PageSlot1 To LayoutCalculator.PageSlot6 Step 2
 
 			With Form_Glowna
 				.DataGridView_Skladka_M.RowCount = Form_Glowna.DataGridView_Skladka_M.RowCount + 1
@@ -172,44 +172,44 @@ Module GridRowBuilder
 				.DataGridView_Skladka_M.Item(StringTable.StringTable.LookupString(49028), Form_Glowna.DataGridView_Skladka_M.RowCount - 1).Style.BackColor = Color.Gold
 				If ImpositionState.BlankCellText = StringTable.StringTable.LookupString(6392) Then
 					If LayoutCalculator.Mode = StringTable.StringTable.LookupString(76194) Then
-						' BottomMargin goes first here. With PageCount 16 under the glued option
+						' PageSlot6 goes first here. With PageCount 16 under the glued option
 						' this writes 9 then 8, and mode 76204 writes 8 then 9.
-						.DataGridView_Skladka_M.Item(StringTable.StringTable.LookupString(49008), Form_Glowna.DataGridView_Skladka_M.RowCount - 1).Value = LayoutCalculator.BottomMargin
-						.DataGridView_Skladka_M.Item(StringTable.StringTable.LookupString(49028), Form_Glowna.DataGridView_Skladka_M.RowCount - 1).Value = LayoutCalculator.PageWidth
+						.DataGridView_Skladka_M.Item(StringTable.StringTable.LookupString(49008), Form_Glowna.DataGridView_Skladka_M.RowCount - 1).Value = LayoutCalculator.PageSlot6
+						.DataGridView_Skladka_M.Item(StringTable.StringTable.LookupString(49028), Form_Glowna.DataGridView_Skladka_M.RowCount - 1).Value = LayoutCalculator.PageSlot1
 						.DataGridView_Obroty_M.Item(StringTable.StringTable.LookupString(49008), Form_Glowna.DataGridView_Obroty_M.RowCount - 1).Value = 0
 						.DataGridView_Obroty_M.Item(StringTable.StringTable.LookupString(49028), Form_Glowna.DataGridView_Obroty_M.RowCount - 1).Value = 0
 					End If
 					If LayoutCalculator.Mode = StringTable.StringTable.LookupString(76204) Then
-						.DataGridView_Skladka_M.Item(StringTable.StringTable.LookupString(49008), Form_Glowna.DataGridView_Skladka_M.RowCount - 1).Value = LayoutCalculator.PageWidth
-						.DataGridView_Skladka_M.Item(StringTable.StringTable.LookupString(49028), Form_Glowna.DataGridView_Skladka_M.RowCount - 1).Value = LayoutCalculator.BottomMargin
+						.DataGridView_Skladka_M.Item(StringTable.StringTable.LookupString(49008), Form_Glowna.DataGridView_Skladka_M.RowCount - 1).Value = LayoutCalculator.PageSlot1
+						.DataGridView_Skladka_M.Item(StringTable.StringTable.LookupString(49028), Form_Glowna.DataGridView_Skladka_M.RowCount - 1).Value = LayoutCalculator.PageSlot6
 						.DataGridView_Obroty_M.Item(StringTable.StringTable.LookupString(49008), Form_Glowna.DataGridView_Obroty_M.RowCount - 1).Value = 18
 						.DataGridView_Obroty_M.Item(StringTable.StringTable.LookupString(49028), Form_Glowna.DataGridView_Obroty_M.RowCount - 1).Value = 18
 					End If
 				End If
 				If ImpositionState.BlankCellText = StringTable.StringTable.LookupString(6296) Then
 					If LayoutCalculator.Mode = StringTable.StringTable.LookupString(76194) Then
-						.DataGridView_Skladka_M.Item(StringTable.StringTable.LookupString(49008), Form_Glowna.DataGridView_Skladka_M.RowCount - 1).Value = LayoutCalculator.BottomMargin
-						.DataGridView_Skladka_M.Item(StringTable.StringTable.LookupString(49028), Form_Glowna.DataGridView_Skladka_M.RowCount - 1).Value = LayoutCalculator.PageWidth
+						.DataGridView_Skladka_M.Item(StringTable.StringTable.LookupString(49008), Form_Glowna.DataGridView_Skladka_M.RowCount - 1).Value = LayoutCalculator.PageSlot6
+						.DataGridView_Skladka_M.Item(StringTable.StringTable.LookupString(49028), Form_Glowna.DataGridView_Skladka_M.RowCount - 1).Value = LayoutCalculator.PageSlot1
 						.DataGridView_Obroty_M.Item(StringTable.StringTable.LookupString(49008), Form_Glowna.DataGridView_Obroty_M.RowCount - 1).Value = 0
 						.DataGridView_Obroty_M.Item(StringTable.StringTable.LookupString(49028), Form_Glowna.DataGridView_Obroty_M.RowCount - 1).Value = 0
 					End If
 					If LayoutCalculator.Mode = StringTable.StringTable.LookupString(76204) Then
-						.DataGridView_Skladka_M.Item(StringTable.StringTable.LookupString(49008), Form_Glowna.DataGridView_Skladka_M.RowCount - 1).Value = LayoutCalculator.PageWidth
-						.DataGridView_Skladka_M.Item(StringTable.StringTable.LookupString(49028), Form_Glowna.DataGridView_Skladka_M.RowCount - 1).Value = LayoutCalculator.BottomMargin
+						.DataGridView_Skladka_M.Item(StringTable.StringTable.LookupString(49008), Form_Glowna.DataGridView_Skladka_M.RowCount - 1).Value = LayoutCalculator.PageSlot1
+						.DataGridView_Skladka_M.Item(StringTable.StringTable.LookupString(49028), Form_Glowna.DataGridView_Skladka_M.RowCount - 1).Value = LayoutCalculator.PageSlot6
 						.DataGridView_Obroty_M.Item(StringTable.StringTable.LookupString(49008), Form_Glowna.DataGridView_Obroty_M.RowCount - 1).Value = 18
 						.DataGridView_Obroty_M.Item(StringTable.StringTable.LookupString(49028), Form_Glowna.DataGridView_Obroty_M.RowCount - 1).Value = 18
 					End If
 					' Modes 76114 and 76154 exist only under this BlankCellText value, with
 					' rotations 91/27 and 27/91.
 					If LayoutCalculator.Mode = StringTable.StringTable.LookupString(76114) Then
-						.DataGridView_Skladka_M.Item(StringTable.StringTable.LookupString(49008), Form_Glowna.DataGridView_Skladka_M.RowCount - 1).Value = LayoutCalculator.BottomMargin
-						.DataGridView_Skladka_M.Item(StringTable.StringTable.LookupString(49028), Form_Glowna.DataGridView_Skladka_M.RowCount - 1).Value = LayoutCalculator.PageWidth
+						.DataGridView_Skladka_M.Item(StringTable.StringTable.LookupString(49008), Form_Glowna.DataGridView_Skladka_M.RowCount - 1).Value = LayoutCalculator.PageSlot6
+						.DataGridView_Skladka_M.Item(StringTable.StringTable.LookupString(49028), Form_Glowna.DataGridView_Skladka_M.RowCount - 1).Value = LayoutCalculator.PageSlot1
 						.DataGridView_Obroty_M.Item(StringTable.StringTable.LookupString(49008), Form_Glowna.DataGridView_Obroty_M.RowCount - 1).Value = 91
 						.DataGridView_Obroty_M.Item(StringTable.StringTable.LookupString(49028), Form_Glowna.DataGridView_Obroty_M.RowCount - 1).Value = 27
 					End If
 					If LayoutCalculator.Mode = StringTable.StringTable.LookupString(76154) Then
-						.DataGridView_Skladka_M.Item(StringTable.StringTable.LookupString(49008), Form_Glowna.DataGridView_Skladka_M.RowCount - 1).Value = LayoutCalculator.PageWidth
-						.DataGridView_Skladka_M.Item(StringTable.StringTable.LookupString(49028), Form_Glowna.DataGridView_Skladka_M.RowCount - 1).Value = LayoutCalculator.BottomMargin
+						.DataGridView_Skladka_M.Item(StringTable.StringTable.LookupString(49008), Form_Glowna.DataGridView_Skladka_M.RowCount - 1).Value = LayoutCalculator.PageSlot1
+						.DataGridView_Skladka_M.Item(StringTable.StringTable.LookupString(49028), Form_Glowna.DataGridView_Skladka_M.RowCount - 1).Value = LayoutCalculator.PageSlot6
 						.DataGridView_Obroty_M.Item(StringTable.StringTable.LookupString(49008), Form_Glowna.DataGridView_Obroty_M.RowCount - 1).Value = 27
 						.DataGridView_Obroty_M.Item(StringTable.StringTable.LookupString(49028), Form_Glowna.DataGridView_Obroty_M.RowCount - 1).Value = 91
 					End If
@@ -231,14 +231,14 @@ Module GridRowBuilder
 
 	''' <summary>
 	''' Fills FourPageGroupTable with four page numbers per group for the checked option, then adds two rows
-	''' per group, side 1 then side 2. Resets PageWidth, BottomMargin and LastRowIndex first.
+	''' per group, side 1 then side 2. Resets PageSlot1, PageSlot6 and LastRowIndex first.
 	''' </summary>
 	Public Sub BuildLayoutRows(firstPage As Integer, lastPage As Integer, signatureNumber As Integer, numberOnly As Boolean)
 
 		'Stron grzbiet
 		Dim lastGroup As Integer = 0
-		LayoutCalculator.PageWidth = firstPage
-		LayoutCalculator.BottomMargin = lastPage
+		LayoutCalculator.PageSlot1 = firstPage
+		LayoutCalculator.PageSlot6 = lastPage
 		LayoutCalculator.LastRowIndex = 0
 		Dim group As Integer = 0
 		Dim column As Integer = 0
@@ -274,8 +274,8 @@ Module GridRowBuilder
 			Next
 			lastGroup = (lastPage - firstPage + 1) \ 4
 			' Only this option starts the group loop at 1. The other two start at firstPage,
-			' because PageWidth still holds it.
-			LayoutCalculator.PageWidth = 1
+			' because PageSlot1 still holds it.
+			LayoutCalculator.PageSlot1 = 1
 		End If
 
 		If Form_Glowna.BI_KartkiPowieloneK.Checked = True Then
@@ -295,7 +295,7 @@ Module GridRowBuilder
 
 		' With none of the three options checked, lastGroup stays 0 and no row is added for any
 		' firstPage of 1 or more.
-		For group = LayoutCalculator.PageWidth To lastGroup
+		For group = LayoutCalculator.PageSlot1 To lastGroup
 			For side = 1 To 2
 				With Form_Glowna
 
@@ -491,26 +491,26 @@ Module GridRowBuilder
 	''' </summary>
 	Public Sub BuildPageRows()
 		If Form_Glowna.BI_StronyPowielone.Checked = True Then
-			LayoutCalculator.PageWidth = 1
+			LayoutCalculator.PageSlot1 = 1
 			' Covers every page from 1 to PageCount.
-			LayoutCalculator.BottomMargin = LayoutCalculator.PageCount
+			LayoutCalculator.PageSlot6 = LayoutCalculator.PageCount
 		End If
 		' If both options are checked, this range wins because it is set later.
 		If Form_Glowna.BI_KlejonaANA.Checked = True Then
 			' A run of ByeCount pages around the middle. PageCount 32 and ByeCount 8 give 13 to
 			' 20, so steps 13, 15, 17, 19 produce 8 rows. CInt rounds halves to even when the sum
 			' ends in .5.
-			LayoutCalculator.PageWidth = CInt(LayoutCalculator.PageCount / 2 - LayoutCalculator.ByeCount / 2 + 1)
-			LayoutCalculator.BottomMargin = LayoutCalculator.PageWidth + LayoutCalculator.ByeCount - 1
+			LayoutCalculator.PageSlot1 = CInt(LayoutCalculator.PageCount / 2 - LayoutCalculator.ByeCount / 2 + 1)
+			LayoutCalculator.PageSlot6 = LayoutCalculator.PageSlot1 + LayoutCalculator.ByeCount - 1
 		End If
 		'Stron grzbiet
 		Dim page As Integer = 0
 		Dim column As Integer = 0
 		Dim side As Integer = 0
 
-		' With neither option checked, the current PageWidth and BottomMargin are used. If
-		' PageWidth is greater than BottomMargin, no row is added.
-		For page = LayoutCalculator.PageWidth To LayoutCalculator.BottomMargin Step 2
+		' With neither option checked, the current PageSlot1 and PageSlot6 are used. If
+		' PageSlot1 is greater than PageSlot6, no row is added.
+		For page = LayoutCalculator.PageSlot1 To LayoutCalculator.PageSlot6 Step 2
 			For side = 1 To 2
 				With Form_Glowna
 					.DataGridView_Skladka_M.RowCount = Form_Glowna.DataGridView_Skladka_M.RowCount + 1

@@ -17,14 +17,17 @@ Partial Friend Module LayoutCalculator
     Public PageNames() As String
     Public PageLabels() As String
     Public SourceFileName As String
-    Public PageWidth, PageHeight As Integer
-    Public LeftMargin, RightMargin, TopMargin, BottomMargin As Integer
+    ' Page numbers for the positions of one page group, set by the row builders. With consecutive
+    ' numbering (BI_KlejonaAOA) slot n holds the group's page n. Some builders also use PageSlot1
+    ' and PageSlot6 as the first and last page of a range.
+    Public PageSlot1, PageSlot2 As Integer
+    Public PageSlot3, PageSlot4, PageSlot5, PageSlot6 As Integer
 
     '%%%%%%%%%%%%%%%%%%%%%%%%%%%  dl ostatniego zszycia    %%%%%%%%%%%%%%%%%%%%%%%%%%%%%%%%%%%
-    Public SheetCount As Integer
-    Public RowOffset As Integer
-    Public ColumnOffset As Integer
-    Public StripCount As Integer
+    Public PageSlot7 As Integer
+    Public PageSlot8 As Integer
+    Public PageSlot9 As Integer
+    Public PageSlot10 As Integer
     Public StripSpacing As Integer
     Public PageCount As Integer = 2
     Public RangeLength As Integer = 2

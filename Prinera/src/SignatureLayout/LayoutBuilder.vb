@@ -17,30 +17,30 @@ Namespace SignatureLayout
             ' LayoutCalculator by an earlier call are used.
             If My.Forms.Form_Glowna.BI_KlejonaANA.Checked Or My.Forms.Form_Glowna.BI_ZeszytowaANA.Checked Then
                 ' These are the centre pages of the layout. With PageCount 16, ByeCount 4 and
-                ' LastRowIndex 0 this gives PageWidth 7, RightMargin 10, PageHeight 8 and
-                ' LeftMargin 9. PageWidth must be computed before PageHeight, and RightMargin
-                ' before LeftMargin, because each feeds the next. The / operator is
+                ' LastRowIndex 0 this gives PageSlot1 7, PageSlot4 10, PageSlot2 8 and
+                ' PageSlot3 9. PageSlot1 must be computed before PageSlot2, and PageSlot4
+                ' before PageSlot3, because each feeds the next. The / operator is
                 ' floating-point, so odd counts leave a half until the value is stored.
-                LayoutCalculator.PageWidth = LayoutCalculator.PageCount / 2 - LayoutCalculator.ByeCount / 2 + 1 + LayoutCalculator.LastRowIndex
-                LayoutCalculator.RightMargin = LayoutCalculator.PageWidth + LayoutCalculator.ByeCount - 1
-                LayoutCalculator.PageHeight = LayoutCalculator.PageWidth + 1
-                LayoutCalculator.LeftMargin = LayoutCalculator.RightMargin - 1
+                LayoutCalculator.PageSlot1 = LayoutCalculator.PageCount / 2 - LayoutCalculator.ByeCount / 2 + 1 + LayoutCalculator.LastRowIndex
+                LayoutCalculator.PageSlot4 = LayoutCalculator.PageSlot1 + LayoutCalculator.ByeCount - 1
+                LayoutCalculator.PageSlot2 = LayoutCalculator.PageSlot1 + 1
+                LayoutCalculator.PageSlot3 = LayoutCalculator.PageSlot4 - 1
             End If
 
             ' These are four consecutive pages from firstPage: firstPage 5 gives 5, 6, 7 and 8.
             If My.Forms.Form_Glowna.BI_KlejonaAOA.Checked Then
-                LayoutCalculator.PageWidth = 1 + firstPage - 1
-                LayoutCalculator.PageHeight = 2 + firstPage - 1
-                LayoutCalculator.LeftMargin = 3 + firstPage - 1
-                LayoutCalculator.RightMargin = 4 + firstPage - 1
+                LayoutCalculator.PageSlot1 = 1 + firstPage - 1
+                LayoutCalculator.PageSlot2 = 2 + firstPage - 1
+                LayoutCalculator.PageSlot3 = 3 + firstPage - 1
+                LayoutCalculator.PageSlot4 = 4 + firstPage - 1
             End If
 
             ' These are two pages from each end: firstPage 1 and lastPage 16 give 1, 2, 15 and 16.
             If My.Forms.Form_Glowna.BI_ZeszytowaAWA.Checked Or My.Forms.Form_Glowna.BI_SzytoKlejona.Checked Then
-                LayoutCalculator.PageWidth = firstPage
-                LayoutCalculator.PageHeight = firstPage + 1
-                LayoutCalculator.LeftMargin = lastPage - 1
-                LayoutCalculator.RightMargin = lastPage
+                LayoutCalculator.PageSlot1 = firstPage
+                LayoutCalculator.PageSlot2 = firstPage + 1
+                LayoutCalculator.PageSlot3 = lastPage - 1
+                LayoutCalculator.PageSlot4 = lastPage
             End If
 
             ' Both grids grow together so that the last row of the rotation grid stays paired with
@@ -82,36 +82,36 @@ Namespace SignatureLayout
             If ImpositionState.BlankCellText = LookupString(6392) Then
                 My.Forms.Form_Glowna.DataGridView_Skladka_M.Item(LookupString(76618), My.Forms.Form_Glowna.DataGridView_Skladka_M.RowCount - 1).Value = LookupString(77232) + My.Resources.ResourceStrings.skrotMB
 
-                ' In every branch of this block, Gold lands on the cells holding PageWidth and
-                ' PageHeight and Goldenrod on those holding LeftMargin and RightMargin. Colour and
+                ' In every branch of this block, Gold lands on the cells holding PageSlot1 and
+                ' PageSlot2 and Goldenrod on those holding PageSlot3 and PageSlot4. Colour and
                 ' page arguments must be permuted together.
                 If LayoutCalculator.Mode = LookupString(76214) Then
                     SetRowCellColors(Color.Gold, Color.Gold, Color.Goldenrod, Color.Goldenrod)
-                    SetRowPages(LayoutCalculator.PageHeight, LayoutCalculator.PageWidth, LayoutCalculator.LeftMargin, LayoutCalculator.RightMargin)
+                    SetRowPages(LayoutCalculator.PageSlot2, LayoutCalculator.PageSlot1, LayoutCalculator.PageSlot3, LayoutCalculator.PageSlot4)
                     SetTurnoverRowPages(91, 27, 91, 27)
                 End If
 
                 If LayoutCalculator.Mode = LookupString(76286) Or LayoutCalculator.Mode = LookupString(76374) Then
                     SetRowCellColors(Color.Gold, Color.Gold, Color.Goldenrod, Color.Goldenrod)
-                    SetRowPages(LayoutCalculator.PageHeight, LayoutCalculator.PageWidth, LayoutCalculator.LeftMargin, LayoutCalculator.RightMargin)
+                    SetRowPages(LayoutCalculator.PageSlot2, LayoutCalculator.PageSlot1, LayoutCalculator.PageSlot3, LayoutCalculator.PageSlot4)
                     SetTurnoverRowPages(91, 27, 91, 27)
                 End If
 
                 If LayoutCalculator.Mode = LookupString(76232) Or LayoutCalculator.Mode = LookupString(76330) Then
                     SetRowCellColors(Color.Goldenrod, Color.Goldenrod, Color.Gold, Color.Gold)
-                    SetRowPages(LayoutCalculator.RightMargin, LayoutCalculator.LeftMargin, LayoutCalculator.PageWidth, LayoutCalculator.PageHeight)
+                    SetRowPages(LayoutCalculator.PageSlot4, LayoutCalculator.PageSlot3, LayoutCalculator.PageSlot1, LayoutCalculator.PageSlot2)
                     SetTurnoverRowPages(91, 27, 91, 27)
                 End If
 
                 If LayoutCalculator.Mode = LookupString(76250) Then
                     SetRowCellColors(Color.Goldenrod, Color.Goldenrod, Color.Gold, Color.Gold)
-                    SetRowPages(LayoutCalculator.LeftMargin, LayoutCalculator.RightMargin, LayoutCalculator.PageHeight, LayoutCalculator.PageWidth)
+                    SetRowPages(LayoutCalculator.PageSlot3, LayoutCalculator.PageSlot4, LayoutCalculator.PageSlot2, LayoutCalculator.PageSlot1)
                     SetTurnoverRowPages(27, 91, 27, 91)
                 End If
 
                 If LayoutCalculator.Mode = LookupString(76268) Or LayoutCalculator.Mode = LookupString(76416) Then
                     SetRowCellColors(Color.Gold, Color.Gold, Color.Goldenrod, Color.Goldenrod)
-                    SetRowPages(LayoutCalculator.PageWidth, LayoutCalculator.PageHeight, LayoutCalculator.RightMargin, LayoutCalculator.LeftMargin)
+                    SetRowPages(LayoutCalculator.PageSlot1, LayoutCalculator.PageSlot2, LayoutCalculator.PageSlot4, LayoutCalculator.PageSlot3)
                     SetTurnoverRowPages(27, 91, 27, 91)
                 End If
             End If
@@ -120,50 +120,50 @@ Namespace SignatureLayout
             If ImpositionState.BlankCellText = LookupString(6296) Then
                 My.Forms.Form_Glowna.DataGridView_Skladka_M.Item(LookupString(76618), My.Forms.Form_Glowna.DataGridView_Skladka_M.RowCount - 1).Value = LookupString(77232) + My.Resources.ResourceStrings.skrotMC
                 ' Here the colours alternate cell by cell and still follow the pages, with Gold on
-                ' PageWidth and PageHeight. The LookupString(76530) and LookupString(76574)
+                ' PageSlot1 and PageSlot2. The LookupString(76530) and LookupString(76574)
                 ' branches are different: their colours go by cell position, so Gold covers one
                 ' margin page there.
                 If LayoutCalculator.Mode = LookupString(76458) Then
                     SetRowCellColors(Color.Goldenrod, Color.Gold, Color.Goldenrod, Color.Gold)
-                    SetRowPages(LayoutCalculator.LeftMargin, LayoutCalculator.PageHeight, LayoutCalculator.RightMargin, LayoutCalculator.PageWidth)
+                    SetRowPages(LayoutCalculator.PageSlot3, LayoutCalculator.PageSlot2, LayoutCalculator.PageSlot4, LayoutCalculator.PageSlot1)
                     SetTurnoverRowPages(18, 18, 0, 0)
                 End If
 
                 If LayoutCalculator.Mode = LookupString(76476) Then
                     SetRowCellColors(Color.Gold, Color.Goldenrod, Color.Gold, Color.Goldenrod)
-                    SetRowPages(LayoutCalculator.PageWidth, LayoutCalculator.RightMargin, LayoutCalculator.PageHeight, LayoutCalculator.LeftMargin)
+                    SetRowPages(LayoutCalculator.PageSlot1, LayoutCalculator.PageSlot4, LayoutCalculator.PageSlot2, LayoutCalculator.PageSlot3)
                     SetTurnoverRowPages(18, 18, 0, 0)
                 End If
 
                 If LayoutCalculator.Mode = LookupString(76494) Then
                     SetRowCellColors(Color.Goldenrod, Color.Gold, Color.Goldenrod, Color.Gold)
-                    SetRowPages(LayoutCalculator.RightMargin, LayoutCalculator.PageWidth, LayoutCalculator.LeftMargin, LayoutCalculator.PageHeight)
+                    SetRowPages(LayoutCalculator.PageSlot4, LayoutCalculator.PageSlot1, LayoutCalculator.PageSlot3, LayoutCalculator.PageSlot2)
                     SetTurnoverRowPages(0, 0, 18, 18)
                 End If
 
                 If LayoutCalculator.Mode = LookupString(76512) Then
                     SetRowCellColors(Color.Gold, Color.Goldenrod, Color.Gold, Color.Goldenrod)
-                    SetRowPages(LayoutCalculator.PageHeight, LayoutCalculator.LeftMargin, LayoutCalculator.PageWidth, LayoutCalculator.RightMargin)
+                    SetRowPages(LayoutCalculator.PageSlot2, LayoutCalculator.PageSlot3, LayoutCalculator.PageSlot1, LayoutCalculator.PageSlot4)
                     SetTurnoverRowPages(0, 0, 18, 18)
                 End If
 
                 If LayoutCalculator.Mode = LookupString(76530) Then
                     SetRowCellColors(Color.Gold, Color.Gold, Color.Goldenrod, Color.Goldenrod)
-                    SetRowPages(LayoutCalculator.RightMargin, LayoutCalculator.PageWidth, LayoutCalculator.LeftMargin, LayoutCalculator.PageHeight)
+                    SetRowPages(LayoutCalculator.PageSlot4, LayoutCalculator.PageSlot1, LayoutCalculator.PageSlot3, LayoutCalculator.PageSlot2)
                     SetTurnoverRowPages(0, 0, 18, 18)
                     My.Forms.Form_Glowna.DataGridView_Skladka_M.Item(LookupString(76618), My.Forms.Form_Glowna.DataGridView_Skladka_M.RowCount - 1).Value = LookupString(77232) + My.Resources.ResourceStrings.skrotMC
                 End If
 
                 If LayoutCalculator.Mode = LookupString(76574) Then
                     SetRowCellColors(Color.Goldenrod, Color.Goldenrod, Color.Gold, Color.Gold)
-                    SetRowPages(LayoutCalculator.PageHeight, LayoutCalculator.LeftMargin, LayoutCalculator.PageWidth, LayoutCalculator.RightMargin)
+                    SetRowPages(LayoutCalculator.PageSlot2, LayoutCalculator.PageSlot3, LayoutCalculator.PageSlot1, LayoutCalculator.PageSlot4)
                     SetTurnoverRowPages(0, 0, 18, 18)
                     My.Forms.Form_Glowna.DataGridView_Skladka_M.Item(LookupString(76618), My.Forms.Form_Glowna.DataGridView_Skladka_M.RowCount - 1).Value = LookupString(77232) + My.Resources.ResourceStrings.skrotMC
                 End If
 
                 If LayoutCalculator.Mode = LookupString(76268) Then
                     SetRowCellColors(Color.Gold, Color.Goldenrod, Color.Gold, Color.Goldenrod)
-                    SetRowPages(LayoutCalculator.PageWidth, LayoutCalculator.RightMargin, LayoutCalculator.PageHeight, LayoutCalculator.LeftMargin)
+                    SetRowPages(LayoutCalculator.PageSlot1, LayoutCalculator.PageSlot4, LayoutCalculator.PageSlot2, LayoutCalculator.PageSlot3)
                     SetTurnoverRowPages(18, 18, 0, 0)
                 End If
             End If
@@ -185,19 +185,19 @@ Namespace SignatureLayout
         ''' <summary>
         ''' Appends one row holding two pages, each written into two of the four cells, plus its
         ''' rotation row. Only BI_KlejonaANA and BI_KlejonaAOA set the pages; with neither checked,
-        ''' the previous PageWidth and PageHeight are used.
+        ''' the previous PageSlot1 and PageSlot2 are used.
         ''' </summary>
         Public Sub AddSingleSheetRows(firstPage As Integer, lastPage As Integer, signatureName As String, signaturePosition As String, extraText As String)
             If My.Forms.Form_Glowna.BI_KlejonaANA.Checked Then
                 ' This is the middle pair of the book: PageCount 16 with LastRowIndex 0 gives
                 ' pages 8 and 9.
-                LayoutCalculator.PageWidth = LayoutCalculator.PageCount / 2 + LayoutCalculator.LastRowIndex
-                LayoutCalculator.PageHeight = LayoutCalculator.PageWidth + 1
+                LayoutCalculator.PageSlot1 = LayoutCalculator.PageCount / 2 + LayoutCalculator.LastRowIndex
+                LayoutCalculator.PageSlot2 = LayoutCalculator.PageSlot1 + 1
             End If
 
             If My.Forms.Form_Glowna.BI_KlejonaAOA.Checked Then
-                LayoutCalculator.PageWidth = 1 + firstPage - 1
-                LayoutCalculator.PageHeight = 2 + firstPage - 1
+                LayoutCalculator.PageSlot1 = 1 + firstPage - 1
+                LayoutCalculator.PageSlot2 = 2 + firstPage - 1
             End If
 
             My.Forms.Form_Glowna.DataGridView_Skladka_M.RowCount = My.Forms.Form_Glowna.DataGridView_Skladka_M.RowCount + 1
@@ -233,13 +233,13 @@ Namespace SignatureLayout
                 ' cells are Gold, so modes differ only in page order and rotation values.
                 If LayoutCalculator.Mode = LookupString(76214) Or LayoutCalculator.Mode = LookupString(76232) Or LayoutCalculator.Mode = LookupString(76286) Or LayoutCalculator.Mode = LookupString(76330) Or LayoutCalculator.Mode = LookupString(76374) Then
                     SetRowCellColors(Color.Gold, Color.Gold, Color.Gold, Color.Gold)
-                    SetRowPages(LayoutCalculator.PageHeight, LayoutCalculator.PageWidth, LayoutCalculator.PageWidth, LayoutCalculator.PageHeight)
+                    SetRowPages(LayoutCalculator.PageSlot2, LayoutCalculator.PageSlot1, LayoutCalculator.PageSlot1, LayoutCalculator.PageSlot2)
                     SetTurnoverRowPages(91, 27, 91, 27)
                 End If
 
                 If LayoutCalculator.Mode = LookupString(76250) Or LayoutCalculator.Mode = LookupString(76268) Or LayoutCalculator.Mode = LookupString(76416) Then
                     SetRowCellColors(Color.Gold, Color.Gold, Color.Gold, Color.Gold)
-                    SetRowPages(LayoutCalculator.PageWidth, LayoutCalculator.PageHeight, LayoutCalculator.PageHeight, LayoutCalculator.PageWidth)
+                    SetRowPages(LayoutCalculator.PageSlot1, LayoutCalculator.PageSlot2, LayoutCalculator.PageSlot2, LayoutCalculator.PageSlot1)
                     SetTurnoverRowPages(27, 91, 27, 91)
                 End If
             End If
@@ -247,31 +247,31 @@ Namespace SignatureLayout
             If ImpositionState.BlankCellText = LookupString(6296) Then
                 If LayoutCalculator.Mode = LookupString(76458) Or LayoutCalculator.Mode = LookupString(76476) Then
                     SetRowCellColors(Color.Gold, Color.Gold, Color.Gold, Color.Gold)
-                    SetRowPages(LayoutCalculator.PageWidth, LayoutCalculator.PageHeight, LayoutCalculator.PageHeight, LayoutCalculator.PageWidth)
+                    SetRowPages(LayoutCalculator.PageSlot1, LayoutCalculator.PageSlot2, LayoutCalculator.PageSlot2, LayoutCalculator.PageSlot1)
                     SetTurnoverRowPages(18, 18, 0, 0)
                 End If
 
                 If LayoutCalculator.Mode = LookupString(76494) Or LayoutCalculator.Mode = LookupString(76512) Then
                     SetRowCellColors(Color.Gold, Color.Gold, Color.Gold, Color.Gold)
-                    SetRowPages(LayoutCalculator.PageHeight, LayoutCalculator.PageWidth, LayoutCalculator.PageWidth, LayoutCalculator.PageHeight)
+                    SetRowPages(LayoutCalculator.PageSlot2, LayoutCalculator.PageSlot1, LayoutCalculator.PageSlot1, LayoutCalculator.PageSlot2)
                     SetTurnoverRowPages(0, 0, 18, 18)
                 End If
 
                 If LayoutCalculator.Mode = LookupString(76530) Then
                     SetRowCellColors(Color.Gold, Color.Gold, Color.Gold, Color.Gold)
-                    SetRowPages(LayoutCalculator.PageHeight, LayoutCalculator.PageWidth, LayoutCalculator.PageWidth, LayoutCalculator.PageHeight)
+                    SetRowPages(LayoutCalculator.PageSlot2, LayoutCalculator.PageSlot1, LayoutCalculator.PageSlot1, LayoutCalculator.PageSlot2)
                     SetTurnoverRowPages(0, 0, 18, 18)
                 End If
 
                 If LayoutCalculator.Mode = LookupString(76574) Then
                     SetRowCellColors(Color.Gold, Color.Gold, Color.Gold, Color.Gold)
-                    SetRowPages(LayoutCalculator.PageHeight, LayoutCalculator.PageWidth, LayoutCalculator.PageWidth, LayoutCalculator.PageHeight)
+                    SetRowPages(LayoutCalculator.PageSlot2, LayoutCalculator.PageSlot1, LayoutCalculator.PageSlot1, LayoutCalculator.PageSlot2)
                     SetTurnoverRowPages(0, 0, 18, 18)
                 End If
 
                 If LayoutCalculator.Mode = LookupString(76268) Then
                     SetRowCellColors(Color.Gold, Color.Gold, Color.Gold, Color.Gold)
-                    SetRowPages(LayoutCalculator.PageWidth, LayoutCalculator.PageHeight, LayoutCalculator.PageHeight, LayoutCalculator.PageWidth)
+                    SetRowPages(LayoutCalculator.PageSlot1, LayoutCalculator.PageSlot2, LayoutCalculator.PageSlot2, LayoutCalculator.PageSlot1)
                     SetTurnoverRowPages(18, 18, 0, 0)
                 End If
             End If
@@ -316,7 +316,7 @@ Namespace SignatureLayout
 
 
         ''' <summary>
-        ''' Appends two rows for each position from LayoutCalculator.PageWidth up to the position
+        ''' Appends two rows for each position from LayoutCalculator.PageSlot1 up to the position
         ''' count, taking pages from the FourPageGroupTable built for the checked duplication option.
         ''' FourPageGroupTable is indexed as (1 to 4, position), and row 0 is never used.
         ''' </summary>
@@ -328,11 +328,11 @@ Namespace SignatureLayout
             Dim Ilosc4Powielone As Integer = 0
             Dim NrPoz As Integer = 0
 
-            ' PageWidth doubles as the first position of the row loop, and BI_SzytoKlejona4 resets
+            ' PageSlot1 doubles as the first position of the row loop, and BI_SzytoKlejona4 resets
             ' it to 1. Clearing LastRowIndex also changes what later AddSheetRows and
             ' AddSingleSheetRows calls compute.
-            LayoutCalculator.PageWidth = startPage
-            LayoutCalculator.BottomMargin = endPage
+            LayoutCalculator.PageSlot1 = startPage
+            LayoutCalculator.PageSlot6 = endPage
             LayoutCalculator.LastRowIndex = 0
 
 
@@ -366,7 +366,7 @@ Namespace SignatureLayout
                     LayoutCalculator.FourPageGroupTable(4, Dom) = endPage - 2 * Dom + 2
                 Next
                 Ilosc4Powielone = (endPage - startPage + 1) \ 4
-                LayoutCalculator.PageWidth = 1
+                LayoutCalculator.PageSlot1 = 1
             End If
 
             If My.Forms.Form_Glowna.BI_KartkiPowieloneK.Checked Then
@@ -386,7 +386,7 @@ Namespace SignatureLayout
 
             ' Each position gets two rows, kN 1 then kN 2. Each new row is added to both grids
             ' before anything is written to it.
-            For NrPoz = LayoutCalculator.PageWidth To Ilosc4Powielone
+            For NrPoz = LayoutCalculator.PageSlot1 To Ilosc4Powielone
                 For kN = 1 To 2
 
                     My.Forms.Form_Glowna.DataGridView_Skladka_M.RowCount = My.Forms.Form_Glowna.DataGridView_Skladka_M.RowCount + 1
@@ -519,7 +519,7 @@ Namespace SignatureLayout
         End Sub
 
         ''' <summary>
-        ''' Appends two rows for each pair of pages from PageWidth to BottomMargin, with a matching
+        ''' Appends two rows for each pair of pages from PageSlot1 to PageSlot6, with a matching
         ''' rotation row for each. Every cell of a row holds the same page.
         ''' </summary>
         Public Sub AddDuplicatedPageSheets()
@@ -527,21 +527,21 @@ Namespace SignatureLayout
             ' If both options are checked, the BI_KlejonaANA range wins. If neither is checked,
             ' the range left by an earlier call is used.
             If My.Forms.Form_Glowna.BI_StronyPowielone.Checked Then
-                LayoutCalculator.PageWidth = 1
-                LayoutCalculator.BottomMargin = LayoutCalculator.PageCount
+                LayoutCalculator.PageSlot1 = 1
+                LayoutCalculator.PageSlot6 = LayoutCalculator.PageCount
             End If
 
             If My.Forms.Form_Glowna.BI_KlejonaANA.Checked Then
                 ' PageCount 16 with ByeCount 4 gives pages 7 to 10.
-                LayoutCalculator.PageWidth = LayoutCalculator.PageCount / 2 - LayoutCalculator.ByeCount / 2 + 1
-                LayoutCalculator.BottomMargin = LayoutCalculator.PageWidth + LayoutCalculator.ByeCount - 1
+                LayoutCalculator.PageSlot1 = LayoutCalculator.PageCount / 2 - LayoutCalculator.ByeCount / 2 + 1
+                LayoutCalculator.PageSlot6 = LayoutCalculator.PageSlot1 + LayoutCalculator.ByeCount - 1
             End If
 
             Dim Dom As Integer = 0
             Dim Edyc As Integer = 0
             Dim Skla As Integer = 0
 
-            For Dom = LayoutCalculator.PageWidth To LayoutCalculator.BottomMargin Step 2
+            For Dom = LayoutCalculator.PageSlot1 To LayoutCalculator.PageSlot6 Step 2
 
                 For Skla = 1 To 2
                     My.Forms.Form_Glowna.DataGridView_Skladka_M.RowCount = My.Forms.Form_Glowna.DataGridView_Skladka_M.RowCount + 1

@@ -14,14 +14,14 @@ Partial Module BindingColorizer
             ' CInt rounds halves to even, so an odd PageCount or ByeCount rounds this value.
             ' Example: PageCount 16, ByeCount 0, firstPage 1 gives 9, 8, 10, 11, 12, 7, 6, 5, in
             ' assignment order.
-            Imposition.LayoutCalculator.PageWidth = CInt(Imposition.LayoutCalculator.PageCount / 2 - Imposition.LayoutCalculator.ByeCount / 2 + 1 + Imposition.LayoutCalculator.LastRowIndex)
-            Imposition.LayoutCalculator.RowOffset = Imposition.LayoutCalculator.PageWidth + Imposition.LayoutCalculator.ByeCount - 1
-            Imposition.LayoutCalculator.PageHeight = Imposition.LayoutCalculator.PageWidth + 1
-            Imposition.LayoutCalculator.LeftMargin = Imposition.LayoutCalculator.PageHeight + 1
-            Imposition.LayoutCalculator.RightMargin = Imposition.LayoutCalculator.LeftMargin + 1
-            Imposition.LayoutCalculator.SheetCount = Imposition.LayoutCalculator.RowOffset - 1
-            Imposition.LayoutCalculator.BottomMargin = Imposition.LayoutCalculator.SheetCount - 1
-            Imposition.LayoutCalculator.TopMargin = Imposition.LayoutCalculator.BottomMargin - 1
+            Imposition.LayoutCalculator.PageSlot1 = CInt(Imposition.LayoutCalculator.PageCount / 2 - Imposition.LayoutCalculator.ByeCount / 2 + 1 + Imposition.LayoutCalculator.LastRowIndex)
+            Imposition.LayoutCalculator.PageSlot8 = Imposition.LayoutCalculator.PageSlot1 + Imposition.LayoutCalculator.ByeCount - 1
+            Imposition.LayoutCalculator.PageSlot2 = Imposition.LayoutCalculator.PageSlot1 + 1
+            Imposition.LayoutCalculator.PageSlot3 = Imposition.LayoutCalculator.PageSlot2 + 1
+            Imposition.LayoutCalculator.PageSlot4 = Imposition.LayoutCalculator.PageSlot3 + 1
+            Imposition.LayoutCalculator.PageSlot7 = Imposition.LayoutCalculator.PageSlot8 - 1
+            Imposition.LayoutCalculator.PageSlot6 = Imposition.LayoutCalculator.PageSlot7 - 1
+            Imposition.LayoutCalculator.PageSlot5 = Imposition.LayoutCalculator.PageSlot6 - 1
 
         End If
         ' The three style checks are separate Ifs. If several are checked, the last matching block
@@ -29,28 +29,28 @@ Partial Module BindingColorizer
         If My.Forms.Form_Glowna.BI_KlejonaAOA.Checked Then
             ' Eight consecutive pages starting at firstPage. Example: firstPage 9 gives 9 through
             ' 16.
-            Imposition.LayoutCalculator.PageWidth = 1 + firstPage - 1
-            Imposition.LayoutCalculator.PageHeight = 2 + firstPage - 1
-            Imposition.LayoutCalculator.LeftMargin = 3 + firstPage - 1
-            Imposition.LayoutCalculator.RightMargin = 4 + firstPage - 1
-            Imposition.LayoutCalculator.TopMargin = 5 + firstPage - 1
-            Imposition.LayoutCalculator.BottomMargin = 6 + firstPage - 1
-            Imposition.LayoutCalculator.SheetCount = 7 + firstPage - 1
-            Imposition.LayoutCalculator.RowOffset = 8 + firstPage - 1
+            Imposition.LayoutCalculator.PageSlot1 = 1 + firstPage - 1
+            Imposition.LayoutCalculator.PageSlot2 = 2 + firstPage - 1
+            Imposition.LayoutCalculator.PageSlot3 = 3 + firstPage - 1
+            Imposition.LayoutCalculator.PageSlot4 = 4 + firstPage - 1
+            Imposition.LayoutCalculator.PageSlot5 = 5 + firstPage - 1
+            Imposition.LayoutCalculator.PageSlot6 = 6 + firstPage - 1
+            Imposition.LayoutCalculator.PageSlot7 = 7 + firstPage - 1
+            Imposition.LayoutCalculator.PageSlot8 = 8 + firstPage - 1
 
         End If
         ' The first four positions count up from firstPage and the last four count up to lastPage.
         ' Example: 1 and 16 give 1, 2, 3, 4 and 13, 14, 15, 16.
         If My.Forms.Form_Glowna.BI_ZeszytowaAWA.Checked Or My.Forms.Form_Glowna.BI_SzytoKlejona.Checked Then
-            Imposition.LayoutCalculator.PageWidth = firstPage
-            Imposition.LayoutCalculator.PageHeight = firstPage + 1
-            Imposition.LayoutCalculator.LeftMargin = firstPage + 2
-            Imposition.LayoutCalculator.RightMargin = firstPage + 3
+            Imposition.LayoutCalculator.PageSlot1 = firstPage
+            Imposition.LayoutCalculator.PageSlot2 = firstPage + 1
+            Imposition.LayoutCalculator.PageSlot3 = firstPage + 2
+            Imposition.LayoutCalculator.PageSlot4 = firstPage + 3
 
-            Imposition.LayoutCalculator.TopMargin = lastPage - 3
-            Imposition.LayoutCalculator.BottomMargin = lastPage - 2
-            Imposition.LayoutCalculator.SheetCount = lastPage - 1
-            Imposition.LayoutCalculator.RowOffset = lastPage
+            Imposition.LayoutCalculator.PageSlot5 = lastPage - 3
+            Imposition.LayoutCalculator.PageSlot6 = lastPage - 2
+            Imposition.LayoutCalculator.PageSlot7 = lastPage - 1
+            Imposition.LayoutCalculator.PageSlot8 = lastPage
 
         End If
         With My.Forms.Form_Glowna.DataGridView_Skladka_M

@@ -14,13 +14,13 @@ Partial Module BindingColorizer
         LastRowIndex = d - 1
 
         If My.Forms.Form_Glowna.BI_KlejonaANA.Checked = True Or My.Forms.Form_Glowna.BI_ZeszytowaANA.Checked = True Then
-            ' Example: PageCount 16 and d 3 give LastRowIndex 2, PageWidth 10 and PageHeight 11.
-            ' PageHeight always stays one above PageWidth.
-            PageWidth = (PageCount / 2) + LastRowIndex : PageHeight = (PageCount / 2) + 1 + LastRowIndex
+            ' Example: PageCount 16 and d 3 give LastRowIndex 2, PageSlot1 10 and PageSlot2 11.
+            ' PageSlot2 always stays one above PageSlot1.
+            PageSlot1 = (PageCount / 2) + LastRowIndex : PageSlot2 = (PageCount / 2) + 1 + LastRowIndex
         End If
         ' This runs after the check above, so if both options are checked, these values win.
         If My.Forms.Form_Glowna.BI_KlejonaAOA.Checked = True Then
-            PageWidth = 1 + LastRowIndex : PageHeight = 2 + LastRowIndex
+            PageSlot1 = 1 + LastRowIndex : PageSlot2 = 2 + LastRowIndex
         End If
 
         ' Both grids grow together so that their row indexes stay aligned.

@@ -16,30 +16,30 @@ Namespace App.ColorPatterns
 			LayoutCalculator.LastRowIndex = d - 1
 
 			If Form_Glowna.BI_KlejonaANA.Checked = True Or Form_Glowna.BI_ZeszytowaANA.Checked = True Then
-				' Example with PageCount 16, ByeCount 0 and d 1 (LastRowIndex 0): PageWidth 9,
-				' RightMargin 8, PageHeight 10, LeftMargin 7.
-				LayoutCalculator.PageWidth = LayoutCalculator.PageCount / 2 - LayoutCalculator.ByeCount / 2 + 1 + LayoutCalculator.LastRowIndex
-				LayoutCalculator.RightMargin = LayoutCalculator.PageWidth + LayoutCalculator.ByeCount - 1
-				LayoutCalculator.PageHeight = LayoutCalculator.PageWidth + 1
-				LayoutCalculator.LeftMargin = LayoutCalculator.RightMargin - 1
+				' Example with PageCount 16, ByeCount 0 and d 1 (LastRowIndex 0): PageSlot1 9,
+				' PageSlot4 8, PageSlot2 10, PageSlot3 7.
+				LayoutCalculator.PageSlot1 = LayoutCalculator.PageCount / 2 - LayoutCalculator.ByeCount / 2 + 1 + LayoutCalculator.LastRowIndex
+				LayoutCalculator.PageSlot4 = LayoutCalculator.PageSlot1 + LayoutCalculator.ByeCount - 1
+				LayoutCalculator.PageSlot2 = LayoutCalculator.PageSlot1 + 1
+				LayoutCalculator.PageSlot3 = LayoutCalculator.PageSlot4 - 1
 			End If
 
 			' Four consecutive pages starting at d, so d 1 gives 1, 2, 3, 4.
 			If Form_Glowna.BI_KlejonaAOA.Checked = True Then
-				LayoutCalculator.PageWidth = 1 + d - 1
-				LayoutCalculator.PageHeight = 2 + d - 1
-				LayoutCalculator.LeftMargin = 3 + d - 1
-				LayoutCalculator.RightMargin = 4 + d - 1
+				LayoutCalculator.PageSlot1 = 1 + d - 1
+				LayoutCalculator.PageSlot2 = 2 + d - 1
+				LayoutCalculator.PageSlot3 = 3 + d - 1
+				LayoutCalculator.PageSlot4 = 4 + d - 1
 			End If
 
 			' d and d+1 pair with e-1 and e, so d 1 and e 16 give 1, 2, 15, 16. When several
 			' binding options are checked, the last block that runs wins. When none is checked,
 			' the previous values are kept.
 			If Form_Glowna.BI_ZeszytowaAWA.Checked = True Or Form_Glowna.BI_SzytoKlejona.Checked Then
-				LayoutCalculator.PageWidth = d
-				LayoutCalculator.PageHeight = d + 1
-				LayoutCalculator.LeftMargin = e - 1
-				LayoutCalculator.RightMargin = e
+				LayoutCalculator.PageSlot1 = d
+				LayoutCalculator.PageSlot2 = d + 1
+				LayoutCalculator.PageSlot3 = e - 1
+				LayoutCalculator.PageSlot4 = e
 			End If
 
 			Form_Glowna.DataGridView_Skladka_M.RowCount = Form_Glowna.DataGridView_Skladka_M.RowCount + 1

@@ -17,25 +17,25 @@ Partial Module BindingColorizer
         LayoutCalculator.LastRowIndex = d - 1
         If My.Forms.Form_Glowna.BI_KlejonaANA.Checked Or My.Forms.Form_Glowna.BI_ZeszytowaANA.Checked Then
             ' Each line builds on the one before, so the order of these assignments must be kept.
-            ' For example, PageCount 16, ByeCount 0 and d = 1 give PageWidth 9, BottomMargin 8,
-            ' TopMargin 7, RightMargin 6, PageHeight 10 and LeftMargin 11.
-            LayoutCalculator.PageWidth = (LayoutCalculator.PageCount / 2) - (LayoutCalculator.ByeCount / 2) + 1 + LayoutCalculator.LastRowIndex
-            LayoutCalculator.BottomMargin = LayoutCalculator.PageWidth + LayoutCalculator.ByeCount - 1
-            LayoutCalculator.TopMargin = LayoutCalculator.BottomMargin - 1
-            LayoutCalculator.RightMargin = LayoutCalculator.TopMargin - 1
+            ' For example, PageCount 16, ByeCount 0 and d = 1 give PageSlot1 9, PageSlot6 8,
+            ' PageSlot5 7, PageSlot4 6, PageSlot2 10 and PageSlot3 11.
+            LayoutCalculator.PageSlot1 = (LayoutCalculator.PageCount / 2) - (LayoutCalculator.ByeCount / 2) + 1 + LayoutCalculator.LastRowIndex
+            LayoutCalculator.PageSlot6 = LayoutCalculator.PageSlot1 + LayoutCalculator.ByeCount - 1
+            LayoutCalculator.PageSlot5 = LayoutCalculator.PageSlot6 - 1
+            LayoutCalculator.PageSlot4 = LayoutCalculator.PageSlot5 - 1
             'nowe************
-            LayoutCalculator.PageHeight = LayoutCalculator.PageWidth + 1
-            LayoutCalculator.LeftMargin = LayoutCalculator.PageHeight + 1
+            LayoutCalculator.PageSlot2 = LayoutCalculator.PageSlot1 + 1
+            LayoutCalculator.PageSlot3 = LayoutCalculator.PageSlot2 + 1
         End If
         ' This runs after the block above, so if both options are checked these fixed positions
         ' win. If no binding option is checked, the positions keep their earlier values.
         If My.Forms.Form_Glowna.BI_KlejonaAOA.Checked Then
-            LayoutCalculator.PageWidth = 1 + LayoutCalculator.LastRowIndex
-            LayoutCalculator.PageHeight = 2 + LayoutCalculator.LastRowIndex
-            LayoutCalculator.LeftMargin = 3 + LayoutCalculator.LastRowIndex
-            LayoutCalculator.RightMargin = 4 + LayoutCalculator.LastRowIndex
-            LayoutCalculator.TopMargin = 5 + LayoutCalculator.LastRowIndex
-            LayoutCalculator.BottomMargin = 6 + LayoutCalculator.LastRowIndex
+            LayoutCalculator.PageSlot1 = 1 + LayoutCalculator.LastRowIndex
+            LayoutCalculator.PageSlot2 = 2 + LayoutCalculator.LastRowIndex
+            LayoutCalculator.PageSlot3 = 3 + LayoutCalculator.LastRowIndex
+            LayoutCalculator.PageSlot4 = 4 + LayoutCalculator.LastRowIndex
+            LayoutCalculator.PageSlot5 = 5 + LayoutCalculator.LastRowIndex
+            LayoutCalculator.PageSlot6 = 6 + LayoutCalculator.LastRowIndex
         End If
         ' Both grids grow together so their row counts stay in step.
         My.Forms.Form_Glowna.DataGridView_Skladka_M.RowCount = My.Forms.Form_Glowna.DataGridView_Skladka_M.RowCount + 1

@@ -26,7 +26,7 @@ Partial Module BindingColorizer
             ' 27,91,27,27,91,27.
             If Form_Glowna.rm_Marki.Symbol = Form_Glowna.BrandB.Symbol Then
                 SetRowBackColors(Color.Gold, Color.SkyBlue, Color.LightGray, Color.Goldenrod, Color.SteelBlue, Color.LightGray)
-                SetRowValues(LayoutCalculator.PageHeight, LayoutCalculator.LeftMargin, LayoutCalculator.RightMargin, LayoutCalculator.SheetCount, LayoutCalculator.BottomMargin, LayoutCalculator.RightMargin) 'Pudełko ślimakowe
+                SetRowValues(LayoutCalculator.PageSlot2, LayoutCalculator.PageSlot3, LayoutCalculator.PageSlot4, LayoutCalculator.PageSlot7, LayoutCalculator.PageSlot6, LayoutCalculator.PageSlot4) 'Pudełko ślimakowe
                 ' Only the last grid row is cleared, so the grid must hold at least one row. With
                 ' zero rows the index is -1 and the grid item access throws.
                 Form_Glowna.DataGridView_Skladka_M.Item("klejowo_szyciowa", Form_Glowna.DataGridView_Skladka_M.RowCount - 1).Value = 0
@@ -38,7 +38,7 @@ Partial Module BindingColorizer
             ' grid.
             If Form_Glowna.rm_Marki.Symbol = Form_Glowna.BrandC.Symbol Then
                 SetRowBackColors(Color.LightGray, Color.SteelBlue, Color.Goldenrod, Color.LightGray, Color.SkyBlue, Color.Gold)
-                SetRowValues(LayoutCalculator.RightMargin, LayoutCalculator.BottomMargin, LayoutCalculator.SheetCount, LayoutCalculator.RightMargin, LayoutCalculator.LeftMargin, LayoutCalculator.PageHeight) 'Pudełko ślimakowe
+                SetRowValues(LayoutCalculator.PageSlot4, LayoutCalculator.PageSlot6, LayoutCalculator.PageSlot7, LayoutCalculator.PageSlot4, LayoutCalculator.PageSlot3, LayoutCalculator.PageSlot2) 'Pudełko ślimakowe
                 Form_Glowna.DataGridView_Skladka_M.Item("zeszytowa_klejona", Form_Glowna.DataGridView_Skladka_M.RowCount - 1).Value = 0
                 Form_Glowna.DataGridView_Skladka_M.Item("zeszytowa_klejonaA", Form_Glowna.DataGridView_Skladka_M.RowCount - 1).Value = 0
                 SetTurnoverRowValues(27, 91, 27, 27, 91, 27)
@@ -50,34 +50,34 @@ Partial Module BindingColorizer
         If LayoutCalculator.Mode = "Pudełko dnowe" Then
             If Form_Glowna.rm_Marki.Symbol = Form_Glowna.BrandB.Symbol Then
                 SetRowBackColors(Color.Gold, Color.SkyBlue, Color.LightGray, Color.Goldenrod, Color.SteelBlue, Color.LightGray)
-                SetRowValues(LayoutCalculator.PageHeight, LayoutCalculator.LeftMargin, LayoutCalculator.RightMargin, LayoutCalculator.SheetCount, LayoutCalculator.BottomMargin, LayoutCalculator.RightMargin)
+                SetRowValues(LayoutCalculator.PageSlot2, LayoutCalculator.PageSlot3, LayoutCalculator.PageSlot4, LayoutCalculator.PageSlot7, LayoutCalculator.PageSlot6, LayoutCalculator.PageSlot4)
                 Form_Glowna.DataGridView_Skladka_M.Item("klejowo_szyciowa", Form_Glowna.DataGridView_Skladka_M.RowCount - 1).Value = 0
                 Form_Glowna.DataGridView_Skladka_M.Item("klejowo_szyciowaA", Form_Glowna.DataGridView_Skladka_M.RowCount - 1).Value = 0
                 SetTurnoverRowValues(91, 27, 91, 91, 27, 91)
             End If
             If Form_Glowna.rm_Marki.Symbol = Form_Glowna.BrandC.Symbol Then
                 SetRowBackColors(Color.LightGray, Color.SteelBlue, Color.Goldenrod, Color.LightGray, Color.SkyBlue, Color.Gold)
-                SetRowValues(LayoutCalculator.RightMargin, LayoutCalculator.BottomMargin, LayoutCalculator.SheetCount, LayoutCalculator.RightMargin, LayoutCalculator.LeftMargin, LayoutCalculator.PageHeight)
+                SetRowValues(LayoutCalculator.PageSlot4, LayoutCalculator.PageSlot6, LayoutCalculator.PageSlot7, LayoutCalculator.PageSlot4, LayoutCalculator.PageSlot3, LayoutCalculator.PageSlot2)
                 Form_Glowna.DataGridView_Skladka_M.Item("zeszytowa_klejona", Form_Glowna.DataGridView_Skladka_M.RowCount - 1).Value = 0
                 Form_Glowna.DataGridView_Skladka_M.Item("zeszytowa_klejonaA", Form_Glowna.DataGridView_Skladka_M.RowCount - 1).Value = 0
                 SetTurnoverRowValues(27, 91, 27, 27, 91, 27)
             End If
         End If
 
-        ' This layout keeps its own column order: SheetCount comes first for BrandB and PageHeight
+        ' This layout keeps its own column order: PageSlot7 comes first for BrandB and PageSlot2
         ' comes first for BrandC. Its turnover values are the reverse of the other boxes: BrandB
         ' gets 27,91,… and BrandC gets 91,27,….
         If LayoutCalculator.Mode = "Pudełko wieczkowe" Then
             If Form_Glowna.rm_Marki.Symbol = Form_Glowna.BrandB.Symbol Then
                 SetRowBackColors(Color.Goldenrod, Color.SteelBlue, Color.LightGray, Color.Gold, Color.SkyBlue, Color.LightGray)
-                SetRowValues(LayoutCalculator.SheetCount, LayoutCalculator.BottomMargin, LayoutCalculator.RightMargin, LayoutCalculator.PageHeight, LayoutCalculator.LeftMargin, LayoutCalculator.RightMargin)
+                SetRowValues(LayoutCalculator.PageSlot7, LayoutCalculator.PageSlot6, LayoutCalculator.PageSlot4, LayoutCalculator.PageSlot2, LayoutCalculator.PageSlot3, LayoutCalculator.PageSlot4)
                 Form_Glowna.DataGridView_Skladka_M.Item("klejowo_szyciowa", Form_Glowna.DataGridView_Skladka_M.RowCount - 1).Value = 0
                 Form_Glowna.DataGridView_Skladka_M.Item("klejowo_szyciowaA", Form_Glowna.DataGridView_Skladka_M.RowCount - 1).Value = 0
                 SetTurnoverRowValues(27, 91, 27, 27, 91, 27)
             End If
             If Form_Glowna.rm_Marki.Symbol = Form_Glowna.BrandC.Symbol Then
                 SetRowBackColors(Color.LightGray, Color.SkyBlue, Color.Gold, Color.LightGray, Color.SteelBlue, Color.Goldenrod)
-                SetRowValues(LayoutCalculator.RightMargin, LayoutCalculator.LeftMargin, LayoutCalculator.PageHeight, LayoutCalculator.RightMargin, LayoutCalculator.BottomMargin, LayoutCalculator.SheetCount)
+                SetRowValues(LayoutCalculator.PageSlot4, LayoutCalculator.PageSlot3, LayoutCalculator.PageSlot2, LayoutCalculator.PageSlot4, LayoutCalculator.PageSlot6, LayoutCalculator.PageSlot7)
                 Form_Glowna.DataGridView_Skladka_M.Item("zeszytowa_klejona", Form_Glowna.DataGridView_Skladka_M.RowCount - 1).Value = 0
                 Form_Glowna.DataGridView_Skladka_M.Item("zeszytowa_klejonaA", Form_Glowna.DataGridView_Skladka_M.RowCount - 1).Value = 0
                 SetTurnoverRowValues(91, 27, 91, 91, 27, 91)
@@ -89,7 +89,7 @@ Partial Module BindingColorizer
         If LayoutCalculator.Mode = "Teczka" Then
             If Form_Glowna.rm_Marki.Symbol = Form_Glowna.BrandB.Symbol Then
                 SetRowBackColors(Color.LightGray, Color.SteelBlue, Color.Goldenrod, Color.LightGray, Color.SkyBlue, Color.Gold)
-                SetRowValues(LayoutCalculator.RightMargin, LayoutCalculator.BottomMargin, LayoutCalculator.SheetCount, LayoutCalculator.RightMargin, LayoutCalculator.LeftMargin, LayoutCalculator.PageHeight)
+                SetRowValues(LayoutCalculator.PageSlot4, LayoutCalculator.PageSlot6, LayoutCalculator.PageSlot7, LayoutCalculator.PageSlot4, LayoutCalculator.PageSlot3, LayoutCalculator.PageSlot2)
                 ' The pair of columns cleared follows the layout, not the brand. Layouts that
                 ' start with LightGray clear zeszytowa_klejona, and the others clear
                 ' klejowo_szyciowa.
@@ -99,7 +99,7 @@ Partial Module BindingColorizer
             End If
             If Form_Glowna.rm_Marki.Symbol = Form_Glowna.BrandC.Symbol Then
                 SetRowBackColors(Color.Gold, Color.SkyBlue, Color.LightGray, Color.Goldenrod, Color.SteelBlue, Color.LightGray)
-                SetRowValues(LayoutCalculator.PageHeight, LayoutCalculator.LeftMargin, LayoutCalculator.RightMargin, LayoutCalculator.SheetCount, LayoutCalculator.BottomMargin, LayoutCalculator.RightMargin)
+                SetRowValues(LayoutCalculator.PageSlot2, LayoutCalculator.PageSlot3, LayoutCalculator.PageSlot4, LayoutCalculator.PageSlot7, LayoutCalculator.PageSlot6, LayoutCalculator.PageSlot4)
                 Form_Glowna.DataGridView_Skladka_M.Item("klejowo_szyciowa", Form_Glowna.DataGridView_Skladka_M.RowCount - 1).Value = 0
                 Form_Glowna.DataGridView_Skladka_M.Item("klejowo_szyciowaA", Form_Glowna.DataGridView_Skladka_M.RowCount - 1).Value = 0
                 SetTurnoverRowValues(91, 27, 91, 91, 27, 91)
@@ -109,14 +109,14 @@ Partial Module BindingColorizer
         If LayoutCalculator.Mode = "Koperta" Then
             If Form_Glowna.rm_Marki.Symbol = Form_Glowna.BrandB.Symbol Then
                 SetRowBackColors(Color.LightGray, Color.SteelBlue, Color.Goldenrod, Color.LightGray, Color.SkyBlue, Color.Gold)
-                SetRowValues(LayoutCalculator.RightMargin, LayoutCalculator.BottomMargin, LayoutCalculator.SheetCount, LayoutCalculator.RightMargin, LayoutCalculator.LeftMargin, LayoutCalculator.PageHeight)
+                SetRowValues(LayoutCalculator.PageSlot4, LayoutCalculator.PageSlot6, LayoutCalculator.PageSlot7, LayoutCalculator.PageSlot4, LayoutCalculator.PageSlot3, LayoutCalculator.PageSlot2)
                 Form_Glowna.DataGridView_Skladka_M.Item("zeszytowa_klejona", Form_Glowna.DataGridView_Skladka_M.RowCount - 1).Value = 0
                 Form_Glowna.DataGridView_Skladka_M.Item("zeszytowa_klejonaA", Form_Glowna.DataGridView_Skladka_M.RowCount - 1).Value = 0
                 SetTurnoverRowValues(27, 91, 27, 27, 91, 27)
             End If
             If Form_Glowna.rm_Marki.Symbol = Form_Glowna.BrandC.Symbol Then
                 SetRowBackColors(Color.Gold, Color.SkyBlue, Color.LightGray, Color.Goldenrod, Color.SteelBlue, Color.LightGray)
-                SetRowValues(LayoutCalculator.PageHeight, LayoutCalculator.LeftMargin, LayoutCalculator.RightMargin, LayoutCalculator.SheetCount, LayoutCalculator.BottomMargin, LayoutCalculator.RightMargin)
+                SetRowValues(LayoutCalculator.PageSlot2, LayoutCalculator.PageSlot3, LayoutCalculator.PageSlot4, LayoutCalculator.PageSlot7, LayoutCalculator.PageSlot6, LayoutCalculator.PageSlot4)
                 Form_Glowna.DataGridView_Skladka_M.Item("klejowo_szyciowa", Form_Glowna.DataGridView_Skladka_M.RowCount - 1).Value = 0
                 Form_Glowna.DataGridView_Skladka_M.Item("klejowo_szyciowaA", Form_Glowna.DataGridView_Skladka_M.RowCount - 1).Value = 0
                 SetTurnoverRowValues(91, 27, 91, 91, 27, 91)
@@ -133,10 +133,10 @@ Partial Module BindingColorizer
                 ' other options are both checked, the second SetRowValues call runs last and its
                 ' values remain.
                 If Form_Glowna.BI_KlejonaAOA.Checked = True Then
-                    SetRowValues(LayoutCalculator.PageHeight, LayoutCalculator.BottomMargin, LayoutCalculator.RightMargin, LayoutCalculator.LeftMargin, LayoutCalculator.SheetCount, LayoutCalculator.PageHeight)
+                    SetRowValues(LayoutCalculator.PageSlot2, LayoutCalculator.PageSlot6, LayoutCalculator.PageSlot4, LayoutCalculator.PageSlot3, LayoutCalculator.PageSlot7, LayoutCalculator.PageSlot2)
                 End If
                 If Form_Glowna.BI_ZeszytowaAWA.Checked = True Or Form_Glowna.BI_KlejonaANA.Checked = True Or Form_Glowna.BI_ZeszytowaANA.Checked = True Or Form_Glowna.BI_SzytoKlejona.Checked = True Or Form_Glowna.BI_SzytoKlejona.Checked = True Then
-                    SetRowValues(LayoutCalculator.PageHeight, LayoutCalculator.RightMargin, LayoutCalculator.RightMargin, LayoutCalculator.SheetCount, LayoutCalculator.TopMargin, LayoutCalculator.RightMargin)
+                    SetRowValues(LayoutCalculator.PageSlot2, LayoutCalculator.PageSlot4, LayoutCalculator.PageSlot4, LayoutCalculator.PageSlot7, LayoutCalculator.PageSlot5, LayoutCalculator.PageSlot4)
                 End If
                 Form_Glowna.DataGridView_Skladka_M.Item("klejowo_szyciowa", Form_Glowna.DataGridView_Skladka_M.RowCount - 1).Value = 0
                 Form_Glowna.DataGridView_Skladka_M.Item("klejowo_szyciowaA", Form_Glowna.DataGridView_Skladka_M.RowCount - 1).Value = 0
@@ -147,10 +147,10 @@ Partial Module BindingColorizer
             If Form_Glowna.rm_Marki.Symbol = Form_Glowna.BrandC.Symbol Then
                 SetRowBackColors(Color.LightGray, Color.SteelBlue, Color.Goldenrod, Color.LightGray, Color.SkyBlue, Color.Gold)
                 If Form_Glowna.BI_KlejonaAOA.Checked = True Then
-                    SetRowValues(LayoutCalculator.PageHeight, LayoutCalculator.SheetCount, LayoutCalculator.LeftMargin, LayoutCalculator.RightMargin, LayoutCalculator.BottomMargin, LayoutCalculator.PageHeight)
+                    SetRowValues(LayoutCalculator.PageSlot2, LayoutCalculator.PageSlot7, LayoutCalculator.PageSlot3, LayoutCalculator.PageSlot4, LayoutCalculator.PageSlot6, LayoutCalculator.PageSlot2)
                 End If
                 If Form_Glowna.BI_ZeszytowaAWA.Checked = True Or Form_Glowna.BI_KlejonaANA.Checked = True Or Form_Glowna.BI_ZeszytowaANA.Checked = True Or Form_Glowna.BI_SzytoKlejona.Checked = True Or Form_Glowna.BI_SzytoKlejona.Checked = True Then
-                    SetRowValues(LayoutCalculator.RightMargin, LayoutCalculator.TopMargin, LayoutCalculator.SheetCount, LayoutCalculator.RightMargin, LayoutCalculator.RightMargin, LayoutCalculator.PageHeight)
+                    SetRowValues(LayoutCalculator.PageSlot4, LayoutCalculator.PageSlot5, LayoutCalculator.PageSlot7, LayoutCalculator.PageSlot4, LayoutCalculator.PageSlot4, LayoutCalculator.PageSlot2)
                 End If
                 Form_Glowna.DataGridView_Skladka_M.Item("zeszytowa_klejona", Form_Glowna.DataGridView_Skladka_M.RowCount - 1).Value = 0
                 Form_Glowna.DataGridView_Skladka_M.Item("zeszytowa_klejonaA", Form_Glowna.DataGridView_Skladka_M.RowCount - 1).Value = 0
@@ -165,10 +165,10 @@ Partial Module BindingColorizer
                 SetRowBackColors(Color.LightGray, Color.SteelBlue, Color.Goldenrod, Color.LightGray, Color.SkyBlue, Color.Gold)
 
                 If Form_Glowna.BI_KlejonaAOA.Checked = True Then
-                    SetRowValues(LayoutCalculator.RightMargin, LayoutCalculator.SheetCount, LayoutCalculator.LeftMargin, LayoutCalculator.RightMargin, LayoutCalculator.BottomMargin, LayoutCalculator.PageHeight)
+                    SetRowValues(LayoutCalculator.PageSlot4, LayoutCalculator.PageSlot7, LayoutCalculator.PageSlot3, LayoutCalculator.PageSlot4, LayoutCalculator.PageSlot6, LayoutCalculator.PageSlot2)
                 End If
                 If Form_Glowna.BI_ZeszytowaAWA.Checked = True Or Form_Glowna.BI_KlejonaANA.Checked = True Or Form_Glowna.BI_ZeszytowaANA.Checked = True Or Form_Glowna.BI_SzytoKlejona.Checked = True Or Form_Glowna.BI_SzytoKlejona.Checked = True Then
-                    SetRowValues(LayoutCalculator.RightMargin, LayoutCalculator.TopMargin, LayoutCalculator.SheetCount, LayoutCalculator.RightMargin, LayoutCalculator.RightMargin, LayoutCalculator.PageHeight)
+                    SetRowValues(LayoutCalculator.PageSlot4, LayoutCalculator.PageSlot5, LayoutCalculator.PageSlot7, LayoutCalculator.PageSlot4, LayoutCalculator.PageSlot4, LayoutCalculator.PageSlot2)
                 End If
                 Form_Glowna.DataGridView_Skladka_M.Item("zeszytowa_klejona", Form_Glowna.DataGridView_Skladka_M.RowCount - 1).Value = 0
                 Form_Glowna.DataGridView_Skladka_M.Item("zeszytowa_klejonaA", Form_Glowna.DataGridView_Skladka_M.RowCount - 1).Value = 0
@@ -178,10 +178,10 @@ Partial Module BindingColorizer
                 SetRowBackColors(Color.Gold, Color.SkyBlue, Color.LightGray, Color.Goldenrod, Color.SteelBlue, Color.LightGray)
 
                 If Form_Glowna.BI_KlejonaAOA.Checked = True Then
-                    SetRowValues(LayoutCalculator.PageHeight, LayoutCalculator.BottomMargin, LayoutCalculator.RightMargin, LayoutCalculator.LeftMargin, LayoutCalculator.SheetCount, LayoutCalculator.RightMargin)
+                    SetRowValues(LayoutCalculator.PageSlot2, LayoutCalculator.PageSlot6, LayoutCalculator.PageSlot4, LayoutCalculator.PageSlot3, LayoutCalculator.PageSlot7, LayoutCalculator.PageSlot4)
                 End If
                 If Form_Glowna.BI_ZeszytowaAWA.Checked = True Or Form_Glowna.BI_KlejonaANA.Checked = True Or Form_Glowna.BI_ZeszytowaANA.Checked = True Or Form_Glowna.BI_SzytoKlejona.Checked = True Or Form_Glowna.BI_SzytoKlejona.Checked = True Then
-                    SetRowValues(LayoutCalculator.PageHeight, LayoutCalculator.RightMargin, LayoutCalculator.RightMargin, LayoutCalculator.SheetCount, LayoutCalculator.TopMargin, LayoutCalculator.RightMargin)
+                    SetRowValues(LayoutCalculator.PageSlot2, LayoutCalculator.PageSlot4, LayoutCalculator.PageSlot4, LayoutCalculator.PageSlot7, LayoutCalculator.PageSlot5, LayoutCalculator.PageSlot4)
                 End If
                 Form_Glowna.DataGridView_Skladka_M.Item("klejowo_szyciowa", Form_Glowna.DataGridView_Skladka_M.RowCount - 1).Value = 0
                 Form_Glowna.DataGridView_Skladka_M.Item("klejowo_szyciowaA", Form_Glowna.DataGridView_Skladka_M.RowCount - 1).Value = 0

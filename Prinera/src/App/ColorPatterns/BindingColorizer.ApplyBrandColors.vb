@@ -17,9 +17,9 @@ Partial Module BindingColorizer
             If My.Forms.Form_Glowna.rm_Marki.Symbol = My.Forms.Form_Glowna.BrandB.Symbol Then
                 SetRowBackColors(Color.Gold, Color.YellowGreen, Color.SkyBlue, Color.Goldenrod,
                                  Color.OliveDrab, Color.LightGray)
-                SetRowValues(Imposition.LayoutCalculator.PageHeight, Imposition.LayoutCalculator.LeftMargin,
-                             Imposition.LayoutCalculator.StripCount, Imposition.LayoutCalculator.SheetCount,
-                             Imposition.LayoutCalculator.BottomMargin, Imposition.LayoutCalculator.RightMargin)
+                SetRowValues(Imposition.LayoutCalculator.PageSlot2, Imposition.LayoutCalculator.PageSlot3,
+                             Imposition.LayoutCalculator.PageSlot10, Imposition.LayoutCalculator.PageSlot7,
+                             Imposition.LayoutCalculator.PageSlot6, Imposition.LayoutCalculator.PageSlot4)
                 ' Writes the last grid row (RowCount - 1) in the column named by the looked-up
                 ' key. With an empty grid the index is -1 and the DataGridView indexer throws
                 ' ArgumentOutOfRangeException, so at least one row must exist. This runs after
@@ -36,9 +36,9 @@ Partial Module BindingColorizer
             If My.Forms.Form_Glowna.rm_Marki.Symbol = My.Forms.Form_Glowna.BrandC.Symbol Then
                 SetRowBackColors(Color.LightGray, Color.OliveDrab, Color.Goldenrod, Color.SkyBlue,
                                  Color.YellowGreen, Color.Gold)
-                SetRowValues(Imposition.LayoutCalculator.RightMargin, Imposition.LayoutCalculator.BottomMargin,
-                             Imposition.LayoutCalculator.SheetCount, Imposition.LayoutCalculator.StripCount,
-                             Imposition.LayoutCalculator.LeftMargin, Imposition.LayoutCalculator.PageHeight)
+                SetRowValues(Imposition.LayoutCalculator.PageSlot4, Imposition.LayoutCalculator.PageSlot6,
+                             Imposition.LayoutCalculator.PageSlot7, Imposition.LayoutCalculator.PageSlot10,
+                             Imposition.LayoutCalculator.PageSlot3, Imposition.LayoutCalculator.PageSlot2)
                 My.Forms.Form_Glowna.DataGridView_Skladka_M(StringTable.StringTable.LookupString(49008), My.Forms.Form_Glowna.DataGridView_Skladka_M.RowCount - 1).Value = 0
                 SetTurnoverRowValues(27, 91, 27, 27, 91, 27)
             End If
@@ -47,41 +47,41 @@ Partial Module BindingColorizer
             If My.Forms.Form_Glowna.rm_Marki.Symbol = My.Forms.Form_Glowna.BrandB.Symbol Then
                 SetRowBackColors(Color.Gold, Color.SkyBlue, Color.YellowGreen, Color.Goldenrod,
                                  Color.SteelBlue, Color.LightGray)
-                SetRowValues(Imposition.LayoutCalculator.PageHeight, Imposition.LayoutCalculator.LeftMargin,
-                             Imposition.LayoutCalculator.StripCount, Imposition.LayoutCalculator.SheetCount,
-                             Imposition.LayoutCalculator.BottomMargin, Imposition.LayoutCalculator.RightMargin)
+                SetRowValues(Imposition.LayoutCalculator.PageSlot2, Imposition.LayoutCalculator.PageSlot3,
+                             Imposition.LayoutCalculator.PageSlot10, Imposition.LayoutCalculator.PageSlot7,
+                             Imposition.LayoutCalculator.PageSlot6, Imposition.LayoutCalculator.PageSlot4)
                 My.Forms.Form_Glowna.DataGridView_Skladka_M(StringTable.StringTable.LookupString(49108), My.Forms.Form_Glowna.DataGridView_Skladka_M.RowCount - 1).Value = 0
                 SetTurnoverRowValues(91, 27, 91, 91, 27, 91)
             End If
             If My.Forms.Form_Glowna.rm_Marki.Symbol = My.Forms.Form_Glowna.BrandC.Symbol Then
                 SetRowBackColors(Color.LightGray, Color.SteelBlue, Color.Goldenrod, Color.YellowGreen,
                                  Color.SkyBlue, Color.Gold)
-                SetRowValues(Imposition.LayoutCalculator.RightMargin, Imposition.LayoutCalculator.BottomMargin,
-                             Imposition.LayoutCalculator.SheetCount, Imposition.LayoutCalculator.StripCount,
-                             Imposition.LayoutCalculator.LeftMargin, Imposition.LayoutCalculator.PageHeight)
+                SetRowValues(Imposition.LayoutCalculator.PageSlot4, Imposition.LayoutCalculator.PageSlot6,
+                             Imposition.LayoutCalculator.PageSlot7, Imposition.LayoutCalculator.PageSlot10,
+                             Imposition.LayoutCalculator.PageSlot3, Imposition.LayoutCalculator.PageSlot2)
                 My.Forms.Form_Glowna.DataGridView_Skladka_M(StringTable.StringTable.LookupString(49008), My.Forms.Form_Glowna.DataGridView_Skladka_M.RowCount - 1).Value = 0
                 SetTurnoverRowValues(27, 91, 27, 27, 91, 27)
             End If
         End If
-        ' This is the only mode that uses ColumnOffset. It zeroes columns 49048 and 49068 instead
+        ' This is the only mode that uses PageSlot9. It zeroes columns 49048 and 49068 instead
         ' of the 49108/49008 pair used elsewhere. BrandB starts its turnover row with 27 here, the
         ' reverse of the first two blocks.
         If Imposition.LayoutCalculator.Mode = StringTable.StringTable.LookupString(76676) Then
             If My.Forms.Form_Glowna.rm_Marki.Symbol = My.Forms.Form_Glowna.BrandB.Symbol Then
                 SetRowBackColors(Color.Goldenrod, Color.SteelBlue, Color.LightGray, Color.Gold,
                                  Color.SkyBlue, Color.YellowGreen)
-                SetRowValues(Imposition.LayoutCalculator.SheetCount, Imposition.LayoutCalculator.BottomMargin,
-                             Imposition.LayoutCalculator.ColumnOffset, Imposition.LayoutCalculator.PageHeight,
-                             Imposition.LayoutCalculator.LeftMargin, Imposition.LayoutCalculator.StripCount)
+                SetRowValues(Imposition.LayoutCalculator.PageSlot7, Imposition.LayoutCalculator.PageSlot6,
+                             Imposition.LayoutCalculator.PageSlot9, Imposition.LayoutCalculator.PageSlot2,
+                             Imposition.LayoutCalculator.PageSlot3, Imposition.LayoutCalculator.PageSlot10)
                 My.Forms.Form_Glowna.DataGridView_Skladka_M(StringTable.StringTable.LookupString(49048), My.Forms.Form_Glowna.DataGridView_Skladka_M.RowCount - 1).Value = 0
                 SetTurnoverRowValues(27, 91, 27, 27, 91, 27)
             End If
             If My.Forms.Form_Glowna.rm_Marki.Symbol = My.Forms.Form_Glowna.BrandC.Symbol Then
                 SetRowBackColors(Color.YellowGreen, Color.SkyBlue, Color.Gold, Color.LightGray,
                                  Color.SteelBlue, Color.Goldenrod)
-                SetRowValues(Imposition.LayoutCalculator.StripCount, Imposition.LayoutCalculator.LeftMargin,
-                             Imposition.LayoutCalculator.PageHeight, Imposition.LayoutCalculator.ColumnOffset,
-                             Imposition.LayoutCalculator.BottomMargin, Imposition.LayoutCalculator.SheetCount)
+                SetRowValues(Imposition.LayoutCalculator.PageSlot10, Imposition.LayoutCalculator.PageSlot3,
+                             Imposition.LayoutCalculator.PageSlot2, Imposition.LayoutCalculator.PageSlot9,
+                             Imposition.LayoutCalculator.PageSlot6, Imposition.LayoutCalculator.PageSlot7)
                 My.Forms.Form_Glowna.DataGridView_Skladka_M(StringTable.StringTable.LookupString(49068), My.Forms.Form_Glowna.DataGridView_Skladka_M.RowCount - 1).Value = 0
                 SetTurnoverRowValues(91, 27, 91, 91, 27, 91)
             End If
@@ -92,18 +92,18 @@ Partial Module BindingColorizer
             If My.Forms.Form_Glowna.rm_Marki.Symbol = My.Forms.Form_Glowna.BrandB.Symbol Then
                 SetRowBackColors(Color.LightGray, Color.OliveDrab, Color.Goldenrod, Color.SkyBlue,
                                  Color.YellowGreen, Color.Gold)
-                SetRowValues(Imposition.LayoutCalculator.RightMargin, Imposition.LayoutCalculator.BottomMargin,
-                             Imposition.LayoutCalculator.SheetCount, Imposition.LayoutCalculator.StripCount,
-                             Imposition.LayoutCalculator.LeftMargin, Imposition.LayoutCalculator.PageHeight)
+                SetRowValues(Imposition.LayoutCalculator.PageSlot4, Imposition.LayoutCalculator.PageSlot6,
+                             Imposition.LayoutCalculator.PageSlot7, Imposition.LayoutCalculator.PageSlot10,
+                             Imposition.LayoutCalculator.PageSlot3, Imposition.LayoutCalculator.PageSlot2)
                 My.Forms.Form_Glowna.DataGridView_Skladka_M(StringTable.StringTable.LookupString(49008), My.Forms.Form_Glowna.DataGridView_Skladka_M.RowCount - 1).Value = 0
                 SetTurnoverRowValues(27, 91, 27, 27, 91, 27)
             End If
             If My.Forms.Form_Glowna.rm_Marki.Symbol = My.Forms.Form_Glowna.BrandC.Symbol Then
                 SetRowBackColors(Color.Gold, Color.YellowGreen, Color.SkyBlue, Color.Goldenrod,
                                  Color.OliveDrab, Color.LightGray)
-                SetRowValues(Imposition.LayoutCalculator.PageHeight, Imposition.LayoutCalculator.LeftMargin,
-                             Imposition.LayoutCalculator.StripCount, Imposition.LayoutCalculator.SheetCount,
-                             Imposition.LayoutCalculator.BottomMargin, Imposition.LayoutCalculator.RightMargin)
+                SetRowValues(Imposition.LayoutCalculator.PageSlot2, Imposition.LayoutCalculator.PageSlot3,
+                             Imposition.LayoutCalculator.PageSlot10, Imposition.LayoutCalculator.PageSlot7,
+                             Imposition.LayoutCalculator.PageSlot6, Imposition.LayoutCalculator.PageSlot4)
                 My.Forms.Form_Glowna.DataGridView_Skladka_M(StringTable.StringTable.LookupString(49108), My.Forms.Form_Glowna.DataGridView_Skladka_M.RowCount - 1).Value = 0
                 SetTurnoverRowValues(91, 27, 91, 91, 27, 91)
             End If
@@ -113,63 +113,63 @@ Partial Module BindingColorizer
             If My.Forms.Form_Glowna.rm_Marki.Symbol = My.Forms.Form_Glowna.BrandB.Symbol Then
                 SetRowBackColors(Color.LightGray, Color.SteelBlue, Color.Goldenrod, Color.YellowGreen,
                                  Color.SkyBlue, Color.Gold)
-                SetRowValues(Imposition.LayoutCalculator.RightMargin, Imposition.LayoutCalculator.BottomMargin,
-                             Imposition.LayoutCalculator.SheetCount, Imposition.LayoutCalculator.StripCount,
-                             Imposition.LayoutCalculator.LeftMargin, Imposition.LayoutCalculator.PageHeight)
+                SetRowValues(Imposition.LayoutCalculator.PageSlot4, Imposition.LayoutCalculator.PageSlot6,
+                             Imposition.LayoutCalculator.PageSlot7, Imposition.LayoutCalculator.PageSlot10,
+                             Imposition.LayoutCalculator.PageSlot3, Imposition.LayoutCalculator.PageSlot2)
                 My.Forms.Form_Glowna.DataGridView_Skladka_M(StringTable.StringTable.LookupString(49008), My.Forms.Form_Glowna.DataGridView_Skladka_M.RowCount - 1).Value = 0
                 SetTurnoverRowValues(27, 91, 27, 27, 91, 27)
             End If
             If My.Forms.Form_Glowna.rm_Marki.Symbol = My.Forms.Form_Glowna.BrandC.Symbol Then
                 SetRowBackColors(Color.Gold, Color.SkyBlue, Color.YellowGreen, Color.Goldenrod,
                                  Color.SteelBlue, Color.LightGray)
-                SetRowValues(Imposition.LayoutCalculator.PageHeight, Imposition.LayoutCalculator.LeftMargin,
-                             Imposition.LayoutCalculator.StripCount, Imposition.LayoutCalculator.SheetCount,
-                             Imposition.LayoutCalculator.BottomMargin, Imposition.LayoutCalculator.RightMargin)
+                SetRowValues(Imposition.LayoutCalculator.PageSlot2, Imposition.LayoutCalculator.PageSlot3,
+                             Imposition.LayoutCalculator.PageSlot10, Imposition.LayoutCalculator.PageSlot7,
+                             Imposition.LayoutCalculator.PageSlot6, Imposition.LayoutCalculator.PageSlot4)
                 My.Forms.Form_Glowna.DataGridView_Skladka_M(StringTable.StringTable.LookupString(49108), My.Forms.Form_Glowna.DataGridView_Skladka_M.RowCount - 1).Value = 0
                 SetTurnoverRowValues(91, 27, 91, 91, 27, 91)
             End If
         End If
-        ' TopMargin takes the end slot where the earlier blocks have RightMargin. The turnover row
+        ' PageSlot5 takes the end slot where the earlier blocks have PageSlot4. The turnover row
         ' is uniform: all 91 for BrandB, all 27 for BrandC.
         If Imposition.LayoutCalculator.Mode = StringTable.StringTable.LookupString(76286) Then
             If My.Forms.Form_Glowna.rm_Marki.Symbol = My.Forms.Form_Glowna.BrandB.Symbol Then
                 SetRowBackColors(Color.Gold, Color.SkyBlue, Color.YellowGreen, Color.Goldenrod,
                                  Color.SteelBlue, Color.LightGray)
-                SetRowValues(Imposition.LayoutCalculator.PageHeight, Imposition.LayoutCalculator.BottomMargin,
-                             Imposition.LayoutCalculator.StripCount, Imposition.LayoutCalculator.LeftMargin,
-                             Imposition.LayoutCalculator.SheetCount, Imposition.LayoutCalculator.TopMargin)
+                SetRowValues(Imposition.LayoutCalculator.PageSlot2, Imposition.LayoutCalculator.PageSlot6,
+                             Imposition.LayoutCalculator.PageSlot10, Imposition.LayoutCalculator.PageSlot3,
+                             Imposition.LayoutCalculator.PageSlot7, Imposition.LayoutCalculator.PageSlot5)
                 My.Forms.Form_Glowna.DataGridView_Skladka_M(StringTable.StringTable.LookupString(49108), My.Forms.Form_Glowna.DataGridView_Skladka_M.RowCount - 1).Value = 0
                 SetTurnoverRowValues(91, 91, 91, 91, 91, 91)
             End If
             If My.Forms.Form_Glowna.rm_Marki.Symbol = My.Forms.Form_Glowna.BrandC.Symbol Then
                 SetRowBackColors(Color.LightGray, Color.SteelBlue, Color.Goldenrod, Color.YellowGreen,
                                  Color.SkyBlue, Color.Gold)
-                SetRowValues(Imposition.LayoutCalculator.TopMargin, Imposition.LayoutCalculator.SheetCount,
-                             Imposition.LayoutCalculator.LeftMargin, Imposition.LayoutCalculator.StripCount,
-                             Imposition.LayoutCalculator.BottomMargin, Imposition.LayoutCalculator.PageHeight)
+                SetRowValues(Imposition.LayoutCalculator.PageSlot5, Imposition.LayoutCalculator.PageSlot7,
+                             Imposition.LayoutCalculator.PageSlot3, Imposition.LayoutCalculator.PageSlot10,
+                             Imposition.LayoutCalculator.PageSlot6, Imposition.LayoutCalculator.PageSlot2)
                 My.Forms.Form_Glowna.DataGridView_Skladka_M(StringTable.StringTable.LookupString(49008), My.Forms.Form_Glowna.DataGridView_Skladka_M.RowCount - 1).Value = 0
                 SetTurnoverRowValues(27, 27, 27, 27, 27, 27)
             End If
         End If
         ' Colours and turnover values are those of the block above with the brands exchanged. The
-        ' value order is also that block's order reversed, with RightMargin in the slot where that
-        ' block has TopMargin.
+        ' value order is also that block's order reversed, with PageSlot4 in the slot where that
+        ' block has PageSlot5.
         If Imposition.LayoutCalculator.Mode = StringTable.StringTable.LookupString(76330) Then
             If My.Forms.Form_Glowna.rm_Marki.Symbol = My.Forms.Form_Glowna.BrandB.Symbol Then
                 SetRowBackColors(Color.LightGray, Color.SteelBlue, Color.Goldenrod, Color.YellowGreen,
                                  Color.SkyBlue, Color.Gold)
-                SetRowValues(Imposition.LayoutCalculator.RightMargin, Imposition.LayoutCalculator.SheetCount,
-                             Imposition.LayoutCalculator.LeftMargin, Imposition.LayoutCalculator.StripCount,
-                             Imposition.LayoutCalculator.BottomMargin, Imposition.LayoutCalculator.PageHeight)
+                SetRowValues(Imposition.LayoutCalculator.PageSlot4, Imposition.LayoutCalculator.PageSlot7,
+                             Imposition.LayoutCalculator.PageSlot3, Imposition.LayoutCalculator.PageSlot10,
+                             Imposition.LayoutCalculator.PageSlot6, Imposition.LayoutCalculator.PageSlot2)
                 My.Forms.Form_Glowna.DataGridView_Skladka_M(StringTable.StringTable.LookupString(49008), My.Forms.Form_Glowna.DataGridView_Skladka_M.RowCount - 1).Value = 0
                 SetTurnoverRowValues(27, 27, 27, 27, 27, 27)
             End If
             If My.Forms.Form_Glowna.rm_Marki.Symbol = My.Forms.Form_Glowna.BrandC.Symbol Then
                 SetRowBackColors(Color.Gold, Color.SkyBlue, Color.YellowGreen, Color.Goldenrod,
                                  Color.SteelBlue, Color.LightGray)
-                SetRowValues(Imposition.LayoutCalculator.PageHeight, Imposition.LayoutCalculator.BottomMargin,
-                             Imposition.LayoutCalculator.StripCount, Imposition.LayoutCalculator.LeftMargin,
-                             Imposition.LayoutCalculator.SheetCount, Imposition.LayoutCalculator.RightMargin)
+                SetRowValues(Imposition.LayoutCalculator.PageSlot2, Imposition.LayoutCalculator.PageSlot6,
+                             Imposition.LayoutCalculator.PageSlot10, Imposition.LayoutCalculator.PageSlot3,
+                             Imposition.LayoutCalculator.PageSlot7, Imposition.LayoutCalculator.PageSlot4)
                 My.Forms.Form_Glowna.DataGridView_Skladka_M(StringTable.StringTable.LookupString(49108), My.Forms.Form_Glowna.DataGridView_Skladka_M.RowCount - 1).Value = 0
                 SetTurnoverRowValues(91, 91, 91, 91, 91, 91)
             End If

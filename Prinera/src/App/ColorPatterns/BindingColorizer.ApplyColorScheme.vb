@@ -18,7 +18,7 @@ Partial Module BindingColorizer
 
             SetRowBackColors(szary, niebieski, zolty, niebieski, szary, zolty)
 
-            SetRowValues(LayoutCalculator.PageWidth, LayoutCalculator.RightMargin, LayoutCalculator.TopMargin, LayoutCalculator.RightMargin, LayoutCalculator.PageWidth, LayoutCalculator.BottomMargin)
+            SetRowValues(LayoutCalculator.PageSlot1, LayoutCalculator.PageSlot4, LayoutCalculator.PageSlot5, LayoutCalculator.PageSlot4, LayoutCalculator.PageSlot1, LayoutCalculator.PageSlot6)
 
             SetTurnoverRowValues(27, 91, 27, 27, 91, 27)
         End If
@@ -31,13 +31,13 @@ Partial Module BindingColorizer
 
             SetRowBackColors(szary, niebieski, zolty, niebieski, szary, zolty)
 
-            SetRowValues(LayoutCalculator.PageWidth, LayoutCalculator.RightMargin, LayoutCalculator.TopMargin, LayoutCalculator.RightMargin, LayoutCalculator.PageWidth, LayoutCalculator.BottomMargin)
+            SetRowValues(LayoutCalculator.PageSlot1, LayoutCalculator.PageSlot4, LayoutCalculator.PageSlot5, LayoutCalculator.PageSlot4, LayoutCalculator.PageSlot1, LayoutCalculator.PageSlot6)
 
             SetTurnoverRowValues(27, 91, 27, 27, 91, 27)
         End If
 
-        ' Mirror of the first block: SkyBlue and SteelBlue trade places, PageWidth and RightMargin
-        ' swap, TopMargin and BottomMargin swap, and every 27 becomes 91.
+        ' Mirror of the first block: SkyBlue and SteelBlue trade places, PageSlot1 and PageSlot4
+        ' swap, PageSlot5 and PageSlot6 swap, and every 27 becomes 91.
         If LayoutCalculator.Mode = StringTable.StringTable.LookupString(76676) Then
             Dim szary As Color = Color.SteelBlue
             Dim niebieski As Color = Color.SkyBlue
@@ -45,7 +45,7 @@ Partial Module BindingColorizer
 
             SetRowBackColors(szary, niebieski, zolty, niebieski, szary, zolty)
 
-            SetRowValues(LayoutCalculator.RightMargin, LayoutCalculator.PageWidth, LayoutCalculator.BottomMargin, LayoutCalculator.PageWidth, LayoutCalculator.RightMargin, LayoutCalculator.TopMargin)
+            SetRowValues(LayoutCalculator.PageSlot4, LayoutCalculator.PageSlot1, LayoutCalculator.PageSlot6, LayoutCalculator.PageSlot1, LayoutCalculator.PageSlot4, LayoutCalculator.PageSlot5)
 
             SetTurnoverRowValues(91, 27, 91, 91, 27, 91)
         End If
@@ -57,7 +57,7 @@ Partial Module BindingColorizer
 
             SetRowBackColors(szary, niebieski, zolty, szary, zolty, niebieski)
 
-            SetRowValues(LayoutCalculator.BottomMargin, LayoutCalculator.PageWidth, LayoutCalculator.RightMargin, LayoutCalculator.TopMargin, LayoutCalculator.RightMargin, LayoutCalculator.PageWidth)
+            SetRowValues(LayoutCalculator.PageSlot6, LayoutCalculator.PageSlot1, LayoutCalculator.PageSlot4, LayoutCalculator.PageSlot5, LayoutCalculator.PageSlot4, LayoutCalculator.PageSlot1)
 
             SetTurnoverRowValues(91, 27, 91, 91, 27, 91)
         End If
@@ -70,7 +70,7 @@ Partial Module BindingColorizer
 
             SetRowBackColors(szary, niebieski, zolty, szary, zolty, niebieski)
 
-            SetRowValues(LayoutCalculator.BottomMargin, LayoutCalculator.PageWidth, LayoutCalculator.RightMargin, LayoutCalculator.TopMargin, LayoutCalculator.RightMargin, LayoutCalculator.PageWidth)
+            SetRowValues(LayoutCalculator.PageSlot6, LayoutCalculator.PageSlot1, LayoutCalculator.PageSlot4, LayoutCalculator.PageSlot5, LayoutCalculator.PageSlot4, LayoutCalculator.PageSlot1)
 
             SetTurnoverRowValues(91, 27, 91, 91, 27, 91)
         End If
@@ -82,7 +82,7 @@ Partial Module BindingColorizer
 
             SetRowBackColors(szary, szary, zolty, niebieski, niebieski, zolty)
 
-            SetRowValues(LayoutCalculator.PageWidth, LayoutCalculator.PageWidth, LayoutCalculator.TopMargin, LayoutCalculator.RightMargin, LayoutCalculator.RightMargin, LayoutCalculator.BottomMargin)
+            SetRowValues(LayoutCalculator.PageSlot1, LayoutCalculator.PageSlot1, LayoutCalculator.PageSlot5, LayoutCalculator.PageSlot4, LayoutCalculator.PageSlot4, LayoutCalculator.PageSlot6)
 
             SetTurnoverRowValues(27, 27, 27, 27, 27, 27)
         End If
@@ -95,7 +95,7 @@ Partial Module BindingColorizer
 
             SetRowBackColors(szary, szary, zolty, niebieski, niebieski, zolty)
 
-            SetRowValues(LayoutCalculator.RightMargin, LayoutCalculator.RightMargin, LayoutCalculator.BottomMargin, LayoutCalculator.PageWidth, LayoutCalculator.PageWidth, LayoutCalculator.TopMargin)
+            SetRowValues(LayoutCalculator.PageSlot4, LayoutCalculator.PageSlot4, LayoutCalculator.PageSlot6, LayoutCalculator.PageSlot1, LayoutCalculator.PageSlot1, LayoutCalculator.PageSlot5)
 
             SetTurnoverRowValues(91, 91, 91, 91, 91, 91)
         End If

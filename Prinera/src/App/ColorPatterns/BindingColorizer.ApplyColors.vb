@@ -7,15 +7,15 @@ Partial Module BindingColorizer
     ''' angles. Each mode test is a separate If, so the branches do not depend on their order.
     ''' </summary>
     Public Sub ApplyColors(value As Integer)
-        ' In every branch the three calls are aligned row by row. Gold always goes with TopMargin
-        ' or BottomMargin, SteelBlue with LeftMargin and SkyBlue with PageHeight. Reordering one
+        ' In every branch the three calls are aligned row by row. Gold always goes with PageSlot5
+        ' or PageSlot6, SteelBlue with PageSlot3 and SkyBlue with PageSlot2. Reordering one
         ' list without the other two breaks that pairing.
         If Imposition.LayoutCalculator.Mode = StringTable.StringTable.LookupString(76062) Then
             ' Only BrandB and BrandC are handled. Any other selected brand leaves the rows
             ' unchanged for this mode.
             If My.Forms.Form_Glowna.rm_Marki.Symbol = My.Forms.Form_Glowna.BrandB.Symbol Then
                 SetRowBackColors(System.Drawing.Color.Gold, System.Drawing.Color.SteelBlue, System.Drawing.Color.SkyBlue, System.Drawing.Color.Gold, System.Drawing.Color.SkyBlue, System.Drawing.Color.SteelBlue)
-                SetRowValues(Imposition.LayoutCalculator.BottomMargin, Imposition.LayoutCalculator.LeftMargin, Imposition.LayoutCalculator.PageHeight, Imposition.LayoutCalculator.TopMargin, Imposition.LayoutCalculator.PageHeight, Imposition.LayoutCalculator.LeftMargin)
+                SetRowValues(Imposition.LayoutCalculator.PageSlot6, Imposition.LayoutCalculator.PageSlot3, Imposition.LayoutCalculator.PageSlot2, Imposition.LayoutCalculator.PageSlot5, Imposition.LayoutCalculator.PageSlot2, Imposition.LayoutCalculator.PageSlot3)
                 ' The turnover list is set per row position, not per colour or value. Rows 1, 3, 4
                 ' and 6 share one angle and rows 2 and 5 share the other.
                 SetTurnoverRowValues(91, 27, 91, 91, 27, 91)
@@ -26,7 +26,7 @@ Partial Module BindingColorizer
             ' SkyBlue, SteelBlue, Gold here. Keep that symmetry when editing either brand.
             If My.Forms.Form_Glowna.rm_Marki.Symbol = My.Forms.Form_Glowna.BrandC.Symbol Then
                 SetRowBackColors(System.Drawing.Color.SteelBlue, System.Drawing.Color.SkyBlue, System.Drawing.Color.Gold, System.Drawing.Color.SkyBlue, System.Drawing.Color.SteelBlue, System.Drawing.Color.Gold)
-                SetRowValues(Imposition.LayoutCalculator.LeftMargin, Imposition.LayoutCalculator.PageHeight, Imposition.LayoutCalculator.TopMargin, Imposition.LayoutCalculator.PageHeight, Imposition.LayoutCalculator.LeftMargin, Imposition.LayoutCalculator.BottomMargin)
+                SetRowValues(Imposition.LayoutCalculator.PageSlot3, Imposition.LayoutCalculator.PageSlot2, Imposition.LayoutCalculator.PageSlot5, Imposition.LayoutCalculator.PageSlot2, Imposition.LayoutCalculator.PageSlot3, Imposition.LayoutCalculator.PageSlot6)
                 SetTurnoverRowValues(27, 91, 27, 27, 91, 27)
             End If
         End If
@@ -36,13 +36,13 @@ Partial Module BindingColorizer
         If Imposition.LayoutCalculator.Mode = StringTable.StringTable.LookupString(76650) Then
             If My.Forms.Form_Glowna.rm_Marki.Symbol = My.Forms.Form_Glowna.BrandB.Symbol Then
                 SetRowBackColors(System.Drawing.Color.Gold, System.Drawing.Color.SteelBlue, System.Drawing.Color.SkyBlue, System.Drawing.Color.Gold, System.Drawing.Color.SkyBlue, System.Drawing.Color.SteelBlue)
-                SetRowValues(Imposition.LayoutCalculator.BottomMargin, Imposition.LayoutCalculator.LeftMargin, Imposition.LayoutCalculator.PageHeight, Imposition.LayoutCalculator.TopMargin, Imposition.LayoutCalculator.PageHeight, Imposition.LayoutCalculator.LeftMargin)
+                SetRowValues(Imposition.LayoutCalculator.PageSlot6, Imposition.LayoutCalculator.PageSlot3, Imposition.LayoutCalculator.PageSlot2, Imposition.LayoutCalculator.PageSlot5, Imposition.LayoutCalculator.PageSlot2, Imposition.LayoutCalculator.PageSlot3)
                 SetTurnoverRowValues(91, 27, 91, 91, 27, 91)
             End If
 
             If My.Forms.Form_Glowna.rm_Marki.Symbol = My.Forms.Form_Glowna.BrandC.Symbol Then
                 SetRowBackColors(System.Drawing.Color.SteelBlue, System.Drawing.Color.SkyBlue, System.Drawing.Color.Gold, System.Drawing.Color.SkyBlue, System.Drawing.Color.SteelBlue, System.Drawing.Color.Gold)
-                SetRowValues(Imposition.LayoutCalculator.LeftMargin, Imposition.LayoutCalculator.PageHeight, Imposition.LayoutCalculator.TopMargin, Imposition.LayoutCalculator.PageHeight, Imposition.LayoutCalculator.LeftMargin, Imposition.LayoutCalculator.BottomMargin)
+                SetRowValues(Imposition.LayoutCalculator.PageSlot3, Imposition.LayoutCalculator.PageSlot2, Imposition.LayoutCalculator.PageSlot5, Imposition.LayoutCalculator.PageSlot2, Imposition.LayoutCalculator.PageSlot3, Imposition.LayoutCalculator.PageSlot6)
                 SetTurnoverRowValues(27, 91, 27, 27, 91, 27)
             End If
         End If
@@ -50,12 +50,12 @@ Partial Module BindingColorizer
         If Imposition.LayoutCalculator.Mode = StringTable.StringTable.LookupString(76676) Then
             If My.Forms.Form_Glowna.rm_Marki.Symbol = My.Forms.Form_Glowna.BrandB.Symbol Then
                 SetRowBackColors(System.Drawing.Color.Gold, System.Drawing.Color.SkyBlue, System.Drawing.Color.SteelBlue, System.Drawing.Color.Gold, System.Drawing.Color.SteelBlue, System.Drawing.Color.SkyBlue)
-                SetRowValues(Imposition.LayoutCalculator.TopMargin, Imposition.LayoutCalculator.PageHeight, Imposition.LayoutCalculator.LeftMargin, Imposition.LayoutCalculator.BottomMargin, Imposition.LayoutCalculator.LeftMargin, Imposition.LayoutCalculator.PageHeight)
+                SetRowValues(Imposition.LayoutCalculator.PageSlot5, Imposition.LayoutCalculator.PageSlot2, Imposition.LayoutCalculator.PageSlot3, Imposition.LayoutCalculator.PageSlot6, Imposition.LayoutCalculator.PageSlot3, Imposition.LayoutCalculator.PageSlot2)
                 SetTurnoverRowValues(27, 91, 27, 27, 91, 27)
             End If
             If My.Forms.Form_Glowna.rm_Marki.Symbol = My.Forms.Form_Glowna.BrandC.Symbol Then
                 SetRowBackColors(System.Drawing.Color.SkyBlue, System.Drawing.Color.SteelBlue, System.Drawing.Color.Gold, System.Drawing.Color.SteelBlue, System.Drawing.Color.SkyBlue, System.Drawing.Color.Gold)
-                SetRowValues(Imposition.LayoutCalculator.PageHeight, Imposition.LayoutCalculator.LeftMargin, Imposition.LayoutCalculator.BottomMargin, Imposition.LayoutCalculator.LeftMargin, Imposition.LayoutCalculator.PageHeight, Imposition.LayoutCalculator.TopMargin)
+                SetRowValues(Imposition.LayoutCalculator.PageSlot2, Imposition.LayoutCalculator.PageSlot3, Imposition.LayoutCalculator.PageSlot6, Imposition.LayoutCalculator.PageSlot3, Imposition.LayoutCalculator.PageSlot2, Imposition.LayoutCalculator.PageSlot5)
                 SetTurnoverRowValues(91, 27, 91, 91, 27, 91)
             End If
         End If
@@ -65,13 +65,13 @@ Partial Module BindingColorizer
         If Imposition.LayoutCalculator.Mode = StringTable.StringTable.LookupString(76088) Then
             If My.Forms.Form_Glowna.rm_Marki.Symbol = My.Forms.Form_Glowna.BrandB.Symbol Then
                 SetRowBackColors(System.Drawing.Color.SteelBlue, System.Drawing.Color.SkyBlue, System.Drawing.Color.Gold, System.Drawing.Color.SkyBlue, System.Drawing.Color.SteelBlue, System.Drawing.Color.Gold)
-                SetRowValues(Imposition.LayoutCalculator.LeftMargin, Imposition.LayoutCalculator.PageHeight, Imposition.LayoutCalculator.TopMargin, Imposition.LayoutCalculator.PageHeight, Imposition.LayoutCalculator.LeftMargin, Imposition.LayoutCalculator.BottomMargin)
+                SetRowValues(Imposition.LayoutCalculator.PageSlot3, Imposition.LayoutCalculator.PageSlot2, Imposition.LayoutCalculator.PageSlot5, Imposition.LayoutCalculator.PageSlot2, Imposition.LayoutCalculator.PageSlot3, Imposition.LayoutCalculator.PageSlot6)
                 SetTurnoverRowValues(27, 91, 27, 27, 91, 27)
             End If
 
             If My.Forms.Form_Glowna.rm_Marki.Symbol = My.Forms.Form_Glowna.BrandC.Symbol Then
                 SetRowBackColors(System.Drawing.Color.Gold, System.Drawing.Color.SteelBlue, System.Drawing.Color.SkyBlue, System.Drawing.Color.Gold, System.Drawing.Color.SkyBlue, System.Drawing.Color.SteelBlue)
-                SetRowValues(Imposition.LayoutCalculator.BottomMargin, Imposition.LayoutCalculator.LeftMargin, Imposition.LayoutCalculator.PageHeight, Imposition.LayoutCalculator.TopMargin, Imposition.LayoutCalculator.PageHeight, Imposition.LayoutCalculator.LeftMargin)
+                SetRowValues(Imposition.LayoutCalculator.PageSlot6, Imposition.LayoutCalculator.PageSlot3, Imposition.LayoutCalculator.PageSlot2, Imposition.LayoutCalculator.PageSlot5, Imposition.LayoutCalculator.PageSlot2, Imposition.LayoutCalculator.PageSlot3)
                 SetTurnoverRowValues(91, 27, 91, 91, 27, 91)
             End If
         End If
@@ -79,13 +79,13 @@ Partial Module BindingColorizer
         If Imposition.LayoutCalculator.Mode = StringTable.StringTable.LookupString(76702) Then
             If My.Forms.Form_Glowna.rm_Marki.Symbol = My.Forms.Form_Glowna.BrandB.Symbol Then
                 SetRowBackColors(System.Drawing.Color.SteelBlue, System.Drawing.Color.SkyBlue, System.Drawing.Color.Gold, System.Drawing.Color.SkyBlue, System.Drawing.Color.SteelBlue, System.Drawing.Color.Gold)
-                SetRowValues(Imposition.LayoutCalculator.LeftMargin, Imposition.LayoutCalculator.PageHeight, Imposition.LayoutCalculator.TopMargin, Imposition.LayoutCalculator.PageHeight, Imposition.LayoutCalculator.LeftMargin, Imposition.LayoutCalculator.BottomMargin)
+                SetRowValues(Imposition.LayoutCalculator.PageSlot3, Imposition.LayoutCalculator.PageSlot2, Imposition.LayoutCalculator.PageSlot5, Imposition.LayoutCalculator.PageSlot2, Imposition.LayoutCalculator.PageSlot3, Imposition.LayoutCalculator.PageSlot6)
                 SetTurnoverRowValues(27, 91, 27, 27, 91, 27)
             End If
 
             If My.Forms.Form_Glowna.rm_Marki.Symbol = My.Forms.Form_Glowna.BrandC.Symbol Then
                 SetRowBackColors(System.Drawing.Color.Gold, System.Drawing.Color.SteelBlue, System.Drawing.Color.SkyBlue, System.Drawing.Color.Gold, System.Drawing.Color.SkyBlue, System.Drawing.Color.SteelBlue)
-                SetRowValues(Imposition.LayoutCalculator.BottomMargin, Imposition.LayoutCalculator.LeftMargin, Imposition.LayoutCalculator.PageHeight, Imposition.LayoutCalculator.TopMargin, Imposition.LayoutCalculator.PageHeight, Imposition.LayoutCalculator.LeftMargin)
+                SetRowValues(Imposition.LayoutCalculator.PageSlot6, Imposition.LayoutCalculator.PageSlot3, Imposition.LayoutCalculator.PageSlot2, Imposition.LayoutCalculator.PageSlot5, Imposition.LayoutCalculator.PageSlot2, Imposition.LayoutCalculator.PageSlot3)
                 SetTurnoverRowValues(91, 27, 91, 91, 27, 91)
             End If
         End If
@@ -95,12 +95,12 @@ Partial Module BindingColorizer
         If Imposition.LayoutCalculator.Mode = StringTable.StringTable.LookupString(76286) Then
             If My.Forms.Form_Glowna.rm_Marki.Symbol = My.Forms.Form_Glowna.BrandB.Symbol Then
                 SetRowBackColors(System.Drawing.Color.Gold, System.Drawing.Color.SkyBlue, System.Drawing.Color.SkyBlue, System.Drawing.Color.Gold, System.Drawing.Color.SteelBlue, System.Drawing.Color.SteelBlue)
-                SetRowValues(Imposition.LayoutCalculator.BottomMargin, Imposition.LayoutCalculator.PageHeight, Imposition.LayoutCalculator.PageHeight, Imposition.LayoutCalculator.TopMargin, Imposition.LayoutCalculator.LeftMargin, Imposition.LayoutCalculator.LeftMargin)
+                SetRowValues(Imposition.LayoutCalculator.PageSlot6, Imposition.LayoutCalculator.PageSlot2, Imposition.LayoutCalculator.PageSlot2, Imposition.LayoutCalculator.PageSlot5, Imposition.LayoutCalculator.PageSlot3, Imposition.LayoutCalculator.PageSlot3)
                 SetTurnoverRowValues(91, 91, 91, 91, 91, 91)
             End If
             If My.Forms.Form_Glowna.rm_Marki.Symbol = My.Forms.Form_Glowna.BrandC.Symbol Then
                 SetRowBackColors(System.Drawing.Color.SteelBlue, System.Drawing.Color.SteelBlue, System.Drawing.Color.Gold, System.Drawing.Color.SkyBlue, System.Drawing.Color.SkyBlue, System.Drawing.Color.Gold)
-                SetRowValues(Imposition.LayoutCalculator.LeftMargin, Imposition.LayoutCalculator.LeftMargin, Imposition.LayoutCalculator.TopMargin, Imposition.LayoutCalculator.PageHeight, Imposition.LayoutCalculator.PageHeight, Imposition.LayoutCalculator.BottomMargin)
+                SetRowValues(Imposition.LayoutCalculator.PageSlot3, Imposition.LayoutCalculator.PageSlot3, Imposition.LayoutCalculator.PageSlot5, Imposition.LayoutCalculator.PageSlot2, Imposition.LayoutCalculator.PageSlot2, Imposition.LayoutCalculator.PageSlot6)
                 SetTurnoverRowValues(27, 27, 27, 27, 27, 27)
             End If
         End If
@@ -111,12 +111,12 @@ Partial Module BindingColorizer
         If Imposition.LayoutCalculator.Mode = StringTable.StringTable.LookupString(76330) Then
             If My.Forms.Form_Glowna.rm_Marki.Symbol = My.Forms.Form_Glowna.BrandB.Symbol Then
                 SetRowBackColors(System.Drawing.Color.Gold, System.Drawing.Color.SteelBlue, System.Drawing.Color.SteelBlue, System.Drawing.Color.Gold, System.Drawing.Color.SkyBlue, System.Drawing.Color.SkyBlue)
-                SetRowValues(Imposition.LayoutCalculator.TopMargin, Imposition.LayoutCalculator.LeftMargin, Imposition.LayoutCalculator.LeftMargin, Imposition.LayoutCalculator.BottomMargin, Imposition.LayoutCalculator.PageHeight, Imposition.LayoutCalculator.PageHeight)
+                SetRowValues(Imposition.LayoutCalculator.PageSlot5, Imposition.LayoutCalculator.PageSlot3, Imposition.LayoutCalculator.PageSlot3, Imposition.LayoutCalculator.PageSlot6, Imposition.LayoutCalculator.PageSlot2, Imposition.LayoutCalculator.PageSlot2)
                 SetTurnoverRowValues(27, 27, 27, 27, 27, 27)
             End If
             If My.Forms.Form_Glowna.rm_Marki.Symbol = My.Forms.Form_Glowna.BrandC.Symbol Then
                 SetRowBackColors(System.Drawing.Color.SkyBlue, System.Drawing.Color.SkyBlue, System.Drawing.Color.Gold, System.Drawing.Color.SteelBlue, System.Drawing.Color.SteelBlue, System.Drawing.Color.Gold)
-                SetRowValues(Imposition.LayoutCalculator.PageHeight, Imposition.LayoutCalculator.PageHeight, Imposition.LayoutCalculator.BottomMargin, Imposition.LayoutCalculator.LeftMargin, Imposition.LayoutCalculator.LeftMargin, Imposition.LayoutCalculator.TopMargin)
+                SetRowValues(Imposition.LayoutCalculator.PageSlot2, Imposition.LayoutCalculator.PageSlot2, Imposition.LayoutCalculator.PageSlot6, Imposition.LayoutCalculator.PageSlot3, Imposition.LayoutCalculator.PageSlot3, Imposition.LayoutCalculator.PageSlot5)
                 SetTurnoverRowValues(91, 91, 91, 91, 91, 91)
             End If
         End If

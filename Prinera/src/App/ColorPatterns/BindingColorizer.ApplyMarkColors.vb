@@ -17,18 +17,18 @@ Partial Module BindingColorizer
             ' BrandC settings would overwrite the BrandB ones.
             If My.Forms.Form_Glowna.rm_Marki.Symbol = My.Forms.Form_Glowna.BrandB.Symbol Then
                 ' The three calls for one brand must stay in step. In every block, a Gold row gets
-                ' PageHeight and a Goldenrod row gets LeftMargin, position by position.
+                ' PageSlot2 and a Goldenrod row gets PageSlot3, position by position.
                 SetRowBackColors(Color.Gold, Color.Goldenrod, Color.Gold, Color.Goldenrod, Color.Gold, Color.Goldenrod)
-                SetRowValues(Imposition.LayoutCalculator.PageHeight, Imposition.LayoutCalculator.LeftMargin, Imposition.LayoutCalculator.PageHeight, Imposition.LayoutCalculator.LeftMargin, Imposition.LayoutCalculator.PageHeight, Imposition.LayoutCalculator.LeftMargin)
+                SetRowValues(Imposition.LayoutCalculator.PageSlot2, Imposition.LayoutCalculator.PageSlot3, Imposition.LayoutCalculator.PageSlot2, Imposition.LayoutCalculator.PageSlot3, Imposition.LayoutCalculator.PageSlot2, Imposition.LayoutCalculator.PageSlot3)
                 ' Turnover values do not follow the colour. Rows 1 to 3 and rows 4 to 6 each read
                 ' 91, 27, 91, so row 4 is Goldenrod yet gets 91.
                 SetTurnoverRowValues(91, 27, 91, 91, 27, 91)
             End If
-            ' Within each mode, BrandC mirrors BrandB: the colours are swapped, PageHeight and
-            ' LeftMargin are swapped, and 91 and 27 are swapped.
+            ' Within each mode, BrandC mirrors BrandB: the colours are swapped, PageSlot2 and
+            ' PageSlot3 are swapped, and 91 and 27 are swapped.
             If My.Forms.Form_Glowna.rm_Marki.Symbol = My.Forms.Form_Glowna.BrandC.Symbol Then
                 SetRowBackColors(Color.Goldenrod, Color.Gold, Color.Goldenrod, Color.Gold, Color.Goldenrod, Color.Gold)
-                SetRowValues(Imposition.LayoutCalculator.LeftMargin, Imposition.LayoutCalculator.PageHeight, Imposition.LayoutCalculator.LeftMargin, Imposition.LayoutCalculator.PageHeight, Imposition.LayoutCalculator.LeftMargin, Imposition.LayoutCalculator.PageHeight)
+                SetRowValues(Imposition.LayoutCalculator.PageSlot3, Imposition.LayoutCalculator.PageSlot2, Imposition.LayoutCalculator.PageSlot3, Imposition.LayoutCalculator.PageSlot2, Imposition.LayoutCalculator.PageSlot3, Imposition.LayoutCalculator.PageSlot2)
                 SetTurnoverRowValues(27, 91, 27, 27, 91, 27)
             End If
         End If
@@ -37,12 +37,12 @@ Partial Module BindingColorizer
         If Imposition.LayoutCalculator.Mode = StringTable.StringTable.LookupString(76650) Then
             If My.Forms.Form_Glowna.rm_Marki.Symbol = My.Forms.Form_Glowna.BrandB.Symbol Then
                 SetRowBackColors(Color.Gold, Color.Goldenrod, Color.Gold, Color.Goldenrod, Color.Gold, Color.Goldenrod)
-                SetRowValues(Imposition.LayoutCalculator.PageHeight, Imposition.LayoutCalculator.LeftMargin, Imposition.LayoutCalculator.PageHeight, Imposition.LayoutCalculator.LeftMargin, Imposition.LayoutCalculator.PageHeight, Imposition.LayoutCalculator.LeftMargin)
+                SetRowValues(Imposition.LayoutCalculator.PageSlot2, Imposition.LayoutCalculator.PageSlot3, Imposition.LayoutCalculator.PageSlot2, Imposition.LayoutCalculator.PageSlot3, Imposition.LayoutCalculator.PageSlot2, Imposition.LayoutCalculator.PageSlot3)
                 SetTurnoverRowValues(91, 27, 91, 91, 27, 91)
             End If
             If My.Forms.Form_Glowna.rm_Marki.Symbol = My.Forms.Form_Glowna.BrandC.Symbol Then
                 SetRowBackColors(Color.Goldenrod, Color.Gold, Color.Goldenrod, Color.Gold, Color.Goldenrod, Color.Gold)
-                SetRowValues(Imposition.LayoutCalculator.LeftMargin, Imposition.LayoutCalculator.PageHeight, Imposition.LayoutCalculator.LeftMargin, Imposition.LayoutCalculator.PageHeight, Imposition.LayoutCalculator.LeftMargin, Imposition.LayoutCalculator.PageHeight)
+                SetRowValues(Imposition.LayoutCalculator.PageSlot3, Imposition.LayoutCalculator.PageSlot2, Imposition.LayoutCalculator.PageSlot3, Imposition.LayoutCalculator.PageSlot2, Imposition.LayoutCalculator.PageSlot3, Imposition.LayoutCalculator.PageSlot2)
                 SetTurnoverRowValues(27, 91, 27, 27, 91, 27)
             End If
         End If
@@ -52,12 +52,12 @@ Partial Module BindingColorizer
         If Imposition.LayoutCalculator.Mode = StringTable.StringTable.LookupString(76676) Then
             If My.Forms.Form_Glowna.rm_Marki.Symbol = My.Forms.Form_Glowna.BrandB.Symbol Then
                 SetRowBackColors(Color.Goldenrod, Color.Gold, Color.Goldenrod, Color.Gold, Color.Goldenrod, Color.Gold)
-                SetRowValues(Imposition.LayoutCalculator.LeftMargin, Imposition.LayoutCalculator.PageHeight, Imposition.LayoutCalculator.LeftMargin, Imposition.LayoutCalculator.PageHeight, Imposition.LayoutCalculator.LeftMargin, Imposition.LayoutCalculator.PageHeight)
+                SetRowValues(Imposition.LayoutCalculator.PageSlot3, Imposition.LayoutCalculator.PageSlot2, Imposition.LayoutCalculator.PageSlot3, Imposition.LayoutCalculator.PageSlot2, Imposition.LayoutCalculator.PageSlot3, Imposition.LayoutCalculator.PageSlot2)
                 SetTurnoverRowValues(27, 91, 27, 27, 91, 27)
             End If
             If My.Forms.Form_Glowna.rm_Marki.Symbol = My.Forms.Form_Glowna.BrandC.Symbol Then
                 SetRowBackColors(Color.Gold, Color.Goldenrod, Color.Gold, Color.Goldenrod, Color.Gold, Color.Goldenrod)
-                SetRowValues(Imposition.LayoutCalculator.PageHeight, Imposition.LayoutCalculator.LeftMargin, Imposition.LayoutCalculator.PageHeight, Imposition.LayoutCalculator.LeftMargin, Imposition.LayoutCalculator.PageHeight, Imposition.LayoutCalculator.LeftMargin)
+                SetRowValues(Imposition.LayoutCalculator.PageSlot2, Imposition.LayoutCalculator.PageSlot3, Imposition.LayoutCalculator.PageSlot2, Imposition.LayoutCalculator.PageSlot3, Imposition.LayoutCalculator.PageSlot2, Imposition.LayoutCalculator.PageSlot3)
                 SetTurnoverRowValues(91, 27, 91, 91, 27, 91)
             End If
         End If
@@ -65,12 +65,12 @@ Partial Module BindingColorizer
         If Imposition.LayoutCalculator.Mode = StringTable.StringTable.LookupString(76088) Then
             If My.Forms.Form_Glowna.rm_Marki.Symbol = My.Forms.Form_Glowna.BrandB.Symbol Then
                 SetRowBackColors(Color.Goldenrod, Color.Gold, Color.Goldenrod, Color.Gold, Color.Goldenrod, Color.Gold)
-                SetRowValues(Imposition.LayoutCalculator.LeftMargin, Imposition.LayoutCalculator.PageHeight, Imposition.LayoutCalculator.LeftMargin, Imposition.LayoutCalculator.PageHeight, Imposition.LayoutCalculator.LeftMargin, Imposition.LayoutCalculator.PageHeight)
+                SetRowValues(Imposition.LayoutCalculator.PageSlot3, Imposition.LayoutCalculator.PageSlot2, Imposition.LayoutCalculator.PageSlot3, Imposition.LayoutCalculator.PageSlot2, Imposition.LayoutCalculator.PageSlot3, Imposition.LayoutCalculator.PageSlot2)
                 SetTurnoverRowValues(27, 91, 27, 27, 91, 27)
             End If
             If My.Forms.Form_Glowna.rm_Marki.Symbol = My.Forms.Form_Glowna.BrandC.Symbol Then
                 SetRowBackColors(Color.Gold, Color.Goldenrod, Color.Gold, Color.Goldenrod, Color.Gold, Color.Goldenrod)
-                SetRowValues(Imposition.LayoutCalculator.PageHeight, Imposition.LayoutCalculator.LeftMargin, Imposition.LayoutCalculator.PageHeight, Imposition.LayoutCalculator.LeftMargin, Imposition.LayoutCalculator.PageHeight, Imposition.LayoutCalculator.LeftMargin)
+                SetRowValues(Imposition.LayoutCalculator.PageSlot2, Imposition.LayoutCalculator.PageSlot3, Imposition.LayoutCalculator.PageSlot2, Imposition.LayoutCalculator.PageSlot3, Imposition.LayoutCalculator.PageSlot2, Imposition.LayoutCalculator.PageSlot3)
                 SetTurnoverRowValues(91, 27, 91, 91, 27, 91)
             End If
         End If
@@ -78,12 +78,12 @@ Partial Module BindingColorizer
         If Imposition.LayoutCalculator.Mode = StringTable.StringTable.LookupString(76702) Then
             If My.Forms.Form_Glowna.rm_Marki.Symbol = My.Forms.Form_Glowna.BrandB.Symbol Then
                 SetRowBackColors(Color.Goldenrod, Color.Gold, Color.Goldenrod, Color.Gold, Color.Goldenrod, Color.Gold)
-                SetRowValues(Imposition.LayoutCalculator.LeftMargin, Imposition.LayoutCalculator.PageHeight, Imposition.LayoutCalculator.LeftMargin, Imposition.LayoutCalculator.PageHeight, Imposition.LayoutCalculator.LeftMargin, Imposition.LayoutCalculator.PageHeight)
+                SetRowValues(Imposition.LayoutCalculator.PageSlot3, Imposition.LayoutCalculator.PageSlot2, Imposition.LayoutCalculator.PageSlot3, Imposition.LayoutCalculator.PageSlot2, Imposition.LayoutCalculator.PageSlot3, Imposition.LayoutCalculator.PageSlot2)
                 SetTurnoverRowValues(27, 91, 27, 27, 91, 27)
             End If
             If My.Forms.Form_Glowna.rm_Marki.Symbol = My.Forms.Form_Glowna.BrandC.Symbol Then
                 SetRowBackColors(Color.Gold, Color.Goldenrod, Color.Gold, Color.Goldenrod, Color.Gold, Color.Goldenrod)
-                SetRowValues(Imposition.LayoutCalculator.PageHeight, Imposition.LayoutCalculator.LeftMargin, Imposition.LayoutCalculator.PageHeight, Imposition.LayoutCalculator.LeftMargin, Imposition.LayoutCalculator.PageHeight, Imposition.LayoutCalculator.LeftMargin)
+                SetRowValues(Imposition.LayoutCalculator.PageSlot2, Imposition.LayoutCalculator.PageSlot3, Imposition.LayoutCalculator.PageSlot2, Imposition.LayoutCalculator.PageSlot3, Imposition.LayoutCalculator.PageSlot2, Imposition.LayoutCalculator.PageSlot3)
                 SetTurnoverRowValues(91, 27, 91, 91, 27, 91)
             End If
         End If
@@ -93,12 +93,12 @@ Partial Module BindingColorizer
         If Imposition.LayoutCalculator.Mode = StringTable.StringTable.LookupString(76286) Then
             If My.Forms.Form_Glowna.rm_Marki.Symbol = My.Forms.Form_Glowna.BrandB.Symbol Then
                 SetRowBackColors(Color.Gold, Color.Gold, Color.Gold, Color.Goldenrod, Color.Goldenrod, Color.Goldenrod)
-                SetRowValues(Imposition.LayoutCalculator.PageHeight, Imposition.LayoutCalculator.PageHeight, Imposition.LayoutCalculator.PageHeight, Imposition.LayoutCalculator.LeftMargin, Imposition.LayoutCalculator.LeftMargin, Imposition.LayoutCalculator.LeftMargin)
+                SetRowValues(Imposition.LayoutCalculator.PageSlot2, Imposition.LayoutCalculator.PageSlot2, Imposition.LayoutCalculator.PageSlot2, Imposition.LayoutCalculator.PageSlot3, Imposition.LayoutCalculator.PageSlot3, Imposition.LayoutCalculator.PageSlot3)
                 SetTurnoverRowValues(91, 91, 91, 91, 91, 91)
             End If
             If My.Forms.Form_Glowna.rm_Marki.Symbol = My.Forms.Form_Glowna.BrandC.Symbol Then
                 SetRowBackColors(Color.Goldenrod, Color.Goldenrod, Color.Goldenrod, Color.Gold, Color.Gold, Color.Gold)
-                SetRowValues(Imposition.LayoutCalculator.LeftMargin, Imposition.LayoutCalculator.LeftMargin, Imposition.LayoutCalculator.LeftMargin, Imposition.LayoutCalculator.PageHeight, Imposition.LayoutCalculator.PageHeight, Imposition.LayoutCalculator.PageHeight)
+                SetRowValues(Imposition.LayoutCalculator.PageSlot3, Imposition.LayoutCalculator.PageSlot3, Imposition.LayoutCalculator.PageSlot3, Imposition.LayoutCalculator.PageSlot2, Imposition.LayoutCalculator.PageSlot2, Imposition.LayoutCalculator.PageSlot2)
                 SetTurnoverRowValues(27, 27, 27, 27, 27, 27)
             End If
         End If
@@ -107,12 +107,12 @@ Partial Module BindingColorizer
         If Imposition.LayoutCalculator.Mode = StringTable.StringTable.LookupString(76330) Then
             If My.Forms.Form_Glowna.rm_Marki.Symbol = My.Forms.Form_Glowna.BrandB.Symbol Then
                 SetRowBackColors(Color.Goldenrod, Color.Goldenrod, Color.Goldenrod, Color.Gold, Color.Gold, Color.Gold)
-                SetRowValues(Imposition.LayoutCalculator.LeftMargin, Imposition.LayoutCalculator.LeftMargin, Imposition.LayoutCalculator.LeftMargin, Imposition.LayoutCalculator.PageHeight, Imposition.LayoutCalculator.PageHeight, Imposition.LayoutCalculator.PageHeight)
+                SetRowValues(Imposition.LayoutCalculator.PageSlot3, Imposition.LayoutCalculator.PageSlot3, Imposition.LayoutCalculator.PageSlot3, Imposition.LayoutCalculator.PageSlot2, Imposition.LayoutCalculator.PageSlot2, Imposition.LayoutCalculator.PageSlot2)
                 SetTurnoverRowValues(27, 27, 27, 27, 27, 27)
             End If
             If My.Forms.Form_Glowna.rm_Marki.Symbol = My.Forms.Form_Glowna.BrandC.Symbol Then
                 SetRowBackColors(Color.Gold, Color.Gold, Color.Gold, Color.Goldenrod, Color.Goldenrod, Color.Goldenrod)
-                SetRowValues(Imposition.LayoutCalculator.PageHeight, Imposition.LayoutCalculator.PageHeight, Imposition.LayoutCalculator.PageHeight, Imposition.LayoutCalculator.LeftMargin, Imposition.LayoutCalculator.LeftMargin, Imposition.LayoutCalculator.LeftMargin)
+                SetRowValues(Imposition.LayoutCalculator.PageSlot2, Imposition.LayoutCalculator.PageSlot2, Imposition.LayoutCalculator.PageSlot2, Imposition.LayoutCalculator.PageSlot3, Imposition.LayoutCalculator.PageSlot3, Imposition.LayoutCalculator.PageSlot3)
                 SetTurnoverRowValues(91, 91, 91, 91, 91, 91)
             End If
         End If

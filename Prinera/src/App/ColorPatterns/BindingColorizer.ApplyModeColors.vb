@@ -14,7 +14,7 @@ Partial Module BindingColorizer
         ' group.
         If Imposition.LayoutCalculator.Mode = StringTable.StringTable.LookupString(76062) Then
             SetRowBackColors(Color.SkyBlue, Color.YellowGreen, Color.Gold, Color.LightGray, Color.OliveDrab, Color.Goldenrod)
-            SetRowValues(Imposition.LayoutCalculator.ColumnOffset, Imposition.LayoutCalculator.RightMargin, Imposition.LayoutCalculator.PageWidth, Imposition.LayoutCalculator.RightMargin, Imposition.LayoutCalculator.TopMargin, Imposition.LayoutCalculator.RowOffset)
+            SetRowValues(Imposition.LayoutCalculator.PageSlot9, Imposition.LayoutCalculator.PageSlot4, Imposition.LayoutCalculator.PageSlot1, Imposition.LayoutCalculator.PageSlot4, Imposition.LayoutCalculator.PageSlot5, Imposition.LayoutCalculator.PageSlot8)
             ' This writes the last row (RowCount - 1), so the grid must hold at least one row.
             ' With zero rows the index is -1 and the DataGridView indexer throws.
             My.Forms.Form_Glowna.DataGridView_Skladka_M(StringTable.StringTable.LookupString(49068), My.Forms.Form_Glowna.DataGridView_Skladka_M.RowCount - 1).Value = 0
@@ -26,14 +26,14 @@ Partial Module BindingColorizer
         ' two colours swap, and SteelBlue replaces OliveDrab.
         If Imposition.LayoutCalculator.Mode = StringTable.StringTable.LookupString(76650) Then
             SetRowBackColors(Color.YellowGreen, Color.SkyBlue, Color.Gold, Color.LightGray, Color.SteelBlue, Color.Goldenrod)
-            SetRowValues(Imposition.LayoutCalculator.ColumnOffset, Imposition.LayoutCalculator.RightMargin, Imposition.LayoutCalculator.PageWidth, Imposition.LayoutCalculator.RightMargin, Imposition.LayoutCalculator.TopMargin, Imposition.LayoutCalculator.RowOffset)
+            SetRowValues(Imposition.LayoutCalculator.PageSlot9, Imposition.LayoutCalculator.PageSlot4, Imposition.LayoutCalculator.PageSlot1, Imposition.LayoutCalculator.PageSlot4, Imposition.LayoutCalculator.PageSlot5, Imposition.LayoutCalculator.PageSlot8)
             My.Forms.Form_Glowna.DataGridView_Skladka_M(StringTable.StringTable.LookupString(49068), My.Forms.Form_Glowna.DataGridView_Skladka_M.RowCount - 1).Value = 0
             SetTurnoverRowValues(27, 91, 27, 27, 91, 27)
         End If
 
         If Imposition.LayoutCalculator.Mode = StringTable.StringTable.LookupString(76676) Then
             SetRowBackColors(Color.LightGray, Color.SteelBlue, Color.Goldenrod, Color.YellowGreen, Color.SkyBlue, Color.Gold)
-            SetRowValues(Imposition.LayoutCalculator.RightMargin, Imposition.LayoutCalculator.TopMargin, Imposition.LayoutCalculator.RowOffset, Imposition.LayoutCalculator.ColumnOffset, Imposition.LayoutCalculator.RightMargin, Imposition.LayoutCalculator.PageWidth)
+            SetRowValues(Imposition.LayoutCalculator.PageSlot4, Imposition.LayoutCalculator.PageSlot5, Imposition.LayoutCalculator.PageSlot8, Imposition.LayoutCalculator.PageSlot9, Imposition.LayoutCalculator.PageSlot4, Imposition.LayoutCalculator.PageSlot1)
             ' This resets a different looked-up column than the first two modes do.
             My.Forms.Form_Glowna.DataGridView_Skladka_M(StringTable.StringTable.LookupString(49008), My.Forms.Form_Glowna.DataGridView_Skladka_M.RowCount - 1).Value = 0
             SetTurnoverRowValues(91, 27, 91, 91, 27, 91)
@@ -41,7 +41,7 @@ Partial Module BindingColorizer
 
         If Imposition.LayoutCalculator.Mode = StringTable.StringTable.LookupString(76088) Then
             SetRowBackColors(Color.Goldenrod, Color.OliveDrab, Color.LightGray, Color.Gold, Color.YellowGreen, Color.SkyBlue)
-            SetRowValues(Imposition.LayoutCalculator.RowOffset, Imposition.LayoutCalculator.TopMargin, Imposition.LayoutCalculator.RightMargin, Imposition.LayoutCalculator.PageWidth, Imposition.LayoutCalculator.RightMargin, Imposition.LayoutCalculator.ColumnOffset)
+            SetRowValues(Imposition.LayoutCalculator.PageSlot8, Imposition.LayoutCalculator.PageSlot5, Imposition.LayoutCalculator.PageSlot4, Imposition.LayoutCalculator.PageSlot1, Imposition.LayoutCalculator.PageSlot4, Imposition.LayoutCalculator.PageSlot9)
             My.Forms.Form_Glowna.DataGridView_Skladka_M(StringTable.StringTable.LookupString(49048), My.Forms.Form_Glowna.DataGridView_Skladka_M.RowCount - 1).Value = 0
             SetTurnoverRowValues(91, 27, 91, 91, 27, 91)
         End If
@@ -49,14 +49,14 @@ Partial Module BindingColorizer
         ' This matches the previous block except for its colours.
         If Imposition.LayoutCalculator.Mode = StringTable.StringTable.LookupString(76702) Then
             SetRowBackColors(Color.Goldenrod, Color.SteelBlue, Color.LightGray, Color.Gold, Color.SkyBlue, Color.YellowGreen)
-            SetRowValues(Imposition.LayoutCalculator.RowOffset, Imposition.LayoutCalculator.TopMargin, Imposition.LayoutCalculator.RightMargin, Imposition.LayoutCalculator.PageWidth, Imposition.LayoutCalculator.RightMargin, Imposition.LayoutCalculator.ColumnOffset)
+            SetRowValues(Imposition.LayoutCalculator.PageSlot8, Imposition.LayoutCalculator.PageSlot5, Imposition.LayoutCalculator.PageSlot4, Imposition.LayoutCalculator.PageSlot1, Imposition.LayoutCalculator.PageSlot4, Imposition.LayoutCalculator.PageSlot9)
             My.Forms.Form_Glowna.DataGridView_Skladka_M(StringTable.StringTable.LookupString(49048), My.Forms.Form_Glowna.DataGridView_Skladka_M.RowCount - 1).Value = 0
             SetTurnoverRowValues(91, 27, 91, 91, 27, 91)
         End If
 
         If Imposition.LayoutCalculator.Mode = StringTable.StringTable.LookupString(76286) Then
             SetRowBackColors(Color.YellowGreen, Color.SkyBlue, Color.Gold, Color.LightGray, Color.SteelBlue, Color.Goldenrod)
-            SetRowValues(Imposition.LayoutCalculator.ColumnOffset, Imposition.LayoutCalculator.TopMargin, Imposition.LayoutCalculator.PageWidth, Imposition.LayoutCalculator.RightMargin, Imposition.LayoutCalculator.RowOffset, Imposition.LayoutCalculator.RightMargin)
+            SetRowValues(Imposition.LayoutCalculator.PageSlot9, Imposition.LayoutCalculator.PageSlot5, Imposition.LayoutCalculator.PageSlot1, Imposition.LayoutCalculator.PageSlot4, Imposition.LayoutCalculator.PageSlot8, Imposition.LayoutCalculator.PageSlot4)
             My.Forms.Form_Glowna.DataGridView_Skladka_M(StringTable.StringTable.LookupString(49068), My.Forms.Form_Glowna.DataGridView_Skladka_M.RowCount - 1).Value = 0
             ' Here all six turnover values are the same.
             SetTurnoverRowValues(27, 27, 27, 27, 27, 27)
@@ -64,7 +64,7 @@ Partial Module BindingColorizer
 
         If Imposition.LayoutCalculator.Mode = StringTable.StringTable.LookupString(76330) Then
             SetRowBackColors(Color.Goldenrod, Color.SteelBlue, Color.LightGray, Color.Gold, Color.SkyBlue, Color.YellowGreen)
-            SetRowValues(Imposition.LayoutCalculator.RightMargin, Imposition.LayoutCalculator.RowOffset, Imposition.LayoutCalculator.RightMargin, Imposition.LayoutCalculator.PageWidth, Imposition.LayoutCalculator.TopMargin, Imposition.LayoutCalculator.ColumnOffset)
+            SetRowValues(Imposition.LayoutCalculator.PageSlot4, Imposition.LayoutCalculator.PageSlot8, Imposition.LayoutCalculator.PageSlot4, Imposition.LayoutCalculator.PageSlot1, Imposition.LayoutCalculator.PageSlot5, Imposition.LayoutCalculator.PageSlot9)
             My.Forms.Form_Glowna.DataGridView_Skladka_M(StringTable.StringTable.LookupString(49048), My.Forms.Form_Glowna.DataGridView_Skladka_M.RowCount - 1).Value = 0
             SetTurnoverRowValues(91, 91, 91, 91, 91, 91)
         End If

@@ -57,14 +57,14 @@ Partial Module BindingColorizer
         ' strings leaves the newest row and the turnover row unchanged.
         If LayoutCalculator.Mode = "6 strona - 1 strona" Then
 
-            ' In this mode each colour marks one kind of value: Gold for PageWidth, Goldenrod for
-            ' RowOffset, SteelBlue for TopMargin, SkyBlue for RightMargin, and LightGray for the
+            ' In this mode each colour marks one kind of value: Gold for PageSlot1, Goldenrod for
+            ' PageSlot8, SteelBlue for PageSlot5, SkyBlue for PageSlot4, and LightGray for the
             ' cells that are cleared to 0.
             SetRowBackColors(Color.LightGray, Color.SkyBlue, Color.Gold, Color.LightGray, Color.SteelBlue, Color.Goldenrod)
 
-            SetRowValues(LayoutCalculator.RightMargin, LayoutCalculator.RightMargin, LayoutCalculator.PageWidth, LayoutCalculator.RightMargin, LayoutCalculator.TopMargin, LayoutCalculator.RowOffset)
+            SetRowValues(LayoutCalculator.PageSlot4, LayoutCalculator.PageSlot4, LayoutCalculator.PageSlot1, LayoutCalculator.PageSlot4, LayoutCalculator.PageSlot5, LayoutCalculator.PageSlot8)
 
-            ' Zeroing must come after SetRowValues. That call writes RightMargin into both flap
+            ' Zeroing must come after SetRowValues. That call writes PageSlot4 into both flap
             ' columns, and it would overwrite the zeros if the order were swapped.
             Form_Glowna.DataGridView_Skladka_M.Item("Lewa_Klapa", Form_Glowna.DataGridView_Skladka_M.RowCount - 1).Value = 0
             Form_Glowna.DataGridView_Skladka_M.Item("Prawa_Klapa", Form_Glowna.DataGridView_Skladka_M.RowCount - 1).Value = 0
@@ -79,7 +79,7 @@ Partial Module BindingColorizer
 
             SetRowBackColors(Color.LightGray, Color.SkyBlue, Color.Gold, Color.LightGray, Color.SteelBlue, Color.Goldenrod)
 
-            SetRowValues(LayoutCalculator.RightMargin, LayoutCalculator.RightMargin, LayoutCalculator.PageWidth, LayoutCalculator.RightMargin, LayoutCalculator.TopMargin, LayoutCalculator.RowOffset)
+            SetRowValues(LayoutCalculator.PageSlot4, LayoutCalculator.PageSlot4, LayoutCalculator.PageSlot1, LayoutCalculator.PageSlot4, LayoutCalculator.PageSlot5, LayoutCalculator.PageSlot8)
 
             Form_Glowna.DataGridView_Skladka_M.Item("Lewa_Klapa", Form_Glowna.DataGridView_Skladka_M.RowCount - 1).Value = 0
             Form_Glowna.DataGridView_Skladka_M.Item("Prawa_Klapa", Form_Glowna.DataGridView_Skladka_M.RowCount - 1).Value = 0
@@ -91,7 +91,7 @@ Partial Module BindingColorizer
 
             SetRowBackColors(Color.LightGray, Color.SteelBlue, Color.Goldenrod, Color.LightGray, Color.SkyBlue, Color.Gold)
 
-            SetRowValues(LayoutCalculator.RightMargin, LayoutCalculator.TopMargin, LayoutCalculator.RowOffset, LayoutCalculator.RightMargin, LayoutCalculator.RightMargin, LayoutCalculator.PageWidth)
+            SetRowValues(LayoutCalculator.PageSlot4, LayoutCalculator.PageSlot5, LayoutCalculator.PageSlot8, LayoutCalculator.PageSlot4, LayoutCalculator.PageSlot4, LayoutCalculator.PageSlot1)
 
             Form_Glowna.DataGridView_Skladka_M.Item("Lewa_Klapa", Form_Glowna.DataGridView_Skladka_M.RowCount - 1).Value = 0
             Form_Glowna.DataGridView_Skladka_M.Item("Prawa_Klapa", Form_Glowna.DataGridView_Skladka_M.RowCount - 1).Value = 0
@@ -103,7 +103,7 @@ Partial Module BindingColorizer
 
             SetRowBackColors(Color.Goldenrod, Color.SteelBlue, Color.LightGray, Color.Gold, Color.SkyBlue, Color.LightGray)
 
-            SetRowValues(LayoutCalculator.RowOffset, LayoutCalculator.TopMargin, LayoutCalculator.RightMargin, LayoutCalculator.PageWidth, LayoutCalculator.RightMargin, LayoutCalculator.RightMargin)
+            SetRowValues(LayoutCalculator.PageSlot8, LayoutCalculator.PageSlot5, LayoutCalculator.PageSlot4, LayoutCalculator.PageSlot1, LayoutCalculator.PageSlot4, LayoutCalculator.PageSlot4)
 
             Form_Glowna.DataGridView_Skladka_M.Item("Okładka_Wkład", Form_Glowna.DataGridView_Skladka_M.RowCount - 1).Value = 0
             Form_Glowna.DataGridView_Skladka_M.Item("Prawy_Grzbiet", Form_Glowna.DataGridView_Skladka_M.RowCount - 1).Value = 0
@@ -116,7 +116,7 @@ Partial Module BindingColorizer
 
             SetRowBackColors(Color.Goldenrod, Color.SteelBlue, Color.LightGray, Color.Gold, Color.SkyBlue, Color.LightGray)
 
-            SetRowValues(LayoutCalculator.RowOffset, LayoutCalculator.TopMargin, LayoutCalculator.RightMargin, LayoutCalculator.PageWidth, LayoutCalculator.RightMargin, LayoutCalculator.RightMargin)
+            SetRowValues(LayoutCalculator.PageSlot8, LayoutCalculator.PageSlot5, LayoutCalculator.PageSlot4, LayoutCalculator.PageSlot1, LayoutCalculator.PageSlot4, LayoutCalculator.PageSlot4)
 
             Form_Glowna.DataGridView_Skladka_M.Item("Okładka_Wkład", Form_Glowna.DataGridView_Skladka_M.RowCount - 1).Value = 0
             Form_Glowna.DataGridView_Skladka_M.Item("Prawy_Grzbiet", Form_Glowna.DataGridView_Skladka_M.RowCount - 1).Value = 0
@@ -133,11 +133,11 @@ Partial Module BindingColorizer
             ' the flaps are still zeroed and the turnover row is still set. If AOA and another
             ' option are both checked, the second SetRowValues call wins.
             If Form_Glowna.BI_KlejonaAOA.Checked Then
-                SetRowValues(LayoutCalculator.RightMargin, LayoutCalculator.TopMargin, LayoutCalculator.PageWidth, LayoutCalculator.RightMargin, LayoutCalculator.RowOffset, LayoutCalculator.RightMargin)
+                SetRowValues(LayoutCalculator.PageSlot4, LayoutCalculator.PageSlot5, LayoutCalculator.PageSlot1, LayoutCalculator.PageSlot4, LayoutCalculator.PageSlot8, LayoutCalculator.PageSlot4)
 
             End If
             If Form_Glowna.BI_ZeszytowaAWA.Checked Or Form_Glowna.BI_KlejonaANA.Checked Or Form_Glowna.BI_ZeszytowaANA.Checked Or Form_Glowna.BI_SzytoKlejona.Checked Then
-                SetRowValues(LayoutCalculator.RightMargin, LayoutCalculator.LeftMargin, LayoutCalculator.PageWidth, LayoutCalculator.RightMargin, LayoutCalculator.BottomMargin, LayoutCalculator.RowOffset)
+                SetRowValues(LayoutCalculator.PageSlot4, LayoutCalculator.PageSlot3, LayoutCalculator.PageSlot1, LayoutCalculator.PageSlot4, LayoutCalculator.PageSlot6, LayoutCalculator.PageSlot8)
 
             End If
 
@@ -151,12 +151,12 @@ Partial Module BindingColorizer
 
             SetRowBackColors(Color.Goldenrod, Color.SteelBlue, Color.LightGray, Color.Gold, Color.SkyBlue, Color.LightGray)
             If Form_Glowna.BI_KlejonaAOA.Checked Then
-                SetRowValues(LayoutCalculator.RightMargin, LayoutCalculator.RowOffset, LayoutCalculator.RightMargin, LayoutCalculator.PageWidth, LayoutCalculator.TopMargin, LayoutCalculator.RightMargin)
+                SetRowValues(LayoutCalculator.PageSlot4, LayoutCalculator.PageSlot8, LayoutCalculator.PageSlot4, LayoutCalculator.PageSlot1, LayoutCalculator.PageSlot5, LayoutCalculator.PageSlot4)
             End If
-            ' Here the glued and stitched bindings use RowOffset, BottomMargin and LeftMargin,
-            ' while AOA uses RightMargin, RowOffset and TopMargin in different columns.
+            ' Here the glued and stitched bindings use PageSlot8, PageSlot6 and PageSlot3,
+            ' while AOA uses PageSlot4, PageSlot8 and PageSlot5 in different columns.
             If Form_Glowna.BI_ZeszytowaAWA.Checked Or Form_Glowna.BI_KlejonaANA.Checked Or Form_Glowna.BI_ZeszytowaANA.Checked Or Form_Glowna.BI_SzytoKlejona.Checked Or Form_Glowna.BI_SzytoKlejona.Checked Then
-                SetRowValues(LayoutCalculator.RowOffset, LayoutCalculator.BottomMargin, LayoutCalculator.RightMargin, LayoutCalculator.PageWidth, LayoutCalculator.LeftMargin, LayoutCalculator.RightMargin)
+                SetRowValues(LayoutCalculator.PageSlot8, LayoutCalculator.PageSlot6, LayoutCalculator.PageSlot4, LayoutCalculator.PageSlot1, LayoutCalculator.PageSlot3, LayoutCalculator.PageSlot4)
             End If
             ' On a full sheet these two cells keep the values written above. Only a partial sheet
             ' clears them.

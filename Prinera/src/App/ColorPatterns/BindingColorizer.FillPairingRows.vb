@@ -7,8 +7,8 @@ Partial Module BindingColorizer
 
         Dim o As Integer = 0
         LayoutCalculator.LastRowIndex = 0
-        LayoutCalculator.PageWidth = d
-        LayoutCalculator.BottomMargin = e
+        LayoutCalculator.PageSlot1 = d
+        LayoutCalculator.PageSlot6 = e
         Dim r As Integer = 0
         Dim s As Integer = 0
         Dim w As Integer = 0
@@ -40,7 +40,7 @@ Partial Module BindingColorizer
             o = (e - d + 1) \ 4
             ' In a sewn-and-glued cover layout the sheet group is the loop counter r, not the
             ' running count from the row above. Both rows of a pair therefore share group r.
-            LayoutCalculator.PageWidth = 1
+            LayoutCalculator.PageSlot1 = 1
         End If
 
         ' The mode blocks run in order. If more than one mode is checked, the last one that runs
@@ -56,7 +56,7 @@ Partial Module BindingColorizer
             o = e \ 2
         End If
         ' With no mode checked, o stays 0, so no rows are added when d is at least 1.
-        For r = LayoutCalculator.PageWidth To o
+        For r = LayoutCalculator.PageSlot1 To o
             For w = 1 To 2
                 ' Both grids grow by one row together so their row indexes stay aligned.
                 Form_Glowna.DataGridView_Skladka_M.RowCount = Form_Glowna.DataGridView_Skladka_M.RowCount + 1
@@ -126,8 +126,8 @@ Partial Module BindingColorizer
     End Sub
 
     Public Sub AddDuplicatedPageRows()
-        LayoutCalculator.PageWidth = 1
-        LayoutCalculator.BottomMargin = LayoutCalculator.PageCount  'ilosc stron podwojnych
+        LayoutCalculator.PageSlot1 = 1
+        LayoutCalculator.PageSlot6 = LayoutCalculator.PageCount  'ilosc stron podwojnych
 
         Dim d As Integer = 0
         Dim e As Integer = 0
@@ -135,7 +135,7 @@ Partial Module BindingColorizer
 
         ' Each step adds two rows, showing pages d and d + 1. With an odd PageCount the last d
         ' equals PageCount, so the second row shows PageCount + 1.
-        For d = LayoutCalculator.PageWidth To LayoutCalculator.BottomMargin Step 2
+        For d = LayoutCalculator.PageSlot1 To LayoutCalculator.PageSlot6 Step 2
             For i = 1 To 2
                 Form_Glowna.DataGridView_Skladka_M.RowCount = Form_Glowna.DataGridView_Skladka_M.RowCount + 1
                 Form_Glowna.DataGridView_Obroty_M.RowCount = Form_Glowna.DataGridView_Obroty_M.RowCount + 1

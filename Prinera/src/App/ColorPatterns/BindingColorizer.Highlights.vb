@@ -11,7 +11,7 @@ Partial Module BindingColorizer
         ' later block would overwrite the earlier one's values.
         If Imposition.LayoutCalculator.Mode = StringTable.StringTable.LookupString(76062) Then
             SetRowBackColors(System.Drawing.Color.Gold, Color.Gold, Color.Gold, Color.Gold, Color.Gold, Color.Gold)
-            SetRowValues(Imposition.LayoutCalculator.PageWidth, Imposition.LayoutCalculator.PageHeight, Imposition.LayoutCalculator.PageWidth, Imposition.LayoutCalculator.PageHeight, Imposition.LayoutCalculator.PageWidth, Imposition.LayoutCalculator.PageHeight)
+            SetRowValues(Imposition.LayoutCalculator.PageSlot1, Imposition.LayoutCalculator.PageSlot2, Imposition.LayoutCalculator.PageSlot1, Imposition.LayoutCalculator.PageSlot2, Imposition.LayoutCalculator.PageSlot1, Imposition.LayoutCalculator.PageSlot2)
             ' Each row-value pattern always travels with one turnover pattern. Width-first
             ' alternating goes with 27,91,27,27,91,27, and height-first alternating goes with
             ' 91,27,91,91,27,91. Change both calls together or the rows stop matching.
@@ -20,23 +20,23 @@ Partial Module BindingColorizer
         ' This mode gets exactly the same output as the mode above. Keep the two in step.
         If Imposition.LayoutCalculator.Mode = StringTable.StringTable.LookupString(76650) Then
             SetRowBackColors(System.Drawing.Color.Gold, Color.Gold, Color.Gold, Color.Gold, Color.Gold, Color.Gold)
-            SetRowValues(Imposition.LayoutCalculator.PageWidth, Imposition.LayoutCalculator.PageHeight, Imposition.LayoutCalculator.PageWidth, Imposition.LayoutCalculator.PageHeight, Imposition.LayoutCalculator.PageWidth, Imposition.LayoutCalculator.PageHeight)
+            SetRowValues(Imposition.LayoutCalculator.PageSlot1, Imposition.LayoutCalculator.PageSlot2, Imposition.LayoutCalculator.PageSlot1, Imposition.LayoutCalculator.PageSlot2, Imposition.LayoutCalculator.PageSlot1, Imposition.LayoutCalculator.PageSlot2)
             SetTurnoverRowValues(27, 91, 27, 27, 91, 27)
         End If
         ' This mode and the next two fill the rows in the same height-first pattern.
         If Imposition.LayoutCalculator.Mode = StringTable.StringTable.LookupString(76676) Then
             SetRowBackColors(System.Drawing.Color.Gold, Color.Gold, Color.Gold, Color.Gold, Color.Gold, Color.Gold)
-            SetRowValues(Imposition.LayoutCalculator.PageHeight, Imposition.LayoutCalculator.PageWidth, Imposition.LayoutCalculator.PageHeight, Imposition.LayoutCalculator.PageWidth, Imposition.LayoutCalculator.PageHeight, Imposition.LayoutCalculator.PageWidth)
+            SetRowValues(Imposition.LayoutCalculator.PageSlot2, Imposition.LayoutCalculator.PageSlot1, Imposition.LayoutCalculator.PageSlot2, Imposition.LayoutCalculator.PageSlot1, Imposition.LayoutCalculator.PageSlot2, Imposition.LayoutCalculator.PageSlot1)
             SetTurnoverRowValues(91, 27, 91, 91, 27, 91)
         End If
         If Imposition.LayoutCalculator.Mode = StringTable.StringTable.LookupString(76088) Then
             SetRowBackColors(System.Drawing.Color.Gold, Color.Gold, Color.Gold, Color.Gold, Color.Gold, Color.Gold)
-            SetRowValues(Imposition.LayoutCalculator.PageHeight, Imposition.LayoutCalculator.PageWidth, Imposition.LayoutCalculator.PageHeight, Imposition.LayoutCalculator.PageWidth, Imposition.LayoutCalculator.PageHeight, Imposition.LayoutCalculator.PageWidth)
+            SetRowValues(Imposition.LayoutCalculator.PageSlot2, Imposition.LayoutCalculator.PageSlot1, Imposition.LayoutCalculator.PageSlot2, Imposition.LayoutCalculator.PageSlot1, Imposition.LayoutCalculator.PageSlot2, Imposition.LayoutCalculator.PageSlot1)
             SetTurnoverRowValues(91, 27, 91, 91, 27, 91)
         End If
         If Imposition.LayoutCalculator.Mode = StringTable.StringTable.LookupString(76702) Then
             SetRowBackColors(System.Drawing.Color.Gold, Color.Gold, Color.Gold, Color.Gold, Color.Gold, Color.Gold)
-            SetRowValues(Imposition.LayoutCalculator.PageHeight, Imposition.LayoutCalculator.PageWidth, Imposition.LayoutCalculator.PageHeight, Imposition.LayoutCalculator.PageWidth, Imposition.LayoutCalculator.PageHeight, Imposition.LayoutCalculator.PageWidth)
+            SetRowValues(Imposition.LayoutCalculator.PageSlot2, Imposition.LayoutCalculator.PageSlot1, Imposition.LayoutCalculator.PageSlot2, Imposition.LayoutCalculator.PageSlot1, Imposition.LayoutCalculator.PageSlot2, Imposition.LayoutCalculator.PageSlot1)
             SetTurnoverRowValues(91, 27, 91, 91, 27, 91)
         End If
         If Imposition.LayoutCalculator.Mode = StringTable.StringTable.LookupString(76286) Then
@@ -44,12 +44,12 @@ Partial Module BindingColorizer
             ' Block layout: the first three rows take width and the last three take height. The
             ' turnover value is 27 on every row. The next mode reverses this to height then width,
             ' with 91 on every row.
-            SetRowValues(Imposition.LayoutCalculator.PageWidth, Imposition.LayoutCalculator.PageWidth, Imposition.LayoutCalculator.PageWidth, Imposition.LayoutCalculator.PageHeight, Imposition.LayoutCalculator.PageHeight, Imposition.LayoutCalculator.PageHeight)
+            SetRowValues(Imposition.LayoutCalculator.PageSlot1, Imposition.LayoutCalculator.PageSlot1, Imposition.LayoutCalculator.PageSlot1, Imposition.LayoutCalculator.PageSlot2, Imposition.LayoutCalculator.PageSlot2, Imposition.LayoutCalculator.PageSlot2)
             SetTurnoverRowValues(27, 27, 27, 27, 27, 27)
         End If
         If Imposition.LayoutCalculator.Mode = StringTable.StringTable.LookupString(76330) Then
             SetRowBackColors(System.Drawing.Color.Gold, Color.Gold, Color.Gold, Color.Gold, Color.Gold, Color.Gold)
-            SetRowValues(Imposition.LayoutCalculator.PageHeight, Imposition.LayoutCalculator.PageHeight, Imposition.LayoutCalculator.PageHeight, Imposition.LayoutCalculator.PageWidth, Imposition.LayoutCalculator.PageWidth, Imposition.LayoutCalculator.PageWidth)
+            SetRowValues(Imposition.LayoutCalculator.PageSlot2, Imposition.LayoutCalculator.PageSlot2, Imposition.LayoutCalculator.PageSlot2, Imposition.LayoutCalculator.PageSlot1, Imposition.LayoutCalculator.PageSlot1, Imposition.LayoutCalculator.PageSlot1)
             SetTurnoverRowValues(91, 91, 91, 91, 91, 91)
         End If
     End Sub
@@ -68,26 +68,26 @@ Partial Module BindingColorizer
             ' Mode and marker are both tested with independent Ifs. A marker that is neither
             ' BrandB nor BrandC leaves the values untouched.
             If Form_Glowna.rm_Marki.Symbol = Form_Glowna.BrandB.Symbol Then
-                SetRowValues(Imposition.LayoutCalculator.PageHeight, Imposition.LayoutCalculator.PageWidth, Imposition.LayoutCalculator.PageHeight, Imposition.LayoutCalculator.PageWidth, Imposition.LayoutCalculator.PageHeight, Imposition.LayoutCalculator.PageWidth)
+                SetRowValues(Imposition.LayoutCalculator.PageSlot2, Imposition.LayoutCalculator.PageSlot1, Imposition.LayoutCalculator.PageSlot2, Imposition.LayoutCalculator.PageSlot1, Imposition.LayoutCalculator.PageSlot2, Imposition.LayoutCalculator.PageSlot1)
                 SetTurnoverRowValues(91, 27, 91, 91, 27, 91)
             End If
 
             ' The BrandC test runs after BrandB. If both symbols were equal, the BrandC values
             ' would be the ones that remain.
             If Form_Glowna.rm_Marki.Symbol = Form_Glowna.BrandC.Symbol Then
-                SetRowValues(Imposition.LayoutCalculator.PageWidth, Imposition.LayoutCalculator.PageHeight, Imposition.LayoutCalculator.PageWidth, Imposition.LayoutCalculator.PageHeight, Imposition.LayoutCalculator.PageWidth, Imposition.LayoutCalculator.PageHeight)
+                SetRowValues(Imposition.LayoutCalculator.PageSlot1, Imposition.LayoutCalculator.PageSlot2, Imposition.LayoutCalculator.PageSlot1, Imposition.LayoutCalculator.PageSlot2, Imposition.LayoutCalculator.PageSlot1, Imposition.LayoutCalculator.PageSlot2)
                 SetTurnoverRowValues(27, 91, 27, 27, 91, 27)
             End If
 
         End If
         If Imposition.LayoutCalculator.Mode = StringTable.StringTable.LookupString(76650) Then
             If Form_Glowna.rm_Marki.Symbol = Form_Glowna.BrandB.Symbol Then
-                SetRowValues(Imposition.LayoutCalculator.PageHeight, Imposition.LayoutCalculator.PageWidth, Imposition.LayoutCalculator.PageHeight, Imposition.LayoutCalculator.PageWidth, Imposition.LayoutCalculator.PageHeight, Imposition.LayoutCalculator.PageWidth)
+                SetRowValues(Imposition.LayoutCalculator.PageSlot2, Imposition.LayoutCalculator.PageSlot1, Imposition.LayoutCalculator.PageSlot2, Imposition.LayoutCalculator.PageSlot1, Imposition.LayoutCalculator.PageSlot2, Imposition.LayoutCalculator.PageSlot1)
                 SetTurnoverRowValues(91, 27, 91, 91, 27, 91)
             End If
 
             If Form_Glowna.rm_Marki.Symbol = Form_Glowna.BrandC.Symbol Then
-                SetRowValues(Imposition.LayoutCalculator.PageWidth, Imposition.LayoutCalculator.PageHeight, Imposition.LayoutCalculator.PageWidth, Imposition.LayoutCalculator.PageHeight, Imposition.LayoutCalculator.PageWidth, Imposition.LayoutCalculator.PageHeight)
+                SetRowValues(Imposition.LayoutCalculator.PageSlot1, Imposition.LayoutCalculator.PageSlot2, Imposition.LayoutCalculator.PageSlot1, Imposition.LayoutCalculator.PageSlot2, Imposition.LayoutCalculator.PageSlot1, Imposition.LayoutCalculator.PageSlot2)
                 SetTurnoverRowValues(27, 91, 27, 27, 91, 27)
             End If
 
@@ -97,34 +97,34 @@ Partial Module BindingColorizer
         ' modes.
         If Imposition.LayoutCalculator.Mode = StringTable.StringTable.LookupString(76676) Then
             If Form_Glowna.rm_Marki.Symbol = Form_Glowna.BrandB.Symbol Then
-                SetRowValues(Imposition.LayoutCalculator.PageWidth, Imposition.LayoutCalculator.PageHeight, Imposition.LayoutCalculator.PageWidth, Imposition.LayoutCalculator.PageHeight, Imposition.LayoutCalculator.PageWidth, Imposition.LayoutCalculator.PageHeight)
+                SetRowValues(Imposition.LayoutCalculator.PageSlot1, Imposition.LayoutCalculator.PageSlot2, Imposition.LayoutCalculator.PageSlot1, Imposition.LayoutCalculator.PageSlot2, Imposition.LayoutCalculator.PageSlot1, Imposition.LayoutCalculator.PageSlot2)
                 SetTurnoverRowValues(27, 91, 27, 27, 91, 27)
             End If
             If Form_Glowna.rm_Marki.Symbol = Form_Glowna.BrandC.Symbol Then
-                SetRowValues(Imposition.LayoutCalculator.PageHeight, Imposition.LayoutCalculator.PageWidth, Imposition.LayoutCalculator.PageHeight, Imposition.LayoutCalculator.PageWidth, Imposition.LayoutCalculator.PageHeight, Imposition.LayoutCalculator.PageWidth)
+                SetRowValues(Imposition.LayoutCalculator.PageSlot2, Imposition.LayoutCalculator.PageSlot1, Imposition.LayoutCalculator.PageSlot2, Imposition.LayoutCalculator.PageSlot1, Imposition.LayoutCalculator.PageSlot2, Imposition.LayoutCalculator.PageSlot1)
                 SetTurnoverRowValues(91, 27, 91, 91, 27, 91)
             End If
 
         End If
         If Imposition.LayoutCalculator.Mode = StringTable.StringTable.LookupString(76088) Then
             If Form_Glowna.rm_Marki.Symbol = Form_Glowna.BrandB.Symbol Then
-                SetRowValues(Imposition.LayoutCalculator.PageWidth, Imposition.LayoutCalculator.PageHeight, Imposition.LayoutCalculator.PageWidth, Imposition.LayoutCalculator.PageHeight, Imposition.LayoutCalculator.PageWidth, Imposition.LayoutCalculator.PageHeight)
+                SetRowValues(Imposition.LayoutCalculator.PageSlot1, Imposition.LayoutCalculator.PageSlot2, Imposition.LayoutCalculator.PageSlot1, Imposition.LayoutCalculator.PageSlot2, Imposition.LayoutCalculator.PageSlot1, Imposition.LayoutCalculator.PageSlot2)
                 SetTurnoverRowValues(27, 91, 27, 27, 91, 27)
             End If
             If Form_Glowna.rm_Marki.Symbol = Form_Glowna.BrandC.Symbol Then
-                SetRowValues(Imposition.LayoutCalculator.PageHeight, Imposition.LayoutCalculator.PageWidth, Imposition.LayoutCalculator.PageHeight, Imposition.LayoutCalculator.PageWidth, Imposition.LayoutCalculator.PageHeight, Imposition.LayoutCalculator.PageWidth)
+                SetRowValues(Imposition.LayoutCalculator.PageSlot2, Imposition.LayoutCalculator.PageSlot1, Imposition.LayoutCalculator.PageSlot2, Imposition.LayoutCalculator.PageSlot1, Imposition.LayoutCalculator.PageSlot2, Imposition.LayoutCalculator.PageSlot1)
                 SetTurnoverRowValues(91, 27, 91, 91, 27, 91)
             End If
 
         End If
         If Imposition.LayoutCalculator.Mode = StringTable.StringTable.LookupString(76702) Then
             If Form_Glowna.rm_Marki.Symbol = Form_Glowna.BrandB.Symbol Then
-                SetRowValues(Imposition.LayoutCalculator.PageWidth, Imposition.LayoutCalculator.PageHeight, Imposition.LayoutCalculator.PageWidth, Imposition.LayoutCalculator.PageHeight, Imposition.LayoutCalculator.PageWidth, Imposition.LayoutCalculator.PageHeight)
+                SetRowValues(Imposition.LayoutCalculator.PageSlot1, Imposition.LayoutCalculator.PageSlot2, Imposition.LayoutCalculator.PageSlot1, Imposition.LayoutCalculator.PageSlot2, Imposition.LayoutCalculator.PageSlot1, Imposition.LayoutCalculator.PageSlot2)
                 SetTurnoverRowValues(27, 91, 27, 27, 91, 27)
             End If
 
             If Form_Glowna.rm_Marki.Symbol = Form_Glowna.BrandC.Symbol Then
-                SetRowValues(Imposition.LayoutCalculator.PageHeight, Imposition.LayoutCalculator.PageWidth, Imposition.LayoutCalculator.PageHeight, Imposition.LayoutCalculator.PageWidth, Imposition.LayoutCalculator.PageHeight, Imposition.LayoutCalculator.PageWidth)
+                SetRowValues(Imposition.LayoutCalculator.PageSlot2, Imposition.LayoutCalculator.PageSlot1, Imposition.LayoutCalculator.PageSlot2, Imposition.LayoutCalculator.PageSlot1, Imposition.LayoutCalculator.PageSlot2, Imposition.LayoutCalculator.PageSlot1)
                 SetTurnoverRowValues(91, 27, 91, 91, 27, 91)
             End If
 
@@ -133,13 +133,13 @@ Partial Module BindingColorizer
             If Form_Glowna.rm_Marki.Symbol = Form_Glowna.BrandB.Symbol Then
                 ' Block layout again. BrandB gets height rows with turnover 91, which is the
                 ' opposite of the primary output for this mode. BrandC matches the primary output.
-                SetRowValues(Imposition.LayoutCalculator.PageHeight, Imposition.LayoutCalculator.PageHeight, Imposition.LayoutCalculator.PageHeight, Imposition.LayoutCalculator.PageWidth, Imposition.LayoutCalculator.PageWidth, Imposition.LayoutCalculator.PageWidth)
+                SetRowValues(Imposition.LayoutCalculator.PageSlot2, Imposition.LayoutCalculator.PageSlot2, Imposition.LayoutCalculator.PageSlot2, Imposition.LayoutCalculator.PageSlot1, Imposition.LayoutCalculator.PageSlot1, Imposition.LayoutCalculator.PageSlot1)
                 SetTurnoverRowValues(91, 91, 91, 91, 91, 91)
             End If
 
 
             If Form_Glowna.rm_Marki.Symbol = Form_Glowna.BrandC.Symbol Then
-                SetRowValues(Imposition.LayoutCalculator.PageWidth, Imposition.LayoutCalculator.PageWidth, Imposition.LayoutCalculator.PageWidth, Imposition.LayoutCalculator.PageHeight, Imposition.LayoutCalculator.PageHeight, Imposition.LayoutCalculator.PageHeight)
+                SetRowValues(Imposition.LayoutCalculator.PageSlot1, Imposition.LayoutCalculator.PageSlot1, Imposition.LayoutCalculator.PageSlot1, Imposition.LayoutCalculator.PageSlot2, Imposition.LayoutCalculator.PageSlot2, Imposition.LayoutCalculator.PageSlot2)
                 SetTurnoverRowValues(27, 27, 27, 27, 27, 27)
             End If
 
@@ -148,13 +148,13 @@ Partial Module BindingColorizer
             If Form_Glowna.rm_Marki.Symbol = Form_Glowna.BrandB.Symbol Then
                 ' The reverse of the previous mode. BrandB gets width rows with 27, and BrandC
                 ' gets height rows with 91.
-                SetRowValues(Imposition.LayoutCalculator.PageWidth, Imposition.LayoutCalculator.PageWidth, Imposition.LayoutCalculator.PageWidth, Imposition.LayoutCalculator.PageHeight, Imposition.LayoutCalculator.PageHeight, Imposition.LayoutCalculator.PageHeight)
+                SetRowValues(Imposition.LayoutCalculator.PageSlot1, Imposition.LayoutCalculator.PageSlot1, Imposition.LayoutCalculator.PageSlot1, Imposition.LayoutCalculator.PageSlot2, Imposition.LayoutCalculator.PageSlot2, Imposition.LayoutCalculator.PageSlot2)
                 SetTurnoverRowValues(27, 27, 27, 27, 27, 27)
             End If
 
 
             If Form_Glowna.rm_Marki.Symbol = Form_Glowna.BrandC.Symbol Then
-                SetRowValues(Imposition.LayoutCalculator.PageHeight, Imposition.LayoutCalculator.PageHeight, Imposition.LayoutCalculator.PageHeight, Imposition.LayoutCalculator.PageWidth, Imposition.LayoutCalculator.PageWidth, Imposition.LayoutCalculator.PageWidth)
+                SetRowValues(Imposition.LayoutCalculator.PageSlot2, Imposition.LayoutCalculator.PageSlot2, Imposition.LayoutCalculator.PageSlot2, Imposition.LayoutCalculator.PageSlot1, Imposition.LayoutCalculator.PageSlot1, Imposition.LayoutCalculator.PageSlot1)
                 SetTurnoverRowValues(91, 91, 91, 91, 91, 91)
             End If
 

@@ -17,33 +17,33 @@ Partial Module BindingColorizer
         LayoutCalculator.LastRowIndex = d - 1
         If (My.Forms.Form_Glowna.BI_KlejonaANA.Checked) Or (My.Forms.Form_Glowna.BI_ZeszytowaANA.Checked) Then
             ' CInt rounds the whole sum once, half to even. With PageCount 16, ByeCount 0 and d =
-            ' 1 this gives 9, the next lines give StripCount 8 and PageHeight 10 up to TopMargin
-            ' 13, and ColumnOffset 7 down to BottomMargin 4.
-            LayoutCalculator.PageWidth = CInt(((LayoutCalculator.PageCount / 2) - (LayoutCalculator.ByeCount / 2) + 1) + LayoutCalculator.LastRowIndex)
-            LayoutCalculator.StripCount = LayoutCalculator.PageWidth + LayoutCalculator.ByeCount - 1
-            LayoutCalculator.PageHeight = LayoutCalculator.PageWidth + 1
-            LayoutCalculator.LeftMargin = LayoutCalculator.PageHeight + 1
-            LayoutCalculator.RightMargin = LayoutCalculator.LeftMargin + 1
-            LayoutCalculator.TopMargin = LayoutCalculator.RightMargin + 1
+            ' 1 this gives 9, the next lines give PageSlot10 8 and PageSlot2 10 up to PageSlot5
+            ' 13, and PageSlot9 7 down to PageSlot6 4.
+            LayoutCalculator.PageSlot1 = CInt(((LayoutCalculator.PageCount / 2) - (LayoutCalculator.ByeCount / 2) + 1) + LayoutCalculator.LastRowIndex)
+            LayoutCalculator.PageSlot10 = LayoutCalculator.PageSlot1 + LayoutCalculator.ByeCount - 1
+            LayoutCalculator.PageSlot2 = LayoutCalculator.PageSlot1 + 1
+            LayoutCalculator.PageSlot3 = LayoutCalculator.PageSlot2 + 1
+            LayoutCalculator.PageSlot4 = LayoutCalculator.PageSlot3 + 1
+            LayoutCalculator.PageSlot5 = LayoutCalculator.PageSlot4 + 1
 
-            LayoutCalculator.ColumnOffset = LayoutCalculator.StripCount - 1
-            LayoutCalculator.RowOffset = LayoutCalculator.ColumnOffset - 1
-            LayoutCalculator.SheetCount = LayoutCalculator.RowOffset - 1
-            LayoutCalculator.BottomMargin = LayoutCalculator.SheetCount - 1
+            LayoutCalculator.PageSlot9 = LayoutCalculator.PageSlot10 - 1
+            LayoutCalculator.PageSlot8 = LayoutCalculator.PageSlot9 - 1
+            LayoutCalculator.PageSlot7 = LayoutCalculator.PageSlot8 - 1
+            LayoutCalculator.PageSlot6 = LayoutCalculator.PageSlot7 - 1
         End If
         ' This block runs after the ANA block, so if an ANA option is also checked, these fixed
         ' values 1 to 10 (plus LastRowIndex) replace the computed ones.
         If My.Forms.Form_Glowna.BI_KlejonaAOA.Checked Then
-            LayoutCalculator.PageWidth = 1 + LayoutCalculator.LastRowIndex
-            LayoutCalculator.PageHeight = 2 + LayoutCalculator.LastRowIndex
-            LayoutCalculator.LeftMargin = 3 + LayoutCalculator.LastRowIndex
-            LayoutCalculator.RightMargin = 4 + LayoutCalculator.LastRowIndex
-            LayoutCalculator.TopMargin = 5 + LayoutCalculator.LastRowIndex
-            LayoutCalculator.BottomMargin = 6 + LayoutCalculator.LastRowIndex
-            LayoutCalculator.SheetCount = 7 + LayoutCalculator.LastRowIndex
-            LayoutCalculator.RowOffset = 8 + LayoutCalculator.LastRowIndex
-            LayoutCalculator.ColumnOffset = 9 + LayoutCalculator.LastRowIndex
-            LayoutCalculator.StripCount = 10 + LayoutCalculator.LastRowIndex
+            LayoutCalculator.PageSlot1 = 1 + LayoutCalculator.LastRowIndex
+            LayoutCalculator.PageSlot2 = 2 + LayoutCalculator.LastRowIndex
+            LayoutCalculator.PageSlot3 = 3 + LayoutCalculator.LastRowIndex
+            LayoutCalculator.PageSlot4 = 4 + LayoutCalculator.LastRowIndex
+            LayoutCalculator.PageSlot5 = 5 + LayoutCalculator.LastRowIndex
+            LayoutCalculator.PageSlot6 = 6 + LayoutCalculator.LastRowIndex
+            LayoutCalculator.PageSlot7 = 7 + LayoutCalculator.LastRowIndex
+            LayoutCalculator.PageSlot8 = 8 + LayoutCalculator.LastRowIndex
+            LayoutCalculator.PageSlot9 = 9 + LayoutCalculator.LastRowIndex
+            LayoutCalculator.PageSlot10 = 10 + LayoutCalculator.LastRowIndex
         End If
 
         ' Both grids grow together so their row counts stay equal. Every write below targets
