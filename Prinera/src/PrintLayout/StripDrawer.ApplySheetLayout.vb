@@ -6,7 +6,7 @@ Namespace PrintLayout
 Partial Module StripDrawer
 
     ''' <summary>
-    ''' Sets the four sheet margins, the four corner margins and, in single gripper mode, StripCount
+    ''' Sets the four sheet margins, the four corner bleeds and, in single gripper mode, StripCount
     ''' and StripCount2, then calls the draw routines for side d.
     ''' </summary>
     Public Sub ApplySheetLayout(ByVal d As Integer)
@@ -48,94 +48,94 @@ Partial Module StripDrawer
                 PageMarginRight = My.Settings.MarginesPrawy
             End If
 
-            ' Each corner margin picks one of four controls from the rotation stored in
+            ' Each corner bleed picks one of four controls from the rotation stored in
             ' CutMarkFlagGrid for that corner. The last index is d - 1, so d = 1 reads slot 0.
-            ' Each quarter turn moves one step along the cycle Sl, Sd, Sp, Sg. At 0, BottomMargin3
-            ' starts at Sl, BottomMargin at Sd, BottomMargin2 at Sp and TopMargin at Sg. For
-            ' example, a 180 in the corner cell gives BottomMargin3 the Sp value. A rotation other
-            ' than 0, 90, 180 or 270 leaves that margin at its previous value.
+            ' Each quarter turn moves one step along the cycle Sl, Sd, Sp, Sg. At 0, BleedLeft
+            ' starts at Sl, BleedBottom at Sd, BleedRight at Sp and BleedTop at Sg. For
+            ' example, a 180 in the corner cell gives BleedLeft the Sp value. A rotation other
+            ' than 0, 90, 180 or 270 leaves that bleed at its previous value.
             If SettingsExporter.ActiveSourceTab = StringTable.StringTable.LookupString(71346) And ImpositionState.IsGripperSingleMode = False Then
 
-                ' BottomMargin3 reads the corner cell (1, PlateRowCount).
+                ' BleedLeft reads the corner cell (1, PlateRowCount).
                 If ImpositionState.CutMarkFlagGrid(1, ImpositionState.PlateRowCount, ImpositionState.ActiveSheetIndex, d - 1) = 0 Then
-                    BottomMargin3 = Form_PasekWykonaj.NUD_Sl_i_Value
+                    BleedLeft = Form_PasekWykonaj.NUD_Sl_i_Value
                 End If
 
                 If ImpositionState.CutMarkFlagGrid(1, ImpositionState.PlateRowCount, ImpositionState.ActiveSheetIndex, d - 1) = 180 Then
-                    BottomMargin3 = Form_PasekWykonaj.NUD_Sp_i_Value
+                    BleedLeft = Form_PasekWykonaj.NUD_Sp_i_Value
                 End If
 
                 If ImpositionState.CutMarkFlagGrid(1, ImpositionState.PlateRowCount, ImpositionState.ActiveSheetIndex, d - 1) = 90 Then
-                    BottomMargin3 = Form_PasekWykonaj.NUD_Sd_i_Value
+                    BleedLeft = Form_PasekWykonaj.NUD_Sd_i_Value
                 End If
 
                 If ImpositionState.CutMarkFlagGrid(1, ImpositionState.PlateRowCount, ImpositionState.ActiveSheetIndex, d - 1) = 270 Then
-                    BottomMargin3 = Form_PasekWykonaj.NUD_Sg_i_Value
+                    BleedLeft = Form_PasekWykonaj.NUD_Sg_i_Value
                 End If
 
 
-                ' BottomMargin2 and BottomMargin both read the cell (PlateColumnsCount,
+                ' BleedRight and BleedBottom both read the cell (PlateColumnsCount,
                 ' PlateRowCount), so they always turn together and stay one step apart in the cycle.
                 If ImpositionState.CutMarkFlagGrid(ImpositionState.PlateColumnsCount, ImpositionState.PlateRowCount, ImpositionState.ActiveSheetIndex, d - 1) = 0 Then
-                    BottomMargin2 = Form_PasekWykonaj.NUD_Sp_i_Value
+                    BleedRight = Form_PasekWykonaj.NUD_Sp_i_Value
                 End If
 
                 If ImpositionState.CutMarkFlagGrid(ImpositionState.PlateColumnsCount, ImpositionState.PlateRowCount, ImpositionState.ActiveSheetIndex, d - 1) = 180 Then
-                    BottomMargin2 = Form_PasekWykonaj.NUD_Sl_i_Value
+                    BleedRight = Form_PasekWykonaj.NUD_Sl_i_Value
                 End If
 
                 If ImpositionState.CutMarkFlagGrid(ImpositionState.PlateColumnsCount, ImpositionState.PlateRowCount, ImpositionState.ActiveSheetIndex, d - 1) = 90 Then
-                    BottomMargin2 = Form_PasekWykonaj.NUD_Sg_i_Value
+                    BleedRight = Form_PasekWykonaj.NUD_Sg_i_Value
                 End If
 
                 If ImpositionState.CutMarkFlagGrid(ImpositionState.PlateColumnsCount, ImpositionState.PlateRowCount, ImpositionState.ActiveSheetIndex, d - 1) = 270 Then
-                    BottomMargin2 = Form_PasekWykonaj.NUD_Sd_i_Value
+                    BleedRight = Form_PasekWykonaj.NUD_Sd_i_Value
                 End If
 
 
-                ' TopMargin reads the corner cell (PlateColumnsCount, 1).
+                ' BleedTop reads the corner cell (PlateColumnsCount, 1).
                 If ImpositionState.CutMarkFlagGrid(ImpositionState.PlateColumnsCount, 1, ImpositionState.ActiveSheetIndex, d - 1) = 0 Then
-                    TopMargin = Form_PasekWykonaj.NUD_Sg_i_Value
+                    BleedTop = Form_PasekWykonaj.NUD_Sg_i_Value
                 End If
 
                 If ImpositionState.CutMarkFlagGrid(ImpositionState.PlateColumnsCount, 1, ImpositionState.ActiveSheetIndex, d - 1) = 180 Then
-                    TopMargin = Form_PasekWykonaj.NUD_Sd_i_Value
+                    BleedTop = Form_PasekWykonaj.NUD_Sd_i_Value
                 End If
 
                 If ImpositionState.CutMarkFlagGrid(ImpositionState.PlateColumnsCount, 1, ImpositionState.ActiveSheetIndex, d - 1) = 90 Then
-                    TopMargin = Form_PasekWykonaj.NUD_Sl_i_Value
+                    BleedTop = Form_PasekWykonaj.NUD_Sl_i_Value
                 End If
 
                 If ImpositionState.CutMarkFlagGrid(ImpositionState.PlateColumnsCount, 1, ImpositionState.ActiveSheetIndex, d - 1) = 270 Then
-                    TopMargin = Form_PasekWykonaj.NUD_Sp_i_Value
+                    BleedTop = Form_PasekWykonaj.NUD_Sp_i_Value
                 End If
 
 
                 If ImpositionState.CutMarkFlagGrid(ImpositionState.PlateColumnsCount, ImpositionState.PlateRowCount, ImpositionState.ActiveSheetIndex, d - 1) = 0 Then
-                    BottomMargin = Form_PasekWykonaj.NUD_Sd_i_Value
+                    BleedBottom = Form_PasekWykonaj.NUD_Sd_i_Value
                 End If
 
                 If ImpositionState.CutMarkFlagGrid(ImpositionState.PlateColumnsCount, ImpositionState.PlateRowCount, ImpositionState.ActiveSheetIndex, d - 1) = 180 Then
-                    BottomMargin = Form_PasekWykonaj.NUD_Sg_i_Value
+                    BleedBottom = Form_PasekWykonaj.NUD_Sg_i_Value
                 End If
 
                 If ImpositionState.CutMarkFlagGrid(ImpositionState.PlateColumnsCount, ImpositionState.PlateRowCount, ImpositionState.ActiveSheetIndex, d - 1) = 90 Then
-                    BottomMargin = Form_PasekWykonaj.NUD_Sp_i_Value
+                    BleedBottom = Form_PasekWykonaj.NUD_Sp_i_Value
                 End If
 
                 If ImpositionState.CutMarkFlagGrid(ImpositionState.PlateColumnsCount, ImpositionState.PlateRowCount, ImpositionState.ActiveSheetIndex, d - 1) = 270 Then
-                    BottomMargin = Form_PasekWykonaj.NUD_Sl_i_Value
+                    BleedBottom = Form_PasekWykonaj.NUD_Sl_i_Value
                 End If
 
             End If
 
-            ' In single gripper mode rotation is not consulted, and all four corner margins take
+            ' In single gripper mode rotation is not consulted, and all four corner bleeds take
             ' the one NUD_Sl_i value from the main form.
             If SettingsExporter.ActiveSourceTab = StringTable.StringTable.LookupString(71346) And ImpositionState.IsGripperSingleMode = True Then
-                BottomMargin3 = Form_Glowna.NUD_Sl_i.Value
-                BottomMargin2 = Form_Glowna.NUD_Sl_i.Value
-                TopMargin = Form_Glowna.NUD_Sl_i.Value
-                BottomMargin = Form_Glowna.NUD_Sl_i.Value
+                BleedLeft = Form_Glowna.NUD_Sl_i.Value
+                BleedRight = Form_Glowna.NUD_Sl_i.Value
+                BleedTop = Form_Glowna.NUD_Sl_i.Value
+                BleedBottom = Form_Glowna.NUD_Sl_i.Value
 
             End If
 
@@ -360,7 +360,7 @@ Partial Module StripDrawer
                 End If
 
                 ' Each corner reselects _columnIndex from ButtonX_2 through ButtonX_16 with its
-                ' own table; for BottomMargin3 the table is 1, 1, 3, 4, 5. If several buttons are
+                ' own table; for BleedLeft the table is 1, 1, 3, 4, 5. If several buttons are
                 ' checked, the last matching If wins. If none is checked, _columnIndex keeps its
                 ' earlier value.
                 If Form_Glowna.ButtonX_2.Checked = True Then
@@ -385,48 +385,48 @@ Partial Module StripDrawer
                 ' The parity cell is addressed by integer column _columnIndex + 4 in Skladka_M,
                 ' while Obroty_M is addressed by the column named _columnIndex.ToString. With
                 ' ButtonX_8 checked here, parity comes from column 7 and rotation from the column
-                ' named "3". For BottomMargin3 and BottomMargin2, an odd value swaps the controls
+                ' named "3". For BleedLeft and BleedRight, an odd value swaps the controls
                 ' for codes 0 and 18 and leaves 91 and 27 as they are. Codes other than 0, 18, 91
-                ' and 27 leave the margin unchanged.
+                ' and 27 leave the bleed unchanged.
                 If Form_Glowna.DataGridView_Skladka_M.Item((_columnIndex + 4), PageIndex).Value Mod 2 = 0 Then
 
                     If Form_Glowna.DataGridView_Obroty_M.Item(_columnIndex.ToString, PageIndex).Value = 0 Then
-                        BottomMargin3 = Form_Glowna.NUD_Sz_m.Value
+                        BleedLeft = Form_Glowna.NUD_Sz_m.Value
                     End If
 
                     If Form_Glowna.DataGridView_Obroty_M.Item(_columnIndex.ToString, PageIndex).Value = 18 Then
-                        BottomMargin3 = Form_Glowna.NUD_Sw_m.Value
+                        BleedLeft = Form_Glowna.NUD_Sw_m.Value
                     End If
 
                     If Form_Glowna.DataGridView_Obroty_M.Item(_columnIndex.ToString, PageIndex).Value = 91 Then
-                        BottomMargin3 = Form_Glowna.NUD_Sd_m.Value
+                        BleedLeft = Form_Glowna.NUD_Sd_m.Value
                     End If
 
                     If Form_Glowna.DataGridView_Obroty_M.Item(_columnIndex.ToString, PageIndex).Value = 27 Then
-                        BottomMargin3 = Form_Glowna.NUD_Sg_m.Value
+                        BleedLeft = Form_Glowna.NUD_Sg_m.Value
                     End If
 
                 Else
 
                     If Form_Glowna.DataGridView_Obroty_M.Item(_columnIndex.ToString, PageIndex).Value = 0 Then
-                        BottomMargin3 = Form_Glowna.NUD_Sw_m.Value
+                        BleedLeft = Form_Glowna.NUD_Sw_m.Value
                     End If
 
                     If Form_Glowna.DataGridView_Obroty_M.Item(_columnIndex.ToString, PageIndex).Value = 18 Then
-                        BottomMargin3 = Form_Glowna.NUD_Sz_m.Value
+                        BleedLeft = Form_Glowna.NUD_Sz_m.Value
                     End If
 
                     If Form_Glowna.DataGridView_Obroty_M.Item(_columnIndex.ToString, PageIndex).Value = 91 Then
-                        BottomMargin3 = Form_Glowna.NUD_Sd_m.Value
+                        BleedLeft = Form_Glowna.NUD_Sd_m.Value
                     End If
 
                     If Form_Glowna.DataGridView_Obroty_M.Item(_columnIndex.ToString, PageIndex).Value = 27 Then
-                        BottomMargin3 = Form_Glowna.NUD_Sg_m.Value
+                        BleedLeft = Form_Glowna.NUD_Sg_m.Value
                     End If
 
                 End If
 
-                ' BottomMargin2 uses the table 1, 2, 4, 6, 8. BottomMargin uses the same table, so
+                ' BleedRight uses the table 1, 2, 4, 6, 8. BleedBottom uses the same table, so
                 ' both read the same Obroty_M and Skladka_M cells.
                 If Form_Glowna.ButtonX_2.Checked = True Then
                     _columnIndex = 1
@@ -451,42 +451,42 @@ Partial Module StripDrawer
                 If Form_Glowna.DataGridView_Skladka_M.Item((_columnIndex + 4), PageIndex).Value Mod 2 = 0 Then
 
                     If Form_Glowna.DataGridView_Obroty_M.Item(_columnIndex.ToString, PageIndex).Value = 0 Then
-                        BottomMargin2 = Form_Glowna.NUD_Sw_m.Value
+                        BleedRight = Form_Glowna.NUD_Sw_m.Value
                     End If
 
                     If Form_Glowna.DataGridView_Obroty_M.Item(_columnIndex.ToString, PageIndex).Value = 18 Then
-                        BottomMargin2 = Form_Glowna.NUD_Sz_m.Value
+                        BleedRight = Form_Glowna.NUD_Sz_m.Value
                     End If
 
                     If Form_Glowna.DataGridView_Obroty_M.Item(_columnIndex.ToString, PageIndex).Value = 91 Then
-                        BottomMargin2 = Form_Glowna.NUD_Sg_m.Value
+                        BleedRight = Form_Glowna.NUD_Sg_m.Value
                     End If
 
                     If Form_Glowna.DataGridView_Obroty_M.Item(_columnIndex.ToString, PageIndex).Value = 27 Then
-                        BottomMargin2 = Form_Glowna.NUD_Sd_m.Value
+                        BleedRight = Form_Glowna.NUD_Sd_m.Value
                     End If
 
                 Else
 
                     If Form_Glowna.DataGridView_Obroty_M.Item(_columnIndex.ToString, PageIndex).Value = 0 Then
-                        BottomMargin2 = Form_Glowna.NUD_Sz_m.Value
+                        BleedRight = Form_Glowna.NUD_Sz_m.Value
                     End If
 
                     If Form_Glowna.DataGridView_Obroty_M.Item(_columnIndex.ToString, PageIndex).Value = 18 Then
-                        BottomMargin2 = Form_Glowna.NUD_Sw_m.Value
+                        BleedRight = Form_Glowna.NUD_Sw_m.Value
                     End If
 
                     If Form_Glowna.DataGridView_Obroty_M.Item(_columnIndex.ToString, PageIndex).Value = 91 Then
-                        BottomMargin2 = Form_Glowna.NUD_Sg_m.Value
+                        BleedRight = Form_Glowna.NUD_Sg_m.Value
                     End If
 
                     If Form_Glowna.DataGridView_Obroty_M.Item(_columnIndex.ToString, PageIndex).Value = 27 Then
-                        BottomMargin2 = Form_Glowna.NUD_Sd_m.Value
+                        BleedRight = Form_Glowna.NUD_Sd_m.Value
                     End If
 
                 End If
 
-                ' TopMargin uses the table 1, 2, 2, 3, 4.
+                ' BleedTop uses the table 1, 2, 2, 3, 4.
                 If Form_Glowna.ButtonX_2.Checked = True Then
                     _columnIndex = 1
                 End If
@@ -508,40 +508,40 @@ Partial Module StripDrawer
                 End If
 
 
-                ' For TopMargin and BottomMargin, parity swaps the controls for codes 91 and 27
+                ' For BleedTop and BleedBottom, parity swaps the controls for codes 91 and 27
                 ' instead, and codes 0 and 18 map the same way on both parities.
                 If Form_Glowna.DataGridView_Skladka_M.Item((_columnIndex + 4), PageIndex).Value Mod 2 = 0 Then
                     If Form_Glowna.DataGridView_Obroty_M.Item(_columnIndex.ToString, PageIndex).Value = 0 Then
-                        TopMargin = Form_Glowna.NUD_Sg_m.Value
+                        BleedTop = Form_Glowna.NUD_Sg_m.Value
                     End If
 
                     If Form_Glowna.DataGridView_Obroty_M.Item(_columnIndex.ToString, PageIndex).Value = 18 Then
-                        TopMargin = Form_Glowna.NUD_Sd_m.Value
+                        BleedTop = Form_Glowna.NUD_Sd_m.Value
                     End If
 
                     If Form_Glowna.DataGridView_Obroty_M.Item(_columnIndex.ToString, PageIndex).Value = 91 Then
-                        TopMargin = Form_Glowna.NUD_Sz_m.Value
+                        BleedTop = Form_Glowna.NUD_Sz_m.Value
                     End If
 
                     If Form_Glowna.DataGridView_Obroty_M.Item(_columnIndex.ToString, PageIndex).Value = 27 Then
-                        TopMargin = Form_Glowna.NUD_Sw_m.Value
+                        BleedTop = Form_Glowna.NUD_Sw_m.Value
                     End If
                 Else
 
                     If Form_Glowna.DataGridView_Obroty_M.Item(_columnIndex.ToString, PageIndex).Value = 0 Then
-                        TopMargin = Form_Glowna.NUD_Sg_m.Value
+                        BleedTop = Form_Glowna.NUD_Sg_m.Value
                     End If
 
                     If Form_Glowna.DataGridView_Obroty_M.Item(_columnIndex.ToString, PageIndex).Value = 18 Then
-                        TopMargin = Form_Glowna.NUD_Sd_m.Value
+                        BleedTop = Form_Glowna.NUD_Sd_m.Value
                     End If
 
                     If Form_Glowna.DataGridView_Obroty_M.Item(_columnIndex.ToString, PageIndex).Value = 91 Then
-                        TopMargin = Form_Glowna.NUD_Sw_m.Value
+                        BleedTop = Form_Glowna.NUD_Sw_m.Value
                     End If
 
                     If Form_Glowna.DataGridView_Obroty_M.Item(_columnIndex.ToString, PageIndex).Value = 27 Then
-                        TopMargin = Form_Glowna.NUD_Sz_m.Value
+                        BleedTop = Form_Glowna.NUD_Sz_m.Value
                     End If
                 End If
 
@@ -569,36 +569,36 @@ Partial Module StripDrawer
                 ' returns.
                 If Form_Glowna.DataGridView_Skladka_M.Item((_columnIndex + 4), PageIndex).Value Mod 2 = 0 Then
                     If Form_Glowna.DataGridView_Obroty_M.Item(_columnIndex.ToString, PageIndex).Value = 0 Then
-                        BottomMargin = Form_Glowna.NUD_Sd_m.Value
+                        BleedBottom = Form_Glowna.NUD_Sd_m.Value
                     End If
 
                     If Form_Glowna.DataGridView_Obroty_M.Item(_columnIndex.ToString, PageIndex).Value = 18 Then
-                        BottomMargin = Form_Glowna.NUD_Sg_m.Value
+                        BleedBottom = Form_Glowna.NUD_Sg_m.Value
                     End If
 
                     If Form_Glowna.DataGridView_Obroty_M.Item(_columnIndex.ToString, PageIndex).Value = 91 Then
-                        BottomMargin = Form_Glowna.NUD_Sw_m.Value
+                        BleedBottom = Form_Glowna.NUD_Sw_m.Value
                     End If
 
                     If Form_Glowna.DataGridView_Obroty_M.Item(_columnIndex.ToString, PageIndex).Value = 27 Then
-                        BottomMargin = Form_Glowna.NUD_Sz_m.Value
+                        BleedBottom = Form_Glowna.NUD_Sz_m.Value
                     End If
                 Else
 
                     If Form_Glowna.DataGridView_Obroty_M.Item(_columnIndex.ToString, PageIndex).Value = 0 Then
-                        BottomMargin = Form_Glowna.NUD_Sd_m.Value
+                        BleedBottom = Form_Glowna.NUD_Sd_m.Value
                     End If
 
                     If Form_Glowna.DataGridView_Obroty_M.Item(_columnIndex.ToString, PageIndex).Value = 18 Then
-                        BottomMargin = Form_Glowna.NUD_Sg_m.Value
+                        BleedBottom = Form_Glowna.NUD_Sg_m.Value
                     End If
 
                     If Form_Glowna.DataGridView_Obroty_M.Item(_columnIndex.ToString, PageIndex).Value = 91 Then
-                        BottomMargin = Form_Glowna.NUD_Sz_m.Value
+                        BleedBottom = Form_Glowna.NUD_Sz_m.Value
                     End If
 
                     If Form_Glowna.DataGridView_Obroty_M.Item(_columnIndex.ToString, PageIndex).Value = 27 Then
-                        BottomMargin = Form_Glowna.NUD_Sw_m.Value
+                        BleedBottom = Form_Glowna.NUD_Sw_m.Value
                     End If
 
                 End If

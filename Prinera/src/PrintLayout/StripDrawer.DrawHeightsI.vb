@@ -7,7 +7,7 @@ Partial Module StripDrawer
 #Region "Poziome"
     ''' <summary>
     ''' d is the 1-based side number, and every grid is indexed with d - 1. PageMarginLeft, PageMarginTop,
-    ''' PageMarginBottom, TopMargin and BottomMargin are only read here, so they must be set before the
+    ''' PageMarginBottom, BleedTop and BleedBottom are only read here, so they must be set before the
     ''' call.
     ''' </summary>
     Public Sub DrawHeightsI(ByVal d As Integer) 'sloty z biekami
@@ -69,9 +69,9 @@ Partial Module StripDrawer
         BaseX = PageMarginLeft + ImpositionState.PaperWidthAdjust - ImpositionState.ScaleX - ImpositionState.SheetOffsetX - ImpositionState.SideMarginMarkLength - 10 - 13
 
         If Znaczniki_Paski.SB_PasekNaGorze.Value And Znaczniki_Paski.sb_PASKI.Value Then
-            DrawVerticalRuler("3", BaseX, 0, PageMarginTop + SettingsExporter.ColorBarHeightMm + Convert.ToSingle(Znaczniki_Paski.nud_OdsuniecieBrodzikow.Value) + ImpositionState.SheetOffsetY + ImpositionState.PlateIndexB + TopMargin)
+            DrawVerticalRuler("3", BaseX, 0, PageMarginTop + SettingsExporter.ColorBarHeightMm + Convert.ToSingle(Znaczniki_Paski.nud_OdsuniecieBrodzikow.Value) + ImpositionState.SheetOffsetY + ImpositionState.PlateIndexB + BleedTop)
         Else
-            DrawVerticalRuler("3", BaseX, 0, PageMarginTop + ImpositionState.SheetOffsetY + ImpositionState.PlateIndexB + TopMargin)
+            DrawVerticalRuler("3", BaseX, 0, PageMarginTop + ImpositionState.SheetOffsetY + ImpositionState.PlateIndexB + BleedTop)
         End If
 
         ' The loop stops at PlateRowCount - 1 because each pass reads strip i + 1. The last strip's
@@ -121,18 +121,18 @@ Partial Module StripDrawer
 
         DrawVerticalRuler("3", BaseX, CurrentY, ImpositionState.OffsetGrid(ImpositionState.PlateRowCount, d - 1))
         If Znaczniki_Paski.SB_PasekNaDole.Value And Znaczniki_Paski.sb_PASKI.Value Then
-            DrawVerticalRuler("3", BaseX, CurrentY, BottomMargin + ImpositionState.CellHeightGrid(ImpositionState.PlateRowCount, d - 1) + PageMarginBottom + SettingsExporter.ColorBarHeightMm + Convert.ToSingle(Znaczniki_Paski.nud_OdsuniecieBrodzikow.Value) + ImpositionState.SheetOffsetY + ImpositionState.PlateIndexC)
+            DrawVerticalRuler("3", BaseX, CurrentY, BleedBottom + ImpositionState.CellHeightGrid(ImpositionState.PlateRowCount, d - 1) + PageMarginBottom + SettingsExporter.ColorBarHeightMm + Convert.ToSingle(Znaczniki_Paski.nud_OdsuniecieBrodzikow.Value) + ImpositionState.SheetOffsetY + ImpositionState.PlateIndexC)
         Else
-            DrawVerticalRuler("3", BaseX, CurrentY, BottomMargin + ImpositionState.CellHeightGrid(ImpositionState.PlateRowCount, d - 1) + PageMarginBottom + ImpositionState.SheetOffsetY + ImpositionState.PlateIndexC)
+            DrawVerticalRuler("3", BaseX, CurrentY, BleedBottom + ImpositionState.CellHeightGrid(ImpositionState.PlateRowCount, d - 1) + PageMarginBottom + ImpositionState.SheetOffsetY + ImpositionState.PlateIndexC)
         End If
 
 
         If Znaczniki_Paski.SB_PasekNaGorze.Value And Znaczniki_Paski.sb_PASKI.Value Then
-            ' This is the same overall length with both margins removed, for example 215 - 8 - 8 =
-            ' 199, and it starts TopMargin lower.
-            DrawVerticalRuler("3", BaseX + 6, PageMarginTop + SettingsExporter.ColorBarHeightMm + Convert.ToSingle(Znaczniki_Paski.nud_OdsuniecieBrodzikow.Value) + ImpositionState.SheetOffsetY + ImpositionState.PlateIndexB + TopMargin, Odsunecie + SettingsExporter.StripHeightLimit - TopMargin - BottomMargin)
+            ' This is the same overall length with both bleeds removed, for example 215 - 8 - 8 =
+            ' 199, and it starts BleedTop lower.
+            DrawVerticalRuler("3", BaseX + 6, PageMarginTop + SettingsExporter.ColorBarHeightMm + Convert.ToSingle(Znaczniki_Paski.nud_OdsuniecieBrodzikow.Value) + ImpositionState.SheetOffsetY + ImpositionState.PlateIndexB + BleedTop, Odsunecie + SettingsExporter.StripHeightLimit - BleedTop - BleedBottom)
         Else
-            DrawVerticalRuler("3", BaseX + 6, PageMarginTop + ImpositionState.SheetOffsetY + ImpositionState.PlateIndexB + TopMargin, Odsunecie + SettingsExporter.StripHeightLimit - TopMargin - BottomMargin)
+            DrawVerticalRuler("3", BaseX + 6, PageMarginTop + ImpositionState.SheetOffsetY + ImpositionState.PlateIndexB + BleedTop, Odsunecie + SettingsExporter.StripHeightLimit - BleedTop - BleedBottom)
         End If
 
         ' The third column sits 20 units right of the first and splits the top and bottom offsets

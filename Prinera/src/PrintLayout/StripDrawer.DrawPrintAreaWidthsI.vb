@@ -73,7 +73,7 @@ Partial Module StripDrawer
         End If
 
         DrawHorizontalRuler(StringTable.StringTable.LookupString(56918), 0, CurrentY,
-                      PageMarginLeft + ImpositionState.ScaleX + ImpositionState.SheetOffsetX + ImpositionState.SideMarginMarkLength + BottomMargin3)
+                      PageMarginLeft + ImpositionState.ScaleX + ImpositionState.SheetOffsetX + ImpositionState.SideMarginMarkLength + BleedLeft)
         For i As Integer = 1 To ImpositionState.PlateColumnsCount - 1
             ' The rotation of column i (0, 90, 180 or 270) picks which spacing lies on its right:
             ' 180 swaps the left and right values, and 90 and 270 use Sg and Sd. Any other angle
@@ -134,11 +134,11 @@ Partial Module StripDrawer
         DrawHorizontalRuler(StringTable.StringTable.LookupString(56918), BaseX, CurrentY,
                       RightSpacing + ImpositionState.CellWidthGrid(ImpositionState.PlateColumnsCount, d - 1) + PageMarginRight _
                       + ImpositionState.ScaleX + ImpositionState.SheetOffsetX + ImpositionState.SideMarginMarkLength)
-        ' Starts after BottomMargin3 and is shortened by BottomMargin3 + BottomMargin2 so it
+        ' Starts after BleedLeft and is shortened by BleedLeft + BleedRight so it
         ' matches the bottom layout.
         DrawHorizontalRuler(StringTable.StringTable.LookupString(56918),
-                      PageMarginLeft + ImpositionState.ScaleX + ImpositionState.SheetOffsetX + ImpositionState.SideMarginMarkLength + BottomMargin3,
-                      CurrentY + 6, Temp_A4 - BottomMargin3 - BottomMargin2 + SettingsExporter.XPosition)
+                      PageMarginLeft + ImpositionState.ScaleX + ImpositionState.SheetOffsetX + ImpositionState.SideMarginMarkLength + BleedLeft,
+                      CurrentY + 6, Temp_A4 - BleedLeft - BleedRight + SettingsExporter.XPosition)
 
         CurrentY = PageMarginTop + SettingsExporter.ColorBarHeightMm + CSng(Znaczniki_Paski.nud_OdsuniecieBrodzikow.Value) _
         + ImpositionState.SheetOffsetY + ImpositionState.PlateIndexB + 10 + 15

@@ -41,7 +41,7 @@ Partial Module StripDrawer
         ' When the bottom bar is shown, the bottom row moves up by the same two amounts.
         If Znaczniki_Paski.SB_PasekNaDole.Value And Znaczniki_Paski.sb_PASKI.Value Then CurrentY = CurrentY - SettingsExporter.ColorBarHeightMm - Convert.ToSingle(Znaczniki_Paski.nud_OdsuniecieBrodzikow.Value)
 
-        DrawHorizontalRuler("ObszarRysowania", 0, CurrentY, PageMarginLeft + ImpositionState.ScaleX + ImpositionState.SheetOffsetX + ImpositionState.SideMarginMarkLength + BottomMargin3)
+        DrawHorizontalRuler("ObszarRysowania", 0, CurrentY, PageMarginLeft + ImpositionState.ScaleX + ImpositionState.SheetOffsetX + ImpositionState.SideMarginMarkLength + BleedLeft)
 
 
         '----------------------------------- 4 -----------------------------------
@@ -66,7 +66,7 @@ Partial Module StripDrawer
         ' CellWidthGrid is indexed with d - 1, so d is 1-based.
         DrawHorizontalRuler("ObszarRysowania", BaseX, CurrentY, RightSpacing + ImpositionState.CellWidthGrid(ImpositionState.PlateColumnsCount, d - 1) + PageMarginRight + ImpositionState.ScaleX + ImpositionState.SheetOffsetX + ImpositionState.SideMarginMarkLength)
 
-        DrawHorizontalRuler("ObszarRysowania", PageMarginLeft + ImpositionState.ScaleX + ImpositionState.SheetOffsetX + ImpositionState.SideMarginMarkLength + BottomMargin3, CurrentY + 6, WB - BottomMargin3 - BottomMargin2 + SettingsExporter.XPosition)
+        DrawHorizontalRuler("ObszarRysowania", PageMarginLeft + ImpositionState.ScaleX + ImpositionState.SheetOffsetX + ImpositionState.SideMarginMarkLength + BleedLeft, CurrentY + 6, WB - BleedLeft - BleedRight + SettingsExporter.XPosition)
 
         '----------------------------------- Ramki -----------------------------------
         CurrentY = PageMarginTop + SettingsExporter.ColorBarHeightMm + Convert.ToSingle(Znaczniki_Paski.nud_OdsuniecieBrodzikow.Value) + ImpositionState.SheetOffsetY + ImpositionState.PlateIndexB + 10 + 15

@@ -77,7 +77,7 @@ Partial Module StripDrawer
             CurrentY = CurrentY - SettingsExport.SettingsExporter.ColorBarHeightMm - Convert.ToSingle(My.Forms.Znaczniki_Paski.nud_OdsuniecieBrodzikow.Value)
         End If
 
-        DrawHorizontalRuler(My.Settings.kolor_TLO, 0, CurrentY, PageMarginLeft + App.Geometry.ImpositionState.ScaleX + App.Geometry.ImpositionState.SheetOffsetX + App.Geometry.ImpositionState.SideMarginMarkLength + BottomMargin3)
+        DrawHorizontalRuler(My.Settings.kolor_TLO, 0, CurrentY, PageMarginLeft + App.Geometry.ImpositionState.ScaleX + App.Geometry.ImpositionState.SheetOffsetX + App.Geometry.ImpositionState.SideMarginMarkLength + BleedLeft)
 
         Dim Poczotkowa_Naddatki As Integer = 0
         Dim Koncowa_Naddatki As Integer = 0
@@ -256,14 +256,14 @@ Partial Module StripDrawer
         ' reuses the width chosen for the last ii.
         If My.Forms.Form_Glowna.ButtonX_2.Checked = False Then
             DrawHorizontalRuler(My.Settings.kolor_TLO, BaseX, CurrentY, _pageWidth)
-            DrawHorizontalRuler(My.Settings.kolor_TLO, BaseX, CurrentY, BottomMargin2 + PageMarginRight + App.Geometry.ImpositionState.ScaleX + App.Geometry.ImpositionState.SheetOffsetX + App.Geometry.ImpositionState.SideMarginMarkLength)
+            DrawHorizontalRuler(My.Settings.kolor_TLO, BaseX, CurrentY, BleedRight + PageMarginRight + App.Geometry.ImpositionState.ScaleX + App.Geometry.ImpositionState.SheetOffsetX + App.Geometry.ImpositionState.SideMarginMarkLength)
             ' The length reuses lf from the top loop, so the bottom bar covers the same strip
             ' count as the top one. The bottom loop never changes lf, so without the top loop it
             ' would stay 0.
-            DrawHorizontalRuler(My.Settings.kolor_TLO, PageMarginLeft + App.Geometry.ImpositionState.ScaleX + App.Geometry.ImpositionState.SheetOffsetX + App.Geometry.ImpositionState.SideMarginMarkLength + BottomMargin3, CurrentY + 6, lf - BottomMargin3 - BottomMargin2 + SettingsExport.SettingsExporter.XPosition + Dodatek)
+            DrawHorizontalRuler(My.Settings.kolor_TLO, PageMarginLeft + App.Geometry.ImpositionState.ScaleX + App.Geometry.ImpositionState.SheetOffsetX + App.Geometry.ImpositionState.SideMarginMarkLength + BleedLeft, CurrentY + 6, lf - BleedLeft - BleedRight + SettingsExport.SettingsExporter.XPosition + Dodatek)
         Else
-            DrawHorizontalRuler(My.Settings.kolor_TLO, BaseX, CurrentY, BottomMargin2 + PageMarginRight + App.Geometry.ImpositionState.ScaleX + App.Geometry.ImpositionState.SheetOffsetX + App.Geometry.ImpositionState.SideMarginMarkLength)
-            DrawHorizontalRuler(My.Settings.kolor_TLO, PageMarginLeft + App.Geometry.ImpositionState.ScaleX + App.Geometry.ImpositionState.SheetOffsetX + App.Geometry.ImpositionState.SideMarginMarkLength + BottomMargin3, CurrentY + 6, lf - BottomMargin3 - BottomMargin2 + SettingsExport.SettingsExporter.XPosition + Dodatek)
+            DrawHorizontalRuler(My.Settings.kolor_TLO, BaseX, CurrentY, BleedRight + PageMarginRight + App.Geometry.ImpositionState.ScaleX + App.Geometry.ImpositionState.SheetOffsetX + App.Geometry.ImpositionState.SideMarginMarkLength)
+            DrawHorizontalRuler(My.Settings.kolor_TLO, PageMarginLeft + App.Geometry.ImpositionState.ScaleX + App.Geometry.ImpositionState.SheetOffsetX + App.Geometry.ImpositionState.SideMarginMarkLength + BleedLeft, CurrentY + 6, lf - BleedLeft - BleedRight + SettingsExport.SettingsExporter.XPosition + Dodatek)
         End If
         ' This row always includes ColorBarHeightMm and nud_OdsuniecieBrodzikow, whether or not the top
         ' strip is on, and adds 10 + 15.

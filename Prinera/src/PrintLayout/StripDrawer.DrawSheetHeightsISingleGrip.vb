@@ -68,9 +68,9 @@ Namespace PrintLayout
             BaseX = PageMarginLeft + ImpositionState.PaperWidthAdjust - ImpositionState.ScaleX - ImpositionState.SheetOffsetX - ImpositionState.SideMarginMarkLength - 10 - 13
 
             If Znaczniki_Paski.SB_PasekNaGorze.Value = True And Znaczniki_Paski.sb_PASKI.Value = True Then
-                DrawVerticalRuler(StringTable.StringTable.LookupString(56918), BaseX, 0, My.Settings.MarginesGorny + SettingsExporter.ColorBarHeightMm + Znaczniki_Paski.nud_OdsuniecieBrodzikow.Value + ImpositionState.SheetOffsetY + ImpositionState.PlateIndexB + TopMargin)
+                DrawVerticalRuler(StringTable.StringTable.LookupString(56918), BaseX, 0, My.Settings.MarginesGorny + SettingsExporter.ColorBarHeightMm + Znaczniki_Paski.nud_OdsuniecieBrodzikow.Value + ImpositionState.SheetOffsetY + ImpositionState.PlateIndexB + BleedTop)
             Else
-                DrawVerticalRuler(StringTable.StringTable.LookupString(56918), BaseX, 0, My.Settings.MarginesGorny + ImpositionState.SheetOffsetY + ImpositionState.PlateIndexB + TopMargin)
+                DrawVerticalRuler(StringTable.StringTable.LookupString(56918), BaseX, 0, My.Settings.MarginesGorny + ImpositionState.SheetOffsetY + ImpositionState.PlateIndexB + BleedTop)
             End If
 
 
@@ -99,17 +99,17 @@ Namespace PrintLayout
             DrawVerticalRuler(StringTable.StringTable.LookupString(56918), BaseX, CurrentY, Form_PasekWykonaj.virt_BruttoV - NextAngleOffset - CurrentAngleOffset)
 
             If Znaczniki_Paski.SB_PasekNaDole.Value = True And Znaczniki_Paski.sb_PASKI.Value = True Then
-                DrawVerticalRuler(StringTable.StringTable.LookupString(56918), BaseX, CurrentY, BottomMargin + MARGINES_DOLNY + SettingsExporter.ColorBarHeightMm + Znaczniki_Paski.nud_OdsuniecieBrodzikow.Value + ImpositionState.SheetOffsetY + ImpositionState.PlateIndexC)
+                DrawVerticalRuler(StringTable.StringTable.LookupString(56918), BaseX, CurrentY, BleedBottom + MARGINES_DOLNY + SettingsExporter.ColorBarHeightMm + Znaczniki_Paski.nud_OdsuniecieBrodzikow.Value + ImpositionState.SheetOffsetY + ImpositionState.PlateIndexC)
             Else
-                DrawVerticalRuler(StringTable.StringTable.LookupString(56918), BaseX, CurrentY, BottomMargin + MARGINES_DOLNY + ImpositionState.SheetOffsetY + ImpositionState.PlateIndexC)
+                DrawVerticalRuler(StringTable.StringTable.LookupString(56918), BaseX, CurrentY, BleedBottom + MARGINES_DOLNY + ImpositionState.SheetOffsetY + ImpositionState.PlateIndexC)
             End If
 
             If Znaczniki_Paski.SB_PasekNaGorze.Value = True And Znaczniki_Paski.sb_PASKI.Value = True Then
-                ' Unlike the left span, this one starts below TopMargin and leaves out both
-                ' TopMargin and BottomMargin.
-                DrawVerticalRuler(StringTable.StringTable.LookupString(56918), BaseX + 6, My.Settings.MarginesGorny + SettingsExporter.ColorBarHeightMm + Znaczniki_Paski.nud_OdsuniecieBrodzikow.Value + ImpositionState.SheetOffsetY + ImpositionState.PlateIndexB + TopMargin, _dh + SettingsExporter.StripHeightLimit - TopMargin - BottomMargin)
+                ' Unlike the left span, this one starts below BleedTop and leaves out both
+                ' BleedTop and BleedBottom.
+                DrawVerticalRuler(StringTable.StringTable.LookupString(56918), BaseX + 6, My.Settings.MarginesGorny + SettingsExporter.ColorBarHeightMm + Znaczniki_Paski.nud_OdsuniecieBrodzikow.Value + ImpositionState.SheetOffsetY + ImpositionState.PlateIndexB + BleedTop, _dh + SettingsExporter.StripHeightLimit - BleedTop - BleedBottom)
             Else
-                DrawVerticalRuler(StringTable.StringTable.LookupString(56918), BaseX + 6, My.Settings.MarginesGorny + ImpositionState.SheetOffsetY + ImpositionState.PlateIndexB + TopMargin, _dh + SettingsExporter.StripHeightLimit - TopMargin - BottomMargin)
+                DrawVerticalRuler(StringTable.StringTable.LookupString(56918), BaseX + 6, My.Settings.MarginesGorny + ImpositionState.SheetOffsetY + ImpositionState.PlateIndexB + BleedTop, _dh + SettingsExporter.StripHeightLimit - BleedTop - BleedBottom)
             End If
 
             '############### PASKI ###########################################

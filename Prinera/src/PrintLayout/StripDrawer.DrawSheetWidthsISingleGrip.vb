@@ -27,7 +27,7 @@ Partial Module StripDrawer
         ' The bottom row is measured upward from the adjusted paper height.
         CurrentY = My.Settings.MarginesGorny + App.Geometry.ImpositionState.PaperHeightAdjust - App.Geometry.ImpositionState.SheetOffsetY - App.Geometry.ImpositionState.PlateIndexC - 10 - 13
         If My.Forms.Znaczniki_Paski.SB_PasekNaDole.Value = True And My.Forms.Znaczniki_Paski.sb_PASKI.Value = True Then : CurrentY = CurrentY - SettingsExport.SettingsExporter.ColorBarHeightMm - Convert.ToSingle(My.Forms.Znaczniki_Paski.nud_OdsuniecieBrodzikow.Value) : End If
-        DrawHorizontalRuler(StringTable.StringTable.LookupString(56918), 0, CurrentY, My.Settings.MarginesLewy + App.Geometry.ImpositionState.ScaleX + App.Geometry.ImpositionState.SheetOffsetX + App.Geometry.ImpositionState.SideMarginMarkLength + BottomMargin3)
+        DrawHorizontalRuler(StringTable.StringTable.LookupString(56918), 0, CurrentY, My.Settings.MarginesLewy + App.Geometry.ImpositionState.ScaleX + App.Geometry.ImpositionState.SheetOffsetX + App.Geometry.ImpositionState.SideMarginMarkLength + BleedLeft)
         ' Only StripCount2 - 1 strips are drawn here. The last one follows the loop, using the
         ' spacing values set before it, also with one strip or fewer.
         RightSpacing = Convert.ToSingle(My.Forms.Form_Glowna.NUD_Sl_i.Value)
@@ -44,8 +44,8 @@ Partial Module StripDrawer
         Next
         DrawHorizontalRuler(StringTable.StringTable.LookupString(56918), BaseX, CurrentY, My.Forms.Form_PasekWykonaj.virt_BruttoH - RightSpacing - LeftSpacing)
         DrawHorizontalRuler(StringTable.StringTable.LookupString(56918), BaseX, CurrentY, RightSpacing + My.Settings.MarginesPrawy + App.Geometry.ImpositionState.ScaleX + App.Geometry.ImpositionState.SheetOffsetX + App.Geometry.ImpositionState.SideMarginMarkLength)
-        ' The bottom total excludes both bottom margins.
-        DrawHorizontalRuler(StringTable.StringTable.LookupString(56918), My.Settings.MarginesLewy + App.Geometry.ImpositionState.ScaleX + App.Geometry.ImpositionState.SheetOffsetX + App.Geometry.ImpositionState.SideMarginMarkLength + BottomMargin3, CurrentY + 6, T1 - BottomMargin3 - BottomMargin2 + SettingsExport.SettingsExporter.XPosition)
+        ' The bottom total excludes the left and right bleeds.
+        DrawHorizontalRuler(StringTable.StringTable.LookupString(56918), My.Settings.MarginesLewy + App.Geometry.ImpositionState.ScaleX + App.Geometry.ImpositionState.SheetOffsetX + App.Geometry.ImpositionState.SideMarginMarkLength + BleedLeft, CurrentY + 6, T1 - BleedLeft - BleedRight + SettingsExport.SettingsExporter.XPosition)
         ' This Y always includes the strip allowance, whichever switches are set.
         CurrentY = My.Settings.MarginesGorny + SettingsExport.SettingsExporter.ColorBarHeightMm + Convert.ToSingle(My.Forms.Znaczniki_Paski.nud_OdsuniecieBrodzikow.Value) + App.Geometry.ImpositionState.SheetOffsetY + App.Geometry.ImpositionState.PlateIndexB + 10 + 15
         BaseX = 0

@@ -97,7 +97,7 @@ Partial Module StripDrawer
         If My.Forms.Znaczniki_Paski.SB_PasekNaDole.Value = True And My.Forms.Znaczniki_Paski.sb_PASKI.Value = True Then
             CurrentY = CurrentY - (SettingsExporter.ColorBarHeightMm) - (Convert.ToSingle(My.Forms.Znaczniki_Paski.nud_OdsuniecieBrodzikow.Value))
         End If
-        DrawHorizontalRuler(StringTable.StringTable.LookupString(56918), 0.0!, CurrentY, My.Settings.MarginesLewy + ImpositionState.ScaleX + ImpositionState.SheetOffsetX + ImpositionState.SideMarginMarkLength + BottomMargin3)
+        DrawHorizontalRuler(StringTable.StringTable.LookupString(56918), 0.0!, CurrentY, My.Settings.MarginesLewy + ImpositionState.ScaleX + ImpositionState.SheetOffsetX + ImpositionState.SideMarginMarkLength + BleedLeft)
 
         ' Inclusive column range per pages-per-sheet button: 2-up and 4-up use 1..1, 8-up 3..3,
         ' 12-up 4..5 and 16-up 5..7. If several buttons are checked the later check wins; with
@@ -277,16 +277,16 @@ Partial Module StripDrawer
             DrawHorizontalRuler(StringTable.StringTable.LookupString(56918), BaseX, CurrentY, _pageWidth)
 
             ' Closing segment on the right edge.
-            DrawHorizontalRuler(StringTable.StringTable.LookupString(56918), BaseX, CurrentY, BottomMargin2 + PageMarginRight + ImpositionState.ScaleX + ImpositionState.SheetOffsetX + ImpositionState.SideMarginMarkLength)
+            DrawHorizontalRuler(StringTable.StringTable.LookupString(56918), BaseX, CurrentY, BleedRight + PageMarginRight + ImpositionState.ScaleX + ImpositionState.SheetOffsetX + ImpositionState.SideMarginMarkLength)
 
-            ' Starts BottomMargin3 further right than the top dimension line, and its length drops
-            ' BottomMargin3 and BottomMargin2 from Sadd.
-            DrawHorizontalRuler(StringTable.StringTable.LookupString(56918), My.Settings.MarginesLewy + ImpositionState.ScaleX + ImpositionState.SheetOffsetX + ImpositionState.SideMarginMarkLength + BottomMargin3, CurrentY + 6.0!, Sadd - BottomMargin3 - BottomMargin2 + SettingsExporter.XPosition + ZapasNaObciecie)
+            ' Starts BleedLeft further right than the top dimension line, and its length drops
+            ' BleedLeft and BleedRight from Sadd.
+            DrawHorizontalRuler(StringTable.StringTable.LookupString(56918), My.Settings.MarginesLewy + ImpositionState.ScaleX + ImpositionState.SheetOffsetX + ImpositionState.SideMarginMarkLength + BleedLeft, CurrentY + 6.0!, Sadd - BleedLeft - BleedRight + SettingsExporter.XPosition + ZapasNaObciecie)
         Else
-            DrawHorizontalRuler(StringTable.StringTable.LookupString(56918), BaseX, CurrentY, BottomMargin2 + PageMarginRight + ImpositionState.ScaleX + ImpositionState.SheetOffsetX + ImpositionState.SideMarginMarkLength)
+            DrawHorizontalRuler(StringTable.StringTable.LookupString(56918), BaseX, CurrentY, BleedRight + PageMarginRight + ImpositionState.ScaleX + ImpositionState.SheetOffsetX + ImpositionState.SideMarginMarkLength)
 
 
-            DrawHorizontalRuler(StringTable.StringTable.LookupString(56918), My.Settings.MarginesLewy + ImpositionState.ScaleX + ImpositionState.SheetOffsetX + ImpositionState.SideMarginMarkLength + BottomMargin3, CurrentY + 6.0!, Sadd - BottomMargin3 - BottomMargin2 + SettingsExporter.XPosition + ZapasNaObciecie)
+            DrawHorizontalRuler(StringTable.StringTable.LookupString(56918), My.Settings.MarginesLewy + ImpositionState.ScaleX + ImpositionState.SheetOffsetX + ImpositionState.SideMarginMarkLength + BleedLeft, CurrentY + 6.0!, Sadd - BleedLeft - BleedRight + SettingsExporter.XPosition + ZapasNaObciecie)
         End If
         ' Info-block row. Unlike the top row, ColorBarHeightMm and the strip offset are added regardless of
         ' the strip switches; together with the 12 added below, the fixed part is 25 + 12 = 37.

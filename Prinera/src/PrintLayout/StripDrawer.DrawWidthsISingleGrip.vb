@@ -9,9 +9,9 @@ Partial Module StripDrawer
     If My.Forms.Znaczniki_Paski.SB_PasekNaGorze.Value And My.Forms.Znaczniki_Paski.sb_PASKI.Value = True Then
         ' The offset and spacing are added only when the top strip and strips are both switched
         ' on.
-        CurrentY = PageMarginTop + SettingsExport.SettingsExporter.ColorBarHeightMm + CSng(My.Forms.Znaczniki_Paski.nud_OdsuniecieBrodzikow.Value) + App.Geometry.ImpositionState.SheetOffsetY + App.Geometry.ImpositionState.PlateIndexB + TopMargin + 7
+        CurrentY = PageMarginTop + SettingsExport.SettingsExporter.ColorBarHeightMm + CSng(My.Forms.Znaczniki_Paski.nud_OdsuniecieBrodzikow.Value) + App.Geometry.ImpositionState.SheetOffsetY + App.Geometry.ImpositionState.PlateIndexB + BleedTop + 7
     Else
-        CurrentY = PageMarginTop + App.Geometry.ImpositionState.SheetOffsetY + App.Geometry.ImpositionState.PlateIndexB + TopMargin + 7
+        CurrentY = PageMarginTop + App.Geometry.ImpositionState.SheetOffsetY + App.Geometry.ImpositionState.PlateIndexB + BleedTop + 7
     End If
 
     Dim i As Integer
@@ -47,7 +47,7 @@ Partial Module StripDrawer
 
     '***************DOLNE PASKI
     'DOL POD INDEKS
-        DrawHorizontalRuler("5918", 0, CurrentY, PageMarginLeft + App.Geometry.ImpositionState.ScaleX + App.Geometry.ImpositionState.SheetOffsetX + App.Geometry.ImpositionState.SideMarginMarkLength + BottomMargin3)
+        DrawHorizontalRuler("5918", 0, CurrentY, PageMarginLeft + App.Geometry.ImpositionState.ScaleX + App.Geometry.ImpositionState.SheetOffsetX + App.Geometry.ImpositionState.SideMarginMarkLength + BleedLeft)
         'paska krojcza
         RightSpacing = CSng(My.Forms.Form_Glowna.NUD_Sl_i.Value)
         LeftSpacing = CSng(My.Forms.Form_Glowna.NUD_Sl_i.Value)
@@ -70,7 +70,7 @@ Partial Module StripDrawer
     'PASEK BOCZNY PRAWY
     DrawHorizontalRuler("5918", BaseX, CurrentY, RightSpacing + PageMarginRight + App.Geometry.ImpositionState.ScaleX + App.Geometry.ImpositionState.SheetOffsetX + App.Geometry.ImpositionState.SideMarginMarkLength)
     'PASEK BOCZNY LEWY
-    DrawHorizontalRuler("5918", PageMarginLeft + App.Geometry.ImpositionState.ScaleX + App.Geometry.ImpositionState.SheetOffsetX + App.Geometry.ImpositionState.SideMarginMarkLength + BottomMargin3, CurrentY + 6, pozycjaY - BottomMargin3 - BottomMargin2 + SettingsExport.SettingsExporter.XPosition)
+    DrawHorizontalRuler("5918", PageMarginLeft + App.Geometry.ImpositionState.ScaleX + App.Geometry.ImpositionState.SheetOffsetX + App.Geometry.ImpositionState.SideMarginMarkLength + BleedLeft, CurrentY + 6, pozycjaY - BleedLeft - BleedRight + SettingsExport.SettingsExporter.XPosition)
 
 
     '***************NASTEPNY KRAWEDZ BRZEGU-----------------------

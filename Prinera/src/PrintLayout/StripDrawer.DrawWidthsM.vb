@@ -81,7 +81,7 @@ Partial Module StripDrawer
         If My.Forms.Znaczniki_Paski.SB_PasekNaDole.Value And My.Forms.Znaczniki_Paski.sb_PASKI.Value Then
             CurrentY = CurrentY - SettingsExport.SettingsExporter.ColorBarHeightMm - My.Forms.Znaczniki_Paski.nud_OdsuniecieBrodzikow.Value
         End If
-        DrawHorizontalRuler(StringTable.StringTable.LookupString(56918), 0, CurrentY, PageMarginLeft + App.Geometry.ImpositionState.ScaleX + App.Geometry.ImpositionState.SheetOffsetX + App.Geometry.ImpositionState.SideMarginMarkLength + BottomMargin3)
+        DrawHorizontalRuler(StringTable.StringTable.LookupString(56918), 0, CurrentY, PageMarginLeft + App.Geometry.ImpositionState.ScaleX + App.Geometry.ImpositionState.SheetOffsetX + App.Geometry.ImpositionState.SideMarginMarkLength + BleedLeft)
 
         ' A later checked button overrides an earlier one, giving the range c..s: 2 and 4 pages
         ' give 1..1, 8 gives 3..3, 12 gives 4..5 and 16 gives 5..7. With none checked, c = s = 0
@@ -251,16 +251,16 @@ Partial Module StripDrawer
         If Not My.Forms.Form_Glowna.ButtonX_2.Checked Then
 
             DrawHorizontalRuler(StringTable.StringTable.LookupString(56918), BaseX, CurrentY, _pageWidth)
-            DrawHorizontalRuler(StringTable.StringTable.LookupString(56918), BaseX, CurrentY, BottomMargin2 + PageMarginRight + App.Geometry.ImpositionState.ScaleX + App.Geometry.ImpositionState.SheetOffsetX + App.Geometry.ImpositionState.SideMarginMarkLength)
-            ' This line starts BottomMargin3 further right than the top line. It is shortened by
-            ' BottomMargin3 + BottomMargin2 so the two margin rulers are not counted twice.
-            DrawHorizontalRuler(StringTable.StringTable.LookupString(56918), PageMarginLeft + App.Geometry.ImpositionState.ScaleX + App.Geometry.ImpositionState.SheetOffsetX + App.Geometry.ImpositionState.SideMarginMarkLength + BottomMargin3, CurrentY + 6, y - BottomMargin3 - BottomMargin2 + SettingsExport.SettingsExporter.XPosition + w)
+            DrawHorizontalRuler(StringTable.StringTable.LookupString(56918), BaseX, CurrentY, BleedRight + PageMarginRight + App.Geometry.ImpositionState.ScaleX + App.Geometry.ImpositionState.SheetOffsetX + App.Geometry.ImpositionState.SideMarginMarkLength)
+            ' This line starts BleedLeft further right than the top line. It is shortened by
+            ' BleedLeft + BleedRight so the two bleed rulers are not counted twice.
+            DrawHorizontalRuler(StringTable.StringTable.LookupString(56918), PageMarginLeft + App.Geometry.ImpositionState.ScaleX + App.Geometry.ImpositionState.SheetOffsetX + App.Geometry.ImpositionState.SideMarginMarkLength + BleedLeft, CurrentY + 6, y - BleedLeft - BleedRight + SettingsExport.SettingsExporter.XPosition + w)
 
         Else
 
             ' With 2 pages, the repeated _pageWidth ruler is left out.
-            DrawHorizontalRuler(StringTable.StringTable.LookupString(56918), BaseX, CurrentY, BottomMargin2 + PageMarginRight + App.Geometry.ImpositionState.ScaleX + App.Geometry.ImpositionState.SheetOffsetX + App.Geometry.ImpositionState.SideMarginMarkLength)
-            DrawHorizontalRuler(StringTable.StringTable.LookupString(56918), PageMarginLeft + App.Geometry.ImpositionState.ScaleX + App.Geometry.ImpositionState.SheetOffsetX + App.Geometry.ImpositionState.SideMarginMarkLength + BottomMargin3, CurrentY + 6, y - BottomMargin3 - BottomMargin2 + SettingsExport.SettingsExporter.XPosition + w)
+            DrawHorizontalRuler(StringTable.StringTable.LookupString(56918), BaseX, CurrentY, BleedRight + PageMarginRight + App.Geometry.ImpositionState.ScaleX + App.Geometry.ImpositionState.SheetOffsetX + App.Geometry.ImpositionState.SideMarginMarkLength)
+            DrawHorizontalRuler(StringTable.StringTable.LookupString(56918), PageMarginLeft + App.Geometry.ImpositionState.ScaleX + App.Geometry.ImpositionState.SheetOffsetX + App.Geometry.ImpositionState.SideMarginMarkLength + BleedLeft, CurrentY + 6, y - BleedLeft - BleedRight + SettingsExport.SettingsExporter.XPosition + w)
         End If
 
         ' Unlike the first row, this row always includes the bar height and offset, whatever the

@@ -36,10 +36,10 @@ Partial Module StripDrawer
     Private RightSpacing As Single = 0
     Private NextAngleOffset As Single = 0
     Private CurrentAngleOffset As Single = 0
-    Private BottomMargin3 As Single = 0
-    Private TopMargin As Single = 0
-    Private BottomMargin2 As Single = 0
-    Private BottomMargin As Single = 0
+    Private BleedLeft As Single = 0
+    Private BleedTop As Single = 0
+    Private BleedRight As Single = 0
+    Private BleedBottom As Single = 0
     Private _indentWidth As Single = 0
     Private MiddleLabelY As Single = 0
     Private PageMarginTop As Single = 0
