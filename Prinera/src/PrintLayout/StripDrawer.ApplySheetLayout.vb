@@ -6,8 +6,8 @@ Namespace PrintLayout
 Partial Module StripDrawer
 
     ''' <summary>
-    ''' Sets the four sheet margins, the four corner bleeds and, in single gripper mode, StripCount
-    ''' and StripCount2, then calls the draw routines for side d.
+    ''' Sets the four sheet margins, the four corner bleeds and, in single gripper mode, StripRowCount
+    ''' and StripColumnCount, then calls the draw routines for side d.
     ''' </summary>
     Public Sub ApplySheetLayout(ByVal d As Integer)
         Dim sorted As Boolean = False
@@ -143,76 +143,76 @@ Partial Module StripDrawer
             ' character that matches none of the looked-up strings, therefore leaves both at 0
             ' instead of at an earlier sheet's values.
             If SettingsExporter.ActiveSourceTab = StringTable.StringTable.LookupString(71346) And ImpositionState.IsGripperSingleMode = True Then
-                StripCount2 = 0
-                StripCount = 0
+                StripColumnCount = 0
+                StripRowCount = 0
                 ' Only the last character of FormatName is matched. Within FoldType 1 the pair
-                ' (StripCount2, StripCount) runs 8×8, 8×4, 4×4, 4×2, 2×2, 2×1, 1×1, halving the
+                ' (StripColumnCount, StripRowCount) runs 8×8, 8×4, 4×4, 4×2, 2×2, 2×1, 1×1, halving the
                 ' product at each entry. The custom-format checks come after the name checks, so a
                 ' custom format always gets 4 and 6 whatever its last character.
                 If SheetData.FoldType = 1 Then
 
                     If Microsoft.VisualBasic.Right(SheetData.FormatName, 1) = StringTable.StringTable.LookupString(49128) Then
-                        StripCount2 = 8
+                        StripColumnCount = 8
                     End If
 
                     If Microsoft.VisualBasic.Right(SheetData.FormatName, 1) = StringTable.StringTable.LookupString(49128) Then
-                        StripCount = 8
+                        StripRowCount = 8
                     End If
 
                     If Microsoft.VisualBasic.Right(SheetData.FormatName, 1) = StringTable.StringTable.LookupString(49108) Then
-                        StripCount2 = 8
+                        StripColumnCount = 8
                     End If
 
                     If Microsoft.VisualBasic.Right(SheetData.FormatName, 1) = StringTable.StringTable.LookupString(49108) Then
-                        StripCount = 4
+                        StripRowCount = 4
                     End If
 
                     If Microsoft.VisualBasic.Right(SheetData.FormatName, 1) = StringTable.StringTable.LookupString(49088) Then
-                        StripCount2 = 4
+                        StripColumnCount = 4
                     End If
 
                     If Microsoft.VisualBasic.Right(SheetData.FormatName, 1) = StringTable.StringTable.LookupString(49088) Then
-                        StripCount = 4
+                        StripRowCount = 4
                     End If
 
                     If Microsoft.VisualBasic.Right(SheetData.FormatName, 1) = StringTable.StringTable.LookupString(49068) Then
-                        StripCount2 = 4
+                        StripColumnCount = 4
                     End If
 
                     If Microsoft.VisualBasic.Right(SheetData.FormatName, 1) = StringTable.StringTable.LookupString(49068) Then
-                        StripCount = 2
+                        StripRowCount = 2
                     End If
 
                     If Microsoft.VisualBasic.Right(SheetData.FormatName, 1) = StringTable.StringTable.LookupString(49048) Then
-                        StripCount2 = 2
+                        StripColumnCount = 2
                     End If
 
                     If Microsoft.VisualBasic.Right(SheetData.FormatName, 1) = StringTable.StringTable.LookupString(49048) Then
-                        StripCount = 2
+                        StripRowCount = 2
                     End If
 
                     If Microsoft.VisualBasic.Right(SheetData.FormatName, 1) = StringTable.StringTable.LookupString(49028) Then
-                        StripCount2 = 2
+                        StripColumnCount = 2
                     End If
 
                     If Microsoft.VisualBasic.Right(SheetData.FormatName, 1) = StringTable.StringTable.LookupString(49028) Then
-                        StripCount = 1
+                        StripRowCount = 1
                     End If
 
                     If Microsoft.VisualBasic.Right(SheetData.FormatName, 1) = StringTable.StringTable.LookupString(49008) Then
-                        StripCount2 = 1
+                        StripColumnCount = 1
                     End If
 
                     If Microsoft.VisualBasic.Right(SheetData.FormatName, 1) = StringTable.StringTable.LookupString(49008) Then
-                        StripCount = 1
+                        StripRowCount = 1
                     End If
 
                     If SheetData.IsCustomFormat = True Then
-                        StripCount2 = 4
+                        StripColumnCount = 4
                     End If
 
                     If SheetData.IsCustomFormat = True Then
-                        StripCount = 6
+                        StripRowCount = 6
                     End If
 
                 End If
@@ -221,108 +221,108 @@ Partial Module StripDrawer
                 ' formats get 6 and 2.
                 If SheetData.FoldType = 2 Then
                     If Microsoft.VisualBasic.Right(SheetData.FormatName, 1) = StringTable.StringTable.LookupString(49128) Then
-                        StripCount2 = 8
+                        StripColumnCount = 8
                     End If
 
                     If Microsoft.VisualBasic.Right(SheetData.FormatName, 1) = StringTable.StringTable.LookupString(49128) Then
-                        StripCount = 4
+                        StripRowCount = 4
                     End If
 
                     If Microsoft.VisualBasic.Right(SheetData.FormatName, 1) = StringTable.StringTable.LookupString(49108) Then
-                        StripCount2 = 4
+                        StripColumnCount = 4
                     End If
 
                     If Microsoft.VisualBasic.Right(SheetData.FormatName, 1) = StringTable.StringTable.LookupString(49108) Then
-                        StripCount = 4
+                        StripRowCount = 4
                     End If
 
                     If Microsoft.VisualBasic.Right(SheetData.FormatName, 1) = StringTable.StringTable.LookupString(49088) Then
-                        StripCount2 = 4
+                        StripColumnCount = 4
                     End If
 
                     If Microsoft.VisualBasic.Right(SheetData.FormatName, 1) = StringTable.StringTable.LookupString(49088) Then
-                        StripCount = 2
+                        StripRowCount = 2
                     End If
 
                     If Microsoft.VisualBasic.Right(SheetData.FormatName, 1) = StringTable.StringTable.LookupString(49068) Then
-                        StripCount2 = 2
+                        StripColumnCount = 2
                     End If
 
                     If Microsoft.VisualBasic.Right(SheetData.FormatName, 1) = StringTable.StringTable.LookupString(49068) Then
-                        StripCount = 2
+                        StripRowCount = 2
                     End If
 
                     If Microsoft.VisualBasic.Right(SheetData.FormatName, 1) = StringTable.StringTable.LookupString(49048) Then
-                        StripCount2 = 2
+                        StripColumnCount = 2
                     End If
 
                     If Microsoft.VisualBasic.Right(SheetData.FormatName, 1) = StringTable.StringTable.LookupString(49048) Then
-                        StripCount = 1
+                        StripRowCount = 1
                     End If
 
                     If Microsoft.VisualBasic.Right(SheetData.FormatName, 1) = StringTable.StringTable.LookupString(49028) Then
-                        StripCount2 = 1
+                        StripColumnCount = 1
                     End If
 
                     If Microsoft.VisualBasic.Right(SheetData.FormatName, 1) = StringTable.StringTable.LookupString(49028) Then
-                        StripCount = 1
+                        StripRowCount = 1
                     End If
 
                     If SheetData.IsCustomFormat = True Then
-                        StripCount2 = 6
+                        StripColumnCount = 6
                     End If
 
                     If SheetData.IsCustomFormat = True Then
-                        StripCount = 2
+                        StripRowCount = 2
                     End If
                 End If
 
                 ' FoldType 3 runs 4×4 down to 1×1 over five entries and has no 49028 or 49008
-                ' entry. A custom format sets only StripCount, to 3, so StripCount2 keeps what the
+                ' entry. A custom format sets only StripRowCount, to 3, so StripColumnCount keeps what the
                 ' name match gave, or 0.
                 If SheetData.FoldType = 3 Then
                     If Microsoft.VisualBasic.Right(SheetData.FormatName, 1) = StringTable.StringTable.LookupString(49128) Then
-                        StripCount2 = 4
+                        StripColumnCount = 4
                     End If
 
                     If Microsoft.VisualBasic.Right(SheetData.FormatName, 1) = StringTable.StringTable.LookupString(49128) Then
-                        StripCount = 4
+                        StripRowCount = 4
                     End If
 
                     If Microsoft.VisualBasic.Right(SheetData.FormatName, 1) = StringTable.StringTable.LookupString(49108) Then
-                        StripCount2 = 4
+                        StripColumnCount = 4
                     End If
 
                     If Microsoft.VisualBasic.Right(SheetData.FormatName, 1) = StringTable.StringTable.LookupString(49108) Then
-                        StripCount = 2
+                        StripRowCount = 2
                     End If
 
                     If Microsoft.VisualBasic.Right(SheetData.FormatName, 1) = StringTable.StringTable.LookupString(49088) Then
-                        StripCount2 = 2
+                        StripColumnCount = 2
                     End If
 
                     If Microsoft.VisualBasic.Right(SheetData.FormatName, 1) = StringTable.StringTable.LookupString(49088) Then
-                        StripCount = 2
+                        StripRowCount = 2
                     End If
 
                     If Microsoft.VisualBasic.Right(SheetData.FormatName, 1) = StringTable.StringTable.LookupString(49068) Then
-                        StripCount2 = 2
+                        StripColumnCount = 2
                     End If
 
                     If Microsoft.VisualBasic.Right(SheetData.FormatName, 1) = StringTable.StringTable.LookupString(49068) Then
-                        StripCount = 1
+                        StripRowCount = 1
                     End If
 
                     If Microsoft.VisualBasic.Right(SheetData.FormatName, 1) = StringTable.StringTable.LookupString(49048) Then
-                        StripCount2 = 1
+                        StripColumnCount = 1
                     End If
 
                     If Microsoft.VisualBasic.Right(SheetData.FormatName, 1) = StringTable.StringTable.LookupString(49048) Then
-                        StripCount = 1
+                        StripRowCount = 1
                     End If
 
                     If SheetData.IsCustomFormat = True Then
-                        StripCount = 3
+                        StripRowCount = 3
                     End If
 
                 End If

@@ -21,13 +21,13 @@ Partial Module StripDrawer
             DrawVerticalRuler(StringTable.StringTable.LookupString(56918), BaseX, 0, PageMarginTop + ImpositionState.SheetOffsetY + ImpositionState.PlateIndexB)
         End If
 
-        For i As Integer = 1 To StripCount
+        For i As Integer = 1 To StripRowCount
             DrawVerticalRuler(StringTable.StringTable.LookupString(56918), BaseX, CurrentY, My.Forms.Form_PasekWykonaj.virt_BruttoV)
-            ' With an odd StripCount this section follows strip StripCount \ 2. It is skipped
+            ' With an odd StripRowCount this section follows strip StripRowCount \ 2. It is skipped
             ' when StripHeightLimit is zero or negative.
-            If i = StripCount \ 2 And SettingsExporter.StripHeightLimit > 0 Then DrawVerticalRuler(StringTable.StringTable.LookupString(56918), BaseX, CurrentY, SettingsExporter.StripHeightLimit)
-            ' This total is StripCount times virt_BruttoV, for example 3 × 100 = 300. It stays 0
-            ' when StripCount is below 1.
+            If i = StripRowCount \ 2 And SettingsExporter.StripHeightLimit > 0 Then DrawVerticalRuler(StringTable.StringTable.LookupString(56918), BaseX, CurrentY, SettingsExporter.StripHeightLimit)
+            ' This total is StripRowCount times virt_BruttoV, for example 3 × 100 = 300. It stays 0
+            ' when StripRowCount is below 1.
             bruttoNaSlupach += My.Forms.Form_PasekWykonaj.virt_BruttoV
         Next
 
@@ -58,21 +58,21 @@ Partial Module StripDrawer
 
         NextAngleOffset = Convert.ToSingle(My.Forms.Form_Glowna.NUD_Sl_i.Value)
         CurrentAngleOffset = Convert.ToSingle(My.Forms.Form_Glowna.NUD_Sl_i.Value)
-        For i As Integer = 1 To StripCount - 1
+        For i As Integer = 1 To StripRowCount - 1
             ' Both offsets read the same control, so each strip is shortened by twice NUD_Sl_i.
             ' With virt_BruttoV 100 and NUD_Sl_i 3, each strip is 94 and each gap is 6.
             DrawVerticalRuler(StringTable.StringTable.LookupString(56918), BaseX, CurrentY, My.Forms.Form_PasekWykonaj.virt_BruttoV - NextAngleOffset - CurrentAngleOffset)
 
-            ' StripCount \ 2 is integer division, so with 4 strips StripHeightLimit lands after
+            ' StripRowCount \ 2 is integer division, so with 4 strips StripHeightLimit lands after
             ' strip 2 and with 3 strips after strip 1.
-            If i = StripCount \ 2 Then
+            If i = StripRowCount \ 2 Then
                 DrawVerticalRuler(StringTable.StringTable.LookupString(56918), BaseX, CurrentY, NextAngleOffset + CurrentAngleOffset + SettingsExporter.StripHeightLimit)
             Else
                 DrawVerticalRuler(StringTable.StringTable.LookupString(56918), BaseX, CurrentY, CurrentAngleOffset + NextAngleOffset)
             End If
         Next
 
-        ' This draws the last strip, so StripCount strips are drawn in total. With StripCount of 1
+        ' This draws the last strip, so StripRowCount strips are drawn in total. With StripRowCount of 1
         ' or less the loop does not run, and the offsets set before it are used.
         DrawVerticalRuler(StringTable.StringTable.LookupString(56918), BaseX, CurrentY, My.Forms.Form_PasekWykonaj.virt_BruttoV - NextAngleOffset - CurrentAngleOffset)
 

@@ -8,7 +8,7 @@ Partial Module StripDrawer
 	Public Sub DrawPrintAreaHeightsISingleGrip()
 		BaseX = PageMarginLeft + App.Geometry.ImpositionState.ScaleX + App.Geometry.ImpositionState.SheetOffsetX + App.Geometry.ImpositionState.SideMarginMarkLength + 10 + 7
 		' Running total of strip heights, filled by the first loop and reused by the inner rulers
-		' of both columns. It stays 0 when StripCount is below 1.
+		' of both columns. It stays 0 when StripRowCount is below 1.
 		Dim Margines_Dolny As Single = 0
 		' ColorBarHeightMm and nud_OdsuniecieBrodzikow count only when both the top-strip and strips
 		' switches are on. The same test repeats for every top-side ruler, and all copies must
@@ -18,7 +18,7 @@ Partial Module StripDrawer
 		Else
 			DrawVerticalRuler(StringTable.StringTable.LookupString(56918), BaseX, 0, PageMarginTop + App.Geometry.ImpositionState.SheetOffsetY + App.Geometry.ImpositionState.PlateIndexB)
 		End If
-		For D1 = 1 To StripCount
+		For D1 = 1 To StripRowCount
 			DrawVerticalRuler(StringTable.StringTable.LookupString(56918), BaseX, CurrentY, My.Forms.Form_PasekWykonaj.virt_BruttoV)
 			' In VB, \ gives a whole result, so with an odd PlateRowCount the extra StripHeightLimit
 			' ruler follows pass PlateRowCount \ 2.
@@ -49,19 +49,19 @@ Partial Module StripDrawer
 		End If
 		' Each strip is shortened by both angle offsets and followed by a gap of their sum, so
 		' each pair still totals virt_BruttoV. For 100 with NUD_Sl_i at 3, that is 94 + 6. Only
-		' StripCount - 1 gaps are drawn, and the last strip follows the loop.
+		' StripRowCount - 1 gaps are drawn, and the last strip follows the loop.
 		NextAngleOffset = Convert.ToSingle(My.Forms.Form_Glowna.NUD_Sl_i.Value)
 		CurrentAngleOffset = Convert.ToSingle(My.Forms.Form_Glowna.NUD_Sl_i.Value)
-		For D1 = 1 To StripCount - 1
+		For D1 = 1 To StripRowCount - 1
 			DrawVerticalRuler(StringTable.StringTable.LookupString(56918), BaseX, CurrentY, My.Forms.Form_PasekWykonaj.virt_BruttoV - NextAngleOffset - CurrentAngleOffset)
-			' With an odd StripCount the gap after strip StripCount \ 2 carries StripHeightLimit.
-			If D1 = StripCount \ 2 Then
+			' With an odd StripRowCount the gap after strip StripRowCount \ 2 carries StripHeightLimit.
+			If D1 = StripRowCount \ 2 Then
 				DrawVerticalRuler(StringTable.StringTable.LookupString(56918), BaseX, CurrentY, NextAngleOffset + CurrentAngleOffset + SettingsExport.SettingsExporter.StripHeightLimit)
 			Else
 				DrawVerticalRuler(StringTable.StringTable.LookupString(56918), BaseX, CurrentY, CurrentAngleOffset + NextAngleOffset)
 			End If
 		Next D1
-		' Uses the offsets set before the loop, also when StripCount is 1 or less and the loop
+		' Uses the offsets set before the loop, also when StripRowCount is 1 or less and the loop
 		' never runs.
 		DrawVerticalRuler(StringTable.StringTable.LookupString(56918), BaseX, CurrentY, My.Forms.Form_PasekWykonaj.virt_BruttoV - NextAngleOffset - CurrentAngleOffset)
 		If My.Forms.Znaczniki_Paski.SB_PasekNaDole.Value And My.Forms.Znaczniki_Paski.sb_PASKI.Value Then

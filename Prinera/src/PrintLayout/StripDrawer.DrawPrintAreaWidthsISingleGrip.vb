@@ -24,12 +24,12 @@ Partial Module StripDrawer
         DrawHorizontalRuler("ObszarRysowania", 0, CurrentY, PageMarginLeft + ImpositionState.ScaleX + ImpositionState.SheetOffsetX + ImpositionState.SideMarginMarkLength)
 
         '----------------------------------- 2 -----------------------------------
-        For i As Integer = 1 To StripCount2
+        For i As Integer = 1 To StripColumnCount
             DrawHorizontalRuler("ObszarRysowania", BaseX, CurrentY, Form_PasekWykonaj.virt_BruttoH)
-            ' VB's \ is integer division, so this test matches for any StripCount2 of 2 or more.
+            ' VB's \ is integer division, so this test matches for any StripColumnCount of 2 or more.
             ' With 4 strips it fires at i = 2. With 5 strips the half is 2, so the XPosition
             ' segment follows the second strip.
-            If i = StripCount2 \ 2 And SettingsExporter.XPosition > 0 Then DrawHorizontalRuler("ObszarRysowania", BaseX, CurrentY, SettingsExporter.XPosition)
+            If i = StripColumnCount \ 2 And SettingsExporter.XPosition > 0 Then DrawHorizontalRuler("ObszarRysowania", BaseX, CurrentY, SettingsExporter.XPosition)
             WB += Form_PasekWykonaj.virt_BruttoH
         Next
 
@@ -49,18 +49,18 @@ Partial Module StripDrawer
         ' that value. A width of 100 with spacing 3 gives 94 and a gap of 6.
         RightSpacing = Convert.ToSingle(Form_Glowna.NUD_Sl_i.Value)
         LeftSpacing = Convert.ToSingle(Form_Glowna.NUD_Sl_i.Value)
-        For i As Integer = 1 To StripCount2 - 1
+        For i As Integer = 1 To StripColumnCount - 1
             DrawHorizontalRuler("ObszarRysowania", BaseX, CurrentY, Form_PasekWykonaj.virt_BruttoH - RightSpacing - LeftSpacing)
 
             ' The same middle-gap rule applies here. On the middle gap XPosition is added to the
             ' gap, so spacings 3 + 3 with XPosition 5 give 11.
-            If i = StripCount2 \ 2 Then
+            If i = StripColumnCount \ 2 Then
                 DrawHorizontalRuler("ObszarRysowania", BaseX, CurrentY, LeftSpacing + RightSpacing + SettingsExporter.XPosition)
             Else
                 DrawHorizontalRuler("ObszarRysowania", BaseX, CurrentY, LeftSpacing + RightSpacing)
             End If
         Next
-        ' The loop runs StripCount2 - 1 times, so the last strip is drawn here with the same
+        ' The loop runs StripColumnCount - 1 times, so the last strip is drawn here with the same
         ' spacings, set before the loop even when there is only one strip.
         DrawHorizontalRuler("ObszarRysowania", BaseX, CurrentY, Form_PasekWykonaj.virt_BruttoH - RightSpacing - LeftSpacing)
         ' CellWidthGrid is indexed with d - 1, so d is 1-based.

@@ -30,19 +30,19 @@ Namespace PrintLayout
             End If
 
 
-            For i As Integer = 1 To StripCount Step 1
+            For i As Integer = 1 To StripRowCount Step 1
                 DrawVerticalRuler(StringTable.StringTable.LookupString(56918), BaseX, CurrentY, Form_PasekWykonaj.virt_BruttoV)
 
 
-                ' VB's \ divides as integers, so with an odd StripCount the extra StripHeightLimit
-                ' segment follows strip StripCount \ 2. With 4 strips it follows strip 2. It is
+                ' VB's \ divides as integers, so with an odd StripRowCount the extra StripHeightLimit
+                ' segment follows strip StripRowCount \ 2. With 4 strips it follows strip 2. It is
                 ' skipped when StripHeightLimit is 0 or less.
-                If i = StripCount \ 2 And SettingsExporter.StripHeightLimit > 0 Then
+                If i = StripRowCount \ 2 And SettingsExporter.StripHeightLimit > 0 Then
                     DrawVerticalRuler(StringTable.StringTable.LookupString(56918), BaseX, CurrentY, SettingsExporter.StripHeightLimit)
                 End If
 
                 ' Sums the strip heights for the overall span rulers at BaseX + 6. For example, 4
-                ' strips of 250 give 1000. It stays 0 when StripCount is 0 or less.
+                ' strips of 250 give 1000. It stays 0 when StripRowCount is 0 or less.
                 _dh = _dh + Form_PasekWykonaj.virt_BruttoV
             Next
 
@@ -74,12 +74,12 @@ Namespace PrintLayout
             End If
 
 
-            ' Runs StripCount - 1 times. Each strip is shortened by both angle offsets, and the
+            ' Runs StripRowCount - 1 times. Each strip is shortened by both angle offsets, and the
             ' gap is drawn as its own segment. Example: virt_BruttoV 250 and NUD_Sl_i 3 give a 244
             ' strip and a 6 gap. The last strip is drawn after the loop with no gap.
             NextAngleOffset = Form_Glowna.NUD_Sl_i.Value
             CurrentAngleOffset = Form_Glowna.NUD_Sl_i.Value
-            For i As Integer = 1 To StripCount - 1 Step 1
+            For i As Integer = 1 To StripRowCount - 1 Step 1
 
                 DrawVerticalRuler(StringTable.StringTable.LookupString(56918), BaseX, CurrentY, Form_PasekWykonaj.virt_BruttoV - NextAngleOffset - CurrentAngleOffset)
                 ' Same rule on PlateRowCount. The gap after strip PlateRowCount \ 2 also carries
@@ -94,7 +94,7 @@ Namespace PrintLayout
             Next
 
 
-            ' With StripCount 1 the loop does not run, so the offsets subtracted here are the ones
+            ' With StripRowCount 1 the loop does not run, so the offsets subtracted here are the ones
             ' set before it.
             DrawVerticalRuler(StringTable.StringTable.LookupString(56918), BaseX, CurrentY, Form_PasekWykonaj.virt_BruttoV - NextAngleOffset - CurrentAngleOffset)
 

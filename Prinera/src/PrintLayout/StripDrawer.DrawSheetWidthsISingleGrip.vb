@@ -11,11 +11,11 @@ Partial Module StripDrawer
         End If
         Dim T1 As Single = 0
         DrawHorizontalRuler(StringTable.StringTable.LookupString(56918), 0, CurrentY, My.Settings.MarginesLewy + App.Geometry.ImpositionState.ScaleX + App.Geometry.ImpositionState.SheetOffsetX + App.Geometry.ImpositionState.SideMarginMarkLength)
-        For Licznik = 1 To StripCount2
+        For Licznik = 1 To StripColumnCount
             DrawHorizontalRuler(StringTable.StringTable.LookupString(56918), BaseX, CurrentY, My.Forms.Form_PasekWykonaj.virt_BruttoH)
-            ' \ is integer division, so with an odd StripCount2 the middle mark follows strip
-            ' StripCount2 \ 2. The extra mark also needs a positive XPosition.
-            If Licznik = StripCount2 \ 2 And SettingsExport.SettingsExporter.XPosition > 0 Then
+            ' \ is integer division, so with an odd StripColumnCount the middle mark follows strip
+            ' StripColumnCount \ 2. The extra mark also needs a positive XPosition.
+            If Licznik = StripColumnCount \ 2 And SettingsExport.SettingsExporter.XPosition > 0 Then
                 DrawHorizontalRuler(StringTable.StringTable.LookupString(56918), BaseX, CurrentY, SettingsExport.SettingsExporter.XPosition)
             End If
             ' T1 is the total gross height of all strips. For example, 4 strips of 100 give 400.
@@ -28,15 +28,15 @@ Partial Module StripDrawer
         CurrentY = My.Settings.MarginesGorny + App.Geometry.ImpositionState.PaperHeightAdjust - App.Geometry.ImpositionState.SheetOffsetY - App.Geometry.ImpositionState.PlateIndexC - 10 - 13
         If My.Forms.Znaczniki_Paski.SB_PasekNaDole.Value = True And My.Forms.Znaczniki_Paski.sb_PASKI.Value = True Then : CurrentY = CurrentY - SettingsExport.SettingsExporter.ColorBarHeightMm - Convert.ToSingle(My.Forms.Znaczniki_Paski.nud_OdsuniecieBrodzikow.Value) : End If
         DrawHorizontalRuler(StringTable.StringTable.LookupString(56918), 0, CurrentY, My.Settings.MarginesLewy + App.Geometry.ImpositionState.ScaleX + App.Geometry.ImpositionState.SheetOffsetX + App.Geometry.ImpositionState.SideMarginMarkLength + BleedLeft)
-        ' Only StripCount2 - 1 strips are drawn here. The last one follows the loop, using the
+        ' Only StripColumnCount - 1 strips are drawn here. The last one follows the loop, using the
         ' spacing values set before it, also with one strip or fewer.
         RightSpacing = Convert.ToSingle(My.Forms.Form_Glowna.NUD_Sl_i.Value)
         LeftSpacing = Convert.ToSingle(My.Forms.Form_Glowna.NUD_Sl_i.Value)
-        For Licznik = 1 To StripCount2 - 1
+        For Licznik = 1 To StripColumnCount - 1
             DrawHorizontalRuler(StringTable.StringTable.LookupString(56918), BaseX, CurrentY, My.Forms.Form_PasekWykonaj.virt_BruttoH - RightSpacing - LeftSpacing)
             ' Unlike the top row, the middle mark here is drawn even when XPosition is zero or
             ' negative.
-            If Licznik = (StripCount2) \ 2 Then
+            If Licznik = (StripColumnCount) \ 2 Then
                 DrawHorizontalRuler(StringTable.StringTable.LookupString(56918), BaseX, CurrentY, LeftSpacing + RightSpacing + SettingsExport.SettingsExporter.XPosition)
             Else
                 DrawHorizontalRuler(StringTable.StringTable.LookupString(56918), BaseX, CurrentY, LeftSpacing + RightSpacing)

@@ -20,11 +20,11 @@ Partial Module StripDrawer
     'GORA POD INDEKS
         DrawHorizontalRuler("5918", 0, CurrentY, PageMarginLeft + App.Geometry.ImpositionState.ScaleX + App.Geometry.ImpositionState.SheetOffsetX + App.Geometry.ImpositionState.SideMarginMarkLength)
         'paska krojcza
-        For i = 1 To StripCount2
+        For i = 1 To StripColumnCount
             DrawHorizontalRuler("5918", BaseX, CurrentY, My.Forms.Form_PasekWykonaj.virt_BruttoH)
             ' VB "\" divides as integers, so with 5 strips the notch follows strip 2, where the
             ' layout puts the centre gap. The top notch also needs XPosition above zero.
-            If i = StripCount2 \ 2 And SettingsExport.SettingsExporter.XPosition > 0 Then
+            If i = StripColumnCount \ 2 And SettingsExport.SettingsExporter.XPosition > 0 Then
                 'GORNY notatnik
                 DrawHorizontalRuler("5918", BaseX, CurrentY, SettingsExport.SettingsExporter.XPosition)
             End If
@@ -51,21 +51,21 @@ Partial Module StripDrawer
         'paska krojcza
         RightSpacing = CSng(My.Forms.Form_Glowna.NUD_Sl_i.Value)
         LeftSpacing = CSng(My.Forms.Form_Glowna.NUD_Sl_i.Value)
-        For i = 1 To StripCount2 - 1
+        For i = 1 To StripColumnCount - 1
             ' Each bottom cut segment is the strip width less both gaps, for example 300 − 3 − 3 =
             ' 294. With the gap segment, each strip still spans 300.
             DrawHorizontalRuler("5918", BaseX, CurrentY, My.Forms.Form_PasekWykonaj.virt_BruttoH - RightSpacing - LeftSpacing)
             ' This uses the same middle match as the top loop, but without the XPosition check.
             ' With XPosition 0, the middle gap is as wide as the others.
-            If i = StripCount2 \ 2 Then
+            If i = StripColumnCount \ 2 Then
                 'DOLNY notatnik
                 DrawHorizontalRuler("5918", BaseX, CurrentY, LeftSpacing + RightSpacing + SettingsExport.SettingsExporter.XPosition)
             Else
                 DrawHorizontalRuler("5918", BaseX, CurrentY, LeftSpacing + RightSpacing)
             End If
         Next
-    ' The loop draws StripCount2 − 1 strips, and this draws the last one with no gap after it.
-    ' With StripCount2 of 1 or less, the loop is skipped and the spacings set before it are used.
+    ' The loop draws StripColumnCount − 1 strips, and this draws the last one with no gap after it.
+    ' With StripColumnCount of 1 or less, the loop is skipped and the spacings set before it are used.
     DrawHorizontalRuler("5918", BaseX, CurrentY, My.Forms.Form_PasekWykonaj.virt_BruttoH - RightSpacing - LeftSpacing)
     'PASEK BOCZNY PRAWY
     DrawHorizontalRuler("5918", BaseX, CurrentY, RightSpacing + PageMarginRight + App.Geometry.ImpositionState.ScaleX + App.Geometry.ImpositionState.SheetOffsetX + App.Geometry.ImpositionState.SideMarginMarkLength)

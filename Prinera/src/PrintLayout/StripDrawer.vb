@@ -14,8 +14,8 @@ Namespace PrintLayout
 Partial Module StripDrawer
 
     Private ReadOnly LabelFont As New ceTe.DynamicPDF.Text.OpenTypeFont("arial.ttf")
-    Private StripCount2 As Integer = 0
-    Private StripCount As Integer = 0
+    Private StripColumnCount As Integer = 0
+    Private StripRowCount As Integer = 0
 
     ''' <summary>
     ''' CMYK with full magenta and yellow and no cyan or black prints as solid red.
