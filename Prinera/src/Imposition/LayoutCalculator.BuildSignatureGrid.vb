@@ -110,9 +110,9 @@ Partial Module LayoutCalculator
                             Case 8
                                 BindingColorizer.AddEightPageRows(1, SettingsExporter.RowTotal, 1, 1, "Pdf ANA")
                             Case 6
-                                BindingColorizer.AppendSignatureRow2(1, SettingsExporter.RowTotal, 1, 1, "Pdf ANA")
+                                BindingColorizer.AddSixPageRows(1, SettingsExporter.RowTotal, 1, 1, "Pdf ANA")
                             Case 4
-                                BindingColorizer.AppendSignatureRow(1, SettingsExporter.RowTotal, 1, 1, "Pdf ANA")
+                                BindingColorizer.AddFourPageRows(1, SettingsExporter.RowTotal, 1, 1, "Pdf ANA")
                             Case 2
                                 BindingColorizer.AddTwoPageRows(1, SettingsExporter.RowTotal, 1, 1, "Pdf ANA")
                             Case 0
@@ -207,8 +207,8 @@ Partial Module LayoutCalculator
                         End If
                         If ItemKinds(itemNo) = 10 Then BindingColorizer.AddTenPageRows(XPositions(itemNo), EndPositions(itemNo), ItemNumbers(itemNo) & My.Resources.ResourceStrings.skrotOkladkaNiekompletna & Labels(itemNo) & My.Resources.ResourceStrings.skrotOkladkaNiekompletna, ItemNumbers(itemNo), "Do Resta szycia klejenia")
                         If ItemKinds(itemNo) = 8 Then BindingColorizer.AddEightPageRows(XPositions(itemNo), EndPositions(itemNo), ItemNumbers(itemNo) & My.Resources.ResourceStrings.skrotOkladkaNiekompletna & Labels(itemNo) & My.Resources.ResourceStrings.skrotOkladkaNiekompletna, ItemNumbers(itemNo), "Do Resta szycia klejenia")
-                        If ItemKinds(itemNo) = 6 Then BindingColorizer.AppendSignatureRow2(XPositions(itemNo), EndPositions(itemNo), ItemNumbers(itemNo) & My.Resources.ResourceStrings.skrotOkladkaNiekompletna & Labels(itemNo) & My.Resources.ResourceStrings.skrotOkladkaNiekompletna, ItemNumbers(itemNo), "Do Resta szycia klejenia")
-                        If ItemKinds(itemNo) = 4 Then BindingColorizer.AppendSignatureRow(XPositions(itemNo), EndPositions(itemNo), ItemNumbers(itemNo) & My.Resources.ResourceStrings.skrotOkladkaNiekompletna & Labels(itemNo) & My.Resources.ResourceStrings.skrotOkladkaNiekompletna, ItemNumbers(itemNo), "Do Resta szycia klejenia")
+                        If ItemKinds(itemNo) = 6 Then BindingColorizer.AddSixPageRows(XPositions(itemNo), EndPositions(itemNo), ItemNumbers(itemNo) & My.Resources.ResourceStrings.skrotOkladkaNiekompletna & Labels(itemNo) & My.Resources.ResourceStrings.skrotOkladkaNiekompletna, ItemNumbers(itemNo), "Do Resta szycia klejenia")
+                        If ItemKinds(itemNo) = 4 Then BindingColorizer.AddFourPageRows(XPositions(itemNo), EndPositions(itemNo), ItemNumbers(itemNo) & My.Resources.ResourceStrings.skrotOkladkaNiekompletna & Labels(itemNo) & My.Resources.ResourceStrings.skrotOkladkaNiekompletna, ItemNumbers(itemNo), "Do Resta szycia klejenia")
                         If ItemKinds(itemNo) = 2 Then BindingColorizer.AddTwoPageRows(XPositions(itemNo), EndPositions(itemNo), ItemNumbers(itemNo) & My.Resources.ResourceStrings.skrotOkladkaNiekompletna & Labels(itemNo) & My.Resources.ResourceStrings.skrotOkladkaNiekompletna, ItemNumbers(itemNo), "Do Resta szycia klejenia")
                     Case 8
                         If ItemKinds(itemNo) = 8 Then

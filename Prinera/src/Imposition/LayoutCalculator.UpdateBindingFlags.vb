@@ -336,7 +336,7 @@ Partial Module LayoutCalculator
 
                     If ItemKinds(i) = 4 Then
 
-                        BindingColorizer.AppendSignatureRow(XPositions(i), YPositions(i), ItemNumbers(i) & "%" & Labels(i) & "|", kolor, "0")
+                        BindingColorizer.AddFourPageRows(XPositions(i), YPositions(i), ItemNumbers(i) & "%" & Labels(i) & "|", kolor, "0")
                     End If
 
                 Case 8

@@ -11,7 +11,7 @@ Partial Module BindingColorizer
     ''' for the checked binding type. LastRowIndex, the first row's GIL and the colour scheme are
     ''' taken from d.
     ''' </summary>
-    Public Sub AppendSignatureRow2(ByVal d As Integer, ByVal e As Integer, ByVal i As String, ByVal k As String, ByVal o As String)
+    Public Sub AddSixPageRows(ByVal d As Integer, ByVal e As Integer, ByVal i As String, ByVal k As String, ByVal o As String)
         Dim colIndex As Integer = 0
         ' Every page position below is shifted by this offset, so d = 1 gives unshifted positions.
         LayoutCalculator.LastRowIndex = d - 1

@@ -10,7 +10,7 @@ Namespace App.ColorPatterns
 		''' so the two grids grow in step. d is the first page of the signature. e is read only for
 		''' AWA and stitched-glued binding.
 		''' </summary>
-		Public Sub AppendSignatureRow(ByVal d As Integer, ByVal e As Integer, ByVal i As String, ByVal k As String, ByVal o As String)
+		Public Sub AddFourPageRows(ByVal d As Integer, ByVal e As Integer, ByVal i As String, ByVal k As String, ByVal o As String)
 			Dim c As Integer = 0
 
 			LayoutCalculator.LastRowIndex = d - 1
