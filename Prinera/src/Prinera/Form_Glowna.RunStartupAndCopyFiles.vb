@@ -44,7 +44,7 @@ Partial Public Class Form_Glowna
 
         ' Both calls count as one progress step. Giving each its own step would raise the total to
         ' 25.
-        SettingsExporter.WriteSettingsFiles3(False)
+        SettingsExporter.WriteLayoutAndPrintIniFiles(False)
         SettingsExporter.WriteSettingsFiles(False)
 
         SplashScreen1.ProgressBar_Splash1.Value = SplashScreen1.ProgressBar_Splash1.Value + 1

@@ -28,14 +28,14 @@ Partial Module SettingsExporter
 
             ' Reaching end of stream on any line of the scan, even the marker itself, counts as a
             ' missing section. The reader is closed first so the file can be deleted and rewritten
-            ' by WriteSettingsFiles3.
+            ' by WriteLayoutAndPrintIniFiles.
             If f.EndOfStream = True Then
                 blNoEndOfFile = True
                 f.Close()
                 If System.IO.File.Exists(d) = True And e = True Then
                     File.Delete(d)
                 End If
-                WriteSettingsFiles3(False)
+                WriteLayoutAndPrintIniFiles(False)
                 Exit Do
             End If
         Loop

@@ -186,7 +186,7 @@ Partial Module SettingsExporter
     ''' Writes the default print-layout and press files when they are missing or empty, or always
     ''' when Rewrite is True. The settings file is never rewritten by Rewrite.
     ''' </summary>
-    Public Sub WriteSettingsFiles3(ByVal Rewrite As Boolean)
+    Public Sub WriteLayoutAndPrintIniFiles(ByVal Rewrite As Boolean)
         Dim Korekta1 As Boolean = False
 
         If IO.File.Exists(BasePath & "\rozkladanie.ini") Then
