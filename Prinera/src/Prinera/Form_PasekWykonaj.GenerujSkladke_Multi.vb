@@ -46,10 +46,10 @@ Partial Public Class Form_PasekWykonaj
         ' is output, and in one pass. If no row is marked, the range stays at row 0, which still
         ' has to pass the row check inside the loop.
         If SettingsExporter.DecorationsEnabled = True Then
-            For StripDrawer.PageIndex = 0 To Form_Glowna.DataGridView_Skladka_M.RowCount - 1
-                If Form_Glowna.DataGridView_Skladka_M.Item(NUMER_STRONY_ARKUSZA_W_SKLADCE_M, StripDrawer.PageIndex).Value = My.Resources.ResourceStrings.txtTak Then
-                    NULLWIERSZ1 = StripDrawer.PageIndex
-                    NULLWIERSZ2 = StripDrawer.PageIndex
+            For StripDrawer.SignatureRowIndex = 0 To Form_Glowna.DataGridView_Skladka_M.RowCount - 1
+                If Form_Glowna.DataGridView_Skladka_M.Item(NUMER_STRONY_ARKUSZA_W_SKLADCE_M, StripDrawer.SignatureRowIndex).Value = My.Resources.ResourceStrings.txtTak Then
+                    NULLWIERSZ1 = StripDrawer.SignatureRowIndex
+                    NULLWIERSZ2 = StripDrawer.SignatureRowIndex
                     Exit For
                 End If
             Next
@@ -58,12 +58,12 @@ Partial Public Class Form_PasekWykonaj
             NULLWIERSZ2 = Form_Glowna.DataGridView_Skladka_M.RowCount - 1
         End If
 
-        ' StripDrawer.PageIndex is a shared member used as the loop counter, so any routine that
+        ' StripDrawer.SignatureRowIndex is a shared member used as the loop counter, so any routine that
         ' reads it during this pass sees the current row.
-        For StripDrawer.PageIndex = NULLWIERSZ1 To NULLWIERSZ2
+        For StripDrawer.SignatureRowIndex = NULLWIERSZ1 To NULLWIERSZ2
 
             If LayoutCalculator.ForceSecondaryGrid Then
-                Form_Glowna.DataGridView_Skladka_M.Item(0, StripDrawer.PageIndex).Selected = True
+                Form_Glowna.DataGridView_Skladka_M.Item(0, StripDrawer.SignatureRowIndex).Selected = True
             End If
 
             ' The locked-file check runs once per row, before any pass. On a lock the form closes
@@ -75,7 +75,7 @@ Partial Public Class Form_PasekWykonaj
 
             ' PageSelectionFlags is indexed one above the row index, so it needs at least RowCount
             ' + 1 elements.
-            If Form_Glowna.DataGridView_Skladka_M.Item(NUMER_STRONY_ARKUSZA_W_SKLADCE_M, StripDrawer.PageIndex).Value = My.Resources.ResourceStrings.txtTak And SettingsExporter.PageSelectionFlags(StripDrawer.PageIndex + 1) Then
+            If Form_Glowna.DataGridView_Skladka_M.Item(NUMER_STRONY_ARKUSZA_W_SKLADCE_M, StripDrawer.SignatureRowIndex).Value = My.Resources.ResourceStrings.txtTak And SettingsExporter.PageSelectionFlags(StripDrawer.SignatureRowIndex + 1) Then
                 '==========================
                 '==========================
                 _duplexPassCount = 0
@@ -85,7 +85,7 @@ Partial Public Class Form_PasekWykonaj
                 aktualna = 1
                 If Form_Glowna.ChB_Cyfra_DodajParzysta.Enabled = True And Form_Glowna.ChB_Cyfra_DodajParzysta.Value = True And Form_Glowna.RB_TrybOffsetowy.Value = False Then
                     'strona parzysta
-                    If CStr(Form_Glowna.DataGridView_Skladka_M.Item(Rodzaj_papieru_M, StripDrawer.PageIndex).Value) = My.Resources.ResourceStrings.txtStrNiepParz Then
+                    If CStr(Form_Glowna.DataGridView_Skladka_M.Item(Rodzaj_papieru_M, StripDrawer.SignatureRowIndex).Value) = My.Resources.ResourceStrings.txtStrNiepParz Then
                         _duplexPassCount = 2
                     Else
                         _duplexPassCount = 1
@@ -123,11 +123,11 @@ Partial Public Class Form_PasekWykonaj
                             If Form_Glowna.sb_RozmiarPlyty.Checked = True Or Form_Glowna.sb_RozmiarPapieru.Checked = True Or Form_Glowna.sb_RozmiarPapieruChwyt.Checked = True Or Form_Glowna.sb_RozmiarMakiety.Checked = True Then
                                 My.Settings.MarginesLewy = lewy_margines_temp
                                 My.Settings.MarginesPrawy = prawy_margines_temp
-                                If CStr(Form_Glowna.DataGridView_Skladka_M.Item(Rodzaj_papieru_M, StripDrawer.PageIndex).Value) = My.Resources.ResourceStrings.txtStrNiep Or CStr(Form_Glowna.DataGridView_Skladka_M.Item(Rodzaj_papieru_M, StripDrawer.PageIndex).Value) = My.Resources.ResourceStrings.txtStrNiepParz Then
+                                If CStr(Form_Glowna.DataGridView_Skladka_M.Item(Rodzaj_papieru_M, StripDrawer.SignatureRowIndex).Value) = My.Resources.ResourceStrings.txtStrNiep Or CStr(Form_Glowna.DataGridView_Skladka_M.Item(Rodzaj_papieru_M, StripDrawer.SignatureRowIndex).Value) = My.Resources.ResourceStrings.txtStrNiepParz Then
                                     My.Settings.MarginesLewy = My.Settings.MarginesLewy + Form_PrzesuniecieLP_na_plycie.nud_PNP.Value
                                     My.Settings.MarginesPrawy = My.Settings.MarginesPrawy - Form_PrzesuniecieLP_na_plycie.nud_PNP.Value
                                 End If
-                                If CStr(Form_Glowna.DataGridView_Skladka_M.Item(Rodzaj_papieru_M, StripDrawer.PageIndex).Value) = My.Resources.ResourceStrings.txtStrParz Then
+                                If CStr(Form_Glowna.DataGridView_Skladka_M.Item(Rodzaj_papieru_M, StripDrawer.SignatureRowIndex).Value) = My.Resources.ResourceStrings.txtStrParz Then
                                     My.Settings.MarginesLewy = My.Settings.MarginesLewy + Form_PrzesuniecieLP_na_plycie.nud_PP.Value
                                     My.Settings.MarginesPrawy = My.Settings.MarginesPrawy - Form_PrzesuniecieLP_na_plycie.nud_PP.Value
                                 End If
@@ -141,11 +141,11 @@ Partial Public Class Form_PasekWykonaj
                                 My.Settings.MarginesLewy = lewy_margines_temp
                                 My.Settings.MarginesPrawy = prawy_margines_temp
 
-                                If CStr(Form_Glowna.DataGridView_Skladka_M.Item(Rodzaj_papieru_M, StripDrawer.PageIndex).Value) = My.Resources.ResourceStrings.txtStrNiep Or CStr(Form_Glowna.DataGridView_Skladka_M.Item(Rodzaj_papieru_M, StripDrawer.PageIndex).Value) = My.Resources.ResourceStrings.txtStrNiepParz Then
+                                If CStr(Form_Glowna.DataGridView_Skladka_M.Item(Rodzaj_papieru_M, StripDrawer.SignatureRowIndex).Value) = My.Resources.ResourceStrings.txtStrNiep Or CStr(Form_Glowna.DataGridView_Skladka_M.Item(Rodzaj_papieru_M, StripDrawer.SignatureRowIndex).Value) = My.Resources.ResourceStrings.txtStrNiepParz Then
                                     My.Settings.MarginesLewy = My.Settings.MarginesLewy + Form_PrzesuniecieLP_na_plycie.nud_PNP.Value
                                     My.Settings.MarginesPrawy = My.Settings.MarginesPrawy - Form_PrzesuniecieLP_na_plycie.nud_PNP.Value
                                 End If
-                                If CStr(Form_Glowna.DataGridView_Skladka_M.Item(Rodzaj_papieru_M, StripDrawer.PageIndex).Value) = My.Resources.ResourceStrings.txtStrParz Then
+                                If CStr(Form_Glowna.DataGridView_Skladka_M.Item(Rodzaj_papieru_M, StripDrawer.SignatureRowIndex).Value) = My.Resources.ResourceStrings.txtStrParz Then
                                     My.Settings.MarginesLewy = My.Settings.MarginesLewy + Form_PrzesuniecieLP_na_plycie.nud_PP.Value
                                     My.Settings.MarginesPrawy = My.Settings.MarginesPrawy - Form_PrzesuniecieLP_na_plycie.nud_PP.Value
                                 End If
@@ -155,11 +155,11 @@ Partial Public Class Form_PasekWykonaj
                             If Form_Glowna.sb_PoleZadrukuChwyt.Checked = True And Form_Glowna.sb_PoleZadrukuChwyt_ZMB.Value = True Then
                                 My.Settings.MarginesLewy = lewy_margines_temp
                                 My.Settings.MarginesPrawy = prawy_margines_temp
-                                If CStr(Form_Glowna.DataGridView_Skladka_M.Item(Rodzaj_papieru_M, StripDrawer.PageIndex).Value) = My.Resources.ResourceStrings.txtStrNiep Or CStr(Form_Glowna.DataGridView_Skladka_M.Item(Rodzaj_papieru_M, StripDrawer.PageIndex).Value) = My.Resources.ResourceStrings.txtStrNiepParz Then
+                                If CStr(Form_Glowna.DataGridView_Skladka_M.Item(Rodzaj_papieru_M, StripDrawer.SignatureRowIndex).Value) = My.Resources.ResourceStrings.txtStrNiep Or CStr(Form_Glowna.DataGridView_Skladka_M.Item(Rodzaj_papieru_M, StripDrawer.SignatureRowIndex).Value) = My.Resources.ResourceStrings.txtStrNiepParz Then
                                     My.Settings.MarginesLewy = My.Settings.MarginesLewy + Form_PrzesuniecieLP_na_plycie.nud_PNP.Value
                                     My.Settings.MarginesPrawy = My.Settings.MarginesPrawy - Form_PrzesuniecieLP_na_plycie.nud_PNP.Value
                                 End If
-                                If CStr(Form_Glowna.DataGridView_Skladka_M.Item(Rodzaj_papieru_M, StripDrawer.PageIndex).Value) = My.Resources.ResourceStrings.txtStrParz Then
+                                If CStr(Form_Glowna.DataGridView_Skladka_M.Item(Rodzaj_papieru_M, StripDrawer.SignatureRowIndex).Value) = My.Resources.ResourceStrings.txtStrParz Then
                                     My.Settings.MarginesLewy = My.Settings.MarginesLewy + Form_PrzesuniecieLP_na_plycie.nud_PP.Value
                                     My.Settings.MarginesPrawy = My.Settings.MarginesPrawy - Form_PrzesuniecieLP_na_plycie.nud_PP.Value
                                 End If
@@ -197,7 +197,7 @@ Partial Public Class Form_PasekWykonaj
                             ' dimension whose size field is 0. PaddingTop and PaddingLeft were
                             ' already set above without these margins, but the trim box further
                             ' down reads the new values.
-                            If CStr(Form_Glowna.DataGridView_Skladka_M.Item(Rodzaj_papieru_M, StripDrawer.PageIndex).Value) = My.Resources.ResourceStrings.txtStrNiep Or CStr(Form_Glowna.DataGridView_Skladka_M.Item(Rodzaj_papieru_M, StripDrawer.PageIndex).Value) = My.Resources.ResourceStrings.txtStrNiepParz Then
+                            If CStr(Form_Glowna.DataGridView_Skladka_M.Item(Rodzaj_papieru_M, StripDrawer.SignatureRowIndex).Value) = My.Resources.ResourceStrings.txtStrNiep Or CStr(Form_Glowna.DataGridView_Skladka_M.Item(Rodzaj_papieru_M, StripDrawer.SignatureRowIndex).Value) = My.Resources.ResourceStrings.txtStrNiepParz Then
                                 If Form_Glowna.SB_PZ_CyfraPapier.Value = True Then
 
                                     If Form_Glowna.NUD_RPapieru_Szer_Cyfra.Value > 0 Then
@@ -217,7 +217,7 @@ Partial Public Class Form_PasekWykonaj
                                     End If
                                 End If
                             End If
-                            If CStr(Form_Glowna.DataGridView_Skladka_M.Item(Rodzaj_papieru_M, StripDrawer.PageIndex).Value) = My.Resources.ResourceStrings.txtStrParz Then
+                            If CStr(Form_Glowna.DataGridView_Skladka_M.Item(Rodzaj_papieru_M, StripDrawer.SignatureRowIndex).Value) = My.Resources.ResourceStrings.txtStrParz Then
                                 If Form_Glowna.SB_PZ_CyfraPapier.Value = True Then
                                     If Form_Glowna.NUD_RPapieru_Szer_Cyfra.Value > 0 Then
                                         My.Settings.MarginesPrawy = SettingsExporter.EvenRightOffset
@@ -253,11 +253,11 @@ Partial Public Class Form_PasekWykonaj
                             If Form_Glowna.sb_RozmiarPlyty.Checked = True Or Form_Glowna.sb_RozmiarPapieru.Checked = True Or Form_Glowna.sb_RozmiarPapieruChwyt.Checked = True Or Form_Glowna.sb_RozmiarMakiety.Checked = True Then
                                 My.Settings.MarginesLewy = lewy_margines_temp
                                 My.Settings.MarginesPrawy = prawy_margines_temp
-                                If CStr(Form_Glowna.DataGridView_Skladka_M.Item(Rodzaj_papieru_M, StripDrawer.PageIndex).Value) = My.Resources.ResourceStrings.txtStrNiep Or CStr(Form_Glowna.DataGridView_Skladka_M.Item(Rodzaj_papieru_M, StripDrawer.PageIndex).Value) = My.Resources.ResourceStrings.txtStrNiepParz Then
+                                If CStr(Form_Glowna.DataGridView_Skladka_M.Item(Rodzaj_papieru_M, StripDrawer.SignatureRowIndex).Value) = My.Resources.ResourceStrings.txtStrNiep Or CStr(Form_Glowna.DataGridView_Skladka_M.Item(Rodzaj_papieru_M, StripDrawer.SignatureRowIndex).Value) = My.Resources.ResourceStrings.txtStrNiepParz Then
                                     My.Settings.MarginesLewy = My.Settings.MarginesLewy + Form_PrzesuniecieLP_na_plycie.nud_PNP.Value
                                     My.Settings.MarginesPrawy = My.Settings.MarginesPrawy - Form_PrzesuniecieLP_na_plycie.nud_PNP.Value
                                 End If
-                                If CStr(Form_Glowna.DataGridView_Skladka_M.Item(Rodzaj_papieru_M, StripDrawer.PageIndex).Value) = My.Resources.ResourceStrings.txtStrParz Then
+                                If CStr(Form_Glowna.DataGridView_Skladka_M.Item(Rodzaj_papieru_M, StripDrawer.SignatureRowIndex).Value) = My.Resources.ResourceStrings.txtStrParz Then
                                     My.Settings.MarginesLewy = My.Settings.MarginesLewy + Form_PrzesuniecieLP_na_plycie.nud_PP.Value
                                     My.Settings.MarginesPrawy = My.Settings.MarginesPrawy - Form_PrzesuniecieLP_na_plycie.nud_PP.Value
                                 End If
@@ -267,11 +267,11 @@ Partial Public Class Form_PasekWykonaj
                             If Form_Glowna.sb_PoleZadruku.Checked = True And Form_Glowna.sb_PoleZadruku_ZMB.Value = True Then
                                 My.Settings.MarginesLewy = lewy_margines_temp
                                 My.Settings.MarginesPrawy = prawy_margines_temp
-                                If CStr(Form_Glowna.DataGridView_Skladka_M.Item(Rodzaj_papieru_M, StripDrawer.PageIndex).Value) = My.Resources.ResourceStrings.txtStrNiep Or CStr(Form_Glowna.DataGridView_Skladka_M.Item(Rodzaj_papieru_M, StripDrawer.PageIndex).Value) = My.Resources.ResourceStrings.txtStrNiepParz Then
+                                If CStr(Form_Glowna.DataGridView_Skladka_M.Item(Rodzaj_papieru_M, StripDrawer.SignatureRowIndex).Value) = My.Resources.ResourceStrings.txtStrNiep Or CStr(Form_Glowna.DataGridView_Skladka_M.Item(Rodzaj_papieru_M, StripDrawer.SignatureRowIndex).Value) = My.Resources.ResourceStrings.txtStrNiepParz Then
                                     My.Settings.MarginesLewy = My.Settings.MarginesLewy + Form_PrzesuniecieLP_na_plycie.nud_PNP.Value
                                     My.Settings.MarginesPrawy = My.Settings.MarginesPrawy - Form_PrzesuniecieLP_na_plycie.nud_PNP.Value
                                 End If
-                                If CStr(Form_Glowna.DataGridView_Skladka_M.Item(Rodzaj_papieru_M, StripDrawer.PageIndex).Value) = My.Resources.ResourceStrings.txtStrParz Then
+                                If CStr(Form_Glowna.DataGridView_Skladka_M.Item(Rodzaj_papieru_M, StripDrawer.SignatureRowIndex).Value) = My.Resources.ResourceStrings.txtStrParz Then
                                     My.Settings.MarginesLewy = My.Settings.MarginesLewy + Form_PrzesuniecieLP_na_plycie.nud_PP.Value
                                     My.Settings.MarginesPrawy = My.Settings.MarginesPrawy - Form_PrzesuniecieLP_na_plycie.nud_PP.Value
                                 End If
@@ -280,11 +280,11 @@ Partial Public Class Form_PasekWykonaj
                             If Form_Glowna.sb_PoleZadrukuChwyt.Checked = True And Form_Glowna.sb_PoleZadrukuChwyt_ZMB.Value = True Then
                                 My.Settings.MarginesLewy = lewy_margines_temp
                                 My.Settings.MarginesPrawy = prawy_margines_temp
-                                If CStr(Form_Glowna.DataGridView_Skladka_M.Item(Rodzaj_papieru_M, StripDrawer.PageIndex).Value) = My.Resources.ResourceStrings.txtStrNiep Or CStr(Form_Glowna.DataGridView_Skladka_M.Item(Rodzaj_papieru_M, StripDrawer.PageIndex).Value) = My.Resources.ResourceStrings.txtStrNiepParz Then
+                                If CStr(Form_Glowna.DataGridView_Skladka_M.Item(Rodzaj_papieru_M, StripDrawer.SignatureRowIndex).Value) = My.Resources.ResourceStrings.txtStrNiep Or CStr(Form_Glowna.DataGridView_Skladka_M.Item(Rodzaj_papieru_M, StripDrawer.SignatureRowIndex).Value) = My.Resources.ResourceStrings.txtStrNiepParz Then
                                     My.Settings.MarginesLewy = My.Settings.MarginesLewy + Form_PrzesuniecieLP_na_plycie.nud_PNP.Value
                                     My.Settings.MarginesPrawy = My.Settings.MarginesPrawy - Form_PrzesuniecieLP_na_plycie.nud_PNP.Value
                                 End If
-                                If CStr(Form_Glowna.DataGridView_Skladka_M.Item(Rodzaj_papieru_M, StripDrawer.PageIndex).Value) = My.Resources.ResourceStrings.txtStrParz Then
+                                If CStr(Form_Glowna.DataGridView_Skladka_M.Item(Rodzaj_papieru_M, StripDrawer.SignatureRowIndex).Value) = My.Resources.ResourceStrings.txtStrParz Then
                                     My.Settings.MarginesLewy = My.Settings.MarginesLewy + Form_PrzesuniecieLP_na_plycie.nud_PP.Value
                                     My.Settings.MarginesPrawy = My.Settings.MarginesPrawy - Form_PrzesuniecieLP_na_plycie.nud_PP.Value
                                 End If
@@ -312,7 +312,7 @@ Partial Public Class Form_PasekWykonaj
                             ' The row type does not change between passes. On the second pass of a
                             ' combined odd/even row this branch still applies, and the even-side
                             ' branch below does not.
-                            If CStr(Form_Glowna.DataGridView_Skladka_M.Item(Rodzaj_papieru_M, StripDrawer.PageIndex).Value) = My.Resources.ResourceStrings.txtStrNiep Or CStr(Form_Glowna.DataGridView_Skladka_M.Item(Rodzaj_papieru_M, StripDrawer.PageIndex).Value) = My.Resources.ResourceStrings.txtStrNiepParz Then
+                            If CStr(Form_Glowna.DataGridView_Skladka_M.Item(Rodzaj_papieru_M, StripDrawer.SignatureRowIndex).Value) = My.Resources.ResourceStrings.txtStrNiep Or CStr(Form_Glowna.DataGridView_Skladka_M.Item(Rodzaj_papieru_M, StripDrawer.SignatureRowIndex).Value) = My.Resources.ResourceStrings.txtStrNiepParz Then
                                 If Form_Glowna.SB_PZ_CyfraPapier.Value = True Then
                                     If Form_Glowna.NUD_RPapieru_Szer_Cyfra.Value > 0 Then
                                         My.Settings.MarginesLewy = SettingsExporter.OddLeftOffset
@@ -331,7 +331,7 @@ Partial Public Class Form_PasekWykonaj
                                 End If
                             End If
 
-                            If CStr(Form_Glowna.DataGridView_Skladka_M.Item(Rodzaj_papieru_M, StripDrawer.PageIndex).Value) = My.Resources.ResourceStrings.txtStrParz Then
+                            If CStr(Form_Glowna.DataGridView_Skladka_M.Item(Rodzaj_papieru_M, StripDrawer.SignatureRowIndex).Value) = My.Resources.ResourceStrings.txtStrParz Then
                                 If Form_Glowna.SB_PZ_CyfraPapier.Value = True Then
                                     If Form_Glowna.NUD_RPapieru_Szer_Cyfra.Value > 0 Then
                                         My.Settings.MarginesPrawy = SettingsExporter.EvenRightOffset
@@ -360,11 +360,11 @@ Partial Public Class Form_PasekWykonaj
                     ' Val reads the leading number and ignores the rest: "07a" gives 7, and text
                     ' with no leading digits gives 0. CInt then drops any fraction, and the result
                     ' is stored as text.
-                    Dim szablon_sk As String = CInt(Val(Form_Glowna.DataGridView_Skladka_M.Item(NUMER_ZESZYTU, StripDrawer.PageIndex).Value))
-                    Dim szablon_lp1 As String = CInt(Val(Form_Glowna.DataGridView_Skladka_M.Item(NUMER_KOLEJNOSCI_STRONY, StripDrawer.PageIndex).Value))
-                    Dim szablon_nd As String = Form_Glowna.DataGridView_Skladka_M.Item(Rodzaj_papieru_M, StripDrawer.PageIndex).Value
-                    Dim szablon_lp2 As String = Form_Glowna.DataGridView_Skladka_M.Item(NUMER_KOLEJNOSCI_STRONY, StripDrawer.PageIndex).Value
-                    Dim szablon_f1 As String = Form_Glowna.DataGridView_Skladka_M.Item(Nazwa_produktu_M, StripDrawer.PageIndex).Value
+                    Dim szablon_sk As String = CInt(Val(Form_Glowna.DataGridView_Skladka_M.Item(NUMER_ZESZYTU, StripDrawer.SignatureRowIndex).Value))
+                    Dim szablon_lp1 As String = CInt(Val(Form_Glowna.DataGridView_Skladka_M.Item(NUMER_KOLEJNOSCI_STRONY, StripDrawer.SignatureRowIndex).Value))
+                    Dim szablon_nd As String = Form_Glowna.DataGridView_Skladka_M.Item(Rodzaj_papieru_M, StripDrawer.SignatureRowIndex).Value
+                    Dim szablon_lp2 As String = Form_Glowna.DataGridView_Skladka_M.Item(NUMER_KOLEJNOSCI_STRONY, StripDrawer.SignatureRowIndex).Value
+                    Dim szablon_f1 As String = Form_Glowna.DataGridView_Skladka_M.Item(Nazwa_produktu_M, StripDrawer.SignatureRowIndex).Value
                     ' Each checked binding mode appends its own suffix, so several checked modes
                     ' would all appear in the label. SzytoKlejona and SzytoKlejona4 also add a
                     ' count from SettingsExporter.
@@ -387,7 +387,7 @@ Partial Public Class Form_PasekWykonaj
                     ' prefixed with the upper-cased first letter of txtSkladka. Padding follows
                     ' the last row only, so it relies on that row holding the widest number.
                     If Form_Glowna.BI_SzytoKlejona.Checked = True Or Form_Glowna.BI_SzytoKlejona4.Checked = True Then
-                        szablon_f1lp1 = Form_Glowna.DataGridView_Skladka_M.Item(NUMER_ZESZYTU, StripDrawer.PageIndex).Value
+                        szablon_f1lp1 = Form_Glowna.DataGridView_Skladka_M.Item(NUMER_ZESZYTU, StripDrawer.SignatureRowIndex).Value
                         If Len(CStr(Val(szablon_f1lp1))) < Len(CStr(Val(Form_Glowna.DataGridView_Skladka_M.Item(NUMER_ZESZYTU, Form_Glowna.DataGridView_Skladka_M.RowCount - 1).Value))) Then
                             Dim licznik_formy As Integer = 0
                             Dim znak_zero As String = ""
@@ -444,8 +444,8 @@ Partial Public Class Form_PasekWykonaj
 
                     ' The row's column data is loaded and the edge offsets are recomputed before
                     ' any drawing, because the imposition and marks for this row follow.
-                    LayoutCalculator.LoadContributionColumn(StripDrawer.PageIndex)
-                    LayoutCalculator.LoadGridColumn(StripDrawer.PageIndex)
+                    LayoutCalculator.LoadContributionColumn(StripDrawer.SignatureRowIndex)
+                    LayoutCalculator.LoadGridColumn(StripDrawer.SignatureRowIndex)
                     LayoutCalculator.UpdateEdgeOffsets()
                     ' Elements are painted in the order they are added. Mockups drawn here sit
                     ' under everything added later; the on-top variant is drawn near the end
@@ -453,13 +453,13 @@ Partial Public Class Form_PasekWykonaj
                     If Form_Opcje.SB_UmiescMakiety.Value = True Then
                         If Form_Glowna.RB_TrybOffsetowy.Value = True Then
                             If Form_Glowna.sb_RozmiarMakiety.Checked = True And Form_Glowna.sb_RozmiarMakiety.Enabled = True Then
-                                If Form_Glowna.RB_MakietaNajwyzej.Value = False Then RysujMakiete(Microsoft.VisualBasic.Right(Form_Glowna.DataGridView_Skladka_M.Item(Rodzaj_papieru_M, StripDrawer.PageIndex).Value, 1))
+                                If Form_Glowna.RB_MakietaNajwyzej.Value = False Then RysujMakiete(Microsoft.VisualBasic.Right(Form_Glowna.DataGridView_Skladka_M.Item(Rodzaj_papieru_M, StripDrawer.SignatureRowIndex).Value, 1))
                             End If
                         End If
 
                         If Form_Glowna.RB_TrybOffsetowy.Value = False Then
                             If Form_Glowna.SB_DodajMakieteCyfra.Value = True And Form_Glowna.SB_DodajMakieteCyfra.Enabled = True Then
-                                If Form_Glowna.RB_MakietaCyfraNajwyzej.Value = False Then RysujMakiete_cyfra(Microsoft.VisualBasic.Right(Form_Glowna.DataGridView_Skladka_M.Item(Rodzaj_papieru_M, StripDrawer.PageIndex).Value, 1))
+                                If Form_Glowna.RB_MakietaCyfraNajwyzej.Value = False Then RysujMakiete_cyfra(Microsoft.VisualBasic.Right(Form_Glowna.DataGridView_Skladka_M.Item(Rodzaj_papieru_M, StripDrawer.SignatureRowIndex).Value, 1))
                             End If
                         End If
                     End If
@@ -501,7 +501,7 @@ Partial Public Class Form_PasekWykonaj
                     ' Page imposition is skipped for a full sheet; the marks below are still
                     ' drawn.
                     If LayoutCalculator.IsFullSheet = False Then
-                        WykonajImpozycje_Multi(StripDrawer.PageIndex)
+                        WykonajImpozycje_Multi(StripDrawer.SignatureRowIndex)
                     End If
 
                     ' Density strips are drawn at this point, under the later marks, unless the
@@ -536,7 +536,7 @@ Partial Public Class Form_PasekWykonaj
 
                         ' The description is added only when PrzygotujOpis leaves _pageDescription
                         ' non-empty.
-                        PrzygotujOpis(Form_Glowna.DataGridView_Skladka_M.Item(NUMER_ZESZYTU, StripDrawer.PageIndex).Value, Form_Glowna.DataGridView_Skladka_M.Item(NUMER_KOLEJNOSCI_STRONY, StripDrawer.PageIndex).Value, Form_Glowna.DataGridView_Skladka_M.Item(Rodzaj_papieru_M, StripDrawer.PageIndex).Value)
+                        PrzygotujOpis(Form_Glowna.DataGridView_Skladka_M.Item(NUMER_ZESZYTU, StripDrawer.SignatureRowIndex).Value, Form_Glowna.DataGridView_Skladka_M.Item(NUMER_KOLEJNOSCI_STRONY, StripDrawer.SignatureRowIndex).Value, Form_Glowna.DataGridView_Skladka_M.Item(Rodzaj_papieru_M, StripDrawer.SignatureRowIndex).Value)
                         If _pageDescription <> "" Then
                             DodajOpis()
                         End If
@@ -544,19 +544,19 @@ Partial Public Class Form_PasekWykonaj
                     'spady
                     RysujPasery2()
                     If Form_Glowna.ButtonX_ZnacznikiWycinka.Checked = True Then
-                        RysujPasekPionowy(StripDrawer.PageIndex)
+                        RysujPasekPionowy(StripDrawer.SignatureRowIndex)
                     End If
                     '=====================EKSPORT =======================
                     '=======================PDF
                     If Form_Glowna.ButtonX_ZnacznikiBrutto.Checked = True Then
-                        RysujZnacznikiBrutto(1, StripDrawer.PageIndex)
+                        RysujZnacznikiBrutto(1, StripDrawer.SignatureRowIndex)
                     End If
                     If Form_Glowna.ButtonX_ZnacznikiNetto.Checked = True Then
-                        RysujZnacznikiNetto(1, StripDrawer.PageIndex)
+                        RysujZnacznikiNetto(1, StripDrawer.SignatureRowIndex)
                     End If
 
                     If Form_Glowna.ButtonX_ZnacznikiWycinka.Checked = True Then
-                        RysujZnacznikiWycinki(StripDrawer.PageIndex)
+                        RysujZnacznikiWycinki(StripDrawer.SignatureRowIndex)
                     End If
 
 
@@ -608,33 +608,33 @@ Partial Public Class Form_PasekWykonaj
                     ' Groups of 12 get these extra cut marks whether or not the cut-marks button
                     ' is on.
                     If LayoutCalculator.GroupSize = 12 Then
-                        RysujZnacznikiWycinki_na12(StripDrawer.PageIndex)
+                        RysujZnacznikiWycinki_na12(StripDrawer.SignatureRowIndex)
                     End If
 
                     If Form_Glowna.ButtonX_ZnacznikiFalcowanie.Checked = True Then
-                        If Form_Glowna.BI_KlejonaAOA.Checked = True Then RysujZnacznikiLamaniaKrzyzowego(szablon_nd, Form_Glowna.DataGridView_Skladka_M.Item(Nazwa_produktu_M, StripDrawer.PageIndex).Value)
-                        If Form_Glowna.BI_SzytoKlejona.Checked = True Then RysujZnacznikiLamaniaKrzyzowego(szablon_nd, Form_Glowna.DataGridView_Skladka_M.Item(Nazwa_produktu_M, StripDrawer.PageIndex).Value)
-                        If Form_Glowna.BI_ZeszytowaAWA.Checked = True Then RysujZnacznikiLamaniaKrzyzowego(szablon_nd, Form_Glowna.DataGridView_Skladka_M.Item(Nazwa_produktu_M, StripDrawer.PageIndex).Value)
+                        If Form_Glowna.BI_KlejonaAOA.Checked = True Then RysujZnacznikiLamaniaKrzyzowego(szablon_nd, Form_Glowna.DataGridView_Skladka_M.Item(Nazwa_produktu_M, StripDrawer.SignatureRowIndex).Value)
+                        If Form_Glowna.BI_SzytoKlejona.Checked = True Then RysujZnacznikiLamaniaKrzyzowego(szablon_nd, Form_Glowna.DataGridView_Skladka_M.Item(Nazwa_produktu_M, StripDrawer.SignatureRowIndex).Value)
+                        If Form_Glowna.BI_ZeszytowaAWA.Checked = True Then RysujZnacznikiLamaniaKrzyzowego(szablon_nd, Form_Glowna.DataGridView_Skladka_M.Item(Nazwa_produktu_M, StripDrawer.SignatureRowIndex).Value)
                     End If
 
                     If Form_Opcje.SB_UmiescMakiety.Value = True Then
                         If Form_Glowna.RB_TrybOffsetowy.Value = True Then
                             If Form_Glowna.sb_RozmiarMakiety.Checked = True And Form_Glowna.sb_RozmiarMakiety.Enabled = True Then
-                                If Form_Glowna.RB_MakietaNajwyzej.Value = True Then RysujMakiete(Microsoft.VisualBasic.Right(Form_Glowna.DataGridView_Skladka_M.Item(Rodzaj_papieru_M, StripDrawer.PageIndex).Value, 1))
+                                If Form_Glowna.RB_MakietaNajwyzej.Value = True Then RysujMakiete(Microsoft.VisualBasic.Right(Form_Glowna.DataGridView_Skladka_M.Item(Rodzaj_papieru_M, StripDrawer.SignatureRowIndex).Value, 1))
                             End If
                         End If
 
                         If Form_Glowna.RB_TrybOffsetowy.Value = False Then
                             If Form_Glowna.SB_DodajMakieteCyfra.Value = True And Form_Glowna.SB_DodajMakieteCyfra.Enabled = True Then
-                                If Form_Glowna.RB_MakietaCyfraNajwyzej.Value = True Then RysujMakiete_cyfra(Microsoft.VisualBasic.Right(Form_Glowna.DataGridView_Skladka_M.Item(Rodzaj_papieru_M, StripDrawer.PageIndex).Value, 1))
+                                If Form_Glowna.RB_MakietaCyfraNajwyzej.Value = True Then RysujMakiete_cyfra(Microsoft.VisualBasic.Right(Form_Glowna.DataGridView_Skladka_M.Item(Rodzaj_papieru_M, StripDrawer.SignatureRowIndex).Value, 1))
                             End If
                         End If
                     End If
 
                     ' Side marks and universal marks receive only the first character of the row
                     ' type; mockups receive the last.
-                    RysujZnacznikiMarkiBocznej(Microsoft.VisualBasic.Left(Form_Glowna.DataGridView_Skladka_M.Item(Rodzaj_papieru_M, StripDrawer.PageIndex).Value, 1))
-                    RysujZnacznikiUniwersalne(Microsoft.VisualBasic.Left(Form_Glowna.DataGridView_Skladka_M.Item(Rodzaj_papieru_M, StripDrawer.PageIndex).Value, 1))
+                    RysujZnacznikiMarkiBocznej(Microsoft.VisualBasic.Left(Form_Glowna.DataGridView_Skladka_M.Item(Rodzaj_papieru_M, StripDrawer.SignatureRowIndex).Value, 1))
+                    RysujZnacznikiUniwersalne(Microsoft.VisualBasic.Left(Form_Glowna.DataGridView_Skladka_M.Item(Rodzaj_papieru_M, StripDrawer.SignatureRowIndex).Value, 1))
                     RysujPasekPoziomy(ImpositionState.SourcePage)
                     '============================TERAZ PRZYCINAMY STRONE
                     'ustawimy biale przyciecie na ustalony rozmiar.
@@ -652,10 +652,10 @@ Partial Public Class Form_PasekWykonaj
 
                         If Form_Glowna.RB_TrybOffsetowy.Value = False Then
                             If aktualna = 1 Then
-                                If CStr(Form_Glowna.DataGridView_Skladka_M.Item(Rodzaj_papieru_M, StripDrawer.PageIndex).Value) = My.Resources.ResourceStrings.txtStrNiep Or CStr(Form_Glowna.DataGridView_Skladka_M.Item(Rodzaj_papieru_M, StripDrawer.PageIndex).Value) = My.Resources.ResourceStrings.txtStrNiepParz Then
+                                If CStr(Form_Glowna.DataGridView_Skladka_M.Item(Rodzaj_papieru_M, StripDrawer.SignatureRowIndex).Value) = My.Resources.ResourceStrings.txtStrNiep Or CStr(Form_Glowna.DataGridView_Skladka_M.Item(Rodzaj_papieru_M, StripDrawer.SignatureRowIndex).Value) = My.Resources.ResourceStrings.txtStrNiepParz Then
                                     Pr_Nieparzysta = Form_Glowna.DI_X_Nieparzysta.Value
                                 End If
-                                If CStr(Form_Glowna.DataGridView_Skladka_M.Item(Rodzaj_papieru_M, StripDrawer.PageIndex).Value) = My.Resources.ResourceStrings.txtStrParz Then
+                                If CStr(Form_Glowna.DataGridView_Skladka_M.Item(Rodzaj_papieru_M, StripDrawer.SignatureRowIndex).Value) = My.Resources.ResourceStrings.txtStrParz Then
                                     Pr_Nieparzysta = Form_Glowna.DI_X_Parzysta.Value
                                 End If
                             End If
@@ -689,7 +689,7 @@ Partial Public Class Form_PasekWykonaj
                     ' degrees. Everything drawn onto ImpositionState.SourcePage so far ends up
                     ' inside one imported area on a new page.
                     If Form_Glowna.SB_Perfector.Value = True Then
-                        If CStr(Form_Glowna.DataGridView_Skladka_M.Item(Rodzaj_papieru_M, StripDrawer.PageIndex).Value) = My.Resources.ResourceStrings.txtStrParz Or aktualna = 2 Then
+                        If CStr(Form_Glowna.DataGridView_Skladka_M.Item(Rodzaj_papieru_M, StripDrawer.SignatureRowIndex).Value) = My.Resources.ResourceStrings.txtStrParz Or aktualna = 2 Then
                             Dim NAtemp As New Document()
                             NAtemp.Pages.Add(ImpositionState.SourcePage)
                             ' Rnd without a prior Randomize returns the same sequence in every
@@ -777,25 +777,25 @@ Partial Public Class Form_PasekWykonaj
                     ' when the add-even option is on; otherwise it is written alone as a one-page
                     ' document.
                     If SettingsExporter.IsDuplexPrint = True And SettingsExporter.RecentCount > 1 Then
-                        If CStr(Form_Glowna.DataGridView_Skladka_M.Item(Rodzaj_papieru_M, StripDrawer.PageIndex).Value) <> My.Resources.ResourceStrings.txtStrNiepParz Then
-                            If CStr(Form_Glowna.DataGridView_Skladka_M.Item(Rodzaj_papieru_M, StripDrawer.PageIndex).Value) = My.Resources.ResourceStrings.txtStrNiep Then
+                        If CStr(Form_Glowna.DataGridView_Skladka_M.Item(Rodzaj_papieru_M, StripDrawer.SignatureRowIndex).Value) <> My.Resources.ResourceStrings.txtStrNiepParz Then
+                            If CStr(Form_Glowna.DataGridView_Skladka_M.Item(Rodzaj_papieru_M, StripDrawer.SignatureRowIndex).Value) = My.Resources.ResourceStrings.txtStrNiep Then
                                 MyDocumentMergeArkusz = New MergeDocument
                             End If
-                            If CStr(Form_Glowna.DataGridView_Skladka_M.Item(Rodzaj_papieru_M, StripDrawer.PageIndex).Value) = My.Resources.ResourceStrings.txtStrNiep Then
+                            If CStr(Form_Glowna.DataGridView_Skladka_M.Item(Rodzaj_papieru_M, StripDrawer.SignatureRowIndex).Value) = My.Resources.ResourceStrings.txtStrNiep Then
                                 If SettingsExporter.IsMergeEnabled Then SettingsExporter.DecorateWithSecondaryArea(ImpositionState.SourcePage)
                                 MyDocumentMergeArkusz.Pages.Add(ImpositionState.SourcePage)
                             End If
-                            If CStr(Form_Glowna.DataGridView_Skladka_M.Item(Rodzaj_papieru_M, StripDrawer.PageIndex).Value) = My.Resources.ResourceStrings.txtStrParz Then
+                            If CStr(Form_Glowna.DataGridView_Skladka_M.Item(Rodzaj_papieru_M, StripDrawer.SignatureRowIndex).Value) = My.Resources.ResourceStrings.txtStrParz Then
                                 If SettingsExporter.IsMergeEnabled Then SettingsExporter.DecorateWithSecondaryArea(ImpositionState.SourcePage)
                                 MyDocumentMergeArkusz.Pages.Add(ImpositionState.SourcePage)
                             End If
-                            If CStr(Form_Glowna.DataGridView_Skladka_M.Item(Rodzaj_papieru_M, StripDrawer.PageIndex).Value) = My.Resources.ResourceStrings.txtStrParz Then
+                            If CStr(Form_Glowna.DataGridView_Skladka_M.Item(Rodzaj_papieru_M, StripDrawer.SignatureRowIndex).Value) = My.Resources.ResourceStrings.txtStrParz Then
                                 If SettingsExporter.SaveDocument(MyDocumentMergeArkusz, ImpositionState.TemplateName, Form_Glowna.ChB_Optymalizacja.Value) = False Then Me.Close()
                                 ImpositionState.ProductCode = ImpositionState.TemplateName
                             End If
                         End If
 
-                        If CStr(Form_Glowna.DataGridView_Skladka_M.Item(Rodzaj_papieru_M, StripDrawer.PageIndex).Value) = My.Resources.ResourceStrings.txtStrNiepParz And Form_Glowna.ChB_Cyfra_DodajParzysta.Value = True Then
+                        If CStr(Form_Glowna.DataGridView_Skladka_M.Item(Rodzaj_papieru_M, StripDrawer.SignatureRowIndex).Value) = My.Resources.ResourceStrings.txtStrNiepParz And Form_Glowna.ChB_Cyfra_DodajParzysta.Value = True Then
                             If aktualna = 1 Then
                                 MyDocumentMergeArkusz = New MergeDocument
                             End If
@@ -813,7 +813,7 @@ Partial Public Class Form_PasekWykonaj
                             End If
                         End If
 
-                        If CStr(Form_Glowna.DataGridView_Skladka_M.Item(Rodzaj_papieru_M, StripDrawer.PageIndex).Value) = My.Resources.ResourceStrings.txtStrNiepParz And Form_Glowna.ChB_Cyfra_DodajParzysta.Value = False Then
+                        If CStr(Form_Glowna.DataGridView_Skladka_M.Item(Rodzaj_papieru_M, StripDrawer.SignatureRowIndex).Value) = My.Resources.ResourceStrings.txtStrNiepParz And Form_Glowna.ChB_Cyfra_DodajParzysta.Value = False Then
                             MyDocumentMergeArkusz = New MergeDocument
                             If SettingsExporter.IsMergeEnabled Then SettingsExporter.DecorateWithSecondaryArea(ImpositionState.SourcePage)
                             MyDocumentMergeArkusz.Pages.Add(ImpositionState.SourcePage)

@@ -63,9 +63,9 @@ Partial Public Class Form_PasekWykonaj
             ' steps.
             If Form_Glowna.DataGridView_Skladka_M.Item(StringTable.StringTable.LookupString(101676), _countC).Value = My.Resources.ResourceStrings.txtTak Or Form_Glowna.DataGridView_Skladka_M.Item(StringTable.StringTable.LookupString(101676), _countC).Value = My.Resources.ResourceStrings.txtNie Then
 
-                ' Strona_wylaczona is read from the row at StripDrawer.PageIndex, not from
+                ' Strona_wylaczona is read from the row at StripDrawer.SignatureRowIndex, not from
                 ' _countC.
-                If Form_Glowna.DataGridView_Skladka_M.Item(StringTable.StringTable.LookupString(101676), StripDrawer.PageIndex).Value = My.Resources.ResourceStrings.txtTak Then
+                If Form_Glowna.DataGridView_Skladka_M.Item(StringTable.StringTable.LookupString(101676), StripDrawer.SignatureRowIndex).Value = My.Resources.ResourceStrings.txtTak Then
                     Strona_wylaczona = True
                 Else
                     Strona_wylaczona = False
@@ -191,11 +191,11 @@ Partial Public Class Form_PasekWykonaj
 
                             End If
 
-                            ' These margins also come from the row at StripDrawer.PageIndex. The
+                            ' These margins also come from the row at StripDrawer.SignatureRowIndex. The
                             ' page size is already fixed above, so here they only reach the trim
                             ' box and the marks drawn later. They are written into My.Settings
                             ' without being restored, and the next row and pass start from them.
-                            If CStr(Form_Glowna.DataGridView_Skladka_M.Item(Rodzaj_papieru_M, StripDrawer.PageIndex).Value) = "N" Or CStr(Form_Glowna.DataGridView_Skladka_M.Item(Rodzaj_papieru_M, StripDrawer.PageIndex).Value) = "S" Then
+                            If CStr(Form_Glowna.DataGridView_Skladka_M.Item(Rodzaj_papieru_M, StripDrawer.SignatureRowIndex).Value) = "N" Or CStr(Form_Glowna.DataGridView_Skladka_M.Item(Rodzaj_papieru_M, StripDrawer.SignatureRowIndex).Value) = "S" Then
                                 If Form_Glowna.SB_PZ_CyfraPapier.Value = True Then
 
                                     'tryb  niesklejony cyfrowy
@@ -219,7 +219,7 @@ Partial Public Class Form_PasekWykonaj
                                 End If
                             End If
 
-                            If CStr(Form_Glowna.DataGridView_Skladka_M.Item(Rodzaj_papieru_M, StripDrawer.PageIndex).Value) = "P" Then
+                            If CStr(Form_Glowna.DataGridView_Skladka_M.Item(Rodzaj_papieru_M, StripDrawer.SignatureRowIndex).Value) = "P" Then
                                 If Form_Glowna.SB_PZ_CyfraPapier.Value = True Then
 
                                     'tryb  niesklejony cyfrowy
@@ -322,7 +322,7 @@ Partial Public Class Form_PasekWykonaj
                                 End If
                             End If
 
-                            If CStr(Form_Glowna.DataGridView_Skladka_M.Item(Rodzaj_papieru_M, StripDrawer.PageIndex).Value) = "N" Or CStr(Form_Glowna.DataGridView_Skladka_M.Item(Rodzaj_papieru_M, StripDrawer.PageIndex).Value) = "S" Then
+                            If CStr(Form_Glowna.DataGridView_Skladka_M.Item(Rodzaj_papieru_M, StripDrawer.SignatureRowIndex).Value) = "N" Or CStr(Form_Glowna.DataGridView_Skladka_M.Item(Rodzaj_papieru_M, StripDrawer.SignatureRowIndex).Value) = "S" Then
                                 If Form_Glowna.SB_PZ_CyfraPapier.Value = True Then
                                     'tryb  niesklejony cyfrowy
                                     If Form_Glowna.NUD_RPapieru_Szer_Cyfra.Value > 0 Then
@@ -342,7 +342,7 @@ Partial Public Class Form_PasekWykonaj
                                 End If
                             End If
 
-                            If CStr(Form_Glowna.DataGridView_Skladka_M.Item(Rodzaj_papieru_M, StripDrawer.PageIndex).Value) = "P" Then
+                            If CStr(Form_Glowna.DataGridView_Skladka_M.Item(Rodzaj_papieru_M, StripDrawer.SignatureRowIndex).Value) = "P" Then
                                 If Form_Glowna.SB_PZ_CyfraPapier.Value = True Then
                                     'tryb  niesklejony cyfrowy
                                     If Form_Glowna.NUD_RPapieru_Szer_Cyfra.Value > 0 Then

@@ -343,20 +343,20 @@ Partial Module StripDrawer
                 ' row 4 and d = 2 reads row 5; with a value of 1 they read rows 5 and 6.
                 If CStr(Form_Glowna.DataGridView_Skladka_M.Item(StringTable.StringTable.LookupString(77348), m).Value) <> StringTable.StringTable.LookupString(77364) Then
                     If CInt(Form_Glowna.DataGridView_Skladka_M.Item(StringTable.StringTable.LookupString(77348), m).Value) = 1 Then
-                        PageIndex = Form_Glowna.DataGridView_Skladka_M.CurrentCellAddress.Y
+                        SignatureRowIndex = Form_Glowna.DataGridView_Skladka_M.CurrentCellAddress.Y
                     Else
-                        PageIndex = Form_Glowna.DataGridView_Skladka_M.CurrentCellAddress.Y - 1
+                        SignatureRowIndex = Form_Glowna.DataGridView_Skladka_M.CurrentCellAddress.Y - 1
                     End If
                     If d = 1 Then
-                        PageIndex = PageIndex + 0
+                        SignatureRowIndex = SignatureRowIndex + 0
                     End If
 
                     If d = 2 Then
-                        PageIndex = PageIndex + 1
+                        SignatureRowIndex = SignatureRowIndex + 1
                     End If
                 Else
                     ' For the 77364 value both sides read the current row, and d is not applied.
-                    PageIndex = Form_Glowna.DataGridView_Skladka_M.CurrentCellAddress.Y
+                    SignatureRowIndex = Form_Glowna.DataGridView_Skladka_M.CurrentCellAddress.Y
                 End If
 
                 ' Each corner reselects _columnIndex from ButtonX_2 through ButtonX_16 with its
@@ -388,39 +388,39 @@ Partial Module StripDrawer
                 ' named "3". For BleedLeft and BleedRight, an odd value swaps the controls
                 ' for codes 0 and 18 and leaves 91 and 27 as they are. Codes other than 0, 18, 91
                 ' and 27 leave the bleed unchanged.
-                If Form_Glowna.DataGridView_Skladka_M.Item((_columnIndex + 4), PageIndex).Value Mod 2 = 0 Then
+                If Form_Glowna.DataGridView_Skladka_M.Item((_columnIndex + 4), SignatureRowIndex).Value Mod 2 = 0 Then
 
-                    If Form_Glowna.DataGridView_Obroty_M.Item(_columnIndex.ToString, PageIndex).Value = 0 Then
+                    If Form_Glowna.DataGridView_Obroty_M.Item(_columnIndex.ToString, SignatureRowIndex).Value = 0 Then
                         BleedLeft = Form_Glowna.NUD_Sz_m.Value
                     End If
 
-                    If Form_Glowna.DataGridView_Obroty_M.Item(_columnIndex.ToString, PageIndex).Value = 18 Then
+                    If Form_Glowna.DataGridView_Obroty_M.Item(_columnIndex.ToString, SignatureRowIndex).Value = 18 Then
                         BleedLeft = Form_Glowna.NUD_Sw_m.Value
                     End If
 
-                    If Form_Glowna.DataGridView_Obroty_M.Item(_columnIndex.ToString, PageIndex).Value = 91 Then
+                    If Form_Glowna.DataGridView_Obroty_M.Item(_columnIndex.ToString, SignatureRowIndex).Value = 91 Then
                         BleedLeft = Form_Glowna.NUD_Sd_m.Value
                     End If
 
-                    If Form_Glowna.DataGridView_Obroty_M.Item(_columnIndex.ToString, PageIndex).Value = 27 Then
+                    If Form_Glowna.DataGridView_Obroty_M.Item(_columnIndex.ToString, SignatureRowIndex).Value = 27 Then
                         BleedLeft = Form_Glowna.NUD_Sg_m.Value
                     End If
 
                 Else
 
-                    If Form_Glowna.DataGridView_Obroty_M.Item(_columnIndex.ToString, PageIndex).Value = 0 Then
+                    If Form_Glowna.DataGridView_Obroty_M.Item(_columnIndex.ToString, SignatureRowIndex).Value = 0 Then
                         BleedLeft = Form_Glowna.NUD_Sw_m.Value
                     End If
 
-                    If Form_Glowna.DataGridView_Obroty_M.Item(_columnIndex.ToString, PageIndex).Value = 18 Then
+                    If Form_Glowna.DataGridView_Obroty_M.Item(_columnIndex.ToString, SignatureRowIndex).Value = 18 Then
                         BleedLeft = Form_Glowna.NUD_Sz_m.Value
                     End If
 
-                    If Form_Glowna.DataGridView_Obroty_M.Item(_columnIndex.ToString, PageIndex).Value = 91 Then
+                    If Form_Glowna.DataGridView_Obroty_M.Item(_columnIndex.ToString, SignatureRowIndex).Value = 91 Then
                         BleedLeft = Form_Glowna.NUD_Sd_m.Value
                     End If
 
-                    If Form_Glowna.DataGridView_Obroty_M.Item(_columnIndex.ToString, PageIndex).Value = 27 Then
+                    If Form_Glowna.DataGridView_Obroty_M.Item(_columnIndex.ToString, SignatureRowIndex).Value = 27 Then
                         BleedLeft = Form_Glowna.NUD_Sg_m.Value
                     End If
 
@@ -448,39 +448,39 @@ Partial Module StripDrawer
                     _columnIndex = 8
                 End If
 
-                If Form_Glowna.DataGridView_Skladka_M.Item((_columnIndex + 4), PageIndex).Value Mod 2 = 0 Then
+                If Form_Glowna.DataGridView_Skladka_M.Item((_columnIndex + 4), SignatureRowIndex).Value Mod 2 = 0 Then
 
-                    If Form_Glowna.DataGridView_Obroty_M.Item(_columnIndex.ToString, PageIndex).Value = 0 Then
+                    If Form_Glowna.DataGridView_Obroty_M.Item(_columnIndex.ToString, SignatureRowIndex).Value = 0 Then
                         BleedRight = Form_Glowna.NUD_Sw_m.Value
                     End If
 
-                    If Form_Glowna.DataGridView_Obroty_M.Item(_columnIndex.ToString, PageIndex).Value = 18 Then
+                    If Form_Glowna.DataGridView_Obroty_M.Item(_columnIndex.ToString, SignatureRowIndex).Value = 18 Then
                         BleedRight = Form_Glowna.NUD_Sz_m.Value
                     End If
 
-                    If Form_Glowna.DataGridView_Obroty_M.Item(_columnIndex.ToString, PageIndex).Value = 91 Then
+                    If Form_Glowna.DataGridView_Obroty_M.Item(_columnIndex.ToString, SignatureRowIndex).Value = 91 Then
                         BleedRight = Form_Glowna.NUD_Sg_m.Value
                     End If
 
-                    If Form_Glowna.DataGridView_Obroty_M.Item(_columnIndex.ToString, PageIndex).Value = 27 Then
+                    If Form_Glowna.DataGridView_Obroty_M.Item(_columnIndex.ToString, SignatureRowIndex).Value = 27 Then
                         BleedRight = Form_Glowna.NUD_Sd_m.Value
                     End If
 
                 Else
 
-                    If Form_Glowna.DataGridView_Obroty_M.Item(_columnIndex.ToString, PageIndex).Value = 0 Then
+                    If Form_Glowna.DataGridView_Obroty_M.Item(_columnIndex.ToString, SignatureRowIndex).Value = 0 Then
                         BleedRight = Form_Glowna.NUD_Sz_m.Value
                     End If
 
-                    If Form_Glowna.DataGridView_Obroty_M.Item(_columnIndex.ToString, PageIndex).Value = 18 Then
+                    If Form_Glowna.DataGridView_Obroty_M.Item(_columnIndex.ToString, SignatureRowIndex).Value = 18 Then
                         BleedRight = Form_Glowna.NUD_Sw_m.Value
                     End If
 
-                    If Form_Glowna.DataGridView_Obroty_M.Item(_columnIndex.ToString, PageIndex).Value = 91 Then
+                    If Form_Glowna.DataGridView_Obroty_M.Item(_columnIndex.ToString, SignatureRowIndex).Value = 91 Then
                         BleedRight = Form_Glowna.NUD_Sg_m.Value
                     End If
 
-                    If Form_Glowna.DataGridView_Obroty_M.Item(_columnIndex.ToString, PageIndex).Value = 27 Then
+                    If Form_Glowna.DataGridView_Obroty_M.Item(_columnIndex.ToString, SignatureRowIndex).Value = 27 Then
                         BleedRight = Form_Glowna.NUD_Sd_m.Value
                     End If
 
@@ -510,37 +510,37 @@ Partial Module StripDrawer
 
                 ' For BleedTop and BleedBottom, parity swaps the controls for codes 91 and 27
                 ' instead, and codes 0 and 18 map the same way on both parities.
-                If Form_Glowna.DataGridView_Skladka_M.Item((_columnIndex + 4), PageIndex).Value Mod 2 = 0 Then
-                    If Form_Glowna.DataGridView_Obroty_M.Item(_columnIndex.ToString, PageIndex).Value = 0 Then
+                If Form_Glowna.DataGridView_Skladka_M.Item((_columnIndex + 4), SignatureRowIndex).Value Mod 2 = 0 Then
+                    If Form_Glowna.DataGridView_Obroty_M.Item(_columnIndex.ToString, SignatureRowIndex).Value = 0 Then
                         BleedTop = Form_Glowna.NUD_Sg_m.Value
                     End If
 
-                    If Form_Glowna.DataGridView_Obroty_M.Item(_columnIndex.ToString, PageIndex).Value = 18 Then
+                    If Form_Glowna.DataGridView_Obroty_M.Item(_columnIndex.ToString, SignatureRowIndex).Value = 18 Then
                         BleedTop = Form_Glowna.NUD_Sd_m.Value
                     End If
 
-                    If Form_Glowna.DataGridView_Obroty_M.Item(_columnIndex.ToString, PageIndex).Value = 91 Then
+                    If Form_Glowna.DataGridView_Obroty_M.Item(_columnIndex.ToString, SignatureRowIndex).Value = 91 Then
                         BleedTop = Form_Glowna.NUD_Sz_m.Value
                     End If
 
-                    If Form_Glowna.DataGridView_Obroty_M.Item(_columnIndex.ToString, PageIndex).Value = 27 Then
+                    If Form_Glowna.DataGridView_Obroty_M.Item(_columnIndex.ToString, SignatureRowIndex).Value = 27 Then
                         BleedTop = Form_Glowna.NUD_Sw_m.Value
                     End If
                 Else
 
-                    If Form_Glowna.DataGridView_Obroty_M.Item(_columnIndex.ToString, PageIndex).Value = 0 Then
+                    If Form_Glowna.DataGridView_Obroty_M.Item(_columnIndex.ToString, SignatureRowIndex).Value = 0 Then
                         BleedTop = Form_Glowna.NUD_Sg_m.Value
                     End If
 
-                    If Form_Glowna.DataGridView_Obroty_M.Item(_columnIndex.ToString, PageIndex).Value = 18 Then
+                    If Form_Glowna.DataGridView_Obroty_M.Item(_columnIndex.ToString, SignatureRowIndex).Value = 18 Then
                         BleedTop = Form_Glowna.NUD_Sd_m.Value
                     End If
 
-                    If Form_Glowna.DataGridView_Obroty_M.Item(_columnIndex.ToString, PageIndex).Value = 91 Then
+                    If Form_Glowna.DataGridView_Obroty_M.Item(_columnIndex.ToString, SignatureRowIndex).Value = 91 Then
                         BleedTop = Form_Glowna.NUD_Sw_m.Value
                     End If
 
-                    If Form_Glowna.DataGridView_Obroty_M.Item(_columnIndex.ToString, PageIndex).Value = 27 Then
+                    If Form_Glowna.DataGridView_Obroty_M.Item(_columnIndex.ToString, SignatureRowIndex).Value = 27 Then
                         BleedTop = Form_Glowna.NUD_Sz_m.Value
                     End If
                 End If
@@ -567,37 +567,37 @@ Partial Module StripDrawer
 
                 ' _columnIndex is module state and keeps this last table's value after the method
                 ' returns.
-                If Form_Glowna.DataGridView_Skladka_M.Item((_columnIndex + 4), PageIndex).Value Mod 2 = 0 Then
-                    If Form_Glowna.DataGridView_Obroty_M.Item(_columnIndex.ToString, PageIndex).Value = 0 Then
+                If Form_Glowna.DataGridView_Skladka_M.Item((_columnIndex + 4), SignatureRowIndex).Value Mod 2 = 0 Then
+                    If Form_Glowna.DataGridView_Obroty_M.Item(_columnIndex.ToString, SignatureRowIndex).Value = 0 Then
                         BleedBottom = Form_Glowna.NUD_Sd_m.Value
                     End If
 
-                    If Form_Glowna.DataGridView_Obroty_M.Item(_columnIndex.ToString, PageIndex).Value = 18 Then
+                    If Form_Glowna.DataGridView_Obroty_M.Item(_columnIndex.ToString, SignatureRowIndex).Value = 18 Then
                         BleedBottom = Form_Glowna.NUD_Sg_m.Value
                     End If
 
-                    If Form_Glowna.DataGridView_Obroty_M.Item(_columnIndex.ToString, PageIndex).Value = 91 Then
+                    If Form_Glowna.DataGridView_Obroty_M.Item(_columnIndex.ToString, SignatureRowIndex).Value = 91 Then
                         BleedBottom = Form_Glowna.NUD_Sw_m.Value
                     End If
 
-                    If Form_Glowna.DataGridView_Obroty_M.Item(_columnIndex.ToString, PageIndex).Value = 27 Then
+                    If Form_Glowna.DataGridView_Obroty_M.Item(_columnIndex.ToString, SignatureRowIndex).Value = 27 Then
                         BleedBottom = Form_Glowna.NUD_Sz_m.Value
                     End If
                 Else
 
-                    If Form_Glowna.DataGridView_Obroty_M.Item(_columnIndex.ToString, PageIndex).Value = 0 Then
+                    If Form_Glowna.DataGridView_Obroty_M.Item(_columnIndex.ToString, SignatureRowIndex).Value = 0 Then
                         BleedBottom = Form_Glowna.NUD_Sd_m.Value
                     End If
 
-                    If Form_Glowna.DataGridView_Obroty_M.Item(_columnIndex.ToString, PageIndex).Value = 18 Then
+                    If Form_Glowna.DataGridView_Obroty_M.Item(_columnIndex.ToString, SignatureRowIndex).Value = 18 Then
                         BleedBottom = Form_Glowna.NUD_Sg_m.Value
                     End If
 
-                    If Form_Glowna.DataGridView_Obroty_M.Item(_columnIndex.ToString, PageIndex).Value = 91 Then
+                    If Form_Glowna.DataGridView_Obroty_M.Item(_columnIndex.ToString, SignatureRowIndex).Value = 91 Then
                         BleedBottom = Form_Glowna.NUD_Sz_m.Value
                     End If
 
-                    If Form_Glowna.DataGridView_Obroty_M.Item(_columnIndex.ToString, PageIndex).Value = 27 Then
+                    If Form_Glowna.DataGridView_Obroty_M.Item(_columnIndex.ToString, SignatureRowIndex).Value = 27 Then
                         BleedBottom = Form_Glowna.NUD_Sw_m.Value
                     End If
 

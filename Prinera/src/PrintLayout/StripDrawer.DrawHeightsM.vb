@@ -88,38 +88,38 @@ Partial Module StripDrawer
         ' The parity of the fold cell swaps which inputs rotations 91 and 27 select: even maps 91
         ' to NUD_Sw_m and 27 to NUD_Sz_m, odd the other way round. If the rotation is none of 0,
         ' 18, 91 or 27, CurrentAngleOffset keeps the value from the previous call.
-        If My.Forms.Form_Glowna.DataGridView_Skladka_M(r + 4, PageIndex).Value Mod 2 = 0 Then
+        If My.Forms.Form_Glowna.DataGridView_Skladka_M(r + 4, SignatureRowIndex).Value Mod 2 = 0 Then
             ' The string overload of the DataGridView indexer looks the column up by name, so the
-            ' rotation grid needs columns named "0", "1" and so on; PageIndex is the row.
-            If My.Forms.Form_Glowna.DataGridView_Obroty_M(r.ToString, PageIndex).Value = 0 Then
+            ' rotation grid needs columns named "0", "1" and so on; SignatureRowIndex is the row.
+            If My.Forms.Form_Glowna.DataGridView_Obroty_M(r.ToString, SignatureRowIndex).Value = 0 Then
                 CurrentAngleOffset = My.Forms.Form_Glowna.NUD_Sd_m.Value
             End If
 
-            If My.Forms.Form_Glowna.DataGridView_Obroty_M(r.ToString, PageIndex).Value = 18 Then
+            If My.Forms.Form_Glowna.DataGridView_Obroty_M(r.ToString, SignatureRowIndex).Value = 18 Then
                 CurrentAngleOffset = My.Forms.Form_Glowna.NUD_Sg_m.Value
             End If
 
-            If My.Forms.Form_Glowna.DataGridView_Obroty_M(r.ToString, PageIndex).Value = 91 Then
+            If My.Forms.Form_Glowna.DataGridView_Obroty_M(r.ToString, SignatureRowIndex).Value = 91 Then
                 CurrentAngleOffset = My.Forms.Form_Glowna.NUD_Sw_m.Value
             End If
 
-            If My.Forms.Form_Glowna.DataGridView_Obroty_M(r.ToString, PageIndex).Value = 27 Then
+            If My.Forms.Form_Glowna.DataGridView_Obroty_M(r.ToString, SignatureRowIndex).Value = 27 Then
                 CurrentAngleOffset = My.Forms.Form_Glowna.NUD_Sz_m.Value
             End If
         Else
-            If My.Forms.Form_Glowna.DataGridView_Obroty_M(r.ToString, PageIndex).Value = 0 Then
+            If My.Forms.Form_Glowna.DataGridView_Obroty_M(r.ToString, SignatureRowIndex).Value = 0 Then
                 CurrentAngleOffset = My.Forms.Form_Glowna.NUD_Sd_m.Value
             End If
 
-            If My.Forms.Form_Glowna.DataGridView_Obroty_M(r.ToString, PageIndex).Value = 18 Then
+            If My.Forms.Form_Glowna.DataGridView_Obroty_M(r.ToString, SignatureRowIndex).Value = 18 Then
                 CurrentAngleOffset = My.Forms.Form_Glowna.NUD_Sg_m.Value
             End If
 
-            If My.Forms.Form_Glowna.DataGridView_Obroty_M(r.ToString, PageIndex).Value = 91 Then
+            If My.Forms.Form_Glowna.DataGridView_Obroty_M(r.ToString, SignatureRowIndex).Value = 91 Then
                 CurrentAngleOffset = My.Forms.Form_Glowna.NUD_Sz_m.Value
             End If
 
-            If My.Forms.Form_Glowna.DataGridView_Obroty_M(r.ToString, PageIndex).Value = 27 Then
+            If My.Forms.Form_Glowna.DataGridView_Obroty_M(r.ToString, SignatureRowIndex).Value = 27 Then
                 CurrentAngleOffset = My.Forms.Form_Glowna.NUD_Sw_m.Value
             End If
         End If
@@ -130,36 +130,36 @@ Partial Module StripDrawer
             ' This is the mirror of the current-row mapping: rotation 0 picks NUD_Sg_m and 18
             ' picks NUD_Sd_m. The 91/27 swap by parity is also reversed relative to the block
             ' above.
-            If My.Forms.Form_Glowna.DataGridView_Skladka_M(L_w_r + 4, PageIndex).Value Mod 2 = 0 Then
-                If My.Forms.Form_Glowna.DataGridView_Obroty_M(L_w_r.ToString, PageIndex).Value = 0 Then
+            If My.Forms.Form_Glowna.DataGridView_Skladka_M(L_w_r + 4, SignatureRowIndex).Value Mod 2 = 0 Then
+                If My.Forms.Form_Glowna.DataGridView_Obroty_M(L_w_r.ToString, SignatureRowIndex).Value = 0 Then
                     NextAngleOffset = My.Forms.Form_Glowna.NUD_Sg_m.Value
                 End If
 
-                If My.Forms.Form_Glowna.DataGridView_Obroty_M(L_w_r.ToString, PageIndex).Value = 18 Then
+                If My.Forms.Form_Glowna.DataGridView_Obroty_M(L_w_r.ToString, SignatureRowIndex).Value = 18 Then
                     NextAngleOffset = My.Forms.Form_Glowna.NUD_Sd_m.Value
                 End If
 
-                If My.Forms.Form_Glowna.DataGridView_Obroty_M(L_w_r.ToString, PageIndex).Value = 91 Then
+                If My.Forms.Form_Glowna.DataGridView_Obroty_M(L_w_r.ToString, SignatureRowIndex).Value = 91 Then
                     NextAngleOffset = My.Forms.Form_Glowna.NUD_Sz_m.Value
                 End If
 
-                If My.Forms.Form_Glowna.DataGridView_Obroty_M(L_w_r.ToString, PageIndex).Value = 27 Then
+                If My.Forms.Form_Glowna.DataGridView_Obroty_M(L_w_r.ToString, SignatureRowIndex).Value = 27 Then
                     NextAngleOffset = My.Forms.Form_Glowna.NUD_Sw_m.Value
                 End If
             Else
-                If My.Forms.Form_Glowna.DataGridView_Obroty_M(L_w_r.ToString, PageIndex).Value = 0 Then
+                If My.Forms.Form_Glowna.DataGridView_Obroty_M(L_w_r.ToString, SignatureRowIndex).Value = 0 Then
                     NextAngleOffset = My.Forms.Form_Glowna.NUD_Sg_m.Value
                 End If
 
-                If My.Forms.Form_Glowna.DataGridView_Obroty_M(L_w_r.ToString, PageIndex).Value = 18 Then
+                If My.Forms.Form_Glowna.DataGridView_Obroty_M(L_w_r.ToString, SignatureRowIndex).Value = 18 Then
                     NextAngleOffset = My.Forms.Form_Glowna.NUD_Sd_m.Value
                 End If
 
-                If My.Forms.Form_Glowna.DataGridView_Obroty_M(L_w_r.ToString, PageIndex).Value = 91 Then
+                If My.Forms.Form_Glowna.DataGridView_Obroty_M(L_w_r.ToString, SignatureRowIndex).Value = 91 Then
                     NextAngleOffset = My.Forms.Form_Glowna.NUD_Sw_m.Value
                 End If
 
-                If My.Forms.Form_Glowna.DataGridView_Obroty_M(L_w_r.ToString, PageIndex).Value = 27 Then
+                If My.Forms.Form_Glowna.DataGridView_Obroty_M(L_w_r.ToString, SignatureRowIndex).Value = 27 Then
                     NextAngleOffset = My.Forms.Form_Glowna.NUD_Sz_m.Value
                 End If
             End If
@@ -167,7 +167,7 @@ Partial Module StripDrawer
 
         ' The rotation of the last row, read from the column named after ColumnCount, chooses the
         ' guide: 0 or 18 use GuideOffsetF, any other value GuideOffsetE.
-        If My.Forms.Form_Glowna.DataGridView_Obroty_M(Imposition.LayoutCalculator.ColumnCount.ToString, PageIndex).Value = 0 Or My.Forms.Form_Glowna.DataGridView_Obroty_M(Imposition.LayoutCalculator.ColumnCount.ToString, PageIndex).Value = 18 Then
+        If My.Forms.Form_Glowna.DataGridView_Obroty_M(Imposition.LayoutCalculator.ColumnCount.ToString, SignatureRowIndex).Value = 0 Or My.Forms.Form_Glowna.DataGridView_Obroty_M(Imposition.LayoutCalculator.ColumnCount.ToString, SignatureRowIndex).Value = 18 Then
             _pageHeight = App.Geometry.ImpositionState.GuideOffsetF
         Else
             _pageHeight = App.Geometry.ImpositionState.GuideOffsetE

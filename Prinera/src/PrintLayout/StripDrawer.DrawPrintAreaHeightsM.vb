@@ -80,40 +80,40 @@ Partial Module StripDrawer
         ' The parity of fold column ix + 4 swaps which spinner the codes 91 and 27 pick (Sw or
         ' Sz). Codes 0 and 18 map the same either way, and any other code leaves
         ' CurrentAngleOffset as it was.
-        If (Form_Glowna.DataGridView_Skladka_M(ix + 4, PageIndex).Value Mod 2) = 0 Then
+        If (Form_Glowna.DataGridView_Skladka_M(ix + 4, SignatureRowIndex).Value Mod 2) = 0 Then
             ' The rotation grid is looked up by column name, CStr(ix), so it needs columns named
             ' after these numbers. In the 12 mode that means "3" here and "6" for krok.
-            If Form_Glowna.DataGridView_Obroty_M(CStr(ix).ToString, PageIndex).Value = 0 Then CurrentAngleOffset = Form_Glowna.NUD_Sd_m.Value
-            If Form_Glowna.DataGridView_Obroty_M(CStr(ix).ToString, PageIndex).Value = 18 Then CurrentAngleOffset = Form_Glowna.NUD_Sg_m.Value
-            If Form_Glowna.DataGridView_Obroty_M(CStr(ix).ToString, PageIndex).Value = 91 Then CurrentAngleOffset = Form_Glowna.NUD_Sw_m.Value
-            If Form_Glowna.DataGridView_Obroty_M(CStr(ix).ToString, PageIndex).Value = 27 Then CurrentAngleOffset = Form_Glowna.NUD_Sz_m.Value
+            If Form_Glowna.DataGridView_Obroty_M(CStr(ix).ToString, SignatureRowIndex).Value = 0 Then CurrentAngleOffset = Form_Glowna.NUD_Sd_m.Value
+            If Form_Glowna.DataGridView_Obroty_M(CStr(ix).ToString, SignatureRowIndex).Value = 18 Then CurrentAngleOffset = Form_Glowna.NUD_Sg_m.Value
+            If Form_Glowna.DataGridView_Obroty_M(CStr(ix).ToString, SignatureRowIndex).Value = 91 Then CurrentAngleOffset = Form_Glowna.NUD_Sw_m.Value
+            If Form_Glowna.DataGridView_Obroty_M(CStr(ix).ToString, SignatureRowIndex).Value = 27 Then CurrentAngleOffset = Form_Glowna.NUD_Sz_m.Value
         Else
-            If Form_Glowna.DataGridView_Obroty_M(CStr(ix).ToString, PageIndex).Value = 0 Then CurrentAngleOffset = Form_Glowna.NUD_Sd_m.Value
-            If Form_Glowna.DataGridView_Obroty_M(CStr(ix).ToString, PageIndex).Value = 18 Then CurrentAngleOffset = Form_Glowna.NUD_Sg_m.Value
-            If Form_Glowna.DataGridView_Obroty_M(CStr(ix).ToString, PageIndex).Value = 91 Then CurrentAngleOffset = Form_Glowna.NUD_Sz_m.Value
-            If Form_Glowna.DataGridView_Obroty_M(CStr(ix).ToString, PageIndex).Value = 27 Then CurrentAngleOffset = Form_Glowna.NUD_Sw_m.Value
+            If Form_Glowna.DataGridView_Obroty_M(CStr(ix).ToString, SignatureRowIndex).Value = 0 Then CurrentAngleOffset = Form_Glowna.NUD_Sd_m.Value
+            If Form_Glowna.DataGridView_Obroty_M(CStr(ix).ToString, SignatureRowIndex).Value = 18 Then CurrentAngleOffset = Form_Glowna.NUD_Sg_m.Value
+            If Form_Glowna.DataGridView_Obroty_M(CStr(ix).ToString, SignatureRowIndex).Value = 91 Then CurrentAngleOffset = Form_Glowna.NUD_Sz_m.Value
+            If Form_Glowna.DataGridView_Obroty_M(CStr(ix).ToString, SignatureRowIndex).Value = 27 Then CurrentAngleOffset = Form_Glowna.NUD_Sw_m.Value
         End If
 
         If Not Form_Glowna.ButtonX_2.Checked Then
             ' The next fold uses the mirror mapping: 0 takes Sg and 18 takes Sd, and its parity
             ' swap of 91 and 27 runs opposite to the current fold's. In the 2 mode this block is
             ' skipped and NextAngleOffset keeps its earlier value.
-            If (Form_Glowna.DataGridView_Skladka_M(krok + 4, PageIndex).Value Mod 2) = 0 Then
-                If Form_Glowna.DataGridView_Obroty_M(CStr(krok).ToString, PageIndex).Value = 0 Then NextAngleOffset = Form_Glowna.NUD_Sg_m.Value
-                If Form_Glowna.DataGridView_Obroty_M(CStr(krok).ToString, PageIndex).Value = 18 Then NextAngleOffset = Form_Glowna.NUD_Sd_m.Value
-                If Form_Glowna.DataGridView_Obroty_M(CStr(krok).ToString, PageIndex).Value = 91 Then NextAngleOffset = Form_Glowna.NUD_Sz_m.Value
-                If Form_Glowna.DataGridView_Obroty_M(CStr(krok).ToString, PageIndex).Value = 27 Then NextAngleOffset = Form_Glowna.NUD_Sw_m.Value
+            If (Form_Glowna.DataGridView_Skladka_M(krok + 4, SignatureRowIndex).Value Mod 2) = 0 Then
+                If Form_Glowna.DataGridView_Obroty_M(CStr(krok).ToString, SignatureRowIndex).Value = 0 Then NextAngleOffset = Form_Glowna.NUD_Sg_m.Value
+                If Form_Glowna.DataGridView_Obroty_M(CStr(krok).ToString, SignatureRowIndex).Value = 18 Then NextAngleOffset = Form_Glowna.NUD_Sd_m.Value
+                If Form_Glowna.DataGridView_Obroty_M(CStr(krok).ToString, SignatureRowIndex).Value = 91 Then NextAngleOffset = Form_Glowna.NUD_Sz_m.Value
+                If Form_Glowna.DataGridView_Obroty_M(CStr(krok).ToString, SignatureRowIndex).Value = 27 Then NextAngleOffset = Form_Glowna.NUD_Sw_m.Value
             Else
-                If Form_Glowna.DataGridView_Obroty_M(CStr(krok).ToString, PageIndex).Value = 0 Then NextAngleOffset = Form_Glowna.NUD_Sg_m.Value
-                If Form_Glowna.DataGridView_Obroty_M(CStr(krok).ToString, PageIndex).Value = 18 Then NextAngleOffset = Form_Glowna.NUD_Sd_m.Value
-                If Form_Glowna.DataGridView_Obroty_M(CStr(krok).ToString, PageIndex).Value = 91 Then NextAngleOffset = Form_Glowna.NUD_Sw_m.Value
-                If Form_Glowna.DataGridView_Obroty_M(CStr(krok).ToString, PageIndex).Value = 27 Then NextAngleOffset = Form_Glowna.NUD_Sz_m.Value
+                If Form_Glowna.DataGridView_Obroty_M(CStr(krok).ToString, SignatureRowIndex).Value = 0 Then NextAngleOffset = Form_Glowna.NUD_Sg_m.Value
+                If Form_Glowna.DataGridView_Obroty_M(CStr(krok).ToString, SignatureRowIndex).Value = 18 Then NextAngleOffset = Form_Glowna.NUD_Sd_m.Value
+                If Form_Glowna.DataGridView_Obroty_M(CStr(krok).ToString, SignatureRowIndex).Value = 91 Then NextAngleOffset = Form_Glowna.NUD_Sw_m.Value
+                If Form_Glowna.DataGridView_Obroty_M(CStr(krok).ToString, SignatureRowIndex).Value = 27 Then NextAngleOffset = Form_Glowna.NUD_Sz_m.Value
             End If
         End If
 
         ' The rotation of fold "1" picks the guide: 0 or 18 takes GuideOffsetF, and any other
         ' value takes GuideOffsetE.
-        If Form_Glowna.DataGridView_Obroty_M(CStr(1).ToString, PageIndex).Value = 0 Or Form_Glowna.DataGridView_Obroty_M(CStr(1).ToString, PageIndex).Value = 18 Then
+        If Form_Glowna.DataGridView_Obroty_M(CStr(1).ToString, SignatureRowIndex).Value = 0 Or Form_Glowna.DataGridView_Obroty_M(CStr(1).ToString, SignatureRowIndex).Value = 18 Then
             _pageHeight = ImpositionState.GuideOffsetF
         Else
             _pageHeight = ImpositionState.GuideOffsetE

@@ -111,30 +111,30 @@ Partial Module StripDrawer
             ' either way. Obroty_M is looked up by column name, the page number as text, for
             ' example "4". Any other value leaves RightSpacing as an earlier page or an earlier
             ' call set it.
-            If My.Forms.Form_Glowna.DataGridView_Skladka_M(ii + 4, PageIndex).Value Mod 2 = 0 Then
-                If My.Forms.Form_Glowna.DataGridView_Obroty_M(CType(ii, String).ToString, PageIndex).Value = 0 Then
+            If My.Forms.Form_Glowna.DataGridView_Skladka_M(ii + 4, SignatureRowIndex).Value Mod 2 = 0 Then
+                If My.Forms.Form_Glowna.DataGridView_Obroty_M(CType(ii, String).ToString, SignatureRowIndex).Value = 0 Then
                     RightSpacing = Convert.ToSingle(My.Forms.Form_Glowna.NUD_Sw_m.Value)
                 End If
-                If My.Forms.Form_Glowna.DataGridView_Obroty_M(CType(ii, String).ToString, PageIndex).Value = 18 Then
+                If My.Forms.Form_Glowna.DataGridView_Obroty_M(CType(ii, String).ToString, SignatureRowIndex).Value = 18 Then
                     RightSpacing = Convert.ToSingle(My.Forms.Form_Glowna.NUD_Sz_m.Value)
                 End If
-                If My.Forms.Form_Glowna.DataGridView_Obroty_M(CType(ii, String).ToString, PageIndex).Value = 91 Then
+                If My.Forms.Form_Glowna.DataGridView_Obroty_M(CType(ii, String).ToString, SignatureRowIndex).Value = 91 Then
                     RightSpacing = Convert.ToSingle(My.Forms.Form_Glowna.NUD_Sg_m.Value)
                 End If
-                If My.Forms.Form_Glowna.DataGridView_Obroty_M(CType(ii, String).ToString, PageIndex).Value = 27 Then
+                If My.Forms.Form_Glowna.DataGridView_Obroty_M(CType(ii, String).ToString, SignatureRowIndex).Value = 27 Then
                     RightSpacing = Convert.ToSingle(My.Forms.Form_Glowna.NUD_Sd_m.Value)
                 End If
             Else
-                If My.Forms.Form_Glowna.DataGridView_Obroty_M(CType(ii, String).ToString, PageIndex).Value = 0 Then
+                If My.Forms.Form_Glowna.DataGridView_Obroty_M(CType(ii, String).ToString, SignatureRowIndex).Value = 0 Then
                     RightSpacing = Convert.ToSingle(My.Forms.Form_Glowna.NUD_Sz_m.Value)
                 End If
-                If My.Forms.Form_Glowna.DataGridView_Obroty_M(CType(ii, String).ToString, PageIndex).Value = 18 Then
+                If My.Forms.Form_Glowna.DataGridView_Obroty_M(CType(ii, String).ToString, SignatureRowIndex).Value = 18 Then
                     RightSpacing = Convert.ToSingle(My.Forms.Form_Glowna.NUD_Sw_m.Value)
                 End If
-                If My.Forms.Form_Glowna.DataGridView_Obroty_M(CType(ii, String).ToString, PageIndex).Value = 91 Then
+                If My.Forms.Form_Glowna.DataGridView_Obroty_M(CType(ii, String).ToString, SignatureRowIndex).Value = 91 Then
                     RightSpacing = Convert.ToSingle(My.Forms.Form_Glowna.NUD_Sg_m.Value)
                 End If
-                If My.Forms.Form_Glowna.DataGridView_Obroty_M(CType(ii, String).ToString, PageIndex).Value = 27 Then
+                If My.Forms.Form_Glowna.DataGridView_Obroty_M(CType(ii, String).ToString, SignatureRowIndex).Value = 27 Then
                     RightSpacing = Convert.ToSingle(My.Forms.Form_Glowna.NUD_Sd_m.Value)
                 End If
             End If
@@ -143,41 +143,41 @@ Partial Module StripDrawer
             ' NUD_Sg_m and NUD_Sd_m. It is read only when ButtonX_2 is off, because that layout
             ' draws no gaps.
             If My.Forms.Form_Glowna.ButtonX_2.Checked = False Then
-                If My.Forms.Form_Glowna.DataGridView_Skladka_M(ii + 1 + 4, PageIndex).Value Mod 2 = 0 Then
-                    If My.Forms.Form_Glowna.DataGridView_Obroty_M(CType(ii + 1, String).ToString, PageIndex).Value = 0 Then
+                If My.Forms.Form_Glowna.DataGridView_Skladka_M(ii + 1 + 4, SignatureRowIndex).Value Mod 2 = 0 Then
+                    If My.Forms.Form_Glowna.DataGridView_Obroty_M(CType(ii + 1, String).ToString, SignatureRowIndex).Value = 0 Then
                         LeftSpacing = Convert.ToSingle(My.Forms.Form_Glowna.NUD_Sz_m.Value)
                     End If
-                    If My.Forms.Form_Glowna.DataGridView_Obroty_M(CType(ii + 1, String).ToString, PageIndex).Value = 18 Then
+                    If My.Forms.Form_Glowna.DataGridView_Obroty_M(CType(ii + 1, String).ToString, SignatureRowIndex).Value = 18 Then
                         LeftSpacing = Convert.ToSingle(My.Forms.Form_Glowna.NUD_Sw_m.Value)
                     End If
 
-                    If My.Forms.Form_Glowna.DataGridView_Obroty_M(CType(ii + 1, String).ToString, PageIndex).Value = 91 Then
+                    If My.Forms.Form_Glowna.DataGridView_Obroty_M(CType(ii + 1, String).ToString, SignatureRowIndex).Value = 91 Then
                         LeftSpacing = Convert.ToSingle(My.Forms.Form_Glowna.NUD_Sd_m.Value)
                     End If
 
-                    If My.Forms.Form_Glowna.DataGridView_Obroty_M(CType(ii + 1, String).ToString, PageIndex).Value = 27 Then
+                    If My.Forms.Form_Glowna.DataGridView_Obroty_M(CType(ii + 1, String).ToString, SignatureRowIndex).Value = 27 Then
                         LeftSpacing = Convert.ToSingle(My.Forms.Form_Glowna.NUD_Sg_m.Value)
                     End If
                 Else
-                    If My.Forms.Form_Glowna.DataGridView_Obroty_M(CType(ii + 1, String).ToString, PageIndex).Value = 0 Then
+                    If My.Forms.Form_Glowna.DataGridView_Obroty_M(CType(ii + 1, String).ToString, SignatureRowIndex).Value = 0 Then
                         LeftSpacing = Convert.ToSingle(My.Forms.Form_Glowna.NUD_Sw_m.Value)
                     End If
-                    If My.Forms.Form_Glowna.DataGridView_Obroty_M(CType(ii + 1, String).ToString, PageIndex).Value = 18 Then
+                    If My.Forms.Form_Glowna.DataGridView_Obroty_M(CType(ii + 1, String).ToString, SignatureRowIndex).Value = 18 Then
                         LeftSpacing = Convert.ToSingle(My.Forms.Form_Glowna.NUD_Sz_m.Value)
                     End If
 
-                    If My.Forms.Form_Glowna.DataGridView_Obroty_M(CType(ii + 1, String).ToString, PageIndex).Value = 91 Then
+                    If My.Forms.Form_Glowna.DataGridView_Obroty_M(CType(ii + 1, String).ToString, SignatureRowIndex).Value = 91 Then
                         LeftSpacing = Convert.ToSingle(My.Forms.Form_Glowna.NUD_Sd_m.Value)
                     End If
 
-                    If My.Forms.Form_Glowna.DataGridView_Obroty_M(CType(ii + 1, String).ToString, PageIndex).Value = 27 Then
+                    If My.Forms.Form_Glowna.DataGridView_Obroty_M(CType(ii + 1, String).ToString, SignatureRowIndex).Value = 27 Then
                         LeftSpacing = Convert.ToSingle(My.Forms.Form_Glowna.NUD_Sg_m.Value)
                     End If
                 End If
             End If
             ' Values 0 and 18 use GuideOffsetE. Every other value, 91 and 27 included, uses
             ' GuideOffsetF.
-            If My.Forms.Form_Glowna.DataGridView_Obroty_M(CType(ii, String).ToString, PageIndex).Value = 0 Or My.Forms.Form_Glowna.DataGridView_Obroty_M(CType(ii, String).ToString, PageIndex).Value = 18 Then
+            If My.Forms.Form_Glowna.DataGridView_Obroty_M(CType(ii, String).ToString, SignatureRowIndex).Value = 0 Or My.Forms.Form_Glowna.DataGridView_Obroty_M(CType(ii, String).ToString, SignatureRowIndex).Value = 18 Then
                 _pageWidth = App.Geometry.ImpositionState.GuideOffsetE
             Else
                 _pageWidth = App.Geometry.ImpositionState.GuideOffsetF

@@ -1,7 +1,7 @@
 Namespace PrintLayout
 Partial Module StripDrawer
     ''' <summary>
-    ''' Draws the vertical rulers for PageIndex using module state (PageMarginLeft, PageMarginTop, BleedTop,
+    ''' Draws the vertical rulers for SignatureRowIndex using module state (PageMarginLeft, PageMarginTop, BleedTop,
     ''' BleedBottom). It leaves BaseX, CurrentY, CurrentAngleOffset, NextAngleOffset and
     ''' _pageHeight changed. d selects which side's paper-size marks are drawn.
     ''' </summary>
@@ -109,30 +109,30 @@ Partial Module StripDrawer
         ' control the codes 91 and 27 read. Even sends 91 to NUD_Sw_m and 27 to NUD_Sz_m, and odd
         ' does the reverse. The codes 0 and 18 map the same way in both branches. A code other
         ' than these four leaves CurrentAngleOffset at whatever it held before this call.
-        If My.Forms.Form_Glowna.DataGridView_Skladka_M.Item(n_jedzie + 4, PageIndex).Value Mod 2 = 0 Then
-            If My.Forms.Form_Glowna.DataGridView_Obroty_M.Item(n_jedzie.ToString, PageIndex).Value = 0 Then
+        If My.Forms.Form_Glowna.DataGridView_Skladka_M.Item(n_jedzie + 4, SignatureRowIndex).Value Mod 2 = 0 Then
+            If My.Forms.Form_Glowna.DataGridView_Obroty_M.Item(n_jedzie.ToString, SignatureRowIndex).Value = 0 Then
                 CurrentAngleOffset = System.Convert.ToSingle(My.Forms.Form_Glowna.NUD_Sd_m.Value)
             End If
-            If My.Forms.Form_Glowna.DataGridView_Obroty_M.Item(n_jedzie.ToString, PageIndex).Value = 18 Then
+            If My.Forms.Form_Glowna.DataGridView_Obroty_M.Item(n_jedzie.ToString, SignatureRowIndex).Value = 18 Then
                 CurrentAngleOffset = System.Convert.ToSingle(My.Forms.Form_Glowna.NUD_Sg_m.Value)
             End If
-            If My.Forms.Form_Glowna.DataGridView_Obroty_M.Item(n_jedzie.ToString, PageIndex).Value = 91 Then
+            If My.Forms.Form_Glowna.DataGridView_Obroty_M.Item(n_jedzie.ToString, SignatureRowIndex).Value = 91 Then
                 CurrentAngleOffset = System.Convert.ToSingle(My.Forms.Form_Glowna.NUD_Sw_m.Value)
             End If
-            If My.Forms.Form_Glowna.DataGridView_Obroty_M.Item(n_jedzie.ToString, PageIndex).Value = 27 Then
+            If My.Forms.Form_Glowna.DataGridView_Obroty_M.Item(n_jedzie.ToString, SignatureRowIndex).Value = 27 Then
                 CurrentAngleOffset = System.Convert.ToSingle(My.Forms.Form_Glowna.NUD_Sz_m.Value)
             End If
         Else
-            If My.Forms.Form_Glowna.DataGridView_Obroty_M.Item(n_jedzie.ToString, PageIndex).Value = 0 Then
+            If My.Forms.Form_Glowna.DataGridView_Obroty_M.Item(n_jedzie.ToString, SignatureRowIndex).Value = 0 Then
                 CurrentAngleOffset = System.Convert.ToSingle(My.Forms.Form_Glowna.NUD_Sd_m.Value)
             End If
-            If My.Forms.Form_Glowna.DataGridView_Obroty_M.Item(n_jedzie.ToString, PageIndex).Value = 18 Then
+            If My.Forms.Form_Glowna.DataGridView_Obroty_M.Item(n_jedzie.ToString, SignatureRowIndex).Value = 18 Then
                 CurrentAngleOffset = System.Convert.ToSingle(My.Forms.Form_Glowna.NUD_Sg_m.Value)
             End If
-            If My.Forms.Form_Glowna.DataGridView_Obroty_M.Item(n_jedzie.ToString, PageIndex).Value = 91 Then
+            If My.Forms.Form_Glowna.DataGridView_Obroty_M.Item(n_jedzie.ToString, SignatureRowIndex).Value = 91 Then
                 CurrentAngleOffset = System.Convert.ToSingle(My.Forms.Form_Glowna.NUD_Sz_m.Value)
             End If
-            If My.Forms.Form_Glowna.DataGridView_Obroty_M.Item(n_jedzie.ToString, PageIndex).Value = 27 Then
+            If My.Forms.Form_Glowna.DataGridView_Obroty_M.Item(n_jedzie.ToString, SignatureRowIndex).Value = 27 Then
                 CurrentAngleOffset = System.Convert.ToSingle(My.Forms.Form_Glowna.NUD_Sw_m.Value)
             End If
         End If
@@ -142,30 +142,30 @@ Partial Module StripDrawer
         ' With ButtonX_2 checked it keeps its previous value, and the segments that read it are
         ' drawn only when ButtonX_2 is unchecked.
         If My.Forms.Form_Glowna.ButtonX_2.Checked = False Then
-            If My.Forms.Form_Glowna.DataGridView_Skladka_M.Item(n_kurs + 4, PageIndex).Value Mod 2 = 0 Then
-                If My.Forms.Form_Glowna.DataGridView_Obroty_M.Item(n_kurs.ToString, PageIndex).Value = 0 Then
+            If My.Forms.Form_Glowna.DataGridView_Skladka_M.Item(n_kurs + 4, SignatureRowIndex).Value Mod 2 = 0 Then
+                If My.Forms.Form_Glowna.DataGridView_Obroty_M.Item(n_kurs.ToString, SignatureRowIndex).Value = 0 Then
                     NextAngleOffset = System.Convert.ToSingle(My.Forms.Form_Glowna.NUD_Sg_m.Value)
                 End If
-                If My.Forms.Form_Glowna.DataGridView_Obroty_M.Item(n_kurs.ToString, PageIndex).Value = 18 Then
+                If My.Forms.Form_Glowna.DataGridView_Obroty_M.Item(n_kurs.ToString, SignatureRowIndex).Value = 18 Then
                     NextAngleOffset = System.Convert.ToSingle(My.Forms.Form_Glowna.NUD_Sd_m.Value)
                 End If
-                If My.Forms.Form_Glowna.DataGridView_Obroty_M.Item(n_kurs.ToString, PageIndex).Value = 91 Then
+                If My.Forms.Form_Glowna.DataGridView_Obroty_M.Item(n_kurs.ToString, SignatureRowIndex).Value = 91 Then
                     NextAngleOffset = System.Convert.ToSingle(My.Forms.Form_Glowna.NUD_Sz_m.Value)
                 End If
-                If My.Forms.Form_Glowna.DataGridView_Obroty_M.Item(n_kurs.ToString, PageIndex).Value = 27 Then
+                If My.Forms.Form_Glowna.DataGridView_Obroty_M.Item(n_kurs.ToString, SignatureRowIndex).Value = 27 Then
                     NextAngleOffset = System.Convert.ToSingle(My.Forms.Form_Glowna.NUD_Sw_m.Value)
                 End If
             Else
-                If My.Forms.Form_Glowna.DataGridView_Obroty_M.Item(n_kurs.ToString, PageIndex).Value = 0 Then
+                If My.Forms.Form_Glowna.DataGridView_Obroty_M.Item(n_kurs.ToString, SignatureRowIndex).Value = 0 Then
                     NextAngleOffset = System.Convert.ToSingle(My.Forms.Form_Glowna.NUD_Sg_m.Value)
                 End If
-                If My.Forms.Form_Glowna.DataGridView_Obroty_M.Item(n_kurs.ToString, PageIndex).Value = 18 Then
+                If My.Forms.Form_Glowna.DataGridView_Obroty_M.Item(n_kurs.ToString, SignatureRowIndex).Value = 18 Then
                     NextAngleOffset = System.Convert.ToSingle(My.Forms.Form_Glowna.NUD_Sd_m.Value)
                 End If
-                If My.Forms.Form_Glowna.DataGridView_Obroty_M.Item(n_kurs.ToString, PageIndex).Value = 91 Then
+                If My.Forms.Form_Glowna.DataGridView_Obroty_M.Item(n_kurs.ToString, SignatureRowIndex).Value = 91 Then
                     NextAngleOffset = System.Convert.ToSingle(My.Forms.Form_Glowna.NUD_Sw_m.Value)
                 End If
-                If My.Forms.Form_Glowna.DataGridView_Obroty_M.Item(n_kurs.ToString, PageIndex).Value = 27 Then
+                If My.Forms.Form_Glowna.DataGridView_Obroty_M.Item(n_kurs.ToString, SignatureRowIndex).Value = 27 Then
                     NextAngleOffset = System.Convert.ToSingle(My.Forms.Form_Glowna.NUD_Sz_m.Value)
                 End If
             End If
@@ -174,7 +174,7 @@ Partial Module StripDrawer
 
         ' The guide offset depends only on the code in the column named after ColumnCount. A code
         ' of 0 or 18 selects GuideOffsetF, and any other value selects GuideOffsetE.
-        If My.Forms.Form_Glowna.DataGridView_Obroty_M.Item(Imposition.LayoutCalculator.ColumnCount.ToString, PageIndex).Value = 0 Or My.Forms.Form_Glowna.DataGridView_Obroty_M.Item(Imposition.LayoutCalculator.ColumnCount.ToString, PageIndex).Value = 18 Then
+        If My.Forms.Form_Glowna.DataGridView_Obroty_M.Item(Imposition.LayoutCalculator.ColumnCount.ToString, SignatureRowIndex).Value = 0 Or My.Forms.Form_Glowna.DataGridView_Obroty_M.Item(Imposition.LayoutCalculator.ColumnCount.ToString, SignatureRowIndex).Value = 18 Then
             _pageHeight = App.Geometry.ImpositionState.GuideOffsetF
         Else
             _pageHeight = App.Geometry.ImpositionState.GuideOffsetE

@@ -131,30 +131,30 @@ Partial Module StripDrawer
             ' Fold parity swaps the Sw and Sz spacings for rotations 0 and 18, while 91 and 27 map
             ' the same either way. A rotation outside these four leaves RightSpacing at its
             ' previous value, which may come from an earlier column or call.
-            If My.Forms.Form_Glowna.DataGridView_Skladka_M.Item(a + 4, PageIndex).Value Mod 2 = 0 Then
-                If My.Forms.Form_Glowna.DataGridView_Obroty_M(CStr(a), PageIndex).Value = 0 Then
+            If My.Forms.Form_Glowna.DataGridView_Skladka_M.Item(a + 4, SignatureRowIndex).Value Mod 2 = 0 Then
+                If My.Forms.Form_Glowna.DataGridView_Obroty_M(CStr(a), SignatureRowIndex).Value = 0 Then
                     RightSpacing = Convert.ToSingle(My.Forms.Form_Glowna.NUD_Sw_m.Value)
                 End If
-                If My.Forms.Form_Glowna.DataGridView_Obroty_M(CStr(a), PageIndex).Value = 18 Then
+                If My.Forms.Form_Glowna.DataGridView_Obroty_M(CStr(a), SignatureRowIndex).Value = 18 Then
                     RightSpacing = Convert.ToSingle(My.Forms.Form_Glowna.NUD_Sz_m.Value)
                 End If
-                If My.Forms.Form_Glowna.DataGridView_Obroty_M(CStr(a), PageIndex).Value = 91 Then
+                If My.Forms.Form_Glowna.DataGridView_Obroty_M(CStr(a), SignatureRowIndex).Value = 91 Then
                     RightSpacing = Convert.ToSingle(My.Forms.Form_Glowna.NUD_Sg_m.Value)
                 End If
-                If My.Forms.Form_Glowna.DataGridView_Obroty_M(CStr(a), PageIndex).Value = 27 Then
+                If My.Forms.Form_Glowna.DataGridView_Obroty_M(CStr(a), SignatureRowIndex).Value = 27 Then
                     RightSpacing = Convert.ToSingle(My.Forms.Form_Glowna.NUD_Sd_m.Value)
                 End If
             Else
-                If My.Forms.Form_Glowna.DataGridView_Obroty_M(CStr(a), PageIndex).Value = 0 Then
+                If My.Forms.Form_Glowna.DataGridView_Obroty_M(CStr(a), SignatureRowIndex).Value = 0 Then
                     RightSpacing = Convert.ToSingle(My.Forms.Form_Glowna.NUD_Sz_m.Value)
                 End If
-                If My.Forms.Form_Glowna.DataGridView_Obroty_M(CStr(a), PageIndex).Value = 18 Then
+                If My.Forms.Form_Glowna.DataGridView_Obroty_M(CStr(a), SignatureRowIndex).Value = 18 Then
                     RightSpacing = Convert.ToSingle(My.Forms.Form_Glowna.NUD_Sw_m.Value)
                 End If
-                If My.Forms.Form_Glowna.DataGridView_Obroty_M(CStr(a), PageIndex).Value = 91 Then
+                If My.Forms.Form_Glowna.DataGridView_Obroty_M(CStr(a), SignatureRowIndex).Value = 91 Then
                     RightSpacing = Convert.ToSingle(My.Forms.Form_Glowna.NUD_Sg_m.Value)
                 End If
-                If My.Forms.Form_Glowna.DataGridView_Obroty_M(CStr(a), PageIndex).Value = 27 Then
+                If My.Forms.Form_Glowna.DataGridView_Obroty_M(CStr(a), SignatureRowIndex).Value = 27 Then
                     RightSpacing = Convert.ToSingle(My.Forms.Form_Glowna.NUD_Sd_m.Value)
                 End If
             End If
@@ -163,37 +163,37 @@ Partial Module StripDrawer
             If My.Forms.Form_Glowna.ButtonX_2.Checked = False Then
                 ' For the neighbour, 91 takes Sd and 27 takes Sg, the reverse of the right-hand
                 ' mapping.
-                If My.Forms.Form_Glowna.DataGridView_Skladka_M.Item(a + 1 + 4, PageIndex).Value Mod 2 = 0 Then
-                    If My.Forms.Form_Glowna.DataGridView_Obroty_M(CStr(a + 1), PageIndex).Value = 0 Then
+                If My.Forms.Form_Glowna.DataGridView_Skladka_M.Item(a + 1 + 4, SignatureRowIndex).Value Mod 2 = 0 Then
+                    If My.Forms.Form_Glowna.DataGridView_Obroty_M(CStr(a + 1), SignatureRowIndex).Value = 0 Then
                         LeftSpacing = Convert.ToSingle(My.Forms.Form_Glowna.NUD_Sz_m.Value)
                     End If
-                    If My.Forms.Form_Glowna.DataGridView_Obroty_M(CStr(a + 1), PageIndex).Value = 18 Then
+                    If My.Forms.Form_Glowna.DataGridView_Obroty_M(CStr(a + 1), SignatureRowIndex).Value = 18 Then
                         LeftSpacing = Convert.ToSingle(My.Forms.Form_Glowna.NUD_Sw_m.Value)
                     End If
-                    If My.Forms.Form_Glowna.DataGridView_Obroty_M(CStr(a + 1), PageIndex).Value = 91 Then
+                    If My.Forms.Form_Glowna.DataGridView_Obroty_M(CStr(a + 1), SignatureRowIndex).Value = 91 Then
                         LeftSpacing = Convert.ToSingle(My.Forms.Form_Glowna.NUD_Sd_m.Value)
                     End If
-                    If My.Forms.Form_Glowna.DataGridView_Obroty_M(CStr(a + 1), PageIndex).Value = 27 Then
+                    If My.Forms.Form_Glowna.DataGridView_Obroty_M(CStr(a + 1), SignatureRowIndex).Value = 27 Then
                         LeftSpacing = Convert.ToSingle(My.Forms.Form_Glowna.NUD_Sg_m.Value)
                     End If
                 Else
-                    If My.Forms.Form_Glowna.DataGridView_Obroty_M(CStr(a + 1), PageIndex).Value = 0 Then
+                    If My.Forms.Form_Glowna.DataGridView_Obroty_M(CStr(a + 1), SignatureRowIndex).Value = 0 Then
                         LeftSpacing = Convert.ToSingle(My.Forms.Form_Glowna.NUD_Sw_m.Value)
                     End If
-                    If My.Forms.Form_Glowna.DataGridView_Obroty_M(CStr(a + 1), PageIndex).Value = 18 Then
+                    If My.Forms.Form_Glowna.DataGridView_Obroty_M(CStr(a + 1), SignatureRowIndex).Value = 18 Then
                         LeftSpacing = Convert.ToSingle(My.Forms.Form_Glowna.NUD_Sz_m.Value)
                     End If
-                    If My.Forms.Form_Glowna.DataGridView_Obroty_M(CStr(a + 1), PageIndex).Value = 91 Then
+                    If My.Forms.Form_Glowna.DataGridView_Obroty_M(CStr(a + 1), SignatureRowIndex).Value = 91 Then
                         LeftSpacing = Convert.ToSingle(My.Forms.Form_Glowna.NUD_Sd_m.Value)
                     End If
-                    If My.Forms.Form_Glowna.DataGridView_Obroty_M(CStr(a + 1), PageIndex).Value = 27 Then
+                    If My.Forms.Form_Glowna.DataGridView_Obroty_M(CStr(a + 1), SignatureRowIndex).Value = 27 Then
                         LeftSpacing = Convert.ToSingle(My.Forms.Form_Glowna.NUD_Sg_m.Value)
                     End If
                 End If
             End If
             ' Rotations 0 and 18 use GuideOffsetE; every other value, including 91 and 27, uses
             ' GuideOffsetF.
-            If My.Forms.Form_Glowna.DataGridView_Obroty_M(CStr(a), PageIndex).Value = 0 Or My.Forms.Form_Glowna.DataGridView_Obroty_M(CStr(a), PageIndex).Value = 18 Then
+            If My.Forms.Form_Glowna.DataGridView_Obroty_M(CStr(a), SignatureRowIndex).Value = 0 Or My.Forms.Form_Glowna.DataGridView_Obroty_M(CStr(a), SignatureRowIndex).Value = 18 Then
                 _pageWidth = ImpositionState.GuideOffsetE
             Else
                 _pageWidth = ImpositionState.GuideOffsetF

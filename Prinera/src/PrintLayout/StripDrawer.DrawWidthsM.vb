@@ -98,32 +98,32 @@ Partial Module StripDrawer
             ' 18. Rotations 91 and 27 map the same way in both branches. Any other rotation value
             ' leaves RightSpacing at its earlier value, which can come from a previous signature
             ' or call.
-            If My.Forms.Form_Glowna.DataGridView_Skladka_M(l + 4, PageIndex).Value Mod 2 = 0 Then
+            If My.Forms.Form_Glowna.DataGridView_Skladka_M(l + 4, SignatureRowIndex).Value Mod 2 = 0 Then
                 'rysowanie zacisku średniego DOT HI 
-                If My.Forms.Form_Glowna.DataGridView_Obroty_M(CStr(l).ToString, PageIndex).Value = 0 Then
+                If My.Forms.Form_Glowna.DataGridView_Obroty_M(CStr(l).ToString, SignatureRowIndex).Value = 0 Then
                     RightSpacing = My.Forms.Form_Glowna.NUD_Sw_m.Value
                 End If
-                If My.Forms.Form_Glowna.DataGridView_Obroty_M(CStr(l).ToString, PageIndex).Value = 18 Then
+                If My.Forms.Form_Glowna.DataGridView_Obroty_M(CStr(l).ToString, SignatureRowIndex).Value = 18 Then
                     RightSpacing = My.Forms.Form_Glowna.NUD_Sz_m.Value
                 End If
-                If My.Forms.Form_Glowna.DataGridView_Obroty_M(CStr(l).ToString, PageIndex).Value = 91 Then
+                If My.Forms.Form_Glowna.DataGridView_Obroty_M(CStr(l).ToString, SignatureRowIndex).Value = 91 Then
                     RightSpacing = My.Forms.Form_Glowna.NUD_Sg_m.Value
                 End If
-                If My.Forms.Form_Glowna.DataGridView_Obroty_M(CStr(l).ToString, PageIndex).Value = 27 Then
+                If My.Forms.Form_Glowna.DataGridView_Obroty_M(CStr(l).ToString, SignatureRowIndex).Value = 27 Then
                     RightSpacing = My.Forms.Form_Glowna.NUD_Sd_m.Value
                 End If
             Else
                 'rysowanie zacisku średniego NI HD dla skladek nie podzielnych przez 2
-                If My.Forms.Form_Glowna.DataGridView_Obroty_M(CStr(l).ToString, PageIndex).Value = 0 Then
+                If My.Forms.Form_Glowna.DataGridView_Obroty_M(CStr(l).ToString, SignatureRowIndex).Value = 0 Then
                     RightSpacing = My.Forms.Form_Glowna.NUD_Sz_m.Value
                 End If
-                If My.Forms.Form_Glowna.DataGridView_Obroty_M(CStr(l).ToString, PageIndex).Value = 18 Then
+                If My.Forms.Form_Glowna.DataGridView_Obroty_M(CStr(l).ToString, SignatureRowIndex).Value = 18 Then
                     RightSpacing = My.Forms.Form_Glowna.NUD_Sw_m.Value
                 End If
-                If My.Forms.Form_Glowna.DataGridView_Obroty_M(CStr(l).ToString, PageIndex).Value = 91 Then
+                If My.Forms.Form_Glowna.DataGridView_Obroty_M(CStr(l).ToString, SignatureRowIndex).Value = 91 Then
                     RightSpacing = My.Forms.Form_Glowna.NUD_Sg_m.Value
                 End If
-                If My.Forms.Form_Glowna.DataGridView_Obroty_M(CStr(l).ToString, PageIndex).Value = 27 Then
+                If My.Forms.Form_Glowna.DataGridView_Obroty_M(CStr(l).ToString, SignatureRowIndex).Value = 27 Then
                     RightSpacing = My.Forms.Form_Glowna.NUD_Sd_m.Value
                 End If
             End If
@@ -135,31 +135,31 @@ Partial Module StripDrawer
                 ' grids need a column beyond s. For 16 pages that means Skladka column 12 and
                 ' Obroty column "8". Compared with the upper spacing, the 0/18 choice is inverted
                 ' and 91/27 take Sd/Sg in place of Sg/Sd.
-                If My.Forms.Form_Glowna.DataGridView_Skladka_M(l + 1 + 4, PageIndex).Value Mod 2 = 0 Then
-                    If My.Forms.Form_Glowna.DataGridView_Obroty_M(CStr(l + 1).ToString, PageIndex).Value = 0 Then
+                If My.Forms.Form_Glowna.DataGridView_Skladka_M(l + 1 + 4, SignatureRowIndex).Value Mod 2 = 0 Then
+                    If My.Forms.Form_Glowna.DataGridView_Obroty_M(CStr(l + 1).ToString, SignatureRowIndex).Value = 0 Then
                         LeftSpacing = My.Forms.Form_Glowna.NUD_Sz_m.Value
                     End If
-                    If My.Forms.Form_Glowna.DataGridView_Obroty_M(CStr(l + 1).ToString, PageIndex).Value = 18 Then
+                    If My.Forms.Form_Glowna.DataGridView_Obroty_M(CStr(l + 1).ToString, SignatureRowIndex).Value = 18 Then
                         LeftSpacing = My.Forms.Form_Glowna.NUD_Sw_m.Value
                     End If
-                    If My.Forms.Form_Glowna.DataGridView_Obroty_M(CStr(l + 1).ToString, PageIndex).Value = 91 Then
+                    If My.Forms.Form_Glowna.DataGridView_Obroty_M(CStr(l + 1).ToString, SignatureRowIndex).Value = 91 Then
                         LeftSpacing = My.Forms.Form_Glowna.NUD_Sd_m.Value
                     End If
-                    If My.Forms.Form_Glowna.DataGridView_Obroty_M(CStr(l + 1).ToString, PageIndex).Value = 27 Then
+                    If My.Forms.Form_Glowna.DataGridView_Obroty_M(CStr(l + 1).ToString, SignatureRowIndex).Value = 27 Then
                         LeftSpacing = My.Forms.Form_Glowna.NUD_Sg_m.Value
                     End If
                 Else
                     'rysowanie zacisku śr dolnego NI dla skladek nie podzielnych przez 2
-                    If My.Forms.Form_Glowna.DataGridView_Obroty_M(CStr(l + 1).ToString, PageIndex).Value = 0 Then
+                    If My.Forms.Form_Glowna.DataGridView_Obroty_M(CStr(l + 1).ToString, SignatureRowIndex).Value = 0 Then
                         LeftSpacing = My.Forms.Form_Glowna.NUD_Sw_m.Value
                     End If
-                    If My.Forms.Form_Glowna.DataGridView_Obroty_M(CStr(l + 1).ToString, PageIndex).Value = 18 Then
+                    If My.Forms.Form_Glowna.DataGridView_Obroty_M(CStr(l + 1).ToString, SignatureRowIndex).Value = 18 Then
                         LeftSpacing = My.Forms.Form_Glowna.NUD_Sz_m.Value
                     End If
-                    If My.Forms.Form_Glowna.DataGridView_Obroty_M(CStr(l + 1).ToString, PageIndex).Value = 91 Then
+                    If My.Forms.Form_Glowna.DataGridView_Obroty_M(CStr(l + 1).ToString, SignatureRowIndex).Value = 91 Then
                         LeftSpacing = My.Forms.Form_Glowna.NUD_Sd_m.Value
                     End If
-                    If My.Forms.Form_Glowna.DataGridView_Obroty_M(CStr(l + 1).ToString, PageIndex).Value = 27 Then
+                    If My.Forms.Form_Glowna.DataGridView_Obroty_M(CStr(l + 1).ToString, SignatureRowIndex).Value = 27 Then
                         LeftSpacing = My.Forms.Form_Glowna.NUD_Sg_m.Value
                     End If
                 End If
@@ -167,8 +167,8 @@ Partial Module StripDrawer
 
 
             'rysowanie zacisków poziomych
-            If My.Forms.Form_Glowna.DataGridView_Obroty_M(CStr(l).ToString, PageIndex).Value = 0 _
-                Or My.Forms.Form_Glowna.DataGridView_Obroty_M(CStr(l).ToString, PageIndex).Value = 18 Then
+            If My.Forms.Form_Glowna.DataGridView_Obroty_M(CStr(l).ToString, SignatureRowIndex).Value = 0 _
+                Or My.Forms.Form_Glowna.DataGridView_Obroty_M(CStr(l).ToString, SignatureRowIndex).Value = 18 Then
                 ' The last signature's width is kept in _pageWidth and drawn again after the loop.
                 _pageWidth = App.Geometry.ImpositionState.GuideOffsetE
             Else

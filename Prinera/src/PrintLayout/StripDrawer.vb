@@ -47,9 +47,10 @@ Partial Module StripDrawer
     Private PageMarginLeft As Single = 0
     Private PageMarginRight As Single = 0
     ''' <summary>
-    ''' This is the only field visible outside the module.
+    ''' The row of DataGridView_Skladka_M and DataGridView_Obroty_M being drawn. This is the only
+    ''' field visible outside the module.
     ''' </summary>
-    Public PageIndex As Integer
+    Public SignatureRowIndex As Integer
     Private _columnIndex As Integer
     Private _pageWidth As Single
     Private _pageHeight As Single
