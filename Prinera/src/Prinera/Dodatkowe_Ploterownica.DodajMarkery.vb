@@ -11,8 +11,8 @@ Partial Public Class Dodatkowe_Ploterownica
     ''' <summary>
     ''' Adds the registration marks for the selected plotter type to MyPage. It only appends
     ''' elements and never removes any, so calling it twice on the same page doubles every mark. The
-    ''' layout fields (_marginOffset, _markerSizeRounded, _elementWidth, _columnCount,
-    ''' _bottomMargin, _horizontalStep, _pageLength), _isAutoFit and both colours must be set before
+    ''' layout fields (_marginOffset, _markerSizeRounded, _elementWidth, _elementHeight,
+    ''' _columnMarkerStep, _rowMarkerStep, _pageLength), _isAutoFit and both colours must be set before
     ''' the call. Only _halfLineWidth and _innerMarkerOffset are computed here. A type string that
     ''' matches none of the compared values leaves the page unchanged.
     ''' </summary>
@@ -36,11 +36,11 @@ Partial Public Class Dodatkowe_Ploterownica
             ' ReadBool runs on every evaluation either way.
             If ReadBool(StringTable.StringTable.LookupString(64856)) And Not _isAutoFit Or _isAutoFit Then
 
-                MyPage.Elements.Add(New ceTe.DynamicPDF.PageElements.Rectangle(ReadFloat(StringTable.StringTable.LookupString(65434)) + _markerSizeRounded / 2, ReadFloat(StringTable.StringTable.LookupString(65586)) + _markerSizeRounded / 2, _marginOffset + ReadFloat(StringTable.StringTable.LookupString(65668)) + _elementWidth + ReadFloat(StringTable.StringTable.LookupString(65668)), _marginOffset + ReadFloat(StringTable.StringTable.LookupString(65728)) + _columnCount + ReadFloat(StringTable.StringTable.LookupString(65728)), MarkerKolorOB, ReadFloat(StringTable.StringTable.LookupString(64376))))
+                MyPage.Elements.Add(New ceTe.DynamicPDF.PageElements.Rectangle(ReadFloat(StringTable.StringTable.LookupString(65434)) + _markerSizeRounded / 2, ReadFloat(StringTable.StringTable.LookupString(65586)) + _markerSizeRounded / 2, _marginOffset + ReadFloat(StringTable.StringTable.LookupString(65668)) + _elementWidth + ReadFloat(StringTable.StringTable.LookupString(65668)), _marginOffset + ReadFloat(StringTable.StringTable.LookupString(65728)) + _elementHeight + ReadFloat(StringTable.StringTable.LookupString(65728)), MarkerKolorOB, ReadFloat(StringTable.StringTable.LookupString(64376))))
 
             End If
 
-            MyPage.Elements.Add(New ceTe.DynamicPDF.PageElements.Rectangle(ReadFloat(StringTable.StringTable.LookupString(65434)) + _markerSizeRounded / 2, ReadFloat(StringTable.StringTable.LookupString(65586)) + _markerSizeRounded / 2, _marginOffset + ReadFloat(StringTable.StringTable.LookupString(65668)) + _elementWidth + ReadFloat(StringTable.StringTable.LookupString(65668)), _marginOffset + ReadFloat(StringTable.StringTable.LookupString(65728)) + _columnCount + ReadFloat(StringTable.StringTable.LookupString(65728)), MarkerKolor, ReadFloat(StringTable.StringTable.LookupString(64414))))
+            MyPage.Elements.Add(New ceTe.DynamicPDF.PageElements.Rectangle(ReadFloat(StringTable.StringTable.LookupString(65434)) + _markerSizeRounded / 2, ReadFloat(StringTable.StringTable.LookupString(65586)) + _markerSizeRounded / 2, _marginOffset + ReadFloat(StringTable.StringTable.LookupString(65668)) + _elementWidth + ReadFloat(StringTable.StringTable.LookupString(65668)), _marginOffset + ReadFloat(StringTable.StringTable.LookupString(65728)) + _elementHeight + ReadFloat(StringTable.StringTable.LookupString(65728)), MarkerKolor, ReadFloat(StringTable.StringTable.LookupString(64414))))
 
         End If
 
@@ -114,7 +114,7 @@ Partial Public Class Dodatkowe_Ploterownica
 
                     ' The X-shifted position is base X + _marginOffset + 2 × the 65668 value +
                     ' _elementWidth. The Y-shifted position is base Y + _marginOffset + 2 × the
-                    ' 65728 value + _columnCount. Both sums are written out in full in every
+                    ' 65728 value + _elementHeight. Both sums are written out in full in every
                     ' element that uses them, so editing one copy moves only that piece of the
                     ' mark.
                     MyPage.Elements.Add(New ceTe.DynamicPDF.PageElements.Rectangle(ReadFloat(StringTable.StringTable.LookupString(65434)) + _marginOffset + ReadFloat(StringTable.StringTable.LookupString(65668)) + _elementWidth + ReadFloat(StringTable.StringTable.LookupString(65668)), ReadFloat(StringTable.StringTable.LookupString(65586)), _markerSizeRounded, _markerSizeRounded, 0F, MarkerKolorOB))
@@ -188,17 +188,17 @@ Partial Public Class Dodatkowe_Ploterownica
 
                 If ReadBool(StringTable.StringTable.LookupString(64856)) And Not _isAutoFit Or _isAutoFit Then
 
-                    MyPage.Elements.Add(New ceTe.DynamicPDF.PageElements.Rectangle(ReadFloat(StringTable.StringTable.LookupString(65434)), ReadFloat(StringTable.StringTable.LookupString(65586)) + _marginOffset + ReadFloat(StringTable.StringTable.LookupString(65728)) + _columnCount + ReadFloat(StringTable.StringTable.LookupString(65728)), _markerSizeRounded, _markerSizeRounded, 0F, MarkerKolorOB))
+                    MyPage.Elements.Add(New ceTe.DynamicPDF.PageElements.Rectangle(ReadFloat(StringTable.StringTable.LookupString(65434)), ReadFloat(StringTable.StringTable.LookupString(65586)) + _marginOffset + ReadFloat(StringTable.StringTable.LookupString(65728)) + _elementHeight + ReadFloat(StringTable.StringTable.LookupString(65728)), _markerSizeRounded, _markerSizeRounded, 0F, MarkerKolorOB))
 
                 End If
 
                 If ReadString(StringTable.StringTable.LookupString(67694)) = StringTable.StringTable.LookupString(2992) Then
 
-                    Dim Path As New ceTe.DynamicPDF.PageElements.Path(ReadFloat(StringTable.StringTable.LookupString(65434)), ReadFloat(StringTable.StringTable.LookupString(65586)) + _marginOffset + ReadFloat(StringTable.StringTable.LookupString(65728)) + _columnCount + ReadFloat(StringTable.StringTable.LookupString(65728)), MarkerKolor, Nothing, ReadFloat(StringTable.StringTable.LookupString(64414)), ceTe.DynamicPDF.LineStyle.Solid, False)
+                    Dim Path As New ceTe.DynamicPDF.PageElements.Path(ReadFloat(StringTable.StringTable.LookupString(65434)), ReadFloat(StringTable.StringTable.LookupString(65586)) + _marginOffset + ReadFloat(StringTable.StringTable.LookupString(65728)) + _elementHeight + ReadFloat(StringTable.StringTable.LookupString(65728)), MarkerKolor, Nothing, ReadFloat(StringTable.StringTable.LookupString(64414)), ceTe.DynamicPDF.LineStyle.Solid, False)
 
-                    Path.SubPaths.Add(New ceTe.DynamicPDF.PageElements.LineSubPath(ReadFloat(StringTable.StringTable.LookupString(65434)) + _markerSizeRounded, ReadFloat(StringTable.StringTable.LookupString(65586)) + _marginOffset + ReadFloat(StringTable.StringTable.LookupString(65728)) + _columnCount + ReadFloat(StringTable.StringTable.LookupString(65728))))
+                    Path.SubPaths.Add(New ceTe.DynamicPDF.PageElements.LineSubPath(ReadFloat(StringTable.StringTable.LookupString(65434)) + _markerSizeRounded, ReadFloat(StringTable.StringTable.LookupString(65586)) + _marginOffset + ReadFloat(StringTable.StringTable.LookupString(65728)) + _elementHeight + ReadFloat(StringTable.StringTable.LookupString(65728))))
 
-                    Path.SubPaths.Add(New ceTe.DynamicPDF.PageElements.LineSubPath(ReadFloat(StringTable.StringTable.LookupString(65434)) + _markerSizeRounded, ReadFloat(StringTable.StringTable.LookupString(65586)) + _marginOffset + ReadFloat(StringTable.StringTable.LookupString(65728)) + _columnCount + ReadFloat(StringTable.StringTable.LookupString(65728)) + _markerSizeRounded))
+                    Path.SubPaths.Add(New ceTe.DynamicPDF.PageElements.LineSubPath(ReadFloat(StringTable.StringTable.LookupString(65434)) + _markerSizeRounded, ReadFloat(StringTable.StringTable.LookupString(65586)) + _marginOffset + ReadFloat(StringTable.StringTable.LookupString(65728)) + _elementHeight + ReadFloat(StringTable.StringTable.LookupString(65728)) + _markerSizeRounded))
 
                     MyPage.Elements.Add(Path)
 
@@ -206,7 +206,7 @@ Partial Public Class Dodatkowe_Ploterownica
 
                 If ReadString(StringTable.StringTable.LookupString(67694)) = StringTable.StringTable.LookupString(6182) Then
 
-                    MyPage.Elements.Add(New ceTe.DynamicPDF.PageElements.Rectangle(ReadFloat(StringTable.StringTable.LookupString(65434)) + _innerMarkerOffset, ReadFloat(StringTable.StringTable.LookupString(65586)) + _marginOffset + ReadFloat(StringTable.StringTable.LookupString(65728)) + _columnCount + ReadFloat(StringTable.StringTable.LookupString(65728)) + _innerMarkerOffset, ReadFloat(StringTable.StringTable.LookupString(64414)), ReadFloat(StringTable.StringTable.LookupString(64414)), 0F, MarkerKolor))
+                    MyPage.Elements.Add(New ceTe.DynamicPDF.PageElements.Rectangle(ReadFloat(StringTable.StringTable.LookupString(65434)) + _innerMarkerOffset, ReadFloat(StringTable.StringTable.LookupString(65586)) + _marginOffset + ReadFloat(StringTable.StringTable.LookupString(65728)) + _elementHeight + ReadFloat(StringTable.StringTable.LookupString(65728)) + _innerMarkerOffset, ReadFloat(StringTable.StringTable.LookupString(64414)), ReadFloat(StringTable.StringTable.LookupString(64414)), 0F, MarkerKolor))
 
                 End If
 
@@ -216,17 +216,17 @@ Partial Public Class Dodatkowe_Ploterownica
 
                 If ReadBool(StringTable.StringTable.LookupString(64856)) And Not _isAutoFit Or _isAutoFit Then
 
-                    MyPage.Elements.Add(New ceTe.DynamicPDF.PageElements.Rectangle(ReadFloat(StringTable.StringTable.LookupString(65434)), ReadFloat(StringTable.StringTable.LookupString(65586)) + _marginOffset + ReadFloat(StringTable.StringTable.LookupString(65728)) + _columnCount + ReadFloat(StringTable.StringTable.LookupString(65728)) - ReadFloat(StringTable.StringTable.LookupString(64376)), _markerSizeRounded, _markerSizeRounded, 0F, MarkerKolorOB))
+                    MyPage.Elements.Add(New ceTe.DynamicPDF.PageElements.Rectangle(ReadFloat(StringTable.StringTable.LookupString(65434)), ReadFloat(StringTable.StringTable.LookupString(65586)) + _marginOffset + ReadFloat(StringTable.StringTable.LookupString(65728)) + _elementHeight + ReadFloat(StringTable.StringTable.LookupString(65728)) - ReadFloat(StringTable.StringTable.LookupString(64376)), _markerSizeRounded, _markerSizeRounded, 0F, MarkerKolorOB))
 
                 End If
 
                 If ReadString(StringTable.StringTable.LookupString(67694)) = StringTable.StringTable.LookupString(56930) Then
 
-                    Dim Path As New ceTe.DynamicPDF.PageElements.Path(ReadFloat(StringTable.StringTable.LookupString(65434)), ReadFloat(StringTable.StringTable.LookupString(65586)) + _marginOffset + ReadFloat(StringTable.StringTable.LookupString(65728)) + _columnCount + ReadFloat(StringTable.StringTable.LookupString(65728)) - ReadFloat(StringTable.StringTable.LookupString(64376)), MarkerKolor, Nothing, ReadFloat(StringTable.StringTable.LookupString(64414)), ceTe.DynamicPDF.LineStyle.Solid, False)
+                    Dim Path As New ceTe.DynamicPDF.PageElements.Path(ReadFloat(StringTable.StringTable.LookupString(65434)), ReadFloat(StringTable.StringTable.LookupString(65586)) + _marginOffset + ReadFloat(StringTable.StringTable.LookupString(65728)) + _elementHeight + ReadFloat(StringTable.StringTable.LookupString(65728)) - ReadFloat(StringTable.StringTable.LookupString(64376)), MarkerKolor, Nothing, ReadFloat(StringTable.StringTable.LookupString(64414)), ceTe.DynamicPDF.LineStyle.Solid, False)
 
-                    Path.SubPaths.Add(New ceTe.DynamicPDF.PageElements.LineSubPath(ReadFloat(StringTable.StringTable.LookupString(65434)), ReadFloat(StringTable.StringTable.LookupString(65586)) + _marginOffset + ReadFloat(StringTable.StringTable.LookupString(65728)) + _columnCount + ReadFloat(StringTable.StringTable.LookupString(65728)) - ReadFloat(StringTable.StringTable.LookupString(64376)) + _markerSizeRounded))
+                    Path.SubPaths.Add(New ceTe.DynamicPDF.PageElements.LineSubPath(ReadFloat(StringTable.StringTable.LookupString(65434)), ReadFloat(StringTable.StringTable.LookupString(65586)) + _marginOffset + ReadFloat(StringTable.StringTable.LookupString(65728)) + _elementHeight + ReadFloat(StringTable.StringTable.LookupString(65728)) - ReadFloat(StringTable.StringTable.LookupString(64376)) + _markerSizeRounded))
 
-                    Path.SubPaths.Add(New ceTe.DynamicPDF.PageElements.LineSubPath(ReadFloat(StringTable.StringTable.LookupString(65434)) + _markerSizeRounded, ReadFloat(StringTable.StringTable.LookupString(65586)) + _marginOffset + ReadFloat(StringTable.StringTable.LookupString(65728)) + _columnCount + ReadFloat(StringTable.StringTable.LookupString(65728)) - ReadFloat(StringTable.StringTable.LookupString(64376)) + _markerSizeRounded))
+                    Path.SubPaths.Add(New ceTe.DynamicPDF.PageElements.LineSubPath(ReadFloat(StringTable.StringTable.LookupString(65434)) + _markerSizeRounded, ReadFloat(StringTable.StringTable.LookupString(65586)) + _marginOffset + ReadFloat(StringTable.StringTable.LookupString(65728)) + _elementHeight + ReadFloat(StringTable.StringTable.LookupString(65728)) - ReadFloat(StringTable.StringTable.LookupString(64376)) + _markerSizeRounded))
 
                     MyPage.Elements.Add(Path)
 
@@ -238,11 +238,11 @@ Partial Public Class Dodatkowe_Ploterownica
 
                 If ReadBool(StringTable.StringTable.LookupString(64856)) And Not _isAutoFit Or _isAutoFit Then
 
-                    MyPage.Elements.Add(New ceTe.DynamicPDF.PageElements.Circle(ReadFloat(StringTable.StringTable.LookupString(65434)) + _markerSizeRounded / 2, ReadFloat(StringTable.StringTable.LookupString(65586)) + _marginOffset + ReadFloat(StringTable.StringTable.LookupString(65728)) + _columnCount + ReadFloat(StringTable.StringTable.LookupString(65728)) + _markerSizeRounded / 2, _markerSizeRounded / 2, MarkerKolorOB, MarkerKolorOB, 0F))
+                    MyPage.Elements.Add(New ceTe.DynamicPDF.PageElements.Circle(ReadFloat(StringTable.StringTable.LookupString(65434)) + _markerSizeRounded / 2, ReadFloat(StringTable.StringTable.LookupString(65586)) + _marginOffset + ReadFloat(StringTable.StringTable.LookupString(65728)) + _elementHeight + ReadFloat(StringTable.StringTable.LookupString(65728)) + _markerSizeRounded / 2, _markerSizeRounded / 2, MarkerKolorOB, MarkerKolorOB, 0F))
 
                 End If
 
-                MyPage.Elements.Add(New ceTe.DynamicPDF.PageElements.Circle(ReadFloat(StringTable.StringTable.LookupString(65434)) + _markerSizeRounded / 2, ReadFloat(StringTable.StringTable.LookupString(65586)) + _marginOffset + ReadFloat(StringTable.StringTable.LookupString(65728)) + _columnCount + ReadFloat(StringTable.StringTable.LookupString(65728)) + _markerSizeRounded / 2, ReadFloat(StringTable.StringTable.LookupString(64414)) / 2F, MarkerKolor, MarkerKolor, 0F))
+                MyPage.Elements.Add(New ceTe.DynamicPDF.PageElements.Circle(ReadFloat(StringTable.StringTable.LookupString(65434)) + _markerSizeRounded / 2, ReadFloat(StringTable.StringTable.LookupString(65586)) + _marginOffset + ReadFloat(StringTable.StringTable.LookupString(65728)) + _elementHeight + ReadFloat(StringTable.StringTable.LookupString(65728)) + _markerSizeRounded / 2, ReadFloat(StringTable.StringTable.LookupString(64414)) / 2F, MarkerKolor, MarkerKolor, 0F))
 
 
             End If
@@ -255,17 +255,17 @@ Partial Public Class Dodatkowe_Ploterownica
 
                 If ReadBool(StringTable.StringTable.LookupString(64856)) And Not _isAutoFit Or _isAutoFit Then
 
-                    MyPage.Elements.Add(New ceTe.DynamicPDF.PageElements.Rectangle(ReadFloat(StringTable.StringTable.LookupString(65434)) + _marginOffset + ReadFloat(StringTable.StringTable.LookupString(65668)) + _elementWidth + ReadFloat(StringTable.StringTable.LookupString(65668)), ReadFloat(StringTable.StringTable.LookupString(65586)) + _marginOffset + ReadFloat(StringTable.StringTable.LookupString(65728)) + _columnCount + ReadFloat(StringTable.StringTable.LookupString(65728)), _markerSizeRounded, _markerSizeRounded, 0F, MarkerKolorOB))
+                    MyPage.Elements.Add(New ceTe.DynamicPDF.PageElements.Rectangle(ReadFloat(StringTable.StringTable.LookupString(65434)) + _marginOffset + ReadFloat(StringTable.StringTable.LookupString(65668)) + _elementWidth + ReadFloat(StringTable.StringTable.LookupString(65668)), ReadFloat(StringTable.StringTable.LookupString(65586)) + _marginOffset + ReadFloat(StringTable.StringTable.LookupString(65728)) + _elementHeight + ReadFloat(StringTable.StringTable.LookupString(65728)), _markerSizeRounded, _markerSizeRounded, 0F, MarkerKolorOB))
 
                 End If
 
                 If ReadString(StringTable.StringTable.LookupString(67694)) = StringTable.StringTable.LookupString(2992) Then
 
-                    Dim Path As New ceTe.DynamicPDF.PageElements.Path(ReadFloat(StringTable.StringTable.LookupString(65434)) + _marginOffset + ReadFloat(StringTable.StringTable.LookupString(65668)) + _elementWidth + ReadFloat(StringTable.StringTable.LookupString(65668)), ReadFloat(StringTable.StringTable.LookupString(65586)) + _marginOffset + ReadFloat(StringTable.StringTable.LookupString(65728)) + _columnCount + ReadFloat(StringTable.StringTable.LookupString(65728)) + _markerSizeRounded, MarkerKolor, Nothing, ReadFloat(StringTable.StringTable.LookupString(64414)), ceTe.DynamicPDF.LineStyle.Solid, False)
+                    Dim Path As New ceTe.DynamicPDF.PageElements.Path(ReadFloat(StringTable.StringTable.LookupString(65434)) + _marginOffset + ReadFloat(StringTable.StringTable.LookupString(65668)) + _elementWidth + ReadFloat(StringTable.StringTable.LookupString(65668)), ReadFloat(StringTable.StringTable.LookupString(65586)) + _marginOffset + ReadFloat(StringTable.StringTable.LookupString(65728)) + _elementHeight + ReadFloat(StringTable.StringTable.LookupString(65728)) + _markerSizeRounded, MarkerKolor, Nothing, ReadFloat(StringTable.StringTable.LookupString(64414)), ceTe.DynamicPDF.LineStyle.Solid, False)
 
-                    Path.SubPaths.Add(New ceTe.DynamicPDF.PageElements.LineSubPath(ReadFloat(StringTable.StringTable.LookupString(65434)) + _marginOffset + ReadFloat(StringTable.StringTable.LookupString(65668)) + _elementWidth + ReadFloat(StringTable.StringTable.LookupString(65668)), ReadFloat(StringTable.StringTable.LookupString(65586)) + _marginOffset + ReadFloat(StringTable.StringTable.LookupString(65728)) + _columnCount + ReadFloat(StringTable.StringTable.LookupString(65728))))
+                    Path.SubPaths.Add(New ceTe.DynamicPDF.PageElements.LineSubPath(ReadFloat(StringTable.StringTable.LookupString(65434)) + _marginOffset + ReadFloat(StringTable.StringTable.LookupString(65668)) + _elementWidth + ReadFloat(StringTable.StringTable.LookupString(65668)), ReadFloat(StringTable.StringTable.LookupString(65586)) + _marginOffset + ReadFloat(StringTable.StringTable.LookupString(65728)) + _elementHeight + ReadFloat(StringTable.StringTable.LookupString(65728))))
 
-                    Path.SubPaths.Add(New ceTe.DynamicPDF.PageElements.LineSubPath(ReadFloat(StringTable.StringTable.LookupString(65434)) + _marginOffset + ReadFloat(StringTable.StringTable.LookupString(65668)) + _elementWidth + ReadFloat(StringTable.StringTable.LookupString(65668)) + _markerSizeRounded, ReadFloat(StringTable.StringTable.LookupString(65586)) + _marginOffset + ReadFloat(StringTable.StringTable.LookupString(65728)) + _columnCount + ReadFloat(StringTable.StringTable.LookupString(65728))))
+                    Path.SubPaths.Add(New ceTe.DynamicPDF.PageElements.LineSubPath(ReadFloat(StringTable.StringTable.LookupString(65434)) + _marginOffset + ReadFloat(StringTable.StringTable.LookupString(65668)) + _elementWidth + ReadFloat(StringTable.StringTable.LookupString(65668)) + _markerSizeRounded, ReadFloat(StringTable.StringTable.LookupString(65586)) + _marginOffset + ReadFloat(StringTable.StringTable.LookupString(65728)) + _elementHeight + ReadFloat(StringTable.StringTable.LookupString(65728))))
 
                     MyPage.Elements.Add(Path)
 
@@ -273,7 +273,7 @@ Partial Public Class Dodatkowe_Ploterownica
 
                 If ReadString(StringTable.StringTable.LookupString(67694)) = StringTable.StringTable.LookupString(6182) Then
 
-                    MyPage.Elements.Add(New ceTe.DynamicPDF.PageElements.Rectangle(ReadFloat(StringTable.StringTable.LookupString(65434)) + _marginOffset + ReadFloat(StringTable.StringTable.LookupString(65668)) + _elementWidth + ReadFloat(StringTable.StringTable.LookupString(65668)) + _innerMarkerOffset, ReadFloat(StringTable.StringTable.LookupString(65586)) + _marginOffset + ReadFloat(StringTable.StringTable.LookupString(65728)) + _columnCount + ReadFloat(StringTable.StringTable.LookupString(65728)) + _innerMarkerOffset, ReadFloat(StringTable.StringTable.LookupString(64414)), ReadFloat(StringTable.StringTable.LookupString(64414)), 0F, MarkerKolor))
+                    MyPage.Elements.Add(New ceTe.DynamicPDF.PageElements.Rectangle(ReadFloat(StringTable.StringTable.LookupString(65434)) + _marginOffset + ReadFloat(StringTable.StringTable.LookupString(65668)) + _elementWidth + ReadFloat(StringTable.StringTable.LookupString(65668)) + _innerMarkerOffset, ReadFloat(StringTable.StringTable.LookupString(65586)) + _marginOffset + ReadFloat(StringTable.StringTable.LookupString(65728)) + _elementHeight + ReadFloat(StringTable.StringTable.LookupString(65728)) + _innerMarkerOffset, ReadFloat(StringTable.StringTable.LookupString(64414)), ReadFloat(StringTable.StringTable.LookupString(64414)), 0F, MarkerKolor))
 
                 End If
 
@@ -283,19 +283,19 @@ Partial Public Class Dodatkowe_Ploterownica
 
                 If ReadBool(StringTable.StringTable.LookupString(64856)) And Not _isAutoFit Or _isAutoFit Then
 
-                    MyPage.Elements.Add(New ceTe.DynamicPDF.PageElements.Rectangle(ReadFloat(StringTable.StringTable.LookupString(65434)) + _marginOffset + ReadFloat(StringTable.StringTable.LookupString(65668)) + _elementWidth + ReadFloat(StringTable.StringTable.LookupString(65668)) - ReadFloat(StringTable.StringTable.LookupString(64376)), ReadFloat(StringTable.StringTable.LookupString(65586)) + _marginOffset + ReadFloat(StringTable.StringTable.LookupString(65728)) + _columnCount + ReadFloat(StringTable.StringTable.LookupString(65728)) - ReadFloat(StringTable.StringTable.LookupString(64376)), _markerSizeRounded, _markerSizeRounded, 0F, MarkerKolorOB))
+                    MyPage.Elements.Add(New ceTe.DynamicPDF.PageElements.Rectangle(ReadFloat(StringTable.StringTable.LookupString(65434)) + _marginOffset + ReadFloat(StringTable.StringTable.LookupString(65668)) + _elementWidth + ReadFloat(StringTable.StringTable.LookupString(65668)) - ReadFloat(StringTable.StringTable.LookupString(64376)), ReadFloat(StringTable.StringTable.LookupString(65586)) + _marginOffset + ReadFloat(StringTable.StringTable.LookupString(65728)) + _elementHeight + ReadFloat(StringTable.StringTable.LookupString(65728)) - ReadFloat(StringTable.StringTable.LookupString(64376)), _markerSizeRounded, _markerSizeRounded, 0F, MarkerKolorOB))
 
                 End If
 
                 If ReadString(StringTable.StringTable.LookupString(67694)) = StringTable.StringTable.LookupString(56930) Then
 
-                    Dim Path As New ceTe.DynamicPDF.PageElements.Path(ReadFloat(StringTable.StringTable.LookupString(65434)) + _marginOffset + ReadFloat(StringTable.StringTable.LookupString(65668)) + _elementWidth + ReadFloat(StringTable.StringTable.LookupString(65668)), ReadFloat(StringTable.StringTable.LookupString(65586)) + _marginOffset + ReadFloat(StringTable.StringTable.LookupString(65728)) + _columnCount + ReadFloat(StringTable.StringTable.LookupString(65728)) - ReadFloat(StringTable.StringTable.LookupString(64376)), MarkerKolor, Nothing, ReadFloat(StringTable.StringTable.LookupString(64414)), ceTe.DynamicPDF.LineStyle.Solid, False)
+                    Dim Path As New ceTe.DynamicPDF.PageElements.Path(ReadFloat(StringTable.StringTable.LookupString(65434)) + _marginOffset + ReadFloat(StringTable.StringTable.LookupString(65668)) + _elementWidth + ReadFloat(StringTable.StringTable.LookupString(65668)), ReadFloat(StringTable.StringTable.LookupString(65586)) + _marginOffset + ReadFloat(StringTable.StringTable.LookupString(65728)) + _elementHeight + ReadFloat(StringTable.StringTable.LookupString(65728)) - ReadFloat(StringTable.StringTable.LookupString(64376)), MarkerKolor, Nothing, ReadFloat(StringTable.StringTable.LookupString(64414)), ceTe.DynamicPDF.LineStyle.Solid, False)
 
-                    Path.SubPaths.Add(New ceTe.DynamicPDF.PageElements.LineSubPath(ReadFloat(StringTable.StringTable.LookupString(65434)) + _marginOffset + ReadFloat(StringTable.StringTable.LookupString(65668)) + _elementWidth + ReadFloat(StringTable.StringTable.LookupString(65668)), ReadFloat(StringTable.StringTable.LookupString(65586)) + _marginOffset + ReadFloat(StringTable.StringTable.LookupString(65728)) + _columnCount + ReadFloat(StringTable.StringTable.LookupString(65728)) - ReadFloat(StringTable.StringTable.LookupString(64376)) + _markerSizeRounded))
+                    Path.SubPaths.Add(New ceTe.DynamicPDF.PageElements.LineSubPath(ReadFloat(StringTable.StringTable.LookupString(65434)) + _marginOffset + ReadFloat(StringTable.StringTable.LookupString(65668)) + _elementWidth + ReadFloat(StringTable.StringTable.LookupString(65668)), ReadFloat(StringTable.StringTable.LookupString(65586)) + _marginOffset + ReadFloat(StringTable.StringTable.LookupString(65728)) + _elementHeight + ReadFloat(StringTable.StringTable.LookupString(65728)) - ReadFloat(StringTable.StringTable.LookupString(64376)) + _markerSizeRounded))
 
                     ' The last point is one cell to the left of the path start. This corner
                     ' therefore extends leftward, while the other 56930 corners extend rightward.
-                    Path.SubPaths.Add(New ceTe.DynamicPDF.PageElements.LineSubPath(ReadFloat(StringTable.StringTable.LookupString(65434)) + _marginOffset + ReadFloat(StringTable.StringTable.LookupString(65668)) + _elementWidth + ReadFloat(StringTable.StringTable.LookupString(65668)) - _markerSizeRounded, ReadFloat(StringTable.StringTable.LookupString(65586)) + _marginOffset + ReadFloat(StringTable.StringTable.LookupString(65728)) + _columnCount + ReadFloat(StringTable.StringTable.LookupString(65728)) - ReadFloat(StringTable.StringTable.LookupString(64376)) + _markerSizeRounded))
+                    Path.SubPaths.Add(New ceTe.DynamicPDF.PageElements.LineSubPath(ReadFloat(StringTable.StringTable.LookupString(65434)) + _marginOffset + ReadFloat(StringTable.StringTable.LookupString(65668)) + _elementWidth + ReadFloat(StringTable.StringTable.LookupString(65668)) - _markerSizeRounded, ReadFloat(StringTable.StringTable.LookupString(65586)) + _marginOffset + ReadFloat(StringTable.StringTable.LookupString(65728)) + _elementHeight + ReadFloat(StringTable.StringTable.LookupString(65728)) - ReadFloat(StringTable.StringTable.LookupString(64376)) + _markerSizeRounded))
 
                     MyPage.Elements.Add(Path)
 
@@ -307,11 +307,11 @@ Partial Public Class Dodatkowe_Ploterownica
 
                 If ReadBool(StringTable.StringTable.LookupString(64856)) And Not _isAutoFit Or _isAutoFit Then
 
-                    MyPage.Elements.Add(New ceTe.DynamicPDF.PageElements.Circle(ReadFloat(StringTable.StringTable.LookupString(65434)) + _marginOffset + ReadFloat(StringTable.StringTable.LookupString(65668)) + _elementWidth + ReadFloat(StringTable.StringTable.LookupString(65668)) + _markerSizeRounded / 2, ReadFloat(StringTable.StringTable.LookupString(65586)) + _marginOffset + ReadFloat(StringTable.StringTable.LookupString(65728)) + _columnCount + ReadFloat(StringTable.StringTable.LookupString(65728)) + _markerSizeRounded / 2, _markerSizeRounded / 2, MarkerKolorOB, MarkerKolorOB, 0F))
+                    MyPage.Elements.Add(New ceTe.DynamicPDF.PageElements.Circle(ReadFloat(StringTable.StringTable.LookupString(65434)) + _marginOffset + ReadFloat(StringTable.StringTable.LookupString(65668)) + _elementWidth + ReadFloat(StringTable.StringTable.LookupString(65668)) + _markerSizeRounded / 2, ReadFloat(StringTable.StringTable.LookupString(65586)) + _marginOffset + ReadFloat(StringTable.StringTable.LookupString(65728)) + _elementHeight + ReadFloat(StringTable.StringTable.LookupString(65728)) + _markerSizeRounded / 2, _markerSizeRounded / 2, MarkerKolorOB, MarkerKolorOB, 0F))
 
                 End If
 
-                MyPage.Elements.Add(New ceTe.DynamicPDF.PageElements.Circle(ReadFloat(StringTable.StringTable.LookupString(65434)) + _marginOffset + ReadFloat(StringTable.StringTable.LookupString(65668)) + _elementWidth + ReadFloat(StringTable.StringTable.LookupString(65668)) + _markerSizeRounded / 2, ReadFloat(StringTable.StringTable.LookupString(65586)) + _marginOffset + ReadFloat(StringTable.StringTable.LookupString(65728)) + _columnCount + ReadFloat(StringTable.StringTable.LookupString(65728)) + _markerSizeRounded / 2, ReadFloat(StringTable.StringTable.LookupString(64414)) / 2F, MarkerKolor, MarkerKolor, 0F))
+                MyPage.Elements.Add(New ceTe.DynamicPDF.PageElements.Circle(ReadFloat(StringTable.StringTable.LookupString(65434)) + _marginOffset + ReadFloat(StringTable.StringTable.LookupString(65668)) + _elementWidth + ReadFloat(StringTable.StringTable.LookupString(65668)) + _markerSizeRounded / 2, ReadFloat(StringTable.StringTable.LookupString(65586)) + _marginOffset + ReadFloat(StringTable.StringTable.LookupString(65728)) + _elementHeight + ReadFloat(StringTable.StringTable.LookupString(65728)) + _markerSizeRounded / 2, ReadFloat(StringTable.StringTable.LookupString(64414)) / 2F, MarkerKolor, MarkerKolor, 0F))
 
             End If
 
@@ -329,11 +329,11 @@ Partial Public Class Dodatkowe_Ploterownica
 
                         If ReadBool(StringTable.StringTable.LookupString(64856)) And Not _isAutoFit Or _isAutoFit Then
 
-                            MyPage.Elements.Add(New ceTe.DynamicPDF.PageElements.Rectangle(ReadFloat(StringTable.StringTable.LookupString(65434)) + _bottomMargin * licz_side + _markerSizeRounded / 2, ReadFloat(StringTable.StringTable.LookupString(65586)) + _marginOffset + ReadFloat(StringTable.StringTable.LookupString(65728)) + _columnCount + ReadFloat(StringTable.StringTable.LookupString(65728)), _markerSizeRounded, _markerSizeRounded, 0F, MarkerKolorOB))
+                            MyPage.Elements.Add(New ceTe.DynamicPDF.PageElements.Rectangle(ReadFloat(StringTable.StringTable.LookupString(65434)) + _columnMarkerStep * licz_side + _markerSizeRounded / 2, ReadFloat(StringTable.StringTable.LookupString(65586)) + _marginOffset + ReadFloat(StringTable.StringTable.LookupString(65728)) + _elementHeight + ReadFloat(StringTable.StringTable.LookupString(65728)), _markerSizeRounded, _markerSizeRounded, 0F, MarkerKolorOB))
 
                         End If
 
-                        MyPage.Elements.Add(New ceTe.DynamicPDF.PageElements.Line(ReadFloat(StringTable.StringTable.LookupString(65434)) + _bottomMargin * licz_side + _markerSizeRounded / 2, ReadFloat(StringTable.StringTable.LookupString(65586)) + _marginOffset + ReadFloat(StringTable.StringTable.LookupString(65728)) + _columnCount + ReadFloat(StringTable.StringTable.LookupString(65728)), ReadFloat(StringTable.StringTable.LookupString(65434)) + _bottomMargin * licz_side + _markerSizeRounded + _markerSizeRounded / 2, ReadFloat(StringTable.StringTable.LookupString(65586)) + _marginOffset + ReadFloat(StringTable.StringTable.LookupString(65728)) + _columnCount + ReadFloat(StringTable.StringTable.LookupString(65728)), ReadFloat(StringTable.StringTable.LookupString(64414)), MarkerKolor))
+                        MyPage.Elements.Add(New ceTe.DynamicPDF.PageElements.Line(ReadFloat(StringTable.StringTable.LookupString(65434)) + _columnMarkerStep * licz_side + _markerSizeRounded / 2, ReadFloat(StringTable.StringTable.LookupString(65586)) + _marginOffset + ReadFloat(StringTable.StringTable.LookupString(65728)) + _elementHeight + ReadFloat(StringTable.StringTable.LookupString(65728)), ReadFloat(StringTable.StringTable.LookupString(65434)) + _columnMarkerStep * licz_side + _markerSizeRounded + _markerSizeRounded / 2, ReadFloat(StringTable.StringTable.LookupString(65586)) + _marginOffset + ReadFloat(StringTable.StringTable.LookupString(65728)) + _elementHeight + ReadFloat(StringTable.StringTable.LookupString(65728)), ReadFloat(StringTable.StringTable.LookupString(64414)), MarkerKolor))
 
                     End If
 
@@ -341,17 +341,17 @@ Partial Public Class Dodatkowe_Ploterownica
 
                         If ReadBool(StringTable.StringTable.LookupString(64856)) And Not _isAutoFit Or _isAutoFit Then
 
-                            MyPage.Elements.Add(New ceTe.DynamicPDF.PageElements.Rectangle(ReadFloat(StringTable.StringTable.LookupString(65434)) + _bottomMargin * licz_side, ReadFloat(StringTable.StringTable.LookupString(65586)) + _marginOffset + ReadFloat(StringTable.StringTable.LookupString(65728)) + _columnCount + ReadFloat(StringTable.StringTable.LookupString(65728)), 2 * _markerSizeRounded, _markerSizeRounded, 0F, MarkerKolorOB))
+                            MyPage.Elements.Add(New ceTe.DynamicPDF.PageElements.Rectangle(ReadFloat(StringTable.StringTable.LookupString(65434)) + _columnMarkerStep * licz_side, ReadFloat(StringTable.StringTable.LookupString(65586)) + _marginOffset + ReadFloat(StringTable.StringTable.LookupString(65728)) + _elementHeight + ReadFloat(StringTable.StringTable.LookupString(65728)), 2 * _markerSizeRounded, _markerSizeRounded, 0F, MarkerKolorOB))
 
                         End If
 
-                        MyPage.Elements.Add(New ceTe.DynamicPDF.PageElements.Line(ReadFloat(StringTable.StringTable.LookupString(65434)) + _bottomMargin * licz_side, ReadFloat(StringTable.StringTable.LookupString(65586)) + _marginOffset + ReadFloat(StringTable.StringTable.LookupString(65728)) + _columnCount + ReadFloat(StringTable.StringTable.LookupString(65728)), ReadFloat(StringTable.StringTable.LookupString(65434)) + _bottomMargin * licz_side + _markerSizeRounded + _markerSizeRounded, ReadFloat(StringTable.StringTable.LookupString(65586)) + _marginOffset + ReadFloat(StringTable.StringTable.LookupString(65728)) + _columnCount + ReadFloat(StringTable.StringTable.LookupString(65728)), ReadFloat(StringTable.StringTable.LookupString(64414)), MarkerKolor))
+                        MyPage.Elements.Add(New ceTe.DynamicPDF.PageElements.Line(ReadFloat(StringTable.StringTable.LookupString(65434)) + _columnMarkerStep * licz_side, ReadFloat(StringTable.StringTable.LookupString(65586)) + _marginOffset + ReadFloat(StringTable.StringTable.LookupString(65728)) + _elementHeight + ReadFloat(StringTable.StringTable.LookupString(65728)), ReadFloat(StringTable.StringTable.LookupString(65434)) + _columnMarkerStep * licz_side + _markerSizeRounded + _markerSizeRounded, ReadFloat(StringTable.StringTable.LookupString(65586)) + _marginOffset + ReadFloat(StringTable.StringTable.LookupString(65728)) + _elementHeight + ReadFloat(StringTable.StringTable.LookupString(65728)), ReadFloat(StringTable.StringTable.LookupString(64414)), MarkerKolor))
 
                     End If
 
                     ' The tick spans s from the bar's Y, at the same X as the bar centre. It is
                     ' added whichever bar width was chosen.
-                    MyPage.Elements.Add(New ceTe.DynamicPDF.PageElements.Line(ReadFloat(StringTable.StringTable.LookupString(65434)) + _bottomMargin * licz_side + _markerSizeRounded, ReadFloat(StringTable.StringTable.LookupString(65586)) + _marginOffset + ReadFloat(StringTable.StringTable.LookupString(65728)) + _columnCount + ReadFloat(StringTable.StringTable.LookupString(65728)), ReadFloat(StringTable.StringTable.LookupString(65434)) + _bottomMargin * licz_side + _markerSizeRounded, ReadFloat(StringTable.StringTable.LookupString(65586)) + _marginOffset + ReadFloat(StringTable.StringTable.LookupString(65728)) + _columnCount + ReadFloat(StringTable.StringTable.LookupString(65728)) + _markerSizeRounded, ReadFloat(StringTable.StringTable.LookupString(64414)), MarkerKolor))
+                    MyPage.Elements.Add(New ceTe.DynamicPDF.PageElements.Line(ReadFloat(StringTable.StringTable.LookupString(65434)) + _columnMarkerStep * licz_side + _markerSizeRounded, ReadFloat(StringTable.StringTable.LookupString(65586)) + _marginOffset + ReadFloat(StringTable.StringTable.LookupString(65728)) + _elementHeight + ReadFloat(StringTable.StringTable.LookupString(65728)), ReadFloat(StringTable.StringTable.LookupString(65434)) + _columnMarkerStep * licz_side + _markerSizeRounded, ReadFloat(StringTable.StringTable.LookupString(65586)) + _marginOffset + ReadFloat(StringTable.StringTable.LookupString(65728)) + _elementHeight + ReadFloat(StringTable.StringTable.LookupString(65728)) + _markerSizeRounded, ReadFloat(StringTable.StringTable.LookupString(64414)), MarkerKolor))
 
                 End If
 
@@ -361,11 +361,11 @@ Partial Public Class Dodatkowe_Ploterownica
 
                         If ReadBool(StringTable.StringTable.LookupString(64856)) And Not _isAutoFit Or _isAutoFit Then
 
-                            MyPage.Elements.Add(New ceTe.DynamicPDF.PageElements.Rectangle(ReadFloat(StringTable.StringTable.LookupString(65434)) + _bottomMargin * licz_side - _markerSizeRounded / 2, ReadFloat(StringTable.StringTable.LookupString(65586)) + _marginOffset + ReadFloat(StringTable.StringTable.LookupString(65728)) + _columnCount + ReadFloat(StringTable.StringTable.LookupString(65728)) - _markerSizeRounded, _markerSizeRounded, _markerSizeRounded, 0F, MarkerKolorOB))
+                            MyPage.Elements.Add(New ceTe.DynamicPDF.PageElements.Rectangle(ReadFloat(StringTable.StringTable.LookupString(65434)) + _columnMarkerStep * licz_side - _markerSizeRounded / 2, ReadFloat(StringTable.StringTable.LookupString(65586)) + _marginOffset + ReadFloat(StringTable.StringTable.LookupString(65728)) + _elementHeight + ReadFloat(StringTable.StringTable.LookupString(65728)) - _markerSizeRounded, _markerSizeRounded, _markerSizeRounded, 0F, MarkerKolorOB))
 
                         End If
 
-                        MyPage.Elements.Add(New ceTe.DynamicPDF.PageElements.Line(ReadFloat(StringTable.StringTable.LookupString(65434)) + _bottomMargin * licz_side - _markerSizeRounded / 2, ReadFloat(StringTable.StringTable.LookupString(65586)) + _marginOffset + ReadFloat(StringTable.StringTable.LookupString(65728)) + _columnCount + ReadFloat(StringTable.StringTable.LookupString(65728)), ReadFloat(StringTable.StringTable.LookupString(65434)) + _bottomMargin * licz_side + _markerSizeRounded / 2, ReadFloat(StringTable.StringTable.LookupString(65586)) + _marginOffset + ReadFloat(StringTable.StringTable.LookupString(65728)) + _columnCount + ReadFloat(StringTable.StringTable.LookupString(65728)), ReadFloat(StringTable.StringTable.LookupString(64414)), MarkerKolor))
+                        MyPage.Elements.Add(New ceTe.DynamicPDF.PageElements.Line(ReadFloat(StringTable.StringTable.LookupString(65434)) + _columnMarkerStep * licz_side - _markerSizeRounded / 2, ReadFloat(StringTable.StringTable.LookupString(65586)) + _marginOffset + ReadFloat(StringTable.StringTable.LookupString(65728)) + _elementHeight + ReadFloat(StringTable.StringTable.LookupString(65728)), ReadFloat(StringTable.StringTable.LookupString(65434)) + _columnMarkerStep * licz_side + _markerSizeRounded / 2, ReadFloat(StringTable.StringTable.LookupString(65586)) + _marginOffset + ReadFloat(StringTable.StringTable.LookupString(65728)) + _elementHeight + ReadFloat(StringTable.StringTable.LookupString(65728)), ReadFloat(StringTable.StringTable.LookupString(64414)), MarkerKolor))
 
                     End If
 
@@ -373,15 +373,15 @@ Partial Public Class Dodatkowe_Ploterownica
 
                         If ReadBool(StringTable.StringTable.LookupString(64856)) And Not _isAutoFit Or _isAutoFit Then
 
-                            MyPage.Elements.Add(New ceTe.DynamicPDF.PageElements.Rectangle(ReadFloat(StringTable.StringTable.LookupString(65434)) + _bottomMargin * licz_side - _markerSizeRounded, ReadFloat(StringTable.StringTable.LookupString(65586)) + _marginOffset + ReadFloat(StringTable.StringTable.LookupString(65728)) + _columnCount + ReadFloat(StringTable.StringTable.LookupString(65728)) - _markerSizeRounded, 2 * _markerSizeRounded, _markerSizeRounded, 0F, MarkerKolorOB))
+                            MyPage.Elements.Add(New ceTe.DynamicPDF.PageElements.Rectangle(ReadFloat(StringTable.StringTable.LookupString(65434)) + _columnMarkerStep * licz_side - _markerSizeRounded, ReadFloat(StringTable.StringTable.LookupString(65586)) + _marginOffset + ReadFloat(StringTable.StringTable.LookupString(65728)) + _elementHeight + ReadFloat(StringTable.StringTable.LookupString(65728)) - _markerSizeRounded, 2 * _markerSizeRounded, _markerSizeRounded, 0F, MarkerKolorOB))
 
                         End If
 
-                        MyPage.Elements.Add(New ceTe.DynamicPDF.PageElements.Line(ReadFloat(StringTable.StringTable.LookupString(65434)) + _bottomMargin * licz_side - _markerSizeRounded, ReadFloat(StringTable.StringTable.LookupString(65586)) + _marginOffset + ReadFloat(StringTable.StringTable.LookupString(65728)) + _columnCount + ReadFloat(StringTable.StringTable.LookupString(65728)), ReadFloat(StringTable.StringTable.LookupString(65434)) + _bottomMargin * licz_side + _markerSizeRounded, ReadFloat(StringTable.StringTable.LookupString(65586)) + _marginOffset + ReadFloat(StringTable.StringTable.LookupString(65728)) + _columnCount + ReadFloat(StringTable.StringTable.LookupString(65728)), ReadFloat(StringTable.StringTable.LookupString(64414)), MarkerKolor))
+                        MyPage.Elements.Add(New ceTe.DynamicPDF.PageElements.Line(ReadFloat(StringTable.StringTable.LookupString(65434)) + _columnMarkerStep * licz_side - _markerSizeRounded, ReadFloat(StringTable.StringTable.LookupString(65586)) + _marginOffset + ReadFloat(StringTable.StringTable.LookupString(65728)) + _elementHeight + ReadFloat(StringTable.StringTable.LookupString(65728)), ReadFloat(StringTable.StringTable.LookupString(65434)) + _columnMarkerStep * licz_side + _markerSizeRounded, ReadFloat(StringTable.StringTable.LookupString(65586)) + _marginOffset + ReadFloat(StringTable.StringTable.LookupString(65728)) + _elementHeight + ReadFloat(StringTable.StringTable.LookupString(65728)), ReadFloat(StringTable.StringTable.LookupString(64414)), MarkerKolor))
 
                     End If
 
-                    MyPage.Elements.Add(New ceTe.DynamicPDF.PageElements.Line(ReadFloat(StringTable.StringTable.LookupString(65434)) + _bottomMargin * licz_side, ReadFloat(StringTable.StringTable.LookupString(65586)) + _marginOffset + ReadFloat(StringTable.StringTable.LookupString(65728)) + _columnCount + ReadFloat(StringTable.StringTable.LookupString(65728)) - _markerSizeRounded, ReadFloat(StringTable.StringTable.LookupString(65434)) + _bottomMargin * licz_side, ReadFloat(StringTable.StringTable.LookupString(65586)) + _marginOffset + ReadFloat(StringTable.StringTable.LookupString(65728)) + _columnCount + ReadFloat(StringTable.StringTable.LookupString(65728)), ReadFloat(StringTable.StringTable.LookupString(64414)), MarkerKolor))
+                    MyPage.Elements.Add(New ceTe.DynamicPDF.PageElements.Line(ReadFloat(StringTable.StringTable.LookupString(65434)) + _columnMarkerStep * licz_side, ReadFloat(StringTable.StringTable.LookupString(65586)) + _marginOffset + ReadFloat(StringTable.StringTable.LookupString(65728)) + _elementHeight + ReadFloat(StringTable.StringTable.LookupString(65728)) - _markerSizeRounded, ReadFloat(StringTable.StringTable.LookupString(65434)) + _columnMarkerStep * licz_side, ReadFloat(StringTable.StringTable.LookupString(65586)) + _marginOffset + ReadFloat(StringTable.StringTable.LookupString(65728)) + _elementHeight + ReadFloat(StringTable.StringTable.LookupString(65728)), ReadFloat(StringTable.StringTable.LookupString(64414)), MarkerKolor))
 
                 End If
 
@@ -392,11 +392,11 @@ Partial Public Class Dodatkowe_Ploterownica
                         ' For type 6182, the intermediate underlay cell starts at step × i with no
                         ' half-cell shift, unlike the 2992 bars. The inner square is offset by
                         ' _innerMarkerOffset within that cell.
-                        MyPage.Elements.Add(New ceTe.DynamicPDF.PageElements.Rectangle(ReadFloat(StringTable.StringTable.LookupString(65434)) + _bottomMargin * licz_side, ReadFloat(StringTable.StringTable.LookupString(65586)) + _marginOffset + ReadFloat(StringTable.StringTable.LookupString(65728)) + _columnCount + ReadFloat(StringTable.StringTable.LookupString(65728)), _markerSizeRounded, _markerSizeRounded, 0F, MarkerKolorOB))
+                        MyPage.Elements.Add(New ceTe.DynamicPDF.PageElements.Rectangle(ReadFloat(StringTable.StringTable.LookupString(65434)) + _columnMarkerStep * licz_side, ReadFloat(StringTable.StringTable.LookupString(65586)) + _marginOffset + ReadFloat(StringTable.StringTable.LookupString(65728)) + _elementHeight + ReadFloat(StringTable.StringTable.LookupString(65728)), _markerSizeRounded, _markerSizeRounded, 0F, MarkerKolorOB))
 
                     End If
 
-                    MyPage.Elements.Add(New ceTe.DynamicPDF.PageElements.Rectangle(ReadFloat(StringTable.StringTable.LookupString(65434)) + _bottomMargin * licz_side + _innerMarkerOffset, ReadFloat(StringTable.StringTable.LookupString(65586)) + _marginOffset + ReadFloat(StringTable.StringTable.LookupString(65728)) + _columnCount + ReadFloat(StringTable.StringTable.LookupString(65728)) + _innerMarkerOffset, ReadFloat(StringTable.StringTable.LookupString(64414)), ReadFloat(StringTable.StringTable.LookupString(64414)), 0F, MarkerKolor))
+                    MyPage.Elements.Add(New ceTe.DynamicPDF.PageElements.Rectangle(ReadFloat(StringTable.StringTable.LookupString(65434)) + _columnMarkerStep * licz_side + _innerMarkerOffset, ReadFloat(StringTable.StringTable.LookupString(65586)) + _marginOffset + ReadFloat(StringTable.StringTable.LookupString(65728)) + _elementHeight + ReadFloat(StringTable.StringTable.LookupString(65728)) + _innerMarkerOffset, ReadFloat(StringTable.StringTable.LookupString(64414)), ReadFloat(StringTable.StringTable.LookupString(64414)), 0F, MarkerKolor))
 
                 End If
 
@@ -404,11 +404,11 @@ Partial Public Class Dodatkowe_Ploterownica
 
                     If ReadBool(StringTable.StringTable.LookupString(64856)) And Not _isAutoFit Or _isAutoFit Then
 
-                        MyPage.Elements.Add(New ceTe.DynamicPDF.PageElements.Circle(ReadFloat(StringTable.StringTable.LookupString(65434)) + _bottomMargin * licz_side + _markerSizeRounded / 2, ReadFloat(StringTable.StringTable.LookupString(65586)) + _marginOffset + ReadFloat(StringTable.StringTable.LookupString(65728)) + _columnCount + ReadFloat(StringTable.StringTable.LookupString(65728)) + _markerSizeRounded / 2, _markerSizeRounded / 2, MarkerKolorOB, MarkerKolorOB, 0F))
+                        MyPage.Elements.Add(New ceTe.DynamicPDF.PageElements.Circle(ReadFloat(StringTable.StringTable.LookupString(65434)) + _columnMarkerStep * licz_side + _markerSizeRounded / 2, ReadFloat(StringTable.StringTable.LookupString(65586)) + _marginOffset + ReadFloat(StringTable.StringTable.LookupString(65728)) + _elementHeight + ReadFloat(StringTable.StringTable.LookupString(65728)) + _markerSizeRounded / 2, _markerSizeRounded / 2, MarkerKolorOB, MarkerKolorOB, 0F))
 
                     End If
 
-                    MyPage.Elements.Add(New ceTe.DynamicPDF.PageElements.Circle(ReadFloat(StringTable.StringTable.LookupString(65434)) + _bottomMargin * licz_side + _markerSizeRounded / 2, ReadFloat(StringTable.StringTable.LookupString(65586)) + _marginOffset + ReadFloat(StringTable.StringTable.LookupString(65728)) + _columnCount + ReadFloat(StringTable.StringTable.LookupString(65728)) + _markerSizeRounded / 2, ReadFloat(StringTable.StringTable.LookupString(64414)) / 2F, MarkerKolor, MarkerKolor, 0F))
+                    MyPage.Elements.Add(New ceTe.DynamicPDF.PageElements.Circle(ReadFloat(StringTable.StringTable.LookupString(65434)) + _columnMarkerStep * licz_side + _markerSizeRounded / 2, ReadFloat(StringTable.StringTable.LookupString(65586)) + _marginOffset + ReadFloat(StringTable.StringTable.LookupString(65728)) + _elementHeight + ReadFloat(StringTable.StringTable.LookupString(65728)) + _markerSizeRounded / 2, ReadFloat(StringTable.StringTable.LookupString(64414)) / 2F, MarkerKolor, MarkerKolor, 0F))
 
                 End If
 
@@ -426,14 +426,14 @@ Partial Public Class Dodatkowe_Ploterownica
 
                         If ReadBool(StringTable.StringTable.LookupString(64856)) And Not _isAutoFit Or _isAutoFit Then
 
-                            ' Intermediates on this row are spaced by _horizontalStep, and those
-                            ' on the Y-shifted row by _bottomMargin. The two rows are spaced
+                            ' Intermediates on this row are spaced by _rowMarkerStep, and those
+                            ' on the Y-shifted row by _columnMarkerStep. The two rows are spaced
                             ' independently.
-                            MyPage.Elements.Add(New ceTe.DynamicPDF.PageElements.Rectangle(ReadFloat(StringTable.StringTable.LookupString(65434)) + _horizontalStep * licz_side + _markerSizeRounded / 2, ReadFloat(StringTable.StringTable.LookupString(65586)), _markerSizeRounded, _markerSizeRounded, 0F, MarkerKolorOB))
+                            MyPage.Elements.Add(New ceTe.DynamicPDF.PageElements.Rectangle(ReadFloat(StringTable.StringTable.LookupString(65434)) + _rowMarkerStep * licz_side + _markerSizeRounded / 2, ReadFloat(StringTable.StringTable.LookupString(65586)), _markerSizeRounded, _markerSizeRounded, 0F, MarkerKolorOB))
 
                         End If
 
-                        MyPage.Elements.Add(New ceTe.DynamicPDF.PageElements.Line(ReadFloat(StringTable.StringTable.LookupString(65434)) + _horizontalStep * licz_side + _markerSizeRounded / 2, ReadFloat(StringTable.StringTable.LookupString(65586)) + _markerSizeRounded, ReadFloat(StringTable.StringTable.LookupString(65434)) + _horizontalStep * licz_side + _markerSizeRounded + _markerSizeRounded / 2, ReadFloat(StringTable.StringTable.LookupString(65586)) + _markerSizeRounded, ReadFloat(StringTable.StringTable.LookupString(64414)), MarkerKolor))
+                        MyPage.Elements.Add(New ceTe.DynamicPDF.PageElements.Line(ReadFloat(StringTable.StringTable.LookupString(65434)) + _rowMarkerStep * licz_side + _markerSizeRounded / 2, ReadFloat(StringTable.StringTable.LookupString(65586)) + _markerSizeRounded, ReadFloat(StringTable.StringTable.LookupString(65434)) + _rowMarkerStep * licz_side + _markerSizeRounded + _markerSizeRounded / 2, ReadFloat(StringTable.StringTable.LookupString(65586)) + _markerSizeRounded, ReadFloat(StringTable.StringTable.LookupString(64414)), MarkerKolor))
 
                     End If
 
@@ -441,15 +441,15 @@ Partial Public Class Dodatkowe_Ploterownica
 
                         If ReadBool(StringTable.StringTable.LookupString(64856)) And Not _isAutoFit Or _isAutoFit Then
 
-                            MyPage.Elements.Add(New ceTe.DynamicPDF.PageElements.Rectangle(ReadFloat(StringTable.StringTable.LookupString(65434)) + _horizontalStep * licz_side, ReadFloat(StringTable.StringTable.LookupString(65586)), 2 * _markerSizeRounded, _markerSizeRounded, 0F, MarkerKolorOB))
+                            MyPage.Elements.Add(New ceTe.DynamicPDF.PageElements.Rectangle(ReadFloat(StringTable.StringTable.LookupString(65434)) + _rowMarkerStep * licz_side, ReadFloat(StringTable.StringTable.LookupString(65586)), 2 * _markerSizeRounded, _markerSizeRounded, 0F, MarkerKolorOB))
 
                         End If
 
-                        MyPage.Elements.Add(New ceTe.DynamicPDF.PageElements.Line(ReadFloat(StringTable.StringTable.LookupString(65434)) + _horizontalStep * licz_side, ReadFloat(StringTable.StringTable.LookupString(65586)) + _markerSizeRounded, ReadFloat(StringTable.StringTable.LookupString(65434)) + _horizontalStep * licz_side + _markerSizeRounded + _markerSizeRounded, ReadFloat(StringTable.StringTable.LookupString(65586)) + _markerSizeRounded, ReadFloat(StringTable.StringTable.LookupString(64414)), MarkerKolor))
+                        MyPage.Elements.Add(New ceTe.DynamicPDF.PageElements.Line(ReadFloat(StringTable.StringTable.LookupString(65434)) + _rowMarkerStep * licz_side, ReadFloat(StringTable.StringTable.LookupString(65586)) + _markerSizeRounded, ReadFloat(StringTable.StringTable.LookupString(65434)) + _rowMarkerStep * licz_side + _markerSizeRounded + _markerSizeRounded, ReadFloat(StringTable.StringTable.LookupString(65586)) + _markerSizeRounded, ReadFloat(StringTable.StringTable.LookupString(64414)), MarkerKolor))
 
                     End If
 
-                    MyPage.Elements.Add(New ceTe.DynamicPDF.PageElements.Line(ReadFloat(StringTable.StringTable.LookupString(65434)) + _horizontalStep * licz_side + _markerSizeRounded, ReadFloat(StringTable.StringTable.LookupString(65586)), ReadFloat(StringTable.StringTable.LookupString(65434)) + _horizontalStep * licz_side + _markerSizeRounded, ReadFloat(StringTable.StringTable.LookupString(65586)) + _markerSizeRounded, ReadFloat(StringTable.StringTable.LookupString(64414)), MarkerKolor))
+                    MyPage.Elements.Add(New ceTe.DynamicPDF.PageElements.Line(ReadFloat(StringTable.StringTable.LookupString(65434)) + _rowMarkerStep * licz_side + _markerSizeRounded, ReadFloat(StringTable.StringTable.LookupString(65586)), ReadFloat(StringTable.StringTable.LookupString(65434)) + _rowMarkerStep * licz_side + _markerSizeRounded, ReadFloat(StringTable.StringTable.LookupString(65586)) + _markerSizeRounded, ReadFloat(StringTable.StringTable.LookupString(64414)), MarkerKolor))
 
                 End If
 
@@ -459,11 +459,11 @@ Partial Public Class Dodatkowe_Ploterownica
 
                         If ReadBool(StringTable.StringTable.LookupString(64856)) And Not _isAutoFit Or _isAutoFit Then
 
-                            MyPage.Elements.Add(New ceTe.DynamicPDF.PageElements.Rectangle(ReadFloat(StringTable.StringTable.LookupString(65434)) + _horizontalStep * licz_side - _markerSizeRounded / 2, ReadFloat(StringTable.StringTable.LookupString(65586)), _markerSizeRounded, _markerSizeRounded, 0F, MarkerKolorOB))
+                            MyPage.Elements.Add(New ceTe.DynamicPDF.PageElements.Rectangle(ReadFloat(StringTable.StringTable.LookupString(65434)) + _rowMarkerStep * licz_side - _markerSizeRounded / 2, ReadFloat(StringTable.StringTable.LookupString(65586)), _markerSizeRounded, _markerSizeRounded, 0F, MarkerKolorOB))
 
                         End If
 
-                        MyPage.Elements.Add(New ceTe.DynamicPDF.PageElements.Line(ReadFloat(StringTable.StringTable.LookupString(65434)) + _horizontalStep * licz_side - _markerSizeRounded / 2, ReadFloat(StringTable.StringTable.LookupString(65586)), ReadFloat(StringTable.StringTable.LookupString(65434)) + _horizontalStep * licz_side + _markerSizeRounded / 2, ReadFloat(StringTable.StringTable.LookupString(65586)), ReadFloat(StringTable.StringTable.LookupString(64414)), MarkerKolor))
+                        MyPage.Elements.Add(New ceTe.DynamicPDF.PageElements.Line(ReadFloat(StringTable.StringTable.LookupString(65434)) + _rowMarkerStep * licz_side - _markerSizeRounded / 2, ReadFloat(StringTable.StringTable.LookupString(65586)), ReadFloat(StringTable.StringTable.LookupString(65434)) + _rowMarkerStep * licz_side + _markerSizeRounded / 2, ReadFloat(StringTable.StringTable.LookupString(65586)), ReadFloat(StringTable.StringTable.LookupString(64414)), MarkerKolor))
 
                     End If
 
@@ -471,15 +471,15 @@ Partial Public Class Dodatkowe_Ploterownica
 
                         If ReadBool(StringTable.StringTable.LookupString(64856)) And Not _isAutoFit Or _isAutoFit Then
 
-                            MyPage.Elements.Add(New ceTe.DynamicPDF.PageElements.Rectangle(ReadFloat(StringTable.StringTable.LookupString(65434)) + _horizontalStep * licz_side - _markerSizeRounded, ReadFloat(StringTable.StringTable.LookupString(65586)), 2 * _markerSizeRounded, _markerSizeRounded, 0F, MarkerKolorOB))
+                            MyPage.Elements.Add(New ceTe.DynamicPDF.PageElements.Rectangle(ReadFloat(StringTable.StringTable.LookupString(65434)) + _rowMarkerStep * licz_side - _markerSizeRounded, ReadFloat(StringTable.StringTable.LookupString(65586)), 2 * _markerSizeRounded, _markerSizeRounded, 0F, MarkerKolorOB))
 
                         End If
 
-                        MyPage.Elements.Add(New ceTe.DynamicPDF.PageElements.Line(ReadFloat(StringTable.StringTable.LookupString(65434)) + _horizontalStep * licz_side - _markerSizeRounded, ReadFloat(StringTable.StringTable.LookupString(65586)), ReadFloat(StringTable.StringTable.LookupString(65434)) + _horizontalStep * licz_side + _markerSizeRounded, ReadFloat(StringTable.StringTable.LookupString(65586)), ReadFloat(StringTable.StringTable.LookupString(64414)), MarkerKolor))
+                        MyPage.Elements.Add(New ceTe.DynamicPDF.PageElements.Line(ReadFloat(StringTable.StringTable.LookupString(65434)) + _rowMarkerStep * licz_side - _markerSizeRounded, ReadFloat(StringTable.StringTable.LookupString(65586)), ReadFloat(StringTable.StringTable.LookupString(65434)) + _rowMarkerStep * licz_side + _markerSizeRounded, ReadFloat(StringTable.StringTable.LookupString(65586)), ReadFloat(StringTable.StringTable.LookupString(64414)), MarkerKolor))
 
                     End If
 
-                    MyPage.Elements.Add(New ceTe.DynamicPDF.PageElements.Line(ReadFloat(StringTable.StringTable.LookupString(65434)) + _horizontalStep * licz_side, ReadFloat(StringTable.StringTable.LookupString(65586)), ReadFloat(StringTable.StringTable.LookupString(65434)) + _horizontalStep * licz_side, ReadFloat(StringTable.StringTable.LookupString(65586)) + _markerSizeRounded, ReadFloat(StringTable.StringTable.LookupString(64414)), MarkerKolor))
+                    MyPage.Elements.Add(New ceTe.DynamicPDF.PageElements.Line(ReadFloat(StringTable.StringTable.LookupString(65434)) + _rowMarkerStep * licz_side, ReadFloat(StringTable.StringTable.LookupString(65586)), ReadFloat(StringTable.StringTable.LookupString(65434)) + _rowMarkerStep * licz_side, ReadFloat(StringTable.StringTable.LookupString(65586)) + _markerSizeRounded, ReadFloat(StringTable.StringTable.LookupString(64414)), MarkerKolor))
 
                 End If
 
@@ -487,11 +487,11 @@ Partial Public Class Dodatkowe_Ploterownica
 
                     If ReadBool(StringTable.StringTable.LookupString(64856)) And Not _isAutoFit Or _isAutoFit Then
 
-                        MyPage.Elements.Add(New ceTe.DynamicPDF.PageElements.Rectangle(ReadFloat(StringTable.StringTable.LookupString(65434)) + _horizontalStep * licz_side, ReadFloat(StringTable.StringTable.LookupString(65586)), _markerSizeRounded, _markerSizeRounded, 0F, MarkerKolorOB))
+                        MyPage.Elements.Add(New ceTe.DynamicPDF.PageElements.Rectangle(ReadFloat(StringTable.StringTable.LookupString(65434)) + _rowMarkerStep * licz_side, ReadFloat(StringTable.StringTable.LookupString(65586)), _markerSizeRounded, _markerSizeRounded, 0F, MarkerKolorOB))
 
                     End If
 
-                    MyPage.Elements.Add(New ceTe.DynamicPDF.PageElements.Rectangle(ReadFloat(StringTable.StringTable.LookupString(65434)) + _horizontalStep * licz_side + _innerMarkerOffset, ReadFloat(StringTable.StringTable.LookupString(65586)) + _innerMarkerOffset, ReadFloat(StringTable.StringTable.LookupString(64414)), ReadFloat(StringTable.StringTable.LookupString(64414)), 0F, MarkerKolor))
+                    MyPage.Elements.Add(New ceTe.DynamicPDF.PageElements.Rectangle(ReadFloat(StringTable.StringTable.LookupString(65434)) + _rowMarkerStep * licz_side + _innerMarkerOffset, ReadFloat(StringTable.StringTable.LookupString(65586)) + _innerMarkerOffset, ReadFloat(StringTable.StringTable.LookupString(64414)), ReadFloat(StringTable.StringTable.LookupString(64414)), 0F, MarkerKolor))
 
                 End If
 
@@ -499,11 +499,11 @@ Partial Public Class Dodatkowe_Ploterownica
 
                     If ReadBool(StringTable.StringTable.LookupString(64856)) And Not _isAutoFit Or _isAutoFit Then
 
-                        MyPage.Elements.Add(New ceTe.DynamicPDF.PageElements.Circle(ReadFloat(StringTable.StringTable.LookupString(65434)) + _horizontalStep * licz_side + _markerSizeRounded / 2, ReadFloat(StringTable.StringTable.LookupString(65586)) + _markerSizeRounded / 2, _markerSizeRounded / 2, MarkerKolorOB, MarkerKolorOB, 0F))
+                        MyPage.Elements.Add(New ceTe.DynamicPDF.PageElements.Circle(ReadFloat(StringTable.StringTable.LookupString(65434)) + _rowMarkerStep * licz_side + _markerSizeRounded / 2, ReadFloat(StringTable.StringTable.LookupString(65586)) + _markerSizeRounded / 2, _markerSizeRounded / 2, MarkerKolorOB, MarkerKolorOB, 0F))
 
                     End If
 
-                    MyPage.Elements.Add(New ceTe.DynamicPDF.PageElements.Circle(ReadFloat(StringTable.StringTable.LookupString(65434)) + _horizontalStep * licz_side + _markerSizeRounded / 2, ReadFloat(StringTable.StringTable.LookupString(65586)) + _markerSizeRounded / 2, ReadFloat(StringTable.StringTable.LookupString(64414)) / 2F, MarkerKolor, MarkerKolor, 0F))
+                    MyPage.Elements.Add(New ceTe.DynamicPDF.PageElements.Circle(ReadFloat(StringTable.StringTable.LookupString(65434)) + _rowMarkerStep * licz_side + _markerSizeRounded / 2, ReadFloat(StringTable.StringTable.LookupString(65586)) + _markerSizeRounded / 2, ReadFloat(StringTable.StringTable.LookupString(64414)) / 2F, MarkerKolor, MarkerKolor, 0F))
 
                 End If
 

@@ -24,19 +24,19 @@ Partial Public Class Dodatkowe_Ploterownica
 
             Oblicz_podglad()
             If ReadInt("PLOTE_ROT_OUT") = 0 Or ReadInt("PLOTE_ROT_OUT") = 180 Then
-                gp_Podglad.Text = My.Resources.ResourceStrings.txtPloterownicaTytul & ": " & Math.Round(Math.Abs(_markerSpacingY) * SettingsExporter.ScaleFactor, 1) & " x " & Math.Round(Math.Abs(_printPaperHeight) * SettingsExporter.ScaleFactor, 1) & " " & My.Resources.ResourceStrings.txtPloterOdlegloscMX & ": " & _horizontalScaleText & " " & My.Resources.ResourceStrings.txtPloterOdlegloscMY & ": " & _lastSavedFile
+                gp_Podglad.Text = My.Resources.ResourceStrings.txtPloterownicaTytul & ": " & Math.Round(Math.Abs(_sheetWidth) * SettingsExporter.ScaleFactor, 1) & " x " & Math.Round(Math.Abs(_printPaperHeight) * SettingsExporter.ScaleFactor, 1) & " " & My.Resources.ResourceStrings.txtPloterOdlegloscMX & ": " & _markerStepText & " " & My.Resources.ResourceStrings.txtPloterOdlegloscMY & ": " & _gridHeightText
             End If
             ' At 90 or 270 degrees the title swaps the two sizes to show the rotated sheet.
             If ReadInt("PLOTE_ROT_OUT") = 90 Or ReadInt("PLOTE_ROT_OUT") = 270 Then
-                gp_Podglad.Text = My.Resources.ResourceStrings.txtPloterownicaTytul & ": " & Math.Round(Math.Abs(_printPaperHeight) * SettingsExporter.ScaleFactor, 1) & " x " & Math.Round(Math.Abs(_markerSpacingY) * SettingsExporter.ScaleFactor, 1) & " " & My.Resources.ResourceStrings.txtPloterOdlegloscMX & ": " & _horizontalScaleText & " " & My.Resources.ResourceStrings.txtPloterOdlegloscMY & ": " & _lastSavedFile
+                gp_Podglad.Text = My.Resources.ResourceStrings.txtPloterownicaTytul & ": " & Math.Round(Math.Abs(_printPaperHeight) * SettingsExporter.ScaleFactor, 1) & " x " & Math.Round(Math.Abs(_sheetWidth) * SettingsExporter.ScaleFactor, 1) & " " & My.Resources.ResourceStrings.txtPloterOdlegloscMX & ": " & _markerStepText & " " & My.Resources.ResourceStrings.txtPloterOdlegloscMY & ": " & _gridHeightText
             End If
 
             GP_RozmiarNettoStrony.Text = "PNS: " & Math.Round(Math.Abs(SettingsExporter.CurrentPage.CropBox.Width) * SettingsExporter.ScaleFactor, 1) & " x " & Math.Round(Math.Abs(SettingsExporter.CurrentPage.CropBox.Height) * SettingsExporter.ScaleFactor, 1) & " mm"
 
-            Dim pdfPage As New ceTe.DynamicPDF.Page(_markerSpacingY, _printPaperHeight, 0)
+            Dim pdfPage As New ceTe.DynamicPDF.Page(_sheetWidth, _printPaperHeight, 0)
 
             ' Elements are added in order: grid, simplified elements, source page, then markers.
-            If btn_SIATKA.Checked Then Rysuj_Siatke_mm(pdfPage, _markerSpacingY, _printPaperHeight)
+            If btn_SIATKA.Checked Then Rysuj_Siatke_mm(pdfPage, _sheetWidth, _printPaperHeight)
 
             DodajElementyUproszczone(pdfPage)
 

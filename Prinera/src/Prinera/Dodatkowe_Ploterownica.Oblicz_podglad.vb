@@ -6,8 +6,8 @@ Partial Class Dodatkowe_Ploterownica
     Private _markerOffsetY As Single
     Private _gridWidth As Single
     Private _gridHeight As Single
-    Private _bottomMargin As Single
-    Private _cellHeight As Single
+    Private _columnMarkerStep As Single
+    Private _gridHeightRounded As Single
 #End If
     Private _outerHeight As Single
 
@@ -80,11 +80,11 @@ Partial Class Dodatkowe_Ploterownica
         ' At 90 and 270 degrees width and height swap. Any other angle keeps the previous values.
         If ReadInt("ImpozycjaObrot") = 0 Or ReadInt("ImpozycjaObrot") = 180 Then
             _elementWidth = CInt(ReadFloat("ImpozycjaNaplywwidth"))
-            _columnCount = CInt(ReadFloat("ImpozycjaNaplywheight"))
+            _elementHeight = CInt(ReadFloat("ImpozycjaNaplywheight"))
         End If
         If ReadInt("ImpozycjaObrot") = 90 Or ReadInt("ImpozycjaObrot") = 270 Then
             _elementWidth = CInt(ReadFloat("ImpozycjaNaplywheight"))
-            _columnCount = CInt(ReadFloat("ImpozycjaNaplywwidth"))
+            _elementHeight = CInt(ReadFloat("ImpozycjaNaplywwidth"))
         End If
 
         _markerOffsetX = ReadFloat("MarginesCzolowy") _
@@ -93,36 +93,36 @@ Partial Class Dodatkowe_Ploterownica
             + ReadFloat("MarginesMiedzyMarkerem")
         _markerOffsetY = ReadFloat("MarginesLewyPrawy") _
             + ReadFloat("MarginesMiedzyMarkerem") _
-            + _columnCount _
+            + _elementHeight _
             + ReadFloat("MarginesMiedzyMarkerem")
         If ReadString("ImpozycjaNaplyw") = "Tryb licowany" Or ReadString("ImpozycjaNaplyw") = "Tryb licowany z miedzylicowiem" Or ReadString("ImpozycjaNaplyw") = "Tryb brzeg do brzegu" Then
             'powiekszenie emulsji z markerami
             _gridWidth = _elementWidth + (ReadFloat("MarginesMiedzyMarkerem") * 2) + _markerSizeRounded
-            _gridHeight = _columnCount + (ReadFloat("MarginesMiedzyMarkerem") * 2) + _markerSizeRounded
+            _gridHeight = _elementHeight + (ReadFloat("MarginesMiedzyMarkerem") * 2) + _markerSizeRounded
         End If
         ' This runs after the block above and overrides it, so edge-to-edge mode ends without the
         ' marker size in the grid.
         If ReadString("ImpozycjaNaplyw") = "Tryb brzeg do brzegu" Then
             'powiekszenie emulsji z markerami
             _gridWidth = _elementWidth + (ReadFloat("MarginesMiedzyMarkerem") * 2)
-            _gridHeight = _columnCount + (ReadFloat("MarginesMiedzyMarkerem") * 2)
+            _gridHeight = _elementHeight + (ReadFloat("MarginesMiedzyMarkerem") * 2)
         End If
         If ReadString("ImpozycjaNaplyw") = "Tryb wielouzytkowy" Then
             'powiekszenie emulsji z markerami
             _gridWidth = _elementWidth + (ReadFloat("MarginesMiedzyMarkerem") * 2)
-            _gridHeight = _columnCount + (ReadFloat("MarginesMiedzyMarkerem") * 2)
+            _gridHeight = _elementHeight + (ReadFloat("MarginesMiedzyMarkerem") * 2)
         End If
 
         ' The grid is split into (columns − 1) gaps, so at least two columns are needed; one
         ' column makes the step infinite. For example, 300 / (4 − 1) = 100.
-        _bottomMargin = _gridWidth / (ReadInt("ImpozycjaNaplywkolumny") - 1)
-        _cellHeight = _gridHeight
+        _columnMarkerStep = _gridWidth / (ReadInt("ImpozycjaNaplywkolumny") - 1)
+        _gridHeightRounded = _gridHeight
 
 
 
         'Gorny wiersz 
-        _bottomMargin = Math.Ceiling(_bottomMargin)
-        _cellHeight = Math.Ceiling(_cellHeight)
+        _columnMarkerStep = Math.Ceiling(_columnMarkerStep)
+        _gridHeightRounded = Math.Ceiling(_gridHeightRounded)
 
 
         ' Offset and element width are rebuilt from the rounded step so that the markers and the
@@ -130,16 +130,16 @@ Partial Class Dodatkowe_Ploterownica
         If ReadString("ImpozycjaNaplyw") = "Tryb licowany" Or ReadString("ImpozycjaNaplyw") = "Tryb brzeg do brzegu" Then
             'powiekszenie emulsji z markerami
             _markerOffsetX = ReadFloat("MarginesCzolowy") _
-                + ((_bottomMargin * (ReadInt("ImpozycjaNaplywkolumny") - 1)) _
+                + ((_columnMarkerStep * (ReadInt("ImpozycjaNaplywkolumny") - 1)) _
                    + _marginOffset)
             _elementWidth = CInt(_markerOffsetX - _marginOffset - _marginOffset - ReadFloat("MarginesCzolowy") - ReadFloat("MarginesMiedzyMarkerem") - ReadFloat("MarginesMiedzyMarkerem"))
         End If
         If ReadString("ImpozycjaNaplyw") = "Tryb brzeg do brzegu" Then
-            _markerOffsetX = ReadFloat("MarginesCzolowy") + ReadFloat("MarkerRozmiar") + _bottomMargin * (ReadInt("ImpozycjaNaplywkolumny") - 1)
+            _markerOffsetX = ReadFloat("MarginesCzolowy") + ReadFloat("MarkerRozmiar") + _columnMarkerStep * (ReadInt("ImpozycjaNaplywkolumny") - 1)
             _elementWidth = CInt(_markerOffsetX - _marginOffset - ReadFloat("MarginesCzolowy") - ReadFloat("MarginesMiedzyMarkerem") - ReadFloat("MarginesMiedzyMarkerem"))
         End If
         If ReadString("ImpozycjaNaplyw") = "Tryb wielouzytkowy" Then
-            _markerOffsetX = ReadFloat("MarginesCzolowy") + _bottomMargin * (ReadInt("ImpozycjaNaplywkolumny") - 1)
+            _markerOffsetX = ReadFloat("MarginesCzolowy") + _columnMarkerStep * (ReadInt("ImpozycjaNaplywkolumny") - 1)
             _elementWidth = CInt(_markerOffsetX - _marginOffset - ReadFloat("MarginesCzolowy") - ReadFloat("MarginesMiedzyMarkerem") - ReadFloat("MarginesMiedzyMarkerem"))
         End If
 
@@ -156,24 +156,24 @@ Partial Class Dodatkowe_Ploterownica
             _gridWidth = _elementWidth + (ReadFloat("MarginesMiedzyMarkerem") * 2)
         End If
         ' Same rule for rows: at least two are needed.
-        _horizontalStep = _gridWidth / (ReadInt("ImpozycjaNaplywwiersze") - 1)
+        _rowMarkerStep = _gridWidth / (ReadInt("ImpozycjaNaplywwiersze") - 1)
         ' Full sheet length: both margins, the element, the gaps on both sides and, outside
         ' multi-use mode, the marker size twice.
-        _markerSpacingY = ReadFloat("MarginesCzolowy") + ReadFloat("MarginesMiedzyMarkerem") + _marginOffset + _elementWidth + ReadFloat("MarginesMiedzyMarkerem") + _marginOffset + ReadFloat("MarginesTylny")
-        _printPaperHeight = ReadFloat("MarginesLewyPrawy") + _marginOffset + ReadFloat("MarginesMiedzyMarkerem") + _columnCount + ReadFloat("MarginesMiedzyMarkerem") + _marginOffset + ReadFloat("MarginesLewyPrawy")
+        _sheetWidth = ReadFloat("MarginesCzolowy") + ReadFloat("MarginesMiedzyMarkerem") + _marginOffset + _elementWidth + ReadFloat("MarginesMiedzyMarkerem") + _marginOffset + ReadFloat("MarginesTylny")
+        _printPaperHeight = ReadFloat("MarginesLewyPrawy") + _marginOffset + ReadFloat("MarginesMiedzyMarkerem") + _elementHeight + ReadFloat("MarginesMiedzyMarkerem") + _marginOffset + ReadFloat("MarginesLewyPrawy")
 
-        _innerWidth = _markerSpacingY - ReadFloat("MarginesTylny") - ReadFloat("MarginesCzolowy")
+        _innerWidth = _sheetWidth - ReadFloat("MarginesTylny") - ReadFloat("MarginesCzolowy")
         _innerHeight = _printPaperHeight - ReadFloat("MarginesLewyPrawy") - ReadFloat("MarginesLewyPrawy")
 
         ' Shows both steps in display units to one decimal place. Abs keeps the text positive.
-        _horizontalScaleText = Math.Round((Math.Abs(_horizontalStep) * SettingsExport.SettingsExporter.ScaleFactor), 1) & " x " & Math.Round((Math.Abs(_bottomMargin) * SettingsExport.SettingsExporter.ScaleFactor), 1)
+        _markerStepText = Math.Round((Math.Abs(_rowMarkerStep) * SettingsExport.SettingsExporter.ScaleFactor), 1) & " x " & Math.Round((Math.Abs(_columnMarkerStep) * SettingsExport.SettingsExporter.ScaleFactor), 1)
 
         ' With one or no top-axis markers, only the column spacing is shown.
-        If nud_LiczbaOsXGorna.Value <= 1 Then _horizontalScaleText = "Odstęp markerów " & Math.Round((Math.Abs(_bottomMargin) * SettingsExport.SettingsExporter.ScaleFactor), 1)
+        If nud_LiczbaOsXGorna.Value <= 1 Then _markerStepText = "Odstęp markerów " & Math.Round((Math.Abs(_columnMarkerStep) * SettingsExport.SettingsExporter.ScaleFactor), 1)
         If nud_LiczbaOsXGorna.Value > 0 Then
-            _lastSavedFile = Math.Round((Math.Abs(_cellHeight) * SettingsExport.SettingsExporter.ScaleFactor), 1)
+            _gridHeightText = Math.Round((Math.Abs(_gridHeightRounded) * SettingsExport.SettingsExporter.ScaleFactor), 1)
         Else
-            _lastSavedFile = "-"
+            _gridHeightText = "-"
         End If
 
 

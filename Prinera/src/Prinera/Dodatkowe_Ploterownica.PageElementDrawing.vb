@@ -35,7 +35,7 @@ Partial Public Class Dodatkowe_Ploterownica
         End If
         If ReadInt(StringTable.StringTable.LookupString(67834)) = 180 Then
             offsetX = Me._elementWidth
-            offsetY = -Me._columnCount
+            offsetY = -Me._elementHeight
         End If
         If ReadInt(StringTable.StringTable.LookupString(67834)) = 90 Then
             offsetX = Me._elementWidth
@@ -43,7 +43,7 @@ Partial Public Class Dodatkowe_Ploterownica
         End If
         If ReadInt(StringTable.StringTable.LookupString(67834)) = 270 Then
             offsetX = 0.0F
-            offsetY = -Me._columnCount
+            offsetY = -Me._elementHeight
         End If
 
         ' The Y offset is subtracted, so a negative offsetY moves the page down. With origin (15,
@@ -68,32 +68,32 @@ Partial Public Class Dodatkowe_Ploterownica
             _originX = ReadFloat(StringTable.StringTable.LookupString(65434)) + _marginOffset + ReadFloat(StringTable.StringTable.LookupString(65668))
             _originY = ReadFloat(StringTable.StringTable.LookupString(65586)) + _marginOffset + ReadFloat(StringTable.StringTable.LookupString(65728))
             If _isInitialized = False Then
-                MyPage.Elements.Add(New Rectangle(_originX, _originY, Me._elementWidth, Me._columnCount, 0.0F, RgbColor.Silver))
+                MyPage.Elements.Add(New Rectangle(_originX, _originY, Me._elementWidth, Me._elementHeight, 0.0F, RgbColor.Silver))
             End If
         End If
         If ReadInt(StringTable.StringTable.LookupString(67834)) = 90 Or ReadInt(StringTable.StringTable.LookupString(67834)) = 270 Then
             _originX = ReadFloat(StringTable.StringTable.LookupString(65434)) + _marginOffset + ReadFloat(StringTable.StringTable.LookupString(65668))
             _originY = ReadFloat(StringTable.StringTable.LookupString(65586)) + _marginOffset + ReadFloat(StringTable.StringTable.LookupString(65728))
             If _isInitialized = False Then
-                MyPage.Elements.Add(New Rectangle(_originX, _originY, Me._elementWidth, Me._columnCount, 0.0F, RgbColor.Silver))
+                MyPage.Elements.Add(New Rectangle(_originX, _originY, Me._elementWidth, Me._elementHeight, 0.0F, RgbColor.Silver))
             End If
         End If
 
         If _isInitialized = False And ReadFloat(StringTable.StringTable.LookupString(65434)) > 0 Then
-            MyPage.Elements.Add(New Rectangle(0.0F, ReadFloat(StringTable.StringTable.LookupString(65586)) + _marginOffset + ReadFloat(StringTable.StringTable.LookupString(65728)), ReadFloat(StringTable.StringTable.LookupString(65434)), Me._columnCount, 0.0F, RgbColor.LightSkyBlue))
+            MyPage.Elements.Add(New Rectangle(0.0F, ReadFloat(StringTable.StringTable.LookupString(65586)) + _marginOffset + ReadFloat(StringTable.StringTable.LookupString(65728)), ReadFloat(StringTable.StringTable.LookupString(65434)), Me._elementHeight, 0.0F, RgbColor.LightSkyBlue))
         End If 'Left Crease Line
         If _isInitialized = False And ReadFloat(StringTable.StringTable.LookupString(65668)) > 0 Then
             ' Going left to right the strips are the crease from 0, the _marginOffset gap, the
             ' bleed, the element, the bleed, the gap and the crease. With crease 10, offset 2,
             ' bleed 3 and width 200, the left bleed starts at 12, the right bleed at 215 and the
             ' right crease at 220.
-            MyPage.Elements.Add(New Rectangle(ReadFloat(StringTable.StringTable.LookupString(65434)) + _marginOffset, ReadFloat(StringTable.StringTable.LookupString(65586)) + _marginOffset + ReadFloat(StringTable.StringTable.LookupString(65728)), ReadFloat(StringTable.StringTable.LookupString(65668)), Me._columnCount, 0.0F, RgbColor.Gold))
+            MyPage.Elements.Add(New Rectangle(ReadFloat(StringTable.StringTable.LookupString(65434)) + _marginOffset, ReadFloat(StringTable.StringTable.LookupString(65586)) + _marginOffset + ReadFloat(StringTable.StringTable.LookupString(65728)), ReadFloat(StringTable.StringTable.LookupString(65668)), Me._elementHeight, 0.0F, RgbColor.Gold))
         End If 'Left Bleed Line
         If _isInitialized = False And ReadFloat(StringTable.StringTable.LookupString(65668)) > 0 Then
-            MyPage.Elements.Add(New Rectangle(ReadFloat(StringTable.StringTable.LookupString(65434)) + _marginOffset + ReadFloat(StringTable.StringTable.LookupString(65668)) + Me._elementWidth, ReadFloat(StringTable.StringTable.LookupString(65586)) + _marginOffset + ReadFloat(StringTable.StringTable.LookupString(65728)), ReadFloat(StringTable.StringTable.LookupString(65668)), Me._columnCount, 0.0F, RgbColor.Gold))
+            MyPage.Elements.Add(New Rectangle(ReadFloat(StringTable.StringTable.LookupString(65434)) + _marginOffset + ReadFloat(StringTable.StringTable.LookupString(65668)) + Me._elementWidth, ReadFloat(StringTable.StringTable.LookupString(65586)) + _marginOffset + ReadFloat(StringTable.StringTable.LookupString(65728)), ReadFloat(StringTable.StringTable.LookupString(65668)), Me._elementHeight, 0.0F, RgbColor.Gold))
         End If 'Right Bleed Line
         If _isInitialized = False And ReadFloat(StringTable.StringTable.LookupString(65512)) > 0 Then
-            MyPage.Elements.Add(New Rectangle(ReadFloat(StringTable.StringTable.LookupString(65434)) + _marginOffset + ReadFloat(StringTable.StringTable.LookupString(65668)) + Me._elementWidth + ReadFloat(StringTable.StringTable.LookupString(65668)) + _marginOffset, ReadFloat(StringTable.StringTable.LookupString(65586)) + _marginOffset + ReadFloat(StringTable.StringTable.LookupString(65728)), ReadFloat(StringTable.StringTable.LookupString(65512)), Me._columnCount, 0.0F, RgbColor.SteelBlue))
+            MyPage.Elements.Add(New Rectangle(ReadFloat(StringTable.StringTable.LookupString(65434)) + _marginOffset + ReadFloat(StringTable.StringTable.LookupString(65668)) + Me._elementWidth + ReadFloat(StringTable.StringTable.LookupString(65668)) + _marginOffset, ReadFloat(StringTable.StringTable.LookupString(65586)) + _marginOffset + ReadFloat(StringTable.StringTable.LookupString(65728)), ReadFloat(StringTable.StringTable.LookupString(65512)), Me._elementHeight, 0.0F, RgbColor.SteelBlue))
         End If 'Right Crease Line
         If _isInitialized = False And ReadFloat(StringTable.StringTable.LookupString(65586)) > 0 Then
             MyPage.Elements.Add(New Rectangle(ReadFloat(StringTable.StringTable.LookupString(65434)) + _marginOffset + ReadFloat(StringTable.StringTable.LookupString(65668)), 0.0F, Me._elementWidth, ReadFloat(StringTable.StringTable.LookupString(65586)), 0.0F, RgbColor.DeepSkyBlue))
@@ -102,10 +102,10 @@ Partial Public Class Dodatkowe_Ploterownica
             MyPage.Elements.Add(New Rectangle(ReadFloat(StringTable.StringTable.LookupString(65434)) + _marginOffset + ReadFloat(StringTable.StringTable.LookupString(65668)), ReadFloat(StringTable.StringTable.LookupString(65586)) + _marginOffset, Me._elementWidth, ReadFloat(StringTable.StringTable.LookupString(65728)), 0.0F, RgbColor.Orange))
         End If 'Top Bleed Line
         If _isInitialized = False And ReadFloat(StringTable.StringTable.LookupString(65728)) > 0 Then
-            MyPage.Elements.Add(New Rectangle(ReadFloat(StringTable.StringTable.LookupString(65434)) + _marginOffset + ReadFloat(StringTable.StringTable.LookupString(65668)), ReadFloat(StringTable.StringTable.LookupString(65586)) + _marginOffset + ReadFloat(StringTable.StringTable.LookupString(65728)) + Me._columnCount, Me._elementWidth, ReadFloat(StringTable.StringTable.LookupString(65728)), 0.0F, RgbColor.Orange))
+            MyPage.Elements.Add(New Rectangle(ReadFloat(StringTable.StringTable.LookupString(65434)) + _marginOffset + ReadFloat(StringTable.StringTable.LookupString(65668)), ReadFloat(StringTable.StringTable.LookupString(65586)) + _marginOffset + ReadFloat(StringTable.StringTable.LookupString(65728)) + Me._elementHeight, Me._elementWidth, ReadFloat(StringTable.StringTable.LookupString(65728)), 0.0F, RgbColor.Orange))
         End If 'Bottom Bleed Line
         If _isInitialized = False And ReadFloat(StringTable.StringTable.LookupString(65586)) > 0 Then
-            MyPage.Elements.Add(New Rectangle(ReadFloat(StringTable.StringTable.LookupString(65434)) + _marginOffset + ReadFloat(StringTable.StringTable.LookupString(65668)), ReadFloat(StringTable.StringTable.LookupString(65586)) + _marginOffset + ReadFloat(StringTable.StringTable.LookupString(65728)) + Me._columnCount + ReadFloat(StringTable.StringTable.LookupString(65728)) + _marginOffset, Me._elementWidth, ReadFloat(StringTable.StringTable.LookupString(65586)), 0.0F, RgbColor.DeepSkyBlue))
+            MyPage.Elements.Add(New Rectangle(ReadFloat(StringTable.StringTable.LookupString(65434)) + _marginOffset + ReadFloat(StringTable.StringTable.LookupString(65668)), ReadFloat(StringTable.StringTable.LookupString(65586)) + _marginOffset + ReadFloat(StringTable.StringTable.LookupString(65728)) + Me._elementHeight + ReadFloat(StringTable.StringTable.LookupString(65728)) + _marginOffset, Me._elementWidth, ReadFloat(StringTable.StringTable.LookupString(65586)), 0.0F, RgbColor.DeepSkyBlue))
         End If 'Bottom Crease Line
     End Sub
 

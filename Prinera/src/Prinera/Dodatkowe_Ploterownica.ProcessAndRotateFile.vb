@@ -123,7 +123,7 @@ Partial Public Class Dodatkowe_Ploterownica
                     End If
                     ' The size comes from the values set by Oblicz_podglad for this page, with
                     ' zero margin.
-                    Dim page1 As New Page(_markerSpacingY, WysRzeczShow, 0)
+                    Dim page1 As New Page(_sheetWidth, WysRzeczShow, 0)
 
                     pdfFile.Producer = SettingsExport.SettingsExporter.ProducerName
                     pdfFile.Creator = SettingsExport.SettingsExporter.CreatorName

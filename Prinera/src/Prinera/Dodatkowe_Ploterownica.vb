@@ -113,14 +113,14 @@ Partial Public Class Dodatkowe_Ploterownica
     Private _markerSizeRounded As Integer
     Private _marginOffset As Single
     Private _elementWidth As Integer
-    Private _columnCount As Integer
+    Private _elementHeight As Integer
 
     ''' <summary>
     ''' In this list only _gridWidth and _gridHeight get explicit initializers. _markerOffsetX and
     ''' _markerOffsetY are Single and start at the default 0.0.
     ''' </summary>
     Private _markerOffsetX, _markerOffsetY As Single, _gridWidth As Single = 0.0F, _gridHeight As Single = 0.0F
-    Private _horizontalStep As Single = 0.0F, _bottomMargin As Single = 0.0F, _cellHeight As Single = 0.0F
+    Private _rowMarkerStep As Single = 0.0F, _columnMarkerStep As Single = 0.0F, _gridHeightRounded As Single = 0.0F
     Private _verticalStep As Single = 0.0F
     ''' <summary>
     ''' All four are Single and start at 0.0 until assigned.
@@ -146,7 +146,7 @@ Partial Public Class Dodatkowe_Ploterownica
     ''' </summary>
     Private _currentFilePath As String
     Private _pageWidth, _pageHeight As Single
-    Private _markerSpacingY As Single = 0.0F
+    Private _sheetWidth As Single = 0.0F
     Private _markerSpacingX As Single = 0.0F
 
     ''' <summary>
@@ -176,8 +176,8 @@ Partial Public Class Dodatkowe_Ploterownica
     ''' Starts as "" rather than Nothing, so concatenation and Length work before the first
     ''' assignment.
     ''' </summary>
-    Private _horizontalScaleText As String = ""
-    Private _lastSavedFile As String = ""
+    Private _markerStepText As String = ""
+    Private _gridHeightText As String = ""
     ''' <summary>
     ''' An empty XmlDocument with no DocumentElement until something is loaded into it.
     ''' </summary>
