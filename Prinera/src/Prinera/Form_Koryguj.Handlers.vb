@@ -12,10 +12,10 @@ Partial Public Class Form_Koryguj
         pominiete = ""
         mozna_zamknac = True
         If rb_WszystkieStrony.Checked Then
-            If sb_ZakresPlik.Value Then ApplyCorrection2() Else ApplyCorrection()
+            If sb_ZakresPlik.Value Then ApplyCorrectionToFile() Else ApplyCorrectionToTable()
         Else
             ZastosujWszystkoParzyste()
-            ApplyEvenPageCorrections2()
+            ApplyEvenPageCorrections()
         End If
         If mozna_zamknac Then Me.DialogResult = DialogResult.OK
     End Sub

@@ -53,7 +53,7 @@ Partial Public Class Form_Koryguj
     ''' <summary>
     ''' Changes only the even pages, when the even-pages option is checked.
     ''' </summary>
-    Private Sub ApplyEvenPageCorrections2()
+    Private Sub ApplyEvenPageCorrections()
         Dim i As Integer = 0
         If rb_StronyParzyste.Checked = True Then
             For i = 0 To Form_Glowna.tabela.RowCount - 1

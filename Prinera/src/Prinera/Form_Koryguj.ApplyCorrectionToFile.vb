@@ -7,7 +7,7 @@ Partial Public Class Form_Koryguj
     ''' szer_korekta and wys_korekta. Rows from the same file with other sizes are listed in
     ''' pominiete. Rows from other files are neither changed nor listed.
     ''' </summary>
-    Private Sub ApplyCorrection2()
+    Private Sub ApplyCorrectionToFile()
         Dim i As Integer
         ' With the MULTI tab visible the user must confirm first. Cancelling changes no rows and
         ' sets mozna_zamknac to False.

@@ -7,7 +7,7 @@ Partial Public Class Form_Koryguj
 
 #Region "Sprawdz Symetryczne"
 	' symetrycznie lub nie symetrycznie
-	Private Sub ApplyCorrection()
+	Private Sub ApplyCorrectionToTable()
 		Dim i As Integer = 0
 
 		' The warning dialog appears only in duplex mode. Cancelling it leaves the table unchanged
