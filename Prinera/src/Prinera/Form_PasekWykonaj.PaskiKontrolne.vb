@@ -63,44 +63,44 @@ My.Forms.Form_Glowna.ChB_PasekKontrolnyPlyty_I.Enabled Then
 
                 ' Stored values are percentages; dividing by 100 gives the 0 to 1 range the colour
                 ' classes take, e.g. 40 becomes 0.4.
-                _cyanComponent = SettingsExporter.PatchCyanPercent(ImpositionState.ColorBarPatchIndices(iIndex - 1)) / 100
-                _floatOffsetI = SettingsExporter.PatchMagentaPercent(ImpositionState.ColorBarPatchIndices(iIndex - 1)) / 100
-                _floatOffsetJ = SettingsExporter.PatchYellowPercent(ImpositionState.ColorBarPatchIndices(iIndex - 1)) / 100
-                _blackComponent = SettingsExporter.PatchBlackPercent(ImpositionState.ColorBarPatchIndices(iIndex - 1)) / 100
-                _flagA = SettingsExporter.PatchIsSpot(ImpositionState.ColorBarPatchIndices(iIndex - 1))
-                _pendingTextE = SettingsExporter.PatchSpotName(ImpositionState.ColorBarPatchIndices(iIndex - 1))
+                _patchCyan = SettingsExporter.PatchCyanPercent(ImpositionState.ColorBarPatchIndices(iIndex - 1)) / 100
+                _patchMagenta = SettingsExporter.PatchMagentaPercent(ImpositionState.ColorBarPatchIndices(iIndex - 1)) / 100
+                _patchYellow = SettingsExporter.PatchYellowPercent(ImpositionState.ColorBarPatchIndices(iIndex - 1)) / 100
+                _patchBlack = SettingsExporter.PatchBlackPercent(ImpositionState.ColorBarPatchIndices(iIndex - 1)) / 100
+                _patchIsSpot = SettingsExporter.PatchIsSpot(ImpositionState.ColorBarPatchIndices(iIndex - 1))
+                _patchSpotName = SettingsExporter.PatchSpotName(ImpositionState.ColorBarPatchIndices(iIndex - 1))
                 ' CByte throws if the stored tint is not a whole number from 0 to 255.
-                _byteValue = CByte(CStr(SettingsExporter.PatchSpotTint(ImpositionState.ColorBarPatchIndices(iIndex - 1))))
+                _patchSpotTint = CByte(CStr(SettingsExporter.PatchSpotTint(ImpositionState.ColorBarPatchIndices(iIndex - 1))))
 
                 Dim NowyKolor As ceTe.DynamicPDF.Color = Nothing
 
-                If (_flagA = False) Then
+                If (_patchIsSpot = False) Then
 
-                    NowyKolor = New ceTe.DynamicPDF.CmykColor(_cyanComponent, _floatOffsetI, _floatOffsetJ, _blackComponent)
+                    NowyKolor = New ceTe.DynamicPDF.CmykColor(_patchCyan, _patchMagenta, _patchYellow, _patchBlack)
 
 
                 End If
 
-                If (_flagA) Then
+                If (_patchIsSpot) Then
 
 
-                    Dim k2 As New ceTe.DynamicPDF.CmykColor(_cyanComponent, _floatOffsetI, _floatOffsetJ, _blackComponent)
+                    Dim k2 As New ceTe.DynamicPDF.CmykColor(_patchCyan, _patchMagenta, _patchYellow, _patchBlack)
 
-                    Dim nowy4 As New ceTe.DynamicPDF.SpotColorInk(_pendingTextE, k2)
+                    Dim nowy4 As New ceTe.DynamicPDF.SpotColorInk(_patchSpotName, k2)
 
 
                     ' The tint is also a percentage, e.g. 50 gives a 0.5 spot tint of the named
                     ' ink.
-                    NowyKolor = New ceTe.DynamicPDF.SpotColor((_byteValue / 100), nowy4)
+                    NowyKolor = New ceTe.DynamicPDF.SpotColor((_patchSpotTint / 100), nowy4)
 
 
-                    If (_pendingTextE <> StringTable.StringTable.LookupString(41502)) Then
+                    If (_patchSpotName <> StringTable.StringTable.LookupString(41502)) Then
 
                         ' Removing first means a repeated ink name replaces its earlier entry
                         ' rather than being added a second time. The value is written back as
                         ' percentages, e.g. "0" sep "100" sep "0" sep "0".
-                        SettingsExporter.FontCache.Remove(_pendingTextE)
-                        SettingsExporter.FontCache.Add(_pendingTextE, (_cyanComponent * 100) & StringTable.StringTable.LookupString(40490) & (_floatOffsetI * 100) & StringTable.StringTable.LookupString(40490) & (_floatOffsetJ * 100) & StringTable.StringTable.LookupString(40490) & (_blackComponent * 100))
+                        SettingsExporter.FontCache.Remove(_patchSpotName)
+                        SettingsExporter.FontCache.Add(_patchSpotName, (_patchCyan * 100) & StringTable.StringTable.LookupString(40490) & (_patchMagenta * 100) & StringTable.StringTable.LookupString(40490) & (_patchYellow * 100) & StringTable.StringTable.LookupString(40490) & (_patchBlack * 100))
 
                     End If
 

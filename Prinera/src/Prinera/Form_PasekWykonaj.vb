@@ -113,13 +113,13 @@ Partial Public Class Form_PasekWykonaj
     Private _floatOffsetE As Single
     Private _floatOffsetF As Single
     Private _floatOffsetG As Single
-    Private _cyanComponent As Single
-    Private _floatOffsetI As Single
-    Private _floatOffsetJ As Single
-    Private _blackComponent As Single
-    Private _flagA As Boolean
-    Private _pendingTextE As String
-    Private _byteValue As Byte
+    Private _patchCyan As Single
+    Private _patchMagenta As Single
+    Private _patchYellow As Single
+    Private _patchBlack As Single
+    Private _patchIsSpot As Boolean
+    Private _patchSpotName As String
+    Private _patchSpotTint As Byte
     Private ReadOnly Category1Color As New ceTe.DynamicPDF.CmykColor(1, 0, 0, 0)
     Private ReadOnly Category2Color As New ceTe.DynamicPDF.CmykColor(0, 1, 0, 0)
     Private ReadOnly FrameColor As New ceTe.DynamicPDF.CmykColor(0, 1, 1, 0)
