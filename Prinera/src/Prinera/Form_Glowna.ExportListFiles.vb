@@ -77,7 +77,7 @@ Partial Public Class Form_Glowna
                         ' The extension typed in the dialog is dropped. Choosing "Job.pdf" gives
                         ' "Job_Impozycja_I.pdf" in the same folder, and the second file becomes
                         ' "Job_PDFRasterizator_I_verI.pdf".
-                        GetPdfDocument().Save(IO.Path.Combine(IO.Path.GetDirectoryName(SaveFileDialog1.FileName),
+                        GetViewer1IDocument().Save(IO.Path.Combine(IO.Path.GetDirectoryName(SaveFileDialog1.FileName),
                                                               Path.GetFileNameWithoutExtension(SaveFileDialog1.FileName) & "_Impozycja_I.pdf"))
                     End If
                     Me.Cursor = Cursors.Default
@@ -100,7 +100,7 @@ Partial Public Class Form_Glowna
                                                                                Path.GetFileNameWithoutExtension(SaveFileDialog1.FileName) & "_PDFRasterizator_I_verI.pdf")), TopMost)
                         Exit Sub
                     Else
-                        GetSecondaryPdfDocument().Save(IO.Path.Combine(IO.Path.GetDirectoryName(SaveFileDialog1.FileName),
+                        GetViewer2IDocument().Save(IO.Path.Combine(IO.Path.GetDirectoryName(SaveFileDialog1.FileName),
                                                                        Path.GetFileNameWithoutExtension(SaveFileDialog1.FileName) & "_PDFRasterizator_I_verI.pdf"))
                     End If
                     Me.Cursor = Cursors.Default
@@ -140,7 +140,7 @@ Partial Public Class Form_Glowna
 
                 ' In the multi branch, IsLastPageActive decides the _Impozycja_I file and
                 ' IsFirstPageActive the _PDFRasterizator_I_verI file. Their content comes from
-                ' GetPdfDocument1 and GetPdfDocument2.
+                ' GetViewer1MDocument and GetViewer2MDocument.
                 If LayoutCalculator.IsLastPageActive Then
                     Do Until TryPrepareOutputFile(IO.Path.Combine(IO.Path.GetDirectoryName(SaveFileDialog1.FileName),
                                                                   Path.GetFileNameWithoutExtension(SaveFileDialog1.FileName) & "_Impozycja_I.pdf"))
@@ -155,7 +155,7 @@ Partial Public Class Form_Glowna
                                                                                Path.GetFileNameWithoutExtension(SaveFileDialog1.FileName) & "_Impozycja_I.pdf")), TopMost)
                         Exit Sub
                     Else
-                        GetPdfDocument1().Save(IO.Path.Combine(IO.Path.GetDirectoryName(SaveFileDialog1.FileName),
+                        GetViewer1MDocument().Save(IO.Path.Combine(IO.Path.GetDirectoryName(SaveFileDialog1.FileName),
                                                                Path.GetFileNameWithoutExtension(SaveFileDialog1.FileName) & "_Impozycja_I.pdf"))
                     End If
                     Me.Cursor = Cursors.Default
@@ -177,7 +177,7 @@ Partial Public Class Form_Glowna
                                                                                Path.GetFileNameWithoutExtension(SaveFileDialog1.FileName) & "_PDFRasterizator_I_verI.pdf")), TopMost)
                         Exit Sub
                     Else
-                        GetPdfDocument2().Save(IO.Path.Combine(IO.Path.GetDirectoryName(SaveFileDialog1.FileName),
+                        GetViewer2MDocument().Save(IO.Path.Combine(IO.Path.GetDirectoryName(SaveFileDialog1.FileName),
                                                                Path.GetFileNameWithoutExtension(SaveFileDialog1.FileName) & "_PDFRasterizator_I_verI.pdf"))
                     End If
                     Me.Cursor = Cursors.Default

@@ -18,8 +18,8 @@ Partial Public Class Form_Glowna
     Public Sub InicjacjaKreatora()
         SheetData.InitializeRotations()
         zmiana_kolorow = True
-        GetPdfDocument().Close()
-        GetSecondaryPdfDocument().Close()
+        GetViewer1IDocument().Close()
+        GetViewer2IDocument().Close()
 
         ' ----------- WYŁĄCZENIE ELEMENTOW WZGLĘDEM WYALACZANYCH ZNACZNIKOW
         ' ELEMENTY POMOCNICZE!!

@@ -2241,7 +2241,7 @@ Partial Class Form_Glowna
         Me.TableLayoutPanel14.SetColumnSpan(Me.ButtonX_ZapiszDomyslnySchematFalcowania, 2)
         Me.TableLayoutPanel14.SetColumnSpan(Me.rm_Marki, 2)
         Me.Split_MonoMulti.Panel1.Controls.Add(Me.PanelExI_podklad)
-        ' Each preview shows its own PDF document, which GetPdfDocument* hand out to be loaded and closed.
+        ' Each preview shows its own PDF document, which GetViewer*Document hand out to be loaded and closed.
         For Each v In {Me.Viewer1I, Me.Viewer2I, Me.Viewer1M, Me.Viewer2M} : v.Document = New O2S.Components.PDFView4NET.PDFDocument(Me.Components) : Next
         Me.ContextMenuBar1.SetContextMenuEx(Me.DGW_ListaPlikowI, Me.MenuPK_TabelaStron)
         Me.ContextMenuBar1.SetContextMenuEx(Me.DGW_ListaPlikowM, Me.MenuPK_TabelaStron)

@@ -116,8 +116,8 @@ Partial Public Class Form_Glowna
         End If
 
 
-        GetPdfDocument().Close()
-        GetSecondaryPdfDocument().Close()
+        GetViewer1IDocument().Close()
+        GetViewer2IDocument().Close()
         ' zmiana_arkusza stays False while the column count and selection change and is set back
         ' to True once the selection is made.
         zmiana_arkusza = False

@@ -174,8 +174,8 @@ Partial Public Class Form_Glowna
                     ' then restored after the reload.
                     Dim sx As Integer = Viewer1I.ScrollPosition.X
                     Dim sy As Integer = Viewer1I.ScrollPosition.Y
-                    GetPdfDocument().Close()
-                    GetSecondaryPdfDocument().Close()
+                    GetViewer1IDocument().Close()
+                    GetViewer2IDocument().Close()
                     ' outputStreamN must already hold at least three slots. Slot 1 is the front
                     ' sheet and slot 2 is the back sheet.
                     outputStreamN(1) = New MemoryStream
@@ -193,7 +193,7 @@ Partial Public Class Form_Glowna
                                 ' With true preview on, the front is read from the file under
                                 ' BasePath. If the file is missing, nothing is loaded into the
                                 ' front document.
-                                If File.Exists(SettingsExporter.BasePath & "levelup.po") Then GetPdfDocument().Load(SettingsExporter.BasePath & "levelup.po")
+                                If File.Exists(SettingsExporter.BasePath & "levelup.po") Then GetViewer1IDocument().Load(SettingsExporter.BasePath & "levelup.po")
                             End If
                         Catch ex As Exception
                             Try
@@ -207,7 +207,7 @@ Partial Public Class Form_Glowna
                             End Try
                         End Try
                         Try
-                            If (btn_PreviewTrueI.Checked = False) Then GetPdfDocument().Load(outputStreamN(1))
+                            If (btn_PreviewTrueI.Checked = False) Then GetViewer1IDocument().Load(outputStreamN(1))
                         Catch ex As Exception
                             Try
                                 ' A failed load replaces the stream with an empty one before the
@@ -234,14 +234,14 @@ Partial Public Class Form_Glowna
                         Viewer2I.Visible = LayoutCalculator.IsMiddlePageActive
                         If (btn_PreviewTrueI.Checked = True) Then
                             Try
-                                If File.Exists(SettingsExporter.BasePath & "reverse.po") Then GetSecondaryPdfDocument().Load(SettingsExporter.BasePath & "reverse.po")
+                                If File.Exists(SettingsExporter.BasePath & "reverse.po") Then GetViewer2IDocument().Load(SettingsExporter.BasePath & "reverse.po")
                             Catch ex As Exception
                                 btn_PreviewTrueI.Checked = False
                                 Rysuj_ctp(False)
                             End Try
                         Else
                             Try
-                                GetSecondaryPdfDocument().Load(outputStreamN(2))
+                                GetViewer2IDocument().Load(outputStreamN(2))
                             Catch ex As Exception
                                 outputStreamN(2) = New MemoryStream
                                 Rysuj_ctp(False)

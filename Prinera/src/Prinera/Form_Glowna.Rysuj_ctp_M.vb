@@ -26,8 +26,8 @@ Partial Public Class Form_Glowna
                 Dim Y_position = Viewer1M.ScrollPosition.Y
                 Dim zoom = Viewer1M.Zoom
 
-                GetPdfDocument1().Close()
-                GetPdfDocument2().Close()
+                GetViewer1MDocument().Close()
+                GetViewer2MDocument().Close()
                 ' Only indices 1 and 2 are used, so the array needs at least three slots.
                 outputStreamM(1) = New MemoryStream()
                 outputStreamM(2) = New MemoryStream()
@@ -53,7 +53,7 @@ Partial Public Class Form_Glowna
                         ' first document stays closed. On a load error the button is unchecked and
                         ' the preview is redrawn.
                         If btn_PreviewTrueM.Checked Then
-                            If File.Exists(SettingsExport.SettingsExporter.BasePath & "\makieta.pdf") Then GetPdfDocument1().Load(SettingsExport.SettingsExporter.BasePath & "\makieta.pdf")
+                            If File.Exists(SettingsExport.SettingsExporter.BasePath & "\makieta.pdf") Then GetViewer1MDocument().Load(SettingsExport.SettingsExporter.BasePath & "\makieta.pdf")
                         End If
                     Catch ex As Exception
                         Try
@@ -70,7 +70,7 @@ Partial Public Class Form_Glowna
                     Try
                         If Not btn_PreviewTrueM.Checked Then
 
-                            GetPdfDocument1().Load(outputStreamM(1))
+                            GetViewer1MDocument().Load(outputStreamM(1))
                         End If
                     Catch ex As Exception
                         Try
@@ -95,7 +95,7 @@ Partial Public Class Form_Glowna
 
                     Try
                         If btn_PreviewTrueM.Checked Then
-                            If File.Exists(SettingsExport.SettingsExporter.BasePath & "\makieta_A.pdf") Then GetPdfDocument2().Load(SettingsExport.SettingsExporter.BasePath & "\makieta_A.pdf")
+                            If File.Exists(SettingsExport.SettingsExporter.BasePath & "\makieta_A.pdf") Then GetViewer2MDocument().Load(SettingsExport.SettingsExporter.BasePath & "\makieta_A.pdf")
                         End If
                     Catch ex As Exception
                         btn_PreviewTrueM.Checked = False
@@ -105,7 +105,7 @@ Partial Public Class Form_Glowna
                     Try
                         If Not btn_PreviewTrueM.Checked Then
 
-                            GetPdfDocument2().Load(outputStreamM(2))
+                            GetViewer2MDocument().Load(outputStreamM(2))
                         End If
                     Catch ex As Exception
                         outputStreamM(2) = New MemoryStream()
