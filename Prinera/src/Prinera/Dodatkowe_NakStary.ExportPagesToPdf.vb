@@ -137,24 +137,24 @@ nastepny2:
                             ' L puts the left edge at the offset, C the centre and P the right
                             ' edge. For example, an offset of 100 after scaling and a width of 200
                             ' gives x1 = 100, 0 or -100. If no choice matches, x1 stays 0.
-                            If _firstComboBoxes(n).Text = My.Resources.ResourceStrings.LocalizedTextL Then
+                            If _horizontalAlignBoxes(n).Text = My.Resources.ResourceStrings.LocalizedTextL Then
                                 x1 = XOffsetInputs(n).Value * SettingsExporter.UnitScale
                             End If
-                            If _firstComboBoxes(n).Text = My.Resources.ResourceStrings.LocalizedTextC Then
+                            If _horizontalAlignBoxes(n).Text = My.Resources.ResourceStrings.LocalizedTextC Then
                                 x1 = XOffsetInputs(n).Value * SettingsExporter.UnitScale - DocuWidth(n) / 2
                             End If
-                            If _firstComboBoxes(n).Text = My.Resources.ResourceStrings.LocalizedTextP Then
+                            If _horizontalAlignBoxes(n).Text = My.Resources.ResourceStrings.LocalizedTextP Then
                                 x1 = XOffsetInputs(n).Value * SettingsExporter.UnitScale - DocuWidth(n)
                             End If
                             ' G anchors the top edge, C the centre and D the bottom edge, the same
                             ' way as for x.
-                            If _secondComboBoxes(n).Text = My.Resources.ResourceStrings.LocalizedTextG Then
+                            If _verticalAlignBoxes(n).Text = My.Resources.ResourceStrings.LocalizedTextG Then
                                 y1 = YOffsetInputs(n).Value * SettingsExporter.UnitScale
                             End If
-                            If _secondComboBoxes(n).Text = My.Resources.ResourceStrings.LocalizedTextC Then
+                            If _verticalAlignBoxes(n).Text = My.Resources.ResourceStrings.LocalizedTextC Then
                                 y1 = YOffsetInputs(n).Value * SettingsExporter.UnitScale - DocuHeight(n) / 2
                             End If
-                            If _secondComboBoxes(n).Text = My.Resources.ResourceStrings.LocalizedTextD Then
+                            If _verticalAlignBoxes(n).Text = My.Resources.ResourceStrings.LocalizedTextD Then
                                 y1 = YOffsetInputs(n).Value * SettingsExporter.UnitScale - DocuHeight(n)
                             End If
                             ImportedPage1 = New ImportedPageArea(FilePaths(n), PageMatrix(n, j), x1, y1, 1)

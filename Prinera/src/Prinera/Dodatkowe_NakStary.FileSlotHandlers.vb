@@ -37,8 +37,8 @@ Partial Public Class Dodatkowe_NakStary
                 YOffsetInputs(Microsoft.VisualBasic.Right(CStr(d.Name), 1)).Enabled = True
                 PageRangeInputs(Microsoft.VisualBasic.Right(CStr(d.Name), 1)).Enabled = True
                 PageRangeInputs(Microsoft.VisualBasic.Right(CStr(d.Name), 1)).Value = 1
-                _firstComboBoxes(Microsoft.VisualBasic.Right(CStr(d.Name), 1)).Enabled = True
-                _secondComboBoxes(Microsoft.VisualBasic.Right(CStr(d.Name), 1)).Enabled = True
+                _horizontalAlignBoxes(Microsoft.VisualBasic.Right(CStr(d.Name), 1)).Enabled = True
+                _verticalAlignBoxes(Microsoft.VisualBasic.Right(CStr(d.Name), 1)).Enabled = True
                 ' The exclude switch is usable only when From equals the first page, for example
                 ' both 1 on a one-page file.
                 If FromInputs(Microsoft.VisualBasic.Right(CStr(d.Name), 1)).Value = FirstPageInputs(Microsoft.VisualBasic.Right(CStr(d.Name), 1)).Value Then
@@ -74,10 +74,10 @@ Partial Public Class Dodatkowe_NakStary
         YOffsetInputs(Microsoft.VisualBasic.Right(CStr(d.Name), 1)).Value = 0.0#
         PageRangeInputs(Microsoft.VisualBasic.Right(CStr(d.Name), 1)).Enabled = False
         PageRangeInputs(Microsoft.VisualBasic.Right(CStr(d.Name), 1)).Value = 1
-        _firstComboBoxes(Microsoft.VisualBasic.Right(CStr(d.Name), 1)).Enabled = False
-        _firstComboBoxes(Microsoft.VisualBasic.Right(CStr(d.Name), 1)).SelectedIndex = 0
-        _secondComboBoxes(Microsoft.VisualBasic.Right(CStr(d.Name), 1)).Enabled = False
-        _secondComboBoxes(Microsoft.VisualBasic.Right(CStr(d.Name), 1)).SelectedIndex = 0
+        _horizontalAlignBoxes(Microsoft.VisualBasic.Right(CStr(d.Name), 1)).Enabled = False
+        _horizontalAlignBoxes(Microsoft.VisualBasic.Right(CStr(d.Name), 1)).SelectedIndex = 0
+        _verticalAlignBoxes(Microsoft.VisualBasic.Right(CStr(d.Name), 1)).Enabled = False
+        _verticalAlignBoxes(Microsoft.VisualBasic.Right(CStr(d.Name), 1)).SelectedIndex = 0
         ExcludeSwitches(Microsoft.VisualBasic.Right(CStr(d.Name), 1)).Value = False
         ExcludeSwitches(Microsoft.VisualBasic.Right(CStr(d.Name), 1)).Enabled = False
         _keyButtons(Microsoft.VisualBasic.Right(CStr(d.Name), 1)).Enabled = False

@@ -30,8 +30,8 @@ Partial Public Class Dodatkowe_NakStary
     Private ReadOnly FileNameLabels() As DevComponents.DotNetBar.LabelX = New DevComponents.DotNetBar.LabelX(9) {}
     Private ReadOnly FilePaths() As String = New String(9) {}
     Private ReadOnly _buttonXs() As DevComponents.DotNetBar.ButtonX = New DevComponents.DotNetBar.ButtonX(9) {}
-    Private ReadOnly _firstComboBoxes() As ComboBox = New ComboBox(9) {}
-    Private ReadOnly _secondComboBoxes() As ComboBox = New ComboBox(9) {}
+    Private ReadOnly _horizontalAlignBoxes() As ComboBox = New ComboBox(9) {}
+    Private ReadOnly _verticalAlignBoxes() As ComboBox = New ComboBox(9) {}
     Private ReadOnly ExcludeSwitches() As SwitchButton = New SwitchButton(9) {}
 
     Dim IsInitialized As Boolean = False
@@ -117,29 +117,29 @@ Partial Public Class Dodatkowe_NakStary
 
         ' Slot 0 uses PageSizeComboBox rather than a WH-named control, so index 0 of this array
         ' means the same file slot as index 0 everywhere else.
-        _firstComboBoxes(0) = PageSizeComboBox
-        _firstComboBoxes(1) = WH1
-        _firstComboBoxes(2) = WH2
-        _firstComboBoxes(3) = WH3
-        _firstComboBoxes(4) = WH4
-        _firstComboBoxes(5) = WH5
-        _firstComboBoxes(6) = WH6
-        _firstComboBoxes(7) = WH7
-        _firstComboBoxes(8) = WH8
-        _firstComboBoxes(9) = WH9
+        _horizontalAlignBoxes(0) = PageSizeComboBox
+        _horizontalAlignBoxes(1) = WH1
+        _horizontalAlignBoxes(2) = WH2
+        _horizontalAlignBoxes(3) = WH3
+        _horizontalAlignBoxes(4) = WH4
+        _horizontalAlignBoxes(5) = WH5
+        _horizontalAlignBoxes(6) = WH6
+        _horizontalAlignBoxes(7) = WH7
+        _horizontalAlignBoxes(8) = WH8
+        _horizontalAlignBoxes(9) = WH9
 
         ' Slot 0 uses OrientationComboBox in place of a WV-named control, keeping this array
-        ' aligned with _firstComboBoxes.
-        _secondComboBoxes(0) = OrientationComboBox
-        _secondComboBoxes(1) = WV1
-        _secondComboBoxes(2) = WV2
-        _secondComboBoxes(3) = WV3
-        _secondComboBoxes(4) = WV4
-        _secondComboBoxes(5) = WV5
-        _secondComboBoxes(6) = WV6
-        _secondComboBoxes(7) = WV7
-        _secondComboBoxes(8) = WV8
-        _secondComboBoxes(9) = WV0
+        ' aligned with _horizontalAlignBoxes.
+        _verticalAlignBoxes(0) = OrientationComboBox
+        _verticalAlignBoxes(1) = WV1
+        _verticalAlignBoxes(2) = WV2
+        _verticalAlignBoxes(3) = WV3
+        _verticalAlignBoxes(4) = WV4
+        _verticalAlignBoxes(5) = WV5
+        _verticalAlignBoxes(6) = WV6
+        _verticalAlignBoxes(7) = WV7
+        _verticalAlignBoxes(8) = WV8
+        _verticalAlignBoxes(9) = WV0
 
         _keyButtons(0) = Button_K0
         _keyButtons(1) = Button_K1

@@ -271,15 +271,15 @@ Partial Public Class Dodatkowe_NakStary
                         ' L puts the left edge at the X offset, C centres the page on it and P
                         ' puts the right edge on it. A 200-wide page lands 100 or 200 left of the
                         ' offset point. If no text matches, the position stays 0.
-                        If _firstComboBoxes(x).Text = My.Resources.ResourceStrings.LocalizedTextL Then PozX = XOffsetInputs(x).Value * SettingsExporter.UnitScale
-                        If _firstComboBoxes(x).Text = My.Resources.ResourceStrings.LocalizedTextC Then PozX = (XOffsetInputs(x).Value * SettingsExporter.UnitScale) - (T_strona_X(x) / 2)
-                        If _firstComboBoxes(x).Text = My.Resources.ResourceStrings.LocalizedTextP Then PozX = (XOffsetInputs(x).Value * SettingsExporter.UnitScale) - T_strona_X(x)
+                        If _horizontalAlignBoxes(x).Text = My.Resources.ResourceStrings.LocalizedTextL Then PozX = XOffsetInputs(x).Value * SettingsExporter.UnitScale
+                        If _horizontalAlignBoxes(x).Text = My.Resources.ResourceStrings.LocalizedTextC Then PozX = (XOffsetInputs(x).Value * SettingsExporter.UnitScale) - (T_strona_X(x) / 2)
+                        If _horizontalAlignBoxes(x).Text = My.Resources.ResourceStrings.LocalizedTextP Then PozX = (XOffsetInputs(x).Value * SettingsExporter.UnitScale) - T_strona_X(x)
 
 
                         ' G, C and D do the same for the Y offset, using the page height.
-                        If _secondComboBoxes(x).Text = My.Resources.ResourceStrings.LocalizedTextG Then PozY = YOffsetInputs(x).Value * SettingsExporter.UnitScale
-                        If _secondComboBoxes(x).Text = My.Resources.ResourceStrings.LocalizedTextC Then PozY = (YOffsetInputs(x).Value * SettingsExporter.UnitScale) - (T_strona_Y(x) / 2)
-                        If _secondComboBoxes(x).Text = My.Resources.ResourceStrings.LocalizedTextD Then PozY = (YOffsetInputs(x).Value * SettingsExporter.UnitScale) - T_strona_Y(x)
+                        If _verticalAlignBoxes(x).Text = My.Resources.ResourceStrings.LocalizedTextG Then PozY = YOffsetInputs(x).Value * SettingsExporter.UnitScale
+                        If _verticalAlignBoxes(x).Text = My.Resources.ResourceStrings.LocalizedTextC Then PozY = (YOffsetInputs(x).Value * SettingsExporter.UnitScale) - (T_strona_Y(x) / 2)
+                        If _verticalAlignBoxes(x).Text = My.Resources.ResourceStrings.LocalizedTextD Then PozY = (YOffsetInputs(x).Value * SettingsExporter.UnitScale) - T_strona_Y(x)
 
                         Dynamicznyobszar = New ceTe.DynamicPDF.Merger.ImportedPageArea(FilePaths(x), PageMatrix(x, licznik), PozX, PozY, 1.0F)
                         Dynamicznyobszar.Width = T_strona_X(x)
