@@ -364,16 +364,16 @@ Partial Class Dodatkowe_KreatorK
     End Sub
 
     ''' <summary>
-    ''' _isDirty2 is true only while the button is held down, and the preview is redrawn on both
+    ''' _isDaysPreviewHeld is true only while the button is held down, and the preview is redrawn on both
     ''' press and release.
     ''' </summary>
     Private Sub HandleDaysPreviewMouseDown(sender As Object, e As System.Windows.Forms.MouseEventArgs) Handles btn_PodgladDniRoku.MouseDown
-        _isDirty2 = True
+        _isDaysPreviewHeld = True
         Narysuj_podglad(False, _previewPage)
     End Sub
 
     Private Sub HandleDaysPreviewMouseUp(sender As Object, e As System.Windows.Forms.MouseEventArgs) Handles btn_PodgladDniRoku.MouseUp
-        _isDirty2 = False
+        _isDaysPreviewHeld = False
         Narysuj_podglad(False, _previewPage)
     End Sub
 

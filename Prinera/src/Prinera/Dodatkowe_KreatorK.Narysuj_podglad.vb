@@ -324,7 +324,7 @@ Namespace Prinera
                             KDniImie = _colors(15)
                         End If
                         'Zapobiegacz rysowania numerow
-                        If _isDirty2 = False Then
+                        If _isDaysPreviewHeld = False Then
                             '2.4 wersja przepisanie rysowania daty dla poszczegolnych dob pisania 
                             If InStr(_calendarCells(miesiac, ImpositionState.OutputPageCount, ImpositionState.ImposedPageCount), StringTable.StringTable.LookupString(39972)) = 0 Then
 
@@ -427,9 +427,9 @@ Namespace Prinera
                             End If
                         End If
                         'Szukanie grup oznaczonych całymi datami
-                        If _isDirty2 = True Then
+                        If _isDaysPreviewHeld = True Then
                             ' In this mode the raw cell text is drawn at a fixed size of 24,
-                            ' centred, in colour 11, with no per-slot offsets. The _isDirty2
+                            ' centred, in colour 11, with no per-slot offsets. The _isDaysPreviewHeld
                             ' checks are exclusive because nothing changes the flag inside the
                             ' loop.
                             napis(ImpositionState.OutputPageCount, ImpositionState.ImposedPageCount) = New ceTe.DynamicPDF.PageElements.Label(_calendarCells(miesiac, ImpositionState.OutputPageCount, ImpositionState.ImposedPageCount), Napis_X(ImpositionState.OutputPageCount), Napis_Y(ImpositionState.ImposedPageCount), szerkomory, wyskomory, _openTypeFonts(7), 24, _colors(11))

@@ -42,7 +42,7 @@ Partial Public Class Dodatkowe_KreatorK
     ''' at any time.
     ''' </summary>
     Private ReadOnly _movableHolidays() As Integer
-    Dim _isDirty2 As Boolean
+    Dim _isDaysPreviewHeld As Boolean
     Dim _pageNumber As Integer
     Dim _totalPages As Integer
     ''' <summary>
