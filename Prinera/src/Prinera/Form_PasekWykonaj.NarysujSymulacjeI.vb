@@ -83,8 +83,8 @@ Partial Public Class Form_PasekWykonaj
                     ' units and only then multiplied by UnitScale. ColumnWidths by column gives
                     ' the width and RowHeights by row gives the height.
                     wspolrzedneI = New PageElements.Rectangle( _
-                        (SettingsExporter.ColumnOffsets(kolumna, Strona_arkusza) + CSng(WSP_T(0)) + My.Settings.MarginesLewy + ImpositionState.CropOffsetLeft + _floatOffsetF) * SettingsExporter.UnitScale, _
-                        (SettingsExporter.RowOffsets(wiersz, Strona_arkusza) + CSng(WSP_T(1)) + My.Settings.MarginesGorny + ImpositionState.ExtraOffsetTop + _floatOffsetG) * SettingsExporter.UnitScale, _
+                        (SettingsExporter.ColumnOffsets(kolumna, Strona_arkusza) + CSng(WSP_T(0)) + My.Settings.MarginesLewy + ImpositionState.CropOffsetLeft + _gapShiftX) * SettingsExporter.UnitScale, _
+                        (SettingsExporter.RowOffsets(wiersz, Strona_arkusza) + CSng(WSP_T(1)) + My.Settings.MarginesGorny + ImpositionState.ExtraOffsetTop + _gapShiftY) * SettingsExporter.UnitScale, _
                         SettingsExporter.ColumnWidths(kolumna, Strona_arkusza) * SettingsExporter.UnitScale, _
                         SettingsExporter.RowHeights(wiersz, Strona_arkusza) * SettingsExporter.UnitScale, _
                         KolorBrzeg, _
@@ -95,8 +95,8 @@ Partial Public Class Form_PasekWykonaj
 
                 If ImpositionState.IsProcessingCanceled = False Then
                     wspolrzedneI = New PageElements.Rectangle( _
-                        (SettingsExporter.ColumnOffsets(kolumna, Strona_arkusza) + My.Settings.MarginesLewy + ImpositionState.CropOffsetLeft + _floatOffsetF) * SettingsExporter.UnitScale, _
-                        (SettingsExporter.RowOffsets(wiersz, Strona_arkusza) + My.Settings.MarginesGorny + ImpositionState.ExtraOffsetTop + _floatOffsetG) * SettingsExporter.UnitScale, _
+                        (SettingsExporter.ColumnOffsets(kolumna, Strona_arkusza) + My.Settings.MarginesLewy + ImpositionState.CropOffsetLeft + _gapShiftX) * SettingsExporter.UnitScale, _
+                        (SettingsExporter.RowOffsets(wiersz, Strona_arkusza) + My.Settings.MarginesGorny + ImpositionState.ExtraOffsetTop + _gapShiftY) * SettingsExporter.UnitScale, _
                         SettingsExporter.ColumnWidths(kolumna, Strona_arkusza) * SettingsExporter.UnitScale, _
                         SettingsExporter.RowHeights(wiersz, Strona_arkusza) * SettingsExporter.UnitScale, _
                         KolorBrzeg, _
@@ -112,8 +112,8 @@ Partial Public Class Form_PasekWykonaj
 
                     Dim WSP_T() As String = ImpositionState.CellLabelGrid(kolumna, wiersz, 0).Split(":")
                     wspolrzedneI = New PageElements.Rectangle( _
-                        (SettingsExporter.ColumnOffsets(kolumna, Strona_arkusza) + CSng(WSP_T(0)) + My.Settings.MarginesLewy + ImpositionState.CropOffsetLeft + _floatOffsetF) * SettingsExporter.UnitScale, _
-                        (SettingsExporter.RowOffsets(wiersz, Strona_arkusza) + CSng(WSP_T(1)) + My.Settings.MarginesGorny + ImpositionState.ExtraOffsetTop + _floatOffsetG) * SettingsExporter.UnitScale, _
+                        (SettingsExporter.ColumnOffsets(kolumna, Strona_arkusza) + CSng(WSP_T(0)) + My.Settings.MarginesLewy + ImpositionState.CropOffsetLeft + _gapShiftX) * SettingsExporter.UnitScale, _
+                        (SettingsExporter.RowOffsets(wiersz, Strona_arkusza) + CSng(WSP_T(1)) + My.Settings.MarginesGorny + ImpositionState.ExtraOffsetTop + _gapShiftY) * SettingsExporter.UnitScale, _
                         SettingsExporter.ColumnWidths(kolumna, Strona_arkusza) * SettingsExporter.UnitScale, _
                         SettingsExporter.RowHeights(wiersz, Strona_arkusza) * SettingsExporter.UnitScale, _
                         KolorBrzeg, _
@@ -124,8 +124,8 @@ Partial Public Class Form_PasekWykonaj
 
                 If ImpositionState.IsProcessingCanceled = False Then
                     wspolrzedneI = New PageElements.Rectangle( _
-                        (SettingsExporter.ColumnOffsets(kolumna, Strona_arkusza) + My.Settings.MarginesLewy + ImpositionState.CropOffsetLeft + _floatOffsetF) * SettingsExporter.UnitScale, _
-                        (SettingsExporter.RowOffsets(wiersz, Strona_arkusza) + My.Settings.MarginesGorny + ImpositionState.ExtraOffsetTop + _floatOffsetG) * SettingsExporter.UnitScale, _
+                        (SettingsExporter.ColumnOffsets(kolumna, Strona_arkusza) + My.Settings.MarginesLewy + ImpositionState.CropOffsetLeft + _gapShiftX) * SettingsExporter.UnitScale, _
+                        (SettingsExporter.RowOffsets(wiersz, Strona_arkusza) + My.Settings.MarginesGorny + ImpositionState.ExtraOffsetTop + _gapShiftY) * SettingsExporter.UnitScale, _
                         SettingsExporter.ColumnWidths(kolumna, Strona_arkusza) * SettingsExporter.UnitScale, _
                         SettingsExporter.RowHeights(wiersz, Strona_arkusza) * SettingsExporter.UnitScale, _
                         KolorBrzeg, _
@@ -205,11 +205,11 @@ Partial Public Class Form_PasekWykonaj
         Else
 
 
-            ' This frame is sized to ipa and placed at _floatOffsetB/_floatOffsetC, then turned by
+            ' This frame is sized to ipa and placed at _pageAnchorX/_pageAnchorY, then turned by
             ' Obrot_sym. The trim rectangle, marks anchor and label below all derive from it.
             Dim wspolrzedne As PageElements.Rectangle = New PageElements.Rectangle( _
-                _floatOffsetB, _
-                _floatOffsetC, _
+                _pageAnchorX, _
+                _pageAnchorY, _
                 ipa.Width, ipa.Height, _
                 0.0F, _
                 KolorBrzeg)
@@ -240,37 +240,37 @@ Partial Public Class Form_PasekWykonaj
                 ' content: bottom on x and left on y at 0, right on x at 90 and 270.
                 If ImpositionState.EmptyCellText = ImpositionState.DefaultCellText Then
                     If Obrot_sym = 0 Then
-                        PrZSl_x = (_floatOffsetB + NUD_Sl_i_Value * SettingsExporter.UnitScale)
-                        PrZSl_y = (_floatOffsetC + NUD_Sg_i_Value * SettingsExporter.UnitScale)
+                        PrZSl_x = (_pageAnchorX + NUD_Sl_i_Value * SettingsExporter.UnitScale)
+                        PrZSl_y = (_pageAnchorY + NUD_Sg_i_Value * SettingsExporter.UnitScale)
                     End If
                     If Obrot_sym = 180 Then
-                        PrZSl_x = (_floatOffsetB - NUD_Sl_i_Value * SettingsExporter.UnitScale)
-                        PrZSl_y = (_floatOffsetC - NUD_Sg_i_Value * SettingsExporter.UnitScale)
+                        PrZSl_x = (_pageAnchorX - NUD_Sl_i_Value * SettingsExporter.UnitScale)
+                        PrZSl_y = (_pageAnchorY - NUD_Sg_i_Value * SettingsExporter.UnitScale)
                     End If
                     If Obrot_sym = 90 Then
-                        PrZSl_x = (_floatOffsetB - NUD_Sg_i_Value * SettingsExporter.UnitScale)
-                        PrZSl_y = (_floatOffsetC + NUD_Sl_i_Value * SettingsExporter.UnitScale)
+                        PrZSl_x = (_pageAnchorX - NUD_Sg_i_Value * SettingsExporter.UnitScale)
+                        PrZSl_y = (_pageAnchorY + NUD_Sl_i_Value * SettingsExporter.UnitScale)
                     End If
                     If Obrot_sym = 270 Then
-                        PrZSl_x = (_floatOffsetB + NUD_Sg_i_Value * SettingsExporter.UnitScale)
-                        PrZSl_y = (_floatOffsetC - NUD_Sl_i_Value * SettingsExporter.UnitScale)
+                        PrZSl_x = (_pageAnchorX + NUD_Sg_i_Value * SettingsExporter.UnitScale)
+                        PrZSl_y = (_pageAnchorY - NUD_Sl_i_Value * SettingsExporter.UnitScale)
                     End If
                 Else
                     If Obrot_sym = 0 Then
-                        PrZSl_x = (_floatOffsetB + NUD_Sd_i_Value * SettingsExporter.UnitScale)
-                        PrZSl_y = (_floatOffsetC + NUD_Sl_i_Value * SettingsExporter.UnitScale)
+                        PrZSl_x = (_pageAnchorX + NUD_Sd_i_Value * SettingsExporter.UnitScale)
+                        PrZSl_y = (_pageAnchorY + NUD_Sl_i_Value * SettingsExporter.UnitScale)
                     End If
                     If Obrot_sym = 180 Then
-                        PrZSl_x = (_floatOffsetB - NUD_Sd_i_Value * SettingsExporter.UnitScale)
-                        PrZSl_y = (_floatOffsetC - NUD_Sl_i_Value * SettingsExporter.UnitScale)
+                        PrZSl_x = (_pageAnchorX - NUD_Sd_i_Value * SettingsExporter.UnitScale)
+                        PrZSl_y = (_pageAnchorY - NUD_Sl_i_Value * SettingsExporter.UnitScale)
                     End If
                     If Obrot_sym = 90 Then
-                        PrZSl_x = (_floatOffsetB - NUD_Sp_i_Value * SettingsExporter.UnitScale)
-                        PrZSl_y = (_floatOffsetC + NUD_Sg_i_Value * SettingsExporter.UnitScale)
+                        PrZSl_x = (_pageAnchorX - NUD_Sp_i_Value * SettingsExporter.UnitScale)
+                        PrZSl_y = (_pageAnchorY + NUD_Sg_i_Value * SettingsExporter.UnitScale)
                     End If
                     If Obrot_sym = 270 Then
-                        PrZSl_x = (_floatOffsetB + NUD_Sp_i_Value * SettingsExporter.UnitScale)
-                        PrZSl_y = (_floatOffsetC - NUD_Sd_i_Value * SettingsExporter.UnitScale)
+                        PrZSl_x = (_pageAnchorX + NUD_Sp_i_Value * SettingsExporter.UnitScale)
+                        PrZSl_y = (_pageAnchorY - NUD_Sd_i_Value * SettingsExporter.UnitScale)
                     End If
                 End If
             End If
@@ -278,37 +278,37 @@ Partial Public Class Form_PasekWykonaj
             If Strona_arkusza = 1 And My.Forms.Form_Glowna.ButtonX_DwustronnyPelnyB.Checked = True Then
                 If ImpositionState.EmptyCellText = ImpositionState.DefaultCellText Then
                     If Obrot_sym = 0 Then
-                        PrZSl_x = (_floatOffsetB + NUD_Sl_i_Value * SettingsExporter.UnitScale)
-                        PrZSl_y = (_floatOffsetC + NUD_Sg_i_Value * SettingsExporter.UnitScale)
+                        PrZSl_x = (_pageAnchorX + NUD_Sl_i_Value * SettingsExporter.UnitScale)
+                        PrZSl_y = (_pageAnchorY + NUD_Sg_i_Value * SettingsExporter.UnitScale)
                     End If
                     If Obrot_sym = 180 Then
-                        PrZSl_x = (_floatOffsetB - NUD_Sl_i_Value * SettingsExporter.UnitScale)
-                        PrZSl_y = (_floatOffsetC - NUD_Sg_i_Value * SettingsExporter.UnitScale)
+                        PrZSl_x = (_pageAnchorX - NUD_Sl_i_Value * SettingsExporter.UnitScale)
+                        PrZSl_y = (_pageAnchorY - NUD_Sg_i_Value * SettingsExporter.UnitScale)
                     End If
                     If Obrot_sym = 90 Then
-                        PrZSl_x = (_floatOffsetB - NUD_Sg_i_Value * SettingsExporter.UnitScale)
-                        PrZSl_y = (_floatOffsetC + NUD_Sl_i_Value * SettingsExporter.UnitScale)
+                        PrZSl_x = (_pageAnchorX - NUD_Sg_i_Value * SettingsExporter.UnitScale)
+                        PrZSl_y = (_pageAnchorY + NUD_Sl_i_Value * SettingsExporter.UnitScale)
                     End If
                     If Obrot_sym = 270 Then
-                        PrZSl_x = (_floatOffsetB + NUD_Sg_i_Value * SettingsExporter.UnitScale)
-                        PrZSl_y = (_floatOffsetC - NUD_Sl_i_Value * SettingsExporter.UnitScale)
+                        PrZSl_x = (_pageAnchorX + NUD_Sg_i_Value * SettingsExporter.UnitScale)
+                        PrZSl_y = (_pageAnchorY - NUD_Sl_i_Value * SettingsExporter.UnitScale)
                     End If
                 Else
                     If Obrot_sym = 0 Then
-                        PrZSl_x = (_floatOffsetB + NUD_Sd_i_Value * SettingsExporter.UnitScale)
-                        PrZSl_y = (_floatOffsetC + NUD_Sl_i_Value * SettingsExporter.UnitScale)
+                        PrZSl_x = (_pageAnchorX + NUD_Sd_i_Value * SettingsExporter.UnitScale)
+                        PrZSl_y = (_pageAnchorY + NUD_Sl_i_Value * SettingsExporter.UnitScale)
                     End If
                     If Obrot_sym = 180 Then
-                        PrZSl_x = (_floatOffsetB - NUD_Sd_i_Value * SettingsExporter.UnitScale)
-                        PrZSl_y = (_floatOffsetC - NUD_Sl_i_Value * SettingsExporter.UnitScale)
+                        PrZSl_x = (_pageAnchorX - NUD_Sd_i_Value * SettingsExporter.UnitScale)
+                        PrZSl_y = (_pageAnchorY - NUD_Sl_i_Value * SettingsExporter.UnitScale)
                     End If
                     If Obrot_sym = 90 Then
-                        PrZSl_x = (_floatOffsetB - NUD_Sp_i_Value * SettingsExporter.UnitScale)
-                        PrZSl_y = (_floatOffsetC + NUD_Sg_i_Value * SettingsExporter.UnitScale)
+                        PrZSl_x = (_pageAnchorX - NUD_Sp_i_Value * SettingsExporter.UnitScale)
+                        PrZSl_y = (_pageAnchorY + NUD_Sg_i_Value * SettingsExporter.UnitScale)
                     End If
                     If Obrot_sym = 270 Then
-                        PrZSl_x = (_floatOffsetB + NUD_Sp_i_Value * SettingsExporter.UnitScale)
-                        PrZSl_y = (_floatOffsetC - NUD_Sd_i_Value * SettingsExporter.UnitScale)
+                        PrZSl_x = (_pageAnchorX + NUD_Sp_i_Value * SettingsExporter.UnitScale)
+                        PrZSl_y = (_pageAnchorY - NUD_Sd_i_Value * SettingsExporter.UnitScale)
                     End If
                 End If
             End If
@@ -316,37 +316,37 @@ Partial Public Class Form_PasekWykonaj
             If Strona_arkusza = 1 And My.Forms.Form_Glowna.ButtonX_DwustronnyPelnyC.Checked = True Then
                 If ImpositionState.EmptyCellText = ImpositionState.DefaultCellText Then
                     If Obrot_sym = 0 Then
-                        PrZSl_x = (_floatOffsetB + NUD_Sl_i_Value * SettingsExporter.UnitScale)
-                        PrZSl_y = (_floatOffsetC + NUD_Sg_i_Value * SettingsExporter.UnitScale)
+                        PrZSl_x = (_pageAnchorX + NUD_Sl_i_Value * SettingsExporter.UnitScale)
+                        PrZSl_y = (_pageAnchorY + NUD_Sg_i_Value * SettingsExporter.UnitScale)
                     End If
                     If Obrot_sym = 180 Then
-                        PrZSl_x = (_floatOffsetB - NUD_Sl_i_Value * SettingsExporter.UnitScale)
-                        PrZSl_y = (_floatOffsetC - NUD_Sg_i_Value * SettingsExporter.UnitScale)
+                        PrZSl_x = (_pageAnchorX - NUD_Sl_i_Value * SettingsExporter.UnitScale)
+                        PrZSl_y = (_pageAnchorY - NUD_Sg_i_Value * SettingsExporter.UnitScale)
                     End If
                     If Obrot_sym = 90 Then
-                        PrZSl_x = (_floatOffsetB - NUD_Sg_i_Value * SettingsExporter.UnitScale)
-                        PrZSl_y = (_floatOffsetC + NUD_Sl_i_Value * SettingsExporter.UnitScale)
+                        PrZSl_x = (_pageAnchorX - NUD_Sg_i_Value * SettingsExporter.UnitScale)
+                        PrZSl_y = (_pageAnchorY + NUD_Sl_i_Value * SettingsExporter.UnitScale)
                     End If
                     If Obrot_sym = 270 Then
-                        PrZSl_x = (_floatOffsetB + NUD_Sg_i_Value * SettingsExporter.UnitScale)
-                        PrZSl_y = (_floatOffsetC - NUD_Sl_i_Value * SettingsExporter.UnitScale)
+                        PrZSl_x = (_pageAnchorX + NUD_Sg_i_Value * SettingsExporter.UnitScale)
+                        PrZSl_y = (_pageAnchorY - NUD_Sl_i_Value * SettingsExporter.UnitScale)
                     End If
                 Else
                     If Obrot_sym = 0 Then
-                        PrZSl_x = (_floatOffsetB + NUD_Sd_i_Value * SettingsExporter.UnitScale)
-                        PrZSl_y = (_floatOffsetC + NUD_Sl_i_Value * SettingsExporter.UnitScale)
+                        PrZSl_x = (_pageAnchorX + NUD_Sd_i_Value * SettingsExporter.UnitScale)
+                        PrZSl_y = (_pageAnchorY + NUD_Sl_i_Value * SettingsExporter.UnitScale)
                     End If
                     If Obrot_sym = 180 Then
-                        PrZSl_x = (_floatOffsetB - NUD_Sd_i_Value * SettingsExporter.UnitScale)
-                        PrZSl_y = (_floatOffsetC - NUD_Sl_i_Value * SettingsExporter.UnitScale)
+                        PrZSl_x = (_pageAnchorX - NUD_Sd_i_Value * SettingsExporter.UnitScale)
+                        PrZSl_y = (_pageAnchorY - NUD_Sl_i_Value * SettingsExporter.UnitScale)
                     End If
                     If Obrot_sym = 90 Then
-                        PrZSl_x = (_floatOffsetB - NUD_Sp_i_Value * SettingsExporter.UnitScale)
-                        PrZSl_y = (_floatOffsetC + NUD_Sg_i_Value * SettingsExporter.UnitScale)
+                        PrZSl_x = (_pageAnchorX - NUD_Sp_i_Value * SettingsExporter.UnitScale)
+                        PrZSl_y = (_pageAnchorY + NUD_Sg_i_Value * SettingsExporter.UnitScale)
                     End If
                     If Obrot_sym = 270 Then
-                        PrZSl_x = (_floatOffsetB + NUD_Sp_i_Value * SettingsExporter.UnitScale)
-                        PrZSl_y = (_floatOffsetC - NUD_Sd_i_Value * SettingsExporter.UnitScale)
+                        PrZSl_x = (_pageAnchorX + NUD_Sp_i_Value * SettingsExporter.UnitScale)
+                        PrZSl_y = (_pageAnchorY - NUD_Sd_i_Value * SettingsExporter.UnitScale)
                     End If
                 End If
             End If
@@ -357,37 +357,37 @@ Partial Public Class Form_PasekWykonaj
             If Strona_arkusza = 0 And My.Forms.Form_Glowna.ButtonX_DwustronnyNiepelnyB.Checked = True And kolumna >= ImpositionState.ProcessedPageCount / 2 + 1 Then
                 If ImpositionState.EmptyCellText = ImpositionState.DefaultCellText Then
                     If Obrot_sym = 0 Then
-                        PrZSl_x = (_floatOffsetB + NUD_Sl_i_Value * SettingsExporter.UnitScale)
-                        PrZSl_y = (_floatOffsetC + NUD_Sg_i_Value * SettingsExporter.UnitScale)
+                        PrZSl_x = (_pageAnchorX + NUD_Sl_i_Value * SettingsExporter.UnitScale)
+                        PrZSl_y = (_pageAnchorY + NUD_Sg_i_Value * SettingsExporter.UnitScale)
                     End If
                     If Obrot_sym = 180 Then
-                        PrZSl_x = (_floatOffsetB - NUD_Sl_i_Value * SettingsExporter.UnitScale)
-                        PrZSl_y = (_floatOffsetC - NUD_Sg_i_Value * SettingsExporter.UnitScale)
+                        PrZSl_x = (_pageAnchorX - NUD_Sl_i_Value * SettingsExporter.UnitScale)
+                        PrZSl_y = (_pageAnchorY - NUD_Sg_i_Value * SettingsExporter.UnitScale)
                     End If
                     If Obrot_sym = 90 Then
-                        PrZSl_x = (_floatOffsetB - NUD_Sg_i_Value * SettingsExporter.UnitScale)
-                        PrZSl_y = (_floatOffsetC + NUD_Sl_i_Value * SettingsExporter.UnitScale)
+                        PrZSl_x = (_pageAnchorX - NUD_Sg_i_Value * SettingsExporter.UnitScale)
+                        PrZSl_y = (_pageAnchorY + NUD_Sl_i_Value * SettingsExporter.UnitScale)
                     End If
                     If Obrot_sym = 270 Then
-                        PrZSl_x = (_floatOffsetB + NUD_Sg_i_Value * SettingsExporter.UnitScale)
-                        PrZSl_y = (_floatOffsetC - NUD_Sl_i_Value * SettingsExporter.UnitScale)
+                        PrZSl_x = (_pageAnchorX + NUD_Sg_i_Value * SettingsExporter.UnitScale)
+                        PrZSl_y = (_pageAnchorY - NUD_Sl_i_Value * SettingsExporter.UnitScale)
                     End If
                 Else
                     If Obrot_sym = 0 Then
-                        PrZSl_x = (_floatOffsetB + NUD_Sd_i_Value * SettingsExporter.UnitScale)
-                        PrZSl_y = (_floatOffsetC + NUD_Sl_i_Value * SettingsExporter.UnitScale)
+                        PrZSl_x = (_pageAnchorX + NUD_Sd_i_Value * SettingsExporter.UnitScale)
+                        PrZSl_y = (_pageAnchorY + NUD_Sl_i_Value * SettingsExporter.UnitScale)
                     End If
                     If Obrot_sym = 180 Then
-                        PrZSl_x = (_floatOffsetB - NUD_Sd_i_Value * SettingsExporter.UnitScale)
-                        PrZSl_y = (_floatOffsetC - NUD_Sl_i_Value * SettingsExporter.UnitScale)
+                        PrZSl_x = (_pageAnchorX - NUD_Sd_i_Value * SettingsExporter.UnitScale)
+                        PrZSl_y = (_pageAnchorY - NUD_Sl_i_Value * SettingsExporter.UnitScale)
                     End If
                     If Obrot_sym = 90 Then
-                        PrZSl_x = (_floatOffsetB - NUD_Sp_i_Value * SettingsExporter.UnitScale)
-                        PrZSl_y = (_floatOffsetC + NUD_Sg_i_Value * SettingsExporter.UnitScale)
+                        PrZSl_x = (_pageAnchorX - NUD_Sp_i_Value * SettingsExporter.UnitScale)
+                        PrZSl_y = (_pageAnchorY + NUD_Sg_i_Value * SettingsExporter.UnitScale)
                     End If
                     If Obrot_sym = 270 Then
-                        PrZSl_x = (_floatOffsetB + NUD_Sp_i_Value * SettingsExporter.UnitScale)
-                        PrZSl_y = (_floatOffsetC - NUD_Sd_i_Value * SettingsExporter.UnitScale)
+                        PrZSl_x = (_pageAnchorX + NUD_Sp_i_Value * SettingsExporter.UnitScale)
+                        PrZSl_y = (_pageAnchorY - NUD_Sd_i_Value * SettingsExporter.UnitScale)
                     End If
                 End If
             End If
@@ -397,37 +397,37 @@ Partial Public Class Form_PasekWykonaj
             If Strona_arkusza = 0 And My.Forms.Form_Glowna.ButtonX_DwustronnyNiepelnyC.Checked = True And wiersz >= ImpositionState.RemainingPageCount / 2 + 1 Then
                 If ImpositionState.EmptyCellText = ImpositionState.DefaultCellText Then
                     If Obrot_sym = 0 Then
-                        PrZSl_x = (_floatOffsetB + NUD_Sl_i_Value * SettingsExporter.UnitScale)
-                        PrZSl_y = (_floatOffsetC + NUD_Sg_i_Value * SettingsExporter.UnitScale)
+                        PrZSl_x = (_pageAnchorX + NUD_Sl_i_Value * SettingsExporter.UnitScale)
+                        PrZSl_y = (_pageAnchorY + NUD_Sg_i_Value * SettingsExporter.UnitScale)
                     End If
                     If Obrot_sym = 180 Then
-                        PrZSl_x = (_floatOffsetB - NUD_Sl_i_Value * SettingsExporter.UnitScale)
-                        PrZSl_y = (_floatOffsetC - NUD_Sg_i_Value * SettingsExporter.UnitScale)
+                        PrZSl_x = (_pageAnchorX - NUD_Sl_i_Value * SettingsExporter.UnitScale)
+                        PrZSl_y = (_pageAnchorY - NUD_Sg_i_Value * SettingsExporter.UnitScale)
                     End If
                     If Obrot_sym = 90 Then
-                        PrZSl_x = (_floatOffsetB - NUD_Sg_i_Value * SettingsExporter.UnitScale)
-                        PrZSl_y = (_floatOffsetC + NUD_Sl_i_Value * SettingsExporter.UnitScale)
+                        PrZSl_x = (_pageAnchorX - NUD_Sg_i_Value * SettingsExporter.UnitScale)
+                        PrZSl_y = (_pageAnchorY + NUD_Sl_i_Value * SettingsExporter.UnitScale)
                     End If
                     If Obrot_sym = 270 Then
-                        PrZSl_x = (_floatOffsetB + NUD_Sg_i_Value * SettingsExporter.UnitScale)
-                        PrZSl_y = (_floatOffsetC - NUD_Sl_i_Value * SettingsExporter.UnitScale)
+                        PrZSl_x = (_pageAnchorX + NUD_Sg_i_Value * SettingsExporter.UnitScale)
+                        PrZSl_y = (_pageAnchorY - NUD_Sl_i_Value * SettingsExporter.UnitScale)
                     End If
                 Else
                     If Obrot_sym = 0 Then
-                        PrZSl_x = (_floatOffsetB + NUD_Sd_i_Value * SettingsExporter.UnitScale)
-                        PrZSl_y = (_floatOffsetC + NUD_Sl_i_Value * SettingsExporter.UnitScale)
+                        PrZSl_x = (_pageAnchorX + NUD_Sd_i_Value * SettingsExporter.UnitScale)
+                        PrZSl_y = (_pageAnchorY + NUD_Sl_i_Value * SettingsExporter.UnitScale)
                     End If
                     If Obrot_sym = 180 Then
-                        PrZSl_x = (_floatOffsetB - NUD_Sd_i_Value * SettingsExporter.UnitScale)
-                        PrZSl_y = (_floatOffsetC - NUD_Sl_i_Value * SettingsExporter.UnitScale)
+                        PrZSl_x = (_pageAnchorX - NUD_Sd_i_Value * SettingsExporter.UnitScale)
+                        PrZSl_y = (_pageAnchorY - NUD_Sl_i_Value * SettingsExporter.UnitScale)
                     End If
                     If Obrot_sym = 90 Then
-                        PrZSl_x = (_floatOffsetB - NUD_Sp_i_Value * SettingsExporter.UnitScale)
-                        PrZSl_y = (_floatOffsetC + NUD_Sg_i_Value * SettingsExporter.UnitScale)
+                        PrZSl_x = (_pageAnchorX - NUD_Sp_i_Value * SettingsExporter.UnitScale)
+                        PrZSl_y = (_pageAnchorY + NUD_Sg_i_Value * SettingsExporter.UnitScale)
                     End If
                     If Obrot_sym = 270 Then
-                        PrZSl_x = (_floatOffsetB + NUD_Sp_i_Value * SettingsExporter.UnitScale)
-                        PrZSl_y = (_floatOffsetC - NUD_Sd_i_Value * SettingsExporter.UnitScale)
+                        PrZSl_x = (_pageAnchorX + NUD_Sp_i_Value * SettingsExporter.UnitScale)
+                        PrZSl_y = (_pageAnchorY - NUD_Sd_i_Value * SettingsExporter.UnitScale)
                     End If
                 End If
             End If
@@ -745,7 +745,7 @@ Partial Public Class Form_PasekWykonaj
             ' This label shares the frame's anchor, size and angle, so it turns with the frame and
             ' needs none of the corner offsets used for empty cells.
             Dim ObliczenieWielkosciTekstu As PageElements.Label = _
-             New PageElements.Label(opis, _floatOffsetB, _floatOffsetC, _
+             New PageElements.Label(opis, _pageAnchorX, _pageAnchorY, _
              wspolrzedneI.Width, DirectCast(wspolrzedneI, PageElements.RotatingPageElement).Height, My.Forms.Form_Glowna.MyFontBoldH, modyfikator_rozmiaru_opisu, TextAlign.Center, DefaultTextColor)
             ObliczenieWielkosciTekstu.VAlign = VAlign.Center
 
@@ -776,7 +776,7 @@ Partial Public Class Form_PasekWykonaj
             If wiersz = 1 And ImpositionState.ColumnLockedGrid(kolumna, Strona_arkusza) = True Then
                 ImpositionState.SourcePage.Elements.Add( _
                              New PageElements.Rectangle( _
-                            (SettingsExporter.ColumnOffsets(kolumna, Strona_arkusza) + My.Settings.MarginesLewy + ImpositionState.CropOffsetLeft + _floatOffsetF + My.Forms.Form_Glowna.NUD_Sl_i.Value) * SettingsExporter.UnitScale, _
+                            (SettingsExporter.ColumnOffsets(kolumna, Strona_arkusza) + My.Settings.MarginesLewy + ImpositionState.CropOffsetLeft + _gapShiftX + My.Forms.Form_Glowna.NUD_Sl_i.Value) * SettingsExporter.UnitScale, _
                             (My.Settings.MarginesGorny + ImpositionState.ExtraOffsetTop) * SettingsExporter.UnitScale, _
                             ImpositionState.ScaleGrid(kolumna, Strona_arkusza) * SettingsExporter.UnitScale, _
                             8.0F * SettingsExporter.UnitScale, _
@@ -786,7 +786,7 @@ Partial Public Class Form_PasekWykonaj
                 ' shows "210". It sits 1 unit below the bar's top and is 6 units tall.
                 ImpositionState.SourcePage.Elements.Add( _
                 New PageElements.Label(SettingsExporter.ColumnWidths(kolumna, Strona_arkusza) - My.Forms.Form_Glowna.NUD_Sl_i.Value - My.Forms.Form_Glowna.NUD_Sp_i.Value, _
-                (SettingsExporter.ColumnOffsets(kolumna, Strona_arkusza) + My.Settings.MarginesLewy + ImpositionState.CropOffsetLeft + _floatOffsetF) * SettingsExporter.UnitScale, _
+                (SettingsExporter.ColumnOffsets(kolumna, Strona_arkusza) + My.Settings.MarginesLewy + ImpositionState.CropOffsetLeft + _gapShiftX) * SettingsExporter.UnitScale, _
                 (My.Settings.MarginesGorny + ImpositionState.ExtraOffsetTop + 1) * SettingsExporter.UnitScale, _
                 SettingsExporter.ColumnWidths(kolumna, Strona_arkusza) * SettingsExporter.UnitScale, _
                 6.0F * SettingsExporter.UnitScale, _
@@ -800,7 +800,7 @@ Partial Public Class Form_PasekWykonaj
             If wiersz = ImpositionState.PlateRowCount And ImpositionState.ColumnLockedGrid(kolumna, Strona_arkusza) = True Then
                 ImpositionState.SourcePage.Elements.Add( _
                              New PageElements.Rectangle( _
-                            (SettingsExporter.ColumnOffsets(kolumna, Strona_arkusza) + My.Settings.MarginesLewy + ImpositionState.CropOffsetLeft + _floatOffsetF + My.Forms.Form_Glowna.NUD_Sl_i.Value) * SettingsExporter.UnitScale, _
+                            (SettingsExporter.ColumnOffsets(kolumna, Strona_arkusza) + My.Settings.MarginesLewy + ImpositionState.CropOffsetLeft + _gapShiftX + My.Forms.Form_Glowna.NUD_Sl_i.Value) * SettingsExporter.UnitScale, _
                             (My.Settings.MarginesGorny + ImpositionState.PaperHeightAdjust - ImpositionState.ComputedBaseOffset - 8.0F) * SettingsExporter.UnitScale, _
                             ImpositionState.ScaleGrid(kolumna, Strona_arkusza) * SettingsExporter.UnitScale, _
                             8.0F * SettingsExporter.UnitScale, _
@@ -808,7 +808,7 @@ Partial Public Class Form_PasekWykonaj
                 ImpositionState.SourcePage.Elements.Add( _
                 New PageElements.Label( _
                 SettingsExporter.ColumnWidths(kolumna, Strona_arkusza) - My.Forms.Form_Glowna.NUD_Sl_i.Value - My.Forms.Form_Glowna.NUD_Sp_i.Value, _
-                (SettingsExporter.ColumnOffsets(kolumna, Strona_arkusza) + My.Settings.MarginesLewy + ImpositionState.CropOffsetLeft + _floatOffsetF) * SettingsExporter.UnitScale, _
+                (SettingsExporter.ColumnOffsets(kolumna, Strona_arkusza) + My.Settings.MarginesLewy + ImpositionState.CropOffsetLeft + _gapShiftX) * SettingsExporter.UnitScale, _
                 (My.Settings.MarginesGorny + ImpositionState.PaperHeightAdjust - ImpositionState.ComputedBaseOffset - 7.0F) * SettingsExporter.UnitScale, _
                 SettingsExporter.ColumnWidths(kolumna, Strona_arkusza) * SettingsExporter.UnitScale, _
                 6.0F * SettingsExporter.UnitScale, _

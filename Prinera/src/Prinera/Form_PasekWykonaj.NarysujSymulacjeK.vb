@@ -163,7 +163,7 @@ Partial Public Class Form_PasekWykonaj
         ' mprostokat is created only when PagesPerSheet is 0. The bounds block at the end runs
         ' under the same condition, so it never reads a missing rectangle.
         If (ImpositionState.PagesPerSheet = 0) Then
-            mprostokat = New PageElements.Rectangle(_floatOffsetB, _floatOffsetC, aaW * SettingsExporter.UnitScale, aaH * SettingsExporter.UnitScale, RGB_kolor, Category1Color, 2)
+            mprostokat = New PageElements.Rectangle(_pageAnchorX, _pageAnchorY, aaW * SettingsExporter.UnitScale, aaH * SettingsExporter.UnitScale, RGB_kolor, Category1Color, 2)
         End If
 
         ' Preview elements are drawn only while this button is unchecked. The bounds at the end
@@ -172,16 +172,16 @@ Partial Public Class Form_PasekWykonaj
             Dim mprostokat_max As PageElements.Rectangle = Nothing
 
             If ImpositionState.PagesPerSheet = 0 Then
-                mprostokat_max = New PageElements.Rectangle(_floatOffsetB, _floatOffsetC, aaW * SettingsExporter.UnitScale, aaH * SettingsExporter.UnitScale, RGB_kolor_max, RGB_kolor, 2)
+                mprostokat_max = New PageElements.Rectangle(_pageAnchorX, _pageAnchorY, aaW * SettingsExporter.UnitScale, aaH * SettingsExporter.UnitScale, RGB_kolor_max, RGB_kolor, 2)
             End If
             If ImpositionState.PagesPerSheet <> 0 And ipa Is Nothing Then
-                mprostokat_max = New PageElements.Rectangle(_floatOffsetB, _floatOffsetC, aaW * SettingsExporter.UnitScale, aaH * SettingsExporter.UnitScale, RGB_kolor, RGB_kolor, 2)
+                mprostokat_max = New PageElements.Rectangle(_pageAnchorX, _pageAnchorY, aaW * SettingsExporter.UnitScale, aaH * SettingsExporter.UnitScale, RGB_kolor, RGB_kolor, 2)
             End If
             If ImpositionState.PagesPerSheet <> 0 And Not ipa Is Nothing Then
                 ' With an imported page, the rectangle takes that page's size directly, so the
                 ' margins in aaW and aaH are not added. Both of its colour arguments use the
                 ' darker shade, with a width argument of 0.
-                mprostokat_max = New PageElements.Rectangle(_floatOffsetB, _floatOffsetC, ipa.Width, ipa.Height, RGB_kolor_max, RGB_kolor_max, 0)
+                mprostokat_max = New PageElements.Rectangle(_pageAnchorX, _pageAnchorY, ipa.Width, ipa.Height, RGB_kolor_max, RGB_kolor_max, 0)
             End If
             ' Exactly one of the three cases above matches, so mprostokat_max is always set here.
             mprostokat_max.Angle = Obrot_sym
@@ -234,10 +234,10 @@ Partial Public Class Form_PasekWykonaj
                 ' bleed (Sg). The gross rectangle turns about its own corner, so the inward
                 ' direction turns with it. At 90 degrees the top bleed becomes a negative x shift
                 ' and the left bleed a positive y shift.
-                If Obrot_sym = 0 Then aX = _floatOffsetB + Form_Glowna.NUD_Sl_i.Value * SettingsExporter.UnitScale : aY = _floatOffsetC + Form_Glowna.NUD_Sg_i.Value * SettingsExporter.UnitScale
-                If Obrot_sym = 180 Then aX = _floatOffsetB - Form_Glowna.NUD_Sl_i.Value * SettingsExporter.UnitScale : aY = _floatOffsetC - Form_Glowna.NUD_Sg_i.Value * SettingsExporter.UnitScale
-                If Obrot_sym = 90 Then aX = _floatOffsetB - Form_Glowna.NUD_Sg_i.Value * SettingsExporter.UnitScale : aY = _floatOffsetC + Form_Glowna.NUD_Sl_i.Value * SettingsExporter.UnitScale
-                If Obrot_sym = 270 Then aX = _floatOffsetB + Form_Glowna.NUD_Sg_i.Value * SettingsExporter.UnitScale : aY = _floatOffsetC - Form_Glowna.NUD_Sl_i.Value * SettingsExporter.UnitScale
+                If Obrot_sym = 0 Then aX = _pageAnchorX + Form_Glowna.NUD_Sl_i.Value * SettingsExporter.UnitScale : aY = _pageAnchorY + Form_Glowna.NUD_Sg_i.Value * SettingsExporter.UnitScale
+                If Obrot_sym = 180 Then aX = _pageAnchorX - Form_Glowna.NUD_Sl_i.Value * SettingsExporter.UnitScale : aY = _pageAnchorY - Form_Glowna.NUD_Sg_i.Value * SettingsExporter.UnitScale
+                If Obrot_sym = 90 Then aX = _pageAnchorX - Form_Glowna.NUD_Sg_i.Value * SettingsExporter.UnitScale : aY = _pageAnchorY + Form_Glowna.NUD_Sl_i.Value * SettingsExporter.UnitScale
+                If Obrot_sym = 270 Then aX = _pageAnchorX + Form_Glowna.NUD_Sg_i.Value * SettingsExporter.UnitScale : aY = _pageAnchorY - Form_Glowna.NUD_Sl_i.Value * SettingsExporter.UnitScale
 
                 Dim netto As ceTe.DynamicPDF.PageElements.Rectangle
                 ' Net size is the gross size less the bleeds on both sides. For example, a gross
@@ -494,7 +494,7 @@ Partial Public Class Form_PasekWykonaj
                 Dim podpis2 As PageElements.Label
                 ' The booklet caption covers the whole gross rectangle at its origin. It is built
                 ' from the series label, lookup strings, the page count and the angle.
-                podpis2 = New PageElements.Label(j_tmp & StringTable.StringTable.LookupString(46014) & CStr(ImpositionState.PagesPerSheet) & StringTable.StringTable.LookupString(39972) & CStr(mprostokat_max.Angle) & StringTable.StringTable.LookupString(68500), _floatOffsetB, _floatOffsetC, mprostokat_max.Width, mprostokat_max.Height, Form_Glowna.MyFontBoldH, wys_podpis, TextAlign.Left, DefaultTextColor) With {.VAlign = VAlign.Center}
+                podpis2 = New PageElements.Label(j_tmp & StringTable.StringTable.LookupString(46014) & CStr(ImpositionState.PagesPerSheet) & StringTable.StringTable.LookupString(39972) & CStr(mprostokat_max.Angle) & StringTable.StringTable.LookupString(68500), _pageAnchorX, _pageAnchorY, mprostokat_max.Width, mprostokat_max.Height, Form_Glowna.MyFontBoldH, wys_podpis, TextAlign.Left, DefaultTextColor) With {.VAlign = VAlign.Center}
                 podpis2.Angle = mprostokat_max.Angle
                 ImpositionState.SourcePage.Elements.Add(podpis2)
                 If Form_Glowna.btn_PokazSpadyI.Checked = True Then

@@ -89,7 +89,7 @@ Partial Public Class Form_PasekWykonaj
         If ipa Is Nothing Then
             ' The placeholder covers the net page plus both bleeds on each axis. For example,
             ' HNetto 100, Sw 3, Sz 3 and UnitScale 2 give a width of 212.
-            Dim rectangle As New Rectangle(_floatOffsetB, _floatOffsetC, CSng(My.Forms.Form_Glowna.NUD_HNetto_m.Value + My.Forms.Form_Glowna.NUD_Sw_m.Value + My.Forms.Form_Glowna.NUD_Sz_m.Value) * SettingsExport.SettingsExporter.UnitScale, CSng(My.Forms.Form_Glowna.NUD_Sg_m.Value + My.Forms.Form_Glowna.NUD_Sd_m.Value + My.Forms.Form_Glowna.NUD_VNetto_m.Value) * SettingsExport.SettingsExporter.UnitScale, shadeColor_, shadeColor_, 0)
+            Dim rectangle As New Rectangle(_pageAnchorX, _pageAnchorY, CSng(My.Forms.Form_Glowna.NUD_HNetto_m.Value + My.Forms.Form_Glowna.NUD_Sw_m.Value + My.Forms.Form_Glowna.NUD_Sz_m.Value) * SettingsExport.SettingsExporter.UnitScale, CSng(My.Forms.Form_Glowna.NUD_Sg_m.Value + My.Forms.Form_Glowna.NUD_Sd_m.Value + My.Forms.Form_Glowna.NUD_VNetto_m.Value) * SettingsExport.SettingsExporter.UnitScale, shadeColor_, shadeColor_, 0)
             rectangle.Angle = Obrot_sym
 
             ' RotRect refers to the same object as rectangle, so it already carries the angle. Its
@@ -134,14 +134,14 @@ Partial Public Class Form_PasekWykonaj
                 t5 = ""
             End If
 
-            Dim RotLabel As Label = New Label(t5, _floatOffsetB, _floatOffsetC, RotRect.Width, RotRect.Height, My.Forms.Form_Glowna.MyFontBoldH, wsp_fontsize, TextAlign.Center, DefaultTextColor) With {.VAlign = VAlign.Center}
+            Dim RotLabel As Label = New Label(t5, _pageAnchorX, _pageAnchorY, RotRect.Width, RotRect.Height, My.Forms.Form_Glowna.MyFontBoldH, wsp_fontsize, TextAlign.Center, DefaultTextColor) With {.VAlign = VAlign.Center}
             RotLabel.Angle = Obrot_sym
 
             App.Geometry.ImpositionState.SourcePage.Elements.Add(RotLabel)
         Else
             ' This is an outline only: the line width is 0 and the preview shade is the fill
             ' colour.
-            Dim rectangle_preview As New Rectangle(_floatOffsetB, _floatOffsetC, ipa.Width, ipa.Height, 0, shadeColorPreview)
+            Dim rectangle_preview As New Rectangle(_pageAnchorX, _pageAnchorY, ipa.Width, ipa.Height, 0, shadeColorPreview)
             rectangle_preview.Angle = Obrot_sym
             RotRect = rectangle_preview
             App.Geometry.ImpositionState.SourcePage.Elements.Add(RotRect)
@@ -204,40 +204,40 @@ Partial Public Class Form_PasekWykonaj
             ' Sw.
             If (App.Geometry.ImpositionState.PagesPerSheet Mod 2) = 0 Then
                 If ipa.Angle = 0 Then
-                    tmp_x_ = _floatOffsetB + My.Forms.Form_Glowna.NUD_Sz_m.Value * SettingsExport.SettingsExporter.UnitScale
-                    tmp_y_ = _floatOffsetC + My.Forms.Form_Glowna.NUD_Sg_m.Value * SettingsExport.SettingsExporter.UnitScale
+                    tmp_x_ = _pageAnchorX + My.Forms.Form_Glowna.NUD_Sz_m.Value * SettingsExport.SettingsExporter.UnitScale
+                    tmp_y_ = _pageAnchorY + My.Forms.Form_Glowna.NUD_Sg_m.Value * SettingsExport.SettingsExporter.UnitScale
                 End If
                 If ipa.Angle = 180 Then
-                    tmp_x_ = _floatOffsetB - My.Forms.Form_Glowna.NUD_Sz_m.Value * SettingsExport.SettingsExporter.UnitScale
-                    tmp_y_ = _floatOffsetC - My.Forms.Form_Glowna.NUD_Sg_m.Value * SettingsExport.SettingsExporter.UnitScale
+                    tmp_x_ = _pageAnchorX - My.Forms.Form_Glowna.NUD_Sz_m.Value * SettingsExport.SettingsExporter.UnitScale
+                    tmp_y_ = _pageAnchorY - My.Forms.Form_Glowna.NUD_Sg_m.Value * SettingsExport.SettingsExporter.UnitScale
                 End If
                 If ipa.Angle = 90 Then
-                    tmp_x_ = _floatOffsetB - My.Forms.Form_Glowna.NUD_Sg_m.Value * SettingsExport.SettingsExporter.UnitScale
-                    tmp_y_ = _floatOffsetC + My.Forms.Form_Glowna.NUD_Sz_m.Value * SettingsExport.SettingsExporter.UnitScale
+                    tmp_x_ = _pageAnchorX - My.Forms.Form_Glowna.NUD_Sg_m.Value * SettingsExport.SettingsExporter.UnitScale
+                    tmp_y_ = _pageAnchorY + My.Forms.Form_Glowna.NUD_Sz_m.Value * SettingsExport.SettingsExporter.UnitScale
                 End If
                 If ipa.Angle = 270 Then
-                    tmp_x_ = _floatOffsetB + My.Forms.Form_Glowna.NUD_Sg_m.Value * SettingsExport.SettingsExporter.UnitScale
-                    tmp_y_ = _floatOffsetC - My.Forms.Form_Glowna.NUD_Sz_m.Value * SettingsExport.SettingsExporter.UnitScale
+                    tmp_x_ = _pageAnchorX + My.Forms.Form_Glowna.NUD_Sg_m.Value * SettingsExport.SettingsExporter.UnitScale
+                    tmp_y_ = _pageAnchorY - My.Forms.Form_Glowna.NUD_Sz_m.Value * SettingsExport.SettingsExporter.UnitScale
                 End If
             End If
             ' For an angle not listed, or a PagesPerSheet with neither remainder, tmp_x_ and
             ' tmp_y_ stay 0. In that case the trim box starts at the page origin.
             If (App.Geometry.ImpositionState.PagesPerSheet Mod 2) = 1 Then
                 If ipa.Angle = 0 Then
-                    tmp_x_ = _floatOffsetB + My.Forms.Form_Glowna.NUD_Sw_m.Value * SettingsExport.SettingsExporter.UnitScale
-                    tmp_y_ = _floatOffsetC + My.Forms.Form_Glowna.NUD_Sg_m.Value * SettingsExport.SettingsExporter.UnitScale
+                    tmp_x_ = _pageAnchorX + My.Forms.Form_Glowna.NUD_Sw_m.Value * SettingsExport.SettingsExporter.UnitScale
+                    tmp_y_ = _pageAnchorY + My.Forms.Form_Glowna.NUD_Sg_m.Value * SettingsExport.SettingsExporter.UnitScale
                 End If
                 If ipa.Angle = 180 Then
-                    tmp_x_ = _floatOffsetB - My.Forms.Form_Glowna.NUD_Sw_m.Value * SettingsExport.SettingsExporter.UnitScale
-                    tmp_y_ = _floatOffsetC - My.Forms.Form_Glowna.NUD_Sg_m.Value * SettingsExport.SettingsExporter.UnitScale
+                    tmp_x_ = _pageAnchorX - My.Forms.Form_Glowna.NUD_Sw_m.Value * SettingsExport.SettingsExporter.UnitScale
+                    tmp_y_ = _pageAnchorY - My.Forms.Form_Glowna.NUD_Sg_m.Value * SettingsExport.SettingsExporter.UnitScale
                 End If
                 If ipa.Angle = 90 Then
-                    tmp_x_ = _floatOffsetB - My.Forms.Form_Glowna.NUD_Sg_m.Value * SettingsExport.SettingsExporter.UnitScale
-                    tmp_y_ = _floatOffsetC + My.Forms.Form_Glowna.NUD_Sw_m.Value * SettingsExport.SettingsExporter.UnitScale
+                    tmp_x_ = _pageAnchorX - My.Forms.Form_Glowna.NUD_Sg_m.Value * SettingsExport.SettingsExporter.UnitScale
+                    tmp_y_ = _pageAnchorY + My.Forms.Form_Glowna.NUD_Sw_m.Value * SettingsExport.SettingsExporter.UnitScale
                 End If
                 If ipa.Angle = 270 Then
-                    tmp_x_ = _floatOffsetB + My.Forms.Form_Glowna.NUD_Sg_m.Value * SettingsExport.SettingsExporter.UnitScale
-                    tmp_y_ = _floatOffsetC - My.Forms.Form_Glowna.NUD_Sw_m.Value * SettingsExport.SettingsExporter.UnitScale
+                    tmp_x_ = _pageAnchorX + My.Forms.Form_Glowna.NUD_Sg_m.Value * SettingsExport.SettingsExporter.UnitScale
+                    tmp_y_ = _pageAnchorY - My.Forms.Form_Glowna.NUD_Sw_m.Value * SettingsExport.SettingsExporter.UnitScale
                 End If
             End If
 
@@ -486,7 +486,7 @@ Partial Public Class Form_PasekWykonaj
                 t5 = ""
             End If
 
-            Dim RotLabel As Label = New Label(t5, _floatOffsetB, _floatOffsetC, RotRect.Width, RotRect.Height, My.Forms.Form_Glowna.MyFontBoldH, wsp_fontsize, TextAlign.Center, DefaultTextColor) With {.VAlign = VAlign.Center}
+            Dim RotLabel As Label = New Label(t5, _pageAnchorX, _pageAnchorY, RotRect.Width, RotRect.Height, My.Forms.Form_Glowna.MyFontBoldH, wsp_fontsize, TextAlign.Center, DefaultTextColor) With {.VAlign = VAlign.Center}
             RotLabel.Angle = Obrot_sym
             App.Geometry.ImpositionState.SourcePage.Elements.Add(RotLabel)
 

@@ -70,7 +70,7 @@ Partial Public Class Form_PasekWykonaj
             ' Width is net width plus both side bleeds, and height is net height plus top and
             ' bottom bleeds, both scaled by UnitScale. For example, 210 + 3 + 3 = 216 units before
             ' scaling.
-            rec = New ceTe.DynamicPDF.PageElements.Rectangle(_floatOffsetB, _floatOffsetC, (My.Forms.Form_Glowna.NUD_HNetto_m.Value + My.Forms.Form_Glowna.NUD_Sw_m.Value + My.Forms.Form_Glowna.NUD_Sz_m.Value) * SettingsExport.SettingsExporter.UnitScale, (My.Forms.Form_Glowna.NUD_Sg_m.Value + My.Forms.Form_Glowna.NUD_Sd_m.Value + My.Forms.Form_Glowna.NUD_VNetto_m.Value) * SettingsExport.SettingsExporter.UnitScale, rgbOuterColor, rgbOuterColor, 0)
+            rec = New ceTe.DynamicPDF.PageElements.Rectangle(_pageAnchorX, _pageAnchorY, (My.Forms.Form_Glowna.NUD_HNetto_m.Value + My.Forms.Form_Glowna.NUD_Sw_m.Value + My.Forms.Form_Glowna.NUD_Sz_m.Value) * SettingsExport.SettingsExporter.UnitScale, (My.Forms.Form_Glowna.NUD_Sg_m.Value + My.Forms.Form_Glowna.NUD_Sd_m.Value + My.Forms.Form_Glowna.NUD_VNetto_m.Value) * SettingsExport.SettingsExporter.UnitScale, rgbOuterColor, rgbOuterColor, 0)
 
 
             rec.Angle = Obrot_sym
@@ -102,7 +102,7 @@ Partial Public Class Form_PasekWykonaj
                 ' still added.
                 _opis = ""
             End If
-            lbl = New ceTe.DynamicPDF.PageElements.Label(_opis, _floatOffsetB, _floatOffsetC, rec.Width, rec.Height, My.Forms.Form_Glowna.MyFontBoldH, wielkosc_cz, ceTe.DynamicPDF.TextAlign.Center, DefaultTextColor)
+            lbl = New ceTe.DynamicPDF.PageElements.Label(_opis, _pageAnchorX, _pageAnchorY, rec.Width, rec.Height, My.Forms.Form_Glowna.MyFontBoldH, wielkosc_cz, ceTe.DynamicPDF.TextAlign.Center, DefaultTextColor)
 
             lbl.VAlign = ceTe.DynamicPDF.VAlign.Center
             lbl.Angle = Obrot_sym
@@ -113,7 +113,7 @@ Partial Public Class Form_PasekWykonaj
         Else
             ' In this branch, the outer box takes the imported area's size and the darker inner
             ' colour. It has no border.
-            rec = New ceTe.DynamicPDF.PageElements.Rectangle(_floatOffsetB, _floatOffsetC, ipa.Width, ipa.Height, 0, rgbInnerColor)
+            rec = New ceTe.DynamicPDF.PageElements.Rectangle(_pageAnchorX, _pageAnchorY, ipa.Width, ipa.Height, 0, rgbInnerColor)
 
             rec.Angle = Obrot_sym
             App.Geometry.ImpositionState.SourcePage.Elements.Add(rec)
@@ -180,23 +180,23 @@ Partial Public Class Form_PasekWykonaj
             ' along X.
             If App.Geometry.ImpositionState.PagesPerSheet Mod 2 = 0 Then
                 If ipa.Angle = 0 Then
-                    pX = _floatOffsetB + My.Forms.Form_Glowna.NUD_Sz_m.Value * SettingsExport.SettingsExporter.UnitScale
-                    pY = _floatOffsetC + My.Forms.Form_Glowna.NUD_Sg_m.Value * SettingsExport.SettingsExporter.UnitScale
+                    pX = _pageAnchorX + My.Forms.Form_Glowna.NUD_Sz_m.Value * SettingsExport.SettingsExporter.UnitScale
+                    pY = _pageAnchorY + My.Forms.Form_Glowna.NUD_Sg_m.Value * SettingsExport.SettingsExporter.UnitScale
                 End If
 
                 If ipa.Angle = 180 Then
-                    pX = _floatOffsetB - My.Forms.Form_Glowna.NUD_Sz_m.Value * SettingsExport.SettingsExporter.UnitScale
-                    pY = _floatOffsetC - My.Forms.Form_Glowna.NUD_Sg_m.Value * SettingsExport.SettingsExporter.UnitScale
+                    pX = _pageAnchorX - My.Forms.Form_Glowna.NUD_Sz_m.Value * SettingsExport.SettingsExporter.UnitScale
+                    pY = _pageAnchorY - My.Forms.Form_Glowna.NUD_Sg_m.Value * SettingsExport.SettingsExporter.UnitScale
                 End If
 
                 If ipa.Angle = 90 Then
-                    pX = _floatOffsetB - My.Forms.Form_Glowna.NUD_Sg_m.Value * SettingsExport.SettingsExporter.UnitScale
-                    pY = _floatOffsetC + My.Forms.Form_Glowna.NUD_Sz_m.Value * SettingsExport.SettingsExporter.UnitScale
+                    pX = _pageAnchorX - My.Forms.Form_Glowna.NUD_Sg_m.Value * SettingsExport.SettingsExporter.UnitScale
+                    pY = _pageAnchorY + My.Forms.Form_Glowna.NUD_Sz_m.Value * SettingsExport.SettingsExporter.UnitScale
                 End If
 
                 If ipa.Angle = 270 Then
-                    pX = _floatOffsetB + My.Forms.Form_Glowna.NUD_Sg_m.Value * SettingsExport.SettingsExporter.UnitScale
-                    pY = _floatOffsetC - My.Forms.Form_Glowna.NUD_Sz_m.Value * SettingsExport.SettingsExporter.UnitScale
+                    pX = _pageAnchorX + My.Forms.Form_Glowna.NUD_Sg_m.Value * SettingsExport.SettingsExporter.UnitScale
+                    pY = _pageAnchorY - My.Forms.Form_Glowna.NUD_Sz_m.Value * SettingsExport.SettingsExporter.UnitScale
                 End If
             End If
 
@@ -204,23 +204,23 @@ Partial Public Class Form_PasekWykonaj
             ' other than the four handled here, pX and pY stay 0.
             If App.Geometry.ImpositionState.PagesPerSheet Mod 2 = 1 Then
                 If ipa.Angle = 0 Then
-                    pX = _floatOffsetB + My.Forms.Form_Glowna.NUD_Sw_m.Value * SettingsExport.SettingsExporter.UnitScale
-                    pY = _floatOffsetC + My.Forms.Form_Glowna.NUD_Sg_m.Value * SettingsExport.SettingsExporter.UnitScale
+                    pX = _pageAnchorX + My.Forms.Form_Glowna.NUD_Sw_m.Value * SettingsExport.SettingsExporter.UnitScale
+                    pY = _pageAnchorY + My.Forms.Form_Glowna.NUD_Sg_m.Value * SettingsExport.SettingsExporter.UnitScale
                 End If
 
                 If ipa.Angle = 180 Then
-                    pX = _floatOffsetB - My.Forms.Form_Glowna.NUD_Sw_m.Value * SettingsExport.SettingsExporter.UnitScale
-                    pY = _floatOffsetC - My.Forms.Form_Glowna.NUD_Sg_m.Value * SettingsExport.SettingsExporter.UnitScale
+                    pX = _pageAnchorX - My.Forms.Form_Glowna.NUD_Sw_m.Value * SettingsExport.SettingsExporter.UnitScale
+                    pY = _pageAnchorY - My.Forms.Form_Glowna.NUD_Sg_m.Value * SettingsExport.SettingsExporter.UnitScale
                 End If
 
                 If ipa.Angle = 90 Then
-                    pX = _floatOffsetB - My.Forms.Form_Glowna.NUD_Sg_m.Value * SettingsExport.SettingsExporter.UnitScale
-                    pY = _floatOffsetC + My.Forms.Form_Glowna.NUD_Sw_m.Value * SettingsExport.SettingsExporter.UnitScale
+                    pX = _pageAnchorX - My.Forms.Form_Glowna.NUD_Sg_m.Value * SettingsExport.SettingsExporter.UnitScale
+                    pY = _pageAnchorY + My.Forms.Form_Glowna.NUD_Sw_m.Value * SettingsExport.SettingsExporter.UnitScale
                 End If
 
                 If ipa.Angle = 270 Then
-                    pX = _floatOffsetB + My.Forms.Form_Glowna.NUD_Sg_m.Value * SettingsExport.SettingsExporter.UnitScale
-                    pY = _floatOffsetC - My.Forms.Form_Glowna.NUD_Sw_m.Value * SettingsExport.SettingsExporter.UnitScale
+                    pX = _pageAnchorX + My.Forms.Form_Glowna.NUD_Sg_m.Value * SettingsExport.SettingsExporter.UnitScale
+                    pY = _pageAnchorY - My.Forms.Form_Glowna.NUD_Sw_m.Value * SettingsExport.SettingsExporter.UnitScale
                 End If
             End If
 
@@ -408,7 +408,7 @@ Partial Public Class Form_PasekWykonaj
             End If
             ' The label covers the whole outer box and turns with Obrot_sym, not with ipa.Angle,
             ' so the text follows the slot rotation.
-            lbl = New ceTe.DynamicPDF.PageElements.Label(_opis, _floatOffsetB, _floatOffsetC, rec.Width, rec.Height, My.Forms.Form_Glowna.MyFontBoldH, wielkosc_cz, ceTe.DynamicPDF.TextAlign.Center, DefaultTextColor)
+            lbl = New ceTe.DynamicPDF.PageElements.Label(_opis, _pageAnchorX, _pageAnchorY, rec.Width, rec.Height, My.Forms.Form_Glowna.MyFontBoldH, wielkosc_cz, ceTe.DynamicPDF.TextAlign.Center, DefaultTextColor)
 
             lbl.VAlign = ceTe.DynamicPDF.VAlign.Center
             lbl.Angle = Obrot_sym

@@ -69,7 +69,7 @@ Partial Public Class Form_PasekWykonaj
         Dim strona_bokidł As Single = (Form_Glowna.NUD_Sg_m.Value + Form_Glowna.NUD_Sd_m.Value + Form_Glowna.NUD_VNetto_m.Value) * SettingsExporter.UnitScale
         ' X and Y stay at the offsets while Angle turns the rectangle around that corner. The
         ' bounds stored below are derived from that pivot.
-        Dim rectangle1 As New Rectangle(_floatOffsetB, _floatOffsetC, strona_bokiszer, strona_bokidł, 0, myRgbColor)
+        Dim rectangle1 As New Rectangle(_pageAnchorX, _pageAnchorY, strona_bokiszer, strona_bokidł, 0, myRgbColor)
         rectangle1.Angle = Obrot_sym
         Dim Path1_ As Rectangle = rectangle1
         ImpositionState.SourcePage.Elements.Add(Path1_)
@@ -122,38 +122,38 @@ Partial Public Class Form_PasekWykonaj
         ' Any other angle leaves the origin at 0, 0.
         If ImpositionState.PagesPerSheet Mod 2 = 0 Then
             If myRgbColor2_angle = 0 Then
-                deltax_bruzda = _floatOffsetB + Convert.ToSingle(Form_Glowna.NUD_Sz_m.Value) * SettingsExporter.UnitScale
-                deltay_bruzda = _floatOffsetC + Convert.ToSingle(Form_Glowna.NUD_Sg_m.Value) * SettingsExporter.UnitScale
+                deltax_bruzda = _pageAnchorX + Convert.ToSingle(Form_Glowna.NUD_Sz_m.Value) * SettingsExporter.UnitScale
+                deltay_bruzda = _pageAnchorY + Convert.ToSingle(Form_Glowna.NUD_Sg_m.Value) * SettingsExporter.UnitScale
             End If
             If myRgbColor2_angle = 180 Then
-                deltax_bruzda = _floatOffsetB - Convert.ToSingle(Form_Glowna.NUD_Sz_m.Value) * SettingsExporter.UnitScale
-                deltay_bruzda = _floatOffsetC - Convert.ToSingle(Form_Glowna.NUD_Sg_m.Value) * SettingsExporter.UnitScale
+                deltax_bruzda = _pageAnchorX - Convert.ToSingle(Form_Glowna.NUD_Sz_m.Value) * SettingsExporter.UnitScale
+                deltay_bruzda = _pageAnchorY - Convert.ToSingle(Form_Glowna.NUD_Sg_m.Value) * SettingsExporter.UnitScale
             End If
             If myRgbColor2_angle = 90 Then
-                deltax_bruzda = _floatOffsetB - Convert.ToSingle(Form_Glowna.NUD_Sg_m.Value) * SettingsExporter.UnitScale
-                deltay_bruzda = _floatOffsetC + Convert.ToSingle(Form_Glowna.NUD_Sz_m.Value) * SettingsExporter.UnitScale
+                deltax_bruzda = _pageAnchorX - Convert.ToSingle(Form_Glowna.NUD_Sg_m.Value) * SettingsExporter.UnitScale
+                deltay_bruzda = _pageAnchorY + Convert.ToSingle(Form_Glowna.NUD_Sz_m.Value) * SettingsExporter.UnitScale
             End If
             If myRgbColor2_angle = 270 Then
-                deltax_bruzda = _floatOffsetB + Convert.ToSingle(Form_Glowna.NUD_Sg_m.Value) * SettingsExporter.UnitScale
-                deltay_bruzda = _floatOffsetC - Convert.ToSingle(Form_Glowna.NUD_Sz_m.Value) * SettingsExporter.UnitScale
+                deltax_bruzda = _pageAnchorX + Convert.ToSingle(Form_Glowna.NUD_Sg_m.Value) * SettingsExporter.UnitScale
+                deltay_bruzda = _pageAnchorY - Convert.ToSingle(Form_Glowna.NUD_Sz_m.Value) * SettingsExporter.UnitScale
             End If
         End If
         If ImpositionState.PagesPerSheet Mod 2 = 1 Then
             If myRgbColor2_angle = 0 Then
-                deltax_bruzda = _floatOffsetB + Convert.ToSingle(Form_Glowna.NUD_Sw_m.Value) * SettingsExporter.UnitScale
-                deltay_bruzda = _floatOffsetC + Convert.ToSingle(Form_Glowna.NUD_Sg_m.Value) * SettingsExporter.UnitScale
+                deltax_bruzda = _pageAnchorX + Convert.ToSingle(Form_Glowna.NUD_Sw_m.Value) * SettingsExporter.UnitScale
+                deltay_bruzda = _pageAnchorY + Convert.ToSingle(Form_Glowna.NUD_Sg_m.Value) * SettingsExporter.UnitScale
             End If
             If myRgbColor2_angle = 180 Then
-                deltax_bruzda = _floatOffsetB - Convert.ToSingle(Form_Glowna.NUD_Sw_m.Value) * SettingsExporter.UnitScale
-                deltay_bruzda = _floatOffsetC - Convert.ToSingle(Form_Glowna.NUD_Sg_m.Value) * SettingsExporter.UnitScale
+                deltax_bruzda = _pageAnchorX - Convert.ToSingle(Form_Glowna.NUD_Sw_m.Value) * SettingsExporter.UnitScale
+                deltay_bruzda = _pageAnchorY - Convert.ToSingle(Form_Glowna.NUD_Sg_m.Value) * SettingsExporter.UnitScale
             End If
             If myRgbColor2_angle = 90 Then
-                deltax_bruzda = _floatOffsetB - Convert.ToSingle(Form_Glowna.NUD_Sg_m.Value) * SettingsExporter.UnitScale
-                deltay_bruzda = _floatOffsetC + Convert.ToSingle(Form_Glowna.NUD_Sw_m.Value) * SettingsExporter.UnitScale
+                deltax_bruzda = _pageAnchorX - Convert.ToSingle(Form_Glowna.NUD_Sg_m.Value) * SettingsExporter.UnitScale
+                deltay_bruzda = _pageAnchorY + Convert.ToSingle(Form_Glowna.NUD_Sw_m.Value) * SettingsExporter.UnitScale
             End If
             If myRgbColor2_angle = 270 Then
-                deltax_bruzda = _floatOffsetB + Convert.ToSingle(Form_Glowna.NUD_Sg_m.Value) * SettingsExporter.UnitScale
-                deltay_bruzda = _floatOffsetC - Convert.ToSingle(Form_Glowna.NUD_Sw_m.Value) * SettingsExporter.UnitScale
+                deltax_bruzda = _pageAnchorX + Convert.ToSingle(Form_Glowna.NUD_Sg_m.Value) * SettingsExporter.UnitScale
+                deltay_bruzda = _pageAnchorY - Convert.ToSingle(Form_Glowna.NUD_Sw_m.Value) * SettingsExporter.UnitScale
             End If
         End If
         ' The inner size is the outer size minus both margins on each axis, which leaves HNetto by
@@ -350,7 +350,7 @@ Partial Public Class Form_PasekWykonaj
 
         ' The label spans the whole outer rectangle with the same pivot and angle, centred both
         ' ways, so it turns with the page.
-        Dim setText1 As New Label(myKomplet, _floatOffsetB, _floatOffsetC, Path1_.Width, Path1_.Height, Form_Glowna.MyFontBoldH, dlugoscIgly, TextAlign.Center, DefaultTextColor)
+        Dim setText1 As New Label(myKomplet, _pageAnchorX, _pageAnchorY, Path1_.Width, Path1_.Height, Form_Glowna.MyFontBoldH, dlugoscIgly, TextAlign.Center, DefaultTextColor)
         setText1.VAlign = VAlign.Center
         setText1.Angle = Obrot_sym
         Dim myLabels = setText1

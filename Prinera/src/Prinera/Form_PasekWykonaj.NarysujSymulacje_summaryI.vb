@@ -43,13 +43,13 @@ If ImpositionState.IsProcessingCanceled Then
     If parts.Length < 2 Then parts = New String() {"0", "0"}
     ' All terms are summed in sheet units and scaled once. For example, ColumnOffsets 10, label
     ' X 2, MarginesLewy 5 and both offsets 0 give 17, so with UnitScale 2 the box starts at X 34.
-    B_sym_Rect = New ceTe.DynamicPDF.PageElements.Rectangle(((SettingsExporter.ColumnOffsets(kolumna, Strona_arkusza) + CType(parts(0), Single) + My.Settings.MarginesLewy + ImpositionState.CropOffsetLeft + _floatOffsetF) * SettingsExporter.UnitScale), (SettingsExporter.RowOffsets(wiersz, Strona_arkusza) + CType(parts(1), Single) + My.Settings.MarginesGorny + ImpositionState.ExtraOffsetTop + _floatOffsetG) * SettingsExporter.UnitScale, SettingsExporter.ColumnWidths(kolumna, Strona_arkusza) * SettingsExporter.UnitScale, SettingsExporter.RowHeights(wiersz, Strona_arkusza) * SettingsExporter.UnitScale, Form_Opcje.K_sum_b, Nothing, System.Convert.ToSingle(Form_Opcje.Nud_BruttoLineSize.Value), Form_Opcje.BStyle)
+    B_sym_Rect = New ceTe.DynamicPDF.PageElements.Rectangle(((SettingsExporter.ColumnOffsets(kolumna, Strona_arkusza) + CType(parts(0), Single) + My.Settings.MarginesLewy + ImpositionState.CropOffsetLeft + _gapShiftX) * SettingsExporter.UnitScale), (SettingsExporter.RowOffsets(wiersz, Strona_arkusza) + CType(parts(1), Single) + My.Settings.MarginesGorny + ImpositionState.ExtraOffsetTop + _gapShiftY) * SettingsExporter.UnitScale, SettingsExporter.ColumnWidths(kolumna, Strona_arkusza) * SettingsExporter.UnitScale, SettingsExporter.RowHeights(wiersz, Strona_arkusza) * SettingsExporter.UnitScale, Form_Opcje.K_sum_b, Nothing, System.Convert.ToSingle(Form_Opcje.Nud_BruttoLineSize.Value), Form_Opcje.BStyle)
 
 End If
 
 
 If ImpositionState.IsProcessingCanceled = False Then
-    B_sym_Rect = New ceTe.DynamicPDF.PageElements.Rectangle(((SettingsExporter.ColumnOffsets(kolumna, Strona_arkusza) + My.Settings.MarginesLewy + ImpositionState.CropOffsetLeft + _floatOffsetF) * SettingsExporter.UnitScale), (SettingsExporter.RowOffsets(wiersz, Strona_arkusza) + My.Settings.MarginesGorny + ImpositionState.ExtraOffsetTop + _floatOffsetG) * SettingsExporter.UnitScale, SettingsExporter.ColumnWidths(kolumna, Strona_arkusza) * SettingsExporter.UnitScale, SettingsExporter.RowHeights(wiersz, Strona_arkusza) * SettingsExporter.UnitScale, Form_Opcje.K_sum_b, Nothing, System.Convert.ToSingle(Form_Opcje.Nud_BruttoLineSize.Value), Form_Opcje.BStyle)
+    B_sym_Rect = New ceTe.DynamicPDF.PageElements.Rectangle(((SettingsExporter.ColumnOffsets(kolumna, Strona_arkusza) + My.Settings.MarginesLewy + ImpositionState.CropOffsetLeft + _gapShiftX) * SettingsExporter.UnitScale), (SettingsExporter.RowOffsets(wiersz, Strona_arkusza) + My.Settings.MarginesGorny + ImpositionState.ExtraOffsetTop + _gapShiftY) * SettingsExporter.UnitScale, SettingsExporter.ColumnWidths(kolumna, Strona_arkusza) * SettingsExporter.UnitScale, SettingsExporter.RowHeights(wiersz, Strona_arkusza) * SettingsExporter.UnitScale, Form_Opcje.K_sum_b, Nothing, System.Convert.ToSingle(Form_Opcje.Nud_BruttoLineSize.Value), Form_Opcje.BStyle)
 
 
 End If
@@ -58,7 +58,7 @@ End If
 B_sym_Rect.Angle = 0
 ' The bleed box's page position is the base for the trim box insets and the barcode's starting
 ' point, so it must be stored before either is computed.
-_floatOffsetB = B_sym_Rect.X : _floatOffsetC = B_sym_Rect.Y
+_pageAnchorX = B_sym_Rect.X : _pageAnchorY = B_sym_Rect.Y
 
 Dim Sl_i As Single = 0
 Dim Sp_i As Single = 0
@@ -68,42 +68,42 @@ Dim Sp_i As Single = 0
 ' first branch at 180 the left inset comes from NUD_Sp_i_Value.
 If ImpositionState.EmptyCellText = ImpositionState.DefaultCellText Then
     If Obrot_sym = 0 Then
-        Sl_i = _floatOffsetB + NUD_Sl_i_Value * SettingsExporter.UnitScale
-        Sp_i = _floatOffsetC + NUD_Sg_i_Value * SettingsExporter.UnitScale
+        Sl_i = _pageAnchorX + NUD_Sl_i_Value * SettingsExporter.UnitScale
+        Sp_i = _pageAnchorY + NUD_Sg_i_Value * SettingsExporter.UnitScale
 
     End If
     If Obrot_sym = 180 Then
-        Sl_i = _floatOffsetB + NUD_Sp_i_Value * SettingsExporter.UnitScale
-        Sp_i = _floatOffsetC + NUD_Sd_i_Value * SettingsExporter.UnitScale
+        Sl_i = _pageAnchorX + NUD_Sp_i_Value * SettingsExporter.UnitScale
+        Sp_i = _pageAnchorY + NUD_Sd_i_Value * SettingsExporter.UnitScale
 
     End If
     If Obrot_sym = 90 Then
-        Sl_i = _floatOffsetB + NUD_Sd_i_Value * SettingsExporter.UnitScale
-        Sp_i = _floatOffsetC + NUD_Sl_i_Value * SettingsExporter.UnitScale
+        Sl_i = _pageAnchorX + NUD_Sd_i_Value * SettingsExporter.UnitScale
+        Sp_i = _pageAnchorY + NUD_Sl_i_Value * SettingsExporter.UnitScale
 
     End If
     If Obrot_sym = 270 Then
-        Sl_i = _floatOffsetB + NUD_Sg_i_Value * SettingsExporter.UnitScale
-        Sp_i = _floatOffsetC + NUD_Sp_i_Value * SettingsExporter.UnitScale
+        Sl_i = _pageAnchorX + NUD_Sg_i_Value * SettingsExporter.UnitScale
+        Sp_i = _pageAnchorY + NUD_Sp_i_Value * SettingsExporter.UnitScale
     End If
 Else
     If Obrot_sym = 0 Then
-        Sl_i = _floatOffsetB + NUD_Sd_i_Value * SettingsExporter.UnitScale
-        Sp_i = _floatOffsetC + NUD_Sl_i_Value * SettingsExporter.UnitScale
+        Sl_i = _pageAnchorX + NUD_Sd_i_Value * SettingsExporter.UnitScale
+        Sp_i = _pageAnchorY + NUD_Sl_i_Value * SettingsExporter.UnitScale
 
     End If
     If Obrot_sym = 180 Then
-        Sl_i = _floatOffsetB + NUD_Sg_i_Value * SettingsExporter.UnitScale
-        Sp_i = _floatOffsetC + NUD_Sp_i_Value * SettingsExporter.UnitScale
+        Sl_i = _pageAnchorX + NUD_Sg_i_Value * SettingsExporter.UnitScale
+        Sp_i = _pageAnchorY + NUD_Sp_i_Value * SettingsExporter.UnitScale
 
     End If
     If Obrot_sym = 90 Then
-        Sl_i = _floatOffsetB + NUD_Sl_i_Value * SettingsExporter.UnitScale
-        Sp_i = _floatOffsetC + NUD_Sg_i_Value * SettingsExporter.UnitScale
+        Sl_i = _pageAnchorX + NUD_Sl_i_Value * SettingsExporter.UnitScale
+        Sp_i = _pageAnchorY + NUD_Sg_i_Value * SettingsExporter.UnitScale
     End If
     If Obrot_sym = 270 Then
-        Sl_i = _floatOffsetB + NUD_Sp_i_Value * SettingsExporter.UnitScale
-        Sp_i = _floatOffsetC + NUD_Sg_i_Value * SettingsExporter.UnitScale
+        Sl_i = _pageAnchorX + NUD_Sp_i_Value * SettingsExporter.UnitScale
+        Sp_i = _pageAnchorY + NUD_Sg_i_Value * SettingsExporter.UnitScale
     End If
 
 End If
@@ -219,7 +219,7 @@ If ImpositionState.PagesPerSheet <> Nothing Then
     If Form_Opcje.SB_RysujKod.Value = True Then
         ' The start position and bar height 48 are placeholders here; X and Y are replaced below
         ' once the label geometry is known.
-        Dim barK_sym As Code128 = New Code128(IO.Path.GetFileNameWithoutExtension(Form_Glowna.DGW_ListaPlikowI.Item(2, ImpositionState.PagesPerSheet - 1).Value.ToString), _floatOffsetB, _floatOffsetC, 48, 0.75!)
+        Dim barK_sym As Code128 = New Code128(IO.Path.GetFileNameWithoutExtension(Form_Glowna.DGW_ListaPlikowI.Item(2, ImpositionState.PagesPerSheet - 1).Value.ToString), _pageAnchorX, _pageAnchorY, 48, 0.75!)
         barK_sym.Color = DefaultTextColor
         barK_sym.Font = Form_Glowna.MyFontNormalH
         barK_sym.FontSize = 10

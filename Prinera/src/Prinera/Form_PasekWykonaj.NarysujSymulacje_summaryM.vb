@@ -28,11 +28,11 @@ Partial Public Class Form_PasekWykonaj
 
         'ustawiam prostokąty dla stron
         If (Obrot_sym = 0) Or (Obrot_sym = 180) Then
-            RectP = New Rectangle(_floatOffsetD, _floatOffsetE, ImpositionState.GuideOffsetG * SettingsExporter.UnitScale, ImpositionState.GuideOffsetH * SettingsExporter.UnitScale, Form_Opcje.K_sum_b, Nothing, CType(Form_Opcje.Nud_BruttoLineSize.Value, Single), Form_Opcje.BStyle)
+            RectP = New Rectangle(_cellOriginX, _cellOriginY, ImpositionState.GuideOffsetG * SettingsExporter.UnitScale, ImpositionState.GuideOffsetH * SettingsExporter.UnitScale, Form_Opcje.K_sum_b, Nothing, CType(Form_Opcje.Nud_BruttoLineSize.Value, Single), Form_Opcje.BStyle)
         End If
 
         If (Obrot_sym = 90) Or (Obrot_sym = 270) Then
-            RectP = New Rectangle(_floatOffsetD, _floatOffsetE, ImpositionState.GuideOffsetH * SettingsExporter.UnitScale, ImpositionState.GuideOffsetG * SettingsExporter.UnitScale, Form_Opcje.K_sum_b, Nothing, CType(Form_Opcje.Nud_BruttoLineSize.Value, Single), Form_Opcje.BStyle)
+            RectP = New Rectangle(_cellOriginX, _cellOriginY, ImpositionState.GuideOffsetH * SettingsExporter.UnitScale, ImpositionState.GuideOffsetG * SettingsExporter.UnitScale, Form_Opcje.K_sum_b, Nothing, CType(Form_Opcje.Nud_BruttoLineSize.Value, Single), Form_Opcje.BStyle)
         End If
 
         ' ustawiam umiejscowienie numeru strony
@@ -43,37 +43,37 @@ Partial Public Class Form_PasekWykonaj
         ' pages get mirrored bleeds. NUD_Sg_m and NUD_Sd_m keep their role for both parities.
         If ImpositionState.PagesPerSheet Mod 2 = 0 Then
             If Obrot_sym = 0 Then
-                Lbl0_x = _floatOffsetD + CType(Form_Glowna.NUD_Sz_m.Value, Single) * SettingsExporter.UnitScale
-                Lbl0_y = _floatOffsetE + CType(Form_Glowna.NUD_Sg_m.Value, Single) * SettingsExporter.UnitScale
+                Lbl0_x = _cellOriginX + CType(Form_Glowna.NUD_Sz_m.Value, Single) * SettingsExporter.UnitScale
+                Lbl0_y = _cellOriginY + CType(Form_Glowna.NUD_Sg_m.Value, Single) * SettingsExporter.UnitScale
             End If
             If Obrot_sym = 180 Then
-                Lbl0_x = _floatOffsetD + CType(Form_Glowna.NUD_Sw_m.Value, Single) * SettingsExporter.UnitScale
-                Lbl0_y = _floatOffsetE + CType(Form_Glowna.NUD_Sd_m.Value, Single) * SettingsExporter.UnitScale
+                Lbl0_x = _cellOriginX + CType(Form_Glowna.NUD_Sw_m.Value, Single) * SettingsExporter.UnitScale
+                Lbl0_y = _cellOriginY + CType(Form_Glowna.NUD_Sd_m.Value, Single) * SettingsExporter.UnitScale
             End If
             If Obrot_sym = 90 Then
-                Lbl0_x = _floatOffsetD + CType(Form_Glowna.NUD_Sd_m.Value, Single) * SettingsExporter.UnitScale
-                Lbl0_y = _floatOffsetE + CType(Form_Glowna.NUD_Sz_m.Value, Single) * SettingsExporter.UnitScale
+                Lbl0_x = _cellOriginX + CType(Form_Glowna.NUD_Sd_m.Value, Single) * SettingsExporter.UnitScale
+                Lbl0_y = _cellOriginY + CType(Form_Glowna.NUD_Sz_m.Value, Single) * SettingsExporter.UnitScale
             End If
             If Obrot_sym = 270 Then
-                Lbl0_x = _floatOffsetD + CType(Form_Glowna.NUD_Sg_m.Value, Single) * SettingsExporter.UnitScale
-                Lbl0_y = _floatOffsetE + CType(Form_Glowna.NUD_Sw_m.Value, Single) * SettingsExporter.UnitScale
+                Lbl0_x = _cellOriginX + CType(Form_Glowna.NUD_Sg_m.Value, Single) * SettingsExporter.UnitScale
+                Lbl0_y = _cellOriginY + CType(Form_Glowna.NUD_Sw_m.Value, Single) * SettingsExporter.UnitScale
             End If
         Else
             If Obrot_sym = 0 Then
-                Lbl0_x = _floatOffsetD + CType(Form_Glowna.NUD_Sw_m.Value, Single) * SettingsExporter.UnitScale
-                Lbl0_y = _floatOffsetE + CType(Form_Glowna.NUD_Sg_m.Value, Single) * SettingsExporter.UnitScale
+                Lbl0_x = _cellOriginX + CType(Form_Glowna.NUD_Sw_m.Value, Single) * SettingsExporter.UnitScale
+                Lbl0_y = _cellOriginY + CType(Form_Glowna.NUD_Sg_m.Value, Single) * SettingsExporter.UnitScale
             End If
             If Obrot_sym = 180 Then
-                Lbl0_x = _floatOffsetD + CType(Form_Glowna.NUD_Sz_m.Value, Single) * SettingsExporter.UnitScale
-                Lbl0_y = _floatOffsetE + CType(Form_Glowna.NUD_Sd_m.Value, Single) * SettingsExporter.UnitScale
+                Lbl0_x = _cellOriginX + CType(Form_Glowna.NUD_Sz_m.Value, Single) * SettingsExporter.UnitScale
+                Lbl0_y = _cellOriginY + CType(Form_Glowna.NUD_Sd_m.Value, Single) * SettingsExporter.UnitScale
             End If
             If Obrot_sym = 90 Then
-                Lbl0_x = _floatOffsetD + CType(Form_Glowna.NUD_Sd_m.Value, Single) * SettingsExporter.UnitScale
-                Lbl0_y = _floatOffsetE + CType(Form_Glowna.NUD_Sw_m.Value, Single) * SettingsExporter.UnitScale
+                Lbl0_x = _cellOriginX + CType(Form_Glowna.NUD_Sd_m.Value, Single) * SettingsExporter.UnitScale
+                Lbl0_y = _cellOriginY + CType(Form_Glowna.NUD_Sw_m.Value, Single) * SettingsExporter.UnitScale
             End If
             If Obrot_sym = 270 Then
-                Lbl0_x = _floatOffsetD + CType(Form_Glowna.NUD_Sg_m.Value, Single) * SettingsExporter.UnitScale
-                Lbl0_y = _floatOffsetE + CType(Form_Glowna.NUD_Sz_m.Value, Single) * SettingsExporter.UnitScale
+                Lbl0_x = _cellOriginX + CType(Form_Glowna.NUD_Sg_m.Value, Single) * SettingsExporter.UnitScale
+                Lbl0_y = _cellOriginY + CType(Form_Glowna.NUD_Sz_m.Value, Single) * SettingsExporter.UnitScale
             End If
         End If
         'ustawiam na stronie prostokąt Nettu ze spadami
@@ -159,7 +159,7 @@ Partial Public Class Form_PasekWykonaj
             If Form_Opcje.SB_RysujKod.Value = True Then
                 ' The starting X and Y are only placeholders; both are replaced below. The height
                 ' of 48 must match the backing rectangle's height.
-                Dim Kod As New Code128(System.IO.Path.GetFileNameWithoutExtension(Form_Glowna.DGW_ListaPlikowM(2, ImpositionState.PagesPerSheet - 1).Value.ToString()), _floatOffsetB, _floatOffsetC, 48.0!, 0.75!) With {
+                Dim Kod As New Code128(System.IO.Path.GetFileNameWithoutExtension(Form_Glowna.DGW_ListaPlikowM(2, ImpositionState.PagesPerSheet - 1).Value.ToString()), _pageAnchorX, _pageAnchorY, 48.0!, 0.75!) With {
                     .Color = DefaultTextColor,
                     .Font = Form_Glowna.MyFontNormalH,
                     .FontSize = 10.0!,

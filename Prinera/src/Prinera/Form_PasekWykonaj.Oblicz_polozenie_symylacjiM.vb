@@ -19,10 +19,10 @@ Partial Public Class Form_PasekWykonaj
         If ipa Is Nothing = True Then
             ' Without an imported page, the size is the sum of three width and three height form
             ' values, scaled by UnitScale.
-            iar = New Rectangle(_floatOffsetB, _floatOffsetC, CType(Form_Glowna.NUD_HNetto_m.Value + Form_Glowna.NUD_Sw_m.Value + Form_Glowna.NUD_Sz_m.Value, Single) * SettingsExport.SettingsExporter.UnitScale, CType(Form_Glowna.NUD_Sg_m.Value + Form_Glowna.NUD_Sd_m.Value + Form_Glowna.NUD_VNetto_m.Value, Single) * SettingsExport.SettingsExporter.UnitScale, Category1Color, Category1Color, 0.0!)
+            iar = New Rectangle(_pageAnchorX, _pageAnchorY, CType(Form_Glowna.NUD_HNetto_m.Value + Form_Glowna.NUD_Sw_m.Value + Form_Glowna.NUD_Sz_m.Value, Single) * SettingsExport.SettingsExporter.UnitScale, CType(Form_Glowna.NUD_Sg_m.Value + Form_Glowna.NUD_Sd_m.Value + Form_Glowna.NUD_VNetto_m.Value, Single) * SettingsExport.SettingsExporter.UnitScale, Category1Color, Category1Color, 0.0!)
             CType(iar, RotatingPageElement).Angle() = Obrot_sym
         Else
-            iar = New Rectangle(_floatOffsetB, _floatOffsetC, ipa.Width, ipa.Height, 0.0!, Category1Color)
+            iar = New Rectangle(_pageAnchorX, _pageAnchorY, ipa.Width, ipa.Height, 0.0!, Category1Color)
             CType(iar, RotatingPageElement).Angle() = Obrot_sym
         End If
 

@@ -425,7 +425,7 @@ Namespace Prinera
 
             Dim plikiv As String = ""
             ' In gripper single mode plikiv stays empty. When plikiv matches none of the five
-            ' alignment keys, _floatOffsetB and _floatOffsetC are not reassigned before the
+            ' alignment keys, _pageAnchorX and _pageAnchorY are not reassigned before the
             ' scaling step.
             If ImpositionState.IsGripperSingleMode = False Then
                 plikiv = ImpositionState.MarkLabelGrid(kolumna, wiersz, ImpositionState.ActiveSheetIndex, Strona_arkusza)
@@ -753,27 +753,27 @@ Namespace Prinera
                     ' half-excess by which the clip was widened. Example: x 220, ColumnGap 216, x1
                     ' 0 gives 2; x 210, ColumnGap 216, x1 3 gives −3 + 3 = 0. Subtracting lewy
                     ' moves the anchor left by the same amount ClipLeft shrinks.
-                    _floatOffsetB = SettingsExporter.ColumnOffsets(kolumna, Strona_arkusza) + _floatOffsetF + pola_marginesy_przesuniecie_x + (x - SettingsExporter.ColumnGap) / 2 + x1 - lewy
-                    _floatOffsetC = SettingsExporter.RowOffsets(wiersz, Strona_arkusza) + _floatOffsetG + pola_marginesy_przesuniecie_y + (y - SettingsExporter.RowGap) / 2 + y1 - gorny
+                    _pageAnchorX = SettingsExporter.ColumnOffsets(kolumna, Strona_arkusza) + _gapShiftX + pola_marginesy_przesuniecie_x + (x - SettingsExporter.ColumnGap) / 2 + x1 - lewy
+                    _pageAnchorY = SettingsExporter.RowOffsets(wiersz, Strona_arkusza) + _gapShiftY + pola_marginesy_przesuniecie_y + (y - SettingsExporter.RowGap) / 2 + y1 - gorny
                 End If
                 If plikiv = My.Resources.ResourceStrings.LocalizedTextLG Then
-                    _floatOffsetB = SettingsExporter.ColumnOffsets(kolumna, Strona_arkusza) + _floatOffsetF + pola_marginesy_przesuniecie_x - lewy
-                    _floatOffsetC = SettingsExporter.RowOffsets(wiersz, Strona_arkusza) + _floatOffsetG + pola_marginesy_przesuniecie_y - gorny
+                    _pageAnchorX = SettingsExporter.ColumnOffsets(kolumna, Strona_arkusza) + _gapShiftX + pola_marginesy_przesuniecie_x - lewy
+                    _pageAnchorY = SettingsExporter.RowOffsets(wiersz, Strona_arkusza) + _gapShiftY + pola_marginesy_przesuniecie_y - gorny
                 End If
                 If plikiv = My.Resources.ResourceStrings.LocalizedTextPG Then
                     ' PG aligns horizontally to the far side: x − ColumnGap + 2·x1. Example: x 220
                     ' and ColumnGap 216 give 4. When ColumnGap exceeds x the terms cancel: 210 −
                     ' 216 + 3 + 3 = 0.
-                    _floatOffsetB = SettingsExporter.ColumnOffsets(kolumna, Strona_arkusza) + _floatOffsetF + pola_marginesy_przesuniecie_x + x - SettingsExporter.ColumnGap + x1 + x1 - lewy
-                    _floatOffsetC = SettingsExporter.RowOffsets(wiersz, Strona_arkusza) + _floatOffsetG + pola_marginesy_przesuniecie_y - gorny
+                    _pageAnchorX = SettingsExporter.ColumnOffsets(kolumna, Strona_arkusza) + _gapShiftX + pola_marginesy_przesuniecie_x + x - SettingsExporter.ColumnGap + x1 + x1 - lewy
+                    _pageAnchorY = SettingsExporter.RowOffsets(wiersz, Strona_arkusza) + _gapShiftY + pola_marginesy_przesuniecie_y - gorny
                 End If
                 If plikiv = My.Resources.ResourceStrings.LocalizedTextLD Then
-                    _floatOffsetB = SettingsExporter.ColumnOffsets(kolumna, Strona_arkusza) + _floatOffsetF + pola_marginesy_przesuniecie_x - lewy
-                    _floatOffsetC = SettingsExporter.RowOffsets(wiersz, Strona_arkusza) + _floatOffsetG + pola_marginesy_przesuniecie_y + y - SettingsExporter.RowGap + y1 + y1 - gorny
+                    _pageAnchorX = SettingsExporter.ColumnOffsets(kolumna, Strona_arkusza) + _gapShiftX + pola_marginesy_przesuniecie_x - lewy
+                    _pageAnchorY = SettingsExporter.RowOffsets(wiersz, Strona_arkusza) + _gapShiftY + pola_marginesy_przesuniecie_y + y - SettingsExporter.RowGap + y1 + y1 - gorny
                 End If
                 If plikiv = My.Resources.ResourceStrings.LocalizedTextPD Then
-                    _floatOffsetB = SettingsExporter.ColumnOffsets(kolumna, Strona_arkusza) + _floatOffsetF + pola_marginesy_przesuniecie_x + x - SettingsExporter.ColumnGap + x1 + x1 - lewy
-                    _floatOffsetC = SettingsExporter.RowOffsets(wiersz, Strona_arkusza) + _floatOffsetG + pola_marginesy_przesuniecie_y + y - SettingsExporter.RowGap + y1 + y1 - gorny
+                    _pageAnchorX = SettingsExporter.ColumnOffsets(kolumna, Strona_arkusza) + _gapShiftX + pola_marginesy_przesuniecie_x + x - SettingsExporter.ColumnGap + x1 + x1 - lewy
+                    _pageAnchorY = SettingsExporter.RowOffsets(wiersz, Strona_arkusza) + _gapShiftY + pola_marginesy_przesuniecie_y + y - SettingsExporter.RowGap + y1 + y1 - gorny
                 End If
             End If
             If obrot = 180 Then
@@ -781,24 +781,24 @@ Namespace Prinera
                     ' At 180 the anchor is the opposite corner of the page box. ColumnGap and
                     ' RowGap are added, and x1, y1, lewy and gorny enter with the opposite sign to
                     ' the 0 case.
-                    _floatOffsetB = SettingsExporter.ColumnOffsets(kolumna, Strona_arkusza) + _floatOffsetF + pola_marginesy_przesuniecie_x + SettingsExporter.ColumnGap + (x - SettingsExporter.ColumnGap) / 2 - x1 + lewy
-                    _floatOffsetC = SettingsExporter.RowOffsets(wiersz, Strona_arkusza) + _floatOffsetG + pola_marginesy_przesuniecie_y + SettingsExporter.RowGap + (y - SettingsExporter.RowGap) / 2 - y1 + gorny
+                    _pageAnchorX = SettingsExporter.ColumnOffsets(kolumna, Strona_arkusza) + _gapShiftX + pola_marginesy_przesuniecie_x + SettingsExporter.ColumnGap + (x - SettingsExporter.ColumnGap) / 2 - x1 + lewy
+                    _pageAnchorY = SettingsExporter.RowOffsets(wiersz, Strona_arkusza) + _gapShiftY + pola_marginesy_przesuniecie_y + SettingsExporter.RowGap + (y - SettingsExporter.RowGap) / 2 - y1 + gorny
                 End If
                 If plikiv = My.Resources.ResourceStrings.LocalizedTextLG Then
-                    _floatOffsetB = SettingsExporter.ColumnOffsets(kolumna, Strona_arkusza) + _floatOffsetF + pola_marginesy_przesuniecie_x + SettingsExporter.ColumnGap - x1 - x1 + lewy
-                    _floatOffsetC = SettingsExporter.RowOffsets(wiersz, Strona_arkusza) + _floatOffsetG + pola_marginesy_przesuniecie_y + SettingsExporter.RowGap - y1 - y1 + gorny
+                    _pageAnchorX = SettingsExporter.ColumnOffsets(kolumna, Strona_arkusza) + _gapShiftX + pola_marginesy_przesuniecie_x + SettingsExporter.ColumnGap - x1 - x1 + lewy
+                    _pageAnchorY = SettingsExporter.RowOffsets(wiersz, Strona_arkusza) + _gapShiftY + pola_marginesy_przesuniecie_y + SettingsExporter.RowGap - y1 - y1 + gorny
                 End If
                 If plikiv = My.Resources.ResourceStrings.LocalizedTextPG Then
-                    _floatOffsetB = SettingsExporter.ColumnOffsets(kolumna, Strona_arkusza) + _floatOffsetF + pola_marginesy_przesuniecie_x + x + lewy
-                    _floatOffsetC = SettingsExporter.RowOffsets(wiersz, Strona_arkusza) + _floatOffsetG + pola_marginesy_przesuniecie_y + SettingsExporter.RowGap - y1 - y1 + gorny
+                    _pageAnchorX = SettingsExporter.ColumnOffsets(kolumna, Strona_arkusza) + _gapShiftX + pola_marginesy_przesuniecie_x + x + lewy
+                    _pageAnchorY = SettingsExporter.RowOffsets(wiersz, Strona_arkusza) + _gapShiftY + pola_marginesy_przesuniecie_y + SettingsExporter.RowGap - y1 - y1 + gorny
                 End If
                 If plikiv = My.Resources.ResourceStrings.LocalizedTextLD Then
-                    _floatOffsetB = SettingsExporter.ColumnOffsets(kolumna, Strona_arkusza) + _floatOffsetF + pola_marginesy_przesuniecie_x + SettingsExporter.ColumnGap - x1 - x1 + lewy
-                    _floatOffsetC = SettingsExporter.RowOffsets(wiersz, Strona_arkusza) + _floatOffsetG + pola_marginesy_przesuniecie_y + y + gorny
+                    _pageAnchorX = SettingsExporter.ColumnOffsets(kolumna, Strona_arkusza) + _gapShiftX + pola_marginesy_przesuniecie_x + SettingsExporter.ColumnGap - x1 - x1 + lewy
+                    _pageAnchorY = SettingsExporter.RowOffsets(wiersz, Strona_arkusza) + _gapShiftY + pola_marginesy_przesuniecie_y + y + gorny
                 End If
                 If plikiv = My.Resources.ResourceStrings.LocalizedTextPD Then
-                    _floatOffsetB = SettingsExporter.ColumnOffsets(kolumna, Strona_arkusza) + _floatOffsetF + pola_marginesy_przesuniecie_x + x + lewy
-                    _floatOffsetC = SettingsExporter.RowOffsets(wiersz, Strona_arkusza) + _floatOffsetG + pola_marginesy_przesuniecie_y + y + gorny
+                    _pageAnchorX = SettingsExporter.ColumnOffsets(kolumna, Strona_arkusza) + _gapShiftX + pola_marginesy_przesuniecie_x + x + lewy
+                    _pageAnchorY = SettingsExporter.RowOffsets(wiersz, Strona_arkusza) + _gapShiftY + pola_marginesy_przesuniecie_y + y + gorny
                 End If
             End If
             If obrot = 270 Then
@@ -806,24 +806,24 @@ Namespace Prinera
                     ' At 270 the axes swap. The horizontal offset is built from RowGap, y1 and
                     ' gorny, and the vertical one from ColumnGap, x1 and lewy, matching the
                     ' crossed comparisons in the clip-size step.
-                    _floatOffsetB = SettingsExporter.ColumnOffsets(kolumna, Strona_arkusza) + _floatOffsetF + pola_marginesy_przesuniecie_x + (x - SettingsExporter.RowGap) / 2 + y1 - gorny
-                    _floatOffsetC = SettingsExporter.RowOffsets(wiersz, Strona_arkusza) + _floatOffsetG + pola_marginesy_przesuniecie_y + SettingsExporter.ColumnGap + (y - SettingsExporter.ColumnGap) / 2 - x1 + lewy
+                    _pageAnchorX = SettingsExporter.ColumnOffsets(kolumna, Strona_arkusza) + _gapShiftX + pola_marginesy_przesuniecie_x + (x - SettingsExporter.RowGap) / 2 + y1 - gorny
+                    _pageAnchorY = SettingsExporter.RowOffsets(wiersz, Strona_arkusza) + _gapShiftY + pola_marginesy_przesuniecie_y + SettingsExporter.ColumnGap + (y - SettingsExporter.ColumnGap) / 2 - x1 + lewy
                 End If
                 If plikiv = My.Resources.ResourceStrings.LocalizedTextLG Then
-                    _floatOffsetB = SettingsExporter.ColumnOffsets(kolumna, Strona_arkusza) + _floatOffsetF + pola_marginesy_przesuniecie_x - gorny
-                    _floatOffsetC = SettingsExporter.RowOffsets(wiersz, Strona_arkusza) + _floatOffsetG + pola_marginesy_przesuniecie_y + SettingsExporter.ColumnGap - x1 - x1 + lewy
+                    _pageAnchorX = SettingsExporter.ColumnOffsets(kolumna, Strona_arkusza) + _gapShiftX + pola_marginesy_przesuniecie_x - gorny
+                    _pageAnchorY = SettingsExporter.RowOffsets(wiersz, Strona_arkusza) + _gapShiftY + pola_marginesy_przesuniecie_y + SettingsExporter.ColumnGap - x1 - x1 + lewy
                 End If
                 If plikiv = My.Resources.ResourceStrings.LocalizedTextPG Then
-                    _floatOffsetB = SettingsExporter.ColumnOffsets(kolumna, Strona_arkusza) + _floatOffsetF + pola_marginesy_przesuniecie_x + x - SettingsExporter.RowGap + y1 + y1 - gorny
-                    _floatOffsetC = SettingsExporter.RowOffsets(wiersz, Strona_arkusza) + _floatOffsetG + pola_marginesy_przesuniecie_y + SettingsExporter.ColumnGap - x1 - x1 + lewy
+                    _pageAnchorX = SettingsExporter.ColumnOffsets(kolumna, Strona_arkusza) + _gapShiftX + pola_marginesy_przesuniecie_x + x - SettingsExporter.RowGap + y1 + y1 - gorny
+                    _pageAnchorY = SettingsExporter.RowOffsets(wiersz, Strona_arkusza) + _gapShiftY + pola_marginesy_przesuniecie_y + SettingsExporter.ColumnGap - x1 - x1 + lewy
                 End If
                 If plikiv = My.Resources.ResourceStrings.LocalizedTextLD Then
-                    _floatOffsetB = SettingsExporter.ColumnOffsets(kolumna, Strona_arkusza) + _floatOffsetF + ImpositionState.CropOffsetLeft - gorny
-                    _floatOffsetC = SettingsExporter.RowOffsets(wiersz, Strona_arkusza) + _floatOffsetG + pola_marginesy_przesuniecie_y + y + lewy
+                    _pageAnchorX = SettingsExporter.ColumnOffsets(kolumna, Strona_arkusza) + _gapShiftX + ImpositionState.CropOffsetLeft - gorny
+                    _pageAnchorY = SettingsExporter.RowOffsets(wiersz, Strona_arkusza) + _gapShiftY + pola_marginesy_przesuniecie_y + y + lewy
                 End If
                 If plikiv = My.Resources.ResourceStrings.LocalizedTextPD Then
-                    _floatOffsetB = SettingsExporter.ColumnOffsets(kolumna, Strona_arkusza) + _floatOffsetF + pola_marginesy_przesuniecie_x + x - SettingsExporter.RowGap + y1 + y1 - gorny
-                    _floatOffsetC = SettingsExporter.RowOffsets(wiersz, Strona_arkusza) + _floatOffsetG + pola_marginesy_przesuniecie_y + y + lewy
+                    _pageAnchorX = SettingsExporter.ColumnOffsets(kolumna, Strona_arkusza) + _gapShiftX + pola_marginesy_przesuniecie_x + x - SettingsExporter.RowGap + y1 + y1 - gorny
+                    _pageAnchorY = SettingsExporter.RowOffsets(wiersz, Strona_arkusza) + _gapShiftY + pola_marginesy_przesuniecie_y + y + lewy
                 End If
             End If
 
@@ -831,30 +831,30 @@ Namespace Prinera
                 If plikiv = My.Resources.ResourceStrings.LocalizedTextCC Then
                     ' At 90 the axes swap as at 270, and the horizontal anchor also adds RowGap,
                     ' like the 180 case on that axis.
-                    _floatOffsetB = SettingsExporter.ColumnOffsets(kolumna, Strona_arkusza) + _floatOffsetF + pola_marginesy_przesuniecie_x + SettingsExporter.RowGap + (x - SettingsExporter.RowGap) / 2 - y1 + gorny
-                    _floatOffsetC = SettingsExporter.RowOffsets(wiersz, Strona_arkusza) + _floatOffsetG + pola_marginesy_przesuniecie_y + (y - SettingsExporter.ColumnGap) / 2 + x1 - lewy
+                    _pageAnchorX = SettingsExporter.ColumnOffsets(kolumna, Strona_arkusza) + _gapShiftX + pola_marginesy_przesuniecie_x + SettingsExporter.RowGap + (x - SettingsExporter.RowGap) / 2 - y1 + gorny
+                    _pageAnchorY = SettingsExporter.RowOffsets(wiersz, Strona_arkusza) + _gapShiftY + pola_marginesy_przesuniecie_y + (y - SettingsExporter.ColumnGap) / 2 + x1 - lewy
                 End If
                 If plikiv = My.Resources.ResourceStrings.LocalizedTextLG Then
-                    _floatOffsetB = SettingsExporter.ColumnOffsets(kolumna, Strona_arkusza) + _floatOffsetF + pola_marginesy_przesuniecie_x + SettingsExporter.RowGap - y1 - y1 + gorny
-                    _floatOffsetC = SettingsExporter.RowOffsets(wiersz, Strona_arkusza) + _floatOffsetG + pola_marginesy_przesuniecie_y - lewy
+                    _pageAnchorX = SettingsExporter.ColumnOffsets(kolumna, Strona_arkusza) + _gapShiftX + pola_marginesy_przesuniecie_x + SettingsExporter.RowGap - y1 - y1 + gorny
+                    _pageAnchorY = SettingsExporter.RowOffsets(wiersz, Strona_arkusza) + _gapShiftY + pola_marginesy_przesuniecie_y - lewy
                 End If
                 If plikiv = My.Resources.ResourceStrings.LocalizedTextPG Then
-                    _floatOffsetB = SettingsExporter.ColumnOffsets(kolumna, Strona_arkusza) + _floatOffsetF + pola_marginesy_przesuniecie_x + x + gorny
-                    _floatOffsetC = SettingsExporter.RowOffsets(wiersz, Strona_arkusza) + _floatOffsetG + pola_marginesy_przesuniecie_y - lewy
+                    _pageAnchorX = SettingsExporter.ColumnOffsets(kolumna, Strona_arkusza) + _gapShiftX + pola_marginesy_przesuniecie_x + x + gorny
+                    _pageAnchorY = SettingsExporter.RowOffsets(wiersz, Strona_arkusza) + _gapShiftY + pola_marginesy_przesuniecie_y - lewy
                 End If
                 If plikiv = My.Resources.ResourceStrings.LocalizedTextLD Then
-                    _floatOffsetB = SettingsExporter.ColumnOffsets(kolumna, Strona_arkusza) + _floatOffsetF + pola_marginesy_przesuniecie_x + SettingsExporter.RowGap - y1 - y1 + gorny
-                    _floatOffsetC = SettingsExporter.RowOffsets(wiersz, Strona_arkusza) + _floatOffsetG + pola_marginesy_przesuniecie_y + y - SettingsExporter.ColumnGap + x1 + x1 - lewy
+                    _pageAnchorX = SettingsExporter.ColumnOffsets(kolumna, Strona_arkusza) + _gapShiftX + pola_marginesy_przesuniecie_x + SettingsExporter.RowGap - y1 - y1 + gorny
+                    _pageAnchorY = SettingsExporter.RowOffsets(wiersz, Strona_arkusza) + _gapShiftY + pola_marginesy_przesuniecie_y + y - SettingsExporter.ColumnGap + x1 + x1 - lewy
                 End If
                 If plikiv = My.Resources.ResourceStrings.LocalizedTextPD Then
-                    _floatOffsetB = SettingsExporter.ColumnOffsets(kolumna, Strona_arkusza) + _floatOffsetF + pola_marginesy_przesuniecie_x + x + gorny
-                    _floatOffsetC = SettingsExporter.RowOffsets(wiersz, Strona_arkusza) + _floatOffsetG + pola_marginesy_przesuniecie_y + y - SettingsExporter.ColumnGap + x1 + x1 - lewy
+                    _pageAnchorX = SettingsExporter.ColumnOffsets(kolumna, Strona_arkusza) + _gapShiftX + pola_marginesy_przesuniecie_x + x + gorny
+                    _pageAnchorY = SettingsExporter.RowOffsets(wiersz, Strona_arkusza) + _gapShiftY + pola_marginesy_przesuniecie_y + y - SettingsExporter.ColumnGap + x1 + x1 - lewy
                 End If
             End If
             ' Settings margins are added before scaling, so they share the units of the arrays
             ' and offsets. Example: an offset of 100 and a margin of 10 with UnitScale 2 give 220.
-            _floatOffsetB = (_floatOffsetB + My.Settings.MarginesLewy) * SettingsExporter.UnitScale
-            _floatOffsetC = (_floatOffsetC + My.Settings.MarginesGorny) * SettingsExporter.UnitScale
+            _pageAnchorX = (_pageAnchorX + My.Settings.MarginesLewy) * SettingsExporter.UnitScale
+            _pageAnchorY = (_pageAnchorY + My.Settings.MarginesGorny) * SettingsExporter.UnitScale
 
 
             ' "WorkerShowPreview" routes to the automatic simulation region at the end; every
@@ -882,8 +882,8 @@ Namespace Prinera
                                 ' CSng parses with the current culture. A value without a colon
                                 ' makes arrlg(1) throw, which here lands in the Catch below.
                                 arrlg = ImpositionState.CellLabelGrid(kolumna, wiersz, Strona_arkusza).Split(":")
-                                _floatOffsetB += CSng(arrlg(0)) * SettingsExporter.UnitScale
-                                _floatOffsetC += CSng(arrlg(1)) * SettingsExporter.UnitScale
+                                _pageAnchorX += CSng(arrlg(0)) * SettingsExporter.UnitScale
+                                _pageAnchorY += CSng(arrlg(1)) * SettingsExporter.UnitScale
                             End If
                             ' The opened document is kept in pdfzbiorczy and reopened only when
                             ' the file name in tabela column 6 changes, so consecutive pages from
@@ -898,7 +898,7 @@ Namespace Prinera
                             ' Strona for an empty cell.
                             Dim ddpPage As PdfPage = pdfzbiorczy.GetPage(rotacja_str)
                             Dim ipaTest3 As _
-                               New ImportedPageArea(ddpPage, _floatOffsetB, _floatOffsetC, 1.0F)
+                               New ImportedPageArea(ddpPage, _pageAnchorX, _pageAnchorY, 1.0F)
 
                             ipaTest3.Contents.ClipLeft = (ImpositionState.DocumentWidthPt - lewy) * SettingsExporter.UnitScale
                             ipaTest3.Contents.ClipTop = (ImpositionState.PdfPageWidthPt - gorny) * SettingsExporter.UnitScale
@@ -947,11 +947,11 @@ Namespace Prinera
                                     End If
                                     Dim arrlg() As String
                                     arrlg = ImpositionState.CellLabelGrid(kolumna, wiersz, Strona_arkusza).Split(":")
-                                    _floatOffsetB += CSng(arrlg(0)) * SettingsExporter.UnitScale
-                                    _floatOffsetC += CSng(arrlg(1)) * SettingsExporter.UnitScale
+                                    _pageAnchorX += CSng(arrlg(0)) * SettingsExporter.UnitScale
+                                    _pageAnchorY += CSng(arrlg(1)) * SettingsExporter.UnitScale
                                 End If
 
-                                ipaTest3 = New ImportedPageArea(plik_pdf, rotacja_str, _floatOffsetB, _floatOffsetC, 1.0F)
+                                ipaTest3 = New ImportedPageArea(plik_pdf, rotacja_str, _pageAnchorX, _pageAnchorY, 1.0F)
                                 ipaTest3.Contents.ClipLeft = (ImpositionState.DocumentWidthPt - lewy) * SettingsExporter.UnitScale
                                 ipaTest3.Contents.ClipTop = (ImpositionState.PdfPageWidthPt - gorny) * SettingsExporter.UnitScale
                                 ipaTest3.Contents.ClipRight = (ImpositionState.DocumentHeightPt - prawy) * SettingsExporter.UnitScale
@@ -1002,11 +1002,11 @@ Namespace Prinera
                                 End If
                                 Dim arrlg() As String
                                 arrlg = ImpositionState.CellLabelGrid(kolumna, wiersz, Strona_arkusza).Split(":")
-                                _floatOffsetB += CSng(arrlg(0)) * SettingsExporter.UnitScale
-                                _floatOffsetC += CSng(arrlg(1)) * SettingsExporter.UnitScale
+                                _pageAnchorX += CSng(arrlg(0)) * SettingsExporter.UnitScale
+                                _pageAnchorY += CSng(arrlg(1)) * SettingsExporter.UnitScale
                             End If
 
-                            ipaTest3 = New ImportedPageArea(plik_pdf, rotacja_str, _floatOffsetB, _floatOffsetC, 1.0F)
+                            ipaTest3 = New ImportedPageArea(plik_pdf, rotacja_str, _pageAnchorX, _pageAnchorY, 1.0F)
                             ipaTest3.Contents.ClipLeft = (ImpositionState.DocumentWidthPt - lewy) * SettingsExporter.UnitScale
                             ipaTest3.Contents.ClipTop = (ImpositionState.PdfPageWidthPt - gorny) * SettingsExporter.UnitScale
                             ipaTest3.Contents.ClipRight = (ImpositionState.DocumentHeightPt - prawy) * SettingsExporter.UnitScale
@@ -1040,16 +1040,16 @@ Namespace Prinera
                         End If
                         Dim arrlg() As String
                         arrlg = ImpositionState.CellLabelGrid(kolumna, wiersz, Strona_arkusza).Split(":")
-                        _floatOffsetB += CSng(arrlg(0)) * SettingsExporter.UnitScale
-                        _floatOffsetC += CSng(arrlg(1)) * SettingsExporter.UnitScale
+                        _pageAnchorX += CSng(arrlg(0)) * SettingsExporter.UnitScale
+                        _pageAnchorY += CSng(arrlg(1)) * SettingsExporter.UnitScale
                     End If
                     ' A nonzero grid column 18 always imports page 1; zero uses the page number
                     ' from column 1. CInt throws on text that is not numeric.
                     If CInt(Form_Glowna.DGW_ListaPlikowI.Item(18, Strona - 1).Value) = 0 Then
-                        imp = New ImportedPageArea(plik_pdf, rotacja_str, _floatOffsetB, _floatOffsetC, 1.0F)
+                        imp = New ImportedPageArea(plik_pdf, rotacja_str, _pageAnchorX, _pageAnchorY, 1.0F)
                     End If
                     If CInt(Form_Glowna.DGW_ListaPlikowI.Item(18, Strona - 1).Value) <> 0 Then
-                        imp = New ImportedPageArea(plik_pdf, 1, _floatOffsetB, _floatOffsetC, 1.0F)
+                        imp = New ImportedPageArea(plik_pdf, 1, _pageAnchorX, _pageAnchorY, 1.0F)
                     End If
                     imp.Contents.ClipLeft = (ImpositionState.DocumentWidthPt - lewy) * SettingsExporter.UnitScale
                     imp.Contents.ClipTop = (ImpositionState.PdfPageWidthPt - gorny) * SettingsExporter.UnitScale

@@ -424,42 +424,42 @@ Partial Public Class Form_PasekWykonaj
         ' starts that far outside the cell.
         If OBR_PDF = 0 Then
             If str_opis = My.Resources.ResourceStrings.LocalizedTextCC Then
-                _floatOffsetB = ImportedPageWidth * (kolumna - 1) + _floatOffsetF +
+                _pageAnchorX = ImportedPageWidth * (kolumna - 1) + _gapShiftX +
                         WymuszonyMarginesLewy + (ImportedPageWidth - SettingsExporter.ColumnGap) / 2 + OtoczkaX -
                         (obramowanie_sz_lewe)
-                _floatOffsetC = (ImportedPageHeight * (wiersz - 1)) + _floatOffsetG +
+                _pageAnchorY = (ImportedPageHeight * (wiersz - 1)) + _gapShiftY +
                         WymuszonyMarginesGorny + (ImportedPageHeight - SettingsExporter.RowGap) / 2 + OtoczkaY -
                         (obramowanie_sz_gorne)
             End If
             If str_opis = My.Resources.ResourceStrings.LocalizedTextLG Then
-                _floatOffsetB = ImportedPageWidth * (kolumna - 1) + _floatOffsetF +
+                _pageAnchorX = ImportedPageWidth * (kolumna - 1) + _gapShiftX +
                         WymuszonyMarginesLewy -
                         (obramowanie_sz_lewe)
-                _floatOffsetC = (ImportedPageHeight * (wiersz - 1)) + _floatOffsetG +
+                _pageAnchorY = (ImportedPageHeight * (wiersz - 1)) + _gapShiftY +
                         WymuszonyMarginesGorny -
                         (obramowanie_sz_gorne)
             End If
             If str_opis = My.Resources.ResourceStrings.LocalizedTextPG Then
-                _floatOffsetB = ImportedPageWidth * (kolumna - 1) + _floatOffsetF +
+                _pageAnchorX = ImportedPageWidth * (kolumna - 1) + _gapShiftX +
                         WymuszonyMarginesLewy + ImportedPageWidth - SettingsExporter.ColumnGap + OtoczkaX + OtoczkaX -
                         (obramowanie_sz_lewe)
-                _floatOffsetC = (ImportedPageHeight * (wiersz - 1)) + _floatOffsetG +
+                _pageAnchorY = (ImportedPageHeight * (wiersz - 1)) + _gapShiftY +
                         WymuszonyMarginesGorny -
                         (obramowanie_sz_gorne)
             End If
             If str_opis = My.Resources.ResourceStrings.LocalizedTextLD Then
-                _floatOffsetB = ImportedPageWidth * (kolumna - 1) + _floatOffsetF +
+                _pageAnchorX = ImportedPageWidth * (kolumna - 1) + _gapShiftX +
                         WymuszonyMarginesLewy -
                         (obramowanie_sz_lewe)
-                _floatOffsetC = (ImportedPageHeight * (wiersz - 1)) + _floatOffsetG +
+                _pageAnchorY = (ImportedPageHeight * (wiersz - 1)) + _gapShiftY +
                         WymuszonyMarginesGorny + ImportedPageHeight - SettingsExporter.RowGap + OtoczkaY + OtoczkaY -
                         (obramowanie_sz_gorne)
             End If
             If str_opis = My.Resources.ResourceStrings.LocalizedTextPD Then
-                _floatOffsetB = ImportedPageWidth * (kolumna - 1) + _floatOffsetF +
+                _pageAnchorX = ImportedPageWidth * (kolumna - 1) + _gapShiftX +
                         WymuszonyMarginesLewy + ImportedPageWidth - SettingsExporter.ColumnGap + OtoczkaX + OtoczkaX -
                         (obramowanie_sz_lewe)
-                _floatOffsetC = (ImportedPageHeight * (wiersz - 1)) + _floatOffsetG +
+                _pageAnchorY = (ImportedPageHeight * (wiersz - 1)) + _gapShiftY +
                         WymuszonyMarginesGorny + ImportedPageHeight - SettingsExporter.RowGap + OtoczkaY + OtoczkaY -
                         (obramowanie_sz_gorne)
             End If
@@ -471,42 +471,42 @@ Partial Public Class Form_PasekWykonaj
         ' 216-wide page and OtoczkaX 3 that is 216 - 6 = 210 past the cell's left edge.
         If OBR_PDF = 180 Then
             If str_opis = My.Resources.ResourceStrings.LocalizedTextCC Then
-                _floatOffsetB = ImportedPageWidth * (kolumna - 1) + _floatOffsetF +
+                _pageAnchorX = ImportedPageWidth * (kolumna - 1) + _gapShiftX +
                         WymuszonyMarginesLewy + SettingsExporter.ColumnGap + (ImportedPageWidth - SettingsExporter.ColumnGap) / 2 - OtoczkaX +
                         (obramowanie_sz_lewe)
-                _floatOffsetC = (ImportedPageHeight * (wiersz - 1)) + _floatOffsetG +
+                _pageAnchorY = (ImportedPageHeight * (wiersz - 1)) + _gapShiftY +
                         WymuszonyMarginesGorny + SettingsExporter.RowGap + (ImportedPageHeight - SettingsExporter.RowGap) / 2 - OtoczkaY +
                         (obramowanie_sz_gorne)
             End If
             If str_opis = My.Resources.ResourceStrings.LocalizedTextLG Then
-                _floatOffsetB = ImportedPageWidth * (kolumna - 1) + _floatOffsetF +
+                _pageAnchorX = ImportedPageWidth * (kolumna - 1) + _gapShiftX +
                         WymuszonyMarginesLewy + SettingsExporter.ColumnGap - OtoczkaX - OtoczkaX +
                         (obramowanie_sz_lewe)
-                _floatOffsetC = (ImportedPageHeight * (wiersz - 1)) + _floatOffsetG +
+                _pageAnchorY = (ImportedPageHeight * (wiersz - 1)) + _gapShiftY +
                         WymuszonyMarginesGorny + SettingsExporter.RowGap - OtoczkaY - OtoczkaY +
                         (obramowanie_sz_gorne)
             End If
             If str_opis = My.Resources.ResourceStrings.LocalizedTextPG Then
-                _floatOffsetB = ImportedPageWidth * (kolumna - 1) + _floatOffsetF +
+                _pageAnchorX = ImportedPageWidth * (kolumna - 1) + _gapShiftX +
                         WymuszonyMarginesLewy + ImportedPageWidth +
                         (obramowanie_sz_lewe)
-                _floatOffsetC = (ImportedPageHeight * (wiersz - 1)) + _floatOffsetG +
+                _pageAnchorY = (ImportedPageHeight * (wiersz - 1)) + _gapShiftY +
                         WymuszonyMarginesGorny + SettingsExporter.RowGap - OtoczkaY - OtoczkaY +
                         (obramowanie_sz_gorne)
             End If
             If str_opis = My.Resources.ResourceStrings.LocalizedTextLD Then
-                _floatOffsetB = ImportedPageWidth * (kolumna - 1) + _floatOffsetF +
+                _pageAnchorX = ImportedPageWidth * (kolumna - 1) + _gapShiftX +
                         WymuszonyMarginesLewy + SettingsExporter.ColumnGap - OtoczkaX - OtoczkaX +
                         (obramowanie_sz_lewe)
-                _floatOffsetC = (ImportedPageHeight * (wiersz - 1)) + _floatOffsetG +
+                _pageAnchorY = (ImportedPageHeight * (wiersz - 1)) + _gapShiftY +
                         WymuszonyMarginesGorny + ImportedPageHeight +
                         (obramowanie_sz_gorne)
             End If
             If str_opis = My.Resources.ResourceStrings.LocalizedTextPD Then
-                _floatOffsetB = ImportedPageWidth * (kolumna - 1) + _floatOffsetF +
+                _pageAnchorX = ImportedPageWidth * (kolumna - 1) + _gapShiftX +
                         WymuszonyMarginesLewy + ImportedPageWidth +
                         (obramowanie_sz_lewe)
-                _floatOffsetC = (ImportedPageHeight * (wiersz - 1)) + _floatOffsetG +
+                _pageAnchorY = (ImportedPageHeight * (wiersz - 1)) + _gapShiftY +
                         WymuszonyMarginesGorny + ImportedPageHeight +
                         (obramowanie_sz_gorne)
             End If
@@ -518,42 +518,42 @@ Partial Public Class Form_PasekWykonaj
             ' and OtoczkaY therefore shift x, while the left frame and OtoczkaX shift y. The y
             ' position is measured from the far side, as at 180.
             If str_opis = My.Resources.ResourceStrings.LocalizedTextCC Then
-                _floatOffsetB = ImportedPageWidth * (kolumna - 1) + _floatOffsetF +
+                _pageAnchorX = ImportedPageWidth * (kolumna - 1) + _gapShiftX +
                         WymuszonyMarginesLewy + (ImportedPageWidth - SettingsExporter.RowGap) / 2 + OtoczkaY -
                         (obramowanie_sz_gorne)
-                _floatOffsetC = (ImportedPageHeight * (wiersz - 1)) + _floatOffsetG +
+                _pageAnchorY = (ImportedPageHeight * (wiersz - 1)) + _gapShiftY +
                         WymuszonyMarginesGorny + SettingsExporter.ColumnGap + (ImportedPageHeight - SettingsExporter.ColumnGap) / 2 - OtoczkaX +
                         (obramowanie_sz_lewe)
             End If
             If str_opis = My.Resources.ResourceStrings.LocalizedTextLG Then
-                _floatOffsetB = ImportedPageWidth * (kolumna - 1) + _floatOffsetF +
+                _pageAnchorX = ImportedPageWidth * (kolumna - 1) + _gapShiftX +
                         WymuszonyMarginesLewy - (obramowanie_sz_gorne)
-                _floatOffsetC = (ImportedPageHeight * (wiersz - 1)) + _floatOffsetG +
+                _pageAnchorY = (ImportedPageHeight * (wiersz - 1)) + _gapShiftY +
                         WymuszonyMarginesGorny + SettingsExporter.ColumnGap - OtoczkaX - OtoczkaX +
                         (obramowanie_sz_lewe)
             End If
             If str_opis = My.Resources.ResourceStrings.LocalizedTextPG Then
-                _floatOffsetB = ImportedPageWidth * (kolumna - 1) + _floatOffsetF +
+                _pageAnchorX = ImportedPageWidth * (kolumna - 1) + _gapShiftX +
                         WymuszonyMarginesLewy + ImportedPageWidth - SettingsExporter.RowGap + OtoczkaY + OtoczkaY -
                         (obramowanie_sz_gorne)
-                _floatOffsetC = (ImportedPageHeight * (wiersz - 1)) + _floatOffsetG +
+                _pageAnchorY = (ImportedPageHeight * (wiersz - 1)) + _gapShiftY +
                         WymuszonyMarginesGorny + SettingsExporter.ColumnGap - OtoczkaX - OtoczkaX +
                         (obramowanie_sz_lewe)
             End If
             If str_opis = My.Resources.ResourceStrings.LocalizedTextLD Then
-                _floatOffsetB = ImportedPageWidth * (kolumna - 1) + _floatOffsetF +
+                _pageAnchorX = ImportedPageWidth * (kolumna - 1) + _gapShiftX +
                         ImpositionState.CropOffsetLeft -
                         (obramowanie_sz_gorne)
-                _floatOffsetC = (ImportedPageHeight * (wiersz - 1)) + _floatOffsetG +
+                _pageAnchorY = (ImportedPageHeight * (wiersz - 1)) + _gapShiftY +
                         WymuszonyMarginesGorny + ImportedPageHeight +
                         (obramowanie_sz_lewe)
             End If
             If str_opis = My.Resources.ResourceStrings.LocalizedTextPD Then
 
-                _floatOffsetB = ImportedPageWidth * (kolumna - 1) + _floatOffsetF +
+                _pageAnchorX = ImportedPageWidth * (kolumna - 1) + _gapShiftX +
                         WymuszonyMarginesLewy + ImportedPageWidth - SettingsExporter.RowGap + OtoczkaY + OtoczkaY -
                         (obramowanie_sz_gorne)
-                _floatOffsetC = (ImportedPageHeight * (wiersz - 1)) + _floatOffsetG +
+                _pageAnchorY = (ImportedPageHeight * (wiersz - 1)) + _gapShiftY +
                         WymuszonyMarginesGorny + ImportedPageHeight +
                         (obramowanie_sz_lewe)
             End If
@@ -564,42 +564,42 @@ Partial Public Class Form_PasekWykonaj
             ' At 90 degrees the axes swap the same way, but x is measured from the far side
             ' (RowGap added, OtoczkaY and top frame reversed) and y from the near side.
             If str_opis = My.Resources.ResourceStrings.LocalizedTextCC Then
-                _floatOffsetB = ImportedPageWidth * (kolumna - 1) + _floatOffsetF +
+                _pageAnchorX = ImportedPageWidth * (kolumna - 1) + _gapShiftX +
                         WymuszonyMarginesLewy + SettingsExporter.RowGap + (ImportedPageWidth - SettingsExporter.RowGap) / 2 - OtoczkaY +
                         (obramowanie_sz_gorne)
-                _floatOffsetC = (ImportedPageHeight * (wiersz - 1)) + _floatOffsetG +
+                _pageAnchorY = (ImportedPageHeight * (wiersz - 1)) + _gapShiftY +
                         WymuszonyMarginesGorny + (ImportedPageHeight - SettingsExporter.ColumnGap) / 2 + OtoczkaX -
                         (obramowanie_sz_lewe)
             End If
             If str_opis = My.Resources.ResourceStrings.LocalizedTextLG Then
-                _floatOffsetB = ImportedPageWidth * (kolumna - 1) + _floatOffsetF +
+                _pageAnchorX = ImportedPageWidth * (kolumna - 1) + _gapShiftX +
                         WymuszonyMarginesLewy + SettingsExporter.RowGap - OtoczkaY - OtoczkaY +
                         (obramowanie_sz_gorne)
-                _floatOffsetC = (ImportedPageHeight * (wiersz - 1)) + _floatOffsetG +
+                _pageAnchorY = (ImportedPageHeight * (wiersz - 1)) + _gapShiftY +
                         WymuszonyMarginesGorny -
                         (obramowanie_sz_lewe)
             End If
             If str_opis = My.Resources.ResourceStrings.LocalizedTextPG Then
-                _floatOffsetB = ImportedPageWidth * (kolumna - 1) + _floatOffsetF +
+                _pageAnchorX = ImportedPageWidth * (kolumna - 1) + _gapShiftX +
                         WymuszonyMarginesLewy + ImportedPageWidth +
                         (obramowanie_sz_gorne)
-                _floatOffsetC = (ImportedPageHeight * (wiersz - 1)) + _floatOffsetG +
+                _pageAnchorY = (ImportedPageHeight * (wiersz - 1)) + _gapShiftY +
                         WymuszonyMarginesGorny -
                         (obramowanie_sz_lewe)
             End If
             If str_opis = My.Resources.ResourceStrings.LocalizedTextLD Then
-                _floatOffsetB = ImportedPageWidth * (kolumna - 1) + _floatOffsetF +
+                _pageAnchorX = ImportedPageWidth * (kolumna - 1) + _gapShiftX +
                         WymuszonyMarginesLewy + SettingsExporter.RowGap - OtoczkaY - OtoczkaY +
                         (obramowanie_sz_gorne)
-                _floatOffsetC = (ImportedPageHeight * (wiersz - 1)) + _floatOffsetG +
+                _pageAnchorY = (ImportedPageHeight * (wiersz - 1)) + _gapShiftY +
                         WymuszonyMarginesGorny + ImportedPageHeight - SettingsExporter.ColumnGap + OtoczkaX + OtoczkaX -
                         (obramowanie_sz_lewe)
             End If
             If str_opis = My.Resources.ResourceStrings.LocalizedTextPD Then
-                _floatOffsetB = ImportedPageWidth * (kolumna - 1) + _floatOffsetF +
+                _pageAnchorX = ImportedPageWidth * (kolumna - 1) + _gapShiftX +
                         WymuszonyMarginesLewy + ImportedPageWidth +
                         (obramowanie_sz_gorne)
-                _floatOffsetC = (ImportedPageHeight * (wiersz - 1)) + _floatOffsetG +
+                _pageAnchorY = (ImportedPageHeight * (wiersz - 1)) + _gapShiftY +
                         WymuszonyMarginesGorny + ImportedPageHeight - SettingsExporter.ColumnGap + OtoczkaX + OtoczkaX -
                         (obramowanie_sz_lewe)
             End If
@@ -607,16 +607,16 @@ Partial Public Class Form_PasekWykonaj
 
 
         'pokazuj obrys palet wydruku
-        _floatOffsetB = (_floatOffsetB + My.Settings.MarginesLewy) * SettingsExporter.UnitScale
-        _floatOffsetC = (_floatOffsetC + My.Settings.MarginesGorny) * SettingsExporter.UnitScale
+        _pageAnchorX = (_pageAnchorX + My.Settings.MarginesLewy) * SettingsExporter.UnitScale
+        _pageAnchorY = (_pageAnchorY + My.Settings.MarginesGorny) * SettingsExporter.UnitScale
 
         'pokaz numery stron
-        _floatOffsetD = ImportedPageWidth * (kolumna - 1) + _floatOffsetF + WymuszonyMarginesLewy - obramowanie_sz_lewe
-        _floatOffsetE = ImportedPageHeight * (wiersz - 1) + _floatOffsetG + WymuszonyMarginesGorny - obramowanie_sz_gorne
+        _cellOriginX = ImportedPageWidth * (kolumna - 1) + _gapShiftX + WymuszonyMarginesLewy - obramowanie_sz_lewe
+        _cellOriginY = ImportedPageHeight * (wiersz - 1) + _gapShiftY + WymuszonyMarginesGorny - obramowanie_sz_gorne
 
         'pokaz numery stron
-        _floatOffsetD = (_floatOffsetD + My.Settings.MarginesLewy) * SettingsExporter.UnitScale
-        _floatOffsetE = (_floatOffsetE + My.Settings.MarginesGorny) * SettingsExporter.UnitScale
+        _cellOriginX = (_cellOriginX + My.Settings.MarginesLewy) * SettingsExporter.UnitScale
+        _cellOriginY = (_cellOriginY + My.Settings.MarginesGorny) * SettingsExporter.UnitScale
 
         'na_podstawie znacznikow ciecia oblicz wydruk_pdf
         If SettingsExporter.ErrorLevelSetting = StringTable.StringTable.LookupString(25860) Then
@@ -637,13 +637,13 @@ Partial Public Class Form_PasekWykonaj
                                 Directory.CreateDirectory(SettingsExporter.BasePath & StringTable.StringTable.LookupString(73234))
                             End If
                             If File.Exists(SettingsExporter.BasePath & StringTable.StringTable.LookupString(68246) & Form_Glowna.DGW_ListaPlikowI(0, Strona - 1).Value & ".pdf") Then
-                                iap = New ImportedPageArea(SettingsExporter.BasePath & StringTable.StringTable.LookupString(68246) & Form_Glowna.DGW_ListaPlikowI(0, Strona - 1).Value & ".pdf", 1, _floatOffsetB, _floatOffsetC, 1)
+                                iap = New ImportedPageArea(SettingsExporter.BasePath & StringTable.StringTable.LookupString(68246) & Form_Glowna.DGW_ListaPlikowI(0, Strona - 1).Value & ".pdf", 1, _pageAnchorX, _pageAnchorY, 1)
                             Else
                                 Dim plik_wyjsciowy As String = DodajZnacznikiCiecia(plik_pdf, strona_PDF, Form_Glowna.DGW_ListaPlikowI(0, Strona - 1).Value)
                                 ' An empty name from DodajZnacznikiCiecia selects the page's row
                                 ' and closes the form.
                                 If plik_wyjsciowy <> "" Then
-                                    iap = New ImportedPageArea(plik_wyjsciowy, 1, _floatOffsetB, _floatOffsetC, 1)
+                                    iap = New ImportedPageArea(plik_wyjsciowy, 1, _pageAnchorX, _pageAnchorY, 1)
                                 Else
                                     Form_Glowna.DGW_ListaPlikowI.ClearSelection()
                                     Form_Glowna.DGW_ListaPlikowI.Rows(Strona - 1).Selected = True
@@ -689,7 +689,7 @@ Partial Public Class Form_PasekWykonaj
                     Dim iap As ImportedPageArea = Nothing
                     If Strona <> 0 And plik_pdf <> "" And File.Exists(plik_pdf) Then
                         Try
-                            iap = New ImportedPageArea(plik_pdf, strona_PDF, _floatOffsetB, _floatOffsetC, 1)
+                            iap = New ImportedPageArea(plik_pdf, strona_PDF, _pageAnchorX, _pageAnchorY, 1)
                             iap.Contents.ClipLeft = (ImpositionState.DocumentWidthPt - obramowanie_sz_lewe) * SettingsExporter.UnitScale
                             iap.Contents.ClipTop = (ImpositionState.PdfPageWidthPt - obramowanie_sz_gorne) * SettingsExporter.UnitScale
                             iap.Contents.ClipRight = (ImpositionState.DocumentHeightPt - obramowanie_sz_prawe) * SettingsExporter.UnitScale
@@ -724,7 +724,7 @@ Partial Public Class Form_PasekWykonaj
                 If Form_Glowna.btn_PreviewTrueI.Checked = True Then
                     If Strona <> 0 And plik_pdf <> "" And File.Exists(plik_pdf) Then
                         Try
-                            iap = New ImportedPageArea(plik_pdf, strona_PDF, _floatOffsetB, _floatOffsetC, 1)
+                            iap = New ImportedPageArea(plik_pdf, strona_PDF, _pageAnchorX, _pageAnchorY, 1)
                             iap.Contents.ClipLeft = (ImpositionState.DocumentWidthPt - obramowanie_sz_lewe) * SettingsExporter.UnitScale
                             iap.Contents.ClipTop = (ImpositionState.PdfPageWidthPt - obramowanie_sz_gorne) * SettingsExporter.UnitScale
                             iap.Contents.ClipRight = (ImpositionState.DocumentHeightPt - obramowanie_sz_prawe) * SettingsExporter.UnitScale
@@ -760,7 +760,7 @@ Partial Public Class Form_PasekWykonaj
                 ' the caller.
                 If Form_Glowna.btn_PreviewTrueI.Checked = False Then
                     If Strona <> 0 And plik_pdf <> "" And File.Exists(plik_pdf) Then
-                        iap = New ImportedPageArea(plik_pdf, strona_PDF, _floatOffsetB, _floatOffsetC, 1)
+                        iap = New ImportedPageArea(plik_pdf, strona_PDF, _pageAnchorX, _pageAnchorY, 1)
                         iap.Contents.ClipLeft = (ImpositionState.DocumentWidthPt - obramowanie_sz_lewe) * SettingsExporter.UnitScale
                         iap.Contents.ClipTop = (ImpositionState.PdfPageWidthPt - obramowanie_sz_gorne) * SettingsExporter.UnitScale
                         iap.Contents.ClipRight = (ImpositionState.DocumentHeightPt - obramowanie_sz_prawe) * SettingsExporter.UnitScale
@@ -787,7 +787,7 @@ Partial Public Class Form_PasekWykonaj
         If SettingsExporter.ErrorLevelSetting = StringTable.StringTable.LookupString(111748) Then
             Dim iap As ImportedPageArea = Nothing
             If Strona <> 0 And plik_pdf <> "" And File.Exists(plik_pdf) Then
-                iap = New ImportedPageArea(plik_pdf, strona_PDF, _floatOffsetB, _floatOffsetC, 1)
+                iap = New ImportedPageArea(plik_pdf, strona_PDF, _pageAnchorX, _pageAnchorY, 1)
                 iap.Contents.ClipLeft = (ImpositionState.DocumentWidthPt - obramowanie_sz_lewe) * SettingsExporter.UnitScale
                 iap.Contents.ClipTop = (ImpositionState.PdfPageWidthPt - obramowanie_sz_gorne) * SettingsExporter.UnitScale
                 iap.Contents.ClipRight = (ImpositionState.DocumentHeightPt - obramowanie_sz_prawe) * SettingsExporter.UnitScale

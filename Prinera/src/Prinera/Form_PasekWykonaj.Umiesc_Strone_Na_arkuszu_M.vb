@@ -33,8 +33,8 @@ Partial Public Class Form_PasekWykonaj
         Dim obrot_zapas As Integer = 0
 
         ' obrot is reduced only once, so 360 to 719 map into 0 to 359. Only 0, 90, 180 and 270
-        ' have margin and placement branches. Any other angle leaves _floatOffsetB and
-        ' _floatOffsetC as the previous call set them.
+        ' have margin and placement branches. Any other angle leaves _pageAnchorX and
+        ' _pageAnchorY as the previous call set them.
         If obrot >= 360 Then
             obrot -= 360
         End If
@@ -534,52 +534,52 @@ Partial Public Class Form_PasekWykonaj
         End If
 
 
-        ' Before scaling, the position is the grid step plus _floatOffsetF/G and the sheet
+        ' Before scaling, the position is the grid step plus _gapShiftX/Y and the sheet
         ' offsets, plus the centring term and the overflow shift, minus the outer margin. The
         ' margins from My.Settings are then added and the sum is multiplied by UnitScale, so
         ' everything before that step is in sheet units.
         If obrot = 0 Then
-            _floatOffsetB = Strona_x_zapas * (kolumna - 1) + _floatOffsetF + arkusz_x + (Strona_x_zapas - SettingsExporter.ColumnGap) / 2 + przesuniecie_KD - dodatek_lewy
-            _floatOffsetC = Strona_y_zapas * (wiersz - 1) + _floatOffsetG + arkusz_y + (Strona_y_zapas - SettingsExporter.RowGap) / 2 + przesuniecie_KN - dodatek_gora
-            _floatOffsetB = (_floatOffsetB + My.Settings.MarginesLewy) * SettingsExporter.UnitScale
-            _floatOffsetC = (_floatOffsetC + My.Settings.MarginesGorny) * SettingsExporter.UnitScale
+            _pageAnchorX = Strona_x_zapas * (kolumna - 1) + _gapShiftX + arkusz_x + (Strona_x_zapas - SettingsExporter.ColumnGap) / 2 + przesuniecie_KD - dodatek_lewy
+            _pageAnchorY = Strona_y_zapas * (wiersz - 1) + _gapShiftY + arkusz_y + (Strona_y_zapas - SettingsExporter.RowGap) / 2 + przesuniecie_KN - dodatek_gora
+            _pageAnchorX = (_pageAnchorX + My.Settings.MarginesLewy) * SettingsExporter.UnitScale
+            _pageAnchorY = (_pageAnchorY + My.Settings.MarginesGorny) * SettingsExporter.UnitScale
         End If
 
         ' With 180 the anchor moves by the full gap to the far corner of the footprint. The
         ' overflow shift and the outer margin change sign because the page's left and top now face
         ' right and down.
         If obrot = 180 Then
-            _floatOffsetB = Strona_x_zapas * (kolumna - 1) + _floatOffsetF + arkusz_x + SettingsExporter.ColumnGap + (Strona_x_zapas - SettingsExporter.ColumnGap) / 2 - przesuniecie_KD + dodatek_lewy
-            _floatOffsetC = Strona_y_zapas * (wiersz - 1) + _floatOffsetG + arkusz_y + SettingsExporter.RowGap + (Strona_y_zapas - SettingsExporter.RowGap) / 2 - przesuniecie_KN + dodatek_gora
-            _floatOffsetB = (_floatOffsetB + My.Settings.MarginesLewy) * SettingsExporter.UnitScale
-            _floatOffsetC = (_floatOffsetC + My.Settings.MarginesGorny) * SettingsExporter.UnitScale
+            _pageAnchorX = Strona_x_zapas * (kolumna - 1) + _gapShiftX + arkusz_x + SettingsExporter.ColumnGap + (Strona_x_zapas - SettingsExporter.ColumnGap) / 2 - przesuniecie_KD + dodatek_lewy
+            _pageAnchorY = Strona_y_zapas * (wiersz - 1) + _gapShiftY + arkusz_y + SettingsExporter.RowGap + (Strona_y_zapas - SettingsExporter.RowGap) / 2 - przesuniecie_KN + dodatek_gora
+            _pageAnchorX = (_pageAnchorX + My.Settings.MarginesLewy) * SettingsExporter.UnitScale
+            _pageAnchorY = (_pageAnchorY + My.Settings.MarginesGorny) * SettingsExporter.UnitScale
         End If
 
         ' For 270, X uses RowGap, KN and the top margin. Y takes the full ColumnGap as the anchor
         ' shift, together with the left margin.
         If obrot = 270 Then
-            _floatOffsetB = Strona_x_zapas * (kolumna - 1) + _floatOffsetF + arkusz_x + (Strona_x_zapas - SettingsExporter.RowGap) / 2 + przesuniecie_KN - dodatek_gora
-            _floatOffsetC = Strona_y_zapas * (wiersz - 1) + _floatOffsetG + arkusz_y + SettingsExporter.ColumnGap + (Strona_y_zapas - SettingsExporter.ColumnGap) / 2 - przesuniecie_KD + dodatek_lewy
-            _floatOffsetB = (_floatOffsetB + My.Settings.MarginesLewy) * SettingsExporter.UnitScale
-            _floatOffsetC = (_floatOffsetC + My.Settings.MarginesGorny) * SettingsExporter.UnitScale
+            _pageAnchorX = Strona_x_zapas * (kolumna - 1) + _gapShiftX + arkusz_x + (Strona_x_zapas - SettingsExporter.RowGap) / 2 + przesuniecie_KN - dodatek_gora
+            _pageAnchorY = Strona_y_zapas * (wiersz - 1) + _gapShiftY + arkusz_y + SettingsExporter.ColumnGap + (Strona_y_zapas - SettingsExporter.ColumnGap) / 2 - przesuniecie_KD + dodatek_lewy
+            _pageAnchorX = (_pageAnchorX + My.Settings.MarginesLewy) * SettingsExporter.UnitScale
+            _pageAnchorY = (_pageAnchorY + My.Settings.MarginesGorny) * SettingsExporter.UnitScale
         End If
 
         ' For 90, X takes the full RowGap as the anchor shift. Y uses ColumnGap, KD and the left
         ' margin.
         If obrot = 90 Then
-            _floatOffsetB = Strona_x_zapas * (kolumna - 1) + _floatOffsetF + arkusz_x + SettingsExporter.RowGap + (Strona_x_zapas - SettingsExporter.RowGap) / 2 - przesuniecie_KN + dodatek_gora
-            _floatOffsetC = Strona_y_zapas * (wiersz - 1) + _floatOffsetG + arkusz_y + (Strona_y_zapas - SettingsExporter.ColumnGap) / 2 + przesuniecie_KD - dodatek_lewy
-            _floatOffsetB = (_floatOffsetB + My.Settings.MarginesLewy) * SettingsExporter.UnitScale
-            _floatOffsetC = (_floatOffsetC + My.Settings.MarginesGorny) * SettingsExporter.UnitScale
+            _pageAnchorX = Strona_x_zapas * (kolumna - 1) + _gapShiftX + arkusz_x + SettingsExporter.RowGap + (Strona_x_zapas - SettingsExporter.RowGap) / 2 - przesuniecie_KN + dodatek_gora
+            _pageAnchorY = Strona_y_zapas * (wiersz - 1) + _gapShiftY + arkusz_y + (Strona_y_zapas - SettingsExporter.ColumnGap) / 2 + przesuniecie_KD - dodatek_lewy
+            _pageAnchorX = (_pageAnchorX + My.Settings.MarginesLewy) * SettingsExporter.UnitScale
+            _pageAnchorY = (_pageAnchorY + My.Settings.MarginesGorny) * SettingsExporter.UnitScale
         End If
 
 
         ' This is the cell origin with only the outer margin applied. It has no centring, overflow
         ' shift or rotation anchor.
-        _floatOffsetD = Strona_x_zapas * (kolumna - 1) + _floatOffsetF + arkusz_x - dodatek_lewy
-        _floatOffsetE = Strona_y_zapas * (wiersz - 1) + _floatOffsetG + arkusz_y - dodatek_gora
-        _floatOffsetD = (_floatOffsetD + My.Settings.MarginesLewy) * SettingsExporter.UnitScale
-        _floatOffsetE = (_floatOffsetE + My.Settings.MarginesGorny) * SettingsExporter.UnitScale
+        _cellOriginX = Strona_x_zapas * (kolumna - 1) + _gapShiftX + arkusz_x - dodatek_lewy
+        _cellOriginY = Strona_y_zapas * (wiersz - 1) + _gapShiftY + arkusz_y - dodatek_gora
+        _cellOriginX = (_cellOriginX + My.Settings.MarginesLewy) * SettingsExporter.UnitScale
+        _cellOriginY = (_cellOriginY + My.Settings.MarginesGorny) * SettingsExporter.UnitScale
 
 
         ' MarginesClip is added after the UnitScale multiplication below, so it is taken in output
@@ -610,7 +610,7 @@ Partial Public Class Form_PasekWykonaj
 
 
 
-                        Dim I As New ceTe.DynamicPDF.Merger.ImportedPageArea(Wybrana_strona_pdfzbiorczy, _floatOffsetB, _floatOffsetC, 1)
+                        Dim I As New ceTe.DynamicPDF.Merger.ImportedPageArea(Wybrana_strona_pdfzbiorczy, _pageAnchorX, _pageAnchorY, 1)
 
 
                         ' The parity of the source page number Ilosc_stron decides the side, not
@@ -644,42 +644,42 @@ Partial Public Class Form_PasekWykonaj
                                     ' edge.
                                     If obrot = 0 Then
                                         If Strona Mod 2 = 0 Then
-                                            _floatOffsetB += przesuniecie_redukcja
+                                            _pageAnchorX += przesuniecie_redukcja
                                         End If
                                         If Strona Mod 2 = 1 Then
-                                            _floatOffsetB = _floatOffsetB
+                                            _pageAnchorX = _pageAnchorX
                                         End If
                                     End If
                                     If obrot = 180 Then
                                         If Strona Mod 2 = 0 Then
-                                            _floatOffsetB -= przesuniecie_redukcja
+                                            _pageAnchorX -= przesuniecie_redukcja
                                         End If
                                         If Strona Mod 2 = 1 Then
-                                            _floatOffsetB = _floatOffsetB
+                                            _pageAnchorX = _pageAnchorX
                                         End If
                                     End If
 
                                     If obrot = 270 Then
                                         If Strona Mod 2 = 0 Then
-                                            _floatOffsetC -= przesuniecie_redukcja
+                                            _pageAnchorY -= przesuniecie_redukcja
                                         End If
                                         If Strona Mod 2 = 1 Then
-                                            _floatOffsetC = _floatOffsetC
+                                            _pageAnchorY = _pageAnchorY
                                         End If
                                     End If
                                     If obrot = 90 Then
                                         If Strona Mod 2 = 0 Then
-                                            _floatOffsetC += przesuniecie_redukcja
+                                            _pageAnchorY += przesuniecie_redukcja
                                         End If
                                         If Strona Mod 2 = 1 Then
-                                            _floatOffsetC = _floatOffsetC
+                                            _pageAnchorY = _pageAnchorY
                                         End If
                                     End If
 
                                     ' These must be written back because the area was built with
                                     ' the offsets as they were before the shift.
-                                    I.X = _floatOffsetB
-                                    I.Y = _floatOffsetC
+                                    I.X = _pageAnchorX
+                                    I.Y = _pageAnchorY
                                 End If
                             End If
                         End If
@@ -734,7 +734,7 @@ Partial Public Class Form_PasekWykonaj
                     If Strona <> 0 And plik_pdf <> "" And System.IO.File.Exists(plik_pdf) Then
                         Try
 
-                            pdfGranulat_z = New ceTe.DynamicPDF.Merger.ImportedPageArea(plik_pdf, Ilosc_stron, _floatOffsetB, _floatOffsetC, 1)
+                            pdfGranulat_z = New ceTe.DynamicPDF.Merger.ImportedPageArea(plik_pdf, Ilosc_stron, _pageAnchorX, _pageAnchorY, 1)
 
 
                             If Ilosc_stron Mod 2 = 0 Then
@@ -758,40 +758,40 @@ Partial Public Class Form_PasekWykonaj
                                         Dim przesuniecie_redukcja As Single = Oryginalna_szerokosc - pdfGranulat_z.Width
                                         If obrot = 0 Then
                                             If Strona Mod 2 = 0 Then
-                                                _floatOffsetB += przesuniecie_redukcja
+                                                _pageAnchorX += przesuniecie_redukcja
                                             End If
                                             If Strona Mod 2 = 1 Then
-                                                _floatOffsetB = _floatOffsetB
+                                                _pageAnchorX = _pageAnchorX
                                             End If
                                         End If
                                         If obrot = 180 Then
                                             If Strona Mod 2 = 0 Then
-                                                _floatOffsetB -= przesuniecie_redukcja
+                                                _pageAnchorX -= przesuniecie_redukcja
                                             End If
                                             If Strona Mod 2 = 1 Then
-                                                _floatOffsetB = _floatOffsetB
+                                                _pageAnchorX = _pageAnchorX
                                             End If
                                         End If
 
                                         If obrot = 270 Then
                                             If Strona Mod 2 = 0 Then
-                                                _floatOffsetC -= przesuniecie_redukcja
+                                                _pageAnchorY -= przesuniecie_redukcja
                                             End If
                                             If Strona Mod 2 = 1 Then
-                                                _floatOffsetC = _floatOffsetC
+                                                _pageAnchorY = _pageAnchorY
                                             End If
                                         End If
                                         If obrot = 90 Then
                                             If Strona Mod 2 = 0 Then
-                                                _floatOffsetC += przesuniecie_redukcja
+                                                _pageAnchorY += przesuniecie_redukcja
                                             End If
                                             If Strona Mod 2 = 1 Then
-                                                _floatOffsetC = _floatOffsetC
+                                                _pageAnchorY = _pageAnchorY
                                             End If
                                         End If
 
-                                        pdfGranulat_z.X = _floatOffsetB
-                                        pdfGranulat_z.Y = _floatOffsetC
+                                        pdfGranulat_z.X = _pageAnchorX
+                                        pdfGranulat_z.Y = _pageAnchorY
 
                                     End If
 
@@ -835,11 +835,11 @@ Partial Public Class Form_PasekWykonaj
                     If Strona <> 0 And plik_pdf <> "" And System.IO.File.Exists(plik_pdf) Then
 
                         If CInt(My.Forms.Form_Glowna.DGW_ListaPlikowM.Item(18, Strona - 1).Value) = 0 Then
-                            pdfGranulat_z = New ceTe.DynamicPDF.Merger.ImportedPageArea(plik_pdf, Ilosc_stron, _floatOffsetB, _floatOffsetC, 1)
+                            pdfGranulat_z = New ceTe.DynamicPDF.Merger.ImportedPageArea(plik_pdf, Ilosc_stron, _pageAnchorX, _pageAnchorY, 1)
                         End If
 
                         If CInt(My.Forms.Form_Glowna.DGW_ListaPlikowM.Item(18, Strona - 1).Value) <> 0 Then
-                            pdfGranulat_z = New ceTe.DynamicPDF.Merger.ImportedPageArea(plik_pdf, 1, _floatOffsetB, _floatOffsetC, 1)
+                            pdfGranulat_z = New ceTe.DynamicPDF.Merger.ImportedPageArea(plik_pdf, 1, _pageAnchorX, _pageAnchorY, 1)
                         End If
 
                         ' The clip side still follows Ilosc_stron even when page 1 was imported.
@@ -863,40 +863,40 @@ Partial Public Class Form_PasekWykonaj
                                     Dim przesuniecie_redukcja As Single = Oryginalna_szerokosc - pdfGranulat_z.Width
                                     If obrot = 0 Then
                                         If Strona Mod 2 = 0 Then
-                                            _floatOffsetB += przesuniecie_redukcja
+                                            _pageAnchorX += przesuniecie_redukcja
                                         End If
                                         If Strona Mod 2 = 1 Then
-                                            _floatOffsetB = _floatOffsetB
+                                            _pageAnchorX = _pageAnchorX
                                         End If
                                     End If
                                     If obrot = 180 Then
                                         If Strona Mod 2 = 0 Then
-                                            _floatOffsetB -= przesuniecie_redukcja
+                                            _pageAnchorX -= przesuniecie_redukcja
                                         End If
                                         If Strona Mod 2 = 1 Then
-                                            _floatOffsetB = _floatOffsetB
+                                            _pageAnchorX = _pageAnchorX
                                         End If
                                     End If
 
                                     If obrot = 270 Then
                                         If Strona Mod 2 = 0 Then
-                                            _floatOffsetC -= przesuniecie_redukcja
+                                            _pageAnchorY -= przesuniecie_redukcja
                                         End If
                                         If Strona Mod 2 = 1 Then
-                                            _floatOffsetC = _floatOffsetC
+                                            _pageAnchorY = _pageAnchorY
                                         End If
                                     End If
                                     If obrot = 90 Then
                                         If Strona Mod 2 = 0 Then
-                                            _floatOffsetC += przesuniecie_redukcja
+                                            _pageAnchorY += przesuniecie_redukcja
                                         End If
                                         If Strona Mod 2 = 1 Then
-                                            _floatOffsetC = _floatOffsetC
+                                            _pageAnchorY = _pageAnchorY
                                         End If
                                     End If
 
-                                    pdfGranulat_z.X = _floatOffsetB
-                                    pdfGranulat_z.Y = _floatOffsetC
+                                    pdfGranulat_z.X = _pageAnchorX
+                                    pdfGranulat_z.Y = _pageAnchorY
 
                                 End If
 
@@ -943,7 +943,7 @@ Partial Public Class Form_PasekWykonaj
             End If
 
             If Strona <> 0 And plik_pdf <> "" And System.IO.File.Exists(plik_pdf) Then
-                pdfGranulat_z = New ceTe.DynamicPDF.Merger.ImportedPageArea(plik_pdf, 1, _floatOffsetB, _floatOffsetC, 1)
+                pdfGranulat_z = New ceTe.DynamicPDF.Merger.ImportedPageArea(plik_pdf, 1, _pageAnchorX, _pageAnchorY, 1)
                 ' The reduction is repeated in both parity branches, so it applies to every page.
                 If Ilosc_stron Mod 2 = 0 Then
                     pdfGranulat_z.Contents.ClipLeft = (ImpositionState.DocumentWidthPt - dodatek_lewy) * SettingsExporter.UnitScale - MarginesClip

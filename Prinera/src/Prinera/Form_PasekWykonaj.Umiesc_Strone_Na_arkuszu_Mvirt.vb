@@ -21,7 +21,7 @@ Partial Public Class Form_PasekWykonaj
         Dim obrot2 As Integer = 0
 
         ' This subtracts only once: 450 becomes 90, but 720 stays out of range. The checks below
-        ' match only 0, 90, 180 and 270. For any other value, _floatOffsetB and _floatOffsetC keep
+        ' match only 0, 90, 180 and 270. For any other value, _pageAnchorX and _pageAnchorY keep
         ' whatever they held before.
         If obrot >= 360 Then obrot = obrot - 360
 
@@ -423,14 +423,14 @@ Partial Public Class Form_PasekWykonaj
 
             ' The offset is the cell origin plus centering, the surplus shift and the safety
             ' margin. For example, StronaSZ_m 220, kolumna 2, marginesGx1 10, ColumnGap 216, with
-            ' _floatOffsetF and the rest at 0, gives 220 + 10 + 2 = 232.
-            _floatOffsetB = StronaSZ_m * (kolumna - 1) + _floatOffsetF + marginesGx1 + (StronaSZ_m - SettingsExporter.ColumnGap) / 2 + sSGr_IX - odlMargBezPi
-            _floatOffsetC = StronaWY_m * (wiersz - 1) + _floatOffsetG + marginesGy1 + (StronaWY_m - SettingsExporter.RowGap) / 2 + sSGp_IY - odlPiWelg
+            ' _gapShiftX and the rest at 0, gives 220 + 10 + 2 = 232.
+            _pageAnchorX = StronaSZ_m * (kolumna - 1) + _gapShiftX + marginesGx1 + (StronaSZ_m - SettingsExporter.ColumnGap) / 2 + sSGr_IX - odlMargBezPi
+            _pageAnchorY = StronaWY_m * (wiersz - 1) + _gapShiftY + marginesGy1 + (StronaWY_m - SettingsExporter.RowGap) / 2 + sSGp_IY - odlPiWelg
 
             ' The settings margins are added before scaling, so they are scaled together with the
             ' layout.
-            _floatOffsetB = (_floatOffsetB + My.Settings.MarginesLewy) * SettingsExporter.UnitScale
-            _floatOffsetC = (_floatOffsetC + My.Settings.MarginesGorny) * SettingsExporter.UnitScale
+            _pageAnchorX = (_pageAnchorX + My.Settings.MarginesLewy) * SettingsExporter.UnitScale
+            _pageAnchorY = (_pageAnchorY + My.Settings.MarginesGorny) * SettingsExporter.UnitScale
 
         End If
 
@@ -438,11 +438,11 @@ Partial Public Class Form_PasekWykonaj
 
             ' Turned 180°, the reference moves to the far edge of the gap. ColumnGap is added, and
             ' the surplus shift and the safety margin change sign.
-            _floatOffsetB = StronaSZ_m * (kolumna - 1) + _floatOffsetF + marginesGx1 + SettingsExporter.ColumnGap + (StronaSZ_m - SettingsExporter.ColumnGap) / 2 - sSGr_IX + odlMargBezPi
-            _floatOffsetC = StronaWY_m * (wiersz - 1) + _floatOffsetG + marginesGy1 + SettingsExporter.RowGap + (StronaWY_m - SettingsExporter.RowGap) / 2 - sSGp_IY + odlPiWelg
+            _pageAnchorX = StronaSZ_m * (kolumna - 1) + _gapShiftX + marginesGx1 + SettingsExporter.ColumnGap + (StronaSZ_m - SettingsExporter.ColumnGap) / 2 - sSGr_IX + odlMargBezPi
+            _pageAnchorY = StronaWY_m * (wiersz - 1) + _gapShiftY + marginesGy1 + SettingsExporter.RowGap + (StronaWY_m - SettingsExporter.RowGap) / 2 - sSGp_IY + odlPiWelg
 
-            _floatOffsetB = (_floatOffsetB + My.Settings.MarginesLewy) * SettingsExporter.UnitScale
-            _floatOffsetC = (_floatOffsetC + My.Settings.MarginesGorny) * SettingsExporter.UnitScale
+            _pageAnchorX = (_pageAnchorX + My.Settings.MarginesLewy) * SettingsExporter.UnitScale
+            _pageAnchorY = (_pageAnchorY + My.Settings.MarginesGorny) * SettingsExporter.UnitScale
 
         End If
 
@@ -450,20 +450,20 @@ Partial Public Class Form_PasekWykonaj
 
             ' Turned 270°, X uses RowGap and Y uses ColumnGap, which matches the gaps swapped
             ' above.
-            _floatOffsetB = StronaSZ_m * (kolumna - 1) + _floatOffsetF + marginesGx1 + (StronaSZ_m - SettingsExporter.RowGap) / 2 + sSGp_IY - odlPiWelg
-            _floatOffsetC = StronaWY_m * (wiersz - 1) + _floatOffsetG + marginesGy1 + SettingsExporter.ColumnGap + (StronaWY_m - SettingsExporter.ColumnGap) / 2 - sSGr_IX + odlMargBezPi
-            _floatOffsetB = (_floatOffsetB + My.Settings.MarginesLewy) * SettingsExporter.UnitScale
-            _floatOffsetC = (_floatOffsetC + My.Settings.MarginesGorny) * SettingsExporter.UnitScale
+            _pageAnchorX = StronaSZ_m * (kolumna - 1) + _gapShiftX + marginesGx1 + (StronaSZ_m - SettingsExporter.RowGap) / 2 + sSGp_IY - odlPiWelg
+            _pageAnchorY = StronaWY_m * (wiersz - 1) + _gapShiftY + marginesGy1 + SettingsExporter.ColumnGap + (StronaWY_m - SettingsExporter.ColumnGap) / 2 - sSGr_IX + odlMargBezPi
+            _pageAnchorX = (_pageAnchorX + My.Settings.MarginesLewy) * SettingsExporter.UnitScale
+            _pageAnchorY = (_pageAnchorY + My.Settings.MarginesGorny) * SettingsExporter.UnitScale
 
         End If
 
         If obrot = 90 Then
 
-            _floatOffsetB = StronaSZ_m * (kolumna - 1) + _floatOffsetF + marginesGx1 + SettingsExporter.RowGap + (StronaSZ_m - SettingsExporter.RowGap) / 2 - sSGp_IY + odlPiWelg
-            _floatOffsetC = StronaWY_m * (wiersz - 1) + _floatOffsetG + marginesGy1 + (StronaWY_m - SettingsExporter.ColumnGap) / 2 + sSGr_IX - odlMargBezPi
+            _pageAnchorX = StronaSZ_m * (kolumna - 1) + _gapShiftX + marginesGx1 + SettingsExporter.RowGap + (StronaSZ_m - SettingsExporter.RowGap) / 2 - sSGp_IY + odlPiWelg
+            _pageAnchorY = StronaWY_m * (wiersz - 1) + _gapShiftY + marginesGy1 + (StronaWY_m - SettingsExporter.ColumnGap) / 2 + sSGr_IX - odlMargBezPi
 
-            _floatOffsetB = (_floatOffsetB + My.Settings.MarginesLewy) * SettingsExporter.UnitScale
-            _floatOffsetC = (_floatOffsetC + My.Settings.MarginesGorny) * SettingsExporter.UnitScale
+            _pageAnchorX = (_pageAnchorX + My.Settings.MarginesLewy) * SettingsExporter.UnitScale
+            _pageAnchorY = (_pageAnchorY + My.Settings.MarginesGorny) * SettingsExporter.UnitScale
 
         End If
         'KLON DLA CELÓW WYDAJNOŚCIOWYCH

@@ -276,7 +276,7 @@ Partial Public Class Form_PasekWykonaj
             For _countB = 1 To ImpositionState.StackCount
                 For _countA = 1 To ImpositionState.PlateSequenceNumber
 
-                    ' Leaving here skips the reset of _floatOffsetF and _floatOffsetG at the end
+                    ' Leaving here skips the reset of _gapShiftX and _gapShiftY at the end
                     ' of the method, so the offsets of the interrupted cell stay in the fields.
                     If ImpositionState.IsRotated Then
                         Me.Close()
@@ -417,19 +417,19 @@ Partial Public Class Form_PasekWykonaj
                     ' the midpoint is 1.5, column 1 stays put and columns 2 and 3 shift. With 1
                     ' column the midpoint is 0.5, so that single column shifts.
                     If SettingsExporter.XPosition + ImpositionState.RegistrationOffsetAD > 0 Then
-                        If _countA <= ImpositionState.PlateSequenceNumber / 2 Then _floatOffsetF = 0
-                        If _countA > ImpositionState.PlateSequenceNumber / 2 Then _floatOffsetF = SettingsExporter.XPosition + ImpositionState.RegistrationOffsetAD
+                        If _countA <= ImpositionState.PlateSequenceNumber / 2 Then _gapShiftX = 0
+                        If _countA > ImpositionState.PlateSequenceNumber / 2 Then _gapShiftX = SettingsExporter.XPosition + ImpositionState.RegistrationOffsetAD
                     Else
-                        _floatOffsetF = 0
+                        _gapShiftX = 0
                     End If
 
                     ' Same half-sheet rule for rows, using StripHeightLimit plus AE. With 3 rows,
                     ' rows 2 and 3 shift down and row 1 does not.
                     If SettingsExporter.StripHeightLimit + ImpositionState.RegistrationOffsetAE > 0 Then
-                        If _countB <= ImpositionState.StackCount / 2 Then _floatOffsetG = 0
-                        If _countB > ImpositionState.StackCount / 2 Then _floatOffsetG = SettingsExporter.StripHeightLimit + ImpositionState.RegistrationOffsetAE
+                        If _countB <= ImpositionState.StackCount / 2 Then _gapShiftY = 0
+                        If _countB > ImpositionState.StackCount / 2 Then _gapShiftY = SettingsExporter.StripHeightLimit + ImpositionState.RegistrationOffsetAE
                     Else
-                        _floatOffsetG = 0
+                        _gapShiftY = 0
                     End If
 
                     If A_jest Then
@@ -474,8 +474,8 @@ Partial Public Class Form_PasekWykonaj
         Next
 
         ' Cleared so the last cell's half-sheet shift does not carry into the next call.
-        _floatOffsetF = 0
-        _floatOffsetG = 0
+        _gapShiftX = 0
+        _gapShiftY = 0
 
     End Sub
 

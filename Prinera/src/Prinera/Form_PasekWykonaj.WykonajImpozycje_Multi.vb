@@ -41,36 +41,36 @@ Partial Public Class Form_PasekWykonaj
                     ' Mode, the binding in column 77348 and the selected brand.
                     If Imposition.LayoutCalculator.GroupSize = 12 Then
                         If My.Forms.Form_Glowna.BI_4Powielone.Checked = True Or My.Forms.Form_Glowna.BI_KartkiPowieloneK.Checked = True Or My.Forms.Form_Glowna.BI_StronyPowielone.Checked = True Or My.Forms.Form_Glowna.BI_KlejonaANA.Checked = True Or My.Forms.Form_Glowna.BI_ZeszytowaANA.Checked = True Then
-                            _floatOffsetF = 0
-                            _floatOffsetF = 0
+                            _gapShiftX = 0
+                            _gapShiftX = 0
                         Else
                             If Imposition.LayoutCalculator.Mode = StringTable.StringTable.LookupString(76062) Then
                                 ' If the binding matches none of the values tested here,
-                                ' _floatOffsetF is not assigned and keeps its value from the
+                                ' _gapShiftX is not assigned and keeps its value from the
                                 ' previous cell.
                                 If CStr(My.Forms.Form_Glowna.DataGridView_Skladka_M.Item(StringTable.StringTable.LookupString(77348), KompletM).Value) = StringTable.StringTable.LookupString(49008) Or CStr(My.Forms.Form_Glowna.DataGridView_Skladka_M.Item(StringTable.StringTable.LookupString(77348), KompletM).Value) = StringTable.StringTable.LookupString(77364) Then
                                     If LiczbaWierszy > 2 Then
-                                        _floatOffsetF = My.Forms.Form_Opcje.NUD_Odstep12.Value
+                                        _gapShiftX = My.Forms.Form_Opcje.NUD_Odstep12.Value
                                     End If
                                     If LiczbaWierszy <= 2 Then
-                                        _floatOffsetF = 0
+                                        _gapShiftX = 0
                                     End If
                                 End If
                                 If CStr(My.Forms.Form_Glowna.DataGridView_Skladka_M.Item(StringTable.StringTable.LookupString(77348), KompletM).Value) = StringTable.StringTable.LookupString(49028) Then
                                     If My.Forms.Form_Glowna.rm_Marki.Symbol = My.Forms.Form_Glowna.BrandB.Symbol Then
                                         If LiczbaWierszy = 1 Then
-                                            _floatOffsetF = 0
+                                            _gapShiftX = 0
                                         End If
                                         If LiczbaWierszy > 1 Then
-                                            _floatOffsetF = My.Forms.Form_Opcje.NUD_Odstep12.Value
+                                            _gapShiftX = My.Forms.Form_Opcje.NUD_Odstep12.Value
                                         End If
                                     End If
                                     If My.Forms.Form_Glowna.rm_Marki.Symbol = My.Forms.Form_Glowna.BrandC.Symbol Then
                                         If LiczbaWierszy > 2 Then
-                                            _floatOffsetF = My.Forms.Form_Opcje.NUD_Odstep12.Value
+                                            _gapShiftX = My.Forms.Form_Opcje.NUD_Odstep12.Value
                                         End If
                                         If LiczbaWierszy <= 2 Then
-                                            _floatOffsetF = 0
+                                            _gapShiftX = 0
                                         End If
                                     End If
                                 End If
@@ -78,27 +78,27 @@ Partial Public Class Form_PasekWykonaj
                             If Imposition.LayoutCalculator.Mode = StringTable.StringTable.LookupString(76088) Then
                                 If CStr(My.Forms.Form_Glowna.DataGridView_Skladka_M.Item(StringTable.StringTable.LookupString(77348), KompletM).Value) = StringTable.StringTable.LookupString(49008) Or CStr(My.Forms.Form_Glowna.DataGridView_Skladka_M.Item(StringTable.StringTable.LookupString(77348), KompletM).Value) = StringTable.StringTable.LookupString(77364) Then
                                     If LiczbaWierszy = 1 Then
-                                        _floatOffsetF = 0
+                                        _gapShiftX = 0
                                     End If
                                     If LiczbaWierszy > 1 Then
-                                        _floatOffsetF = My.Forms.Form_Opcje.NUD_Odstep12.Value
+                                        _gapShiftX = My.Forms.Form_Opcje.NUD_Odstep12.Value
                                     End If
                                 End If
                                 If CStr(My.Forms.Form_Glowna.DataGridView_Skladka_M.Item(StringTable.StringTable.LookupString(77348), KompletM).Value) = StringTable.StringTable.LookupString(49028) Then
                                     If My.Forms.Form_Glowna.rm_Marki.Symbol = My.Forms.Form_Glowna.BrandB.Symbol Then
                                         If LiczbaWierszy > 2 Then
-                                            _floatOffsetF = My.Forms.Form_Opcje.NUD_Odstep12.Value
+                                            _gapShiftX = My.Forms.Form_Opcje.NUD_Odstep12.Value
                                         End If
                                         If LiczbaWierszy <= 2 Then
-                                            _floatOffsetF = 0
+                                            _gapShiftX = 0
                                         End If
                                     End If
                                     If My.Forms.Form_Glowna.rm_Marki.Symbol = My.Forms.Form_Glowna.BrandC.Symbol Then
                                         If LiczbaWierszy > 1 Then
-                                            _floatOffsetF = My.Forms.Form_Opcje.NUD_Odstep12.Value
+                                            _gapShiftX = My.Forms.Form_Opcje.NUD_Odstep12.Value
                                         End If
                                         If LiczbaWierszy = 1 Then
-                                            _floatOffsetF = 0
+                                            _gapShiftX = 0
                                         End If
                                     End If
                                 End If
@@ -106,18 +106,18 @@ Partial Public Class Form_PasekWykonaj
                             If Imposition.LayoutCalculator.Mode <> StringTable.StringTable.LookupString(76088) And Imposition.LayoutCalculator.Mode <> StringTable.StringTable.LookupString(76062) Then
                                 If CStr(My.Forms.Form_Glowna.DataGridView_Skladka_M.Item(StringTable.StringTable.LookupString(77348), KompletM).Value) = StringTable.StringTable.LookupString(49028) Then
                                     If LiczbaWierszy > 2 Then
-                                        _floatOffsetF = 0
+                                        _gapShiftX = 0
                                     End If
                                     If LiczbaWierszy <= 2 Then
-                                        _floatOffsetF = 0
+                                        _gapShiftX = 0
                                     End If
                                 End If
                                 If CStr(My.Forms.Form_Glowna.DataGridView_Skladka_M.Item(StringTable.StringTable.LookupString(77348), KompletM).Value) = StringTable.StringTable.LookupString(49008) Or CStr(My.Forms.Form_Glowna.DataGridView_Skladka_M.Item(StringTable.StringTable.LookupString(77348), KompletM).Value) = StringTable.StringTable.LookupString(77364) Then
                                     If LiczbaWierszy = 1 Then
-                                        _floatOffsetF = 0
+                                        _gapShiftX = 0
                                     End If
                                     If LiczbaWierszy > 1 Then
-                                        _floatOffsetF = 0
+                                        _gapShiftX = 0
                                     End If
                                 End If
                             End If
@@ -126,26 +126,26 @@ Partial Public Class Form_PasekWykonaj
                         ' CurrentMode / 2 is floating division, so odd counts split unevenly. For
                         ' example, with 5 rows, rows 1 and 2 get 0 and rows 3 to 5 get XPosition.
                         If LiczbaWierszy <= Imposition.LayoutCalculator.CurrentMode / 2 Then
-                            _floatOffsetF = 0
+                            _gapShiftX = 0
                         End If
                         If LiczbaWierszy > Imposition.LayoutCalculator.CurrentMode / 2 Then
-                            _floatOffsetF = SettingsExport.SettingsExporter.XPosition
+                            _gapShiftX = SettingsExport.SettingsExporter.XPosition
                         End If
                     Else
-                        _floatOffsetF = 0
+                        _gapShiftX = 0
                     End If
                     ' The column offset is worked out for every group size, unlike the row offset
                     ' above. For example, with ColumnCount 4, columns 1 and 2 get 0 and columns 3
                     ' and 4 get StripHeightLimit.
                     If SettingsExport.SettingsExporter.IsDirty And SettingsExport.SettingsExporter.StripHeightLimit > 0 Then
                         If LiczbaKolumn <= Imposition.LayoutCalculator.ColumnCount / 2 Then
-                            _floatOffsetG = 0
+                            _gapShiftY = 0
                         End If
                         If LiczbaKolumn > Imposition.LayoutCalculator.ColumnCount / 2 Then
-                            _floatOffsetG = SettingsExport.SettingsExporter.StripHeightLimit
+                            _gapShiftY = SettingsExport.SettingsExporter.StripHeightLimit
                         End If
                     Else
-                        _floatOffsetG = 0
+                        _gapShiftY = 0
                     End If
                     ' With more than one file row, PagesPerSheet - 1 is used as the row index into
                     ' DGW_ListaPlikowM. PagesPerSheet must therefore not exceed RowCount. With one

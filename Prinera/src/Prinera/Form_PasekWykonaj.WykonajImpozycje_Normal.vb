@@ -209,25 +209,25 @@ Partial Public Class Form_PasekWykonaj
                 ' spadki wzgl do szerokosci
                 If SettingsExporter.XPosition > 0.0F Then
                     If ipP1 <= (ImpositionState.PlateColumnsCount / 2.0R) Then
-                        _floatOffsetF = 0.0F
+                        _gapShiftX = 0.0F
                     End If
                     If ipP1 > (ImpositionState.PlateColumnsCount / 2.0R) Then
-                        _floatOffsetF = SettingsExporter.XPosition
+                        _gapShiftX = SettingsExporter.XPosition
                     End If
                 Else
-                    _floatOffsetF = 0.0F
+                    _gapShiftX = 0.0F
                 End If
 
                 ' spadki wzgl do wysokosci
                 If SettingsExporter.StripHeightLimit > 0.0F Then
                     If ipL1 <= (ImpositionState.PlateRowCount / 2.0R) Then
-                        _floatOffsetG = 0.0F
+                        _gapShiftY = 0.0F
                     End If
                     If ipL1 > (ImpositionState.PlateRowCount / 2.0R) Then
-                        _floatOffsetG = SettingsExporter.StripHeightLimit
+                        _gapShiftY = SettingsExporter.StripHeightLimit
                     End If
                 Else
-                    _floatOffsetG = 0.0F
+                    _gapShiftY = 0.0F
                 End If
 
                 ' A page number of 0 means the position is placed as an empty page with no file.

@@ -107,12 +107,12 @@ Partial Public Class Form_PasekWykonaj
     Private _pageDescription As String
     Private _pageNumberText As String = Nothing
     Private _pendingTextD As String = Nothing
-    Private _floatOffsetB As Single
-    Private _floatOffsetC As Single
-    Private _floatOffsetD As Single
-    Private _floatOffsetE As Single
-    Private _floatOffsetF As Single
-    Private _floatOffsetG As Single
+    Private _pageAnchorX As Single
+    Private _pageAnchorY As Single
+    Private _cellOriginX As Single
+    Private _cellOriginY As Single
+    Private _gapShiftX As Single
+    Private _gapShiftY As Single
     Private _patchCyan As Single
     Private _patchMagenta As Single
     Private _patchYellow As Single
