@@ -308,13 +308,13 @@ Partial Public Class Form_PasekWykonaj
                         ' Cell references in FoldMarkFlagGrid that point past the now shorter file
                         ' list are reset to 0. For example, with 5 rows left, a reference to 7
                         ' becomes 0, while a reference to 5 stays.
-                        For _countB = 1 To ImpositionState.PlateRowCount
-                            For _countA = 1 To ImpositionState.PlateColumnsCount
-                                If ImpositionState.FoldMarkFlagGrid(_countA, _countB, ImpositionState.ActiveSheetIndex, 0) > Form_Glowna.DGW_ListaPlikowI.Rows.Count Then
-                                    ImpositionState.FoldMarkFlagGrid(_countA, _countB, ImpositionState.ActiveSheetIndex, 0) = 0
+                        For _currentRow = 1 To ImpositionState.PlateRowCount
+                            For _currentColumn = 1 To ImpositionState.PlateColumnsCount
+                                If ImpositionState.FoldMarkFlagGrid(_currentColumn, _currentRow, ImpositionState.ActiveSheetIndex, 0) > Form_Glowna.DGW_ListaPlikowI.Rows.Count Then
+                                    ImpositionState.FoldMarkFlagGrid(_currentColumn, _currentRow, ImpositionState.ActiveSheetIndex, 0) = 0
                                 End If
-                                If ImpositionState.FoldMarkFlagGrid(_countA, _countB, ImpositionState.ActiveSheetIndex, 1) > Form_Glowna.DGW_ListaPlikowI.Rows.Count Then
-                                    ImpositionState.FoldMarkFlagGrid(_countA, _countB, ImpositionState.ActiveSheetIndex, 1) = 0
+                                If ImpositionState.FoldMarkFlagGrid(_currentColumn, _currentRow, ImpositionState.ActiveSheetIndex, 1) > Form_Glowna.DGW_ListaPlikowI.Rows.Count Then
+                                    ImpositionState.FoldMarkFlagGrid(_currentColumn, _currentRow, ImpositionState.ActiveSheetIndex, 1) = 0
                                 End If
 
                             Next

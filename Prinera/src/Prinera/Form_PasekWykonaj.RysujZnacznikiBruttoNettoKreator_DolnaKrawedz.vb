@@ -25,22 +25,22 @@ Partial Public Class Form_PasekWykonaj
 
         Dim r_gora_klej As Single = 0
 
-        If (_countA Mod 2 = 1) Then
+        If (_currentColumn Mod 2 = 1) Then
             strona_Rys = My.Resources.ResourceStrings.LocalizedTextL
         Else
             strona_Rys = My.Resources.ResourceStrings.LocalizedTextP
 
         End If
 
-        If (_countA Mod 2 = 1 And SheetData.s_wyk = 2 And ImpositionState.FoldCountHorizontal = 2) Then
+        If (_currentColumn Mod 2 = 1 And SheetData.s_wyk = 2 And ImpositionState.FoldCountHorizontal = 2) Then
             strona_Rys = My.Resources.ResourceStrings.LocalizedTextP
         End If
 
-        If (_countA Mod 2 = 1 And SheetData.s_wyk = 1 And ImpositionState.FoldCountHorizontal = 1) Then
+        If (_currentColumn Mod 2 = 1 And SheetData.s_wyk = 1 And ImpositionState.FoldCountHorizontal = 1) Then
             strona_Rys = My.Resources.ResourceStrings.LocalizedTextP
         End If
 
-        If (_countA Mod 2 = 1 And SheetData.s_wyk = 3 And ImpositionState.FoldCountHorizontal = 3) Then
+        If (_currentColumn Mod 2 = 1 And SheetData.s_wyk = 3 And ImpositionState.FoldCountHorizontal = 3) Then
             strona_Rys = My.Resources.ResourceStrings.LocalizedTextP
         End If
 

@@ -30,10 +30,10 @@ Partial Public Class Form_PasekWykonaj
 
 
         'ustalenie bruttoH i bruttoV
-        If Me._countA Mod 2 = 1 Then oms = My.Resources.ResourceStrings.LocalizedTextL Else oms = My.Resources.ResourceStrings.LocalizedTextP
-        If (Me._countA Mod 2 = 1) And (SheetData.TrybStron = 2) And (ImpositionState.FoldCountHorizontal = 2) Then oms = My.Resources.ResourceStrings.LocalizedTextP
-        If (Me._countA Mod 2 = 1) And (SheetData.TrybStron = 1) And (ImpositionState.FoldCountHorizontal = 1) Then oms = My.Resources.ResourceStrings.LocalizedTextP
-        If (Me._countA Mod 2 = 1) And (SheetData.TrybStron = 3) And (ImpositionState.FoldCountHorizontal = 3) Then oms = My.Resources.ResourceStrings.LocalizedTextP
+        If Me._currentColumn Mod 2 = 1 Then oms = My.Resources.ResourceStrings.LocalizedTextL Else oms = My.Resources.ResourceStrings.LocalizedTextP
+        If (Me._currentColumn Mod 2 = 1) And (SheetData.TrybStron = 2) And (ImpositionState.FoldCountHorizontal = 2) Then oms = My.Resources.ResourceStrings.LocalizedTextP
+        If (Me._currentColumn Mod 2 = 1) And (SheetData.TrybStron = 1) And (ImpositionState.FoldCountHorizontal = 1) Then oms = My.Resources.ResourceStrings.LocalizedTextP
+        If (Me._currentColumn Mod 2 = 1) And (SheetData.TrybStron = 3) And (ImpositionState.FoldCountHorizontal = 3) Then oms = My.Resources.ResourceStrings.LocalizedTextP
 
 
         ' Writes the chosen format's gross size into shared state. An szereg_t outside 1–8 keeps

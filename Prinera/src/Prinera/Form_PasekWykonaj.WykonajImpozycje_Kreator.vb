@@ -273,8 +273,8 @@ Partial Public Class Form_PasekWykonaj
 
             ' Rows outer, columns inner, both counted from 1. A count of 0 skips the series
             ' entirely.
-            For _countB = 1 To ImpositionState.StackCount
-                For _countA = 1 To ImpositionState.PlateSequenceNumber
+            For _currentRow = 1 To ImpositionState.StackCount
+                For _currentColumn = 1 To ImpositionState.PlateSequenceNumber
 
                     ' Leaving here skips the reset of _gapShiftX and _gapShiftY at the end
                     ' of the method, so the offsets of the interrupted cell stay in the fields.
@@ -299,15 +299,15 @@ Partial Public Class Form_PasekWykonaj
                     If szereg_temp = 1 Then
 
                         If SheetData.zmianaTrzystronicowe Then A_jest = True
-                        ' _pendingTextD changes only when the zmiana flag for this series is set.
+                        ' _cellRotationText changes only when the zmiana flag for this series is set.
                         ' Otherwise it keeps whatever an earlier cell, series or call left there,
                         ' and that value is still passed as the last argument at the real-file
                         ' placement below.
-                        If SheetData.zmianaTrzystronicowe Then _pendingTextD = SheetData.ges3(_countA - 1, _countB - 1, cala_int - 1, ImpositionState.ActiveSheetIndex)
+                        If SheetData.zmianaTrzystronicowe Then _cellRotationText = SheetData.ges3(_currentColumn - 1, _currentRow - 1, cala_int - 1, ImpositionState.ActiveSheetIndex)
                         ' The final value of A_jest comes only from this array, whatever the
                         ' zmiana flag set just above. Indices are zero-based: column, row, layer.
-                        If SheetData.A_kreator(_countA - 1, _countB - 1, cala_int - 1) Then
-                            ImpositionState.PagesPerSheet = SheetData.PlacementsH(_countA - 1, _countB - 1, cala_int - 1, ImpositionState.ActiveSheetIndex)
+                        If SheetData.A_kreator(_currentColumn - 1, _currentRow - 1, cala_int - 1) Then
+                            ImpositionState.PagesPerSheet = SheetData.PlacementsH(_currentColumn - 1, _currentRow - 1, cala_int - 1, ImpositionState.ActiveSheetIndex)
                             A_jest = True
                         Else
                             A_jest = False
@@ -317,11 +317,11 @@ Partial Public Class Form_PasekWykonaj
 
                     If szereg_temp = 2 Then
                         If SheetData.zmianaDwustronicowe Then A_jest = True
-                        If SheetData.zmianaDwustronicowe Then _pendingTextD = SheetData.ges2(_countA - 1, _countB - 1, cala_int - 1, ImpositionState.ActiveSheetIndex)
+                        If SheetData.zmianaDwustronicowe Then _cellRotationText = SheetData.ges2(_currentColumn - 1, _currentRow - 1, cala_int - 1, ImpositionState.ActiveSheetIndex)
 
 
-                        If SheetData.A2_kreator(_countA - 1, _countB - 1, cala_int - 1) Then
-                            ImpositionState.PagesPerSheet = SheetData.PlacementsG(_countA - 1, _countB - 1, cala_int - 1, ImpositionState.ActiveSheetIndex)
+                        If SheetData.A2_kreator(_currentColumn - 1, _currentRow - 1, cala_int - 1) Then
+                            ImpositionState.PagesPerSheet = SheetData.PlacementsG(_currentColumn - 1, _currentRow - 1, cala_int - 1, ImpositionState.ActiveSheetIndex)
                             A_jest = True
                         Else
                             A_jest = False
@@ -332,10 +332,10 @@ Partial Public Class Form_PasekWykonaj
 
                     If szereg_temp = 3 Then
                         If SheetData.zmianaTrójkolumnowe Then A_jest = True
-                        If SheetData.zmianaTrójkolumnowe Then _pendingTextD = SheetData.ges4(_countA - 1, _countB - 1, cala_int - 1, ImpositionState.ActiveSheetIndex)
+                        If SheetData.zmianaTrójkolumnowe Then _cellRotationText = SheetData.ges4(_currentColumn - 1, _currentRow - 1, cala_int - 1, ImpositionState.ActiveSheetIndex)
 
-                        If SheetData.A_4kolumnowe(_countA - 1, _countB - 1, cala_int - 1) Then
-                            ImpositionState.PagesPerSheet = SheetData.PlacementsF(_countA - 1, _countB - 1, cala_int - 1, ImpositionState.ActiveSheetIndex)
+                        If SheetData.A_4kolumnowe(_currentColumn - 1, _currentRow - 1, cala_int - 1) Then
+                            ImpositionState.PagesPerSheet = SheetData.PlacementsF(_currentColumn - 1, _currentRow - 1, cala_int - 1, ImpositionState.ActiveSheetIndex)
                             A_jest = True
                         Else
                             A_jest = False
@@ -346,9 +346,9 @@ Partial Public Class Form_PasekWykonaj
                     If szereg_temp = 4 Then
 
                         If SheetData.zmianaQuattro Then A_jest = True
-                        If SheetData.zmianaQuattro Then _pendingTextD = SheetData.ges7(_countA - 1, _countB - 1, cala_int - 1, ImpositionState.ActiveSheetIndex)
-                        If SheetData.A_Quattro(_countA - 1, _countB - 1, cala_int - 1) Then
-                            ImpositionState.PagesPerSheet = SheetData.PlacementsE(_countA - 1, _countB - 1, cala_int - 1, ImpositionState.ActiveSheetIndex)
+                        If SheetData.zmianaQuattro Then _cellRotationText = SheetData.ges7(_currentColumn - 1, _currentRow - 1, cala_int - 1, ImpositionState.ActiveSheetIndex)
+                        If SheetData.A_Quattro(_currentColumn - 1, _currentRow - 1, cala_int - 1) Then
+                            ImpositionState.PagesPerSheet = SheetData.PlacementsE(_currentColumn - 1, _currentRow - 1, cala_int - 1, ImpositionState.ActiveSheetIndex)
                             A_jest = True
                         Else
                             A_jest = False
@@ -359,10 +359,10 @@ Partial Public Class Form_PasekWykonaj
                     If szereg_temp = 5 Then
 
                         If SheetData.zmianaOcto Then A_jest = True
-                        If SheetData.zmianaOcto Then _pendingTextD = SheetData.ges9(_countA - 1, _countB - 1, cala_int - 1, ImpositionState.ActiveSheetIndex)
+                        If SheetData.zmianaOcto Then _cellRotationText = SheetData.ges9(_currentColumn - 1, _currentRow - 1, cala_int - 1, ImpositionState.ActiveSheetIndex)
 
-                        If SheetData.A_Octo(_countA - 1, _countB - 1, cala_int - 1) Then
-                            ImpositionState.PagesPerSheet = SheetData.PlacementsD(_countA - 1, _countB - 1, cala_int - 1, ImpositionState.ActiveSheetIndex)
+                        If SheetData.A_Octo(_currentColumn - 1, _currentRow - 1, cala_int - 1) Then
+                            ImpositionState.PagesPerSheet = SheetData.PlacementsD(_currentColumn - 1, _currentRow - 1, cala_int - 1, ImpositionState.ActiveSheetIndex)
                             A_jest = True
                         Else
                             A_jest = False
@@ -373,10 +373,10 @@ Partial Public Class Form_PasekWykonaj
                     If szereg_temp = 6 Then
 
                         If SheetData.zmianaWielokrotnosc Then A_jest = True
-                        If SheetData.zmianaWielokrotnosc Then _pendingTextD = SheetData.ges10(_countA - 1, _countB - 1, cala_int - 1, ImpositionState.ActiveSheetIndex)
+                        If SheetData.zmianaWielokrotnosc Then _cellRotationText = SheetData.ges10(_currentColumn - 1, _currentRow - 1, cala_int - 1, ImpositionState.ActiveSheetIndex)
 
-                        If SheetData.A_wielokrotnosc(_countA - 1, _countB - 1, cala_int - 1) Then
-                            ImpositionState.PagesPerSheet = SheetData.IloscPlikowUklad_wielokrotnosc(_countA - 1, _countB - 1, cala_int - 1, ImpositionState.ActiveSheetIndex)
+                        If SheetData.A_wielokrotnosc(_currentColumn - 1, _currentRow - 1, cala_int - 1) Then
+                            ImpositionState.PagesPerSheet = SheetData.IloscPlikowUklad_wielokrotnosc(_currentColumn - 1, _currentRow - 1, cala_int - 1, ImpositionState.ActiveSheetIndex)
                             A_jest = True
                         Else
                             A_jest = False
@@ -387,10 +387,10 @@ Partial Public Class Form_PasekWykonaj
                     If szereg_temp = 7 Then
 
                         If SheetData.zmianaKolumnyCzeroka Then A_jest = True
-                        If SheetData.zmianaKolumnyCzeroka Then _pendingTextD = SheetData.ges5(_countA - 1, _countB - 1, cala_int - 1, ImpositionState.ActiveSheetIndex)
+                        If SheetData.zmianaKolumnyCzeroka Then _cellRotationText = SheetData.ges5(_currentColumn - 1, _currentRow - 1, cala_int - 1, ImpositionState.ActiveSheetIndex)
 
-                        If SheetData.A_kolumnyCzeroka(_countA - 1, _countB - 1, cala_int - 1) Then
-                            ImpositionState.PagesPerSheet = SheetData.PlacementsA(_countA - 1, _countB - 1, cala_int - 1, ImpositionState.ActiveSheetIndex)
+                        If SheetData.A_kolumnyCzeroka(_currentColumn - 1, _currentRow - 1, cala_int - 1) Then
+                            ImpositionState.PagesPerSheet = SheetData.PlacementsA(_currentColumn - 1, _currentRow - 1, cala_int - 1, ImpositionState.ActiveSheetIndex)
                             A_jest = True
                         Else
                             A_jest = False
@@ -400,10 +400,10 @@ Partial Public Class Form_PasekWykonaj
 
                     If szereg_temp = 8 Then
                         If SheetData.zmianaMimija Then A_jest = True
-                        If SheetData.zmianaMimija Then _pendingTextD = SheetData.ges8(_countA - 1, _countB - 1, cala_int - 1, ImpositionState.ActiveSheetIndex)
+                        If SheetData.zmianaMimija Then _cellRotationText = SheetData.ges8(_currentColumn - 1, _currentRow - 1, cala_int - 1, ImpositionState.ActiveSheetIndex)
 
-                        If SheetData.A_mimija(_countA - 1, _countB - 1, cala_int - 1) Then
-                            ImpositionState.PagesPerSheet = SheetData.PlacementsC(_countA - 1, _countB - 1, cala_int - 1, ImpositionState.ActiveSheetIndex)
+                        If SheetData.A_mimija(_currentColumn - 1, _currentRow - 1, cala_int - 1) Then
+                            ImpositionState.PagesPerSheet = SheetData.PlacementsC(_currentColumn - 1, _currentRow - 1, cala_int - 1, ImpositionState.ActiveSheetIndex)
                             A_jest = True
                         Else
                             A_jest = False
@@ -417,8 +417,8 @@ Partial Public Class Form_PasekWykonaj
                     ' the midpoint is 1.5, column 1 stays put and columns 2 and 3 shift. With 1
                     ' column the midpoint is 0.5, so that single column shifts.
                     If SettingsExporter.XPosition + ImpositionState.RegistrationOffsetAD > 0 Then
-                        If _countA <= ImpositionState.PlateSequenceNumber / 2 Then _gapShiftX = 0
-                        If _countA > ImpositionState.PlateSequenceNumber / 2 Then _gapShiftX = SettingsExporter.XPosition + ImpositionState.RegistrationOffsetAD
+                        If _currentColumn <= ImpositionState.PlateSequenceNumber / 2 Then _gapShiftX = 0
+                        If _currentColumn > ImpositionState.PlateSequenceNumber / 2 Then _gapShiftX = SettingsExporter.XPosition + ImpositionState.RegistrationOffsetAD
                     Else
                         _gapShiftX = 0
                     End If
@@ -426,8 +426,8 @@ Partial Public Class Form_PasekWykonaj
                     ' Same half-sheet rule for rows, using StripHeightLimit plus AE. With 3 rows,
                     ' rows 2 and 3 shift down and row 1 does not.
                     If SettingsExporter.StripHeightLimit + ImpositionState.RegistrationOffsetAE > 0 Then
-                        If _countB <= ImpositionState.StackCount / 2 Then _gapShiftY = 0
-                        If _countB > ImpositionState.StackCount / 2 Then _gapShiftY = SettingsExporter.StripHeightLimit + ImpositionState.RegistrationOffsetAE
+                        If _currentRow <= ImpositionState.StackCount / 2 Then _gapShiftY = 0
+                        If _currentRow > ImpositionState.StackCount / 2 Then _gapShiftY = SettingsExporter.StripHeightLimit + ImpositionState.RegistrationOffsetAE
                     Else
                         _gapShiftY = 0
                     End If
@@ -438,7 +438,7 @@ Partial Public Class Form_PasekWykonaj
                             ' An empty cell still gets a page: a placeholder file whose name is
                             ' built from BasePath and the series number, with page 0 and last
                             ' argument 0.
-                            Umiesc_Strone_Na_arkuszu_I_Kreator(StringTable.StringTable.LookupString(111610), aktualna, 0, Nothing, _countB, _countA, 0)
+                            Umiesc_Strone_Na_arkuszu_I_Kreator(StringTable.StringTable.LookupString(111610), aktualna, 0, Nothing, _currentRow, _currentColumn, 0)
                         End If
 
 
@@ -448,12 +448,12 @@ Partial Public Class Form_PasekWykonaj
                             ' place; a row with no value there falls back to the same placeholder
                             ' as an empty cell.
                             If Form_Glowna.DGW_ListaPlikowI.Rows(ImpositionState.PagesPerSheet - 1).Cells(6).Value <> Nothing Then
-                                Umiesc_Strone_Na_arkuszu_I_Kreator(StringTable.StringTable.LookupString(111610), aktualna, ImpositionState.PagesPerSheet, Form_Glowna.DGW_ListaPlikowI.Rows(ImpositionState.PagesPerSheet - 1).Cells(6).Value.ToString, _countB, _countA, CInt(_pendingTextD))
+                                Umiesc_Strone_Na_arkuszu_I_Kreator(StringTable.StringTable.LookupString(111610), aktualna, ImpositionState.PagesPerSheet, Form_Glowna.DGW_ListaPlikowI.Rows(ImpositionState.PagesPerSheet - 1).Cells(6).Value.ToString, _currentRow, _currentColumn, CInt(_cellRotationText))
                             Else
                                 ' Cleared so the fallback placement is made as an empty cell,
                                 ' matching the branch above.
                                 ImpositionState.PagesPerSheet = 0
-                                Umiesc_Strone_Na_arkuszu_I_Kreator(StringTable.StringTable.LookupString(111610), aktualna, 0, Nothing, _countB, _countA, 0)
+                                Umiesc_Strone_Na_arkuszu_I_Kreator(StringTable.StringTable.LookupString(111610), aktualna, 0, Nothing, _currentRow, _currentColumn, 0)
                             End If
                         End If
 
@@ -464,10 +464,10 @@ Partial Public Class Form_PasekWykonaj
                         ' bottom on the last row, the left on column 1 and the right on the last
                         ' column. A 1×1 grid gets all four, and in a 4×2 grid an inner cell gets
                         ' none. Cells that were not placed get no marks.
-                        If _countB = 1 Then RysujZnacznikiBruttoNettoKreator_GornaKrawedz(szereg_temp, _countB, _countA, aktualna)
-                        If _countA = ImpositionState.PlateSequenceNumber Then RysujZnacznikiBruttoNettoKreator_PrawaKrawedz(szereg_temp, _countB, _countA, aktualna)
-                        If _countB = ImpositionState.StackCount Then RysujZnacznikiBruttoNettoKreator_DolnaKrawedz(szereg_temp, _countB, _countA, aktualna)
-                        If _countA = 1 Then RysujZnacznikiBruttoNettoKreator_LewaKrawedz(szereg_temp, _countB, _countA, aktualna)
+                        If _currentRow = 1 Then RysujZnacznikiBruttoNettoKreator_GornaKrawedz(szereg_temp, _currentRow, _currentColumn, aktualna)
+                        If _currentColumn = ImpositionState.PlateSequenceNumber Then RysujZnacznikiBruttoNettoKreator_PrawaKrawedz(szereg_temp, _currentRow, _currentColumn, aktualna)
+                        If _currentRow = ImpositionState.StackCount Then RysujZnacznikiBruttoNettoKreator_DolnaKrawedz(szereg_temp, _currentRow, _currentColumn, aktualna)
+                        If _currentColumn = 1 Then RysujZnacznikiBruttoNettoKreator_LewaKrawedz(szereg_temp, _currentRow, _currentColumn, aktualna)
                     End If
                 Next
             Next

@@ -101,12 +101,12 @@ Partial Public Class Form_PasekWykonaj
     Private LeftLabelOffset As Single = 0
     Private _duplexPassCount As Integer = 0
     Private _outputPath As String
-    Private _countA As Integer
-    Private _countB As Integer
+    Private _currentColumn As Integer
+    Private _currentRow As Integer
     Private _countC As Integer
     Private _pageDescription As String
     Private _pageNumberText As String = Nothing
-    Private _pendingTextD As String = Nothing
+    Private _cellRotationText As String = Nothing
     Private _pageAnchorX As Single
     Private _pageAnchorY As Single
     Private _cellOriginX As Single
