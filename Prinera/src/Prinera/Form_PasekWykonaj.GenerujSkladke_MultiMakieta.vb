@@ -48,9 +48,9 @@ Partial Public Class Form_PasekWykonaj
         ' An empty grid gives -1 here, and the loop does not run.
         licznikStron = Form_Glowna.DataGridView_Skladka_M.RowCount - 1
 
-        For _countC = licznik To licznikStron
+        For _signatureRowIndex = licznik To licznikStron
 
-            Form_Glowna.DataGridView_Skladka_M.Item(0, _countC).Selected = True
+            Form_Glowna.DataGridView_Skladka_M.Item(0, _signatureRowIndex).Selected = True
 
             'zatrzymanie biegu podczas naciśnięcia przycisku:
             If ImpositionState.IsOutputFileLocked = True Then
@@ -61,10 +61,10 @@ Partial Public Class Form_PasekWykonaj
             ' Only rows whose value in this column equals txtTak or txtNie are processed. Any
             ' other value, including an empty cell, skips the row completely and uses no progress
             ' steps.
-            If Form_Glowna.DataGridView_Skladka_M.Item(StringTable.StringTable.LookupString(101676), _countC).Value = My.Resources.ResourceStrings.txtTak Or Form_Glowna.DataGridView_Skladka_M.Item(StringTable.StringTable.LookupString(101676), _countC).Value = My.Resources.ResourceStrings.txtNie Then
+            If Form_Glowna.DataGridView_Skladka_M.Item(StringTable.StringTable.LookupString(101676), _signatureRowIndex).Value = My.Resources.ResourceStrings.txtTak Or Form_Glowna.DataGridView_Skladka_M.Item(StringTable.StringTable.LookupString(101676), _signatureRowIndex).Value = My.Resources.ResourceStrings.txtNie Then
 
                 ' Strona_wylaczona is read from the row at StripDrawer.SignatureRowIndex, not from
-                ' _countC.
+                ' _signatureRowIndex.
                 If Form_Glowna.DataGridView_Skladka_M.Item(StringTable.StringTable.LookupString(101676), StripDrawer.SignatureRowIndex).Value = My.Resources.ResourceStrings.txtTak Then
                     Strona_wylaczona = True
                 Else
@@ -79,7 +79,7 @@ Partial Public Class Form_PasekWykonaj
                 aktualna = 1
 
                 If Form_Glowna.ChB_Cyfra_DodajParzysta.Enabled And Form_Glowna.ChB_Cyfra_DodajParzysta.Value And Form_Glowna.RB_TrybOffsetowy.Value = False Then
-                    If CStr(Form_Glowna.DataGridView_Skladka_M.Item(Rodzaj_papieru_M, _countC).Value) = "S" Then
+                    If CStr(Form_Glowna.DataGridView_Skladka_M.Item(Rodzaj_papieru_M, _signatureRowIndex).Value) = "S" Then
                         _duplexPassCount = 2
                     Else
                         _duplexPassCount = 1
@@ -119,13 +119,13 @@ Partial Public Class Form_PasekWykonaj
                                 My.Settings.MarginesLewy = temp_MarginesLewy
                                 My.Settings.MarginesPrawy = temp_MarginesPrawy
 
-                                If CStr(Form_Glowna.DataGridView_Skladka_M.Item(Rodzaj_papieru_M, _countC).Value) = "N" Or CStr(Form_Glowna.DataGridView_Skladka_M.Item(Rodzaj_papieru_M, _countC).Value) = "S" Then
+                                If CStr(Form_Glowna.DataGridView_Skladka_M.Item(Rodzaj_papieru_M, _signatureRowIndex).Value) = "N" Or CStr(Form_Glowna.DataGridView_Skladka_M.Item(Rodzaj_papieru_M, _signatureRowIndex).Value) = "S" Then
                                     ' "N" and "S" rows use nud_PNP; "P" rows use nud_PP.
                                     My.Settings.MarginesLewy = My.Settings.MarginesLewy + Form_PrzesuniecieLP_na_plycie.nud_PNP.Value
                                     My.Settings.MarginesPrawy = My.Settings.MarginesPrawy - Form_PrzesuniecieLP_na_plycie.nud_PNP.Value
                                 End If
 
-                                If CStr(Form_Glowna.DataGridView_Skladka_M.Item(Rodzaj_papieru_M, _countC).Value) = "P" Then
+                                If CStr(Form_Glowna.DataGridView_Skladka_M.Item(Rodzaj_papieru_M, _signatureRowIndex).Value) = "P" Then
                                     My.Settings.MarginesLewy = My.Settings.MarginesLewy + Form_PrzesuniecieLP_na_plycie.nud_PP.Value
                                     My.Settings.MarginesPrawy = My.Settings.MarginesPrawy - Form_PrzesuniecieLP_na_plycie.nud_PP.Value
                                 End If
@@ -140,11 +140,11 @@ Partial Public Class Form_PasekWykonaj
                                 'przywrócenie wartości marginesów:
                                 My.Settings.MarginesLewy = temp_MarginesLewy
                                 My.Settings.MarginesPrawy = temp_MarginesPrawy
-                                If CStr(Form_Glowna.DataGridView_Skladka_M.Item(Rodzaj_papieru_M, _countC).Value) = "N" Or CStr(Form_Glowna.DataGridView_Skladka_M.Item(Rodzaj_papieru_M, _countC).Value) = "S" Then
+                                If CStr(Form_Glowna.DataGridView_Skladka_M.Item(Rodzaj_papieru_M, _signatureRowIndex).Value) = "N" Or CStr(Form_Glowna.DataGridView_Skladka_M.Item(Rodzaj_papieru_M, _signatureRowIndex).Value) = "S" Then
                                     My.Settings.MarginesLewy = My.Settings.MarginesLewy + Form_PrzesuniecieLP_na_plycie.nud_PNP.Value
                                     My.Settings.MarginesPrawy = My.Settings.MarginesPrawy - Form_PrzesuniecieLP_na_plycie.nud_PNP.Value
                                 End If
-                                If CStr(Form_Glowna.DataGridView_Skladka_M.Item(Rodzaj_papieru_M, _countC).Value) = "P" Then
+                                If CStr(Form_Glowna.DataGridView_Skladka_M.Item(Rodzaj_papieru_M, _signatureRowIndex).Value) = "P" Then
                                     My.Settings.MarginesLewy = My.Settings.MarginesLewy + Form_PrzesuniecieLP_na_plycie.nud_PP.Value
                                     My.Settings.MarginesPrawy = My.Settings.MarginesPrawy - Form_PrzesuniecieLP_na_plycie.nud_PP.Value
                                 End If
@@ -154,11 +154,11 @@ Partial Public Class Form_PasekWykonaj
                                 'przywrócenie wartości marginesów:
                                 My.Settings.MarginesLewy = temp_MarginesLewy
                                 My.Settings.MarginesPrawy = temp_MarginesPrawy
-                                If CStr(Form_Glowna.DataGridView_Skladka_M.Item(Rodzaj_papieru_M, _countC).Value) = "N" Or CStr(Form_Glowna.DataGridView_Skladka_M.Item(Rodzaj_papieru_M, _countC).Value) = "S" Then
+                                If CStr(Form_Glowna.DataGridView_Skladka_M.Item(Rodzaj_papieru_M, _signatureRowIndex).Value) = "N" Or CStr(Form_Glowna.DataGridView_Skladka_M.Item(Rodzaj_papieru_M, _signatureRowIndex).Value) = "S" Then
                                     My.Settings.MarginesLewy = My.Settings.MarginesLewy + Form_PrzesuniecieLP_na_plycie.nud_PNP.Value
                                     My.Settings.MarginesPrawy = My.Settings.MarginesPrawy - Form_PrzesuniecieLP_na_plycie.nud_PNP.Value
                                 End If
-                                If CStr(Form_Glowna.DataGridView_Skladka_M.Item(Rodzaj_papieru_M, _countC).Value) = "P" Then
+                                If CStr(Form_Glowna.DataGridView_Skladka_M.Item(Rodzaj_papieru_M, _signatureRowIndex).Value) = "P" Then
                                     My.Settings.MarginesLewy = My.Settings.MarginesLewy + Form_PrzesuniecieLP_na_plycie.nud_PP.Value
                                     My.Settings.MarginesPrawy = My.Settings.MarginesPrawy - Form_PrzesuniecieLP_na_plycie.nud_PP.Value
                                 End If
@@ -259,12 +259,12 @@ Partial Public Class Form_PasekWykonaj
                                 My.Settings.MarginesLewy = temp_MarginesLewy
                                 My.Settings.MarginesPrawy = temp_MarginesPrawy
 
-                                If CStr(Form_Glowna.DataGridView_Skladka_M.Item(Rodzaj_papieru_M, _countC).Value) = "N" Or CStr(Form_Glowna.DataGridView_Skladka_M.Item(Rodzaj_papieru_M, _countC).Value) = "S" Then
+                                If CStr(Form_Glowna.DataGridView_Skladka_M.Item(Rodzaj_papieru_M, _signatureRowIndex).Value) = "N" Or CStr(Form_Glowna.DataGridView_Skladka_M.Item(Rodzaj_papieru_M, _signatureRowIndex).Value) = "S" Then
                                     My.Settings.MarginesLewy = My.Settings.MarginesLewy + Form_PrzesuniecieLP_na_plycie.nud_PNP.Value
                                     My.Settings.MarginesPrawy = My.Settings.MarginesPrawy - Form_PrzesuniecieLP_na_plycie.nud_PNP.Value
                                 End If
 
-                                If CStr(Form_Glowna.DataGridView_Skladka_M.Item(Rodzaj_papieru_M, _countC).Value) = "P" Then
+                                If CStr(Form_Glowna.DataGridView_Skladka_M.Item(Rodzaj_papieru_M, _signatureRowIndex).Value) = "P" Then
                                     My.Settings.MarginesLewy = My.Settings.MarginesLewy + Form_PrzesuniecieLP_na_plycie.nud_PP.Value
                                     My.Settings.MarginesPrawy = My.Settings.MarginesPrawy - Form_PrzesuniecieLP_na_plycie.nud_PP.Value
                                 End If
@@ -275,11 +275,11 @@ Partial Public Class Form_PasekWykonaj
                                 'przywrócenie wartości marginesów:
                                 My.Settings.MarginesLewy = temp_MarginesLewy
                                 My.Settings.MarginesPrawy = temp_MarginesPrawy
-                                If CStr(Form_Glowna.DataGridView_Skladka_M.Item(Rodzaj_papieru_M, _countC).Value) = "N" Or CStr(Form_Glowna.DataGridView_Skladka_M.Item(Rodzaj_papieru_M, _countC).Value) = "S" Then
+                                If CStr(Form_Glowna.DataGridView_Skladka_M.Item(Rodzaj_papieru_M, _signatureRowIndex).Value) = "N" Or CStr(Form_Glowna.DataGridView_Skladka_M.Item(Rodzaj_papieru_M, _signatureRowIndex).Value) = "S" Then
                                     My.Settings.MarginesLewy = My.Settings.MarginesLewy + Form_PrzesuniecieLP_na_plycie.nud_PNP.Value
                                     My.Settings.MarginesPrawy = My.Settings.MarginesPrawy - Form_PrzesuniecieLP_na_plycie.nud_PNP.Value
                                 End If
-                                If CStr(Form_Glowna.DataGridView_Skladka_M.Item(Rodzaj_papieru_M, _countC).Value) = "P" Then
+                                If CStr(Form_Glowna.DataGridView_Skladka_M.Item(Rodzaj_papieru_M, _signatureRowIndex).Value) = "P" Then
                                     My.Settings.MarginesLewy = My.Settings.MarginesLewy + Form_PrzesuniecieLP_na_plycie.nud_PP.Value
                                     My.Settings.MarginesPrawy = My.Settings.MarginesPrawy - Form_PrzesuniecieLP_na_plycie.nud_PP.Value
                                 End If
@@ -289,11 +289,11 @@ Partial Public Class Form_PasekWykonaj
                                 'przywrócenie wartości marginesów:
                                 My.Settings.MarginesLewy = temp_MarginesLewy
                                 My.Settings.MarginesPrawy = temp_MarginesPrawy
-                                If CStr(Form_Glowna.DataGridView_Skladka_M.Item(Rodzaj_papieru_M, _countC).Value) = "N" Or CStr(Form_Glowna.DataGridView_Skladka_M.Item(Rodzaj_papieru_M, _countC).Value) = "S" Then
+                                If CStr(Form_Glowna.DataGridView_Skladka_M.Item(Rodzaj_papieru_M, _signatureRowIndex).Value) = "N" Or CStr(Form_Glowna.DataGridView_Skladka_M.Item(Rodzaj_papieru_M, _signatureRowIndex).Value) = "S" Then
                                     My.Settings.MarginesLewy = My.Settings.MarginesLewy + Form_PrzesuniecieLP_na_plycie.nud_PNP.Value
                                     My.Settings.MarginesPrawy = My.Settings.MarginesPrawy - Form_PrzesuniecieLP_na_plycie.nud_PNP.Value
                                 End If
-                                If CStr(Form_Glowna.DataGridView_Skladka_M.Item(Rodzaj_papieru_M, _countC).Value) = "P" Then
+                                If CStr(Form_Glowna.DataGridView_Skladka_M.Item(Rodzaj_papieru_M, _signatureRowIndex).Value) = "P" Then
                                     My.Settings.MarginesLewy = My.Settings.MarginesLewy + Form_PrzesuniecieLP_na_plycie.nud_PP.Value
                                     My.Settings.MarginesPrawy = My.Settings.MarginesPrawy - Form_PrzesuniecieLP_na_plycie.nud_PP.Value
                                 End If
@@ -377,13 +377,13 @@ Partial Public Class Form_PasekWykonaj
                     ' CStr(CInt(Val(...))) turns the cell into whole-number text. For example,
                     ' "07abc" gives "7", "2.5" gives "2" (CInt rounds to even), and non-numeric
                     ' text gives "0".
-                    Dim _IloscStronSlad As String = CStr(CInt(Val(Form_Glowna.DataGridView_Skladka_M.Item(NUMER_ZESZYTU, _countC).Value)))
-                    Dim _NrGrupy As String = CStr(CInt(Val(Form_Glowna.DataGridView_Skladka_M.Item(NUMER_KOLEJNOSCI_STRONY, _countC).Value)))
-                    Dim _TypStrony As String = Form_Glowna.DataGridView_Skladka_M.Item(Rodzaj_papieru_M, _countC).Value
+                    Dim _IloscStronSlad As String = CStr(CInt(Val(Form_Glowna.DataGridView_Skladka_M.Item(NUMER_ZESZYTU, _signatureRowIndex).Value)))
+                    Dim _NrGrupy As String = CStr(CInt(Val(Form_Glowna.DataGridView_Skladka_M.Item(NUMER_KOLEJNOSCI_STRONY, _signatureRowIndex).Value)))
+                    Dim _TypStrony As String = Form_Glowna.DataGridView_Skladka_M.Item(Rodzaj_papieru_M, _signatureRowIndex).Value
                     ' This is the raw text of the group column. It is padded below to form the
                     ' file prefix and passed through Val for the signature strips.
-                    Dim _TypSkladki As String = Form_Glowna.DataGridView_Skladka_M.Item(NUMER_KOLEJNOSCI_STRONY, _countC).Value
-                    Dim _NazwaArkusza As String = Form_Glowna.DataGridView_Skladka_M.Item(Nazwa_produktu_M, _countC).Value
+                    Dim _TypSkladki As String = Form_Glowna.DataGridView_Skladka_M.Item(NUMER_KOLEJNOSCI_STRONY, _signatureRowIndex).Value
+                    Dim _NazwaArkusza As String = Form_Glowna.DataGridView_Skladka_M.Item(Nazwa_produktu_M, _signatureRowIndex).Value
                     ' One suffix is appended for each checked binding option, in this order. If
                     ' several are checked, all of them are appended.
                     If Form_Glowna.BI_SzytoKlejona.Checked = True Then _NazwaArkusza = _NazwaArkusza & " " & My.Resources.ResourceStrings.txtSK & StringTable.StringTable.LookupString(39170) & SettingsExporter.GridStep & StringTable.StringTable.LookupString(39978)
@@ -404,7 +404,7 @@ Partial Public Class Form_PasekWykonaj
                     Dim Kolor_zapasowy_punkt_krzyzyka As Color
 
                     If Form_Glowna.BI_SzytoKlejona.Checked = True Or Form_Glowna.BI_SzytoKlejona4.Checked = True Then
-                        _Plan_z_makieta = Form_Glowna.DataGridView_Skladka_M.Item(NUMER_ZESZYTU, _countC).Value
+                        _Plan_z_makieta = Form_Glowna.DataGridView_Skladka_M.Item(NUMER_ZESZYTU, _signatureRowIndex).Value
                         'uzupełnienie zerami do długości numeru z ostatniego wiersza
                         If Len(CStr(Val(_Plan_z_makieta))) < Len(CStr(Val(Form_Glowna.DataGridView_Skladka_M.Item(NUMER_ZESZYTU, Form_Glowna.DataGridView_Skladka_M.RowCount - 1).Value))) Then
 
@@ -471,8 +471,8 @@ Partial Public Class Form_PasekWykonaj
 
                     ' The row's column and grid data, and the edge offsets derived from them, have
                     ' to be loaded before the imposition and mark drawers read them.
-                    LayoutCalculator.LoadContributionColumn(_countC)
-                    LayoutCalculator.LoadGridColumn(_countC)
+                    LayoutCalculator.LoadContributionColumn(_signatureRowIndex)
+                    LayoutCalculator.LoadGridColumn(_signatureRowIndex)
                     LayoutCalculator.UpdateEdgeOffsets()
 
                     'makieta rysowana jako najniższa warstwa
@@ -482,7 +482,7 @@ Partial Public Class Form_PasekWykonaj
                         If Form_Glowna.RB_TrybOffsetowy.Value = True Then
                             'jeżeli jest włączona możliwość rozmieszczania makiety oraz sprawdza czy jest zaznaczona opcja rozmieszczania makiet oraz makieta jest włączona
                             If Form_Glowna.sb_RozmiarMakiety.Checked And Form_Glowna.sb_RozmiarMakiety.Enabled Then
-                                If Form_Glowna.RB_MakietaNajwyzej.Value = False Then RysujMakiete(Strings.Right(Form_Glowna.DataGridView_Skladka_M.Item(Rodzaj_papieru_M, _countC).Value, 1))
+                                If Form_Glowna.RB_MakietaNajwyzej.Value = False Then RysujMakiete(Strings.Right(Form_Glowna.DataGridView_Skladka_M.Item(Rodzaj_papieru_M, _signatureRowIndex).Value, 1))
                             End If
                         End If
 
@@ -490,7 +490,7 @@ Partial Public Class Form_PasekWykonaj
                         If Form_Glowna.RB_TrybOffsetowy.Value = False Then
                             'jeżeli jest włączona możliwość rozmieszczania makiety oraz sprawdza czy jest zaznaczona opcja rozmieszczania makiet oraz makieta jest włączona
                             If Form_Glowna.SB_DodajMakieteCyfra.Value And Form_Glowna.SB_DodajMakieteCyfra.Enabled Then
-                                If Form_Glowna.RB_MakietaCyfraNajwyzej.Value = False Then RysujMakiete_cyfra(Strings.Right(Form_Glowna.DataGridView_Skladka_M.Item(Rodzaj_papieru_M, _countC).Value, 1))
+                                If Form_Glowna.RB_MakietaCyfraNajwyzej.Value = False Then RysujMakiete_cyfra(Strings.Right(Form_Glowna.DataGridView_Skladka_M.Item(Rodzaj_papieru_M, _signatureRowIndex).Value, 1))
                             End If
                         End If
 
@@ -542,7 +542,7 @@ Partial Public Class Form_PasekWykonaj
                     If Form_Glowna.ButtonX_ZnacznikiMarginesy.Checked = True Then RysujPapier()
 
                     If LayoutCalculator.IsFullSheet = False Then 'wykonanie impozycji
-                        WykonajImpozycje_Multi(_countC)
+                        WykonajImpozycje_Multi(_signatureRowIndex)
                     End If
 
                     ' Density strips are drawn here, under the marks, when the "above" option is
@@ -576,7 +576,7 @@ Partial Public Class Form_PasekWykonaj
                     ' _pageDescription.
                     If Form_Glowna.ButtonX_ZnacznikiOpis.Checked = True Then
                         'tworzenie sobie tekstowej informacji opisowej na głównej karcie warstwy:
-                        PrzygotujOpis(Form_Glowna.DataGridView_Skladka_M.Item(NUMER_ZESZYTU, _countC).Value, Form_Glowna.DataGridView_Skladka_M.Item(NUMER_KOLEJNOSCI_STRONY, _countC).Value, Form_Glowna.DataGridView_Skladka_M.Item(Rodzaj_papieru_M, _countC).Value)
+                        PrzygotujOpis(Form_Glowna.DataGridView_Skladka_M.Item(NUMER_ZESZYTU, _signatureRowIndex).Value, Form_Glowna.DataGridView_Skladka_M.Item(NUMER_KOLEJNOSCI_STRONY, _signatureRowIndex).Value, Form_Glowna.DataGridView_Skladka_M.Item(Rodzaj_papieru_M, _signatureRowIndex).Value)
                         'dodanie samych informacji opisowych:
                         If _pageDescription <> "" Then DodajOpis()
                     End If
@@ -588,13 +588,13 @@ Partial Public Class Form_PasekWykonaj
                     'Rozpoczęcie rysowania znaczników standardowych.
 
                     'wycinka:
-                    If Form_Glowna.ButtonX_ZnacznikiWycinka.Checked = True Then RysujPasekPionowy(_countC)
+                    If Form_Glowna.ButtonX_ZnacznikiWycinka.Checked = True Then RysujPasekPionowy(_signatureRowIndex)
                     'brutto:
-                    If Form_Glowna.ButtonX_ZnacznikiBrutto.Checked = True Then RysujZnacznikiBrutto(aktualna, _countC)
+                    If Form_Glowna.ButtonX_ZnacznikiBrutto.Checked = True Then RysujZnacznikiBrutto(aktualna, _signatureRowIndex)
                     'netto:
-                    If Form_Glowna.ButtonX_ZnacznikiNetto.Checked = True Then RysujZnacznikiNetto(aktualna, _countC)
+                    If Form_Glowna.ButtonX_ZnacznikiNetto.Checked = True Then RysujZnacznikiNetto(aktualna, _signatureRowIndex)
                     'krzyżyk:
-                    If Form_Glowna.ButtonX_ZnacznikiWycinka.Checked = True Then RysujZnacznikiWycinki(_countC)
+                    If Form_Glowna.ButtonX_ZnacznikiWycinka.Checked = True Then RysujZnacznikiWycinki(_signatureRowIndex)
 
                     'paski:
                     If Form_Opcje.SB_PaskiDensytometryczneNad.Value = True AndAlso Form_Glowna.ButtonX_ZnacznikiPaski.Checked = True Then
@@ -641,14 +641,14 @@ Partial Public Class Form_PasekWykonaj
 
                     'dla produktu 12-stronicowego
                     If LayoutCalculator.GroupSize = 12 Then
-                        RysujZnacznikiWycinki_na12(_countC)
+                        RysujZnacznikiWycinki_na12(_signatureRowIndex)
                     End If
 
                     'na samym końcu:
                     If Form_Glowna.ButtonX_ZnacznikiFalcowanie.Checked = True Then
-                        If Form_Glowna.BI_KlejonaAOA.Checked = True Then RysujZnacznikiLamaniaKrzyzowego(_TypStrony, Form_Glowna.DataGridView_Skladka_M.Item(Nazwa_produktu_M, _countC).Value)
-                        If Form_Glowna.BI_SzytoKlejona.Checked = True Then RysujZnacznikiLamaniaKrzyzowego(_TypStrony, Form_Glowna.DataGridView_Skladka_M.Item(Nazwa_produktu_M, _countC).Value)
-                        If Form_Glowna.BI_ZeszytowaAWA.Checked = True Then RysujZnacznikiLamaniaKrzyzowego(_TypStrony, Form_Glowna.DataGridView_Skladka_M.Item(Nazwa_produktu_M, _countC).Value)
+                        If Form_Glowna.BI_KlejonaAOA.Checked = True Then RysujZnacznikiLamaniaKrzyzowego(_TypStrony, Form_Glowna.DataGridView_Skladka_M.Item(Nazwa_produktu_M, _signatureRowIndex).Value)
+                        If Form_Glowna.BI_SzytoKlejona.Checked = True Then RysujZnacznikiLamaniaKrzyzowego(_TypStrony, Form_Glowna.DataGridView_Skladka_M.Item(Nazwa_produktu_M, _signatureRowIndex).Value)
+                        If Form_Glowna.BI_ZeszytowaAWA.Checked = True Then RysujZnacznikiLamaniaKrzyzowego(_TypStrony, Form_Glowna.DataGridView_Skladka_M.Item(Nazwa_produktu_M, _signatureRowIndex).Value)
                     End If
 
 
@@ -658,7 +658,7 @@ Partial Public Class Form_PasekWykonaj
                         If Form_Glowna.RB_TrybOffsetowy.Value = True Then
                             'jeżeli jest włączona możliwość rozmieszczania makiety oraz sprawdza czy jest zaznaczona opcja rozmieszczania makiet oraz makieta jest włączona
                             If Form_Glowna.sb_RozmiarMakiety.Checked And Form_Glowna.sb_RozmiarMakiety.Enabled Then
-                                If Form_Glowna.RB_MakietaNajwyzej.Value = True Then RysujMakiete(Strings.Right(Form_Glowna.DataGridView_Skladka_M.Item(Rodzaj_papieru_M, _countC).Value, 1))
+                                If Form_Glowna.RB_MakietaNajwyzej.Value = True Then RysujMakiete(Strings.Right(Form_Glowna.DataGridView_Skladka_M.Item(Rodzaj_papieru_M, _signatureRowIndex).Value, 1))
                             End If
                         End If
 
@@ -666,7 +666,7 @@ Partial Public Class Form_PasekWykonaj
                         If Form_Glowna.RB_TrybOffsetowy.Value = False Then
                             'jeżeli jest włączona możliwość rozmieszczania makiety oraz sprawdza czy jest zaznaczona opcja rozmieszczania makiet oraz makieta jest włączona
                             If Form_Glowna.SB_DodajMakieteCyfra.Value And Form_Glowna.SB_DodajMakieteCyfra.Enabled Then
-                                If Form_Glowna.RB_MakietaCyfraNajwyzej.Value = True Then RysujMakiete_cyfra(Strings.Right(Form_Glowna.DataGridView_Skladka_M.Item(Rodzaj_papieru_M, _countC).Value, 1))
+                                If Form_Glowna.RB_MakietaCyfraNajwyzej.Value = True Then RysujMakiete_cyfra(Strings.Right(Form_Glowna.DataGridView_Skladka_M.Item(Rodzaj_papieru_M, _signatureRowIndex).Value, 1))
                             End If
                         End If
 
@@ -675,8 +675,8 @@ Partial Public Class Form_PasekWykonaj
 
                     ' Side marks and universal marks take the first character of the type code.
                     ' The mockup calls above take the last character.
-                    RysujZnacznikiMarkiBocznej(Strings.Left(Form_Glowna.DataGridView_Skladka_M.Item(Rodzaj_papieru_M, _countC).Value, 1))
-                    RysujZnacznikiUniwersalne(Strings.Left(Form_Glowna.DataGridView_Skladka_M.Item(Rodzaj_papieru_M, _countC).Value, 1))
+                    RysujZnacznikiMarkiBocznej(Strings.Left(Form_Glowna.DataGridView_Skladka_M.Item(Rodzaj_papieru_M, _signatureRowIndex).Value, 1))
+                    RysujZnacznikiUniwersalne(Strings.Left(Form_Glowna.DataGridView_Skladka_M.Item(Rodzaj_papieru_M, _signatureRowIndex).Value, 1))
 
 
                     ' The horizontal strip is drawn after everything else on the sheet, so it is
@@ -702,12 +702,12 @@ Partial Public Class Form_PasekWykonaj
                             If aktualna = 1 Then
 
                                 'ustawione dla strony nieparzystej:
-                                If CStr(Form_Glowna.DataGridView_Skladka_M.Item(Rodzaj_papieru_M, _countC).Value) = "N" Or CStr(Form_Glowna.DataGridView_Skladka_M.Item(Rodzaj_papieru_M, _countC).Value) = "S" Then
+                                If CStr(Form_Glowna.DataGridView_Skladka_M.Item(Rodzaj_papieru_M, _signatureRowIndex).Value) = "N" Or CStr(Form_Glowna.DataGridView_Skladka_M.Item(Rodzaj_papieru_M, _signatureRowIndex).Value) = "S" Then
                                     _Szerokosc_PustaProste = Form_Glowna.DI_X_Nieparzysta.Value
                                 End If
 
                                 'ustawione dla strony parzystej:
-                                If CStr(Form_Glowna.DataGridView_Skladka_M.Item(Rodzaj_papieru_M, _countC).Value) = "P" Then
+                                If CStr(Form_Glowna.DataGridView_Skladka_M.Item(Rodzaj_papieru_M, _signatureRowIndex).Value) = "P" Then
                                     _Szerokosc_PustaProste = Form_Glowna.DI_X_Parzysta.Value
                                 End If
 
@@ -755,7 +755,7 @@ Partial Public Class Form_PasekWykonaj
 
                     If Form_Glowna.SB_Perfector.Value = True Then
 
-                        If CStr(Form_Glowna.DataGridView_Skladka_M.Item(Rodzaj_papieru_M, _countC).Value) = "P" Or aktualna = 2 Then
+                        If CStr(Form_Glowna.DataGridView_Skladka_M.Item(Rodzaj_papieru_M, _signatureRowIndex).Value) = "P" Or aktualna = 2 Then
 
 
                             Dim MyDocumentTemp As New Document
@@ -860,27 +860,27 @@ Partial Public Class Form_PasekWykonaj
 
                     If SettingsExporter.IsDuplexPrint And SettingsExporter.RecentCount > 1 Then
 
-                        If CStr(Form_Glowna.DataGridView_Skladka_M.Item(Rodzaj_papieru_M, _countC).Value) <> "S" Then
+                        If CStr(Form_Glowna.DataGridView_Skladka_M.Item(Rodzaj_papieru_M, _signatureRowIndex).Value) <> "S" Then
 
-                            If CStr(Form_Glowna.DataGridView_Skladka_M.Item(Rodzaj_papieru_M, _countC).Value) = "N" Then
+                            If CStr(Form_Glowna.DataGridView_Skladka_M.Item(Rodzaj_papieru_M, _signatureRowIndex).Value) = "N" Then
                                 MyDocumentMergeArkusz = New MergeDocument()
                             End If
 
-                            If CStr(Form_Glowna.DataGridView_Skladka_M.Item(Rodzaj_papieru_M, _countC).Value) = "N" Then
+                            If CStr(Form_Glowna.DataGridView_Skladka_M.Item(Rodzaj_papieru_M, _signatureRowIndex).Value) = "N" Then
                                 If SettingsExporter.IsMergeEnabled = True Then
                                     SettingsExporter.DecorateWithSecondaryArea(ImpositionState.SourcePage)
                                 End If
 
                                 MyDocumentMergeArkusz.Pages.Add(ImpositionState.SourcePage)
                             End If
-                            If CStr(Form_Glowna.DataGridView_Skladka_M.Item(Rodzaj_papieru_M, _countC).Value) = "P" Then
+                            If CStr(Form_Glowna.DataGridView_Skladka_M.Item(Rodzaj_papieru_M, _signatureRowIndex).Value) = "P" Then
                                 If SettingsExporter.IsMergeEnabled = True Then
                                     SettingsExporter.DecorateWithSecondaryArea(ImpositionState.SourcePage)
                                 End If
 
                                 MyDocumentMergeArkusz.Pages.Add(ImpositionState.SourcePage)
                             End If
-                            If CStr(Form_Glowna.DataGridView_Skladka_M.Item(Rodzaj_papieru_M, _countC).Value) = "P" Then
+                            If CStr(Form_Glowna.DataGridView_Skladka_M.Item(Rodzaj_papieru_M, _signatureRowIndex).Value) = "P" Then
                                 If SettingsExporter.SaveDocument(MyDocumentMergeArkusz, ImpositionState.TemplateName, False) = False Then
                                     Me.Close()
                                 End If
@@ -891,7 +891,7 @@ Partial Public Class Form_PasekWykonaj
                         ' An "S" row with the even copy added has two passes. The first pass
                         ' starts the document and the second adds the back and writes it, so both
                         ' halves land in one file.
-                        If CStr(Form_Glowna.DataGridView_Skladka_M.Item(Rodzaj_papieru_M, _countC).Value) = "S" And Form_Glowna.ChB_Cyfra_DodajParzysta.Value = True Then
+                        If CStr(Form_Glowna.DataGridView_Skladka_M.Item(Rodzaj_papieru_M, _signatureRowIndex).Value) = "S" And Form_Glowna.ChB_Cyfra_DodajParzysta.Value = True Then
 
                             'tworzenie plików w sygnaturach na dwa pliki
                             If aktualna = 1 Then
@@ -922,7 +922,7 @@ Partial Public Class Form_PasekWykonaj
                         End If
 
                         'wersja z zachowaniem formatu sygnatury na ten sam arkusz (bez rozdzielania przedniej i tylnej sygnatury)
-                        If CStr(Form_Glowna.DataGridView_Skladka_M.Item(Rodzaj_papieru_M, _countC).Value) = "S" And Form_Glowna.ChB_Cyfra_DodajParzysta.Value = False Then
+                        If CStr(Form_Glowna.DataGridView_Skladka_M.Item(Rodzaj_papieru_M, _signatureRowIndex).Value) = "S" And Form_Glowna.ChB_Cyfra_DodajParzysta.Value = False Then
 
                             MyDocumentMergeArkusz = New MergeDocument()
 
@@ -938,7 +938,7 @@ Partial Public Class Form_PasekWykonaj
                     End If
                 Next aktualna
             End If
-        Next _countC
+        Next _signatureRowIndex
 
     End Sub
 

@@ -126,9 +126,9 @@ Partial Public Class Form_PasekWykonaj
 
 
             Dim t5 As String
-            ' The label is empty unless the cell in row _countC of this column is greater than
+            ' The label is empty unless the cell in row _signatureRowIndex of this column is greater than
             ' zero. The text itself comes from row Kompletm.
-            If My.Forms.Form_Glowna.DataGridView_Skladka_M.Item(WTemp + 4, _countC).Value > 0 Then
+            If My.Forms.Form_Glowna.DataGridView_Skladka_M.Item(WTemp + 4, _signatureRowIndex).Value > 0 Then
                 t5 = My.Forms.Form_Glowna.DataGridView_Skladka_M.Item(WTemp + 4, Kompletm).Value & tt5
             Else
                 t5 = ""

@@ -340,9 +340,9 @@ Partial Public Class Form_PasekWykonaj
         End If
 
         Dim myKomplet As String
-        ' The label gets text only when the cell in row _countC is positive. The text itself comes
+        ' The label gets text only when the cell in row _signatureRowIndex is positive. The text itself comes
         ' from row Kompletm.
-        If Form_Glowna.DataGridView_Skladka_M(strona + 4, _countC).Value > 0 Then
+        If Form_Glowna.DataGridView_Skladka_M(strona + 4, _signatureRowIndex).Value > 0 Then
             myKomplet = Form_Glowna.DataGridView_Skladka_M(strona + 4, Kompletm).Value & staly_tekst
         Else
             myKomplet = ""

@@ -18,10 +18,10 @@ Partial Public Class Form_PasekWykonaj
         End If
 
         If SettingsExport.SettingsExporter.ActiveSourceTab = StringTable.StringTable.LookupString(71436) Then
-            If Form_LaczeniePlikow.ChB_A.Checked And CStr(Form_Glowna.DataGridView_Skladka_M(StringTable.StringTable.LookupString(77348), _countC).Value) = StringTable.StringTable.LookupString(77364) And Form_Glowna.ChB_Cyfra_DodajParzysta.Value Then
+            If Form_LaczeniePlikow.ChB_A.Checked And CStr(Form_Glowna.DataGridView_Skladka_M(StringTable.StringTable.LookupString(77348), _signatureRowIndex).Value) = StringTable.StringTable.LookupString(77364) And Form_Glowna.ChB_Cyfra_DodajParzysta.Value Then
                 Nazwa_pliku = SettingsExport.SettingsExporter.BasePath + StringTable.StringTable.LookupString(73234)
             End If
-            If Form_LaczeniePlikow.ChB_A.Checked And CStr(Form_Glowna.DataGridView_Skladka_M(StringTable.StringTable.LookupString(77348), _countC).Value) = StringTable.StringTable.LookupString(77364) And Not Form_Glowna.ChB_Cyfra_DodajParzysta.Value Then
+            If Form_LaczeniePlikow.ChB_A.Checked And CStr(Form_Glowna.DataGridView_Skladka_M(StringTable.StringTable.LookupString(77348), _signatureRowIndex).Value) = StringTable.StringTable.LookupString(77364) And Not Form_Glowna.ChB_Cyfra_DodajParzysta.Value Then
                 Nazwa_pliku = System.IO.Path.GetDirectoryName(App.Geometry.ImpositionState.LastErrorCode)
             End If
         End If

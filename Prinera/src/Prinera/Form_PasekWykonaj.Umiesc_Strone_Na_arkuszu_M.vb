@@ -983,7 +983,7 @@ Partial Public Class Form_PasekWykonaj
 
                 _pageDescription = _pageDescription & Strona & StringTable.StringTable.LookupString(40490)
 
-                NarysujSymulacjeMMakieta(pdfGranulat_z, wiersz, kolumna, CInt(pdfGranulat_z.Angle), _countC)
+                NarysujSymulacjeMMakieta(pdfGranulat_z, wiersz, kolumna, CInt(pdfGranulat_z.Angle), _signatureRowIndex)
             Else
                 Dim obrot_form_glowna As Integer = obrot + obrot_zapas
                 If obrot_form_glowna >= 360 Then
@@ -991,7 +991,7 @@ Partial Public Class Form_PasekWykonaj
                 End If
 
                 ' With no file, the mock-up is still drawn, with a Nothing area and obrot alone.
-                NarysujSymulacjeMMakieta(pdfGranulat_z, wiersz, kolumna, obrot, _countC)
+                NarysujSymulacjeMMakieta(pdfGranulat_z, wiersz, kolumna, obrot, _signatureRowIndex)
             End If
 
 

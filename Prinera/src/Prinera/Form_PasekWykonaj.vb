@@ -103,7 +103,7 @@ Partial Public Class Form_PasekWykonaj
     Private _outputPath As String
     Private _currentColumn As Integer
     Private _currentRow As Integer
-    Private _countC As Integer
+    Private _signatureRowIndex As Integer
     Private _pageDescription As String
     Private _pageNumberText As String = Nothing
     Private _cellRotationText As String = Nothing
