@@ -8,36 +8,36 @@ Partial Public Class Form_PasekWykonaj
 
     Public Sub DodajOpisNaBoku(ByVal rozmiar_liter As Single)
 
-        ' Only margins of 5, 7, 10, 12 and 14 set FontSizeAdjustment and _storedOffsetE. Any other
+        ' Only margins of 5, 7, 10, 12 and 14 set FontSizeAdjustment and _leftEdgeTableAdjustment. Any other
         ' value keeps whatever those fields held before this call, so both strips would be placed
         ' with stale offsets.
         If SettingsExporter.MarginLeft = 5 Then
             FontSizeAdjustment = 1.65
-            _storedOffsetE = 0.3
+            _leftEdgeTableAdjustment = 0.3
         End If
         If SettingsExporter.MarginLeft = 7 Then
             FontSizeAdjustment = 2.25
-            _storedOffsetE = 0.4
+            _leftEdgeTableAdjustment = 0.4
         End If
 
         If SettingsExporter.MarginLeft = 10 Then
             FontSizeAdjustment = 3.3
-            _storedOffsetE = 0.55
+            _leftEdgeTableAdjustment = 0.55
         End If
 
         If SettingsExporter.MarginLeft = 12 Then
-            _storedOffsetE = 0.7
+            _leftEdgeTableAdjustment = 0.7
             FontSizeAdjustment = 3.95
         End If
         If SettingsExporter.MarginLeft = 14 Then
-            _storedOffsetE = 0.8
+            _leftEdgeTableAdjustment = 0.8
             FontSizeAdjustment = 4.6
         End If
 
         ' For example, PaperWidthAdjust 300, FontSizeAdjustment 3.3, ScaleX 5, MarginesLewy 10 and
         ' UnitScale 1 give 301.7.
         LeftPosition = (((ImpositionState.PaperWidthAdjust - FontSizeAdjustment) - ImpositionState.ScaleX) + My.Settings.MarginesLewy) * SettingsExporter.UnitScale
-        _storedOffsetB = ((My.Settings.MarginesLewy + ImpositionState.ScaleX) - _storedOffsetE) * SettingsExporter.UnitScale
+        _leftEdgeTableX = ((My.Settings.MarginesLewy + ImpositionState.ScaleX) - _leftEdgeTableAdjustment) * SettingsExporter.UnitScale
 
         ' This block and the next one for the other tab are identical. If the tab matches neither
         ' name, TableHeight is not set here and keeps its earlier value.
@@ -261,8 +261,8 @@ Partial Public Class Form_PasekWykonaj
 
         ImpositionState.SourcePage.Elements.Add(tabelaA)
 
-        ' The second strip uses the same TableHeight and size but starts at _storedOffsetB.
-        Dim tabelaA_BOKI As New ceTe.DynamicPDF.PageElements.Table2(_storedOffsetB, TableHeight, wysokosc_prostokata_opis, wysokosc_prostokata_opis)
+        ' The second strip uses the same TableHeight and size but starts at _leftEdgeTableX.
+        Dim tabelaA_BOKI As New ceTe.DynamicPDF.PageElements.Table2(_leftEdgeTableX, TableHeight, wysokosc_prostokata_opis, wysokosc_prostokata_opis)
         Dim TabelaBOKW1 As ceTe.DynamicPDF.PageElements.Row2 = tabelaA_BOKI.Rows.Add(0, My.Forms.Form_Glowna.MyFontB, rozmiar_liter, My.Forms.Znaczniki_Opis.KID, Nothing)
 
         TabelaBOKW1.CellDefault.Align = ceTe.DynamicPDF.TextAlign.Center

@@ -143,10 +143,10 @@ Partial Public Class Form_PasekWykonaj
     Private ExtraDefinition6Text As String
     Private SheetPageText As String
     Private LeftPosition As Single
-    Private _storedOffsetB As Single
+    Private _leftEdgeTableX As Single
     Private TableHeight As Single
     Private FontSizeAdjustment As Single
-    Private _storedOffsetE As Single
+    Private _leftEdgeTableAdjustment As Single
     Private ReadOnly _fixedCount As Integer
 
     Public Sub New()
