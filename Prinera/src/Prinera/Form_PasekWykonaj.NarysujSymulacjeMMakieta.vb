@@ -427,9 +427,9 @@ Partial Public Class Form_PasekWykonaj
             ' its own bleed value scaled by UnitScale: inner Sw, outer Sz, top Sg, bottom Sd.
             If My.Forms.Form_Glowna.btn_PokazSpadyM.Checked = True Then
                 NarysujSymulacjeSpadWewnetrznyM(_opis, lbl.Angle, lbl.X, lbl.Y, lbl.Width, lbl.Height, wl, hl, My.Forms.Form_Glowna.NUD_Sw_m.Value * SettingsExport.SettingsExporter.UnitScale)
-                NarysujSymulacjeSpadZewnetrznyM(_fixedCount, kolumna, wiersz, _opis, lbl.Angle, lbl.X, lbl.Y, lbl.Width, lbl.Height, wl, hl, My.Forms.Form_Glowna.NUD_Sz_m.Value * SettingsExport.SettingsExporter.UnitScale)
-                NarysujSymulacjeSpadGornyM(_fixedCount, kolumna, wiersz, _opis, lbl.Angle, lbl.X, lbl.Y, lbl.Width, lbl.Height, wl, hl, My.Forms.Form_Glowna.NUD_Sg_m.Value * SettingsExport.SettingsExporter.UnitScale)
-                NarysujSymulacjeSpadDolnyM(_fixedCount, kolumna, wiersz, _opis, lbl.Angle, lbl.X, lbl.Y, lbl.Width, lbl.Height, wl, hl, My.Forms.Form_Glowna.NUD_Sd_m.Value * SettingsExport.SettingsExporter.UnitScale)
+                NarysujSymulacjeSpadZewnetrznyM(_mockupSheetSide, kolumna, wiersz, _opis, lbl.Angle, lbl.X, lbl.Y, lbl.Width, lbl.Height, wl, hl, My.Forms.Form_Glowna.NUD_Sz_m.Value * SettingsExport.SettingsExporter.UnitScale)
+                NarysujSymulacjeSpadGornyM(_mockupSheetSide, kolumna, wiersz, _opis, lbl.Angle, lbl.X, lbl.Y, lbl.Width, lbl.Height, wl, hl, My.Forms.Form_Glowna.NUD_Sg_m.Value * SettingsExport.SettingsExporter.UnitScale)
+                NarysujSymulacjeSpadDolnyM(_mockupSheetSide, kolumna, wiersz, _opis, lbl.Angle, lbl.X, lbl.Y, lbl.Width, lbl.Height, wl, hl, My.Forms.Form_Glowna.NUD_Sd_m.Value * SettingsExport.SettingsExporter.UnitScale)
 
             End If
 

@@ -147,7 +147,7 @@ Partial Public Class Form_PasekWykonaj
     Private TableHeight As Single
     Private FontSizeAdjustment As Single
     Private _leftEdgeTableAdjustment As Single
-    Private ReadOnly _fixedCount As Integer
+    Private ReadOnly _mockupSheetSide As Integer
 
     Public Sub New()
         InitializeComponent()
