@@ -19,12 +19,12 @@ Partial Public Class Dodatkowe_Oczkowator2
         ' The four colour fields are percentages, and dividing by 100 gives the 0 to 1 range
         ' CmykColor takes. In order they fill the cyan, magenta, yellow and black slots. Example:
         ' 50 becomes 0.5.
-        If _flagThree = False Then kolorOczekaNiebieski = New CmykColor(_colorRed / 100, _colorGreen / 100, _colorBlue / 100, _colorAlpha / 100)
+        If _isSpotColor = False Then kolorOczekaNiebieski = New CmykColor(_colorRed / 100, _colorGreen / 100, _colorBlue / 100, _colorAlpha / 100)
 
-        If _flagThree = True Then
+        If _isSpotColor = True Then
             Dim kc As New CmykColor(_colorRed / 100, _colorGreen / 100, _colorBlue / 100, _colorAlpha / 100)
             Dim si As New SpotColorInk(_colorName, kc)
-            kolorOczekaNiebieski = New SpotColor(_byteOne / 100, si)
+            kolorOczekaNiebieski = New SpotColor(_spotTint / 100, si)
             ' When that literal name is chosen, the shared ImpositionState.CutMarkInk replaces the
             ' ink built just above.
             If _colorName = "Kolor dodatkowy o zmiennej nazwie" Then kolorOczekaNiebieski = New SpotColor(100, ImpositionState.CutMarkInk)
@@ -50,7 +50,7 @@ Partial Public Class Dodatkowe_Oczkowator2
             If _eyeColorName = "Kolor dodatkowy o zmiennej nazwie" Then kolorOczekaCz = New SpotColor(100, ImpositionState.CutMarkInk)
         End If
 
-        If _flagOne = True Then
+        If _isPreviewEnabled = True Then
             SaveFileDialog1.FileName = System.IO.Path.GetFileName(_footerText)
             SaveFileDialog1.InitialDirectory = System.IO.Path.GetDirectoryName(_footerText)
             SaveFileDialog1.OverwritePrompt = False
@@ -204,38 +204,38 @@ Partial Public Class Dodatkowe_Oczkowator2
                         Dim odstkldow As Single = nud_OdstepSrodkow.Value * SettingsExporter.UnitScale
                         If sb_Podwojne.Value = False Then odstkldow = 0
                         If rb_OczkaNaRamceBack.Checked = True Then
-                            ' In back mode the corner point sits 1.5 × _countThirteen in from each
-                            ' edge; for example, _countThirteen 10 gives 15. The top and bottom
-                            ' rows are then shifted _countThirteen outward, to 0.5 ×
-                            ' _countThirteen from the edge. The left and right columns are shifted
+                            ' In back mode the corner point sits 1.5 × _totalBleed in from each
+                            ' edge; for example, _totalBleed 10 gives 15. The top and bottom
+                            ' rows are then shifted _totalBleed outward, to 0.5 ×
+                            ' _totalBleed from the edge. The left and right columns are shifted
                             ' the same way sideways. So each corner gets two eyes, e.g. at (15, 5)
                             ' and (5, 15).
-                            Dim lewyX As Single = _countThirteen / 2 * 3 * SettingsExporter.UnitScale
-                            Dim gornyY As Single = _countThirteen / 2 * 3 * SettingsExporter.UnitScale
-                            Dim prawyX As Single = _cornerRadius - _countThirteen / 2 * 3 * SettingsExporter.UnitScale
-                            Dim dolnyY As Single = _lineWidth - _countThirteen / 2 * 3 * SettingsExporter.UnitScale
-                            Call DrawEye(lewyX, gornyY - _countThirteen * SettingsExporter.UnitScale, sr - gruboscOczka / 2, kolorOczekaZielony, kolorOczekaCz, gruboscOczka, pagekliszy1)
-                            Call DrawEye(prawyX, gornyY - _countThirteen * SettingsExporter.UnitScale, sr - gruboscOczka / 2, kolorOczekaZielony, kolorOczekaCz, gruboscOczka, pagekliszy1)
-                            Call DrawEye(lewyX, dolnyY + _countThirteen * SettingsExporter.UnitScale, sr - gruboscOczka / 2, kolorOczekaZielony, kolorOczekaCz, gruboscOczka, pagekliszy1)
-                            Call DrawEye(prawyX, dolnyY + _countThirteen * SettingsExporter.UnitScale, sr - gruboscOczka / 2, kolorOczekaZielony, kolorOczekaCz, gruboscOczka, pagekliszy1)
+                            Dim lewyX As Single = _totalBleed / 2 * 3 * SettingsExporter.UnitScale
+                            Dim gornyY As Single = _totalBleed / 2 * 3 * SettingsExporter.UnitScale
+                            Dim prawyX As Single = _cornerRadius - _totalBleed / 2 * 3 * SettingsExporter.UnitScale
+                            Dim dolnyY As Single = _lineWidth - _totalBleed / 2 * 3 * SettingsExporter.UnitScale
+                            Call DrawEye(lewyX, gornyY - _totalBleed * SettingsExporter.UnitScale, sr - gruboscOczka / 2, kolorOczekaZielony, kolorOczekaCz, gruboscOczka, pagekliszy1)
+                            Call DrawEye(prawyX, gornyY - _totalBleed * SettingsExporter.UnitScale, sr - gruboscOczka / 2, kolorOczekaZielony, kolorOczekaCz, gruboscOczka, pagekliszy1)
+                            Call DrawEye(lewyX, dolnyY + _totalBleed * SettingsExporter.UnitScale, sr - gruboscOczka / 2, kolorOczekaZielony, kolorOczekaCz, gruboscOczka, pagekliszy1)
+                            Call DrawEye(prawyX, dolnyY + _totalBleed * SettingsExporter.UnitScale, sr - gruboscOczka / 2, kolorOczekaZielony, kolorOczekaCz, gruboscOczka, pagekliszy1)
                             If sb_Podwojne.Value = True Then
-                                Call DrawEye(lewyX + odstkldow, gornyY - _countThirteen * SettingsExporter.UnitScale, sr - gruboscOczka / 2, kolorOczekaZielony, kolorOczekaCz, gruboscOczka, pagekliszy1)
-                                Call DrawEye(prawyX - odstkldow, gornyY - _countThirteen * SettingsExporter.UnitScale, sr - gruboscOczka / 2, kolorOczekaZielony, kolorOczekaCz, gruboscOczka, pagekliszy1)
-                                Call DrawEye(lewyX + odstkldow, dolnyY + _countThirteen * SettingsExporter.UnitScale, sr - gruboscOczka / 2, kolorOczekaZielony, kolorOczekaCz, gruboscOczka, pagekliszy1)
-                                Call DrawEye(prawyX - odstkldow, dolnyY + _countThirteen * SettingsExporter.UnitScale, sr - gruboscOczka / 2, kolorOczekaZielony, kolorOczekaCz, gruboscOczka, pagekliszy1)
+                                Call DrawEye(lewyX + odstkldow, gornyY - _totalBleed * SettingsExporter.UnitScale, sr - gruboscOczka / 2, kolorOczekaZielony, kolorOczekaCz, gruboscOczka, pagekliszy1)
+                                Call DrawEye(prawyX - odstkldow, gornyY - _totalBleed * SettingsExporter.UnitScale, sr - gruboscOczka / 2, kolorOczekaZielony, kolorOczekaCz, gruboscOczka, pagekliszy1)
+                                Call DrawEye(lewyX + odstkldow, dolnyY + _totalBleed * SettingsExporter.UnitScale, sr - gruboscOczka / 2, kolorOczekaZielony, kolorOczekaCz, gruboscOczka, pagekliszy1)
+                                Call DrawEye(prawyX - odstkldow, dolnyY + _totalBleed * SettingsExporter.UnitScale, sr - gruboscOczka / 2, kolorOczekaZielony, kolorOczekaCz, gruboscOczka, pagekliszy1)
                             End If
 
                             ' These are the column counterparts of the four corner eyes above: the
-                            ' same corners, moved _countThirteen outward along x instead of y.
-                            Call DrawEye(lewyX - _countThirteen * SettingsExporter.UnitScale, gornyY, sr - gruboscOczka / 2, kolorOczekaZielony, kolorOczekaCz, gruboscOczka, pagekliszy1)
-                            Call DrawEye(prawyX + _countThirteen * SettingsExporter.UnitScale, gornyY, sr - gruboscOczka / 2, kolorOczekaZielony, kolorOczekaCz, gruboscOczka, pagekliszy1)
-                            Call DrawEye(lewyX - _countThirteen * SettingsExporter.UnitScale, dolnyY, sr - gruboscOczka / 2, kolorOczekaZielony, kolorOczekaCz, gruboscOczka, pagekliszy1)
-                            Call DrawEye(prawyX + _countThirteen * SettingsExporter.UnitScale, dolnyY, sr - gruboscOczka / 2, kolorOczekaZielony, kolorOczekaCz, gruboscOczka, pagekliszy1)
+                            ' same corners, moved _totalBleed outward along x instead of y.
+                            Call DrawEye(lewyX - _totalBleed * SettingsExporter.UnitScale, gornyY, sr - gruboscOczka / 2, kolorOczekaZielony, kolorOczekaCz, gruboscOczka, pagekliszy1)
+                            Call DrawEye(prawyX + _totalBleed * SettingsExporter.UnitScale, gornyY, sr - gruboscOczka / 2, kolorOczekaZielony, kolorOczekaCz, gruboscOczka, pagekliszy1)
+                            Call DrawEye(lewyX - _totalBleed * SettingsExporter.UnitScale, dolnyY, sr - gruboscOczka / 2, kolorOczekaZielony, kolorOczekaCz, gruboscOczka, pagekliszy1)
+                            Call DrawEye(prawyX + _totalBleed * SettingsExporter.UnitScale, dolnyY, sr - gruboscOczka / 2, kolorOczekaZielony, kolorOczekaCz, gruboscOczka, pagekliszy1)
                             If sb_Podwojne.Value = True Then
-                                Call DrawEye(lewyX - _countThirteen * SettingsExporter.UnitScale, gornyY + odstkldow, sr - gruboscOczka / 2, kolorOczekaZielony, kolorOczekaCz, gruboscOczka, pagekliszy1)
-                                Call DrawEye(prawyX + _countThirteen * SettingsExporter.UnitScale, gornyY + odstkldow, sr - gruboscOczka / 2, kolorOczekaZielony, kolorOczekaCz, gruboscOczka, pagekliszy1)
-                                Call DrawEye(lewyX - _countThirteen * SettingsExporter.UnitScale, dolnyY - odstkldow, sr - gruboscOczka / 2, kolorOczekaZielony, kolorOczekaCz, gruboscOczka, pagekliszy1)
-                                Call DrawEye(prawyX + _countThirteen * SettingsExporter.UnitScale, dolnyY - odstkldow, sr - gruboscOczka / 2, kolorOczekaZielony, kolorOczekaCz, gruboscOczka, pagekliszy1)
+                                Call DrawEye(lewyX - _totalBleed * SettingsExporter.UnitScale, gornyY + odstkldow, sr - gruboscOczka / 2, kolorOczekaZielony, kolorOczekaCz, gruboscOczka, pagekliszy1)
+                                Call DrawEye(prawyX + _totalBleed * SettingsExporter.UnitScale, gornyY + odstkldow, sr - gruboscOczka / 2, kolorOczekaZielony, kolorOczekaCz, gruboscOczka, pagekliszy1)
+                                Call DrawEye(lewyX - _totalBleed * SettingsExporter.UnitScale, dolnyY - odstkldow, sr - gruboscOczka / 2, kolorOczekaZielony, kolorOczekaCz, gruboscOczka, pagekliszy1)
+                                Call DrawEye(prawyX + _totalBleed * SettingsExporter.UnitScale, dolnyY - odstkldow, sr - gruboscOczka / 2, kolorOczekaZielony, kolorOczekaCz, gruboscOczka, pagekliszy1)
                             End If
 
                             'Oczka poziomo górne
@@ -248,15 +248,15 @@ Partial Public Class Dodatkowe_Oczkowator2
                                 For a = 1 To Convert.ToInt32(nud_Top.Value - 2)
                                     Dim oczkolistax = a * ((prawyX - lewyX) / (nud_Top.Value - 2 + 1)) + lewyX
                                     If sb_Podwojne.Value = False Then
-                                        Call DrawEye(oczkolistax, gornyY - _countThirteen * SettingsExporter.UnitScale, sr - gruboscOczka / 2, kolorOczekaZielony, kolorOczekaCz, gruboscOczka, pagekliszy1)
+                                        Call DrawEye(oczkolistax, gornyY - _totalBleed * SettingsExporter.UnitScale, sr - gruboscOczka / 2, kolorOczekaZielony, kolorOczekaCz, gruboscOczka, pagekliszy1)
                                     End If
                                     If sb_Podwojne.Value = True Then
                                         ' In double mode each inner eye becomes a pair centred on
                                         ' the single position, odstkldow / 2 either side. Corner
                                         ' pairs instead add one eye odstkldow inward from the
                                         ' corner.
-                                        Call DrawEye(oczkolistax - odstkldow / 2, gornyY - _countThirteen * SettingsExporter.UnitScale, sr - gruboscOczka / 2, kolorOczekaZielony, kolorOczekaCz, gruboscOczka, pagekliszy1)
-                                        Call DrawEye(oczkolistax + odstkldow / 2, gornyY - _countThirteen * SettingsExporter.UnitScale, sr - gruboscOczka / 2, kolorOczekaZielony, kolorOczekaCz, gruboscOczka, pagekliszy1)
+                                        Call DrawEye(oczkolistax - odstkldow / 2, gornyY - _totalBleed * SettingsExporter.UnitScale, sr - gruboscOczka / 2, kolorOczekaZielony, kolorOczekaCz, gruboscOczka, pagekliszy1)
+                                        Call DrawEye(oczkolistax + odstkldow / 2, gornyY - _totalBleed * SettingsExporter.UnitScale, sr - gruboscOczka / 2, kolorOczekaZielony, kolorOczekaCz, gruboscOczka, pagekliszy1)
                                     End If
                                 Next
                             End If
@@ -266,11 +266,11 @@ Partial Public Class Dodatkowe_Oczkowator2
                                 For a = 1 To Convert.ToInt32(nud_Bottom.Value - 2)
                                     Dim oczkolistax = a * ((prawyX - lewyX) / (nud_Bottom.Value - 2 + 1)) + lewyX
                                     If sb_Podwojne.Value = False Then
-                                        Call DrawEye(oczkolistax, dolnyY + _countThirteen * SettingsExporter.UnitScale, sr - gruboscOczka / 2, kolorOczekaZielony, kolorOczekaCz, gruboscOczka, pagekliszy1)
+                                        Call DrawEye(oczkolistax, dolnyY + _totalBleed * SettingsExporter.UnitScale, sr - gruboscOczka / 2, kolorOczekaZielony, kolorOczekaCz, gruboscOczka, pagekliszy1)
                                     End If
                                     If sb_Podwojne.Value = True Then
-                                        Call DrawEye(oczkolistax - odstkldow / 2, dolnyY + _countThirteen * SettingsExporter.UnitScale, sr - gruboscOczka / 2, kolorOczekaZielony, kolorOczekaCz, gruboscOczka, pagekliszy1)
-                                        Call DrawEye(oczkolistax + odstkldow / 2, dolnyY + _countThirteen * SettingsExporter.UnitScale, sr - gruboscOczka / 2, kolorOczekaZielony, kolorOczekaCz, gruboscOczka, pagekliszy1)
+                                        Call DrawEye(oczkolistax - odstkldow / 2, dolnyY + _totalBleed * SettingsExporter.UnitScale, sr - gruboscOczka / 2, kolorOczekaZielony, kolorOczekaCz, gruboscOczka, pagekliszy1)
+                                        Call DrawEye(oczkolistax + odstkldow / 2, dolnyY + _totalBleed * SettingsExporter.UnitScale, sr - gruboscOczka / 2, kolorOczekaZielony, kolorOczekaCz, gruboscOczka, pagekliszy1)
                                     End If
                                 Next
                             End If
@@ -280,11 +280,11 @@ Partial Public Class Dodatkowe_Oczkowator2
                                 For a = 1 To Convert.ToInt32(nud_Left.Value - 2)
                                     Dim oczkolistaz = a * ((dolnyY - gornyY) / (nud_Left.Value - 2 + 1)) + gornyY
                                     If sb_Podwojne.Value = False Then
-                                        Call DrawEye(lewyX - _countThirteen * SettingsExporter.UnitScale, oczkolistaz, sr - gruboscOczka / 2, kolorOczekaZielony, kolorOczekaCz, gruboscOczka, pagekliszy1)
+                                        Call DrawEye(lewyX - _totalBleed * SettingsExporter.UnitScale, oczkolistaz, sr - gruboscOczka / 2, kolorOczekaZielony, kolorOczekaCz, gruboscOczka, pagekliszy1)
                                     End If
                                     If sb_Podwojne.Value = True Then
-                                        Call DrawEye(lewyX - _countThirteen * SettingsExporter.UnitScale, oczkolistaz - odstkldow / 2, sr - gruboscOczka / 2, kolorOczekaZielony, kolorOczekaCz, gruboscOczka, pagekliszy1)
-                                        Call DrawEye(lewyX - _countThirteen * SettingsExporter.UnitScale, oczkolistaz + odstkldow / 2, sr - gruboscOczka / 2, kolorOczekaZielony, kolorOczekaCz, gruboscOczka, pagekliszy1)
+                                        Call DrawEye(lewyX - _totalBleed * SettingsExporter.UnitScale, oczkolistaz - odstkldow / 2, sr - gruboscOczka / 2, kolorOczekaZielony, kolorOczekaCz, gruboscOczka, pagekliszy1)
+                                        Call DrawEye(lewyX - _totalBleed * SettingsExporter.UnitScale, oczkolistaz + odstkldow / 2, sr - gruboscOczka / 2, kolorOczekaZielony, kolorOczekaCz, gruboscOczka, pagekliszy1)
                                     End If
                                 Next
                             End If
@@ -294,11 +294,11 @@ Partial Public Class Dodatkowe_Oczkowator2
                                 For a = 1 To Convert.ToInt32(nud_Right.Value - 2)
                                     Dim oczkolistaz = a * ((dolnyY - gornyY) / (nud_Right.Value - 2 + 1)) + gornyY
                                     If sb_Podwojne.Value = False Then
-                                        Call DrawEye(prawyX + _countThirteen * SettingsExporter.UnitScale, oczkolistaz, sr - gruboscOczka / 2, kolorOczekaZielony, kolorOczekaCz, gruboscOczka, pagekliszy1)
+                                        Call DrawEye(prawyX + _totalBleed * SettingsExporter.UnitScale, oczkolistaz, sr - gruboscOczka / 2, kolorOczekaZielony, kolorOczekaCz, gruboscOczka, pagekliszy1)
                                     End If
                                     If sb_Podwojne.Value = True Then
-                                        Call DrawEye(prawyX + _countThirteen * SettingsExporter.UnitScale, oczkolistaz - odstkldow / 2, sr - gruboscOczka / 2, kolorOczekaZielony, kolorOczekaCz, gruboscOczka, pagekliszy1)
-                                        Call DrawEye(prawyX + _countThirteen * SettingsExporter.UnitScale, oczkolistaz + odstkldow / 2, sr - gruboscOczka / 2, kolorOczekaZielony, kolorOczekaCz, gruboscOczka, pagekliszy1)
+                                        Call DrawEye(prawyX + _totalBleed * SettingsExporter.UnitScale, oczkolistaz - odstkldow / 2, sr - gruboscOczka / 2, kolorOczekaZielony, kolorOczekaCz, gruboscOczka, pagekliszy1)
+                                        Call DrawEye(prawyX + _totalBleed * SettingsExporter.UnitScale, oczkolistaz + odstkldow / 2, sr - gruboscOczka / 2, kolorOczekaZielony, kolorOczekaCz, gruboscOczka, pagekliszy1)
                                     End If
                                 Next
                             End If
@@ -309,10 +309,10 @@ Partial Public Class Dodatkowe_Oczkowator2
                             ' outward shift. Each corner gets one eye shared by its row and
                             ' column, and in double mode extra eyes go odstkldow inward along both
                             ' edges.
-                            Dim lewyX As Single = _countThirteen / 2 * 3 * SettingsExporter.UnitScale
-                            Dim gornyY As Single = _countThirteen / 2 * 3 * SettingsExporter.UnitScale
-                            Dim prawyX As Single = _cornerRadius - _countThirteen / 2 * 3 * SettingsExporter.UnitScale
-                            Dim dolnyY As Single = _lineWidth - _countThirteen / 2 * 3 * SettingsExporter.UnitScale
+                            Dim lewyX As Single = _totalBleed / 2 * 3 * SettingsExporter.UnitScale
+                            Dim gornyY As Single = _totalBleed / 2 * 3 * SettingsExporter.UnitScale
+                            Dim prawyX As Single = _cornerRadius - _totalBleed / 2 * 3 * SettingsExporter.UnitScale
+                            Dim dolnyY As Single = _lineWidth - _totalBleed / 2 * 3 * SettingsExporter.UnitScale
                             Call DrawEye(lewyX, gornyY, sr - gruboscOczka / 2, kolorOczekaZielony, kolorOczekaCz, gruboscOczka, pagekliszy1)
                             Call DrawEye(prawyX, gornyY, sr - gruboscOczka / 2, kolorOczekaZielony, kolorOczekaCz, gruboscOczka, pagekliszy1)
                             Call DrawEye(lewyX, dolnyY, sr - gruboscOczka / 2, kolorOczekaZielony, kolorOczekaCz, gruboscOczka, pagekliszy1)
@@ -387,13 +387,13 @@ Partial Public Class Dodatkowe_Oczkowator2
                         End If
 
                         If rb_OczkaUser.Checked = True Then
-                            ' User mode places corners nud_Odsuniecie + _countThirteen in from
+                            ' User mode places corners nud_Odsuniecie + _totalBleed in from
                             ' each edge. Example: 5 + 10 gives 15. Rows and columns are then
                             ' filled as in front mode.
-                            Dim lewyX As Single = (nud_Odsuniecie.Value + _countThirteen) * SettingsExporter.UnitScale
-                            Dim gornyY As Single = (nud_Odsuniecie.Value + _countThirteen) * SettingsExporter.UnitScale
-                            Dim prawyX As Single = _cornerRadius - (nud_Odsuniecie.Value + _countThirteen) * SettingsExporter.UnitScale
-                            Dim dolnyY As Single = _lineWidth - (nud_Odsuniecie.Value + _countThirteen) * SettingsExporter.UnitScale
+                            Dim lewyX As Single = (nud_Odsuniecie.Value + _totalBleed) * SettingsExporter.UnitScale
+                            Dim gornyY As Single = (nud_Odsuniecie.Value + _totalBleed) * SettingsExporter.UnitScale
+                            Dim prawyX As Single = _cornerRadius - (nud_Odsuniecie.Value + _totalBleed) * SettingsExporter.UnitScale
+                            Dim dolnyY As Single = _lineWidth - (nud_Odsuniecie.Value + _totalBleed) * SettingsExporter.UnitScale
                             Call DrawEye(lewyX, gornyY, sr - gruboscOczka / 2, kolorOczekaZielony, kolorOczekaCz, gruboscOczka, pagekliszy1)
                             Call DrawEye(prawyX, gornyY, sr - gruboscOczka / 2, kolorOczekaZielony, kolorOczekaCz, gruboscOczka, pagekliszy1)
                             Call DrawEye(lewyX, dolnyY, sr - gruboscOczka / 2, kolorOczekaZielony, kolorOczekaCz, gruboscOczka, pagekliszy1)
@@ -468,14 +468,14 @@ Partial Public Class Dodatkowe_Oczkowator2
 
                         End If
 
-                        ' The net frame is inset _countThirteen from every edge, so its size is
-                        ' the sheet less 2 × _countThirteen on each axis.
+                        ' The net frame is inset _totalBleed from every edge, so its size is
+                        ' the sheet less 2 × _totalBleed on each axis.
                         If sb_RamkaNetto.Value = True Then
-                            pagekliszy1.Elements.Add(New Rectangle(_countThirteen / 1 * SettingsExporter.UnitScale, _countThirteen / 1 * SettingsExporter.UnitScale, _cornerRadius - _countThirteen * 2 * SettingsExporter.UnitScale, _lineWidth - _countThirteen * 2 * SettingsExporter.UnitScale, kolorOczekaZielony, 1 * SettingsExporter.UnitScale, LineStyle.Solid))
+                            pagekliszy1.Elements.Add(New Rectangle(_totalBleed / 1 * SettingsExporter.UnitScale, _totalBleed / 1 * SettingsExporter.UnitScale, _cornerRadius - _totalBleed * 2 * SettingsExporter.UnitScale, _lineWidth - _totalBleed * 2 * SettingsExporter.UnitScale, kolorOczekaZielony, 1 * SettingsExporter.UnitScale, LineStyle.Solid))
                         End If
 
                         ' The gross frame is inset by the nud_GruboscMarkera value rather than by
-                        ' _countThirteen.
+                        ' _totalBleed.
                         If sb_RamkaBrutto.Value = True Then
                             pagekliszy1.Elements.Add(New Rectangle(nud_GruboscMarkera.Value / 1 * SettingsExporter.UnitScale, nud_GruboscMarkera.Value / 1 * SettingsExporter.UnitScale, _cornerRadius - nud_GruboscMarkera.Value * 2 * SettingsExporter.UnitScale, _lineWidth - nud_GruboscMarkera.Value * 2 * SettingsExporter.UnitScale, kolorOczekaZielony, 1 * SettingsExporter.UnitScale, LineStyle.Solid))
                         End If
@@ -571,7 +571,7 @@ Partial Public Class Dodatkowe_Oczkowator2
                             Dim miara As New ImportedPageArea(_headerText, 1, 0, 0, 1)
 
                             ' Tiles run c = 0 to nud_CiecPI and d = 0 to nud_CiecPZ, so n cuts
-                            ' give n + 1 tiles along that axis. _intArrayOne and _columnCounts
+                            ' give n + 1 tiles along that axis. _verticalCutPositions and _columnCounts
                             ' hold the start of each column and row, in the same units as
                             ' _cornerRadius and _lineWidth. They need at least nud_CiecPI + 1 and
                             ' nud_CiecPZ + 1 entries. An index past the end throws inside the Try
@@ -579,7 +579,7 @@ Partial Public Class Dodatkowe_Oczkowator2
                             For c = 0 To Convert.ToInt32(nud_CiecPI.Value)
                                 For d = 0 To Convert.ToInt32(nud_CiecPZ.Value)
                                     Try
-                                        Dim pozx As Single = _intArrayOne(c)
+                                        Dim pozx As Single = _verticalCutPositions(c)
                                         Dim pozy As Single = _columnCounts(d)
                                         Dim szerokosc As Single = 0
                                         ' The overlap zakladkaLP is added once per seam. With
@@ -596,33 +596,33 @@ Partial Public Class Dodatkowe_Oczkowator2
                                                     ' ClipRight, so szerokosc must equal that span.
                                                     ' Otherwise the tile page is wider or narrower than
                                                     ' its content.
-                                                    szerokosc = _intArrayOne(c + 1) - _intArrayOne(c) + zakladkaLP
-                                                    miara.Contents.ClipLeft = _intArrayOne(c)
-                                                    miara.Contents.ClipRight = _cornerRadius - _intArrayOne(c + 1) - zakladkaLP
+                                                    szerokosc = _verticalCutPositions(c + 1) - _verticalCutPositions(c) + zakladkaLP
+                                                    miara.Contents.ClipLeft = _verticalCutPositions(c)
+                                                    miara.Contents.ClipRight = _cornerRadius - _verticalCutPositions(c + 1) - zakladkaLP
                                                 Else
-                                                    szerokosc = _intArrayOne(c + 1) - _intArrayOne(c)
-                                                    miara.Contents.ClipLeft = _intArrayOne(c)
-                                                    miara.Contents.ClipRight = _cornerRadius - _intArrayOne(c + 1)
+                                                    szerokosc = _verticalCutPositions(c + 1) - _verticalCutPositions(c)
+                                                    miara.Contents.ClipLeft = _verticalCutPositions(c)
+                                                    miara.Contents.ClipRight = _cornerRadius - _verticalCutPositions(c + 1)
                                                 End If
                                             End If
                                             If c < nud_CiecPI.Value And c > 0 Then
-                                                szerokosc = _intArrayOne(c + 1) - _intArrayOne(c) + zakladkaLP
+                                                szerokosc = _verticalCutPositions(c + 1) - _verticalCutPositions(c) + zakladkaLP
                                                 If sb_ZzPrawej.Value = True Then
-                                                    miara.Contents.ClipLeft = _intArrayOne(c)
-                                                    miara.Contents.ClipRight = _cornerRadius - _intArrayOne(c + 1) - zakladkaLP
+                                                    miara.Contents.ClipLeft = _verticalCutPositions(c)
+                                                    miara.Contents.ClipRight = _cornerRadius - _verticalCutPositions(c + 1) - zakladkaLP
                                                 Else
-                                                    miara.Contents.ClipLeft = _intArrayOne(c) - zakladkaLP
-                                                    miara.Contents.ClipRight = _cornerRadius - _intArrayOne(c + 1)
+                                                    miara.Contents.ClipLeft = _verticalCutPositions(c) - zakladkaLP
+                                                    miara.Contents.ClipRight = _cornerRadius - _verticalCutPositions(c + 1)
                                                 End If
                                             End If
                                             If c = nud_CiecPI.Value Then
                                                 If sb_ZzPrawej.Value = True Then
-                                                    szerokosc = _cornerRadius - _intArrayOne(c)
-                                                    miara.Contents.ClipLeft = _intArrayOne(c)
+                                                    szerokosc = _cornerRadius - _verticalCutPositions(c)
+                                                    miara.Contents.ClipLeft = _verticalCutPositions(c)
                                                     miara.Contents.ClipRight = 0
                                                 Else
-                                                    szerokosc = _cornerRadius - _intArrayOne(c) + zakladkaLP
-                                                    miara.Contents.ClipLeft = _intArrayOne(c) - zakladkaLP
+                                                    szerokosc = _cornerRadius - _verticalCutPositions(c) + zakladkaLP
+                                                    miara.Contents.ClipLeft = _verticalCutPositions(c) - zakladkaLP
                                                     miara.Contents.ClipRight = 0
                                                 End If
                                             End If

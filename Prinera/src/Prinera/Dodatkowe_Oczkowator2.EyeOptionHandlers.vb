@@ -293,13 +293,13 @@ Partial Class Dodatkowe_Oczkowator2
 
         ' Slot 0 is never filled: divisions are numbered 1 to N, which matches the selector whose
         ' Maximum is set to N above.
-        ReDim _intArrayOne(Convert.ToInt32(nud_CiecPI.Value))
+        ReDim _verticalCutPositions(Convert.ToInt32(nud_CiecPI.Value))
         ' Even spacing of N divisions over _cornerRadius, rounded to Integer on assignment. For
         ' example, 1000 with 3 divisions gives 250, so positions 250, 500 and 750.
-        _countFourteen = (_cornerRadius / Convert.ToSingle(nud_CiecPI.Value + 1))
+        _verticalCutSpacing = (_cornerRadius / Convert.ToSingle(nud_CiecPI.Value + 1))
         Dim a As Integer
         For a = 1 To Convert.ToInt32(nud_CiecPI.Value)
-            _intArrayOne(a) = _countFourteen * a
+            _verticalCutPositions(a) = _verticalCutSpacing * a
         Next
 
         ' ReDim without Preserve drops every label already in the grid. Both count handlers
@@ -307,25 +307,25 @@ Partial Class Dodatkowe_Oczkowator2
         ' latest pair.
         ReDim _labelGrid(Convert.ToInt32(nud_CiecPI.Value), Convert.ToInt32(nud_CiecPZ.Value))
 
-        mem = _flagOne
-        ' _flagOne is held False while the spinner is rewritten and restored afterwards, even if
+        mem = _isPreviewEnabled
+        ' _isPreviewEnabled is held False while the spinner is rewritten and restored afterwards, even if
         ' it was already False.
-        _flagOne = False
+        _isPreviewEnabled = False
 
         If nud_CiecPI.Value > 0 Then
             ' The range is first widened to the full length so the new Value is inside it.
             ' NumericUpDown rejects a Value outside Minimum..Maximum.
-            nud_KLewa.Minimum = Math.Min(nud_KLewa.Minimum, Math.Min(0D, CDec(CInt(_intArrayOne(nud_NrKorektyPI.Value) * SettingsExporter.ScaleFactor))))
-            nud_KLewa.Maximum = Math.Max(nud_KLewa.Maximum, Math.Max(CDec(CInt(_cornerRadius) * SettingsExporter.ScaleFactor), CDec(CInt(_intArrayOne(nud_NrKorektyPI.Value) * SettingsExporter.ScaleFactor))))
+            nud_KLewa.Minimum = Math.Min(nud_KLewa.Minimum, Math.Min(0D, CDec(CInt(_verticalCutPositions(nud_NrKorektyPI.Value) * SettingsExporter.ScaleFactor))))
+            nud_KLewa.Maximum = Math.Max(nud_KLewa.Maximum, Math.Max(CDec(CInt(_cornerRadius) * SettingsExporter.ScaleFactor), CDec(CInt(_verticalCutPositions(nud_NrKorektyPI.Value) * SettingsExporter.ScaleFactor))))
             ' Assigning Value raises ValueChanged if the number changes.
             ' OnPiCorrectionValueChanged then writes it back through UnitScale and redraws.
-            nud_KLewa.Value = CInt(_intArrayOne(nud_NrKorektyPI.Value) * SettingsExporter.ScaleFactor)
+            nud_KLewa.Value = CInt(_verticalCutPositions(nud_NrKorektyPI.Value) * SettingsExporter.ScaleFactor)
             ' The range is then narrowed to 100 either side of the current position. Minimum is
             ' lowered before Maximum is set, so the Value always stays inside.
-            nud_KLewa.Minimum = (CInt(_intArrayOne(nud_NrKorektyPI.Value) * SettingsExporter.ScaleFactor) - 100)
-            nud_KLewa.Maximum = (CInt(_intArrayOne(nud_NrKorektyPI.Value) * SettingsExporter.ScaleFactor) + 100)
+            nud_KLewa.Minimum = (CInt(_verticalCutPositions(nud_NrKorektyPI.Value) * SettingsExporter.ScaleFactor) - 100)
+            nud_KLewa.Maximum = (CInt(_verticalCutPositions(nud_NrKorektyPI.Value) * SettingsExporter.ScaleFactor) + 100)
         End If
-        _flagOne = mem
+        _isPreviewEnabled = mem
 
         Narysuj_podglad()
     End Sub
@@ -355,8 +355,8 @@ Partial Class Dodatkowe_Oczkowator2
 
         ReDim _labelGrid(Convert.ToInt32(nud_CiecPI.Value), Convert.ToInt32(nud_CiecPZ.Value))
 
-        mem = _flagOne
-        _flagOne = False
+        mem = _isPreviewEnabled
+        _isPreviewEnabled = False
 
         ' Same order as the other edge: widen to the full length, set Value, then narrow to plus
         ' or minus 100 around it.
@@ -367,7 +367,7 @@ Partial Class Dodatkowe_Oczkowator2
             nud_KGora.Minimum = (CInt(_columnCounts(nud_NrKorektyPZ.Value) * SettingsExporter.ScaleFactor) - 100)
             nud_KGora.Maximum = (CInt(_columnCounts(nud_NrKorektyPZ.Value) * SettingsExporter.ScaleFactor) + 100)
         End If
-        _flagOne = mem
+        _isPreviewEnabled = mem
 
         Narysuj_podglad()
     End Sub
@@ -393,15 +393,15 @@ Partial Class Dodatkowe_Oczkowator2
         ' range and value it had reached.
         Try
             Dim mem As Boolean
-            mem = _flagOne
-            _flagOne = False
+            mem = _isPreviewEnabled
+            _isPreviewEnabled = False
 
-            nud_KLewa.Minimum = Math.Min(nud_KLewa.Minimum, Math.Min(0D, CDec(CInt(_intArrayOne(nud_NrKorektyPI.Value) * SettingsExporter.ScaleFactor))))
-            nud_KLewa.Maximum = Math.Max(nud_KLewa.Maximum, Math.Max(CDec(CInt(_cornerRadius) * SettingsExporter.ScaleFactor), CDec(CInt(_intArrayOne(nud_NrKorektyPI.Value) * SettingsExporter.ScaleFactor))))
-            nud_KLewa.Value = CInt(_intArrayOne(nud_NrKorektyPI.Value) * SettingsExporter.ScaleFactor)
-            nud_KLewa.Minimum = (CInt(_intArrayOne(nud_NrKorektyPI.Value) * SettingsExporter.ScaleFactor) - 100)
-            nud_KLewa.Maximum = (CInt(_intArrayOne(nud_NrKorektyPI.Value) * SettingsExporter.ScaleFactor) + 100)
-            _flagOne = mem
+            nud_KLewa.Minimum = Math.Min(nud_KLewa.Minimum, Math.Min(0D, CDec(CInt(_verticalCutPositions(nud_NrKorektyPI.Value) * SettingsExporter.ScaleFactor))))
+            nud_KLewa.Maximum = Math.Max(nud_KLewa.Maximum, Math.Max(CDec(CInt(_cornerRadius) * SettingsExporter.ScaleFactor), CDec(CInt(_verticalCutPositions(nud_NrKorektyPI.Value) * SettingsExporter.ScaleFactor))))
+            nud_KLewa.Value = CInt(_verticalCutPositions(nud_NrKorektyPI.Value) * SettingsExporter.ScaleFactor)
+            nud_KLewa.Minimum = (CInt(_verticalCutPositions(nud_NrKorektyPI.Value) * SettingsExporter.ScaleFactor) - 100)
+            nud_KLewa.Maximum = (CInt(_verticalCutPositions(nud_NrKorektyPI.Value) * SettingsExporter.ScaleFactor) + 100)
+            _isPreviewEnabled = mem
         Catch ex As Exception
         End Try
     End Sub
@@ -409,7 +409,7 @@ Partial Class Dodatkowe_Oczkowator2
     Private Sub OnPiCorrectionValueChanged(ByVal d As Object, ByVal e As EventArgs) Handles nud_KLewa.ValueChanged
         ' The spinner holds the position scaled by ScaleFactor. It is stored back through
         ' UnitScale into the slot picked by nud_NrKorektyPI.
-        _intArrayOne(nud_NrKorektyPI.Value) = (nud_KLewa.Value * SettingsExporter.UnitScale)
+        _verticalCutPositions(nud_NrKorektyPI.Value) = (nud_KLewa.Value * SettingsExporter.UnitScale)
 
         Narysuj_podglad()
     End Sub
@@ -417,15 +417,15 @@ Partial Class Dodatkowe_Oczkowator2
     Private Sub ResetPzCorrectionRange(ByVal d As Object, ByVal e As EventArgs) Handles nud_NrKorektyPZ.ValueChanged
         Try
             Dim mem As Boolean
-            mem = _flagOne
-            _flagOne = False
+            mem = _isPreviewEnabled
+            _isPreviewEnabled = False
 
             nud_KGora.Minimum = Math.Min(nud_KGora.Minimum, Math.Min(0D, CDec(CInt(_columnCounts(nud_NrKorektyPZ.Value) * SettingsExporter.ScaleFactor))))
             nud_KGora.Maximum = Math.Max(nud_KGora.Maximum, Math.Max(CDec(CInt(_lineWidth) * SettingsExporter.ScaleFactor), CDec(CInt(_columnCounts(nud_NrKorektyPZ.Value) * SettingsExporter.ScaleFactor))))
             nud_KGora.Value = CInt(_columnCounts(nud_NrKorektyPZ.Value) * SettingsExporter.ScaleFactor)
             nud_KGora.Minimum = (CInt(_columnCounts(nud_NrKorektyPZ.Value) * SettingsExporter.ScaleFactor) - 100)
             nud_KGora.Maximum = (CInt(_columnCounts(nud_NrKorektyPZ.Value) * SettingsExporter.ScaleFactor) + 100)
-            _flagOne = mem
+            _isPreviewEnabled = mem
         Catch ex As Exception
         End Try
     End Sub

@@ -10,18 +10,18 @@ Partial Public Class Dodatkowe_Oczkowator2
    ''' <summary>
    ''' An upper bound of 0 gives each array one element, and the label grid one cell (1 x 1).
    ''' </summary>
-   Dim _intArrayOne(0) As Integer
+   Dim _verticalCutPositions(0) As Integer
    Dim _columnCounts(0) As Integer
    Dim _labelGrid(0, 0) As ceTe.DynamicPDF.PageElements.Label
 
-   Dim _flagTwo As Boolean = False
+   Dim _isSizeCaptionSwapped As Boolean = False
    Public pdfFile As New ceTe.DynamicPDF.Document()
    ''' <summary>
    ''' CMYK components, each 0 to 1. Full cyan ink with no magenta, yellow or black.
    ''' </summary>
    Private ReadOnly _cyanColor As New ceTe.DynamicPDF.CmykColor(1, 0, 0, 0)
    Private ReadOnly _magentaColor As New ceTe.DynamicPDF.CmykColor(0, 1, 0, 0)
-   Dim _flagThree As Boolean = False
+   Dim _isSpotColor As Boolean = False
 
    Dim _colorRed As Integer = 0
    Dim _colorAlpha As Integer = 0
@@ -29,7 +29,7 @@ Partial Public Class Dodatkowe_Oczkowator2
    Dim _colorBlue As Integer = 0
 
    Dim _colorName As String = "b"
-   Dim _byteOne As Byte = 0
+   Dim _spotTint As Byte = 0
    Dim _contourShade As Boolean = False
 
    Dim _contourRed As Integer = 0
@@ -45,8 +45,8 @@ Partial Public Class Dodatkowe_Oczkowator2
    Dim _eyeBlue As Integer = 0
    Dim _eyeColorName As String = "b"
    Dim _alignmentIndex As Byte = 0
-   Dim _countThirteen As Integer = 0
-   Dim _countFourteen As Integer = 0
+   Dim _totalBleed As Integer = 0
+   Dim _verticalCutSpacing As Integer = 0
    Dim _copiesCount As Integer = 0
    Dim _cornerRadius As Single = 0
    Dim _lineWidth As Single = 0

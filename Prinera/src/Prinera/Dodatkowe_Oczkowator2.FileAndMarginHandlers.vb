@@ -10,12 +10,12 @@ Partial Class Dodatkowe_Oczkowator2
     Private Sub OnBottomSyncChanged(sender As Object, e As EventArgs) Handles nud_Top.ValueChanged
         ' The flag is cleared only while Bottom is copied. It is then restored to its earlier
         ' value, not set to True, so an already-off state is kept.
-        Dim previousFlag As Boolean = _flagOne
-        _flagOne = False
+        Dim previousFlag As Boolean = _isPreviewEnabled
+        _isPreviewEnabled = False
         ' Top drives Bottom. Editing Bottom on its own can leave them unequal, and the label turns
         ' red to show this.
         nud_Bottom.Value = nud_Top.Value
-        _flagOne = previousFlag
+        _isPreviewEnabled = previousFlag
         If nud_Bottom.Value <> nud_Top.Value Then
             LabelX9.ForeColor = Color.Red
         Else
@@ -80,7 +80,7 @@ Partial Class Dodatkowe_Oczkowator2
             objWriter.WriteLine(tb_Opis.Text)
             objWriter.WriteLine(CStr(sb_ZzPrawej.Value) & ";" & CStr(nud_ZakladkaLP.Value) & ";" & CStr(sb_ZDolu.Value) & ";" & CStr(nud_ZakladkaGD.Value))
             ' Colour names have ";" replaced by "%" so a name cannot add extra fields to the line.
-            objWriter.WriteLine(CStr(_flagThree) & ";" & CStr(_colorRed) & ";" & CStr(_colorAlpha) & ";" & CStr(_colorGreen) & ";" & CStr(_colorBlue) & ";" & _colorName.Replace(";", "%") & ";" & CStr(_byteOne))
+            objWriter.WriteLine(CStr(_isSpotColor) & ";" & CStr(_colorRed) & ";" & CStr(_colorAlpha) & ";" & CStr(_colorGreen) & ";" & CStr(_colorBlue) & ";" & _colorName.Replace(";", "%") & ";" & CStr(_spotTint))
             objWriter.WriteLine(CStr(_eyeShade) & ";" & CStr(_eyeRed) & ";" & CStr(_eyeAlpha) & ";" & CStr(_eyeGreen) & ";" & CStr(_eyeBlue) & ";" & _eyeColorName.Replace(";", "%") & ";" & CStr(_alignmentIndex))
             objWriter.WriteLine(CStr(_contourShade) & ";" & CStr(_contourRed) & ";" & CStr(_contourAlpha) & ";" & CStr(_contourGreen) & ";" & CStr(_contourBlue) & ";" & _contourColorName.Replace(";", "%") & ";" & CStr(_contourTint))
             objWriter.WriteLine(sb_RysujOczka.Value)
@@ -108,7 +108,7 @@ Partial Class Dodatkowe_Oczkowator2
                 Me.Cursor = Cursors.Default
                 Exit Sub
             End If
-            _flagOne = False
+            _isPreviewEnabled = False
             ' The page number is reset to 1 before its Maximum is set from the new page count, so
             ' it starts on a page the new file has.
             nud_Filepage.Value = 1
@@ -141,16 +141,16 @@ Partial Class Dodatkowe_Oczkowator2
                 nud_Filepage.Maximum = ImpositionState.SourcePageCount
                 ' The flag is switched on before the saved cut values are restored, so that
                 ' restore runs with it on.
-                _flagOne = True
+                _isPreviewEnabled = True
                 nud_CiecPI.Value = savedCiecPI
                 nud_CiecPZ.Value = savedCiecPZ
                 Narysuj_podglad()
                 ButtonX_Wykonaj.Enabled = True
             Else
-                _flagOne = False
+                _isPreviewEnabled = False
             End If
         Else
-            _flagOne = False
+            _isPreviewEnabled = False
         End If
         Me.Refresh()
     End Sub
@@ -162,9 +162,9 @@ Partial Class Dodatkowe_Oczkowator2
         ImpositionState.MagentaPercent = _colorGreen
         ImpositionState.YellowPercent = _colorBlue
         ImpositionState.BlackPercent = _colorAlpha
-        ImpositionState.IsSpotColor = _flagThree
+        ImpositionState.IsSpotColor = _isSpotColor
         ImpositionState.SpotColorName = _colorName
-        ImpositionState.SpotTint = _byteOne
+        ImpositionState.SpotTint = _spotTint
 
         My.Forms.Form_Kolor.ShowDialog()
         ' The values are read back after the dialog closes, whatever button closed it.
@@ -172,26 +172,26 @@ Partial Class Dodatkowe_Oczkowator2
         _colorGreen = ImpositionState.MagentaPercent
         _colorBlue = ImpositionState.YellowPercent
         _colorAlpha = ImpositionState.BlackPercent
-        _flagThree = ImpositionState.IsSpotColor
+        _isSpotColor = ImpositionState.IsSpotColor
         _colorName = ImpositionState.SpotColorName
-        _byteOne = ImpositionState.SpotTint
-        ' When _flagThree is set, the button shows the colour name and tint; otherwise it shows
+        _spotTint = ImpositionState.SpotTint
+        ' When _isSpotColor is set, the button shows the colour name and tint; otherwise it shows
         ' the RGBA parts.
-        If Not _flagThree Then
+        If Not _isSpotColor Then
             btn_KolorRamki.Text = My.Resources.ResourceStrings.txtKolor & StringTable.StringTable.LookupString(43296) & _colorRed & StringTable.StringTable.LookupString(43306) & _colorGreen & StringTable.StringTable.LookupString(43318) & _colorBlue & StringTable.StringTable.LookupString(43330) & _colorAlpha
         End If
-        If _flagThree Then btn_KolorRamki.Text = My.Resources.ResourceStrings.txtKolor & StringTable.StringTable.LookupString(41552) & _colorName & StringTable.StringTable.LookupString(43368) & My.Resources.ResourceStrings.txtOdcien & StringTable.StringTable.LookupString(41552) & _byteOne & StringTable.StringTable.LookupString(44466)
+        If _isSpotColor Then btn_KolorRamki.Text = My.Resources.ResourceStrings.txtKolor & StringTable.StringTable.LookupString(41552) & _colorName & StringTable.StringTable.LookupString(43368) & My.Resources.ResourceStrings.txtOdcien & StringTable.StringTable.LookupString(41552) & _spotTint & StringTable.StringTable.LookupString(44466)
         Narysuj_podglad()
     End Sub
     Private Sub UpdateSpacingOptions(sender As Object, e As EventArgs) Handles nud_SpadPlik.ValueChanged, nud_SpadDodany.ValueChanged
-        Dim previousFlag As Boolean = _flagOne
-        _flagOne = False
+        Dim previousFlag As Boolean = _isPreviewEnabled
+        _isPreviewEnabled = False
         ' The decimal sum is stored in an Integer, so it is rounded. For example, 0.3 + 0.1 gives
         ' 0 and takes the zero branch.
-        _countThirteen = nud_SpadPlik.Value + nud_SpadDodany.Value
+        _totalBleed = nud_SpadPlik.Value + nud_SpadDodany.Value
         ' With no total bleed there is no frame, so eyelets on the frame are disabled and user
         ' placement is forced.
-        If _countThirteen = 0 Then
+        If _totalBleed = 0 Then
             rb_OczkaUser.Checked = True
             rb_OczkaNaRamceFront.Enabled = False
             rb_OczkaNaRamceBack.Enabled = False
@@ -199,7 +199,7 @@ Partial Class Dodatkowe_Oczkowator2
             rb_OczkaNaRamceFront.Enabled = True
             rb_OczkaNaRamceBack.Enabled = True
         End If
-        _flagOne = previousFlag
+        _isPreviewEnabled = previousFlag
         Narysuj_podglad()
     End Sub
     Private Sub UpdateTopBottomLabels(sender As Object, e As EventArgs) Handles nud_Bottom.ValueChanged
@@ -212,10 +212,10 @@ Partial Class Dodatkowe_Oczkowator2
     End Sub
     Private Sub OnRightSyncChanged(sender As Object, e As EventArgs) Handles nud_Left.ValueChanged
         ' Works like the Top/Bottom pair: Left drives Right, and the flag is kept as it was.
-        Dim previousFlag As Boolean = _flagOne
-        _flagOne = False
+        Dim previousFlag As Boolean = _isPreviewEnabled
+        _isPreviewEnabled = False
         nud_Right.Value = nud_Left.Value
-        _flagOne = previousFlag
+        _isPreviewEnabled = previousFlag
 
         If nud_Right.Value <> nud_Left.Value Then
             LabelX14.ForeColor = Color.Red

@@ -12,8 +12,8 @@ Partial Public Class Dodatkowe_Oczkowator2
 #Region "Funkcja rysowania oczek PDFView4NET - podgląd"
     Public Sub Narysuj_podglad()
 
-        ' Nothing is drawn and the cursor is left unchanged unless _flagOne is set.
-        If _flagOne = True Then
+        ' Nothing is drawn and the cursor is left unchanged unless _isPreviewEnabled is set.
+        If _isPreviewEnabled = True Then
 
             Me.Cursor = Cursors.WaitCursor
             ' The current view is read before Viewer.Close so it can be restored on the reopened
@@ -28,15 +28,15 @@ Partial Public Class Dodatkowe_Oczkowator2
 
             Dim ob As Color = Nothing
             ' ob fills the bleed in the solid-fill branch. Colour fields are percentages divided
-            ' by 100, so 50 becomes 0.5. With _flagThree set, the CMYK values become the alternate
-            ' colour of a spot ink named _colorName, with its tint taken from _byteOne.
-            If _flagThree = False Then ob = New CmykColor(_colorRed / 100, _colorGreen / 100, _colorBlue / 100, _colorAlpha / 100)
-            If _flagThree = True Then 'dla speciali oczek
+            ' by 100, so 50 becomes 0.5. With _isSpotColor set, the CMYK values become the alternate
+            ' colour of a spot ink named _colorName, with its tint taken from _spotTint.
+            If _isSpotColor = False Then ob = New CmykColor(_colorRed / 100, _colorGreen / 100, _colorBlue / 100, _colorAlpha / 100)
+            If _isSpotColor = True Then 'dla speciali oczek
 
                 Dim ESpotSymulowany As CmykColor = New CmykColor(_colorRed / 100, _colorGreen / 100, _colorBlue / 100, _colorAlpha / 100)
 
                 Dim Spot_S As SpotColorInk = New SpotColorInk(_colorName, ESpotSymulowany)
-                ob = New SpotColor(_byteOne / 100, Spot_S)
+                ob = New SpotColor(_spotTint / 100, Spot_S)
 
                 ' The name "All" replaces the spot ink just built with ImpositionState.CutMarkInk
                 ' at a tint of 100.
@@ -218,10 +218,10 @@ Partial Public Class Dodatkowe_Oczkowator2
             ' print over the artwork.
             strona.Elements.Add(pagearea)
 
-            ' Dashed cyan guides are inset by 2 × _countThirteen and by _countThirteen. The net
+            ' Dashed cyan guides are inset by 2 × _totalBleed and by _totalBleed. The net
             ' frame further down uses the same inset as the second guide.
-            strona.Elements.Add(New Rectangle(_countThirteen * 2 * SettingsExporter.UnitScale, _countThirteen * 2 * SettingsExporter.UnitScale, _cornerRadius - (_countThirteen * 4 * SettingsExporter.UnitScale), _lineWidth - (_countThirteen * 4 * SettingsExporter.UnitScale), _cyanColor, 1, LineStyle.Dash))
-            strona.Elements.Add(New Rectangle(_countThirteen / 1 * SettingsExporter.UnitScale, _countThirteen / 1 * SettingsExporter.UnitScale, _cornerRadius - (_countThirteen * 2 * SettingsExporter.UnitScale), _lineWidth - (_countThirteen * 2 * SettingsExporter.UnitScale), _cyanColor, 1, LineStyle.Dash))
+            strona.Elements.Add(New Rectangle(_totalBleed * 2 * SettingsExporter.UnitScale, _totalBleed * 2 * SettingsExporter.UnitScale, _cornerRadius - (_totalBleed * 4 * SettingsExporter.UnitScale), _lineWidth - (_totalBleed * 4 * SettingsExporter.UnitScale), _cyanColor, 1, LineStyle.Dash))
+            strona.Elements.Add(New Rectangle(_totalBleed / 1 * SettingsExporter.UnitScale, _totalBleed / 1 * SettingsExporter.UnitScale, _cornerRadius - (_totalBleed * 2 * SettingsExporter.UnitScale), _lineWidth - (_totalBleed * 2 * SettingsExporter.UnitScale), _cyanColor, 1, LineStyle.Dash))
 
 
             If sb_RysujOczka.Value Then
@@ -234,64 +234,64 @@ Partial Public Class Dodatkowe_Oczkowator2
                 If rb_OczkaNaRamceBack.Checked Then
 
                     'linie pomocnicze rys
-                    strona.Elements.Add(New Line(0, _countThirteen * 2 * SettingsExporter.UnitScale, _countThirteen * 2 * SettingsExporter.UnitScale, 0, 1, _cyanColor, LineStyle.DashLarge)) 'gora lewa pozioma
-                    strona.Elements.Add(New Line(0, _lineWidth - (_countThirteen * 2 * SettingsExporter.UnitScale), _countThirteen * 2 * SettingsExporter.UnitScale, _lineWidth, 1, _cyanColor, LineStyle.DashLarge)) 'dol pozioma lewa
-                    strona.Elements.Add(New Line(_cornerRadius - (_countThirteen * 2 * SettingsExporter.UnitScale), 0, _cornerRadius, _countThirteen * 2 * SettingsExporter.UnitScale, 1, _cyanColor, LineStyle.DashLarge)) 'gora prawa pozioma
-                    strona.Elements.Add(New Line(_cornerRadius - (_countThirteen * 2 * SettingsExporter.UnitScale), _lineWidth, _cornerRadius, _lineWidth - (_countThirteen * 2 * SettingsExporter.UnitScale), 1, _cyanColor, LineStyle.DashLarge)) 'dol prawa pozioma
+                    strona.Elements.Add(New Line(0, _totalBleed * 2 * SettingsExporter.UnitScale, _totalBleed * 2 * SettingsExporter.UnitScale, 0, 1, _cyanColor, LineStyle.DashLarge)) 'gora lewa pozioma
+                    strona.Elements.Add(New Line(0, _lineWidth - (_totalBleed * 2 * SettingsExporter.UnitScale), _totalBleed * 2 * SettingsExporter.UnitScale, _lineWidth, 1, _cyanColor, LineStyle.DashLarge)) 'dol pozioma lewa
+                    strona.Elements.Add(New Line(_cornerRadius - (_totalBleed * 2 * SettingsExporter.UnitScale), 0, _cornerRadius, _totalBleed * 2 * SettingsExporter.UnitScale, 1, _cyanColor, LineStyle.DashLarge)) 'gora prawa pozioma
+                    strona.Elements.Add(New Line(_cornerRadius - (_totalBleed * 2 * SettingsExporter.UnitScale), _lineWidth, _cornerRadius, _lineWidth - (_totalBleed * 2 * SettingsExporter.UnitScale), 1, _cyanColor, LineStyle.DashLarge)) 'dol prawa pozioma
 
                     'oczko rys
-                    Dim lewy As Single = _countThirteen / 2 * 3 * SettingsExporter.UnitScale
-                    ' Back-frame corners sit 1.5 × _countThirteen in from each edge. Each eye
-                    ' below is then moved _countThirteen outward on one axis, so every corner gets
-                    ' two eyes, one per adjacent edge, each 0.5 × _countThirteen from that edge.
-                    ' With _countThirteen at 20 after scaling, the top-left pair lands at (30, 10)
+                    Dim lewy As Single = _totalBleed / 2 * 3 * SettingsExporter.UnitScale
+                    ' Back-frame corners sit 1.5 × _totalBleed in from each edge. Each eye
+                    ' below is then moved _totalBleed outward on one axis, so every corner gets
+                    ' two eyes, one per adjacent edge, each 0.5 × _totalBleed from that edge.
+                    ' With _totalBleed at 20 after scaling, the top-left pair lands at (30, 10)
                     ' and (10, 30).
-                    Dim up As Single = _countThirteen / 2 * 3 * SettingsExporter.UnitScale
-                    Dim prawy As Single = _cornerRadius - (_countThirteen / 2 * 3 * SettingsExporter.UnitScale)
-                    Dim down As Single = _lineWidth - (_countThirteen / 2 * 3 * SettingsExporter.UnitScale)
+                    Dim up As Single = _totalBleed / 2 * 3 * SettingsExporter.UnitScale
+                    Dim prawy As Single = _cornerRadius - (_totalBleed / 2 * 3 * SettingsExporter.UnitScale)
+                    Dim down As Single = _lineWidth - (_totalBleed / 2 * 3 * SettingsExporter.UnitScale)
 
                     'lewy gorny
-                    DrawEye(lewy, up - _countThirteen * SettingsExporter.UnitScale, srednicaoczka - (gruboscmarkera / 2), obrysColor, obwodColor, gruboscmarkera, strona)
+                    DrawEye(lewy, up - _totalBleed * SettingsExporter.UnitScale, srednicaoczka - (gruboscmarkera / 2), obrysColor, obwodColor, gruboscmarkera, strona)
                     'prawy gorny
-                    DrawEye(prawy, up - _countThirteen * SettingsExporter.UnitScale, srednicaoczka - (gruboscmarkera / 2), obrysColor, obwodColor, gruboscmarkera, strona)
+                    DrawEye(prawy, up - _totalBleed * SettingsExporter.UnitScale, srednicaoczka - (gruboscmarkera / 2), obrysColor, obwodColor, gruboscmarkera, strona)
                     'lewy dolny
-                    DrawEye(lewy, down + _countThirteen * SettingsExporter.UnitScale, srednicaoczka - (gruboscmarkera / 2), obrysColor, obwodColor, gruboscmarkera, strona)
+                    DrawEye(lewy, down + _totalBleed * SettingsExporter.UnitScale, srednicaoczka - (gruboscmarkera / 2), obrysColor, obwodColor, gruboscmarkera, strona)
                     'prawy dolny
-                    DrawEye(prawy, down + _countThirteen * SettingsExporter.UnitScale, srednicaoczka - (gruboscmarkera / 2), obrysColor, obwodColor, gruboscmarkera, strona)
+                    DrawEye(prawy, down + _totalBleed * SettingsExporter.UnitScale, srednicaoczka - (gruboscmarkera / 2), obrysColor, obwodColor, gruboscmarkera, strona)
 
                     ' The second eye of each horizontal pair sits odstep in from the corner,
                     ' toward the middle of its edge.
                     If sb_Podwojne.Value Then
                         'lewy gorny
-                        DrawEye(lewy + odstep, up - _countThirteen * SettingsExporter.UnitScale, srednicaoczka - (gruboscmarkera / 2), obrysColor, obwodColor, gruboscmarkera, strona)
+                        DrawEye(lewy + odstep, up - _totalBleed * SettingsExporter.UnitScale, srednicaoczka - (gruboscmarkera / 2), obrysColor, obwodColor, gruboscmarkera, strona)
                         'prawy gorny
-                        DrawEye(prawy - odstep, up - _countThirteen * SettingsExporter.UnitScale, srednicaoczka - (gruboscmarkera / 2), obrysColor, obwodColor, gruboscmarkera, strona)
+                        DrawEye(prawy - odstep, up - _totalBleed * SettingsExporter.UnitScale, srednicaoczka - (gruboscmarkera / 2), obrysColor, obwodColor, gruboscmarkera, strona)
                         'lewy dolny
-                        DrawEye(lewy + odstep, down + _countThirteen * SettingsExporter.UnitScale, srednicaoczka - (gruboscmarkera / 2), obrysColor, obwodColor, gruboscmarkera, strona)
+                        DrawEye(lewy + odstep, down + _totalBleed * SettingsExporter.UnitScale, srednicaoczka - (gruboscmarkera / 2), obrysColor, obwodColor, gruboscmarkera, strona)
                         'prawy dolny
-                        DrawEye(prawy - odstep, down + _countThirteen * SettingsExporter.UnitScale, srednicaoczka - (gruboscmarkera / 2), obrysColor, obwodColor, gruboscmarkera, strona)
+                        DrawEye(prawy - odstep, down + _totalBleed * SettingsExporter.UnitScale, srednicaoczka - (gruboscmarkera / 2), obrysColor, obwodColor, gruboscmarkera, strona)
                     End If
 
                     'lewy gorny
-                    DrawEye(lewy - _countThirteen * SettingsExporter.UnitScale, up, srednicaoczka - (gruboscmarkera / 2), obrysColor, obwodColor, gruboscmarkera, strona)
+                    DrawEye(lewy - _totalBleed * SettingsExporter.UnitScale, up, srednicaoczka - (gruboscmarkera / 2), obrysColor, obwodColor, gruboscmarkera, strona)
                     'prawy gorny
-                    DrawEye(prawy + _countThirteen * SettingsExporter.UnitScale, up, srednicaoczka - (gruboscmarkera / 2), obrysColor, obwodColor, gruboscmarkera, strona)
+                    DrawEye(prawy + _totalBleed * SettingsExporter.UnitScale, up, srednicaoczka - (gruboscmarkera / 2), obrysColor, obwodColor, gruboscmarkera, strona)
                     'lewy dolny
-                    DrawEye(lewy - _countThirteen * SettingsExporter.UnitScale, down, srednicaoczka - (gruboscmarkera / 2), obrysColor, obwodColor, gruboscmarkera, strona)
+                    DrawEye(lewy - _totalBleed * SettingsExporter.UnitScale, down, srednicaoczka - (gruboscmarkera / 2), obrysColor, obwodColor, gruboscmarkera, strona)
                     'prawy dolny
-                    DrawEye(prawy + _countThirteen * SettingsExporter.UnitScale, down, srednicaoczka - (gruboscmarkera / 2), obrysColor, obwodColor, gruboscmarkera, strona)
+                    DrawEye(prawy + _totalBleed * SettingsExporter.UnitScale, down, srednicaoczka - (gruboscmarkera / 2), obrysColor, obwodColor, gruboscmarkera, strona)
 
                     ' The second eye of each vertical pair sits odstep in from the corner, toward
                     ' the middle of the left or right edge.
                     If sb_Podwojne.Value Then
                         'lewy gorny
-                        DrawEye(lewy - _countThirteen * SettingsExporter.UnitScale, up + odstep, srednicaoczka - (gruboscmarkera / 2), obrysColor, obwodColor, gruboscmarkera, strona)
+                        DrawEye(lewy - _totalBleed * SettingsExporter.UnitScale, up + odstep, srednicaoczka - (gruboscmarkera / 2), obrysColor, obwodColor, gruboscmarkera, strona)
                         'prawy gorny
-                        DrawEye(prawy + _countThirteen * SettingsExporter.UnitScale, up + odstep, srednicaoczka - (gruboscmarkera / 2), obrysColor, obwodColor, gruboscmarkera, strona)
+                        DrawEye(prawy + _totalBleed * SettingsExporter.UnitScale, up + odstep, srednicaoczka - (gruboscmarkera / 2), obrysColor, obwodColor, gruboscmarkera, strona)
                         'lewy dolny
-                        DrawEye(lewy - _countThirteen * SettingsExporter.UnitScale, down - odstep, srednicaoczka - (gruboscmarkera / 2), obrysColor, obwodColor, gruboscmarkera, strona)
+                        DrawEye(lewy - _totalBleed * SettingsExporter.UnitScale, down - odstep, srednicaoczka - (gruboscmarkera / 2), obrysColor, obwodColor, gruboscmarkera, strona)
                         'prawy dolny
-                        DrawEye(prawy + _countThirteen * SettingsExporter.UnitScale, down - odstep, srednicaoczka - (gruboscmarkera / 2), obrysColor, obwodColor, gruboscmarkera, strona)
+                        DrawEye(prawy + _totalBleed * SettingsExporter.UnitScale, down - odstep, srednicaoczka - (gruboscmarkera / 2), obrysColor, obwodColor, gruboscmarkera, strona)
                     End If
 
 
@@ -313,15 +313,15 @@ Partial Public Class Dodatkowe_Oczkowator2
                             Dim odstepek As Single = (i * ((prawy - lewy) / (nud_Top.Value - 2 + 1))) + lewy
 
 
-                            If Not sb_Podwojne.Value Then DrawEye(odstepek, up - _countThirteen * SettingsExporter.UnitScale, srednicaoczka - (gruboscmarkera / 2), obrysColor, obwodColor, gruboscmarkera, strona)
+                            If Not sb_Podwojne.Value Then DrawEye(odstepek, up - _totalBleed * SettingsExporter.UnitScale, srednicaoczka - (gruboscmarkera / 2), obrysColor, obwodColor, gruboscmarkera, strona)
 
                             ' In double mode each intermediate position becomes a pair of eyes
                             ' odstep apart, centred on that position.
                             If sb_Podwojne.Value Then
                                 'lewy gorny
-                                DrawEye(odstepek - (odstep / 2), up - _countThirteen * SettingsExporter.UnitScale, srednicaoczka - (gruboscmarkera / 2), obrysColor, obwodColor, gruboscmarkera, strona)
+                                DrawEye(odstepek - (odstep / 2), up - _totalBleed * SettingsExporter.UnitScale, srednicaoczka - (gruboscmarkera / 2), obrysColor, obwodColor, gruboscmarkera, strona)
                                 'prawy gorny
-                                DrawEye(odstepek + (odstep / 2), up - _countThirteen * SettingsExporter.UnitScale, srednicaoczka - (gruboscmarkera / 2), obrysColor, obwodColor, gruboscmarkera, strona)
+                                DrawEye(odstepek + (odstep / 2), up - _totalBleed * SettingsExporter.UnitScale, srednicaoczka - (gruboscmarkera / 2), obrysColor, obwodColor, gruboscmarkera, strona)
                             End If
 
 
@@ -334,12 +334,12 @@ Partial Public Class Dodatkowe_Oczkowator2
                             Dim odstepek As Single = (i * ((prawy - lewy) / (nud_Bottom.Value - 2 + 1))) + lewy
 
 
-                            If Not sb_Podwojne.Value Then DrawEye(odstepek, down + _countThirteen * SettingsExporter.UnitScale, srednicaoczka - (gruboscmarkera / 2), obrysColor, obwodColor, gruboscmarkera, strona)
+                            If Not sb_Podwojne.Value Then DrawEye(odstepek, down + _totalBleed * SettingsExporter.UnitScale, srednicaoczka - (gruboscmarkera / 2), obrysColor, obwodColor, gruboscmarkera, strona)
                             If sb_Podwojne.Value Then
                                 'lewy gorny
-                                DrawEye(odstepek - (odstep / 2), down + _countThirteen * SettingsExporter.UnitScale, srednicaoczka - (gruboscmarkera / 2), obrysColor, obwodColor, gruboscmarkera, strona)
+                                DrawEye(odstepek - (odstep / 2), down + _totalBleed * SettingsExporter.UnitScale, srednicaoczka - (gruboscmarkera / 2), obrysColor, obwodColor, gruboscmarkera, strona)
                                 'prawy gorny
-                                DrawEye(odstepek + (odstep / 2), down + _countThirteen * SettingsExporter.UnitScale, srednicaoczka - (gruboscmarkera / 2), obrysColor, obwodColor, gruboscmarkera, strona)
+                                DrawEye(odstepek + (odstep / 2), down + _totalBleed * SettingsExporter.UnitScale, srednicaoczka - (gruboscmarkera / 2), obrysColor, obwodColor, gruboscmarkera, strona)
                             End If
 
                         Next
@@ -356,10 +356,10 @@ Partial Public Class Dodatkowe_Oczkowator2
                             ' up and down.
                             Dim odstepek As Single = (i * ((down - up) / (nud_Left.Value - 2 + 1))) + up
 
-                            If Not sb_Podwojne.Value Then DrawEye(lewy - _countThirteen * SettingsExporter.UnitScale, odstepek, srednicaoczka - (gruboscmarkera / 2), obrysColor, obwodColor, gruboscmarkera, strona)
+                            If Not sb_Podwojne.Value Then DrawEye(lewy - _totalBleed * SettingsExporter.UnitScale, odstepek, srednicaoczka - (gruboscmarkera / 2), obrysColor, obwodColor, gruboscmarkera, strona)
                             If sb_Podwojne.Value Then
-                                DrawEye(lewy - _countThirteen * SettingsExporter.UnitScale, odstepek - (odstep / 2), srednicaoczka - (gruboscmarkera / 2), obrysColor, obwodColor, gruboscmarkera, strona)
-                                DrawEye(lewy - _countThirteen * SettingsExporter.UnitScale, odstepek + (odstep / 2), srednicaoczka - (gruboscmarkera / 2), obrysColor, obwodColor, gruboscmarkera, strona)
+                                DrawEye(lewy - _totalBleed * SettingsExporter.UnitScale, odstepek - (odstep / 2), srednicaoczka - (gruboscmarkera / 2), obrysColor, obwodColor, gruboscmarkera, strona)
+                                DrawEye(lewy - _totalBleed * SettingsExporter.UnitScale, odstepek + (odstep / 2), srednicaoczka - (gruboscmarkera / 2), obrysColor, obwodColor, gruboscmarkera, strona)
                             End If
 
                         Next
@@ -371,10 +371,10 @@ Partial Public Class Dodatkowe_Oczkowator2
                         For i As Integer = 1 To nud_Right.Value - 2
                             Dim odstepek As Single = (i * ((down - up) / (nud_Right.Value - 2 + 1))) + up
 
-                            If Not sb_Podwojne.Value Then DrawEye(prawy + _countThirteen * SettingsExporter.UnitScale, odstepek, srednicaoczka - (gruboscmarkera / 2), obrysColor, obwodColor, gruboscmarkera, strona)
+                            If Not sb_Podwojne.Value Then DrawEye(prawy + _totalBleed * SettingsExporter.UnitScale, odstepek, srednicaoczka - (gruboscmarkera / 2), obrysColor, obwodColor, gruboscmarkera, strona)
                             If sb_Podwojne.Value Then
-                                DrawEye(prawy + _countThirteen * SettingsExporter.UnitScale, odstepek - (odstep / 2), srednicaoczka - (gruboscmarkera / 2), obrysColor, obwodColor, gruboscmarkera, strona)
-                                DrawEye(prawy + _countThirteen * SettingsExporter.UnitScale, odstepek + (odstep / 2), srednicaoczka - (gruboscmarkera / 2), obrysColor, obwodColor, gruboscmarkera, strona)
+                                DrawEye(prawy + _totalBleed * SettingsExporter.UnitScale, odstepek - (odstep / 2), srednicaoczka - (gruboscmarkera / 2), obrysColor, obwodColor, gruboscmarkera, strona)
+                                DrawEye(prawy + _totalBleed * SettingsExporter.UnitScale, odstepek + (odstep / 2), srednicaoczka - (gruboscmarkera / 2), obrysColor, obwodColor, gruboscmarkera, strona)
                             End If
                         Next
                         pold = Math.Round((down - up - odstep) / (nud_Right.Value - 2 + 1) * SettingsExporter.ScaleFactor, 0)
@@ -384,14 +384,14 @@ Partial Public Class Dodatkowe_Oczkowator2
                 End If
 
 
-                ' Front-frame eyes sit on the 1.5 × _countThirteen corner points themselves, one
+                ' Front-frame eyes sit on the 1.5 × _totalBleed corner points themselves, one
                 ' per corner with no outward shift.
                 If rb_OczkaNaRamceFront.Checked Then
                     'oczko rys
-                    Dim lewy As Single = _countThirteen / 2 * 3 * SettingsExporter.UnitScale
-                    Dim up As Single = _countThirteen / 2 * 3 * SettingsExporter.UnitScale
-                    Dim prawy As Single = _cornerRadius - (_countThirteen / 2 * 3 * SettingsExporter.UnitScale)
-                    Dim down As Single = _lineWidth - (_countThirteen / 2 * 3 * SettingsExporter.UnitScale)
+                    Dim lewy As Single = _totalBleed / 2 * 3 * SettingsExporter.UnitScale
+                    Dim up As Single = _totalBleed / 2 * 3 * SettingsExporter.UnitScale
+                    Dim prawy As Single = _cornerRadius - (_totalBleed / 2 * 3 * SettingsExporter.UnitScale)
+                    Dim down As Single = _lineWidth - (_totalBleed / 2 * 3 * SettingsExporter.UnitScale)
 
 
                     'lewy gorny
@@ -489,15 +489,15 @@ Partial Public Class Dodatkowe_Oczkowator2
                 End If
 
 
-                ' Custom placement insets the corners by nud_Odsuniecie plus _countThirteen. The
+                ' Custom placement insets the corners by nud_Odsuniecie plus _totalBleed. The
                 ' intermediate-eye and double-eye rules are the same as in the front mode.
                 If rb_OczkaUser.Checked Then
 
                     'OFFSET added
-                    Dim lewy As Single = (nud_Odsuniecie.Value + _countThirteen) * SettingsExporter.UnitScale
-                    Dim up As Single = (nud_Odsuniecie.Value + _countThirteen) * SettingsExporter.UnitScale
-                    Dim prawy As Single = _cornerRadius - ((nud_Odsuniecie.Value + _countThirteen) * SettingsExporter.UnitScale)
-                    Dim down As Single = _lineWidth - ((nud_Odsuniecie.Value + _countThirteen) * SettingsExporter.UnitScale)
+                    Dim lewy As Single = (nud_Odsuniecie.Value + _totalBleed) * SettingsExporter.UnitScale
+                    Dim up As Single = (nud_Odsuniecie.Value + _totalBleed) * SettingsExporter.UnitScale
+                    Dim prawy As Single = _cornerRadius - ((nud_Odsuniecie.Value + _totalBleed) * SettingsExporter.UnitScale)
+                    Dim down As Single = _lineWidth - ((nud_Odsuniecie.Value + _totalBleed) * SettingsExporter.UnitScale)
 
                     'lewy gorny
                     DrawEye(lewy, up, srednicaoczka - (gruboscmarkera / 2), obrysColor, obwodColor, gruboscmarkera, strona)
@@ -596,7 +596,7 @@ Partial Public Class Dodatkowe_Oczkowator2
 
             End If
 
-            If Not _flagTwo Then
+            If Not _isSizeCaptionSwapped Then
                 ' In VB, + binds tighter than &, so twice the bleed is added to each rounded size
                 ' as a number before it is joined into the caption. The crop box goes through
                 ' ScaleFactor, but the bleed value is added as entered.
@@ -608,9 +608,9 @@ Partial Public Class Dodatkowe_Oczkowator2
                                             StringTable.StringTable.LookupString(43414)
             End If
 
-            ' With _flagTwo the caption lists height before width. Only the text is swapped; the
+            ' With _isSizeCaptionSwapped the caption lists height before width. Only the text is swapped; the
             ' page keeps its orientation.
-            If _flagTwo Then
+            If _isSizeCaptionSwapped Then
                 GP_Viewer.Text = My.Resources.ResourceStrings.txtRozmiary_wynikowego_PDF & " " &
                                             Math.Round(Math.Abs(SettingsExporter.CurrentPage.CropBox.Height) * SettingsExporter.ScaleFactor, 1) + nud_SpadDodany.Value * 2 & " x " &
                                             Math.Round(Math.Abs(SettingsExporter.CurrentPage.CropBox.Width) * SettingsExporter.ScaleFactor, 1) + nud_SpadDodany.Value * 2 &
@@ -622,8 +622,8 @@ Partial Public Class Dodatkowe_Oczkowator2
             If sb_RamkaNetto.Value Then
                 ' The net frame matches the inner dashed guide. It is drawn solid in obrysColor
                 ' with a line width of 1 × UnitScale.
-                strona.Elements.Add(New Rectangle(_countThirteen / 1 * SettingsExporter.UnitScale, _countThirteen / 1 * SettingsExporter.UnitScale,
-                                   _cornerRadius - (_countThirteen * 2 * SettingsExporter.UnitScale), _lineWidth - (_countThirteen * 2 * SettingsExporter.UnitScale),
+                strona.Elements.Add(New Rectangle(_totalBleed / 1 * SettingsExporter.UnitScale, _totalBleed / 1 * SettingsExporter.UnitScale,
+                                   _cornerRadius - (_totalBleed * 2 * SettingsExporter.UnitScale), _lineWidth - (_totalBleed * 2 * SettingsExporter.UnitScale),
                                    obrysColor, 1 * SettingsExporter.UnitScale, LineStyle.Solid))
             End If
 
@@ -675,12 +675,12 @@ Partial Public Class Dodatkowe_Oczkowator2
             If nud_CiecPI.Value > 0 Or nud_CiecPZ.Value > 0 Then
                 If nud_CiecPI.Value > 0 Then
                     For i As Integer = 1 To CInt(nud_CiecPI.Value)
-                        strona.Elements.Add(New PageElements.Line(_intArrayOne(i), 0, _intArrayOne(i), _lineWidth, 2, _magentaColor, LineStyle.Solid))
+                        strona.Elements.Add(New PageElements.Line(_verticalCutPositions(i), 0, _verticalCutPositions(i), _lineWidth, 2, _magentaColor, LineStyle.Solid))
                         ' The dashed overlap line is drawn nud_ZakladkaLP away from the cut: at
                         ' larger x when sb_ZzPrawej is on, at smaller x otherwise. A zero overlap
                         ' draws no line.
-                        If sb_ZzPrawej.Value And nud_ZakladkaLP.Value > 0 Then strona.Elements.Add(New PageElements.Line(_intArrayOne(i) + nud_ZakladkaLP.Value * SettingsExporter.UnitScale, 0, _intArrayOne(i) + nud_ZakladkaLP.Value * SettingsExporter.UnitScale, _lineWidth, 1, _magentaColor, LineStyle.DashLarge))
-                        If Not sb_ZzPrawej.Value And nud_ZakladkaLP.Value > 0 Then strona.Elements.Add(New PageElements.Line(_intArrayOne(i) - nud_ZakladkaLP.Value * SettingsExporter.UnitScale, 0, _intArrayOne(i) - nud_ZakladkaLP.Value * SettingsExporter.UnitScale, _lineWidth, 1, _magentaColor, LineStyle.DashLarge))
+                        If sb_ZzPrawej.Value And nud_ZakladkaLP.Value > 0 Then strona.Elements.Add(New PageElements.Line(_verticalCutPositions(i) + nud_ZakladkaLP.Value * SettingsExporter.UnitScale, 0, _verticalCutPositions(i) + nud_ZakladkaLP.Value * SettingsExporter.UnitScale, _lineWidth, 1, _magentaColor, LineStyle.DashLarge))
+                        If Not sb_ZzPrawej.Value And nud_ZakladkaLP.Value > 0 Then strona.Elements.Add(New PageElements.Line(_verticalCutPositions(i) - nud_ZakladkaLP.Value * SettingsExporter.UnitScale, 0, _verticalCutPositions(i) - nud_ZakladkaLP.Value * SettingsExporter.UnitScale, _lineWidth, 1, _magentaColor, LineStyle.DashLarge))
                     Next
                 End If
 
@@ -704,12 +704,12 @@ Partial Public Class Dodatkowe_Oczkowator2
                         ' Any exception while building one label is swallowed. That panel is left
                         ' unlabelled, and the remaining panels are still labelled.
                         Try
-                            Dim x As Single = _intArrayOne(j)
+                            Dim x As Single = _verticalCutPositions(j)
                             Dim y As Single = _columnCounts(k)
                             Dim szerokosc As Single = 0
                             If nud_CiecPI.Value > 0 Then
-                                If j < nud_CiecPI.Value Then szerokosc = _intArrayOne(j + 1) - _intArrayOne(j)
-                                If j = nud_CiecPI.Value Then szerokosc = _cornerRadius - _intArrayOne(j)
+                                If j < nud_CiecPI.Value Then szerokosc = _verticalCutPositions(j + 1) - _verticalCutPositions(j)
+                                If j = nud_CiecPI.Value Then szerokosc = _cornerRadius - _verticalCutPositions(j)
                             End If
                             If nud_CiecPI.Value = 0 Then szerokosc = _cornerRadius
 

@@ -84,14 +84,14 @@ Partial Public Class Dodatkowe_Oczkowator2
         'PodAkapitK'
         Dim tablica6() As String = linia(7).Split()
 
-        _flagThree = tablica6(0)
+        _isSpotColor = tablica6(0)
         _colorRed = tablica6(1)
         _colorAlpha = tablica6(2)
         _colorGreen = tablica6(3)
         _colorBlue = tablica6(4)
         ' The same string replacement is applied to the colour name on all three colour lines.
         _colorName = tablica6(5).Replace(StringTable.StringTable.LookupString(45912), StringTable.StringTable.LookupString(40474))
-        _byteOne = tablica6(6)
+        _spotTint = tablica6(6)
 
         '------------------------------------------------------------------
         'PodAkapitM'
@@ -287,7 +287,7 @@ Partial Public Class Dodatkowe_Oczkowator2
         Dim Plik_Temp() As String = CType(e.Data.GetData(DataFormats.FileDrop, True), String())
 
         ' The PI and PZ values are saved here because the block below zeroes them. They are
-        ' restored only after _flagOne is True and the other controls are set up.
+        ' restored only after _isPreviewEnabled is True and the other controls are set up.
         Dim Pozycja_Elementu_PI As Integer = nud_CiecPI.Value
         Dim Pozycja_Elementu_PZ As Integer = nud_CiecPZ.Value
 
@@ -307,7 +307,7 @@ Partial Public Class Dodatkowe_Oczkowator2
                 Exit Sub
             End If
 
-            _flagOne = False
+            _isPreviewEnabled = False
             nud_Filepage.Value = 1
 
             If App.Geometry.ImpositionState.ConvertSourceToPdf(_footerText, 1) <> "" Then
@@ -345,16 +345,16 @@ Partial Public Class Dodatkowe_Oczkowator2
                 ' earlier.
                 nud_Filepage.Maximum = App.Geometry.ImpositionState.SourcePageCount
 
-                _flagOne = True
+                _isPreviewEnabled = True
                 nud_CiecPI.Value = Pozycja_Elementu_PI
                 nud_CiecPZ.Value = Pozycja_Elementu_PZ
                 Narysuj_podglad()
                 ButtonX_Wykonaj.Enabled = True
             Else
-                _flagOne = False
+                _isPreviewEnabled = False
             End If
         Else
-            _flagOne = False
+            _isPreviewEnabled = False
         End If
         Me.Cursor = Cursors.Default
         Me.Refresh()

@@ -13,7 +13,7 @@ Partial Public Class Dodatkowe_Oczkowator2
     End Sub
 
     Private Sub ResetForm(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Me.Load
-        _flagOne = False
+        _isPreviewEnabled = False
         SettingsExport.SettingsExporter.ApplyColorScheme(Me)
 
         ' The colour captions are built after this reload, so they show the field values as they
@@ -23,7 +23,7 @@ Partial Public Class Dodatkowe_Oczkowator2
         ButtonX_Wykonaj.Enabled = False
 
         ButtonX_Otworz.Text = My.Resources.ResourceStrings.txtOtworz
-        _flagTwo = False
+        _isSizeCaptionSwapped = False
 
         Viewer.Close()
 
@@ -35,14 +35,14 @@ Partial Public Class Dodatkowe_Oczkowator2
 
 
         ' Exactly one caption branch runs. Without a named colour the caption lists RGBA,
-        ' otherwise the colour name and the shade from _byteOne. The eye and contour captions
+        ' otherwise the colour name and the shade from _spotTint. The eye and contour captions
         ' below follow the same rule with their own flags.
-        If _flagThree = False Then
+        If _isSpotColor = False Then
             _colorName = StringTable.StringTable.LookupString(61848)
             btn_KolorRamki.Text = My.Resources.ResourceStrings.txtKolor & StringTable.StringTable.LookupString(43296) & _colorRed & StringTable.StringTable.LookupString(43306) & _colorGreen & StringTable.StringTable.LookupString(43318) & _colorBlue & StringTable.StringTable.LookupString(43330) & _colorAlpha
         End If
-        If _flagThree = True Then
-            btn_KolorRamki.Text = My.Resources.ResourceStrings.txtKolor & StringTable.StringTable.LookupString(41552) & _colorName & StringTable.StringTable.LookupString(43368) & My.Resources.ResourceStrings.txtOdcien & StringTable.StringTable.LookupString(41552) & _byteOne & StringTable.StringTable.LookupString(44466)
+        If _isSpotColor = True Then
+            btn_KolorRamki.Text = My.Resources.ResourceStrings.txtKolor & StringTable.StringTable.LookupString(41552) & _colorName & StringTable.StringTable.LookupString(43368) & My.Resources.ResourceStrings.txtOdcien & StringTable.StringTable.LookupString(41552) & _spotTint & StringTable.StringTable.LookupString(44466)
         End If
 
         If _eyeShade = False Then

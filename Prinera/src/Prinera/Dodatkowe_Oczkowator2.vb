@@ -81,9 +81,9 @@ Partial Class Dodatkowe_Oczkowator2
     ''' <summary>
     ''' Boolean fields start as False.
     ''' </summary>
-    Dim _flagOne As Boolean
+    Dim _isPreviewEnabled As Boolean
     ''' <summary>
-    ''' Same 0 to 255 Byte range as _byteOne.
+    ''' Same 0 to 255 Byte range as _spotTint.
     ''' </summary>
     Dim _contourIndex As Byte
 
