@@ -67,10 +67,10 @@ Partial Public Class Dodatkowe_Wypelniacz
     Private ReadOnly _filePageSpinners(5) As NumericUpDown
 
     Private ReadOnly _radialMenus(5) As DevComponents.DotNetBar.RadialMenu
-    Private ReadOnly _itemsGroupA(5) As DevComponents.DotNetBar.RadialMenuItem
-    Private ReadOnly _itemsGroupB(5) As DevComponents.DotNetBar.RadialMenuItem
-    Private ReadOnly _itemsGroupC(5) As DevComponents.DotNetBar.RadialMenuItem
-    Private ReadOnly _itemsGroupD(5) As DevComponents.DotNetBar.RadialMenuItem
+    Private ReadOnly _rotate0Items(5) As DevComponents.DotNetBar.RadialMenuItem
+    Private ReadOnly _rotate90Items(5) As DevComponents.DotNetBar.RadialMenuItem
+    Private ReadOnly _rotate180Items(5) As DevComponents.DotNetBar.RadialMenuItem
+    Private ReadOnly _rotate270Items(5) As DevComponents.DotNetBar.RadialMenuItem
 
 
     Private _selectedAnnotation As PDFAnnotation
