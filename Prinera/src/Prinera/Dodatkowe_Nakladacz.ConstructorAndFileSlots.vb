@@ -18,8 +18,8 @@ Partial Public Class Dodatkowe_Nakladacz
     ''' <summary>
     ''' These are two light tints of black, 10% and 30%, used to draw the checker pattern.
     ''' </summary>
-    Private ReadOnly _checkerColorA As New CmykColor(0.0F, 0.0F, 0.0F, 0.1F)
-    Private ReadOnly _checkerColorB As New CmykColor(0.0F, 0.0F, 0.0F, 0.3F)
+    Private ReadOnly _checkerLightColor As New CmykColor(0.0F, 0.0F, 0.0F, 0.1F)
+    Private ReadOnly _checkerDarkColor As New CmykColor(0.0F, 0.0F, 0.0F, 0.3F)
 
     Dim _offsetX As Single = 0
     Dim _offsetY As Single = 0

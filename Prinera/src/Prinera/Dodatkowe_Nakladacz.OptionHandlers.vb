@@ -320,23 +320,23 @@ Partial Public Class Dodatkowe_Nakladacz
         ' Neighbouring squares therefore touch without overlapping.
         For i = 0 To (CurrentPage.Dimensions.Width / 2.8346456692913384)
             For n = 0 To (CurrentPage.Dimensions.Height / 2.8346456692913384)
-                ' The colour follows the parity of the row and column. Colour A is used when both
-                ' have the same parity and B when they differ, which gives the alternating
+                ' The colour follows the parity of the row and column. The light one is used when both
+                ' have the same parity and the dark one when they differ, which gives the alternating
                 ' checker.
                 If n Mod 2 = 0 Then
                     If i Mod 2 = 0 Then
-                        MyPage.Elements.Add(New Rectangle(i * 2.8346457, n * 2.8346457, (1 * 2.8346457), (1 * 2.8346457), 0, _checkerColorA))
+                        MyPage.Elements.Add(New Rectangle(i * 2.8346457, n * 2.8346457, (1 * 2.8346457), (1 * 2.8346457), 0, _checkerLightColor))
                     End If
                     If i Mod 2 = 1 Then
-                        MyPage.Elements.Add(New Rectangle(i * 2.8346457, n * 2.8346457, (1 * 2.8346457), (1 * 2.8346457), 0, _checkerColorB))
+                        MyPage.Elements.Add(New Rectangle(i * 2.8346457, n * 2.8346457, (1 * 2.8346457), (1 * 2.8346457), 0, _checkerDarkColor))
                     End If
                 End If
                 If n Mod 2 = 1 Then
                     If i Mod 2 = 0 Then
-                        MyPage.Elements.Add(New Rectangle(i * 2.8346457, n * 2.8346457, (1 * 2.8346457), (1 * 2.8346457), 0, _checkerColorB))
+                        MyPage.Elements.Add(New Rectangle(i * 2.8346457, n * 2.8346457, (1 * 2.8346457), (1 * 2.8346457), 0, _checkerDarkColor))
                     End If
                     If i Mod 2 = 1 Then
-                        MyPage.Elements.Add(New Rectangle(i * 2.8346457, n * 2.8346457, (1 * 2.8346457), (1 * 2.8346457), 0, _checkerColorA))
+                        MyPage.Elements.Add(New Rectangle(i * 2.8346457, n * 2.8346457, (1 * 2.8346457), (1 * 2.8346457), 0, _checkerLightColor))
                     End If
                 End If
             Next
