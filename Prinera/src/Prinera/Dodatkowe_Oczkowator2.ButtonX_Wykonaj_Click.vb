@@ -19,10 +19,10 @@ Partial Public Class Dodatkowe_Oczkowator2
         ' The four colour fields are percentages, and dividing by 100 gives the 0 to 1 range
         ' CmykColor takes. In order they fill the cyan, magenta, yellow and black slots. Example:
         ' 50 becomes 0.5.
-        If _isSpotColor = False Then kolorOczekaNiebieski = New CmykColor(_colorRed / 100, _colorGreen / 100, _colorBlue / 100, _colorAlpha / 100)
+        If _isSpotColor = False Then kolorOczekaNiebieski = New CmykColor(_colorCyan / 100, _colorMagenta / 100, _colorYellow / 100, _colorBlack / 100)
 
         If _isSpotColor = True Then
-            Dim kc As New CmykColor(_colorRed / 100, _colorGreen / 100, _colorBlue / 100, _colorAlpha / 100)
+            Dim kc As New CmykColor(_colorCyan / 100, _colorMagenta / 100, _colorYellow / 100, _colorBlack / 100)
             Dim si As New SpotColorInk(_colorName, kc)
             kolorOczekaNiebieski = New SpotColor(_spotTint / 100, si)
             ' When that literal name is chosen, the shared ImpositionState.CutMarkInk replaces the
@@ -41,12 +41,12 @@ Partial Public Class Dodatkowe_Oczkowator2
         End If
 
         Dim kolorOczekaCz As Color = Nothing
-        If _eyeShade = False Then kolorOczekaCz = New CmykColor(_eyeRed / 100, _eyeGreen / 100, _eyeBlue / 100, _eyeAlpha / 100)
+        If _eyeIsSpot = False Then kolorOczekaCz = New CmykColor(_eyeCyan / 100, _eyeMagenta / 100, _eyeYellow / 100, _eyeBlack / 100)
 
-        If _eyeShade = True Then
-            Dim kk As New CmykColor(_eyeRed / 100, _eyeGreen / 100, _eyeBlue / 100, _eyeAlpha / 100)
+        If _eyeIsSpot = True Then
+            Dim kk As New CmykColor(_eyeCyan / 100, _eyeMagenta / 100, _eyeYellow / 100, _eyeBlack / 100)
             Dim si As New SpotColorInk(_eyeColorName, kk)
-            kolorOczekaCz = New SpotColor(_alignmentIndex / 100, si)
+            kolorOczekaCz = New SpotColor(_eyeSpotTint / 100, si)
             If _eyeColorName = "Kolor dodatkowy o zmiennej nazwie" Then kolorOczekaCz = New SpotColor(100, ImpositionState.CutMarkInk)
         End If
 
@@ -87,13 +87,13 @@ Partial Public Class Dodatkowe_Oczkowator2
                         Dim plikpdf As String = _footerText
 
                         pdfFile = New Document
-                        ' _cornerRadius and _lineWidth hold the output sheet width and height: the
+                        ' _pageWidth and _pageHeight hold the output sheet width and height: the
                         ' crop box plus bleed on both sides. Example: crop width 500 and a scaled
                         ' bleed of 10 give 520. The frames, captions and tiling below all read
                         ' these two fields, so they must be set first.
-                        _cornerRadius = SettingsExporter.CurrentPage.CropBox.Width + 2 * nud_SpadDodany.Value * SettingsExporter.UnitScale
-                        _lineWidth = SettingsExporter.CurrentPage.CropBox.Height + 2 * nud_SpadDodany.Value * SettingsExporter.UnitScale
-                        Dim pagekliszy1 As New Page(_cornerRadius, _lineWidth, 0)
+                        _pageWidth = SettingsExporter.CurrentPage.CropBox.Width + 2 * nud_SpadDodany.Value * SettingsExporter.UnitScale
+                        _pageHeight = SettingsExporter.CurrentPage.CropBox.Height + 2 * nud_SpadDodany.Value * SettingsExporter.UnitScale
+                        Dim pagekliszy1 As New Page(_pageWidth, _pageHeight, 0)
                         If SettingsExporter.IsMergeEnabled = True Then
                             ' This decoration is added before any content and the secondary one
                             ' after the captions. That order sets which of their elements lie
@@ -107,7 +107,7 @@ Partial Public Class Dodatkowe_Oczkowator2
                         ' colour from showing behind transparent parts of the page. The fill is
                         ' used only with a positive bleed and sb_WypelnienieWycinkiem off.
                         If nud_SpadDodany.Value > 0 And sb_WypelnienieWycinkiem.Value = False Then
-                            pagekliszy1.Elements.Add(New Rectangle(0, 0, _cornerRadius, _lineWidth, 0, kolorOczekaNiebieski))
+                            pagekliszy1.Elements.Add(New Rectangle(0, 0, _pageWidth, _pageHeight, 0, kolorOczekaNiebieski))
                             pagekliszy1.Elements.Add(New Rectangle(nud_SpadDodany.Value * SettingsExporter.UnitScale, nud_SpadDodany.Value * SettingsExporter.UnitScale, SettingsExporter.CurrentPage.CropBox.Width, SettingsExporter.CurrentPage.CropBox.Height, 0, New CmykColor(0, 0, 0, 0)))
                         Else
                             ' Otherwise eight copies of the page fill the bleed: four edges and
@@ -123,10 +123,10 @@ Partial Public Class Dodatkowe_Oczkowator2
                             oldpage2.Width = (NUD_OWL.Value + NUD_SWL.Value + nud_SpadDodany.Value) * SettingsExporter.UnitScale
                             oldpage2.Height = SettingsExporter.CurrentPage.CropBox.Height
 
-                            ' The right-side copies start at _cornerRadius minus the band plus
+                            ' The right-side copies start at _pageWidth minus the band plus
                             ' bleed, so they end at the sheet's right edge. The lower copies use
-                            ' _lineWidth the same way.
-                            Dim oldpage3 = New ImportedPageArea(plikpdf, strona, _cornerRadius - (NUD_OWL.Value + NUD_SWL.Value + nud_SpadDodany.Value) * SettingsExporter.UnitScale, nud_SpadDodany.Value * SettingsExporter.UnitScale, 1)
+                            ' _pageHeight the same way.
+                            Dim oldpage3 = New ImportedPageArea(plikpdf, strona, _pageWidth - (NUD_OWL.Value + NUD_SWL.Value + nud_SpadDodany.Value) * SettingsExporter.UnitScale, nud_SpadDodany.Value * SettingsExporter.UnitScale, 1)
                             oldpage3.Contents.ClipLeft = SettingsExporter.CurrentPage.CropBox.Width - (NUD_OWL.Value + NUD_SWL.Value) * SettingsExporter.UnitScale
                             oldpage3.Contents.ClipRight = NUD_OWL.Value * SettingsExporter.UnitScale
                             oldpage3.Contents.ClipTop = 0
@@ -142,7 +142,7 @@ Partial Public Class Dodatkowe_Oczkowator2
                             oldpage4.Width = SettingsExporter.CurrentPage.CropBox.Width
                             oldpage4.Height = (NUD_OWL.Value + NUD_SWL.Value + nud_SpadDodany.Value) * SettingsExporter.UnitScale
 
-                            Dim oldpage5 = New ImportedPageArea(plikpdf, strona, nud_SpadDodany.Value * SettingsExporter.UnitScale, _lineWidth - (NUD_OWL.Value + NUD_SWL.Value + nud_SpadDodany.Value) * SettingsExporter.UnitScale, 1)
+                            Dim oldpage5 = New ImportedPageArea(plikpdf, strona, nud_SpadDodany.Value * SettingsExporter.UnitScale, _pageHeight - (NUD_OWL.Value + NUD_SWL.Value + nud_SpadDodany.Value) * SettingsExporter.UnitScale, 1)
                             oldpage5.Contents.ClipLeft = 0
                             oldpage5.Contents.ClipRight = 0
                             oldpage5.Contents.ClipTop = SettingsExporter.CurrentPage.CropBox.Height - (NUD_OWL.Value + NUD_SWL.Value) * SettingsExporter.UnitScale
@@ -160,7 +160,7 @@ Partial Public Class Dodatkowe_Oczkowator2
                             oldpage6.Width = (NUD_OWL.Value + NUD_SWL.Value + nud_SpadDodany.Value) * SettingsExporter.UnitScale
                             oldpage6.Height = (NUD_OWL.Value + NUD_SWL.Value + nud_SpadDodany.Value) * SettingsExporter.UnitScale
 
-                            Dim oldpage7 = New ImportedPageArea(plikpdf, strona, _cornerRadius - (NUD_OWL.Value + NUD_SWL.Value + nud_SpadDodany.Value) * SettingsExporter.UnitScale, 0, 1)
+                            Dim oldpage7 = New ImportedPageArea(plikpdf, strona, _pageWidth - (NUD_OWL.Value + NUD_SWL.Value + nud_SpadDodany.Value) * SettingsExporter.UnitScale, 0, 1)
                             oldpage7.Contents.ClipLeft = SettingsExporter.CurrentPage.CropBox.Width - (NUD_OWL.Value + NUD_SWL.Value) * SettingsExporter.UnitScale
                             oldpage7.Contents.ClipRight = NUD_OWL.Value * SettingsExporter.UnitScale
                             oldpage7.Contents.ClipTop = NUD_OWL.Value * SettingsExporter.UnitScale
@@ -168,7 +168,7 @@ Partial Public Class Dodatkowe_Oczkowator2
                             oldpage7.Width = (NUD_OWL.Value + NUD_SWL.Value + nud_SpadDodany.Value) * SettingsExporter.UnitScale
                             oldpage7.Height = (NUD_OWL.Value + NUD_SWL.Value + nud_SpadDodany.Value) * SettingsExporter.UnitScale
 
-                            Dim oldpage8 = New ImportedPageArea(plikpdf, strona, 0, _lineWidth - (NUD_OWL.Value + NUD_SWL.Value + nud_SpadDodany.Value) * SettingsExporter.UnitScale, 1)
+                            Dim oldpage8 = New ImportedPageArea(plikpdf, strona, 0, _pageHeight - (NUD_OWL.Value + NUD_SWL.Value + nud_SpadDodany.Value) * SettingsExporter.UnitScale, 1)
                             oldpage8.Contents.ClipLeft = NUD_OWL.Value * SettingsExporter.UnitScale
                             oldpage8.Contents.ClipRight = SettingsExporter.CurrentPage.CropBox.Width - (NUD_OWL.Value + NUD_SWL.Value) * SettingsExporter.UnitScale
                             oldpage8.Contents.ClipTop = SettingsExporter.CurrentPage.CropBox.Height - (NUD_OWL.Value + NUD_SWL.Value) * SettingsExporter.UnitScale
@@ -176,7 +176,7 @@ Partial Public Class Dodatkowe_Oczkowator2
                             oldpage8.Width = (NUD_OWL.Value + NUD_SWL.Value + nud_SpadDodany.Value) * SettingsExporter.UnitScale
                             oldpage8.Height = (NUD_OWL.Value + NUD_SWL.Value + nud_SpadDodany.Value) * SettingsExporter.UnitScale
 
-                            Dim oldpage9 = New ImportedPageArea(plikpdf, strona, _cornerRadius - (NUD_OWL.Value + NUD_SWL.Value + nud_SpadDodany.Value) * SettingsExporter.UnitScale, _lineWidth - (NUD_OWL.Value + NUD_SWL.Value + nud_SpadDodany.Value) * SettingsExporter.UnitScale, 1)
+                            Dim oldpage9 = New ImportedPageArea(plikpdf, strona, _pageWidth - (NUD_OWL.Value + NUD_SWL.Value + nud_SpadDodany.Value) * SettingsExporter.UnitScale, _pageHeight - (NUD_OWL.Value + NUD_SWL.Value + nud_SpadDodany.Value) * SettingsExporter.UnitScale, 1)
                             oldpage9.Contents.ClipLeft = SettingsExporter.CurrentPage.CropBox.Width - (NUD_OWL.Value + NUD_SWL.Value) * SettingsExporter.UnitScale
                             oldpage9.Contents.ClipRight = NUD_OWL.Value * SettingsExporter.UnitScale
                             oldpage9.Contents.ClipTop = SettingsExporter.CurrentPage.CropBox.Height - (NUD_OWL.Value + NUD_SWL.Value) * SettingsExporter.UnitScale
@@ -212,8 +212,8 @@ Partial Public Class Dodatkowe_Oczkowator2
                             ' and (5, 15).
                             Dim lewyX As Single = _totalBleed / 2 * 3 * SettingsExporter.UnitScale
                             Dim gornyY As Single = _totalBleed / 2 * 3 * SettingsExporter.UnitScale
-                            Dim prawyX As Single = _cornerRadius - _totalBleed / 2 * 3 * SettingsExporter.UnitScale
-                            Dim dolnyY As Single = _lineWidth - _totalBleed / 2 * 3 * SettingsExporter.UnitScale
+                            Dim prawyX As Single = _pageWidth - _totalBleed / 2 * 3 * SettingsExporter.UnitScale
+                            Dim dolnyY As Single = _pageHeight - _totalBleed / 2 * 3 * SettingsExporter.UnitScale
                             Call DrawEye(lewyX, gornyY - _totalBleed * SettingsExporter.UnitScale, sr - gruboscOczka / 2, kolorOczekaZielony, kolorOczekaCz, gruboscOczka, pagekliszy1)
                             Call DrawEye(prawyX, gornyY - _totalBleed * SettingsExporter.UnitScale, sr - gruboscOczka / 2, kolorOczekaZielony, kolorOczekaCz, gruboscOczka, pagekliszy1)
                             Call DrawEye(lewyX, dolnyY + _totalBleed * SettingsExporter.UnitScale, sr - gruboscOczka / 2, kolorOczekaZielony, kolorOczekaCz, gruboscOczka, pagekliszy1)
@@ -311,8 +311,8 @@ Partial Public Class Dodatkowe_Oczkowator2
                             ' edges.
                             Dim lewyX As Single = _totalBleed / 2 * 3 * SettingsExporter.UnitScale
                             Dim gornyY As Single = _totalBleed / 2 * 3 * SettingsExporter.UnitScale
-                            Dim prawyX As Single = _cornerRadius - _totalBleed / 2 * 3 * SettingsExporter.UnitScale
-                            Dim dolnyY As Single = _lineWidth - _totalBleed / 2 * 3 * SettingsExporter.UnitScale
+                            Dim prawyX As Single = _pageWidth - _totalBleed / 2 * 3 * SettingsExporter.UnitScale
+                            Dim dolnyY As Single = _pageHeight - _totalBleed / 2 * 3 * SettingsExporter.UnitScale
                             Call DrawEye(lewyX, gornyY, sr - gruboscOczka / 2, kolorOczekaZielony, kolorOczekaCz, gruboscOczka, pagekliszy1)
                             Call DrawEye(prawyX, gornyY, sr - gruboscOczka / 2, kolorOczekaZielony, kolorOczekaCz, gruboscOczka, pagekliszy1)
                             Call DrawEye(lewyX, dolnyY, sr - gruboscOczka / 2, kolorOczekaZielony, kolorOczekaCz, gruboscOczka, pagekliszy1)
@@ -392,8 +392,8 @@ Partial Public Class Dodatkowe_Oczkowator2
                             ' filled as in front mode.
                             Dim lewyX As Single = (nud_Odsuniecie.Value + _totalBleed) * SettingsExporter.UnitScale
                             Dim gornyY As Single = (nud_Odsuniecie.Value + _totalBleed) * SettingsExporter.UnitScale
-                            Dim prawyX As Single = _cornerRadius - (nud_Odsuniecie.Value + _totalBleed) * SettingsExporter.UnitScale
-                            Dim dolnyY As Single = _lineWidth - (nud_Odsuniecie.Value + _totalBleed) * SettingsExporter.UnitScale
+                            Dim prawyX As Single = _pageWidth - (nud_Odsuniecie.Value + _totalBleed) * SettingsExporter.UnitScale
+                            Dim dolnyY As Single = _pageHeight - (nud_Odsuniecie.Value + _totalBleed) * SettingsExporter.UnitScale
                             Call DrawEye(lewyX, gornyY, sr - gruboscOczka / 2, kolorOczekaZielony, kolorOczekaCz, gruboscOczka, pagekliszy1)
                             Call DrawEye(prawyX, gornyY, sr - gruboscOczka / 2, kolorOczekaZielony, kolorOczekaCz, gruboscOczka, pagekliszy1)
                             Call DrawEye(lewyX, dolnyY, sr - gruboscOczka / 2, kolorOczekaZielony, kolorOczekaCz, gruboscOczka, pagekliszy1)
@@ -471,13 +471,13 @@ Partial Public Class Dodatkowe_Oczkowator2
                         ' The net frame is inset _totalBleed from every edge, so its size is
                         ' the sheet less 2 × _totalBleed on each axis.
                         If sb_RamkaNetto.Value = True Then
-                            pagekliszy1.Elements.Add(New Rectangle(_totalBleed / 1 * SettingsExporter.UnitScale, _totalBleed / 1 * SettingsExporter.UnitScale, _cornerRadius - _totalBleed * 2 * SettingsExporter.UnitScale, _lineWidth - _totalBleed * 2 * SettingsExporter.UnitScale, kolorOczekaZielony, 1 * SettingsExporter.UnitScale, LineStyle.Solid))
+                            pagekliszy1.Elements.Add(New Rectangle(_totalBleed / 1 * SettingsExporter.UnitScale, _totalBleed / 1 * SettingsExporter.UnitScale, _pageWidth - _totalBleed * 2 * SettingsExporter.UnitScale, _pageHeight - _totalBleed * 2 * SettingsExporter.UnitScale, kolorOczekaZielony, 1 * SettingsExporter.UnitScale, LineStyle.Solid))
                         End If
 
                         ' The gross frame is inset by the nud_GruboscMarkera value rather than by
                         ' _totalBleed.
                         If sb_RamkaBrutto.Value = True Then
-                            pagekliszy1.Elements.Add(New Rectangle(nud_GruboscMarkera.Value / 1 * SettingsExporter.UnitScale, nud_GruboscMarkera.Value / 1 * SettingsExporter.UnitScale, _cornerRadius - nud_GruboscMarkera.Value * 2 * SettingsExporter.UnitScale, _lineWidth - nud_GruboscMarkera.Value * 2 * SettingsExporter.UnitScale, kolorOczekaZielony, 1 * SettingsExporter.UnitScale, LineStyle.Solid))
+                            pagekliszy1.Elements.Add(New Rectangle(nud_GruboscMarkera.Value / 1 * SettingsExporter.UnitScale, nud_GruboscMarkera.Value / 1 * SettingsExporter.UnitScale, _pageWidth - nud_GruboscMarkera.Value * 2 * SettingsExporter.UnitScale, _pageHeight - nud_GruboscMarkera.Value * 2 * SettingsExporter.UnitScale, kolorOczekaZielony, 1 * SettingsExporter.UnitScale, LineStyle.Solid))
                         End If
 
                         'Dodanie opisu
@@ -507,10 +507,10 @@ Partial Public Class Dodatkowe_Oczkowator2
                         ' Both captions use the sheet height as their width, so after the 90° and
                         ' 270° turns the text runs along the vertical edges. One label is anchored
                         ' at the top-right corner, the other at the bottom-left.
-                        Dim labelopisgora = New Label(opiskliszy, _cornerRadius, 0, _lineWidth, _cornerRadius, fontopis, nud_StopienPisma.Value, kolorOczekaZielony) With {.Angle = 90, .Align = TextAlign.Right, .VAlign = VAlign.Center}
+                        Dim labelopisgora = New Label(opiskliszy, _pageWidth, 0, _pageHeight, _pageWidth, fontopis, nud_StopienPisma.Value, kolorOczekaZielony) With {.Angle = 90, .Align = TextAlign.Right, .VAlign = VAlign.Center}
 
                         pagekliszy1.Elements.Add(labelopisgora)
-                        Dim labelopisdol = New Label(opiskliszy, 0, _lineWidth, _lineWidth, _lineWidth, fontopis, nud_StopienPisma.Value, kolorOczekaZielony) With {.Angle = 270, .Align = TextAlign.Right, .VAlign = VAlign.Center}
+                        Dim labelopisdol = New Label(opiskliszy, 0, _pageHeight, _pageHeight, _pageHeight, fontopis, nud_StopienPisma.Value, kolorOczekaZielony) With {.Angle = 270, .Align = TextAlign.Right, .VAlign = VAlign.Center}
 
                         pagekliszy1.Elements.Add(labelopisdol)
 
@@ -571,16 +571,16 @@ Partial Public Class Dodatkowe_Oczkowator2
                             Dim miara As New ImportedPageArea(_headerText, 1, 0, 0, 1)
 
                             ' Tiles run c = 0 to nud_CiecPI and d = 0 to nud_CiecPZ, so n cuts
-                            ' give n + 1 tiles along that axis. _verticalCutPositions and _columnCounts
+                            ' give n + 1 tiles along that axis. _verticalCutPositions and _horizontalCutPositions
                             ' hold the start of each column and row, in the same units as
-                            ' _cornerRadius and _lineWidth. They need at least nud_CiecPI + 1 and
+                            ' _pageWidth and _pageHeight. They need at least nud_CiecPI + 1 and
                             ' nud_CiecPZ + 1 entries. An index past the end throws inside the Try
                             ' below, and that tile is skipped without any message.
                             For c = 0 To Convert.ToInt32(nud_CiecPI.Value)
                                 For d = 0 To Convert.ToInt32(nud_CiecPZ.Value)
                                     Try
                                         Dim pozx As Single = _verticalCutPositions(c)
-                                        Dim pozy As Single = _columnCounts(d)
+                                        Dim pozy As Single = _horizontalCutPositions(d)
                                         Dim szerokosc As Single = 0
                                         ' The overlap zakladkaLP is added once per seam. With
                                         ' sb_ZzPrawej on, every column but the last reaches
@@ -592,36 +592,36 @@ Partial Public Class Dodatkowe_Oczkowator2
                                         If nud_CiecPI.Value > 0 Then
                                             If c = 0 Then
                                                 If sb_ZzPrawej.Value = True Then
-                                                    ' The visible strip is ClipLeft to _cornerRadius −
+                                                    ' The visible strip is ClipLeft to _pageWidth −
                                                     ' ClipRight, so szerokosc must equal that span.
                                                     ' Otherwise the tile page is wider or narrower than
                                                     ' its content.
                                                     szerokosc = _verticalCutPositions(c + 1) - _verticalCutPositions(c) + zakladkaLP
                                                     miara.Contents.ClipLeft = _verticalCutPositions(c)
-                                                    miara.Contents.ClipRight = _cornerRadius - _verticalCutPositions(c + 1) - zakladkaLP
+                                                    miara.Contents.ClipRight = _pageWidth - _verticalCutPositions(c + 1) - zakladkaLP
                                                 Else
                                                     szerokosc = _verticalCutPositions(c + 1) - _verticalCutPositions(c)
                                                     miara.Contents.ClipLeft = _verticalCutPositions(c)
-                                                    miara.Contents.ClipRight = _cornerRadius - _verticalCutPositions(c + 1)
+                                                    miara.Contents.ClipRight = _pageWidth - _verticalCutPositions(c + 1)
                                                 End If
                                             End If
                                             If c < nud_CiecPI.Value And c > 0 Then
                                                 szerokosc = _verticalCutPositions(c + 1) - _verticalCutPositions(c) + zakladkaLP
                                                 If sb_ZzPrawej.Value = True Then
                                                     miara.Contents.ClipLeft = _verticalCutPositions(c)
-                                                    miara.Contents.ClipRight = _cornerRadius - _verticalCutPositions(c + 1) - zakladkaLP
+                                                    miara.Contents.ClipRight = _pageWidth - _verticalCutPositions(c + 1) - zakladkaLP
                                                 Else
                                                     miara.Contents.ClipLeft = _verticalCutPositions(c) - zakladkaLP
-                                                    miara.Contents.ClipRight = _cornerRadius - _verticalCutPositions(c + 1)
+                                                    miara.Contents.ClipRight = _pageWidth - _verticalCutPositions(c + 1)
                                                 End If
                                             End If
                                             If c = nud_CiecPI.Value Then
                                                 If sb_ZzPrawej.Value = True Then
-                                                    szerokosc = _cornerRadius - _verticalCutPositions(c)
+                                                    szerokosc = _pageWidth - _verticalCutPositions(c)
                                                     miara.Contents.ClipLeft = _verticalCutPositions(c)
                                                     miara.Contents.ClipRight = 0
                                                 Else
-                                                    szerokosc = _cornerRadius - _verticalCutPositions(c) + zakladkaLP
+                                                    szerokosc = _pageWidth - _verticalCutPositions(c) + zakladkaLP
                                                     miara.Contents.ClipLeft = _verticalCutPositions(c) - zakladkaLP
                                                     miara.Contents.ClipRight = 0
                                                 End If
@@ -629,7 +629,7 @@ Partial Public Class Dodatkowe_Oczkowator2
                                         End If
 
                                         If nud_CiecPI.Value = 0 Then
-                                            szerokosc = _cornerRadius
+                                            szerokosc = _pageWidth
                                         End If
 
                                         'LG
@@ -641,42 +641,42 @@ Partial Public Class Dodatkowe_Oczkowator2
                                         If nud_CiecPZ.Value > 0 Then
                                             If d = 0 Then
                                                 If sb_ZDolu.Value = True Then
-                                                    wysokosc = _columnCounts(d + 1) - _columnCounts(d) + zakladkaGD
-                                                    miara.Contents.ClipTop = _columnCounts(d)
-                                                    miara.Contents.ClipBottom = _lineWidth - _columnCounts(d + 1) - zakladkaGD
+                                                    wysokosc = _horizontalCutPositions(d + 1) - _horizontalCutPositions(d) + zakladkaGD
+                                                    miara.Contents.ClipTop = _horizontalCutPositions(d)
+                                                    miara.Contents.ClipBottom = _pageHeight - _horizontalCutPositions(d + 1) - zakladkaGD
                                                 Else
-                                                    wysokosc = _columnCounts(d + 1) - _columnCounts(d)
-                                                    miara.Contents.ClipTop = _columnCounts(d)
-                                                    miara.Contents.ClipBottom = _lineWidth - _columnCounts(d + 1)
+                                                    wysokosc = _horizontalCutPositions(d + 1) - _horizontalCutPositions(d)
+                                                    miara.Contents.ClipTop = _horizontalCutPositions(d)
+                                                    miara.Contents.ClipBottom = _pageHeight - _horizontalCutPositions(d + 1)
                                                 End If
                                             End If
                                             If d < nud_CiecPZ.Value And d > 0 Then
-                                                wysokosc = _columnCounts(d + 1) - _columnCounts(d) + zakladkaGD
+                                                wysokosc = _horizontalCutPositions(d + 1) - _horizontalCutPositions(d) + zakladkaGD
                                                 If sb_ZDolu.Value = True Then
-                                                    miara.Contents.ClipTop = _columnCounts(d)
-                                                    miara.Contents.ClipBottom = _lineWidth - _columnCounts(d + 1) - zakladkaGD
+                                                    miara.Contents.ClipTop = _horizontalCutPositions(d)
+                                                    miara.Contents.ClipBottom = _pageHeight - _horizontalCutPositions(d + 1) - zakladkaGD
                                                 Else
-                                                    miara.Contents.ClipTop = _columnCounts(d) - zakladkaGD
-                                                    miara.Contents.ClipBottom = _lineWidth - _columnCounts(d + 1)
+                                                    miara.Contents.ClipTop = _horizontalCutPositions(d) - zakladkaGD
+                                                    miara.Contents.ClipBottom = _pageHeight - _horizontalCutPositions(d + 1)
                                                 End If
                                             End If
                                             ' The last column or row runs to the sheet edge, so
                                             ' its far clip is 0.
                                             If d = nud_CiecPZ.Value Then
                                                 If sb_ZDolu.Value = True Then
-                                                    wysokosc = _lineWidth - _columnCounts(d)
-                                                    miara.Contents.ClipTop = _columnCounts(d)
+                                                    wysokosc = _pageHeight - _horizontalCutPositions(d)
+                                                    miara.Contents.ClipTop = _horizontalCutPositions(d)
                                                     miara.Contents.ClipBottom = 0
                                                 Else
-                                                    wysokosc = _lineWidth - _columnCounts(d) + zakladkaGD
-                                                    miara.Contents.ClipTop = _columnCounts(d) - zakladkaGD
+                                                    wysokosc = _pageHeight - _horizontalCutPositions(d) + zakladkaGD
+                                                    miara.Contents.ClipTop = _horizontalCutPositions(d) - zakladkaGD
                                                     miara.Contents.ClipBottom = 0
                                                 End If
                                             End If
                                         End If
 
                                         If nud_CiecPZ.Value = 0 Then
-                                            wysokosc = _lineWidth
+                                            wysokosc = _pageHeight
                                         End If
 
                                         ' Column and row numbers in the tile name are 1-based (c +

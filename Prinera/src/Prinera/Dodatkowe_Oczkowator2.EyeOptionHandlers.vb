@@ -8,30 +8,30 @@ Partial Class Dodatkowe_Oczkowator2
     Private Sub OnEyeColorButtonClick(ByVal d As Object, ByVal e As EventArgs) Handles btn_KolorOczko.Click
         ' Form_Kolor exchanges its colour through ImpositionState. The eye colour is copied in
         ' before the dialog opens and read back after it closes.
-        ImpositionState.CyanPercent = _eyeRed
-        ImpositionState.MagentaPercent = _eyeGreen
-        ImpositionState.YellowPercent = _eyeBlue
-        ImpositionState.BlackPercent = _eyeAlpha
-        ImpositionState.IsSpotColor = _eyeShade
+        ImpositionState.CyanPercent = _eyeCyan
+        ImpositionState.MagentaPercent = _eyeMagenta
+        ImpositionState.YellowPercent = _eyeYellow
+        ImpositionState.BlackPercent = _eyeBlack
+        ImpositionState.IsSpotColor = _eyeIsSpot
         ImpositionState.SpotColorName = _eyeColorName
-        ImpositionState.SpotTint = _alignmentIndex
+        ImpositionState.SpotTint = _eyeSpotTint
 
         ' The dialog result is not checked, so whatever values ImpositionState holds afterwards
         ' become the eye colour.
         Form_Kolor.ShowDialog()
 
-        _eyeRed = ImpositionState.CyanPercent
-        _eyeGreen = ImpositionState.MagentaPercent
-        _eyeBlue = ImpositionState.YellowPercent
-        _eyeAlpha = ImpositionState.BlackPercent
-        _eyeShade = ImpositionState.IsSpotColor
+        _eyeCyan = ImpositionState.CyanPercent
+        _eyeMagenta = ImpositionState.MagentaPercent
+        _eyeYellow = ImpositionState.YellowPercent
+        _eyeBlack = ImpositionState.BlackPercent
+        _eyeIsSpot = ImpositionState.IsSpotColor
         _eyeColorName = ImpositionState.SpotColorName
-        _alignmentIndex = ImpositionState.SpotTint
+        _eyeSpotTint = ImpositionState.SpotTint
 
         ' Without a named shade the caption shows the four CMYK components. With a named shade it
         ' shows the name and tint percentage instead.
-        If Not _eyeShade Then btn_KolorOczko.Text = My.Resources.ResourceStrings.txtOczko & ": C" & _eyeRed & " M" & _eyeGreen & " Y" & _eyeBlue & " K" & _eyeAlpha
-        If _eyeShade Then btn_KolorOczko.Text = My.Resources.ResourceStrings.txtOczko & ": " & _eyeColorName & " " & My.Resources.ResourceStrings.txtOdcien & ": " & _alignmentIndex & "%"
+        If Not _eyeIsSpot Then btn_KolorOczko.Text = My.Resources.ResourceStrings.txtOczko & ": C" & _eyeCyan & " M" & _eyeMagenta & " Y" & _eyeYellow & " K" & _eyeBlack
+        If _eyeIsSpot Then btn_KolorOczko.Text = My.Resources.ResourceStrings.txtOczko & ": " & _eyeColorName & " " & My.Resources.ResourceStrings.txtOdcien & ": " & _eyeSpotTint & "%"
         Narysuj_podglad()
     End Sub
 
@@ -294,9 +294,9 @@ Partial Class Dodatkowe_Oczkowator2
         ' Slot 0 is never filled: divisions are numbered 1 to N, which matches the selector whose
         ' Maximum is set to N above.
         ReDim _verticalCutPositions(Convert.ToInt32(nud_CiecPI.Value))
-        ' Even spacing of N divisions over _cornerRadius, rounded to Integer on assignment. For
+        ' Even spacing of N divisions over _pageWidth, rounded to Integer on assignment. For
         ' example, 1000 with 3 divisions gives 250, so positions 250, 500 and 750.
-        _verticalCutSpacing = (_cornerRadius / Convert.ToSingle(nud_CiecPI.Value + 1))
+        _verticalCutSpacing = (_pageWidth / Convert.ToSingle(nud_CiecPI.Value + 1))
         Dim a As Integer
         For a = 1 To Convert.ToInt32(nud_CiecPI.Value)
             _verticalCutPositions(a) = _verticalCutSpacing * a
@@ -316,7 +316,7 @@ Partial Class Dodatkowe_Oczkowator2
             ' The range is first widened to the full length so the new Value is inside it.
             ' NumericUpDown rejects a Value outside Minimum..Maximum.
             nud_KLewa.Minimum = Math.Min(nud_KLewa.Minimum, Math.Min(0D, CDec(CInt(_verticalCutPositions(nud_NrKorektyPI.Value) * SettingsExporter.ScaleFactor))))
-            nud_KLewa.Maximum = Math.Max(nud_KLewa.Maximum, Math.Max(CDec(CInt(_cornerRadius) * SettingsExporter.ScaleFactor), CDec(CInt(_verticalCutPositions(nud_NrKorektyPI.Value) * SettingsExporter.ScaleFactor))))
+            nud_KLewa.Maximum = Math.Max(nud_KLewa.Maximum, Math.Max(CDec(CInt(_pageWidth) * SettingsExporter.ScaleFactor), CDec(CInt(_verticalCutPositions(nud_NrKorektyPI.Value) * SettingsExporter.ScaleFactor))))
             ' Assigning Value raises ValueChanged if the number changes.
             ' OnPiCorrectionValueChanged then writes it back through UnitScale and redraws.
             nud_KLewa.Value = CInt(_verticalCutPositions(nud_NrKorektyPI.Value) * SettingsExporter.ScaleFactor)
@@ -344,13 +344,13 @@ Partial Class Dodatkowe_Oczkowator2
 
         Dim mem As Boolean
 
-        ' Slot 0 is unused here too: divisions 1 to N, with spacing _lineWidth / (N + 1) rounded
+        ' Slot 0 is unused here too: divisions 1 to N, with spacing _pageHeight / (N + 1) rounded
         ' to Integer.
-        ReDim _columnCounts(Convert.ToInt32(nud_CiecPZ.Value))
-        _copiesCount = (_lineWidth / Convert.ToSingle(nud_CiecPZ.Value + 1))
+        ReDim _horizontalCutPositions(Convert.ToInt32(nud_CiecPZ.Value))
+        _horizontalCutSpacing = (_pageHeight / Convert.ToSingle(nud_CiecPZ.Value + 1))
         Dim a As Integer
         For a = 1 To Convert.ToInt32(nud_CiecPZ.Value)
-            _columnCounts(a) = _copiesCount * a
+            _horizontalCutPositions(a) = _horizontalCutSpacing * a
         Next
 
         ReDim _labelGrid(Convert.ToInt32(nud_CiecPI.Value), Convert.ToInt32(nud_CiecPZ.Value))
@@ -361,11 +361,11 @@ Partial Class Dodatkowe_Oczkowator2
         ' Same order as the other edge: widen to the full length, set Value, then narrow to plus
         ' or minus 100 around it.
         If nud_CiecPZ.Value > 0 Then
-            nud_KGora.Minimum = Math.Min(nud_KGora.Minimum, Math.Min(0D, CDec(CInt(_columnCounts(nud_NrKorektyPZ.Value) * SettingsExporter.ScaleFactor))))
-            nud_KGora.Maximum = Math.Max(nud_KGora.Maximum, Math.Max(CDec(CInt(_lineWidth) * SettingsExporter.ScaleFactor), CDec(CInt(_columnCounts(nud_NrKorektyPZ.Value) * SettingsExporter.ScaleFactor))))
-            nud_KGora.Value = CInt(_columnCounts(nud_NrKorektyPZ.Value) * SettingsExporter.ScaleFactor)
-            nud_KGora.Minimum = (CInt(_columnCounts(nud_NrKorektyPZ.Value) * SettingsExporter.ScaleFactor) - 100)
-            nud_KGora.Maximum = (CInt(_columnCounts(nud_NrKorektyPZ.Value) * SettingsExporter.ScaleFactor) + 100)
+            nud_KGora.Minimum = Math.Min(nud_KGora.Minimum, Math.Min(0D, CDec(CInt(_horizontalCutPositions(nud_NrKorektyPZ.Value) * SettingsExporter.ScaleFactor))))
+            nud_KGora.Maximum = Math.Max(nud_KGora.Maximum, Math.Max(CDec(CInt(_pageHeight) * SettingsExporter.ScaleFactor), CDec(CInt(_horizontalCutPositions(nud_NrKorektyPZ.Value) * SettingsExporter.ScaleFactor))))
+            nud_KGora.Value = CInt(_horizontalCutPositions(nud_NrKorektyPZ.Value) * SettingsExporter.ScaleFactor)
+            nud_KGora.Minimum = (CInt(_horizontalCutPositions(nud_NrKorektyPZ.Value) * SettingsExporter.ScaleFactor) - 100)
+            nud_KGora.Maximum = (CInt(_horizontalCutPositions(nud_NrKorektyPZ.Value) * SettingsExporter.ScaleFactor) + 100)
         End If
         _isPreviewEnabled = mem
 
@@ -397,7 +397,7 @@ Partial Class Dodatkowe_Oczkowator2
             _isPreviewEnabled = False
 
             nud_KLewa.Minimum = Math.Min(nud_KLewa.Minimum, Math.Min(0D, CDec(CInt(_verticalCutPositions(nud_NrKorektyPI.Value) * SettingsExporter.ScaleFactor))))
-            nud_KLewa.Maximum = Math.Max(nud_KLewa.Maximum, Math.Max(CDec(CInt(_cornerRadius) * SettingsExporter.ScaleFactor), CDec(CInt(_verticalCutPositions(nud_NrKorektyPI.Value) * SettingsExporter.ScaleFactor))))
+            nud_KLewa.Maximum = Math.Max(nud_KLewa.Maximum, Math.Max(CDec(CInt(_pageWidth) * SettingsExporter.ScaleFactor), CDec(CInt(_verticalCutPositions(nud_NrKorektyPI.Value) * SettingsExporter.ScaleFactor))))
             nud_KLewa.Value = CInt(_verticalCutPositions(nud_NrKorektyPI.Value) * SettingsExporter.ScaleFactor)
             nud_KLewa.Minimum = (CInt(_verticalCutPositions(nud_NrKorektyPI.Value) * SettingsExporter.ScaleFactor) - 100)
             nud_KLewa.Maximum = (CInt(_verticalCutPositions(nud_NrKorektyPI.Value) * SettingsExporter.ScaleFactor) + 100)
@@ -420,11 +420,11 @@ Partial Class Dodatkowe_Oczkowator2
             mem = _isPreviewEnabled
             _isPreviewEnabled = False
 
-            nud_KGora.Minimum = Math.Min(nud_KGora.Minimum, Math.Min(0D, CDec(CInt(_columnCounts(nud_NrKorektyPZ.Value) * SettingsExporter.ScaleFactor))))
-            nud_KGora.Maximum = Math.Max(nud_KGora.Maximum, Math.Max(CDec(CInt(_lineWidth) * SettingsExporter.ScaleFactor), CDec(CInt(_columnCounts(nud_NrKorektyPZ.Value) * SettingsExporter.ScaleFactor))))
-            nud_KGora.Value = CInt(_columnCounts(nud_NrKorektyPZ.Value) * SettingsExporter.ScaleFactor)
-            nud_KGora.Minimum = (CInt(_columnCounts(nud_NrKorektyPZ.Value) * SettingsExporter.ScaleFactor) - 100)
-            nud_KGora.Maximum = (CInt(_columnCounts(nud_NrKorektyPZ.Value) * SettingsExporter.ScaleFactor) + 100)
+            nud_KGora.Minimum = Math.Min(nud_KGora.Minimum, Math.Min(0D, CDec(CInt(_horizontalCutPositions(nud_NrKorektyPZ.Value) * SettingsExporter.ScaleFactor))))
+            nud_KGora.Maximum = Math.Max(nud_KGora.Maximum, Math.Max(CDec(CInt(_pageHeight) * SettingsExporter.ScaleFactor), CDec(CInt(_horizontalCutPositions(nud_NrKorektyPZ.Value) * SettingsExporter.ScaleFactor))))
+            nud_KGora.Value = CInt(_horizontalCutPositions(nud_NrKorektyPZ.Value) * SettingsExporter.ScaleFactor)
+            nud_KGora.Minimum = (CInt(_horizontalCutPositions(nud_NrKorektyPZ.Value) * SettingsExporter.ScaleFactor) - 100)
+            nud_KGora.Maximum = (CInt(_horizontalCutPositions(nud_NrKorektyPZ.Value) * SettingsExporter.ScaleFactor) + 100)
             _isPreviewEnabled = mem
         Catch ex As Exception
         End Try
@@ -433,7 +433,7 @@ Partial Class Dodatkowe_Oczkowator2
     Private Sub OnPzCorrectionValueChanged(ByVal d As Object, ByVal e As EventArgs) Handles nud_KGora.ValueChanged
         ' Stored into the slot picked by nud_NrKorektyPZ, converted through UnitScale like the
         ' other edge.
-        _columnCounts(nud_NrKorektyPZ.Value) = (nud_KGora.Value * SettingsExporter.UnitScale)
+        _horizontalCutPositions(nud_NrKorektyPZ.Value) = (nud_KGora.Value * SettingsExporter.UnitScale)
 
         Narysuj_podglad()
     End Sub

@@ -11,7 +11,7 @@ Partial Public Class Dodatkowe_Oczkowator2
    ''' An upper bound of 0 gives each array one element, and the label grid one cell (1 x 1).
    ''' </summary>
    Dim _verticalCutPositions(0) As Integer
-   Dim _columnCounts(0) As Integer
+   Dim _horizontalCutPositions(0) As Integer
    Dim _labelGrid(0, 0) As ceTe.DynamicPDF.PageElements.Label
 
    Dim _isSizeCaptionSwapped As Boolean = False
@@ -23,10 +23,10 @@ Partial Public Class Dodatkowe_Oczkowator2
    Private ReadOnly _magentaColor As New ceTe.DynamicPDF.CmykColor(0, 1, 0, 0)
    Dim _isSpotColor As Boolean = False
 
-   Dim _colorRed As Integer = 0
-   Dim _colorAlpha As Integer = 0
-   Dim _colorGreen As Integer = 0
-   Dim _colorBlue As Integer = 0
+   Dim _colorCyan As Integer = 0
+   Dim _colorBlack As Integer = 0
+   Dim _colorMagenta As Integer = 0
+   Dim _colorYellow As Integer = 0
 
    Dim _colorName As String = "b"
    Dim _spotTint As Byte = 0
@@ -38,18 +38,18 @@ Partial Public Class Dodatkowe_Oczkowator2
    Dim _contourBlue As Integer = 0
    Dim _contourColorName As String = "b"
    Dim _contourByte As Byte = 0
-   Dim _eyeShade As Boolean = False
-   Dim _eyeRed As Integer = 0
-   Dim _eyeAlpha As Integer = 0
-   Dim _eyeGreen As Integer = 0
-   Dim _eyeBlue As Integer = 0
+   Dim _eyeIsSpot As Boolean = False
+   Dim _eyeCyan As Integer = 0
+   Dim _eyeBlack As Integer = 0
+   Dim _eyeMagenta As Integer = 0
+   Dim _eyeYellow As Integer = 0
    Dim _eyeColorName As String = "b"
-   Dim _alignmentIndex As Byte = 0
+   Dim _eyeSpotTint As Byte = 0
    Dim _totalBleed As Integer = 0
    Dim _verticalCutSpacing As Integer = 0
-   Dim _copiesCount As Integer = 0
-   Dim _cornerRadius As Single = 0
-   Dim _lineWidth As Single = 0
+   Dim _horizontalCutSpacing As Integer = 0
+   Dim _pageWidth As Single = 0
+   Dim _pageHeight As Single = 0
 
    Public Sub New()
       InitializeComponent()

@@ -80,8 +80,8 @@ Partial Class Dodatkowe_Oczkowator2
             objWriter.WriteLine(tb_Opis.Text)
             objWriter.WriteLine(CStr(sb_ZzPrawej.Value) & ";" & CStr(nud_ZakladkaLP.Value) & ";" & CStr(sb_ZDolu.Value) & ";" & CStr(nud_ZakladkaGD.Value))
             ' Colour names have ";" replaced by "%" so a name cannot add extra fields to the line.
-            objWriter.WriteLine(CStr(_isSpotColor) & ";" & CStr(_colorRed) & ";" & CStr(_colorAlpha) & ";" & CStr(_colorGreen) & ";" & CStr(_colorBlue) & ";" & _colorName.Replace(";", "%") & ";" & CStr(_spotTint))
-            objWriter.WriteLine(CStr(_eyeShade) & ";" & CStr(_eyeRed) & ";" & CStr(_eyeAlpha) & ";" & CStr(_eyeGreen) & ";" & CStr(_eyeBlue) & ";" & _eyeColorName.Replace(";", "%") & ";" & CStr(_alignmentIndex))
+            objWriter.WriteLine(CStr(_isSpotColor) & ";" & CStr(_colorCyan) & ";" & CStr(_colorBlack) & ";" & CStr(_colorMagenta) & ";" & CStr(_colorYellow) & ";" & _colorName.Replace(";", "%") & ";" & CStr(_spotTint))
+            objWriter.WriteLine(CStr(_eyeIsSpot) & ";" & CStr(_eyeCyan) & ";" & CStr(_eyeBlack) & ";" & CStr(_eyeMagenta) & ";" & CStr(_eyeYellow) & ";" & _eyeColorName.Replace(";", "%") & ";" & CStr(_eyeSpotTint))
             objWriter.WriteLine(CStr(_contourShade) & ";" & CStr(_contourRed) & ";" & CStr(_contourAlpha) & ";" & CStr(_contourGreen) & ";" & CStr(_contourBlue) & ";" & _contourColorName.Replace(";", "%") & ";" & CStr(_contourTint))
             objWriter.WriteLine(sb_RysujOczka.Value)
             objWriter.Close()
@@ -156,29 +156,29 @@ Partial Class Dodatkowe_Oczkowator2
     End Sub
     Private Sub PickColor_Click(sender As Object, e As EventArgs) Handles btn_KolorRamki.Click
         ' The shared ImpositionState fields carry the colour to and from Form_Kolor. CyanPercent,
-        ' MagentaPercent, YellowPercent and BlackPercent take _colorRed, _colorGreen, _colorBlue
-        ' and _colorAlpha, which despite their names hold C, M, Y and K.
-        ImpositionState.CyanPercent = _colorRed
-        ImpositionState.MagentaPercent = _colorGreen
-        ImpositionState.YellowPercent = _colorBlue
-        ImpositionState.BlackPercent = _colorAlpha
+        ' MagentaPercent, YellowPercent and BlackPercent take _colorCyan, _colorMagenta,
+        ' _colorYellow and _colorBlack.
+        ImpositionState.CyanPercent = _colorCyan
+        ImpositionState.MagentaPercent = _colorMagenta
+        ImpositionState.YellowPercent = _colorYellow
+        ImpositionState.BlackPercent = _colorBlack
         ImpositionState.IsSpotColor = _isSpotColor
         ImpositionState.SpotColorName = _colorName
         ImpositionState.SpotTint = _spotTint
 
         My.Forms.Form_Kolor.ShowDialog()
         ' The values are read back after the dialog closes, whatever button closed it.
-        _colorRed = ImpositionState.CyanPercent
-        _colorGreen = ImpositionState.MagentaPercent
-        _colorBlue = ImpositionState.YellowPercent
-        _colorAlpha = ImpositionState.BlackPercent
+        _colorCyan = ImpositionState.CyanPercent
+        _colorMagenta = ImpositionState.MagentaPercent
+        _colorYellow = ImpositionState.YellowPercent
+        _colorBlack = ImpositionState.BlackPercent
         _isSpotColor = ImpositionState.IsSpotColor
         _colorName = ImpositionState.SpotColorName
         _spotTint = ImpositionState.SpotTint
         ' When _isSpotColor is set, the button shows the colour name and tint; otherwise it shows
-        ' the RGBA parts.
+        ' the CMYK parts.
         If Not _isSpotColor Then
-            btn_KolorRamki.Text = My.Resources.ResourceStrings.txtKolor & StringTable.StringTable.LookupString(43296) & _colorRed & StringTable.StringTable.LookupString(43306) & _colorGreen & StringTable.StringTable.LookupString(43318) & _colorBlue & StringTable.StringTable.LookupString(43330) & _colorAlpha
+            btn_KolorRamki.Text = My.Resources.ResourceStrings.txtKolor & StringTable.StringTable.LookupString(43296) & _colorCyan & StringTable.StringTable.LookupString(43306) & _colorMagenta & StringTable.StringTable.LookupString(43318) & _colorYellow & StringTable.StringTable.LookupString(43330) & _colorBlack
         End If
         If _isSpotColor Then btn_KolorRamki.Text = My.Resources.ResourceStrings.txtKolor & StringTable.StringTable.LookupString(41552) & _colorName & StringTable.StringTable.LookupString(43368) & My.Resources.ResourceStrings.txtOdcien & StringTable.StringTable.LookupString(41552) & _spotTint & StringTable.StringTable.LookupString(44466)
         Narysuj_podglad()

@@ -30,10 +30,10 @@ Partial Public Class Dodatkowe_Oczkowator2
             ' ob fills the bleed in the solid-fill branch. Colour fields are percentages divided
             ' by 100, so 50 becomes 0.5. With _isSpotColor set, the CMYK values become the alternate
             ' colour of a spot ink named _colorName, with its tint taken from _spotTint.
-            If _isSpotColor = False Then ob = New CmykColor(_colorRed / 100, _colorGreen / 100, _colorBlue / 100, _colorAlpha / 100)
+            If _isSpotColor = False Then ob = New CmykColor(_colorCyan / 100, _colorMagenta / 100, _colorYellow / 100, _colorBlack / 100)
             If _isSpotColor = True Then 'dla speciali oczek
 
-                Dim ESpotSymulowany As CmykColor = New CmykColor(_colorRed / 100, _colorGreen / 100, _colorBlue / 100, _colorAlpha / 100)
+                Dim ESpotSymulowany As CmykColor = New CmykColor(_colorCyan / 100, _colorMagenta / 100, _colorYellow / 100, _colorBlack / 100)
 
                 Dim Spot_S As SpotColorInk = New SpotColorInk(_colorName, ESpotSymulowany)
                 ob = New SpotColor(_spotTint / 100, Spot_S)
@@ -67,16 +67,16 @@ Partial Public Class Dodatkowe_Oczkowator2
 
 
             ' obwodColor is the second colour passed to DrawEye, built the same way. Its spot tint
-            ' comes from _alignmentIndex.
+            ' comes from _eyeSpotTint.
             Dim obwodColor As Color = Nothing
-            If _eyeShade = False Then obwodColor = New CmykColor(_eyeRed / 100, _eyeGreen / 100, _eyeBlue / 100, _eyeAlpha / 100)
+            If _eyeIsSpot = False Then obwodColor = New CmykColor(_eyeCyan / 100, _eyeMagenta / 100, _eyeYellow / 100, _eyeBlack / 100)
 
 
-            If _eyeShade = True Then
-                Dim ESpotSymulowany As CmykColor = New CmykColor(_eyeRed / 100, _eyeGreen / 100, _eyeBlue / 100, _eyeAlpha / 100)
+            If _eyeIsSpot = True Then
+                Dim ESpotSymulowany As CmykColor = New CmykColor(_eyeCyan / 100, _eyeMagenta / 100, _eyeYellow / 100, _eyeBlack / 100)
 
                 Dim Spot_S As SpotColorInk = New SpotColorInk(_eyeColorName, ESpotSymulowany)
-                obwodColor = New SpotColor(_alignmentIndex / 100, Spot_S)
+                obwodColor = New SpotColor(_eyeSpotTint / 100, Spot_S)
 
                 If _eyeColorName = "All" Then 'Rejestration
                     obwodColor = New SpotColor(100, App.Geometry.ImpositionState.CutMarkInk)
@@ -104,14 +104,14 @@ Partial Public Class Dodatkowe_Oczkowator2
             If File.Exists(SettingsExporter.BasePath & "\podglad.pdf") Then File.Delete(SettingsExporter.BasePath & "\podglad.pdf")
             Dim doc1 As New PdfDocument(plik)
 
-            ' _cornerRadius holds the output page width and _lineWidth its height: the crop box
+            ' _pageWidth holds the output page width and _pageHeight its height: the crop box
             ' plus bleed on both sides. A 500-wide crop box with 10 units of scaled bleed gives a
             ' 520-wide page. All later positions measure from these two values.
-            _cornerRadius = SettingsExporter.CurrentPage.CropBox.Width + (2 * nud_SpadDodany.Value * SettingsExporter.UnitScale)
-            _lineWidth = SettingsExporter.CurrentPage.CropBox.Height + (2 * nud_SpadDodany.Value * SettingsExporter.UnitScale)
+            _pageWidth = SettingsExporter.CurrentPage.CropBox.Width + (2 * nud_SpadDodany.Value * SettingsExporter.UnitScale)
+            _pageHeight = SettingsExporter.CurrentPage.CropBox.Height + (2 * nud_SpadDodany.Value * SettingsExporter.UnitScale)
 
             ' The page has zero margins, so element coordinates are measured from the page edge.
-            Dim strona As New Page(_cornerRadius, _lineWidth, 0)
+            Dim strona As New Page(_pageWidth, _pageHeight, 0)
 
             Dim stronaPdf As PdfPage = doc1.GetPage(nrStrony)
 
@@ -124,7 +124,7 @@ Partial Public Class Dodatkowe_Oczkowator2
             ' sb_WypelnienieWycinkiem is off. Every other case, including zero bleed, takes the
             ' strip branch.
             If nud_SpadDodany.Value > 0 And Not sb_WypelnienieWycinkiem.Value Then
-                strona.Elements.Add(New Rectangle(0, 0, _cornerRadius, _lineWidth, 0, ob))
+                strona.Elements.Add(New Rectangle(0, 0, _pageWidth, _pageHeight, 0, ob))
             Else
                 '5.)
                 Dim pagearea5 As New ImportedPageArea(stronaPdf, 0, nud_SpadDodany.Value * SettingsExporter.UnitScale, 1)
@@ -139,7 +139,7 @@ Partial Public Class Dodatkowe_Oczkowator2
                 pagearea5.Height = SettingsExporter.CurrentPage.CropBox.Height
 
                 '6.)
-                Dim pagearea6 As New ImportedPageArea(stronaPdf, _cornerRadius - ((NUD_OWL.Value + NUD_SWL.Value + nud_SpadDodany.Value) * SettingsExporter.UnitScale), nud_SpadDodany.Value * SettingsExporter.UnitScale, 1)
+                Dim pagearea6 As New ImportedPageArea(stronaPdf, _pageWidth - ((NUD_OWL.Value + NUD_SWL.Value + nud_SpadDodany.Value) * SettingsExporter.UnitScale), nud_SpadDodany.Value * SettingsExporter.UnitScale, 1)
                 pagearea6.Contents.ClipLeft = SettingsExporter.CurrentPage.CropBox.Width - ((NUD_OWL.Value + NUD_SWL.Value) * SettingsExporter.UnitScale)
                 pagearea6.Contents.ClipRight = NUD_OWL.Value * SettingsExporter.UnitScale
                 pagearea6.Contents.ClipTop = 0
@@ -157,7 +157,7 @@ Partial Public Class Dodatkowe_Oczkowator2
                 pagearea7.Height = (NUD_OWL.Value + NUD_SWL.Value + nud_SpadDodany.Value) * SettingsExporter.UnitScale
                 '8.)
 
-                Dim pagearea8 As New ImportedPageArea(stronaPdf, nud_SpadDodany.Value * SettingsExporter.UnitScale, _lineWidth - ((NUD_OWL.Value + NUD_SWL.Value + nud_SpadDodany.Value) * SettingsExporter.UnitScale), 1)
+                Dim pagearea8 As New ImportedPageArea(stronaPdf, nud_SpadDodany.Value * SettingsExporter.UnitScale, _pageHeight - ((NUD_OWL.Value + NUD_SWL.Value + nud_SpadDodany.Value) * SettingsExporter.UnitScale), 1)
                 pagearea8.Contents.ClipLeft = 0
                 pagearea8.Contents.ClipRight = 0
                 pagearea8.Contents.ClipTop = SettingsExporter.CurrentPage.CropBox.Height - ((NUD_OWL.Value + NUD_SWL.Value) * SettingsExporter.UnitScale)
@@ -176,7 +176,7 @@ Partial Public Class Dodatkowe_Oczkowator2
                 pagearea1.Height = (NUD_OWL.Value + NUD_SWL.Value + nud_SpadDodany.Value) * SettingsExporter.UnitScale
 
                 '2.)
-                Dim pagearea2 As New ImportedPageArea(stronaPdf, _cornerRadius - ((NUD_OWL.Value + NUD_SWL.Value + nud_SpadDodany.Value) * SettingsExporter.UnitScale), 0, 1)
+                Dim pagearea2 As New ImportedPageArea(stronaPdf, _pageWidth - ((NUD_OWL.Value + NUD_SWL.Value + nud_SpadDodany.Value) * SettingsExporter.UnitScale), 0, 1)
                 pagearea2.Contents.ClipLeft = SettingsExporter.CurrentPage.CropBox.Width - ((NUD_OWL.Value + NUD_SWL.Value) * SettingsExporter.UnitScale)
                 pagearea2.Contents.ClipRight = NUD_OWL.Value * SettingsExporter.UnitScale
                 pagearea2.Contents.ClipTop = NUD_OWL.Value * SettingsExporter.UnitScale
@@ -185,7 +185,7 @@ Partial Public Class Dodatkowe_Oczkowator2
                 pagearea2.Height = (NUD_OWL.Value + NUD_SWL.Value + nud_SpadDodany.Value) * SettingsExporter.UnitScale
 
                 '3.)
-                Dim pagearea3 As New ImportedPageArea(stronaPdf, 0, _lineWidth - ((NUD_OWL.Value + NUD_SWL.Value + nud_SpadDodany.Value) * SettingsExporter.UnitScale), 1)
+                Dim pagearea3 As New ImportedPageArea(stronaPdf, 0, _pageHeight - ((NUD_OWL.Value + NUD_SWL.Value + nud_SpadDodany.Value) * SettingsExporter.UnitScale), 1)
                 pagearea3.Contents.ClipLeft = NUD_OWL.Value * SettingsExporter.UnitScale
                 pagearea3.Contents.ClipRight = SettingsExporter.CurrentPage.CropBox.Width - ((NUD_OWL.Value + NUD_SWL.Value) * SettingsExporter.UnitScale)
                 pagearea3.Contents.ClipTop = SettingsExporter.CurrentPage.CropBox.Height - ((NUD_OWL.Value + NUD_SWL.Value) * SettingsExporter.UnitScale)
@@ -194,7 +194,7 @@ Partial Public Class Dodatkowe_Oczkowator2
                 pagearea3.Height = (NUD_OWL.Value + NUD_SWL.Value + nud_SpadDodany.Value) * SettingsExporter.UnitScale
 
                 '4.)
-                Dim pagearea4 As New ImportedPageArea(stronaPdf, _cornerRadius - ((NUD_OWL.Value + NUD_SWL.Value + nud_SpadDodany.Value) * SettingsExporter.UnitScale), _lineWidth - ((NUD_OWL.Value + NUD_SWL.Value + nud_SpadDodany.Value) * SettingsExporter.UnitScale), 1)
+                Dim pagearea4 As New ImportedPageArea(stronaPdf, _pageWidth - ((NUD_OWL.Value + NUD_SWL.Value + nud_SpadDodany.Value) * SettingsExporter.UnitScale), _pageHeight - ((NUD_OWL.Value + NUD_SWL.Value + nud_SpadDodany.Value) * SettingsExporter.UnitScale), 1)
                 pagearea4.Contents.ClipLeft = SettingsExporter.CurrentPage.CropBox.Width - ((NUD_OWL.Value + NUD_SWL.Value) * SettingsExporter.UnitScale)
                 pagearea4.Contents.ClipRight = NUD_OWL.Value * SettingsExporter.UnitScale
                 pagearea4.Contents.ClipTop = SettingsExporter.CurrentPage.CropBox.Height - ((NUD_OWL.Value + NUD_SWL.Value) * SettingsExporter.UnitScale)
@@ -220,8 +220,8 @@ Partial Public Class Dodatkowe_Oczkowator2
 
             ' Dashed cyan guides are inset by 2 × _totalBleed and by _totalBleed. The net
             ' frame further down uses the same inset as the second guide.
-            strona.Elements.Add(New Rectangle(_totalBleed * 2 * SettingsExporter.UnitScale, _totalBleed * 2 * SettingsExporter.UnitScale, _cornerRadius - (_totalBleed * 4 * SettingsExporter.UnitScale), _lineWidth - (_totalBleed * 4 * SettingsExporter.UnitScale), _cyanColor, 1, LineStyle.Dash))
-            strona.Elements.Add(New Rectangle(_totalBleed / 1 * SettingsExporter.UnitScale, _totalBleed / 1 * SettingsExporter.UnitScale, _cornerRadius - (_totalBleed * 2 * SettingsExporter.UnitScale), _lineWidth - (_totalBleed * 2 * SettingsExporter.UnitScale), _cyanColor, 1, LineStyle.Dash))
+            strona.Elements.Add(New Rectangle(_totalBleed * 2 * SettingsExporter.UnitScale, _totalBleed * 2 * SettingsExporter.UnitScale, _pageWidth - (_totalBleed * 4 * SettingsExporter.UnitScale), _pageHeight - (_totalBleed * 4 * SettingsExporter.UnitScale), _cyanColor, 1, LineStyle.Dash))
+            strona.Elements.Add(New Rectangle(_totalBleed / 1 * SettingsExporter.UnitScale, _totalBleed / 1 * SettingsExporter.UnitScale, _pageWidth - (_totalBleed * 2 * SettingsExporter.UnitScale), _pageHeight - (_totalBleed * 2 * SettingsExporter.UnitScale), _cyanColor, 1, LineStyle.Dash))
 
 
             If sb_RysujOczka.Value Then
@@ -235,9 +235,9 @@ Partial Public Class Dodatkowe_Oczkowator2
 
                     'linie pomocnicze rys
                     strona.Elements.Add(New Line(0, _totalBleed * 2 * SettingsExporter.UnitScale, _totalBleed * 2 * SettingsExporter.UnitScale, 0, 1, _cyanColor, LineStyle.DashLarge)) 'gora lewa pozioma
-                    strona.Elements.Add(New Line(0, _lineWidth - (_totalBleed * 2 * SettingsExporter.UnitScale), _totalBleed * 2 * SettingsExporter.UnitScale, _lineWidth, 1, _cyanColor, LineStyle.DashLarge)) 'dol pozioma lewa
-                    strona.Elements.Add(New Line(_cornerRadius - (_totalBleed * 2 * SettingsExporter.UnitScale), 0, _cornerRadius, _totalBleed * 2 * SettingsExporter.UnitScale, 1, _cyanColor, LineStyle.DashLarge)) 'gora prawa pozioma
-                    strona.Elements.Add(New Line(_cornerRadius - (_totalBleed * 2 * SettingsExporter.UnitScale), _lineWidth, _cornerRadius, _lineWidth - (_totalBleed * 2 * SettingsExporter.UnitScale), 1, _cyanColor, LineStyle.DashLarge)) 'dol prawa pozioma
+                    strona.Elements.Add(New Line(0, _pageHeight - (_totalBleed * 2 * SettingsExporter.UnitScale), _totalBleed * 2 * SettingsExporter.UnitScale, _pageHeight, 1, _cyanColor, LineStyle.DashLarge)) 'dol pozioma lewa
+                    strona.Elements.Add(New Line(_pageWidth - (_totalBleed * 2 * SettingsExporter.UnitScale), 0, _pageWidth, _totalBleed * 2 * SettingsExporter.UnitScale, 1, _cyanColor, LineStyle.DashLarge)) 'gora prawa pozioma
+                    strona.Elements.Add(New Line(_pageWidth - (_totalBleed * 2 * SettingsExporter.UnitScale), _pageHeight, _pageWidth, _pageHeight - (_totalBleed * 2 * SettingsExporter.UnitScale), 1, _cyanColor, LineStyle.DashLarge)) 'dol prawa pozioma
 
                     'oczko rys
                     Dim lewy As Single = _totalBleed / 2 * 3 * SettingsExporter.UnitScale
@@ -247,8 +247,8 @@ Partial Public Class Dodatkowe_Oczkowator2
                     ' With _totalBleed at 20 after scaling, the top-left pair lands at (30, 10)
                     ' and (10, 30).
                     Dim up As Single = _totalBleed / 2 * 3 * SettingsExporter.UnitScale
-                    Dim prawy As Single = _cornerRadius - (_totalBleed / 2 * 3 * SettingsExporter.UnitScale)
-                    Dim down As Single = _lineWidth - (_totalBleed / 2 * 3 * SettingsExporter.UnitScale)
+                    Dim prawy As Single = _pageWidth - (_totalBleed / 2 * 3 * SettingsExporter.UnitScale)
+                    Dim down As Single = _pageHeight - (_totalBleed / 2 * 3 * SettingsExporter.UnitScale)
 
                     'lewy gorny
                     DrawEye(lewy, up - _totalBleed * SettingsExporter.UnitScale, srednicaoczka - (gruboscmarkera / 2), obrysColor, obwodColor, gruboscmarkera, strona)
@@ -390,8 +390,8 @@ Partial Public Class Dodatkowe_Oczkowator2
                     'oczko rys
                     Dim lewy As Single = _totalBleed / 2 * 3 * SettingsExporter.UnitScale
                     Dim up As Single = _totalBleed / 2 * 3 * SettingsExporter.UnitScale
-                    Dim prawy As Single = _cornerRadius - (_totalBleed / 2 * 3 * SettingsExporter.UnitScale)
-                    Dim down As Single = _lineWidth - (_totalBleed / 2 * 3 * SettingsExporter.UnitScale)
+                    Dim prawy As Single = _pageWidth - (_totalBleed / 2 * 3 * SettingsExporter.UnitScale)
+                    Dim down As Single = _pageHeight - (_totalBleed / 2 * 3 * SettingsExporter.UnitScale)
 
 
                     'lewy gorny
@@ -496,8 +496,8 @@ Partial Public Class Dodatkowe_Oczkowator2
                     'OFFSET added
                     Dim lewy As Single = (nud_Odsuniecie.Value + _totalBleed) * SettingsExporter.UnitScale
                     Dim up As Single = (nud_Odsuniecie.Value + _totalBleed) * SettingsExporter.UnitScale
-                    Dim prawy As Single = _cornerRadius - ((nud_Odsuniecie.Value + _totalBleed) * SettingsExporter.UnitScale)
-                    Dim down As Single = _lineWidth - ((nud_Odsuniecie.Value + _totalBleed) * SettingsExporter.UnitScale)
+                    Dim prawy As Single = _pageWidth - ((nud_Odsuniecie.Value + _totalBleed) * SettingsExporter.UnitScale)
+                    Dim down As Single = _pageHeight - ((nud_Odsuniecie.Value + _totalBleed) * SettingsExporter.UnitScale)
 
                     'lewy gorny
                     DrawEye(lewy, up, srednicaoczka - (gruboscmarkera / 2), obrysColor, obwodColor, gruboscmarkera, strona)
@@ -623,7 +623,7 @@ Partial Public Class Dodatkowe_Oczkowator2
                 ' The net frame matches the inner dashed guide. It is drawn solid in obrysColor
                 ' with a line width of 1 × UnitScale.
                 strona.Elements.Add(New Rectangle(_totalBleed / 1 * SettingsExporter.UnitScale, _totalBleed / 1 * SettingsExporter.UnitScale,
-                                   _cornerRadius - (_totalBleed * 2 * SettingsExporter.UnitScale), _lineWidth - (_totalBleed * 2 * SettingsExporter.UnitScale),
+                                   _pageWidth - (_totalBleed * 2 * SettingsExporter.UnitScale), _pageHeight - (_totalBleed * 2 * SettingsExporter.UnitScale),
                                    obrysColor, 1 * SettingsExporter.UnitScale, LineStyle.Solid))
             End If
 
@@ -631,7 +631,7 @@ Partial Public Class Dodatkowe_Oczkowator2
                 ' The gross frame starts one marker thickness in from the top-left corner, and its
                 ' width and height are reduced by two thicknesses, one for each side.
                 strona.Elements.Add(New Rectangle(nud_GruboscMarkera.Value / 1 * SettingsExporter.UnitScale, nud_GruboscMarkera.Value / 1 * SettingsExporter.UnitScale,
-                                   _cornerRadius - (nud_GruboscMarkera.Value * 2 * SettingsExporter.UnitScale), _lineWidth - (nud_GruboscMarkera.Value * 2 * SettingsExporter.UnitScale),
+                                   _pageWidth - (nud_GruboscMarkera.Value * 2 * SettingsExporter.UnitScale), _pageHeight - (nud_GruboscMarkera.Value * 2 * SettingsExporter.UnitScale),
                                    obrysColor, 1 * SettingsExporter.UnitScale, LineStyle.Solid))
             End If
 
@@ -658,7 +658,7 @@ Partial Public Class Dodatkowe_Oczkowator2
 
             ' This label is turned 90° and anchored on the right edge, so the page height is
             ' passed as its run length and the text follows the vertical edge.
-            Dim podpisy1 As Label = New Label(nazwapliku, _cornerRadius, 0, _lineWidth, _cornerRadius, opisowytext, nud_StopienPisma.Value, obrysColor)
+            Dim podpisy1 As Label = New Label(nazwapliku, _pageWidth, 0, _pageHeight, _pageWidth, opisowytext, nud_StopienPisma.Value, obrysColor)
             podpisy1.Angle = 90
             podpisy1.Align = TextAlign.Right
             podpisy1.VAlign = VAlign.Center
@@ -666,7 +666,7 @@ Partial Public Class Dodatkowe_Oczkowator2
 
             ' The second caption starts at the bottom-left corner turned 270°, so the two captions
             ' run along opposite side edges.
-            Dim podpisy2 As Label = New Label(nazwapliku, 0, _lineWidth, _lineWidth, _lineWidth, opisowytext, nud_StopienPisma.Value, obrysColor)
+            Dim podpisy2 As Label = New Label(nazwapliku, 0, _pageHeight, _pageHeight, _pageHeight, opisowytext, nud_StopienPisma.Value, obrysColor)
             podpisy2.Angle = 270
             podpisy2.Align = TextAlign.Right
             podpisy2.VAlign = VAlign.Center
@@ -675,22 +675,22 @@ Partial Public Class Dodatkowe_Oczkowator2
             If nud_CiecPI.Value > 0 Or nud_CiecPZ.Value > 0 Then
                 If nud_CiecPI.Value > 0 Then
                     For i As Integer = 1 To CInt(nud_CiecPI.Value)
-                        strona.Elements.Add(New PageElements.Line(_verticalCutPositions(i), 0, _verticalCutPositions(i), _lineWidth, 2, _magentaColor, LineStyle.Solid))
+                        strona.Elements.Add(New PageElements.Line(_verticalCutPositions(i), 0, _verticalCutPositions(i), _pageHeight, 2, _magentaColor, LineStyle.Solid))
                         ' The dashed overlap line is drawn nud_ZakladkaLP away from the cut: at
                         ' larger x when sb_ZzPrawej is on, at smaller x otherwise. A zero overlap
                         ' draws no line.
-                        If sb_ZzPrawej.Value And nud_ZakladkaLP.Value > 0 Then strona.Elements.Add(New PageElements.Line(_verticalCutPositions(i) + nud_ZakladkaLP.Value * SettingsExporter.UnitScale, 0, _verticalCutPositions(i) + nud_ZakladkaLP.Value * SettingsExporter.UnitScale, _lineWidth, 1, _magentaColor, LineStyle.DashLarge))
-                        If Not sb_ZzPrawej.Value And nud_ZakladkaLP.Value > 0 Then strona.Elements.Add(New PageElements.Line(_verticalCutPositions(i) - nud_ZakladkaLP.Value * SettingsExporter.UnitScale, 0, _verticalCutPositions(i) - nud_ZakladkaLP.Value * SettingsExporter.UnitScale, _lineWidth, 1, _magentaColor, LineStyle.DashLarge))
+                        If sb_ZzPrawej.Value And nud_ZakladkaLP.Value > 0 Then strona.Elements.Add(New PageElements.Line(_verticalCutPositions(i) + nud_ZakladkaLP.Value * SettingsExporter.UnitScale, 0, _verticalCutPositions(i) + nud_ZakladkaLP.Value * SettingsExporter.UnitScale, _pageHeight, 1, _magentaColor, LineStyle.DashLarge))
+                        If Not sb_ZzPrawej.Value And nud_ZakladkaLP.Value > 0 Then strona.Elements.Add(New PageElements.Line(_verticalCutPositions(i) - nud_ZakladkaLP.Value * SettingsExporter.UnitScale, 0, _verticalCutPositions(i) - nud_ZakladkaLP.Value * SettingsExporter.UnitScale, _pageHeight, 1, _magentaColor, LineStyle.DashLarge))
                     Next
                 End If
 
                 If nud_CiecPZ.Value > 0 Then
                     For i As Integer = 1 To CInt(nud_CiecPZ.Value)
-                        strona.Elements.Add(New PageElements.Line(0, _columnCounts(i), _cornerRadius, _columnCounts(i), 2, _magentaColor, LineStyle.Solid))
+                        strona.Elements.Add(New PageElements.Line(0, _horizontalCutPositions(i), _pageWidth, _horizontalCutPositions(i), 2, _magentaColor, LineStyle.Solid))
                         ' Horizontal overlap lines sit nud_ZakladkaGD away from the cut: at larger
                         ' y when sb_ZDolu is on, at smaller y otherwise.
-                        If sb_ZDolu.Value And nud_ZakladkaGD.Value > 0 Then strona.Elements.Add(New PageElements.Line(0, _columnCounts(i) + nud_ZakladkaGD.Value * SettingsExporter.UnitScale, _cornerRadius, _columnCounts(i) + nud_ZakladkaGD.Value * SettingsExporter.UnitScale, 1, _magentaColor, LineStyle.DashLarge))
-                        If Not sb_ZDolu.Value And nud_ZakladkaGD.Value > 0 Then strona.Elements.Add(New PageElements.Line(0, _columnCounts(i) - nud_ZakladkaGD.Value * SettingsExporter.UnitScale, _cornerRadius, _columnCounts(i) - nud_ZakladkaGD.Value * SettingsExporter.UnitScale, 1, _magentaColor, LineStyle.DashLarge))
+                        If sb_ZDolu.Value And nud_ZakladkaGD.Value > 0 Then strona.Elements.Add(New PageElements.Line(0, _horizontalCutPositions(i) + nud_ZakladkaGD.Value * SettingsExporter.UnitScale, _pageWidth, _horizontalCutPositions(i) + nud_ZakladkaGD.Value * SettingsExporter.UnitScale, 1, _magentaColor, LineStyle.DashLarge))
+                        If Not sb_ZDolu.Value And nud_ZakladkaGD.Value > 0 Then strona.Elements.Add(New PageElements.Line(0, _horizontalCutPositions(i) - nud_ZakladkaGD.Value * SettingsExporter.UnitScale, _pageWidth, _horizontalCutPositions(i) - nud_ZakladkaGD.Value * SettingsExporter.UnitScale, 1, _magentaColor, LineStyle.DashLarge))
                     Next
                 End If
 
@@ -705,20 +705,20 @@ Partial Public Class Dodatkowe_Oczkowator2
                         ' unlabelled, and the remaining panels are still labelled.
                         Try
                             Dim x As Single = _verticalCutPositions(j)
-                            Dim y As Single = _columnCounts(k)
+                            Dim y As Single = _horizontalCutPositions(k)
                             Dim szerokosc As Single = 0
                             If nud_CiecPI.Value > 0 Then
                                 If j < nud_CiecPI.Value Then szerokosc = _verticalCutPositions(j + 1) - _verticalCutPositions(j)
-                                If j = nud_CiecPI.Value Then szerokosc = _cornerRadius - _verticalCutPositions(j)
+                                If j = nud_CiecPI.Value Then szerokosc = _pageWidth - _verticalCutPositions(j)
                             End If
-                            If nud_CiecPI.Value = 0 Then szerokosc = _cornerRadius
+                            If nud_CiecPI.Value = 0 Then szerokosc = _pageWidth
 
                             Dim wysokosc As Single = 0
                             If nud_CiecPZ.Value > 0 Then
-                                If k < nud_CiecPZ.Value Then wysokosc = _columnCounts(k + 1) - _columnCounts(k)
-                                If k = nud_CiecPZ.Value Then wysokosc = _lineWidth - _columnCounts(k)
+                                If k < nud_CiecPZ.Value Then wysokosc = _horizontalCutPositions(k + 1) - _horizontalCutPositions(k)
+                                If k = nud_CiecPZ.Value Then wysokosc = _pageHeight - _horizontalCutPositions(k)
                             End If
-                            If nud_CiecPZ.Value = 0 Then wysokosc = _lineWidth
+                            If nud_CiecPZ.Value = 0 Then wysokosc = _pageHeight
 
                             Dim format As String = My.Resources.ResourceStrings.txt_SkrotKolumna & (j + 1) & My.Resources.ResourceStrings.txt_skrotWiersz & (k + 1)
 

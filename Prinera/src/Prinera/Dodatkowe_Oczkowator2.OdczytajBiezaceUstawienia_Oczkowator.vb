@@ -85,10 +85,10 @@ Partial Public Class Dodatkowe_Oczkowator2
         Dim tablica6() As String = linia(7).Split()
 
         _isSpotColor = tablica6(0)
-        _colorRed = tablica6(1)
-        _colorAlpha = tablica6(2)
-        _colorGreen = tablica6(3)
-        _colorBlue = tablica6(4)
+        _colorCyan = tablica6(1)
+        _colorBlack = tablica6(2)
+        _colorMagenta = tablica6(3)
+        _colorYellow = tablica6(4)
         ' The same string replacement is applied to the colour name on all three colour lines.
         _colorName = tablica6(5).Replace(StringTable.StringTable.LookupString(45912), StringTable.StringTable.LookupString(40474))
         _spotTint = tablica6(6)
@@ -97,13 +97,13 @@ Partial Public Class Dodatkowe_Oczkowator2
         'PodAkapitM'
         Dim tablica7() As String = linia(8).Split()
 
-        _eyeShade = tablica7(0)
-        _eyeRed = tablica7(1)
-        _eyeAlpha = tablica7(2)
-        _eyeGreen = tablica7(3)
-        _eyeBlue = tablica7(4)
+        _eyeIsSpot = tablica7(0)
+        _eyeCyan = tablica7(1)
+        _eyeBlack = tablica7(2)
+        _eyeMagenta = tablica7(3)
+        _eyeYellow = tablica7(4)
         _eyeColorName = tablica7(5).Replace(StringTable.StringTable.LookupString(45912), StringTable.StringTable.LookupString(40474))
-        _alignmentIndex = tablica7(6)
+        _eyeSpotTint = tablica7(6)
 
         '------------------------------------------------------------------
         'PrzeplywL'

@@ -34,22 +34,22 @@ Partial Public Class Dodatkowe_Oczkowator2
         End If
 
 
-        ' Exactly one caption branch runs. Without a named colour the caption lists RGBA,
+        ' Exactly one caption branch runs. Without a named colour the caption lists CMYK,
         ' otherwise the colour name and the shade from _spotTint. The eye and contour captions
         ' below follow the same rule with their own flags.
         If _isSpotColor = False Then
             _colorName = StringTable.StringTable.LookupString(61848)
-            btn_KolorRamki.Text = My.Resources.ResourceStrings.txtKolor & StringTable.StringTable.LookupString(43296) & _colorRed & StringTable.StringTable.LookupString(43306) & _colorGreen & StringTable.StringTable.LookupString(43318) & _colorBlue & StringTable.StringTable.LookupString(43330) & _colorAlpha
+            btn_KolorRamki.Text = My.Resources.ResourceStrings.txtKolor & StringTable.StringTable.LookupString(43296) & _colorCyan & StringTable.StringTable.LookupString(43306) & _colorMagenta & StringTable.StringTable.LookupString(43318) & _colorYellow & StringTable.StringTable.LookupString(43330) & _colorBlack
         End If
         If _isSpotColor = True Then
             btn_KolorRamki.Text = My.Resources.ResourceStrings.txtKolor & StringTable.StringTable.LookupString(41552) & _colorName & StringTable.StringTable.LookupString(43368) & My.Resources.ResourceStrings.txtOdcien & StringTable.StringTable.LookupString(41552) & _spotTint & StringTable.StringTable.LookupString(44466)
         End If
 
-        If _eyeShade = False Then
-            btn_KolorOczko.Text = My.Resources.ResourceStrings.txtOczko & StringTable.StringTable.LookupString(43296) & _eyeRed & StringTable.StringTable.LookupString(43306) & _eyeGreen & StringTable.StringTable.LookupString(43318) & _eyeBlue & StringTable.StringTable.LookupString(43330) & _eyeAlpha
+        If _eyeIsSpot = False Then
+            btn_KolorOczko.Text = My.Resources.ResourceStrings.txtOczko & StringTable.StringTable.LookupString(43296) & _eyeCyan & StringTable.StringTable.LookupString(43306) & _eyeMagenta & StringTable.StringTable.LookupString(43318) & _eyeYellow & StringTable.StringTable.LookupString(43330) & _eyeBlack
         End If
-        If _eyeShade = True Then
-            btn_KolorOczko.Text = My.Resources.ResourceStrings.txtOczko & StringTable.StringTable.LookupString(41552) & _eyeColorName & StringTable.StringTable.LookupString(43368) & My.Resources.ResourceStrings.txtOdcien & StringTable.StringTable.LookupString(41552) & _alignmentIndex & StringTable.StringTable.LookupString(44466)
+        If _eyeIsSpot = True Then
+            btn_KolorOczko.Text = My.Resources.ResourceStrings.txtOczko & StringTable.StringTable.LookupString(41552) & _eyeColorName & StringTable.StringTable.LookupString(43368) & My.Resources.ResourceStrings.txtOdcien & StringTable.StringTable.LookupString(41552) & _eyeSpotTint & StringTable.StringTable.LookupString(44466)
         End If
 
         If _contourShade = False Then
