@@ -208,4 +208,29 @@ Public Class MainWindowTests
         Next
     End Sub
 
+    ' The MULTI sheet count for 37 pages in 16-page signatures, counted after 38 pages: the odd
+    ' leftover adds no sheet, and none is kept from the count before.
+    <Fact>
+    Public Sub OddPageCountKeepsNoExtraSheetsOfTheCountBefore()
+        Dim g = Global.My.Forms.Form_Glowna
+        Dim oldList = g.DGW_ListaPlikowM
+        Dim oldGroup = Imposition.LayoutCalculator.GroupSize
+        Dim list As New DevComponents.DotNetBar.Controls.DataGridViewX With {.AllowUserToAddRows = False}
+        list.Columns.Add("c0", "c0")
+        Dim counts As New List(Of String)
+        g.DGW_ListaPlikowM = list
+        Try
+            Imposition.LayoutCalculator.GroupSize = 16
+            For Each pages In {38, 37}
+                list.RowCount = pages
+                Imposition.LayoutCalculator.CalculateSheets()
+                counts.Add(Imposition.LayoutCalculator.ItemCount & "+" & Imposition.LayoutCalculator.ExtraSheets)
+            Next
+        Finally
+            g.DGW_ListaPlikowM = oldList
+            Imposition.LayoutCalculator.GroupSize = oldGroup
+        End Try
+        Assert.Equal({"4+2", "2+0"}, counts)
+    End Sub
+
 End Class

@@ -47,9 +47,10 @@ Partial Module LayoutCalculator
 
 
         IndexD = FullSheets
+        IndexE = 0
 
         ' An odd remainder or an unlisted GroupSize matches no case, so IndexD stays equal to
-        ' FullSheets. IndexE is module-level and then keeps the value left by the previous call.
+        ' FullSheets and IndexE stays 0.
         Select Case GroupSize
 
             Case Is = 2

@@ -28,13 +28,14 @@ Partial Module LayoutCalculator
 
 
         ItemCount = FullGroupCount
+        ExtraSheets = 0
 
         If SettingsExporter.RowTotal = 0 Then
         Else
 
-            ' Only sizes 16, 12, 8, 4 and 2 with the listed even leftovers are matched. Any other
-            ' combination leaves ExtraSheets at the value from an earlier call and ItemCount at
-            ' FullGroupCount.
+            ' Only sizes 16, 12, 8, 4 and 2 with the listed even leftovers are matched. An odd
+            ' leftover, which the callers refuse and no row builder places, leaves ExtraSheets 0
+            ' and ItemCount at FullGroupCount.
             Select Case GroupSize
                 Case 16
                     Select Case ByeCount

@@ -310,10 +310,10 @@ Partial Module LayoutCalculator
         ByeCount = RangeLength - FullGroupPages
 
         If SettingsExporter.RowTotal <> 0 Then
+            ExtraSheets = 0
             Select Case GroupSize
                 Case 16
-                    ' An odd leftover matches no Case here, so ExtraSheets keeps whatever value an
-                    ' earlier call left in it.
+                    ' An odd leftover matches no Case here, so ExtraSheets stays 0.
                     Select Case ByeCount
                         Case 14
                             ExtraSheets = 3
