@@ -233,4 +233,23 @@ Public Class MainWindowTests
         Assert.Equal({"4+2", "2+0"}, counts)
     End Sub
 
+    ' The restore button of the default order dialog of incomplete sheets puts the built-in
+    ' orders back.
+    <Fact>
+    Public Sub DefaultOrderDialogRestoresTheBuiltInOrders()
+        Dim oldCode = Global.My.Settings.Kod_default
+        Dim f = Global.My.Forms.Form_DomyslnaKolejnoscNiepelnych
+        Dim failure As Exception = Nothing
+        f.Show()
+        Try
+            failure = Record.Exception(Sub() GetType(Control).GetMethod("OnClick", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(f.btn_Restore, {EventArgs.Empty}))
+        Finally
+            f.Close()
+            Global.My.Settings.Kod_default = oldCode
+        End Try
+        Assert.Null(failure)
+        ' The 4-page order, the last of the ten in the setting's default.
+        Assert.Equal("2:4", SettingsExport.SettingsExporter.FooterText)
+    End Sub
+
 End Class

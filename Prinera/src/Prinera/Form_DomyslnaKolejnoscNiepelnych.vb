@@ -585,9 +585,9 @@ Public Class Form_DomyslnaKolejnoscNiepelnych
     End Sub
 
     Private Sub btn_Restore_Click(sender As Object, e As EventArgs) Handles btn_Restore.Click
-        ' Writes the built-in default, then reloads the slots and refills the grid for the current
-        ' pages and binding.
-        My.Settings.Kod_default = "2:SG_8:SG_OP:SG_4:SG_OP:SG_4:SG_8:SG_OP:SG_4:SG_8:SG_OP"
+        ' Writes the built-in default (the setting's own default value), then reloads the slots
+        ' and refills the grid for the current pages and binding.
+        My.Settings.Kod_default = CStr(My.Settings.Properties("Kod_default").DefaultValue)
         Dim Kody() As String = My.Settings.Kod_default.Split("*"c)
 
         SettingsExporter.DocumentTitle = Kody(0)
