@@ -252,4 +252,30 @@ Public Class MainWindowTests
         Assert.Equal("2:4", SettingsExport.SettingsExporter.FooterText)
     End Sub
 
+    ' The grid of ups rebuilt for a new column count, after the row count rose while the sheet
+    ' recompute was off: the rebuild runs through and the old column keeps its own values.
+    <Fact>
+    Public Sub ColumnChangeAfterAnUnbuiltRowKeepsTheOldCells()
+        Dim g = Global.My.Forms.Form_Glowna
+        Dim oldAction = SettingsExport.SettingsExporter.PendingAction
+        Dim failure As Exception = Nothing
+        App.Geometry.ImpositionState.IsWatermarkEnabled = False
+        SettingsExport.SettingsExporter.PendingAction = StringTable.StringTable.LookupString(73048)
+        Try
+            g.NUD_UzytkiKolumny.Value = 1
+            g.NUD_UzytkiWiersze.Value = 1
+            g.AktualizujSiatkeUzytkow_IKolumny()
+            App.Geometry.ImpositionState.CellWidthGrid(1, 0) = 7
+            g.NUD_UzytkiWiersze.Value = 2
+            g.NUD_UzytkiKolumny.Value = 2
+            failure = Record.Exception(Sub() g.AktualizujSiatkeUzytkow_IKolumny())
+        Finally
+            SettingsExport.SettingsExporter.PendingAction = oldAction
+            g.NUD_UzytkiKolumny.Value = 1
+            g.NUD_UzytkiWiersze.Value = 1
+        End Try
+        Assert.Null(failure)
+        Assert.Equal(7, App.Geometry.ImpositionState.CellWidthGrid(1, 0))
+    End Sub
+
 End Class

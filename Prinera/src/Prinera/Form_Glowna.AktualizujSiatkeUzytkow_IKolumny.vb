@@ -17,6 +17,8 @@ Namespace Prinera
             ' This is read before PlateColumnsCount is overwritten. Every branch uses it to decide
             ' which new columns have an old counterpart.
             Dim UzytkiKolumny_Old As Integer = PlateColumnsCount
+            ' The grids were built with this many rows; a row past it has no old cell to copy.
+            Dim UzytkiWiersze_Old As Integer = PlateRowCount
 
             PlateColumnsCount = NUD_UzytkiKolumny.Value
             PlateRowCount = NUD_UzytkiWiersze.Value
@@ -92,9 +94,14 @@ Namespace Prinera
                     For j = 1 To PlateRowCount
                         For i = 1 To PlateColumnsCount
                             If i <= UzytkiKolumny_Old Then
-                                FoldMarkFlagGrid(i, j, ActiveSheetIndex, 0) = TempUzytkiOrientBackup(i, j, ActiveSheetIndex, 0)
-                                CutMarkFlagGrid(i, j, ActiveSheetIndex, 0) = TempUzytkiKatyBackup(i, j, ActiveSheetIndex, 0)
-                                MarkLabelGrid(i, j, ActiveSheetIndex, 0) = TempUzytkiArkuszBackup(i, j, ActiveSheetIndex, 0)
+                                If j <= UzytkiWiersze_Old Then
+                                    FoldMarkFlagGrid(i, j, ActiveSheetIndex, 0) = TempUzytkiOrientBackup(i, j, ActiveSheetIndex, 0)
+                                    CutMarkFlagGrid(i, j, ActiveSheetIndex, 0) = TempUzytkiKatyBackup(i, j, ActiveSheetIndex, 0)
+                                    MarkLabelGrid(i, j, ActiveSheetIndex, 0) = TempUzytkiArkuszBackup(i, j, ActiveSheetIndex, 0)
+                                Else
+                                    CutMarkFlagGrid(i, j, ActiveSheetIndex, 0) = SideFlagGrid(i, j, 1, 0)
+                                    MarkLabelGrid(i, j, ActiveSheetIndex, 0) = SideLabelGrid(i, j, 1, 0)
+                                End If
                                 ScaleGrid(i, 0) = TempUzytkiSkalowanieBackup(i, 0)
                                 CellWidthGrid(i, 0) = TempUzytkiProcentBackup(i, 0)
                                 ColumnLockedGrid(i, 0) = TempArkuszeOrientBackup(i, 0)
@@ -120,16 +127,26 @@ Namespace Prinera
                     For j = 1 To PlateRowCount
                         For i = 1 To PlateColumnsCount
                             If i <= UzytkiKolumny_Old Then
-                                FoldMarkFlagGrid(i, j, ActiveSheetIndex, 0) = TempUzytkiOrientBackup(i, j, ActiveSheetIndex, 0)
-                                CutMarkFlagGrid(i, j, ActiveSheetIndex, 0) = TempUzytkiKatyBackup(i, j, ActiveSheetIndex, 0)
-                                MarkLabelGrid(i, j, ActiveSheetIndex, 0) = TempUzytkiArkuszBackup(i, j, ActiveSheetIndex, 0)
+                                If j <= UzytkiWiersze_Old Then
+                                    FoldMarkFlagGrid(i, j, ActiveSheetIndex, 0) = TempUzytkiOrientBackup(i, j, ActiveSheetIndex, 0)
+                                    CutMarkFlagGrid(i, j, ActiveSheetIndex, 0) = TempUzytkiKatyBackup(i, j, ActiveSheetIndex, 0)
+                                    MarkLabelGrid(i, j, ActiveSheetIndex, 0) = TempUzytkiArkuszBackup(i, j, ActiveSheetIndex, 0)
+                                Else
+                                    CutMarkFlagGrid(i, j, ActiveSheetIndex, 0) = SideFlagGrid(i, j, 1, 0)
+                                    MarkLabelGrid(i, j, ActiveSheetIndex, 0) = SideLabelGrid(i, j, 1, 0)
+                                End If
                                 ScaleGrid(i, 0) = TempUzytkiSkalowanieBackup(i, 0)
                                 CellWidthGrid(i, 0) = TempUzytkiProcentBackup(i, 0)
                                 ColumnLockedGrid(i, 0) = TempArkuszeOrientBackup(i, 0)
 
-                                FoldMarkFlagGrid(i, j, ActiveSheetIndex, 1) = TempUzytkiOrientBackup(i, j, ActiveSheetIndex, 1)
-                                CutMarkFlagGrid(i, j, ActiveSheetIndex, 1) = TempUzytkiKatyBackup(i, j, ActiveSheetIndex, 1)
-                                MarkLabelGrid(i, j, ActiveSheetIndex, 1) = TempUzytkiArkuszBackup(i, j, ActiveSheetIndex, 1)
+                                If j <= UzytkiWiersze_Old Then
+                                    FoldMarkFlagGrid(i, j, ActiveSheetIndex, 1) = TempUzytkiOrientBackup(i, j, ActiveSheetIndex, 1)
+                                    CutMarkFlagGrid(i, j, ActiveSheetIndex, 1) = TempUzytkiKatyBackup(i, j, ActiveSheetIndex, 1)
+                                    MarkLabelGrid(i, j, ActiveSheetIndex, 1) = TempUzytkiArkuszBackup(i, j, ActiveSheetIndex, 1)
+                                Else
+                                    CutMarkFlagGrid(i, j, ActiveSheetIndex, 1) = SideFlagGrid(i, j, 1, 1)
+                                    MarkLabelGrid(i, j, ActiveSheetIndex, 1) = SideLabelGrid(i, j, 1, 1)
+                                End If
                                 ScaleGrid(i, 1) = TempUzytkiSkalowanieBackup(i, 1)
                                 CellWidthGrid(i, 1) = TempUzytkiProcentBackup(i, 1)
                                 ColumnLockedGrid(i, 1) = TempArkuszeOrientBackup(i, 1)
@@ -163,9 +180,14 @@ Namespace Prinera
                             ' The left half keeps its indexes. With old 4 and new 6, columns 1–2
                             ' are copied and column 3 is new.
                             If i <= UzytkiKolumny_Old \ 2 Then
-                                FoldMarkFlagGrid(i, j, ActiveSheetIndex, 0) = TempUzytkiOrientBackup(i, j, ActiveSheetIndex, 0)
-                                CutMarkFlagGrid(i, j, ActiveSheetIndex, 0) = TempUzytkiKatyBackup(i, j, ActiveSheetIndex, 0)
-                                MarkLabelGrid(i, j, ActiveSheetIndex, 0) = TempUzytkiArkuszBackup(i, j, ActiveSheetIndex, 0)
+                                If j <= UzytkiWiersze_Old Then
+                                    FoldMarkFlagGrid(i, j, ActiveSheetIndex, 0) = TempUzytkiOrientBackup(i, j, ActiveSheetIndex, 0)
+                                    CutMarkFlagGrid(i, j, ActiveSheetIndex, 0) = TempUzytkiKatyBackup(i, j, ActiveSheetIndex, 0)
+                                    MarkLabelGrid(i, j, ActiveSheetIndex, 0) = TempUzytkiArkuszBackup(i, j, ActiveSheetIndex, 0)
+                                Else
+                                    CutMarkFlagGrid(i, j, ActiveSheetIndex, 0) = SideFlagGrid(i, j, 1, 0)
+                                    MarkLabelGrid(i, j, ActiveSheetIndex, 0) = SideLabelGrid(i, j, 1, 0)
+                                End If
                                 ScaleGrid(i, 0) = TempUzytkiSkalowanieBackup(i, 0)
                                 CellWidthGrid(i, 0) = TempUzytkiProcentBackup(i, 0)
                                 ColumnLockedGrid(i, 0) = TempArkuszeOrientBackup(i, 0)
@@ -189,9 +211,14 @@ Namespace Prinera
                             ' This copies only from the old right half, so a right-half column
                             ' never takes a left-half cell.
                             If (iIterator - (PlateColumnsCount - UzytkiKolumny_Old)) >= ((UzytkiKolumny_Old \ 2) + 1) Then
-                                FoldMarkFlagGrid(iIterator, j, ActiveSheetIndex, 0) = TempUzytkiOrientBackup(iIterator - (PlateColumnsCount - UzytkiKolumny_Old), j, ActiveSheetIndex, 0)
-                                CutMarkFlagGrid(iIterator, j, ActiveSheetIndex, 0) = TempUzytkiKatyBackup(iIterator - (PlateColumnsCount - UzytkiKolumny_Old), j, ActiveSheetIndex, 0)
-                                MarkLabelGrid(iIterator, j, ActiveSheetIndex, 0) = TempUzytkiArkuszBackup(iIterator - (PlateColumnsCount - UzytkiKolumny_Old), j, ActiveSheetIndex, 0)
+                                If j <= UzytkiWiersze_Old Then
+                                    FoldMarkFlagGrid(iIterator, j, ActiveSheetIndex, 0) = TempUzytkiOrientBackup(iIterator - (PlateColumnsCount - UzytkiKolumny_Old), j, ActiveSheetIndex, 0)
+                                    CutMarkFlagGrid(iIterator, j, ActiveSheetIndex, 0) = TempUzytkiKatyBackup(iIterator - (PlateColumnsCount - UzytkiKolumny_Old), j, ActiveSheetIndex, 0)
+                                    MarkLabelGrid(iIterator, j, ActiveSheetIndex, 0) = TempUzytkiArkuszBackup(iIterator - (PlateColumnsCount - UzytkiKolumny_Old), j, ActiveSheetIndex, 0)
+                                Else
+                                    CutMarkFlagGrid(iIterator, j, ActiveSheetIndex, 0) = SideFlagGrid(iIterator, j, 1, 0)
+                                    MarkLabelGrid(iIterator, j, ActiveSheetIndex, 0) = SideLabelGrid(iIterator, j, 1, 0)
+                                End If
                                 ScaleGrid(iIterator, 0) = TempUzytkiSkalowanieBackup(iIterator - (PlateColumnsCount - UzytkiKolumny_Old), 0)
                                 CellWidthGrid(iIterator, 0) = TempUzytkiProcentBackup(iIterator - (PlateColumnsCount - UzytkiKolumny_Old), 0)
                                 ColumnLockedGrid(iIterator, 0) = TempArkuszeOrientBackup(iIterator - (PlateColumnsCount - UzytkiKolumny_Old), 0)
@@ -216,9 +243,14 @@ Namespace Prinera
                     For j = 1 To PlateRowCount
                         For i = 1 To PlateColumnsCount
                             If i <= UzytkiKolumny_Old Then
-                                FoldMarkFlagGrid(i, j, ActiveSheetIndex, 0) = TempUzytkiOrientBackup(i, j, ActiveSheetIndex, 0)
-                                CutMarkFlagGrid(i, j, ActiveSheetIndex, 0) = TempUzytkiKatyBackup(i, j, ActiveSheetIndex, 0)
-                                MarkLabelGrid(i, j, ActiveSheetIndex, 0) = TempUzytkiArkuszBackup(i, j, ActiveSheetIndex, 0)
+                                If j <= UzytkiWiersze_Old Then
+                                    FoldMarkFlagGrid(i, j, ActiveSheetIndex, 0) = TempUzytkiOrientBackup(i, j, ActiveSheetIndex, 0)
+                                    CutMarkFlagGrid(i, j, ActiveSheetIndex, 0) = TempUzytkiKatyBackup(i, j, ActiveSheetIndex, 0)
+                                    MarkLabelGrid(i, j, ActiveSheetIndex, 0) = TempUzytkiArkuszBackup(i, j, ActiveSheetIndex, 0)
+                                Else
+                                    CutMarkFlagGrid(i, j, ActiveSheetIndex, 0) = SideFlagGrid(i, j, 1, 0)
+                                    MarkLabelGrid(i, j, ActiveSheetIndex, 0) = SideLabelGrid(i, j, 1, 0)
+                                End If
                                 ScaleGrid(i, 0) = TempUzytkiSkalowanieBackup(i, 0)
                                 CellWidthGrid(i, 0) = TempUzytkiProcentBackup(i, 0)
                                 ColumnLockedGrid(i, 0) = TempArkuszeOrientBackup(i, 0)
@@ -236,9 +268,14 @@ Namespace Prinera
                         ' PlateColumnsCount reads old column UzytkiKolumny_Old.
                         For iIterator As Integer = PlateColumnsCount To 1 Step -1
                             If ((iIterator) - (PlateColumnsCount - UzytkiKolumny_Old)) > (UzytkiKolumny_Old - 1) Then
-                                FoldMarkFlagGrid(iIterator, j, ActiveSheetIndex, 1) = TempUzytkiOrientBackup(((iIterator)) - (PlateColumnsCount - UzytkiKolumny_Old), j, ActiveSheetIndex, 1)
-                                CutMarkFlagGrid(iIterator, j, ActiveSheetIndex, 1) = TempUzytkiKatyBackup(((iIterator)) - (PlateColumnsCount - UzytkiKolumny_Old), j, ActiveSheetIndex, 1)
-                                MarkLabelGrid(iIterator, j, ActiveSheetIndex, 1) = TempUzytkiArkuszBackup(((iIterator)) - (PlateColumnsCount - UzytkiKolumny_Old), j, ActiveSheetIndex, 1)
+                                If j <= UzytkiWiersze_Old Then
+                                    FoldMarkFlagGrid(iIterator, j, ActiveSheetIndex, 1) = TempUzytkiOrientBackup(((iIterator)) - (PlateColumnsCount - UzytkiKolumny_Old), j, ActiveSheetIndex, 1)
+                                    CutMarkFlagGrid(iIterator, j, ActiveSheetIndex, 1) = TempUzytkiKatyBackup(((iIterator)) - (PlateColumnsCount - UzytkiKolumny_Old), j, ActiveSheetIndex, 1)
+                                    MarkLabelGrid(iIterator, j, ActiveSheetIndex, 1) = TempUzytkiArkuszBackup(((iIterator)) - (PlateColumnsCount - UzytkiKolumny_Old), j, ActiveSheetIndex, 1)
+                                Else
+                                    CutMarkFlagGrid(iIterator, j, ActiveSheetIndex, 1) = SideFlagGrid(iIterator, j, 1, 1)
+                                    MarkLabelGrid(iIterator, j, ActiveSheetIndex, 1) = SideLabelGrid(iIterator, j, 1, 1)
+                                End If
                                 ScaleGrid(iIterator, 1) = TempUzytkiSkalowanieBackup(((iIterator)) - (PlateColumnsCount - UzytkiKolumny_Old), 1)
                                 CellWidthGrid(iIterator, 1) = TempUzytkiProcentBackup(((iIterator)) - (PlateColumnsCount - UzytkiKolumny_Old), 1)
                                 ColumnLockedGrid(iIterator, 1) = TempArkuszeOrientBackup(((iIterator)) - (PlateColumnsCount - UzytkiKolumny_Old), 1)
