@@ -278,4 +278,24 @@ Public Class MainWindowTests
         Assert.Equal(7, App.Geometry.ImpositionState.CellWidthGrid(1, 0))
     End Sub
 
+    ' The creator wizard confirmed with format 3 while the trim sheet of the layout before (as a
+    ' loaded project leaves it) is switched on and holds a page: the new layout starts without it.
+    <Fact>
+    Public Sub WizardWithFormatThreeStartsWithoutTheTrimSheetBefore()
+        SettingsExport.SettingsExporter.BasePath = dir & Path.DirectorySeparatorChar
+        KeyHandling.SheetData.EnabledH(0, 0, 0) = True
+        KeyHandling.SheetData.PlacementsH(0, 0, 0, 1) = 3
+        Dim oldGripper = App.Geometry.ImpositionState.IsGripperSingleMode
+        Dim w = Global.My.Forms.Form_WyborKreatora
+        Try
+            w.Show()
+            w.RBA3.PerformClick()
+            w.btn_OK1.PerformClick()
+        Finally
+            App.Geometry.ImpositionState.IsGripperSingleMode = oldGripper
+        End Try
+        Assert.False(KeyHandling.SheetData.EnabledH(0, 0, 0))
+        Assert.Equal(0, KeyHandling.SheetData.PlacementsH(0, 0, 0, 1))
+    End Sub
+
 End Class

@@ -927,15 +927,15 @@ Public Class Form_WyborKreatora
 
         ' --------------------------------- KOLOR ARKUSZA OBCIĘŚCIA -----------------------------------
 
-        ReDim SheetData.ColorsG(0 To 0, 0 To 0, 0 To 1, 0 To 10)
-        ReDim SheetData.EnabledG(0 To 0, 0 To 0, 0 To 1)
-        ReDim SheetData.PlacementsG(0 To 0, 0 To 0, 0 To 1, 0 To 10)
-        ReDim SheetData.PrimaryRotationG(0 To 0, 0 To 0, 0 To 1, 0 To 10)
-        ReDim SheetData.SecondaryRotationG(0 To 0, 0 To 0, 0 To 1, 0 To 10)
-        ReDim SheetData.DefaultPrimaryRotationG(0 To 0, 0 To 0, 0 To 1)
-        ReDim SheetData.DefaultSecondaryRotationG(0 To 0, 0 To 0, 0 To 1)
-        ReDim SheetData.AuxValuesG(0 To 0, 0 To 0, 0 To 1, 0 To 10)
-        ReDim SheetData.OrientationG(0 To 0, 0 To 0, 0 To 1)
+        ReDim SheetData.ColorsH(0 To 0, 0 To 0, 0 To 1, 0 To 10)
+        ReDim SheetData.EnabledH(0 To 0, 0 To 0, 0 To 1)
+        ReDim SheetData.PlacementsH(0 To 0, 0 To 0, 0 To 1, 0 To 10)
+        ReDim SheetData.PrimaryRotationH(0 To 0, 0 To 0, 0 To 1, 0 To 10)
+        ReDim SheetData.SecondaryRotationH(0 To 0, 0 To 0, 0 To 1, 0 To 10)
+        ReDim SheetData.DefaultPrimaryRotationH(0 To 0, 0 To 0, 0 To 1)
+        ReDim SheetData.DefaultSecondaryRotationH(0 To 0, 0 To 0, 0 To 1)
+        ReDim SheetData.AuxValuesH(0 To 0, 0 To 0, 0 To 1, 0 To 10)
+        ReDim SheetData.OrientationH(0 To 0, 0 To 0, 0 To 1)
 
         For k = 1 To 10
 
