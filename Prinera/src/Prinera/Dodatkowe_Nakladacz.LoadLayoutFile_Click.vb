@@ -5,8 +5,6 @@ Namespace Prinera
 Partial Public Class Dodatkowe_Nakladacz
     Inherits Office2007Form
 
-    Private ReadOnly ItemPageStarts() As Integer
-
     ''' <summary>
     ''' Loads a saved layout file chosen by the user and restores the page settings, the base PDF
     ''' and the eight items. Nothing changes if the dialog is cancelled, but the form is still
@@ -65,8 +63,8 @@ Partial Public Class Dodatkowe_Nakladacz
                 SB_RozmiarStronyDefiniowany.Value = CBool(LinieLokalne(1))
 
 
-                ' Split with no arguments splits on whitespace. The fields are width, height and
-                ' bleed, in that order.
+                ' Split with no arguments splits on whitespace. The fields are width, height,
+                ' bleed and page count, in that order.
                 Dim WartoscRozmiaru_NK() As String = LinieLokalne(2).Split
                 ' One string-table entry is replaced with another, and the text is parsed with the
                 ' invariant culture, so the result does not depend on the user's regional
@@ -74,7 +72,7 @@ Partial Public Class Dodatkowe_Nakladacz
                 NUD_szerokosc_strony_NK.Value = Decimal.Parse(WartoscRozmiaru_NK(0).Replace(StringTable.StringTable.LookupString(40490), StringTable.StringTable.LookupString(40496)), CultureInfo.InvariantCulture)
                 NUD_wysokosc_strony_NK.Value = Decimal.Parse(WartoscRozmiaru_NK(1).Replace(StringTable.StringTable.LookupString(40490), StringTable.StringTable.LookupString(40496)), CultureInfo.InvariantCulture)
                 nud_Spad.Value = Decimal.Parse(WartoscRozmiaru_NK(2).Replace(StringTable.StringTable.LookupString(40490), StringTable.StringTable.LookupString(40496)), CultureInfo.InvariantCulture)
-                II_IloscStronDefiniowany.Value = Decimal.Parse(WartoscRozmiaru_NK(2).Replace(StringTable.StringTable.LookupString(40490), StringTable.StringTable.LookupString(40496)), CultureInfo.InvariantCulture)
+                II_IloscStronDefiniowany.Value = Decimal.Parse(WartoscRozmiaru_NK(3).Replace(StringTable.StringTable.LookupString(40490), StringTable.StringTable.LookupString(40496)), CultureInfo.InvariantCulture)
 
                 ' Slot 0 of the name and path arrays belongs to the base PDF. Only the file name
                 ' is shown in the label.
@@ -123,14 +121,14 @@ Partial Public Class Dodatkowe_Nakladacz
                 ItemToPages(7) = CInt(LinieLokalneRzX(6))
                 ItemToPages(8) = CInt(LinieLokalneRzX(7))
                 Dim LinieLokalnePssX() As String = LinieLokalne(24).Split
-                ItemPageStarts(1) = CInt(LinieLokalnePssX(0))
-                ItemPageStarts(2) = CInt(LinieLokalnePssX(1))
-                ItemPageStarts(3) = CInt(LinieLokalnePssX(2))
-                ItemPageStarts(4) = CInt(LinieLokalnePssX(3))
-                ItemPageStarts(5) = CInt(LinieLokalnePssX(4))
-                ItemPageStarts(6) = CInt(LinieLokalnePssX(5))
-                ItemPageStarts(7) = CInt(LinieLokalnePssX(6))
-                ItemPageStarts(8) = CInt(LinieLokalnePssX(7))
+                ItemFromPages(1) = CInt(LinieLokalnePssX(0))
+                ItemFromPages(2) = CInt(LinieLokalnePssX(1))
+                ItemFromPages(3) = CInt(LinieLokalnePssX(2))
+                ItemFromPages(4) = CInt(LinieLokalnePssX(3))
+                ItemFromPages(5) = CInt(LinieLokalnePssX(4))
+                ItemFromPages(6) = CInt(LinieLokalnePssX(5))
+                ItemFromPages(7) = CInt(LinieLokalnePssX(6))
+                ItemFromPages(8) = CInt(LinieLokalnePssX(7))
                 Dim LinieLokalneDxW() As String = LinieLokalne(25).Split
                 ItemCopyCounts(1) = CInt(LinieLokalneDxW(0))
                 ItemCopyCounts(2) = CInt(LinieLokalneDxW(1))

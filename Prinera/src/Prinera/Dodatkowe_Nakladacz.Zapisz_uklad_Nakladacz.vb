@@ -9,10 +9,6 @@ Partial Public Class Dodatkowe_Nakladacz
     ' Nazwa pliku xml szablonu dla tego projektu
     ' Jeżeli 0 to nie pokazuj wymiarów kartonów jak 1 to pokazuj wymiary kartonów
 
-    ''' <summary>
-    ''' Slots 1 to 8 go into one row. Slot 0 is not saved.
-    ''' </summary>
-    ReadOnly Idx_NKMMG() As Integer             ' Gramatura kartonu
     '
     ' Odpowiadniki
 #End Region
@@ -90,7 +86,7 @@ Partial Public Class Dodatkowe_Nakladacz
                 '  Ilość stron ze spadem
                 .WriteLine(ItemToPages(1) & Info_ver.usto_2 & ItemToPages(2) & Info_ver.usto_2 & ItemToPages(3) & Info_ver.usto_2 & ItemToPages(4) & Info_ver.usto_2 & ItemToPages(5) & Info_ver.usto_2 & ItemToPages(6) & Info_ver.usto_2 & ItemToPages(7) & Info_ver.usto_2 & ItemToPages(8))
                 '  Gramatura kartonu
-                .WriteLine(Idx_NKMMG(1) & Info_ver.usto_2 & Idx_NKMMG(2) & Info_ver.usto_2 & Idx_NKMMG(3) & Info_ver.usto_2 & Idx_NKMMG(4) & Info_ver.usto_2 & Idx_NKMMG(5) & Info_ver.usto_2 & Idx_NKMMG(6) & Info_ver.usto_2 & Idx_NKMMG(7) & Info_ver.usto_2 & Idx_NKMMG(8))
+                .WriteLine(ItemFromPages(1) & Info_ver.usto_2 & ItemFromPages(2) & Info_ver.usto_2 & ItemFromPages(3) & Info_ver.usto_2 & ItemFromPages(4) & Info_ver.usto_2 & ItemFromPages(5) & Info_ver.usto_2 & ItemFromPages(6) & Info_ver.usto_2 & ItemFromPages(7) & Info_ver.usto_2 & ItemFromPages(8))
                 '  Odstęp zadrukowania
                 .WriteLine(ItemCopyCounts(1) & Info_ver.usto_2 & ItemCopyCounts(2) & Info_ver.usto_2 & ItemCopyCounts(3) & Info_ver.usto_2 & ItemCopyCounts(4) & Info_ver.usto_2 & ItemCopyCounts(5) & Info_ver.usto_2 & ItemCopyCounts(6) & Info_ver.usto_2 & ItemCopyCounts(7) & Info_ver.usto_2 & ItemCopyCounts(8))
                 '  Projekt powtarzalny
