@@ -587,8 +587,8 @@ Public Class Dodatkowe_Obracacz_OK
                     .Height = CurrentPage.CropBox.Width
                     .Top = zz.Body.Height - CurrentPage.CropBox.Left - CurrentPage.CropBox.Width
                     .Bottom = .Top + CurrentPage.CropBox.Width
-                    .Left = CurrentPage.CropBox.Bottom
-                    .Right = CurrentPage.CropBox.Top
+                    .Left = CurrentPage.CropBox.Top
+                    .Right = .Left + CurrentPage.CropBox.Height
                 End With
 
                 With zz.TrimBox
@@ -596,8 +596,8 @@ Public Class Dodatkowe_Obracacz_OK
                     .Height = CurrentPage.TrimBox.Width
                     .Top = zz.Body.Height - CurrentPage.TrimBox.Left - CurrentPage.TrimBox.Width
                     .Bottom = .Top + CurrentPage.TrimBox.Width
-                    .Left = CurrentPage.TrimBox.Bottom
-                    .Right = CurrentPage.TrimBox.Top
+                    .Left = CurrentPage.TrimBox.Top
+                    .Right = .Left + CurrentPage.TrimBox.Height
                 End With
                 Pagepdf.Dimensions = zz
                 importedArea.Angle = KatDocelowy
