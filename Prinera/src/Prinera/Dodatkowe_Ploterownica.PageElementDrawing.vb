@@ -140,8 +140,7 @@ Partial Public Class Dodatkowe_Ploterownica
         Next
     End Sub
     Private Sub SyncXmlNodeText(ByVal sender As Object, ByVal e As EventArgs)
-        ' UpdateLayoutControls leaves _isUpdating True when it ends, and while it is True nothing
-        ' is written to the XML.
+        ' While _isUpdating is True nothing is written to the XML.
         If _isUpdating = True Then Exit Sub
         ' The property names are read late-bound from the sender, so any control wired here must
         ' expose both. A node with that tag must exist, because (0) then returns Nothing and
@@ -151,7 +150,9 @@ Partial Public Class Dodatkowe_Ploterownica
         Narysuj_podglad()
     End Sub
     Private Sub UpdateLayoutControls(ByVal sender As Object, ByVal e As EventArgs)
-        _isUpdating = False
+        ' Saved and restored, so the guard is not left set once the controls are updated.
+        Dim previousUpdating As Boolean = _isUpdating
+        _isUpdating = True
         If ReadString(StringTable.StringTable.LookupString(67694)) = StringTable.StringTable.LookupString(2992) Or ReadString(StringTable.StringTable.LookupString(67694)) = StringTable.StringTable.LookupString(56930) Or
                ReadString(StringTable.StringTable.LookupString(67694)) = StringTable.StringTable.LookupString(6182) Or ReadString(StringTable.StringTable.LookupString(67694)) = StringTable.StringTable.LookupString(67760) Then
             Me.tlp_LiczbaMarkerow.Enabled = True
@@ -170,7 +171,7 @@ Partial Public Class Dodatkowe_Ploterownica
             Me.nud_MarginesLewyPrawy.Minimum = 0
             Me.nud_MarginesTylny.Minimum = 0
         End If
-        _isUpdating = True
+        _isUpdating = previousUpdating
         Narysuj_podglad()
     End Sub
 
