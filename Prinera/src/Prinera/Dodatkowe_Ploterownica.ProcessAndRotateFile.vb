@@ -104,13 +104,14 @@ Partial Public Class Dodatkowe_Ploterownica
         End Try
 
         _documentLoaded = False
+        ' One document takes every page, so the input is replaced only after all its pages are
+        ' read.
+        Dim outputFile As New Document()
         ' The first conversion also sets SourcePageCount for the loop below.
         If App.Geometry.ImpositionState.ConvertSourceToPdf(nazwapliku, 1) <> "" Then
             For strona As Integer = 1 To App.Geometry.ImpositionState.SourcePageCount
                 If App.Geometry.ImpositionState.ConvertSourceToPdf(nazwapliku, strona) <> "" Then
                     Oblicz_Skalowanie(False)
-
-                    Dim outputFile As New Document()
 
                     _drawingMarkers = True
                     If nazwapliku <> "" Then
@@ -166,35 +167,35 @@ Partial Public Class Dodatkowe_Ploterownica
                     outputFile.Producer = SettingsExport.SettingsExporter.ProducerName
                     outputFile.Creator = SettingsExport.SettingsExporter.CreatorName
 
-                    Dim tempFileName As String = System.IO.Path.GetDirectoryName(nazwapliku) & StringTable.StringTable.LookupString(68206)
-                    ' Retries until the temp file can be prepared. A raised lock flag ends the
-                    ' whole run, including the remaining pages.
-                    Do Until App.Geometry.ImpositionState.TryPrepareOutputFile(tempFileName) = True
-                        If App.Geometry.ImpositionState.IsOutputFileLocked Then
-                            Exit Sub
-                        End If
-                    Loop
-
-                    If App.Geometry.ImpositionState.IsOutputFileLocked Then Exit Sub
-
-                    SettingsExport.SettingsExporter.SaveDocument(outputFile, tempFileName, ReadBool(StringTable.StringTable.LookupString(64580)))
-
-                    ' The single-page result replaces the input file under its original name.
-                    If File.Exists(nazwapliku) = True Then
-                        File.Delete(nazwapliku)
-                    End If
-                    Rename(tempFileName, nazwapliku)
-
-                    ' Rotation is applied only when the setting is nonzero. It receives the
-                    ' unrotated page size, and swaps the sides itself.
-                    If ReadInt(StringTable.StringTable.LookupString(67772)) <> 0 Then
-                        ObrotStronyWyjsciowej(nazwapliku, ReadInt(StringTable.StringTable.LookupString(67772)), outputFile.Pages(0).Dimensions.Width, outputFile.Pages(0).Dimensions.Height)
-                    End If
-
-                    outputFile = Nothing
                     page1 = Nothing
                 End If
             Next
+
+            Dim tempFileName As String = System.IO.Path.GetDirectoryName(nazwapliku) & StringTable.StringTable.LookupString(68206)
+            ' Retries until the temp file can be prepared. A raised lock flag ends the run.
+            Do Until App.Geometry.ImpositionState.TryPrepareOutputFile(tempFileName) = True
+                If App.Geometry.ImpositionState.IsOutputFileLocked Then
+                    Exit Sub
+                End If
+            Loop
+
+            If App.Geometry.ImpositionState.IsOutputFileLocked Then Exit Sub
+
+            SettingsExport.SettingsExporter.SaveDocument(outputFile, tempFileName, ReadBool(StringTable.StringTable.LookupString(64580)))
+
+            ' The result replaces the input file under its original name.
+            If File.Exists(nazwapliku) = True Then
+                File.Delete(nazwapliku)
+            End If
+            Rename(tempFileName, nazwapliku)
+
+            ' Rotation is applied only when the setting is nonzero. It receives the unrotated
+            ' size of the first page, and swaps the sides itself.
+            If ReadInt(StringTable.StringTable.LookupString(67772)) <> 0 Then
+                ObrotStronyWyjsciowej(nazwapliku, ReadInt(StringTable.StringTable.LookupString(67772)), outputFile.Pages(0).Dimensions.Width, outputFile.Pages(0).Dimensions.Height)
+            End If
+
+            outputFile = Nothing
         End If
         Me.Cursor = Cursors.Default
     End Sub
@@ -245,14 +246,18 @@ Partial Public Class Dodatkowe_Ploterownica
                                          & StringTable.StringTable.LookupString(43468)
         Loop
         'tutaj uk≥ada strony z Ket
-        Dim wydruk As New ImportedPageArea(Plik, 1, destx, desty, 1.0F) With {
-            .Width = WidthPage,
-            .Height = HeightPage,
-            .Angle = Kat
-        }
-        page1.Elements.Add(wydruk)
+        ' Every page of the file is turned, each onto a page of the same size.
+        For nrStrony As Integer = 1 To New ceTe.DynamicPDF.Merger.PdfDocument(Plik).Pages.Count
+            If nrStrony > 1 Then page1 = New Page(page1.Dimensions.Width, page1.Dimensions.Height, 0)
+            Dim wydruk As New ImportedPageArea(Plik, nrStrony, destx, desty, 1.0F) With {
+                .Width = WidthPage,
+                .Height = HeightPage,
+                .Angle = Kat
+            }
+            page1.Elements.Add(wydruk)
 
-        outputFile.Pages.Add(page1)
+            outputFile.Pages.Add(page1)
+        Next
         outputFile.Producer = SettingsExport.SettingsExporter.ProducerName
         outputFile.Creator = SettingsExport.SettingsExporter.CreatorName
 
