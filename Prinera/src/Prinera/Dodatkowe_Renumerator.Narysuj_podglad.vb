@@ -38,11 +38,10 @@ Partial Public Class Dodatkowe_Renumerator
 
             pdfFile = New Document()
 
-            ' The page takes its size from CurrentPage as it stands before the measurement below.
-            ' The imported area and the caption use the freshly measured size.
-            Dim dodatkowa As New Page(SettingsExporter.CurrentPage.CropBox.Width, SettingsExporter.CurrentPage.CropBox.Height, 0)
-
+            ' The page, the imported area and the caption all take the size of the page shown.
             SettingsExporter.TryMeasureFilePage(SourceFilePath, Convert.ToInt32(nud_Filepage.Value), False)
+
+            Dim dodatkowa As New Page(SettingsExporter.CurrentPage.CropBox.Width, SettingsExporter.CurrentPage.CropBox.Height, 0)
 
             ' ScaleFactor converts crop-box units to the millimetres shown, rounded to one
             ' decimal.
