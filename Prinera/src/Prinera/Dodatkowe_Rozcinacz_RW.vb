@@ -267,12 +267,12 @@ Public Class Dodatkowe_Rozcinacz_RW
 
             End If
 
-            ' When the source already ends in .pdf this is the same path as PlikWejsciowyPDF.
-            SettingsExporter.SaveDocument(Original_Document, IO.Path.GetDirectoryName(PlikWejsciowyPDF) & "\" & IO.Path.GetFileNameWithoutExtension(PlikWejsciowyPDF) & ".pdf", False)
+            ' The result is saved beside the source under its own name, so the source stays whole.
+            SettingsExporter.SaveDocument(Original_Document, IO.Path.GetDirectoryName(PlikWejsciowyPDF) & "\" & IO.Path.GetFileNameWithoutExtension(PlikWejsciowyPDF) & " rozcięcie.pdf", False)
 
             Try
                 ' If opening the file fails, the folder is not opened either.
-                Process.Start(IO.Path.GetDirectoryName(PlikWejsciowyPDF) & "\" & IO.Path.GetFileNameWithoutExtension(PlikWejsciowyPDF) & ".pdf")
+                Process.Start(IO.Path.GetDirectoryName(PlikWejsciowyPDF) & "\" & IO.Path.GetFileNameWithoutExtension(PlikWejsciowyPDF) & " rozcięcie.pdf")
                 Process.Start(IO.Path.GetDirectoryName(PlikWejsciowyPDF))
 
             Catch ex As Exception
