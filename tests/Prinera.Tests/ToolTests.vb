@@ -275,7 +275,8 @@ Public Class ToolTests
         Finally
             f.Close()
         End Try
-        Assert.Equal("200,200,205,205", Widths(src))
+        Assert.Equal("200,200,205,205", Widths(Path.Combine(dir, "rw rozcięcie.pdf")))
+        Assert.Equal("400,410", Widths(src))
     End Sub
 
     <Fact>
@@ -424,6 +425,81 @@ Public Class ToolTests
         End Try
         Assert.Equal({Global.My.Resources.ResourceStrings.txtWybierz_plik_do_przetworzenia, Global.My.Resources.ResourceStrings.txtNiedozwolony_znak_w_definicji_zakresu & vbCrLf & ",;"}, answers.Messages)
         Assert.Equal({src}, Directory.GetFiles(dir, "*.pdf"))
+    End Sub
+
+    ' A quarter turn keeps the trim box the size of the turned trim, with its left side left of
+    ' its right.
+    <Fact>
+    Public Sub RotatorTurnsTheTrimBoxWithThePage()
+        Dim src = Path.Combine(dir, "rt.pdf")
+        Using doc As New PdfDocument()
+            Dim p = doc.AddPage()
+            p.Width = PdfSharp.Drawing.XUnit.FromPoint(200) : p.Height = PdfSharp.Drawing.XUnit.FromPoint(300)
+            p.TrimBox = New PdfRectangle(New XPoint(10, 10), New XPoint(190, 270))
+            doc.Save(src)
+        End Using
+        Dim f = Global.My.Forms.Dodatkowe_Obracacz_OK
+        f.Show()
+        Try
+            Opened(src)
+            f.NazwaPDFprzetwarzany = src
+            f.rb90.Checked = True
+            f.Button_Obroc.PerformClick()
+        Finally
+            f.Close()
+        End Try
+        Using out = ReadPdf(Path.Combine(dir, "rt_R.pdf"))
+            Dim t = out.Pages(0).TrimBox
+            Assert.Equal("260x180", CInt(t.X2 - t.X1) & "x" & CInt(t.Y2 - t.Y1))
+        End Using
+    End Sub
+
+    ' The last page measured (here one of another file) is wider than the page shown: the preview
+    ' page takes the size of the page shown.
+    <Fact>
+    Public Sub RenumeratorPreviewTakesTheSizeOfThePageShown()
+        Dim src = MakePdf("rn.pdf", 1)
+        Dim oldBasePath = SettingsExport.SettingsExporter.BasePath
+        Dim oldFonts = SettingsExport.SettingsExporter.FontsFolderPath
+        SettingsExport.SettingsExporter.BasePath = dir & Path.DirectorySeparatorChar
+        ' The tool lists the fonts of the fonts folder and needs one.
+        SettingsExport.SettingsExporter.FontsFolderPath = dir
+        System.IO.File.Copy("/usr/share/fonts/truetype/dejavu/DejaVuSans.ttf", Path.Combine(dir, "DejaVuSans.ttf"))
+        Dim f = Global.My.Forms.Dodatkowe_Renumerator
+        f.Show()
+        Application.DoEvents()
+        Try
+            Opened(MakePdf("inny.pdf", 1, 300))
+            ' What its Open button fills for the file.
+            SetField(f, "SourceFilePath", src)
+            SetField(f, "LabelEnabledPages", New Boolean() {True, True})
+            SetField(f, "PageRectangleEnabled", New Boolean() {True, True})
+            SetField(f, "IsSourceLoaded", True)
+            f.btn_SIATKA.PerformClick()
+        Finally
+            f.Close()
+            SettingsExport.SettingsExporter.BasePath = oldBasePath
+            SettingsExport.SettingsExporter.FontsFolderPath = oldFonts
+        End Try
+        Assert.Equal("200", Widths(Path.Combine(dir, Global.My.Resources.ResourceStrings.trTemporaryfilename)))
+    End Sub
+
+    ' The overlay tool writes every line of its layout, the start pages of the items among them
+    ' (the save its Save button runs with the name chosen).
+    <Fact>
+    Public Sub OverlayToolSavesTheWholeLayout()
+        Dim file = Path.Combine(dir, "uklad.txt")
+        Dim f = Global.My.Forms.Dodatkowe_Nakladacz
+        f.Show()
+        Application.DoEvents()
+        Try
+            f.Zapisz_uklad_Nakladacz(file)
+        Finally
+            f.Close()
+        End Try
+        Dim lines = System.IO.File.ReadAllLines(file)
+        Assert.Equal(3 + CInt(Prinera.Info_ver.usto_5) + 1, lines.Length)
+        Assert.Equal("1 1 1 1 1 1 1 1", lines(3 + 24 - 1))
     End Sub
 
 End Class
