@@ -208,4 +208,43 @@ Public Class MainWindowTests
         Next
     End Sub
 
+    ' The correction dialog on all pages of one file: every changed row gets its own orientation,
+    ' not only the selected one.
+    <Fact>
+    Public Sub CorrectionOfAFileSetsTheOrientationOfEveryChangedRow()
+        Dim g = Global.My.Forms.Form_Glowna
+        Dim oldTabela = g.tabela
+        Dim oldMulti = g.RibbonTabItem_MULTI.Visible
+        Dim grid As New DevComponents.DotNetBar.Controls.DataGridViewX With {.AllowUserToAddRows = False}
+        For c = 0 To 16 : grid.Columns.Add("c" & c, "c" & c) : Next
+        Dim files = {"o.pdf", "a.pdf", "a.pdf", "a.pdf"}
+        For i = 0 To 3
+            grid.Rows.Add()
+            grid(0, i).Value = i + 1 : grid(1, i).Value = If(i = 0, 1, i) : grid(6, i).Value = files(i)
+            grid(7, i).Value = 100.0 : grid(8, i).Value = 200.0
+        Next
+        Dim host As New Form
+        host.Controls.Add(grid)
+        host.Show()
+        grid.CurrentCell = grid(0, 1)
+        g.tabela = grid
+        g.RibbonTabItem_MULTI.Visible = False
+        Dim k = Global.My.Forms.Form_Koryguj
+        Dim orientations As String()
+        Try
+            k.rb_WszystkieStrony.Checked = True
+            k.sb_ZakresPlik.Value = True
+            k.NUD_HNetto.Value = 150
+            k.NUD_VNetto.Value = 100
+            GetType(Control).GetMethod("OnClick", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(k.ButtonX_Koryguj, {EventArgs.Empty})
+            orientations = grid.Rows.Cast(Of DataGridViewRow)().Select(Function(r) CStr(r.Cells(16).Value)).ToArray()
+        Finally
+            g.tabela = oldTabela
+            g.RibbonTabItem_MULTI.Visible = oldMulti
+            k.Close()
+            host.Close()
+        End Try
+        Assert.Equal({Nothing, "Landscape", "Landscape", "Landscape"}, orientations)
+    End Sub
+
 End Class

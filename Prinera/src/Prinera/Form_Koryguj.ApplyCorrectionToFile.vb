@@ -36,12 +36,12 @@ Partial Public Class Form_Koryguj
                                 Form_Glowna.tabela.Item(13, i).Value = NUD_Crop_Hnp.Value
                                 Form_Glowna.tabela.Item(14, i).Value = NUD_Crop_Vng.Value
                                 Form_Glowna.tabela.Item(15, i).Value = NUD_Crop_Vnd.Value
-                                ' Orientation is read from and written to the current row, not row
-                                ' i. Equal width and height counts as Portrait.
-                                If Form_Glowna.tabela.Item(3, Form_Glowna.tabela.CurrentRow.Index).Value <= Form_Glowna.tabela.Item(4, Form_Glowna.tabela.CurrentRow.Index).Value Then
-                                    Form_Glowna.tabela.Item(16, Form_Glowna.tabela.CurrentRow.Index).Value = "Portrait"
+                                ' Orientation follows the row's own new size. Equal width and height
+                                ' counts as Portrait.
+                                If Form_Glowna.tabela.Item(3, i).Value <= Form_Glowna.tabela.Item(4, i).Value Then
+                                    Form_Glowna.tabela.Item(16, i).Value = "Portrait"
                                 Else
-                                    Form_Glowna.tabela.Item(16, Form_Glowna.tabela.CurrentRow.Index).Value = "Landscape"
+                                    Form_Glowna.tabela.Item(16, i).Value = "Landscape"
                                 End If
                             Else
                                 ' pominiete gets one "page," entry per skipped row with a trailing
@@ -72,10 +72,10 @@ Partial Public Class Form_Koryguj
                                     Form_Glowna.tabela.Item(13, i).Value = NUD_Crop_Hnp.Value
                                     Form_Glowna.tabela.Item(14, i).Value = NUD_Crop_Vng.Value
                                     Form_Glowna.tabela.Item(15, i).Value = NUD_Crop_Vnd.Value
-                                    If Form_Glowna.tabela.Item(3, Form_Glowna.tabela.CurrentRow.Index).Value <= Form_Glowna.tabela.Item(4, Form_Glowna.tabela.CurrentRow.Index).Value Then
-                                        Form_Glowna.tabela.Item(16, Form_Glowna.tabela.CurrentRow.Index).Value = "Portrait"
+                                    If Form_Glowna.tabela.Item(3, i).Value <= Form_Glowna.tabela.Item(4, i).Value Then
+                                        Form_Glowna.tabela.Item(16, i).Value = "Portrait"
                                     Else
-                                        Form_Glowna.tabela.Item(16, Form_Glowna.tabela.CurrentRow.Index).Value = "Landscape"
+                                        Form_Glowna.tabela.Item(16, i).Value = "Landscape"
                                     End If
                                 Else
                                     Form_Glowna.tabela.Item(3, i).Value = NUD_HNetto.Value
@@ -88,10 +88,10 @@ Partial Public Class Form_Koryguj
                                     Form_Glowna.tabela.Item(13, i).Value = NUD_Crop_Hnl.Value
                                     Form_Glowna.tabela.Item(14, i).Value = NUD_Crop_Vng.Value
                                     Form_Glowna.tabela.Item(15, i).Value = NUD_Crop_Vnd.Value
-                                    If Form_Glowna.tabela.Item(3, Form_Glowna.tabela.CurrentRow.Index).Value <= Form_Glowna.tabela.Item(4, Form_Glowna.tabela.CurrentRow.Index).Value Then
-                                        Form_Glowna.tabela.Item(16, Form_Glowna.tabela.CurrentRow.Index).Value = "Portrait"
+                                    If Form_Glowna.tabela.Item(3, i).Value <= Form_Glowna.tabela.Item(4, i).Value Then
+                                        Form_Glowna.tabela.Item(16, i).Value = "Portrait"
                                     Else
-                                        Form_Glowna.tabela.Item(16, Form_Glowna.tabela.CurrentRow.Index).Value = "Landscape"
+                                        Form_Glowna.tabela.Item(16, i).Value = "Landscape"
                                     End If
                                 End If
                             Else
@@ -120,10 +120,10 @@ Partial Public Class Form_Koryguj
                         Form_Glowna.tabela.Item(13, i).Value = NUD_Crop_Hnp.Value
                         Form_Glowna.tabela.Item(14, i).Value = NUD_Crop_Vng.Value
                         Form_Glowna.tabela.Item(15, i).Value = NUD_Crop_Vnd.Value
-                        If Form_Glowna.tabela.Item(3, Form_Glowna.tabela.CurrentRow.Index).Value <= Form_Glowna.tabela.Item(4, Form_Glowna.tabela.CurrentRow.Index).Value Then
-                            Form_Glowna.tabela.Item(16, Form_Glowna.tabela.CurrentRow.Index).Value = "Portrait"
+                        If Form_Glowna.tabela.Item(3, i).Value <= Form_Glowna.tabela.Item(4, i).Value Then
+                            Form_Glowna.tabela.Item(16, i).Value = "Portrait"
                         Else
-                            Form_Glowna.tabela.Item(16, Form_Glowna.tabela.CurrentRow.Index).Value = "Landscape"
+                            Form_Glowna.tabela.Item(16, i).Value = "Landscape"
                         End If
                     Else
                         pominiete = pominiete & Form_Glowna.tabela.Item(0, i).Value & ","
