@@ -28,8 +28,8 @@ Partial Public Class Form_Koryguj
             ' 197.
             If sb_Blokada.Value = False Then NUD_HNetto.Value = PDF_H_oryg - NUD_Crop_Hnl.Value - NUD_Crop_Hnp.Value
             ' NumericUpDown throws ArgumentOutOfRangeException for a value outside its
-            ' Minimum..Maximum. A derived margin that would go negative fails here, and zamiana is
-            ' then left False.
+            ' Minimum..Maximum. The margins' Minimum is -100000, so a derived margin may go
+            ' negative; only one below that fails here, and zamiana is then left False.
             If sb_Blokada.Value = True Then NUD_Crop_Hnp.Value = PDF_H_oryg - (NUD_Crop_Hnl.Value + NUD_HNetto.Value)
             zamiana = True
             RysujCropPDF()

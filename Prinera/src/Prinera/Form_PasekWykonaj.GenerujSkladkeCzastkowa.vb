@@ -318,7 +318,7 @@ Nazwanowa:
 
                     My.Forms.Znaczniki_Pasery.nud_PaserySrednica.Value = zPSR
 
-
+                    Call SettingsExporter.RecalculatePrintArea()
                     Form_Glowna.sc_VieweryI.Visible = True
                     Exit Sub
                 End If

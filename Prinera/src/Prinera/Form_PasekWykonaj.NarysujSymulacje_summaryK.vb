@@ -82,12 +82,12 @@ Partial Public Class Form_PasekWykonaj
             Rect_Brutto = New DynamicPDF.PageElements.Rectangle(_cellOriginX + xd, _cellOriginY + yd, (KeyHandling.SheetData.Wys_plyty_A1 + 2 * Form_Glowna.NUD_Sl_i.Value) * SettingsExport.SettingsExporter.UnitScale, (KeyHandling.SheetData.Szer_plyty_A1 + 2 * Form_Glowna.NUD_Sl_i.Value) * SettingsExport.SettingsExporter.UnitScale, form_Opcje.K_sum_b, Nothing, form_Opcje.Nud_BruttoLineSize.Value, form_Opcje.BStyle)
             If form_Opcje.SB_RysujBruttoLine.Value Then App.Geometry.ImpositionState.SourcePage.Elements.Add(Rect_Brutto)
         End If
-        ' Format 2 builds its frame only for A_polozenie = 1. Formats 3 to 8 use one side order
-        ' for 1 or 3 and the swapped order for 2. Format 1 checks A1_jest instead of A_jest and
-        ' has a single order.
+        ' Formats 2 to 8 use one side order for A_polozenie 1 or 3 and the swapped order for 2.
+        ' Format 1 checks A1_jest instead of A_jest and has a single order.
         If szereg_temp = 2 And A_jest Then
             Dim ss As String = KeyHandling.SheetData.TYP_plyty + StringTable.StringTable.LookupString(49028)
-            If KeyHandling.SheetData.A_polozenie = 1 Then Rect_Brutto = New DynamicPDF.PageElements.Rectangle(_cellOriginX + xd, _cellOriginY + yd, (KeyHandling.SheetData.Wys_plyty_A2 + 2 * Form_Glowna.NUD_Sl_i.Value) * SettingsExport.SettingsExporter.UnitScale, (KeyHandling.SheetData.Szer_plyty_A2 + 2 * Form_Glowna.NUD_Sl_i.Value) * SettingsExport.SettingsExporter.UnitScale, form_Opcje.K_sum_b, Nothing, form_Opcje.Nud_BruttoLineSize.Value, form_Opcje.BStyle)
+            If KeyHandling.SheetData.A_polozenie = 3 Or KeyHandling.SheetData.A_polozenie = 1 Then Rect_Brutto = New DynamicPDF.PageElements.Rectangle(_cellOriginX + xd, _cellOriginY + yd, (KeyHandling.SheetData.Wys_plyty_A2 + 2 * Form_Glowna.NUD_Sl_i.Value) * SettingsExport.SettingsExporter.UnitScale, (KeyHandling.SheetData.Szer_plyty_A2 + 2 * Form_Glowna.NUD_Sl_i.Value) * SettingsExport.SettingsExporter.UnitScale, form_Opcje.K_sum_b, Nothing, form_Opcje.Nud_BruttoLineSize.Value, form_Opcje.BStyle)
+            If KeyHandling.SheetData.A_polozenie = 2 Then Rect_Brutto = New DynamicPDF.PageElements.Rectangle(_cellOriginX + xd, _cellOriginY + yd, (KeyHandling.SheetData.Szer_plyty_A2 + 2 * Form_Glowna.NUD_Sl_i.Value) * SettingsExport.SettingsExporter.UnitScale, (KeyHandling.SheetData.Wys_plyty_A2 + 2 * Form_Glowna.NUD_Sl_i.Value) * SettingsExport.SettingsExporter.UnitScale, form_Opcje.K_sum_b, Nothing, form_Opcje.Nud_BruttoLineSize.Value, form_Opcje.BStyle)
             If form_Opcje.SB_RysujBruttoLine.Value Then App.Geometry.ImpositionState.SourcePage.Elements.Add(Rect_Brutto)
         End If
         If szereg_temp = 3 And A_jest Then

@@ -39,7 +39,7 @@ Partial Public Class Form_PasekWykonaj
 
         Catch ex As Exception
 
-            SettingsExporter.ShowMessageDialog(My.Resources.ResourceStrings.txtWiersz & " " & CStr(ImpositionState.PagesPerSheet) & StringTable.StringTable.LookupString(44406) _
+            SettingsExporter.ShowMessageDialog(My.Resources.ResourceStrings.txtWiersz & " " & CStr(strona_z_listy) & StringTable.StringTable.LookupString(44406) _
                                  & My.Resources.ResourceStrings.txtBlad_wyswietlania1, My.Resources.ResourceStrings.txtKomunikat, StringTable.StringTable.LookupString(40466), "", "", "!"c, False)
 
             Form_Glowna.tabela.ClearSelection()
@@ -272,12 +272,12 @@ Partial Public Class Form_PasekWykonaj
             doc = Nothing
 
             'Przygotowanie pliku 
-            a_Wynik = SettingsExporter.BasePath & StringTable.StringTable.LookupString(68246) & CStr(ImpositionState.PagesPerSheet) & ".pdf"
+            a_Wynik = SettingsExporter.BasePath & StringTable.StringTable.LookupString(68246) & CStr(strona_z_listy) & ".pdf"
 
         Catch ex As Exception
 
             ' A save failure shows the same warning with an extra line, then returns "".
-            SettingsExporter.ShowMessageDialog(My.Resources.ResourceStrings.txtWiersz & " " & CStr(ImpositionState.PagesPerSheet) & StringTable.StringTable.LookupString(44406) _
+            SettingsExporter.ShowMessageDialog(My.Resources.ResourceStrings.txtWiersz & " " & CStr(strona_z_listy) & StringTable.StringTable.LookupString(44406) _
                                                              & My.Resources.ResourceStrings.txtBlad_wyswietlania1 & My.Resources.ResourceStrings.txtOstrzezenieWakat _
                                                              , My.Resources.ResourceStrings.txtKomunikat, StringTable.StringTable.LookupString(40466), "", "", "!"c, False)
 

@@ -108,16 +108,16 @@ Partial Public Class Form_PasekWykonaj
                 ' number with halves going to even. For example, 33 of 66 gives 50 %.
                 LabelX1.Text = CInt(ProgressBarX2.Value / ProgressBarX2.Maximum * 100) & " %"
                 ' ImpositionState.IsRotated acts as the cancel flag while saving. When it is True
-                ' the writer is closed and the partial file is deleted. With Zamknij False, the
-                ' GoTo leaves the Try, and the Finally still runs before the Return.
+                ' the writer is closed and the partial file is deleted. With Zamknij True the
+                ' form is closed too. The GoTo leaves the Try, and the Finally still runs before
+                ' the Return.
                 If ImpositionState.IsRotated = True Then
                     PlikTxt.Close()
                     If File.Exists(nazwa_pliku) Then File.Delete(nazwa_pliku)
                     If Zamknij = True Then
                         Me.Close()
-                    Else
-                        GoTo Done
                     End If
+                    GoTo Done
                 End If
                 wiersz_txt = ""
                 For i = 0 To (Form_Glowna.DGW_ListaPlikowI.ColumnCount - 1)
@@ -161,9 +161,8 @@ Partial Public Class Form_PasekWykonaj
                     If File.Exists(nazwa_pliku) Then File.Delete(nazwa_pliku)
                     If Zamknij = True Then
                         Me.Close()
-                    Else
-                        GoTo Done
                     End If
+                    GoTo Done
                 End If
                 wiersz_txt = ""
                 For i = 0 To (Form_Glowna.DGW_ListaPlikowM.ColumnCount - 1)
@@ -238,9 +237,8 @@ Partial Public Class Form_PasekWykonaj
                             If File.Exists(nazwa_pliku) Then File.Delete(nazwa_pliku)
                             If Zamknij = True Then
                                 Me.Close()
-                            Else
-                                GoTo Done
                             End If
+                            GoTo Done
                         End If
                         DGV_Projekt_Fraza1 = ImpositionState.FoldMarkFlagGrid(i, k, o, 0)
                         DGV_Projekt_Fraza2 = ImpositionState.CutMarkFlagGrid(i, k, o, 0)
@@ -260,9 +258,8 @@ Partial Public Class Form_PasekWykonaj
                             If File.Exists(nazwa_pliku) Then File.Delete(nazwa_pliku)
                             If Zamknij = True Then
                                 Me.Close()
-                            Else
-                                GoTo Done
                             End If
+                            GoTo Done
                         End If
                         DGV_Projekt_Fraza1 = ImpositionState.FoldMarkFlagGrid(i, k, o, 1)
                         DGV_Projekt_Fraza2 = ImpositionState.CutMarkFlagGrid(i, k, o, 1)
@@ -327,9 +324,8 @@ Partial Public Class Form_PasekWykonaj
                     If File.Exists(nazwa_pliku) Then File.Delete(nazwa_pliku)
                     If Zamknij = True Then
                         Me.Close()
-                    Else
-                        GoTo Done
                     End If
+                    GoTo Done
                 End If
                 wiersz_txt = ""
                 For i = 0 To (Form_Glowna.DataGridView_Skladka_M.ColumnCount - 1)
@@ -367,9 +363,8 @@ Partial Public Class Form_PasekWykonaj
                     If File.Exists(nazwa_pliku) Then File.Delete(nazwa_pliku)
                     If Zamknij = True Then
                         Me.Close()
-                    Else
-                        GoTo Done
                     End If
+                    GoTo Done
                 End If
                 wiersz_txt = ""
                 For i = 0 To (Form_Glowna.DataGridView_Obroty_M.ColumnCount - 1)
@@ -392,9 +387,8 @@ Partial Public Class Form_PasekWykonaj
                     If File.Exists(nazwa_pliku) Then File.Delete(nazwa_pliku)
                     If Zamknij = True Then
                         Me.Close()
-                    Else
-                        GoTo Done
                     End If
+                    GoTo Done
                 End If
                 ' Collects the zero-based indices of rows whose "skosnie_m" cell shows the
                 ' localized "no" text. For example, rows 0 and 2 give "0<tab>2<tab>". With no such
@@ -424,9 +418,8 @@ Partial Public Class Form_PasekWykonaj
                 If File.Exists(nazwa_pliku) Then File.Delete(nazwa_pliku)
                 If Zamknij = True Then
                     Me.Close()
-                Else
-                    GoTo Done
                 End If
+                GoTo Done
             End If
             For k = 0 To (Form_Glowna.DataGridView_Skladka_M.RowCount - 1)
                 wiersz_do_wiersza = ""
