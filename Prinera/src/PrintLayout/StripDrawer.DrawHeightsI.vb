@@ -136,8 +136,9 @@ Partial Module StripDrawer
         End If
 
         ' The third column sits 20 units right of the first and splits the top and bottom offsets
-        ' into their parts. Any part that is zero is skipped.
+        ' into their parts, the top ones from the top edge. Any part that is zero is skipped.
         BaseX = PageMarginLeft + ImpositionState.ScaleX + ImpositionState.SheetOffsetX + ImpositionState.SideMarginMarkLength + 10 + 27
+        CurrentY = 0
 
         If Znaczniki_Paski.SB_PasekNaGorze.Value And Znaczniki_Paski.sb_PASKI.Value And SettingsExporter.ColorBarHeightMm > 0 Then
             DrawVerticalRuler("3", BaseX, 0, SettingsExporter.ColorBarHeightMm)

@@ -91,9 +91,10 @@ Partial Module StripDrawer
         End If
 
         BaseX = PageMarginLeft + ImpositionState.ScaleX + ImpositionState.SheetOffsetX + ImpositionState.SideMarginMarkLength + 10 + 27
+        CurrentY = 0
 
         ' Each component gets its own section only when it is positive, so zero-length sections
-        ' are not drawn.
+        ' are not drawn. The top ones run down from the top edge.
         If My.Forms.Znaczniki_Paski.SB_PasekNaGorze.Value = True And My.Forms.Znaczniki_Paski.sb_PASKI.Value = True And SettingsExporter.ColorBarHeightMm > 0 Then DrawVerticalRuler(StringTable.StringTable.LookupString(56918), BaseX, 0, SettingsExporter.ColorBarHeightMm)
         If My.Forms.Znaczniki_Paski.SB_PasekNaGorze.Value = True And My.Forms.Znaczniki_Paski.sb_PASKI.Value = True And My.Forms.Znaczniki_Paski.nud_OdsuniecieBrodzikow.Value > 0 Then DrawVerticalRuler(StringTable.StringTable.LookupString(56918), BaseX, CurrentY, Convert.ToSingle(My.Forms.Znaczniki_Paski.nud_OdsuniecieBrodzikow.Value))
         If ImpositionState.SheetOffsetY > 0 Then DrawVerticalRuler(StringTable.StringTable.LookupString(56918), BaseX, CurrentY, ImpositionState.SheetOffsetY)

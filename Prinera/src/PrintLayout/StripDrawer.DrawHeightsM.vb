@@ -219,6 +219,7 @@ Partial Module StripDrawer
 
         ' The detail ruler sits 20 units right of the first ruler, at +27 instead of +7.
         BaseX = PageMarginLeft + App.Geometry.ImpositionState.ScaleX + App.Geometry.ImpositionState.SheetOffsetX + App.Geometry.ImpositionState.SideMarginMarkLength + 10 + 27
+        CurrentY = 0
 
         ' Zero-width pieces are skipped so no empty marker is drawn.
         If My.Forms.Znaczniki_Paski.SB_PasekNaGorze.Value = True And My.Forms.Znaczniki_Paski.sb_PASKI.Value = True And SettingsExport.SettingsExporter.ColorBarHeightMm > 0 Then

@@ -75,6 +75,7 @@ Partial Module StripDrawer
 
     '***************NASTEPNY KRAWEDZ BRZEGU-----------------------
     CurrentY = PageMarginTop + SettingsExport.SettingsExporter.ColorBarHeightMm + CSng(My.Forms.Znaczniki_Paski.nud_OdsuniecieBrodzikow.Value) + App.Geometry.ImpositionState.SheetOffsetY + App.Geometry.ImpositionState.PlateIndexB + 10 + 25
+    BaseX = 0
     'notatnik na brzegu
     If App.Geometry.ImpositionState.ScaleX > 0 Then DrawHorizontalRuler("5918", 0, CurrentY, App.Geometry.ImpositionState.ScaleX)
     'pasek lewy
