@@ -20,9 +20,9 @@ Partial Module StripDrawer
 		End If
 		For D1 = 1 To StripRowCount
 			DrawVerticalRuler(StringTable.StringTable.LookupString(56918), BaseX, CurrentY, My.Forms.Form_PasekWykonaj.virt_BruttoV)
-			' In VB, \ gives a whole result, so with an odd PlateRowCount the extra StripHeightLimit
-			' ruler follows pass PlateRowCount \ 2.
-			If D1 = App.Geometry.ImpositionState.PlateRowCount \ 2 And SettingsExport.SettingsExporter.StripHeightLimit > 0 Then
+			' In VB, \ gives a whole result, so with an odd StripRowCount the extra StripHeightLimit
+			' ruler follows pass StripRowCount \ 2.
+			If D1 = StripRowCount \ 2 And SettingsExport.SettingsExporter.StripHeightLimit > 0 Then
 				DrawVerticalRuler(StringTable.StringTable.LookupString(56918), BaseX, CurrentY, SettingsExport.SettingsExporter.StripHeightLimit)
 			End If
 			Margines_Dolny = Margines_Dolny + My.Forms.Form_PasekWykonaj.virt_BruttoV

@@ -82,9 +82,9 @@ Namespace PrintLayout
             For i As Integer = 1 To StripRowCount - 1 Step 1
 
                 DrawVerticalRuler(StringTable.StringTable.LookupString(56918), BaseX, CurrentY, Form_PasekWykonaj.virt_BruttoV - NextAngleOffset - CurrentAngleOffset)
-                ' Same rule on PlateRowCount. The gap after strip PlateRowCount \ 2 also carries
+                ' Same rule as the left column. The gap after strip StripRowCount \ 2 also carries
                 ' StripHeightLimit. Other gaps get just the two angle offsets.
-                If i = ImpositionState.PlateRowCount \ 2 Then
+                If i = StripRowCount \ 2 Then
                     DrawVerticalRuler(StringTable.StringTable.LookupString(56918), BaseX, CurrentY, NextAngleOffset + CurrentAngleOffset + SettingsExporter.StripHeightLimit)
                 Else
                     DrawVerticalRuler(StringTable.StringTable.LookupString(56918), BaseX, CurrentY, CurrentAngleOffset + NextAngleOffset)
