@@ -174,7 +174,9 @@ Partial Module SettingsExporter
             Next
 
             If Znaczniki_Paski.ListBox1.Items.Count > 0 Then
-                ' SelectedIndex is 0-based and the arrays are 1-based, hence the + 1.
+                ' The refilled list has no selection; the first entry is selected, as in
+                ' LoadTemplates. SelectedIndex is 0-based and the arrays are 1-based, hence the + 1.
+                Znaczniki_Paski.ListBox1.SelectedIndex = 0
                 Znaczniki_Paski.UnitLabel.Text = My.Resources.ResourceStrings.txtSzerokosc & ": " & CStr(Math.Round(CSng(CDbl(ImpositionState.TemplateNamesB(CType(Znaczniki_Paski.ListBox1, System.Windows.Forms.ComboBox).SelectedIndex + 1)) * ScaleFactor), 1)) & " mm, " & My.Resources.ResourceStrings.txtWysokosc & ": " & CStr(Math.Round(CSng(CDbl(ImpositionState.TemplateNamesC(CType(Znaczniki_Paski.ListBox1, System.Windows.Forms.ComboBox).SelectedIndex + 1)) * ScaleFactor), 1)) & " mm : " & ImpositionState.TemplateNamesD(CType(Znaczniki_Paski.ListBox1, System.Windows.Forms.ComboBox).SelectedIndex + 1)
             End If
             Form_Glowna.Label_nazwa.Text = ""
