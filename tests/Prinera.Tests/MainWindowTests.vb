@@ -337,4 +337,27 @@ Public Class MainWindowTests
         Assert.Equal({Nothing, "Landscape", "Landscape", "Landscape"}, orientations)
     End Sub
 
+    ' A 40-page list in 12-page groups: the third group starts two rows after the second, as
+    ' the full groups before it step, not six.
+    <Fact>
+    Public Sub TwelvePageGroupsAfterTheFullOnesStepAsTheyDo()
+        Dim g = Global.My.Forms.Form_Glowna
+        Dim oldList = g.DGW_ListaPlikowM
+        Dim oldGroup = Imposition.LayoutCalculator.GroupSize
+        Dim list As New DevComponents.DotNetBar.Controls.DataGridViewX With {.AllowUserToAddRows = False}
+        list.Columns.Add("c0", "c0")
+        g.DGW_ListaPlikowM = list
+        Try
+            Imposition.LayoutCalculator.GroupSize = 12
+            list.RowCount = 40
+            Imposition.LayoutCalculator.CalculateSheets()
+            Imposition.LayoutCalculator.BuildLayout()
+        Finally
+            g.DGW_ListaPlikowM = oldList
+            Imposition.LayoutCalculator.GroupSize = oldGroup
+        End Try
+        Assert.Equal({1, 3, 5}, Imposition.LayoutCalculator.XPositions.Skip(1).Take(3))
+        Assert.Equal({40, 38, 36}, Imposition.LayoutCalculator.ReversePositions.Skip(1).Take(3))
+    End Sub
+
 End Class

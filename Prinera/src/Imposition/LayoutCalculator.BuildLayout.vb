@@ -145,9 +145,9 @@ Namespace Imposition
                             For kindIndex = 0 To kinds16.Length - 1
                                 If flags16(kindIndex) = True Then
                                     ItemNumbers(itemIndex) = itemIndex
-                                    ' Sizes 16 and 8 step by 2, whatever the previous kind, except
-                                    ' item 1, which sits at the seed positions.
-                                    ' Sizes 12 and 4 step by half the previous kind.
+                                    ' Sizes 16, 12 and 8 step by 2, whatever the previous kind, as
+                                    ' the full groups do, except item 1, which sits at the seed
+                                    ' positions. Size 4 steps by half the previous kind.
                                     XPositions(itemIndex) = XPositions(itemIndex - 1) + If(itemIndex = 1, 0, 2)
                                     ReversePositions(itemIndex) = ReversePositions(itemIndex - 1) - If(itemIndex = 1, 0, 2)
                                     ItemKinds(itemIndex) = kinds16(kindIndex)
@@ -173,12 +173,8 @@ Namespace Imposition
 
                                 If flags12(kindIndex) = True Then
                                     ItemNumbers(itemIndex) = itemIndex
-                                    ' The step is half the previous item's kind, converted to
-                                    ' Integer with banker's rounding: kind 12 gives 6, kind 5
-                                    ' gives 2, kind 7 gives 4. For item 1, ItemKinds(0) is 0, so
-                                    ' there is no step and it starts at the seed positions.
-                                    XPositions(itemIndex) = XPositions(itemIndex - 1) + (ItemKinds(itemIndex - 1) / 2)
-                                    ReversePositions(itemIndex) = ReversePositions(itemIndex - 1) - (ItemKinds(itemIndex - 1) / 2)
+                                    XPositions(itemIndex) = XPositions(itemIndex - 1) + If(itemIndex = 1, 0, 2)
+                                    ReversePositions(itemIndex) = ReversePositions(itemIndex - 1) - If(itemIndex = 1, 0, 2)
                                     ItemKinds(itemIndex) = kinds12(kindIndex)
                                     If ItemKinds(itemIndex) = GroupSize Then
                                         Labels(itemIndex) = My.Resources.ResourceStrings.LocalizedTextAP
