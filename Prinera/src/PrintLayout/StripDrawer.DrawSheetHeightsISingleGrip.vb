@@ -202,8 +202,9 @@ Namespace PrintLayout
                 CurrentY = REAL_Y_R - MARGINES_DOLNY
             End If
 
-            ' The bottom margin is split into NUD_Lapki_I at its lower end and the remainder above
-            ' it. The whole margin is drawn as one ruler in the next column at 172.
+            ' The bottom margin is split into NUD_Lapki_I at its upper end and the remainder below
+            ' it, which starts where the Lapki ruler leaves CurrentY. The whole margin is drawn as
+            ' one ruler in the next column at 172.
             DrawVerticalRuler(StringTable.StringTable.LookupString(56918), BaseX, REAL_Y_R - Form_Glowna.NUD_MarginesDolny_I.Value, Form_Glowna.NUD_Lapki_I.Value)
             DrawVerticalRuler(StringTable.StringTable.LookupString(56918), BaseX, CurrentY, Form_Glowna.NUD_MarginesDolny_I.Value - Form_Glowna.NUD_Lapki_I.Value)
             BaseX = My.Settings.MarginesLewy + ImpositionState.ScaleX + ImpositionState.SheetOffsetX + ImpositionState.SideMarginMarkLength + 10 + 45
