@@ -231,10 +231,10 @@ Partial Public Class Form_PasekWykonaj
 
         doc.Pages.Add(df)
 
-        ' When the save fails the form closes, but the function still returns the path below, and
-        ' that file may not exist.
+        ' When the save fails the form closes and the function returns "" instead of a path.
         If SettingsExport.SettingsExporter.SaveDocument(doc, SettingsExport.SettingsExporter.BasePath & "99_" & strona & ".pdf", False) = False Then
             Me.Close()
+            Return ""
         End If
 
         ' The name depends only on the page number: page 3 gives BasePath & "99_3.pdf", so a

@@ -262,10 +262,11 @@ Partial Public Class Form_PasekWykonaj
         Try
 
             ' The output name is BasePath + lookup string 68246 + row number + ".pdf". The
-            ' optimisation checkbox is passed through. A False result closes the form, but the
-            ' code below still runs.
+            ' optimisation checkbox is passed through. A False result closes the form and
+            ' returns "".
             If SettingsExporter.SaveDocument(doc, SettingsExporter.BasePath & StringTable.StringTable.LookupString(68246) & CStr(strona_z_listy) & ".pdf", Form_Glowna.ChB_Optymalizacja.Value) = False Then
                 Me.Close()
+                Return ""
             End If
 
 
