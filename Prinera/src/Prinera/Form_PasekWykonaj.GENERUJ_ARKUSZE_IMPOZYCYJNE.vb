@@ -326,7 +326,7 @@ Partial Public Class Form_PasekWykonaj
                         Form_Glowna.Przenumeruj()
                         If ImpositionState.IsRotated = True Then
                             Me.Close()
-                            Exit Sub
+                            Exit For
                         End If
                     Next
 
@@ -372,7 +372,7 @@ Partial Public Class Form_PasekWykonaj
                 GenerujSkladke_MultiMakieta()
             End If
         End If
-        ' The sheet loops return early on IsRotated. This guard covers the split-pages and
+        ' The sheet loops return early on IsRotated. This guard covers the split-pages, block and
         ' relative paths, which do not return early.
         If ImpositionState.IsRotated = False Then
 
