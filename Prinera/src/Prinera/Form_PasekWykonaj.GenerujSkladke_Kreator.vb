@@ -381,7 +381,7 @@ Partial Public Class Form_PasekWykonaj
             If saveplik = True Then
                 If SettingsExporter.IsMergeEnabled = True Then SettingsExporter.DecorateWithSecondaryArea(ImpositionState.SourcePage)
                 MyDocumentMergeStrona.Pages.Add(ImpositionState.SourcePage)
-                If SettingsExporter.SaveDocument(MyDocumentMergeStrona, ImpositionState.OutputDirectory, Form_Glowna.ChB_Optymalizacja.Value) = False Then Me.Close()
+                If SettingsExporter.SaveDocument(MyDocumentMergeStrona, ImpositionState.OutputDirectory, Form_Glowna.ChB_Optymalizacja.Value) = False Then Me.Close() : Exit For
             End If
             'utworzenie następnego pliku do złączenia - tylko 1 kolor
             If SettingsExporter.IsCollated = True And SettingsExporter.RecentCount > 1 Then
@@ -411,7 +411,7 @@ Partial Public Class Form_PasekWykonaj
                     MyDocumentMergeArkusz.Pages.Add(ImpositionState.SourcePage)
                 End If
                 If i = 2 Then
-                    If SettingsExporter.SaveDocument(MyDocumentMergeArkusz, ImpositionState.TemplateName, Form_Glowna.ChB_Optymalizacja.Value) = False Then Me.Close()
+                    If SettingsExporter.SaveDocument(MyDocumentMergeArkusz, ImpositionState.TemplateName, Form_Glowna.ChB_Optymalizacja.Value) = False Then Me.Close() : Exit For
                     ' After saving, ProductCode points at the sheet file just written.
                     ImpositionState.ProductCode = ImpositionState.TemplateName
                 End If

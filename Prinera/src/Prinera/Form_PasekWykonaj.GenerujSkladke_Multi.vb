@@ -758,9 +758,9 @@ Partial Public Class Form_PasekWykonaj
                     If Oczyscic_flage = True Then
                         If SettingsExporter.IsMergeEnabled Then SettingsExporter.DecorateWithSecondaryArea(ImpositionState.SourcePage)
                         MyDocumentMergeStrona.Pages.Add(ImpositionState.SourcePage)
-                        ' When FilmowanieStron returns False the form is closed, but Me.Close does
-                        ' not leave this method, so the loop carries on.
-                        If SettingsExporter.SaveDocument(MyDocumentMergeStrona, ImpositionState.OutputDirectory, Form_Glowna.ChB_Optymalizacja.Value) = False Then Me.Close()
+                        ' When SaveDocument returns False the form is closed and the method ends,
+                        ' so no later pass or row is built.
+                        If SettingsExporter.SaveDocument(MyDocumentMergeStrona, ImpositionState.OutputDirectory, Form_Glowna.ChB_Optymalizacja.Value) = False Then Me.Close() : Exit Sub
                     End If
                     ' With collation the page is also appended to MyDocumentMerge, which spans all
                     ' rows and is not written here.
@@ -790,7 +790,7 @@ Partial Public Class Form_PasekWykonaj
                                 MyDocumentMergeArkusz.Pages.Add(ImpositionState.SourcePage)
                             End If
                             If CStr(Form_Glowna.DataGridView_Skladka_M.Item(Rodzaj_papieru_M, StripDrawer.SignatureRowIndex).Value) = My.Resources.ResourceStrings.txtStrParz Then
-                                If SettingsExporter.SaveDocument(MyDocumentMergeArkusz, ImpositionState.TemplateName, Form_Glowna.ChB_Optymalizacja.Value) = False Then Me.Close()
+                                If SettingsExporter.SaveDocument(MyDocumentMergeArkusz, ImpositionState.TemplateName, Form_Glowna.ChB_Optymalizacja.Value) = False Then Me.Close() : Exit Sub
                                 ImpositionState.ProductCode = ImpositionState.TemplateName
                             End If
                         End If
@@ -808,7 +808,7 @@ Partial Public Class Form_PasekWykonaj
                                 MyDocumentMergeArkusz.Pages.Add(ImpositionState.SourcePage)
                             End If
                             If aktualna = 2 Then
-                                If SettingsExporter.SaveDocument(MyDocumentMergeArkusz, ImpositionState.TemplateName, Form_Glowna.ChB_Optymalizacja.Value) = False Then Me.Close()
+                                If SettingsExporter.SaveDocument(MyDocumentMergeArkusz, ImpositionState.TemplateName, Form_Glowna.ChB_Optymalizacja.Value) = False Then Me.Close() : Exit Sub
                                 ImpositionState.ProductCode = ImpositionState.TemplateName
                             End If
                         End If
@@ -817,7 +817,7 @@ Partial Public Class Form_PasekWykonaj
                             MyDocumentMergeArkusz = New MergeDocument
                             If SettingsExporter.IsMergeEnabled Then SettingsExporter.DecorateWithSecondaryArea(ImpositionState.SourcePage)
                             MyDocumentMergeArkusz.Pages.Add(ImpositionState.SourcePage)
-                            If SettingsExporter.SaveDocument(MyDocumentMergeArkusz, ImpositionState.OutputDirectory, Form_Glowna.ChB_Optymalizacja.Value) = False Then Me.Close()
+                            If SettingsExporter.SaveDocument(MyDocumentMergeArkusz, ImpositionState.OutputDirectory, Form_Glowna.ChB_Optymalizacja.Value) = False Then Me.Close() : Exit Sub
                         End If
                     End If
                 Next 'strona parzysta lub nieparzysta

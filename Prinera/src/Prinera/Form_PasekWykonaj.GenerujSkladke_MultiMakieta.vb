@@ -841,9 +841,9 @@ Partial Public Class Form_PasekWykonaj
                         If SettingsExporter.IsMergeEnabled = True Then SettingsExporter.DecorateWithSecondaryArea(ImpositionState.SourcePage)
 
                         MyDocumentMergeStrona.Pages.Add(ImpositionState.SourcePage)
-                        ' Me.Close is not followed by Exit Sub, so the loop goes on with the next
-                        ' pass after a failed write.
-                        If SettingsExporter.SaveDocument(MyDocumentMergeStrona, ImpositionState.OutputDirectory, Form_Glowna.ChB_Optymalizacja.Value) = False Then Me.Close()
+                        ' After a failed write the form is closed and the method ends, so no later
+                        ' pass or row is built.
+                        If SettingsExporter.SaveDocument(MyDocumentMergeStrona, ImpositionState.OutputDirectory, Form_Glowna.ChB_Optymalizacja.Value) = False Then Me.Close() : Exit Sub
                     End If
 
                     ' The collated document only receives pages when RecentCount is above 1.
@@ -883,6 +883,7 @@ Partial Public Class Form_PasekWykonaj
                             If CStr(Form_Glowna.DataGridView_Skladka_M.Item(Rodzaj_papieru_M, _signatureRowIndex).Value) = "P" Then
                                 If SettingsExporter.SaveDocument(MyDocumentMergeArkusz, ImpositionState.TemplateName, False) = False Then
                                     Me.Close()
+                                    Exit Sub
                                 End If
                                 ImpositionState.ProductCode = ImpositionState.TemplateName
                             End If
@@ -915,6 +916,7 @@ Partial Public Class Form_PasekWykonaj
                             If aktualna = 2 Then
                                 If SettingsExporter.SaveDocument(MyDocumentMergeArkusz, ImpositionState.TemplateName, False) = False Then
                                     Me.Close()
+                                    Exit Sub
                                 End If
 
                                 ImpositionState.ProductCode = ImpositionState.TemplateName
@@ -930,7 +932,7 @@ Partial Public Class Form_PasekWykonaj
 
                             MyDocumentMergeArkusz.Pages.Add(ImpositionState.SourcePage)
 
-                            If SettingsExporter.SaveDocument(MyDocumentMergeArkusz, ImpositionState.OutputDirectory, False) = False Then Me.Close()
+                            If SettingsExporter.SaveDocument(MyDocumentMergeArkusz, ImpositionState.OutputDirectory, False) = False Then Me.Close() : Exit Sub
 
 
                         End If

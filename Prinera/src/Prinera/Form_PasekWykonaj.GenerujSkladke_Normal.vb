@@ -684,7 +684,8 @@ Partial Public Class Form_PasekWykonaj
                 End If
             End If
 
-            ' Saving returns False on failure. In that case the form is closed.
+            ' Saving returns False on failure. In that case the form is closed and the side loop is
+            ' left; the margins are restored after it.
             If czyGenerowacPlikStrona = True Then
 
                 If SettingsExporter.IsMergeEnabled Then SettingsExporter.DecorateWithSecondaryArea(ImpositionState.SourcePage)
@@ -694,6 +695,7 @@ Partial Public Class Form_PasekWykonaj
                 If Not SettingsExporter.SaveDocument(MyDocumentMergeStrona, ImpositionState.OutputDirectory, Form_Glowna.ChB_Optymalizacja.Value) Then
 
                     Me.Close()
+                    Exit For
 
                 End If
 
@@ -742,6 +744,7 @@ Partial Public Class Form_PasekWykonaj
                         If Not SettingsExporter.SaveDocument(MyDocumentMergeArkusz, ImpositionState.TemplateName, Form_Glowna.ChB_Optymalizacja.Value) Then
 
                             Me.Close()
+                            Exit For
 
                         End If
 
