@@ -35,6 +35,8 @@ Partial Public Class Form_PasekWykonaj
 
         Dim NULLWIERSZ1 As Integer = 0
         Dim NULLWIERSZ2 As Integer = 0
+        ' The even row that may complete the duplex document of the odd row processed last.
+        Dim wiersz_parzysty As Integer = -1
         ' ReDim without Preserve clears both tables and sizes them to the current mode and column
         ' count.
         ReDim LayoutCalculator.HalfLayoutA(LayoutCalculator.CurrentMode, LayoutCalculator.ColumnCount)
@@ -772,20 +774,22 @@ Partial Public Class Form_PasekWykonaj
                         GenerujPreviewJPG(ImpositionState.OutputDirectory, szablon_ndx)
                     End If
                     ' Duplex: an odd row starts a new two-sided document, and the following even
-                    ' row completes it and writes it under TemplateName, so an odd row must come
-                    ' right before its even row. A combined row does the same over its two passes
-                    ' when the add-even option is on; otherwise it is written alone as a one-page
-                    ' document.
+                    ' row completes it and writes it under TemplateName. An even row whose odd row
+                    ' was not processed right before it starts a document of its own. A combined
+                    ' row does the same over its two passes when the add-even option is on;
+                    ' otherwise it is written alone as a one-page document.
                     If SettingsExporter.IsDuplexPrint = True And SettingsExporter.RecentCount > 1 Then
                         If CStr(Form_Glowna.DataGridView_Skladka_M.Item(Rodzaj_papieru_M, StripDrawer.SignatureRowIndex).Value) <> My.Resources.ResourceStrings.txtStrNiepParz Then
                             If CStr(Form_Glowna.DataGridView_Skladka_M.Item(Rodzaj_papieru_M, StripDrawer.SignatureRowIndex).Value) = My.Resources.ResourceStrings.txtStrNiep Then
                                 MyDocumentMergeArkusz = New MergeDocument
+                                wiersz_parzysty = StripDrawer.SignatureRowIndex + 1
                             End If
                             If CStr(Form_Glowna.DataGridView_Skladka_M.Item(Rodzaj_papieru_M, StripDrawer.SignatureRowIndex).Value) = My.Resources.ResourceStrings.txtStrNiep Then
                                 If SettingsExporter.IsMergeEnabled Then SettingsExporter.DecorateWithSecondaryArea(ImpositionState.SourcePage)
                                 MyDocumentMergeArkusz.Pages.Add(ImpositionState.SourcePage)
                             End If
                             If CStr(Form_Glowna.DataGridView_Skladka_M.Item(Rodzaj_papieru_M, StripDrawer.SignatureRowIndex).Value) = My.Resources.ResourceStrings.txtStrParz Then
+                                If wiersz_parzysty <> StripDrawer.SignatureRowIndex Then MyDocumentMergeArkusz = New MergeDocument
                                 If SettingsExporter.IsMergeEnabled Then SettingsExporter.DecorateWithSecondaryArea(ImpositionState.SourcePage)
                                 MyDocumentMergeArkusz.Pages.Add(ImpositionState.SourcePage)
                             End If

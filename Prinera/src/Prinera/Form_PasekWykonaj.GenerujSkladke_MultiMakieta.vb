@@ -43,6 +43,8 @@ Partial Public Class Form_PasekWykonaj
 
         Dim licznik As Integer = 0
         Dim licznikStron As Integer = 0
+        ' The even row that may complete the duplex document of the odd row processed last.
+        Dim wiersz_parzysty As Integer = -1
 
         licznik = 0
         ' An empty grid gives -1 here, and the loop does not run.
@@ -864,6 +866,7 @@ Partial Public Class Form_PasekWykonaj
 
                             If CStr(Form_Glowna.DataGridView_Skladka_M.Item(Rodzaj_papieru_M, _signatureRowIndex).Value) = "N" Then
                                 MyDocumentMergeArkusz = New MergeDocument()
+                                wiersz_parzysty = _signatureRowIndex + 1
                             End If
 
                             If CStr(Form_Glowna.DataGridView_Skladka_M.Item(Rodzaj_papieru_M, _signatureRowIndex).Value) = "N" Then
@@ -874,6 +877,7 @@ Partial Public Class Form_PasekWykonaj
                                 MyDocumentMergeArkusz.Pages.Add(ImpositionState.SourcePage)
                             End If
                             If CStr(Form_Glowna.DataGridView_Skladka_M.Item(Rodzaj_papieru_M, _signatureRowIndex).Value) = "P" Then
+                                If wiersz_parzysty <> _signatureRowIndex Then MyDocumentMergeArkusz = New MergeDocument()
                                 If SettingsExporter.IsMergeEnabled = True Then
                                     SettingsExporter.DecorateWithSecondaryArea(ImpositionState.SourcePage)
                                 End If
