@@ -35,6 +35,8 @@ Partial Public Class Form_PasekWykonaj
 
         Dim NULLWIERSZ1 As Integer = 0
         Dim NULLWIERSZ2 As Integer = 0
+        ' The even row that may complete the duplex document of the odd row processed last.
+        Dim wiersz_parzysty As Integer = -1
         ' ReDim without Preserve clears both tables and sizes them to the current mode and column
         ' count.
         ReDim LayoutCalculator.HalfLayoutA(LayoutCalculator.CurrentMode, LayoutCalculator.ColumnCount)
@@ -758,9 +760,9 @@ Partial Public Class Form_PasekWykonaj
                     If Oczyscic_flage = True Then
                         If SettingsExporter.IsMergeEnabled Then SettingsExporter.DecorateWithSecondaryArea(ImpositionState.SourcePage)
                         MyDocumentMergeStrona.Pages.Add(ImpositionState.SourcePage)
-                        ' When FilmowanieStron returns False the form is closed, but Me.Close does
-                        ' not leave this method, so the loop carries on.
-                        If SettingsExporter.SaveDocument(MyDocumentMergeStrona, ImpositionState.OutputDirectory, Form_Glowna.ChB_Optymalizacja.Value) = False Then Me.Close()
+                        ' When SaveDocument returns False the form is closed and the method ends,
+                        ' so no later pass or row is built.
+                        If SettingsExporter.SaveDocument(MyDocumentMergeStrona, ImpositionState.OutputDirectory, Form_Glowna.ChB_Optymalizacja.Value) = False Then Me.Close() : Exit Sub
                     End If
                     ' With collation the page is also appended to MyDocumentMerge, which spans all
                     ' rows and is not written here.
@@ -772,25 +774,27 @@ Partial Public Class Form_PasekWykonaj
                         GenerujPreviewJPG(ImpositionState.OutputDirectory, szablon_ndx)
                     End If
                     ' Duplex: an odd row starts a new two-sided document, and the following even
-                    ' row completes it and writes it under TemplateName, so an odd row must come
-                    ' right before its even row. A combined row does the same over its two passes
-                    ' when the add-even option is on; otherwise it is written alone as a one-page
-                    ' document.
+                    ' row completes it and writes it under TemplateName. An even row whose odd row
+                    ' was not processed right before it starts a document of its own. A combined
+                    ' row does the same over its two passes when the add-even option is on;
+                    ' otherwise it is written alone as a one-page document.
                     If SettingsExporter.IsDuplexPrint = True And SettingsExporter.RecentCount > 1 Then
                         If CStr(Form_Glowna.DataGridView_Skladka_M.Item(Rodzaj_papieru_M, StripDrawer.SignatureRowIndex).Value) <> My.Resources.ResourceStrings.txtStrNiepParz Then
                             If CStr(Form_Glowna.DataGridView_Skladka_M.Item(Rodzaj_papieru_M, StripDrawer.SignatureRowIndex).Value) = My.Resources.ResourceStrings.txtStrNiep Then
                                 MyDocumentMergeArkusz = New MergeDocument
+                                wiersz_parzysty = StripDrawer.SignatureRowIndex + 1
                             End If
                             If CStr(Form_Glowna.DataGridView_Skladka_M.Item(Rodzaj_papieru_M, StripDrawer.SignatureRowIndex).Value) = My.Resources.ResourceStrings.txtStrNiep Then
                                 If SettingsExporter.IsMergeEnabled Then SettingsExporter.DecorateWithSecondaryArea(ImpositionState.SourcePage)
                                 MyDocumentMergeArkusz.Pages.Add(ImpositionState.SourcePage)
                             End If
                             If CStr(Form_Glowna.DataGridView_Skladka_M.Item(Rodzaj_papieru_M, StripDrawer.SignatureRowIndex).Value) = My.Resources.ResourceStrings.txtStrParz Then
+                                If wiersz_parzysty <> StripDrawer.SignatureRowIndex Then MyDocumentMergeArkusz = New MergeDocument
                                 If SettingsExporter.IsMergeEnabled Then SettingsExporter.DecorateWithSecondaryArea(ImpositionState.SourcePage)
                                 MyDocumentMergeArkusz.Pages.Add(ImpositionState.SourcePage)
                             End If
                             If CStr(Form_Glowna.DataGridView_Skladka_M.Item(Rodzaj_papieru_M, StripDrawer.SignatureRowIndex).Value) = My.Resources.ResourceStrings.txtStrParz Then
-                                If SettingsExporter.SaveDocument(MyDocumentMergeArkusz, ImpositionState.TemplateName, Form_Glowna.ChB_Optymalizacja.Value) = False Then Me.Close()
+                                If SettingsExporter.SaveDocument(MyDocumentMergeArkusz, ImpositionState.TemplateName, Form_Glowna.ChB_Optymalizacja.Value) = False Then Me.Close() : Exit Sub
                                 ImpositionState.ProductCode = ImpositionState.TemplateName
                             End If
                         End If
@@ -808,7 +812,7 @@ Partial Public Class Form_PasekWykonaj
                                 MyDocumentMergeArkusz.Pages.Add(ImpositionState.SourcePage)
                             End If
                             If aktualna = 2 Then
-                                If SettingsExporter.SaveDocument(MyDocumentMergeArkusz, ImpositionState.TemplateName, Form_Glowna.ChB_Optymalizacja.Value) = False Then Me.Close()
+                                If SettingsExporter.SaveDocument(MyDocumentMergeArkusz, ImpositionState.TemplateName, Form_Glowna.ChB_Optymalizacja.Value) = False Then Me.Close() : Exit Sub
                                 ImpositionState.ProductCode = ImpositionState.TemplateName
                             End If
                         End If
@@ -817,7 +821,7 @@ Partial Public Class Form_PasekWykonaj
                             MyDocumentMergeArkusz = New MergeDocument
                             If SettingsExporter.IsMergeEnabled Then SettingsExporter.DecorateWithSecondaryArea(ImpositionState.SourcePage)
                             MyDocumentMergeArkusz.Pages.Add(ImpositionState.SourcePage)
-                            If SettingsExporter.SaveDocument(MyDocumentMergeArkusz, ImpositionState.OutputDirectory, Form_Glowna.ChB_Optymalizacja.Value) = False Then Me.Close()
+                            If SettingsExporter.SaveDocument(MyDocumentMergeArkusz, ImpositionState.OutputDirectory, Form_Glowna.ChB_Optymalizacja.Value) = False Then Me.Close() : Exit Sub
                         End If
                     End If
                 Next 'strona parzysta lub nieparzysta

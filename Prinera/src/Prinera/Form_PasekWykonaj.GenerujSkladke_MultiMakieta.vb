@@ -43,6 +43,8 @@ Partial Public Class Form_PasekWykonaj
 
         Dim licznik As Integer = 0
         Dim licznikStron As Integer = 0
+        ' The even row that may complete the duplex document of the odd row processed last.
+        Dim wiersz_parzysty As Integer = -1
 
         licznik = 0
         ' An empty grid gives -1 here, and the loop does not run.
@@ -841,9 +843,9 @@ Partial Public Class Form_PasekWykonaj
                         If SettingsExporter.IsMergeEnabled = True Then SettingsExporter.DecorateWithSecondaryArea(ImpositionState.SourcePage)
 
                         MyDocumentMergeStrona.Pages.Add(ImpositionState.SourcePage)
-                        ' Me.Close is not followed by Exit Sub, so the loop goes on with the next
-                        ' pass after a failed write.
-                        If SettingsExporter.SaveDocument(MyDocumentMergeStrona, ImpositionState.OutputDirectory, Form_Glowna.ChB_Optymalizacja.Value) = False Then Me.Close()
+                        ' After a failed write the form is closed and the method ends, so no later
+                        ' pass or row is built.
+                        If SettingsExporter.SaveDocument(MyDocumentMergeStrona, ImpositionState.OutputDirectory, Form_Glowna.ChB_Optymalizacja.Value) = False Then Me.Close() : Exit Sub
                     End If
 
                     ' The collated document only receives pages when RecentCount is above 1.
@@ -864,6 +866,7 @@ Partial Public Class Form_PasekWykonaj
 
                             If CStr(Form_Glowna.DataGridView_Skladka_M.Item(Rodzaj_papieru_M, _signatureRowIndex).Value) = "N" Then
                                 MyDocumentMergeArkusz = New MergeDocument()
+                                wiersz_parzysty = _signatureRowIndex + 1
                             End If
 
                             If CStr(Form_Glowna.DataGridView_Skladka_M.Item(Rodzaj_papieru_M, _signatureRowIndex).Value) = "N" Then
@@ -874,6 +877,7 @@ Partial Public Class Form_PasekWykonaj
                                 MyDocumentMergeArkusz.Pages.Add(ImpositionState.SourcePage)
                             End If
                             If CStr(Form_Glowna.DataGridView_Skladka_M.Item(Rodzaj_papieru_M, _signatureRowIndex).Value) = "P" Then
+                                If wiersz_parzysty <> _signatureRowIndex Then MyDocumentMergeArkusz = New MergeDocument()
                                 If SettingsExporter.IsMergeEnabled = True Then
                                     SettingsExporter.DecorateWithSecondaryArea(ImpositionState.SourcePage)
                                 End If
@@ -883,6 +887,7 @@ Partial Public Class Form_PasekWykonaj
                             If CStr(Form_Glowna.DataGridView_Skladka_M.Item(Rodzaj_papieru_M, _signatureRowIndex).Value) = "P" Then
                                 If SettingsExporter.SaveDocument(MyDocumentMergeArkusz, ImpositionState.TemplateName, False) = False Then
                                     Me.Close()
+                                    Exit Sub
                                 End If
                                 ImpositionState.ProductCode = ImpositionState.TemplateName
                             End If
@@ -915,6 +920,7 @@ Partial Public Class Form_PasekWykonaj
                             If aktualna = 2 Then
                                 If SettingsExporter.SaveDocument(MyDocumentMergeArkusz, ImpositionState.TemplateName, False) = False Then
                                     Me.Close()
+                                    Exit Sub
                                 End If
 
                                 ImpositionState.ProductCode = ImpositionState.TemplateName
@@ -930,7 +936,7 @@ Partial Public Class Form_PasekWykonaj
 
                             MyDocumentMergeArkusz.Pages.Add(ImpositionState.SourcePage)
 
-                            If SettingsExporter.SaveDocument(MyDocumentMergeArkusz, ImpositionState.OutputDirectory, False) = False Then Me.Close()
+                            If SettingsExporter.SaveDocument(MyDocumentMergeArkusz, ImpositionState.OutputDirectory, False) = False Then Me.Close() : Exit Sub
 
 
                         End If
