@@ -41,13 +41,17 @@ Partial Module SettingsExporter
         Loop
 
         If blNoEndOfFile = True Then
-            ' After the rewrite the file is reopened from its start, so the count comes from its
-            ' first line. An empty file leaves every control unchanged.
+            ' After the rewrite the file is reopened and scanned for the marker again, so the
+            ' count comes from the line after it. An empty file leaves every control unchanged.
             f = New StreamReader(d)
             If f.EndOfStream = True Then
                 f.Close()
                 Exit Sub
             End If
+            inLine = ""
+            Do Until inLine = StringTable.StringTable.LookupString(148274) OrElse f.EndOfStream
+                inLine = f.ReadLine
+            Loop
         End If
 
 
