@@ -337,4 +337,34 @@ Public Class MainWindowTests
         Assert.Equal({Nothing, "Landscape", "Landscape", "Landscape"}, orientations)
     End Sub
 
+    ' The margin limits of a MULTI sheet of two pages whose page is stored turned by 180 degrees:
+    ' the top limit takes that page's bottom margin, not its top one.
+    <Fact>
+    Public Sub MarginLimitsReadTheStoredPageRotation()
+        Dim g = Global.My.Forms.Form_Glowna
+        Dim buttons = {g.ButtonX_2, g.ButtonX_4, g.ButtonX_8, g.ButtonX_12, g.ButtonX_16}
+        Dim oldChecked = buttons.Select(Function(b) b.Checked).ToArray()
+        Dim oldGrid = Imposition.LayoutCalculator.HalfLayoutA
+        Dim oldMode = Imposition.LayoutCalculator.CurrentMode
+        Dim oldColumns = Imposition.LayoutCalculator.ColumnCount
+        SettingsExport.SettingsExporter.IsLoading = True
+        Try
+            For Each b In buttons : b.Checked = b Is g.ButtonX_2 : Next
+            g.NUD_Sg_m.Value = 5
+            g.NUD_Sd_m.Value = 2
+            Imposition.LayoutCalculator.CurrentMode = 1
+            Imposition.LayoutCalculator.ColumnCount = 1
+            ReDim Imposition.LayoutCalculator.HalfLayoutA(1, 1)
+            Imposition.LayoutCalculator.HalfLayoutA(1, 1) = 180
+            SettingsExport.SettingsExporter.Wczytaj_Marginesy_Draw()
+        Finally
+            For i = 0 To buttons.Length - 1 : buttons(i).Checked = oldChecked(i) : Next
+            Imposition.LayoutCalculator.HalfLayoutA = oldGrid
+            Imposition.LayoutCalculator.CurrentMode = oldMode
+            Imposition.LayoutCalculator.ColumnCount = oldColumns
+            SettingsExport.SettingsExporter.IsLoading = False
+        End Try
+        Assert.Equal(2.0F, SettingsExport.SettingsExporter.MinTopLimit)
+    End Sub
+
 End Class

@@ -2,12 +2,12 @@ Namespace SettingsExport
 Partial Module SettingsExporter
 
     ''' <summary>
-    ''' The array is re-created without Preserve, so every cell starts at 0 and earlier contents are
-    ''' gone. It spans rows 0 to CurrentMode and columns 0 to ColumnCount, so both counts chosen
+    ''' The array is re-created with Preserve, so the page rotations already stored in it are
+    ''' kept. It spans rows 0 to CurrentMode and columns 0 to ColumnCount, so both counts chosen
     ''' below must stay within those bounds.
     ''' </summary>
     Sub Wczytaj_Marginesy_Draw()
-        ReDim Imposition.LayoutCalculator.HalfLayoutA(0 To Imposition.LayoutCalculator.CurrentMode, 0 To Imposition.LayoutCalculator.ColumnCount)
+        ReDim Preserve Imposition.LayoutCalculator.HalfLayoutA(0 To Imposition.LayoutCalculator.CurrentMode, 0 To Imposition.LayoutCalculator.ColumnCount)
         ' 1000 is a sentinel larger than any expected margin, so the first matching setting always
         ' replaces it. If no layout button is checked, both counts stay 0, the loops never run,
         ' and all four limits come back as 1000.
