@@ -27,9 +27,9 @@ Partial Module SettingsExporter
             ReDim ImpositionState.TemplateNamesF(0)
             ReDim ImpositionState.TemplateEnabledFlags(0)
 
-            ' The arrays are 1-based: slot 0 stays unused and slot N belongs to the N-th file. A
-            ' file whose conversion returns "" leaves its slot as Nothing, because ind still
-            ' advances.
+            ' The arrays are 1-based: slot 0 stays unused and slot N belongs to the N-th listed
+            ' file. A file whose conversion returns "" is not listed and takes no slot, because
+            ' ind advances only for a listed file.
             ReDim ImpositionState.TemplateNamesE(Pliki.Length)
             ReDim ImpositionState.TemplateWidthList(Pliki.Length)
             ReDim ImpositionState.TemplateHeightList(Pliki.Length)
@@ -78,8 +78,8 @@ Partial Module SettingsExporter
                     tmp = myFileInfo.Name & " " & CStr(Math.Round(CSng(CDbl(ImpositionState.TemplateWidthList(ind)) * ScaleFactor), 1)) & " " & CStr(Math.Round(CSng(CDbl(ImpositionState.TemplateHeightList(ind)) * ScaleFactor), 1))
                     Form_Glowna.CB_template_I.Items.Add(tmp)
                     Form_Glowna.CB_template_I.SelectedIndex = 0
+                    ind += 1
                 End If
-                ind += 1
             Next
         End If
 
@@ -128,8 +128,8 @@ Partial Module SettingsExporter
                     tmp7 = myFileInfo3.Name & " " & CStr(Math.Round(CSng(CDbl(ImpositionState.TemplateLabelsB(ind3)) * ScaleFactor), 1)) & " " & CStr(Math.Round(CSng(CDbl(ImpositionState.TemplateLabelsC(ind3)) * ScaleFactor), 1))
                     Form_Glowna.CB_template_cyfra.Items.Add(tmp7)
                     CType(Form_Glowna.CB_template_cyfra, System.Windows.Forms.ComboBox).SelectedIndex = 0
+                    ind3 += 1
                 End If
-                ind3 += 1
             Next
 
             Form_Glowna.Label_nazwa.Text = ""
@@ -169,8 +169,8 @@ Partial Module SettingsExporter
                     ImpositionState.TemplateNamesB(ind) = CStr(CurrentPage.CropBox.Width)
                     ImpositionState.TemplateNamesC(ind) = CStr(CurrentPage.CropBox.Height)
                     ImpositionState.TemplateNamesD(ind) = ImpositionState.ActivePageSizeName
+                    ind += 1
                 End If
-                ind += 1
             Next
 
             If Znaczniki_Paski.ListBox1.Items.Count > 0 Then
