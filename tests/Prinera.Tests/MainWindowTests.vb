@@ -367,4 +367,29 @@ Public Class MainWindowTests
         Assert.Equal(2.0F, SettingsExport.SettingsExporter.MinTopLimit)
     End Sub
 
+    ' The template files of the settings folder checked as startup checks them, before any preview
+    ' file was read: a second template of a plain page size is taken.
+    <Fact>
+    Public Sub SecondTemplateIsCheckedByTheSizeOfItsOwnPage()
+        SettingsExport.SettingsExporter.BasePath = dir & Path.DirectorySeparatorChar
+        Using doc As New PdfSharp.Pdf.PdfDocument()
+            doc.AddPage()
+            doc.Save(Path.Combine(dir, "t1Z.pdf"))
+        End Using
+        Dim oldWidth = App.Geometry.ImpositionState.PaperWidthDelta
+        App.Geometry.ImpositionState.PaperWidthDelta = 0
+        Dim taken As Boolean
+        Try
+            Using New ModalAnswerer()
+                SettingsExport.SettingsExporter.ValidatePdfFiles()
+            End Using
+            taken = App.Geometry.ImpositionState.IsCutBeforeFold
+        Finally
+            App.Geometry.ImpositionState.PaperWidthDelta = oldWidth
+            App.Geometry.ImpositionState.IsCutBeforeFold = False
+            App.Geometry.ImpositionState.BackPageContents = Nothing
+        End Try
+        Assert.True(taken)
+    End Sub
+
 End Class

@@ -40,14 +40,14 @@ Partial Module SettingsExporter
                 ' example, gives about 595 and 842 points.
                 ImpositionState.ContentOffsetY = BG.Dimensions.Width
                 ImpositionState.BleedBottomOffset = BG.Dimensions.Height
-                ' If either PaperWidthDelta or ContentOffsetX is not positive, the routine warns
-                ' that the size cannot be set, clears the flag and stops.
-                If ImpositionState.PaperWidthDelta <= 0 Or ImpositionState.ContentOffsetX <= 0 Then
+                ' If either size just read is not positive, the routine warns that the size cannot
+                ' be set, clears the flag and stops.
+                If ImpositionState.ContentOffsetY <= 0 Or ImpositionState.BleedBottomOffset <= 0 Then
                     ShowMessageDialog(My.Resources.ResourceStrings.txtPlik & " """ & BasePath & """" & " " & My.Resources.ResourceStrings.txt_Nie_mozna_ustalic_rozmiaru1, My.Resources.ResourceStrings.txtOstrzezenie, , "", "", "!"c, False)
                     ImpositionState.IsSingleSided = False
                     Exit Sub
                 Else
-                    If ImpositionState.PaperWidthDelta > 0 And ImpositionState.ContentOffsetX > 0 Then
+                    If ImpositionState.ContentOffsetY > 0 And ImpositionState.BleedBottomOffset > 0 Then
                         ImpositionState.IsSingleSided = True
                     Else
                         ImpositionState.IsSingleSided = False
@@ -98,12 +98,12 @@ Partial Module SettingsExporter
                 Dim BGWew As ceTe.DynamicPDF.Page = New ceTe.DynamicPDF.Merger.ImportedPage(BasePath & "\t1Z.pdf", 1)
                 ImpositionState.SpacingHorizontal = BGWew.Dimensions.Width
                 ImpositionState.BleedLeftOffset = BGWew.Dimensions.Height
-                If ImpositionState.PaperWidthDelta <= 0 Or ImpositionState.ContentOffsetX <= 0 Then
+                If ImpositionState.SpacingHorizontal <= 0 Or ImpositionState.BleedLeftOffset <= 0 Then
                     ShowMessageDialog(My.Resources.ResourceStrings.txtPlik & " """ & BasePath & """" & " " & My.Resources.ResourceStrings.txt_Nie_mozna_ustalic_rozmiaru1, My.Resources.ResourceStrings.txtOstrzezenie, , "", "", "!"c, False)
                     ImpositionState.IsCutBeforeFold = False
                     Exit Sub
                 Else
-                    If ImpositionState.PaperWidthDelta > 0 And ImpositionState.ContentOffsetX > 0 Then
+                    If ImpositionState.SpacingHorizontal > 0 And ImpositionState.BleedLeftOffset > 0 Then
                         ImpositionState.IsCutBeforeFold = True
                     Else
                         ImpositionState.IsCutBeforeFold = False
@@ -149,12 +149,12 @@ Partial Module SettingsExporter
                 Dim BGWew2 As ceTe.DynamicPDF.Page = New ceTe.DynamicPDF.Merger.ImportedPage(BasePath & "\t2Z.pdf", 1)
                 ImpositionState.SpacingVertical = BGWew2.Dimensions.Width
                 ImpositionState.BleedRightOffset = BGWew2.Dimensions.Height
-                If ImpositionState.PaperWidthDelta <= 0 Or ImpositionState.ContentOffsetX <= 0 Then
+                If ImpositionState.SpacingVertical <= 0 Or ImpositionState.BleedRightOffset <= 0 Then
                     ShowMessageDialog(My.Resources.ResourceStrings.txtPlik & " """ & BasePath & """" & " " & My.Resources.ResourceStrings.txt_Nie_mozna_ustalic_rozmiaru1, My.Resources.ResourceStrings.txtOstrzezenie, , "", "", "!"c, False)
                     ImpositionState.IsRegistrationShown = False
                     Exit Sub
                 Else
-                    If ImpositionState.PaperWidthDelta > 0 And ImpositionState.ContentOffsetX > 0 Then
+                    If ImpositionState.SpacingVertical > 0 And ImpositionState.BleedRightOffset > 0 Then
                         ImpositionState.IsRegistrationShown = True
                     Else
                         ImpositionState.IsRegistrationShown = False
@@ -199,12 +199,12 @@ Partial Module SettingsExporter
                 Dim BGWew3 As ceTe.DynamicPDF.Page = New ceTe.DynamicPDF.Merger.ImportedPage(BasePath & "\t3Z.pdf", 1)
                 ImpositionState.BleedTopOffset = BGWew3.Dimensions.Width
                 ImpositionState.PlateCropOffset = BGWew3.Dimensions.Height
-                If ImpositionState.PaperWidthDelta <= 0 Or ImpositionState.ContentOffsetX <= 0 Then
+                If ImpositionState.BleedTopOffset <= 0 Or ImpositionState.PlateCropOffset <= 0 Then
                     ShowMessageDialog(My.Resources.ResourceStrings.txtPlik & " """ & BasePath & """" & " " & My.Resources.ResourceStrings.txt_Nie_mozna_ustalic_rozmiaru1, My.Resources.ResourceStrings.txtOstrzezenie, , "", "", "!"c, False)
                     ImpositionState.IsCropShown = False
                     Exit Sub
                 Else
-                    If ImpositionState.PaperWidthDelta > 0 And ImpositionState.ContentOffsetX > 0 Then
+                    If ImpositionState.BleedTopOffset > 0 And ImpositionState.PlateCropOffset > 0 Then
                         ImpositionState.IsCropShown = True
                     Else
                         ImpositionState.IsCropShown = False
