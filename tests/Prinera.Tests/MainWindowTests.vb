@@ -392,4 +392,24 @@ Public Class MainWindowTests
         Assert.True(taken)
     End Sub
 
+    ' The settings folder's template folder holding a file that fails conversion beside three
+    ' templates: each listed template is stored under its own file.
+    <Fact>
+    Public Sub ListedTemplatesKeepTheirOwnFilesWhenOneFails()
+        SettingsExport.SettingsExporter.BasePath = dir & Path.DirectorySeparatorChar
+        Directory.CreateDirectory(Path.Combine(dir, "Tpl"))
+        File.WriteAllText(Path.Combine(dir, "Tpl", "broken.txt"), "x")
+        For Each n In {"a", "b", "c"}
+            MakeImage(Path.Combine("Tpl", n & ".png"), 300, 200, Imaging.ImageFormat.Png)
+        Next
+        Using New ModalAnswerer()
+            SettingsExport.SettingsExporter.LoadTemplates()
+        End Using
+        Dim items = Global.My.Forms.Form_Glowna.CB_template_I.Items.Cast(Of Object)().Select(Function(item) CStr(item).Split(" "c)(0)).ToArray()
+        Assert.Equal(3, items.Length)
+        For i = 0 To items.Length - 1
+            Assert.EndsWith(items(i), App.Geometry.ImpositionState.TemplateNamesE(i + 1))
+        Next
+    End Sub
+
 End Class
