@@ -360,4 +360,79 @@ Public Class MainWindowTests
         Assert.Equal({40, 38, 36}, Imposition.LayoutCalculator.ReversePositions.Skip(1).Take(3))
     End Sub
 
+    ' The margin limits of a MULTI sheet of two pages whose page is stored turned by 180 degrees:
+    ' the top limit takes that page's bottom margin, not its top one.
+    <Fact>
+    Public Sub MarginLimitsReadTheStoredPageRotation()
+        Dim g = Global.My.Forms.Form_Glowna
+        Dim buttons = {g.ButtonX_2, g.ButtonX_4, g.ButtonX_8, g.ButtonX_12, g.ButtonX_16}
+        Dim oldChecked = buttons.Select(Function(b) b.Checked).ToArray()
+        Dim oldGrid = Imposition.LayoutCalculator.HalfLayoutA
+        Dim oldMode = Imposition.LayoutCalculator.CurrentMode
+        Dim oldColumns = Imposition.LayoutCalculator.ColumnCount
+        SettingsExport.SettingsExporter.IsLoading = True
+        Try
+            For Each b In buttons : b.Checked = b Is g.ButtonX_2 : Next
+            g.NUD_Sg_m.Value = 5
+            g.NUD_Sd_m.Value = 2
+            Imposition.LayoutCalculator.CurrentMode = 1
+            Imposition.LayoutCalculator.ColumnCount = 1
+            ReDim Imposition.LayoutCalculator.HalfLayoutA(1, 1)
+            Imposition.LayoutCalculator.HalfLayoutA(1, 1) = 180
+            SettingsExport.SettingsExporter.Wczytaj_Marginesy_Draw()
+        Finally
+            For i = 0 To buttons.Length - 1 : buttons(i).Checked = oldChecked(i) : Next
+            Imposition.LayoutCalculator.HalfLayoutA = oldGrid
+            Imposition.LayoutCalculator.CurrentMode = oldMode
+            Imposition.LayoutCalculator.ColumnCount = oldColumns
+            SettingsExport.SettingsExporter.IsLoading = False
+        End Try
+        Assert.Equal(2.0F, SettingsExport.SettingsExporter.MinTopLimit)
+    End Sub
+
+    ' The template files of the settings folder checked as startup checks them, before any preview
+    ' file was read: a second template of a plain page size is taken.
+    <Fact>
+    Public Sub SecondTemplateIsCheckedByTheSizeOfItsOwnPage()
+        SettingsExport.SettingsExporter.BasePath = dir & Path.DirectorySeparatorChar
+        Using doc As New PdfSharp.Pdf.PdfDocument()
+            doc.AddPage()
+            doc.Save(Path.Combine(dir, "t1Z.pdf"))
+        End Using
+        Dim oldWidth = App.Geometry.ImpositionState.PaperWidthDelta
+        App.Geometry.ImpositionState.PaperWidthDelta = 0
+        Dim taken As Boolean
+        Try
+            Using New ModalAnswerer()
+                SettingsExport.SettingsExporter.ValidatePdfFiles()
+            End Using
+            taken = App.Geometry.ImpositionState.IsCutBeforeFold
+        Finally
+            App.Geometry.ImpositionState.PaperWidthDelta = oldWidth
+            App.Geometry.ImpositionState.IsCutBeforeFold = False
+            App.Geometry.ImpositionState.BackPageContents = Nothing
+        End Try
+        Assert.True(taken)
+    End Sub
+
+    ' The settings folder's template folder holding a file that fails conversion beside three
+    ' templates: each listed template is stored under its own file.
+    <Fact>
+    Public Sub ListedTemplatesKeepTheirOwnFilesWhenOneFails()
+        SettingsExport.SettingsExporter.BasePath = dir & Path.DirectorySeparatorChar
+        Directory.CreateDirectory(Path.Combine(dir, "Tpl"))
+        File.WriteAllText(Path.Combine(dir, "Tpl", "broken.txt"), "x")
+        For Each n In {"a", "b", "c"}
+            MakeImage(Path.Combine("Tpl", n & ".png"), 300, 200, Imaging.ImageFormat.Png)
+        Next
+        Using New ModalAnswerer()
+            SettingsExport.SettingsExporter.LoadTemplates()
+        End Using
+        Dim items = Global.My.Forms.Form_Glowna.CB_template_I.Items.Cast(Of Object)().Select(Function(item) CStr(item).Split(" "c)(0)).ToArray()
+        Assert.Equal(3, items.Length)
+        For i = 0 To items.Length - 1
+            Assert.EndsWith(items(i), App.Geometry.ImpositionState.TemplateNamesE(i + 1))
+        Next
+    End Sub
+
 End Class
