@@ -502,4 +502,33 @@ Public Class ToolTests
         Assert.Equal("1 1 1 1 1 1 1 1", lines(3 + 24 - 1))
     End Sub
 
+    ' The renumbered file would overwrite a file the main window lists, so the export is refused:
+    ' the progress window it opened closes again.
+    <Fact>
+    Public Sub RenumeratorClosesItsProgressWindowWhenTheOutputIsRefused()
+        Dim src = MakePdf("rn.pdf", 2)
+        Dim oldBasePath = SettingsExport.SettingsExporter.BasePath
+        Dim oldFonts = SettingsExport.SettingsExporter.FontsFolderPath
+        SettingsExport.SettingsExporter.BasePath = dir & Path.DirectorySeparatorChar
+        SettingsExport.SettingsExporter.FontsFolderPath = dir
+        System.IO.File.Copy("/usr/share/fonts/truetype/dejavu/DejaVuSans.ttf", Path.Combine(dir, "DejaVuSans.ttf"))
+        Dim listed = Global.My.Forms.Form_Glowna.DGW_ListaPlikowI
+        Dim row = listed.Rows.Add()
+        listed(6, row).Value = dir & "\rn_Renumerowane.pdf"
+        Dim f = Global.My.Forms.Dodatkowe_Renumerator
+        f.Show()
+        Application.DoEvents()
+        Try
+            Opened(src)
+            SetField(f, "SourceFilePath", src)
+            f.ButtonX_Wykonaj.PerformClick()
+        Finally
+            f.Close()
+            listed.Rows.RemoveAt(row)
+            SettingsExport.SettingsExporter.BasePath = oldBasePath
+            SettingsExport.SettingsExporter.FontsFolderPath = oldFonts
+        End Try
+        Assert.Empty(Application.OpenForms.OfType(Of Form_PasekWykonajPloterownica)())
+    End Sub
+
 End Class

@@ -162,9 +162,13 @@ Partial Public Class Dodatkowe_Renumerator
             ' Keeps retrying until the output file can be prepared, and leaves if it is reported
             ' locked.
             While App.Geometry.ImpositionState.TryPrepareOutputFile(NazwaPliku_DodatkoweRenumerowanie) = False
-                If App.Geometry.ImpositionState.IsOutputFileLocked = True Then Exit Sub
+                If App.Geometry.ImpositionState.IsOutputFileLocked = True Then Exit While
             End While
-            If App.Geometry.ImpositionState.IsOutputFileLocked = True Then Exit Sub
+            If App.Geometry.ImpositionState.IsOutputFileLocked = True Then
+                My.Forms.Form_PasekWykonajPloterownica.Close()
+                Me.Cursor = Cursors.Default
+                Exit Sub
+            End If
             ' Page numbers run from 1 to the page box maximum. They index PageRectangleEnabled and
             ' LabelEnabledPages directly, so both arrays need at least that many elements plus
             ' index 0.
