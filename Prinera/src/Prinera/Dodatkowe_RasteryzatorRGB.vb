@@ -191,7 +191,7 @@ Public Class Dodatkowe_RasteryzatorRGB
 
     Private Sub ButtonX_Wykonaj_Click(sender As Object, e As EventArgs) Handles ButtonX_Wykonaj.Click
         ' An empty path means no file has been opened, or the last file could not be converted to
-        ' PDF.
+        ' PDF or its first page could not be measured.
         If SciezkaPlikuPDF = "" Then
             SettingsExporter.ShowMessageDialog(My.Resources.ResourceStrings.txtWybierz_plik_do_przetworzenia, My.Resources.ResourceStrings.txtKomunikat, My.Resources.ResourceStrings.txtOK, "", "", "?"c, False)
             Exit Sub
@@ -239,6 +239,7 @@ Public Class Dodatkowe_RasteryzatorRGB
                     myPDF = O2S.Components.PDFRender4NET.PDFFile.Open(SciezkaPlikuPDF)
                 Else
                     IdentyfikatorProjektuPDF = False
+                    SciezkaPlikuPDF = ""
                     Button_Otworz.Text = My.Resources.ResourceStrings.txtOtworz
                 End If
             End If
