@@ -67,4 +67,25 @@ Partial Public Class ToolTests
         Assert.Equal("144,72", Widths(joined))
     End Sub
 
+    ' The folding tool's marks are a spot ink at 10 % (as its scheme set them): the colour dialog
+    ' opens on that ink, and closed as it opened, the button names that ink and tint again.
+    <Fact>
+    Public Sub FoldMarkColourDialogOpensOnTheSpotInkSet()
+        Dim ink As New ceTe.DynamicPDF.SpotColorInk("Pantone 300", New ceTe.DynamicPDF.CmykColor(1, 0.5, 0, 0))
+        App.Geometry.ImpositionState.IsSpotColor = False
+        App.Geometry.ImpositionState.SpotColorName = ""
+        ' The ink as the saved ink list holds it (the colour dialog lists that list).
+        SettingsExport.SettingsExporter.DocumentMetadata("Pantone 300") = "100!50!0!0"
+        Dim f As New Dodatkowe_Falcownica_OK()
+        Try
+            SetField(f, "SpotInk", ink)
+            SetField(f, "_lineColor", New ceTe.DynamicPDF.SpotColor(0.1, ink))
+            GetType(Control).GetMethod("OnClick", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(f.Button_KolorZnacznikaFalcu, {EventArgs.Empty})
+            Assert.Equal(Global.My.Resources.ResourceStrings.txtKolor & "Pantone 300" & Global.My.Resources.ResourceStrings.txtOdcien & "10", f.Button_KolorZnacznikaFalcu.Text)
+        Finally
+            f.Dispose()
+            SettingsExport.SettingsExporter.DocumentMetadata.Remove("Pantone 300")
+        End Try
+    End Sub
+
 End Class

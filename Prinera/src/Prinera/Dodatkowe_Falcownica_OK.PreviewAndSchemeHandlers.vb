@@ -73,7 +73,7 @@ Partial Public Class Dodatkowe_Falcownica_OK
     ''' </summary>
     Private Sub OnChooseColorClick(sender As Object, e As EventArgs) Handles Button_KolorZnacznikaFalcu.Click
         'jeżeli już jest spot color to go wczytuje (ustawiam tint)
-        If _lineColor.ToString.ToLower = ("DynamicPDF.SpotColor").ToLower Then
+        If _lineColor.ToString.ToLower = ("ceTe.DynamicPDF.SpotColor").ToLower Then
             Dim spot = CType(_lineColor, SpotColor)
             ' The ink comes from the SpotInk field, not from the colour, so SpotInk must always be
             ' set together with a spot _lineColor.
@@ -86,11 +86,11 @@ Partial Public Class Dodatkowe_Falcownica_OK
             ImpositionState.YellowPercent = ink.AlternateColor.Y * 100
             ImpositionState.BlackPercent = ink.AlternateColor.K * 100
             ImpositionState.IsSpotColor = True
-            ImpositionState.SpotColorName = ink.Name.Replace("", "")
+            ImpositionState.SpotColorName = ink.Name
             ImpositionState.SpotTint = spot.Tint * 100
         End If
 
-        If _lineColor.ToString.ToLower = ("DynamicPDF.CmykColor").ToLower Then
+        If _lineColor.ToString.ToLower = ("ceTe.DynamicPDF.CmykColor").ToLower Then
             Dim spot = CType(_lineColor, CmykColor)
             ImpositionState.CyanPercent = spot.C * 100
             ImpositionState.MagentaPercent = spot.M * 100
