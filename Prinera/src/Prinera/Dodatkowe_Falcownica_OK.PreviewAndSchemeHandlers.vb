@@ -258,7 +258,7 @@ Partial Public Class Dodatkowe_Falcownica_OK
             ' the matching element among all with that tag, so controls must share names with the
             ' XML tags. The value times UnitScale is rounded to one decimal, e.g. 12.34 with
             ' UnitScale 1 becomes 12.3.
-            ConfigXml.GetElementsByTagName(CStr(sender.name))(ListaSchematow.SelectedIndex).InnerText = CStr(Math.Round(sender.value * SettingsExporter.UnitScale, 1)).ToString(InvariantCulture)
+            ConfigXml.GetElementsByTagName(CStr(sender.name))(ListaSchematow.SelectedIndex).InnerText = CDbl(Math.Round(sender.value * SettingsExporter.UnitScale, 1)).ToString(InvariantCulture)
             GenerujPodglad(Convert.ToInt32(nud_Filepage.Value))
         End If
 
@@ -267,21 +267,21 @@ Partial Public Class Dodatkowe_Falcownica_OK
     Private Sub OnSchemeThicknessChanged(sender As Object, e As EventArgs) Handles ZnacznikiFalcGrubosc.ValueChanged
         If _isDirty Then
             ' Unlike the other scheme handlers, this value is not rounded before it is written.
-            ConfigXml.GetElementsByTagName(CStr(sender.name))(ListaSchematow.SelectedIndex).InnerText = CStr(sender.value * SettingsExporter.UnitScale).ToString(InvariantCulture)
+            ConfigXml.GetElementsByTagName(CStr(sender.name))(ListaSchematow.SelectedIndex).InnerText = CSng(sender.value * SettingsExporter.UnitScale).ToString(InvariantCulture)
             GenerujPodglad(Convert.ToInt32(nud_Filepage.Value))
         End If
     End Sub
 
     Private Sub OnSchematicRoundedScaleChanged(sender As Object, e As EventArgs) Handles PageSpinner1.ValueChanged, PageSpinner2.ValueChanged, PageSpinner3.ValueChanged, PageSpinner4.ValueChanged, PageSpinner5.ValueChanged, PageSpinner6.ValueChanged
         If _isDirty Then
-            ConfigXml.GetElementsByTagName(CStr(sender.name))(ListaSchematow.SelectedIndex).InnerText = CStr(Math.Round(sender.value * SettingsExporter.UnitScale, 1)).ToString(InvariantCulture)
+            ConfigXml.GetElementsByTagName(CStr(sender.name))(ListaSchematow.SelectedIndex).InnerText = CDbl(Math.Round(sender.value * SettingsExporter.UnitScale, 1)).ToString(InvariantCulture)
             GenerujPodglad(Convert.ToInt32(nud_Filepage.Value))
         End If
     End Sub
 
     Private Sub OnSchematicRoundedScaleChangedAlt(sender As Object, e As EventArgs) Handles FoldRowSpinner1.ValueChanged, FoldRowSpinner2.ValueChanged, FoldRowSpinner3.ValueChanged, FoldRowSpinner4.ValueChanged, FoldRowSpinner5.ValueChanged, PI6.ValueChanged
         If _isDirty Then
-            ConfigXml.GetElementsByTagName(CStr(sender.name))(ListaSchematow.SelectedIndex).InnerText = CStr(Math.Round(sender.value * SettingsExporter.UnitScale, 1)).ToString(InvariantCulture)
+            ConfigXml.GetElementsByTagName(CStr(sender.name))(ListaSchematow.SelectedIndex).InnerText = CDbl(Math.Round(sender.value * SettingsExporter.UnitScale, 1)).ToString(InvariantCulture)
             GenerujPodglad(Convert.ToInt32(nud_Filepage.Value))
         End If
     End Sub
