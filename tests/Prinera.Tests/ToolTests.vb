@@ -531,4 +531,35 @@ Public Class ToolTests
         Assert.Empty(Application.OpenForms.OfType(Of Form_PasekWykonajPloterownica)())
     End Sub
 
+    ' With nothing set to open the folder or the PDF (as on this machine), the export still ends:
+    ' both pages are written and the progress window closes.
+    <Fact>
+    Public Sub RenumeratorExportEndsWhenTheResultCannotBeOpened()
+        Dim src = MakePdf("rw.pdf", 2)
+        Dim oldBasePath = SettingsExport.SettingsExporter.BasePath
+        Dim oldFonts = SettingsExport.SettingsExporter.FontsFolderPath
+        SettingsExport.SettingsExporter.BasePath = dir & Path.DirectorySeparatorChar
+        SettingsExport.SettingsExporter.FontsFolderPath = dir
+        System.IO.File.Copy("/usr/share/fonts/truetype/dejavu/DejaVuSans.ttf", Path.Combine(dir, "DejaVuSans.ttf"))
+        Dim f = Global.My.Forms.Dodatkowe_Renumerator
+        f.Show()
+        Application.DoEvents()
+        Try
+            Opened(src)
+            SetField(f, "SourceFilePath", src)
+            SetField(f, "LabelEnabledPages", New Boolean() {True, True, True})
+            SetField(f, "PageRectangleEnabled", New Boolean() {True, True, True})
+            f.nud_Filepage.Maximum = 2
+            f.ButtonX_Wykonaj.PerformClick()
+        Finally
+            f.Close()
+            SettingsExport.SettingsExporter.BasePath = oldBasePath
+            SettingsExport.SettingsExporter.FontsFolderPath = oldFonts
+        End Try
+        Using doc = ReadPdf(Path.Combine(dir, "rw_Renumerowane.pdf"))
+            Assert.Equal(2, doc.PageCount)
+        End Using
+        Assert.Empty(Application.OpenForms.OfType(Of Form_PasekWykonajPloterownica)())
+    End Sub
+
 End Class

@@ -256,9 +256,13 @@ Partial Public Class Dodatkowe_Renumerator
             Next
             SettingsExport.SettingsExporter.SaveDocument(documencik_DodatkowejRenumeracji, NazwaPliku_DodatkoweRenumerowanie, ChB_Optymalizacja.Value)
             documencik_DodatkowejRenumeracji = Nothing
-            ' Opens the containing folder first and then the new PDF itself.
-            Process.Start(IO.Path.GetDirectoryName(NazwaPliku_DodatkoweRenumerowanie))
-            Process.Start(NazwaPliku_DodatkoweRenumerowanie)
+            ' Opens the containing folder first and then the new PDF itself. Errors from opening
+            ' them are ignored, because the PDF has already been written.
+            Try
+                Process.Start(IO.Path.GetDirectoryName(NazwaPliku_DodatkoweRenumerowanie))
+                Process.Start(NazwaPliku_DodatkoweRenumerowanie)
+            Catch ex As Exception
+            End Try
             Me.Cursor = Cursors.Default
             My.Forms.Form_PasekWykonajPloterownica.Close()
         End If
