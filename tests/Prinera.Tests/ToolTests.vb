@@ -562,4 +562,28 @@ Public Class ToolTests
         Assert.Empty(Application.OpenForms.OfType(Of Form_PasekWykonajPloterownica)())
     End Sub
 
+    ' The first image would overwrite a file the main window lists, so the conversion is refused:
+    ' its progress circle goes away again.
+    <Fact>
+    Public Sub RasterizerHidesItsProgressWhenAnImageIsRefused()
+        Dim src = MakePdf("rr.pdf", 2)
+        Dim listed = Global.My.Forms.Form_Glowna.DGW_ListaPlikowI
+        Dim row = listed.Rows.Add()
+        listed(6, row).Value = dir & "\144\rr_1." & Global.My.Resources.ResourceStrings.txtPng
+        Dim f = Global.My.Forms.Dodatkowe_RasteryzatorRGB
+        f.Show()
+        Try
+            Opened(src)
+            SetField(f, "SciezkaPlikuPDF", src)
+            SetField(f, "myPDF", O2S.Components.PDFRender4NET.PDFFile.Open(src))
+            f.RB_PNG.Checked = True
+            f.DpiNumeric.Value = 144
+            f.ButtonX_Wykonaj.PerformClick()
+            Assert.False(f.ProgressCircle.Visible)
+        Finally
+            f.Close()
+            listed.Rows.RemoveAt(row)
+        End Try
+    End Sub
+
 End Class

@@ -72,9 +72,13 @@ Public Class Dodatkowe_RasteryzatorRGB
                     ' This retries until the file can be prepared. It stops the whole conversion
                     ' only when the file is reported locked.
                     While Not ImpositionState.TryPrepareOutputFile(Plik_PDF)
-                        If ImpositionState.IsOutputFileLocked Then Exit Sub
+                        If ImpositionState.IsOutputFileLocked Then Exit While
                     End While
-                    If ImpositionState.IsOutputFileLocked Then Exit Sub
+                    If ImpositionState.IsOutputFileLocked Then
+                        ProgressCircle.Value = 0
+                        ProgressCircle.Visible = False
+                        Exit Sub
+                    End If
                     page.Save(String.Format(Plik_PDF, StronaZrodlowa - 1).Replace("\"c, System.IO.Path.DirectorySeparatorChar), System.Drawing.Imaging.ImageFormat.Tiff)
                 End If
                 If RB_PNG.Checked Then
@@ -84,9 +88,13 @@ Public Class Dodatkowe_RasteryzatorRGB
                     Plik_PDF = System.IO.Path.GetDirectoryName(SciezkaPlikuPDF) & "\" & DpiNumeric.Value & "\" & System.IO.Path.GetFileNameWithoutExtension(SciezkaPlikuPDF) & "_" & PageText & "." & My.Resources.ResourceStrings.txtPng
 
                     While Not ImpositionState.TryPrepareOutputFile(Plik_PDF)
-                        If ImpositionState.IsOutputFileLocked Then Exit Sub
+                        If ImpositionState.IsOutputFileLocked Then Exit While
                     End While
-                    If ImpositionState.IsOutputFileLocked Then Exit Sub
+                    If ImpositionState.IsOutputFileLocked Then
+                        ProgressCircle.Value = 0
+                        ProgressCircle.Visible = False
+                        Exit Sub
+                    End If
                     page.Save(String.Format(Plik_PDF, StronaZrodlowa - 1).Replace("\"c, System.IO.Path.DirectorySeparatorChar), System.Drawing.Imaging.ImageFormat.Png)
                 End If
                 If JpgCheckBox.Checked Then
@@ -95,9 +103,13 @@ Public Class Dodatkowe_RasteryzatorRGB
                     End If
                     Plik_PDF = System.IO.Path.GetDirectoryName(SciezkaPlikuPDF) & "\" & DpiNumeric.Value & "\" & System.IO.Path.GetFileNameWithoutExtension(SciezkaPlikuPDF) & "_" & PageText & "." & My.Resources.ResourceStrings.txtJpg
                     While Not ImpositionState.TryPrepareOutputFile(Plik_PDF)
-                        If ImpositionState.IsOutputFileLocked Then Exit Sub
+                        If ImpositionState.IsOutputFileLocked Then Exit While
                     End While
-                    If ImpositionState.IsOutputFileLocked Then Exit Sub
+                    If ImpositionState.IsOutputFileLocked Then
+                        ProgressCircle.Value = 0
+                        ProgressCircle.Visible = False
+                        Exit Sub
+                    End If
                     page.Save(String.Format(Plik_PDF, StronaZrodlowa - 1).Replace("\"c, System.IO.Path.DirectorySeparatorChar), System.Drawing.Imaging.ImageFormat.Jpeg)
                 End If
                 ' Merging embeds the image file just saved in Plik_PDF, so the save above must
