@@ -502,4 +502,88 @@ Public Class ToolTests
         Assert.Equal("1 1 1 1 1 1 1 1", lines(3 + 24 - 1))
     End Sub
 
+    ' The renumbered file would overwrite a file the main window lists, so the export is refused:
+    ' the progress window it opened closes again.
+    <Fact>
+    Public Sub RenumeratorClosesItsProgressWindowWhenTheOutputIsRefused()
+        Dim src = MakePdf("rn.pdf", 2)
+        Dim oldBasePath = SettingsExport.SettingsExporter.BasePath
+        Dim oldFonts = SettingsExport.SettingsExporter.FontsFolderPath
+        SettingsExport.SettingsExporter.BasePath = dir & Path.DirectorySeparatorChar
+        SettingsExport.SettingsExporter.FontsFolderPath = dir
+        System.IO.File.Copy("/usr/share/fonts/truetype/dejavu/DejaVuSans.ttf", Path.Combine(dir, "DejaVuSans.ttf"))
+        Dim listed = Global.My.Forms.Form_Glowna.DGW_ListaPlikowI
+        Dim row = listed.Rows.Add()
+        listed(6, row).Value = dir & "\rn_Renumerowane.pdf"
+        Dim f = Global.My.Forms.Dodatkowe_Renumerator
+        f.Show()
+        Application.DoEvents()
+        Try
+            Opened(src)
+            SetField(f, "SourceFilePath", src)
+            f.ButtonX_Wykonaj.PerformClick()
+        Finally
+            f.Close()
+            listed.Rows.RemoveAt(row)
+            SettingsExport.SettingsExporter.BasePath = oldBasePath
+            SettingsExport.SettingsExporter.FontsFolderPath = oldFonts
+        End Try
+        Assert.Empty(Application.OpenForms.OfType(Of Form_PasekWykonajPloterownica)())
+    End Sub
+
+    ' With nothing set to open the folder or the PDF (as on this machine), the export still ends:
+    ' both pages are written and the progress window closes.
+    <Fact>
+    Public Sub RenumeratorExportEndsWhenTheResultCannotBeOpened()
+        Dim src = MakePdf("rw.pdf", 2)
+        Dim oldBasePath = SettingsExport.SettingsExporter.BasePath
+        Dim oldFonts = SettingsExport.SettingsExporter.FontsFolderPath
+        SettingsExport.SettingsExporter.BasePath = dir & Path.DirectorySeparatorChar
+        SettingsExport.SettingsExporter.FontsFolderPath = dir
+        System.IO.File.Copy("/usr/share/fonts/truetype/dejavu/DejaVuSans.ttf", Path.Combine(dir, "DejaVuSans.ttf"))
+        Dim f = Global.My.Forms.Dodatkowe_Renumerator
+        f.Show()
+        Application.DoEvents()
+        Try
+            Opened(src)
+            SetField(f, "SourceFilePath", src)
+            SetField(f, "LabelEnabledPages", New Boolean() {True, True, True})
+            SetField(f, "PageRectangleEnabled", New Boolean() {True, True, True})
+            f.nud_Filepage.Maximum = 2
+            f.ButtonX_Wykonaj.PerformClick()
+        Finally
+            f.Close()
+            SettingsExport.SettingsExporter.BasePath = oldBasePath
+            SettingsExport.SettingsExporter.FontsFolderPath = oldFonts
+        End Try
+        Using doc = ReadPdf(Path.Combine(dir, "rw_Renumerowane.pdf"))
+            Assert.Equal(2, doc.PageCount)
+        End Using
+        Assert.Empty(Application.OpenForms.OfType(Of Form_PasekWykonajPloterownica)())
+    End Sub
+
+    ' The first image would overwrite a file the main window lists, so the conversion is refused:
+    ' its progress circle goes away again.
+    <Fact>
+    Public Sub RasterizerHidesItsProgressWhenAnImageIsRefused()
+        Dim src = MakePdf("rr.pdf", 2)
+        Dim listed = Global.My.Forms.Form_Glowna.DGW_ListaPlikowI
+        Dim row = listed.Rows.Add()
+        listed(6, row).Value = dir & "\144\rr_1." & Global.My.Resources.ResourceStrings.txtPng
+        Dim f = Global.My.Forms.Dodatkowe_RasteryzatorRGB
+        f.Show()
+        Try
+            Opened(src)
+            SetField(f, "SciezkaPlikuPDF", src)
+            SetField(f, "myPDF", O2S.Components.PDFRender4NET.PDFFile.Open(src))
+            f.RB_PNG.Checked = True
+            f.DpiNumeric.Value = 144
+            f.ButtonX_Wykonaj.PerformClick()
+            Assert.False(f.ProgressCircle.Visible)
+        Finally
+            f.Close()
+            listed.Rows.RemoveAt(row)
+        End Try
+    End Sub
+
 End Class

@@ -72,9 +72,13 @@ Public Class Dodatkowe_RasteryzatorRGB
                     ' This retries until the file can be prepared. It stops the whole conversion
                     ' only when the file is reported locked.
                     While Not ImpositionState.TryPrepareOutputFile(Plik_PDF)
-                        If ImpositionState.IsOutputFileLocked Then Exit Sub
+                        If ImpositionState.IsOutputFileLocked Then Exit While
                     End While
-                    If ImpositionState.IsOutputFileLocked Then Exit Sub
+                    If ImpositionState.IsOutputFileLocked Then
+                        ProgressCircle.Value = 0
+                        ProgressCircle.Visible = False
+                        Exit Sub
+                    End If
                     page.Save(String.Format(Plik_PDF, StronaZrodlowa - 1).Replace("\"c, System.IO.Path.DirectorySeparatorChar), System.Drawing.Imaging.ImageFormat.Tiff)
                 End If
                 If RB_PNG.Checked Then
@@ -84,9 +88,13 @@ Public Class Dodatkowe_RasteryzatorRGB
                     Plik_PDF = System.IO.Path.GetDirectoryName(SciezkaPlikuPDF) & "\" & DpiNumeric.Value & "\" & System.IO.Path.GetFileNameWithoutExtension(SciezkaPlikuPDF) & "_" & PageText & "." & My.Resources.ResourceStrings.txtPng
 
                     While Not ImpositionState.TryPrepareOutputFile(Plik_PDF)
-                        If ImpositionState.IsOutputFileLocked Then Exit Sub
+                        If ImpositionState.IsOutputFileLocked Then Exit While
                     End While
-                    If ImpositionState.IsOutputFileLocked Then Exit Sub
+                    If ImpositionState.IsOutputFileLocked Then
+                        ProgressCircle.Value = 0
+                        ProgressCircle.Visible = False
+                        Exit Sub
+                    End If
                     page.Save(String.Format(Plik_PDF, StronaZrodlowa - 1).Replace("\"c, System.IO.Path.DirectorySeparatorChar), System.Drawing.Imaging.ImageFormat.Png)
                 End If
                 If JpgCheckBox.Checked Then
@@ -95,9 +103,13 @@ Public Class Dodatkowe_RasteryzatorRGB
                     End If
                     Plik_PDF = System.IO.Path.GetDirectoryName(SciezkaPlikuPDF) & "\" & DpiNumeric.Value & "\" & System.IO.Path.GetFileNameWithoutExtension(SciezkaPlikuPDF) & "_" & PageText & "." & My.Resources.ResourceStrings.txtJpg
                     While Not ImpositionState.TryPrepareOutputFile(Plik_PDF)
-                        If ImpositionState.IsOutputFileLocked Then Exit Sub
+                        If ImpositionState.IsOutputFileLocked Then Exit While
                     End While
-                    If ImpositionState.IsOutputFileLocked Then Exit Sub
+                    If ImpositionState.IsOutputFileLocked Then
+                        ProgressCircle.Value = 0
+                        ProgressCircle.Visible = False
+                        Exit Sub
+                    End If
                     page.Save(String.Format(Plik_PDF, StronaZrodlowa - 1).Replace("\"c, System.IO.Path.DirectorySeparatorChar), System.Drawing.Imaging.ImageFormat.Jpeg)
                 End If
                 ' Merging embeds the image file just saved in Plik_PDF, so the save above must
@@ -191,7 +203,7 @@ Public Class Dodatkowe_RasteryzatorRGB
 
     Private Sub ButtonX_Wykonaj_Click(sender As Object, e As EventArgs) Handles ButtonX_Wykonaj.Click
         ' An empty path means no file has been opened, or the last file could not be converted to
-        ' PDF.
+        ' PDF or its first page could not be measured.
         If SciezkaPlikuPDF = "" Then
             SettingsExporter.ShowMessageDialog(My.Resources.ResourceStrings.txtWybierz_plik_do_przetworzenia, My.Resources.ResourceStrings.txtKomunikat, My.Resources.ResourceStrings.txtOK, "", "", "?"c, False)
             Exit Sub
@@ -239,6 +251,7 @@ Public Class Dodatkowe_RasteryzatorRGB
                     myPDF = O2S.Components.PDFRender4NET.PDFFile.Open(SciezkaPlikuPDF)
                 Else
                     IdentyfikatorProjektuPDF = False
+                    SciezkaPlikuPDF = ""
                     Button_Otworz.Text = My.Resources.ResourceStrings.txtOtworz
                 End If
             End If
