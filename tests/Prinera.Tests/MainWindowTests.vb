@@ -337,4 +337,48 @@ Public Class MainWindowTests
         Assert.Equal({Nothing, "Landscape", "Landscape", "Landscape"}, orientations)
     End Sub
 
+    ' A file added after a load switched to skip ("Pomiń") at the stop request ran to its end:
+    ' the new file's page is read itself, not copied from the first row.
+    <Fact>
+    Public Sub FileAddedAfterASkippedLoadIsReadItself()
+        MakeImage("a.png", 300, 200, Imaging.ImageFormat.Png)
+        MakeImage("b.jpg", 150, 400, Imaging.ImageFormat.Jpeg)
+        SettingsExport.SettingsExporter.BasePath = dir & Path.DirectorySeparatorChar
+        File.WriteAllText(Path.Combine(dir, "Prinera_lastfile.txt"), "")
+        Dim marks = {Global.My.Forms.Znaczniki_Opis, Global.My.Forms.Znaczniki_Paski}
+        Dim g = Global.My.Forms.Form_Glowna
+        g.Show()
+        Using New ModalAnswerer()
+            g.RibbonTabItem_PRINERA.RaiseClick()
+            g.RibbonTabItem_MULTI.RaiseClick()
+            g.RibbonTabItem_PRINERA.RaiseClick()
+            g.OpenFileDialog1.InitialDirectory = dir
+            g.OpenFileDialog1.FileName = """a.png"" ""b.jpg"""
+            g.Button_WczytajPDF.RaiseClick()
+        End Using
+        MakeImage("c.png", 300, 200, Imaging.ImageFormat.Png)
+        MakeImage("d.jpg", 150, 400, Imaging.ImageFormat.Jpeg)
+        Dim skip As EventHandler =
+            Sub()
+                For Each f As Form In Application.OpenForms
+                    If f.Modal AndAlso f.Visible Then f.DialogResult = If(TypeOf f Is Prinera.DialogForm, DialogResult.Cancel, DialogResult.OK) : Exit For
+                Next
+            End Sub
+        AddHandler Application.Idle, skip
+        Try
+            App.Geometry.ImpositionState.IsRotated = True
+            g.WstawPilkPO(Path.Combine(dir, "c.png"), 1, False, False)
+        Finally
+            RemoveHandler Application.Idle, skip
+            App.Geometry.ImpositionState.IsRotated = False
+        End Try
+        Using New ModalAnswerer()
+            g.WstawPilkPO(Path.Combine(dir, "d.jpg"), 2, False, False)
+        End Using
+        Dim rows = g.DGW_ListaPlikowI.Rows.Cast(Of DataGridViewRow)().Select(Function(r) Path.GetFileName(CStr(r.Cells(6).Value)).Substring(0, 5) & " " & CStr(r.Cells(3).Value) & "x" & CStr(r.Cells(4).Value)).ToArray()
+        SettingsExport.SettingsExporter.IsPrinterReady = False
+        g.Close()
+        Assert.Equal({"a.png 25.4x16.9", "b.jpg 12.7x33.9", "c.png 25.4x16.9", "d.jpg 12.7x33.9"}, rows)
+    End Sub
+
 End Class

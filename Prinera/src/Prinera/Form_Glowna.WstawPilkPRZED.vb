@@ -308,8 +308,9 @@ Partial Public Class Form_Glowna
 
 
         Next i
-        ' Clears any stop request so the next load does not start with it set.
+        ' Clears any stop request and skip mode so the next load does not start with them set.
         ImpositionState.IsRotated = False
+        SettingsExporter.IsPrinterReady = False
 
 #End Region
 
