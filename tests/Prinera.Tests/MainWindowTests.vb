@@ -381,4 +381,22 @@ Public Class MainWindowTests
         Assert.Equal({"a.png 25.4x16.9", "b.jpg 12.7x33.9", "c.png 25.4x16.9", "d.jpg 12.7x33.9"}, rows)
     End Sub
 
+    ' The main window's page rotator on a one-page PDF: its '<name>_rotacja.pdf' is written and
+    ' becomes the last opened file.
+    <Fact>
+    Public Sub RotatedFileOfTheMainWindowBecomesTheLastOpenedFile()
+        SettingsExport.SettingsExporter.BasePath = dir & Path.DirectorySeparatorChar
+        Dim src = Path.Combine(dir, "r.pdf")
+        Using doc As New PdfSharp.Pdf.PdfDocument()
+            doc.AddPage()
+            doc.Save(src)
+        End Using
+        Dim g = Global.My.Forms.Form_Glowna
+        Using New ModalAnswerer()
+            g.ObrocStronyWPliku(src, 1)
+        End Using
+        Assert.True(File.Exists(Path.Combine(dir, "r_rotacja.pdf")))
+        Assert.Equal(dir & "\r_rotacja.pdf", App.Geometry.ImpositionState.LastOpenedFile)
+    End Sub
+
 End Class

@@ -214,14 +214,16 @@ Partial Public Class Form_Glowna
         Next i
 
         Try
-            ' A False result records the new file as LastOpenedFile, and True clears it. A failure
-            ' while saving is swallowed, so the writer is still closed below.
-            If Not SettingsExporter.SaveDocument(doc_out, Path.GetDirectoryName(Nazwa_p) & "\" & Path.GetFileNameWithoutExtension(Nazwa_p) & SettingsExporter.OutputFileSuffix & ".pdf", False) Then
+            ' A successful save records the new file as LastOpenedFile, and a failed one clears it.
+            ' A failure thrown while saving is shown and clears it too, and the writer is still
+            ' closed below.
+            If SettingsExporter.SaveDocument(doc_out, Path.GetDirectoryName(Nazwa_p) & "\" & Path.GetFileNameWithoutExtension(Nazwa_p) & SettingsExporter.OutputFileSuffix & ".pdf", False) Then
                 ImpositionState.LastOpenedFile = Path.GetDirectoryName(Nazwa_p) & "\" & Path.GetFileNameWithoutExtension(Nazwa_p) & SettingsExporter.OutputFileSuffix & ".pdf"
             Else : ImpositionState.LastOpenedFile = ""
             End If
         Catch ex As Exception
-
+            ImpositionState.LastOpenedFile = ""
+            SettingsExporter.ShowMessageDialog(My.Resources.ResourceStrings.txtNie_mozna_poprawnie_zapisac_pliku & vbCrLf & Path.GetDirectoryName(Nazwa_p) & "\" & Path.GetFileNameWithoutExtension(Nazwa_p) & SettingsExporter.OutputFileSuffix & ".pdf" & vbCrLf & ex.Message.ToString, My.Resources.ResourceStrings.txtKomunikat, "", "", "", "!"c, False)
         End Try
 
         Finally
