@@ -14,7 +14,7 @@ Partial Public Class Form_Koryguj
         If Form_Glowna.RibbonTabItem_MULTI.Visible = True Then
             Ostrzezenie_Symetrycznie.ShowDialog()
             If Ostrzezenie_Symetrycznie.DialogResult = Windows.Forms.DialogResult.OK Then
-                ' This branch does not assign mozna_zamknac, so it keeps its earlier value.
+                ' Like the mirrored branch below, this one lets the dialog close afterwards.
                 If Not korekta_symetrycznie Then
                     'wyszukiwanie w tabeli
                     '(wyszukuje też po nazwie uzupełniając pominięte)
@@ -51,6 +51,7 @@ Partial Public Class Form_Koryguj
                             End If
                         End If
                     Next
+                    mozna_zamknac = True
                 End If
 
                 If korekta_symetrycznie Then
