@@ -337,8 +337,8 @@ Public Class MainWindowTests
         Assert.Equal({Nothing, "Landscape", "Landscape", "Landscape"}, orientations)
     End Sub
 
-    ' A file added after a load switched to skip ("Pomiń") at the stop request ran to its end:
-    ' the new file's page is read itself, not copied from the first row.
+    ' A file inserted by the list's menu after a load switched to skip ("Pomiń") at the stop
+    ' request: the new file's page is read itself, not copied from the first row.
     <Fact>
     Public Sub FileAddedAfterASkippedLoadIsReadItself()
         MakeImage("a.png", 300, 200, Imaging.ImageFormat.Png)
@@ -357,7 +357,8 @@ Public Class MainWindowTests
             g.Button_WczytajPDF.RaiseClick()
         End Using
         MakeImage("c.png", 300, 200, Imaging.ImageFormat.Png)
-        MakeImage("d.jpg", 150, 400, Imaging.ImageFormat.Jpeg)
+        Directory.CreateDirectory(Path.Combine(dir, "next"))
+        MakeImage(Path.Combine("next", "d.jpg"), 150, 400, Imaging.ImageFormat.Jpeg)
         Dim skip As EventHandler =
             Sub()
                 For Each f As Form In Application.OpenForms
@@ -372,8 +373,12 @@ Public Class MainWindowTests
             RemoveHandler Application.Idle, skip
             App.Geometry.ImpositionState.IsRotated = False
         End Try
+        g.DGW_ListaPlikowI.ClearSelection()
+        g.DGW_ListaPlikowI.Rows(2).Selected = True
         Using New ModalAnswerer()
-            g.WstawPilkPO(Path.Combine(dir, "d.jpg"), 2, False, False)
+            g.OpenFileDialog1.InitialDirectory = Path.Combine(dir, "next")
+            g.OpenFileDialog1.FileName = "d.jpg"
+            g.Item_WstawPilkPO.RaiseClick()
         End Using
         Dim rows = g.DGW_ListaPlikowI.Rows.Cast(Of DataGridViewRow)().Select(Function(r) Path.GetFileName(CStr(r.Cells(6).Value)).Substring(0, 5) & " " & CStr(r.Cells(3).Value) & "x" & CStr(r.Cells(4).Value)).ToArray()
         SettingsExport.SettingsExporter.IsPrinterReady = False

@@ -11,6 +11,8 @@ Partial Public Class Form_Glowna
 
         If OpenFileDialog1.ShowDialog = Windows.Forms.DialogResult.OK Then
             Dim NameFiles() As String = OpenFileDialog1.FileNames
+            ' A skip chosen in an earlier load does not carry over to this one.
+            SettingsExport.SettingsExporter.IsPrinterReady = False
 
             If SettingsExport.SettingsExporter.ActiveSourceTab = StringTable.StringTable.LookupString(71346) Then
                 CP_FilePDF_i.Maximum = ListaPlikow.Items.Count

@@ -32,6 +32,8 @@ Partial Public Class Form_Glowna
         RibbonControl1.Enabled = False
 
         If Me.OpenFileDialog1.ShowDialog() = System.Windows.Forms.DialogResult.OK Then
+            ' A skip chosen in an earlier load does not carry over to this one.
+            SettingsExporter.IsPrinterReady = False
 
             'Wyświetla progres gdy importuje z PDF-a
             Dim File As String

@@ -339,10 +339,8 @@ Partial Public Class Form_Glowna
             End If
         Next
 
-        ' The stop request and skip mode are cleared so a late press or a skip does not affect
-        ' the next load.
+        ' The stop request is cleared so a late press does not affect the next load.
         ImpositionState.IsRotated = False
-        SettingsExporter.IsPrinterReady = False
     End Sub
 
 

@@ -308,9 +308,8 @@ Partial Public Class Form_Glowna
 
 
         Next i
-        ' Clears any stop request and skip mode so the next load does not start with them set.
+        ' Clears any stop request so the next load does not start with it set.
         ImpositionState.IsRotated = False
-        SettingsExporter.IsPrinterReady = False
 
 #End Region
 

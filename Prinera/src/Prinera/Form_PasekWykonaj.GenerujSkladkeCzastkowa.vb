@@ -119,6 +119,8 @@ Partial Public Class Form_PasekWykonaj
             _duplexPassCount = 1
         End If
 
+        ' A skip chosen in an earlier load does not carry over to the files inserted below.
+        SettingsExporter.IsPrinterReady = False
         ' The form field aktualna is the loop counter. It is passed to the imposition and mark
         ' drawing calls as the pass number.
         For aktualna = 1 To _duplexPassCount

@@ -9,9 +9,11 @@ Namespace SettingsExport
             IsLoading = True
             ImpositionState.IsRotated = False
             ' Both flags are reset before the loop because any flag raised while a file is
-            ' inserted stops the loop after that file.
+            ' inserted stops the loop after that file. A skip chosen in an earlier load does not
+            ' carry over to this one.
             ImpositionState.IsCropMarksEnabled = False  'przerwij
             ImpositionState.IsBleedEnabled = False  'czy wyjscie
+            IsPrinterReady = False
             ' One progress step per file, so the bar ends at the file count.
             My.Forms.Form_Glowna.CP_FilePDF_i.Maximum = My.Forms.Form_Glowna.ListaPlikow.Items.Count
             My.Forms.Form_Glowna.CP_FilePDF_i.Value = 0
