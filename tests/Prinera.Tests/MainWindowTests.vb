@@ -435,4 +435,71 @@ Public Class MainWindowTests
         Next
     End Sub
 
+    ' A file inserted by the list's menu after a load switched to skip ("Pomiń") at the stop
+    ' request: the new file's page is read itself, not copied from the first row.
+    <Fact>
+    Public Sub FileAddedAfterASkippedLoadIsReadItself()
+        MakeImage("a.png", 300, 200, Imaging.ImageFormat.Png)
+        MakeImage("b.jpg", 150, 400, Imaging.ImageFormat.Jpeg)
+        SettingsExport.SettingsExporter.BasePath = dir & Path.DirectorySeparatorChar
+        File.WriteAllText(Path.Combine(dir, "Prinera_lastfile.txt"), "")
+        Dim marks = {Global.My.Forms.Znaczniki_Opis, Global.My.Forms.Znaczniki_Paski}
+        Dim g = Global.My.Forms.Form_Glowna
+        g.Show()
+        Using New ModalAnswerer()
+            g.RibbonTabItem_PRINERA.RaiseClick()
+            g.RibbonTabItem_MULTI.RaiseClick()
+            g.RibbonTabItem_PRINERA.RaiseClick()
+            g.OpenFileDialog1.InitialDirectory = dir
+            g.OpenFileDialog1.FileName = """a.png"" ""b.jpg"""
+            g.Button_WczytajPDF.RaiseClick()
+        End Using
+        MakeImage("c.png", 300, 200, Imaging.ImageFormat.Png)
+        Directory.CreateDirectory(Path.Combine(dir, "next"))
+        MakeImage(Path.Combine("next", "d.jpg"), 150, 400, Imaging.ImageFormat.Jpeg)
+        Dim skip As EventHandler =
+            Sub()
+                For Each f As Form In Application.OpenForms
+                    If f.Modal AndAlso f.Visible Then f.DialogResult = If(TypeOf f Is Prinera.DialogForm, DialogResult.Cancel, DialogResult.OK) : Exit For
+                Next
+            End Sub
+        AddHandler Application.Idle, skip
+        Try
+            App.Geometry.ImpositionState.IsRotated = True
+            g.WstawPilkPO(Path.Combine(dir, "c.png"), 1, False, False)
+        Finally
+            RemoveHandler Application.Idle, skip
+            App.Geometry.ImpositionState.IsRotated = False
+        End Try
+        g.DGW_ListaPlikowI.ClearSelection()
+        g.DGW_ListaPlikowI.Rows(2).Selected = True
+        Using New ModalAnswerer()
+            g.OpenFileDialog1.InitialDirectory = Path.Combine(dir, "next")
+            g.OpenFileDialog1.FileName = "d.jpg"
+            g.Item_WstawPilkPO.RaiseClick()
+        End Using
+        Dim rows = g.DGW_ListaPlikowI.Rows.Cast(Of DataGridViewRow)().Select(Function(r) Path.GetFileName(CStr(r.Cells(6).Value)).Substring(0, 5) & " " & CStr(r.Cells(3).Value) & "x" & CStr(r.Cells(4).Value)).ToArray()
+        SettingsExport.SettingsExporter.IsPrinterReady = False
+        g.Close()
+        Assert.Equal({"a.png 25.4x16.9", "b.jpg 12.7x33.9", "c.png 25.4x16.9", "d.jpg 12.7x33.9"}, rows)
+    End Sub
+
+    ' The main window's page rotator on a one-page PDF: its '<name>_rotacja.pdf' is written and
+    ' becomes the last opened file.
+    <Fact>
+    Public Sub RotatedFileOfTheMainWindowBecomesTheLastOpenedFile()
+        SettingsExport.SettingsExporter.BasePath = dir & Path.DirectorySeparatorChar
+        Dim src = Path.Combine(dir, "r.pdf")
+        Using doc As New PdfSharp.Pdf.PdfDocument()
+            doc.AddPage()
+            doc.Save(src)
+        End Using
+        Dim g = Global.My.Forms.Form_Glowna
+        Using New ModalAnswerer()
+            g.ObrocStronyWPliku(src, 1)
+        End Using
+        Assert.True(File.Exists(Path.Combine(dir, "r_rotacja.pdf")))
+        Assert.Equal(dir & "\r_rotacja.pdf", App.Geometry.ImpositionState.LastOpenedFile)
+    End Sub
+
 End Class
