@@ -28,12 +28,10 @@ Public Class MainWindowTests
         End Using
     End Sub
 
-    <Fact>
-    Public Sub OpenedImagesAreListedOnTheMonoTab()
-        MakeImage("a.png", 300, 200, Imaging.ImageFormat.Png)
-        MakeImage("b.jpg", 150, 400, Imaging.ImageFormat.Jpeg)
-        ' What the unjoined startup (MainForm_Load) leaves behind: the settings folder with the
-        ' recent-files list, and the mark dialogs read in before the sheet is first recomputed.
+    ' Picks the given files of the test folder in "Wczytaj PDF" on the MONO tab. What the unjoined
+    ' startup (MainForm_Load) leaves behind is made first: the settings folder with the
+    ' recent-files list, and the mark dialogs read in before the sheet is first recomputed.
+    Private Function OpenOnTheMonoTab(fileNames As String) As Prinera.Form_Glowna
         SettingsExport.SettingsExporter.BasePath = dir & Path.DirectorySeparatorChar
         File.WriteAllText(Path.Combine(dir, "Prinera_lastfile.txt"), "")
         Dim marks = {Global.My.Forms.Znaczniki_Opis, Global.My.Forms.Znaczniki_Paski}
@@ -44,19 +42,15 @@ Public Class MainWindowTests
             g.RibbonTabItem_MULTI.RaiseClick()
             g.RibbonTabItem_PRINERA.RaiseClick()
             g.OpenFileDialog1.InitialDirectory = dir
-            g.OpenFileDialog1.FileName = """a.png"" ""b.jpg"""
+            g.OpenFileDialog1.FileName = fileNames
             g.Button_WczytajPDF.RaiseClick()
         End Using
-        Dim rows = g.DGW_ListaPlikowI.Rows.Cast(Of DataGridViewRow)().Select(Function(r) Path.GetFileName(CStr(r.Cells(6).Value)).Substring(0, 5) & " " & CStr(r.Cells(3).Value) & "x" & CStr(r.Cells(4).Value))
-        Assert.Equal({"a.png 25.4x16.9", "b.jpg 12.7x33.9"}, rows.ToArray())
-        g.Close()
-    End Sub
+        Return g
+    End Function
 
-    ' The correction dialog's odd-pages option, on a list whose first row is another file's page.
-    <Fact>
-    Public Sub CorrectionOfOddPagesTakesTheOddPagesOfTheFile()
-        Dim g = Global.My.Forms.Form_Glowna
-        Dim oldTabela = g.tabela
+    ' The page list the correction dialog works on, shown in a form of its own: a page of another
+    ' file, then three pages of a.pdf, the second row current.
+    Private Shared Function ShowCorrectionList() As DevComponents.DotNetBar.Controls.DataGridViewX
         Dim grid As New DevComponents.DotNetBar.Controls.DataGridViewX With {.AllowUserToAddRows = False}
         For c = 0 To 16 : grid.Columns.Add("c" & c, "c" & c) : Next
         Dim files = {"o.pdf", "a.pdf", "a.pdf", "a.pdf"}
@@ -69,6 +63,25 @@ Public Class MainWindowTests
         host.Controls.Add(grid)
         host.Show()
         grid.CurrentCell = grid(0, 1)
+        Return grid
+    End Function
+
+    <Fact>
+    Public Sub OpenedImagesAreListedOnTheMonoTab()
+        MakeImage("a.png", 300, 200, Imaging.ImageFormat.Png)
+        MakeImage("b.jpg", 150, 400, Imaging.ImageFormat.Jpeg)
+        Dim g = OpenOnTheMonoTab("""a.png"" ""b.jpg""")
+        Dim rows = g.DGW_ListaPlikowI.Rows.Cast(Of DataGridViewRow)().Select(Function(r) Path.GetFileName(CStr(r.Cells(6).Value)).Substring(0, 5) & " " & CStr(r.Cells(3).Value) & "x" & CStr(r.Cells(4).Value))
+        Assert.Equal({"a.png 25.4x16.9", "b.jpg 12.7x33.9"}, rows.ToArray())
+        g.Close()
+    End Sub
+
+    ' The correction dialog's odd-pages option, on a list whose first row is another file's page.
+    <Fact>
+    Public Sub CorrectionOfOddPagesTakesTheOddPagesOfTheFile()
+        Dim g = Global.My.Forms.Form_Glowna
+        Dim oldTabela = g.tabela
+        Dim grid = ShowCorrectionList()
         g.tabela = grid
         Dim k = Global.My.Forms.Form_Koryguj
         Dim marked As String()
@@ -79,7 +92,7 @@ Public Class MainWindowTests
         Finally
             g.tabela = oldTabela
             k.Close()
-            host.Close()
+            grid.FindForm().Close()
         End Try
         Assert.Equal({Nothing, "oo4p", Nothing, "oo4p"}, marked)
     End Sub
@@ -106,18 +119,8 @@ Public Class MainWindowTests
     <Fact>
     Public Sub CopyWithNothingSelectedKeepsColumnsHidden()
         MakeImage("a.png", 300, 200, Imaging.ImageFormat.Png)
-        SettingsExport.SettingsExporter.BasePath = dir & Path.DirectorySeparatorChar
-        File.WriteAllText(Path.Combine(dir, "Prinera_lastfile.txt"), "")
-        Dim marks = {Global.My.Forms.Znaczniki_Opis, Global.My.Forms.Znaczniki_Paski}
-        Dim g = Global.My.Forms.Form_Glowna
-        g.Show()
+        Dim g = OpenOnTheMonoTab("a.png")
         Using New ModalAnswerer()
-            g.RibbonTabItem_PRINERA.RaiseClick()
-            g.RibbonTabItem_MULTI.RaiseClick()
-            g.RibbonTabItem_PRINERA.RaiseClick()
-            g.OpenFileDialog1.InitialDirectory = dir
-            g.OpenFileDialog1.FileName = "a.png"
-            g.Button_WczytajPDF.RaiseClick()
             g.DGW_ListaPlikowI.ClearSelection()
             g.Item_Kopiuj.RaiseClick()
         End Using
@@ -305,18 +308,7 @@ Public Class MainWindowTests
         Dim g = Global.My.Forms.Form_Glowna
         Dim oldTabela = g.tabela
         Dim oldMulti = g.RibbonTabItem_MULTI.Visible
-        Dim grid As New DevComponents.DotNetBar.Controls.DataGridViewX With {.AllowUserToAddRows = False}
-        For c = 0 To 16 : grid.Columns.Add("c" & c, "c" & c) : Next
-        Dim files = {"o.pdf", "a.pdf", "a.pdf", "a.pdf"}
-        For i = 0 To 3
-            grid.Rows.Add()
-            grid(0, i).Value = i + 1 : grid(1, i).Value = If(i = 0, 1, i) : grid(6, i).Value = files(i)
-            grid(7, i).Value = 100.0 : grid(8, i).Value = 200.0
-        Next
-        Dim host As New Form
-        host.Controls.Add(grid)
-        host.Show()
-        grid.CurrentCell = grid(0, 1)
+        Dim grid = ShowCorrectionList()
         g.tabela = grid
         g.RibbonTabItem_MULTI.Visible = False
         Dim k = Global.My.Forms.Form_Koryguj
@@ -332,7 +324,7 @@ Public Class MainWindowTests
             g.tabela = oldTabela
             g.RibbonTabItem_MULTI.Visible = oldMulti
             k.Close()
-            host.Close()
+            grid.FindForm().Close()
         End Try
         Assert.Equal({Nothing, "Landscape", "Landscape", "Landscape"}, orientations)
     End Sub
@@ -441,19 +433,7 @@ Public Class MainWindowTests
     Public Sub FileAddedAfterASkippedLoadIsReadItself()
         MakeImage("a.png", 300, 200, Imaging.ImageFormat.Png)
         MakeImage("b.jpg", 150, 400, Imaging.ImageFormat.Jpeg)
-        SettingsExport.SettingsExporter.BasePath = dir & Path.DirectorySeparatorChar
-        File.WriteAllText(Path.Combine(dir, "Prinera_lastfile.txt"), "")
-        Dim marks = {Global.My.Forms.Znaczniki_Opis, Global.My.Forms.Znaczniki_Paski}
-        Dim g = Global.My.Forms.Form_Glowna
-        g.Show()
-        Using New ModalAnswerer()
-            g.RibbonTabItem_PRINERA.RaiseClick()
-            g.RibbonTabItem_MULTI.RaiseClick()
-            g.RibbonTabItem_PRINERA.RaiseClick()
-            g.OpenFileDialog1.InitialDirectory = dir
-            g.OpenFileDialog1.FileName = """a.png"" ""b.jpg"""
-            g.Button_WczytajPDF.RaiseClick()
-        End Using
+        Dim g = OpenOnTheMonoTab("""a.png"" ""b.jpg""")
         MakeImage("c.png", 300, 200, Imaging.ImageFormat.Png)
         Directory.CreateDirectory(Path.Combine(dir, "next"))
         MakeImage(Path.Combine("next", "d.jpg"), 150, 400, Imaging.ImageFormat.Jpeg)

@@ -59,6 +59,18 @@ Public Class ToolTests
         End Using
     End Function
 
+    ' A 200 x 300 page whose trim box lies 30 below its top and 10 above its bottom.
+    Private Function MakeTrimmedPdf(name As String) As String
+        Dim file = Path.Combine(dir, name)
+        Using doc As New PdfDocument()
+            Dim p = doc.AddPage()
+            p.Width = PdfSharp.Drawing.XUnit.FromPoint(200) : p.Height = PdfSharp.Drawing.XUnit.FromPoint(300)
+            p.TrimBox = New PdfRectangle(New XPoint(10, 10), New XPoint(190, 270))
+            doc.Save(file)
+        End Using
+        Return file
+    End Function
+
     Private Shared Function ReadPdf(file As String) As PdfDocument
         Assert.True(System.IO.File.Exists(file), "missing output " & file)
         Return PdfReader.Open(file, PdfDocumentOpenMode.Import)
@@ -302,14 +314,7 @@ Public Class ToolTests
 
     <Fact>
     Public Sub BleedAdderKeepsTheTrimBoxOverThePageWhenTopAndBottomGapsDiffer()
-        ' Trim box 30 below the top and 10 above the bottom of a 200 x 300 page.
-        Dim src = Path.Combine(dir, "gap.pdf")
-        Using doc As New PdfDocument()
-            Dim p = doc.AddPage()
-            p.Width = PdfSharp.Drawing.XUnit.FromPoint(200) : p.Height = PdfSharp.Drawing.XUnit.FromPoint(300)
-            p.TrimBox = New PdfRectangle(New XPoint(10, 10), New XPoint(190, 270))
-            doc.Save(src)
-        End Using
+        Dim src = MakeTrimmedPdf("gap.pdf")
         Dim f = Global.My.Forms.Dodatkowe_Spadododawacz_OK
         f.Show()
         Try
@@ -431,13 +436,7 @@ Public Class ToolTests
     ' its right.
     <Fact>
     Public Sub RotatorTurnsTheTrimBoxWithThePage()
-        Dim src = Path.Combine(dir, "rt.pdf")
-        Using doc As New PdfDocument()
-            Dim p = doc.AddPage()
-            p.Width = PdfSharp.Drawing.XUnit.FromPoint(200) : p.Height = PdfSharp.Drawing.XUnit.FromPoint(300)
-            p.TrimBox = New PdfRectangle(New XPoint(10, 10), New XPoint(190, 270))
-            doc.Save(src)
-        End Using
+        Dim src = MakeTrimmedPdf("rt.pdf")
         Dim f = Global.My.Forms.Dodatkowe_Obracacz_OK
         f.Show()
         Try
