@@ -74,4 +74,38 @@ Public Class CalculatorTests
         Assert.Equal("1000", run)
     End Sub
 
+    ' The start runs (1000, 2000, 3000) priced with the calculate button: the smallest run and
+    ' the common divisor are read from the run column, not the name column, so the runs divided
+    ' by 1000 leave a smallest run of 1. The pricing stops later, at summary columns the
+    ' calculator never lays out, as in the first commit.
+    <Fact>
+    Public Sub CalculateSeedsTheSmallestRunFromTheRunColumn()
+        Dim shown As Boolean = False
+        Dim smallest As Integer = -1
+        Dim drive As EventHandler =
+            Sub()
+                If Application.OpenForms.Count = 0 Then Exit Sub
+                Dim top = Application.OpenForms(Application.OpenForms.Count - 1)
+                Dim dialog = TryCast(top, Prinera.DialogForm)
+                Dim calc = TryCast(top, Prinera.Dodatkowe_Autoobliczanie)
+                If dialog IsNot Nothing Then
+                    shown = True
+                    dialog.DialogResult = DialogResult.OK
+                ElseIf calc IsNot Nothing AndAlso shown AndAlso smallest < 0 Then
+                    Record.Exception(Sub() calc.Btn_Oblicz.PerformClick())
+                    smallest = calc.minnaklad
+                    calc.PlikPDFWygenerowany = True
+                    calc.Close()
+                End If
+            End Sub
+        AddHandler Application.Idle, drive
+        Try
+            Global.My.Forms.Form_Glowna.ButtonItem33.RaiseClick()
+        Finally
+            RemoveHandler Application.Idle, drive
+            Global.My.Forms.Dodatkowe_Autoobliczanie = Nothing
+        End Try
+        Assert.Equal(1, smallest)
+    End Sub
+
 End Class

@@ -37,7 +37,7 @@ Partial Public Class Dodatkowe_Autoobliczanie
 
         maxnaklad = 0
 
-        minnaklad = DGWX.Item(0, 0).Value
+        minnaklad = DGWX.Item(2, 0).Value
 
         RunCount = 0
 

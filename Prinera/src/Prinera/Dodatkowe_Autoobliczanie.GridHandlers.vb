@@ -3,21 +3,21 @@ Partial Public Class Dodatkowe_Autoobliczanie
     Inherits DevComponents.DotNetBar.Office2007Form
 
     ''' <summary>
-    ''' Folds the GCD over column 0 of the first NakladyPrac.Length rows; needs at least two rows.
+    ''' Folds the GCD over column 2 of the first NakladyPrac.Length rows; needs at least two rows.
     ''' Example: 120, 80, 200 gives GCD(120, 80) = 40, then GCD(200, 40) = 40.
     ''' </summary>
     Public Function ComputeCommonDivisor() As Integer
-        Dim f1 As Integer = DGWX.Item(0, 0).Value
-        Dim f2 As Integer = DGWX.Item(0, 1).Value
+        Dim f1 As Integer = DGWX.Item(2, 0).Value
+        Dim f2 As Integer = DGWX.Item(2, 1).Value
         Dim x As Integer = GreatestCommonDivisor(f1, f2)
         If NakladyPrac.Length > 2 Then
             For i = 2 To NakladyPrac.Length - 1
-                Dim z As Integer = GreatestCommonDivisor(DGWX.Item(0, i).Value, x)
-                GreatestCommonDivisor(DGWX.Item(0, i).Value, x)
-                If DGWX.Item(0, i).Value Mod z = 0 Then
+                Dim z As Integer = GreatestCommonDivisor(DGWX.Item(2, i).Value, x)
+                GreatestCommonDivisor(DGWX.Item(2, i).Value, x)
+                If DGWX.Item(2, i).Value Mod z = 0 Then
                     x = z
                 Else
-                    x = GreatestCommonDivisor(z, DGWX.Item(0, i).Value Mod z)
+                    x = GreatestCommonDivisor(z, DGWX.Item(2, i).Value Mod z)
                 End If
             Next i
         End If
