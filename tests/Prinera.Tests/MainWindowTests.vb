@@ -281,6 +281,29 @@ Public Class MainWindowTests
         Assert.Equal(7, App.Geometry.ImpositionState.CellWidthGrid(1, 0))
     End Sub
 
+    ' A column added with the mirrored two-sided action pending: side 1 is mapped from the right
+    ' edge, so each of its old columns moves one to the right and the new one is on the left.
+    <Fact>
+    Public Sub ColumnAddedForTheMirroredSideShiftsEveryOldColumn()
+        Dim g = Global.My.Forms.Form_Glowna
+        Dim oldAction = SettingsExport.SettingsExporter.PendingAction
+        App.Geometry.ImpositionState.IsWatermarkEnabled = False
+        SettingsExport.SettingsExporter.PendingAction = StringTable.StringTable.LookupString(73024)
+        Try
+            g.NUD_UzytkiWiersze.Value = 1
+            g.NUD_UzytkiKolumny.Value = 2
+            g.AktualizujSiatkeUzytkow_IKolumny()
+            App.Geometry.ImpositionState.CellWidthGrid(1, 1) = 5
+            App.Geometry.ImpositionState.CellWidthGrid(2, 1) = 6
+            g.NUD_UzytkiKolumny.Value = 3
+            g.AktualizujSiatkeUzytkow_IKolumny()
+        Finally
+            SettingsExport.SettingsExporter.PendingAction = oldAction
+            g.NUD_UzytkiKolumny.Value = 1
+        End Try
+        Assert.Equal({0, 5, 6}, {1, 2, 3}.Select(Function(i) CInt(App.Geometry.ImpositionState.CellWidthGrid(i, 1))))
+    End Sub
+
     ' The creator wizard confirmed with format 3 while the trim sheet of the layout before (as a
     ' loaded project leaves it) is switched on and holds a page: the new layout starts without it.
     <Fact>

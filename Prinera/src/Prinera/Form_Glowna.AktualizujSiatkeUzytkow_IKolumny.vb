@@ -267,7 +267,7 @@ Namespace Prinera
                         ' The source index is the new index minus the change in count, so column
                         ' PlateColumnsCount reads old column UzytkiKolumny_Old.
                         For iIterator As Integer = PlateColumnsCount To 1 Step -1
-                            If ((iIterator) - (PlateColumnsCount - UzytkiKolumny_Old)) > (UzytkiKolumny_Old - 1) Then
+                            If ((iIterator) - (PlateColumnsCount - UzytkiKolumny_Old)) > 0 Then
                                 If j <= UzytkiWiersze_Old Then
                                     FoldMarkFlagGrid(iIterator, j, ActiveSheetIndex, 1) = TempUzytkiOrientBackup(((iIterator)) - (PlateColumnsCount - UzytkiKolumny_Old), j, ActiveSheetIndex, 1)
                                     CutMarkFlagGrid(iIterator, j, ActiveSheetIndex, 1) = TempUzytkiKatyBackup(((iIterator)) - (PlateColumnsCount - UzytkiKolumny_Old), j, ActiveSheetIndex, 1)
