@@ -88,4 +88,26 @@ Partial Public Class ToolTests
         End Try
     End Sub
 
+    ' The numbering generator's outline set to a spot ink through the colour dialog: the ink is
+    ' listed with its C, M, Y and K joined by commas, as the options window lists its inks and
+    ' the imposition's ink labels read them.
+    <Fact>
+    Public Sub OutlineSpotInkIsListedAsTheOtherInksAre()
+        SettingsExport.SettingsExporter.DocumentMetadata("Pantone 300") = "100!50!0!0"
+        Dim f As New Generator_Zmiennej_Tekstowej()
+        Try
+            SetField(f, "ThirdBlockFlag", True)
+            SetField(f, "ThirdBlockText", "Pantone 300")
+            SetField(f, "ThirdBlockAlign", CByte(10))
+            SetField(f, "ThirdBlockValue1", 100)
+            SetField(f, "ThirdBlockValue2", 50)
+            GetType(Control).GetMethod("OnClick", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(f.ButtonX_KolorKontur, {EventArgs.Empty})
+            Assert.Equal("100,50,0,0", SettingsExport.SettingsExporter.FontCache("Pantone 300"))
+        Finally
+            f.Dispose()
+            SettingsExport.SettingsExporter.DocumentMetadata.Remove("Pantone 300")
+            SettingsExport.SettingsExporter.FontCache.Remove("Pantone 300")
+        End Try
+    End Sub
+
 End Class

@@ -47,9 +47,9 @@ Partial Class Generator_Zmiennej_Tekstowej
 
             If Not ThirdBlockText = "Black" Then
                 ' Removing first replaces any entry for this ink name. The values are stored as
-                ' "C;M;Y;K", e.g. "0;100;0;0".
+                ' "C,M,Y,K", e.g. "0,100,0,0", as the options window stores its inks.
                 SettingsExport.SettingsExporter.FontCache.Remove(ThirdBlockText)
-                SettingsExport.SettingsExporter.FontCache.Add(ThirdBlockText, (ThirdBlockValue1 & ";" & ThirdBlockValue2 & ";" & ThirdBlockValue3 & ";" & ThirdBlockValue4))
+                SettingsExport.SettingsExporter.FontCache.Add(ThirdBlockText, (ThirdBlockValue1 & "," & ThirdBlockValue2 & "," & ThirdBlockValue3 & "," & ThirdBlockValue4))
             End If
         End If
         Podglad_kolor()
