@@ -390,6 +390,29 @@ Public Class ToolTests
         End Using
     End Sub
 
+    ' With the merge switch on, the page images are also joined into one PDF, which is named as
+    ' a PDF whatever image format was chosen.
+    <Fact>
+    Public Sub RasterizerMergesThePagesIntoAPdfFile()
+        Dim src = MakePdf("rm.pdf", 2)
+        Dim f = Global.My.Forms.Dodatkowe_RasteryzatorRGB
+        f.Show()
+        Try
+            Opened(src)
+            SetField(f, "SciezkaPlikuPDF", src)
+            SetField(f, "myPDF", O2S.Components.PDFRender4NET.PDFFile.Open(src))
+            f.RB_PNG.Checked = True
+            f.DpiNumeric.Value = 72
+            f.SB_Polacz.Value = True
+            f.ButtonX_Wykonaj.PerformClick()
+        Finally
+            f.Close()
+        End Try
+        Dim merged = Directory.GetFiles(Path.Combine(dir, "72"), "rm_Print_*").Single()
+        Assert.Equal(".pdf", Path.GetExtension(merged))
+        Assert.Equal("%PDF", System.Text.Encoding.ASCII.GetString(System.IO.File.ReadAllBytes(merged), 0, 4))
+    End Sub
+
     <Fact>
     Public Sub RenamerCopiesTheFolderPdfsUnderNumberedNames()
         Dim a = MakePdf("x.pdf", 1)

@@ -112,6 +112,7 @@ Public Class Dodatkowe_RasteryzatorRGB
                     End If
                     page.Save(String.Format(Plik_PDF, StronaZrodlowa - 1).Replace("\"c, System.IO.Path.DirectorySeparatorChar), System.Drawing.Imaging.ImageFormat.Jpeg)
                 End If
+                page.Dispose()
                 ' Merging embeds the image file just saved in Plik_PDF, so the save above must
                 ' come first.
                 If SB_Polacz.Value Then
@@ -156,12 +157,12 @@ Public Class Dodatkowe_RasteryzatorRGB
 
             ProgressCircle.Value = ProgressCircle.Value + 1
         Next StronaZrodlowa
-        ' The merged file is named "<name>_Print_<dpi>" in the same resolution folder. The last
-        ' checked format sets the extension.
+        ' The merged file is the PDF "<name>_Print_<dpi>_<format>.pdf" in the same resolution
+        ' folder. The last checked format names it.
         If SB_Polacz.Value Then
-            If RB_TIFF.Checked Then path = System.IO.Path.GetDirectoryName(SciezkaPlikuPDF) & "\" & DpiNumeric.Value & "\" & System.IO.Path.GetFileNameWithoutExtension(SciezkaPlikuPDF) & "_Print_" & DpiNumeric.Value & "." & My.Resources.ResourceStrings.txtTif
-            If RB_PNG.Checked Then path = System.IO.Path.GetDirectoryName(SciezkaPlikuPDF) & "\" & DpiNumeric.Value & "\" & System.IO.Path.GetFileNameWithoutExtension(SciezkaPlikuPDF) & "_Print_" & DpiNumeric.Value & "." & My.Resources.ResourceStrings.txtPng
-            If JpgCheckBox.Checked Then path = System.IO.Path.GetDirectoryName(SciezkaPlikuPDF) & "\" & DpiNumeric.Value & "\" & System.IO.Path.GetFileNameWithoutExtension(SciezkaPlikuPDF) & "_Print_" & DpiNumeric.Value & "." & My.Resources.ResourceStrings.txtJpg
+            If RB_TIFF.Checked Then path = System.IO.Path.GetDirectoryName(SciezkaPlikuPDF) & "\" & DpiNumeric.Value & "\" & System.IO.Path.GetFileNameWithoutExtension(SciezkaPlikuPDF) & "_Print_" & DpiNumeric.Value & "_" & My.Resources.ResourceStrings.txtTif & ".pdf"
+            If RB_PNG.Checked Then path = System.IO.Path.GetDirectoryName(SciezkaPlikuPDF) & "\" & DpiNumeric.Value & "\" & System.IO.Path.GetFileNameWithoutExtension(SciezkaPlikuPDF) & "_Print_" & DpiNumeric.Value & "_" & My.Resources.ResourceStrings.txtPng & ".pdf"
+            If JpgCheckBox.Checked Then path = System.IO.Path.GetDirectoryName(SciezkaPlikuPDF) & "\" & DpiNumeric.Value & "\" & System.IO.Path.GetFileNameWithoutExtension(SciezkaPlikuPDF) & "_Print_" & DpiNumeric.Value & "_" & My.Resources.ResourceStrings.txtJpg & ".pdf"
             SettingsExporter.SaveDocument(WynikPDF, path, False)
         End If
         Try
