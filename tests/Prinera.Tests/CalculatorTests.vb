@@ -3,10 +3,13 @@
 ' message is answered, the start table it lays out is read, and it is closed.
 Public Class CalculatorTests
 
-    <Fact>
-    Public Sub CalculatorOpensWithItsStartRunsAndCloses()
+    ''' <summary>
+    ''' Opens the calculator from the main window, answers its start message, hands the open
+    ''' calculator to act once and closes it; returns the start message.
+    ''' </summary>
+    Private Shared Function OpenCalculator(act As Action(Of Prinera.Dodatkowe_Autoobliczanie)) As String
         Dim message As String = Nothing
-        Dim runs As New List(Of String)
+        Dim done As Boolean = False
         Dim drive As EventHandler =
             Sub()
                 If Application.OpenForms.Count = 0 Then Exit Sub
@@ -16,48 +19,9 @@ Public Class CalculatorTests
                 If dialog IsNot Nothing Then
                     message = dialog.LabelX_komunikat.Text
                     dialog.DialogResult = DialogResult.OK
-                ElseIf calc IsNot Nothing AndAlso message IsNot Nothing AndAlso runs.Count = 0 Then
-                    For row = 0 To 3
-                        runs.Add(CStr(calc.DGWX("Column2", row).Value))
-                    Next
-                    calc.Close()
-                End If
-            End Sub
-        AddHandler Application.Idle, drive
-        Try
-            Global.My.Forms.Form_Glowna.ButtonItem33.RaiseClick()
-        Finally
-            RemoveHandler Application.Idle, drive
-        End Try
-        Assert.StartsWith("Liczba użytków na arkuszu: 4 ", message)
-        ' Three runs of 1000, 2000 and 3000 copies, and their total in the row below them.
-        Assert.Equal({"1000", "2000", "3000", "6000"}, runs)
-    End Sub
-
-    <Fact>
-    Public Sub CalculatorKeepsTheRunWhenATooLongNumberIsTyped()
-        Dim shown As Boolean = False
-        Dim failure As Exception = Nothing
-        Dim run As String = Nothing
-        Dim drive As EventHandler =
-            Sub()
-                If Application.OpenForms.Count = 0 Then Exit Sub
-                Dim top = Application.OpenForms(Application.OpenForms.Count - 1)
-                Dim dialog = TryCast(top, Prinera.DialogForm)
-                Dim calc = TryCast(top, Prinera.Dodatkowe_Autoobliczanie)
-                If dialog IsNot Nothing Then
-                    shown = True
-                    dialog.DialogResult = DialogResult.OK
-                ElseIf calc IsNot Nothing AndAlso shown AndAlso run Is Nothing Then
-                    Try
-                        calc.DGWX.CurrentCell = calc.DGWX("Column2", 0)
-                        calc.DGWX.BeginEdit(False)
-                        calc.DGWX.EditingControl.Text = "99999999999"
-                        calc.DGWX.EndEdit()
-                    Catch ex As Exception
-                        failure = ex
-                    End Try
-                    run = CStr(calc.DGWX("Column2", 0).Value)
+                ElseIf calc IsNot Nothing AndAlso message IsNot Nothing AndAlso Not done Then
+                    done = True
+                    act(calc)
                     calc.Close()
                 End If
             End Sub
@@ -69,6 +33,39 @@ Public Class CalculatorTests
             ' A closed dialog is only hidden: the next opening starts on a new one, with its start message.
             Global.My.Forms.Dodatkowe_Autoobliczanie = Nothing
         End Try
+        Return message
+    End Function
+
+    <Fact>
+    Public Sub CalculatorOpensWithItsStartRunsAndCloses()
+        Dim runs As New List(Of String)
+        Dim message = OpenCalculator(
+            Sub(calc)
+                For row = 0 To 3
+                    runs.Add(CStr(calc.DGWX("Column2", row).Value))
+                Next
+            End Sub)
+        Assert.StartsWith("Liczba użytków na arkuszu: 4 ", message)
+        ' Three runs of 1000, 2000 and 3000 copies, and their total in the row below them.
+        Assert.Equal({"1000", "2000", "3000", "6000"}, runs)
+    End Sub
+
+    <Fact>
+    Public Sub CalculatorKeepsTheRunWhenATooLongNumberIsTyped()
+        Dim failure As Exception = Nothing
+        Dim run As String = Nothing
+        OpenCalculator(
+            Sub(calc)
+                Try
+                    calc.DGWX.CurrentCell = calc.DGWX("Column2", 0)
+                    calc.DGWX.BeginEdit(False)
+                    calc.DGWX.EditingControl.Text = "99999999999"
+                    calc.DGWX.EndEdit()
+                Catch ex As Exception
+                    failure = ex
+                End Try
+                run = CStr(calc.DGWX("Column2", 0).Value)
+            End Sub)
         ' An eleven-digit run does not fit a quantity: the run typed before stays.
         Assert.Null(failure)
         Assert.Equal("1000", run)
@@ -80,31 +77,13 @@ Public Class CalculatorTests
     ' calculator never lays out, as in the first commit.
     <Fact>
     Public Sub CalculateSeedsTheSmallestRunFromTheRunColumn()
-        Dim shown As Boolean = False
         Dim smallest As Integer = -1
-        Dim drive As EventHandler =
-            Sub()
-                If Application.OpenForms.Count = 0 Then Exit Sub
-                Dim top = Application.OpenForms(Application.OpenForms.Count - 1)
-                Dim dialog = TryCast(top, Prinera.DialogForm)
-                Dim calc = TryCast(top, Prinera.Dodatkowe_Autoobliczanie)
-                If dialog IsNot Nothing Then
-                    shown = True
-                    dialog.DialogResult = DialogResult.OK
-                ElseIf calc IsNot Nothing AndAlso shown AndAlso smallest < 0 Then
-                    Record.Exception(Sub() calc.Btn_Oblicz.PerformClick())
-                    smallest = calc.minnaklad
-                    calc.PlikPDFWygenerowany = True
-                    calc.Close()
-                End If
-            End Sub
-        AddHandler Application.Idle, drive
-        Try
-            Global.My.Forms.Form_Glowna.ButtonItem33.RaiseClick()
-        Finally
-            RemoveHandler Application.Idle, drive
-            Global.My.Forms.Dodatkowe_Autoobliczanie = Nothing
-        End Try
+        OpenCalculator(
+            Sub(calc)
+                Record.Exception(Sub() calc.Btn_Oblicz.PerformClick())
+                smallest = calc.minnaklad
+                calc.PlikPDFWygenerowany = True
+            End Sub)
         Assert.Equal(1, smallest)
     End Sub
 
