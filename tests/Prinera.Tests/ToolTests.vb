@@ -368,16 +368,22 @@ Public Class ToolTests
         Assert.Equal(2, answers.Messages.Count)
     End Sub
 
+    ''' <summary>The rasteriser shown with src opened as its open button leaves it, PNG chosen.</summary>
+    Private Shared Function OpenRasterizerForPng(src As String) As Dodatkowe_RasteryzatorRGB
+        Dim f = Global.My.Forms.Dodatkowe_RasteryzatorRGB
+        f.Show()
+        Opened(src)
+        SetField(f, "SciezkaPlikuPDF", src)
+        SetField(f, "myPDF", O2S.Components.PDFRender4NET.PDFFile.Open(src))
+        f.RB_PNG.Checked = True
+        Return f
+    End Function
+
     <Fact>
     Public Sub RasterizerWritesOneImagePerPageAtTheChosenResolution()
         Dim src = MakePdf("ra.pdf", 2)
-        Dim f = Global.My.Forms.Dodatkowe_RasteryzatorRGB
-        f.Show()
+        Dim f = OpenRasterizerForPng(src)
         Try
-            Opened(src)
-            SetField(f, "SciezkaPlikuPDF", src)
-            SetField(f, "myPDF", O2S.Components.PDFRender4NET.PDFFile.Open(src))
-            f.RB_PNG.Checked = True
             f.DpiNumeric.Value = 144
             f.ButtonX_Wykonaj.PerformClick()
         Finally
@@ -395,13 +401,8 @@ Public Class ToolTests
     <Fact>
     Public Sub RasterizerMergesThePagesIntoAPdfFile()
         Dim src = MakePdf("rm.pdf", 2)
-        Dim f = Global.My.Forms.Dodatkowe_RasteryzatorRGB
-        f.Show()
+        Dim f = OpenRasterizerForPng(src)
         Try
-            Opened(src)
-            SetField(f, "SciezkaPlikuPDF", src)
-            SetField(f, "myPDF", O2S.Components.PDFRender4NET.PDFFile.Open(src))
-            f.RB_PNG.Checked = True
             f.DpiNumeric.Value = 72
             f.SB_Polacz.Value = True
             f.ButtonX_Wykonaj.PerformClick()
@@ -592,13 +593,8 @@ Public Class ToolTests
         Dim listed = Global.My.Forms.Form_Glowna.DGW_ListaPlikowI
         Dim row = listed.Rows.Add()
         listed(6, row).Value = dir & "\144\rr_1." & Global.My.Resources.ResourceStrings.txtPng
-        Dim f = Global.My.Forms.Dodatkowe_RasteryzatorRGB
-        f.Show()
+        Dim f = OpenRasterizerForPng(src)
         Try
-            Opened(src)
-            SetField(f, "SciezkaPlikuPDF", src)
-            SetField(f, "myPDF", O2S.Components.PDFRender4NET.PDFFile.Open(src))
-            f.RB_PNG.Checked = True
             f.DpiNumeric.Value = 144
             f.ButtonX_Wykonaj.PerformClick()
             Assert.False(f.ProgressCircle.Visible)
