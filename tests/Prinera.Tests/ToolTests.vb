@@ -477,33 +477,44 @@ Public Class ToolTests
         End Using
     End Sub
 
-    ' The last page measured (here one of another file) is wider than the page shown: the preview
-    ' page takes the size of the page shown.
-    <Fact>
-    Public Sub RenumeratorPreviewTakesTheSizeOfThePageShown()
-        Dim src = MakePdf("rn.pdf", 1)
+    ''' <summary>
+    ''' The renumbering tool shown with the test folder as base and fonts folder (the tool lists the
+    ''' fonts of the fonts folder and needs one); act runs on it, then it is closed and both folders
+    ''' are put back.
+    ''' </summary>
+    Private Sub WithRenumerator(act As Action(Of Dodatkowe_Renumerator))
         Dim oldBasePath = SettingsExport.SettingsExporter.BasePath
         Dim oldFonts = SettingsExport.SettingsExporter.FontsFolderPath
         SettingsExport.SettingsExporter.BasePath = dir & Path.DirectorySeparatorChar
-        ' The tool lists the fonts of the fonts folder and needs one.
         SettingsExport.SettingsExporter.FontsFolderPath = dir
         System.IO.File.Copy("/usr/share/fonts/truetype/dejavu/DejaVuSans.ttf", Path.Combine(dir, "DejaVuSans.ttf"))
         Dim f = Global.My.Forms.Dodatkowe_Renumerator
         f.Show()
         Application.DoEvents()
         Try
-            Opened(MakePdf("inny.pdf", 1, 300))
-            ' What its Open button fills for the file.
-            SetField(f, "SourceFilePath", src)
-            SetField(f, "LabelEnabledPages", New Boolean() {True, True})
-            SetField(f, "PageRectangleEnabled", New Boolean() {True, True})
-            SetField(f, "IsSourceLoaded", True)
-            f.btn_SIATKA.PerformClick()
+            act(f)
         Finally
             f.Close()
             SettingsExport.SettingsExporter.BasePath = oldBasePath
             SettingsExport.SettingsExporter.FontsFolderPath = oldFonts
         End Try
+    End Sub
+
+    ' The last page measured (here one of another file) is wider than the page shown: the preview
+    ' page takes the size of the page shown.
+    <Fact>
+    Public Sub RenumeratorPreviewTakesTheSizeOfThePageShown()
+        Dim src = MakePdf("rn.pdf", 1)
+        WithRenumerator(
+            Sub(f)
+                Opened(MakePdf("inny.pdf", 1, 300))
+                ' What its Open button fills for the file.
+                SetField(f, "SourceFilePath", src)
+                SetField(f, "LabelEnabledPages", New Boolean() {True, True})
+                SetField(f, "PageRectangleEnabled", New Boolean() {True, True})
+                SetField(f, "IsSourceLoaded", True)
+                f.btn_SIATKA.PerformClick()
+            End Sub)
         Assert.Equal("200", Widths(Path.Combine(dir, Global.My.Resources.ResourceStrings.trTemporaryfilename)))
     End Sub
 
@@ -530,26 +541,18 @@ Public Class ToolTests
     <Fact>
     Public Sub RenumeratorClosesItsProgressWindowWhenTheOutputIsRefused()
         Dim src = MakePdf("rn.pdf", 2)
-        Dim oldBasePath = SettingsExport.SettingsExporter.BasePath
-        Dim oldFonts = SettingsExport.SettingsExporter.FontsFolderPath
-        SettingsExport.SettingsExporter.BasePath = dir & Path.DirectorySeparatorChar
-        SettingsExport.SettingsExporter.FontsFolderPath = dir
-        System.IO.File.Copy("/usr/share/fonts/truetype/dejavu/DejaVuSans.ttf", Path.Combine(dir, "DejaVuSans.ttf"))
         Dim listed = Global.My.Forms.Form_Glowna.DGW_ListaPlikowI
         Dim row = listed.Rows.Add()
         listed(6, row).Value = dir & "\rn_Renumerowane.pdf"
-        Dim f = Global.My.Forms.Dodatkowe_Renumerator
-        f.Show()
-        Application.DoEvents()
         Try
-            Opened(src)
-            SetField(f, "SourceFilePath", src)
-            f.ButtonX_Wykonaj.PerformClick()
+            WithRenumerator(
+                Sub(f)
+                    Opened(src)
+                    SetField(f, "SourceFilePath", src)
+                    f.ButtonX_Wykonaj.PerformClick()
+                End Sub)
         Finally
-            f.Close()
             listed.Rows.RemoveAt(row)
-            SettingsExport.SettingsExporter.BasePath = oldBasePath
-            SettingsExport.SettingsExporter.FontsFolderPath = oldFonts
         End Try
         Assert.Empty(Application.OpenForms.OfType(Of Form_PasekWykonajPloterownica)())
     End Sub
@@ -559,26 +562,15 @@ Public Class ToolTests
     <Fact>
     Public Sub RenumeratorExportEndsWhenTheResultCannotBeOpened()
         Dim src = MakePdf("rw.pdf", 2)
-        Dim oldBasePath = SettingsExport.SettingsExporter.BasePath
-        Dim oldFonts = SettingsExport.SettingsExporter.FontsFolderPath
-        SettingsExport.SettingsExporter.BasePath = dir & Path.DirectorySeparatorChar
-        SettingsExport.SettingsExporter.FontsFolderPath = dir
-        System.IO.File.Copy("/usr/share/fonts/truetype/dejavu/DejaVuSans.ttf", Path.Combine(dir, "DejaVuSans.ttf"))
-        Dim f = Global.My.Forms.Dodatkowe_Renumerator
-        f.Show()
-        Application.DoEvents()
-        Try
-            Opened(src)
-            SetField(f, "SourceFilePath", src)
-            SetField(f, "LabelEnabledPages", New Boolean() {True, True, True})
-            SetField(f, "PageRectangleEnabled", New Boolean() {True, True, True})
-            f.nud_Filepage.Maximum = 2
-            f.ButtonX_Wykonaj.PerformClick()
-        Finally
-            f.Close()
-            SettingsExport.SettingsExporter.BasePath = oldBasePath
-            SettingsExport.SettingsExporter.FontsFolderPath = oldFonts
-        End Try
+        WithRenumerator(
+            Sub(f)
+                Opened(src)
+                SetField(f, "SourceFilePath", src)
+                SetField(f, "LabelEnabledPages", New Boolean() {True, True, True})
+                SetField(f, "PageRectangleEnabled", New Boolean() {True, True, True})
+                f.nud_Filepage.Maximum = 2
+                f.ButtonX_Wykonaj.PerformClick()
+            End Sub)
         Using doc = ReadPdf(Path.Combine(dir, "rw_Renumerowane.pdf"))
             Assert.Equal(2, doc.PageCount)
         End Using
